@@ -1,0 +1,6 @@
+''' <summary>
+''' Controls and layout come from the designer partial; change them through the designer.
+''' </summary>
+Public Class ClientAnalysisDialog
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class CustomerAccountForm
+    Inherits System.Windows.Forms.Form
+
+End Class

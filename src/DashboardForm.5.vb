@@ -1,0 +1,1149 @@
+Imports System.Data.SqlServerCe
+
+Partial Public Class DashboardForm
+    Inherits Form
+
+    ''' <summary>
+    ''' Every entry is set in both branches, never left as it was. Running this again after the
+    ''' rights or the business type change therefore leaves no entry visible from an earlier run.
+    ''' </summary>
+    Private Sub ApplyMenuPermissions()
+        Dim anyVisible As Boolean
+        anyVisible = False
+        ' Both item entry menus hang on the single Add right, so they are always shown or hidden
+        ' together.
+        If Not UserRights.IsAllowed("item_master", "Add") Then
+            MenuItem16.Visible = False
+            MenuItem17.Visible = False
+        Else
+            MenuItem16.Visible = True
+            MenuItem17.Visible = True
+            anyVisible = True
+        End If
+        ' Item list visibility depends on the View right alone, separate from the Add right that
+        ' controls the entry menus.
+        If Not UserRights.IsAllowed("item_master", "View") Then
+            MenuItem18.Visible = False
+        Else
+            MenuItem18.Visible = True
+            anyVisible = True
+        End If
+        If Not UserRights.IsAllowed("discount_schemes_master", "Add") Then
+            MenuItem012.Visible = False
+        Else
+            MenuItem012.Visible = True
+        End If
+        If Not UserRights.IsAllowed("discount_schemes_master", "View") Then
+            MenuItem022.Visible = False
+        Else
+            MenuItem022.Visible = True
+        End If
+        ' TwentySeventhMenuItem holds MenuItem012 and MenuItem022, so it is shown when either
+        ' discount right is granted. As with MenuItem10, anyVisible is set here rather than by the
+        ' two children.
+        If UserRights.IsAllowed("discount_schemes_master", "Add") OrElse UserRights.IsAllowed("discount_schemes_master", "View") Then
+            TwentySeventhMenuItem.Visible = True
+            anyVisible = True
+        Else
+            TwentySeventhMenuItem.Visible = False
+        End If
+        If Not UserRights.IsAllowed("brand_master", "View") Then
+            BrandMasterMenuItem.Visible = False
+        Else
+            BrandMasterMenuItem.Visible = True
+            anyVisible = True
+        End If
+        If Not UserRights.IsAllowed("group_master", "View") Then
+            GroupMasterMenuItem.Visible = False
+        Else
+            GroupMasterMenuItem.Visible = True
+            anyVisible = True
+        End If
+        If Not UserRights.IsAllowed("bank_master", "View") Then
+            MenuItem20.Visible = False
+        Else
+            MenuItem20.Visible = True
+            anyVisible = True
+        End If
+        ' Recipe, kitchen and table entries exist only for the "Restaurant" business type. The
+        ' match is exact. Any other value takes the Else branch and hides all four entries,
+        ' whatever rights the user holds.
+        If _businessType = "Restaurant" Then
+            If Not UserRights.IsAllowed("recipe_master", "View") Then
+                TwentiethMenuItem.Visible = False
+            Else
+                TwentiethMenuItem.Visible = True
+                anyVisible = True
+            End If
+            If Not UserRights.IsAllowed("recipe_master", "Add") Then
+                NineteenthMenuItem.Visible = False
+            Else
+                NineteenthMenuItem.Visible = True
+                anyVisible = True
+            End If
+            If Not UserRights.IsAllowed("kitchen_master", "View") Then
+                TwentyFirstMenuItem.Visible = False
+            Else
+                TwentyFirstMenuItem.Visible = True
+                anyVisible = True
+            End If
+            If Not UserRights.IsAllowed("table_master", "View") Then
+                TwentySecondMenuItem.Visible = False
+            Else
+                TwentySecondMenuItem.Visible = True
+                anyVisible = True
+            End If
+        Else
+            TwentiethMenuItem.Visible = False
+            NineteenthMenuItem.Visible = False
+            TwentyFirstMenuItem.Visible = False
+            TwentySecondMenuItem.Visible = False
+        End If
+        ' The six entries below MenuItem10 follow their own View rights. Their combined effect on
+        ' the parent is worked out further down.
+        If Not UserRights.IsAllowed("unit_master", "View") Then
+            MenuItem11.Visible = False
+        Else
+            MenuItem11.Visible = True
+        End If
+        If Not UserRights.IsAllowed("expense_master", "View") Then
+            MenuItem12.Visible = False
+        Else
+            MenuItem12.Visible = True
+        End If
+        If Not UserRights.IsAllowed("holiday_master", "View") Then
+            MenuItem13.Visible = False
+        Else
+            MenuItem13.Visible = True
+        End If
+        If Not UserRights.IsAllowed("department_master", "View") Then
+            MenuItem14.Visible = False
+        Else
+            MenuItem14.Visible = True
+        End If
+        If Not UserRights.IsAllowed("designation_master", "View") Then
+            MenuItem15.Visible = False
+        Else
+            MenuItem15.Visible = True
+        End If
+        If Not UserRights.IsAllowed("location_master", "View") Then
+            MenuItem35.Visible = False
+        Else
+            MenuItem35.Visible = True
+        End If
+        ' MenuItem10 is the parent of the six entries set just above, and it stays visible while
+        ' any one of them is allowed. Those six do not set anyVisible themselves, so this line
+        ' alone counts them toward MasterMenuItem. A new child added under MenuItem10 has to be
+        ' added to this condition as well.
+        If UserRights.IsAllowed("unit_master", "View") OrElse UserRights.IsAllowed("expense_master", "View") OrElse UserRights.IsAllowed("holiday_master", "View") OrElse UserRights.IsAllowed("department_master", "View") OrElse UserRights.IsAllowed("designation_master", "View") OrElse UserRights.IsAllowed("location_master", "View") Then
+            MenuItem10.Visible = True
+            anyVisible = True
+        Else
+            MenuItem10.Visible = False
+        End If
+        ' MasterMenuItem is shown only when at least one entry beneath it is visible, so a user
+        ' with no master rights never sees an empty Master menu. A new entry added above must set
+        ' anyVisible when it is shown, or the whole menu can stay hidden even though that entry is
+        ' allowed.
+        If anyVisible = True Then
+            MasterMenuItem.Visible = True
+        Else
+            MasterMenuItem.Visible = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Every menu handler calls this first, so a screen opens only when no window other than the
+    ''' dashboard and toast messages is open. That keeps one working screen at a time. When no other
+    ''' form is open the loop matches nothing and the result is False.
+    ''' </summary>
+    Public Function HasOtherOpenForms() As Boolean
+        For Each ofrm As Form In Application.OpenForms
+            ' Forms are matched by their Name property, not by type or by reference. The dashboard
+            ' is left out only while its Name stays "frmdashboard", and toast pop-ups only while
+            ' theirs stays "ToastMessage". If either Name changes, this returns True whenever that
+            ' form is open, and every menu handler below then does nothing.
+            If ofrm.Name <> "frmdashboard" And ofrm.Name <> "ToastMessage" Then
+                Return True
+            End If
+        Next
+        Return False
+    End Function
+
+    Private Sub OnGstr3bMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            ' The guard tests Gstr3bForm while MainWindow is the window that opens. Both GSTR3B
+            ' handlers follow this same pattern.
+            If Gstr3bForm.Visible = False Then
+                MainWindow.Show(Me)
+                MainWindow.ReportType = "GSTR3B"
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Show(Me) makes the dashboard the owner of the opened screen, so the screen stays in front of
+    ''' the dashboard and closes with it. The Visible check stops a repeated click from calling Show
+    ''' again on a screen that is already showing. The same instance is reused on each click.
+    ''' </summary>
+    Private Sub OnBwvwMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If ItemEntryForm.Visible = False Then
+                ItemEntryForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzxMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If Current.Visible = False Then
+                Current.Show(Me)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' This opens the same screen as the handler above, bound to MenuItem16. Keep the two in step.
+    ''' </summary>
+    Private Sub OnBwvwAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem16.Click
+        If HasOtherOpenForms() = False Then
+            If ItemEntryForm.Visible = False Then
+                ItemEntryForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxavMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem17.Click
+        If HasOtherOpenForms() = False Then
+            If ItemEntryForm2.Visible = False Then
+                ItemEntryForm2.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzxAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem18.Click
+        If HasOtherOpenForms() = False Then
+            If Current.Visible = False Then
+                Current.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzpMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem022.Click
+        If HasOtherOpenForms() = False Then
+            If DiscountSchemeListForm.Visible = False Then
+                DiscountSchemeListForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwpfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem012.Click
+        If HasOtherOpenForms() = False Then
+            If DiscountSchemeForm.Visible = False Then
+                DiscountSchemeForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' This opens the same screen as the MenuItem17 handler. Keep the two in step.
+    ''' </summary>
+    Private Sub OnBxavAltMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If ItemEntryForm2.Visible = False Then
+                ItemEntryForm2.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwphMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles NineteenthMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If RecipeParticularsStore.Visible = False Then
+                RecipeParticularsStore.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxacMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentiethMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If RecipeListForm.Visible = False Then
+                RecipeListForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwyzMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentyFirstMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If MainForm5.Visible = False Then
+                MainForm5.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxcoMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentySecondMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If MainForm8.Visible = False Then
+                MainForm8.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwpxMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem20.Click
+        If HasOtherOpenForms() = False Then
+            If BankForm.Visible = False Then
+                BankForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwqcMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles BrandMasterMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If MainForm.Visible = False Then
+                MainForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwteMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles GroupMasterMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If GroupForm.Visible = False Then
+                GroupForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxcyMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem11.Click
+        If HasOtherOpenForms() = False Then
+            If MainForm9.Visible = False Then
+                MainForm9.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwsvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem12.Click
+        If HasOtherOpenForms() = False Then
+            If ExpenseListForm.Visible = False Then
+                ExpenseListForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwuiMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem35.Click
+        If HasOtherOpenForms() = False Then
+            If MainForm3.Visible = False Then
+                MainForm3.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwtoMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem13.Click
+        If HasOtherOpenForms() = False Then
+            If HolidayForm.Visible = False Then
+                HolidayForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwrgMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem14.Click
+        If HasOtherOpenForms() = False Then
+            If MainForm2.Visible = False Then
+                MainForm2.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwrhMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem15.Click
+        If HasOtherOpenForms() = False Then
+            If DesignationForm.Visible = False Then
+                DesignationForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxapMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If ToolsForm.Visible = False Then
+                ToolsForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxcvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles UtilitiesMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If UtilitiesForm.Visible = False Then
+                UtilitiesForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwtbMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ImportMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If ImportForm.Visible = False Then
+                ImportForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwuvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExportMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If ExportForm.Visible = False Then
+                ExportForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzxThirdMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ItemListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If Current.Visible = False Then
+                Current.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnLowStockReportClick(ByVal sender As Object, ByVal e As EventArgs)
+        ' The right is checked before the open-window check. A user without the right gets no
+        ' response whether or not other windows are open.
+        If UserRights.IsAllowed("low_level_stock_report", "View") Then
+            If HasOtherOpenForms() = False Then
+                If LowStockReportForm.Visible = False Then
+                    LowStockReportForm.Show(Me)
+                End If
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The invoice View right is required. Without it the click does nothing and shows no message.
+    ''' The restaurant business type uses its own invoice list.
+    ''' </summary>
+    Private Sub OnUnpaidInvoiceClick(ByVal sender As Object, ByVal e As EventArgs)
+        If UserRights.IsAllowed("invoice", "View") Then
+            If HasOtherOpenForms() = False Then
+                If _businessType = "Restaurant" Then
+                    If RestaurantInvoiceList.Visible = False Then
+                        ' DialogTitle is set before Show, so the title is already in place when
+                        ' the list starts up. Both invoice lists and the purchase list share this
+                        ' one field, and nothing here clears it afterwards.
+                        DialogTitle = "UNPAID INVOICE"
+                        RestaurantInvoiceList.Show(Me)
+                    End If
+                Else
+                    If InvoiceList.Visible = False Then
+                        DialogTitle = "UNPAID INVOICE"
+                        InvoiceList.Show(Me)
+                    End If
+                End If
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' This matches the unpaid handler except for the title, which is the only thing telling the
+    ''' shared list which view was requested.
+    ''' </summary>
+    Private Sub OnOverdueInvoiceClick(ByVal sender As Object, ByVal e As EventArgs)
+        If UserRights.IsAllowed("invoice", "View") Then
+            If HasOtherOpenForms() = False Then
+                If _businessType = "Restaurant" Then
+                    If RestaurantInvoiceList.Visible = False Then
+                        DialogTitle = "OVERDUE INVOICE"
+                        RestaurantInvoiceList.Show(Me)
+                    End If
+                Else
+                    If InvoiceList.Visible = False Then
+                        DialogTitle = "OVERDUE INVOICE"
+                        InvoiceList.Show(Me)
+                    End If
+                End If
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The purchase_bill View right gates the unpaid purchase view. The plain purchase bill list
+    ''' handler further down checks no right and leaves DialogTitle as it is.
+    ''' </summary>
+    Private Sub OnUnpaidPurchaseClick(ByVal sender As Object, ByVal e As EventArgs)
+        If UserRights.IsAllowed("purchase_bill", "View") Then
+            If HasOtherOpenForms() = False Then
+                If PurchaseBillList.Visible = False Then
+                    DialogTitle = "UNPAID PURCHASE"
+                    PurchaseBillList.Show(Me)
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwtrMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ReceiptMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If ReceiptForm.Visible = False Then
+                ReceiptForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwtpMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PaymentMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If PaymentForm.Visible = False Then
+                PaymentForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwpaMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles AccountMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If AccountForm.Visible = False Then
+                AccountForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxbkMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles StaffAccountMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If CurrentStaffAccount.Visible = False Then
+                CurrentStaffAccount.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzqMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles StaffAccountListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If StaffAccountList.Visible = False Then
+                StaffAccountList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwqlMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ContraMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If ContraForm.Visible = False Then
+                ContraForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzkMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ContraListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If ContraList.Visible = False Then
+                ContraList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwsuMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles JournalMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If JournalForm.Visible = False Then
+                JournalForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzrMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles JournalListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If JournalList.Visible = False Then
+                JournalList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwtjMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExpenseEntryMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If ExpenseEntryForm.Visible = False Then
+                ExpenseEntryForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzsMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExpenseEntryListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If MainWindow2.Visible = False Then
+                MainWindow2.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxclMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If SupplierSession.Visible = False Then
+                SupplierSession.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxaiMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If NotificationHelper.Visible = False Then
+                NotificationHelper.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxclAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SupplierMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If SupplierSession.Visible = False Then
+                SupplierSession.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxaiAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SupplierListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If NotificationHelper.Visible = False Then
+                NotificationHelper.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxagMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If MainForm7.Visible = False Then
+                MainForm7.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxcjMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If CustomerList.Visible = False Then
+                CustomerList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxahMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerPaymentMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If CustomerPaymentForm.Visible = False Then
+                CustomerPaymentForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxckMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerPaymentListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If CustomerPaymentList.Visible = False Then
+                CustomerPaymentList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwvzMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseEntryMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If PurchaseEntryForm.Visible = False Then
+                PurchaseEntryForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxaaMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseBillListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If PurchaseBillList.Visible = False Then
+                PurchaseBillList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwwbMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseOrderMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If PurchaseOrderBuilder.Visible = False Then
+                PurchaseOrderBuilder.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzyMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseOrderListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If PurchaseOrderList.Visible = False Then
+                PurchaseOrderList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwwbAltMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If PurchaseOrderBuilder.Visible = False Then
+                PurchaseOrderBuilder.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzyAltMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If PurchaseOrderList.Visible = False Then
+                PurchaseOrderList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwwdMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseSerialMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If PurchaseSerialPicker.Visible = False Then
+                PurchaseSerialPicker.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzzMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseSerialListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If PurchaseSerialList.Visible = False Then
+                PurchaseSerialList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxbmMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If PurchaseReturnBuilder.Visible = False Then
+                PurchaseReturnBuilder.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxafMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If PurchaseReturnList.Visible = False Then
+                PurchaseReturnList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxbmAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseReturnMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If PurchaseReturnBuilder.Visible = False Then
+                PurchaseReturnBuilder.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxafAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseReturnListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If PurchaseReturnList.Visible = False Then
+                PurchaseReturnList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwvjMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles StockTransferMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If StockTransferForm.Visible = False Then
+                StockTransferForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxbmThirdMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If PurchaseReturnBuilder.Visible = False Then
+                PurchaseReturnBuilder.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxafThirdMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If PurchaseReturnList.Visible = False Then
+                PurchaseReturnList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwqpMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MemberDashboardMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If MemberDashboardForm.Visible = False Then
+                MemberDashboardForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MemberListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If MemberList.Visible = False Then
+                MemberList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwraMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CreditNoteMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If CreditNoteBuilder.Visible = False Then
+                CreditNoteBuilder.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzmMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CreditNoteListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If CreditNoteList.Visible = False Then
+                CreditNoteList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwwhMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles QuotationMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If QuotationBuilder.Visible = False Then
+                QuotationBuilder.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxabMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles QuotationListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If QuotationList.Visible = False Then
+                QuotationList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwquMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CashBookMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If CashBookForm.Visible = False Then
+                CashBookForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwqvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles BankBookMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If BankBookForm.Visible = False Then
+                BankBookForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxbeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles StockReportMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If StockReportForm.Visible = False Then
+                StockReportForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxdcMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CacheRefresherMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If CacheRefresher.Visible = False Then
+                CacheRefresher.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwsrMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles LedgerReportMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If LedgerReportForm.Visible = False Then
+                LedgerReportForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwqaMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DayBookMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If DayBookForm.Visible = False Then
+                DayBookForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwvmMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ProfitLossMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If ProfitLossForm.Visible = False Then
+                ProfitLossForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwxtMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SalesReportMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If SalesReportForm.Visible = False Then
+                SalesReportForm.Show(Me)
+                ' The sales report click is logged only after the form is shown. The same
+                ' ToolStripMenuItem cast rule applies as for the GST handlers.
+                LogMenuClick(DirectCast(sender, ToolStripMenuItem))
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwrkMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseReportMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If PurchaseReportForm.Visible = False Then
+                PurchaseReportForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwviMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ProformaInvoiceMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If ProformaInvoiceBuilder.Visible = False Then
+                ProformaInvoiceBuilder.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzwMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ProformaListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If ProformaListForm.Visible = False Then
+                ProformaListForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaleOrderMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If SaleOrderBuilder.Visible = False Then
+                SaleOrderBuilder.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxadMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaleOrderListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If SaleOrderList.Visible = False Then
+                SaleOrderList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwrdMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DebitNoteMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If DebitNoteBuilder.Visible = False Then
+                DebitNoteBuilder.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwznMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DebitNoteListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If DebitNoteList.Visible = False Then
+                DebitNoteList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwqyMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles JobCardMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If JobCardBuilder.Visible = False Then
+                JobCardBuilder.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzlMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles JobCardListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If JobCardList.Visible = False Then
+                JobCardList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwrfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DeliveryNoteMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If DeliveryNoteBuilder.Visible = False Then
+                DeliveryNoteBuilder.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzoMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DeliveryNoteListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If MainForm6.Visible = False Then
+                MainForm6.Show(Me)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' This handler checks no user right and does not set DialogTitle, unlike the unpaid and
+    ''' overdue handlers that open the same lists.
+    ''' </summary>
+    Private Sub OnInvoiceListClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If _businessType = "Restaurant" Then
+                If RestaurantInvoiceList.Visible = False Then
+                    RestaurantInvoiceList.Show(Me)
+                End If
+            Else
+                If InvoiceList.Visible = False Then
+                    InvoiceList.Show(Me)
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwzfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaleReturnMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If SaleReturnDiscounts.Visible = False Then
+                SaleReturnDiscounts.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxaeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaleReturnListMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If SaleReturnList.Visible = False Then
+                SaleReturnList.Show(Me)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' One report window serves every GST return, and ReportType picks which return it shows.
+    ''' ReportType is assigned only after Show returns, so code that runs inside Show, such as a
+    ''' first Load, sees the value left from the previous call.
+    ''' </summary>
+    Private Sub OnGstr1MenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles Gstr1MenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If Gstr1Form.Visible = False Then
+                MainWindow.Show(Me)
+                MainWindow.ReportType = "GSTR1"
+                ' DirectCast needs the sender to be a ToolStripMenuItem. Wiring this handler to
+                ' any other kind of control raises InvalidCastException here. The click is logged
+                ' only when the window was actually shown.
+                LogMenuClick(DirectCast(sender, ToolStripMenuItem))
+            End If
+        End If
+    End Sub
+
+    Private Sub OnGstr3bMenuClickAlt(ByVal sender As Object, ByVal e As EventArgs) Handles Gstr3bMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If Gstr3bForm.Visible = False Then
+                MainWindow.Show(Me)
+                MainWindow.ReportType = "GSTR3B"
+                LogMenuClick(DirectCast(sender, ToolStripMenuItem))
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' These three handlers, the GSTR1 one and the two GSTR3B ones share MainWindow. The strings
+    ''' set in ReportType must match what MainWindow expects, character for character.
+    ''' </summary>
+    Private Sub OnGstSaleCompatibleClick(ByVal sender As Object, ByVal e As EventArgs) Handles GstSaleCompatibleMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If GstSaleCompatibleForm.Visible = False Then
+                MainWindow.Show(Me)
+                MainWindow.ReportType = "GSTSALECOMPATIBLE"
+                LogMenuClick(DirectCast(sender, ToolStripMenuItem))
+            End If
+        End If
+    End Sub
+
+    Private Sub OnGstPurchaseCompatibleClick(ByVal sender As Object, ByVal e As EventArgs) Handles GstPurchaseCompatibleMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If GstPurchaseCompatibleForm.Visible = False Then
+                MainWindow.Show(Me)
+                MainWindow.ReportType = "GSTPURCHASECOMPATIBLE"
+                LogMenuClick(DirectCast(sender, ToolStripMenuItem))
+            End If
+        End If
+    End Sub
+
+    Private Sub OnGstExpenseCompatibleClick(ByVal sender As Object, ByVal e As EventArgs) Handles GstExpenseCompatibleMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If GstExpenseCompatibleForm.Visible = False Then
+                MainWindow.Show(Me)
+                MainWindow.ReportType = "GSTEXPENSECOMPATIBLE"
+                LogMenuClick(DirectCast(sender, ToolStripMenuItem))
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwxhMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If BalanceSheetForm.Visible = False Then
+                BalanceSheetForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwsxMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If TrialBalanceForm.Visible = False Then
+                TrialBalanceForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBxceMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If TaxReportForm.Visible = False Then
+                TaxReportForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBwozMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+        If HasOtherOpenForms() = False Then
+            If AuditLogForm.Visible = False Then
+                AuditLogForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The online store entry takes one of three routes. Admin mode opens the lite form. Otherwise
+    ''' an existing OnlineStore row opens the store dashboard, and no row opens the setup form, each
+    ''' behind the same plan check.
+    ''' </summary>
+    Private Sub OnOnlineStoreClick(ByVal sender As Object, ByVal e As EventArgs) Handles OnlineStoreMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            ' In admin mode the database query and the plan check below are skipped entirely.
+            If AccessControl.IsAdminMode = False Then
+                ' Only whether the OnlineStore table has at least one row matters. A row means the
+                ' store is already set up. No column value is read.
+                Dim sql As String = "Select * from OnlineStore"
+                ' _connectionString must hold a usable SQL Server Compact connection string before
+                ' this handler runs. Nothing here catches an exception from Open or ExecuteReader,
+                ' so one would leave the click handler.
+                Using sqlConnection1 As New SqlCeConnection(_connectionString)
+                    Using cmd As New SqlCeCommand(sql, sqlConnection1)
+                        sqlConnection1.Open()
+                        ' The reader is only advanced once. A second row in OnlineStore changes
+                        ' nothing here.
+                        Using reader As SqlCeDataReader = cmd.ExecuteReader()
+                            If reader.Read() Then
+                                ' The plan check: when ShowIrn is on, ShowBatchNo must also be on,
+                                ' or the upgrade message shows and no online store form opens.
+                                ' When ShowIrn is off, no plan check applies.
+                                If Defaults.ShowIrn = True Then
+                                    If Defaults.ShowBatchNo = False Then
+                                        MessageBox.Show("This feature is not included in your current subscription plan. Please upgrade to access this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                                        ' Exit Sub from inside the Using blocks still disposes the
+                                        ' reader, command and connection.
+                                        Exit Sub
+                                    Else
+                                        If OnlineStoreDashboard.Visible = False Then
+                                            OnlineStoreDashboard.Show(Me)
+                                        End If
+                                    End If
+                                Else
+                                    If OnlineStoreDashboard.Visible = False Then
+                                        OnlineStoreDashboard.Show(Me)
+                                    End If
+                                End If
+                            Else
+                                ' This is the same plan check as on the row-found branch, placed
+                                ' in front of the setup form. Both copies have to change together.
+                                If Defaults.ShowIrn = True Then
+                                    If Defaults.ShowBatchNo = False Then
+                                        MessageBox.Show("This feature is not included in your current subscription plan. Please upgrade to access this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                                        Exit Sub
+                                    Else
+                                        If OnlineStoreSetupForm.Visible = False Then
+                                            OnlineStoreSetupForm.Show(Me)
+                                        End If
+                                    End If
+                                Else
+                                    If OnlineStoreSetupForm.Visible = False Then
+                                        OnlineStoreSetupForm.Show(Me)
+                                    End If
+                                End If
+                            End If
+                        End Using
+                    End Using
+                End Using
+            Else
+                If OnlineStoreLiteForm.Visible = False Then
+                    OnlineStoreLiteForm.Show(Me)
+                End If
+            End If
+        End If
+    End Sub
+End Class

@@ -1,0 +1,31 @@
+Public Class ExpenseTypeForm
+    Public Sub New()
+        ' This call is required by the designer.
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' KeyPreview is set, so Escape reaches this handler even while a button has focus.
+    ''' </summary>
+    Private Sub ExpenseTypeForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then
+            Me.Close()
+            e.Handled = True
+        End If
+    End Sub
+
+    Private Sub IndirectExpenseButton_Click(sender As Object, e As EventArgs) Handles IndirectExpenseButton.Click
+        ' An entry window that is already visible is left as it is; the chooser closes either way.
+        If frmexpensedirectexp.Visible = False Then
+            frmexpensedirectexp.Show(SessionState)
+        End If
+        Me.Close()
+    End Sub
+
+    Private Sub OtherExpenseButton_Click(sender As Object, e As EventArgs) Handles OtherExpenseButton.Click
+        If frmexpenseother.Visible = False Then
+            frmexpenseother.Show(SessionState)
+        End If
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,93 @@
+Imports System.Data.SqlServerCe
+
+Public Class GstSearchForm
+
+    ''' <summary>
+    ''' Set by the caller before the form is shown. Any value other than the five report names below
+    ''' makes Search do nothing.
+    ''' </summary>
+    Friend _reportType As String = String.Empty
+
+    Private Sub GstSearchForm_Load(sender As Object, e As EventArgs) Handles Me.Load
+
+        Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
+        ' Runs on every load, so the range goes back to the current month each time the form
+        ' loads.
+        FromPicker.Value = AppUtilities.GetFirstDayOfMonth(Now)                 'Setting fromdate 
+        UptoPicker.Value = AppUtilities.GetLastDayOfMonth(Now)                  'Setting todate
+    End Sub
+    ''' <summary>
+    ''' A report that is already visible is left alone and keeps its old dates. Only the date part
+    ''' is passed, because the pickers also carry the time of day. The report is owned by this
+    ''' dialog, which hides instead of closing so the owned report stays open.
+    ''' </summary>
+    Private Sub SearchButton_Click(sender As Object, e As EventArgs) Handles SearchButton.Click
+        Select Case _reportType
+            Case "GSTR1"
+                If Not frmGstr1.Visible Then
+
+                    frmGstr1.mFromDate = FromPicker.Value.Date
+                    frmGstr1.mToDate = UptoPicker.Value.Date
+                    frmGstr1.Show(Me)
+
+                    Me.Hide()
+
+                End If
+
+            Case "GSTR3B"
+                If Not frmGstr3B.Visible Then
+
+                    frmGstr3B.dFrom = FromPicker.Value.Date
+                    frmGstr3B.dTo = UptoPicker.Value.Date
+                    frmGstr3B.Show(Me)
+
+                    Me.Hide()
+
+                End If
+
+            Case "GSTSALECOMPATIBLE"
+                If Not frmSaleCompatible.Visible Then
+
+                    frmSaleCompatible.mSaleFrom = FromPicker.Value.Date
+                    frmSaleCompatible.mSaleTo = UptoPicker.Value.Date
+                    frmSaleCompatible.Show(Me)
+
+                    Me.Hide()
+
+                End If
+
+            Case "GSTPURCHASECOMPATIBLE"
+
+                If Not frmPurchaseCompatible.Visible Then
+                    frmPurchaseCompatible.mPurchaseFrom = FromPicker.Value.Date
+                    frmPurchaseCompatible.mPurchaseTo = UptoPicker.Value.Date
+                    frmPurchaseCompatible.Show(Me)
+
+                    Me.Hide()
+                End If
+
+
+            Case "GSTEXPENSECOMPATIBLE"
+
+                If Not frmExpenseCompatible.Visible Then
+                    frmExpenseCompatible.mExpenseFrom = FromPicker.Value.Date
+                    frmExpenseCompatible.mExpenseTo = UptoPicker.Value.Date
+                    frmExpenseCompatible.Show(Me)
+
+                    Me.Hide()
+                End If
+
+        End Select
+        
+    End Sub
+
+    ''' <summary>
+    ''' KeyPreview lets the form see Escape even while a date picker has focus.
+    ''' </summary>
+    Private Sub GstSearchForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then
+            Me.Close()
+            e.Handled = True
+        End If
+    End Sub
+End Class

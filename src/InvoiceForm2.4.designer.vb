@@ -1,0 +1,65 @@
+Partial Class InvoiceForm2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BarcodeLabel As System.Windows.Forms.Label
+    Friend WithEvents CaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents PayDatePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ItemList As System.Windows.Forms.ListBox
+    Friend WithEvents ItemTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ItemTaxComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents ItemTaxCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents ReminderButton As System.Windows.Forms.Button
+    Friend WithEvents DetailsPanel As System.Windows.Forms.Panel
+    Friend WithEvents ItemNameColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents AmountColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents NotepadButton As System.Windows.Forms.Button
+    Friend WithEvents CalculatorButton As System.Windows.Forms.Button
+    Friend WithEvents DocumentNumberLabel As System.Windows.Forms.Label
+    Friend WithEvents ShippingAmountLabel As System.Windows.Forms.Label
+    Friend WithEvents ReferenceTypeLabel As System.Windows.Forms.Label
+    Friend WithEvents DiscountPercentLabel As System.Windows.Forms.Label
+    Friend WithEvents DiscountAmountLabel As System.Windows.Forms.Label
+    Friend Shadows WithEvents CancelButton As System.Windows.Forms.Button
+    Friend WithEvents SearchHoldButton As System.Windows.Forms.Button
+    Friend WithEvents HoldButton As System.Windows.Forms.Button
+    Friend WithEvents AreaCalculatorLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents ShippingLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents NoteLabel As System.Windows.Forms.Label
+    Friend WithEvents DueDatePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents CreditPeriodLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents MoreOptionsButton As System.Windows.Forms.Button
+    Friend WithEvents TotalQuantityLabel As System.Windows.Forms.Label
+    Friend WithEvents QuantityCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents FirstButton As System.Windows.Forms.Button
+    Friend WithEvents SecondButton As System.Windows.Forms.Button
+    Friend WithEvents PaymentHistoryButton As System.Windows.Forms.Button
+    Friend WithEvents TransactionsGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents MainTabs As System.Windows.Forms.TabControl
+    Friend WithEvents PaymentTab As System.Windows.Forms.TabPage
+    Friend WithEvents DetailPaymentTab As System.Windows.Forms.TabPage
+    Friend WithEvents SecondPayDateCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents SecondPayDatePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents SecondPaymentModeCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents SecondPaymentModeBox As System.Windows.Forms.ComboBox
+    Friend WithEvents SecondAmountPaidBox As System.Windows.Forms.TextBox
+    Friend WithEvents SecondTranIdLabel As System.Windows.Forms.Label
+    Friend WithEvents SecondPayAmountSignLabel As System.Windows.Forms.Label
+    Friend WithEvents SecondTranIdBox As System.Windows.Forms.TextBox
+    Friend WithEvents SecondErrorCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents SecondPaidAmountErrorIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents BalanceLabel As System.Windows.Forms.Label
+    Friend WithEvents RewardTab As System.Windows.Forms.TabPage
+    Friend WithEvents RedeemPointsBox As System.Windows.Forms.TextBox
+    Friend WithEvents PointsCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents RedeemCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents RedeemMessageLabel As System.Windows.Forms.Label
+    Friend WithEvents NoPointsPanel As System.Windows.Forms.Panel
+    Friend WithEvents RedeemValueCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents RedeemValueBox As System.Windows.Forms.TextBox
+    Friend WithEvents TotalPointsBox As System.Windows.Forms.TextBox
+    Friend WithEvents RightClickMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ItemwiseDiscountMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UoMErrorIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents UoMCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents ThirdSignLabel As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,54 @@
+Partial Class OnlineStoreForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LinkItemEnabled As System.Windows.Forms.LinkLabel
+    Friend WithEvents ItemsGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents ItemSelectCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ItemDeleteLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents ItemSelectLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents ItemKeywordBox As System.Windows.Forms.TextBox
+    Friend WithEvents OnlineOrdersPanel As System.Windows.Forms.Panel
+    Friend WithEvents ExportOrdersButton As System.Windows.Forms.Button
+    Friend WithEvents OrderRejectedLabel As System.Windows.Forms.Label
+    Friend WithEvents OrderPendingLabel As System.Windows.Forms.Label
+    Friend WithEvents OrderAmountLabel As System.Windows.Forms.Label
+    Friend WithEvents OrderLoadingImage As System.Windows.Forms.PictureBox
+    Friend WithEvents NoOrderRecordsImage As System.Windows.Forms.PictureBox
+    Friend WithEvents OrdersTitleLabel As System.Windows.Forms.Label
+    Friend WithEvents OrdersFilterPanel As System.Windows.Forms.Panel
+    Friend WithEvents ToDatePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents PeriodPanel As System.Windows.Forms.Panel
+    Friend WithEvents PeriodLabel As System.Windows.Forms.Label
+    Friend WithEvents FilterPanel As System.Windows.Forms.Panel
+    Friend WithEvents FilterLabel As System.Windows.Forms.Label
+    Friend WithEvents SearchPanel As System.Windows.Forms.Panel
+    Friend WithEvents SearchLabel As System.Windows.Forms.Label
+    Friend WithEvents FromDatePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents PeriodSelectCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents MaskLabel As System.Windows.Forms.Label
+    Friend WithEvents FilterCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents SearchButton As System.Windows.Forms.Button
+    Friend WithEvents RejectLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents OrdersGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents SelectCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents DeleteLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents SelectLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents KeywordBox As System.Windows.Forms.TextBox
+    Friend WithEvents DiscountCouponsPanel As System.Windows.Forms.Panel
+    Friend WithEvents AddCouponButton As System.Windows.Forms.Button
+    Friend WithEvents ExportCouponsButton As System.Windows.Forms.Button
+    Friend WithEvents CouponAllLabel As System.Windows.Forms.Label
+    Friend WithEvents CouponDisabledLabel As System.Windows.Forms.Label
+    Friend WithEvents CouponEnabledLabel As System.Windows.Forms.Label
+    Friend WithEvents CouponLoadingImage As System.Windows.Forms.PictureBox
+    Friend WithEvents NoCouponRecordsImage As System.Windows.Forms.PictureBox
+    Friend WithEvents CouponsTitleLabel As System.Windows.Forms.Label
+    Friend WithEvents CouponDisabledLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents CouponMaskLabel As System.Windows.Forms.Label
+    Friend WithEvents CouponFilterCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents CouponSearchButton As System.Windows.Forms.Button
+    Friend WithEvents CouponEnabledLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents CouponsGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents CouponSelectCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents CouponDeleteLink As System.Windows.Forms.LinkLabel
+End Class

@@ -1,0 +1,4 @@
+Partial Class ProformaInvoiceForm
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,61 @@
+Partial Class PurchaseEntryForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabControl As System.Windows.Forms.TabControl
+    Friend WithEvents GeneralTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents SerialsTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents PurchasePriceBox As System.Windows.Forms.TextBox
+    Friend WithEvents PurchasePriceLabel As System.Windows.Forms.Label
+    Friend WithEvents QuantityBox As System.Windows.Forms.TextBox
+    Friend WithEvents QuantityLabel As System.Windows.Forms.Label
+    Friend WithEvents ProductComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents ProductGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents ProductLabel As System.Windows.Forms.Label
+    Friend WithEvents VendorComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents PurchaseTypeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents VendorErrorIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents VendorLabel As System.Windows.Forms.Label
+    Friend WithEvents PurchaseTypeLabel As System.Windows.Forms.Label
+    Friend WithEvents DatePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DateLabel As System.Windows.Forms.Label
+    Friend WithEvents BillNoLabel As System.Windows.Forms.Label
+    Friend WithEvents BillNoBox As System.Windows.Forms.TextBox
+    Friend WithEvents HeaderLabel As System.Windows.Forms.Label
+    Friend WithEvents GridContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ModifyMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PurchaseGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents LayoutPanel As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents SummaryLabel As System.Windows.Forms.Label
+    Friend WithEvents PriceHintLabel As System.Windows.Forms.Label
+    Friend WithEvents PurchasePriceErrorIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents QuantityErrorIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents ProductErrorIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents AmountLabel As System.Windows.Forms.Label
+    Friend WithEvents AmountErrorIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents SecondSignLabel As System.Windows.Forms.Label
+    Friend WithEvents FirstSignLabel As System.Windows.Forms.Label
+    Friend WithEvents ItemsGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents DetailLabel As System.Windows.Forms.Label
+    Friend WithEvents PricingLabel As System.Windows.Forms.Label
+    Friend WithEvents AddButton As System.Windows.Forms.Button
+    Friend WithEvents QuantityHintLabel As System.Windows.Forms.Label
+    Friend WithEvents ItemsGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents TotalPriceBox As System.Windows.Forms.TextBox
+    Friend WithEvents TotalPriceLabel As System.Windows.Forms.Label
+    Friend WithEvents SerialResetButton As System.Windows.Forms.Button
+    Friend WithEvents SerialSaveButton As System.Windows.Forms.Button
+    Friend WithEvents SerialGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents SerialNoBox As System.Windows.Forms.TextBox
+    Friend WithEvents SerialNoLabel As System.Windows.Forms.Label
+    Friend WithEvents SerialProductLabel As System.Windows.Forms.Label
+    Friend WithEvents SerialListGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents SerialsGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents SerialProductComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents SerialNoErrorIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents SerialProductErrorIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents SerialContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents SerialMenuItem As System.Windows.Forms.ToolStripMenuItem
+
+End Class

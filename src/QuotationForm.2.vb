@@ -1,0 +1,547 @@
+Imports System.Data.SqlServerCe
+
+Partial Public Class QuotationForm
+    Inherits Form
+
+    Friend WithEvents QuantityColumn As DataGridViewTextBoxColumn
+    Friend WithEvents UoMColumn As DataGridViewTextBoxColumn
+    Friend WithEvents PurchasePriceColumn As DataGridViewTextBoxColumn
+    Friend WithEvents DiscountColumn As DataGridViewTextBoxColumn
+    Friend WithEvents CessColumn As DataGridViewTextBoxColumn
+    Friend WithEvents TotalPriceColumn As DataGridViewTextBoxColumn
+    Friend WithEvents SignLabel As Label
+    Friend WithEvents MrpTextBox As TextBox
+    Friend WithEvents UnitLabel As Label
+    Friend WithEvents AmountLabel As Label
+    Friend WithEvents ErrorUoMIcon As PictureBox
+    Friend WithEvents RightContextMenu As ContextMenuStrip
+    Friend WithEvents ItemwiseDiscountMenuItem As ToolStripMenuItem
+    Friend WithEvents RecurringButton As Button
+    Friend WithEvents AddItemButton As PictureBox
+    Friend WithEvents SearchItemButton As PictureBox
+    Friend WithEvents AreaCalculatorLink As LinkLabel
+    Friend WithEvents PurchaseDateColumn As DataGridViewTextBoxColumn
+    Friend WithEvents ExtraColumnThree As DataGridViewTextBoxColumn
+    Friend WithEvents ExtraColumnFour As DataGridViewTextBoxColumn
+    Friend WithEvents UnitColumn As DataGridViewTextBoxColumn
+    Friend WithEvents ExtraColumnSix As DataGridViewTextBoxColumn
+    Friend WithEvents ProfitButton As Button
+
+    Dim _connection As SqlCeConnection
+    Dim _quotationNumber As String
+    Dim _defaultClientId As String ' ClientId that is to be selected by default
+    Dim _defaultOption As Integer
+    Friend _itemsTable As DataTable ' main datatable for listing entries
+    Friend _selectedBillType As String ' what type is selected in combobox
+    Dim _taxLines As DataTable ' it stores data of TaxLine table
+    Dim _isLocalState As Boolean ' this value is true if client state and GST state are same otherwise False
+    Dim _serialCaption As String
+    Dim _clientPriceCategory As Integer 'pricecategory of a client
+    Dim _unitSelected As Boolean
+
+    Private Sub QuotationForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
+        ' Users who hold the View right for global_date_lock cannot change the quotation date.
+        If UserRights.IsAllowed("global_date_lock", "View") Then
+            DtpDate.Enabled = False
+        End If
+        ' Paired with ResumeLayout at the end, so the many visibility changes below lay out only
+        ' once.
+        Me.SuspendLayout()
+
+        If AppContext.AppContext.SessionState.UsePriceCategory Then
+            PriceSelectLink.Visible = True
+            RefreshPriceLevelLabel()
+        End If
+
+        ' Any label other than the three listed, an unset one included, falls back to Serial No.
+        Select Case Defaults.SerialLabel
+            Case "Part No"
+                LblTaggingText.Text = "Part No."
+                _serialCaption = "Part No. :"
+            Case "Barcode"
+                LblTaggingText.Text = "Barcode"
+                _serialCaption = "Barcode :"
+            Case "Batch No"
+                LblTaggingText.Text = "Batch No."
+                _serialCaption = "Batch No. :"
+            Case Else
+                LblTaggingText.Text = "Serial No."
+                _serialCaption = "S/N :"
+        End Select
+
+        If Defaults.ShowRate Then
+            SalePriceBox.ReadOnly = False
+            SalePriceCalcIcon.Visible = True
+        Else
+            SalePriceCalcIcon.Visible = False
+            SalePriceBox.ReadOnly = True
+        End If
+        ApplyCurrencySymbols()
+        Me.Text = "Unsaved Quotation"
+        LblMobileMandatory.Visible = False
+        CmbClient.Visible = False
+        TxtClient.Text = ""
+        TxtClient.Visible = True
+        _defaultOption = AppContext.AppContext.SessionState.DefaultOption
+        ' Neither date can be set more than 365 days past today.
+        ValidTillPicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
+        DtpDate.MaxDate = AppUtilities.AddDaysTo(Now, 365)
+
+        Select Case AppContext.AppContext.SessionState.DefaultBillType
+            Case "GST"
+                ' The handler is detached while the default type is set, so the clearing and
+                ' ApplyTaxModeColumns in CmbType_SelectedIndexChanged do not run before the
+                ' lookups and tables below are ready. Index 0 is Non GST, 1 is GST and 2 is Bill
+                ' of Supply; these must match the cases in CmbType_SelectedIndexChanged.
+                RemoveHandler CmbType.SelectedIndexChanged, AddressOf CmbType_SelectedIndexChanged
+                CmbType.SelectedIndex = 1
+                _selectedBillType = "GST"
+                AddHandler CmbType.SelectedIndexChanged, AddressOf CmbType_SelectedIndexChanged
+            Case "Bill of Supply"
+                RemoveHandler CmbType.SelectedIndexChanged, AddressOf CmbType_SelectedIndexChanged
+                CmbType.SelectedIndex = 2
+                _selectedBillType = "Bill of Supply"
+                AddHandler CmbType.SelectedIndexChanged, AddressOf CmbType_SelectedIndexChanged
+            Case Else 'Non GST
+                RemoveHandler CmbType.SelectedIndexChanged, AddressOf CmbType_SelectedIndexChanged
+                CmbType.SelectedIndex = 0
+                _selectedBillType = "Non GST"
+                AddHandler CmbType.SelectedIndexChanged, AddressOf CmbType_SelectedIndexChanged
+        End Select
+
+        If AppContext.AppContext.SessionState.GstCessEnabled Then
+            CessCombo.Enabled = True
+            CessCombo.TabStop = True
+        Else
+            CessCombo.Enabled = False
+            CessCombo.TabStop = False
+        End If
+        If AppContext.AppContext.SessionState.ItemTaxEditable Then
+            ItemTaxCombo.Enabled = True
+            ItemTaxCombo.TabStop = True
+        Else
+            ItemTaxCombo.Enabled = False
+            ItemTaxCombo.TabStop = False
+        End If
+        ' When the bill type is locked, focus starts on the date instead.
+        If Not AppContext.AppContext.SessionState.BillTypeEditable Then
+            CmbType.Enabled = False
+            DtpDate.Focus()
+        Else
+            CmbType.Enabled = True
+            CmbType.Focus()
+        End If
+        ' Only 1 selects a registered client; any other value falls back to guest. Checking a
+        ' radio button runs its CheckedChanged handler.
+        If AppContext.AppContext.SessionState.DefaultClientType = 1 Then
+            RbClient.Checked = True
+        Else
+            RbGuest.Checked = True
+        End If
+        If AppContext.AppContext.SessionState.ClientTypeEditable Then
+            RbClient.Enabled = True
+            RbGuest.Enabled = True
+        Else
+            RbClient.Enabled = False
+            RbGuest.Enabled = False
+        End If
+
+        LoadActiveItemsIndex()
+        LoadStates()
+        LoadClientNames()
+        LoadUnits()
+        LoadCessRates()
+        LoadTaxRates()
+
+        If Not Defaults.SmtpHost = String.Empty Then
+            ' CmbState is bound by LoadStates above, so this default state is set after binding.
+            ' With the handler detached, _isLocalState is not recomputed here.
+            RemoveHandler CmbState.SelectedIndexChanged, AddressOf CmbState_SelectedIndexChanged
+            CmbState.Text = Defaults.SmtpHost
+            AddHandler CmbState.SelectedIndexChanged, AddressOf CmbState_SelectedIndexChanged
+        End If
+
+        ' Columns.Add throws DuplicateNameException on a repeated name, so each table can be built
+        ' only once per form.
+        BuildItemsTable()
+        BuildTaxLinesTable()
+
+        DataGridView1.AutoGenerateColumns = False
+        DataGridView1.RowTemplate.Height = 30
+
+        ResetShippingAndDiscount()
+        HideShippingFields()
+
+        ' An empty DocumentNumber means a new quotation; otherwise the named quotation is opened.
+        ' Each session value is read once and then cleared, so the next form opens without it.
+        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+            ProfitButton.Enabled = True
+            ApplyTaxModeColumns()
+            ' The preselected client id is consumed here and cleared from the session, so later
+            ' forms start with no client.
+            _defaultClientId = AppContext.AppContext.SessionState.SelectedClientId
+            AppContext.AppContext.SessionState.SelectedClientId = String.Empty
+            If _defaultClientId <> String.Empty Then
+                LoadClientById(_defaultClientId)
+            End If
+        Else
+            ProfitButton.Enabled = False
+            _quotationNumber = AppContext.AppContext.SessionState.DocumentNumber
+            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            LoadQuotation(_quotationNumber)
+        End If
+
+        ' Checking a radio button runs its handler, which sets the caption. If RbTagging is
+        ' already checked, the caption stays as set by the Select Case near the top.
+        If AppContext.AppContext.SessionState.DefaultSearchBy = "Item Code" Then
+            RbCode.Checked = True
+        Else
+            RbTagging.Checked = True
+        End If
+
+        Me.ResumeLayout()
+
+    End Sub
+    Private Sub HideShippingFields()
+        LblShippingCurr.Visible = False
+        TxtShippingAmt.Visible = False
+    End Sub
+
+    Private Sub ResetShippingAndDiscount()
+        TxtShippingAmt.Visible = False
+        LblShippingCurr.Visible = False
+        DiscountAllBox.Visible = False
+        DiscountPercentSignLabel.Visible = False
+        DiscountAllBox.Text = ""
+    End Sub
+
+    Private Sub BuildItemsTable() 'Main Datatable for Listing Items
+        _itemsTable.Columns.Add("Id", GetType(Integer))
+        _itemsTable.Columns.Add("ItemId", GetType(Integer))
+        _itemsTable.Columns.Add("ItemName", GetType(String))
+        _itemsTable.Columns.Add("UoM", GetType(String))
+        ' Qty, TotalPrice and the rate columns are stored as text, so they must be converted
+        ' before any arithmetic. SalePrice and MRP are Decimal.
+        _itemsTable.Columns.Add("Qty", GetType(String))
+        _itemsTable.Columns.Add("SalePrice", GetType(Decimal))
+        _itemsTable.Columns.Add("TotalPrice", GetType(String))
+        _itemsTable.Columns.Add("CgstRate", GetType(String))
+        _itemsTable.Columns.Add("SgstRate", GetType(String))
+        _itemsTable.Columns.Add("IgstRate", GetType(String))
+        _itemsTable.Columns.Add("DiscountPercent", GetType(String))
+        _itemsTable.Columns.Add("Description", GetType(String))
+        _itemsTable.Columns.Add("ItemNameDescription", GetType(String))
+        _itemsTable.Columns.Add("MRP", GetType(Decimal))
+        _itemsTable.Columns.Add("CessRate", GetType(String))
+        _itemsTable.Columns.Add("UIUoM", GetType(String))
+        _itemsTable.Columns.Add("UIQty", GetType(String))
+    End Sub
+
+    Private Sub BuildTaxLinesTable() 'For Printing
+        _taxLines.Columns.Add("Type", GetType(String))
+        _taxLines.Columns.Add("GstPercent", GetType(String))
+        _taxLines.Columns.Add("Text", GetType(String))
+        _taxLines.Columns.Add("Amount", GetType(Decimal))
+    End Sub
+
+    Private Sub ApplyCurrencySymbols()
+        LblSign1.Text = Defaults.CurrencySymbol
+        LblSign2.Text = Defaults.CurrencySymbol
+        SignLabel.Text = Defaults.CurrencySymbol
+        DiscountAllSignLabel.Text = Defaults.CurrencySymbol
+        LblShippingCurr.Text = Defaults.CurrencySymbol
+    End Sub
+
+    Private Sub LoadClientById(ByVal clientId As String)  'sets Values in all fields selected from clientid 
+        ' This must come before the fields are filled, because RbClient_CheckedChanged blanks
+        ' CmbClient.Text when the client option becomes checked.
+        RbClient.Checked = True
+        ' _connection must be closed on entry, because Open on an already open connection throws.
+        _connection.Open()
+        Dim sql As String = "Select FullName, MobileNo, Address, State, GSTIN, PriceCategory from ClientRegister where ClientId = @ClientId"
+        Dim cmd As New SqlCeCommand(sql, _connection)
+        cmd.Parameters.AddWithValue("ClientId", clientId)
+        Dim reader As SqlCeDataReader = cmd.ExecuteReader
+        If reader.Read Then
+            If reader("FullName") IsNot DBNull.Value Then
+                ' Setting the text with the handler detached keeps FillSelectedClient from
+                ' querying the same client a second time.
+                RemoveHandler CmbClient.SelectedIndexChanged, AddressOf CmbClient_SelectedIndexChanged
+                CmbClient.Text = reader("FullName").ToString
+                AddHandler CmbClient.SelectedIndexChanged, AddressOf CmbClient_SelectedIndexChanged
+            End If
+            If reader("MobileNo") IsNot DBNull.Value Then
+                TxtMobile.Text = reader("MobileNo").ToString
+            End If
+            If reader("Address") IsNot DBNull.Value Then
+                TxtAddress.Text = reader("Address").ToString
+            End If
+            If reader("State") IsNot DBNull.Value Then
+                ' The handler stays attached here, so a state that matches a listed item raises
+                ' CmbState_SelectedIndexChanged, which recomputes _isLocalState and the tax
+                ' columns.
+                CmbState.Text = reader("State").ToString
+            End If
+            If reader("GSTIN") IsNot DBNull.Value Then
+                TxtClientGstin.Text = reader("GSTIN").ToString
+            End If
+            If AppContext.AppContext.SessionState.UsePriceCategory Then
+                If reader("PriceCategory") IsNot DBNull.Value Then
+                    ' Val reads leading digits and CInt rounds, so "2.6" gives 3. When
+                    ' UsePriceCategory is off, _clientPriceCategory keeps whatever value it
+                    ' already had.
+                    _clientPriceCategory = CInt(Val(reader("PriceCategory")))
+                Else
+                    _clientPriceCategory = 0
+                End If
+            End If
+        End If
+        reader.Close()
+        _connection.Close()
+        RefreshPriceLevelLabel()
+    End Sub
+
+    Private Sub LoadStates()
+        RemoveHandler CmbState.SelectedIndexChanged, AddressOf CmbState_SelectedIndexChanged
+        CmbState.ValueMember = "StateName"
+        CmbState.DisplayMember = "StateName"
+        CmbState.DataSource = BillingData.LoadLookupTable("statename")
+        CmbState.Text = ""
+        AddHandler CmbState.SelectedIndexChanged, AddressOf CmbState_SelectedIndexChanged
+    End Sub
+
+    Private Sub LoadUnits()
+        UnitOfMeasureCombo.ValueMember = "UnitName"
+        UnitOfMeasureCombo.DisplayMember = "UnitName"
+        UnitOfMeasureCombo.DataSource = BillingData.LoadLookupTable("unit")
+        ' Clearing the unit with ProcessLineUpdate detached avoids recalculating a line that has
+        ' no item. _unitSelected is reset to match the blank unit.
+        RemoveHandler UnitOfMeasureCombo.SelectedIndexChanged, AddressOf ProcessLineUpdate
+        UnitOfMeasureCombo.Text = ""
+        _unitSelected = False
+        AddHandler UnitOfMeasureCombo.SelectedIndexChanged, AddressOf ProcessLineUpdate
+    End Sub
+
+    Private Sub LoadClientNames() 'used for Clientid
+        Dim ds As DataSet
+        Dim adt As SqlCeDataAdapter
+        Dim cmd As SqlCeCommand
+        Dim sql As String
+        adt = New SqlCeDataAdapter()
+        ds = New DataSet()
+        sql = Nothing
+        ' Distinct lists clients that share a full name only once, and deleted clients are left
+        ' out.
+        sql = "SELECT Distinct FullName FROM ClientRegister where Deleted = 0 order by FullName ASC"
+        _connection.Open()
+        cmd = New SqlCeCommand(sql, _connection)
+        adt.SelectCommand = cmd
+        adt.Fill(ds)
+        adt.Dispose()
+        cmd.Dispose()
+        _connection.Close()
+        RemoveHandler CmbClient.SelectedIndexChanged, AddressOf CmbClient_SelectedIndexChanged
+        ' Binding a DataSource selects the first row and raises SelectedIndexChanged, so the
+        ' handler is detached to avoid filling the first client's details.
+        CmbClient.DataSource = ds.Tables(0)
+        CmbClient.ValueMember = "FullName"
+        CmbClient.DisplayMember = "FullName"
+        CmbClient.Text = ""
+        AddHandler CmbClient.SelectedIndexChanged, AddressOf CmbClient_SelectedIndexChanged
+    End Sub
+
+    Private Sub HideShippingAmount()
+        TxtShippingAmt.Visible = False
+        LblShippingCurr.Visible = False
+    End Sub
+
+    Private Sub CmbState_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbState.SelectedIndexChanged
+        ' The client counts as local only when the state text equals Defaults.SmtpHost exactly.
+        If Defaults.SmtpHost = CmbState.Text Then
+            _isLocalState = True
+        Else
+            _isLocalState = False
+        End If
+        ApplyTaxModeColumns()
+    End Sub
+
+    Private Sub LoadCessRates()
+
+        CessCombo.ValueMember = "CessRate"
+        CessCombo.DisplayMember = "CessRate"
+        CessCombo.DataSource = BillingData.LoadLookupTable("cessrates")
+        CessCombo.Text = ""
+    End Sub
+
+    Private Sub LoadTaxRates()
+        ItemTaxCombo.ValueMember = "IGSTRate"
+        ItemTaxCombo.DisplayMember = "IGSTRate"
+        ItemTaxCombo.DataSource = BillingData.LoadLookupTable("taxrates")
+        ItemTaxCombo.Text = ""
+    End Sub
+
+    Private Sub CmbType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbType.SelectedIndexChanged
+        ' A Non GST quote carries no client GSTIN, so the box is cleared as well as disabled.
+        If CmbType.SelectedIndex = 0 Then
+            TxtClientGstin.Enabled = False
+            TxtClientGstin.Text = ""
+        Else
+            TxtClientGstin.Enabled = True
+        End If
+
+        Select Case CmbType.SelectedIndex
+            Case 0
+                _selectedBillType = "Non GST"
+                ShippingTaxCombo.Text = ""
+                ShippingTaxCombo.Visible = False
+                TaxPercentLabel.Visible = False
+                ShippingTaxErrorIcon.Visible = False
+            Case 1
+                _selectedBillType = "GST"
+                ' The shipping tax box is shown only for a GST quote with shipping checked. If
+                ' shipping is unchecked, its visibility is left as it is.
+                If ChkShipping.Checked = True Then
+                    ShippingTaxCombo.Visible = True
+                    TaxPercentLabel.Visible = True
+                    ShippingTaxErrorIcon.Visible = False
+                End If
+            Case 2
+                _selectedBillType = "Bill of Supply"
+                ShippingTaxCombo.Text = ""
+                ShippingTaxCombo.Visible = False
+                TaxPercentLabel.Visible = False
+                ShippingTaxErrorIcon.Visible = False
+        End Select
+        ApplyTaxModeColumns()
+    End Sub
+
+    Private Sub RbGuest_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RbGuest.CheckedChanged
+        If RbGuest.Checked = True Then
+            LblMobileMandatory.Visible = False
+            CmbClient.Visible = False
+            TxtClient.Text = ""
+            TxtClient.Visible = True
+        End If
+    End Sub
+
+    Private Sub RbClient_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RbClient.CheckedChanged
+        If RbClient.Checked = True Then
+            LblMobileMandatory.Visible = True
+            TxtClient.Visible = False
+            ' ValidateClientEntry is detached while the combo is shown and blanked, then
+            ' reattached for the user's own edits.
+            RemoveHandler CmbClient.Leave, AddressOf ValidateClientEntry
+            CmbClient.Visible = True
+            CmbClient.Text = ""
+            AddHandler CmbClient.Leave, AddressOf ValidateClientEntry
+        End If
+    End Sub
+
+    Private Sub CmbClient_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbClient.SelectedIndexChanged
+        If Not CmbClient.Text = "" Then
+            ' Typed text that matches no list item leaves SelectedIndex at -1, so nothing is
+            ' filled for it.
+            If CmbClient.SelectedIndex >= 0 Then
+                FillSelectedClient()
+            End If
+        End If
+    End Sub
+
+    Private Sub LoadClientDetails(ByVal clientId As String)  'sets Values in all fields selected from combobox select 
+        _connection.Open()
+        Dim sql As String = "Select MobileNo, Address, State, GSTIN, PriceCategory from ClientRegister where ClientId = @ClientId"
+        Dim cmd As New SqlCeCommand(sql, _connection)
+        cmd.Parameters.AddWithValue("ClientId", clientId)
+        Dim reader As SqlCeDataReader = cmd.ExecuteReader
+        If reader.Read Then
+            If reader("MobileNo") IsNot DBNull.Value Then
+                TxtMobile.Text = reader("MobileNo").ToString
+            End If
+            If reader("Address") IsNot DBNull.Value Then
+                TxtAddress.Text = reader("Address").ToString
+            End If
+            If reader("State") IsNot DBNull.Value Then
+                CmbState.Text = reader("State").ToString
+            End If
+            If reader("GSTIN") IsNot DBNull.Value Then
+                TxtClientGstin.Text = reader("GSTIN").ToString
+            End If
+            If AppContext.AppContext.SessionState.UsePriceCategory Then
+                If reader("PriceCategory") IsNot DBNull.Value Then
+                    _clientPriceCategory = CInt(Val(reader("PriceCategory")))
+                Else
+                    _clientPriceCategory = 0
+                End If
+            End If
+        Else
+            TxtMobile.Text = ""
+            TxtAddress.Text = ""
+            TxtClientGstin.Text = ""
+        End If
+        reader.Close()
+        _connection.Close()
+        RefreshPriceLevelLabel()
+    End Sub
+
+    Private Sub RbTagging_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RbTagging.CheckedChanged
+        If RbTagging.Checked = True Then
+            Select Case Defaults.SerialLabel
+                Case "Part No"
+                    LblTaggingText.Text = "Part No."
+                Case "Barcode"
+                    LblTaggingText.Text = "Barcode"
+                Case "Batch No"
+                    LblTaggingText.Text = "Batch No."
+                Case Else
+                    LblTaggingText.Text = "Serial No."
+            End Select
+        End If
+    End Sub
+
+    Private Sub RbCode_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RbCode.CheckedChanged
+        If RbCode.Checked = True Then
+            LblTaggingText.Text = "Item Code"
+        End If
+    End Sub
+
+    Private Sub TxtCode_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtCode.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            If RbCode.Checked = True Then
+                Try
+                    ' Trim drops spaces around a typed or scanned code before the lookup.
+                    LoadProductByCode(Trim(TxtCode.Text))
+                Catch ex As Exception
+                End Try
+            End If
+            If RbTagging.Checked = True Then
+                Try
+                    SearchAndFillItem()
+                Catch ex As Exception
+                End Try
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The unit is cleared with ProcessLineUpdate detached, so emptying the fields does not
+    ''' recalculate a line.
+    ''' </summary>
+    Private Sub ClearItemFields()
+        ItemBox.Text = ""
+        ItemTaxCombo.Text = ""
+        RemoveHandler UnitOfMeasureCombo.SelectedIndexChanged, AddressOf ProcessLineUpdate
+        UnitOfMeasureCombo.Text = ""
+        _unitSelected = False
+        AddHandler UnitOfMeasureCombo.SelectedIndexChanged, AddressOf ProcessLineUpdate
+        MrpTextBox.Text = ""
+        QuantityBox.Text = ""
+        SalePriceBox.Text = ""
+        TxtTotalPrice.Text = ""
+        TxtProdDisc.Text = ""
+        ProductDescriptionBox.Text = ""
+        CessCombo.Text = ""
+        PriceInfoLabel.Visible = False
+    End Sub
+
+End Class

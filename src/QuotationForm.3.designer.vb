@@ -1,0 +1,57 @@
+Partial Class QuotationForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SalePriceBox As System.Windows.Forms.TextBox
+    Friend WithEvents PriceCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents RateCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents QuantityBox As System.Windows.Forms.TextBox
+    Friend WithEvents QuantityCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents SecondaryGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents LayoutPanel As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents ProductDescriptionBox As System.Windows.Forms.TextBox
+    Friend WithEvents DescriptionLabel As System.Windows.Forms.Label
+    Friend WithEvents DescriptionCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents ValidTillPicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents UnitOfMeasureCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents ReferenceCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents ReferenceCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents ReferenceBox As System.Windows.Forms.TextBox
+    Friend WithEvents DocReferenceErrorIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents PriceInfoLabel As System.Windows.Forms.Label
+    Friend WithEvents PrintButton As System.Windows.Forms.Button
+    Friend WithEvents HelpToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents SalePriceCalcIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents DiscountCalcIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents PriceSelectLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents DocStatusLabel As System.Windows.Forms.Label
+    Friend WithEvents DiscountPercentSignLabel As System.Windows.Forms.Label
+    Friend WithEvents DiscountAllBox As System.Windows.Forms.TextBox
+    Friend WithEvents ApplyDiscountCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents ShippingTaxErrorIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents ShippingTaxCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents CessCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents CessCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents BarcodeLabel As System.Windows.Forms.Label
+    Friend WithEvents ItemsList As System.Windows.Forms.ListBox
+    Friend WithEvents ItemBox As System.Windows.Forms.TextBox
+    Friend WithEvents ItemTaxCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents ItemTaxCaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents ActionPanel As System.Windows.Forms.Panel
+    Friend WithEvents CalcButton As System.Windows.Forms.Button
+    Friend WithEvents ReminderButton As System.Windows.Forms.Button
+    Friend WithEvents FirstTextColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents AmountColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DiscountPercentLabel As System.Windows.Forms.Label
+    Friend WithEvents DocumentNoLabel As System.Windows.Forms.Label
+    Friend WithEvents ReferenceTypeLabel As System.Windows.Forms.Label
+    Friend WithEvents TaxPercentLabel As System.Windows.Forms.Label
+    Friend WithEvents ShippingAmountLabel As Label
+    Friend WithEvents TransactionsGrid As DataGridView
+    Friend WithEvents DiscountAmountLabel As Label
+    Friend WithEvents DiscountAllSignLabel As Label
+    Friend WithEvents DiscountAllAmountBox As TextBox
+    Friend WithEvents DiscountOrLabel As Label
+    Friend WithEvents SerialNoColumn As DataGridViewTextBoxColumn
+    Friend WithEvents SessionColumn As DataGridViewTextBoxColumn
+End Class

@@ -1,0 +1,149 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class RestoreDatabaseForm
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(RestoreDatabaseForm))
+        Me.WarningLabel = New System.Windows.Forms.Label()
+        Me.PathTextBox = New System.Windows.Forms.TextBox()
+        Me.PromptLabel = New System.Windows.Forms.Label()
+        Me.ActionGroup = New System.Windows.Forms.GroupBox()
+        Me.StartButton = New System.Windows.Forms.Button()
+        Me.NoteLabel = New System.Windows.Forms.Label()
+        Me.BrowseLabel = New System.Windows.Forms.Label()
+        Me.ActionGroup.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'WarningLabel
+        '
+        Me.WarningLabel.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.WarningLabel.ForeColor = System.Drawing.Color.Red
+        Me.WarningLabel.Location = New System.Drawing.Point(12, 107)
+        Me.WarningLabel.Name = "Label2"
+        Me.WarningLabel.Size = New System.Drawing.Size(711, 47)
+        Me.WarningLabel.TabIndex = 154
+        Me.WarningLabel.Text = "Warning : This action is irreversible in nature and cannot be stopped once start" & _
+    "ed. You may contact system administrator or technical support to guide you throu" & _
+    "gh this process. "
+        '
+        'PathTextBox
+        '
+        Me.PathTextBox.BackColor = System.Drawing.SystemColors.Window
+        Me.PathTextBox.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.PathTextBox.Location = New System.Drawing.Point(15, 42)
+        Me.PathTextBox.MaxLength = 200
+        Me.PathTextBox.Name = "txtpath"
+        Me.PathTextBox.Size = New System.Drawing.Size(407, 25)
+        Me.PathTextBox.TabIndex = 152
+        '
+        'PromptLabel
+        '
+        Me.PromptLabel.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.PromptLabel.Location = New System.Drawing.Point(12, 15)
+        Me.PromptLabel.Name = "Label6"
+        Me.PromptLabel.Size = New System.Drawing.Size(704, 47)
+        Me.PromptLabel.TabIndex = 151
+        Me.PromptLabel.Text = "Please specify data file which you want to restore."
+        '
+        'ActionGroup
+        '
+        Me.ActionGroup.Controls.Add(Me.StartButton)
+        Me.ActionGroup.Font = New System.Drawing.Font("Segoe UI", 9.0!)
+        Me.ActionGroup.Location = New System.Drawing.Point(623, 167)
+        Me.ActionGroup.Name = "GroupBox16"
+        Me.ActionGroup.Size = New System.Drawing.Size(94, 62)
+        Me.ActionGroup.TabIndex = 155
+        Me.ActionGroup.TabStop = False
+        '
+        'StartButton
+        '
+        Me.StartButton.BackColor = System.Drawing.Color.FromArgb(CType(CType(25, Byte), Integer), CType(CType(118, Byte), Integer), CType(CType(210, Byte), Integer))
+        Me.StartButton.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.StartButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.StartButton.Font = New System.Drawing.Font("Segoe UI", 10.0!)
+        Me.StartButton.ForeColor = System.Drawing.Color.White
+        Me.StartButton.Image = ImageResources.IconDatabaseAdministrator24
+        Me.StartButton.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.StartButton.Location = New System.Drawing.Point(7, 17)
+        Me.StartButton.Name = "btnrestore"
+        Me.StartButton.Size = New System.Drawing.Size(80, 35)
+        Me.StartButton.TabIndex = 19
+        Me.StartButton.Text = "Start"
+        Me.StartButton.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.StartButton.UseVisualStyleBackColor = False
+        '
+        'NoteLabel
+        '
+        Me.NoteLabel.AutoSize = True
+        Me.NoteLabel.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.NoteLabel.Location = New System.Drawing.Point(12, 75)
+        Me.NoteLabel.Name = "Label1"
+        Me.NoteLabel.Size = New System.Drawing.Size(408, 17)
+        Me.NoteLabel.TabIndex = 156
+        Me.NoteLabel.Text = "Note : This window will close automatically after restoring database. "
+        '
+        'BrowseLabel
+        '
+        Me.BrowseLabel.BackColor = System.Drawing.Color.FromArgb(CType(CType(25, Byte), Integer), CType(CType(118, Byte), Integer), CType(CType(210, Byte), Integer))
+        Me.BrowseLabel.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.BrowseLabel.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.BrowseLabel.ForeColor = System.Drawing.Color.White
+        Me.BrowseLabel.Image = ImageResources.IconOpenedFolder22
+        Me.BrowseLabel.Location = New System.Drawing.Point(375, 42)
+        Me.BrowseLabel.Name = "lblbrowse"
+        Me.BrowseLabel.Size = New System.Drawing.Size(47, 25)
+        Me.BrowseLabel.TabIndex = 208
+        Me.BrowseLabel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'RestoreDatabaseForm
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.ClientSize = New System.Drawing.Size(730, 240)
+        Me.Controls.Add(Me.BrowseLabel)
+        Me.Controls.Add(Me.NoteLabel)
+        Me.Controls.Add(Me.ActionGroup)
+        Me.Controls.Add(Me.WarningLabel)
+        Me.Controls.Add(Me.PathTextBox)
+        Me.Controls.Add(Me.PromptLabel)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmrestoredatabase"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "ZalvoVia Data Restore Tool"
+        Me.ActionGroup.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents WarningLabel As System.Windows.Forms.Label
+    Friend WithEvents PathTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents PromptLabel As System.Windows.Forms.Label
+    Friend WithEvents ActionGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents StartButton As System.Windows.Forms.Button
+    Friend WithEvents NoteLabel As System.Windows.Forms.Label
+    Friend WithEvents BrowseLabel As System.Windows.Forms.Label
+
+End Class

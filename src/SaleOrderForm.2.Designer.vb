@@ -1,0 +1,56 @@
+Partial Class SaleOrderForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ItemTaxLabel As System.Windows.Forms.Label
+    Friend WithEvents ItemTaxBox As System.Windows.Forms.ComboBox
+    Friend WithEvents ItemTaxNoteLabel As System.Windows.Forms.Label
+    Friend WithEvents ItemList As System.Windows.Forms.ListBox
+    Friend WithEvents ItemTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents BarcodeLabel As System.Windows.Forms.Label
+    Friend WithEvents ShippingTaxBox As System.Windows.Forms.ComboBox
+    Friend WithEvents ShippingGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents RemarksTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents DeliveryGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents DeliveryTermsTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ShippingAmountTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents PriceGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents PriceSelectLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents ValidTillPicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ErrorStateIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents TitleLabel As System.Windows.Forms.Label
+    Friend WithEvents ClientBox As System.Windows.Forms.ComboBox
+    Friend WithEvents ClientGstinTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ClientGstinLabel As System.Windows.Forms.Label
+    Friend WithEvents StateBox As System.Windows.Forms.ComboBox
+    Friend WithEvents StateLabel As System.Windows.Forms.Label
+    Friend WithEvents ClientRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents GuestRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents ContactLabel As System.Windows.Forms.Label
+    Friend WithEvents MobileTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ErrorClientIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents ClientTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ClientNameMandatoryLabel As System.Windows.Forms.Label
+    Friend WithEvents ClientNameLabel As System.Windows.Forms.Label
+    Friend WithEvents ClientTypeLabel As System.Windows.Forms.Label
+    Friend WithEvents ClientTypeBox As System.Windows.Forms.ComboBox
+    Friend WithEvents AddressTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents AddressLabel As System.Windows.Forms.Label
+    Friend WithEvents ErrorMobileIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents MobileMandatoryLabel As System.Windows.Forms.Label
+    Friend WithEvents DateLabel As System.Windows.Forms.Label
+    Friend WithEvents ValidTillLabel As System.Windows.Forms.Label
+    Friend WithEvents DatePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents HeaderLabel As System.Windows.Forms.Label
+    Friend WithEvents HeaderGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents CessBox As System.Windows.Forms.ComboBox
+    Friend WithEvents CessLabel As System.Windows.Forms.Label
+    Friend WithEvents DiscountCalcButton As System.Windows.Forms.PictureBox
+    Friend WithEvents SalePriceCalcButton As System.Windows.Forms.PictureBox
+    Friend WithEvents PriceInfoLabel As System.Windows.Forms.Label
+    Friend WithEvents CodeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TaggingTextLabel As System.Windows.Forms.Label
+    Friend WithEvents UomBox As System.Windows.Forms.ComboBox
+    Friend WithEvents CodeRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents DescriptionLabel As System.Windows.Forms.Label
+    Friend WithEvents ProductDescriptionTextBox As System.Windows.Forms.TextBox
+End Class

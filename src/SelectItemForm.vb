@@ -1,0 +1,267 @@
+Imports System.ComponentModel
+Imports System.Data.SqlServerCe
+Imports AppContext
+
+Public Class SelectItemForm
+    Private CONNECTION_STRING As String = BillingData.GetConnectionString()
+    Private Conn As SqlCeConnection = New SqlCeConnection(CONNECTION_STRING)
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub SelectItemForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Replaces the designer icon with the executable's own.
+        Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
+        ' Any label other than these three falls back to "Serial Numbers".
+        Select Case Defaults.SerialLabel
+            Case "Part No"
+                Me.SerialNoColumn.HeaderText = "Part Numbers"
+            Case "Barcode"
+                Me.SerialNoColumn.HeaderText = "Barcode"
+            Case "Batch No"
+                Me.SerialNoColumn.HeaderText = "Batch Numbers"
+            Case Else
+                Me.SerialNoColumn.HeaderText = "Serial Numbers"
+        End Select
+
+        ' The first active flag in this order decides which caller's key is searched. If none is
+        ' set, the grid stays empty.
+        If (QuotationBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            Call LoadItemAccordingToSerialSearch(QuotationBuilder.SEARCH_SERIAL_KEY)
+
+        ElseIf (QuotationParticularEditBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            Call LoadItemAccordingToSerialSearch(QuotationParticularEditBuilder.SEARCH_SERIAL_KEY)
+
+        ElseIf (ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            Call LoadItemAccordingToSerialSearch(ProformaInvoiceBuilder.SEARCH_SERIAL_KEY)
+
+        ElseIf (ItemsPanel.SERIAL_SEARCH_ACTIVE = True) Then
+            Call LoadItemAccordingToSerialSearch(ItemsPanel.SEARCH_SERIAL_KEY)
+
+        ElseIf (InvoiceBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            Call LoadItemAccordingToSerialSearch(InvoiceBuilder.SEARCH_SERIAL_KEY)
+
+        ElseIf (InvoiceParticularEditBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            Call LoadItemAccordingToSerialSearch(InvoiceParticularEditBuilder.SEARCH_SERIAL_KEY)
+
+        ElseIf (InvoiceProBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            Call LoadItemAccordingToSerialSearch(InvoiceProBuilder.SEARCH_SERIAL_KEY)
+
+        ElseIf DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE = True Then
+            Call LoadItemAccordingToSerialSearch(DeliveryNoteBuilder.SEARCH_SERIAL_KEY)
+
+        ElseIf (ActionMenuForm.SERIAL_SEARCH_ACTIVE = True) Then
+            Call LoadItemAccordingToSerialSearch(ActionMenuForm.SEARCH_SERIAL_KEY)
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lists non-deleted stock serials from purchases or stock adjustment credits whose SerialNo
+    ''' starts with SearchKey, newest Id first. Each row's price comes from the serial itself when
+    ''' it has a sale price, else from the item price list when that is active, else from
+    ''' ProductMaster.
+    ''' </summary>
+    Private Sub LoadItemAccordingToSerialSearch(ByVal SearchKey As String)
+        Dim SqlProductData As String = String.Empty
+        SqlProductData = "SELECT P.ProductName, P.Saleprice, P.MinSalePrice, P.MRP, " &
+                         "S.SerialNo, S.Id from ProductMaster AS P, StockSerials As S " &
+                         "where S.Deleted = 0 and " &
+                         "S.ProductId = P.Id and " &
+                         "S.SerialNo like @SearchWord and " &
+                         "(S.AccountType = 'PURCHASE' or " &
+                         "S.AccountType = 'STOCK ADJUSTMENT CREDIT') " &
+                         "Order By S.Id Desc"
+
+        Dim dt As New DataTable
+
+        ' The connection closes once Fill returns. Conn below is opened and closed once per row.
+        Using sqlConnection As New System.Data.SqlServerCe.SqlCeConnection(CONNECTION_STRING)
+            Using cmd As New SqlCeCommand(SqlProductData, sqlConnection)
+                ' The key is a prefix match, so an empty key lists every serial, and a % or _
+                ' typed in the key acts as a wildcard.
+                cmd.Parameters.AddWithValue("@SearchWord", SearchKey & "%")
+                Using da As New SqlCeDataAdapter(cmd)
+                    da.Fill(dt)
+
+                End Using
+            End Using
+        End Using
+
+        Dim SalePrice As String = String.Empty
+        Dim MinSalePrice As String = String.Empty
+        Dim MRP As String = String.Empty
+        Dim ProductId As String = String.Empty
+        Dim Idx As Integer = 0
+
+        ' Idx follows the For Each position so writes land on the row just read.
+        For Each Row As DataRow In dt.Rows
+            Conn.Open()
+            Dim Sql As String = "Select ProductId, SalePrice, MinSalePrice, MRP from StockSerials WHERE Id = @Id"
+            Dim SqlCE_cmd As New SqlCeCommand(Sql, Conn)
+            SqlCE_cmd.Parameters.AddWithValue("Id", Row("Id"))
+            Dim SqlCE_dataReader As SqlCeDataReader = SqlCE_cmd.ExecuteReader()
+            If SqlCE_dataReader.Read Then
+                If SqlCE_dataReader("ProductId") IsNot DBNull.Value Then
+                    ProductId = SqlCE_dataReader("ProductId").ToString
+                End If
+                If SqlCE_dataReader("MinSalePrice") IsNot DBNull.Value Then
+                    MinSalePrice = SqlCE_dataReader("MinSalePrice").ToString
+                End If
+                If SqlCE_dataReader("SalePrice") IsNot DBNull.Value Then
+                    SalePrice = SqlCE_dataReader("SalePrice").ToString
+                End If
+                If SqlCE_dataReader("MRP") IsNot DBNull.Value Then
+                    MRP = SqlCE_dataReader("MRP").ToString
+                End If
+            End If
+            SqlCE_dataReader.Close()
+            Conn.Close()
+
+            ' PriceList holds MRP at 0, minimum sale price at 1 and sale price at 2. It is used
+            ' only when it has a sale price.
+            If SalePrice = String.Empty Then
+                If SessionState.Item_Independent_Price_List_Active Then
+                    Dim PriceList() As String = BillingData.GetProductPrices(ProductId)
+                    If PriceList(2) <> String.Empty Then
+                        If PriceList(0) <> String.Empty Then MRP = PriceList(0) Else MRP = String.Empty
+                        If PriceList(1) <> String.Empty Then MinSalePrice = PriceList(1) Else MinSalePrice = String.Empty
+                        SalePrice = PriceList(2)
+                    End If
+                End If
+            End If
+
+            ' Without a sale price from either source, the row keeps the ProductMaster prices from
+            ' the join.
+            If SalePrice <> String.Empty Then
+                ' Empty prices become DBNull so the cell shows blank rather than an empty string
+                ' in a numeric column.
+                If MinSalePrice = String.Empty Then dt.Rows(Idx)("MinSalePrice") = DBNull.Value Else dt.Rows(Idx)("MinSalePrice") = MinSalePrice
+                dt.Rows(Idx)("SalePrice") = SalePrice
+                If MRP = String.Empty Then dt.Rows(Idx)("MRP") = DBNull.Value Else dt.Rows(Idx)("MRP") = MRP
+            End If
+            Idx = Idx + 1
+            ' Cleared per row so one serial's prices never carry into the next row.
+            SalePrice = String.Empty
+            MinSalePrice = String.Empty
+            MRP = String.Empty
+        Next
+        Idx = 0
+
+        ' Column 2 uses the "c" format, so en-IN shows 123456.5 as ₹1,23,456.50. The other price
+        ' columns have no format.
+        ItemsGrid.Columns(2).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
+        ItemsGrid.RowTemplate.Height = 25
+        Me.ItemsGrid.DataSource = dt
+
+        ItemsGrid.ClearSelection()
+        ItemsGrid.Focus()
+        Me.ItemsGrid.Columns(5).Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Hands the hidden StockSerials Id to the first active caller in this order and clears its
+    ''' flag. Header clicks give RowIndex -1 and are ignored.
+    ''' </summary>
+    Private Sub ItemsGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid.CellDoubleClick
+        If e.RowIndex >= 0 Then
+            If QuotationBuilder.SERIAL_SEARCH_ACTIVE Then
+                QuotationBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                QuotationBuilder.SERIAL_SEARCH_ACTIVE = False
+                Me.Close()
+            ElseIf ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE Then
+                ProformaInvoiceBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE = False
+                Me.Close()
+            ElseIf InvoiceBuilder.SERIAL_SEARCH_ACTIVE Then
+                InvoiceBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                InvoiceBuilder.SERIAL_SEARCH_ACTIVE = False
+                Me.Close()
+            ElseIf InvoiceProBuilder.SERIAL_SEARCH_ACTIVE Then
+                InvoiceProBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                InvoiceProBuilder.SERIAL_SEARCH_ACTIVE = False
+                Me.Close()
+
+            ElseIf DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE Then
+                DeliveryNoteBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE = False
+                Me.Close()
+
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Enter closes the form whichever caller is active. Handled stops the grid moving to the next
+    ''' row.
+    ''' </summary>
+    Private Sub ItemsGrid_KeyDown(sender As Object, e As KeyEventArgs) Handles ItemsGrid.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            If QuotationBuilder.SERIAL_SEARCH_ACTIVE Then
+                QuotationBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                QuotationBuilder.SERIAL_SEARCH_ACTIVE = False
+            End If
+
+            If ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE Then
+                ProformaInvoiceBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE = False
+            End If
+
+            If InvoiceBuilder.SERIAL_SEARCH_ACTIVE Then
+                InvoiceBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                InvoiceBuilder.SERIAL_SEARCH_ACTIVE = False
+            End If
+
+            If InvoiceProBuilder.SERIAL_SEARCH_ACTIVE Then
+                InvoiceProBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                InvoiceProBuilder.SERIAL_SEARCH_ACTIVE = False
+            End If
+
+            If DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE Then
+                DeliveryNoteBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE = False
+            End If
+
+            e.Handled = True
+            Me.Close()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Only the first active flag in this order is cleared, so a later opening does not load for a
+    ''' stale caller.
+    ''' </summary>
+    Private Sub SelectItemForm_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
+        If (QuotationBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            QuotationBuilder.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (QuotationParticularEditBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            QuotationParticularEditBuilder.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (ItemsPanel.SERIAL_SEARCH_ACTIVE = True) Then
+            ItemsPanel.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (InvoiceBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            InvoiceBuilder.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (InvoiceProBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            InvoiceProBuilder.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (InvoiceParticularEditBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            InvoiceParticularEditBuilder.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE = True) Then
+            DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (ActionMenuForm.SERIAL_SEARCH_ACTIVE = True) Then
+            ActionMenuForm.SERIAL_SEARCH_ACTIVE = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' KeyPreview lets Escape reach the form even while the grid has focus.
+    ''' </summary>
+    Private Sub SelectItemForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then
+            Me.Close()
+            e.Handled = True
+        End If
+    End Sub
+
+End Class
