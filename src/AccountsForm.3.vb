@@ -3,7 +3,9 @@ Imports System.Data.SqlServerCe
 Partial Public Class AccountsForm
     Inherits System.Windows.Forms.Form
 
+#If False Then
     Public _supplierName As String
+#End If
 
     Private Sub SupplierFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)

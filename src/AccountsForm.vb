@@ -5,6 +5,7 @@ Imports System.Data.SqlServerCe
 Partial Public Class AccountsForm
     Inherits System.Windows.Forms.Form
 
+#If False Then
     Friend WithEvents btnDelete As System.Windows.Forms.Button
     Friend WithEvents btndisable As System.Windows.Forms.Button
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
@@ -72,6 +73,7 @@ Partial Public Class AccountsForm
     Friend WithEvents colShipping As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colRoundOff As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colRemarks As System.Windows.Forms.DataGridViewTextBoxColumn
+#End If
 
 #Region "DEFINE"
 

@@ -7,6 +7,7 @@ Partial Public Class BarcodeForm
 
     'Required by the Windows Form Designer
 
+#If False Then
     ''' <summary>
     ''' WithEvents fields re-attach their Handles clauses whenever a new control is assigned to
     ''' them, so replacing an instance keeps its event handlers.
@@ -49,6 +50,7 @@ Partial Public Class BarcodeForm
     Friend WithEvents _uomColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents _purchasePriceColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents _totalPriceColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+#End If
 
     '---------connection string
     Dim ConnectionString As String = BillingData.GetConnectionString()

@@ -164,6 +164,7 @@ Partial Public Class BillingForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' WithEvents lets handlers attach through Handles clauses. Assigning a new control to one of
     ''' these fields moves those handlers to the new instance.
@@ -253,5 +254,6 @@ Partial Public Class BillingForm
     ''' </summary>
     Friend WithEvents BackgroundPrint As System.ComponentModel.BackgroundWorker
     Friend WithEvents ConvertToBillOfSupplyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+#End If
 
 End Class

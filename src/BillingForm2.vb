@@ -22,6 +22,7 @@ Partial Public Class BillingForm2
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' Controls are declared WithEvents so that Handles clauses can bind to them. Assigning a new
     ''' instance to one of these fields detaches its handlers from the old object and attaches them
@@ -148,6 +149,7 @@ Partial Public Class BillingForm2
     Friend WithEvents btnr1 As System.Windows.Forms.Button
     Friend WithEvents btnr3 As System.Windows.Forms.Button
     Friend WithEvents BackgroundWorkerRecommend As System.ComponentModel.BackgroundWorker
+#End If
 
     ''' <summary>
     ''' Field initializers run before the constructor body, so the connection string is read once,

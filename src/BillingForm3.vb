@@ -8,6 +8,7 @@ Partial Public Class BillingForm3
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' Friend WithEvents lets other forms in the assembly reach these controls. Assigning a new
     ''' instance to one of these fields moves its Handles event wiring to the new object.
@@ -135,6 +136,7 @@ Partial Public Class BillingForm3
     ''' raised back on the UI thread when the worker is started from the UI thread.
     ''' </summary>
     Friend WithEvents _backgroundPrintWorker As System.ComponentModel.BackgroundWorker
+#End If
 
 #Region "Declarations"
     ''' <summary>

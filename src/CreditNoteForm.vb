@@ -6,6 +6,7 @@ Partial Public Class CreditNoteForm
 
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' Because these are WithEvents fields, assigning a different control to one moves any
     ''' Handles-clause handlers onto the new control. Friend lets other code in the assembly reach
@@ -107,6 +108,7 @@ Partial Public Class CreditNoteForm
     Friend WithEvents GstRateColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents CessColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents TotalPriceColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+#End If
 
 #Region "Initializing Common Variables for this VOUCHER"
     ''' <summary>

@@ -18,7 +18,7 @@ Partial Public Class CustomerAccountForm
     ''' Deletes the customer account. Checks run in this order: delete permission, user
     ''' confirmation, then the optional passcode. Nothing is written until all three pass.
     ''' </summary>
-    Private Sub OnDeleteClick(sender As Object, e As EventArgs) Handles btnDelete.Click
+    Private Sub OnDeleteClick(sender As Object, e As EventArgs) Handles DeleteButton.Click
 
         'Set Continue Edit Flag
         _suppressReload = True
@@ -296,7 +296,7 @@ Partial Public Class CustomerAccountForm
     ''' enabled check runs before the permission check here, the reverse of the SMS and e-mail
     ''' handlers.
     ''' </summary>
-    Private Sub OnWriteOffClick(sender As Object, e As EventArgs) Handles btnWriteOff.Click
+    Private Sub OnWriteOffClick(sender As Object, e As EventArgs) Handles WriteOffButton.Click
 
         Dim decAmount As Decimal
         Dim strAcctType As String

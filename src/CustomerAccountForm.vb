@@ -7,6 +7,7 @@ Partial Public Class CustomerAccountForm
 
     'Required by the Windows Form Designer
 
+#If False Then
     ''' <summary>
     ''' Because these fields are declared WithEvents, their Handles clauses are attached when a
     ''' control is assigned and detached when the field is reassigned or set to Nothing. Replacing a
@@ -263,6 +264,7 @@ Partial Public Class CustomerAccountForm
     ''' only the completion handler may update the GST fields or the loading image.
     ''' </summary>
     Friend WithEvents _gstLoadWorker As System.ComponentModel.BackgroundWorker
+#End If
 
     ''' <summary>
     ''' The capture device raises its frame events on its own thread, so a handler that shows a

@@ -7,7 +7,7 @@ Partial Public Class CustomerProfitForm
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub OnExportPdfClick(sender As Object, e As EventArgs) Handles btnExportPdf.Click
+    Private Sub OnExportPdfClick(sender As Object, e As EventArgs) Handles ExportPdfButton.Click
 
         ' Actions are ignored while another operation is running.
         If _isBusy Then
@@ -23,7 +23,7 @@ Partial Public Class CustomerProfitForm
 
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles btnPrint.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles PrintButton.Click
 
         If _isBusy Then
 
@@ -37,7 +37,7 @@ Partial Public Class CustomerProfitForm
 
     End Sub
 
-    Private Sub OnEmailClick(sender As Object, e As EventArgs) Handles btnEmail.Click
+    Private Sub OnEmailClick(sender As Object, e As EventArgs) Handles EmailButton.Click
 
         If _isBusy Then
 

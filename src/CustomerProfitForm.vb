@@ -6,6 +6,7 @@ Partial Public Class CustomerProfitForm
 
     'Required by the Windows Form Designer
 
+#If False Then
     Friend WithEvents lblcogs As Label
     Friend WithEvents Panel8 As Panel
     Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
@@ -52,6 +53,7 @@ Partial Public Class CustomerProfitForm
     Friend WithEvents Tax As DataGridViewTextBoxColumn
     Friend WithEvents TaxAmt As DataGridViewTextBoxColumn
     Friend WithEvents ToolTip1 As ToolTip
+#End If
 
     ''' <summary>
     ''' Field initializers run before the constructor body, so the connection is built before

@@ -9,6 +9,7 @@ Partial Public Class DashboardForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     Friend WithEvents lblmask As Label
     Friend WithEvents btnsearch As Button
     Friend WithEvents txtkeyword As TextBox
@@ -417,6 +418,7 @@ Partial Public Class DashboardForm
     Friend WithEvents btnSharing As PictureBox
     Friend WithEvents btnSupport As PictureBox
     Friend WithEvents btnfootersharing As Button
+#End If
 
     ''' <summary>
     ''' An unassigned DateTime field holds DateTime.MinValue. That value is earlier than the

@@ -7,6 +7,7 @@ Partial Public Class DebitNoteForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' WithEvents lets handler methods bind to these controls with Handles clauses. Reassigning one
     ''' of these fields moves those handlers to the new control.
@@ -103,6 +104,7 @@ Partial Public Class DebitNoteForm
     Friend WithEvents _label25 As System.Windows.Forms.Label
     Friend WithEvents _datePicker As System.Windows.Forms.DateTimePicker
     Friend WithEvents _label1 As System.Windows.Forms.Label
+#End If
 
     ''' <summary>
     ''' Field initializers run before the body of New, so the connection string is read once for

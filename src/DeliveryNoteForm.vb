@@ -17,6 +17,7 @@ Partial Public Class DeliveryNoteForm
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' WithEvents lets Handles clauses bind to these fields. Assigning a different control to one
     ''' of these fields moves its handlers to the new control, and setting the field to Nothing
@@ -158,6 +159,7 @@ Partial Public Class DeliveryNoteForm
     Friend WithEvents ItemwiseDiscountMenuItem As ToolStripMenuItem
     Friend WithEvents ItemAddButton As PictureBox
     Friend WithEvents btnitemsearch As PictureBox
+#End If
     Friend WithEvents LinkAreaCalculator As LinkLabel
 
     ''' <summary>

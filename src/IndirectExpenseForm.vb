@@ -7,6 +7,7 @@ Partial Public Class IndirectExpenseForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' WithEvents means any Handles clause on these fields is attached when the field is assigned.
     ''' Assigning a new control to the field moves the handlers from the old control to the new one.
@@ -111,6 +112,7 @@ Partial Public Class IndirectExpenseForm
     Friend WithEvents _gstRateColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents _cessColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents _totalPriceColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+#End If
 
     ''' <summary>
     ''' Both fields are filled in before the constructor's InitializeComponent call, so the

@@ -23,6 +23,7 @@ Partial Public Class InventoryForm
 
     'Required by the Windows Form Designer
 
+#If False Then
     Friend WithEvents _excelExportButton As PictureBox
     Friend WithEvents _pdfExportButton As PictureBox
     Friend WithEvents _actionBarPanel As Panel
@@ -69,6 +70,7 @@ Partial Public Class InventoryForm
     Friend WithEvents _taxColumn As DataGridViewTextBoxColumn
     Friend WithEvents _taxAmountColumn As DataGridViewTextBoxColumn
     Friend WithEvents _toolTip As ToolTip
+#End If
 
     ''' <summary>
     ''' Field initializers run before the constructor body, so the connection string is read and the

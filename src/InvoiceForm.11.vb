@@ -1,7 +1,9 @@
 Partial Public Class InvoiceForm
     Inherits System.Windows.Forms.Form
 
+#If False Then
     Dim ShippingCessRate$
+#End If
 
     ''' <summary>
     ''' Rebuilds TaxRows from the item rows, the shipping boxes, the TCS choice, the discount boxes

@@ -4,6 +4,7 @@ Partial Class InvoiceForm
 
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents btnsavenew As System.Windows.Forms.Button
     Friend WithEvents lblbalance As System.Windows.Forms.Label
@@ -223,10 +224,12 @@ Partial Class InvoiceForm
     Friend WithEvents AmtAfterTax As DataGridViewTextBoxColumn
     Friend WithEvents ImageLoadingGSTData As PictureBox
     Friend WithEvents BackgroundWorkerLoadGSTIN As System.ComponentModel.BackgroundWorker
+#End If
 
     Friend _saleId As Integer
     Friend _invoiceNumber As String
     Private DiscountValue As Decimal
+    Private Discount As Decimal
     Private DiscountAmount As Decimal
     Private ShippingAmount As Decimal
     Private GrandTotal As Decimal

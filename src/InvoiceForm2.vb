@@ -8,6 +8,7 @@ Partial Public Class InvoiceForm2
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' The Friend WithEvents fields below are kept by the Windows Forms designer, so hand edits to
     ''' them can be overwritten when the form is reopened there. A method can only attach to one of
@@ -210,7 +211,9 @@ Partial Public Class InvoiceForm2
     Friend WithEvents Label35 As Label
     Friend WithEvents lblsign3 As Label
     Friend WithEvents txtmrp As TextBox
+#End If
     Friend WithEvents Label34 As Label
+#If False Then
     Friend WithEvents PurchaseDate As DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn3 As DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn4 As DataGridViewTextBoxColumn
@@ -230,6 +233,7 @@ Partial Public Class InvoiceForm2
     Friend WithEvents Cess As DataGridViewTextBoxColumn
     Friend WithEvents NetPrice As DataGridViewTextBoxColumn
     Friend WithEvents TotalPrice As DataGridViewTextBoxColumn
+#End If
 
     Friend _paymentMode2 As String
     Private _reportFilter As String

@@ -13,7 +13,9 @@ Partial Public Class InvoiceListForm
 
     Private _openMode As String
     Private _filterType As String
+#If False Then
     Private _itemFilter As String
+#End If
 
 
     Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

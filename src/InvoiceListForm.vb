@@ -31,6 +31,7 @@ Partial Public Class InvoiceListForm
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' With WithEvents fields, any Handles clause attaches when the field is assigned. Assigning a
     ''' new control detaches the handlers from the old one.
@@ -103,11 +104,14 @@ Partial Public Class InvoiceListForm
     Friend WithEvents DueDate As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents CreatedOn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents ConvertToDeliveryNoteMenuItem As System.Windows.Forms.ToolStripMenuItem
+#End If
     Friend WithEvents LinkPrint As System.Windows.Forms.LinkLabel
+#If False Then
     Friend WithEvents BackgroundPrinting As System.ComponentModel.BackgroundWorker
     Friend WithEvents lblmsgwait As System.Windows.Forms.Label
     Friend WithEvents PanelPrint As System.Windows.Forms.Panel
     Friend WithEvents CancelLink As LinkLabel
+#End If
 
     ''' <summary>
     ''' Field initializers run before the body of New, and so before InitializeComponent. If reading

@@ -199,7 +199,7 @@ Partial Public Class ItemwiseProfitForm
         IsFiltered = True
     End Sub
 
-    Private Sub ExportPdfButton_Click(sender As Object, e As EventArgs) Handles ExportPdfButton.Click
+    Private Sub ExportPdfButton_Click(sender As Object, e As EventArgs) Handles ExportPdfButton2.Click
         ' While loading, the click is ignored without any message.
         If _isLoading = True Then
 
@@ -214,7 +214,7 @@ Partial Public Class ItemwiseProfitForm
         End If
     End Sub
 
-    Private Sub PrintButton_Click(sender As Object, e As EventArgs) Handles PrintButton.Click
+    Private Sub PrintButton_Click(sender As Object, e As EventArgs) Handles PrintButton2.Click
         If _isLoading = True Then
 
         Else
@@ -228,7 +228,7 @@ Partial Public Class ItemwiseProfitForm
         End If
     End Sub
 
-    Private Sub EmailButton_Click(sender As Object, e As EventArgs) Handles EmailButton.Click
+    Private Sub EmailButton_Click(sender As Object, e As EventArgs) Handles EmailButton2.Click
         If _isLoading = True Then
 
         Else

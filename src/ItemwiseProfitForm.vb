@@ -6,14 +6,17 @@ Partial Public Class ItemwiseProfitForm
 
     'Required by the Windows Form Designer
 
+#If False Then
     Friend WithEvents lblcogs As System.Windows.Forms.Label
     Friend WithEvents DataGroupBox As GroupBox
+#End If
     Friend WithEvents DataGridView1 As DataGridView
     ''' <summary>
     ''' DoWork runs off the UI thread, so controls may only be updated from the completion or
     ''' progress events.
     ''' </summary>
     Friend WithEvents BackgroundSearch As System.ComponentModel.BackgroundWorker
+#If False Then
     Friend WithEvents btnreset As Button
     Friend WithEvents btnsearch As Button
     Friend WithEvents dtpupto As DateTimePicker
@@ -31,7 +34,9 @@ Partial Public Class ItemwiseProfitForm
     Friend WithEvents YesterdayLabel As Label
     Friend WithEvents Days7Label As Label
     Friend WithEvents ShortcutPanel As Panel
+#End If
     Friend WithEvents ImageLoading As PictureBox
+#If False Then
     Friend WithEvents NoRecordsImage As PictureBox
     Friend WithEvents GridPanel As Panel
     Friend WithEvents LayoutPanel As TableLayoutPanel
@@ -55,6 +60,7 @@ Partial Public Class ItemwiseProfitForm
     Friend WithEvents GroupComboBox As ComboBox
     Friend WithEvents GroupLabel As Label
     Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+#End If
 
     ''' <summary>
     ''' Like every field initializer, this runs before InitializeComponent, once per form instance.

@@ -28,6 +28,7 @@ Partial Public Class LedgerReportForm
 
     'Required by the Windows Form Designer
 
+#If False Then
     Friend WithEvents DataGridView1 As DataGridView
     Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
     Friend WithEvents TotalLabel As Label
@@ -67,6 +68,7 @@ Partial Public Class LedgerReportForm
     Friend WithEvents PayMode As DataGridViewTextBoxColumn
     Friend WithEvents Amount As DataGridViewTextBoxColumn
     Friend WithEvents BalanceColumn As DataGridViewTextBoxColumn
+#End If
 
     Dim ConnectionString As String = BillingData.GetConnectionString()
     ''' <summary>

@@ -6,6 +6,7 @@ Partial Public Class OnlineStoreForm
 
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' A Handles clause follows the field, not the control. Assigning another control to one of
     ''' these fields moves its handlers to the new instance and detaches the old one. Assigning
@@ -358,6 +359,7 @@ Partial Public Class OnlineStoreForm
     Friend WithEvents _salePrice As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents _gridTextColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents _enabledColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+#End If
 
     Private _storeDateTime As Date
     Private _fromDate As Date

@@ -272,7 +272,7 @@ Partial Class PrintSettingsForm
     End Sub
 
     'Load Form Properties
-    Private Sub LoadSettings()
+    Private Sub LoadDocumentSettings()
 
         ' The connection must be closed when this method starts, because opening an already open
         ' connection throws. Each query runs with its own reader, which is closed before the next
@@ -646,7 +646,7 @@ Partial Class PrintSettingsForm
                 PrintingDocMobileButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
 
-        ' Every toggle handler sets this after flipping its flag. LoadSettings is where it is
+        ' Every toggle handler sets this after flipping its flag. LoadDocumentSettings is where it is
         ' cleared.
         _hasPendingTaskSix = True
 

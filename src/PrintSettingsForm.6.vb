@@ -6,6 +6,8 @@ Partial Public Class PrintSettingsForm
     ''' Every option below starts as False until a load or a click sets it. _hasPendingTaskOne is
     ''' set by each change handler and is never cleared in this code.
     ''' </summary>
+    Dim _isLoadingSettings As Boolean
+#If False Then
     Dim _hasPendingTaskOne, _isLoadingSettings, _isOption11, _virtualAssistantEnabled, _isOption15,
     _batchExpiryEnabled, _areButtonsEnabled, _appUploadEnabled, _manufacturingEnabled, _isErrorShown,
     _multiCompanyEnabled, _imeiEnabled, _isCopied, _multiUnitEnabled, _invoiceMechanismExists, _quickAdd,
@@ -14,6 +16,7 @@ Partial Public Class PrintSettingsForm
     Dim _canChangeLinking, _autosaveDelTermsExists, _autosaveDelTerms, _isArchived, _fourthToggleOn,
     _isOption56, _fifthToggleOn, _isGrouped, _isCheckedOut, _isApproved, _isOption61, _eighthToggleOn,
     _isAnimated As Boolean
+#End If
     ' tell us the major change in settings
     Private Sub OnSettingClickedA(sender As Object, e As EventArgs) Handles CmbGeneralOptionA.SelectedIndexChanged
         ' Set on both a selection change and a text change, so typing into the combo counts as a

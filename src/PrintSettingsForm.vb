@@ -9,6 +9,7 @@ Partial Public Class PrintSettingsForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     Friend WithEvents billingMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents profileMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents printingMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -392,7 +393,9 @@ Partial Public Class PrintSettingsForm
     ''' </summary>
     Friend WithEvents GroupCloud As System.Windows.Forms.GroupBox
     Friend WithEvents chkBackupEnableCloud As System.Windows.Forms.CheckBox
+#End If
     Friend WithEvents backupSyncIntervalCombo As System.Windows.Forms.ComboBox
+#If False Then
     Friend WithEvents backupSyncHintLabel As System.Windows.Forms.Label
     Friend WithEvents backupSyncUnitLabel As System.Windows.Forms.Label
     Friend WithEvents lblsmsbalance As System.Windows.Forms.Label
@@ -417,12 +420,14 @@ Partial Public Class PrintSettingsForm
     ''' </summary>
     Friend WithEvents BackgroundWorkerSMS As System.ComponentModel.BackgroundWorker
     Friend WithEvents imageLoadingSms As System.Windows.Forms.PictureBox
+#End If
     ''' <summary>
     ''' smsTimer is a Windows Forms timer, so Tick runs on the UI thread and can touch the controls
     ''' directly. A slow Tick handler freezes the whole window, and no Tick is raised while the UI
     ''' thread is busy elsewhere.
     ''' </summary>
     Friend WithEvents smsTimer As System.Windows.Forms.Timer
+#If False Then
     Friend WithEvents linkSmsPreferences As System.Windows.Forms.LinkLabel
     Friend WithEvents LinkRefreshSMSCredit As System.Windows.Forms.LinkLabel
     ''' <summary>
@@ -462,6 +467,7 @@ Partial Public Class PrintSettingsForm
     Friend WithEvents customerAnnivLabel As System.Windows.Forms.Label
     Friend WithEvents chkSmsSendCustomerBirthday As System.Windows.Forms.CheckBox
     Friend WithEvents customerBirthdayLabel As System.Windows.Forms.Label
+#End If
 
     ''' <summary>
     ''' Working state of the window. Until they are assigned, Booleans are False, Strings are

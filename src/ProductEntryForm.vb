@@ -12,6 +12,7 @@ Partial Public Class ProductEntryForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     Friend WithEvents _captionLabel27 As Label
     Friend WithEvents _igstRateBox As TextBox
     Friend WithEvents _captionLabel25 As Label
@@ -152,6 +153,7 @@ Partial Public Class ProductEntryForm
     Friend WithEvents _warrantyBox As TextBox
     Friend WithEvents _warrantyLabel As Label
     Friend WithEvents _warrantyTypeComboBox As ComboBox
+#End If
 
     ''' <summary>
     ''' Field initializers run in declaration order, before the body of Sub New. This line must stay

@@ -35,7 +35,9 @@ Partial Public Class ProfitLossSummaryForm
 
     Private _cancelRequested As Boolean
     Private _itemsTable, _expensesTable, _summaryTable, _profitSummaryTable, _costTable As DataTable
+#If False Then
     Private _fromDate, _toDate As Date
+#End If
 
     Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         If AccessControl.IsAdminMode Then

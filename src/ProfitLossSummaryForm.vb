@@ -9,6 +9,7 @@ Partial Public Class ProfitLossSummaryForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     Friend WithEvents btnexport As System.Windows.Forms.LinkLabel
     ''' <summary>
     ''' DoWork runs on a thread-pool thread, so controls may be updated only from ProgressChanged or
@@ -49,6 +50,7 @@ Partial Public Class ProfitLossSummaryForm
     Friend WithEvents QtySold As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Amount As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Blank2 As System.Windows.Forms.DataGridViewTextBoxColumn
+#End If
 
     Private _connectionString As String = BillingData.GetConnectionString()
     ''' <summary>

@@ -6,6 +6,7 @@ Partial Public Class ProformaInvoiceForm
 
     'Required by the Windows Form Designer
 
+#If False Then
     ''' <summary>
     ''' WithEvents lets Handles clauses bind to these controls. Assigning a different control to one
     ''' of these fields moves its handlers to the new instance, and setting it to Nothing detaches
@@ -145,6 +146,7 @@ Partial Public Class ProformaInvoiceForm
     Friend WithEvents btnitemadd As PictureBox
     Friend WithEvents btnitemsearch As PictureBox
     Friend WithEvents LinkAreaCalculator As LinkLabel
+#End If
 
     ''' <summary>
     ''' Field initializers run before the constructor body, so the connection string is read before

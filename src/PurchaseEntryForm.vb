@@ -17,6 +17,7 @@ Partial Public Class PurchaseEntryForm
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' WithEvents is what lets a method subscribe to this control's events with a Handles clause.
     ''' Removing WithEvents from any field below stops every Handles clause that names it from
@@ -199,6 +200,7 @@ Partial Public Class PurchaseEntryForm
     Friend WithEvents _detailLabel40 As System.Windows.Forms.Label
     Friend WithEvents _detailLabel41 As System.Windows.Forms.Label
     Friend WithEvents cmbtcs As System.Windows.Forms.ComboBox
+#End If
 
     ''' <summary>
     ''' Dim at class level declares a Private field. Fields declared with Dim are visible only

@@ -346,12 +346,12 @@ Partial Public Class PurchaseOrderForm
         End If
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaveButton.Click
+    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaveButton2.Click
         ' The same save routine serves both buttons; the argument tells it whether to print.
         SavePurchaseOrder("Save")
     End Sub
 
-    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs) Handles PrintButton.Click
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs) Handles PrintButton2.Click
         SavePurchaseOrder("Print")
     End Sub
 End Class

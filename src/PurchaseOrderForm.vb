@@ -22,6 +22,7 @@ Partial Public Class PurchaseOrderForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' These fields are WithEvents, so assigning a different control to one detaches the
     ''' Handles-clause handlers from the old control and attaches them to the new one.
@@ -145,6 +146,7 @@ Partial Public Class PurchaseOrderForm
     Friend WithEvents DataGridViewTextBoxColumn6 As DataGridViewTextBoxColumn
     Friend WithEvents ErrorUoM As PictureBox
     Friend WithEvents Label40 As Label
+#End If
 
     ''' <summary>
     ''' Field initializers run before the constructor body, so the connection string is read and

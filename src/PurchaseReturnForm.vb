@@ -8,6 +8,7 @@ Partial Public Class PurchaseReturnForm
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' Assigning a WithEvents field re-wires every Handles-clause handler to the new object.
     ''' Replacing one of these controls at run time therefore moves its event handlers to the new
@@ -145,6 +146,7 @@ Partial Public Class PurchaseReturnForm
     Friend WithEvents _discountLabel As System.Windows.Forms.Label
     Friend WithEvents _labelFortyOne As System.Windows.Forms.Label
     Friend WithEvents cmbtcs As System.Windows.Forms.ComboBox
+#End If
 
     ''' <summary>
     ''' Field initializers run before the constructor body. The connection string is therefore read

@@ -71,11 +71,11 @@ Partial Public Class QuotationForm
         End If
     End Sub
 
-    Private Sub HandleSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSave.Click
+    Private Sub HandleSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         SaveQuotation("Save")
     End Sub
 
-    Private Sub HandlePrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
+    Private Sub HandlePrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintButton.Click
         SaveQuotation("Print")
     End Sub
 End Class

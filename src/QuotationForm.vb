@@ -7,6 +7,7 @@ Partial Public Class QuotationForm
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
+#If False Then
     Friend WithEvents txtsaleprice As System.Windows.Forms.TextBox
     Friend WithEvents label17 As System.Windows.Forms.Label
     Friend WithEvents label22 As System.Windows.Forms.Label
@@ -48,7 +49,9 @@ Partial Public Class QuotationForm
     Friend WithEvents UoM As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents PurchasePrice As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Discount As System.Windows.Forms.DataGridViewTextBoxColumn
+#End If
     Friend WithEvents gstRateColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+#If False Then
     Friend WithEvents Cess As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents TotalPrice As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents lblsign3 As System.Windows.Forms.Label
@@ -68,6 +71,7 @@ Partial Public Class QuotationForm
     Friend WithEvents Unit As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents btnprofit As System.Windows.Forms.Button
+#End If
 
 #Region " Variable Declaration "
 

@@ -546,11 +546,11 @@ Partial Public Class SaleInvoiceForm
         End If
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles SaveButton.Click
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles SaveButton2.Click
         SaveInvoice("Save")
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles PrintButton.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles PrintButton2.Click
         SaveInvoice("Print")
     End Sub
 End Class

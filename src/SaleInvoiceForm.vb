@@ -7,6 +7,7 @@ Partial Public Class SaleInvoiceForm
 
     'Required by the Windows Form Designer
 
+#If False Then
     Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
     Friend WithEvents txtmobile As System.Windows.Forms.TextBox
     Friend WithEvents ErrorClient As System.Windows.Forms.PictureBox
@@ -58,6 +59,7 @@ Partial Public Class SaleInvoiceForm
     Friend WithEvents cmbcess As System.Windows.Forms.ComboBox
     Friend WithEvents Label38 As System.Windows.Forms.Label
     Friend WithEvents LinkAreaCalculator As System.Windows.Forms.LinkLabel
+#End If
 
     ''' <summary>
     ''' Both initializers run before the constructor body, so the connection object exists before

@@ -23,6 +23,7 @@ Partial Public Class SaleOrderForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' WithEvents lets Handles clauses attach to these controls. Assigning another control to one
     ''' of these fields moves the handlers to the new instance and drops them from the old one.
@@ -161,6 +162,7 @@ Partial Public Class SaleOrderForm
     Friend WithEvents btnitemadd As PictureBox
     Friend WithEvents btnitemsearch As PictureBox
     Friend WithEvents LinkAreaCalculator As LinkLabel
+#End If
 
 #Region " Common Declaration "
 
@@ -214,6 +216,7 @@ Partial Public Class SaleOrderForm
     ''' </summary>
     Dim _subtotal As Decimal = 0D
     Dim _discountAmount As Decimal = 0D
+    Dim _amount As Decimal = 0D
     Dim _netAmount As Decimal = 0D
     Dim _grandTotal As Decimal = 0D
     Dim _grandTotal2 As Decimal = 0D

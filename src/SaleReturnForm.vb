@@ -7,6 +7,7 @@ Partial Public Class SaleReturnForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' Because these controls are declared WithEvents, any handler that uses a Handles clause
     ''' attaches only when InitializeComponent assigns the control, and detaches if the field is
@@ -132,6 +133,7 @@ Partial Public Class SaleReturnForm
     Friend WithEvents lblsign3 As Label
     Friend WithEvents txtmrp As TextBox
     Friend WithEvents Label8 As Label
+#End If
 
     ''' <summary>
     ''' Field initializers run when the form is constructed, before InitializeComponent. If
@@ -181,6 +183,7 @@ Partial Public Class SaleReturnForm
     ''' </summary>
     Dim _subTotal As Decimal = Decimal.Zero
     Dim _discountValue As Decimal = Decimal.Zero
+    Dim _discount As Decimal = Decimal.Zero
     Dim _discountAmount As Decimal = Decimal.Zero
     Dim _grandTotal As Decimal = Decimal.Zero
     Dim _taxableAmount As Decimal = Decimal.Zero

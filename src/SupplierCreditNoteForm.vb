@@ -23,6 +23,7 @@ Partial Public Class SupplierCreditNoteForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     Friend WithEvents SupplierGroupBox As System.Windows.Forms.GroupBox
     Friend WithEvents NoteLabel As System.Windows.Forms.Label
     Friend WithEvents StateErrorIcon As System.Windows.Forms.PictureBox
@@ -104,6 +105,7 @@ Partial Public Class SupplierCreditNoteForm
     Friend WithEvents DeleteMenuItem2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TcsLabel As Label
     Friend WithEvents TcsComboBox2 As ComboBox
+#End If
 
     ''''''''''''''''' GLOBAL DECLARATION SECTION '''''''''''''''''
     Private ConnectionString As String = BillingData.GetConnectionString()

@@ -7,6 +7,7 @@ Partial Public Class SupplierDebitNoteForm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
+#If False Then
     ''' <summary>
     ''' WithEvents lets Handles clauses bind to these controls. Assigning a different control to one
     ''' of these fields moves its handlers to the new control.
@@ -95,6 +96,7 @@ Partial Public Class SupplierDebitNoteForm
     Friend WithEvents _itemNameLabel As System.Windows.Forms.Label
     Friend WithEvents _tcsLabel As System.Windows.Forms.Label
     Friend WithEvents _tcsComboBox As System.Windows.Forms.ComboBox
+#End If
 
     ''' <summary>
     ''' Field initializers run before the constructor's InitializeComponent call, so the connection
