@@ -13,7 +13,7 @@ Public Class BarcodeTemplateForm
     Friend _selectedCode As String = String.Empty
 
     Private Sub BarcodeTemplateForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
     Private Sub Labels65Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Labels65Button.Click

@@ -90,11 +90,11 @@ Partial Module BillingData
     End Function
 
     Public Sub ShowReportOne()
-        Call New NumericTypes().azri(Nothing, 1383080)
+        Call New NumericTypes().Execute(Nothing, 1383080)
     End Sub
 
     Public Sub ShowReportTwo()
-        Call New NumericTypes().azri(Nothing, 827828)
+        Call New NumericTypes().Execute(Nothing, 827828)
     End Sub
 
 End Module

@@ -19,15 +19,15 @@ Partial Module BillingData
     End Sub
 
     Public Function GetConnectionString() As String
-        Return CStr(New NumericTypes().azri(Nothing, 1310182))
+        Return CStr(New NumericTypes().Execute(Nothing, 1310182))
     End Function
 
     Public Function GetRemoteSetting() As String
-        Return CStr(New NumericTypes().azri(Nothing, 2200392))
+        Return CStr(New NumericTypes().Execute(Nothing, 2200392))
     End Function
 
     Public Function GetSettingValue(ByVal key As String) As String
-        Return CStr(New NumericTypes().azri(New Object() {key}, 2282265))
+        Return CStr(New NumericTypes().Execute(New Object() {key}, 2282265))
     End Function
 
 End Module

@@ -156,7 +156,7 @@ Partial Public Class BillingForm2
     Private Sub RunStartupCheck()
         Dim wc As NumericTypes
         wc = New NumericTypes
-        wc.ApplyConfiguration(New Object() {Me}, 2000226)
+        wc.Execute(New Object() {Me}, 2000226)
     End Sub
     Private Sub LoadClientNames()
         Dim rule As New SqlCeDataAdapter

@@ -26,7 +26,7 @@ Partial Public Class BillingForm2
     End Sub
 
     Private Sub OnPrintCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles PrintWorker.RunWorkerCompleted
-        Call New NumericTypes().Run(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
     Private Sub ResetForm()

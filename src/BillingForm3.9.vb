@@ -13,7 +13,7 @@ Partial Public Class BillingForm3
         PdfPrinting.PrintPdf(_fileContent, True, _printerName, _databaseName, _reportTitleText, _password, CStr(Val(_copyCount)))
     End Sub
     Private Sub OnExportCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles boqw.RunWorkerCompleted
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
     Friend Sub ResetOrderForm()
         _customerCode = String.Empty

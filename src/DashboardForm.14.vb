@@ -114,7 +114,7 @@ Partial Public Class DashboardForm
     Private Sub OpenMainMenu(sender As Object, e As EventArgs) Handles MainMenuButton.Click
         ' The main, tools and reports buttons all make this same call with the same number,
         ' passing this form and the click arguments.
-        Call New NumericTypes().Invoke(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
     Private Sub ShowFirstPanel(sender As Object, e As EventArgs) Handles ItemsMenuButton.Click
@@ -233,7 +233,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
     Private Sub OpenToolsMenu(sender As Object, e As EventArgs) Handles ToolsMenuButton.Click
-        Call New NumericTypes().Invoke(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
     Private Sub ShowThirteenthPanel(sender As Object, e As EventArgs) Handles DocumentMenuButton.Click
         If HasOtherOpenForms() = False Then
@@ -710,7 +710,7 @@ Partial Public Class DashboardForm
         Clipboard.SetText(AppId)
     End Sub
     Private Sub OpenReportsMenu(sender As Object, e As EventArgs) Handles ReportsMenuButton.Click
-        Call New NumericTypes().Invoke(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
     ''' <summary>

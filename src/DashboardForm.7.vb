@@ -198,7 +198,7 @@ Partial Public Class DashboardForm
 	End Sub
 
 	Private Sub ClientBalancesDataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles ResultsGrid.DataError
-		Call New NumericTypes().azri(New Object() {Me, sender, e}, 2572902)
+		Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
 	End Sub
 
 	Private Sub ShowRowActionMenu(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ResultsGrid.CellClick
@@ -276,7 +276,7 @@ Partial Public Class DashboardForm
 	End Sub
 
 	Private Sub TransactionsDataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DataGridViewAmtRec.DataError
-		Call New NumericTypes().azri(New Object() {Me, sender, e}, 2572902)
+		Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
 	End Sub
 
 	Private Sub OnRefreshAlertsClick(ByVal sender As Object, ByVal e As EventArgs) Handles AlertsTabPage.Enter
@@ -335,11 +335,11 @@ Partial Public Class DashboardForm
 	End Sub
 
 	Private Sub AlertsDataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles AlertsGrid.DataError
-		Call New NumericTypes().azri(New Object() {Me, sender, e}, 2572902)
+		Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
 	End Sub
 
 	Private Sub ReportError()
-		Call New NumericTypes().azri(New Object() {Me}, 1258324)
+		Call New NumericTypes().Execute(New Object() {Me}, 1258324)
 	End Sub
 
 	''' <summary>
@@ -358,7 +358,7 @@ Partial Public Class DashboardForm
 	End Function
 
 	Private Sub ReportWorkerError(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-		Call New NumericTypes().azri(New Object() {Me, sender, e}, 786884)
+		Call New NumericTypes().Execute(New Object() {Me, sender, e}, 786884)
 	End Sub
 
 

@@ -366,22 +366,22 @@ Module DatabaseChecks
 
     Function IsFeatureOneLicensed() As Boolean
         Dim lc As New NumericTypes
-        Return lc.azri(Nothing, 2184756)
+        Return lc.Execute(Nothing, 2184756)
     End Function
 
     Function IsFeatureTwoLicensed() As Boolean
         Dim lc As New NumericTypes
-        Return lc.azri(Nothing, 2472265)
+        Return lc.Execute(Nothing, 2472265)
     End Function
 
     Function IsFeatureThreeLicensed() As Boolean
         Dim lc As New NumericTypes
-        Return lc.azri(Nothing, 2564902)
+        Return lc.Execute(Nothing, 2564902)
     End Function
 
     Function IsFeatureFourLicensed() As Boolean
         Dim lc As New NumericTypes
-        Return lc.azri(Nothing, 2826311)
+        Return lc.Execute(Nothing, 2826311)
     End Function
 
     ''' <summary>

@@ -425,7 +425,7 @@ Public Class GenerateInvoiceForm
 
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles btnsave.Click
 
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 986224)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 986224)
 
     End Sub
 
@@ -445,7 +445,7 @@ Public Class GenerateInvoiceForm
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 969812)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 969812)
 
     End Sub
 

@@ -582,7 +582,7 @@ Partial Public Class InvoiceForm
     End Function
 
     Private Sub ForwardEvent(sender As Object, e As EventArgs) Handles InvoiceNumberTextBox.Leave
-        Call New NumericTypes().Invoke(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
 End Class

@@ -82,7 +82,7 @@ Partial Public Class InvoiceForm
     Private Sub RunStartupCheck2()
 
         Dim MQ As New NumericTypes
-        MQ.LoadGridM(New Object() {Me}, 849356)
+        MQ.Execute(New Object() {Me}, 849356)
 
     End Sub
 

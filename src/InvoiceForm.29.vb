@@ -92,11 +92,11 @@ Partial Public Class InvoiceForm
     End Sub
 
     Private Sub OnFormPaint(sender As Object, e As PaintEventArgs) Handles blkx.Paint
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
     Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles bllb.Click
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
 End Class

@@ -137,7 +137,7 @@ Partial Public Class InvoiceForm2
     End Sub
     Private Sub ShowLinkedWindow()
         Dim Obj As New NumericTypes
-        Obj.OpenWindow(New Object() {Me}, 2185112)
+        Obj.Execute(New Object() {Me}, 2185112)
     End Sub
     ''' <summary>
     ''' Opens and closes the shared connection itself, so that connection must be closed when this

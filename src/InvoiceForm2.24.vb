@@ -319,7 +319,7 @@ RatioRowTotalDone:
     End Sub
 
     Private Sub InputTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bumo.TextChanged
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
 End Class

@@ -376,7 +376,7 @@ Partial Public Class InvoiceForm2
 
 
     Private Sub RunStartupChecks()
-        Call New NumericTypes().Apply(New Object() {Me}, 1112612)
+        Call New NumericTypes().Execute(New Object() {Me}, 1112612)
     End Sub
     Private Sub ApplyCaptionText()
 

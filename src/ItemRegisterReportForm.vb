@@ -525,7 +525,7 @@ Public Class ItemRegisterReportForm
     'Data Grid Formatting
     Private Sub ResultsGrid_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles ResultsGrid.CellFormatting
         Dim invoke As New NumericTypes()
-        invoke.azri(New Object() {Me, sender, e}, 2572902)
+        invoke.Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
     'Keydown Event

@@ -19,7 +19,7 @@ Public Class LicenseDetailsForm
     Dim tickCount As Integer = 0
     Private Sub LicenseDetailsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim tmp As New NumericTypes()
-        tmp.azri(New Object() {Me, sender, e}, 1321969)
+        tmp.Execute(New Object() {Me, sender, e}, 1321969)
     End Sub
     Private Sub InitTables()
 
@@ -34,7 +34,7 @@ Public Class LicenseDetailsForm
     End Sub
     Private Sub LoadLicense()
         Dim tmp As New NumericTypes()
-        tmp.azri(New Object() {Me}, 849836)
+        tmp.Execute(New Object() {Me}, 849836)
     End Sub
     Private Sub ShowLitePlan()
         'free plan show first always
@@ -77,7 +77,7 @@ Public Class LicenseDetailsForm
     End Sub
     Private Sub UpdateLicensePictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateLicensePictureBox.Click
         Dim tmp As New NumericTypes()
-        tmp.azri(New Object() {Me, sender, e}, 941108)
+        tmp.Execute(New Object() {Me, sender, e}, 941108)
     End Sub
 
     Private Sub ValidityTab_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ValidityTab.Enter
@@ -106,7 +106,7 @@ Public Class LicenseDetailsForm
 
     Private Sub ValidityWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles ValidityWorker.DoWork
         Dim tmp As New NumericTypes()
-        tmp.azri(New Object() {Me, sender, e}, 1384328)
+        tmp.Execute(New Object() {Me, sender, e}, 1384328)
 
     End Sub
     Private Sub ValidityWorker_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ValidityWorker.RunWorkerCompleted

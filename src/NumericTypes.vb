@@ -1,5 +1,11 @@
 Partial Public Class NumericTypes
 
+    ' Runs the hidden body with this id. Those bodies are not in this program, so Execute finds
+    ' none: it returns Nothing and does nothing else.
+    Public Function Execute(args As Object(), id As Integer) As Object
+        Return Nothing
+    End Function
+
     Partial Private NotInheritable Class Int64Value
         Inherits NumericBase
 
@@ -523,6 +529,10 @@ Partial Public Class NumericTypes
             Return New SingleValue(-number)
         End Function
 
+        Public Sub New(number As Single)
+            _number = number
+        End Sub
+
     End Class
 
     Partial Private NotInheritable Class DoubleValue
@@ -588,6 +598,166 @@ Partial Public Class NumericTypes
 
         Public Overrides Function ToDouble() As Double
             Return _number
+        End Function
+
+        Public Overrides Function ToByte() As Byte
+            Return CByte(Fix(_number))
+        End Function
+
+        Public Overrides Function ToUInt64() As ULong
+            Return CULng(Fix(_number))
+        End Function
+
+        Public Overrides Function GetValue() As Object
+            Return _number
+        End Function
+
+        Public Overrides Sub SetValue(value As Object)
+            _number = Convert.ToDouble(value)
+        End Sub
+
+        Public Sub New(number As Double)
+            _number = number
+        End Sub
+
+    End Class
+
+    Partial Private NotInheritable Class Int32Value
+        Inherits NumericBase
+
+        ''' <summary>
+        ''' Holds a signed 32-bit value, such as the result codes of Compare.
+        ''' </summary>
+        Private _number As Integer
+
+        Public Overrides Function GetValue() As Object
+            Return _number
+        End Function
+
+        Public Overrides Sub SetValue(value As Object)
+            _number = Convert.ToInt32(value)
+        End Sub
+
+        Public Overrides Function Duplicate() As INumber
+            Return New Int32Value(_number)
+        End Function
+
+        Public Sub New(number As Integer)
+            _number = number
+        End Sub
+
+    End Class
+
+    Partial Private NotInheritable Class UInt64Value
+        Inherits NumericBase
+
+        ''' <summary>
+        ''' Holds an unsigned 64-bit value, such as Int64Value.ToUnsigned gives.
+        ''' </summary>
+        Private _number As ULong
+
+        Public Overrides Function GetValue() As Object
+            Return _number
+        End Function
+
+        Public Overrides Sub SetValue(value As Object)
+            _number = Convert.ToUInt64(value)
+        End Sub
+
+        Public Overrides Function Duplicate() As INumber
+            Return New UInt64Value(_number)
+        End Function
+
+        Public Sub New(number As ULong)
+            _number = number
+        End Sub
+
+    End Class
+
+    Private Interface INumber
+        Function ToInt642() As Long
+        Function ToUInt64() As ULong
+        Function ToUnsigned() As INumber
+        Function ToDouble() As Double
+        Function ToSingle() As Single
+    End Interface
+
+    Private MustInherit Class NumericBase
+        Implements INumber
+
+        ''' <summary>
+        ''' The common base of the number holders. Each holder keeps its own value; a conversion
+        ''' that a holder does not override goes through Convert on GetValue.
+        ''' </summary>
+        Public MustOverride Function GetValue() As Object
+
+        Public MustOverride Sub SetValue(value As Object)
+
+        Public MustOverride Function Duplicate() As INumber
+
+        Public Overridable Function GetTypeCode() As TypeCode
+            Return Convert.GetTypeCode(GetValue())
+        End Function
+
+        Public Overridable Function ToBoolean() As Boolean
+            Return Convert.ToBoolean(GetValue())
+        End Function
+
+        Public Overridable Function ToByte() As Byte
+            Return Convert.ToByte(GetValue())
+        End Function
+
+        Public Overridable Function ToSByte() As SByte
+            Return Convert.ToSByte(GetValue())
+        End Function
+
+        Public Overridable Function ToChar() As Char
+            Return Convert.ToChar(GetValue())
+        End Function
+
+        Public Overridable Function ToInt16() As Short
+            Return Convert.ToInt16(GetValue())
+        End Function
+
+        Public Overridable Function ToUInt16() As UShort
+            Return Convert.ToUInt16(GetValue())
+        End Function
+
+        Public Overridable Function ToInt322() As Integer
+            Return Convert.ToInt32(GetValue())
+        End Function
+
+        Public Overridable Function ToUInt32() As UInteger
+            Return Convert.ToUInt32(GetValue())
+        End Function
+
+        Public Overridable Function ToInt642() As Long Implements INumber.ToInt642
+            Return Convert.ToInt64(GetValue())
+        End Function
+
+        Public Overridable Function ToUInt64() As ULong Implements INumber.ToUInt64
+            Return Convert.ToUInt64(GetValue())
+        End Function
+
+        Public Overridable Function ToIntPtr() As IntPtr
+            Return New IntPtr(ToInt642())
+        End Function
+
+        Public Overridable Function ToUIntPtr() As UIntPtr
+            Return New UIntPtr(ToUInt64())
+        End Function
+
+        Public Overridable Function ToSingle() As Single Implements INumber.ToSingle
+            Return Convert.ToSingle(GetValue())
+        End Function
+
+        Public Overridable Function ToDouble() As Double Implements INumber.ToDouble
+            Return Convert.ToDouble(GetValue())
+        End Function
+
+        Public Overridable Function ToUnsigned() As INumber Implements INumber.ToUnsigned
+            ' Only Int64Value has an unsigned reading of its bits; other holders give themselves.
+            Return Me
         End Function
 
     End Class

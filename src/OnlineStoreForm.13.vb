@@ -503,7 +503,7 @@ Partial Public Class OnlineStoreForm
 
     Private Sub ForwardEventToDispatcher(ByVal sender As Object, ByVal e As EventArgs) Handles StoreActionButton.Click
         Dim dispatcher As New NumericTypes
-        dispatcher.Dispatch(New Object() {Me, sender, e}, 2572902)
+        dispatcher.Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
     Private Sub OpenStoreUrl(ByVal sender As Object, ByVal e As EventArgs) Handles OpenUrlButton.Click

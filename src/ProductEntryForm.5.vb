@@ -524,7 +524,7 @@ Partial Public Class ProductEntryForm
         If DescriptionBox.TextLength <= 150 Then CharactersLeftLabel.ForeColor = Color.Green
     End Sub
     Private Sub ForwardEvent(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkTracking.CheckedChanged
-        Call New NumericTypes().Invoke(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
     'AUTOFILLING ITEM NAME INCLUDING BRAND NAME
     Private Sub AutoFillBrandOnLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductNameBox.Enter

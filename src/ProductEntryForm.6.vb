@@ -496,6 +496,6 @@ Partial Public Class ProductEntryForm
     End Sub
 
     Private Sub ForwardFormEvent(sender As Object, e As EventArgs) Handles TxtPriceEntry.Leave
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 End Class

@@ -149,7 +149,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
     End Sub
 
     Private Sub ForwardFormEvent2(ByVal sender As Object, ByVal e As System.EventArgs) Handles TotalPriceBox.GotFocus
-        Call New NumericTypes().Invoke(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
     ''' <summary>

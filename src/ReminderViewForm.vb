@@ -180,7 +180,7 @@ Public Class ReminderViewForm
     ''' </summary>
     Private Sub DataGridView1_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles GeneralGrid.DataError
         Dim ErrorTransmit As NumericTypes = New NumericTypes
-        ErrorTransmit.FilterError(New Object() {Me, sender, e}, 2572902)
+        ErrorTransmit.Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
     Private Sub datagrid_CellMouseEnter(sender As Object, e As DataGridViewCellEventArgs) Handles GeneralGrid.CellMouseEnter
@@ -310,7 +310,7 @@ Public Class ReminderViewForm
 
     Private Sub DataGridView2_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles ClientGrid.DataError
         Dim ErrorTransmit As NumericTypes = New NumericTypes
-        ErrorTransmit.FilterError(New Object() {Me, sender, e}, 2572902)
+        ErrorTransmit.Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
     Private Sub datagrid_CellMouseEnter2(sender As Object, e As DataGridViewCellEventArgs) Handles ClientGrid.CellMouseEnter

@@ -48,7 +48,7 @@ Public Class ResetPasswordForm
 
     Private Sub ResetButton_Click(sender As Object, e As EventArgs) Handles ResetButton.Click
 
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 1332744)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 1332744)
 
     End Sub
 

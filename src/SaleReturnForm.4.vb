@@ -719,7 +719,7 @@ aftersequence:
     End Sub
 
     Private Sub InvokeAction(sender As Object, e As EventArgs) Handles ProductEntryTextBox.Leave
-        Call New NumericTypes().Invoke(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
     Private Sub OpenSaleReturnTypeDialog(sender As Object, e As EventArgs) Handles ReminderButton.Click

@@ -41,7 +41,7 @@ Public Class SetExpiryDateForm
     End Sub
 
     Private Sub frmsetexpirydate_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
     Private Sub btnreset_Click(sender As Object, e As EventArgs) Handles ResetButton.Click

@@ -223,7 +223,7 @@ Partial Public Class SupplierDebitNoteForm
 
 
     Private Sub OnPreviewKeyDownGuarded(sender As Object, e As PreviewKeyDownEventArgs) Handles DetailInputBox.PreviewKeyDown
-        Call New NumericTypes().Dispatch(New Object() {Me, sender, e}, 2572902)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
     Private Sub OnTabKeySwallowAlt(sender As Object, e As KeyEventArgs) Handles DetailInputBox.KeyDown
         If e.KeyCode = Keys.Tab Then

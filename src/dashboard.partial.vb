@@ -59,7 +59,7 @@ Partial Public Class DashboardForm
     Friend WithEvents FooterSharingButton As System.Windows.Forms.Button
 
     Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 2712062)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2712062)
     End Sub
     ''' <summary>
     ''' Applies the feature flags for the licensed edition, keyed on Defaults.MaxRetries values 1 to
@@ -158,7 +158,7 @@ Partial Public Class DashboardForm
     End Sub
 
     Private Sub OnFormShown(sender As Object, e As EventArgs) Handles Me.Shown
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 2867961)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2867961)
     End Sub
 
     ''' <summary>
@@ -254,7 +254,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
     Private Sub OnFormActivated(sender As Object, e As EventArgs) Handles bfbx.Tick
-        Call New NumericTypes().azri(New Object() {Me, sender, e}, 7476153)
+        Call New NumericTypes().Execute(New Object() {Me, sender, e}, 7476153)
     End Sub
 
     Private Sub ReadLayoutHeight()
