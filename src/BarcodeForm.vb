@@ -98,9 +98,6 @@ Partial Public Class BarcodeForm
     ''' when the form opens, so a missing tsclib.dll fails only then.
     ''' </summary>
     Private Declare Ansi Sub About Lib "tsclib.dll" Alias "about" ()
-    Private Declare Ansi Sub OpenPort Lib "tsclib.dll" Alias "openport" (ByVal printer As String)
-    Private Declare Ansi Sub ClosePort Lib "tsclib.dll" Alias "closeport" ()
-    Private Declare Ansi Sub SendCommand Lib "tsclib.dll" Alias "sendcommand" (ByVal command As String)
     Private Declare Ansi Sub Setup Lib "tsclib.dll" Alias "setup" (ByVal width As String, ByVal height As String, ByVal speed As String, ByVal density As String, ByVal sensor As String, ByVal vertical As String, ByVal offset As String)
     Private Declare Ansi Sub DownloadPcx Lib "tsclib.dll" Alias "downloadpcx" (ByVal fileName As String, ByVal imageName As String)
     ''' <summary>
@@ -108,7 +105,6 @@ Partial Public Class BarcodeForm
     ''' </summary>
     Private Declare Ansi Sub Barcode Lib "tsclib.dll" Alias "barcode" (ByVal x As String, ByVal y As String, ByVal type As String, ByVal height As String, ByVal readable As String, ByVal rotation As String, ByVal narrow As String, ByVal wide As String, ByVal code As String)
     Private Declare Ansi Sub PrinterFont Lib "tsclib.dll" Alias "printerfont" (ByVal x As String, ByVal y As String, ByVal fontType As String, ByVal rotation As String, ByVal xMultiplier As String, ByVal yMultiplier As String, ByVal text As String)
-    Private Declare Ansi Sub ClearBuffer Lib "tsclib.dll" Alias "clearbuffer" ()
     Private Declare Ansi Sub PrintLabel Lib "tsclib.dll" Alias "printlabel" (ByVal labelSet As String, ByVal copies As String)
     Private Declare Ansi Sub FormFeed Lib "tsclib.dll" Alias "formfeed" ()
     Private Declare Ansi Sub NoBackFeed Lib "tsclib.dll" Alias "nobackfeed" ()

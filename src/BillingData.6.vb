@@ -284,23 +284,13 @@ Partial Module BillingData
 
     ''' <summary>
     ''' PrinterTable must already have the two columns from AddPrinterColumns. If the table or its
-    ''' columns are missing, or the WMI query fails, the error is caught and IsReady ends False.
+    ''' columns are missing, or the printer list fails, the error is caught and IsReady ends False.
     ''' Rows added before a failure stay in the table.
     ''' </summary>
     Public Sub LoadPrinters()
-        Dim scope As ManagementScope
-        Dim printerQuery As SelectQuery '//Creating an instance of Selection query 
-        Dim searcher As ManagementObjectSearcher
-        Dim printers As ManagementObjectCollection
         Try
-            scope = New ManagementScope(ManagementPath.DefaultPath)
-            scope.Connect()
-            printerQuery = New SelectQuery("SELECT * FROM Win32_Printer")
-            searcher = New ManagementObjectSearcher(scope, printerQuery)
-            printers = searcher.Get
-            Dim printer As ManagementObject
-            For Each printer In printers
-                PrinterTable.Rows.Add(printer.Item("Name"), printer.Item("Default")) '//Adding the Printers to the list
+            For Each printer As String In System.Drawing.Printing.PrinterSettings.InstalledPrinters
+                PrinterTable.Rows.Add(printer, printer = New System.Drawing.Printing.PrinterSettings().PrinterName) '//Adding the Printers to the list
             Next
             ' Puts the printer with Default = True first.
             PrinterTable.DefaultView.Sort = "isDefault DESC"

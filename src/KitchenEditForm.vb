@@ -30,16 +30,8 @@ Public Class KitchenEditForm
     Private Sub LoadPrinter()
         Try
 
-            Dim ms As ManagementScope = New ManagementScope(ManagementPath.DefaultPath)
-            ms.Connect()
-
-            Dim query As SelectQuery = New SelectQuery("SELECT * FROM Win32_Printer")
-
-            Dim searcher As ManagementObjectSearcher = New ManagementObjectSearcher(ms, query)
-            Dim coll As ManagementObjectCollection = searcher.Get()
-
-            For Each printer As ManagementObject In coll
-                KotPrinterComboBox.Items.Add(printer("Name"))
+            For Each printer As String In System.Drawing.Printing.PrinterSettings.InstalledPrinters
+                KotPrinterComboBox.Items.Add(printer)
             Next
 
         Catch ex As Exception

@@ -74,20 +74,13 @@ Public Class KitchenMasterForm
     End Sub
 
     ''' <summary>
-    ''' Fills the printer list with printer names from WMI Win32_Printer. On any failure the list is
+    ''' Fills the printer list with the names of the installed printers. On any failure the list is
     ''' left empty and only a warning is shown.
     ''' </summary>
     Private Sub LoadPrinters()
         Try
-            Dim scope As New ManagementScope(ManagementPath.DefaultPath)
-            scope.Connect()
-
-            Dim query As New SelectQuery("SELECT * FROM Win32_Printer")
-            Dim searcher As New ManagementObjectSearcher(scope, query)
-            Dim printers As ManagementObjectCollection = searcher.Get()
-
-            For Each printer As ManagementObject In printers
-                KotPrinterComboBox.Items.Add(printer("Name"))
+            For Each printer As String In System.Drawing.Printing.PrinterSettings.InstalledPrinters
+                KotPrinterComboBox.Items.Add(printer)
             Next
         Catch ex As Exception
             MessageBox.Show("Oops!! Unable to load printers data." + Environment.NewLine + Environment.NewLine + "Possible Reasons:" + Environment.NewLine + "1. There is no installed printer found." + Environment.NewLine + "2. Windows Management Service got corrupted.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)

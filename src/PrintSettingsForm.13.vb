@@ -309,25 +309,18 @@ Partial Public Class PrintSettingsForm
         LoadPrinterSettings()
     End Sub
     ''' <summary>
-    ''' Lists every printer that WMI reports through Win32_Printer. Any failure, including a failed
-    ''' connect, shows a warning instead of throwing. Names added before the failure stay in the
-    ''' lists.
+    ''' Lists every installed printer. Any failure shows a warning instead of throwing. Names added
+    ''' before the failure stay in the lists.
     ''' </summary>
     Private Sub LoadInstalledPrinters()
         Try
-            Dim scope As New ManagementScope(ManagementPath.DefaultPath)
-            scope.Connect()
-            Dim query As New SelectQuery("SELECT * FROM Win32_Printer")
-            Dim search As New ManagementObjectSearcher(scope, query)
-            ' Store results from the search object in a ManagementObjectCollection object
-            Dim queryCollection As ManagementObjectCollection = search.Get()
             ' Each printer name goes into all four lists, so any printer can be chosen for any
             ' role.
-            For Each mo As ManagementObject In queryCollection
-                PrinterA4ComboBox.Items.Add(mo("Name"))
-                BarcodeA4ComboBox.Items.Add(mo("Name"))
-                BarcodeZplComboBox.Items.Add(mo("Name"))
-                PrinterPositionComboBox.Items.Add(mo("Name"))
+            For Each mo As String In System.Drawing.Printing.PrinterSettings.InstalledPrinters
+                PrinterA4ComboBox.Items.Add(mo)
+                BarcodeA4ComboBox.Items.Add(mo)
+                BarcodeZplComboBox.Items.Add(mo)
+                PrinterPositionComboBox.Items.Add(mo)
             Next
         Catch ex As Exception
             MessageBox.Show("Oops!! Unable to load printers data." & Environment.NewLine & Environment.NewLine &
