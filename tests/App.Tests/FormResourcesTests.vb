@@ -24,7 +24,7 @@ Public Class FormResourcesTests
                 Dim cause = If(TypeOf ex Is TargetInvocationException, ex.InnerException, ex)
                 Dim message = formType.Name & ": " & cause.GetType().Name & ": " & cause.Message
                 If TypeOf cause Is MissingManifestResourceException OrElse TypeOf cause Is InvalidCastException OrElse
-                   cause.StackTrace.Contains("System.Resources.") Then missing.Add(message) Else output.WriteLine(message)
+                   ("" & cause.StackTrace).Contains("System.Resources.") Then missing.Add(message) Else output.WriteLine(message)
             End Try
         Next
         For Each image In GetType(ImageResources).GetProperties(BindingFlags.Static Or BindingFlags.NonPublic).Where(Function(p) p.PropertyType Is GetType(Bitmap))
