@@ -31,8 +31,8 @@ Public Class AccountAdjustmentForm
 
         ' Captured once at load. The grid query filters on this value, while save reads ClientId
         ' from the dashboard again.
-        Me.clientid = MemberDashboardForm.ClientId
-        Me.Text = MemberDashboardForm.ClientName & " (ID : " & MemberDashboardForm.ClientId & ") - Customer Account Adjustments"
+        Me.clientid = CustomerAccountForm._clientId2
+        Me.Text = CustomerAccountForm._clientName & " (ID : " & CustomerAccountForm._clientId2 & ") - Customer Account Adjustments"
 
         RefreshRecentAdjustments()
 
@@ -127,7 +127,7 @@ Public Class AccountAdjustmentForm
     ''' </summary>
     Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
 
-        If MemberDashboardForm.IsAccountDisabled Then
+        If CustomerAccountForm.IsAccountDisabled Then
 
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -156,7 +156,7 @@ Public Class AccountAdjustmentForm
                     AmountErrorPicture.Visible = False
 
                     If SessionState.ConfirmActions = True Then
-                        If MessageBox.Show("Are you sure to save account adjustment for customer '" & MemberDashboardForm.ClientName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                        If MessageBox.Show("Are you sure to save account adjustment for customer '" & CustomerAccountForm._clientName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                             Exit Sub
                         End If
                     End If
@@ -165,7 +165,7 @@ Public Class AccountAdjustmentForm
                     ' Must match the AccountType filter in the grid query, or saved rows will not
                     ' be listed.
                     Dim AccountType As String = "CLIENT"
-                    Dim AccountId As String = MemberDashboardForm.ClientId
+                    Dim AccountId As String = CustomerAccountForm._clientId2
                     Dim AdjType As String = String.Empty
                     Dim AdjAmt As String = Trim(AmountTextBox.Text)
                     Dim Remarks As String = Trim(RemarksTextBox.Text)
@@ -314,12 +314,12 @@ Public Class AccountAdjustmentForm
                     ' Reload data grid
                     RefreshRecentAdjustments()
 
-                    MemberDashboardForm.RefreshRequired = True
-                    MemberDashboardForm.UpdateAvailableCredit()
-                    MemberDashboardForm.LoadClientDetails(AccountId)
+                    CustomerAccountForm.isEdited = True
+                    CustomerAccountForm.LoadAccountHistory()
+                    CustomerAccountForm.RefreshBalance(AccountId)
 
                     MessageBox.Show(String.Format("'{0}' Added Successfully", AdjType), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    DatabaseLogging.LogEvent(String.Format("'{0}' added successfully in '{1}' account", AdjType, MemberDashboardForm.ClientName), "User", "Client Adjustment Save")
+                    DatabaseLogging.LogEvent(String.Format("'{0}' added successfully in '{1}' account", AdjType, CustomerAccountForm._clientName), "User", "Client Adjustment Save")
                 End If
             End If
 
@@ -433,7 +433,7 @@ Public Class AccountAdjustmentForm
             End If
         End If
 
-        MemberDashboardForm.Focus()
+        CustomerAccountForm.Focus()
         FrmData = Nothing
         Frm2 = Nothing
         Frm1 = Nothing
@@ -492,20 +492,20 @@ Public Class AccountAdjustmentForm
         'Edit Entries
         If e.RowIndex >= 0 Then
             ' Only one edit window is opened at a time; a click while it is showing does nothing.
-            If AccountAdjustmentEditForm.Visible = False Then
+            If AdjustmentEditForm.Visible = False Then
                 ' The edit form reads the selected adjustment Id from SessionState.DocumentNumber,
                 ' so it must be set before Show.
                 SessionState.DocumentNumber = RecentAdjustmentsGrid.Rows(e.RowIndex).Cells(4).Value.ToString()
-                AccountAdjustmentEditForm.Show(Me)
+                AdjustmentEditForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub EditMenuItem_Click(sender As Object, e As EventArgs) Handles EditMenuItem.Click
         'Edit Entries
-        If AccountAdjustmentEditForm.Visible = False Then
+        If AdjustmentEditForm.Visible = False Then
             SessionState.DocumentNumber = AdjustmentId
-            AccountAdjustmentEditForm.Show(Me)
+            AdjustmentEditForm.Show(Me)
         End If
     End Sub
 
@@ -516,7 +516,7 @@ Public Class AccountAdjustmentForm
     Private Sub DeleteMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
 
         'Account disabled check
-        If MemberDashboardForm.IsAccountDisabled = True Then
+        If CustomerAccountForm.IsAccountDisabled = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             If UserRights.IsAllowed("customer_account_adj", "Delete") = False Then
@@ -615,14 +615,14 @@ Public Class AccountAdjustmentForm
                     End If
 
                     ' Set global flag to refresh the client details form if any updates happens
-                    MemberDashboardForm.RefreshRequired = True
+                    CustomerAccountForm.isEdited = True
 
                     MessageBox.Show(String.Format("Selected Adjustment Deleted Successfully", ""), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    DatabaseLogging.LogEvent(String.Format("ID : '{0}' adjustment deleted successfully in '{1}' client account", AdjustmentId, MemberDashboardForm.ClientName), "User", "Client Adj Delete")
+                    DatabaseLogging.LogEvent(String.Format("ID : '{0}' adjustment deleted successfully in '{1}' client account", AdjustmentId, CustomerAccountForm._clientName), "User", "Client Adj Delete")
 
-                    MemberDashboardForm.UpdateAvailableCredit()
+                    CustomerAccountForm.LoadAccountHistory()
 
-                    MemberDashboardForm.LoadClientDetails(MemberDashboardForm.ClientId)
+                    CustomerAccountForm.RefreshBalance(CustomerAccountForm._clientId2)
 
                     SessionState.ReloadData()
                     RefreshRecentAdjustments()

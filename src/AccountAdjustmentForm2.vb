@@ -297,9 +297,9 @@ Public Class AccountAdjustmentForm2
         ' doesn't prompt to discard.
         clear_values()
         RefreshAdjustments()
-        AppContext.AppContext.CurrentStaffAccount.akde()
-        AppContext.AppContext.CurrentStaffAccount.akbk(p_acc)
-        AppContext.AppContext.CurrentStaffAccount.ajzf = True
+        My.Forms.CurrentStaffAccount.akde()
+        My.Forms.CurrentStaffAccount.akbk(p_acc)
+        My.Forms.CurrentStaffAccount.ajzf = True
         ' Makes FormClosing refresh the cash or bank book this form was opened from.
         _dataChanged = True
 
@@ -481,10 +481,10 @@ Public Class AccountAdjustmentForm2
             Select Case under_tag
 
                 Case "CASH BOOK"
-                    AppContext.AppContext.CashBookForm.abxw()
+                    My.Forms.CashBookReportForm.RefreshLedger()
 
                 Case "BANK BOOK"
-                    AppContext.AppContext.bwps.zex()
+                    My.Forms.bwps.zex()
 
             End Select
 
@@ -633,7 +633,7 @@ Public Class AccountAdjustmentForm2
                 cn.Close()
             End If
 
-            AppContext.AppContext.CurrentStaffAccount.ajzf = True
+            My.Forms.CurrentStaffAccount.ajzf = True
 
             MessageBox.Show(String.Format("Selected Adjustment Deleted Successfully", ""), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             DatabaseLogging.LogEvent(String.Format("ID : '{0}' adjustment deleted successfully in '{1}' adj account", pSelId, _accountId), "User", "Adj Delete")

@@ -69,7 +69,7 @@ Partial Public Class AccountsForm
         AccountBalanceLabel.Visible = True
     End Sub
 
-    Private Sub LoadSupplier(ByVal SupplierId As String)
+    Friend Sub LoadSupplier(ByVal SupplierId As String)
         ' The connection is opened only for this read and closed below.
         _connection.Open()
         Using CmdLoadSupplierInfo As New SqlCeCommand

@@ -498,8 +498,8 @@ Partial Public Class AccountsForm
     ''' is.
     ''' </summary>
     Private Sub ShowLinkedWindow(sender As Object, e As EventArgs) Handles SupplierListButton.Click
-        If Not AppContext.AppContext.SupplierListView.Visible Then
-            AppContext.AppContext.SupplierListView.Show(Me)
+        If Not My.Forms.SupplierAdjustmentForm.Visible Then
+            My.Forms.SupplierAdjustmentForm.Show(Me)
         End If
     End Sub
 #End Region

@@ -636,7 +636,7 @@ Partial Public Class AccountsForm
             ' The NotificationHelper.Focus call before closing is made only when the owner is
             ' frmsearchsupplier.
             If Owner IsNot Nothing AndAlso Owner.Name = "frmsearchsupplier" Then
-                NotificationHelper.Focus()
+                SupplierSearchForm.Focus()
 
             End If
 

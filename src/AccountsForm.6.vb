@@ -102,15 +102,15 @@ Partial Public Class AccountsForm
             If Not Owner Is Nothing Then
                 If Owner.Name = "frmsearchsupplier" Then
                     If supplierupdated And supplieradded Then
-                        AppContext.AppContext.NotificationHelper.SetMessage(String.Format("Supplier account '{0}' added and updated successfully!!", _supplierName))
-                        AppContext.AppContext.NotificationHelper.ShowNotification()
+                        My.Forms.SupplierSearchForm.ShowStatusMessage(String.Format("Supplier account '{0}' added and updated successfully!!", _supplierName))
+                        My.Forms.SupplierSearchForm.ResetSearch()
                     ElseIf supplierupdated = False And supplieradded Then
-                        AppContext.AppContext.NotificationHelper.SetMessage(String.Format("Supplier account '{0}' added successfully!!", _supplierName))
-                        AppContext.AppContext.NotificationHelper.ShowNotification()
+                        My.Forms.SupplierSearchForm.ShowStatusMessage(String.Format("Supplier account '{0}' added successfully!!", _supplierName))
+                        My.Forms.SupplierSearchForm.ResetSearch()
 
                     ElseIf supplierupdated And supplieradded = False Then
-                        AppContext.AppContext.NotificationHelper.SetMessage(String.Format("Supplier account of '{0}' updated successfully!!", _supplierName))
-                        AppContext.AppContext.NotificationHelper.ShowNotification()
+                        My.Forms.SupplierSearchForm.ShowStatusMessage(String.Format("Supplier account of '{0}' updated successfully!!", _supplierName))
+                        My.Forms.SupplierSearchForm.ResetSearch()
                     End If
                 End If
             End If

@@ -98,7 +98,7 @@ Public Class AddCustomerForm
                         ' so this method returns at once.
                         _pendingClientName = Trim(ClientComboBox.Text)
                         _showingMatchDialog = True
-                        ClientSearchForm.Show(Me)
+                        SelectCustomerForm.Show(Me)
                         dr.Close()
                         connection.Close()
                         Exit Sub

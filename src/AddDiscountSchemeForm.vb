@@ -532,13 +532,13 @@ Public Class AddDiscountSchemeForm
                 ' A status message appears only when exactly one of the saved and updated flags is
                 ' set.
                 If IsRecordUpdated = False And IsRecordSaved = True Then
-                    AppContext.AppContext.DiscountSchemeList.ShowStatus("Discount scheme '" & OldSchemeName & "' added successfully!!")
-                    AppContext.AppContext.DiscountSchemeList.RefreshList()
+                    My.Forms.DiscountSchemeSearchForm.showmessage("Discount scheme '" & OldSchemeName & "' added successfully!!")
+                    My.Forms.DiscountSchemeSearchForm.load_data()
                 End If
 
                 If IsRecordUpdated = True And IsRecordSaved = False Then
-                    AppContext.AppContext.DiscountSchemeList.ShowStatus("Discount scheme '" & OldSchemeName & "' updated successfully!!")
-                    AppContext.AppContext.DiscountSchemeList.RefreshList()
+                    My.Forms.DiscountSchemeSearchForm.showmessage("Discount scheme '" & OldSchemeName & "' updated successfully!!")
+                    My.Forms.DiscountSchemeSearchForm.load_data()
                 End If
             End If
         End If

@@ -856,13 +856,13 @@ Public Class AddRecipeForm
         If Me.Owner IsNot Nothing Then
             If Me.Owner.Name = "frmsearchrecipes" Then
                 If _isUpdated = False And _isSaved = True Then
-                    AppContext.AppContext.SearchRecipesForm.ShowStatusMessage("Recipe of '" & _savedItemName & "' added successfully!!")
-                    AppContext.AppContext.SearchRecipesForm.RefreshRecipes()
+                    My.Forms.SearchRecipesForm.ShowMessage("Recipe of '" & _savedItemName & "' added successfully!!")
+                    My.Forms.SearchRecipesForm.RefreshList()
                 End If
 
                 If _isUpdated = True And _isSaved = False Then
-                    AppContext.AppContext.SearchRecipesForm.ShowStatusMessage("Recipe of '" & _savedItemName & "' updated successfully!!")
-                    AppContext.AppContext.SearchRecipesForm.RefreshRecipes()
+                    My.Forms.SearchRecipesForm.ShowMessage("Recipe of '" & _savedItemName & "' updated successfully!!")
+                    My.Forms.SearchRecipesForm.RefreshList()
                 End If
             End If
         End If
@@ -885,7 +885,7 @@ Public Class AddRecipeForm
         If e.KeyCode = Keys.Escape Then
             If Me.Owner IsNot Nothing Then
                 If Me.Owner.Name = "frmsearchrecipes" Then
-                    AppContext.AppContext.SearchRecipesForm.Focus()
+                    My.Forms.SearchRecipesForm.Focus()
                 End If
             End If
             Me.Close()

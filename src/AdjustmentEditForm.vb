@@ -30,7 +30,7 @@ Public Class AdjustmentEditForm
             fetchdata()
         Else
             'Focus Box
-            MemberBalanceForm.Focus()
+            AccountAdjustmentForm.Focus()
             ' Without an id there is nothing to edit, so the form closes during load.
             Me.Close()
         End If
@@ -101,7 +101,7 @@ Public Class AdjustmentEditForm
     Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
 
         ' A disabled account blocks the edit before any rights check or validation.
-        If MemberDashboardForm.IsAccountDisabled Then
+        If CustomerAccountForm.IsAccountDisabled Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -128,7 +128,7 @@ Public Class AdjustmentEditForm
         ' directly.
         If SessionState.ConfirmActions = True Then
 
-            Dim confirm As DialogResult = MessageBox.Show("Are you sure to update adjustment for customer '" + MemberDashboardForm.MemberName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Dim confirm As DialogResult = MessageBox.Show("Are you sure to update adjustment for customer '" + CustomerAccountForm._clientName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If confirm = DialogResult.No Then Exit Sub
 
         End If
@@ -228,19 +228,19 @@ Public Class AdjustmentEditForm
         ' file before returning, so the refresh below reads the new values.
         trans.Commit(CommitMode.Immediate)
         If con.State = ConnectionState.Open Then con.Close()
-        MemberDashboardForm.del = True
+        CustomerAccountForm.isEdited = True
         MessageBox.Show(String.Format("Adjustment Updated Successfully", type), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogEvent(String.Format("Adjustment updated successfully in '{1}' client account", type, MemberDashboardForm.MemberName), "User", "Client Adj Update")
+        DatabaseLogging.LogEvent(String.Format("Adjustment updated successfully in '{1}' client account", type, CustomerAccountForm._clientName), "User", "Client Adj Update")
         'Refresh bal info & ledger values
-        MemberDashboardForm.ClearAllFields()
-        MemberDashboardForm.fetchledgerinfo(MemberDashboardForm.MemberNo)
+        CustomerAccountForm.LoadAccountHistory()
+        CustomerAccountForm.RefreshBalance(CustomerAccountForm._clientId2)
         ' The shared session state is reset only after the dashboard has reloaded the ledger for
         ' the current member.
         SessionState.ResetState()
-        MemberBalanceForm.Reset()
+        AccountAdjustmentForm.RefreshRecentAdjustments()
 
         'Focus Box
-        MemberBalanceForm.Focus()
+        AccountAdjustmentForm.Focus()
         Me.Close()
     End Sub
 

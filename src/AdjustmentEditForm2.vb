@@ -123,7 +123,7 @@ Public Class AdjustmentEditForm2
         tr.Commit(CommitMode.Immediate)
         If conObj.State = ConnectionState.Open Then conObj.Close()
         ' Flags the supplier session so other views reload the changed balance.
-        AppContext.AppContext.SupplierSession.RefreshRequired = True
+        My.Forms.AccountsForm._refreshRequired = True
 
         MessageBox.Show(String.Format("Adjustment Updated Successfully", adtype), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
         ' The {1} placeholder takes _adjustmentId. adtype fills {0}, which this text never uses.

@@ -97,7 +97,7 @@ Public Class AlertEditForm
     End Sub
 
     Private Sub SaveAlert() Handles SaveButton.Click
-        If AppContext.MemberDashboardForm.AccountDisabled = True Then
+        If My.Forms.CustomerAccountForm.IsAccountDisabled = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -173,7 +173,7 @@ Public Class AlertEditForm
                         ' Immediate mode writes the commit to the database file before returning,
                         ' not in a later flush.
                         transaction.Commit(CommitMode.Immediate)
-                        AppContext.MemberDashboardForm.AlertsChanged = True
+                        My.Forms.CustomerAccountForm.HasChanges = True
                         ' The connection is closed before the message box, so it is not held open
                         ' while the dialog waits.
                         If connection.State = ConnectionState.Open Then
@@ -181,9 +181,9 @@ Public Class AlertEditForm
                         End If
                         DatabaseLogging.LogEvent(String.Format("Alert successfully updated"), "User", "Member Dashboard Workout Save")
                         MessageBox.Show(String.Format("Alert Updated Successfully"), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        AppContext.MemberDashboardForm.AlertsChanged = True
-                        AppContext.MemberDashboardForm.LoadAlerts()
-                        AppContext.MemberDashboardForm.Focus()
+                        My.Forms.CustomerAccountForm.HasChanges = True
+                        My.Forms.CustomerAccountForm.LoadAlerts()
+                        My.Forms.CustomerAccountForm.Focus()
                         Me.Close()
                     Catch ex As Exception
                         ' If the rollback itself fails, that error is logged instead of the
@@ -213,7 +213,7 @@ Public Class AlertEditForm
     ''' </summary>
     Private Sub FormKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            AppContext.MemberDashboardForm.Focus()
+            My.Forms.CustomerAccountForm.Focus()
             Me.Close()
             e.Handled = True
         Else

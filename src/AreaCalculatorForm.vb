@@ -57,31 +57,31 @@ Public Class AreaCalculatorForm
         ' but the form still closes.
         Select Case stxt
             Case "Invoice"
-                AppContext.AppContext.InvoiceBuilder.invMtrEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.InvoiceForm2.UpdateAreaAndDimension(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
             Case "Invoice Particular Edit"
-                AppContext.AppContext.InvoiceParticularEditBuilder.invPEEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.InvoiceParticularsEditForm.SupplyQtyFromAreaCalc(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
             Case "Invoice Pro"
-                AppContext.AppContext.InvoiceProBuilder.invMtrEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.InvoiceForm.UpdateDimensionLabel(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
             Case "Invoice Pro Particular Edit"
-                AppContext.AppContext.CustomerAccountForm.invPEEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.ItemParticularsForm.CalculateAreaQty(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
             Case "One Click Sale"
-                AppContext.AppContext.OneClickSaleBuilder.occMtrEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.SaleInvoiceForm.UpdateDimensionSummary(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
             Case "Quotation"
-                AppContext.AppContext.QuotationBuilder.qutMtrEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.QuotationForm.UpdateSizeAndTotal(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
             Case "Quotation Particular Edit"
-                AppContext.AppContext.QuotationParticularEditBuilder.qutPEEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.QuotationParticularsEditForm.ApplyAreaCalculation(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
             Case "Proforma Invoice"
-                AppContext.AppContext.ProformaInvoiceBuilder.pinMtrEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.ProformaInvoiceForm.UpdateAreaResult(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
             Case "Proforma Invoice Particular Edit"
-                AppContext.AppContext.ItemsPanel.pinPEEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.ProformaParticularForm.ApplyAreaDimensions(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
             Case "Delivery Note"
-                AppContext.AppContext.DeliveryNoteBuilder.dlvreqMtrEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.DeliveryNoteForm.UpdateDimensionsText(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
             Case "Delivery Note Particular Edit"
-                AppContext.AppContext.ActionMenuForm.dlvreqPEEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.EditDeliveryChallanParticularsForm.ApplyAreaDimensions(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
             Case "Sale Order"
-                AppContext.AppContext.SaleOrderBuilder.soMtrEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.SaleOrderForm.UpdateDimensionText(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
             Case "Sale Order Particular Edit"
-                AppContext.AppContext.SaleOrderParticularEditBuilder.soPEEntry(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
+                My.Forms.EditSaleOrderParticularsForm.ApplyDimensionQuantity(Trim(WidthTextBox.Text), Trim(HeightTextBox.Text), Trim(QuantityTextBox.Text), CreateDescriptionCheckBox.Checked)
         End Select
         Me.Close()
     End Sub

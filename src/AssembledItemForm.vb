@@ -318,12 +318,12 @@ Public Class AssembledItemForm
     Private Sub frmaddassembled_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         If Not Owner Is Nothing AndAlso Owner.Name = "frmsearchassembled" Then
             If isUpdated = False And isAdded = True Then
-                frmsearchassembled.MsgInfo("ASM. No. '" & NewNo & "' added successfully!!")
-                frmsearchassembled.MsgClose()
+                AssembledSearchForm.ShowStatusMessage("ASM. No. '" & NewNo & "' added successfully!!")
+                AssembledSearchForm.RefreshResults()
             End If
             If isUpdated = True And isAdded = False Then
-                frmsearchassembled.MsgInfo("ASM. No. '" & NewNo & "' updated successfully!!")
-                frmsearchassembled.MsgClose()
+                AssembledSearchForm.ShowStatusMessage("ASM. No. '" & NewNo & "' updated successfully!!")
+                AssembledSearchForm.RefreshResults()
             End If
         End If
         isClosed = True
@@ -336,7 +336,7 @@ Public Class AssembledItemForm
     ''' </summary>
     Private Sub frmaddassembled_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            If Not Owner Is Nothing AndAlso Owner.Name = "frmsearchassembled" Then frmsearchassembled.Focus()
+            If Not Owner Is Nothing AndAlso Owner.Name = "frmsearchassembled" Then AssembledSearchForm.Focus()
             Me.Close()
             e.Handled = True
             Exit Sub
@@ -981,14 +981,14 @@ Public Class AssembledItemForm
             Else
                 Me.Cursor = Cursors.WaitCursor
                 If Not Owner Is Nothing Then
-                    VoucherForm.TranId = CStr(ProcessId)
-                    VoucherForm.PageTitle = "Assembled Item"
-                    If VoucherForm.Visible = False Then
+                    PrintPreviewForm._recordId = CStr(ProcessId)
+                    PrintPreviewForm._documentType = "Assembled Item"
+                    If PrintPreviewForm.Visible = False Then
                         If Owner.Name = "frmsearchassembled" Then
-                            VoucherForm.Show(frmsearchassembled)
+                            PrintPreviewForm.Show(AssembledSearchForm)
                         End If
                         If Owner.Name = "frmdashboard" Then
-                            VoucherForm.Show(SessionState)
+                            PrintPreviewForm.Show(SessionState)
                         End If
                     End If
                 End If

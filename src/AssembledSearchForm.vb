@@ -220,10 +220,10 @@ Public Class AssembledSearchForm
     End Sub
 
     Private Sub DetailsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailsMenuItem.Click
-        If Not AssembledEntryForm.Visible Then
+        If Not AssembledItemForm.Visible Then
             ' DocumentNumber must be set before Show so the entry form opens this record.
             SessionState.DocumentNumber = _selectedAssembledNo
-            AssembledEntryForm.Show(Me)
+            AssembledItemForm.Show(Me)
         End If
     End Sub
 
@@ -233,8 +233,8 @@ Public Class AssembledSearchForm
             Exit Sub
         End If
 
-        If Not AssembledEntryForm.Visible Then
-            AssembledEntryForm.Show(Me)
+        If Not AssembledItemForm.Visible Then
+            AssembledItemForm.Show(Me)
         End If
     End Sub
 
@@ -261,10 +261,10 @@ Public Class AssembledSearchForm
     Private Sub DataGridView1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles ResultGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If ResultGrid.CurrentCell.RowIndex >= 0 Then
-                If Not AssembledEntryForm.Visible Then
+                If Not AssembledItemForm.Visible Then
                     _selectedAssembledNo = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
                     SessionState.DocumentNumber = _selectedAssembledNo
-                    AssembledEntryForm.Show(Me)
+                    AssembledItemForm.Show(Me)
                 End If
 
                 e.Handled = True
@@ -470,10 +470,10 @@ Public Class AssembledSearchForm
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ResultGrid.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If ResultGrid.CurrentCell.RowIndex >= 0 Then
-                If Not AssembledEntryForm.Visible Then
+                If Not AssembledItemForm.Visible Then
                     _selectedAssembledNo = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
                     SessionState.DocumentNumber = _selectedAssembledNo
-                    AssembledEntryForm.Show(Me)
+                    AssembledItemForm.Show(Me)
                 End If
             End If
         End If
@@ -553,10 +553,10 @@ Public Class AssembledSearchForm
     Private Sub PrintExportEmailToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
         ' preptitle and reportsel must be set before Show, since the voucher form is opened with
         ' whatever values these carry.
-        If VoucherForm.Visible = False Then
-            VoucherForm.preptitle = _selectedAssembledNo
-            VoucherForm.reportsel = "Assembled Item"
-            VoucherForm.Show(Me)
+        If PrintPreviewForm.Visible = False Then
+            PrintPreviewForm._recordId = _selectedAssembledNo
+            PrintPreviewForm._documentType = "Assembled Item"
+            PrintPreviewForm.Show(Me)
         End If
     End Sub
 

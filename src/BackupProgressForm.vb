@@ -153,7 +153,7 @@ Public Class BackupProgressForm
         ' the current culture, and a later run on the same day replaces that day's file.
         Dim Fname As String = Format(Now, "dd-MMM-yyyy")
         Fname = "BACKUP" + Fname.Replace("-", "")
-        Dim p1 As String = AppContext.AppInfo.Info.DirectoryPath & "\DATA\" & BillingData.ComponentCode & ".db"
+        Dim p1 As String = My.Application.Info.DirectoryPath & "\DATA\" & BillingData.ComponentCode & ".db"
         Dim p2 As String = _primaryFolderPath + "\" + Fname.ToUpper + ".db"
         ' File.Copy without overwrite throws if the target exists, so the old file is deleted
         ' first.
@@ -173,7 +173,7 @@ Public Class BackupProgressForm
         ' Same naming and replace rule as BackupPrimaryPath, against the secondary folder.
         Dim Fname As String = Format(Now, "dd-MMM-yyyy")
         Fname = "BACKUP" + Fname.Replace("-", "")
-        Dim p1 As String = AppContext.AppInfo.Info.DirectoryPath & "\DATA\" & BillingData.ComponentCode & ".db"
+        Dim p1 As String = My.Application.Info.DirectoryPath & "\DATA\" & BillingData.ComponentCode & ".db"
         Dim p2 As String = _secondaryFolderPath + "\" + Fname.ToUpper + ".db"
         If IO.File.Exists(p2) Then
             IO.File.Delete(p2)

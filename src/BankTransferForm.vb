@@ -66,7 +66,7 @@ Public Class BankTransferForm
         If Not cbLedger = String.Empty And _transferSaved Then
             Select Case cbLedger
                 Case "BANK BOOK"
-                    AppContext.AppContext.BankBook.RefreshData()
+                    My.Forms.BankBook.RefreshData()
             End Select
         End If
     End Sub

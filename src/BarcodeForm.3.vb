@@ -42,7 +42,7 @@ Partial Public Class BarcodeForm
         If pageCount = 0 Then
             pageCount = 1
         End If
-        If AppContext.Config.Settings.UseLabelPrinter Then
+        If My.Settings.UseLabelPrinter Then
             TotalLabel.Text = "You need " + totalLabels.ToString + " label(s) for completing this task"
         Else
             TotalLabel.Text = "You need " + pageCount.ToString + " page(s) for printing " + totalLabels.ToString + " label(s)"
@@ -78,11 +78,11 @@ Partial Public Class BarcodeForm
         If Val(FromTextBox.Text) < 1 Then
             FromTextBox.Text = "1"
         End If
-        If Not AppContext.Config.Settings.UseLabelPrinter Then
+        If Not My.Settings.UseLabelPrinter Then
             GenerateBarcodes()
             Exit Sub
         End If
-        Dim printerType As String = AppContext.Config.Settings.LabelPrinterType
+        Dim printerType As String = My.Settings.LabelPrinterType
         Select Case printerType
             Case "Zebra"
                 GenerateBarcodes2()

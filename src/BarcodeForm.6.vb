@@ -169,7 +169,7 @@ Partial Public Class BarcodeForm
 
                         i = i + 1
                         ' The port is opened, cleared and closed once per label.
-                        OpenPort(AppContext.AppContext.BarcodePrinter.PortName)
+                        OpenPort(My.Forms.BarcodePrinter.PortName)
                         ClearBuffer()
                         SendCommand(bgr)
                         ClosePort()

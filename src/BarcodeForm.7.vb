@@ -41,12 +41,12 @@ Partial Public Class BarcodeForm
         ' SessionState.jgf picks which entry window opens. A window already on screen is left as
         ' is.
         If Not AppContext.AppContext.SessionState.jgf Then
-            If Not AppContext.AppContext.bwpy.Visible Then
-                AppContext.AppContext.bwpy.Show(Me)
+            If Not My.Forms.bwpy.Visible Then
+                My.Forms.bwpy.Show(Me)
             End If
         Else
-            If Not AppContext.AppContext.bwpz.Visible Then
-                AppContext.AppContext.bwpz.Show(Me)
+            If Not My.Forms.bwpz.Visible Then
+                My.Forms.bwpz.Show(Me)
             End If
         End If
 
@@ -71,7 +71,7 @@ Partial Public Class BarcodeForm
     Private Sub OnEscapeKeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             If Me.Owner IsNot Nothing Then
-                AppContext.AppContext.Current.Focus()
+                My.Forms.ItemSearchForm.Focus()
             End If
             Me.Close()
 

@@ -1088,14 +1088,14 @@ Public Class BillOfMaterialForm
             ' already visible. Its owner depends on which form opened this one. The owner names
             ' match the Name values set in the designers.
             If Not Me.Owner Is Nothing Then
-                VoucherForm.sitemcat = CStr(iforeignkey)
-                VoucherForm.sforms = "Bill of Materials"
-                If VoucherForm.Visible = False Then
+                PrintPreviewForm._recordId = CStr(iforeignkey)
+                PrintPreviewForm._documentType = "Bill of Materials"
+                If PrintPreviewForm.Visible = False Then
                     If Me.Owner.Name = "frmsearchbom" Then
-                        VoucherForm.Show(BomSearchForm)
+                        PrintPreviewForm.Show(BomSearchForm)
                     End If
                     If Me.Owner.Name = "frmdashboard" Then
-                        VoucherForm.Show(SessionState)
+                        PrintPreviewForm.Show(SessionState)
                     End If
                 End If
             End If

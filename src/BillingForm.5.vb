@@ -274,7 +274,7 @@ Partial Public Class BillingForm
 
     Private Sub SwitchToDineIn(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DineInButton.Click
         ' The switch is ignored while any of these forms is visible.
-        If AppContext.AppContext.SettlementForm.Visible = False AndAlso AppContext.AppContext.CustomerSearchForm.Visible = False AndAlso AppContext.AppContext.ReservationSearchForm.Visible = False AndAlso AppContext.AppContext.ItemSearchForm.Visible = False AndAlso AppContext.AppContext.HeldBillsForm.Visible = False Then
+        If My.Forms.SettlementForm.Visible = False AndAlso My.Forms.CustomerSearchForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.HeldBillsForm.Visible = False Then
             If OrderType <> "Dine-in" Then
                 If AppContext.AppContext.SessionState.ConfirmActions Then
                     If MessageBox.Show("Are you sure to switch to dine-in billing?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
@@ -326,7 +326,7 @@ Partial Public Class BillingForm
 
     Private Sub SwitchToTakeAway(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TakeAwayButton.Click
         ' The switch is ignored while any of these forms is visible.
-        If AppContext.AppContext.SettlementForm.Visible = False AndAlso AppContext.AppContext.CustomerSearchForm.Visible = False AndAlso AppContext.AppContext.ReservationSearchForm.Visible = False AndAlso AppContext.AppContext.ItemSearchForm.Visible = False AndAlso AppContext.AppContext.HeldBillsForm.Visible = False Then
+        If My.Forms.SettlementForm.Visible = False AndAlso My.Forms.CustomerSearchForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.HeldBillsForm.Visible = False Then
             If OrderType <> "Take Away" Then
                 If AppContext.AppContext.SessionState.ConfirmActions Then
                     If MessageBox.Show("Are you sure to switch to take away billing?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
@@ -379,7 +379,7 @@ Partial Public Class BillingForm
     End Sub
 
     Private Sub PrintKot(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KotButton.Click
-        If AppContext.AppContext.SettlementForm.Visible = False AndAlso AppContext.AppContext.CustomerSearchForm.Visible = False AndAlso AppContext.AppContext.ReservationSearchForm.Visible = False AndAlso AppContext.AppContext.ItemSearchForm.Visible = False AndAlso AppContext.AppContext.HeldBillsForm.Visible = False Then
+        If My.Forms.SettlementForm.Visible = False AndAlso My.Forms.CustomerSearchForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.HeldBillsForm.Visible = False Then
             ' Index 0 is the no-table entry, and a ticket needs a held table.
             If TableComboBox.SelectedIndex = 0 Then
                 MessageBox.Show("You need to select table number first for generating KoT!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -483,7 +483,7 @@ Partial Public Class BillingForm
     End Sub
 
     Private Sub OpenHoldTable(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HoldTableButton.Click
-        If AppContext.AppContext.SettlementForm.Visible = False AndAlso AppContext.AppContext.CustomerSearchForm.Visible = False AndAlso AppContext.AppContext.ReservationSearchForm.Visible = False AndAlso AppContext.AppContext.ItemSearchForm.Visible = False AndAlso AppContext.AppContext.HeldBillsForm.Visible = False Then
+        If My.Forms.SettlementForm.Visible = False AndAlso My.Forms.CustomerSearchForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.HeldBillsForm.Visible = False Then
             ' With no table chosen there is no held order to show.
             If TableComboBox.SelectedIndex = 0 Then
                 Exit Sub

@@ -141,7 +141,7 @@ Partial Public Class BillingForm
 
     Private Sub btnSwapTable_Click(sender As Object, e As EventArgs) Handles btnSwapTable.Click
         ' The swap is refused while any of these lookup forms is open.
-        If AppContext.AppContext.ItemLookupForm.Visible OrElse AppContext.AppContext.KotHistoryForm.Visible OrElse AppContext.AppContext.ReservationSearchForm.Visible OrElse AppContext.AppContext.CustomerLookupForm.Visible OrElse AppContext.AppContext.NotesEntryForm.Visible Then Exit Sub
+        If My.Forms.ItemLookupForm.Visible OrElse My.Forms.KotHistoryForm.Visible OrElse My.Forms.ReservationSearchForm.Visible OrElse My.Forms.CustomerLookupForm.Visible OrElse My.Forms.NotesEntryForm.Visible Then Exit Sub
         ' Index 0 of the table list is not treated as a table to move.
         If TableComboBox.SelectedIndex = 0 Then Exit Sub
         ' The dialog's theme follows _isBillSettled. The source table's id and name come from the

@@ -228,7 +228,7 @@ Partial Public Class BillingForm2
 
                     ' The search form is shown modeless, so this method returns immediately after
                     ' closing the reader and connection.
-                    ClientSearchForm.Show(Me)
+                    SelectCustomerForm.Show(Me)
                     reader.Close()
                     _connection.Close()
                     Exit Sub

@@ -229,26 +229,26 @@ Partial Public Class BillingForm2
         If e.KeyCode = Keys.A And e.Modifiers = Keys.Alt Then
             ' Each shortcut opens the shared form only when it is hidden, so pressing the key
             ' again does not re-show an open window.
-            If AppContext.AppContext.CustomerList.Visible = False Then
+            If My.Forms.SearchCustomersForm.Visible = False Then
                 ' CallerMode is set to "PoS" before Show on every path that opens the customer or
                 ' invoice list from this form.
                 AppContext.AppContext.SessionState.CallerMode = "PoS"
-                AppContext.AppContext.CustomerList.Show(Me)
+                My.Forms.SearchCustomersForm.Show(Me)
             End If
             e.Handled = True
         End If
 
         If e.KeyCode = Keys.C And e.Modifiers = Keys.Alt Then
-            If AppContext.AppContext.CashBookForm.Visible = False Then
-                AppContext.AppContext.CashBookForm.Show(Me)
+            If My.Forms.CashBookReportForm.Visible = False Then
+                My.Forms.CashBookReportForm.Show(Me)
             End If
             e.Handled = True
         End If
 
         If e.KeyCode = Keys.R And e.Modifiers = Keys.Alt Then
 
-            If AppContext.AppContext.ItemwiseSaleReport.Visible = False Then
-                AppContext.AppContext.ItemwiseSaleReport.Show(Me)
+            If My.Forms.ItemwiseSalesReportForm.Visible = False Then
+                My.Forms.ItemwiseSalesReportForm.Show(Me)
             End If
             e.Handled = True
         End If
@@ -259,9 +259,9 @@ Partial Public Class BillingForm2
         End If
 
         If e.KeyCode = Keys.H And e.Modifiers = Keys.Alt Then
-            If AppContext.AppContext.InvoiceList.Visible = False Then
+            If My.Forms.InvoiceListForm.Visible = False Then
                 AppContext.AppContext.SessionState.CallerMode = "PoS"
-                AppContext.AppContext.InvoiceList.Show(Me)
+                My.Forms.InvoiceListForm.Show(Me)
             End If
             e.Handled = True
 
@@ -292,8 +292,8 @@ Partial Public Class BillingForm2
         If UserRights.IsAllowed("itemwise_sale_report", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            If AppContext.AppContext.ItemwiseSaleReport.Visible = False Then
-                AppContext.AppContext.ItemwiseSaleReport.Show(Me)
+            If My.Forms.ItemwiseSalesReportForm.Visible = False Then
+                My.Forms.ItemwiseSalesReportForm.Show(Me)
             End If
         End If
     End Sub
@@ -302,8 +302,8 @@ Partial Public Class BillingForm2
         If UserRights.IsAllowed("itemwise_sale_report", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            If AppContext.AppContext.ItemwiseSaleReport.Visible = False Then
-                AppContext.AppContext.ItemwiseSaleReport.Show(Me)
+            If My.Forms.ItemwiseSalesReportForm.Visible = False Then
+                My.Forms.ItemwiseSalesReportForm.Show(Me)
             End If
         End If
     End Sub
@@ -312,8 +312,8 @@ Partial Public Class BillingForm2
         If UserRights.IsAllowed("cash_book_report", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            If AppContext.AppContext.CashBookForm.Visible = False Then
-                AppContext.AppContext.CashBookForm.Show(Me)
+            If My.Forms.CashBookReportForm.Visible = False Then
+                My.Forms.CashBookReportForm.Show(Me)
             End If
         End If
     End Sub
@@ -322,8 +322,8 @@ Partial Public Class BillingForm2
         If UserRights.IsAllowed("cash_book_report", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            If AppContext.AppContext.CashBookForm.Visible = False Then
-                AppContext.AppContext.CashBookForm.Show(Me)
+            If My.Forms.CashBookReportForm.Visible = False Then
+                My.Forms.CashBookReportForm.Show(Me)
             End If
         End If
     End Sub
@@ -332,9 +332,9 @@ Partial Public Class BillingForm2
         If UserRights.IsAllowed("invoice", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            If AppContext.AppContext.InvoiceList.Visible = False Then
+            If My.Forms.InvoiceListForm.Visible = False Then
                 AppContext.AppContext.SessionState.CallerMode = "PoS"
-                AppContext.AppContext.InvoiceList.Show(Me)
+                My.Forms.InvoiceListForm.Show(Me)
             End If
         End If
     End Sub
@@ -343,9 +343,9 @@ Partial Public Class BillingForm2
         If UserRights.IsAllowed("invoice", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            If AppContext.AppContext.InvoiceList.Visible = False Then
+            If My.Forms.InvoiceListForm.Visible = False Then
                 AppContext.AppContext.SessionState.CallerMode = "PoS"
-                AppContext.AppContext.InvoiceList.Show(Me)
+                My.Forms.InvoiceListForm.Show(Me)
             End If
         End If
     End Sub
@@ -354,9 +354,9 @@ Partial Public Class BillingForm2
         If UserRights.IsAllowed("customer", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            If AppContext.AppContext.CustomerList.Visible = False Then
+            If My.Forms.SearchCustomersForm.Visible = False Then
                 AppContext.AppContext.SessionState.CallerMode = "PoS"
-                AppContext.AppContext.CustomerList.Show(Me)
+                My.Forms.SearchCustomersForm.Show(Me)
             End If
         End If
     End Sub
@@ -365,9 +365,9 @@ Partial Public Class BillingForm2
         If UserRights.IsAllowed("customer", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            If AppContext.AppContext.CustomerList.Visible = False Then
+            If My.Forms.SearchCustomersForm.Visible = False Then
                 AppContext.AppContext.SessionState.CallerMode = "PoS"
-                AppContext.AppContext.CustomerList.Show(Me)
+                My.Forms.SearchCustomersForm.Show(Me)
             End If
         End If
     End Sub

@@ -173,7 +173,7 @@ Partial Public Class BillingForm2
     Dim _referenceNo As String = String.Empty
     Dim _isGstBill As Boolean = False
     Dim _isEditMode As Boolean = False
-    Dim BillType As Integer = 0
+    Friend BillType As Integer = 0
     Friend BillTable As New DataTable
     ''' <summary>
     ''' Assigning Nothing to an Integer gives 0, not a null, so this field cannot by itself tell an

@@ -364,7 +364,7 @@ ShowSummary:
                 If CInt(reader("Expr1").ToString) > 1 Then
                     ClientMobile = Trim(ClientComboBox.Text)
                     IsDineIn = True
-                    AppContext.AppContext.ClientSearchForm.Show(Me)
+                    My.Forms.SelectCustomerForm.Show(Me)
                     reader.Close()
                     _connection.Close()
                     Exit Sub

@@ -10,7 +10,7 @@ Partial Public Class BillingForm3
     Private Sub GridCellClicked(sender As Object, e As DataGridViewCellEventArgs) Handles ParticularsGrid.CellClick
         ' Clicks are ignored while any of these windows is showing; the grid has not been disabled
         ' yet, so nothing needs restoring.
-        If AppContext.AppContext.bxcq.Visible OrElse AppContext.AppContext.bwty.Visible OrElse AppContext.AppContext.ReservationSearchForm.Visible OrElse AppContext.AppContext.bwza.Visible OrElse AppContext.AppContext.bwzb.Visible Then Exit Sub
+        If My.Forms.bxcq.Visible OrElse My.Forms.bwty.Visible OrElse My.Forms.ReservationSearchForm.Visible OrElse My.Forms.bwza.Visible OrElse My.Forms.bwzb.Visible Then Exit Sub
         ' The grid stays disabled and the loading image shown until the work is done. Every Exit
         ' Sub below restores both first.
         ParticularsGrid.Enabled = False
@@ -369,7 +369,7 @@ Partial Public Class BillingForm3
     End Sub
 
     Private Sub ClearTableLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ClearTableLinkLabel.LinkClicked
-        If AppContext.AppContext.bxcq.Visible OrElse AppContext.AppContext.bwty.Visible OrElse AppContext.AppContext.ReservationSearchForm.Visible OrElse AppContext.AppContext.bwza.Visible OrElse AppContext.AppContext.bwzb.Visible Then Exit Sub
+        If My.Forms.bxcq.Visible OrElse My.Forms.bwty.Visible OrElse My.Forms.ReservationSearchForm.Visible OrElse My.Forms.bwza.Visible OrElse My.Forms.bwzb.Visible Then Exit Sub
         ' Index 0 is the placeholder, so there is no table to clear.
         If TableComboBox.SelectedIndex = 0 Then Exit Sub
         ' The table name is read from the DataRowView behind the selected item and is used only in
@@ -484,10 +484,10 @@ Partial Public Class BillingForm3
     Private Sub ShowBillingForm()
         ' Only one of these windows is shown at a time; the request is ignored while any of them
         ' is visible.
-        If AppContext.AppContext.bxcq.Visible Or AppContext.AppContext.bwty.Visible Or AppContext.AppContext.ReservationSearchForm.Visible Or AppContext.AppContext.bwza.Visible Or AppContext.AppContext.bwzb.Visible Then Exit Sub
+        If My.Forms.bxcq.Visible Or My.Forms.bwty.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.bwza.Visible Or My.Forms.bwzb.Visible Then Exit Sub
         ' The dark mode flag is passed before Show so the window opens in the matching theme.
-        AppContext.AppContext.bxcq.aemt = _darkMode
-        AppContext.AppContext.bxcq.Show(Me)
+        My.Forms.bxcq.aemt = _darkMode
+        My.Forms.bxcq.Show(Me)
     End Sub
 
     Private Sub OnReportFirstClick(sender As Object, e As EventArgs) Handles bone.Click
@@ -498,9 +498,9 @@ Partial Public Class BillingForm3
         ShowReportForm()
     End Sub
     Private Sub ShowReportForm()
-        If AppContext.AppContext.bxcq.Visible Or AppContext.AppContext.bwty.Visible Or AppContext.AppContext.ReservationSearchForm.Visible Or AppContext.AppContext.bwza.Visible Or AppContext.AppContext.bwzb.Visible Then Exit Sub
-        AppContext.AppContext.bwty.utu = _darkMode
-        AppContext.AppContext.bwty.Show(Me)
+        If My.Forms.bxcq.Visible Or My.Forms.bwty.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.bwza.Visible Or My.Forms.bwzb.Visible Then Exit Sub
+        My.Forms.bwty.utu = _darkMode
+        My.Forms.bwty.Show(Me)
     End Sub
 
     Private Sub OnSettingsFirstClick(sender As Object, e As EventArgs) Handles bonq.Click
@@ -511,9 +511,9 @@ Partial Public Class BillingForm3
         ShowSettingsForm()
     End Sub
     Private Sub ShowSettingsForm()
-        If AppContext.AppContext.bxcq.Visible Or AppContext.AppContext.bwty.Visible Or AppContext.AppContext.ReservationSearchForm.Visible Or AppContext.AppContext.bwza.Visible Or AppContext.AppContext.bwzb.Visible Then Exit Sub
-        AppContext.AppContext.ReservationSearchForm.vic = _darkMode
-        AppContext.AppContext.ReservationSearchForm.Show(Me)
+        If My.Forms.bxcq.Visible Or My.Forms.bwty.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.bwza.Visible Or My.Forms.bwzb.Visible Then Exit Sub
+        My.Forms.ReservationSearchForm._darkTheme = _darkMode
+        My.Forms.ReservationSearchForm.Show(Me)
     End Sub
 
     Private Sub OnPendingFirstClick(sender As Object, e As EventArgs) Handles bonh.Click
@@ -528,7 +528,7 @@ Partial Public Class BillingForm3
     ''' held item anywhere blocks it.
     ''' </summary>
     Private Sub OpenIfNoPendingTables()
-        If AppContext.AppContext.bxcq.Visible Or AppContext.AppContext.bwty.Visible Or AppContext.AppContext.ReservationSearchForm.Visible Or AppContext.AppContext.bwza.Visible Or AppContext.AppContext.bwzb.Visible Then Exit Sub
+        If My.Forms.bxcq.Visible Or My.Forms.bwty.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.bwza.Visible Or My.Forms.bwzb.Visible Then Exit Sub
         _connection.Open()
         Dim ReadDr As SqlCeDataReader
         Dim squery As String = String.Empty
@@ -544,11 +544,11 @@ Partial Public Class BillingForm3
         ReadDr.Close()
         _connection.Close()
         If Pendtk0 <= 0 Then
-            If AppContext.AppContext.bwza.Visible = True Then
+            If My.Forms.bwza.Visible = True Then
                 Exit Sub
             End If
-            AppContext.AppContext.bwza.umf = _darkMode
-            AppContext.AppContext.bwza.Show(Me)
+            My.Forms.bwza.umf = _darkMode
+            My.Forms.bwza.Show(Me)
         Else
             MessageBox.Show("You need to first clear pending table transactions!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -570,9 +570,9 @@ Partial Public Class BillingForm3
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        If AppContext.AppContext.bxcq.Visible Or AppContext.AppContext.bwty.Visible Or AppContext.AppContext.ReservationSearchForm.Visible Or AppContext.AppContext.bwza.Visible Or AppContext.AppContext.bwzb.Visible Then Exit Sub
-        AppContext.AppContext.bwzb.upj = _darkMode
-        AppContext.AppContext.bwzb.Show(Me)
+        If My.Forms.bxcq.Visible Or My.Forms.bwty.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.bwza.Visible Or My.Forms.bwzb.Visible Then Exit Sub
+        My.Forms.bwzb.upj = _darkMode
+        My.Forms.bwzb.Show(Me)
     End Sub
 
     Private Sub OnClearFirstClick(sender As Object, e As EventArgs) Handles bonu.Click
@@ -583,7 +583,7 @@ Partial Public Class BillingForm3
         OpenClearFormIfIdle()
     End Sub
     Private Sub OpenClearFormIfIdle()
-        If AppContext.AppContext.bxcq.Visible Or AppContext.AppContext.bwty.Visible Or AppContext.AppContext.ReservationSearchForm.Visible Or AppContext.AppContext.bwza.Visible Or AppContext.AppContext.bwzb.Visible Then Exit Sub
+        If My.Forms.bxcq.Visible Or My.Forms.bwty.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.bwza.Visible Or My.Forms.bwzb.Visible Then Exit Sub
         ConfirmAndClose()
     End Sub
 

@@ -11,15 +11,15 @@ Partial Public Class BillingForm3
     Private Sub GenerateBillClick(ByVal sender As Object, ByVal e As EventArgs) Handles GenerateBillButton.Click
 
         ' While any of these five forms is visible, the click does nothing and shows no message.
-        If Not (AppContext.AppContext.LookupForm1.Visible) Then
+        If Not (My.Forms.LookupForm1.Visible) Then
 
-            If Not (AppContext.AppContext.LookupForm2.Visible) Then
+            If Not (My.Forms.LookupForm2.Visible) Then
 
-                If Not (AppContext.AppContext.ReservationSearchForm.Visible) Then
+                If Not (My.Forms.ReservationSearchForm.Visible) Then
 
-                    If Not (AppContext.AppContext.LookupForm3.Visible) Then
+                    If Not (My.Forms.LookupForm3.Visible) Then
 
-                        If Not (AppContext.AppContext.LookupForm4.Visible) Then
+                        If Not (My.Forms.LookupForm4.Visible) Then
 
                             If _orderItems.Rows.Count = 0 Then
 

@@ -43,12 +43,12 @@ Public Class BomParticularEditForm
 
         ' _rowIndex must be set before the form loads and must point at an existing row of
         ' ParticularsTable.
-        ProductNameLabel.Text = AppContext.AppContext.BomForm.ParticularsTable.Rows(_rowIndex).Item("ItemName").ToString
-        ToolTipHelper.SetToolTip(ProductNameLabel, AppContext.AppContext.BomForm.ParticularsTable.Rows(_rowIndex).Item("ItemName").ToString)
-        UomComboBox.Text = AppContext.AppContext.BomForm.ParticularsTable.Rows(_rowIndex).Item("UoM").ToString
-        QuantityBox.Text = AppContext.AppContext.BomForm.ParticularsTable.Rows(_rowIndex).Item("Qty").ToString
-        PurchasePriceBox.Text = AppUtilities.FormatAmount(CDec(Val(AppContext.AppContext.BomForm.ParticularsTable.Rows(_rowIndex).Item("SalePrice").ToString)))
-        TotalPriceBox.Text = AppContext.AppContext.BomForm.ParticularsTable.Rows(_rowIndex).Item("Totalprice").ToString
+        ProductNameLabel.Text = My.Forms.BillOfMaterialForm._componentTable.Rows(_rowIndex).Item("ItemName").ToString
+        ToolTipHelper.SetToolTip(ProductNameLabel, My.Forms.BillOfMaterialForm._componentTable.Rows(_rowIndex).Item("ItemName").ToString)
+        UomComboBox.Text = My.Forms.BillOfMaterialForm._componentTable.Rows(_rowIndex).Item("UoM").ToString
+        QuantityBox.Text = My.Forms.BillOfMaterialForm._componentTable.Rows(_rowIndex).Item("Qty").ToString
+        PurchasePriceBox.Text = AppUtilities.FormatAmount(CDec(Val(My.Forms.BillOfMaterialForm._componentTable.Rows(_rowIndex).Item("SalePrice").ToString)))
+        TotalPriceBox.Text = My.Forms.BillOfMaterialForm._componentTable.Rows(_rowIndex).Item("Totalprice").ToString
 
     End Sub
 
@@ -111,13 +111,13 @@ Public Class BomParticularEditForm
 
             ' Values are written back as strings; ComputeBom runs only after all four columns are
             ' set so the totals see the whole edited row.
-            AppContext.AppContext.BomForm.ParticularsTable.Rows(_rowIndex).Item("UoM") = uom
-            AppContext.AppContext.BomForm.ParticularsTable.Rows(_rowIndex).Item("Qty") = qty
-            AppContext.AppContext.BomForm.ParticularsTable.Rows(_rowIndex).Item("SalePrice") = rate
-            AppContext.AppContext.BomForm.ParticularsTable.Rows(_rowIndex).Item("TotalPrice") = amt
+            My.Forms.BillOfMaterialForm._componentTable.Rows(_rowIndex).Item("UoM") = uom
+            My.Forms.BillOfMaterialForm._componentTable.Rows(_rowIndex).Item("Qty") = qty
+            My.Forms.BillOfMaterialForm._componentTable.Rows(_rowIndex).Item("SalePrice") = rate
+            My.Forms.BillOfMaterialForm._componentTable.Rows(_rowIndex).Item("TotalPrice") = amt
 
             'Compute bom'
-            AppContext.AppContext.BomForm.ComputeBom()
+            My.Forms.BillOfMaterialForm.RefreshGridTotals()
 
             Me.Close()
 

@@ -195,9 +195,9 @@ Public Class BomSearchForm
     End Sub
 
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
-        If BomManagementForm.Visible = False Then
+        If BillOfMaterialForm.Visible = False Then
             SessionState.DocumentNumber = _selectedId
-            BomManagementForm.Show(Me)
+            BillOfMaterialForm.Show(Me)
         End If
     End Sub
 
@@ -207,8 +207,8 @@ Public Class BomSearchForm
             Exit Sub
         End If
 
-        If BomManagementForm.Visible = False Then
-            BomManagementForm.Show(Me)
+        If BillOfMaterialForm.Visible = False Then
+            BillOfMaterialForm.Show(Me)
         End If
 
     End Sub
@@ -238,10 +238,10 @@ Public Class BomSearchForm
     Private Sub BomGrid_KeyDown(sender As Object, e As KeyEventArgs) Handles BomGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If BomGrid.CurrentCell.RowIndex >= 0 Then
-                If BomManagementForm.Visible = False Then
+                If BillOfMaterialForm.Visible = False Then
                     _selectedId = BomGrid.Rows(BomGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
                     SessionState.DocumentNumber = _selectedId
-                    BomManagementForm.Show(Me)
+                    BillOfMaterialForm.Show(Me)
                 End If
                 e.Handled = True
             End If
@@ -364,10 +364,10 @@ Public Class BomSearchForm
     Private Sub BomGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles BomGrid.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If BomGrid.CurrentCell.RowIndex >= 0 Then
-                If BomManagementForm.Visible = False Then
+                If BillOfMaterialForm.Visible = False Then
                     _selectedId = BomGrid.Rows(BomGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
                     SessionState.DocumentNumber = _selectedId
-                    BomManagementForm.Show(Me)
+                    BillOfMaterialForm.Show(Me)
                 End If
             End If
         End If
@@ -472,10 +472,10 @@ Public Class BomSearchForm
     End Sub
 
     Private Sub PrintMenuItem_Click(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
-        If VoucherForm.Visible = False Then
-            VoucherForm.RecordId = _selectedId
-            VoucherForm.DocumentType = "Bill of Materials"
-            VoucherForm.Show(Me)
+        If PrintPreviewForm.Visible = False Then
+            PrintPreviewForm._recordId = _selectedId
+            PrintPreviewForm._documentType = "Bill of Materials"
+            PrintPreviewForm.Show(Me)
         End If
     End Sub
 

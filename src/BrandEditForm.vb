@@ -20,8 +20,8 @@ Public Class BrandEditForm
     Dim sbto As StringBuilder = New StringBuilder
     Private Sub frmeditbrand_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
-        If AppContext.AppContext.MainForm.lbledit <> String.Empty Then
-            loadbrand(AppContext.AppContext.MainForm.lbledit)
+        If My.Forms.BrandMasterForm._selectedBrandId <> String.Empty Then
+            loadbrand(My.Forms.BrandMasterForm._selectedBrandId)
         Else
             Me.Close()
         End If
@@ -62,7 +62,7 @@ Public Class BrandEditForm
     Private Sub frmeditbrand_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
 
         If e.KeyCode = Keys.Escape Then
-            AppContext.AppContext.MainForm.Focus()
+            My.Forms.BrandMasterForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S Then
@@ -126,7 +126,7 @@ Public Class BrandEditForm
                         ' @CreatedBy.
                         .AddWithValue("@CreatedBy", Defaults.CompanyName)
                         .Add("@CreatedOn", SqlDbType.DateTime).Value = Now
-                        .AddWithValue("@Id", AppContext.AppContext.MainForm.lbledit)
+                        .AddWithValue("@Id", My.Forms.BrandMasterForm._selectedBrandId)
                     End With
                     Try
                         comm.ExecuteNonQuery()
@@ -135,12 +135,12 @@ Public Class BrandEditForm
                         conn.Close()
                         MessageBox.Show($"Brand Name '{dblastvalue}' Updated Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         DatabaseLogging.LogEvent($"Brand name '{dblastvalue}' updated successfully", "User", "Plan Type Master Edit Save")
-                        AppContext.AppContext.MainForm.refreshgrid()
-                        AppContext.AppContext.MainForm.Focus()
+                        My.Forms.BrandMasterForm.LoadMainGrid()
+                        My.Forms.BrandMasterForm.Focus()
                         ' Re-snapshot the saved name so the Closing handler sees no difference and
                         ' closes without the discard prompt.
                         clearbfr()
-                        AppContext.AppContext.MainForm.lbledit = String.Empty
+                        My.Forms.BrandMasterForm._selectedBrandId = String.Empty
                         Me.Close()
                     Catch ex As Exception
                         Try
@@ -170,7 +170,7 @@ Public Class BrandEditForm
         Dim qrystr As String = "select BrandName from BrandMaster where BrandName = @BrandName and Deleted = 0 and Not Id = @Id"
         Dim cmd As SqlCeCommand = New SqlCeCommand(qrystr, conn)
         cmd.Parameters.AddWithValue("BrandName", name)
-        cmd.Parameters.AddWithValue("Id", AppContext.AppContext.MainForm.lbledit)
+        cmd.Parameters.AddWithValue("Id", My.Forms.BrandMasterForm._selectedBrandId)
         Dim reader As SqlCeDataReader = cmd.ExecuteReader()
         If reader.Read() Then
             reader.Close()
@@ -204,7 +204,7 @@ Public Class BrandEditForm
                 Exit Sub
             End If
         Else
-            AppContext.AppContext.MainForm.Focus()
+            My.Forms.BrandMasterForm.Focus()
         End If
         ' Reached only when the close goes ahead; a cancelled close exits earlier and keeps both
         ' snapshots.

@@ -245,7 +245,7 @@ Public Class BrandMasterForm
         End If
         ' There is one shared edit form, owned by this form, and it is not shown again while it is
         ' already visible.
-        If Not AppContext.AppContext.BrandEditForm.Visible Then AppContext.AppContext.BrandEditForm.Show(Me)
+        If Not My.Forms.BrandEditForm.Visible Then My.Forms.BrandEditForm.Show(Me)
     End Sub
 
     ' this function edit particular record on user click or chosing from menu
@@ -255,12 +255,12 @@ Public Class BrandMasterForm
                 MessageBox.Show("Oops!! You cannot edit brand which is in use and linked with products/services!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
-            If Not AppContext.AppContext.BrandEditForm.Visible Then
+            If Not My.Forms.BrandEditForm.Visible Then
                 If Not UserRights.IsAllowed("brand_master", "Update") Then
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
                     _selectedBrandId = BrandGrid.Rows(BrandGrid.CurrentCell.RowIndex).Cells(2).Value.ToString()
-                    AppContext.AppContext.BrandEditForm.Show(Me)
+                    My.Forms.BrandEditForm.Show(Me)
                 End If
             End If
             e.Handled = True
@@ -353,14 +353,14 @@ Public Class BrandMasterForm
                 MessageBox.Show("Oops!! You cannot edit brand which is in use and linked with products/services!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
-            If Not AppContext.AppContext.BrandEditForm.Visible Then
+            If Not My.Forms.BrandEditForm.Visible Then
                 If Not UserRights.IsAllowed("brand_master", "Update") Then
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
                 ' The Id is taken from the current row before the shared edit form opens.
                 _selectedBrandId = BrandGrid.Rows(BrandGrid.CurrentCell.RowIndex).Cells(2).Value.ToString()
-                AppContext.AppContext.BrandEditForm.Show(Me)
+                My.Forms.BrandEditForm.Show(Me)
             End If
         End If
     End Sub

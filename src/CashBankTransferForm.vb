@@ -80,10 +80,10 @@ Public Class CashBankTransferForm
         If bookType <> String.Empty And _transferCompleted = True Then
             Select Case bookType
                 Case "BANK BOOK"
-                    AppContext.AppContext.BankBookForm.RefreshBook()
+                    My.Forms.BankBookForm.RefreshBook()
 
                 Case "CASH BOOK"
-                    AppContext.AppContext.CashBookForm.RefreshBook()
+                    My.Forms.CashBookReportForm.RefreshLedger()
 
                 Case Else
                     Exit Select

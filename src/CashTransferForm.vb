@@ -32,9 +32,9 @@ Public Class CashTransferForm
         Me.Text = "Add Cash Transfer"
         ' TId and SessionState.Tr are cleared right after being read. The next opening of this
         ' form then starts in add mode unless they are set again.
-        If frmsearchcashtransfer.TId <> String.Empty Then
-            _recid = frmsearchcashtransfer.TId
-            frmsearchcashtransfer.TId = String.Empty
+        If CashTransferSearchForm._selectedId <> String.Empty Then
+            _recid = CashTransferSearchForm._selectedId
+            CashTransferSearchForm._selectedId = String.Empty
             _trid = SessionState.Tr
             SessionState.Tr = String.Empty
             SaveButton.Text = "Update"
@@ -158,7 +158,7 @@ Public Class CashTransferForm
     Private Sub frmamdd_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             ' Close the form
-            If (Not Owner Is Nothing) AndAlso Owner.Name = "frmsearchcashtransfers" Then frmsearchcashtransfer.Focus()
+            If (Not Owner Is Nothing) AndAlso Owner.Name = "frmsearchcashtransfers" Then CashTransferSearchForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -182,7 +182,7 @@ Public Class CashTransferForm
             End If
         Else
             ' The owning search form is refocused only when nothing changed.
-            If (Not Owner Is Nothing) AndAlso Owner.Name = "frmsearchcashtransfers" Then frmsearchcashtransfer.Focus()
+            If (Not Owner Is Nothing) AndAlso Owner.Name = "frmsearchcashtransfers" Then CashTransferSearchForm.Focus()
         End If
         ' Release form level open resources
         _sbo = Nothing

@@ -190,9 +190,9 @@ Public Class CashTransferSearchForm
 
 
     Private Sub DetailsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
-        If Not frmCashTransfers.Visible Then
+        If Not CashTransferForm.Visible Then
             SessionState.OpenModeString = "Cash Transfer Search"
-            frmCashTransfers.Show(Me)
+            CashTransferForm.Show(Me)
         End If
     End Sub
 
@@ -200,11 +200,11 @@ Public Class CashTransferSearchForm
     Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles TransfersGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If TransfersGrid.CurrentCell.RowIndex >= 0 Then
-                If Not frmCashTransfers.Visible Then
+                If Not CashTransferForm.Visible Then
                     _selectedId = TransfersGrid.Rows(TransfersGrid.CurrentCell.RowIndex).Cells(5).Value.ToString
 
                     SessionState.OpenModeString = "Cash Transfer Search"
-                    frmCashTransfers.Show(Me)
+                    CashTransferForm.Show(Me)
 
                 End If
                 e.Handled = True
@@ -224,10 +224,10 @@ Public Class CashTransferSearchForm
     End Sub
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles TransfersGrid.CellDoubleClick
         If TransfersGrid.CurrentCell.RowIndex >= 0 Then
-            If Not frmCashTransfers.Visible Then
+            If Not CashTransferForm.Visible Then
                 _selectedId = TransfersGrid.Rows(TransfersGrid.CurrentCell.RowIndex).Cells(5).Value.ToString
                 SessionState.OpenModeString = "Cash Transfer Search"
-                frmCashTransfers.Show(Me)
+                CashTransferForm.Show(Me)
             End If
         End If
 

@@ -252,7 +252,7 @@ Public Class ClientPaymentForm
 
                         _clientSearchText = Trim(ClientComboBox.Text)
                         _multipleClientsFound = True
-                        ClientSearchForm.Show(Me)
+                        SelectCustomerForm.Show(Me)
                         dr.Close()
                         cnte.Close()
                         Exit Sub
@@ -1682,10 +1682,10 @@ Public Class ClientPaymentForm
             Me.Cursor = Cursors.Default
         Else
             ' When VoucherForm is already open it is left as it is and not given this receipt.
-            If Not VoucherForm.Visible Then
-                VoucherForm.reportclientid = clientid
-                VoucherForm.reporttype = "Payment Receipt"
-                VoucherForm.Show(Me)
+            If Not PrintPreviewForm.Visible Then
+                PrintPreviewForm._recordId = clientid
+                PrintPreviewForm._documentType = "Payment Receipt"
+                PrintPreviewForm.Show(Me)
             End If
         End If
 

@@ -428,7 +428,7 @@ Public Class CompanyInfoForm
                                 ' After commit, the main form reloads its state code and the
                                 ' invoice printer reloads the logo, so both pick up the new
                                 ' profile.
-                                FrmMain.ReadStateCode()
+                                DashboardForm.ReadStateCode()
 
                                 InvoicePrinter2.LoadCompanyLogo()
                                 Me.Close()
@@ -482,7 +482,7 @@ Public Class CompanyInfoForm
     Private Sub CompanyInfoForm_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview is on, so these keys reach the form even when a child control has focus.
         If e.KeyCode = Keys.Escape Then
-            FrmMain.Focus()
+            DashboardForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -526,8 +526,8 @@ Public Class CompanyInfoForm
     Private Sub CompanyInfoForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' When opened from the configuration form, that form is refreshed with the saved profile.
         If Owner.Name = "frmconfiguration" Then
-            frmconfiguration.Focus()
-            frmconfiguration.FillCompanyInfo()
+            PrintSettingsForm.Focus()
+            PrintSettingsForm.LoadCompanySetup()
         End If
     End Sub
 End Class

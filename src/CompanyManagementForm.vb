@@ -112,8 +112,8 @@ Public Class CompanyManagementForm
     Private Sub EditCompanyItem_Click(sender As Object, e As EventArgs) Handles EditCompanyItem.Click
 
         ' Popup
-        If frmeditmulticompany.Visible = False Then
-            frmeditmulticompany.Show(Me)
+        If EditCompanyForm.Visible = False Then
+            EditCompanyForm.Show(Me)
         End If
 
     End Sub
@@ -533,8 +533,8 @@ Public Class CompanyManagementForm
             _selectedCompanyName = CompanyGrid.Rows(CompanyGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
 
             ' Popup
-            If frmcomrestore.Visible = False Then
-                frmcomrestore.Show(Me)
+            If DataRestoreForm.Visible = False Then
+                DataRestoreForm.Show(Me)
             End If
 
         End If
@@ -550,8 +550,8 @@ Public Class CompanyManagementForm
             _selectedCompanyName = CompanyGrid.Rows(CompanyGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
 
             ' Popup
-            If frmcombackup.Visible = False Then
-                frmcombackup.Show(Me)
+            If DataBackupForm.Visible = False Then
+                DataBackupForm.Show(Me)
             End If
 
         End If

@@ -201,7 +201,7 @@ Public Class CouponForm
         If e.KeyCode = Keys.Escape Then
             ' The home button gets focus only when the form was shown with an owner.
             If Not Me.Owner Is Nothing Then
-                AppContext.AppContext.HomeButton.Focus()
+                My.Forms.HomeButton.Focus()
             End If
             Me.Close()
             e.Handled = True

@@ -439,7 +439,7 @@ Partial Public Class CreditNoteForm
                 If CliCount > 1 Then
                     ProductDescription = Trim(ClientComboBox.Text)
                     IsGuestSale = True
-                    AppContext.AppContext.ClientSearchForm.Show(Me)
+                    My.Forms.SelectCustomerForm.Show(Me)
                     thisReader.Close()
                     _connection.Close()
                     Return

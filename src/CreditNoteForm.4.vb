@@ -288,7 +288,7 @@ Partial Public Class CreditNoteForm
                 ' When this form was opened from the credit note search, Escape sends focus back
                 ' to its search box before closing.
                 If Me.Owner.Name = "frmsearchcreditnotes" Then
-                    AppContext.AppContext.SearchBox.Focus()
+                    My.Forms.CreditNoteSearchForm.Focus()
                 End If
             End If
             Me.Close()

@@ -1730,12 +1730,12 @@ Partial Public Class CreditNoteForm
             ' The preview opens only if it is not already visible and the owner is one of the two
             ' named forms. Otherwise the form just closes.
             If Owner IsNot Nothing Then
-                If Not AppContext.PrintPreviewState.Visible Then
+                If Not My.Forms.PrintPreviewForm2.Visible Then
                     Select Case Owner.Name
                         Case "frmsearchcreditnotes"
-                            AppContext.PrintPreviewState.Show(AppContext.CreditNoteSearch)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.CreditNoteSearchForm)
                         Case "frmdashboard"
-                            AppContext.PrintPreviewState.Show(AppContext.SessionState)
+                            My.Forms.PrintPreviewForm2.Show(AppContext.SessionState)
                     End Select
                 End If
             End If

@@ -581,18 +581,18 @@ Partial Public Class CreditNoteForm
         If Me.Owner IsNot Nothing Then
             If Me.Owner.Name = "frmsearchcreditnotes" Then
                 If IsFormLoaded = True And IsClientMode = True Then
-                    AppContext.AppContext.CreditNoteSearch.ShowMessage("Credit note '" & ItemCessRate & "' added and updated successfully!!")
-                    AppContext.AppContext.CreditNoteSearch.RefreshList()
+                    My.Forms.CreditNoteSearchForm.ShowMessage("Credit note '" & ItemCessRate & "' added and updated successfully!!")
+                    My.Forms.CreditNoteSearchForm.ResetAndSearch()
                 End If
 
                 If IsFormLoaded = False And IsClientMode = True Then
-                    AppContext.AppContext.CreditNoteSearch.ShowMessage("Credit note '" & ItemCessRate & "' added successfully!!")
-                    AppContext.AppContext.CreditNoteSearch.RefreshList()
+                    My.Forms.CreditNoteSearchForm.ShowMessage("Credit note '" & ItemCessRate & "' added successfully!!")
+                    My.Forms.CreditNoteSearchForm.ResetAndSearch()
                 End If
 
                 If IsFormLoaded = True And IsClientMode = False Then
-                    AppContext.AppContext.CreditNoteSearch.ShowMessage("Credit note '" & ItemCessRate & "' updated successfully!!")
-                    AppContext.AppContext.CreditNoteSearch.RefreshList()
+                    My.Forms.CreditNoteSearchForm.ShowMessage("Credit note '" & ItemCessRate & "' updated successfully!!")
+                    My.Forms.CreditNoteSearchForm.ResetAndSearch()
                 End If
             End If
         End If

@@ -264,10 +264,10 @@ Public Class CreditNoteSearchForm
             Exit Sub
         End If
 
-        If frmsearchcreditnoteitems.Visible = False Then
+        If CreditNoteForm.Visible = False Then
             SessionState.SourceForm = "Credit Note Search"
             _selectedNoteId = String.Empty
-            frmsearchcreditnoteitems.Show(Me)
+            CreditNoteForm.Show(Me)
         End If
     End Sub
 
@@ -290,12 +290,12 @@ Public Class CreditNoteSearchForm
     End Sub
 
     Private Sub EditToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailsMenuItem.Click
-        If frmsearchcreditnoteitems.Visible = False Then
+        If CreditNoteForm.Visible = False Then
             '' credit note id needs to be passed first
             SessionState.DocumentNumber = _selectedNoteId
             SessionState.SourceForm = "Credit Note Search"
             '' Show Credit Note Menu
-            frmsearchcreditnoteitems.Show(Me)
+            CreditNoteForm.Show(Me)
         End If
     End Sub
 
@@ -305,11 +305,11 @@ Public Class CreditNoteSearchForm
 
             '' Check whether at least any cell is selected or not
             If ResultGrid.CurrentCell.RowIndex >= 0 Then
-                If frmsearchcreditnoteitems.Visible = False Then
+                If CreditNoteForm.Visible = False Then
                     _selectedNoteId = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                     SessionState.SourceForm = "Credit Note Search"
                     SessionState.DocumentNumber = _selectedNoteId
-                    frmsearchcreditnoteitems.Show(Me)
+                    CreditNoteForm.Show(Me)
                 End If
 
                 e.Handled = True
@@ -329,11 +329,11 @@ Public Class CreditNoteSearchForm
         '' If a valid row index is selected then open the credit note
         If e.ColumnIndex <> 0 Then
             If ResultGrid.CurrentCell.RowIndex >= 0 Then
-                If frmsearchcreditnoteitems.Visible = False Then
+                If CreditNoteForm.Visible = False Then
                     _selectedNoteId = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                     SessionState.SourceForm = "Credit Note Search"
                     SessionState.DocumentNumber = _selectedNoteId
-                    frmsearchcreditnoteitems.Show(Me)
+                    CreditNoteForm.Show(Me)
                 End If
             End If
         End If
@@ -415,8 +415,8 @@ Public Class CreditNoteSearchForm
         Me.Cursor = Cursors.WaitCursor
 
         ' Only one preview window is shown at a time.
-        If PrintPreviewState.Visible = False Then
-            PrintPreviewState.Show(Me)
+        If PrintPreviewForm2.Visible = False Then
+            PrintPreviewForm2.Show(Me)
         End If
 
         Me.Cursor = Cursors.Default

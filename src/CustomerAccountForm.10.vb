@@ -221,9 +221,9 @@ Partial Public Class CustomerAccountForm
 
         ' Only one composer is shown at a time. If it is already visible, it is not prepared again
         ' for this client.
-        If Not EmailComposer.Visible Then
-            EmailComposer.Show(Me)
-            EmailComposer.PrepareEmail(_clientId2, "CLIENT", "", "", "", "", String.Empty)
+        If Not SendEmailForm.Visible Then
+            SendEmailForm.Show(Me)
+            SendEmailForm.ShowForRecipient(_clientId2, "CLIENT", "", "", "", "", String.Empty)
         End If
     End Sub
 
@@ -246,8 +246,8 @@ Partial Public Class CustomerAccountForm
         ' Receives the client id, not a name, before the quotation screen is shown.
         SessionState._companyName = _clientId2
 
-        If Not QuotationBuilder.Visible Then
-            QuotationBuilder.Show(Me)
+        If Not QuotationForm.Visible Then
+            QuotationForm.Show(Me)
         End If
     End Sub
 
@@ -424,7 +424,7 @@ Partial Public Class CustomerAccountForm
                 ' closes.
                 If Not Me.Owner Is Nothing Then
                     If Me.Owner.Name = "frmsearchmembers" Then
-                        MemberSearchForm.Focus()
+                        SearchCustomersForm.Focus()
                     End If
                 End If
                 Me.Close()

@@ -330,13 +330,13 @@ Partial Public Class CustomerAccountForm
         ' shown.
         If _clientId2 <> String.Empty AndAlso Owner IsNot Nothing AndAlso Owner.Name = "frmsearchmembers" Then
             If Edited = False And CustomerAdded = True Then
-                AppContext.AppContext.CustomerSearch.ShowStatus("Customer Id '" & _clientId2 & "' added successfully!!")
-                AppContext.AppContext.CustomerSearch.RefreshList()
+                My.Forms.SearchCustomersForm.messageshow("Customer Id '" & _clientId2 & "' added successfully!!")
+                My.Forms.SearchCustomersForm.callsearchme()
             End If
 
             If Edited = True And CustomerAdded = False Then
-                AppContext.AppContext.CustomerSearch.ShowStatus("Customer Id '" & _clientId2 & "' updated successfully!!")
-                AppContext.AppContext.CustomerSearch.RefreshList()
+                My.Forms.SearchCustomersForm.messageshow("Customer Id '" & _clientId2 & "' updated successfully!!")
+                My.Forms.SearchCustomersForm.callsearchme()
             End If
         End If
 

@@ -251,8 +251,8 @@ Partial Public Class CustomerAccountForm
         End If
         ' The form is a single shared instance. It is only shown when hidden, so a second click
         ' does not try to show it again.
-        If AppContext.AppContext.AccountAdjustmentForm.Visible = False Then
-            AppContext.AppContext.AccountAdjustmentForm.Show(Me)
+        If My.Forms.AccountAdjustmentForm.Visible = False Then
+            My.Forms.AccountAdjustmentForm.Show(Me)
         End If
     End Sub
 
@@ -263,8 +263,8 @@ Partial Public Class CustomerAccountForm
         End If
         ' The form is a single shared instance shown with this form as its owner, and only when it
         ' is not already visible.
-        If AppContext.AppContext.CustomerPaymentForm.Visible = False Then
-            AppContext.AppContext.CustomerPaymentForm.Show(Me)
+        If My.Forms.CustomerPaymentForm.Visible = False Then
+            My.Forms.CustomerPaymentForm.Show(Me)
         End If
     End Sub
 

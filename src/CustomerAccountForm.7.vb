@@ -134,7 +134,7 @@ Partial Public Class CustomerAccountForm
 
     Private Sub OnPrintPaymentClick(sender As Object, e As EventArgs) Handles PrintReceiptMenuItem.Click
         ' While the payment form is open, printing a receipt does nothing.
-        If AppContext.AppContext.PaymentForm.Visible Then
+        If My.Forms.PaymentForm.Visible Then
 
         Else
             SavePaymentReceipt(_imagePath)
@@ -312,12 +312,12 @@ Partial Public Class CustomerAccountForm
         Me.Cursor = Cursors.WaitCursor
         ' If the voucher form is already open, the table is still refreshed but the form is not
         ' shown again.
-        If AppContext.AppContext.VoucherForm.Visible Then
+        If My.Forms.PrintPreviewForm.Visible Then
 
         Else
-            AppContext.AppContext.VoucherForm.ReportFilter = String.Empty
-            AppContext.AppContext.VoucherForm.ReportTitle = "Payment Receipt"
-            AppContext.AppContext.VoucherForm.Show(Me)
+            My.Forms.PrintPreviewForm._recordId = String.Empty
+            My.Forms.PrintPreviewForm._documentType = "Payment Receipt"
+            My.Forms.PrintPreviewForm.Show(Me)
         End If
         Me.Cursor = Cursors.Default
     End Sub
@@ -510,22 +510,22 @@ Partial Public Class CustomerAccountForm
         AppContext.AppContext.SessionState.DocumentType = "QUOTATION"
         AppContext.AppContext.SessionState.DocumentNumber = _accountFilter
         Me.Cursor = Cursors.WaitCursor
-        If AppContext.AppContext.PrintPreviewState.Visible Then
+        If My.Forms.PrintPreviewForm2.Visible Then
 
         Else
-            AppContext.AppContext.PrintPreviewState.Show(Me)
+            My.Forms.PrintPreviewForm2.Show(Me)
         End If
         Me.Cursor = Cursors.Default
     End Sub
     Private Sub PrintClientQuotation(sender As Object, e As EventArgs) Handles ClientQuotationMenuItem.Click
         ' When the quotation builder is already open, the click is ignored and the session values
         ' are left unchanged.
-        If AppContext.AppContext.QuotationBuilder.Visible Then
+        If My.Forms.QuotationForm.Visible Then
 
         Else
             AppContext.AppContext.SessionState.DocumentNumber = _accountFilter
             AppContext.AppContext.SessionState.DocumentTitle = "Client Quotation"
-            AppContext.AppContext.QuotationBuilder.Show(Me)
+            My.Forms.QuotationForm.Show(Me)
         End If
     End Sub
     Private Sub ReloadQuotationsByDate(sender As Object, e As EventArgs) Handles ShowQuotationsButton.Click

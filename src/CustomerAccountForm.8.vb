@@ -251,8 +251,8 @@ Partial Public Class CustomerAccountForm
         AppContext.AppContext.SessionState.DocumentNumber = SelectedInvoiceNo
         Cursor = Cursors.WaitCursor
         ' If the preview is already visible it is not shown again. Only the session values change.
-        If AppContext.AppContext.PrintPreviewState.Visible = False Then
-            AppContext.AppContext.PrintPreviewState.Show(Me)
+        If My.Forms.PrintPreviewForm2.Visible = False Then
+            My.Forms.PrintPreviewForm2.Show(Me)
         End If
         Cursor = Cursors.Default
     End Sub
@@ -260,10 +260,10 @@ Partial Public Class CustomerAccountForm
     Private Sub OpenClientInvoiceView(ByVal sender As Object, ByVal e As EventArgs) Handles EditPerformaMenuItem.Click
         ' The document number and mode are set only when the builder is closed, so an open builder
         ' keeps its document.
-        If AppContext.AppContext.ProformaInvoiceBuilder.Visible = False Then
+        If My.Forms.ProformaInvoiceForm.Visible = False Then
             AppContext.AppContext.SessionState.DocumentNumber = SelectedInvoiceNo
             AppContext.AppContext.SessionState.InvoiceMode = "Client Proforma Invoice"
-            AppContext.AppContext.ProformaInvoiceBuilder.Show(Me)
+            My.Forms.ProformaInvoiceForm.Show(Me)
         End If
     End Sub
 
@@ -595,12 +595,12 @@ Partial Public Class CustomerAccountForm
             Exit Sub
         End If
 
-        If AppContext.AppContext.AlertEditForm.Visible = False Then
+        If My.Forms.AlertEditForm.Visible = False Then
             ' The editor receives the alert Id and the account Id through session state, not
             ' through parameters.
             AppContext.AppContext.SessionState.DocumentNumber = SelectedAlertId
             AppContext.AppContext.SessionState.AccountId = _clientId2
-            AppContext.AppContext.AlertEditForm.Show(Me)
+            My.Forms.AlertEditForm.Show(Me)
         End If
     End Sub
 

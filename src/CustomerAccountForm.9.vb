@@ -334,8 +334,8 @@ Partial Public Class CustomerAccountForm
         SessionState.DocumentNumber = _addressText
         Me.Cursor = Cursors.WaitCursor
 
-        If PrintPreviewState.Visible = False Then
-            PrintPreviewState.Show(Me)
+        If PrintPreviewForm2.Visible = False Then
+            PrintPreviewForm2.Show(Me)
             Me.Cursor = Cursors.Default
             Exit Sub
         End If

@@ -940,7 +940,7 @@ proceed1:
                     If CInt(dr.Item("Expr1").ToString) > 1 Then
                         _searchName = Trim(CustomerComboBox.Text)
                         _searchPending = True
-                        AppContext.AppContext.ClientSearchForm.Show(Me)
+                        My.Forms.SelectCustomerForm.Show(Me)
                         dr.Close()
                         Con.Close()
                         Exit Sub
@@ -1124,13 +1124,13 @@ proceed1:
     End Sub
 
     Private Sub PrintScheduleLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles PrintScheduleLink.LinkClicked
-        AppContext.AppContext.VoucherForm.DocumentId = _loanId
-        AppContext.AppContext.VoucherForm.DocumentType = "Loan Schedule"
+        My.Forms.PrintPreviewForm._recordId = _loanId
+        My.Forms.PrintPreviewForm._documentType = "Loan Schedule"
 
         ' The shared voucher form takes the new document before the visibility check, so an open
         ' voucher form keeps its window and just receives the new Id and type.
-        If AppContext.AppContext.VoucherForm.Visible = False Then
-            AppContext.AppContext.VoucherForm.Show(Me)
+        If My.Forms.PrintPreviewForm.Visible = False Then
+            My.Forms.PrintPreviewForm.Show(Me)
         End If
     End Sub
 
@@ -1319,7 +1319,7 @@ proceed1:
     End Sub
 
     Private Sub DeletePaymentMenuItem_Click(sender As Object, e As EventArgs) Handles DeletePaymentMenuItem.Click
-        If AppContext.AppContext.MemberDashboardForm.DemoMode = True Then
+        If My.Forms.CustomerAccountForm.DemoMode = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -1716,13 +1716,13 @@ proceed1:
         If Me.Owner IsNot Nothing Then
             If Me.Owner.Name = "frmsearchcustomerloans" Then
                 If loanadd = True Then
-                    AppContext.AppContext.AlertForm.SetMessage("Customer loan '" & Trim(LoanAccountNameBox.Text) & "' added successfully!!")
-                    AppContext.AppContext.AlertForm.ShowNotification()
+                    My.Forms.SearchCustomerLoansForm.ShowMessage("Customer loan '" & Trim(LoanAccountNameBox.Text) & "' added successfully!!")
+                    My.Forms.SearchCustomerLoansForm.ReloadLoans()
                 End If
 
                 If loanupdated = True Then
-                    AppContext.AppContext.AlertForm.SetMessage("Customer loan '" & Trim(LoanAccountNameBox.Text) & "' updated successfully!!")
-                    AppContext.AppContext.AlertForm.ShowNotification()
+                    My.Forms.SearchCustomerLoansForm.ShowMessage("Customer loan '" & Trim(LoanAccountNameBox.Text) & "' updated successfully!!")
+                    My.Forms.SearchCustomerLoansForm.ReloadLoans()
                 End If
             End If
         End If

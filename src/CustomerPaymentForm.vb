@@ -31,8 +31,8 @@ Public Class CustomerPaymentForm
             DatePicker.Enabled = False
         End If
         ' _custname holds the client Id, not a name; it is the AccountId used in every query here.
-        _custname = MemberDashboardForm.ClientId
-        Me.Text = MemberDashboardForm.ClientName + " (ID : " + MemberDashboardForm.ClientId + ") - Customer Account Payment"
+        _custname = CustomerAccountForm._clientId2
+        Me.Text = CustomerAccountForm._clientName + " (ID : " + CustomerAccountForm._clientId2 + ") - Customer Account Payment"
         RefreshRecentPayments()
         ' This captures the starting field text, which is empty at load, as the baseline that the
         ' Closing handler compares against.
@@ -162,7 +162,7 @@ Public Class CustomerPaymentForm
 
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         ' Disabled accounts cannot take new payments; this is checked before the user's rights.
-        If MemberDashboardForm.ClientDisable = True Then
+        If CustomerAccountForm.IsAccountDisabled = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -188,11 +188,11 @@ Public Class CustomerPaymentForm
         End If
 
         If SessionState.ConfirmActions = True Then
-            Dim DialogResult As DialogResult = MessageBox.Show("Are you sure to save payment for customer '" + MemberDashboardForm.ClientName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Dim DialogResult As DialogResult = MessageBox.Show("Are you sure to save payment for customer '" + CustomerAccountForm._clientName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If DialogResult = Windows.Forms.DialogResult.No Then Exit Sub
         End If
         Dim AccountType As String = "CLIENT"
-        Dim AccountId As String = MemberDashboardForm.ClientId
+        Dim AccountId As String = CustomerAccountForm._clientId2
         Dim _receiptNo As String = String.Empty
         Dim _receiptSeq As Integer
         Dim paymentRef As String = Trim(TransactionIdTextBox.Text)
@@ -200,7 +200,7 @@ Public Class CustomerPaymentForm
         Dim payDesc As String = Trim(RemarksTextBox.Text)
         Dim amount As String = Trim(AmountTextBox.Text)
         Dim _paymentMode As String = String.Empty
-        If MemberDashboardForm.ClientId = "" Then
+        If CustomerAccountForm._clientId2 = "" Then
             MessageBox.Show("Invalid Customer Id!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -360,8 +360,8 @@ Public Class CustomerPaymentForm
                 ' Only the date part is kept; the time of day is dropped. The same value goes to
                 ' the ledger row.
                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
-                .Parameters.AddWithValue("@FullName", MemberDashboardForm.ClientName)
-                .Parameters.AddWithValue("@Mobileno", MemberDashboardForm.ClientMobileno)
+                .Parameters.AddWithValue("@FullName", CustomerAccountForm._clientName)
+                .Parameters.AddWithValue("@Mobileno", CustomerAccountForm._mobileNo)
                 .Parameters.AddWithValue("@AccountType", AccountType)
                 .Parameters.AddWithValue("@AccountId", AccountId)
                 .Parameters.AddWithValue("@ReceiptNo", _receiptNo)
@@ -443,12 +443,12 @@ Public Class CustomerPaymentForm
         ' after a save does not ask to discard changes.
         ResetControls()
         RefreshRecentPayments()
-        MemberDashboardForm.isDataOperationPerformed = True
+        CustomerAccountForm.isEdited = True
         If SessionState.ClientAlertOnPayment = True Then
             If DashboardForm.IsLicensed = True Then
                 If BillingData.IsSmsAutoSend("Payment Received") = True Then
-                    Dim _customerMobile As String = MemberDashboardForm.ClientMobileno
-                    Dim _customerName As String = MemberDashboardForm.ClientName
+                    Dim _customerMobile As String = CustomerAccountForm._mobileNo
+                    Dim _customerName As String = CustomerAccountForm._clientName
                     Dim _amountText As String = "Rs " + AppUtilities.FormatAmount(CDec(amount)) + "/-"
                     ' Name, mobile and amount text are copied into locals before the thread
                     ' starts. The balance, however, is computed on that thread after the commit,
@@ -459,9 +459,9 @@ Public Class CustomerPaymentForm
             End If
         End If
         MessageBox.Show(String.Format("'{0}' Payment Added Successfully", paymentDesc), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogEvent(String.Format("'{0}' payment added successfully in '{1}' account", paymentDesc, MemberDashboardForm.ClientName), "User", "Client Payment Save")
-        MemberDashboardForm.ReloadUDFData()
-        MemberDashboardForm.LoadAccountHeader(AccountId)
+        DatabaseLogging.LogEvent(String.Format("'{0}' payment added successfully in '{1}' account", paymentDesc, CustomerAccountForm._clientName), "User", "Client Payment Save")
+        CustomerAccountForm.LoadAccountHistory()
+        CustomerAccountForm.RefreshBalance(AccountId)
         SessionState.ReloadNewNDueData()
         If SessionState.AskUserToPrintReceipt Then
             ' The receipt is printed from the stored row found by lastId, because ResetControls
@@ -645,10 +645,10 @@ Public Class CustomerPaymentForm
         Else
             Cursor = Cursors.WaitCursor
             ' When the voucher form is already open, it is left as it is and not shown again.
-            If Not VoucherForm.Visible Then
-                VoucherForm.PartName = _accountId
-                VoucherForm._frmname = "Payment Receipt"
-                VoucherForm.Show(Me)
+            If Not PrintPreviewForm.Visible Then
+                PrintPreviewForm._recordId = _accountId
+                PrintPreviewForm._documentType = "Payment Receipt"
+                PrintPreviewForm.Show(Me)
             End If
             Cursor = Cursors.Default
         End If
@@ -821,7 +821,7 @@ Public Class CustomerPaymentForm
                 Exit Sub
             End If
         End If
-        MemberDashboardForm.Focus()
+        CustomerAccountForm.Focus()
         _dtGrid = Nothing
         _StrB = Nothing
         _StrA = Nothing
@@ -844,10 +844,10 @@ Public Class CustomerPaymentForm
     End Sub
     Private Sub RecentPaymentsGrid_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles RecentPaymentsGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
-            If frmupdateclientpayment.Visible = False Then
+            If EditPaymentForm.Visible = False Then
                 ' The update form receives the payment Id through SessionState.DocumentNumber.
                 SessionState.DocumentNumber = RecentPaymentsGrid.Rows(e.RowIndex).Cells(5).Value.ToString
-                frmupdateclientpayment.Show(Me)
+                EditPaymentForm.Show(Me)
             End If
         End If
     End Sub
@@ -859,9 +859,9 @@ Public Class CustomerPaymentForm
             Exit Sub
         End If
 
-        If frmupdateclientpayment.Visible = False Then
+        If EditPaymentForm.Visible = False Then
             SessionState.DocumentNumber = _KeyValue
-            frmupdateclientpayment.Show(Me)
+            EditPaymentForm.Show(Me)
         End If
     End Sub
 
@@ -893,7 +893,7 @@ Public Class CustomerPaymentForm
             Exit Sub
         End If
 
-        If MemberDashboardForm.ClientDisable = True Then
+        If CustomerAccountForm.IsAccountDisabled = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -996,11 +996,11 @@ Public Class CustomerPaymentForm
         End Using
         Trans.Commit(CommitMode.Immediate)
         If Cn.State = ConnectionState.Open Then Cn.Close()
-        MemberDashboardForm.isDataOperationPerformed = True
+        CustomerAccountForm.isEdited = True
         MessageBox.Show(String.Format("Selected Payment Deleted Successfully", ""), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogEvent(String.Format("ID : '{0}' payment deleted successfully in '{1}' client account", _KeyValue, MemberDashboardForm.ClientName), "User", "Client Payment Delete")
-        MemberDashboardForm.ReloadUDFData()
-        MemberDashboardForm.LoadAccountHeader(MemberDashboardForm.ClientId)
+        DatabaseLogging.LogEvent(String.Format("ID : '{0}' payment deleted successfully in '{1}' client account", _KeyValue, CustomerAccountForm._clientName), "User", "Client Payment Delete")
+        CustomerAccountForm.LoadAccountHistory()
+        CustomerAccountForm.RefreshBalance(CustomerAccountForm._clientId2)
         SessionState.ReloadNewNDueData()
         RefreshRecentPayments()
     End Sub

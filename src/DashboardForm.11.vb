@@ -23,27 +23,27 @@ Partial Public Class DashboardForm
                 ' open.
                 Select Case _businessType
                     Case "General"
-                        If InvoiceBuilder.Visible = True Then Exit Select
-                        InvoiceBuilder.Show(Me)
+                        If InvoiceForm2.Visible = True Then Exit Select
+                        InvoiceForm2.Show(Me)
                     Case "Professional"
-                        If InvoiceProBuilder.Visible = True Then Exit Select
-                        InvoiceProBuilder.Show(Me)
+                        If InvoiceForm.Visible = True Then Exit Select
+                        InvoiceForm.Show(Me)
                     Case "Point of Sale"
-                        If GridContext.Visible = True Then Exit Select
-                        GridContext.Show(Me)
+                        If BillingForm2.Visible = True Then Exit Select
+                        BillingForm2.Show(Me)
                     Case "Restaurant"
-                        If MainScreen.Visible = True Then Exit Select
-                        MainScreen.Show(Me)
+                        If BillingForm3.Visible = True Then Exit Select
+                        BillingForm3.Show(Me)
                     Case Else
-                        If InvoiceBuilder.Visible = True Then Exit Select
-                        InvoiceBuilder.Show(Me)
+                        If InvoiceForm2.Visible = True Then Exit Select
+                        InvoiceForm2.Show(Me)
                 End Select
                 e.Handled = True
             Case Keys.F2
                 ' Exit Select here leaves the outer Select, so the key is not marked handled when
                 ' the form is already visible.
-                If QuotationBuilder.Visible = True Then Exit Select
-                QuotationBuilder.Show(Me)
+                If QuotationForm.Visible = True Then Exit Select
+                QuotationForm.Show(Me)
                 e.Handled = True
             Case Keys.F3
                 If fBooking.Visible = True Then Exit Select
@@ -54,8 +54,8 @@ Partial Public Class DashboardForm
                 PurchaseEntryForm.Show(Me)
                 e.Handled = True
             Case Keys.F5
-                If MemberDashboardForm.Visible = True Then Exit Select
-                MemberDashboardForm.Show(Me)
+                If CustomerAccountForm.Visible = True Then Exit Select
+                CustomerAccountForm.Show(Me)
                 e.Handled = True
             Case Keys.F6
                 If fCashWithdrawal.Visible = True Then Exit Select

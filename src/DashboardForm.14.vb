@@ -227,8 +227,8 @@ Partial Public Class DashboardForm
     End Sub
     Private Sub ShowTwelfthPanel(sender As Object, e As EventArgs) Handles ExpensesMenuButton.Click
         If HasOtherOpenForms() = False Then
-            If My.Forms.ExpenseListForm.Visible = False Then
-                My.Forms.ExpenseListForm.Show(Me)
+            If My.Forms.ExpenseMasterForm.Visible = False Then
+                My.Forms.ExpenseMasterForm.Show(Me)
             End If
         End If
     End Sub
@@ -280,10 +280,10 @@ Partial Public Class DashboardForm
                 Exit Sub
             End If
 
-            If My.Forms.CashBookForm.Visible = False Then
-                My.Forms.CashBookForm.Show(Me)
+            If My.Forms.CashBookReportForm.Visible = False Then
+                My.Forms.CashBookReportForm.Show(Me)
             Else
-                My.Forms.CashBookForm.BringToFront()
+                My.Forms.CashBookReportForm.BringToFront()
             End If
         End If
     End Sub

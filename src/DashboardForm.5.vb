@@ -174,9 +174,9 @@ Partial Public Class DashboardForm
         If HasOtherOpenForms() = False Then
             ' The guard tests Gstr3bForm while MainWindow is the window that opens. Both GSTR3B
             ' handlers follow this same pattern.
-            If Gstr3bForm.Visible = False Then
-                MainWindow.Show(Me)
-                MainWindow.ReportType = "GSTR3B"
+            If GstrReportForm.Visible = False Then
+                GstSearchForm.Show(Me)
+                GstSearchForm._reportType = "GSTR3B"
             End If
         End If
     End Sub
@@ -188,16 +188,16 @@ Partial Public Class DashboardForm
     ''' </summary>
     Private Sub OnBwvwMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
-            If ItemEntryForm.Visible = False Then
-                ItemEntryForm.Show(Me)
+            If ProductEntryForm.Visible = False Then
+                ProductEntryForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwzxMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
-            If Current.Visible = False Then
-                Current.Show(Me)
+            If ItemSearchForm.Visible = False Then
+                ItemSearchForm.Show(Me)
             End If
         End If
     End Sub
@@ -207,40 +207,40 @@ Partial Public Class DashboardForm
     ''' </summary>
     Private Sub OnBwvwAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem16.Click
         If HasOtherOpenForms() = False Then
-            If ItemEntryForm.Visible = False Then
-                ItemEntryForm.Show(Me)
+            If ProductEntryForm.Visible = False Then
+                ProductEntryForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxavMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem17.Click
         If HasOtherOpenForms() = False Then
-            If ItemEntryForm2.Visible = False Then
-                ItemEntryForm2.Show(Me)
+            If ServiceMasterForm.Visible = False Then
+                ServiceMasterForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwzxAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem18.Click
         If HasOtherOpenForms() = False Then
-            If Current.Visible = False Then
-                Current.Show(Me)
+            If ItemSearchForm.Visible = False Then
+                ItemSearchForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwzpMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem022.Click
         If HasOtherOpenForms() = False Then
-            If DiscountSchemeListForm.Visible = False Then
-                DiscountSchemeListForm.Show(Me)
+            If DiscountSchemeSearchForm.Visible = False Then
+                DiscountSchemeSearchForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwpfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem012.Click
         If HasOtherOpenForms() = False Then
-            If DiscountSchemeForm.Visible = False Then
-                DiscountSchemeForm.Show(Me)
+            If AddDiscountSchemeForm.Visible = False Then
+                AddDiscountSchemeForm.Show(Me)
             End If
         End If
     End Sub
@@ -250,112 +250,112 @@ Partial Public Class DashboardForm
     ''' </summary>
     Private Sub OnBxavAltMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
-            If ItemEntryForm2.Visible = False Then
-                ItemEntryForm2.Show(Me)
+            If ServiceMasterForm.Visible = False Then
+                ServiceMasterForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwphMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles NineteenthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If RecipeParticularsStore.Visible = False Then
-                RecipeParticularsStore.Show(Me)
+            If AddRecipeForm.Visible = False Then
+                AddRecipeForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxacMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentiethMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If RecipeListForm.Visible = False Then
-                RecipeListForm.Show(Me)
+            If SearchRecipesForm.Visible = False Then
+                SearchRecipesForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwyzMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentyFirstMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If MainForm5.Visible = False Then
-                MainForm5.Show(Me)
+            If KitchenMasterForm.Visible = False Then
+                KitchenMasterForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxcoMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentySecondMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If MainForm8.Visible = False Then
-                MainForm8.Show(Me)
+            If TableMasterForm.Visible = False Then
+                TableMasterForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwpxMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem20.Click
         If HasOtherOpenForms() = False Then
-            If BankForm.Visible = False Then
-                BankForm.Show(Me)
+            If BankAccountForm.Visible = False Then
+                BankAccountForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwqcMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles BrandMasterMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If MainForm.Visible = False Then
-                MainForm.Show(Me)
+            If BrandMasterForm.Visible = False Then
+                BrandMasterForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwteMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles GroupMasterMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If GroupForm.Visible = False Then
-                GroupForm.Show(Me)
+            If GroupMasterForm.Visible = False Then
+                GroupMasterForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxcyMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem11.Click
         If HasOtherOpenForms() = False Then
-            If MainForm9.Visible = False Then
-                MainForm9.Show(Me)
+            If UnitMasterForm.Visible = False Then
+                UnitMasterForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwsvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem12.Click
         If HasOtherOpenForms() = False Then
-            If ExpenseListForm.Visible = False Then
-                ExpenseListForm.Show(Me)
+            If ExpenseMasterForm.Visible = False Then
+                ExpenseMasterForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwuiMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem35.Click
         If HasOtherOpenForms() = False Then
-            If MainForm3.Visible = False Then
-                MainForm3.Show(Me)
+            If LocationMasterForm.Visible = False Then
+                LocationMasterForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwtoMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem13.Click
         If HasOtherOpenForms() = False Then
-            If HolidayForm.Visible = False Then
-                HolidayForm.Show(Me)
+            If HolidayMasterForm.Visible = False Then
+                HolidayMasterForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwrgMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem14.Click
         If HasOtherOpenForms() = False Then
-            If MainForm2.Visible = False Then
-                MainForm2.Show(Me)
+            If DepartmentMasterForm.Visible = False Then
+                DepartmentMasterForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwrhMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem15.Click
         If HasOtherOpenForms() = False Then
-            If DesignationForm.Visible = False Then
-                DesignationForm.Show(Me)
+            If DesignationMasterForm.Visible = False Then
+                DesignationMasterForm.Show(Me)
             End If
         End If
     End Sub
@@ -394,8 +394,8 @@ Partial Public Class DashboardForm
 
     Private Sub OnBwzxThirdMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ItemListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If Current.Visible = False Then
-                Current.Show(Me)
+            If ItemSearchForm.Visible = False Then
+                ItemSearchForm.Show(Me)
             End If
         End If
     End Sub
@@ -405,8 +405,8 @@ Partial Public Class DashboardForm
         ' response whether or not other windows are open.
         If UserRights.IsAllowed("low_level_stock_report", "View") Then
             If HasOtherOpenForms() = False Then
-                If LowStockReportForm.Visible = False Then
-                    LowStockReportForm.Show(Me)
+                If LowLevelStockForm.Visible = False Then
+                    LowLevelStockForm.Show(Me)
                 End If
             End If
         End If
@@ -420,17 +420,17 @@ Partial Public Class DashboardForm
         If UserRights.IsAllowed("invoice", "View") Then
             If HasOtherOpenForms() = False Then
                 If _businessType = "Restaurant" Then
-                    If RestaurantInvoiceList.Visible = False Then
+                    If SaleHistoryForm.Visible = False Then
                         ' DialogTitle is set before Show, so the title is already in place when
                         ' the list starts up. Both invoice lists and the purchase list share this
                         ' one field, and nothing here clears it afterwards.
                         DialogTitle = "UNPAID INVOICE"
-                        RestaurantInvoiceList.Show(Me)
+                        SaleHistoryForm.Show(Me)
                     End If
                 Else
-                    If InvoiceList.Visible = False Then
+                    If InvoiceListForm.Visible = False Then
                         DialogTitle = "UNPAID INVOICE"
-                        InvoiceList.Show(Me)
+                        InvoiceListForm.Show(Me)
                     End If
                 End If
             End If
@@ -445,14 +445,14 @@ Partial Public Class DashboardForm
         If UserRights.IsAllowed("invoice", "View") Then
             If HasOtherOpenForms() = False Then
                 If _businessType = "Restaurant" Then
-                    If RestaurantInvoiceList.Visible = False Then
+                    If SaleHistoryForm.Visible = False Then
                         DialogTitle = "OVERDUE INVOICE"
-                        RestaurantInvoiceList.Show(Me)
+                        SaleHistoryForm.Show(Me)
                     End If
                 Else
-                    If InvoiceList.Visible = False Then
+                    If InvoiceListForm.Visible = False Then
                         DialogTitle = "OVERDUE INVOICE"
-                        InvoiceList.Show(Me)
+                        InvoiceListForm.Show(Me)
                     End If
                 End If
             End If
@@ -466,9 +466,9 @@ Partial Public Class DashboardForm
     Private Sub OnUnpaidPurchaseClick(ByVal sender As Object, ByVal e As EventArgs)
         If UserRights.IsAllowed("purchase_bill", "View") Then
             If HasOtherOpenForms() = False Then
-                If PurchaseBillList.Visible = False Then
+                If SearchPurchasesForm.Visible = False Then
                     DialogTitle = "UNPAID PURCHASE"
-                    PurchaseBillList.Show(Me)
+                    SearchPurchasesForm.Show(Me)
                 End If
             End If
         End If
@@ -508,8 +508,8 @@ Partial Public Class DashboardForm
 
     Private Sub OnBwzqMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles StaffAccountListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If StaffAccountList.Visible = False Then
-                StaffAccountList.Show(Me)
+            If StaffSearchForm.Visible = False Then
+                StaffSearchForm.Show(Me)
             End If
         End If
     End Sub
@@ -548,64 +548,64 @@ Partial Public Class DashboardForm
 
     Private Sub OnBwtjMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExpenseEntryMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If ExpenseEntryForm.Visible = False Then
-                ExpenseEntryForm.Show(Me)
+            If IndirectExpenseForm.Visible = False Then
+                IndirectExpenseForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwzsMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExpenseEntryListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If MainWindow2.Visible = False Then
-                MainWindow2.Show(Me)
+            If GstExpenseSearchForm.Visible = False Then
+                GstExpenseSearchForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxclMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
-            If SupplierSession.Visible = False Then
-                SupplierSession.Show(Me)
+            If AccountsForm.Visible = False Then
+                AccountsForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxaiMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
-            If NotificationHelper.Visible = False Then
-                NotificationHelper.Show(Me)
+            If SupplierSearchForm.Visible = False Then
+                SupplierSearchForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxclAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SupplierMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If SupplierSession.Visible = False Then
-                SupplierSession.Show(Me)
+            If AccountsForm.Visible = False Then
+                AccountsForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxaiAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SupplierListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If NotificationHelper.Visible = False Then
-                NotificationHelper.Show(Me)
+            If SupplierSearchForm.Visible = False Then
+                SupplierSearchForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxagMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If MainForm7.Visible = False Then
-                MainForm7.Show(Me)
+            If frmsearchsuppcreditnote.Visible = False Then
+                frmsearchsuppcreditnote.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxcjMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If CustomerList.Visible = False Then
-                CustomerList.Show(Me)
+            If SearchCustomersForm.Visible = False Then
+                SearchCustomersForm.Show(Me)
             End If
         End If
     End Sub
@@ -636,48 +636,48 @@ Partial Public Class DashboardForm
 
     Private Sub OnBxaaMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseBillListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If PurchaseBillList.Visible = False Then
-                PurchaseBillList.Show(Me)
+            If SearchPurchasesForm.Visible = False Then
+                SearchPurchasesForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwwbMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseOrderMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If PurchaseOrderBuilder.Visible = False Then
-                PurchaseOrderBuilder.Show(Me)
+            If PurchaseOrderForm.Visible = False Then
+                PurchaseOrderForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwzyMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseOrderListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If PurchaseOrderList.Visible = False Then
-                PurchaseOrderList.Show(Me)
+            If PurchaseOrderSearchForm.Visible = False Then
+                PurchaseOrderSearchForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwwbAltMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
-            If PurchaseOrderBuilder.Visible = False Then
-                PurchaseOrderBuilder.Show(Me)
+            If PurchaseOrderForm.Visible = False Then
+                PurchaseOrderForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwzyAltMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
-            If PurchaseOrderList.Visible = False Then
-                PurchaseOrderList.Show(Me)
+            If PurchaseOrderSearchForm.Visible = False Then
+                PurchaseOrderSearchForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwwdMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseSerialMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If PurchaseSerialPicker.Visible = False Then
-                PurchaseSerialPicker.Show(Me)
+            If PurchaseReturnForm.Visible = False Then
+                PurchaseReturnForm.Show(Me)
             End If
         End If
     End Sub
@@ -692,32 +692,32 @@ Partial Public Class DashboardForm
 
     Private Sub OnBxbmMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
-            If PurchaseReturnBuilder.Visible = False Then
-                PurchaseReturnBuilder.Show(Me)
+            If PurchaseReturnForm.Visible = False Then
+                PurchaseReturnForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxafMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
-            If PurchaseReturnList.Visible = False Then
-                PurchaseReturnList.Show(Me)
+            If PurchaseReturnSearchForm.Visible = False Then
+                PurchaseReturnSearchForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxbmAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseReturnMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If PurchaseReturnBuilder.Visible = False Then
-                PurchaseReturnBuilder.Show(Me)
+            If PurchaseReturnForm.Visible = False Then
+                PurchaseReturnForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxafAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseReturnListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If PurchaseReturnList.Visible = False Then
-                PurchaseReturnList.Show(Me)
+            If PurchaseReturnSearchForm.Visible = False Then
+                PurchaseReturnSearchForm.Show(Me)
             End If
         End If
     End Sub
@@ -732,72 +732,72 @@ Partial Public Class DashboardForm
 
     Private Sub OnBxbmThirdMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
-            If PurchaseReturnBuilder.Visible = False Then
-                PurchaseReturnBuilder.Show(Me)
+            If PurchaseReturnForm.Visible = False Then
+                PurchaseReturnForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxafThirdMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
-            If PurchaseReturnList.Visible = False Then
-                PurchaseReturnList.Show(Me)
+            If PurchaseReturnSearchForm.Visible = False Then
+                PurchaseReturnSearchForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwqpMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MemberDashboardMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If MemberDashboardForm.Visible = False Then
-                MemberDashboardForm.Show(Me)
+            If CustomerAccountForm.Visible = False Then
+                CustomerAccountForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwzvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MemberListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If MemberList.Visible = False Then
-                MemberList.Show(Me)
+            If SearchCustomersForm.Visible = False Then
+                SearchCustomersForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwraMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CreditNoteMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If CreditNoteBuilder.Visible = False Then
-                CreditNoteBuilder.Show(Me)
+            If CreditNoteForm.Visible = False Then
+                CreditNoteForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwzmMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CreditNoteListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If CreditNoteList.Visible = False Then
-                CreditNoteList.Show(Me)
+            If CreditNoteSearchForm.Visible = False Then
+                CreditNoteSearchForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwwhMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles QuotationMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If QuotationBuilder.Visible = False Then
-                QuotationBuilder.Show(Me)
+            If QuotationForm.Visible = False Then
+                QuotationForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxabMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles QuotationListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If QuotationList.Visible = False Then
-                QuotationList.Show(Me)
+            If SearchQuotationForm.Visible = False Then
+                SearchQuotationForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwquMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CashBookMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If CashBookForm.Visible = False Then
-                CashBookForm.Show(Me)
+            If CashBookReportForm.Visible = False Then
+                CashBookReportForm.Show(Me)
             End If
         End If
     End Sub
@@ -844,8 +844,8 @@ Partial Public Class DashboardForm
 
     Private Sub OnBwvmMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ProfitLossMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If ProfitLossForm.Visible = False Then
-                ProfitLossForm.Show(Me)
+            If ProfitLossSummaryForm.Visible = False Then
+                ProfitLossSummaryForm.Show(Me)
             End If
         End If
     End Sub
@@ -871,48 +871,48 @@ Partial Public Class DashboardForm
 
     Private Sub OnBwviMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ProformaInvoiceMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If ProformaInvoiceBuilder.Visible = False Then
-                ProformaInvoiceBuilder.Show(Me)
+            If ProformaInvoiceForm.Visible = False Then
+                ProformaInvoiceForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwzwMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ProformaListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If ProformaListForm.Visible = False Then
-                ProformaListForm.Show(Me)
+            If ProformaInvoiceSearchForm.Visible = False Then
+                ProformaInvoiceSearchForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwzeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaleOrderMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If SaleOrderBuilder.Visible = False Then
-                SaleOrderBuilder.Show(Me)
+            If SaleOrderForm.Visible = False Then
+                SaleOrderForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxadMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaleOrderListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If SaleOrderList.Visible = False Then
-                SaleOrderList.Show(Me)
+            If SaleOrderSearchForm.Visible = False Then
+                SaleOrderSearchForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwrdMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DebitNoteMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If DebitNoteBuilder.Visible = False Then
-                DebitNoteBuilder.Show(Me)
+            If DebitNoteForm.Visible = False Then
+                DebitNoteForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwznMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DebitNoteListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If DebitNoteList.Visible = False Then
-                DebitNoteList.Show(Me)
+            If SearchDebitNoteForm.Visible = False Then
+                SearchDebitNoteForm.Show(Me)
             End If
         End If
     End Sub
@@ -935,16 +935,16 @@ Partial Public Class DashboardForm
 
     Private Sub OnBwrfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DeliveryNoteMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If DeliveryNoteBuilder.Visible = False Then
-                DeliveryNoteBuilder.Show(Me)
+            If DeliveryNoteForm.Visible = False Then
+                DeliveryNoteForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBwzoMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DeliveryNoteListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If MainForm6.Visible = False Then
-                MainForm6.Show(Me)
+            If DeliveryNoteSearchForm.Visible = False Then
+                DeliveryNoteSearchForm.Show(Me)
             End If
         End If
     End Sub
@@ -956,12 +956,12 @@ Partial Public Class DashboardForm
     Private Sub OnInvoiceListClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If _businessType = "Restaurant" Then
-                If RestaurantInvoiceList.Visible = False Then
-                    RestaurantInvoiceList.Show(Me)
+                If SaleHistoryForm.Visible = False Then
+                    SaleHistoryForm.Show(Me)
                 End If
             Else
-                If InvoiceList.Visible = False Then
-                    InvoiceList.Show(Me)
+                If InvoiceListForm.Visible = False Then
+                    InvoiceListForm.Show(Me)
                 End If
             End If
         End If
@@ -969,16 +969,16 @@ Partial Public Class DashboardForm
 
     Private Sub OnBwzfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaleReturnMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If SaleReturnDiscounts.Visible = False Then
-                SaleReturnDiscounts.Show(Me)
+            If SaleReturnForm.Visible = False Then
+                SaleReturnForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub OnBxaeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaleReturnListMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If SaleReturnList.Visible = False Then
-                SaleReturnList.Show(Me)
+            If SearchSaleReturnsForm.Visible = False Then
+                SearchSaleReturnsForm.Show(Me)
             End If
         End If
     End Sub
@@ -991,8 +991,8 @@ Partial Public Class DashboardForm
     Private Sub OnGstr1MenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles Gstr1MenuItem.Click
         If HasOtherOpenForms() = False Then
             If Gstr1Form.Visible = False Then
-                MainWindow.Show(Me)
-                MainWindow.ReportType = "GSTR1"
+                GstSearchForm.Show(Me)
+                GstSearchForm._reportType = "GSTR1"
                 ' DirectCast needs the sender to be a ToolStripMenuItem. Wiring this handler to
                 ' any other kind of control raises InvalidCastException here. The click is logged
                 ' only when the window was actually shown.
@@ -1003,9 +1003,9 @@ Partial Public Class DashboardForm
 
     Private Sub OnGstr3bMenuClickAlt(ByVal sender As Object, ByVal e As EventArgs) Handles Gstr3bMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If Gstr3bForm.Visible = False Then
-                MainWindow.Show(Me)
-                MainWindow.ReportType = "GSTR3B"
+            If GstrReportForm.Visible = False Then
+                GstSearchForm.Show(Me)
+                GstSearchForm._reportType = "GSTR3B"
                 LogMenuClick(DirectCast(sender, ToolStripMenuItem))
             End If
         End If
@@ -1017,9 +1017,9 @@ Partial Public Class DashboardForm
     ''' </summary>
     Private Sub OnGstSaleCompatibleClick(ByVal sender As Object, ByVal e As EventArgs) Handles GstSaleCompatibleMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If GstSaleCompatibleForm.Visible = False Then
-                MainWindow.Show(Me)
-                MainWindow.ReportType = "GSTSALECOMPATIBLE"
+            If GstSalesReportForm.Visible = False Then
+                GstSearchForm.Show(Me)
+                GstSearchForm._reportType = "GSTSALECOMPATIBLE"
                 LogMenuClick(DirectCast(sender, ToolStripMenuItem))
             End If
         End If
@@ -1027,9 +1027,9 @@ Partial Public Class DashboardForm
 
     Private Sub OnGstPurchaseCompatibleClick(ByVal sender As Object, ByVal e As EventArgs) Handles GstPurchaseCompatibleMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If GstPurchaseCompatibleForm.Visible = False Then
-                MainWindow.Show(Me)
-                MainWindow.ReportType = "GSTPURCHASECOMPATIBLE"
+            If GstPurchaseReportForm.Visible = False Then
+                GstSearchForm.Show(Me)
+                GstSearchForm._reportType = "GSTPURCHASECOMPATIBLE"
                 LogMenuClick(DirectCast(sender, ToolStripMenuItem))
             End If
         End If
@@ -1037,9 +1037,9 @@ Partial Public Class DashboardForm
 
     Private Sub OnGstExpenseCompatibleClick(ByVal sender As Object, ByVal e As EventArgs) Handles GstExpenseCompatibleMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If GstExpenseCompatibleForm.Visible = False Then
-                MainWindow.Show(Me)
-                MainWindow.ReportType = "GSTEXPENSECOMPATIBLE"
+            If IndirectExpenseReport.Visible = False Then
+                GstSearchForm.Show(Me)
+                GstSearchForm._reportType = "GSTEXPENSECOMPATIBLE"
                 LogMenuClick(DirectCast(sender, ToolStripMenuItem))
             End If
         End If
@@ -1109,13 +1109,13 @@ Partial Public Class DashboardForm
                                         ' reader, command and connection.
                                         Exit Sub
                                     Else
-                                        If OnlineStoreDashboard.Visible = False Then
-                                            OnlineStoreDashboard.Show(Me)
+                                        If OnlineStoreForm.Visible = False Then
+                                            OnlineStoreForm.Show(Me)
                                         End If
                                     End If
                                 Else
-                                    If OnlineStoreDashboard.Visible = False Then
-                                        OnlineStoreDashboard.Show(Me)
+                                    If OnlineStoreForm.Visible = False Then
+                                        OnlineStoreForm.Show(Me)
                                     End If
                                 End If
                             Else

@@ -443,8 +443,8 @@ Partial Public Class DashboardForm
 
     Private Sub OpenMenuWindow51(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfef.Click
         If HasOtherOpenForms() = False Then
-            If CashBookForm.Visible = False Then
-                CashBookForm.Show(Me)
+            If CashBookReportForm.Visible = False Then
+                CashBookReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
@@ -461,8 +461,8 @@ Partial Public Class DashboardForm
 
     Private Sub OpenMenuWindow53(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfaq.Click
         If HasOtherOpenForms() = False Then
-            If FrmSaleReturnReportSelection.Visible = False Then
-                FrmSaleReturnReportSelection.Show(Me)
+            If SaleReturnReportForm.Visible = False Then
+                SaleReturnReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
@@ -470,8 +470,8 @@ Partial Public Class DashboardForm
 
     Private Sub OpenMenuWindow54(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfas.Click
         If HasOtherOpenForms() = False Then
-            If FrmSaleReturnReportSelection.Visible = False Then
-                FrmSaleReturnReportSelection.Show(Me)
+            If SaleReturnReportForm.Visible = False Then
+                SaleReturnReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
@@ -553,8 +553,8 @@ Partial Public Class DashboardForm
     Private Sub OpenGstSaleReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgk.Click
         If HasOtherOpenForms() = False Then
             If FrmTradingGSTSale.Visible = False Then
-                MainWindow.Show(Me)
-                MainWindow.TransactionType = "GSTSALECOMPATIBLE"
+                GstSearchForm.Show(Me)
+                GstSearchForm._reportType = "GSTSALECOMPATIBLE"
                 LogMenuClick(sender)
             End If
         End If
@@ -581,8 +581,8 @@ Partial Public Class DashboardForm
     Private Sub OpenGstPurchaseReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgl.Click
         If HasOtherOpenForms() = False Then
             If FrmTradingGstPurchase.Visible = False Then
-                MainWindow.Show(Me)
-                MainWindow.TransactionType = "GSTPURCHASECOMPATIBLE"
+                GstSearchForm.Show(Me)
+                GstSearchForm._reportType = "GSTPURCHASECOMPATIBLE"
                 LogMenuClick(sender)
             End If
         End If
@@ -594,19 +594,19 @@ Partial Public Class DashboardForm
             ' string goes to Case Else, which opens the same InvoiceBuilder as "General".
             Select Case _businessType
                 Case "General"
-                    If InvoiceBuilder.Visible = False Then InvoiceBuilder.Show(Me)
+                    If InvoiceForm2.Visible = False Then InvoiceForm2.Show(Me)
                     Exit Select
                 Case "Point of Sale"
-                    If GridContext.Visible = False Then GridContext.Show(Me)
+                    If BillingForm2.Visible = False Then BillingForm2.Show(Me)
                     Exit Select
                 Case "Restaurant"
-                    If MainScreen.Visible = False Then MainScreen.Show(Me)
+                    If BillingForm3.Visible = False Then BillingForm3.Show(Me)
                     Exit Select
                 Case "Professional"
-                    If InvoiceProBuilder.Visible = False Then InvoiceProBuilder.Show(Me)
+                    If InvoiceForm.Visible = False Then InvoiceForm.Show(Me)
                     Exit Select
                 Case Else
-                    If InvoiceBuilder.Visible = False Then InvoiceBuilder.Show(Me)
+                    If InvoiceForm2.Visible = False Then InvoiceForm2.Show(Me)
                     Exit Select
             End Select
         End If
@@ -621,8 +621,8 @@ Partial Public Class DashboardForm
                     FrmRestaurantSalesReport.Show(Me)
                 End If
             Else
-                If InvoiceList.Visible = False Then
-                    InvoiceList.Show(Me)
+                If InvoiceListForm.Visible = False Then
+                    InvoiceListForm.Show(Me)
                 End If
             End If
         End If
@@ -636,8 +636,8 @@ Partial Public Class DashboardForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return
             End If
-            If FrmSaleReturnReportSelection.Visible = False Then
-                FrmSaleReturnReportSelection.Show(Me)
+            If SaleReturnReportForm.Visible = False Then
+                SaleReturnReportForm.Show(Me)
             End If
         End If
     End Sub
@@ -646,19 +646,19 @@ Partial Public Class DashboardForm
         If HasOtherOpenForms() = False Then
             Select Case _businessType
                 Case "General"
-                    If InvoiceBuilder.Visible = False Then InvoiceBuilder.Show(Me)
+                    If InvoiceForm2.Visible = False Then InvoiceForm2.Show(Me)
                     Exit Select
                 Case "Professional"
-                    If InvoiceProBuilder.Visible = False Then InvoiceProBuilder.Show(Me)
+                    If InvoiceForm.Visible = False Then InvoiceForm.Show(Me)
                     Exit Select
                 Case "Point of Sale"
-                    If GridContext.Visible = False Then GridContext.Show(Me)
+                    If BillingForm2.Visible = False Then BillingForm2.Show(Me)
                     Exit Select
                 Case "Restaurant"
-                    If MainScreen.Visible = False Then MainScreen.Show(Me)
+                    If BillingForm3.Visible = False Then BillingForm3.Show(Me)
                     Exit Select
                 Case Else
-                    If InvoiceBuilder.Visible = False Then InvoiceBuilder.Show(Me)
+                    If InvoiceForm2.Visible = False Then InvoiceForm2.Show(Me)
                     Exit Select
             End Select
         End If
@@ -666,8 +666,8 @@ Partial Public Class DashboardForm
 
     Private Sub OpenMenuWindow71(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfcr.Click
         If HasOtherOpenForms() = False Then
-            If QuotationBuilder.Visible = False Then
-                QuotationBuilder.Show(Me)
+            If QuotationForm.Visible = False Then
+                QuotationForm.Show(Me)
             End If
         End If
     End Sub
@@ -690,8 +690,8 @@ Partial Public Class DashboardForm
 
     Private Sub OpenMenuWindow74(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfcq.Click
         If HasOtherOpenForms() = False Then
-            If MemberDashboardForm.Visible = False Then
-                MemberDashboardForm.Show(Me)
+            If CustomerAccountForm.Visible = False Then
+                CustomerAccountForm.Show(Me)
             End If
         End If
     End Sub

@@ -214,11 +214,11 @@ Partial Public Class DashboardForm
 	End Sub
 
 	Private Sub ShowSelectedActions(ByVal sender As Object, ByVal e As EventArgs) Handles ViewLedgerMenuItem.Click
-		If Not AppContext.AppContext.MemberDashboardForm.Visible Then
+		If Not My.Forms.CustomerAccountForm.Visible Then
 			' Hands the clicked ClientId over through _companyName. If the member form is already
 			' visible, the click does nothing.
 			Me._companyName = _lastSearchKey
-			AppContext.AppContext.MemberDashboardForm.Show(Me)
+			My.Forms.CustomerAccountForm.Show(Me)
 		End If
 	End Sub
 

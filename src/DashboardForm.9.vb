@@ -207,40 +207,40 @@ Partial Public Class DashboardForm
                 If UserRights.IsAllowed("invoice", "View") = False Then Exit Sub
                 If _businessType = "Restaurant" Then
                     ' A list that is already visible is not shown again, and the keyword is kept.
-                    If RestaurantInvoiceList.Visible = True Then Exit Sub
+                    If SaleHistoryForm.Visible = True Then Exit Sub
                     ' DialogTitle and SearchText are set and the box is cleared before the list
                     ' form is shown.
                     DialogTitle = "Dashboard Search"
                     SearchText = Trim(_txtkeyword.Text)
                     _txtkeyword.Text = ""
-                    RestaurantInvoiceList.Show(Me)
+                    SaleHistoryForm.Show(Me)
                 Else
-                    If InvoiceList.Visible = True Then Exit Sub
+                    If InvoiceListForm.Visible = True Then Exit Sub
                     DialogTitle = "Dashboard Search"
                     SearchText = Trim(_txtkeyword.Text)
                     _txtkeyword.Text = ""
-                    InvoiceList.Show(Me)
+                    InvoiceListForm.Show(Me)
                 End If
             Case "Search in Customer"
                 If UserRights.IsAllowed("customer", "View") = False Then Exit Sub
-                If CustomerList.Visible = True Then Exit Sub
+                If SearchCustomersForm.Visible = True Then Exit Sub
                 DialogTitle = "Dashboard Search"
                 SearchText = Trim(_txtkeyword.Text)
                 _txtkeyword.Text = ""
-                CustomerList.Show(Me)
+                SearchCustomersForm.Show(Me)
             Case "Search in Supplier"
                 If UserRights.IsAllowed("supplier", "View") = False Then Exit Sub
-                If NotificationHelper.Visible = True Then Exit Sub
+                If SupplierSearchForm.Visible = True Then Exit Sub
                 DialogTitle = "Dashboard Search"
                 SearchText = Trim(_txtkeyword.Text)
                 _txtkeyword.Text = ""
-                NotificationHelper.Show(Me)
+                SupplierSearchForm.Show(Me)
             Case "Search in Tag"
-                If TagSearchList.Visible = True Then Exit Sub
+                If SerialSearchForm.Visible = True Then Exit Sub
                 DialogTitle = "Dashboard Search"
                 SearchText = Trim(_txtkeyword.Text)
                 _txtkeyword.Text = ""
-                TagSearchList.Show(Me)
+                SerialSearchForm.Show(Me)
             Case "Search in Stock"
                 If StockList.Visible = True Then Exit Sub
                 DialogTitle = "Dashboard Search"

@@ -8,7 +8,7 @@ Imports System.IO
 Public Class DataBackupForm
     Private Sub frmrestoretool_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
-        Me.Text = MainForm4.AppTitle & " - Data Backup Tool"
+        Me.Text = CompanyManagementForm._selectedCompanyName & " - Data Backup Tool"
     End Sub
     Private Sub lblbrowse_Click(sender As Object, e As EventArgs) Handles BrowseLabel.Click
         Dim fdlg As FolderBrowserDialog = New FolderBrowserDialog()
@@ -23,7 +23,7 @@ Public Class DataBackupForm
             MessageBox.Show("Please enter or select valid folder!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        Dim srcfile As String = My.Application.Info.DirectoryPath & "\DATA\" & MainForm4.DatabaseName & ".db"
+        Dim srcfile As String = My.Application.Info.DirectoryPath & "\DATA\" & CompanyManagementForm._selectedCompanyCode & ".db"
         Dim constrs As String = BillingData.GetSettingValue(srcfile)
         Dim srcconnection As New SqlCeConnection(constrs)
         If Not File.Exists(srcfile) Then
@@ -35,7 +35,7 @@ Public Class DataBackupForm
         ' SHOP-BACKUP plus the day, month abbreviation and year, with a .db extension. MMM follows
         ' the current culture.
         Dim bkpdate As String = Format(Now(), "dd-MMM-yyyy")
-        Dim bkpfile As String = MainForm4.DatabaseName & "-BACKUP" & (bkpdate).Replace("-", "")
+        Dim bkpfile As String = CompanyManagementForm._selectedCompanyCode & "-BACKUP" & (bkpdate).Replace("-", "")
         Dim bkpf As String = bkppath & "\" & bkpfile.ToUpper & ".db"
         Me.Cursor = Cursors.WaitCursor
         ' A second backup on the same day replaces the first. File.Copy without overwrite would
@@ -64,7 +64,7 @@ Public Class DataBackupForm
     End Sub
     Private Sub frmrestoretool_keydown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
-            MainForm4.Focus()
+            CompanyManagementForm.Focus()
             Me.Close()
             e.Handled = True
         End If

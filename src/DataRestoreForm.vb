@@ -5,13 +5,13 @@ Public Class DataRestoreForm
     Dim io As Boolean = False
     Private Sub frmbackup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
-        Me.Text = MainForm4.AppTitle & " - Data Restore Tool"
+        Me.Text = CompanyManagementForm._selectedCompanyName & " - Data Restore Tool"
     End Sub
 
     Private Sub frmbackup_KD(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview on the form lets Escape reach here even when a child control has focus.
         If e.KeyCode = Keys.Escape Then
-            MainForm4.Focus()
+            CompanyManagementForm.Focus()
             Close()
             e.Handled = True
         End If
@@ -47,7 +47,7 @@ Public Class DataRestoreForm
 
         Dim sourceFile As String
         ' For DatabaseName "shop" this is the app folder plus "\DATA\shop.db".
-        sourceFile = My.Application.Info.DirectoryPath() & "\" & "DATA\" & MainForm4.DatabaseName & ".db"
+        sourceFile = My.Application.Info.DirectoryPath() & "\" & "DATA\" & CompanyManagementForm._selectedCompanyCode & ".db"
         ' Plain string equality: only a path written exactly like the live path is refused.
         If sourceFile = p Then
             Me.Cursor = System.Windows.Forms.Cursors.Default

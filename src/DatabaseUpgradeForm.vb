@@ -243,9 +243,9 @@ Partial Public Class DatabaseUpgradeForm
     End Sub
 
     Private Sub OnCompanyLinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
-        If AppContext.AppContext.frmselectDB.Visible = False Then
-            AppContext.AppContext.frmselectDB.DoNotUseHere = _cachedMessage
-            AppContext.AppContext.frmselectDB.Show(Me)
+        If My.Forms.frmselectDB.Visible = False Then
+            My.Forms.frmselectDB.DoNotUseHere = _cachedMessage
+            My.Forms.frmselectDB.Show(Me)
         End If
     End Sub
 
@@ -335,8 +335,8 @@ Partial Public Class DatabaseUpgradeForm
         UpgradeDatabase()
     End Sub
     Private Sub OnManageLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
-        If AppContext.AppContext.MainForm4.Visible = False Then
-            Call AppContext.AppContext.MainForm4.Show()
+        If My.Forms.CompanyManagementForm.Visible = False Then
+            Call My.Forms.CompanyManagementForm.Show()
             _isLoaded = True
             Me.Close()
         End If

@@ -463,7 +463,7 @@ Partial Public Class DebitNoteForm
                     If CInt(reader("Expr1").ToString) > 1 Then
                         _pendingClientName = Trim(ClientCombo.Text)
                         _isSaved = True
-                        ClientSearchForm.Show(Me)
+                        SelectCustomerForm.Show(Me)
                         reader.Close()
                         _connection.Close()
                         Return

@@ -316,7 +316,7 @@ Partial Public Class DebitNoteForm
                 ' Focus goes back to the search form only when this form's owner is named
                 ' "frmsearchdebitnote".
                 If Me.Owner.Name = "frmsearchdebitnote" Then
-                    AppContext.AppContext.SearchDebitNoteForm.Focus()
+                    My.Forms.SearchDebitNoteForm.Focus()
                 End If
             End If
             Me.Close()

@@ -1792,12 +1792,12 @@ Step10:
         ' The preview opens only when this form has an owner and no preview is already visible.
         ' The preview's owner is picked by the owner form's name; any other owner gets no preview.
         If Not Me.Owner Is Nothing Then
-            If AppContext.AppContext.PrintPreviewState.Visible = False Then
+            If My.Forms.PrintPreviewForm2.Visible = False Then
                 Select Case Me.Owner.Name
                     Case "frmsearchdebitnote"
-                        AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.DebitNoteSearch)
+                        My.Forms.PrintPreviewForm2.Show(My.Forms.SearchDebitNoteForm)
                     Case "frmdashboard"
-                        AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.SessionState)
+                        My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
 
                 End Select
 

@@ -554,16 +554,16 @@ Partial Public Class DebitNoteForm
         If Me.Owner IsNot Nothing Then
             If Me.Owner.Name = "frmsearchdebitnote" Then
                 If _isEditMode And _isClientMode Then
-                    AppContext.AppContext.MainForm.popupNotify("Debit note '" & _productNameValue & "' added and updated successfully!!")
-                    AppContext.AppContext.MainForm.RefreshDebitNotes()
+                    My.Forms.SearchDebitNoteForm.ShowMessage("Debit note '" & _productNameValue & "' added and updated successfully!!")
+                    My.Forms.SearchDebitNoteForm.FocusSearchBox()
                 End If
                 If Not _isEditMode And _isClientMode Then
-                    AppContext.AppContext.MainForm.popupNotify("Debit note '" & _productNameValue & "' added successfully!!")
-                    AppContext.AppContext.MainForm.RefreshDebitNotes()
+                    My.Forms.SearchDebitNoteForm.ShowMessage("Debit note '" & _productNameValue & "' added successfully!!")
+                    My.Forms.SearchDebitNoteForm.FocusSearchBox()
                 End If
                 If _isEditMode And Not _isClientMode Then
-                    AppContext.AppContext.MainForm.popupNotify("Debit note '" & _productNameValue & "' updated successfully!!")
-                    AppContext.AppContext.MainForm.RefreshDebitNotes()
+                    My.Forms.SearchDebitNoteForm.ShowMessage("Debit note '" & _productNameValue & "' updated successfully!!")
+                    My.Forms.SearchDebitNoteForm.FocusSearchBox()
                 End If
             End If
         End If

@@ -926,13 +926,13 @@ Partial Public Class DeliveryNoteForm
         If Me.Owner IsNot Nothing Then
             ' The preview opens only for the two owner names listed. Any other owner just closes
             ' the form. Select Case compares the names case-sensitively.
-            If PrintPreviewState.Visible = False Then
+            If PrintPreviewForm2.Visible = False Then
                 Dim ownerName As String = Me.Owner.Name
                 Select Case ownerName
                     Case "frmsearchdeliverychallan"
-                        PrintPreviewState.Show(MainForm6)
+                        PrintPreviewForm2.Show(DeliveryNoteSearchForm)
                     Case "frmdashboard"
-                        PrintPreviewState.Show(SessionState)
+                        PrintPreviewForm2.Show(SessionState)
                 End Select
             End If
         End If

@@ -182,7 +182,7 @@ Partial Public Class DeliveryNoteForm
 
                         SearchName = Trim(ClientComboBox.Text)
                         SearchAddClient = True
-                        AppContext.AppContext.ClientSearchForm.Show(Me)
+                        My.Forms.SelectCustomerForm.Show(Me)
 
                         rslt.Close()
                         DbConnection.Close()

@@ -87,12 +87,12 @@ Partial Public Class DeliveryNoteForm
             ' A status message appears only when exactly one of bnew_v and bmod_v is true. Both
             ' true or both false shows nothing.
             If Not bmod_v And bnew_v Then
-                AppContext.AppContext.MainForm6.ShowStatusMessage("Delivery Note No. '" & sdocid & "' added successfully!!")
-                AppContext.AppContext.MainForm6.RefreshList()
+                My.Forms.DeliveryNoteSearchForm.ShowStatusMessage("Delivery Note No. '" & sdocid & "' added successfully!!")
+                My.Forms.DeliveryNoteSearchForm.FocusSearch()
             End If
             If bmod_v And Not bnew_v Then
-                AppContext.AppContext.MainForm6.ShowStatusMessage("Delivery Note No. '" & sdocid & "' updated successfully!!")
-                AppContext.AppContext.MainForm6.RefreshList()
+                My.Forms.DeliveryNoteSearchForm.ShowStatusMessage("Delivery Note No. '" & sdocid & "' updated successfully!!")
+                My.Forms.DeliveryNoteSearchForm.FocusSearch()
             End If
         End If
         ' The flag is set before ReleaseResources, so it is already true while controls and tables
@@ -113,7 +113,7 @@ Partial Public Class DeliveryNoteForm
     Private Sub OnFormKeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             If Owner IsNot Nothing AndAlso Owner.Name = "frmsearchdeliverychallan" Then
-                AppContext.AppContext.MainForm6.Focus()
+                My.Forms.DeliveryNoteSearchForm.Focus()
             End If
             Close()
             e.Handled = True
@@ -172,8 +172,8 @@ Partial Public Class DeliveryNoteForm
     End Sub
 
     Private Sub OnOpenItemsClick(sender As Object, e As EventArgs) Handles ItemsButton.Click
-        If Not AppContext.AppContext.ActionMenuForm.Visible Then
-            AppContext.AppContext.ActionMenuForm.Show(Me)
+        If Not My.Forms.EditDeliveryChallanParticularsForm.Visible Then
+            My.Forms.EditDeliveryChallanParticularsForm.Show(Me)
         End If
     End Sub
 
@@ -190,8 +190,8 @@ Partial Public Class DeliveryNoteForm
     Private Sub OnCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles FirstGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
             _rowCount = e.RowIndex
-            If Not AppContext.AppContext.ActionMenuForm.Visible Then
-                AppContext.AppContext.ActionMenuForm.Show(Me)
+            If Not My.Forms.EditDeliveryChallanParticularsForm.Visible Then
+                My.Forms.EditDeliveryChallanParticularsForm.Show(Me)
             End If
         End If
     End Sub
@@ -304,8 +304,8 @@ Partial Public Class DeliveryNoteForm
                 Return
             End If
             _rowCount = FirstGrid.CurrentCell.RowIndex
-            If Not AppContext.AppContext.ActionMenuForm.Visible Then
-                AppContext.AppContext.ActionMenuForm.Show(Me)
+            If Not My.Forms.EditDeliveryChallanParticularsForm.Visible Then
+                My.Forms.EditDeliveryChallanParticularsForm.Show(Me)
             End If
             e.Handled = True
         ElseIf e.KeyCode = Keys.Delete Then

@@ -31,7 +31,7 @@ Partial Public Class DeliveryNoteForm
                     _showSerialSelection = True
                     ' Hands the ambiguous prefix, kept in _serialSearchText, to the dialog. This
                     ' method stops here and fills nothing itself.
-                    AppContext.AppContext.DuplicateSerialDialog.Show(Me)
+                    My.Forms.SelectItemForm.Show(Me)
                     reader.Close()
                     _connection.Close()
                     AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged

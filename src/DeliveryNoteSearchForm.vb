@@ -221,12 +221,12 @@ Public Class DeliveryNoteSearchForm
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        If DeliveryNoteBuilder.Visible = False Then
+        If DeliveryNoteForm.Visible = False Then
             SessionState.OpenedFrom = "Delivery Note Search"
             ' Clears the Id left over from an earlier row click before the builder opens for a new
             ' note.
             stringExportID = String.Empty
-            DeliveryNoteBuilder.Show(Me)
+            DeliveryNoteForm.Show(Me)
         End If
     End Sub
 
@@ -251,20 +251,20 @@ Public Class DeliveryNoteSearchForm
     End Sub
 
     Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
-        If DeliveryNoteBuilder.Visible = False Then
+        If DeliveryNoteForm.Visible = False Then
             SessionState.DocumentNumber = stringExportID
             SessionState.OpenedFrom = "Delivery Note Search"
-            DeliveryNoteBuilder.Show(Me)
+            DeliveryNoteForm.Show(Me)
         End If
     End Sub
 
     Private Sub DeliveryGrid_KeyDown(sender As Object, e As KeyEventArgs) Handles DeliveryGrid.KeyDown
         If e.KeyCode = Keys.Enter AndAlso DeliveryGrid.CurrentCell.RowIndex >= 0 Then
-            If DeliveryNoteBuilder.Visible = False Then
+            If DeliveryNoteForm.Visible = False Then
                 stringExportID = DeliveryGrid.Rows(DeliveryGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                 SessionState.OpenedFrom = "Delivery Note Search"
                 SessionState.DocumentNumber = stringExportID
-                DeliveryNoteBuilder.Show(Me)
+                DeliveryNoteForm.Show(Me)
             End If
             e.Handled = True
         End If
@@ -389,11 +389,11 @@ Public Class DeliveryNoteSearchForm
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DeliveryGrid.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If DeliveryGrid.CurrentCell.RowIndex >= 0 Then
-                If DeliveryNoteBuilder.Visible = False Then
+                If DeliveryNoteForm.Visible = False Then
                     stringExportID = DeliveryGrid.Rows(DeliveryGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     SessionState.OpenedFrom = "Delivery Note Search"
                     SessionState.DocumentNumber = stringExportID
-                    DeliveryNoteBuilder.Show(Me)
+                    DeliveryNoteForm.Show(Me)
                 End If
             End If
         End If
@@ -478,8 +478,8 @@ Public Class DeliveryNoteSearchForm
         SessionState.DocumentType = "DELIVERY NOTE"
         SessionState.DocumentNumber = stringExportID
         Me.Cursor = Cursors.WaitCursor
-        If PrintPreviewState.Visible = False Then
-            PrintPreviewState.Show(Me)
+        If PrintPreviewForm2.Visible = False Then
+            PrintPreviewForm2.Show(Me)
         End If
         Me.Cursor = Cursors.Default
     End Sub

@@ -15,8 +15,8 @@ Public Class DepartmentEditForm
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
         ' Without a selected id there is nothing to edit, so the form closes.
-        If AppContext.AppContext.MainForm2.SelectedId <> String.Empty Then
-            LoadDepartment(AppContext.AppContext.MainForm2.SelectedId)
+        If My.Forms.DepartmentMasterForm._selectedId <> String.Empty Then
+            LoadDepartment(My.Forms.DepartmentMasterForm._selectedId)
         Else
             Me.Close()
         End If
@@ -64,7 +64,7 @@ Public Class DepartmentEditForm
 
     Private Sub DepartmentEditForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
-            AppContext.AppContext.MainForm2.Focus()
+            My.Forms.DepartmentMasterForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -125,7 +125,7 @@ Public Class DepartmentEditForm
                     .Parameters.AddWithValue("@DepartmentName", departmentName)
                     .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
-                    .Parameters.AddWithValue("@Id", AppContext.AppContext.MainForm2.SelectedId)
+                    .Parameters.AddWithValue("@Id", My.Forms.DepartmentMasterForm._selectedId)
                 End With
                 Try
                     cmd.ExecuteNonQuery()
@@ -136,14 +136,14 @@ Public Class DepartmentEditForm
                     ' Messages and the log quote the name as it was loaded, not the new one.
                     MessageBox.Show(String.Format("Department Name '{0}' Updated Successfully!!", oldDepartmentName), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     DatabaseLogging.LogEvent(String.Format("Department name '{0}' updated successfully", oldDepartmentName), "User", "Department Master Edit Save")
-                    AppContext.AppContext.MainForm2.RefreshList()
-                    AppContext.AppContext.MainForm2.Focus()
+                    My.Forms.DepartmentMasterForm.LoadDepartments()
+                    My.Forms.DepartmentMasterForm.Focus()
                     ' Reset the baseline to the saved text before closing, so the Closing handler
                     ' finds no difference and does not ask about discarding changes.
                     CaptureInitialData()
                     ' Clear the selection after a successful save. The next edit then needs a
                     ' fresh selection, or Load closes the form.
-                    AppContext.AppContext.MainForm2.SelectedId = String.Empty
+                    My.Forms.DepartmentMasterForm._selectedId = String.Empty
                     Me.Close()
 
                 Catch ex As Exception
@@ -176,7 +176,7 @@ Public Class DepartmentEditForm
         query = "select DepartmentName from DepartmentMaster where DepartmentName = @DepartmentName and Deleted = 0 and Not Id = @Id"
         Dim cmd As New SqlCeCommand(query, connection)
         cmd.Parameters.AddWithValue("DepartmentName", name)
-        cmd.Parameters.AddWithValue("Id", AppContext.AppContext.MainForm2.SelectedId)
+        cmd.Parameters.AddWithValue("Id", My.Forms.DepartmentMasterForm._selectedId)
         Dim reader As SqlCeDataReader = cmd.ExecuteReader
         If reader.Read Then
             reader.Close()
@@ -208,7 +208,7 @@ Public Class DepartmentEditForm
                 Exit Sub
             End If
         Else
-            AppContext.AppContext.MainForm2.Focus()
+            My.Forms.DepartmentMasterForm.Focus()
         End If
         currentData = Nothing
         initialData = Nothing

@@ -249,22 +249,22 @@ Public Class DepartmentMasterForm
         End If
         ' Only one edit window is shown at a time. If it is already visible, the click does
         ' nothing.
-        If frmquickdepartmentmasterupdate.Visible = False Then
-            frmquickdepartmentmasterupdate.Show(Me)
+        If DepartmentEditForm.Visible = False Then
+            DepartmentEditForm.Show(Me)
         End If
     End Sub
 
     Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles DepartmentGrid.KeyDown
         '--- Enter Pressed ----'
         If (e.KeyCode = Keys.Enter) AndAlso DepartmentGrid.CurrentCell.RowIndex >= 0 Then
-            If frmquickdepartmentmasterupdate.Visible = False Then
+            If DepartmentEditForm.Visible = False Then
                 '--- Check User Grants Permission ----'
                 Dim IsPermitted = UserRights.IsAllowed("department_master", "Update")
                 If IsPermitted = False Then
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Else
                     _selectedId = Me.DepartmentGrid.Rows(Me.DepartmentGrid.CurrentCell.RowIndex).Cells(2).Value.ToString
-                    frmquickdepartmentmasterupdate.Show(Me)
+                    DepartmentEditForm.Show(Me)
                 End If
             End If
             e.Handled = True
@@ -351,7 +351,7 @@ Public Class DepartmentMasterForm
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DepartmentGrid.CellDoubleClick
         '--- On Cell Double Click ----'
         If DepartmentGrid.CurrentCell.RowIndex >= 0 Then
-            If frmquickdepartmentmasterupdate.Visible = False Then
+            If DepartmentEditForm.Visible = False Then
                 '--- Check User Grants Permission ----'
                 Dim IsPermitted = UserRights.IsAllowed("department_master", "Update")
                 If IsPermitted = False Then
@@ -359,7 +359,7 @@ Public Class DepartmentMasterForm
                     Exit Sub
                 End If
                 _selectedId = Me.DepartmentGrid.Rows(Me.DepartmentGrid.CurrentCell.RowIndex).Cells(2).Value.ToString
-                frmquickdepartmentmasterupdate.Show(Me)
+                DepartmentEditForm.Show(Me)
             End If
         End If
     End Sub

@@ -213,20 +213,20 @@ Public Class DesignationMasterForm
         End If
         ' A single shared edit form is used. It is shown with this form as owner only when not
         ' already visible.
-        If AppContext.AppContext.DesignationEditForm.Visible = False Then
-            AppContext.AppContext.DesignationEditForm.Show(Me)
+        If My.Forms.EditDesignationForm.Visible = False Then
+            My.Forms.EditDesignationForm.Show(Me)
         End If
     End Sub
     Private Sub DesignationGrid_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DesignationGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Handling Enter stops the grid from moving to the next row.
             If DesignationGrid.CurrentCell.RowIndex >= 0 Then
-                If AppContext.AppContext.DesignationEditForm.Visible = False Then
+                If My.Forms.EditDesignationForm.Visible = False Then
                     If UserRights.IsAllowed("designation_master", "Update") = False Then
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Else
                         _selectedDesignationId = DesignationGrid.Rows(DesignationGrid.CurrentCell.RowIndex).Cells(2).Value.ToString
-                        AppContext.AppContext.DesignationEditForm.Show(Me)
+                        My.Forms.EditDesignationForm.Show(Me)
                     End If
                 End If
                 e.Handled = True
@@ -304,13 +304,13 @@ Public Class DesignationMasterForm
     End Sub
     Private Sub DesignationGrid_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DesignationGrid.CellDoubleClick
         If DesignationGrid.CurrentCell.RowIndex >= 0 Then
-            If AppContext.AppContext.DesignationEditForm.Visible = False Then
+            If My.Forms.EditDesignationForm.Visible = False Then
                 If UserRights.IsAllowed("designation_master", "Update") = False Then
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
                 _selectedDesignationId = DesignationGrid.Rows(DesignationGrid.CurrentCell.RowIndex).Cells(2).Value.ToString
-                AppContext.AppContext.DesignationEditForm.Show(Me)
+                My.Forms.EditDesignationForm.Show(Me)
             End If
         End If
     End Sub

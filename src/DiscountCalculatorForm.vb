@@ -27,42 +27,42 @@ Public Class DiscountCalculatorForm
         Select Case form
             Case "Invoice"
                 ' The raw trimmed text is passed as is and may be empty.
-                InvoiceBuilder.discountamount(Trim(AmountBox.Text))
+                InvoiceForm2.UpdateDiscountPercent(Trim(AmountBox.Text))
             Case "Invoice Particular Edit"
-                InvoiceParticularEditBuilder.discountamount(Trim(AmountBox.Text))
+                InvoiceParticularsEditForm.SupplyDiscountFromCalc(Trim(AmountBox.Text))
 
             Case "One Click Sale"
-                OneClickSaleBuilder.discountamount(Trim(AmountBox.Text))
+                SaleInvoiceForm.ComputeDiscountPercent(Trim(AmountBox.Text))
 
             Case "Quotation"
-                QuotationBuilder.discountamount(Trim(AmountBox.Text))
+                QuotationForm.UpdateDiscountPercent(Trim(AmountBox.Text))
 
             Case "Quotation Particular Edit"
-                QuotationParticularEditBuilder.discountamount(Trim(AmountBox.Text))
+                QuotationParticularsEditForm.ApplyDiscountFromSalePrice(Trim(AmountBox.Text))
 
             Case "Proforma Invoice"
-                ProformaInvoiceBuilder.discountamount(Trim(AmountBox.Text))
+                ProformaInvoiceForm.UpdateDiscountPercent(Trim(AmountBox.Text))
 
             Case "Proforma Invoice Particular Edit"
-                ItemsPanel.discountamount(Trim(AmountBox.Text))
+                ProformaParticularForm.UpdateDiscountFromSalePrice(Trim(AmountBox.Text))
 
             Case "Delivery Note"
-                DeliveryNoteBuilder.discountamount(Trim(AmountBox.Text))
+                DeliveryNoteForm.UpdateDiscountPercent(Trim(AmountBox.Text))
 
             Case "Delivery Note Particular Edit"
-                ActionMenuForm.discountamount(Trim(AmountBox.Text))
+                EditDeliveryChallanParticularsForm.ApplyDiscountFromAmount(Trim(AmountBox.Text))
 
             Case "Sale Return"
-                SaleReturnDiscounts.discountamount(Trim(AmountBox.Text))
+                SaleReturnForm.UpdateDiscountPercent(Trim(AmountBox.Text))
 
             Case "Sale Return Particular Edit"
-                SaleReturnParticularEditor.discountamount(Trim(AmountBox.Text))
+                SaleReturnParticularsForm.ComputeDiscountFromAmount(Trim(AmountBox.Text))
 
             Case "Sale Order"
-                SaleOrderBuilder.discountamount(Trim(AmountBox.Text))
+                SaleOrderForm.CalculateDiscountPercent(Trim(AmountBox.Text))
 
             Case "Sale Order Particular Edit"
-                SaleOrderParticularEditBuilder.discountamount(Trim(AmountBox.Text))
+                EditSaleOrderParticularsForm.UpdateDiscountFromSalePrice(Trim(AmountBox.Text))
         End Select
         Me.Close()
     End Sub

@@ -299,9 +299,9 @@ Public Class DiscountSchemeSearchForm
     Private Sub DetailsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailsMenuItem.Click
         ' Only one details form is open at a time. The scheme Id is passed to it through
         ' SessionState.DocumentNumber.
-        If DiscountSchemeDetailsForm.Visible = False Then
+        If AddDiscountSchemeForm.Visible = False Then
             SessionState.DocumentNumber = _selectedId
-            DiscountSchemeDetailsForm.Show(Me)
+            AddDiscountSchemeForm.Show(Me)
         End If
     End Sub
 
@@ -312,9 +312,9 @@ Public Class DiscountSchemeSearchForm
             Exit Sub
         End If
 
-        If DiscountSchemeDetailsForm.Visible = False Then
+        If AddDiscountSchemeForm.Visible = False Then
             _selectedId = String.Empty
-            DiscountSchemeDetailsForm.Show(Me)
+            AddDiscountSchemeForm.Show(Me)
         End If
     End Sub
     Private Sub DataGrid_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles DataGrid.CellFormatting
@@ -349,10 +349,10 @@ Public Class DiscountSchemeSearchForm
     Private Sub DataGrid_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGrid.CellDoubleClick
         If Not e.ColumnIndex = 0 Then
             If Not DataGrid.CurrentCell.RowIndex < 0 Then
-                If DiscountSchemeDetailsForm.Visible = False Then
+                If AddDiscountSchemeForm.Visible = False Then
                     _selectedId = DataGrid.Rows(DataGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
                     SessionState.DocumentNumber = _selectedId
-                    DiscountSchemeDetailsForm.Show(Me)
+                    AddDiscountSchemeForm.Show(Me)
                 End If
             End If
         End If
@@ -363,10 +363,10 @@ Public Class DiscountSchemeSearchForm
         'Show Edit Form
         If e.KeyCode = Keys.Enter Then
             If DataGrid.CurrentCell.RowIndex >= 0 Then
-                If DiscountSchemeDetailsForm.Visible = False Then
+                If AddDiscountSchemeForm.Visible = False Then
                     _selectedId = DataGrid.Rows(DataGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
                     SessionState.DocumentNumber = _selectedId
-                    DiscountSchemeDetailsForm.Show(Me)
+                    AddDiscountSchemeForm.Show(Me)
                 End If
                 e.Handled = True
             End If

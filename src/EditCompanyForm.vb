@@ -11,8 +11,8 @@ Public Class EditCompanyForm
     Private Sub frmeditbranch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         ' With no company selected there is nothing to edit, so the form closes without querying.
-        If MainForm4.SelectedCompanyId <> String.Empty Then
-            bindbranchdetails(MainForm4.SelectedCompanyId)
+        If CompanyManagementForm._selectedRowKey <> String.Empty Then
+            bindbranchdetails(CompanyManagementForm._selectedRowKey)
         Else
             Me.Close()
         End If
@@ -42,7 +42,7 @@ Public Class EditCompanyForm
     End Sub
     Private Sub frmeditbranch_keydown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
-            MainForm4.Focus()
+            CompanyManagementForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -85,7 +85,7 @@ Public Class EditCompanyForm
                 cmd.CommandText = updtquery
                 With cmd
                     .Parameters.AddWithValue("@Name", cname)
-                    .Parameters.AddWithValue("@Id", MainForm4.SelectedCompanyId)
+                    .Parameters.AddWithValue("@Id", CompanyManagementForm._selectedRowKey)
                 End With
                 '*******Try to Commit when query success then commit otherwise Rollback************
                 Try
@@ -95,11 +95,11 @@ Public Class EditCompanyForm
                     conn.Close()
                     MessageBox.Show(String.Format("Company Name Updated Successfully!!", String.Empty), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     DatabaseLogging.LogEvent(String.Format("Company name updated successfully", String.Empty), "User", "MC Edit Save")
-                    MainForm4.RefreshCompanies()
-                    MainForm4.Focus()
+                    CompanyManagementForm.ReloadCompanies()
+                    CompanyManagementForm.Focus()
                     ' Clearing the selection means Load closes this form until a company is
                     ' selected again.
-                    MainForm4.SelectedCompanyId = String.Empty
+                    CompanyManagementForm._selectedRowKey = String.Empty
                     Me.Close()
                 Catch ex As Exception
                     '******RollBack************
@@ -129,7 +129,7 @@ Public Class EditCompanyForm
         Dim branch_query As String = "Select CompanyName from MultiCompanies where CompanyName = @Name and Deleted = 0 and Not Id = @Id"
         Dim cmd As SqlCeCommand = New SqlCeCommand(branch_query, con)
         cmd.Parameters.AddWithValue("Name", cname)
-        cmd.Parameters.AddWithValue("Id", MainForm4.SelectedCompanyId)
+        cmd.Parameters.AddWithValue("Id", CompanyManagementForm._selectedRowKey)
         Dim dr As SqlCeDataReader = cmd.ExecuteReader
         If dr.Read Then
             dr.Close()

@@ -41,7 +41,7 @@ Public Class EditDeliveryChallanParticularsForm
     loadcess()
 
     ' Non GST and Bill of Supply disable both rate boxes and clear the cess.
-    If DeliveryNoteBuilder.BillingType = "Non GST" OrElse DeliveryNoteBuilder.BillingType = "Bill of Supply" Then
+    If DeliveryNoteForm._gstMode = "Non GST" OrElse DeliveryNoteForm._gstMode = "Bill of Supply" Then
       CessComboBox.Enabled = False
       CessComboBox.TabStop = False
       CessComboBox.Text = ""
@@ -50,7 +50,7 @@ Public Class EditDeliveryChallanParticularsForm
     End If
 
     ' For GST, each box is enabled by its own session flag. Any other billing type disables both.
-    If DeliveryNoteBuilder.BillingType = "GST" Then
+    If DeliveryNoteForm._gstMode = "GST" Then
       If SessionState.ItemTaxEnabled = True Then
         TaxComboBox.Enabled = True
         TaxComboBox.TabStop = True
@@ -104,27 +104,27 @@ Public Class EditDeliveryChallanParticularsForm
   Private Sub populateitemdetail()
     ' Every field is read from the row at SelectedRowIndex. olditemid is kept for the product and
     ' tax lookups made on save.
-    olditemid = DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("ItemId").ToString()
-    ProductNameLabel.Text = DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("ItemName").ToString()
-    QtyTextBox.Text = DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("UIQty").ToString()
-    SalePriceTextBox.Text = DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("SalePrice").ToString()
-    TotalPriceTextBox.Text = DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("Totalprice").ToString()
-    DiscountTextBox.Text = DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("DiscountPercent").ToString()
-    DescriptionTextBox.Text = DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("Description").ToString()
+    olditemid = DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("ItemId").ToString()
+    ProductNameLabel.Text = DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("ItemName").ToString()
+    QtyTextBox.Text = DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("UIQty").ToString()
+    SalePriceTextBox.Text = DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("SalePrice").ToString()
+    TotalPriceTextBox.Text = DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("Totalprice").ToString()
+    DiscountTextBox.Text = DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("DiscountPercent").ToString()
+    DescriptionTextBox.Text = DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("Description").ToString()
     ' The handler is detached so that loading the saved unit does not run the price memo logic.
     RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
-    UomComboBox.Text = DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("UIUoM").ToString()
+    UomComboBox.Text = DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("UIUoM").ToString()
     unitedited = False
     AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
-    MrpTextBox.Text = DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("MRP").ToString()
+    MrpTextBox.Text = DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("MRP").ToString()
     If Val(MrpTextBox.Text) = 0 Then
       MrpTextBox.Text = ""
     End If
 
     ' Tax and cess are loaded only for GST, matching the boxes being enabled only then.
-    If DeliveryNoteBuilder.BillingType = "GST" Then
-      CessComboBox.Text = DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("CessRate").ToString()
-      TaxComboBox.Text = DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("IgstRate").ToString()
+    If DeliveryNoteForm._gstMode = "GST" Then
+      CessComboBox.Text = DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("CessRate").ToString()
+      TaxComboBox.Text = DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("IgstRate").ToString()
     End If
 
   End Sub
@@ -253,30 +253,30 @@ Public Class EditDeliveryChallanParticularsForm
 
       ' Qty and UoM receive the converted base values, while UIQty and UIUoM further down keep
       ' what the user typed. Both pairs must be written together.
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("UoM") = _newprodunit
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("Qty") = _newprodqty
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("SalePrice") = _newprodrate
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("TotalPrice") = _newamount
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("CgstRate") = _cgstrate
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("sgstRate") = _sgstrate
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("IgstRate") = _igstrate
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("DiscountPercent") = _newproddisc
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("Description") = _newprodupdatedescription
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("UoM") = _newprodunit
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("Qty") = _newprodqty
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("SalePrice") = _newprodrate
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("TotalPrice") = _newamount
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("CgstRate") = _cgstrate
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("sgstRate") = _sgstrate
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("IgstRate") = _igstrate
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("DiscountPercent") = _newproddisc
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("Description") = _newprodupdatedescription
 
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("ItemNameDescription") = _newproddescription
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("ItemNameDescription") = _newproddescription
       ' A blank or zero MRP is stored as "0". Loading the row turns 0 back into an empty box.
       If Val(_newmrp) > 0 Then
-        DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("MRP") = Val(_newmrp)
+        DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("MRP") = Val(_newmrp)
       Else
-        DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("MRP") = "0"
+        DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("MRP") = "0"
       End If
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("CessRate") = _newcess
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("UIUoM") = _uiunit
-      DeliveryNoteBuilder.ItemsTable.Rows(DeliveryNoteBuilder.SelectedRowIndex)("UIQty") = _uiqty
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("CessRate") = _newcess
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("UIUoM") = _uiunit
+      DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("UIQty") = _uiqty
 
       ' Totals are refreshed only after every column of the row has been written.
-      DeliveryNoteBuilder.ShowGrandTotal()
-      DeliveryNoteBuilder.Focus()
+      DeliveryNoteForm.RefreshGrid()
+      DeliveryNoteForm.Focus()
       Me.Close()
 
 
@@ -429,7 +429,7 @@ Public Class EditDeliveryChallanParticularsForm
   ''' </summary>
   Private Sub EditDeliveryChallanParticularsForm_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
     If e.KeyCode = Keys.Escape Then
-      DeliveryNoteBuilder.Focus()
+      DeliveryNoteForm.Focus()
       Me.Close()
       e.Handled = True
     End If
@@ -437,7 +437,7 @@ Public Class EditDeliveryChallanParticularsForm
 
   Private Sub SalePriceCalcButton_Click(sender As System.Object, e As System.EventArgs) Handles SalePriceCalcButton.Click
     ' The calculator opens only when the note's bill detail selection is at index 1.
-    If ProductNameLabel.Text <> "" And DeliveryNoteBuilder.BillDetailComboBox.SelectedIndex = 1 Then
+    If ProductNameLabel.Text <> "" And DeliveryNoteForm.TypeComboBox.SelectedIndex = 1 Then
       SalePriceTextBox.Focus()
       If Val(SalePriceTextBox.Text) >= 0 Then
         SessionState.DocumentType = ProductNameLabel.Text

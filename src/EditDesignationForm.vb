@@ -21,8 +21,8 @@ Public Class EditDesignationForm
     Private Sub frmeditdesiggination_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
-        If frmDesiggination.selectedID <> String.Empty Then
-            GetCurrentName(frmDesiggination.selectedID)
+        If DesignationMasterForm._selectedDesignationId <> String.Empty Then
+            GetCurrentName(DesignationMasterForm._selectedDesignationId)
         Else
             Me.Close()
         End If
@@ -62,7 +62,7 @@ Public Class EditDesignationForm
     ''' </summary>
     Private Sub frmeditsupplier_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            frmDesiggination.Focus()
+            DesignationMasterForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -133,7 +133,7 @@ Public Class EditDesignationForm
                     .Parameters.AddWithValue("@DesignationName", name)
                     .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
-                    .Parameters.AddWithValue("@Id", frmDesiggination.selectedID)
+                    .Parameters.AddWithValue("@Id", DesignationMasterForm._selectedDesignationId)
 
                 End With
 
@@ -145,14 +145,14 @@ Public Class EditDesignationForm
                     conn.Close()
                     MessageBox.Show("Designation Name " & "'" & oldNAME & "'" & " Updated Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     DatabaseLogging.LogEvent("Designation name " & "'" & oldNAME & "'" & " updated successfully", "User", "Designation Master Edit Save")
-                    frmDesiggination.RefreshData()
-                    frmDesiggination.Focus()
+                    DesignationMasterForm.ReloadDesignations()
+                    DesignationMasterForm.Focus()
                     ' Resetting the snapshot to the saved text keeps the closing handler from
                     ' asking about discarding changes that were just saved.
                     SetPreviousData()
                     ' Clearing the shared Id means a later open of this form without a new
                     ' selection closes at load.
-                    frmDesiggination.selectedID = String.Empty
+                    DesignationMasterForm._selectedDesignationId = String.Empty
 
                     Me.Close()
                 Catch ex As Exception
@@ -184,7 +184,7 @@ Public Class EditDesignationForm
         Dim str As String = "select DesignationName from DesignationMaster where DesignationName = @DesignationName and Deleted = 0 and Not Id = @Id"
         Dim cmd As New SqlCeCommand(str, con)
         cmd.Parameters.AddWithValue("DesignationName", desiggname)
-        cmd.Parameters.AddWithValue("Id", frmDesiggination.selectedID)
+        cmd.Parameters.AddWithValue("Id", DesignationMasterForm._selectedDesignationId)
         Dim reader As SqlCeDataReader = cmd.ExecuteReader()
         If reader.Read Then
             reader.Close()
@@ -217,7 +217,7 @@ Public Class EditDesignationForm
                 Exit Sub
             End If
         Else
-            frmDesiggination.Focus()
+            DesignationMasterForm.Focus()
         End If
 
         str2 = Nothing

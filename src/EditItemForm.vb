@@ -25,12 +25,12 @@ Public Class EditItemForm
     ''' Loads the selected cart row. The rate is shown from OrgSalePrice rather than SalePrice.
     ''' </summary>
     Private Sub PCB()
-        strdtlitemid = AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("ItemId").ToString()
-        strdtlitemname = AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("ItemName").ToString()
-        Text = AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("ItemName").ToString()
-        QtyTextBox.Text = AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("Qty").ToString()
-        RateTextBox.Text = AppUtilities.FormatAmount(Val(AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("OrgSalePrice").ToString()))
-        MrpTextBox.Text = AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("MRP").ToString()
+        strdtlitemid = My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("ItemId").ToString()
+        strdtlitemname = My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("ItemName").ToString()
+        Text = My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("ItemName").ToString()
+        QtyTextBox.Text = My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("Qty").ToString()
+        RateTextBox.Text = AppUtilities.FormatAmount(Val(My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("OrgSalePrice").ToString()))
+        MrpTextBox.Text = My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("MRP").ToString()
         RetailerQty = Val(QtyTextBox.Text)
 
         ' An MRP of "0" is shown blank. If it is left blank, Update saves an empty MRP.
@@ -215,7 +215,7 @@ Public Class EditItemForm
             If strrate <> String.Empty Then
                 ' For these bill types the rate is stored as entered; only the tax rates may
                 ' change.
-                If AppContext.AppContext.GridContext.BillType = "Non GST" OrElse AppContext.AppContext.GridContext.BillType = "Bill of Supply" Then
+                If My.Forms.BillingForm2.BillType = "Non GST" OrElse My.Forms.BillingForm2.BillType = "Bill of Supply" Then
                     ' Apparel products at or below the tier 1 threshold take the tier 1 IGST. SGST
                     ' is half of it, rounded to 2 places: 5 gives 2.5.
                     If itemcategory1 = "Product" AndAlso FinanceCategoryName = "Apparel" AndAlso AppContext.AppContext.SessionState.TaxTier1Rate <> String.Empty AndAlso Convert.ToDouble(CDec(Val(strrate))) <= Val(AppContext.AppContext.SessionState.TaxTier1Rate) Then
@@ -271,15 +271,15 @@ Public Class EditItemForm
             End If
 
             ' Update the DTL
-            AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("Qty") = strqty
-            AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("SalePrice") = strrate
-            AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("OrgSalePrice") = strsaleprice
-            AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("MRP") = strMRP
-            AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("IgstRate") = strigstrate
-            AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("SgstRate") = strsgstrate
+            My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("Qty") = strqty
+            My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("SalePrice") = strrate
+            My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("OrgSalePrice") = strsaleprice
+            My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("MRP") = strMRP
+            My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("IgstRate") = strigstrate
+            My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("SgstRate") = strsgstrate
             ' CGST always takes the SGST value, matching the equal split worked out above.
-            AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("CgstRate") = strsgstrate
-            AppContext.AppContext.GridContext.CartItems.Rows(AppContext.AppContext.GridContext.SelectedRowIndex).Item("TotalPrice") = strtotal
+            My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("CgstRate") = strsgstrate
+            My.Forms.BillingForm2.ParticularsTable.Rows(My.Forms.BillingForm2.SelectedRowIndex).Item("TotalPrice") = strtotal
             Me.Close()
         End If
     End Sub

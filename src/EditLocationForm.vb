@@ -14,8 +14,8 @@ Public Class EditLocationForm
 
     Private Sub frmeditclient_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
-        If MainForm3.Id <> String.Empty Then
-            EditLoad(MainForm3.Id)
+        If LocationMasterForm._selectedLocationId <> String.Empty Then
+            EditLoad(LocationMasterForm._selectedLocationId)
         Else
             Me.Close()
         End If
@@ -61,7 +61,7 @@ Public Class EditLocationForm
     Private Sub MainForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview = true via form properites
         If e.KeyCode = Keys.Escape Then
-            MainForm3.Focus()
+            LocationMasterForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S Then
@@ -129,7 +129,7 @@ Public Class EditLocationForm
                             .Parameters.AddWithValue("@LocationName", name)
                             .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                             .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Date.Now()
-                            .Parameters.AddWithValue("@Id", MainForm3.Id)
+                            .Parameters.AddWithValue("@Id", LocationMasterForm._selectedLocationId)
                         End With
                         Try
                             cmd.ExecuteNonQuery()
@@ -140,14 +140,14 @@ Public Class EditLocationForm
                             MessageBox.Show(String.Format("Location Name '{0}' Updated Successfully!!", oldname), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                             DatabaseLogging.LogEvent(String.Format("Location name '{0}' updated successfully", oldname), "User", "Loc Master Edit Save")
-                            MainForm3.refreshlocation()
-                            MainForm3.Focus()
+                            LocationMasterForm.ReloadLocations()
+                            LocationMasterForm.Focus()
                             ' Resetting the baseline to the saved text keeps the Closing handler
                             ' from asking about discarding changes that were just saved.
                             getOldData()
                             ' The shared Id is cleared only after a successful save; on failure it
                             ' is kept so a retry updates the same row.
-                            MainForm3.Id = String.Empty
+                            LocationMasterForm._selectedLocationId = String.Empty
                             Me.Close()
                         Catch ex As Exception
                             Try
@@ -175,7 +175,7 @@ Public Class EditLocationForm
         Dim selectquerytabl = "Select LocationName from LocationMaster where LocationName = @LocationName and Deleted = 0 and Not Id = @Id"
         Dim cmda As New SqlServerCe.SqlCeCommand(selectquerytabl, con)
         cmda.Parameters.AddWithValue("LocationName", item)
-        cmda.Parameters.AddWithValue("Id", MainForm3.Id)
+        cmda.Parameters.AddWithValue("Id", LocationMasterForm._selectedLocationId)
 
         Dim dra As SqlServerCe.SqlCeDataReader
         dra = cmda.ExecuteReader
@@ -207,7 +207,7 @@ Public Class EditLocationForm
                 Exit Sub
             End If
         Else
-            MainForm3.Focus()
+            LocationMasterForm.Focus()
         End If
         newData = Nothing
         oldData = Nothing

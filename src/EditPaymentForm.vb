@@ -29,7 +29,7 @@ Public Class EditPaymentForm
             SessionState.DocumentNumber = String.Empty
             Loadpayments()
         Else
-            frmmemcustomerpay.Focus()
+            CustomerPaymentForm.Focus()
             Me.Close()
         End If
     End Sub
@@ -70,7 +70,7 @@ Public Class EditPaymentForm
 
     Private Sub save(sender As Object, e As EventArgs) Handles SaveButton.Click
         ' Edits are refused while the customer account is deactivated.
-        If MemberDashboardForm.deacActn = True Then
+        If CustomerAccountForm.IsAccountDisabled = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -91,7 +91,7 @@ Public Class EditPaymentForm
         End If
 
         If SessionState.ConfirmActions = True Then
-            If MessageBox.Show("Are you sure to update payment for customer '" + MemberDashboardForm.selectedCustomer + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
+            If MessageBox.Show("Are you sure to update payment for customer '" + CustomerAccountForm._clientName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
         End If
 
         Dim tranRef As String = Trim(TransactionIdBox.Text)
@@ -227,16 +227,16 @@ Public Class EditPaymentForm
         If cn.State = ConnectionState.Open Then cn.Close()
 
         ' Set only after a successful commit.
-        MemberDashboardForm.del = True
+        CustomerAccountForm.isEdited = True
 
         MessageBox.Show(String.Format("'{0}' Payment Updated Successfully", desc), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogEvent(String.Format("'{0}' payment updated successfully in '{1}' account", desc, MemberDashboardForm.selectedCustomer), "User", "Client Payment Update")
+        DatabaseLogging.LogEvent(String.Format("'{0}' payment updated successfully in '{1}' account", desc, CustomerAccountForm._clientName), "User", "Client Payment Update")
         ' Customer views are refreshed only after the commit, never on a failed save.
-        MemberDashboardForm.WarmInitMember()
-        MemberDashboardForm.showpayment(MemberDashboardForm.accid)
+        CustomerAccountForm.LoadAccountHistory()
+        CustomerAccountForm.RefreshBalance(CustomerAccountForm._clientId2)
         SessionState.WarmInitSale()
-        frmmemcustomerpay.getcustomers()
-        frmmemcustomerpay.Focus()
+        CustomerPaymentForm.RefreshRecentPayments()
+        CustomerPaymentForm.Focus()
         Me.Close()
     End Sub
 

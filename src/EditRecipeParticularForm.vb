@@ -28,11 +28,11 @@ Public Class EditRecipeParticularForm
 
     End Sub
     Private Sub DisplayData()
-        ProductNameLabel.Text = AppContext.AppContext.RecipeParticularsStore.vak.Rows(RowIndex).Item("ItemName").ToString
-        ToolTipHelper.SetToolTip(ProductNameLabel, AppContext.AppContext.RecipeParticularsStore.vak.Rows(RowIndex).Item("ItemName").ToString)
-        UomTextBox.Text = AppContext.AppContext.RecipeParticularsStore.vak.Rows(RowIndex).Item("UoM").ToString
-        QuantityTextBox.Text = AppContext.AppContext.RecipeParticularsStore.vak.Rows(RowIndex).Item("Qty").ToString
-        DescriptionTextBox.Text = AppContext.AppContext.RecipeParticularsStore.vak.Rows(RowIndex).Item("Description").ToString
+        ProductNameLabel.Text = My.Forms.AddRecipeForm._ingredientsTable.Rows(RowIndex).Item("ItemName").ToString
+        ToolTipHelper.SetToolTip(ProductNameLabel, My.Forms.AddRecipeForm._ingredientsTable.Rows(RowIndex).Item("ItemName").ToString)
+        UomTextBox.Text = My.Forms.AddRecipeForm._ingredientsTable.Rows(RowIndex).Item("UoM").ToString
+        QuantityTextBox.Text = My.Forms.AddRecipeForm._ingredientsTable.Rows(RowIndex).Item("Qty").ToString
+        DescriptionTextBox.Text = My.Forms.AddRecipeForm._ingredientsTable.Rows(RowIndex).Item("Description").ToString
     End Sub
     Private Sub btnsavelot_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
         Dim Qtys As String = ""
@@ -65,10 +65,10 @@ Public Class EditRecipeParticularForm
         Else
             QuantityErrorIcon.Visible = False
             ' The trimmed text is stored as typed, not as a parsed number.
-            AppContext.AppContext.RecipeParticularsStore.vak.Rows(RowIndex).Item("Qty") = Qtys
-            AppContext.AppContext.RecipeParticularsStore.vak.Rows(RowIndex).Item("Description") = descrips
+            My.Forms.AddRecipeForm._ingredientsTable.Rows(RowIndex).Item("Qty") = Qtys
+            My.Forms.AddRecipeForm._ingredientsTable.Rows(RowIndex).Item("Description") = descrips
 
-            AppContext.AppContext.RecipeParticularsStore.vbj()
+            My.Forms.AddRecipeForm.RefreshIngredientsGrid()
             Me.Close()
             Return
         End If

@@ -56,13 +56,13 @@ Partial Public Class EditRestroItemForm
     Private Sub LoadData()
         ' The row is picked by MainScreen.RowIndex, which must point at the item being edited
         ' before this form loads.
-        ItemId = MainScreen.tblrestro.Rows(MainScreen.RowIndex).Item("ItemId").ToString
-        ItemName = MainScreen.tblrestro.Rows(MainScreen.RowIndex).Item("ItemName").ToString
-        ItemQty = MainScreen.tblrestro.Rows(MainScreen.RowIndex).Item("Qty").ToString
-        QuantityTextBox.Text = MainScreen.tblrestro.Rows(MainScreen.RowIndex).Item("Qty").ToString
+        ItemId = BillingForm3._orderItems.Rows(BillingForm3.OrderCount).Item("ItemId").ToString
+        ItemName = BillingForm3._orderItems.Rows(BillingForm3.OrderCount).Item("ItemName").ToString
+        ItemQty = BillingForm3._orderItems.Rows(BillingForm3.OrderCount).Item("Qty").ToString
+        QuantityTextBox.Text = BillingForm3._orderItems.Rows(BillingForm3.OrderCount).Item("Qty").ToString
 
-        Me.Text = MainScreen.tblrestro.Rows(MainScreen.RowIndex).Item("ItemName").ToString
-        RateTextBox.Text = AppUtilities.FormatAmount(CDec(Val(MainScreen.tblrestro.Rows(MainScreen.RowIndex).Item("SalePrice").ToString)))
+        Me.Text = BillingForm3._orderItems.Rows(BillingForm3.OrderCount).Item("ItemName").ToString
+        RateTextBox.Text = AppUtilities.FormatAmount(CDec(Val(BillingForm3._orderItems.Rows(BillingForm3.OrderCount).Item("SalePrice").ToString)))
     End Sub
 
     Private Sub txtrate_GotFocus(sender As Object, e As EventArgs) Handles RateTextBox.GotFocus
@@ -269,10 +269,10 @@ Partial Public Class EditRestroItemForm
             SalePrice &= ".00"
         End If
 
-        MainScreen.tblrestro.Rows(MainScreen.RowIndex).Item("SalePrice") = SalePrice
-        MainScreen.tblrestro.Rows(MainScreen.RowIndex).Item("OrgSalePrice") = OrgSalePrice
-        MainScreen.tblrestro.Rows(MainScreen.RowIndex).Item("TotalPrice") = TotalPrice
-        MainScreen.tblrestro.Rows(MainScreen.RowIndex).Item("Qty") = ItemQty
+        BillingForm3._orderItems.Rows(BillingForm3.OrderCount).Item("SalePrice") = SalePrice
+        BillingForm3._orderItems.Rows(BillingForm3.OrderCount).Item("OrgSalePrice") = OrgSalePrice
+        BillingForm3._orderItems.Rows(BillingForm3.OrderCount).Item("TotalPrice") = TotalPrice
+        BillingForm3._orderItems.Rows(BillingForm3.OrderCount).Item("Qty") = ItemQty
         ' Only dine-in orders have a held row to update; other order types change only the
         ' in-memory row. The match is on TableId and ItemId, so every held row of this item on the
         ' table gets the new values.

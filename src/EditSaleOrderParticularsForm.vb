@@ -47,7 +47,7 @@ Public Class EditSaleOrderParticularsForm
         load_gsttax_rate()
         load_cess_rate()
         '********************For GST or NonGST Users Starts*******************************************
-        If SaleOrderBuilder.tax_type = "Non GST" OrElse SaleOrderBuilder.tax_type = "Bill of Supply" Then
+        If SaleOrderForm.SaleType = "Non GST" OrElse SaleOrderForm.SaleType = "Bill of Supply" Then
             CessCombo.Enabled = False
             CessCombo.TabStop = False
             CessCombo.Text = ""
@@ -56,7 +56,7 @@ Public Class EditSaleOrderParticularsForm
         End If
         ' Only the GST tax type can enable the tax and cess combos. All other types leave both
         ' disabled.
-        If SaleOrderBuilder.tax_type = "GST" Then
+        If SaleOrderForm.SaleType = "GST" Then
             If SessionState.GstEnabled = True Then
                 ItemTaxCombo.Enabled = True
                 ItemTaxCombo.TabStop = True
@@ -106,26 +106,26 @@ Public Class EditSaleOrderParticularsForm
     End Sub
 
     Private Sub load_saleorder_particulars()
-        pid = SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("ItemId").ToString()
-        ProductNameLabel.Text = SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("ItemName").ToString()
-        SalePriceBox.Text = SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("SalePrice").ToString()
-        TotalPriceBox.Text = SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("Totalprice").ToString()
-        DiscountBox.Text = SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("DiscountPercent").ToString()
-        ProductDescriptionBox.Text = SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("Description").ToString()
+        pid = SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("ItemId").ToString()
+        ProductNameLabel.Text = SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("ItemName").ToString()
+        SalePriceBox.Text = SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("SalePrice").ToString()
+        TotalPriceBox.Text = SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("Totalprice").ToString()
+        DiscountBox.Text = SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("DiscountPercent").ToString()
+        ProductDescriptionBox.Text = SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("Description").ToString()
         ' The stored unit is set with the handler detached, for the same reason as in load_unit.
         RemoveHandler UomCombo.SelectedIndexChanged, AddressOf cmbuom_SelectedIndexChanged
-        UomCombo.Text = SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("UIUoM").ToString()
+        UomCombo.Text = SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("UIUoM").ToString()
         is_cmbuom_edited = False
         AddHandler UomCombo.SelectedIndexChanged, AddressOf cmbuom_SelectedIndexChanged
-        QtyBox.Text = SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("UIQty").ToString()
-        MrpBox.Text = SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("MRP").ToString()
+        QtyBox.Text = SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("UIQty").ToString()
+        MrpBox.Text = SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("MRP").ToString()
         ' A zero MRP is shown as blank rather than 0.
         If Val(MrpBox.Text) = 0 Then
             MrpBox.Text = ""
         End If
-        If SaleOrderBuilder.tax_type = "GST" Then
-            CessCombo.Text = SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("CessRate").ToString()
-            ItemTaxCombo.Text = SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("IgstRate").ToString()
+        If SaleOrderForm.SaleType = "GST" Then
+            CessCombo.Text = SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("CessRate").ToString()
+            ItemTaxCombo.Text = SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("IgstRate").ToString()
         End If
 
 
@@ -252,29 +252,29 @@ Public Class EditSaleOrderParticularsForm
         End If
         ' Every write goes to the same row index that load_saleorder_particulars read from. If
         ' rowenter changes while the dialog is open, the edit lands on another row.
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("UoM") = selecteduom
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("Qty") = qty_H
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("SalePrice") = sale_price
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("TotalPrice") = total_price
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("CgstRate") = cgstrate
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("sgstRate") = sgstrate
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("IgstRate") = igstrate
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("DiscountPercent") = product_disc
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("Description") = itemdesc
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("ItemNameDescription") = itemnamedesc
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("CessRate") = itemcess
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("UoM") = selecteduom
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("Qty") = qty_H
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("SalePrice") = sale_price
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("TotalPrice") = total_price
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("CgstRate") = cgstrate
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("sgstRate") = sgstrate
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("IgstRate") = igstrate
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("DiscountPercent") = product_disc
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("Description") = itemdesc
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("ItemNameDescription") = itemnamedesc
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("CessRate") = itemcess
         ' An MRP of zero or blank is stored as "0". On load, a zero MRP is shown as blank.
         If Val(itemmrp) > 0 Then
-            SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("MRP") = Val(itemmrp)
+            SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("MRP") = Val(itemmrp)
         Else
-            SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("MRP") = "0"
+            SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("MRP") = "0"
         End If
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("UIUoM") = uinitname
-        SaleOrderBuilder.dgridsaleorderdetails.Rows(SaleOrderBuilder.rowenter)("UIQty") = uiqty
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("UIUoM") = uinitname
+        SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("UIQty") = uiqty
         ' The order grid is refreshed only after every column is written, so it never shows a
         ' half-edited row.
-        SaleOrderBuilder.updategrid()
-        SaleOrderBuilder.Focus()
+        SaleOrderForm.RefreshItemsGrid()
+        SaleOrderForm.Focus()
         Close()
     End Sub
     ''' <summary>
@@ -411,14 +411,14 @@ Public Class EditSaleOrderParticularsForm
     ''' </summary>
     Private Sub frmeditsaleorderparticulars_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            SaleOrderBuilder.Focus()
+            SaleOrderForm.Focus()
             Me.Close()
             e.Handled = True
         End If
     End Sub
     Private Sub btnsalepricecal_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SalePriceCalcButton.Click
         ' The price calculator opens only when the order's price type is at index 1.
-        If ProductNameLabel.Text <> "" And SaleOrderBuilder.cmbpricetype.SelectedIndex = 1 Then
+        If ProductNameLabel.Text <> "" And SaleOrderForm.ClientTypeBox.SelectedIndex = 1 Then
             SalePriceBox.Focus()
             If Val(SalePriceBox.Text) >= 0 Then
                 SessionState.DocumentType = ProductNameLabel.Text

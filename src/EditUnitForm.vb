@@ -19,8 +19,8 @@ Public Class EditUnitForm
     Private Sub frmeditunit_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         ' An empty Id means no unit was selected, so the form closes instead of loading.
-        If MainForm9.globId <> String.Empty Then
-            LoadUnit(MainForm9.globId)
+        If UnitMasterForm.Unitid <> String.Empty Then
+            LoadUnit(UnitMasterForm.Unitid)
         Else
             Me.Close()
         End If
@@ -66,7 +66,7 @@ Public Class EditUnitForm
     ''' </summary>
     Private Sub frmeditunit_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            MainForm9.Focus()
+            UnitMasterForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -119,7 +119,7 @@ Public Class EditUnitForm
                         .Parameters.AddWithValue("@UnitName", unitName)
                         .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                         .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
-                        .Parameters.AddWithValue("@Id", MainForm9.globId)
+                        .Parameters.AddWithValue("@Id", UnitMasterForm.Unitid)
                         Try
                             cmd.ExecuteNonQuery()
                             ' Immediate mode flushes the commit to the database file before
@@ -131,15 +131,15 @@ Public Class EditUnitForm
                             MessageBox.Show(String.Format("Unit Name '{0}' Updated Successfully!!", originalUnitName), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             DatabaseLogging.LogEvent(String.Format("Unit name '{0}' updated successfully", originalUnitName), "User", "Unit Master Edit Save")
 
-                            MainForm9.filterrecord()
-                            MainForm9.Focus()
+                            UnitMasterForm.ReloadUnits()
+                            UnitMasterForm.Focus()
                             ' The baseline is reset to the saved text before closing, so the
                             ' Closing handler finds no difference and does not ask about
                             ' discarding changes.
                             CaptureInitialState()
                             ' The selected Id is cleared only after a successful commit. On
                             ' failure it stays set, so a retry updates the same row.
-                            MainForm9.globId = String.Empty
+                            UnitMasterForm.Unitid = String.Empty
                             Me.Close()
                         Catch ex As Exception
                             Try
@@ -173,7 +173,7 @@ Public Class EditUnitForm
         query = "select UnitName from UnitMaster where UnitName = @UnitName and Deleted = 0 and Not Id = @Id"
         Dim command As New SqlCeCommand(query, connection)
         command.Parameters.AddWithValue("UnitName", unitName)
-        command.Parameters.AddWithValue("Id", MainForm9.globId)
+        command.Parameters.AddWithValue("Id", UnitMasterForm.Unitid)
         Dim reader As SqlCeDataReader = command.ExecuteReader()
         If reader.Read Then
             reader.Close()
@@ -203,7 +203,7 @@ Public Class EditUnitForm
                 Me.Focus()
                 Exit Sub
             Else
-                MainForm9.Focus()
+                UnitMasterForm.Focus()
             End If
         End If
         ' Reached only when the close goes ahead. A cancelled close exits above, so both builders

@@ -867,10 +867,10 @@ Public Class ExpenseDetailsForm
         End If
 
         ' The voucher form is set up and shown only when it is not already open.
-        If Not VoucherForm.Visible Then
-            With VoucherForm
-                .rpttxt = String.Empty
-                .formcaption = "Expense Voucher"
+        If Not PrintPreviewForm.Visible Then
+            With PrintPreviewForm
+                ._recordId = String.Empty
+                ._documentType = "Expense Voucher"
 
                 ' When opened from the search form, this form closes right after printing. The
                 ' voucher is therefore owned by the search form; an owned form would close

@@ -14,8 +14,8 @@ Public Class ExpenseEditForm
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
         ' With no selected id the form closes at once.
-        If ExpenseListForm.SelectedExpenseId <> String.Empty Then
-            LoadExpense(ExpenseListForm.SelectedExpenseId)
+        If ExpenseMasterForm.SelectedExpenseId <> String.Empty Then
+            LoadExpense(ExpenseMasterForm.SelectedExpenseId)
         Else
             Me.Close()
         End If
@@ -80,7 +80,7 @@ Public Class ExpenseEditForm
 
     Private Sub ExpenseEditForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            ExpenseListForm.Focus()
+            ExpenseMasterForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -165,7 +165,7 @@ Public Class ExpenseEditForm
                     .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
 
-                    .Parameters.AddWithValue("@Id", ExpenseListForm.SelectedExpenseId)
+                    .Parameters.AddWithValue("@Id", ExpenseMasterForm.SelectedExpenseId)
 
                 End With
 
@@ -182,9 +182,9 @@ Public Class ExpenseEditForm
 
                     DatabaseLogging.LogEvent(String.Format("Expense name '{0}' updated successfully", originalName), "User", "Expense Master Edit Save")
 
-                    ExpenseListForm.LoadExpenses()
+                    ExpenseMasterForm.ReloadGrid()
 
-                    ExpenseListForm.Focus()
+                    ExpenseMasterForm.Focus()
 
                     ' The baseline is reset to the saved name before closing, so the Closing
                     ' handler sees no unsaved change and does not ask to discard.
@@ -192,7 +192,7 @@ Public Class ExpenseEditForm
 
                     ' The selection is cleared, so reopening the form without a new selection
                     ' closes it at load.
-                    ExpenseListForm.SelectedExpenseId = String.Empty
+                    ExpenseMasterForm.SelectedExpenseId = String.Empty
 
                     Me.Close()
 
@@ -242,7 +242,7 @@ Public Class ExpenseEditForm
 
         Dim cmd As SqlCeCommand = New SqlCeCommand(query, connection)
         cmd.Parameters.AddWithValue("ExpenseName", expenseName)
-        cmd.Parameters.AddWithValue("Id", ExpenseListForm.SelectedExpenseId)
+        cmd.Parameters.AddWithValue("Id", ExpenseMasterForm.SelectedExpenseId)
 
         Dim reader As SqlCeDataReader = cmd.ExecuteReader()
 
@@ -260,7 +260,7 @@ Public Class ExpenseEditForm
 
     Private Sub NameTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles NameTextBox.KeyDown
         If e.KeyCode = Keys.Escape Then
-            ExpenseListForm.Focus()
+            ExpenseMasterForm.Focus()
             Me.Close()
             e.Handled = True
         End If
@@ -286,7 +286,7 @@ Public Class ExpenseEditForm
                 Return
             End If
         Else
-            ExpenseListForm.Focus()
+            ExpenseMasterForm.Focus()
         End If
 
         currentState = Nothing

@@ -235,7 +235,7 @@ Public Class ExpenseMasterForm
             Exit Sub
         End If
 
-        If AppContext.AppContext.frmexpensemasterModify.Visible = False Then AppContext.AppContext.frmexpensemasterModify.Show(Me)
+        If My.Forms.ExpenseEditForm.Visible = False Then My.Forms.ExpenseEditForm.Show(Me)
     End Sub
 
 
@@ -243,7 +243,7 @@ Public Class ExpenseMasterForm
         ' The rights check runs only when the modify form is not already open. The Id is stored
         ' before Show so the selection is current.
         If e.KeyCode = Keys.Enter AndAlso ExpenseGrid.CurrentCell.RowIndex >= 0 Then
-            If AppContext.AppContext.frmexpensemasterModify.Visible = False Then
+            If My.Forms.ExpenseEditForm.Visible = False Then
 
                 If UserRights.IsAllowed("expense_master", "Update") = False Then
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -252,7 +252,7 @@ Public Class ExpenseMasterForm
 
                 SelectedExpenseId = ExpenseGrid.Rows(ExpenseGrid.CurrentCell.RowIndex).Cells(2).Value.ToString()
 
-                AppContext.AppContext.frmexpensemasterModify.Show(Me)
+                My.Forms.ExpenseEditForm.Show(Me)
 
             End If
 
@@ -335,7 +335,7 @@ Public Class ExpenseMasterForm
 
     Private Sub ExpenseGrid_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ExpenseGrid.CellDoubleClick
         If ExpenseGrid.CurrentCell.RowIndex >= 0 Then
-            If AppContext.AppContext.frmexpensemasterModify.Visible = False Then
+            If My.Forms.ExpenseEditForm.Visible = False Then
 
                 If UserRights.IsAllowed("expense_master", "Update") = False Then
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -344,7 +344,7 @@ Public Class ExpenseMasterForm
 
                 SelectedExpenseId = ExpenseGrid.Rows(ExpenseGrid.CurrentCell.RowIndex).Cells(2).Value.ToString()
 
-                AppContext.AppContext.frmexpensemasterModify.Show(Me)
+                My.Forms.ExpenseEditForm.Show(Me)
 
             End If
 

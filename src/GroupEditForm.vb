@@ -44,9 +44,9 @@ Public Class GroupEditForm
         End If
 
         'Loads the previously stored data of the selected group
-        If frmadvancedsearch.EntryId <> String.Empty Then
+        If GroupMasterForm.SelectedGroupId <> String.Empty Then
 
-            Loadgroupdatatoupdate(frmadvancedsearch.EntryId)
+            Loadgroupdatatoupdate(GroupMasterForm.SelectedGroupId)
 
         Else
 
@@ -55,7 +55,7 @@ Public Class GroupEditForm
         End If
 
         'Prevents the user from editing the GroupName if it is used in ProductMaster
-        If ProductsExistForGroup(frmadvancedsearch.EntryId) = True Then
+        If ProductsExistForGroup(GroupMasterForm.SelectedGroupId) = True Then
 
             GroupNameTextBox.Enabled = False
 
@@ -291,7 +291,7 @@ Public Class GroupEditForm
                         .AddWithValue("@CreatedBy", Defaults.CompanyName)
                         ' UpdatedOn is the local machine time.
                         .Add("@CreatedOn", SqlDbType.DateTime).Value = Now()
-                        .AddWithValue("@Id", frmadvancedsearch.EntryId)
+                        .AddWithValue("@Id", GroupMasterForm.SelectedGroupId)
                     End With
 
                     'Close conn if error occurs
@@ -304,15 +304,15 @@ Public Class GroupEditForm
 
                         DatabaseLogging.LogEvent(String.Format("Group '{0}' updated successfully", groupname), "User", "Group Master Edit")
 
-                        frmadvancedsearch.BindGridUpdate()
+                        GroupMasterForm.RefreshGroupList()
 
-                        frmadvancedsearch.Focus()
+                        GroupMasterForm.Focus()
                         ' The snapshot is retaken before Close, so the Closing handler sees no
                         ' difference and does not ask about discarding.
                         getopeningvalue()
                         ' EntryId is cleared, so the form cannot be reopened on this row without a
                         ' new selection.
-                        frmadvancedsearch.EntryId = String.Empty
+                        GroupMasterForm.SelectedGroupId = String.Empty
                         Me.Close()
 
                     Catch ex As Exception
@@ -359,7 +359,7 @@ Public Class GroupEditForm
         Dim cmdquery As String = "select GroupName from GroupMaster where GroupName = @GroupName and Deleted = 0 and Not Id = @Id"
         Dim cmd As New SqlCeCommand(cmdquery, con)
         cmd.Parameters.AddWithValue("GroupName", groupname)
-        cmd.Parameters.AddWithValue("Id", frmadvancedsearch.EntryId)
+        cmd.Parameters.AddWithValue("Id", GroupMasterForm.SelectedGroupId)
         Dim dr As SqlCeDataReader = cmd.ExecuteReader()
         If dr.Read() Then
             dr.Close()
@@ -498,7 +498,7 @@ Public Class GroupEditForm
             End If
         Else
 
-            frmadvancedsearch.Focus()
+            GroupMasterForm.Focus()
 
         End If
         closingvalue = Nothing

@@ -387,8 +387,8 @@ Public Class GroupMasterForm
             Exit Sub
         End If
 
-        If frmeditinggroup.Visible = False Then
-            frmeditinggroup.Show(Me)
+        If GroupEditForm.Visible = False Then
+            GroupEditForm.Show(Me)
             Exit Sub
         End If
     End Sub
@@ -513,12 +513,12 @@ Public Class GroupMasterForm
     Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView1.KeyDown
         If TempID = String.Empty Then
             If e.KeyCode = Keys.Enter AndAlso DataGridView1.CurrentCell.RowIndex >= 0 Then
-                If frmeditinggroup.Visible = False Then
+                If GroupEditForm.Visible = False Then
                     If UserRights.IsAllowed("group_master", "Update") = False Then
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Else
                         SelectedGroupId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells("Id").Value.ToString
-                        frmeditinggroup.Show(Me)
+                        GroupEditForm.Show(Me)
                     End If
                 End If
                 e.Handled = True
@@ -606,13 +606,13 @@ Public Class GroupMasterForm
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         If TempID = String.Empty Then
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
-                If frmeditinggroup.Visible = False Then
+                If GroupEditForm.Visible = False Then
                     If UserRights.IsAllowed("group_master", "Update") = False Then
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     End If
                     SelectedGroupId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells("Id").Value.ToString
-                    frmeditinggroup.Show(Me)
+                    GroupEditForm.Show(Me)
                 End If
             End If
         End If

@@ -296,12 +296,12 @@ Public Class GstExpenseSearchForm
             Exit Sub
         End If
 
-        If AppContext.AppContext.ExpenseEntryForm.Visible = False Then
+        If My.Forms.IndirectExpenseForm.Visible = False Then
             AppContext.AppContext.SessionState.ReportHeading = "GST Expense Search"
             ' The selected Id is cleared before the shared entry form opens for a new expense. The
             ' form is opened only when it is not already showing.
             _selectedExpenseId = String.Empty
-            AppContext.AppContext.ExpenseEntryForm.Show(Me)
+            My.Forms.IndirectExpenseForm.Show(Me)
         End If
 
     End Sub
@@ -334,11 +334,11 @@ Public Class GstExpenseSearchForm
     End Sub
 
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
-        If AppContext.AppContext.ExpenseEntryForm.Visible = False Then
+        If My.Forms.IndirectExpenseForm.Visible = False Then
             AppContext.AppContext.SessionState.ReportHeading = "GST Expense Search"
             ' The entry form receives the Id to open through SessionState.DocumentNumber.
             AppContext.AppContext.SessionState.DocumentNumber = _selectedExpenseId
-            AppContext.AppContext.ExpenseEntryForm.Show(Me)
+            My.Forms.IndirectExpenseForm.Show(Me)
         End If
     End Sub
 
@@ -347,8 +347,8 @@ Public Class GstExpenseSearchForm
         AppContext.AppContext.SessionState.DocumentType = "INDIRECT EXPENSE"
         AppContext.AppContext.SessionState.DocumentNumber = _selectedExpenseId
         Cursor = Cursors.WaitCursor
-        If (Not AppContext.AppContext.PrintPreviewState.Visible) Then
-            AppContext.AppContext.PrintPreviewState.Show(Me)
+        If (Not My.Forms.PrintPreviewForm2.Visible) Then
+            My.Forms.PrintPreviewForm2.Show(Me)
         End If
         Cursor = Cursors.Default
     End Sub
@@ -359,11 +359,11 @@ Public Class GstExpenseSearchForm
             ' Enter is marked handled so the grid does not also move to the next row.
             If ExpenseGrid.CurrentCell.RowIndex >= 0 Then
 
-                If AppContext.AppContext.ExpenseEntryForm.Visible = False Then
+                If My.Forms.IndirectExpenseForm.Visible = False Then
                     _selectedExpenseId = ExpenseGrid.Rows(ExpenseGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     AppContext.AppContext.SessionState.ReportHeading = "GST Expense Search"
                     AppContext.AppContext.SessionState.DocumentNumber = _selectedExpenseId
-                    AppContext.AppContext.ExpenseEntryForm.Show(Me)
+                    My.Forms.IndirectExpenseForm.Show(Me)
                 End If
                 e.Handled = True
 
@@ -628,11 +628,11 @@ Public Class GstExpenseSearchForm
 
         If Not e.ColumnIndex = 0 Then
             If ExpenseGrid.CurrentCell.RowIndex >= 0 Then
-                If Not AppContext.AppContext.ExpenseEntryForm.Visible Then
+                If Not My.Forms.IndirectExpenseForm.Visible Then
                     _selectedExpenseId = ExpenseGrid.Rows(ExpenseGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     AppContext.AppContext.SessionState.ReportHeading = "GST Expense Search"
                     AppContext.AppContext.SessionState.DocumentNumber = _selectedExpenseId
-                    AppContext.AppContext.ExpenseEntryForm.Show(Me)
+                    My.Forms.IndirectExpenseForm.Show(Me)
                 End If
             End If
         End If

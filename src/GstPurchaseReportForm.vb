@@ -287,7 +287,7 @@ Public Class GstPurchaseReportForm
 
     Private Sub frmgstcompatiblepurchase_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Runs on every close of this form, including the access-denied exit in Load.
-        MainWindow.Close()
+        GstSearchForm.Close()
     End Sub
 
     Private Sub btnexport_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ExportLink.LinkClicked
@@ -396,7 +396,7 @@ Public Class GstPurchaseReportForm
                 Exit Sub
             End If
             ' Only one compose window at a time; a click while it is open does nothing.
-            If EmailComposer.Visible = False Then
+            If SendEmailForm.Visible = False Then
                 Me.Cursor = Cursors.WaitCursor
                 Dim dt As New DataTable
                 dt = ReportDataTable.DefaultView.ToTable()
@@ -468,9 +468,9 @@ Public Class GstPurchaseReportForm
                     IO.File.Create(tempPath & "\" & savefilename).Close()
                     IO.File.WriteAllBytes(tempPath & "\" & savefilename, pck.GetAsByteArray)
 
-                    EmailComposer.Show(Me)
+                    SendEmailForm.Show(Me)
                     ' The folder and file name are passed separately to the composer.
-                    EmailComposer.sendMail_with_attachment("", "", tempPath, savefilename, "GSTR Report", "Purchase Records", String.Empty)
+                    SendEmailForm.ShowForRecipient("", "", tempPath, savefilename, "GSTR Report", "Purchase Records", String.Empty)
                     Me.Cursor = Cursors.Default
                     dt = Nothing
                     sheet1.Dispose()

@@ -361,7 +361,7 @@ Public Class GstSalesReportForm
         End If
     End Sub
     Private Sub frmgstcompatiblesales_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        AppContext.AppContext.MainWindow.Close()
+        My.Forms.GstSearchForm.Close()
     End Sub
 
     Private Sub btnexport_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles _btnexport.LinkClicked
@@ -489,7 +489,7 @@ DataLoss:
                 Exit Sub
             End If
             ' If the composer is already open, the click does nothing.
-            If AppContext.AppContext.EmailComposer.Visible = True Then GoTo DataLoss
+            If My.Forms.SendEmailForm.Visible = True Then GoTo DataLoss
             Dim dtsaleexport As New DataTable
             dtsaleexport = dtsale.DefaultView.ToTable
             dtsaleexport.Columns("ClientName").SetOrdinal(1)
@@ -573,8 +573,8 @@ DataLoss:
                     End If
                     IO.File.Create(tempFilePath & "\" & fn).Close()
                     IO.File.WriteAllBytes(tempFilePath & "\" & fn, .GetAsByteArray())
-                    AppContext.AppContext.EmailComposer.Show(Me)
-                    AppContext.AppContext.EmailComposer.SetData("", "", tempFilePath, fn, "GSTR Report", "Sales Records", String.Empty)
+                    My.Forms.SendEmailForm.Show(Me)
+                    My.Forms.SendEmailForm.ShowForRecipient("", "", tempFilePath, fn, "GSTR Report", "Sales Records", String.Empty)
                     Me.Cursor = Cursors.Default
                     dtsaleexport = Nothing
                     objWorksheet.Dispose()

@@ -35,22 +35,22 @@ Public Class GstSearchForm
                 End If
 
             Case "GSTR3B"
-                If Not frmGstr3B.Visible Then
+                If Not GstrReportForm.Visible Then
 
-                    frmGstr3B.dFrom = FromPicker.Value.Date
-                    frmGstr3B.dTo = UptoPicker.Value.Date
-                    frmGstr3B.Show(Me)
+                    GstrReportForm._fromDate = FromPicker.Value.Date
+                    GstrReportForm._toDate = UptoPicker.Value.Date
+                    GstrReportForm.Show(Me)
 
                     Me.Hide()
 
                 End If
 
             Case "GSTSALECOMPATIBLE"
-                If Not frmSaleCompatible.Visible Then
+                If Not GstSalesReportForm.Visible Then
 
-                    frmSaleCompatible.mSaleFrom = FromPicker.Value.Date
-                    frmSaleCompatible.mSaleTo = UptoPicker.Value.Date
-                    frmSaleCompatible.Show(Me)
+                    GstSalesReportForm._fromDate = FromPicker.Value.Date
+                    GstSalesReportForm._toDate = UptoPicker.Value.Date
+                    GstSalesReportForm.Show(Me)
 
                     Me.Hide()
 
@@ -58,10 +58,10 @@ Public Class GstSearchForm
 
             Case "GSTPURCHASECOMPATIBLE"
 
-                If Not frmPurchaseCompatible.Visible Then
-                    frmPurchaseCompatible.mPurchaseFrom = FromPicker.Value.Date
-                    frmPurchaseCompatible.mPurchaseTo = UptoPicker.Value.Date
-                    frmPurchaseCompatible.Show(Me)
+                If Not GstPurchaseReportForm.Visible Then
+                    GstPurchaseReportForm._fromDate = FromPicker.Value.Date
+                    GstPurchaseReportForm._toDate = UptoPicker.Value.Date
+                    GstPurchaseReportForm.Show(Me)
 
                     Me.Hide()
                 End If
@@ -69,10 +69,10 @@ Public Class GstSearchForm
 
             Case "GSTEXPENSECOMPATIBLE"
 
-                If Not frmExpenseCompatible.Visible Then
-                    frmExpenseCompatible.mExpenseFrom = FromPicker.Value.Date
-                    frmExpenseCompatible.mExpenseTo = UptoPicker.Value.Date
-                    frmExpenseCompatible.Show(Me)
+                If Not IndirectExpenseReport.Visible Then
+                    IndirectExpenseReport._fromDate = FromPicker.Value.Date
+                    IndirectExpenseReport._toDate = UptoPicker.Value.Date
+                    IndirectExpenseReport.Show(Me)
 
                     Me.Hide()
                 End If

@@ -690,7 +690,7 @@ Public Class GstrReportForm
     ''' completion handlers.
     ''' </summary>
     Private Sub frmgstr3b_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        MainWindow.Close()
+        GstSearchForm.Close()
     End Sub
 
     ''' <summary>
@@ -711,7 +711,7 @@ Public Class GstrReportForm
         If Not ExportDisabled Then
             ' An open composer may still be using the temp attachment folder, which the email path
             ' deletes and recreates.
-            If EmailComposer.Visible = True Then
+            If SendEmailForm.Visible = True Then
                 Exit Sub
             End If
             ExportReport("EMAIL")
@@ -896,8 +896,8 @@ Public Class GstrReportForm
             File.WriteAllBytes(appFolder & "\" & subjectname, ep.GetAsByteArray)
 
             Cursor = Cursors.Default
-            EmailComposer.Show()
-            EmailComposer.ShowProgress("", "", appFolder, subjectname, "GSTR Report", "GSTR Report", String.Empty)
+            SendEmailForm.Show()
+            SendEmailForm.ShowForRecipient("", "", appFolder, subjectname, "GSTR Report", "GSTR Report", String.Empty)
 
         Catch ex As Exception
             Cursor = Cursors.Default

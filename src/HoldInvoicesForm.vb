@@ -54,9 +54,9 @@ Public Class HoldInvoicesForm
                 ' its class name. Any other owner just closes the list.
                 Select Case Me.Owner.Name
                     Case "frmexpertengine"
-                        InvoiceProBuilder.loadholddocs(ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                        InvoiceForm.LoadHoldTransaction(ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
                     Case "frminvoice"
-                        InvoiceBuilder.loadholddocs(ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                        InvoiceForm2.LoadHoldInvoice(ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
                 End Select
             End If
             Me.Close()
@@ -68,10 +68,10 @@ Public Class HoldInvoicesForm
         If e.KeyCode = Keys.Enter Then
             If Me.Owner IsNot Nothing Then
                 If Me.Owner.Name = "frmexpertengine" Then
-                    InvoiceProBuilder.loadholddocs(ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                    InvoiceForm.LoadHoldTransaction(ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
                 End If
                 If Me.Owner.Name = "frminvoice" Then
-                    InvoiceBuilder.loadholddocs(ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                    InvoiceForm2.LoadHoldInvoice(ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
                 End If
             End If
             ' Marking Enter handled stops the grid from moving down a row before the form closes.
@@ -143,7 +143,7 @@ Public Class HoldInvoicesForm
         ' Immediate mode flushes the commit to the database file before returning.
         trans2.Commit(CommitMode.Immediate)
         If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
-        InvoiceBuilder.Focus()
+        InvoiceForm2.Focus()
         Me.Close()
     End Sub
 

@@ -26,8 +26,8 @@ Public Class HolidayEditForm
     Private Sub HolidayEditForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
-        If frmHoliday.txtid <> String.Empty Then
-            loadid(frmHoliday.txtid)
+        If HolidayMasterForm._selectedHolidayId <> String.Empty Then
+            loadid(HolidayMasterForm._selectedHolidayId)
         Else
             Me.Close()
         End If
@@ -85,7 +85,7 @@ Public Class HolidayEditForm
 
     Private Sub HolidayEditForm_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
-            frmHoliday.Focus()
+            HolidayMasterForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -153,7 +153,7 @@ Public Class HolidayEditForm
                     .Parameters.Add("@HDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                     .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now()
-                    .Parameters.AddWithValue("@Id", frmHoliday.txtid)
+                    .Parameters.AddWithValue("@Id", HolidayMasterForm._selectedHolidayId)
                 End With
                 Try
                     cmd.ExecuteNonQuery()
@@ -162,13 +162,13 @@ Public Class HolidayEditForm
                     conn.Close()
                     MessageBox.Show(String.Format("Holiday '{0}' Updated Successfully!!", res), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     DatabaseLogging.LogEvent(String.Format("Holiday name '{0}' updated successfully", res), "User", "Holiday Master Edit Save")
-                    frmHoliday.Loadholiday()
-                    frmHoliday.Focus()
+                    HolidayMasterForm.LoadHolidays()
+                    HolidayMasterForm.Focus()
                     ' Re-snapshot after a successful save so the Closing handler finds no
                     ' difference and does not prompt.
                     locbeforeval()
                     ' Cleared so the parent no longer points at the edited record.
-                    frmHoliday.txtid = String.Empty
+                    HolidayMasterForm._selectedHolidayId = String.Empty
                     Me.Close()
                 Catch ex As Exception
                     Try
@@ -197,7 +197,7 @@ Public Class HolidayEditForm
         Dim sqlselect = "select HolidayName from HolidayMaster where HolidayName = @HolidayName and Deleted = 0 and Not Id = @Id"
         Dim cmd As SqlCeCommand = New SqlCeCommand(sqlselect, con)
         cmd.Parameters.AddWithValue("HolidayName", holidayname)
-        cmd.Parameters.AddWithValue("Id", frmHoliday.txtid)
+        cmd.Parameters.AddWithValue("Id", HolidayMasterForm._selectedHolidayId)
         Dim dr As SqlCeDataReader = cmd.ExecuteReader
         If dr.Read Then
             dr.Close()
@@ -222,7 +222,7 @@ Public Class HolidayEditForm
                 Exit Sub
             End If
         Else
-            frmHoliday.Focus()
+            HolidayMasterForm.Focus()
         End If
         sbAfter = Nothing
         sbBefore = Nothing

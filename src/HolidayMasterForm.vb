@@ -280,8 +280,8 @@ Public Class HolidayMasterForm
         End If
 
         ' The edit form opens only if it is not already visible, and is owned by this form.
-        If (frmholidaymodify.Visible = False) Then
-            frmholidaymodify.Show(Me)
+        If (HolidayEditForm.Visible = False) Then
+            HolidayEditForm.Show(Me)
         End If
 
     End Sub
@@ -289,12 +289,12 @@ Public Class HolidayMasterForm
         ' The visibility check comes before the rights check, so an edit form that is already open
         ' is left alone without a message.
         If (e.KeyCode = Keys.Enter AndAlso HolidayGrid.CurrentCell.RowIndex >= 0) Then
-            If (frmholidaymodify.Visible = False) Then
+            If (HolidayEditForm.Visible = False) Then
                 If Not (UserRights.IsAllowed("holiday_master", "Update")) Then
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
                     _selectedHolidayId = HolidayGrid.Rows(HolidayGrid.CurrentCell.RowIndex).Cells(3).Value.ToString()
-                    frmholidaymodify.Show(Me)
+                    HolidayEditForm.Show(Me)
                 End If
             End If
             e.Handled = True
@@ -379,13 +379,13 @@ Public Class HolidayMasterForm
     End Sub
 
     Private Sub HolidayGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles HolidayGrid.CellDoubleClick
-        If (HolidayGrid.CurrentCell.RowIndex >= 0 AndAlso frmholidaymodify.Visible = False) Then
+        If (HolidayGrid.CurrentCell.RowIndex >= 0 AndAlso HolidayEditForm.Visible = False) Then
             If Not (UserRights.IsAllowed("holiday_master", "Update")) Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
             _selectedHolidayId = HolidayGrid.Rows(HolidayGrid.CurrentCell.RowIndex).Cells(3).Value.ToString()
-            frmholidaymodify.Show(Me)
+            HolidayEditForm.Show(Me)
         End If
     End Sub
 

@@ -544,9 +544,9 @@ Public Class ImportCustomersForm
     ''' current text unchanged.
     ''' </summary>
     Private Sub ErrorsLabel_Click(sender As Object, e As EventArgs) Handles ErrorsLabel.Click
-        If frmerrordetails.Visible = False Then
-            frmerrordetails.Show(Me)
-            frmerrordetails.DisplayImportError(p_strAllErrors)
+        If ImportErrorSummaryForm.Visible = False Then
+            ImportErrorSummaryForm.Show(Me)
+            ImportErrorSummaryForm.SetErrorText(p_strAllErrors)
         End If
     End Sub
     ''' <summary>

@@ -919,12 +919,12 @@ Partial Public Class IndirectExpenseForm
 
             ' The preview opens only when it is not already visible. It opens only for the two
             ' owner form names listed, and any other owner gets no preview.
-            If Me.Owner IsNot Nothing AndAlso PrintPreviewState.Visible = False Then
+            If Me.Owner IsNot Nothing AndAlso PrintPreviewForm2.Visible = False Then
                 Select Case Me.Owner.Name
                     Case "frmsearchgstexpenses"
-                        PrintPreviewState.Show(MainWindow2)
+                        PrintPreviewForm2.Show(GstExpenseSearchForm)
                     Case "frmdashboard"
-                        PrintPreviewState.Show(SessionState)
+                        PrintPreviewForm2.Show(SessionState)
                 End Select
             End If
             Cursor = Cursors.Default

@@ -249,18 +249,18 @@ Partial Public Class IndirectExpenseForm
             If Me.Owner IsNot Nothing Then
                 If Me.Owner.Name = "frmsearchgstexpenses" Then
                     If _isEditing = True And _hasSaved = True Then
-                        AppContext.AppContext.MainWindow2.ShowSuccessMessage("Indirect expense added and updated successfully!!")
-                        AppContext.AppContext.MainWindow2.LoadIndirectExpenseGrid()
+                        My.Forms.GstExpenseSearchForm.ShowSuccessMessage("Indirect expense added and updated successfully!!")
+                        My.Forms.GstExpenseSearchForm.FocusSearchAndReload()
                     End If
 
                     If _isEditing = False And _hasSaved = True Then
-                        AppContext.AppContext.MainWindow2.ShowSuccessMessage("Indirect expense added successfully!!")
-                        AppContext.AppContext.MainWindow2.LoadIndirectExpenseGrid()
+                        My.Forms.GstExpenseSearchForm.ShowSuccessMessage("Indirect expense added successfully!!")
+                        My.Forms.GstExpenseSearchForm.FocusSearchAndReload()
                     End If
 
                     If _isEditing = True And _hasSaved = False Then
-                        AppContext.AppContext.MainWindow2.ShowSuccessMessage("Indirect expense updated successfully!!")
-                        AppContext.AppContext.MainWindow2.LoadIndirectExpenseGrid()
+                        My.Forms.GstExpenseSearchForm.ShowSuccessMessage("Indirect expense updated successfully!!")
+                        My.Forms.GstExpenseSearchForm.FocusSearchAndReload()
                     End If
                 End If
             End If
@@ -274,7 +274,7 @@ Partial Public Class IndirectExpenseForm
         If e.KeyCode = Keys.Escape Then
             If Me.Owner IsNot Nothing Then
                 If Me.Owner.Name = "frmsearchgstexpenses" Then
-                    AppContext.AppContext.MainWindow2.Focus()
+                    My.Forms.GstExpenseSearchForm.Focus()
                 End If
             End If
             Me.Close()

@@ -345,7 +345,7 @@ Public Class IndirectExpenseReport
 
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.Closing
         ' Closing this report also closes AppContext.MainWindow.
-        AppContext.AppContext.MainWindow.Close()
+        My.Forms.GstSearchForm.Close()
     End Sub
 
     Private Sub LinkLabel_Export_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles ExportExcelLink.LinkClicked
@@ -448,7 +448,7 @@ Public Class IndirectExpenseReport
         End If
 
         ' While the composer is already open, the click does nothing.
-        If AppContext.AppContext.EmailComposer.Visible = True Then
+        If My.Forms.SendEmailForm.Visible = True Then
             Exit Sub
         Else
             Me.Cursor = Cursors.WaitCursor
@@ -523,8 +523,8 @@ Public Class IndirectExpenseReport
             File.WriteAllBytes(folderPath & "\" & FileName, pck.GetAsByteArray)
             ' The composer is shown before PrepareEmail receives the folder and file name of the
             ' attachment.
-            AppContext.AppContext.EmailComposer.Show(Me)
-            AppContext.AppContext.EmailComposer.PrepareEmail("", "", folderPath, FileName, "GSTR Report", "Indirect Expense Records", String.Empty)
+            My.Forms.SendEmailForm.Show(Me)
+            My.Forms.SendEmailForm.ShowForRecipient("", "", folderPath, FileName, "GSTR Report", "Indirect Expense Records", String.Empty)
             Me.Cursor = Cursors.Default ' Restore mouse/cursor to default.
             dt = Nothing
             ws.Dispose()

@@ -157,7 +157,7 @@ Partial Public Class InvoiceForm
                         _connection.Close()
                         ' Show is modeless, so this method returns while the search form stays
                         ' open.
-                        ClientSearchForm.Show(Me)
+                        SelectCustomerForm.Show(Me)
                         Exit Sub
                     ElseIf CInt(selectReader("Expr1").ToString) = 1 Then
                         ' The connection is still open here, which LoadClientByName depends on.
@@ -609,12 +609,12 @@ Partial Public Class InvoiceForm
         If Not Owner Is Nothing Then
             If Owner.Name = "frmsearchinvoices" Then
                 If _isLoaded = False And _isEditMode = True Then
-                    InvoiceList.UpdateFooter("Invoice No. '" & _clientEmail & "' added successfully!!")
-                    InvoiceList.ResetFooter()
+                    InvoiceListForm.ShowSuccessMessage("Invoice No. '" & _clientEmail & "' added successfully!!")
+                    InvoiceListForm.ReloadInvoices()
                 End If
                 If _isLoaded = True And _isEditMode = False Then
-                    InvoiceList.UpdateFooter("Invoice No. '" & _clientEmail & "' updated successfully!!")
-                    InvoiceList.ResetFooter()
+                    InvoiceListForm.ShowSuccessMessage("Invoice No. '" & _clientEmail & "' updated successfully!!")
+                    InvoiceListForm.ReloadInvoices()
                 End If
             End If
         End If
@@ -637,7 +637,7 @@ Partial Public Class InvoiceForm
         If e.KeyCode = Keys.Escape Then
             If Not Owner Is Nothing Then
                 If Owner.Name = "frmsearchinvoices" Then
-                    InvoiceList.Focus()
+                    InvoiceListForm.Focus()
                 End If
             End If
             ' Close raises Closing, so Escape still goes through the discard prompt.

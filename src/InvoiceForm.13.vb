@@ -18,9 +18,9 @@ Partial Public Class InvoiceForm
     Private Sub OnGridCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGridView.CellDoubleClick
         If e.RowIndex >= 0 Then
             _saleId = e.RowIndex
-            If AppContext.AppContext.CustomerAccountForm.Visible = False Then
-                If BillToComboBox.SelectedItem = "Customer A/c" Then AppContext.AppContext.CustomerAccountForm.IsCustomerAccount = True
-                AppContext.AppContext.CustomerAccountForm.Show(Me)
+            If My.Forms.ItemParticularsForm.Visible = False Then
+                If BillToComboBox.SelectedItem = "Customer A/c" Then My.Forms.ItemParticularsForm._schemesEnabled = True
+                My.Forms.ItemParticularsForm.Show(Me)
             End If
         End If
     End Sub
@@ -28,9 +28,9 @@ Partial Public Class InvoiceForm
     Private Sub OnGridKeyDown(sender As Object, e As KeyEventArgs) Handles ItemsGridView.KeyDown
         If e.KeyCode = Keys.Enter Then
             _saleId = ItemsGridView.CurrentCell.RowIndex
-            If AppContext.AppContext.CustomerAccountForm.Visible = False Then
-                If BillToComboBox.SelectedItem = "Customer A/c" Then AppContext.AppContext.CustomerAccountForm.IsCustomerAccount = True
-                AppContext.AppContext.CustomerAccountForm.Show(Me)
+            If My.Forms.ItemParticularsForm.Visible = False Then
+                If BillToComboBox.SelectedItem = "Customer A/c" Then My.Forms.ItemParticularsForm._schemesEnabled = True
+                My.Forms.ItemParticularsForm.Show(Me)
             End If
 
             ' Marks the key as handled so Enter does not also move the grid to the next row.

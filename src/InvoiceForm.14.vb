@@ -19,7 +19,7 @@ Partial Public Class InvoiceForm
 
         ' The whole save is skipped while InvoiceParticularEditBuilder is visible, so a save can't
         ' start while an item line is open for editing.
-        If Not AppContext.AppContext.InvoiceParticularEditBuilder.Visible Then
+        If Not My.Forms.InvoiceParticularsEditForm.Visible Then
             If _documentNumber = String.Empty Then
                 ' The lite limit applies only to new invoices, and only when both
                 ' AccessControl.IsLite and AccessControl.IsManager() return True. Edits pass
@@ -3242,7 +3242,7 @@ Partial Public Class InvoiceForm
                 ' When the client dashboard opened this form, it is refreshed for the saved
                 ' customer.
                 If Owner IsNot Nothing AndAlso Owner.Name = "frmclientdashboard" Then
-                    AppContext.AppContext.MemberDashboardForm.RefreshClient(details.CustomerCode)
+                    My.Forms.CustomerAccountForm.RefreshBalance(details.CustomerCode)
                 End If
 
 
@@ -3311,16 +3311,16 @@ Partial Public Class InvoiceForm
                         ResetInvoiceForm()
 
                         If Not Owner Is Nothing Then
-                            If Not AppContext.AppContext.PrintPreviewState.Visible Then
+                            If Not My.Forms.PrintPreviewForm2.Visible Then
                                 ' The preview is owned by the window matching Owner.Name. An owner
                                 ' not listed here gets no preview.
                                 Select Case Owner.Name
                                     Case "frmsearchinvoices"
-                                        AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.InvoiceList)
+                                        My.Forms.PrintPreviewForm2.Show(My.Forms.InvoiceListForm)
                                     Case "frmdashboard"
-                                        AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.SessionState)
+                                        My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
                                     Case "frmclientdashboard"
-                                        AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.MemberDashboardForm)
+                                        My.Forms.PrintPreviewForm2.Show(My.Forms.CustomerAccountForm)
                                 End Select
                             End If
                         End If

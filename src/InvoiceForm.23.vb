@@ -434,8 +434,8 @@ Partial Public Class InvoiceForm
     End Sub
     Private Sub ShowHelpWindow(ByVal sender As Object, ByVal e As EventArgs) Handles ShowHelpButton.Click
         ' The help panel is shown only when hidden, so repeated clicks do not show it again.
-        If AppContext.AppContext.HelpPanel.Visible = False Then
-            AppContext.AppContext.HelpPanel.Show(Me)
+        If My.Forms.HelpPanel.Visible = False Then
+            My.Forms.HelpPanel.Show(Me)
         End If
     End Sub
     Private Sub OpenInvoiceProDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked

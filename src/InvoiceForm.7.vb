@@ -50,7 +50,7 @@ Partial Public Class InvoiceForm
                         ' open. The scanned code is left in CodeTextBox and in _invoiceDate. Both
                         ' fields are set before Show, so they already hold their values when the
                         ' dialog opens.
-                        AppContext.AppContext.DuplicateSerialDialog.Show(Me)
+                        My.Forms.SelectItemForm.Show(Me)
 
 
                         reader.Close()

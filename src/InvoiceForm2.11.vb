@@ -31,12 +31,12 @@ Partial Public Class InvoiceForm2
                 ' "added", and filtered without edit mode gives "updated". The other two
                 ' combinations report nothing.
                 If (_isFiltered = False) And (_isEditMode) Then
-                    InvoiceList.popuplabelcontrol("Invoice No. '" + _invoiceNumber + "' added successfully!!")
-                    InvoiceList.popupboo()
+                    InvoiceListForm.ShowSuccessMessage("Invoice No. '" + _invoiceNumber + "' added successfully!!")
+                    InvoiceListForm.ReloadInvoices()
                 End If
                 If (_isFiltered) And (_isEditMode = False) Then
-                    InvoiceList.popuplabelcontrol("Invoice No. '" + _invoiceNumber + "' updated successfully!!")
-                    InvoiceList.popupboo()
+                    InvoiceListForm.ShowSuccessMessage("Invoice No. '" + _invoiceNumber + "' updated successfully!!")
+                    InvoiceListForm.ReloadInvoices()
                 End If
             End If
         End If
@@ -236,7 +236,7 @@ Partial Public Class InvoiceForm2
                         _includeCancelled = True
                         reader.Close()
                         _sqlConnection.Close()
-                        ClientSearchForm.Show(Me)
+                        SelectCustomerForm.Show(Me)
                         Exit Sub
                     ElseIf CInt(reader("Expr1").ToString()) = 1 Then
                         ' LoadClientByName matches the name exactly. A single prefix hit therefore

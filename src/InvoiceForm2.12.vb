@@ -12,7 +12,7 @@ Partial Public Class InvoiceForm2
             ' The invoice list gets focus back only when this form was opened from the invoice
             ' search form.
             If Not Me.Owner Is Nothing AndAlso Me.Owner.Name = "frmsearchinvoices" Then
-                AppContext.AppContext.InvoiceList.Focus()
+                My.Forms.InvoiceListForm.Focus()
             End If
 
             Me.Close()
@@ -89,8 +89,8 @@ Partial Public Class InvoiceForm2
 
     Private Sub ShowSearchPanel(sender As Object, e As EventArgs) Handles EditMenuItem.Click
         ' Show with an owner raises an error if the form is already visible, hence the check.
-        If AppContext.AppContext.InvoiceParticularEditBuilder.Visible = False Then
-            AppContext.AppContext.InvoiceParticularEditBuilder.Show(Me)
+        If My.Forms.InvoiceParticularsEditForm.Visible = False Then
+            My.Forms.InvoiceParticularsEditForm.Show(Me)
         End If
     End Sub
 
@@ -110,8 +110,8 @@ Partial Public Class InvoiceForm2
     Private Sub SelectGridRow(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
             _rowCount = e.RowIndex
-            If AppContext.AppContext.InvoiceParticularEditBuilder.Visible = False Then
-                AppContext.AppContext.InvoiceParticularEditBuilder.Show(Me)
+            If My.Forms.InvoiceParticularsEditForm.Visible = False Then
+                My.Forms.InvoiceParticularsEditForm.Show(Me)
             End If
         End If
     End Sub
@@ -119,8 +119,8 @@ Partial Public Class InvoiceForm2
     Private Sub HandleGridKeyDown(sender As Object, e As KeyEventArgs) Handles ItemsGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             _rowCount = ItemsGrid.CurrentCell.RowIndex
-            If AppContext.AppContext.InvoiceParticularEditBuilder.Visible = False Then
-                AppContext.AppContext.InvoiceParticularEditBuilder.Show(Me)
+            If My.Forms.InvoiceParticularsEditForm.Visible = False Then
+                My.Forms.InvoiceParticularsEditForm.Show(Me)
             End If
             e.Handled = True
         ElseIf e.KeyCode = Keys.Delete Then

@@ -6,7 +6,7 @@ Partial Public Class InvoiceForm2
 
     Private Sub SaveInvoice(ByVal saveMode As String)
         ' No save happens while InvoiceParticularEditBuilder is visible, and no message is shown.
-        If My.Forms.InvoiceParticularEditBuilder.Visible = True Then
+        If My.Forms.InvoiceParticularsEditForm.Visible = True Then
             Exit Sub
         End If
 
@@ -3252,7 +3252,7 @@ Partial Public Class InvoiceForm2
         ' Me.Owner is dereferenced here without a check, so the form must have an owner when a
         ' save reaches this point.
         If Me.Owner.Name = "frmclientdashboard" Then
-            My.Forms.MemberDashboardForm.RefreshClientDashboard(invoice.CustomerCode)
+            My.Forms.CustomerAccountForm.RefreshBalance(invoice.CustomerCode)
         End If
 
         ' "Save" never prints. With _isAutoBackupEnabled on, a new invoice resets the form for the
@@ -3309,14 +3309,14 @@ Partial Public Class InvoiceForm2
                 Me.Cursor = Cursors.WaitCursor
                 ' Owners other than the three listed names get no preview, and the form still
                 ' closes.
-                If Me.Owner IsNot Nothing AndAlso My.Forms.PrintPreviewState.Visible = False Then
+                If Me.Owner IsNot Nothing AndAlso My.Forms.PrintPreviewForm2.Visible = False Then
                     Select Case Me.Owner.Name
                         Case "frmsearchinvoices"
-                            My.Forms.PrintPreviewState.Show(My.Forms.InvoiceList)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.InvoiceListForm)
                         Case "frmdashboard"
-                            My.Forms.PrintPreviewState.Show(My.Forms.SessionState)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.SessionState)
                         Case "frmclientdashboard"
-                            My.Forms.PrintPreviewState.Show(My.Forms.MemberDashboardForm)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.CustomerAccountForm)
                     End Select
                 End If
 

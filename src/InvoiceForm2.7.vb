@@ -45,7 +45,7 @@ Partial Public Class InvoiceForm2
                         ' The trimmed code is stored in this field before the dialog opens.
                         _deliveryTerms = Trim(CodeTextBox.Text)
                         _includeCancelled = True
-                        AppContext.AppContext.DuplicateSerialDialog.Show(Me)
+                        My.Forms.SelectItemForm.Show(Me)
                         reader.Close()
                         _sqlConnection.Close()
                         AddHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged

@@ -369,14 +369,14 @@ Partial Public Class InvoiceListForm
             Case "General"
                 ' If the builder is already open, nothing happens, so an invoice being edited is
                 ' not replaced.
-                If Not AppContext.AppContext.InvoiceBuilder.Visible Then
+                If Not My.Forms.InvoiceForm2.Visible Then
                     AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
-                    AppContext.AppContext.InvoiceBuilder.Show(Me)
+                    My.Forms.InvoiceForm2.Show(Me)
                 End If
             Case "Professional"
-                If Not AppContext.AppContext.InvoiceProBuilder.Visible Then
+                If Not My.Forms.InvoiceForm.Visible Then
                     AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
-                    AppContext.AppContext.InvoiceProBuilder.Show(Me)
+                    My.Forms.InvoiceForm.Show(Me)
                 End If
         End Select
     End Sub
@@ -405,7 +405,7 @@ Partial Public Class InvoiceListForm
         End If
         If Me.Owner IsNot Nothing Then
             ' When opened from the point-of-sale form, focus goes back to its grid.
-            If Me.Owner.Name = "frmpos" Then AppContext.AppContext.GridContext.Focus()
+            If Me.Owner.Name = "frmpos" Then My.Forms.BillingForm2.Focus()
         End If
         dt = Nothing
         MyBase.Dispose()
@@ -416,20 +416,20 @@ Partial Public Class InvoiceListForm
         ' closes. GridContext is shown first only when it is not already visible.
         If AppContext.AppContext.SessionState.BillingMode = "Point of Sale" Then
             If _callerMode = "PoS" Then
-                If AppContext.AppContext.GridContext.Visible Then
-                    AppContext.AppContext.GridContext.LoadInvoice(_selectedInvoiceId)
-                    AppContext.AppContext.GridContext.Focus()
+                If My.Forms.BillingForm2.Visible Then
+                    My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
+                    My.Forms.BillingForm2.Focus()
                     Me.Close()
                 Else
-                    AppContext.AppContext.GridContext.Show(AppContext.AppContext.SessionState)
-                    AppContext.AppContext.GridContext.LoadInvoice(_selectedInvoiceId)
-                    AppContext.AppContext.GridContext.Focus()
+                    My.Forms.BillingForm2.Show(AppContext.AppContext.SessionState)
+                    My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
+                    My.Forms.BillingForm2.Focus()
                     Me.Close()
                 End If
             Else
-                AppContext.AppContext.GridContext.Show(AppContext.AppContext.SessionState)
-                AppContext.AppContext.GridContext.LoadInvoice(_selectedInvoiceId)
-                AppContext.AppContext.GridContext.Focus()
+                My.Forms.BillingForm2.Show(AppContext.AppContext.SessionState)
+                My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
+                My.Forms.BillingForm2.Focus()
                 Me.Close()
             End If
         Else
@@ -437,17 +437,17 @@ Partial Public Class InvoiceListForm
             ' open.
             Select Case AppContext.AppContext.SessionState.BillingMode
                 Case "General"
-                    If Not AppContext.AppContext.InvoiceBuilder.Visible Then
+                    If Not My.Forms.InvoiceForm2.Visible Then
                         AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
                         AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
-                        AppContext.AppContext.InvoiceBuilder.Show(Me)
+                        My.Forms.InvoiceForm2.Show(Me)
                     End If
 
                 Case "Professional"
-                    If Not AppContext.AppContext.InvoiceProBuilder.Visible Then
+                    If Not My.Forms.InvoiceForm.Visible Then
                         AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
                         AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
-                        AppContext.AppContext.InvoiceProBuilder.Show(Me)
+                        My.Forms.InvoiceForm.Show(Me)
                     End If
             End Select
         End If
@@ -461,38 +461,38 @@ Partial Public Class InvoiceListForm
                 If AppContext.AppContext.SessionState.BillingMode = "Point of Sale" Then
                     _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                     If _callerMode = "PoS" Then
-                        If AppContext.AppContext.GridContext.Visible Then
-                            AppContext.AppContext.GridContext.LoadInvoice(_selectedInvoiceId)
-                            AppContext.AppContext.GridContext.Focus()
+                        If My.Forms.BillingForm2.Visible Then
+                            My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
+                            My.Forms.BillingForm2.Focus()
                             Me.Close()
                         Else
-                            AppContext.AppContext.GridContext.Show(AppContext.AppContext.SessionState)
-                            AppContext.AppContext.GridContext.LoadInvoice(_selectedInvoiceId)
-                            AppContext.AppContext.GridContext.Focus()
+                            My.Forms.BillingForm2.Show(AppContext.AppContext.SessionState)
+                            My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
+                            My.Forms.BillingForm2.Focus()
                             Me.Close()
                         End If
                     Else
-                        AppContext.AppContext.GridContext.Show(AppContext.AppContext.SessionState)
-                        AppContext.AppContext.GridContext.LoadInvoice(_selectedInvoiceId)
-                        AppContext.AppContext.GridContext.Focus()
+                        My.Forms.BillingForm2.Show(AppContext.AppContext.SessionState)
+                        My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
+                        My.Forms.BillingForm2.Focus()
                         Me.Close()
                     End If
                 Else
                     Select Case AppContext.AppContext.SessionState.BillingMode
                         Case "General"
-                            If Not AppContext.AppContext.InvoiceBuilder.Visible Then
+                            If Not My.Forms.InvoiceForm2.Visible Then
                                 _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                                 AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
                                 AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
-                                AppContext.AppContext.InvoiceBuilder.Show(Me)
+                                My.Forms.InvoiceForm2.Show(Me)
                             End If
 
                         Case "Professional"
-                            If Not AppContext.AppContext.InvoiceProBuilder.Visible Then
+                            If Not My.Forms.InvoiceForm.Visible Then
                                 _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                                 AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
                                 AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
-                                AppContext.AppContext.InvoiceProBuilder.Show(Me)
+                                My.Forms.InvoiceForm.Show(Me)
                             End If
                     End Select
                 End If

@@ -500,20 +500,20 @@ Partial Public Class InvoiceListForm
                 ' again. In every other case Show is called first. Either way the invoice is
                 ' loaded, the editor is focused and this list closes.
                 If _callerMode = "PoS" Then
-                    If AppContext.AppContext.GridContext.Visible Then
-                        AppContext.AppContext.GridContext.LoadInvoice(_selectedInvoiceId)
-                        AppContext.AppContext.GridContext.Focus()
+                    If My.Forms.BillingForm2.Visible Then
+                        My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
+                        My.Forms.BillingForm2.Focus()
                         Me.Close()
                     Else
-                        AppContext.AppContext.GridContext.Show(AppContext.AppContext.SessionState)
-                        AppContext.AppContext.GridContext.LoadInvoice(_selectedInvoiceId)
-                        AppContext.AppContext.GridContext.Focus()
+                        My.Forms.BillingForm2.Show(AppContext.AppContext.SessionState)
+                        My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
+                        My.Forms.BillingForm2.Focus()
                         Me.Close()
                     End If
                 Else
-                    AppContext.AppContext.GridContext.Show(AppContext.AppContext.SessionState)
-                    AppContext.AppContext.GridContext.LoadInvoice(_selectedInvoiceId)
-                    AppContext.AppContext.GridContext.Focus()
+                    My.Forms.BillingForm2.Show(AppContext.AppContext.SessionState)
+                    My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
+                    My.Forms.BillingForm2.Focus()
                     Me.Close()
                 End If
             Else
@@ -523,20 +523,20 @@ Partial Public Class InvoiceListForm
                     Case "General"
                         ' While the builder is already open the double-click is ignored, so a
                         ' document being edited is not replaced. This list also stays open.
-                        If AppContext.AppContext.InvoiceBuilder.Visible Then Exit Sub
+                        If My.Forms.InvoiceForm2.Visible Then Exit Sub
                         _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                         ' CallerForm and DocumentNumber are set before Show, so they are already
                         ' in place when the builder opens.
                         AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
                         AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
-                        AppContext.AppContext.InvoiceBuilder.Show(Me)
+                        My.Forms.InvoiceForm2.Show(Me)
 
                     Case "Professional"
-                        If AppContext.AppContext.InvoiceProBuilder.Visible Then Exit Sub
+                        If My.Forms.InvoiceForm.Visible Then Exit Sub
                         _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                         AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
                         AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
-                        AppContext.AppContext.InvoiceProBuilder.Show(Me)
+                        My.Forms.InvoiceForm.Show(Me)
 
                 End Select
             End If

@@ -89,9 +89,9 @@ Partial Public Class InvoiceListForm
     End If
     AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
     If _callerMode = "PoS" OrElse AppContext.AppContext.SessionState.Edition = "Point of Sale" Then
-      If AppContext.AppContext.ThermalPrintForm.Visible = False Then
-        AppContext.AppContext.ThermalPrintForm.InvoiceId = _selectedInvoiceId
-        AppContext.AppContext.ThermalPrintForm.Show(Me)
+      If My.Forms.InvoicePrintPreview.Visible = False Then
+        My.Forms.InvoicePrintPreview._saleInvoiceId = _selectedInvoiceId
+        My.Forms.InvoicePrintPreview.Show(Me)
         ' On the thermal path the id goes through InvoiceId and the session document fields are
         ' cleared once the form is shown. The preview path leaves them set.
         AppContext.AppContext.SessionState.DocumentNumber = String.Empty
@@ -99,16 +99,16 @@ Partial Public Class InvoiceListForm
       End If
     Else
       If BillingData.GetPrintInvoiceType("").Contains("mm") = True Then
-        If AppContext.AppContext.ThermalPrintForm.Visible = False Then
-          AppContext.AppContext.ThermalPrintForm.InvoiceId = _selectedInvoiceId
-          AppContext.AppContext.ThermalPrintForm.Show(Me)
+        If My.Forms.InvoicePrintPreview.Visible = False Then
+          My.Forms.InvoicePrintPreview._saleInvoiceId = _selectedInvoiceId
+          My.Forms.InvoicePrintPreview.Show(Me)
           AppContext.AppContext.SessionState.DocumentNumber = String.Empty
           AppContext.AppContext.SessionState.DocumentType = String.Empty
         End If
       Else
         Me.Cursor = Cursors.WaitCursor
-        If AppContext.AppContext.PrintPreviewState.Visible = False Then
-          AppContext.AppContext.PrintPreviewState.Show(Me)
+        If My.Forms.PrintPreviewForm2.Visible = False Then
+          My.Forms.PrintPreviewForm2.Show(Me)
         End If
         Me.Cursor = Cursors.Default
       End If
@@ -226,16 +226,16 @@ Partial Public Class InvoiceListForm
   Private Sub HandleCloneClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles bvhb.Click
     Select Case AppContext.AppContext.SessionState.Edition
       Case "General"
-        If AppContext.AppContext.InvoiceBuilder.Visible = False Then
+        If My.Forms.InvoiceForm2.Visible = False Then
           AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
           AppContext.AppContext.SessionState.FormMode = "Invoice Clone"
-          AppContext.AppContext.InvoiceBuilder.Show(Me)
+          My.Forms.InvoiceForm2.Show(Me)
         End If
       Case "Professional"
-        If AppContext.AppContext.InvoiceProBuilder.Visible = False Then
+        If My.Forms.InvoiceForm.Visible = False Then
           AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
           AppContext.AppContext.SessionState.FormMode = "Invoice Clone"
-          AppContext.AppContext.InvoiceProBuilder.Show(Me)
+          My.Forms.InvoiceForm.Show(Me)
         End If
     End Select
   End Sub

@@ -125,10 +125,10 @@ Partial Public Class InvoiceListForm
 
     Private Sub OpenInvoiceGenerator(sender As Object, e As EventArgs) Handles btnGenerateFromInvoice.Click
         ' The builder opens only if it is not already showing, and this form then closes.
-        If DeliveryNoteBuilder.Visible = False Then
+        If DeliveryNoteForm.Visible = False Then
             SessionState.DocumentNumber = _selectedInvoiceId
             SessionState.PaneTitle = "Generate From Invoice"
-            DeliveryNoteBuilder.Show(SessionState)
+            DeliveryNoteForm.Show(SessionState)
             Me.Close()
         End If
     End Sub

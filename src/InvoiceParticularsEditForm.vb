@@ -90,7 +90,7 @@ Public Class InvoiceParticularsEditForm
         PopulateCessRatesInCombobox()
 
         'As gst is not applicable so taxes and cess are disabled
-        If InvoiceBuilder.strApplicationGSTType = "Non GST" OrElse InvoiceBuilder.strApplicationGSTType = "Bill of Supply" Then
+        If InvoiceForm2.GstMode = "Non GST" OrElse InvoiceForm2.GstMode = "Bill of Supply" Then
             CessComboBox.Enabled = False
             CessComboBox.TabStop = False
             CessComboBox.Text = ""
@@ -98,7 +98,7 @@ Public Class InvoiceParticularsEditForm
             ItemTaxComboBox.TabStop = False
         End If
 
-        If InvoiceBuilder.strApplicationGSTType = "GST" Then
+        If InvoiceForm2.GstMode = "GST" Then
             If SessionState.blnIsReverseChargeApplicable = True Then
                 ItemTaxComboBox.Enabled = True
                 ItemTaxComboBox.TabStop = True
@@ -157,20 +157,20 @@ Public Class InvoiceParticularsEditForm
     Private Sub PArticularExistsPopulator()
         ' Every read uses the row at CurrGridFocusPosition on the invoice form, so that position
         ' must be set before this dialog opens.
-        strProductId = InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("ItemId").ToString
-        ProductNameLabel.Text = InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("ItemName").ToString
+        strProductId = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("ItemId").ToString
+        ProductNameLabel.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("ItemName").ToString
         ' UIQty is the quantity in the unit shown to the user; Qty may hold it converted to the
         ' base unit.
-        QtyTextBox.Text = InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("UIQty").ToString
-        SalePriceTextBox.Text = InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("SalePrice").ToString
+        QtyTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("UIQty").ToString
+        SalePriceTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("SalePrice").ToString
         ' Total price is assigned after quantity and sale price on purpose. Setting those two
         ' fires their TextChanged handlers, which recompute the total before the discount is
         ' loaded. This line then puts the stored total back.
-        TotalPriceTextBox.Text = InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("Totalprice").ToString
-        DiscountTextBox.Text = InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("DiscountPercent").ToString
-        ProductDescriptionTextBox.Text = InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("Description").ToString
-        SerialNoTextBox.Text = InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("SerialNo").ToString
-        MrpTextBox.Text = InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("MRP").ToString
+        TotalPriceTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("Totalprice").ToString
+        DiscountTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("DiscountPercent").ToString
+        ProductDescriptionTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("Description").ToString
+        SerialNoTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("SerialNo").ToString
+        MrpTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("MRP").ToString
         ' A zero MRP is shown as empty; on save an empty or zero MRP is written back as "0".
         If Val(MrpTextBox.Text) = 0 Then
             MrpTextBox.Text = ""
@@ -181,15 +181,15 @@ Public Class InvoiceParticularsEditForm
         ' The handler is detached so that loading the row's unit is not recorded as a unit change
         ' by the user.
         RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
-        UomComboBox.Text = InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("UIUoM").ToString
+        UomComboBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("UIUoM").ToString
         blnHasUoMChanged = False
         AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
 
         ' Tax and cess are loaded from the row only under GST; otherwise the boxes stay empty.
-        If InvoiceBuilder.strApplicationGSTType = "GST" Then
-            CessComboBox.Text = InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("CessRate").ToString
+        If InvoiceForm2.GstMode = "GST" Then
+            CessComboBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("CessRate").ToString
 
-            ItemTaxComboBox.Text = InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("IgstRate").ToString
+            ItemTaxComboBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("IgstRate").ToString
         End If
 
         ' The area link is offered only for these unit names.
@@ -384,7 +384,7 @@ Public Class InvoiceParticularsEditForm
             End If
         End If
 
-        With InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)
+        With InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)
             .Item("UoM") = strmsrUoM
             .Item("Qty") = strmsrQty
             .Item("SalePrice") = strmsrBaseUnitPrice
@@ -412,9 +412,9 @@ Public Class InvoiceParticularsEditForm
         End With
 
         ' The grid is refreshed only after every field of the row has been written.
-        InvoiceBuilder.BillParticularsDataGridView_Adding()
+        InvoiceForm2.ReloadItemGrid()
 
-        InvoiceBuilder.Focus()
+        InvoiceForm2.Focus()
 
         Me.Close()
     End Sub
@@ -574,7 +574,7 @@ Public Class InvoiceParticularsEditForm
     ''' </summary>
     Private Sub InvoiceParticularsEditForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
-            InvoiceBuilder.Focus()
+            InvoiceForm2.Focus()
             Me.Close()
             e.Handled = True
         End If
@@ -615,8 +615,8 @@ Public Class InvoiceParticularsEditForm
                 strInStockQty = CStr(BillingData.GetItemStockBalance(strproductid))
                 strproductid = String.Empty
 
-                If InvoiceBuilder.chkLastSalePrice.Checked Then
-                    Dim strLastSalePrice As String = DashboardQueries2.FindLastSalePrice(Trim(InvoiceBuilder.txtCustomerName.Text), Trim(InvoiceBuilder.txtCustomerMobile.Text), strproductid)
+                If InvoiceForm2.ClientRadioButton.Checked Then
+                    Dim strLastSalePrice As String = DashboardQueries2.FindLastSalePrice(Trim(InvoiceForm2.ClientComboBox.Text), Trim(InvoiceForm2.MobileTextBox.Text), strproductid)
                     strproductid = String.Empty
                     If strLastSalePrice <> "" Then
                         ' Amounts use the en-IN culture with N2, so grouping is the same on every
@@ -669,7 +669,7 @@ Public Class InvoiceParticularsEditForm
     Private Sub SalePriceCalcButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SalePriceCalcButton.Click
         ' The calculator opens only when the invoice form's price entry mode is at index 1. The
         ' two SessionState fields are set before the dialog is shown.
-        If ProductNameLabel.Text <> "" And InvoiceBuilder.cmbPriceEntryMode.SelectedIndex = 1 Then
+        If ProductNameLabel.Text <> "" And InvoiceForm2.TypeComboBox.SelectedIndex = 1 Then
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0 Then
                 SessionState.DocumentType = ProductNameLabel.Text
@@ -748,7 +748,7 @@ Public Class InvoiceParticularsEditForm
     Private Sub SerialNoTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SerialNoTextBox.TextChanged
         strProductExpDate = String.Empty
         If Defaults.ShowUnitColumn AndAlso Trim(SerialNoTextBox.Text) <> "" Then
-            strProductExpDate = BillingData.GetSerialExpiryDate(InvoiceBuilder.dtBill.Rows(InvoiceBuilder.CurrGridFocusPosition)("ItemId").ToString, Trim(SerialNoTextBox.Text))
+            strProductExpDate = BillingData.GetSerialExpiryDate(InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("ItemId").ToString, Trim(SerialNoTextBox.Text))
             If strProductExpDate <> String.Empty Then
                 ExpiryDateLabel.Visible = True
                 ExpiryDateLabel.Text = "Expiry : " & Format(CDate(strProductExpDate), "dd-MMM-yy")

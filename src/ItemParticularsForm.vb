@@ -70,14 +70,14 @@ Public Class ItemParticularsForm
         LoadCessRates()
         ' Non GST and Bill of Supply invoices carry no tax or cess edits, and the cess text is
         ' blanked. Under GST, each box is enabled only by its session switch.
-        If AppContext.AppContext.InvoiceProBuilder.TaxType = "Non GST" Or AppContext.AppContext.InvoiceProBuilder.TaxType = "Bill of Supply" Then
+        If My.Forms.InvoiceForm.CurrentVoucherId = "Non GST" Or My.Forms.InvoiceForm.CurrentVoucherId = "Bill of Supply" Then
             CessComboBox.Enabled = False
             CessComboBox.TabStop = False
             CessComboBox.Text = ""
             TaxComboBox.Enabled = False
             TaxComboBox.TabStop = False
         Else
-            If AppContext.AppContext.InvoiceProBuilder.TaxType = "GST" Then
+            If My.Forms.InvoiceForm.CurrentVoucherId = "GST" Then
                 If AppContext.AppContext.SessionState.TaxEditEnabled = True Then
                     TaxComboBox.Enabled = True
                     TaxComboBox.TabStop = True
@@ -161,24 +161,24 @@ Public Class ItemParticularsForm
     End Sub
 
     Private Sub LoadItemDetails()
-        tempproductid = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("ItemId").ToString()
-        ProductNameLabel.Text = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("ItemName").ToString()
+        tempproductid = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("ItemId").ToString()
+        ProductNameLabel.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("ItemName").ToString()
 
         ' The quantity handler is detached while the stored quantity is loaded. Otherwise the
         ' scheme lookup would run on open and overwrite the discount and total saved on the line.
         RemoveHandler QtyTextBox.TextChanged, AddressOf QtyTextBox_TextChanged
 
-        QtyTextBox.Text = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("UIQty").ToString()
+        QtyTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("UIQty").ToString()
 
         AddHandler QtyTextBox.TextChanged, AddressOf QtyTextBox_TextChanged
 
-        SalePriceTextBox.Text = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("SalePrice").ToString()
-        TotalPriceTextBox.Text = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("Totalprice").ToString()
-        DiscountPercentTextBox.Text = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("DiscountPercent").ToString()
-        DescriptionTextBox.Text = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("Description").ToString()
-        SerialNoTextBox.Text = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("SerialNo").ToString()
-        MrpTextBox.Text = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("MRP").ToString()
-        DiscountAmountTextBox.Text = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("DiscountinAmt").ToString()
+        SalePriceTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("SalePrice").ToString()
+        TotalPriceTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("Totalprice").ToString()
+        DiscountPercentTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("DiscountPercent").ToString()
+        DescriptionTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("Description").ToString()
+        SerialNoTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("SerialNo").ToString()
+        MrpTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("MRP").ToString()
+        DiscountAmountTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("DiscountinAmt").ToString()
         If Val(MrpTextBox.Text) = 0 Then
             MrpTextBox.Text = ""
         End If
@@ -190,13 +190,13 @@ Public Class ItemParticularsForm
         ' The unit handler is detached so that loading the stored unit does not capture baseprice.
         ' initialqty is reset so the first real switch to the second unit captures it.
         RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf UnitComboBox_SelectedIndexChanged
-        UnitComboBox.Text = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("UIUoM").ToString()
+        UnitComboBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("UIUoM").ToString()
         initialqty = False
         AddHandler UnitComboBox.SelectedIndexChanged, AddressOf UnitComboBox_SelectedIndexChanged
 
-        If AppContext.AppContext.InvoiceProBuilder.TaxType = "GST" Then
-            CessComboBox.Text = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("CessRate").ToString()
-            TaxComboBox.Text = AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("IgstRate").ToString()
+        If My.Forms.InvoiceForm.CurrentVoucherId = "GST" Then
+            CessComboBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("CessRate").ToString()
+            TaxComboBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("IgstRate").ToString()
         End If
 
         If UnitComboBox.Text = "SQM" Or UnitComboBox.Text = "SQF" Or UnitComboBox.Text = "SQFT" Or UnitComboBox.Text = "SQ FT" Then
@@ -394,43 +394,43 @@ Public Class ItemParticularsForm
             End If
 
             'datatable-update
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("UoM") = uom
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("Qty") = qty
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("SalePrice") = saleprice
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("TotalPrice") = totalprice
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("UoM") = uom
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("Qty") = qty
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("SalePrice") = saleprice
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("TotalPrice") = totalprice
 
 
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("CgstRate") = cgstval
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("sgstRate") = sgstval
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("IgstRate") = igstval
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("DiscountPercent") = discper
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("DiscountinAmt") = Trim(DiscountAmountTextBox.Text)
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("Description") = proddesc
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("ItemNameDescription") = tempdesc
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("SerialNo") = serialnumber
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("FinalSalePrice") = finalsaleprice
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("CgstRate") = cgstval
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("sgstRate") = sgstval
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("IgstRate") = igstval
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("DiscountPercent") = discper
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("DiscountinAmt") = Trim(DiscountAmountTextBox.Text)
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("Description") = proddesc
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("ItemNameDescription") = tempdesc
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("SerialNo") = serialnumber
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("FinalSalePrice") = finalsaleprice
 
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("ExpiryDate") = batchexpdate
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("CessRate") = cessval
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("ExpiryDate") = batchexpdate
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("CessRate") = cessval
 
             ' A missing or zero MRP is stored as "0". LoadItemDetails shows that as blank.
             If Val(mrpval) > 0 Then
-                AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("MRP") = Val(mrpval)
+                My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("MRP") = Val(mrpval)
             Else
-                AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("MRP") = "0"
+                My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("MRP") = "0"
             End If
 
             ' UIUoM and UIQty keep what the user entered, which may differ from the converted UoM
             ' and Qty above. They are read back on the next edit.
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("UIUoM") = newuom
-            AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("UIQty") = newqty
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("UIUoM") = newuom
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("UIQty") = newqty
 
-            AppContext.AppContext.InvoiceProBuilder.RefreshItemRow(AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("ItemName").ToString())
+            My.Forms.InvoiceForm.RefreshItemTotals(My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("ItemName").ToString())
             ' Totals are recalculated only after every column of the row has been written, so they
             ' use the new values.
-            AppContext.AppContext.InvoiceProBuilder.CalculateTotals()
+            My.Forms.InvoiceForm.RebindInvoiceGrid()
 
-            AppContext.AppContext.InvoiceProBuilder.Focus()
+            My.Forms.InvoiceForm.Focus()
 
             Me.Close()
         End If
@@ -616,7 +616,7 @@ Public Class ItemParticularsForm
         ' Escape closes without writing anything to the row. Focus goes back to the invoice
         ' builder first.
         If e.KeyCode = Keys.Escape Then
-            AppContext.AppContext.InvoiceProBuilder.Focus()
+            My.Forms.InvoiceForm.Focus()
             Me.Close()
             e.Handled = True
         End If
@@ -627,7 +627,7 @@ Public Class ItemParticularsForm
     ''' string are passed to the dialog through SessionState.
     ''' </summary>
     Private Sub SalePriceCalcButton_Click(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
-        If ProductNameLabel.Text <> "" And AppContext.AppContext.InvoiceProBuilder.PriceTypeComboBox.SelectedIndex = 1 Then
+        If ProductNameLabel.Text <> "" And My.Forms.InvoiceForm.TypeComboBox.SelectedIndex = 1 Then
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0 Then
                 AppContext.AppContext.SessionState.DocumentType = ProductNameLabel.Text
@@ -670,7 +670,7 @@ Public Class ItemParticularsForm
         batchexpdate = String.Empty
         If Defaults.ShowUnitColumn Then
             If Trim(SerialNoTextBox.Text) <> "" Then
-                batchexpdate = BillingData.GetSerialExpiryDate(AppContext.AppContext.InvoiceProBuilder.ItemsTable.Rows(AppContext.AppContext.InvoiceProBuilder.SelectedRowIndex)("ItemId").ToString(), Trim(SerialNoTextBox.Text))
+                batchexpdate = BillingData.GetSerialExpiryDate(My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("ItemId").ToString(), Trim(SerialNoTextBox.Text))
                 If batchexpdate <> String.Empty Then
                     ExpiryDateLabel.Visible = True
                     ExpiryDateLabel.Text = "Expiry : " & Format(CDate(batchexpdate), "dd-MMM-yy")

@@ -346,10 +346,10 @@ Public Class ItemSearchForm
             Exit Sub
         End If
 
-        If My.Forms.ServiceEntryForm.Visible = False Then
+        If My.Forms.ServiceMasterForm.Visible = False Then
             My.Forms.SessionState.CallerForm = "Item Search"
             _selectedItemId = String.Empty
-            My.Forms.ServiceEntryForm.Show(Me)
+            My.Forms.ServiceMasterForm.Show(Me)
         End If
     End Sub
 
@@ -358,8 +358,8 @@ Public Class ItemSearchForm
         My.Forms.SessionState.SelectedItemId = _selectedItemId
         ' Types other than Service and Product open no form.
         If SelectedItemType = "Service" Then
-            If My.Forms.ServiceEntryForm.Visible = False Then
-                My.Forms.ServiceEntryForm.Show(Me)
+            If My.Forms.ServiceMasterForm.Visible = False Then
+                My.Forms.ServiceMasterForm.Show(Me)
             End If
         ElseIf SelectedItemType = "Product" Then
             If My.Forms.ProductEntryForm.Visible = False Then
@@ -501,8 +501,8 @@ Public Class ItemSearchForm
                 My.Forms.SessionState.CallerForm = "Item Search"
                 My.Forms.SessionState.SelectedItemId = _selectedItemId
                 If SelectedItemType = "Service" Then
-                    If My.Forms.ServiceEntryForm.Visible = False Then
-                        My.Forms.ServiceEntryForm.Show(Me)
+                    If My.Forms.ServiceMasterForm.Visible = False Then
+                        My.Forms.ServiceMasterForm.Show(Me)
                     End If
                     Exit Sub
                 ElseIf SelectedItemType = "Product" Then
@@ -532,8 +532,8 @@ Public Class ItemSearchForm
             My.Forms.SessionState.CallerForm = "Item Search"
             My.Forms.SessionState.SelectedItemId = _selectedItemId
             If SelectedItemType = "Service" Then
-                If My.Forms.ServiceEntryForm.Visible = False Then
-                    My.Forms.ServiceEntryForm.Show(Me)
+                If My.Forms.ServiceMasterForm.Visible = False Then
+                    My.Forms.ServiceMasterForm.Show(Me)
                 End If
             ElseIf SelectedItemType = "Product" Then
                 If My.Forms.ProductEntryForm.Visible = False Then
@@ -618,8 +618,8 @@ Public Class ItemSearchForm
     End Sub
 
     Private Sub BarcodeButton_Click(sender As Object, e As EventArgs) Handles BarcodeButton.Click
-        If My.Forms.BarcodeGeneratorForm.Visible = False Then
-            My.Forms.BarcodeGeneratorForm.Show(Me)
+        If My.Forms.BarcodeForm.Visible = False Then
+            My.Forms.BarcodeForm.Show(Me)
         End If
     End Sub
 

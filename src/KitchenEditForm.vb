@@ -20,8 +20,8 @@ Public Class KitchenEditForm
         LoadPrinter()
         ' MainForm5 must set EditKitchenId before showing this form. If it is empty, the dialog
         ' closes without loading anything.
-        If MainForm5.EditKitchenId <> String.Empty Then
-            LoadCustomerdetail(MainForm5.EditKitchenId)
+        If KitchenMasterForm.SelectedKitchenId <> String.Empty Then
+            LoadCustomerdetail(KitchenMasterForm.SelectedKitchenId)
         Else
             Me.Close()
         End If
@@ -81,7 +81,7 @@ Public Class KitchenEditForm
 
     Private Sub KeyIsDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If (e.KeyCode = Keys.Escape) Then
-            MainForm5.Focus()
+            KitchenMasterForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -176,7 +176,7 @@ Public Class KitchenEditForm
                     ' UpdatedBy is filled with the company name, not a user name.
                     .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
-                    .Parameters.AddWithValue("@Id", MainForm5.EditKitchenId)
+                    .Parameters.AddWithValue("@Id", KitchenMasterForm.SelectedKitchenId)
                 End With
                 Try
                     command.ExecuteNonQuery()
@@ -206,10 +206,10 @@ Public Class KitchenEditForm
 
             MessageBox.Show(String.Format("Kitchen '{0}' Updated Successfully!!", CustomerId), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             DatabaseLogging.LogEvent(String.Format("Kitchen name '{0}' updated successfully", CustomerId), "User", "Kitchen Edit Save")
-            MainForm5.LoadKitchen()
-            MainForm5.Focus()
+            KitchenMasterForm.RefreshGrid()
+            KitchenMasterForm.Focus()
             ' The id is cleared so that a later load without a new id closes the dialog.
-            MainForm5.EditKitchenId = String.Empty
+            KitchenMasterForm.SelectedKitchenId = String.Empty
             Me.Close()
 
         End If
@@ -224,7 +224,7 @@ Public Class KitchenEditForm
         Dim cmdText As String = "Select KitchenName from KitchenMaster where KitchenName = @Name and Not Id = @Id and Deleted = 0"
         Dim objcmd As New SqlCeCommand(cmdText, con)
         objcmd.Parameters.AddWithValue("Name", checkTxt)
-        objcmd.Parameters.AddWithValue("Id", MainForm5.EditKitchenId)
+        objcmd.Parameters.AddWithValue("Id", KitchenMasterForm.SelectedKitchenId)
 
         Dim objReader As SqlCeDataReader = objcmd.ExecuteReader()
 

@@ -442,8 +442,8 @@ Public Class KitchenMasterForm
             Exit Sub
         End If
         ' Only one edit window is shown at a time. If it is already visible, nothing happens.
-        If Not AppContext.AppContext.KitchenEditForm.Visible Then
-            AppContext.AppContext.KitchenEditForm.Show(Me)
+        If Not My.Forms.KitchenEditForm.Visible Then
+            My.Forms.KitchenEditForm.Show(Me)
         End If
 
     End Sub
@@ -475,14 +475,14 @@ Public Class KitchenMasterForm
 
     Private Sub KitchenGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles KitchenGrid.CellDoubleClick
         If KitchenGrid.CurrentCell.RowIndex >= 0 Then
-            If Not AppContext.AppContext.KitchenEditForm.Visible Then
+            If Not My.Forms.KitchenEditForm.Visible Then
                 If Not UserRights.IsAllowed("kitchen_master", "Update") Then
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
 
                 SelectedKitchenId = KitchenGrid.Rows(KitchenGrid.CurrentCell.RowIndex).Cells(5).Value.ToString()
-                AppContext.AppContext.KitchenEditForm.Show(Me)
+                My.Forms.KitchenEditForm.Show(Me)
 
             End If
         End If
@@ -497,12 +497,12 @@ Public Class KitchenMasterForm
         ' Handled stops the grid from moving to the next row on Enter. It is set even when
         ' permission is denied.
         If e.KeyCode = Keys.Enter AndAlso KitchenGrid.CurrentCell.RowIndex >= 0 Then
-            If Not AppContext.AppContext.KitchenEditForm.Visible Then
+            If Not My.Forms.KitchenEditForm.Visible Then
                 If Not UserRights.IsAllowed("kitchen_master", "Update") Then
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
                     SelectedKitchenId = KitchenGrid.Rows(KitchenGrid.CurrentCell.RowIndex).Cells(5).Value.ToString()
-                    AppContext.AppContext.KitchenEditForm.Show(Me)
+                    My.Forms.KitchenEditForm.Show(Me)
                 End If
 
 

@@ -43,8 +43,8 @@ Public Class LedgerSelectForm
         End If
 
         ' The cash book has its own form and takes no ledger type.
-        CashBookForm.Show(SessionState)
-        CashBookForm.Focus()
+        CashBookReportForm.Show(SessionState)
+        CashBookReportForm.Focus()
         Me.Close()
     End Sub
 

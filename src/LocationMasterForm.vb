@@ -275,20 +275,20 @@ Public Class LocationMasterForm
             Exit Sub
 
         End If
-        If frmlocationmasterEdit.Visible = False Then
-            frmlocationmasterEdit.Show(Me)
+        If EditLocationForm.Visible = False Then
+            EditLocationForm.Show(Me)
         End If
     End Sub
 
     Private Sub LocationGrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LocationGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If LocationGrid.CurrentCell.RowIndex >= 0 Then
-                If frmlocationmasterEdit.Visible = False Then
+                If EditLocationForm.Visible = False Then
                     If Not UserRights.IsAllowed("location_master", "Update") Then
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Else
                         _selectedLocationId = LocationGrid.Rows(LocationGrid.CurrentCell.RowIndex).Cells(2).Value.ToString
-                        frmlocationmasterEdit.Show(Me)
+                        EditLocationForm.Show(Me)
                     End If
                 End If
                 e.Handled = True
@@ -404,7 +404,7 @@ Public Class LocationMasterForm
 
     Private Sub LocationGrid_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles LocationGrid.CellDoubleClick
         If LocationGrid.CurrentCell.RowIndex >= 0 Then
-            If frmlocationmasterEdit.Visible = False Then
+            If EditLocationForm.Visible = False Then
 
                 If Not UserRights.IsAllowed("location_master", "Update") Then
 
@@ -414,7 +414,7 @@ Public Class LocationMasterForm
                 End If
 
                 _selectedLocationId = LocationGrid.Rows(LocationGrid.CurrentCell.RowIndex).Cells(2).Value.ToString
-                frmlocationmasterEdit.Show(Me)
+                EditLocationForm.Show(Me)
             End If
         End If
     End Sub

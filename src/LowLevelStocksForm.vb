@@ -131,14 +131,14 @@ Public Class LowLevelStocksForm
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ProductGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
             ' Cells(2) is the product code column, set by the designer column order.
-            AppContext.AppContext.PurchaseOrderForm.GiveDunnageAccess(ProductGrid.Rows(e.RowIndex).Cells(2).Value.ToString)
+            My.Forms.PurchaseOrderForm.LoadProductByCode(ProductGrid.Rows(e.RowIndex).Cells(2).Value.ToString)
             Me.Close()
         End If
     End Sub
 
     Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles ProductGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
-            AppContext.AppContext.PurchaseOrderForm.GiveDunnageAccess(ProductGrid.Rows(ProductGrid.CurrentCell.RowIndex).Cells(2).Value.ToString)
+            My.Forms.PurchaseOrderForm.LoadProductByCode(ProductGrid.Rows(ProductGrid.CurrentCell.RowIndex).Cells(2).Value.ToString)
             Me.Close()
         End If
     End Sub

@@ -166,19 +166,19 @@ Partial Public Class BillingForm3
     ''' overlay.
     ''' </summary>
     Private Sub ToggleTheme(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox10.Click
-        If AppContext.AppContext.Panel7.Visible Then
+        If My.Forms.Panel7.Visible Then
             Exit Sub
         End If
-        If AppContext.AppContext.pnlMessage.Visible Then
+        If My.Forms.pnlMessage.Visible Then
             Exit Sub
         End If
-        If AppContext.AppContext.ReservationSearchForm.Visible Then
+        If My.Forms.ReservationSearchForm.Visible Then
             Exit Sub
         End If
-        If AppContext.AppContext.Panel3.Visible Then
+        If My.Forms.Panel3.Visible Then
             Exit Sub
         End If
-        If AppContext.AppContext.pnlSubmenu.Visible Then
+        If My.Forms.pnlSubmenu.Visible Then
             Exit Sub
         End If
         If _darkMode = False Then
@@ -350,19 +350,19 @@ Partial Public Class BillingForm3
     ''' fields and tax type choice.
     ''' </summary>
     Private Sub SwitchToDineIn(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DineInButton.Click
-        If AppContext.AppContext.Panel7.Visible Then
+        If My.Forms.Panel7.Visible Then
             Exit Sub
         End If
-        If AppContext.AppContext.pnlMessage.Visible Then
+        If My.Forms.pnlMessage.Visible Then
             Exit Sub
         End If
-        If AppContext.AppContext.ReservationSearchForm.Visible Then
+        If My.Forms.ReservationSearchForm.Visible Then
             Exit Sub
         End If
-        If AppContext.AppContext.Panel3.Visible Then
+        If My.Forms.Panel3.Visible Then
             Exit Sub
         End If
-        If AppContext.AppContext.pnlSubmenu.Visible Then
+        If My.Forms.pnlSubmenu.Visible Then
             Exit Sub
         End If
         If _orderType = "Dine-in" Then
@@ -434,19 +434,19 @@ Partial Public Class BillingForm3
     ''' the strip. The order, customer fields, tax type, table and staff selection are all reset.
     ''' </summary>
     Private Sub SwitchToTakeAway(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TakeAwayButton.Click
-        If AppContext.AppContext.Panel7.Visible Then
+        If My.Forms.Panel7.Visible Then
             Exit Sub
         End If
-        If AppContext.AppContext.pnlMessage.Visible Then
+        If My.Forms.pnlMessage.Visible Then
             Exit Sub
         End If
-        If AppContext.AppContext.ReservationSearchForm.Visible Then
+        If My.Forms.ReservationSearchForm.Visible Then
             Exit Sub
         End If
-        If AppContext.AppContext.Panel3.Visible Then
+        If My.Forms.Panel3.Visible Then
             Exit Sub
         End If
-        If AppContext.AppContext.pnlSubmenu.Visible Then
+        If My.Forms.pnlSubmenu.Visible Then
             Exit Sub
         End If
         If _orderType = "Take Away" Then

@@ -21,10 +21,10 @@ Public Class MatchingItemsForm
 
         ' If both flags are set, the purchase entry screen wins, here and in the selection
         ' handlers.
-        If AppContext.PurchaseEntryForm.entervat Then
-            GenReturnSearch(AppContext.PurchaseEntryForm.iteminput)
-        ElseIf AppContext.PurchaseSerialPicker.entervat Then
-            GenReturnSearch(AppContext.PurchaseSerialPicker.iteminput)
+        If My.Forms.PurchaseEntryForm.IsEditing2 Then
+            GenReturnSearch(My.Forms.PurchaseEntryForm.searchWord)
+        ElseIf My.Forms.PurchaseReturnForm.IsSaved Then
+            GenReturnSearch(My.Forms.PurchaseReturnForm.SearchText)
         End If
     End Sub
     Private Sub GenReturnSearch(ByVal snumber As String)
@@ -57,13 +57,13 @@ Public Class MatchingItemsForm
     Private Sub ItemsGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid.CellDoubleClick
         ' A header double-click gives a row index of -1.
         If e.RowIndex < 0 Then Exit Sub
-        If AppContext.PurchaseEntryForm.entervat Then
-            AppContext.PurchaseEntryForm.GenReturnSelect(ItemsGrid.Rows(e.RowIndex).Cells(2).Value.ToString)
-            AppContext.PurchaseEntryForm.entervat = False
+        If My.Forms.PurchaseEntryForm.IsEditing2 Then
+            My.Forms.PurchaseEntryForm.LoadProductById(ItemsGrid.Rows(e.RowIndex).Cells(2).Value.ToString)
+            My.Forms.PurchaseEntryForm.IsEditing2 = False
             Me.Close()
-        ElseIf AppContext.PurchaseSerialPicker.entervat Then
-            AppContext.PurchaseSerialPicker.PSearchSelect(ItemsGrid.Rows(e.RowIndex).Cells(2).Value.ToString)
-            AppContext.PurchaseSerialPicker.entervat = False
+        ElseIf My.Forms.PurchaseReturnForm.IsSaved Then
+            My.Forms.PurchaseReturnForm.LoadProductById(ItemsGrid.Rows(e.RowIndex).Cells(2).Value.ToString)
+            My.Forms.PurchaseReturnForm.IsSaved = False
             Me.Close()
         End If
     End Sub
@@ -73,13 +73,13 @@ Public Class MatchingItemsForm
 
             ' Without a current cell, Enter closes without returning anything.
             If ItemsGrid.CurrentCell IsNot Nothing Then
-                If AppContext.PurchaseEntryForm.entervat Then
-                    AppContext.PurchaseEntryForm.GenReturnSelect(ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(2).Value.ToString)
-                    AppContext.PurchaseEntryForm.entervat = False
+                If My.Forms.PurchaseEntryForm.IsEditing2 Then
+                    My.Forms.PurchaseEntryForm.LoadProductById(ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(2).Value.ToString)
+                    My.Forms.PurchaseEntryForm.IsEditing2 = False
                 End If
-                If AppContext.PurchaseSerialPicker.entervat Then
-                    AppContext.PurchaseSerialPicker.PSearchSelect(ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(2).Value.ToString)
-                    AppContext.PurchaseSerialPicker.entervat = False
+                If My.Forms.PurchaseReturnForm.IsSaved Then
+                    My.Forms.PurchaseReturnForm.LoadProductById(ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(2).Value.ToString)
+                    My.Forms.PurchaseReturnForm.IsSaved = False
                 End If
             End If
 
@@ -93,12 +93,12 @@ Public Class MatchingItemsForm
     ''' checking the purchase entry screen first, so the next open does not serve a stale caller.
     ''' </summary>
     Private Sub MatchingItemsForm_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
-        If AppContext.PurchaseEntryForm.entervat Then
-            AppContext.PurchaseEntryForm.entervat = False
+        If My.Forms.PurchaseEntryForm.IsEditing2 Then
+            My.Forms.PurchaseEntryForm.IsEditing2 = False
             Exit Sub
         End If
-        If AppContext.PurchaseSerialPicker.entervat Then
-            AppContext.PurchaseSerialPicker.entervat = False
+        If My.Forms.PurchaseReturnForm.IsSaved Then
+            My.Forms.PurchaseReturnForm.IsSaved = False
         End If
     End Sub
 

@@ -5,7 +5,6 @@ Imports System.Drawing.Printing
 Imports DevExpress.XtraPdfViewer
 Imports DevExpress.Pdf
 Imports Microsoft.Reporting.WinForms
-Imports AppContext.AppContext
 
 ''' <summary>
 ''' Shows one online store order by _orderId and lets staff move it through PENDING, ACCEPTED,
@@ -913,8 +912,8 @@ Public Class OrderDetailsForm
         ' reads them from SessionState. If that form is already visible it is not shown again.
         SessionState.DocumentType = "ONLINE SALE ORDER"
         SessionState.DocumentNumber = OrderIdValue.Text
-        If PrintPreviewState.Visible = False Then
-            PrintPreviewState.Show(Me)
+        If PrintPreviewForm2.Visible = False Then
+            PrintPreviewForm2.Show(Me)
         End If
         Me.Cursor = Cursors.Default
 

@@ -77,7 +77,7 @@ Module OrderDocumentBuilder
                 ' Only the first matching order row is read.
                 If dr.Read = True Then
                     TaxSysType = "Non GST"
-                    If printMode = "PREVIEW" Then AppContext.AppContext.PrintPreviewState.TaxSystem = TaxSysType
+                    If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2._taxMode = TaxSysType
                     If dr.Item("OrderId") IsNot DBNull.Value Then
                         NewId = dr.Item("OrderId").ToString
                     End If
@@ -89,7 +89,7 @@ Module OrderDocumentBuilder
                     End If
                     If dr.Item("ContactNo") IsNot DBNull.Value Then
                         ContactNo = dr.Item("ContactNo").ToString
-                        If printMode = "PREVIEW" Then AppContext.AppContext.PrintPreviewState.ContactNo = ContactNo
+                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2.ContactNo = ContactNo
                     End If
                     If dr.Item("Address") IsNot DBNull.Value Then
                         Address = dr.Item("Address").ToString
@@ -104,7 +104,7 @@ Module OrderDocumentBuilder
                         ' OrderAmount becomes the document total. It is used for TotalAmount, the
                         ' amount in words and the "Total Amount" summary row.
                         DiscntAmount = dr.Item("OrderAmount")
-                        If printMode = "PREVIEW" Then AppContext.AppContext.PrintPreviewState.TotalAmount = DiscntAmount
+                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2._totalAmount = DiscntAmount
                     End If
                     If dr.Item("DiscountAmt") IsNot DBNull.Value Then
                         TotalDiscAmt = dr.Item("DiscountAmt")
@@ -116,7 +116,7 @@ Module OrderDocumentBuilder
                         DeliveryTerms = dr.Item("CouponCode").ToString
                     End If
                     TaxType = 0
-                    If printMode = "PREVIEW" Then AppContext.AppContext.PrintPreviewState.TaxType = TaxType
+                    If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2.TaxType = TaxType
                 Else
                     ' When the order is missing, the method leaves before any temporary table is
                     ' cleared, so the previously built document stays in place.
@@ -318,18 +318,18 @@ Module OrderDocumentBuilder
                     TmpCGSTAmt = TmpCGSTAmt / 100
                     TmpCGSTAmt = Math.Round(TmpCGSTAmt, 4)
                     If IsIGST Then
-                        If printMode = "PREVIEW" Then AppContext.AppContext.PrintPreviewState.TaxLabel = "IGST"
+                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2.TaxLabel = "IGST"
                         Dim TmpIGSTAmt As Decimal = TmpCGSTAmt + TmpCGSTAmt
                     Else
-                        If printMode = "PREVIEW" Then AppContext.AppContext.PrintPreviewState.TaxLabel = "CGST"
+                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2.TaxLabel = "CGST"
                     End If
                     TmpCGSTAmt = Val(SalesRate) + TmpCGSTAmt + TmpCGSTAmt
                     NetRate = Decimal.Round(TmpCGSTAmt, 4)
                 Else
                     If IsIGST Then
-                        If printMode = "PREVIEW" Then AppContext.AppContext.PrintPreviewState.TaxLabel = "IGST"
+                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2.TaxLabel = "IGST"
                     Else
-                        If printMode = "PREVIEW" Then AppContext.AppContext.PrintPreviewState.TaxLabel = "CGST"
+                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2.TaxLabel = "CGST"
                     End If
                     NetRate = SalesRate
                 End If

@@ -30,12 +30,12 @@ Public Class ParticularEditForm
 
     Private Sub load_existing_Item()
 
-        ProductNameLabel.Text = AppContext.AppContext.AssembleItemForm.ItemsTable.Rows(_rowIndex)("ItemName").ToString
-        ToolTip.SetToolTip(ProductNameLabel, AppContext.AppContext.AssembleItemForm.ItemsTable.Rows(_rowIndex)("ItemName").ToString)
-        UnitLabel.Text = AppContext.AppContext.AssembleItemForm.ItemsTable.Rows(_rowIndex)("UoM").ToString
-        QuantityLabel.Text = AppContext.AppContext.AssembleItemForm.ItemsTable.Rows(_rowIndex)("Qty").ToString
-        PurchasePriceTextBox.Text = AppUtilities.FormatAmount(Val(AppContext.AppContext.AssembleItemForm.ItemsTable.Rows(_rowIndex)("SalePrice").ToString))
-        TotalPriceTextBox.Text = AppContext.AppContext.AssembleItemForm.ItemsTable.Rows(_rowIndex)("Totalprice").ToString
+        ProductNameLabel.Text = My.Forms.AssembledItemForm._componentTable.Rows(_rowIndex)("ItemName").ToString
+        ToolTip.SetToolTip(ProductNameLabel, My.Forms.AssembledItemForm._componentTable.Rows(_rowIndex)("ItemName").ToString)
+        UnitLabel.Text = My.Forms.AssembledItemForm._componentTable.Rows(_rowIndex)("UoM").ToString
+        QuantityLabel.Text = My.Forms.AssembledItemForm._componentTable.Rows(_rowIndex)("Qty").ToString
+        PurchasePriceTextBox.Text = AppUtilities.FormatAmount(Val(My.Forms.AssembledItemForm._componentTable.Rows(_rowIndex)("SalePrice").ToString))
+        TotalPriceTextBox.Text = My.Forms.AssembledItemForm._componentTable.Rows(_rowIndex)("Totalprice").ToString
 
 
     End Sub
@@ -91,12 +91,12 @@ Public Class ParticularEditForm
         ErrorPurchasePricePictureBox.Visible = False
         ErrorAmountPictureBox.Visible = False
 
-        AppContext.AppContext.AssembleItemForm.ItemsTable.Rows(_rowIndex)("SalePrice") = purchaseprice
-        AppContext.AppContext.AssembleItemForm.ItemsTable.Rows(_rowIndex)("TotalPrice") = totalamount
+        My.Forms.AssembledItemForm._componentTable.Rows(_rowIndex)("SalePrice") = purchaseprice
+        My.Forms.AssembledItemForm._componentTable.Rows(_rowIndex)("TotalPrice") = totalamount
 
         ' Both columns must be written before this call so the parent totals include the edited
         ' row.
-        AppContext.AppContext.AssembleItemForm.RefreshTotals()
+        My.Forms.AssembledItemForm.DataGridViewReloadData()
 
         Me.Close()
 

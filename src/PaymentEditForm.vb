@@ -53,7 +53,7 @@ Public Class PaymentEditForm
         Else
 
             '/// Focus the parent form ///
-            AppContext.AppContext.StaffAccountsForm.Focus()
+            My.Forms.StaffPaymentForm.Focus()
 
             '/// Close the form ///
             Me.Close()
@@ -179,7 +179,7 @@ Public Class PaymentEditForm
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles UpdateButton.Click
 
         '/// Check if account is disabled ///
-        If AppContext.AppContext.CurrentStaffAccount.AccountDisabled = True Then
+        If My.Forms.CurrentStaffAccount.AccountDisabled = True Then
 
             '/// Display msg for user alert ///
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -231,7 +231,7 @@ Public Class PaymentEditForm
         If AppContext.AppContext.SessionState.ConfirmActions Then
 
             '/// Get user confirmation before updating ///
-            Dim msg As DialogResult = MessageBox.Show("Are you sure to update payment for staff '" + AppContext.AppContext.CurrentStaffAccount.StaffName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Dim msg As DialogResult = MessageBox.Show("Are you sure to update payment for staff '" + My.Forms.CurrentStaffAccount.StaffName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             ' Leaving here happens before the connection is opened, so nothing needs closing.
             If (msg = DialogResult.No) Then
                 Exit Sub
@@ -444,26 +444,26 @@ Public Class PaymentEditForm
         End If
 
         '/// Set flag value ///
-        AppContext.AppContext.CurrentStaffAccount.UpdateFlag = True
+        My.Forms.CurrentStaffAccount.UpdateFlag = True
 
         '/// Display success msg ///
         MessageBox.Show(String.Format("'{0}' Payment Updated Successfully", txtdescription), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         '/// Log messgae for monitoring and bug fixing purpose ///
-        DatabaseLogging.LogEvent(String.Format("'{0}' payment updated successfully in '{1}' staff account", txtdescription, AppContext.AppContext.CurrentStaffAccount.StaffName), "User", "Staff Payment Update")
+        DatabaseLogging.LogEvent(String.Format("'{0}' payment updated successfully in '{1}' staff account", txtdescription, My.Forms.CurrentStaffAccount.StaffName), "User", "Staff Payment Update")
 
 
         '/// Display data in grid ///
-        AppContext.AppContext.CurrentStaffAccount.LoadGrid()
+        My.Forms.CurrentStaffAccount.LoadGrid()
 
         '/// Display form level summary ///
-        AppContext.AppContext.CurrentStaffAccount.FillInfo(AppContext.AppContext.CurrentStaffAccount.StaffId)
+        My.Forms.CurrentStaffAccount.FillInfo(My.Forms.CurrentStaffAccount.StaffId)
 
         '/// Refresh parent form ///
-        AppContext.AppContext.StaffAccountsForm.RefreshAccounts()
+        My.Forms.StaffPaymentForm.RefreshPayments()
 
         '/// Set focus on parent form ///
-        AppContext.AppContext.StaffAccountsForm.Focus()
+        My.Forms.StaffPaymentForm.Focus()
 
         '/// Close the form ///
         Me.Close()

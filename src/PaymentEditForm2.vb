@@ -41,7 +41,7 @@ Public Class PaymentEditForm2
         Else
             ' With no payment Id there is nothing to edit, so focus goes back to the payment list
             ' and this form closes.
-            frmsupppayment.Focus()
+            PaymentForm3.Focus()
             Me.Close()
         End If
 
@@ -110,7 +110,7 @@ Public Class PaymentEditForm2
 #Region "Update Click Events"
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
         'Block Disabled Account
-        If SupplierSession.AccountDisabled Then
+        If AccountsForm._accountActive Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -138,7 +138,7 @@ Public Class PaymentEditForm2
 
         'Asks Confirmation Permission to Proceed
         If SessionState.ConfirmActions = True Then
-            If MessageBox.Show("Are you sure to update payment for supplier '" & SupplierSession.SupplierName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+            If MessageBox.Show("Are you sure to update payment for supplier '" & AccountsForm._supplierName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
         End If
@@ -342,13 +342,13 @@ Public Class PaymentEditForm2
         If consuc.State = ConnectionState.Open Then consuc.Close()
         ' The flag is set before the supplier account and payment list reload, so other screens
         ' can pick up the changed balance.
-        SupplierSession.RefreshNeeded = True
+        AccountsForm._refreshRequired = True
         MessageBox.Show($"'{desc}' Payment Updated Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogEvent($"'{desc}' payment updated successfully in '{SupplierSession.SupplierName}' account", "User", "Supp Payment Update")
-        SupplierSession.RefreshAccount()
-        SupplierSession.LoadSupplier(SupplierSession.SupplierId)
-        frmsupppayment.ReloadPayments()
-        frmsupppayment.Focus()
+        DatabaseLogging.LogEvent($"'{desc}' payment updated successfully in '{AccountsForm._supplierName}' account", "User", "Supp Payment Update")
+        AccountsForm.RefreshLedger()
+        AccountsForm.LoadSupplier(AccountsForm._supplierId)
+        PaymentForm3.RefreshPayments()
+        PaymentForm3.Focus()
         Me.Close()
 
     End Sub

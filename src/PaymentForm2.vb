@@ -434,12 +434,12 @@ Public Class PaymentForm2
                 Case "frmpos"
                     ' This compares against _totalPaid, which is already capped at the bill, so
                     ' overpayment never fails this check.
-                    If Not AppContext.AppContext.GridContext.AllowPartialPayment AndAlso _totalPaid < _billAmount Then
+                    If Not My.Forms.BillingForm2.HasCustomer AndAlso _totalPaid < _billAmount Then
                         MessageBox.Show("Enter Valid Amount!! Must be equal to bill/invoice amount.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Return
                     End If
                 Case "frmrestro"
-                    If Not AppContext.AppContext.MainScreen.AllowPartialPayment AndAlso _totalPaid < _billAmount Then
+                    If Not My.Forms.BillingForm3.AllowPartialPayment AndAlso _totalPaid < _billAmount Then
                         MessageBox.Show("Enter Valid Amount!! Must be equal to bill/invoice amount.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Return
                     End If
@@ -462,9 +462,9 @@ Public Class PaymentForm2
                 Case "frmpos"
                     ' Two values travel here: the trimmed box text is the point count, and
                     ' redeemedPoints is their currency value.
-                    AppContext.AppContext.GridContext.CompletePayment(action, AppContext.AppContext.GridContext.AllowPartialPayment, _cashAmount1, _paymentMode1, _txnId1, _cashAmount2, _paymentMode2, _txnId2, Trim(RedeemPointsBox.Text), rewardExpirePeriod, redeemedPoints, redeemPointValue)
+                    My.Forms.BillingForm2.SaveSaleInvoice(action, My.Forms.BillingForm2.HasCustomer, _cashAmount1, _paymentMode1, _txnId1, _cashAmount2, _paymentMode2, _txnId2, Trim(RedeemPointsBox.Text), rewardExpirePeriod, redeemedPoints, redeemPointValue)
                 Case "frmrestro"
-                    AppContext.AppContext.MainScreen.CompletePayment(action, AppContext.AppContext.MainScreen.AllowPartialPayment, _cashAmount1, _paymentMode1, _txnId1, _cashAmount2, _paymentMode2, _txnId2, Trim(RedeemPointsBox.Text), rewardExpirePeriod, redeemedPoints, redeemPointValue)
+                    My.Forms.BillingForm3.CompletePayment(action, My.Forms.BillingForm3.AllowPartialPayment, _cashAmount1, _paymentMode1, _txnId1, _cashAmount2, _paymentMode2, _txnId2, Trim(RedeemPointsBox.Text), rewardExpirePeriod, redeemedPoints, redeemPointValue)
             End Select
         End If
         Me.Close()

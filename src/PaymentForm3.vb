@@ -54,10 +54,10 @@ Public Class PaymentForm3
 
         SignLabel.Text = Defaults.CurrencySymbol
 
-        If SupplierSession.AccountId = String.Empty Then Close() : Exit Sub
-        supplierId = SupplierSession.AccountId
+        If AccountsForm._supplierId = String.Empty Then Close() : Exit Sub
+        supplierId = AccountsForm._supplierId
 
-        Text = SupplierSession.AccountName & " (ID : " & SupplierSession.AccountId & ")" & " - Supplier Payment"
+        Text = AccountsForm._supplierName & " (ID : " & AccountsForm._supplierId & ")" & " - Supplier Payment"
 
         RefreshPayments()
 
@@ -202,7 +202,7 @@ Public Class PaymentForm3
     Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
 
         'validation for disable
-        If SupplierSession.IsAccountDisabled = True Then
+        If AccountsForm._accountActive = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -411,9 +411,9 @@ Public Class PaymentForm3
         RefreshPayments()
 
         'SUPPLIER FORM REFRESH
-        SupplierSession.ResetSummary()
-        SupplierSession.LoadAccountSummary(accountId)
-        SupplierSession.RefreshPending = True
+        AccountsForm.RefreshLedger()
+        AccountsForm.ShowBalance(accountId)
+        AccountsForm._refreshRequired = True
 
         'LOG
         DatabaseLogging.LogEvent(String.Format("'{0}' payment added successfully", description), "User", "Supplier Payment Save")
@@ -519,7 +519,7 @@ Public Class PaymentForm3
 
         Else
             ' Focus returns to the supplier screen only when nothing was changed.
-            SupplierSession.Focus()
+            AccountsForm.Focus()
         End If
 
         paymentsTable = Nothing
@@ -599,7 +599,7 @@ Public Class PaymentForm3
     Private Sub DeleteMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
 
         'validation for disable
-        If SupplierSession.IsAccountDisabled = True Then
+        If AccountsForm._accountActive = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -835,13 +835,13 @@ Public Class PaymentForm3
         End If
 
         ' This flags the supplier screen to reload its data.
-        SupplierSession.RefreshPending = True
+        AccountsForm._refreshRequired = True
 
         MessageBox.Show(String.Format("Selected Payment Deleted Successfully", ""), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogEvent(String.Format("ID : '{0}' payment deleted successfully in '{1}' supplier account", selectedPaymentId, MemberDashboardForm.SelectedAccountName), "User", "Supp Payment Delete")
+        DatabaseLogging.LogEvent(String.Format("ID : '{0}' payment deleted successfully in '{1}' supplier account", selectedPaymentId, CustomerAccountForm.SelectedAccountName), "User", "Supp Payment Delete")
 
-        SupplierSession.ResetSummary()
-        SupplierSession.LoadAccountSummary(SupplierSession.AccountId)
+        AccountsForm.RefreshLedger()
+        AccountsForm.ShowBalance(AccountsForm._supplierId)
 
         'Reload payment grid
         RefreshPayments()

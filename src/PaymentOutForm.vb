@@ -704,11 +704,11 @@ Public Class PaymentOutForm
 
         ' The voucher form is shown only if it is not already visible. trxn_type tells it which
         ' voucher to render.
-        If Not AppContext.AppContext.VoucherForm.Visible Then
-            AppContext.AppContext.VoucherForm.email = String.Empty
-            AppContext.AppContext.VoucherForm.trxn_type = "Supplier Payment Voucher"
-            AppContext.AppContext.VoucherForm.Show(Me)
-            AppContext.AppContext.VoucherForm.Focus()
+        If Not My.Forms.PrintPreviewForm.Visible Then
+            My.Forms.PrintPreviewForm._recordId = String.Empty
+            My.Forms.PrintPreviewForm._documentType = "Supplier Payment Voucher"
+            My.Forms.PrintPreviewForm.Show(Me)
+            My.Forms.PrintPreviewForm.Focus()
         End If
     End Sub
 
@@ -1340,11 +1340,11 @@ Public Class PaymentOutForm
             ConnSr.Close()
         End If
 
-        If Not AppContext.AppContext.VoucherForm.Visible Then
-            AppContext.AppContext.VoucherForm.email = String.Empty
-            AppContext.AppContext.VoucherForm.trxn_type = "Staff Payment Voucher"
-            AppContext.AppContext.VoucherForm.Show(Me)
-            AppContext.AppContext.VoucherForm.Focus()
+        If Not My.Forms.PrintPreviewForm.Visible Then
+            My.Forms.PrintPreviewForm._recordId = String.Empty
+            My.Forms.PrintPreviewForm._documentType = "Staff Payment Voucher"
+            My.Forms.PrintPreviewForm.Show(Me)
+            My.Forms.PrintPreviewForm.Focus()
         End If
     End Sub
 

@@ -175,7 +175,7 @@ Public Class PaymentReceiptForm
         If e.KeyCode = Keys.Escape Then
             If Owner IsNot Nothing Then
                 If Owner.Name = "frmclientdashboard" Then
-                    AppContext.AppContext.MemberDashboardForm.Focus()
+                    My.Forms.CustomerAccountForm.Focus()
                 End If
             End If
             Me.Close()

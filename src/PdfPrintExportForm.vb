@@ -209,7 +209,7 @@ Public Class PdfPrintExportForm
             MessageBox.Show("Email Feature Not Active!!" & Environment.NewLine & Environment.NewLine & "You need to activate this feature in Email Management.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        If Not EmailComposer.Visible Then
+        If Not SendEmailForm.Visible Then
             If pdfname <> String.Empty Then
                 Dim temploc As String = String.Empty
                 ' The folder is wiped and recreated each time, so it holds only this PDF when its
@@ -226,8 +226,8 @@ Public Class PdfPrintExportForm
                     fls.Write(bArr, 0, bArr.Length)
                 End Using
                 If xwinfilepdfpath <> String.Empty Then
-                    EmailComposer.CWS_P5(String.Empty, String.Empty, temploc, pdfRegname, String.Empty, String.Empty, String.Empty)
-                    EmailComposer.ShowDialog(Me)
+                    SendEmailForm.ShowForRecipient(String.Empty, String.Empty, temploc, pdfRegname, String.Empty, String.Empty, String.Empty)
+                    SendEmailForm.ShowDialog(Me)
                 End If
             End If
         End If

@@ -188,7 +188,7 @@ Public Class PreviewForm
     Private Sub frmprintmultibarcode_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If (e.KeyCode = Keys.Escape) Then
             If Me.Owner IsNot Nothing Then
-                AppContext.AppContext.Current.Focus()
+                My.Forms.ItemSearchForm.Focus()
             End If
             Me.Close()
             e.Handled = True

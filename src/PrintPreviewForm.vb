@@ -236,11 +236,11 @@ Public Class PrintPreviewForm
         ' The composer opens only when it is not already showing and a renderer has reached its
         ' file-name step. It gets the temp folder and the file name separately, so the attachment
         ' must still exist in the shared folder.
-        If EmailComposer.Visible = False AndAlso filepath <> String.Empty Then
+        If SendEmailForm.Visible = False AndAlso filepath <> String.Empty Then
             Dim attachmentfilepath As String = String.Empty
             attachmentfilepath = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "ZalvoVia")
-            EmailComposer.PrepareEmail(String.Empty, String.Empty, attachmentfilepath, filename, String.Empty, String.Empty, String.Empty)
-            EmailComposer.ShowDialog(Me)
+            SendEmailForm.ShowForRecipient(String.Empty, String.Empty, attachmentfilepath, filename, String.Empty, String.Empty, String.Empty)
+            SendEmailForm.ShowDialog(Me)
         End If
     End Sub
 

@@ -1164,7 +1164,7 @@ Public Class PrintPreviewForm2
         If AppContext.AppContext.SessionState.EmailSupported = False Then MessageBox.Show("Email Feature Not Available!!" & Environment.NewLine & Environment.NewLine & "You need to contact vendor to purchase this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information) : Return
         If Not AppContext.AppContext.SessionState.EmailActive Then MessageBox.Show("Email Feature Not Active!!" & Environment.NewLine & Environment.NewLine & "You need to activate this feature in Email Management.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information) : Return
         ' A new email is prepared only when the composer is not already open.
-        If AppContext.AppContext.EmailComposer.Visible = False Then
+        If My.Forms.SendEmailForm.Visible = False Then
             Dim mypath As String = String.Empty
             ' The folder is deleted and recreated on each send, so it holds only the file about to
             ' be attached.
@@ -1192,32 +1192,32 @@ Public Class PrintPreviewForm2
 
                 Select Case _documentType
                     Case "CREDIT NOTE"
-                        AppContext.AppContext.EmailComposer.SendDocumentEmail(_accountId, DocType, mypath, _fileName, "Credit Note", "Credit Note", _documentNumber)
+                        My.Forms.SendEmailForm.ShowForRecipient(_accountId, DocType, mypath, _fileName, "Credit Note", "Credit Note", _documentNumber)
                     Case "DEBIT NOTE"
-                        AppContext.AppContext.EmailComposer.SendDocumentEmail(_accountId, DocType, mypath, _fileName, "Debit Note", "Debit Note", _documentNumber)
+                        My.Forms.SendEmailForm.ShowForRecipient(_accountId, DocType, mypath, _fileName, "Debit Note", "Debit Note", _documentNumber)
                     Case "QUOTATION"
-                        AppContext.AppContext.EmailComposer.SendDocumentEmail(_accountId, DocType, mypath, _fileName, "Quotation", "Quotation", _documentNumber)
+                        My.Forms.SendEmailForm.ShowForRecipient(_accountId, DocType, mypath, _fileName, "Quotation", "Quotation", _documentNumber)
                     Case "PROFORMA INVOICE"
-                        AppContext.AppContext.EmailComposer.SendDocumentEmail(_accountId, DocType, mypath, _fileName, "Proforma Invoice", "Proforma Invoice", _documentNumber)
+                        My.Forms.SendEmailForm.ShowForRecipient(_accountId, DocType, mypath, _fileName, "Proforma Invoice", "Proforma Invoice", _documentNumber)
                     Case "INVOICE"
-                        AppContext.AppContext.EmailComposer.SendDocumentEmail(_accountId, DocType, mypath, _fileName, "Invoice", "Invoice", _documentNumber)
+                        My.Forms.SendEmailForm.ShowForRecipient(_accountId, DocType, mypath, _fileName, "Invoice", "Invoice", _documentNumber)
                     Case "BILL OF SUPPLY"
-                        AppContext.AppContext.EmailComposer.SendDocumentEmail(_accountId, DocType, mypath, _fileName, "Invoice", "Bill of Supply", _documentNumber)
+                        My.Forms.SendEmailForm.ShowForRecipient(_accountId, DocType, mypath, _fileName, "Invoice", "Bill of Supply", _documentNumber)
                     Case "DELIVERY NOTE"
-                        AppContext.AppContext.EmailComposer.SendDocumentEmail(_accountId, DocType, mypath, _fileName, "Delivery Note", "Delivery Note", _documentNumber)
+                        My.Forms.SendEmailForm.ShowForRecipient(_accountId, DocType, mypath, _fileName, "Delivery Note", "Delivery Note", _documentNumber)
                     Case "PURCHASE ORDER"
-                        AppContext.AppContext.EmailComposer.SendDocumentEmail(String.Empty, String.Empty, mypath, _fileName, "Purchase Order", "Purchase Order", _documentNumber)
+                        My.Forms.SendEmailForm.ShowForRecipient(String.Empty, String.Empty, mypath, _fileName, "Purchase Order", "Purchase Order", _documentNumber)
                     Case "PURCHASE"
-                        AppContext.AppContext.EmailComposer.SendDocumentEmail(String.Empty, String.Empty, mypath, _fileName, "Purchase", "Purchase Bill", String.Empty)
+                        My.Forms.SendEmailForm.ShowForRecipient(String.Empty, String.Empty, mypath, _fileName, "Purchase", "Purchase Bill", String.Empty)
                     Case "PURCHASE RETURN"
-                        AppContext.AppContext.EmailComposer.SendDocumentEmail(String.Empty, String.Empty, mypath, _fileName, "Purchase Return", "Purchase Return", String.Empty)
+                        My.Forms.SendEmailForm.ShowForRecipient(String.Empty, String.Empty, mypath, _fileName, "Purchase Return", "Purchase Return", String.Empty)
                     Case "SALE RETURN"
-                        AppContext.AppContext.EmailComposer.SendDocumentEmail(_accountId, DocType, mypath, _fileName, "Sale Return", "Sale Return", _documentNumber)
+                        My.Forms.SendEmailForm.ShowForRecipient(_accountId, DocType, mypath, _fileName, "Sale Return", "Sale Return", _documentNumber)
                     Case "INDIRECT EXPENSE"
-                        AppContext.AppContext.EmailComposer.SendDocumentEmail(String.Empty, String.Empty, mypath, _fileName, "Indirect Expense", "Indirect Expense", String.Empty)
+                        My.Forms.SendEmailForm.ShowForRecipient(String.Empty, String.Empty, mypath, _fileName, "Indirect Expense", "Indirect Expense", String.Empty)
                 End Select
 
-                AppContext.AppContext.EmailComposer.ShowDialog()
+                My.Forms.SendEmailForm.ShowDialog()
             End If
         End If
 
@@ -1265,17 +1265,17 @@ Public Class PrintPreviewForm2
     ''' </summary>
     Private Sub SendWhatsAppMsg(ByVal _doctitle As String, ByVal _actionmsg As String, ByVal _name As String, ByVal _contact As String, ByVal _doctotal As String, ByVal _narration As String, ByVal _doctype As String, ByVal _docmoduleid As String)
         If _actionmsg = "SMS" Then
-            AppContext.AppContext.SmsSender.SMSTitle = _doctitle
-            AppContext.AppContext.SmsSender.SMSName = _name
-            AppContext.AppContext.SmsSender.SMSContact = _contact
-            AppContext.AppContext.SmsSender.SMSDocTotal = _doctotal
-            AppContext.AppContext.SmsSender.SMSNarration = _narration
-            AppContext.AppContext.SmsSender.SMSDocType = _doctype
-            AppContext.AppContext.SmsSender.SMSDocModuleId = _docmoduleid
-            AppContext.AppContext.SmsSender.SMSDocNo = _documentNumber
+            My.Forms.SmsSenderForm.SMSTitle = _doctitle
+            My.Forms.SmsSenderForm.SMSName = _name
+            My.Forms.SmsSenderForm.SMSContact = _contact
+            My.Forms.SmsSenderForm.SMSDocTotal = _doctotal
+            My.Forms.SmsSenderForm.SMSNarration = _narration
+            My.Forms.SmsSenderForm.SMSDocType = _doctype
+            My.Forms.SmsSenderForm.SMSDocModuleId = _docmoduleid
+            My.Forms.SmsSenderForm.SMSDocNo = _documentNumber
             ' en-IN uses Indian digit grouping, so 123456.5 becomes "1,23,456.50".
-            AppContext.AppContext.SmsSender.SMSDocModuleDueAmount = BillingData.GetAccountBalance(_accountId, "CLIENT").ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
-            AppContext.AppContext.SmsSender.ShowDialog()
+            My.Forms.SmsSenderForm.SMSDocModuleDueAmount = BillingData.GetAccountBalance(_accountId, "CLIENT").ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
+            My.Forms.SmsSenderForm.ShowDialog()
         End If
 
         If _actionmsg = "WHATSAPP" Then
@@ -1308,39 +1308,39 @@ Public Class PrintPreviewForm2
         If UserRights.IsViewOnlyMode Then MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning) : Return
         Select Case _documentType
             Case "QUOTATION"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Quotation"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Quotation"
             Case "PROFORMA INVOICE"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Proforma Invoice"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Proforma Invoice"
             Case "SALE ORDER"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Sale Order"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Sale Order"
             Case "INVOICE"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Invoice"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Invoice"
             Case "BILL OF SUPPLY"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Invoice"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Invoice"
             Case "DELIVERY NOTE"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Delivery Note"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Delivery Note"
             Case "PURCHASE ORDER"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Purchase Order"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Purchase Order"
             Case "PURCHASE"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Purchase Bill"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Purchase Bill"
             Case "SALE RETURN"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Sale Return"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Sale Return"
             Case "PURCHASE RETURN"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Purchase Return"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Purchase Return"
             Case "CREDIT NOTE"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Credit Note"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Credit Note"
             Case "DEBIT NOTE"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Debit Note"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Debit Note"
             Case "INDIRECT EXPENSE"
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Indirect Expense"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Indirect Expense"
             Case Else
-                AppContext.AppContext.DocumentTypeDialog.HeaderText = "Invoice"
+                My.Forms.HeaderPrintSetupForm.HeaderText = "Invoice"
         End Select
         ' _reopenPreview is Friend and is read only here. When it is True after the dialog closes,
         ' the setup is saved and the preview re-rendered. The flag is then cleared so the next
         ' visit starts from False.
         AppContext.AppContext.SessionState.DocumentType = "PRINT PREVIEW"
-        AppContext.AppContext.DocumentTypeDialog.ShowDialog()
+        My.Forms.HeaderPrintSetupForm.ShowDialog()
         If _reopenPreview Then
             InvoicePrinter2.SaveDocumentSetup(_taxMode, _documentLabel, "Classic")
             CreateLocalReportSource(_SelectedPrintTemplateIndex)

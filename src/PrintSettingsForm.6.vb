@@ -356,32 +356,32 @@ Partial Public Class PrintSettingsForm
     Private Sub OnLinkShowA(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkCompanyInfoA.LinkClicked
         ' The company setup window is one shared instance. Showing it only when it is hidden keeps
         ' a second click from calling Show on an open window. All five links share this logic.
-        If AppContext.AppContext.CompanySetupWindow.Visible = False Then
-            AppContext.AppContext.CompanySetupWindow.Show(Me)
+        If My.Forms.CompanyInfoForm.Visible = False Then
+            My.Forms.CompanyInfoForm.Show(Me)
         End If
     End Sub
 
     Private Sub OnLinkShowB(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkCompanyInfoB.LinkClicked
-        If AppContext.AppContext.CompanySetupWindow.Visible = False Then
-            AppContext.AppContext.CompanySetupWindow.Show(Me)
+        If My.Forms.CompanyInfoForm.Visible = False Then
+            My.Forms.CompanyInfoForm.Show(Me)
         End If
     End Sub
 
     Private Sub OnLinkShowC(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkCompanyInfoC.LinkClicked
-        If AppContext.AppContext.CompanySetupWindow.Visible = False Then
-            AppContext.AppContext.CompanySetupWindow.Show(Me)
+        If My.Forms.CompanyInfoForm.Visible = False Then
+            My.Forms.CompanyInfoForm.Show(Me)
         End If
     End Sub
 
     Private Sub OnLinkShowD(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkCompanyInfoD.LinkClicked
-        If AppContext.AppContext.CompanySetupWindow.Visible = False Then
-            AppContext.AppContext.CompanySetupWindow.Show(Me)
+        If My.Forms.CompanyInfoForm.Visible = False Then
+            My.Forms.CompanyInfoForm.Show(Me)
         End If
     End Sub
 
     Private Sub OnLinkShowE(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkCompanyInfoE.LinkClicked
-        If AppContext.AppContext.CompanySetupWindow.Visible = False Then
-            AppContext.AppContext.CompanySetupWindow.Show(Me)
+        If My.Forms.CompanyInfoForm.Visible = False Then
+            My.Forms.CompanyInfoForm.Show(Me)
         End If
     End Sub
     ' this function is being used to set the content of selectionlabel 

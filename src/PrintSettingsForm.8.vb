@@ -140,26 +140,26 @@ Partial Public Class PrintSettingsForm
     ''' that is already open from being shown again.
     ''' </summary>
     Private Sub OpenFirstWindow(sender As Object, e As EventArgs) Handles FirstWindowButton.Click
-        If AppContext.AppContext.FirstSetupWindow.Visible = False Then
-            AppContext.AppContext.FirstSetupWindow.Show(Me)
+        If My.Forms.FirstSetupWindow.Visible = False Then
+            My.Forms.FirstSetupWindow.Show(Me)
         End If
     End Sub
 
     Private Sub OpenSecondWindow(sender As Object, e As EventArgs) Handles SecondWindowButton.Click
-        If AppContext.AppContext.SecondSetupWindow.Visible = False Then
-            AppContext.AppContext.SecondSetupWindow.Show(Me)
+        If My.Forms.SecondSetupWindow.Visible = False Then
+            My.Forms.SecondSetupWindow.Show(Me)
         End If
     End Sub
 
     Private Sub OpenThirdWindow(sender As Object, e As EventArgs) Handles ThirdWindowButton.Click
-        If AppContext.AppContext.ThirdSetupWindow.Visible = False Then
-            AppContext.AppContext.ThirdSetupWindow.Show(Me)
+        If My.Forms.ThirdSetupWindow.Visible = False Then
+            My.Forms.ThirdSetupWindow.Show(Me)
         End If
     End Sub
 
     Private Sub OpenFourthWindow(sender As Object, e As EventArgs) Handles FourthWindowButton.Click
-        If AppContext.AppContext.CacheRefresher.Visible = False Then
-            AppContext.AppContext.CacheRefresher.Show(Me)
+        If My.Forms.CacheRefresher.Visible = False Then
+            My.Forms.CacheRefresher.Show(Me)
         End If
     End Sub
 

@@ -21,13 +21,13 @@ Partial Public Class ProductEntryForm
         ' Rights are checked up front only when the form is opened from "Item Search". Add is
         ' checked when Mode is empty and Update otherwise. Both conditions use And, so each side
         ' is evaluated.
-        If AppContext.AppContext.Current.Mode = String.Empty And CurrentScreen = "Item Search" Then
+        If My.Forms.ItemSearchForm._selectedItemId = String.Empty And CurrentScreen = "Item Search" Then
             If Not UserRights.IsAllowed("item_master", "Add") Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
         End If
-        If AppContext.AppContext.Current.Mode <> String.Empty And CurrentScreen = "Item Search" Then
+        If My.Forms.ItemSearchForm._selectedItemId <> String.Empty And CurrentScreen = "Item Search" Then
             If Not UserRights.IsAllowed("item_master", "Update") Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
@@ -579,17 +579,17 @@ Partial Public Class ProductEntryForm
             ' the form closes.
             If ProductId = String.Empty And CurrentScreen = "Item Search" Then
                 RefreshProductList()
-                AppContext.AppContext.Current.RefreshItems()
-                AppContext.AppContext.Current.ShowNotification($"You successfully added new product '{pProductName}' !!")
+                My.Forms.ItemSearchForm.RefreshItems()
+                My.Forms.ItemSearchForm.ShowMessage($"You successfully added new product '{pProductName}' !!")
                 DatabaseLogging.LogEvent($"'{pProductName}' product added successfully", "User", "Product Save 1")
-                AppContext.AppContext.Current.Focus()
+                My.Forms.ItemSearchForm.Focus()
                 Close()
             ElseIf ProductId <> String.Empty And CurrentScreen = "Item Search" Then
                 RefreshProductList()
-                AppContext.AppContext.Current.RefreshItems()
-                AppContext.AppContext.Current.ShowNotification($"You successfully updated product '{_loadedProductName}' !!")
+                My.Forms.ItemSearchForm.RefreshItems()
+                My.Forms.ItemSearchForm.ShowMessage($"You successfully updated product '{_loadedProductName}' !!")
                 DatabaseLogging.LogEvent($"'{_loadedProductName}' product updated successfully", "User", "Product Save 2")
-                AppContext.AppContext.Current.Focus()
+                My.Forms.ItemSearchForm.Focus()
                 Close()
             Else
                 MessageBox.Show($"New Product '{pProductName}' Added Successfully !!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)

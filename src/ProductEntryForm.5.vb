@@ -333,7 +333,7 @@ Partial Public Class ProductEntryForm
             ' before closing.
             If Me.Owner IsNot Nothing Then
                 If Me.Owner.Name = "frmsearchproduct" Then
-                    AppContext.AppContext.Current.Focus()
+                    My.Forms.ItemSearchForm.Focus()
                 End If
             End If
             Me.Close()
@@ -500,7 +500,7 @@ Partial Public Class ProductEntryForm
             ' from the product search.
             If Me.Owner IsNot Nothing Then
                 If Me.Owner.Name = "frmsearchproduct" Then
-                    AppContext.AppContext.Current.Focus()
+                    My.Forms.ItemSearchForm.Focus()
                 End If
             End If
         End If

@@ -57,14 +57,14 @@ Partial Public Class ProductEntryForm
     ''' Update. Every path also needs Add, so an Update-only user is refused here.
     ''' </summary>
     Private Sub SaveProductImage(sender As Object, e As EventArgs) Handles BtnSaveImage.Click
-        If AppContext.AppContext.Current.Mode = String.Empty And CurrentScreen = "Item Search" Then
+        If My.Forms.ItemSearchForm._selectedItemId = String.Empty And CurrentScreen = "Item Search" Then
             If UserRights.IsAllowed("item_master", "Add") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
         End If
 
-        If AppContext.AppContext.Current.Mode <> String.Empty And CurrentScreen = "Item Search" Then
+        If My.Forms.ItemSearchForm._selectedItemId <> String.Empty And CurrentScreen = "Item Search" Then
             If UserRights.IsAllowed("item_master", "Update") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub

@@ -1023,12 +1023,12 @@ Partial Public Class ProformaInvoiceForm
                     Else
                         AppContext.AppContext.SessionState.DocumentType = "PROFORMA INVOICE" : AppContext.AppContext.SessionState.DocumentNumber = tranId.ToString
                         Me.Cursor = Cursors.WaitCursor
-                        If Me.Owner IsNot Nothing AndAlso Not AppContext.AppContext.PrintPreviewState.Visible Then
+                        If Me.Owner IsNot Nothing AndAlso Not My.Forms.PrintPreviewForm2.Visible Then
                             Select Case Me.Owner.Name
                                 Case "frmsearchperformainvoice"
-                                    AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.ProformaListForm)
+                                    My.Forms.PrintPreviewForm2.Show(My.Forms.ProformaInvoiceSearchForm)
                                 Case "frmdashboard"
-                                    AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.SessionState)
+                                    My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
                             End Select
                         End If
                         Me.Cursor = Cursors.Default

@@ -153,12 +153,12 @@ Partial Public Class ProformaInvoiceForm
                 ' with createclicked False reports "updated". Any other pair shows no message and
                 ' skips the list refresh. Both happen only when the owner is the search list form.
                 If break = False And createclicked = True Then
-                    AppContext.AppContext.ProformaListForm.ShowMessage("Proforma Invoice No. '" + docno + "' added successfully!!")
-                    AppContext.AppContext.ProformaListForm.RefreshList()
+                    My.Forms.ProformaInvoiceSearchForm.ShowMessage("Proforma Invoice No. '" + docno + "' added successfully!!")
+                    My.Forms.ProformaInvoiceSearchForm.FocusSearch()
                 End If
                 If break = True And createclicked = False Then
-                    AppContext.AppContext.ProformaListForm.ShowMessage("Proforma Invoice No. '" + docno + "' updated successfully!!")
-                    AppContext.AppContext.ProformaListForm.RefreshList()
+                    My.Forms.ProformaInvoiceSearchForm.ShowMessage("Proforma Invoice No. '" + docno + "' updated successfully!!")
+                    My.Forms.ProformaInvoiceSearchForm.FocusSearch()
                 End If
             End If
         End If
@@ -182,7 +182,7 @@ Partial Public Class ProformaInvoiceForm
             'Closing your secondary form doesn't cause your main form to focus unless you explicitly tell it to
             If Not Owner Is Nothing Then
                 If Not Owner.Name Is Nothing AndAlso Owner.Name = "frmsearchperformainvoice" Then
-                    AppContext.AppContext.ProformaListForm.Focus()
+                    My.Forms.ProformaInvoiceSearchForm.Focus()
                 End If
             End If
             Me.Close()
@@ -269,8 +269,8 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
     Private Sub OnShowPanelClick(sender As Object, e As EventArgs) Handles ShowPanelButton.Click
-        If AppContext.AppContext.ItemsPanel.Visible = False Then
-            Call AppContext.AppContext.ItemsPanel.Show(Me)
+        If My.Forms.ProformaParticularForm.Visible = False Then
+            Call My.Forms.ProformaParticularForm.Show(Me)
         End If
     End Sub
 
@@ -290,8 +290,8 @@ Partial Public Class ProformaInvoiceForm
     Private Sub OnCellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
             TransactionCount = e.RowIndex
-            If AppContext.AppContext.ItemsPanel.Visible = False Then
-                Call AppContext.AppContext.ItemsPanel.Show(Me)
+            If My.Forms.ProformaParticularForm.Visible = False Then
+                Call My.Forms.ProformaParticularForm.Show(Me)
             End If
         End If
     End Sub
@@ -422,8 +422,8 @@ Partial Public Class ProformaInvoiceForm
                 Exit Sub
             End If
             TransactionCount = ItemsGrid.CurrentCell.RowIndex
-            If AppContext.AppContext.ItemsPanel.Visible = False Then
-                Call AppContext.AppContext.ItemsPanel.Show(Me)
+            If My.Forms.ProformaParticularForm.Visible = False Then
+                Call My.Forms.ProformaParticularForm.Show(Me)
             End If
             e.Handled = True
             Return

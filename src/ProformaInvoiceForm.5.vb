@@ -40,7 +40,7 @@ Partial Public Class ProformaInvoiceForm
                         ' Show is modeless, so this method ends without filling the line.
                         ' SerialSearchText and IsSerialSearch are set first so they already hold
                         ' the search when the dialog opens.
-                        AppContext.AppContext.DuplicateSerialDialog.Show(Me)
+                        My.Forms.SelectItemForm.Show(Me)
                         Rea.Close()
                         DbConnection.Close()
                         AddHandler ItemTextBox.TextChanged, AddressOf FilterProductList

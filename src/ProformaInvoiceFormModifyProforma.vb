@@ -159,7 +159,7 @@ Partial Public Class ProformaInvoiceForm
 
                     ClientSearchString = Trim(ClientComboBox.Text)
                     ClientSearch = True
-                    ClientSearchForm.Show(Me)
+                    SelectCustomerForm.Show(Me)
 
                     Dr.Close()
                     Conn.Close()

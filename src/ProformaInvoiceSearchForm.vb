@@ -326,10 +326,10 @@ Public Class ProformaInvoiceSearchForm
 
         ' If the builder is already open nothing happens, so an edit in progress is not replaced.
         ' The Id is cleared first for a new invoice.
-        If Not ProformaInvoiceBuilder.Visible Then
+        If Not ProformaInvoiceForm.Visible Then
             SessionState.CallerSource = "Proforma Invoice Search"
             _selectedInvoiceId = String.Empty
-            ProformaInvoiceBuilder.Show(Me)
+            ProformaInvoiceForm.Show(Me)
         End If
 
 
@@ -357,12 +357,12 @@ Public Class ProformaInvoiceSearchForm
     End Sub
 
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
-        If Not ProformaInvoiceBuilder.Visible Then
+        If Not ProformaInvoiceForm.Visible Then
             ' The Id and caller travel through SessionState and must be set before Show.
             SessionState.DocumentNumber = _selectedInvoiceId
             SessionState.CallerSource = "Proforma Invoice Search"
 
-            ProformaInvoiceBuilder.Show(Me)
+            ProformaInvoiceForm.Show(Me)
         End If
     End Sub
 
@@ -398,11 +398,11 @@ Public Class ProformaInvoiceSearchForm
     Private Sub InvoiceGrid_KeyDown(sender As Object, e As KeyEventArgs) Handles InvoiceGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If InvoiceGrid.CurrentCell.RowIndex >= 0 Then
-                If Not ProformaInvoiceBuilder.Visible Then
+                If Not ProformaInvoiceForm.Visible Then
                     _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     SessionState.CallerSource = "Proforma Invoice Search"
                     SessionState.DocumentNumber = _selectedInvoiceId
-                    ProformaInvoiceBuilder.Show(Me)
+                    ProformaInvoiceForm.Show(Me)
                 End If
                 e.Handled = True
             End If
@@ -543,11 +543,11 @@ Public Class ProformaInvoiceSearchForm
     Private Sub InvoiceGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles InvoiceGrid.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If InvoiceGrid.CurrentCell.RowIndex >= 0 Then
-                If Not ProformaInvoiceBuilder.Visible Then
+                If Not ProformaInvoiceForm.Visible Then
                     _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     SessionState.CallerSource = "Proforma Invoice Search"
                     SessionState.DocumentNumber = _selectedInvoiceId
-                    ProformaInvoiceBuilder.Show(Me)
+                    ProformaInvoiceForm.Show(Me)
                 End If
             End If
         End If
@@ -709,8 +709,8 @@ Public Class ProformaInvoiceSearchForm
         SessionState.DocumentNumber = _selectedInvoiceId
 
         Me.Cursor = Cursors.WaitCursor
-        If Not PrintPreviewState.Visible Then
-            PrintPreviewState.Show(Me)
+        If Not PrintPreviewForm2.Visible Then
+            PrintPreviewForm2.Show(Me)
         End If
         Me.Cursor = Cursors.Default
     End Sub

@@ -45,7 +45,7 @@ Public Class ProformaParticularForm
 
         ' Cess and tax stay disabled for every type other than GST. For GST, each is enabled by
         ' its own session flag.
-        If AppContext.AppContext.ProformaInvoiceBuilder.strGstRegType = "Non GST" OrElse AppContext.AppContext.ProformaInvoiceBuilder.strGstRegType = "Bill of Supply" Then
+        If My.Forms.ProformaInvoiceForm._ratetaxinclusive = "Non GST" OrElse My.Forms.ProformaInvoiceForm._ratetaxinclusive = "Bill of Supply" Then
             CessComboBox.Enabled = False
             CessComboBox.TabStop = False
             CessComboBox.Text = ""
@@ -53,7 +53,7 @@ Public Class ProformaParticularForm
             ItemTaxComboBox.TabStop = False
         End If
 
-        If AppContext.AppContext.ProformaInvoiceBuilder.strGstRegType = "GST" Then
+        If My.Forms.ProformaInvoiceForm._ratetaxinclusive = "GST" Then
 
 
             If AppContext.AppContext.SessionState.ItemTaxRateEnabled = True Then
@@ -114,29 +114,29 @@ Public Class ProformaParticularForm
 
 
         ' rowIndex must point at an existing row of iv_table before this form loads.
-        _itemId = AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("ItemId").ToString
-        ProductNameLabel.Text = AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("ItemName").ToString
-        QtyTextBox.Text = AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("UIQty").ToString
-        SalePriceTextBox.Text = AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("SalePrice").ToString
-        TotalPriceTextBox.Text = AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("Totalprice").ToString
-        DiscountTextBox.Text = AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("DiscountPercent").ToString
-        DescriptionTextBox.Text = AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("Description").ToString
+        _itemId = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("ItemId").ToString
+        ProductNameLabel.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("ItemName").ToString
+        QtyTextBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UIQty").ToString
+        SalePriceTextBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("SalePrice").ToString
+        TotalPriceTextBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("Totalprice").ToString
+        DiscountTextBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("DiscountPercent").ToString
+        DescriptionTextBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("Description").ToString
         RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf cmbuom_SelectedIndexChanged
-        UnitComboBox.Text = AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("UIUoM").ToString
+        UnitComboBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UIUoM").ToString
         _priceStored = False
         AddHandler UnitComboBox.SelectedIndexChanged, AddressOf cmbuom_SelectedIndexChanged
-        MrpTextBox.Text = AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("MRP").ToString
+        MrpTextBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("MRP").ToString
         If Val(MrpTextBox.Text) = 0.0 Then
             MrpTextBox.Text = ""
         End If
 
-        If AppContext.AppContext.ProformaInvoiceBuilder.strGstRegType = "GST" Then
+        If My.Forms.ProformaInvoiceForm._ratetaxinclusive = "GST" Then
 
 
             ' Cess and tax are loaded only for GST. For other types they stay blank, and saving
             ' writes an empty CessRate.
-            CessComboBox.Text = AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("CessRate").ToString
-            ItemTaxComboBox.Text = AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("IgstRate").ToString
+            CessComboBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("CessRate").ToString
+            ItemTaxComboBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("IgstRate").ToString
         End If
 
     End Sub
@@ -290,31 +290,31 @@ Public Class ProformaParticularForm
 
 
             ' Every column is written before ivareduce is called, so it sees the finished row.
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("UoM") = quom
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("Qty") = iqty
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("SalePrice") = pri
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UoM") = quom
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("Qty") = iqty
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("SalePrice") = pri
             ' TotalPrice is taken from the text box as shown, not recomputed here.
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("TotalPrice") = total
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("CgstRate") = cgst
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("sgstRate") = sgst
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("IgstRate") = igst
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("DiscountPercent") = disc
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("Description") = stitle
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("ItemNameDescription") = sitemd
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("CessRate") = cess
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("TotalPrice") = total
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("CgstRate") = cgst
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("sgstRate") = sgst
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("IgstRate") = igst
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("DiscountPercent") = disc
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("Description") = stitle
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("ItemNameDescription") = sitemd
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("CessRate") = cess
             ' A blank or zero MRP is stored as "0", which fillfields shows as blank again.
             If Val(mrp) > 0.0 Then
-                AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("MRP") = Val(mrp)
+                My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("MRP") = Val(mrp)
             Else
-                AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("MRP") = "0"
+                My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("MRP") = "0"
             End If
             ' UIUoM and UIQty keep the unit and quantity as typed, before any conversion, and
             ' fillfields reads these back. UoM and Qty hold the converted values.
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("UIUoM") = uiuom
-            AppContext.AppContext.ProformaInvoiceBuilder.iv_table.Rows(AppContext.AppContext.ProformaInvoiceBuilder.rowIndex)("UIQty") = uiqty
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UIUoM") = uiuom
+            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UIQty") = uiqty
 
-            AppContext.AppContext.ProformaInvoiceBuilder.ivareduce()
-            AppContext.AppContext.ProformaInvoiceBuilder.Focus()
+            My.Forms.ProformaInvoiceForm.RefreshItemsGrid()
+            My.Forms.ProformaInvoiceForm.Focus()
             Me.Close()
 
 
@@ -482,7 +482,7 @@ Public Class ProformaParticularForm
     Private Sub frmperformashortcut_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
 
         If e.KeyCode = Keys.Escape Then
-            AppContext.AppContext.ProformaInvoiceBuilder.Focus()
+            My.Forms.ProformaInvoiceForm.Focus()
             Me.Close()
             e.Handled = True
         End If
@@ -490,7 +490,7 @@ Public Class ProformaParticularForm
 
     Private Sub btnsalepricecal_Click(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
         ' The sale price calculator opens only when the builder's cmbseltrx has index 1 selected.
-        If ProductNameLabel.Text <> "" And AppContext.AppContext.ProformaInvoiceBuilder.cmbseltrx.SelectedIndex = 1 Then
+        If ProductNameLabel.Text <> "" And My.Forms.ProformaInvoiceForm.TypeComboBox.SelectedIndex = 1 Then
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0.0 Then
 

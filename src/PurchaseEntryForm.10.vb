@@ -422,7 +422,7 @@ Partial Public Class PurchaseEntryForm
 
                         ' Show is modeless, so this method does not wait for the choice. The
                         ' reader and connection are closed before returning.
-                        SerialPickerForm.Show(Me)
+                        MatchingItemsForm.Show(Me)
 
                         reader.Close()
                         _connection.Close()

@@ -128,8 +128,8 @@ Partial Public Class PurchaseEntryForm
 
         ' With the scanner option on, the template dialog is skipped and BillNo is left as it was.
         If AppContext.AppContext.SessionState.PurchaseScanner = True Then
-            If (Not AppContext.AppContext.PurchaseViewForm.Visible) Then
-                AppContext.AppContext.PurchaseViewForm.Show(Me)
+            If (Not My.Forms.PurchaseViewForm.Visible) Then
+                My.Forms.PurchaseViewForm.Show(Me)
             End If
             Exit Sub
         End If
@@ -138,9 +138,9 @@ Partial Public Class PurchaseEntryForm
 
         ' BillNo is replaced only when the view is hidden, so an already open view keeps its bill.
         If obj.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            If Not AppContext.AppContext.PurchaseViewForm.Visible Then
-                AppContext.AppContext.PurchaseViewForm.BillNo = obj._selectedCode
-                AppContext.AppContext.PurchaseViewForm.Show(Me)
+            If Not My.Forms.PurchaseViewForm.Visible Then
+                My.Forms.PurchaseViewForm.BillNo = obj._selectedCode
+                My.Forms.PurchaseViewForm.Show(Me)
             End If
         End If
     End Sub

@@ -526,16 +526,16 @@ Partial Public Class PurchaseEntryForm
         ' set, no message is shown and no refresh happens.
         If Not ItemCode = String.Empty AndAlso Me.Owner IsNot Nothing AndAlso Me.Owner.Name = "frmsearchpurchases" Then
             If IsUpdated And IsEditing Then
-                AppContext.PurchaseSearch.ShowStatusMessage("Purchase bill '" & _purchaseId & "' added and updated successfully!!")
-                AppContext.PurchaseSearch.RefreshResults()
+                My.Forms.SearchPurchasesForm.ShowStatusMessage("Purchase bill '" & _purchaseId & "' added and updated successfully!!")
+                My.Forms.SearchPurchasesForm.RefreshAndFocus()
             End If
             If IsUpdated = False And IsEditing Then
-                AppContext.PurchaseSearch.ShowStatusMessage("Purchase bill '" & _purchaseId & "' added successfully!!")
-                AppContext.PurchaseSearch.RefreshResults()
+                My.Forms.SearchPurchasesForm.ShowStatusMessage("Purchase bill '" & _purchaseId & "' added successfully!!")
+                My.Forms.SearchPurchasesForm.RefreshAndFocus()
             End If
             If IsUpdated And IsEditing = False Then
-                AppContext.PurchaseSearch.ShowStatusMessage("Purchase bill '" & _purchaseId & "' updated successfully!!")
-                AppContext.PurchaseSearch.RefreshResults()
+                My.Forms.SearchPurchasesForm.ShowStatusMessage("Purchase bill '" & _purchaseId & "' updated successfully!!")
+                My.Forms.SearchPurchasesForm.RefreshAndFocus()
             End If
         End If
         ' This point is reached only when the close goes ahead, so resources are released just

@@ -12,7 +12,7 @@ Partial Public Class PurchaseEntryForm
                 ' Focus goes back to the search box before closing, so Escape returns the user to
                 ' the search form that opened this one.
                 If Me.Owner.Name = "frmsearchpurchases" Then
-                    AppContext.AppContext.SearchTextBox.Focus()
+                    My.Forms.SearchPurchasesForm.Focus()
 
                 End If
             End If

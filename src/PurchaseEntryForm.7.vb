@@ -1425,12 +1425,12 @@ Partial Public Class PurchaseEntryForm
                 ' Preview opens only when the form has an owner and preview is not already
                 ' showing. Owner names are matched in lower case; any other owner gets no preview,
                 ' though the form still closes.
-                If Me.Owner IsNot Nothing AndAlso (PrintPreviewState.Visible = False) Then
+                If Me.Owner IsNot Nothing AndAlso (PrintPreviewForm2.Visible = False) Then
                     Select Case Me.Owner.Name
                         Case "frmsearchpurchases"
-                            PrintPreviewState.Show(SearchPurchasesForm)
+                            PrintPreviewForm2.Show(SearchPurchasesForm)
                         Case "frmdashboard"
-                            PrintPreviewState.Show(SessionState)
+                            PrintPreviewForm2.Show(SessionState)
                     End Select
                 End If
                 Me.Cursor = Cursors.Default
@@ -1448,12 +1448,12 @@ Partial Public Class PurchaseEntryForm
                 SessionState.DocumentType = "PURCHASE"
                 SessionState.DocumentNumber = tranId.ToString()
                 Me.Cursor = Cursors.WaitCursor
-                If Me.Owner IsNot Nothing AndAlso (PrintPreviewState.Visible = False) Then
+                If Me.Owner IsNot Nothing AndAlso (PrintPreviewForm2.Visible = False) Then
                     Select Case Me.Owner.Name
                         Case "frmsearchpurchases"
-                            PrintPreviewState.Show(SearchPurchasesForm)
+                            PrintPreviewForm2.Show(SearchPurchasesForm)
                         Case "frmdashboard"
-                            PrintPreviewState.Show(SessionState)
+                            PrintPreviewForm2.Show(SessionState)
                     End Select
                 End If
                 Me.Cursor = Cursors.Default

@@ -258,16 +258,16 @@ Partial Public Class PurchaseOrderForm
             ' Each pair of added and updated flags gets its own message; with neither set, nothing
             ' is shown or refreshed.
             If _isUpdated And _isAdded Then
-                AppContext.AppContext.SearchPurchaseOrders.ShowStatusMessage("Purchase order '" + _orderNumber + "' added and updated successfully!!")
-                AppContext.AppContext.SearchPurchaseOrders.RefreshOrders()
+                My.Forms.PurchaseOrderSearchForm.ShowMessage("Purchase order '" + _orderNumber + "' added and updated successfully!!")
+                My.Forms.PurchaseOrderSearchForm.RefreshOrders()
             End If
             If Not _isUpdated And _isAdded Then
-                AppContext.AppContext.SearchPurchaseOrders.ShowStatusMessage("Purchase order '" + _orderNumber + "' added successfully!!")
-                AppContext.AppContext.SearchPurchaseOrders.RefreshOrders()
+                My.Forms.PurchaseOrderSearchForm.ShowMessage("Purchase order '" + _orderNumber + "' added successfully!!")
+                My.Forms.PurchaseOrderSearchForm.RefreshOrders()
             End If
             If _isUpdated And Not _isAdded Then
-                AppContext.AppContext.SearchPurchaseOrders.ShowStatusMessage("Purchase order '" + _orderNumber + "' updated successfully!!")
-                AppContext.AppContext.SearchPurchaseOrders.RefreshOrders()
+                My.Forms.PurchaseOrderSearchForm.ShowMessage("Purchase order '" + _orderNumber + "' updated successfully!!")
+                My.Forms.PurchaseOrderSearchForm.RefreshOrders()
             End If
         End If
         ' Set before resources are released so the supplier Leave handler returns early.
@@ -279,7 +279,7 @@ Partial Public Class PurchaseOrderForm
         If e.KeyCode = Keys.Escape Then
             If Me.Owner IsNot Nothing Then
                 If Me.Owner.Name = "frmsearchpurchaseorders" Then
-                    AppContext.AppContext.SearchPurchaseOrders.Focus()
+                    My.Forms.PurchaseOrderSearchForm.Focus()
                 End If
             End If
             Me.Close()

@@ -1278,12 +1278,12 @@ Partial Public Class PurchaseOrderForm
             ' "frmsearchpurchaseorders" or "frmdashboard" and the preview is not already visible.
             ' Otherwise the form closes without a preview.
             If Not Me.Owner Is Nothing Then
-                If AppContext.AppContext.PrintPreviewState.Visible = False Then
+                If My.Forms.PrintPreviewForm2.Visible = False Then
                     Select Case Me.Owner.Name
                         Case "frmsearchpurchaseorders"
-                            AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.PurchaseOrderSearch)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.PurchaseOrderSearchForm)
                         Case "frmdashboard"
-                            AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.SessionState)
+                            My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
                     End Select
                 End If
             End If

@@ -301,7 +301,7 @@ Partial Public Class PurchaseOrderForm
                 If CInt(DRD.Item("Expr1").ToString) > 1 Then
                     _entryMode = Trim(CodeTextBox2.Text)
                     _isSaved = True
-                    AppContext.AppContext.SerialPickerForm.Show(Me)
+                    My.Forms.MatchingItemsForm.Show(Me)
                     DRD.Close()
                     constr1.Close()
                     Exit Sub

@@ -318,10 +318,10 @@ Public Class PurchaseOrderSearchForm
         End If
 
         ' Only one order form at a time: nothing happens while it is visible.
-        If frmnewpurchaseorder.Visible = False Then
+        If PurchaseOrderForm.Visible = False Then
             SessionState.FormState = "Purchase Order Search"
             _selectedOrderId = String.Empty
-            frmnewpurchaseorder.Show(Me)
+            PurchaseOrderForm.Show(Me)
         Else
             Exit Sub
         End If
@@ -380,10 +380,10 @@ Public Class PurchaseOrderSearchForm
 
     Private Sub DetailsMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles DetailsMenuItem.Click
 
-        If frmnewpurchaseorder.Visible = False Then
+        If PurchaseOrderForm.Visible = False Then
             SessionState.DocumentNumber = _selectedOrderId
             SessionState.FormState = "Purchase Order Search"
-            frmnewpurchaseorder.Show(Me)
+            PurchaseOrderForm.Show(Me)
         End If
 
     End Sub
@@ -417,11 +417,11 @@ Public Class PurchaseOrderSearchForm
         ' Handled stops the grid from also moving to the next row on Enter.
         If e.KeyCode = Keys.Enter Then
             If OrdersGrid.CurrentCell.RowIndex >= 0 Then
-                If frmnewpurchaseorder.Visible = False Then
+                If PurchaseOrderForm.Visible = False Then
                     _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     SessionState.FormState = "Purchase Order Search"
                     SessionState.DocumentNumber = _selectedOrderId
-                    frmnewpurchaseorder.Show(Me)
+                    PurchaseOrderForm.Show(Me)
                 End If
                 e.Handled = True
             End If
@@ -458,7 +458,7 @@ Public Class PurchaseOrderSearchForm
 
         'Execute code after user confirmation
         If SessionState.ApprovalCode = String.Empty Then
-            If Not frmnewpurchaseorder.Visible = True Then
+            If Not PurchaseOrderForm.Visible = True Then
                 Dim frmnew As New PasscodeForm
                 Dim dlgresult As DialogResult
                 dlgresult = frmnew.ShowDialog()
@@ -643,11 +643,11 @@ execute:
     Private Sub OrdersGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles OrdersGrid.CellDoubleClick
         If Not e.ColumnIndex = 0 Then
             If OrdersGrid.CurrentCell.RowIndex >= 0 Then
-                If frmnewpurchaseorder.Visible = False Then
+                If PurchaseOrderForm.Visible = False Then
                     _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     SessionState.FormState = "Purchase Order Search"
                     SessionState.DocumentNumber = _selectedOrderId
-                    frmnewpurchaseorder.Show(Me)
+                    PurchaseOrderForm.Show(Me)
                 End If
             End If
         End If
@@ -657,8 +657,8 @@ execute:
         SessionState.DocumentType = "PURCHASE ORDER"
         SessionState.DocumentNumber = _selectedOrderId
         Me.Cursor = Cursors.WaitCursor
-        If PrintPreviewState.Visible = False Then
-            PrintPreviewState.Show(Me)
+        If PrintPreviewForm2.Visible = False Then
+            PrintPreviewForm2.Show(Me)
         End If
         Me.Cursor = Cursors.Default
     End Sub
@@ -877,7 +877,7 @@ execute:
 
         'Ask for the passcode when required
         If SessionState.ApprovalCode = String.Empty Then
-            If Not frmnewpurchaseorder.Visible = True Then
+            If Not PurchaseOrderForm.Visible = True Then
                 Dim frmnew As New PasscodeForm
                 Dim dlgresult As DialogResult
                 dlgresult = frmnew.ShowDialog()

@@ -26,7 +26,7 @@ Public Class PurchaseParticularEditForm
 
         ' Non GST and Bill of Supply parties carry no tax or cess, so both boxes are locked and
         ' cess is blanked.
-        If frmBuyOne.PartyGstType = "Non GST" OrElse frmBuyOne.PartyGstType = "Bill of Supply" Then
+        If PurchaseOrderForm.sOType = "Non GST" OrElse PurchaseOrderForm.sOType = "Bill of Supply" Then
             CessComboBox.Enabled = False
             CessComboBox.TabStop = False
             CessComboBox.Text = ""
@@ -36,7 +36,7 @@ Public Class PurchaseParticularEditForm
 
         ' Only GST parties can edit tax and cess, and then only as far as the session settings
         ' allow. Any other party type falls to the Else branch below.
-        If frmBuyOne.PartyGstType = "GST" Then
+        If PurchaseOrderForm.sOType = "GST" Then
 
             If SessionState.TaxWillBeApplied Then
                 ItemTaxComboBox.Enabled = True
@@ -96,25 +96,25 @@ Public Class PurchaseParticularEditForm
     ''' index must not change while this dialog is open.
     ''' </summary>
     Private Sub ftautofillentry()
-        itemid = frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("ItemId").ToString
+        itemid = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("ItemId").ToString
 
 
-        ProductNameLabel.Text = frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("ItemName").ToString
-        UnitOfMeasureComboBox.Text = frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("UoM").ToString
-        QuantityTextBox.Text = frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("Qty").ToString
-        PurchasePriceTextBox.Text = AppUtilities.FormatAmount(Val(frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("PurchasePrice").ToString))
+        ProductNameLabel.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("ItemName").ToString
+        UnitOfMeasureComboBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("UoM").ToString
+        QuantityTextBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("Qty").ToString
+        PurchasePriceTextBox.Text = AppUtilities.FormatAmount(Val(PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("PurchasePrice").ToString))
         ' Set after the price, because setting the price recalculates the amount; this order keeps
         ' the stored total on screen.
-        TotalPriceTextBox.Text = frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("Totalprice").ToString
-        DiscountTextBox.Text = frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("DiscountPercent").ToString
-        DescriptionTextBox.Text = frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("Description").ToString
+        TotalPriceTextBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("Totalprice").ToString
+        DiscountTextBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("DiscountPercent").ToString
+        DescriptionTextBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("Description").ToString
 
 
         ' Cess and tax are loaded only for GST parties, so for others the cess box stays blank and
         ' is saved as 0.
-        If frmBuyOne.PartyGstType = "GST" Then
-            CessComboBox.Text = frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("CessRate").ToString
-            ItemTaxComboBox.Text = frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("IgstRate").ToString
+        If PurchaseOrderForm.sOType = "GST" Then
+            CessComboBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("CessRate").ToString
+            ItemTaxComboBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("IgstRate").ToString
         End If
     End Sub
 
@@ -244,21 +244,21 @@ Public Class PurchaseParticularEditForm
 
             ' All columns of the row are written together; ItemNameDescription must agree with
             ' Description as worked out above.
-            frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("UoM") = uom
-            frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("Qty") = qty
-            frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("PurchasePrice") = purchaseprice
-            frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("TotalPrice") = totalprice
-            frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("CgstRate") = cgstrate
-            frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("sgstRate") = sgstrate
-            frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("IgstRate") = igstrate
-            frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("DiscountPercent") = itemdiscount
-            frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("CessRate") = itemcess
-            frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("Description") = description
-            frmBuyOne.dtgproductlist.Rows(frmBuyOne.selectedrowindex)("ItemNameDescription") = itemnamedescription
+            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("UoM") = uom
+            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("Qty") = qty
+            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("PurchasePrice") = purchaseprice
+            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("TotalPrice") = totalprice
+            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("CgstRate") = cgstrate
+            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("sgstRate") = sgstrate
+            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("IgstRate") = igstrate
+            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("DiscountPercent") = itemdiscount
+            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("CessRate") = itemcess
+            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("Description") = description
+            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("ItemNameDescription") = itemnamedescription
 
             ' Description may have changed, so the parent's tooltips are rebuilt.
-            frmBuyOne.buyPopulateDescriptionTooltip()
-            frmBuyOne.Focus()
+            PurchaseOrderForm.buyPopulateDescriptionTooltip()
+            PurchaseOrderForm.Focus()
             Me.Close()
 
         End If
@@ -428,7 +428,7 @@ Public Class PurchaseParticularEditForm
     ''' </summary>
     Private Sub frmeditpoparticular_FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         cancel = True
-        frmBuyOne.Focus()
+        PurchaseOrderForm.Focus()
     End Sub
 
     Private Sub frmeditpoparticular_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown

@@ -18,7 +18,7 @@ Public Class PurchaseReturnEditForm
         showtax()
         ' Only these layouts clear the cess text here. For any other non-GST layout the else
         ' branch below disables both boxes.
-        If PurchaseSerialPicker.InvoiceLayout = "Non GST" OrElse PurchaseSerialPicker.InvoiceLayout = "Bill of Supply" Then
+        If PurchaseReturnForm.ReturnTypeName = "Non GST" OrElse PurchaseReturnForm.ReturnTypeName = "Bill of Supply" Then
             CessComboBox.Enabled = False
             CessComboBox.TabStop = False
             CessComboBox.Text = ""
@@ -27,7 +27,7 @@ Public Class PurchaseReturnEditForm
 
         End If
 
-        If PurchaseSerialPicker.InvoiceLayout = "GST" Then
+        If PurchaseReturnForm.ReturnTypeName = "GST" Then
             If SessionState.TaxEnabled Then
                 TaxComboBox.Enabled = True
                 TaxComboBox.TabStop = True
@@ -83,21 +83,21 @@ Public Class PurchaseReturnEditForm
 
     Private Sub showteminfo()
 
-        ProductNameLabel.Text = PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("ItemName").ToString()
-        UnitComboBox.Text = PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("UoM").ToString()
-        QuantityBox.Text = PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("Qty").ToString()
-        PurchasePriceBox.Text = AppUtilities.FormatAmount(Val(PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("PurchasePrice").ToString()))
+        ProductNameLabel.Text = PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("ItemName").ToString()
+        UnitComboBox.Text = PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("UoM").ToString()
+        QuantityBox.Text = PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("Qty").ToString()
+        PurchasePriceBox.Text = AppUtilities.FormatAmount(Val(PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("PurchasePrice").ToString()))
         ' Keep this after the price line. Setting PurchasePriceBox.Text raises its TextChanged,
         ' which recalculates the total before the discount is loaded, so this line puts back the
         ' stored total.
-        TotalPriceBox.Text = PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("Totalprice").ToString()
-        DiscountBox.Text = PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("DiscountPercent").ToString()
-        DescriptionBox.Text = PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("Description").ToString()
+        TotalPriceBox.Text = PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("Totalprice").ToString()
+        DiscountBox.Text = PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("DiscountPercent").ToString()
+        DescriptionBox.Text = PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("Description").ToString()
         ' Cess and tax come from the row only for the GST layout. Otherwise they stay blank as the
         ' show routines left them.
-        If PurchaseSerialPicker.InvoiceLayout = "GST" Then
-            CessComboBox.Text = PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("CessRate").ToString()
-            TaxComboBox.Text = PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("IgstRate").ToString() 'for gst,IGST shows state rate
+        If PurchaseReturnForm.ReturnTypeName = "GST" Then
+            CessComboBox.Text = PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("CessRate").ToString()
+            TaxComboBox.Text = PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("IgstRate").ToString() 'for gst,IGST shows state rate
 
         End If
 
@@ -218,25 +218,25 @@ Public Class PurchaseReturnEditForm
                 End If
 
                 ' Edits the shared row in place, and nothing is written to the database here.
-                PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("UoM") = uom
-                PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("Qty") = qty
-                PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("PurchasePrice") = purchaseprice
-                PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("TotalPrice") = totalprice
-                PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("CgstRate") = cgst
-                PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("sgstRate") = sgst
-                PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("IgstRate") = igst
+                PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("UoM") = uom
+                PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("Qty") = qty
+                PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("PurchasePrice") = purchaseprice
+                PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("TotalPrice") = totalprice
+                PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("CgstRate") = cgst
+                PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("sgstRate") = sgst
+                PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("IgstRate") = igst
                 ' Stored as typed and trimmed, so an empty box stores an empty string. Cess went
                 ' through Val and stores "0" instead.
-                PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("DiscountPercent") = prodescount
-                PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("CessRate") = cess
+                PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("DiscountPercent") = prodescount
+                PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("CessRate") = cess
                 ' Description keeps the raw text, while ItemNameDescription holds the combined
                 ' form built above.
-                PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("Description") = desc
-                PurchaseSerialPicker.ItemDetails.Rows((PurchaseSerialPicker.SelectedRow))("ItemNameDescription") = itemDescription
+                PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("Description") = desc
+                PurchaseReturnForm.GridItemsTable.Rows((PurchaseReturnForm.SelectedRowIndex))("ItemNameDescription") = itemDescription
 
                 ' Must follow the row writes so the return's totals reflect the new values.
-                PurchaseSerialPicker.UpdateItemTotals()
-                PurchaseSerialPicker.Focus()
+                PurchaseReturnForm.RefreshGrid()
+                PurchaseReturnForm.Focus()
                 Me.Close()
             End If
         End If
@@ -352,7 +352,7 @@ Public Class PurchaseReturnEditForm
 
     Private Sub PurchaseReturnEditForm_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         frmclosed = True
-        PurchaseSerialPicker.Focus()
+        PurchaseReturnForm.Focus()
     End Sub
 
     Private Sub PurchaseReturnEditForm_Shown(sender As Object, e As EventArgs) Handles Me.Shown

@@ -479,16 +479,16 @@ Partial Public Class PurchaseReturnForm
                 ' Each combination of the flags gets its own status message. When neither is set,
                 ' the search list is not reloaded.
                 If IsEditing = True And IsAdded = True Then
-                    AppContext.AppContext.SearchReturnsForm.ShowStatus("Return bill '" & ReturnId & "' added and updated successfully!!")
-                    AppContext.AppContext.SearchReturnsForm.ReloadResults()
+                    My.Forms.PurchaseReturnSearchForm.ShowMessage("Return bill '" & ReturnId & "' added and updated successfully!!")
+                    My.Forms.PurchaseReturnSearchForm.RefreshReturnList()
                 End If
                 If IsEditing = False And IsAdded = True Then
-                    AppContext.AppContext.SearchReturnsForm.ShowStatus("Return bill '" & ReturnId & "' added successfully!!")
-                    AppContext.AppContext.SearchReturnsForm.ReloadResults()
+                    My.Forms.PurchaseReturnSearchForm.ShowMessage("Return bill '" & ReturnId & "' added successfully!!")
+                    My.Forms.PurchaseReturnSearchForm.RefreshReturnList()
                 End If
                 If IsEditing = True And IsAdded = False Then
-                    AppContext.AppContext.SearchReturnsForm.ShowStatus("Return bill '" & ReturnId & "' updated successfully!!")
-                    AppContext.AppContext.SearchReturnsForm.ReloadResults()
+                    My.Forms.PurchaseReturnSearchForm.ShowMessage("Return bill '" & ReturnId & "' updated successfully!!")
+                    My.Forms.PurchaseReturnSearchForm.RefreshReturnList()
                 End If
             End If
         End If
@@ -504,7 +504,7 @@ Partial Public Class PurchaseReturnForm
         If e.KeyCode = Keys.Escape Then
             ' Focus is handed back to the search form before this one closes.
             If Me.Owner IsNot Nothing AndAlso Me.Owner.Name = "frmsearchpurchasereturns" Then
-                AppContext.AppContext.SearchReturnsForm.Focus()
+                My.Forms.PurchaseReturnSearchForm.Focus()
             End If
             Me.Close()
             e.Handled = True

@@ -1051,13 +1051,13 @@ Partial Public Class PurchaseReturnForm
             ' The preview opens only when the owning form is one of the two named here and the
             ' preview is not already showing. The form closes in every case.
             If Me.Owner IsNot Nothing Then
-                If AppContext.AppContext.PrintPreviewState.Visible = False Then
+                If My.Forms.PrintPreviewForm2.Visible = False Then
                     Select Case Me.Owner.Name
                         Case "frmsearchpurchasereturns"
-                            AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.SearchPurchaseReturnsForm)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.SearchPurchaseReturnsForm)
 
                         Case "frmdashboard"
-                            AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.SessionState)
+                            My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
                     End Select
                 End If
             End If

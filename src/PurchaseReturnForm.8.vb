@@ -396,7 +396,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
                 SearchText = Trim(CodeBox.Text)
                 IsSaved = True
 
-                AppContext.AppContext.SerialPickerForm.Show(Me)
+                My.Forms.MatchingItemsForm.Show(Me)
                 reader.Close()
                 cn.Close()
                 Exit Sub

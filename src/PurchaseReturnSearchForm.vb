@@ -274,9 +274,9 @@ Public Class PurchaseReturnSearchForm
     ''' SessionState.strParameter.
     ''' </summary>
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
-        If Not PurchaseSerialPicker.Visible Then
+        If Not PurchaseReturnForm.Visible Then
             SessionState.strParameter = _selectedId
-            PurchaseSerialPicker.Show(Me)
+            PurchaseReturnForm.Show(Me)
         End If
     End Sub
 
@@ -286,8 +286,8 @@ Public Class PurchaseReturnSearchForm
             Return
         End If
 
-        If Not PurchaseSerialPicker.Visible Then
-            PurchaseSerialPicker.Show(Me)
+        If Not PurchaseReturnForm.Visible Then
+            PurchaseReturnForm.Show(Me)
         End If
     End Sub
 
@@ -319,11 +319,11 @@ Public Class PurchaseReturnSearchForm
     Private Sub DataGridView_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView.KeyDown
         If e.KeyCode = Keys.Enter Then
             If DataGridView.CurrentCell.RowIndex >= 0 Then
-                If Not PurchaseSerialPicker.Visible Then
+                If Not PurchaseReturnForm.Visible Then
                     _selectedId = DataGridView.Rows(DataGridView.CurrentCell.RowIndex).Cells(10).Value.ToString
                     SessionState.strParameter = _selectedId
-                    If Not PurchaseSerialPicker.Visible Then
-                        PurchaseSerialPicker.Show(Me)
+                    If Not PurchaseReturnForm.Visible Then
+                        PurchaseReturnForm.Show(Me)
                     End If
                 End If
                 e.Handled = True
@@ -692,10 +692,10 @@ Public Class PurchaseReturnSearchForm
     Private Sub DataGridView_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If DataGridView.CurrentCell.RowIndex >= 0 Then
-                If Not PurchaseSerialPicker.Visible Then
+                If Not PurchaseReturnForm.Visible Then
                     _selectedId = DataGridView.Rows(DataGridView.CurrentCell.RowIndex).Cells(10).Value.ToString
                     SessionState.strParameter = _selectedId
-                    PurchaseSerialPicker.Show(Me)
+                    PurchaseReturnForm.Show(Me)
                 End If
             End If
         End If
@@ -785,8 +785,8 @@ Public Class PurchaseReturnSearchForm
 
         Cursor = Cursors.WaitCursor
 
-        If Not PrintPreviewState.Visible Then
-            PrintPreviewState.Show(Me)
+        If Not PrintPreviewForm2.Visible Then
+            PrintPreviewForm2.Show(Me)
         End If
         Cursor = Cursors.Default
     End Sub

@@ -26,7 +26,7 @@ Public Class PurchaseReturnSerialEditForm
             fill_combo_purchasereturn(AppContext.AppContext.SessionState.DocumentNumber)
 
             'Items Serial 
-            Get_Stock_Serial_Details_data(AppContext.AppContext.PurchaseSerialPicker.SelectedSerialId)
+            Get_Stock_Serial_Details_data(My.Forms.PurchaseReturnForm.SelectedSerialId)
 
             AppContext.AppContext.SessionState.DocumentType = String.Empty
             AppContext.AppContext.SessionState.DocumentNumber = String.Empty
@@ -266,7 +266,7 @@ Public Class PurchaseReturnSerialEditForm
                 .Connection = cn
                 .CommandType = CommandType.Text
                 .CommandText = qr
-                .Parameters.AddWithValue("@Id", AppContext.AppContext.PurchaseSerialPicker.SelectedSerialId)
+                .Parameters.AddWithValue("@Id", My.Forms.PurchaseReturnForm.SelectedSerialId)
                 .Parameters.AddWithValue("@ProductId", ProductId)
                 .Parameters.AddWithValue("@SerialNo", SerialNo)
 
@@ -322,13 +322,13 @@ Public Class PurchaseReturnSerialEditForm
         End If
 
         ' Reloads the picker so its list shows the edited row before this dialog closes.
-        AppContext.AppContext.PurchaseSerialPicker.LoadSerials()
+        My.Forms.PurchaseReturnForm.LoadSerialGrid()
 
         MessageBox.Show(String.Format(SerialNoLabel.Text & " Successfully Updated", ProductName, SerialNo), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         DatabaseLogging.LogEvent(String.Format("Serial record successfully updated", ProductName, SerialNo), "User", "Purchase Return Serial Edit")
 
-        AppContext.AppContext.PurchaseSerialPicker.Focus()
+        My.Forms.PurchaseReturnForm.Focus()
         Me.Close()
 
     End Sub
@@ -374,7 +374,7 @@ Public Class PurchaseReturnSerialEditForm
 
         'To close child form from Keydown(enter) without closing parent form
         isclosing = True
-        AppContext.AppContext.PurchaseSerialPicker.Focus()
+        My.Forms.PurchaseReturnForm.Focus()
     End Sub
 
     Private Sub txtbarcode_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles SerialNoTextBox.LostFocus

@@ -11,8 +11,8 @@ Public Class QuantityDialog2
     Dim number As String = String.Empty
     Dim measure As Boolean = False
     Private Sub frmselectqty_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        stock(AppContext.AppContext.GridContext.ItemsTable.Rows(AppContext.AppContext.GridContext.CurrentRowIndex).Item("Id").ToString())
-        StockLabelControl.Text = "Available Stock : " & AppUtilities.FormatAmount(BillingData.GetItemStockBalance(AppContext.AppContext.GridContext.ItemsTable.Rows(AppContext.AppContext.GridContext.CurrentRowIndex).Item("Id").ToString()))
+        stock(My.Forms.BillingForm2.ProductsTable.Rows(My.Forms.BillingForm2.SelectedProductIndex).Item("Id").ToString())
+        StockLabelControl.Text = "Available Stock : " & AppUtilities.FormatAmount(BillingData.GetItemStockBalance(My.Forms.BillingForm2.ProductsTable.Rows(My.Forms.BillingForm2.SelectedProductIndex).Item("Id").ToString()))
         QuantityBox.Text = "1"
     End Sub
     Sub stock(ByVal id As String)

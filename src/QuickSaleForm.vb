@@ -102,11 +102,11 @@ Public Class QuickSaleForm
     Private Sub DataGridViewProduct_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ProductGrid.CellDoubleClick
         ' Does nothing while the quick-sale dialog is already open, so one item is handled at a
         ' time.
-        If ProductGrid.CurrentCell.RowIndex >= 0 AndAlso AppContext.AppContext.OneClickSaleBuilder.Visible = False Then
+        If ProductGrid.CurrentCell.RowIndex >= 0 AndAlso My.Forms.SaleInvoiceForm.Visible = False Then
             AppContext.AppContext.SessionState.SearchText = "Quick Sale"
             ' Column 1 is the hidden Id, passed to the dialog as the document number.
             AppContext.AppContext.SessionState.DocumentNumber = ProductGrid.Rows(ProductGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
-            AppContext.AppContext.OneClickSaleBuilder.Show(AppContext.AppContext.SessionState)
+            My.Forms.SaleInvoiceForm.Show(AppContext.AppContext.SessionState)
         End If
     End Sub
     Private Sub DataGridViewProduct_CellMouseEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ProductGrid.CellMouseEnter
@@ -164,10 +164,10 @@ Public Class QuickSaleForm
         ServiceGrid.ClearSelection()
     End Sub
     Private Sub DataGridViewService_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ServiceGrid.CellDoubleClick
-        If ServiceGrid.CurrentCell.RowIndex >= 0 AndAlso AppContext.AppContext.OneClickSaleBuilder.Visible = False Then
+        If ServiceGrid.CurrentCell.RowIndex >= 0 AndAlso My.Forms.SaleInvoiceForm.Visible = False Then
             AppContext.AppContext.SessionState.SearchText = "Quick Sale"
             AppContext.AppContext.SessionState.DocumentNumber = ServiceGrid.Rows(ServiceGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
-            AppContext.AppContext.OneClickSaleBuilder.Show(AppContext.AppContext.SessionState)
+            My.Forms.SaleInvoiceForm.Show(AppContext.AppContext.SessionState)
         End If
     End Sub
     Private Sub DataGridViewService_CellMouseEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ServiceGrid.CellMouseEnter

@@ -116,7 +116,7 @@ Partial Public Class QuotationForm
                     ' form. Show(Me) is not modal, so this method returns at once.
                     PendingClientName = Trim(CmbClient.Text)
                     isItemSearchFromTvc = True
-                    AppContext.AppContext.ClientSearchForm.Show(Me)
+                    My.Forms.SelectCustomerForm.Show(Me)
                     reader.Close()
                     connection.Close()
                     Exit Sub

@@ -213,13 +213,13 @@ Partial Public Class QuotationForm
                 ' A status message is shown only when exactly one of the added and updated flags
                 ' is true.
                 If Not _wasUpdated And _wasAdded Then
-                    AppContext.AppContext.SearchQuotationForm.ShowStatusMessage("Quotation No. '" + _quotationNo + "' added successfully!!")
-                    AppContext.AppContext.SearchQuotationForm.RefreshResults()
+                    My.Forms.SearchQuotationForm.ShowMessage("Quotation No. '" + _quotationNo + "' added successfully!!")
+                    My.Forms.SearchQuotationForm.ResetSearch()
                 End If
 
                 If _wasUpdated And Not _wasAdded Then
-                    AppContext.AppContext.SearchQuotationForm.ShowStatusMessage("Quotation No. '" + _quotationNo + "' updated successfully!!")
-                    AppContext.AppContext.SearchQuotationForm.RefreshResults()
+                    My.Forms.SearchQuotationForm.ShowMessage("Quotation No. '" + _quotationNo + "' updated successfully!!")
+                    My.Forms.SearchQuotationForm.ResetSearch()
                 End If
 
             End If
@@ -247,7 +247,7 @@ Partial Public Class QuotationForm
             ' The search form gets focus before this form closes, so focus returns to it.
             If Me.Owner IsNot Nothing Then
                 If Me.Owner.Name = "frmsearchquotation" Then
-                    AppContext.AppContext.SearchQuotationForm.Focus()
+                    My.Forms.SearchQuotationForm.Focus()
                 End If
             End If
 
@@ -334,9 +334,9 @@ Partial Public Class QuotationForm
 
     Private Sub ShowPanelIfHidden(ByVal sender As Object, ByVal e As System.EventArgs) Handles EditToolStripMenuItem.Click
 
-        If Not AppContext.AppContext.QuotationParticularEditBuilder.Visible Then
+        If Not My.Forms.QuotationParticularsEditForm.Visible Then
 
-            AppContext.AppContext.QuotationParticularEditBuilder.Show(Me)
+            My.Forms.QuotationParticularsEditForm.Show(Me)
 
         End If
 
@@ -366,9 +366,9 @@ Partial Public Class QuotationForm
 
             SelectedRowIndex = e.RowIndex
 
-            If Not AppContext.AppContext.QuotationParticularEditBuilder.Visible Then
+            If Not My.Forms.QuotationParticularsEditForm.Visible Then
 
-                AppContext.AppContext.QuotationParticularEditBuilder.Show(Me)
+                My.Forms.QuotationParticularsEditForm.Show(Me)
 
             End If
 
@@ -551,9 +551,9 @@ Partial Public Class QuotationForm
             End If
 
             SelectedRowIndex = DataGridView1.CurrentCell.RowIndex
-            If Not AppContext.AppContext.QuotationParticularEditBuilder.Visible Then
+            If Not My.Forms.QuotationParticularsEditForm.Visible Then
 
-                AppContext.AppContext.QuotationParticularEditBuilder.Show(Me)
+                My.Forms.QuotationParticularsEditForm.Show(Me)
 
             End If
             e.Handled = True

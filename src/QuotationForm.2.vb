@@ -253,7 +253,7 @@ Partial Public Class QuotationForm
         LblShippingCurr.Text = Defaults.CurrencySymbol
     End Sub
 
-    Private Sub LoadClientById(ByVal clientId As String)  'sets Values in all fields selected from clientid 
+    Friend Sub LoadClientById(ByVal clientId As String)  'sets Values in all fields selected from clientid 
         ' This must come before the fields are filled, because RbClient_CheckedChanged blanks
         ' CmbClient.Text when the client option becomes checked.
         RbClient.Checked = True

@@ -46,7 +46,7 @@ Partial Public Class QuotationForm
                         'more than 1 serial of same barcode was scanned
                         SerialSearchText = Trim(TxtCode.Text)
                         IsSerialSelection = True
-                        DuplicateSerialDialog.Show(Me)
+                        SelectItemForm.Show(Me)
                         reader.Close()
                         SqlConn.Close()
                         AddHandler ItemBox.TextChanged, AddressOf FilterSuggestions

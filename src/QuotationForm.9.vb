@@ -853,11 +853,11 @@ Partial Public Class QuotationForm
 
             ' The preview opens only when it is not already visible and the owner is one of the
             ' three named forms. In every other case the form simply closes.
-            If Owner IsNot Nothing AndAlso AppContext.AppContext.PrintPreviewState.Visible = False Then
+            If Owner IsNot Nothing AndAlso My.Forms.PrintPreviewForm2.Visible = False Then
                 Select Case Owner.Name
-                    Case "frmsearchquotation" : AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.SearchQuotationForm)
-                    Case "frmdashboard" : AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.SessionState)
-                    Case "frmclientdashboard" : AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.MemberDashboardForm)
+                    Case "frmsearchquotation" : My.Forms.PrintPreviewForm2.Show(My.Forms.SearchQuotationForm)
+                    Case "frmdashboard" : My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
+                    Case "frmclientdashboard" : My.Forms.PrintPreviewForm2.Show(My.Forms.CustomerAccountForm)
                 End Select
             End If
             Me.Cursor = Cursors.Default

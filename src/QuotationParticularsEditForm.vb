@@ -45,8 +45,8 @@ Public Class QuotationParticularsEditForm
 
         ' Non-GST schemes disable both rate boxes. Under GST, each box follows its own session
         ' flag.
-        If QuotationBuilder.TaxScheme = "Non GST" OrElse
-           QuotationBuilder.TaxScheme = "Bill of Supply" Then
+        If QuotationForm._selectedBillType = "Non GST" OrElse
+           QuotationForm._selectedBillType = "Bill of Supply" Then
             Me.CessComboBox.Enabled = False
             Me.CessComboBox.TabStop = False
             Me.CessComboBox.Text = ""
@@ -54,7 +54,7 @@ Public Class QuotationParticularsEditForm
             Me.TaxComboBox.Enabled = False
             Me.TaxComboBox.TabStop = False
         End If
-        If QuotationBuilder.TaxScheme = "GST" Then
+        If QuotationForm._selectedBillType = "GST" Then
             If SessionState.ItemTaxEditable Then
                 Me.TaxComboBox.Enabled = True
                 Me.TaxComboBox.TabStop = True
@@ -111,29 +111,29 @@ Public Class QuotationParticularsEditForm
     End Sub
 
     Private Sub show_clicked_item_details()
-        presentitemid = QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("ItemId").ToString
-        Me.ProductNameLabel.Text = QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("ItemName").ToString
-        Me.SalePriceTextBox.Text = QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("SalePrice").ToString
-        Me.TotalPriceTextBox.Text = QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("Totalprice").ToString
-        Me.DiscountTextBox.Text = QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("DiscountPercent").ToString
-        Me.DescriptionTextBox.Text = QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("Description").ToString
+        presentitemid = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("ItemId").ToString
+        Me.ProductNameLabel.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("ItemName").ToString
+        Me.SalePriceTextBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("SalePrice").ToString
+        Me.TotalPriceTextBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("Totalprice").ToString
+        Me.DiscountTextBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("DiscountPercent").ToString
+        Me.DescriptionTextBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("Description").ToString
         ' The handler is detached while the saved unit is restored, so loading does not capture a
         ' price into _olduom.
         RemoveHandler Me.UnitComboBox.SelectedIndexChanged, AddressOf cmbuom_SelectedIndexChanged
-        Me.UnitComboBox.Text = QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("UIUoM").ToString
+        Me.UnitComboBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("UIUoM").ToString
         After_Changing_Uom_Bydefault_SalePrice_Reset = False
         AddHandler Me.UnitComboBox.SelectedIndexChanged, AddressOf cmbuom_SelectedIndexChanged
-        Me.QtyTextBox.Text = QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("UIQty").ToString
-        Me.MrpTextBox.Text = QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("MRP").ToString
+        Me.QtyTextBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("UIQty").ToString
+        Me.MrpTextBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("MRP").ToString
         ' A stored MRP of 0 is shown as an empty box rather than "0".
         If Val(Me.MrpTextBox.Text) = 0 Then
             Me.MrpTextBox.Text = ""
         End If
         ' Tax and cess are restored only under GST. Otherwise they stay blank from the fetch_*
         ' calls.
-        If QuotationBuilder.TaxScheme = "GST" Then
-            Me.CessComboBox.Text = QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("CessRate").ToString
-            Me.TaxComboBox.Text = QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("IgstRate").ToString
+        If QuotationForm._selectedBillType = "GST" Then
+            Me.CessComboBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("CessRate").ToString
+            Me.TaxComboBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("IgstRate").ToString
         End If
     End Sub
 
@@ -266,31 +266,31 @@ Public Class QuotationParticularsEditForm
                     sgstrate = cgstrate
                 End If
             End If
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("UoM") = itemuom
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("Qty") = itemqty
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("SalePrice") = itemsaleprice
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("TotalPrice") = itemtotalprice
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("CgstRate") = cgstrate
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("sgstRate") = sgstrate
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("IgstRate") = igstrate
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("DiscountPercent") = itemdisc
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("Description") = itemdesc
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("ItemNameDescription") = itemname_and_description_intext
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("UoM") = itemuom
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("Qty") = itemqty
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("SalePrice") = itemsaleprice
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("TotalPrice") = itemtotalprice
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("CgstRate") = cgstrate
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("sgstRate") = sgstrate
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("IgstRate") = igstrate
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("DiscountPercent") = itemdisc
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("Description") = itemdesc
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("ItemNameDescription") = itemname_and_description_intext
             ' A blank or non-positive MRP is stored as "0". The loader turns 0 back into an empty
             ' box.
             If Val(itemmrp) > 0 Then
-                QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("MRP") = Val(itemmrp)
+                QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("MRP") = Val(itemmrp)
             Else
-                QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("MRP") = "0"
+                QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("MRP") = "0"
             End If
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("CessRate") = itemcess
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("CessRate") = itemcess
             ' UIUoM and UIQty keep the unit and quantity as typed, before any conversion.
             ' show_clicked_item_details reads these back, so reopening the line shows what the
             ' user entered.
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("UIUoM") = itemuom_forinnercalculation
-            QuotationBuilder.quotationparticularstable.Rows(QuotationBuilder.SelectedPartucularsrow_inDatatable)("UIQty") = itemqty_forinnercalculation
-            QuotationBuilder.RefreshParticularsGrid()
-            QuotationBuilder.Focus()
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("UIUoM") = itemuom_forinnercalculation
+            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("UIQty") = itemqty_forinnercalculation
+            QuotationForm.RefreshGrid()
+            QuotationForm.Focus()
             Me.Close()
         End If
     End Sub
@@ -462,14 +462,14 @@ Public Class QuotationParticularsEditForm
     ''' </summary>
     Private Sub frmaddquotationparticular_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            QuotationBuilder.Focus()
+            QuotationForm.Focus()
             Me.Close()
             e.Handled = True
         End If
     End Sub
     Private Sub btnsalepricecal_Click(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
         ' The calculator opens only when a product is shown and cmbquotpricing is at index 1.
-        If Me.ProductNameLabel.Text <> "" And QuotationBuilder.cmbquotpricing.SelectedIndex = 1 Then
+        If Me.ProductNameLabel.Text <> "" And QuotationForm.CmbType.SelectedIndex = 1 Then
             Me.SalePriceTextBox.Focus()
             If Val(Me.SalePriceTextBox.Text) >= 0 Then
                 ' These shared session fields are written before the modal dialog opens.

@@ -8,7 +8,7 @@ Public Class RemoteSupportForm
         Try
             ' If the executable in the application directory cannot be started, the download page
             ' opens instead. The form closes either way.
-            System.Diagnostics.Process.Start(AppContext.AppInfo.Info.DirectoryPath & "\AnyDesk.exe")
+            System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\AnyDesk.exe")
             Me.Close()
         Catch ex As Exception
             System.Diagnostics.Process.Start("https://anydesk.com/en/downloads")

@@ -158,13 +158,13 @@ Public Class ReservationSearchForm
             Exit Sub
         End If
 
-        If Not AddReservationForm.Visible Then
-            AddReservationForm.IsDarkTheme = _darkTheme
+        If Not frmtablereservation.Visible Then
+            frmtablereservation._isDarkMode = _darkTheme
             SessionState.CallerFormName = "Reservation Search"
             ' SelectedId is public and stays set after clicks. It is cleared here so adding does
             ' not carry the last clicked id.
             SelectedId = String.Empty
-            AddReservationForm.Show(Me)
+            frmtablereservation.Show(Me)
             Exit Sub
         End If
     End Sub
@@ -200,21 +200,21 @@ Public Class ReservationSearchForm
 
     Private Sub DetailsMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles DetailsMenuItem.Click
         ' This uses the SelectedId stored by the last cell click.
-        If Not AddReservationForm.Visible Then
-            AddReservationForm.IsDarkTheme = _darkTheme
+        If Not frmtablereservation.Visible Then
+            frmtablereservation._isDarkMode = _darkTheme
             SessionState.CallerFormName = "Reservation Search"
-            AddReservationForm.Show(Me)
+            frmtablereservation.Show(Me)
             Exit Sub
         End If
     End Sub
 
     Private Sub ReservationGrid_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles ReservationGrid.KeyDown
         If e.KeyCode = Keys.Enter AndAlso ReservationGrid.CurrentCell.RowIndex >= 0 Then
-            If Not AddReservationForm.Visible Then
-                AddReservationForm.IsDarkTheme = _darkTheme
+            If Not frmtablereservation.Visible Then
+                frmtablereservation._isDarkMode = _darkTheme
                 SelectedId = ReservationGrid.Rows(ReservationGrid.CurrentCell.RowIndex).Cells(9).Value.ToString()
                 SessionState.CallerFormName = "Reservation Search"
-                AddReservationForm.Show(Me)
+                frmtablereservation.Show(Me)
             End If
             e.Handled = True
         End If
@@ -525,11 +525,11 @@ startdelete:
         ' Double-clicking the checkbox column only ticks it and does not open the reservation.
         If (e.ColumnIndex <> 0) Then
             If ReservationGrid.CurrentCell.RowIndex >= 0 Then
-                If Not AddReservationForm.Visible Then
-                    AddReservationForm.IsDarkTheme = _darkTheme
+                If Not frmtablereservation.Visible Then
+                    frmtablereservation._isDarkMode = _darkTheme
                     SelectedId = ReservationGrid.Rows(ReservationGrid.CurrentCell.RowIndex).Cells(9).Value.ToString()
                     SessionState.CallerFormName = "Reservation Search"
-                    AddReservationForm.Show(Me)
+                    frmtablereservation.Show(Me)
                     Exit Sub
                 End If
             End If

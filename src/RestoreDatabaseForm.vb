@@ -38,7 +38,7 @@ Public Class RestoreDatabaseForm
             Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor
-        Dim p1 As String = AppContext.AppInfo.Info.DirectoryPath & "\DATA\COMP001.db"
+        Dim p1 As String = My.Application.Info.DirectoryPath & "\DATA\COMP001.db"
         ' Restoring the live file onto itself would delete the source before copying it, so that
         ' case is refused.
         If p1 = sourcepath Then

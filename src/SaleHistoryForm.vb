@@ -534,9 +534,9 @@ Public Class SaleHistoryForm
     Private Sub MenuOpen_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
         Me.Cursor = Cursors.WaitCursor
         ' If the viewer is already open nothing happens, and the new Id is not passed to it.
-        If Not AppContext.AppContext.InvoiceViewer.Visible Then
-            AppContext.AppContext.InvoiceViewer.InvoiceId = _selectedInvoiceId
-            AppContext.AppContext.InvoiceViewer.Show(Me)
+        If Not My.Forms.InvoicePrintPreview.Visible Then
+            My.Forms.InvoicePrintPreview._saleInvoiceId = _selectedInvoiceId
+            My.Forms.InvoicePrintPreview.Show(Me)
         End If
         Me.Cursor = Cursors.Default
     End Sub
@@ -546,9 +546,9 @@ Public Class SaleHistoryForm
             If Me.InvoiceGrid.CurrentCell.RowIndex >= 0 Then
                 _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(10).Value.ToString
                 Me.Cursor = Cursors.WaitCursor
-                If Not AppContext.AppContext.InvoiceViewer.Visible Then
-                    AppContext.AppContext.InvoiceViewer.InvoiceId = _selectedInvoiceId
-                    AppContext.AppContext.InvoiceViewer.Show(Me)
+                If Not My.Forms.InvoicePrintPreview.Visible Then
+                    My.Forms.InvoicePrintPreview._saleInvoiceId = _selectedInvoiceId
+                    My.Forms.InvoicePrintPreview.Show(Me)
                 End If
                 Me.Cursor = Cursors.Default
                 e.Handled = True
@@ -1058,9 +1058,9 @@ Public Class SaleHistoryForm
         If Me.InvoiceGrid.CurrentCell.RowIndex >= 0 Then
             _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(10).Value.ToString
             Me.Cursor = Cursors.WaitCursor
-            If Not AppContext.AppContext.InvoiceViewer.Visible Then
-                AppContext.AppContext.InvoiceViewer.InvoiceId = _selectedInvoiceId
-                AppContext.AppContext.InvoiceViewer.Show(Me)
+            If Not My.Forms.InvoicePrintPreview.Visible Then
+                My.Forms.InvoicePrintPreview._saleInvoiceId = _selectedInvoiceId
+                My.Forms.InvoicePrintPreview.Show(Me)
             End If
             Me.Cursor = Cursors.Default
         End If

@@ -1159,9 +1159,9 @@ Partial Public Class SaleInvoiceForm
             ' showing. The form closes either way.
             If Me.Owner IsNot Nothing Then
 
-                If AppContext.AppContext.PrintPreviewState.Visible = False Then
+                If My.Forms.PrintPreviewForm2.Visible = False Then
 
-                    AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.SessionState)
+                    My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
 
 
                 End If

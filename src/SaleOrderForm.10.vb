@@ -1106,13 +1106,13 @@ Partial Public Class SaleOrderForm
             ' The preview opens only when the owner form has one of the two names below and the
             ' preview is not already visible. Otherwise the form just closes.
             If Owner IsNot Nothing Then
-                If Not AppContext.AppContext.PrintPreviewState.Visible Then
+                If Not My.Forms.PrintPreviewForm2.Visible Then
                     ' Owner names are compared case-sensitively with these lower-case literals.
                     Select Case Owner.Name
                         Case "frmsearchsaleorder"
-                            AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.SaleOrderSearch)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.SaleOrderSearchForm)
                         Case "frmdashboard"
-                            AppContext.AppContext.PrintPreviewState.Show(AppContext.AppContext.SessionState)
+                            My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
                     End Select
                 End If
             End If

@@ -141,7 +141,7 @@ Partial Public Class SaleOrderForm
 
                         ' Show(Me) makes this form the owner and returns at once, without waiting
                         ' for a choice.
-                        AppContext.AppContext.ClientSearchForm.Show(Me)
+                        My.Forms.SelectCustomerForm.Show(Me)
 
                         Sdr.Close()
                         _connection.Close()

@@ -228,12 +228,12 @@ Partial Public Class SaleOrderForm
                 ' Not loaded but added means a new document; loaded and not added means an edited
                 ' one. Any other combination shows no message.
                 If _isLoaded = False And _isAdded = True Then
-                    AppContext.AppContext.SaleOrderSearch.ShowStatusMessage("Sale Order No. '" & _clientMobile & "' added successfully!!")
-                    AppContext.AppContext.SaleOrderSearch.RefreshOrders()
+                    My.Forms.SaleOrderSearchForm.ShowSuccessMessage("Sale Order No. '" & _clientMobile & "' added successfully!!")
+                    My.Forms.SaleOrderSearchForm.ResetAndFocusSearch()
                 End If
                 If _isLoaded = True And _isAdded = False Then
-                    AppContext.AppContext.SaleOrderSearch.ShowStatusMessage("Sale Order No. '" & _clientMobile & "' updated successfully!!")
-                    AppContext.AppContext.SaleOrderSearch.RefreshOrders()
+                    My.Forms.SaleOrderSearchForm.ShowSuccessMessage("Sale Order No. '" & _clientMobile & "' updated successfully!!")
+                    My.Forms.SaleOrderSearchForm.ResetAndFocusSearch()
                 End If
             End If
         End If
@@ -266,7 +266,7 @@ Partial Public Class SaleOrderForm
 
             If Not Me.Owner Is Nothing Then
                 If Me.Owner.Name = "frmsearchsaleorder" Then
-                    AppContext.AppContext.SaleOrderSearch.Focus()
+                    My.Forms.SaleOrderSearchForm.Focus()
                 End If
             End If
 
@@ -348,8 +348,8 @@ Partial Public Class SaleOrderForm
     Private Sub ShowItemPanel(ByVal sender As Object, ByVal e As EventArgs) Handles EditItemButton.Click
 
         '''''''''''''''''''''''''''''show editor if it is not already visible
-        If AppContext.AppContext.SaleOrderParticularEditBuilder.Visible = False Then
-            AppContext.AppContext.SaleOrderParticularEditBuilder.Show(Me)
+        If My.Forms.EditSaleOrderParticularsForm.Visible = False Then
+            My.Forms.EditSaleOrderParticularsForm.Show(Me)
         End If
 
     End Sub
@@ -380,8 +380,8 @@ Partial Public Class SaleOrderForm
             SelectedRowIndex = e.RowIndex
 
             '''''''''''''''''''''''''''''show editor if it is not already visible
-            If AppContext.AppContext.SaleOrderParticularEditBuilder.Visible = False Then
-                AppContext.AppContext.SaleOrderParticularEditBuilder.Show(Me)
+            If My.Forms.EditSaleOrderParticularsForm.Visible = False Then
+                My.Forms.EditSaleOrderParticularsForm.Show(Me)
             End If
 
         End If
@@ -561,8 +561,8 @@ Partial Public Class SaleOrderForm
             SelectedRowIndex = ItemsGrid.CurrentCell.RowIndex
 
             '''''''''''''''''''''''''''''show editor if it is not already visible
-            If AppContext.AppContext.SaleOrderParticularEditBuilder.Visible = False Then
-                AppContext.AppContext.SaleOrderParticularEditBuilder.Show(Me)
+            If My.Forms.EditSaleOrderParticularsForm.Visible = False Then
+                My.Forms.EditSaleOrderParticularsForm.Show(Me)
             End If
 
             e.Handled = True

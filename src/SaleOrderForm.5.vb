@@ -32,7 +32,7 @@ Partial Public Class SaleOrderForm
                     ' Show is modeless, so this method returns at once and fills no item field
                     ' itself. The typed text is left in _clientGstin and ShowPicker is set before
                     ' the dialog opens.
-                    DuplicateSerialDialog.Show(Me)
+                    SelectItemForm.Show(Me)
                     reader.Close()
                     _connection.Close()
                     AddHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions

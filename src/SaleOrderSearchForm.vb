@@ -350,10 +350,10 @@ Public Class SaleOrderSearchForm
         End If
 
         ' The builder is shown only when not already visible, so at most one is open from here.
-        If SaleOrderBuilder.Visible = False Then
+        If SaleOrderForm.Visible = False Then
             SessionState.ChangeRecord = "Sale Order Search"
             _selectedOrderId = String.Empty
-            SaleOrderBuilder.Show(Me)
+            SaleOrderForm.Show(Me)
         End If
     End Sub
 
@@ -381,10 +381,10 @@ Public Class SaleOrderSearchForm
 
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
 
-        If SaleOrderBuilder.Visible = False Then
+        If SaleOrderForm.Visible = False Then
             SessionState.DocumentNumber = _selectedOrderId
             SessionState.ChangeRecord = "Sale Order Search"
-            SaleOrderBuilder.Show(Me)
+            SaleOrderForm.Show(Me)
         End If
 
     End Sub
@@ -419,11 +419,11 @@ Public Class SaleOrderSearchForm
         ' AllowUserToDeleteRows is off, so the grid never drops the row on its own.
         If e.KeyCode = Keys.Enter Then
             If OrdersGrid.CurrentCell.RowIndex >= 0 Then
-                If SaleOrderBuilder.Visible = False Then
+                If SaleOrderForm.Visible = False Then
                     _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     SessionState.ChangeRecord = "Sale Order Search"
                     SessionState.DocumentNumber = _selectedOrderId
-                    SaleOrderBuilder.Show(Me)
+                    SaleOrderForm.Show(Me)
                 End If
                 e.Handled = True
             End If
@@ -569,11 +569,11 @@ Public Class SaleOrderSearchForm
         ' Double-clicking the checkbox column does not open the order.
         If e.ColumnIndex <> 0 Then
             If OrdersGrid.CurrentCell.RowIndex >= 0 Then
-                If SaleOrderBuilder.Visible = False Then
+                If SaleOrderForm.Visible = False Then
                     _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     SessionState.ChangeRecord = "Sale Order Search"
                     SessionState.DocumentNumber = _selectedOrderId
-                    SaleOrderBuilder.Show(Me)
+                    SaleOrderForm.Show(Me)
                 End If
             End If
         End If
@@ -648,8 +648,8 @@ Public Class SaleOrderSearchForm
         SessionState.DocumentType = "SALE ORDER"
         SessionState.DocumentNumber = _selectedOrderId
         Me.Cursor = Cursors.WaitCursor
-        If PrintPreviewState.Visible = False Then
-            PrintPreviewState.Show(Me)
+        If PrintPreviewForm2.Visible = False Then
+            PrintPreviewForm2.Show(Me)
         End If
         Me.Cursor = Cursors.Default
     End Sub

@@ -65,35 +65,35 @@ Public Class SalePriceForm
         ' A kind matching no case, including empty, hands nothing over, and the form still closes.
         Select Case documentType
             Case "Invoice"
-                AppContext.AppContext.InvoiceBuilder.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.InvoiceForm2.SetDiscountAmount(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Invoice Particular Edit"
-                AppContext.AppContext.InvoiceParticularEditBuilder.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.InvoiceParticularsEditForm.SupplySalePriceFromCalc(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Invoice Pro Particular Edit"
-                AppContext.AppContext.CustomerAccountForm.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.ItemParticularsForm.CalculateSalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Expert Invoice"
-                AppContext.AppContext.InvoiceProBuilder.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.InvoiceForm.CalculateSalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Quotation"
-                AppContext.AppContext.QuotationBuilder.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.QuotationForm.ApplyDiscountAmount(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Quotation Particular Edit"
-                AppContext.AppContext.QuotationParticularEditBuilder.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.QuotationParticularsEditForm.ApplyCalculatedSalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Proforma Invoice"
-                AppContext.AppContext.ProformaInvoiceBuilder.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.ProformaInvoiceForm.SetRateFromAmount(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Proforma Invoice Particular Edit"
-                AppContext.AppContext.ItemsPanel.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.ProformaParticularForm.ApplyCalculatedSalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "One Click Sale"
-                AppContext.AppContext.OneClickSaleBuilder.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.SaleInvoiceForm.ComputeUnitPrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Delivery Note"
-                AppContext.AppContext.DeliveryNoteBuilder.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.DeliveryNoteForm.UpdateRate(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Delivery Note Particular Edit"
-                AppContext.AppContext.ActionMenuForm.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.EditDeliveryChallanParticularsForm.ApplySalePriceFromTotal(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Sale Return"
-                AppContext.AppContext.SaleReturnDiscounts.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.SaleReturnForm.UpdateSalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Sale Return Particular Edit"
-                AppContext.AppContext.SaleReturnParticularEditor.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.SaleReturnParticularsForm.ApplySalePriceFromAmount(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Sale Order"
-                AppContext.AppContext.SaleOrderBuilder.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.SaleOrderForm.ApplyDiscountToPrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
             Case "Sale Order Particular Edit"
-                AppContext.AppContext.SaleOrderParticularEditBuilder.ApplySalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
+                My.Forms.EditSaleOrderParticularsForm.ApplyCalculatedSalePrice(Trim(AmountTextBox.Text), gstRate, GstCheckBox.Checked)
         End Select
 
         Me.Close()

@@ -217,7 +217,7 @@ Partial Public Class SaleReturnForm
                         ' Stored in Friend fields before the search form is shown.
                         ClientName = Trim(ClientComboBox.Text)
                         customersearch = True
-                        AppContext.ClientSearchForm.Show(Me)
+                        My.Forms.SelectCustomerForm.Show(Me)
                         sdatareader.Close()
                         Me.saleconnection.Close()
                         Exit Sub
@@ -741,13 +741,13 @@ aftersequence:
                 ' A message goes to the search form only when exactly one of _isAdded and
                 ' _isEditing is true. If both are equal, it only closes.
                 If _isEditing = False And _isAdded = True Then
-                    AppContext.SaleReturnSearchForm.user_search("Sale Return No. '" & _saleReturnNo & "' added successfully!!")
-                    AppContext.SaleReturnSearchForm.loadallsalereturns()
+                    My.Forms.SearchSaleReturnsForm.ShowMessage("Sale Return No. '" & _saleReturnNo & "' added successfully!!")
+                    My.Forms.SearchSaleReturnsForm.RefreshAndFocus()
                 End If
 
                 If _isEditing = True And _isAdded = False Then
-                    AppContext.SaleReturnSearchForm.user_search("Sale Return No. '" & _saleReturnNo & "' updated successfully!!")
-                    AppContext.SaleReturnSearchForm.loadallsalereturns()
+                    My.Forms.SearchSaleReturnsForm.ShowMessage("Sale Return No. '" & _saleReturnNo & "' updated successfully!!")
+                    My.Forms.SearchSaleReturnsForm.RefreshAndFocus()
                 End If
 
             End If
@@ -783,7 +783,7 @@ aftersequence:
                 If Me.Owner.Name = "frmsearchsalereturns" Then
                     ' Focus is handed to the owning search form before closing, so it becomes
                     ' active again.
-                    AppContext.SaleReturnSearchForm.Focus()
+                    My.Forms.SearchSaleReturnsForm.Focus()
                 End If
 
             End If

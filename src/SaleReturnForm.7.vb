@@ -11,7 +11,7 @@ Partial Public Class SaleReturnForm
     ''' </summary>
     Private Sub SaveSaleReturn(ByVal action As String) 'Save Sale Return
         ' Nothing is saved while the particular editor is open.
-        If AppContext.SaleReturnParticularEditor.Visible = False Then
+        If My.Forms.SaleReturnParticularsForm.Visible = False Then
             If _moduleName = String.Empty Then
                 ' New returns need the "Add" right and edits need the "Update" right. The check
                 ' runs before any prompt or validation.
@@ -2336,13 +2336,13 @@ Partial Public Class SaleReturnForm
             ' "frmdashboard". With any other owner, no owner, or a preview already visible, the
             ' form just closes.
             If Not Me.Owner Is Nothing Then
-                If Not AppContext.PrintPreviewState.Visible Then
+                If Not My.Forms.PrintPreviewForm2.Visible Then
                     Dim ownerName As String = Me.Owner.Name
                     Select Case ownerName
                         Case "frmsearchsalereturns"
-                            AppContext.PrintPreviewState.Show(AppContext.SaleReturnSearchForm)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.SearchSaleReturnsForm)
                         Case "frmdashboard"
-                            AppContext.PrintPreviewState.Show(AppContext.SessionState)
+                            My.Forms.PrintPreviewForm2.Show(AppContext.SessionState)
                     End Select
                 End If
             End If

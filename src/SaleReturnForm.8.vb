@@ -54,8 +54,8 @@ Partial Public Class SaleReturnForm
 
             ' Only show the editor when it is hidden, so repeated clicks reuse the editor that is
             ' already open.
-            If AppContext.AppContext.SaleReturnParticularEditor.Visible = False Then
-                AppContext.AppContext.SaleReturnParticularEditor.Show(Me)
+            If My.Forms.SaleReturnParticularsForm.Visible = False Then
+                My.Forms.SaleReturnParticularsForm.Show(Me)
             End If
 
         End If
@@ -63,8 +63,8 @@ Partial Public Class SaleReturnForm
     End Sub
 
     Private Sub ShowSidePanel(sender As Object, e As EventArgs) Handles OpenParticularMenuItem.Click
-        If AppContext.AppContext.SaleReturnParticularEditor.Visible = False Then
-            AppContext.AppContext.SaleReturnParticularEditor.Show(Me)
+        If My.Forms.SaleReturnParticularsForm.Visible = False Then
+            My.Forms.SaleReturnParticularsForm.Show(Me)
         End If
     End Sub
 

@@ -62,7 +62,7 @@ Public Class SaleReturnParticularsForm
         AmountSignLabel.Text = Defaults.CurrencySymbol
         MrpSignLabel.Text = Defaults.CurrencySymbol
         'get saleinvoiceid from tran details
-        invoiceTranId = AppContext.AppContext.SaleReturnDiscounts.InvoiceTranId
+        invoiceTranId = My.Forms.SaleReturnForm._invoiceId
         ' invoiceTranId must be set before BindProducts, because the item list holds only the
         ' lines of that invoice.
         BindUnits()
@@ -71,14 +71,14 @@ Public Class SaleReturnParticularsForm
         ' in them.
         BindCessRates()
         BindTaxRates()
-        If AppContext.AppContext.SaleReturnDiscounts.InvoiceTaxType = "Non GST" OrElse AppContext.AppContext.SaleReturnDiscounts.InvoiceTaxType = "Bill of Supply" Then
+        If My.Forms.SaleReturnForm.InvoiceSaleType = "Non GST" OrElse My.Forms.SaleReturnForm.InvoiceSaleType = "Bill of Supply" Then
             CessComboBox.Enabled = False
             CessComboBox.TabStop = False
             CessComboBox.Text = ""
             TaxComboBox.Enabled = False
             TaxComboBox.TabStop = False
         End If
-        If AppContext.AppContext.SaleReturnDiscounts.InvoiceTaxType = "GST" Then
+        If My.Forms.SaleReturnForm.InvoiceSaleType = "GST" Then
             If AppContext.AppContext.SessionState.ItemTaxEditable = True Then
                 TaxComboBox.Enabled = True
                 TaxComboBox.TabStop = True
@@ -174,22 +174,22 @@ Public Class SaleReturnParticularsForm
         ' The item must be set first. Its change handler clears every field and reloads them from
         ' the invoice line, and the lines below then overwrite those with the values saved in the
         ' return row.
-        ProductComboBox.SelectedValue = AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("RecordId").ToString
-        QtyTextBox.Text = AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("UIQty").ToString
-        SalePriceTextBox.Text = AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("SalePrice").ToString
-        TotalPriceTextBox.Text = AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("Totalprice").ToString
-        DiscountTextBox.Text = AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("DiscountPercent").ToString
-        DescriptionTextBox.Text = AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("Description").ToString
-        SerialNoTextBox.Text = AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("SerialNo").ToString
-        CessComboBox.Text = AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("CessRate").ToString
-        TaxComboBox.Text = AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("IgstRate").ToString
-        MrpTextBox.Text = AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("MRP").ToString
+        ProductComboBox.SelectedValue = My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("RecordId").ToString
+        QtyTextBox.Text = My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("UIQty").ToString
+        SalePriceTextBox.Text = My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("SalePrice").ToString
+        TotalPriceTextBox.Text = My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("Totalprice").ToString
+        DiscountTextBox.Text = My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("DiscountPercent").ToString
+        DescriptionTextBox.Text = My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("Description").ToString
+        SerialNoTextBox.Text = My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("SerialNo").ToString
+        CessComboBox.Text = My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("CessRate").ToString
+        TaxComboBox.Text = My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("IgstRate").ToString
+        MrpTextBox.Text = My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("MRP").ToString
         ' Val of an empty string or of "0" is 0, so a zero MRP is shown as a blank box.
         If Microsoft.VisualBasic.Val(MrpTextBox.Text) = Nothing Then MrpTextBox.Text = ""
         ' The handler is detached so that restoring the saved unit does not capture the price as a
         ' first-time value.
         RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
-        UomComboBox.Text = AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("UIUoM").ToString
+        UomComboBox.Text = My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("UIUoM").ToString
         uomFirstTime = False
         AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
     End Sub
@@ -357,7 +357,7 @@ Public Class SaleReturnParticularsForm
     Private Sub SalePriceCalcButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalePriceCalcButton.Click
         ' The price calculator only opens when the price mode list on the sale return form is at
         ' index 1.
-        If Trim(ProductComboBox.Text) <> "" And AppContext.AppContext.SaleReturnDiscounts.PriceModeComboBox.SelectedIndex = 1 Then
+        If Trim(ProductComboBox.Text) <> "" And My.Forms.SaleReturnForm.TypeComboBox.SelectedIndex = 1 Then
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0 Then
                 AppContext.AppContext.SessionState.DocumentType = Trim(ProductComboBox.Text)
@@ -491,11 +491,11 @@ Public Class SaleReturnParticularsForm
             End If
             ' Cess is only filled in for GST invoices with cess enabled. Otherwise the box keeps
             ' the blank the product change set.
-            If AppContext.AppContext.SessionState.GstCessEnabled AndAlso AppContext.AppContext.SaleReturnDiscounts.InvoiceTaxType = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
+            If AppContext.AppContext.SessionState.GstCessEnabled AndAlso My.Forms.SaleReturnForm.InvoiceSaleType = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
                 CessComboBox.Text = CStr(Val(reader("CessRate")))
             End If
             If reader("IGSTRate") IsNot DBNull.Value Then
-                If AppContext.AppContext.SaleReturnDiscounts.InvoiceTaxType = "GST" Then
+                If My.Forms.SaleReturnForm.InvoiceSaleType = "GST" Then
                     TaxComboBox.Text = CStr(Val(reader("IGSTRate").ToString))
                 End If
             Else
@@ -692,33 +692,33 @@ Public Class SaleReturnParticularsForm
                         ' SalePrice is stored before discount and FinalSalePrice after it. UoM and
                         ' Qty are in the base unit, while UIUoM and UIQty keep what was entered.
                         ' RecalculateTotals has to come after all columns are written.
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("RecordId") = recordId
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("ItemId") = itemId
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("ItemName") = itemName
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("UoM") = uom
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("Qty") = qty
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("SalePrice") = salePrice
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("TotalPrice") = totalPrice
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("CgstRate") = cgstRate
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("sgstRate") = sgstRate
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("IgstRate") = igstRate
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("DiscountPercent") = discount
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("Description") = description
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("ItemNameDescription") = itemNameDescription
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("SerialNo") = serialNo
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("FinalSalePrice") = finalSalePrice
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("ExpiryDate") = expiryDate
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("CessRate") = cessRate
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("RecordId") = recordId
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("ItemId") = itemId
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("ItemName") = itemName
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("UoM") = uom
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("Qty") = qty
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("SalePrice") = salePrice
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("TotalPrice") = totalPrice
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("CgstRate") = cgstRate
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("sgstRate") = sgstRate
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("IgstRate") = igstRate
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("DiscountPercent") = discount
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("Description") = description
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("ItemNameDescription") = itemNameDescription
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("SerialNo") = serialNo
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("FinalSalePrice") = finalSalePrice
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("ExpiryDate") = expiryDate
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("CessRate") = cessRate
                         ' An empty or zero MRP is stored as "0".
                         If Val(mrp) > 0 Then
-                            AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("MRP") = Val(mrp)
+                            My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("MRP") = Val(mrp)
                         Else
-                            AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("MRP") = "0"
+                            My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("MRP") = "0"
                         End If
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("UIUoM") = uiUom
-                        AppContext.AppContext.SaleReturnDiscounts.ParticularsTable.Rows(AppContext.AppContext.SaleReturnDiscounts.SelectedRowIndex)("UIQty") = uiQty
-                        AppContext.AppContext.SaleReturnDiscounts.RecalculateTotals()
-                        AppContext.AppContext.SaleReturnDiscounts.Focus()
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("UIUoM") = uiUom
+                        My.Forms.SaleReturnForm.ItemsTable.Rows(My.Forms.SaleReturnForm.ItemCount)("UIQty") = uiQty
+                        My.Forms.SaleReturnForm.BindItemsGrid()
+                        My.Forms.SaleReturnForm.Focus()
                         Me.Close()
                     End If
                 End If
@@ -731,7 +731,7 @@ Public Class SaleReturnParticularsForm
     ''' </summary>
     Private Sub SaleReturnParticularsForm_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            AppContext.AppContext.SaleReturnDiscounts.Focus()
+            My.Forms.SaleReturnForm.Focus()
             Me.Close()
             e.Handled = True
         End If

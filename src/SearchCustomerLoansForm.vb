@@ -259,14 +259,14 @@ Public Class SearchCustomerLoansForm
     ''' </summary>
     Private Sub DetailsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsToolStripMenuItem.Click
         'If form is already opened
-        If AppContext.AppContext.CustomerLoanForm.Visible Then
+        If My.Forms.CustomerLoanForm.Visible Then
 
         Else
             'pass info to form
             AppContext.AppContext.SessionState.DocumentNumber = SelectedLoanId
 
             'show form
-            AppContext.AppContext.CustomerLoanForm.Show(Me)
+            My.Forms.CustomerLoanForm.Show(Me)
 
         End If
     End Sub
@@ -277,14 +277,14 @@ Public Class SearchCustomerLoansForm
             Exit Sub
         End If
         'If form is already opened
-        If AppContext.AppContext.CustomerLoanForm.Visible Then
+        If My.Forms.CustomerLoanForm.Visible Then
 
         Else
             'pass info to form
             SelectedLoanId = String.Empty
 
             'show form
-            AppContext.AppContext.CustomerLoanForm.Show(Me)
+            My.Forms.CustomerLoanForm.Show(Me)
 
         End If
     End Sub
@@ -312,10 +312,10 @@ Public Class SearchCustomerLoansForm
         If e.KeyCode = Keys.Enter Then
 
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
-                If Not AppContext.AppContext.CustomerLoanForm.Visible Then
+                If Not My.Forms.CustomerLoanForm.Visible Then
                     SelectedLoanId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(9).Value.ToString()
                     AppContext.AppContext.SessionState.DocumentNumber = SelectedLoanId
-                    AppContext.AppContext.CustomerLoanForm.Show(Me)
+                    My.Forms.CustomerLoanForm.Show(Me)
                 End If
 
                 e.Handled = True
@@ -493,7 +493,7 @@ Public Class SearchCustomerLoansForm
         End If
 
         'If form is already opened
-        If AppContext.AppContext.CustomerLoanForm.Visible Then
+        If My.Forms.CustomerLoanForm.Visible Then
 
         Else
             'pass info to form
@@ -502,7 +502,7 @@ Public Class SearchCustomerLoansForm
             AppContext.AppContext.SessionState.DocumentNumber = SelectedLoanId
 
             'show form
-            AppContext.AppContext.CustomerLoanForm.Show(Me)
+            My.Forms.CustomerLoanForm.Show(Me)
 
         End If
     End Sub

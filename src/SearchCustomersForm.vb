@@ -293,13 +293,13 @@ Public Class SearchCustomersForm
             If e.RowIndex >= 0 Then
                 ' Opens only when the dashboard is not already showing. SearchValue must be set
                 ' before Show so the dashboard can read it.
-                If MemberDashboardForm.Visible = False Then
+                If CustomerAccountForm.Visible = False Then
                     SessionState.SearchValue = ClientsGrid.Rows(e.RowIndex).Cells(1).Value.ToString
                     ' PoS mode is passed on so the dashboard opens in the same mode.
                     If searchtype = "PoS" Then
                         SessionState.SearchSource = "PoS"
                     End If
-                    MemberDashboardForm.Show(Me)
+                    CustomerAccountForm.Show(Me)
                 End If
             End If
         End If
@@ -308,9 +308,9 @@ Public Class SearchCustomersForm
 
 
     Private Sub ViewDetailsMenuItem_Click(sender As Object, e As EventArgs) Handles ViewDetailsMenuItem.Click
-        If MemberDashboardForm.Visible = False Then
+        If CustomerAccountForm.Visible = False Then
             SessionState.SearchValue = classid
-            MemberDashboardForm.Show(Me)
+            CustomerAccountForm.Show(Me)
         End If
     End Sub
 
@@ -318,9 +318,9 @@ Public Class SearchCustomersForm
 
         If e.KeyCode = Keys.Enter Then
             If ClientsGrid.CurrentCell.RowIndex >= 0 Then
-                If MemberDashboardForm.Visible = False Then
+                If CustomerAccountForm.Visible = False Then
                     SessionState.SearchValue = ClientsGrid.Rows(ClientsGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
-                    MemberDashboardForm.Show(Me)
+                    CustomerAccountForm.Show(Me)
                 End If
             End If
         End If
@@ -406,12 +406,12 @@ Public Class SearchCustomersForm
             Exit Sub
         End If
 
-        If MemberDashboardForm.Visible = False Then
+        If CustomerAccountForm.Visible = False Then
             ' SearchSource is set and classid cleared before Show so the dashboard opens without a
             ' selected customer.
             SessionState.SearchSource = "Customer Search"
             classid = String.Empty
-            MemberDashboardForm.Show(Me)
+            CustomerAccountForm.Show(Me)
         End If
 
     End Sub
@@ -420,7 +420,7 @@ Public Class SearchCustomersForm
         If Not Me.Owner Is Nothing Then
             ' When the owner is the form named "frmpos", focus goes back to GridContext.
             If Me.Owner.Name = "frmpos" Then
-                GridContext.Focus()
+                BillingForm2.Focus()
             End If
         End If
     End Sub

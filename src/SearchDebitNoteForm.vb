@@ -244,10 +244,10 @@ Public Class SearchDebitNoteForm
             Exit Sub
         End If
         ' Only one invoice form at a time; if one is already visible, the click does nothing.
-        If (frmsalesinvoice.Visible = False) Then
+        If (DebitNoteForm.Visible = False) Then
             SessionState.Search_DebitCaption = "Debit Note Search"
             _selectedId = String.Empty
-            frmsalesinvoice.Show(Me)
+            DebitNoteForm.Show(Me)
         End If
     End Sub
 
@@ -277,10 +277,10 @@ Public Class SearchDebitNoteForm
     End Sub
 
     Private Sub ViewModifyMenuItem_Click(sender As Object, e As EventArgs) Handles ViewModifyMenuItem.Click
-        If (frmsalesinvoice.Visible = False) Then
+        If (DebitNoteForm.Visible = False) Then
             SessionState.DocumentNumber = _selectedId
             SessionState.Search_DebitCaption = "Debit Note Search"
-            frmsalesinvoice.Show(Me)
+            DebitNoteForm.Show(Me)
         End If
     End Sub
 
@@ -288,11 +288,11 @@ Public Class SearchDebitNoteForm
         ' Enter opens the note under the current cell, but only if no invoice form is already
         ' showing.
         If e.KeyCode = Keys.Enter AndAlso NotesGrid.CurrentCell.RowIndex >= 0 Then
-            If frmsalesinvoice.Visible = False Then
+            If DebitNoteForm.Visible = False Then
                 _selectedId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                 SessionState.Search_DebitCaption = "Debit Note Search"
                 SessionState.DocumentNumber = _selectedId
-                frmsalesinvoice.Show(Me)
+                DebitNoteForm.Show(Me)
             End If
             e.Handled = True
         End If
@@ -308,11 +308,11 @@ Public Class SearchDebitNoteForm
     Private Sub NotesGrid_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles NotesGrid.CellDoubleClick
         ' Double-clicking the tick column does not open the note.
         If e.ColumnIndex <> 0 AndAlso NotesGrid.CurrentCell.RowIndex >= 0 Then
-            If frmsalesinvoice.Visible = False Then
+            If DebitNoteForm.Visible = False Then
                 _selectedId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                 SessionState.Search_DebitCaption = "Debit Note Search"
                 SessionState.DocumentNumber = _selectedId
-                frmsalesinvoice.Show(Me)
+                DebitNoteForm.Show(Me)
             End If
         End If
     End Sub
@@ -383,8 +383,8 @@ Public Class SearchDebitNoteForm
         ' The note printed is the one from the last grid click.
         SessionState.DocumentNumber = _selectedId
         Cursor = Cursors.WaitCursor
-        If (PrintPreviewState.Visible = False) Then
-            PrintPreviewState.Show(Me)
+        If (PrintPreviewForm2.Visible = False) Then
+            PrintPreviewForm2.Show(Me)
         End If
         Me.Cursor = Cursors.Default
     End Sub

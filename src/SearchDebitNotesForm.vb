@@ -258,10 +258,10 @@ Public Class SearchDebitNotesForm
 
         ' Only one debit-note editor is shown at a time. If it is already visible, the request is
         ' ignored.
-        If AppContext.AppContext.SupplierDebitNoteForm.Visible = False Then
+        If My.Forms.SupplierDebitNoteForm.Visible = False Then
             AppContext.AppContext.SessionState.SourceScreen = "Supplier Debit Note Search"
             _selectedNoteId = String.Empty
-            AppContext.AppContext.SupplierDebitNoteForm.Show(Me)
+            My.Forms.SupplierDebitNoteForm.Show(Me)
         End If
     End Sub
 
@@ -290,21 +290,21 @@ Public Class SearchDebitNotesForm
     End Sub
 
     Private Sub ViewDetailsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewDetailsMenuItem.Click
-        If AppContext.AppContext.SupplierDebitNoteForm.Visible = False Then
+        If My.Forms.SupplierDebitNoteForm.Visible = False Then
             AppContext.AppContext.SessionState.SourceScreen = "Supplier Debit Note Search"
             AppContext.AppContext.SessionState.DocumentNumber = _selectedNoteId
-            AppContext.AppContext.SupplierDebitNoteForm.Show(Me)
+            My.Forms.SupplierDebitNoteForm.Show(Me)
         End If
     End Sub
 
     Private Sub dgc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles NotesGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If NotesGrid.CurrentCell.RowIndex >= 0 Then
-                If AppContext.AppContext.SupplierDebitNoteForm.Visible = False Then
+                If My.Forms.SupplierDebitNoteForm.Visible = False Then
                     _selectedNoteId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     AppContext.AppContext.SessionState.SourceScreen = "Supplier Debit Note Search"
                     AppContext.AppContext.SessionState.DocumentNumber = _selectedNoteId
-                    AppContext.AppContext.SupplierDebitNoteForm.Show(Me)
+                    My.Forms.SupplierDebitNoteForm.Show(Me)
                 End If
                 e.Handled = True
             End If
@@ -514,11 +514,11 @@ Public Class SearchDebitNotesForm
     Private Sub NotesGrid_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles NotesGrid.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If NotesGrid.CurrentCell.RowIndex >= 0 Then
-                If AppContext.AppContext.SupplierDebitNoteForm.Visible = False Then
+                If My.Forms.SupplierDebitNoteForm.Visible = False Then
                     _selectedNoteId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     AppContext.AppContext.SessionState.SourceScreen = "Supplier Debit Note Search"
                     AppContext.AppContext.SessionState.DocumentNumber = _selectedNoteId
-                    AppContext.AppContext.SupplierDebitNoteForm.Show(Me)
+                    My.Forms.SupplierDebitNoteForm.Show(Me)
                 End If
             End If
         End If

@@ -159,23 +159,23 @@ Public Class SearchLedgerForm
     End Sub
 
     Private Sub ViewLedgerMenuItem_Click(sender As Object, e As EventArgs) Handles ViewLedgerMenuItem.Click
-        LedgerForm.onContactNo = onContactNo
-        LedgerForm.onFullName = onFullName
-        LedgerForm.onFormName = Category
+        LedgerReportForm.ClientCode = onContactNo
+        LedgerReportForm.AccountName = onFullName
+        LedgerReportForm.AccountType = Category
         ' An already visible ledger gets the new values but is not shown again.
-        If (LedgerForm.Visible = False) Then
-            LedgerForm.Show(Me)
+        If (LedgerReportForm.Visible = False) Then
+            LedgerReportForm.Show(Me)
         End If
     End Sub
 
     Private Sub ResultsGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ResultsGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
             ' Unlike the menu, a double-click changes nothing while the ledger is visible.
-            If (LedgerForm.Visible = False) Then
-                LedgerForm.onContactNo = ResultsGrid.Rows(e.RowIndex).Cells(5).Value.ToString
-                LedgerForm.onFullName = ResultsGrid.Rows(e.RowIndex).Cells(0).Value.ToString
-                LedgerForm.onFormName = Category
-                LedgerForm.Show(Me)
+            If (LedgerReportForm.Visible = False) Then
+                LedgerReportForm.ClientCode = ResultsGrid.Rows(e.RowIndex).Cells(5).Value.ToString
+                LedgerReportForm.AccountName = ResultsGrid.Rows(e.RowIndex).Cells(0).Value.ToString
+                LedgerReportForm.AccountType = Category
+                LedgerReportForm.Show(Me)
             End If
         End If
     End Sub
@@ -184,11 +184,11 @@ Public Class SearchLedgerForm
         If e.KeyCode = Keys.Enter Then
             'check whether a row is selected
             If ResultsGrid.CurrentCell.RowIndex >= 0 Then
-                If (LedgerForm.Visible = False) Then
-                    LedgerForm.onContactNo = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString
-                    LedgerForm.onFullName = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(0).Value.ToString
-                    LedgerForm.onFormName = Category
-                    LedgerForm.Show(Me)
+                If (LedgerReportForm.Visible = False) Then
+                    LedgerReportForm.ClientCode = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString
+                    LedgerReportForm.AccountName = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(0).Value.ToString
+                    LedgerReportForm.AccountType = Category
+                    LedgerReportForm.Show(Me)
                     e.Handled = True
                 End If
             End If

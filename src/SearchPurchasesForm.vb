@@ -385,11 +385,11 @@ Public Class SearchPurchasesForm
 
     Private Sub DetailsToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles DetailsMenuItem.Click
         'the selected id is set on cell click
-        If AppContext.AppContext.PurchaseEntryForm.Visible = False Then
+        If My.Forms.PurchaseEntryForm.Visible = False Then
             ' The key is handed over through SessionState.KeyValue, set before Show. Nothing
             ' happens if the entry form is already open.
             AppContext.AppContext.SessionState.KeyValue = _selectedPurchaseId
-            AppContext.AppContext.PurchaseEntryForm.Show(Me)
+            My.Forms.PurchaseEntryForm.Show(Me)
             Exit Sub
         End If
     End Sub
@@ -399,8 +399,8 @@ Public Class SearchPurchasesForm
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        If AppContext.AppContext.PurchaseEntryForm.Visible = False Then
-            AppContext.AppContext.PurchaseEntryForm.Show(Me)
+        If My.Forms.PurchaseEntryForm.Visible = False Then
+            My.Forms.PurchaseEntryForm.Show(Me)
             Exit Sub
         End If
 
@@ -428,10 +428,10 @@ Public Class SearchPurchasesForm
     Private Sub DataGridView1_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles DataGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If DataGrid.CurrentCell.RowIndex >= 0 Then
-                If AppContext.AppContext.PurchaseEntryForm.Visible = False Then
+                If My.Forms.PurchaseEntryForm.Visible = False Then
                     _selectedPurchaseId = DataGrid.Rows(DataGrid.CurrentCell.RowIndex).Cells(10).Value.ToString
                     AppContext.AppContext.SessionState.KeyValue = _selectedPurchaseId
-                    AppContext.AppContext.PurchaseEntryForm.Show(Me)
+                    My.Forms.PurchaseEntryForm.Show(Me)
                 End If
                 e.Handled = True
             End If
@@ -868,10 +868,10 @@ Public Class SearchPurchasesForm
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGrid.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If DataGrid.CurrentCell.RowIndex >= 0 Then
-                If AppContext.AppContext.PurchaseEntryForm.Visible = False Then
+                If My.Forms.PurchaseEntryForm.Visible = False Then
                     _selectedPurchaseId = DataGrid.Rows(DataGrid.CurrentCell.RowIndex).Cells(10).Value.ToString
                     AppContext.AppContext.SessionState.KeyValue = _selectedPurchaseId
-                    AppContext.AppContext.PurchaseEntryForm.Show(Me)
+                    My.Forms.PurchaseEntryForm.Show(Me)
                 End If
             End If
         End If
@@ -1189,7 +1189,7 @@ Public Class SearchPurchasesForm
         AppContext.AppContext.SessionState.DocumentType = "PURCHASE"
         AppContext.AppContext.SessionState.DocumentNumber = _selectedPurchaseId
         Me.Cursor = Cursors.WaitCursor
-        If AppContext.AppContext.PrintPreviewState.Visible = False Then AppContext.AppContext.PrintPreviewState.Show(Me)
+        If My.Forms.PrintPreviewForm2.Visible = False Then My.Forms.PrintPreviewForm2.Show(Me)
         Me.Cursor = Cursors.Default
     End Sub
 

@@ -356,10 +356,10 @@ Public Class SearchQuotationForm
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        If QuotationBuilder.Visible = False Then
+        If QuotationForm.Visible = False Then
             SessionState.CurrentForm = "Quotation Search"
             Quotid = String.Empty
-            QuotationBuilder.Show(CType(Me, IWin32Window))
+            QuotationForm.Show(CType(Me, IWin32Window))
         End If
     End Sub
 
@@ -391,10 +391,10 @@ Public Class SearchQuotationForm
     End Sub
 
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
-        If QuotationBuilder.Visible = False Then
+        If QuotationForm.Visible = False Then
             SessionState.DocumentNumber = Quotid
             SessionState.CurrentForm = "Quotation Search"
-            QuotationBuilder.Show(CType(Me, IWin32Window))
+            QuotationForm.Show(CType(Me, IWin32Window))
         End If
     End Sub
 
@@ -422,10 +422,10 @@ Public Class SearchQuotationForm
     End Sub
 
     Private Sub ConvertProformaMenuItem_Click(sender As Object, e As EventArgs) Handles ConvertProformaMenuItem.Click
-        If ProformaInvoiceBuilder.Visible = False Then
+        If ProformaInvoiceForm.Visible = False Then
             SessionState.DocumentNumber = Quotid
             SessionState.CurrentForm = "Convert Quotation"
-            ProformaInvoiceBuilder.Show(CType(SessionState, IWin32Window))
+            ProformaInvoiceForm.Show(CType(SessionState, IWin32Window))
             Me.Close()
         End If
     End Sub
@@ -433,11 +433,11 @@ Public Class SearchQuotationForm
     Private Sub QuotationGrid_KeyDown(sender As Object, e As KeyEventArgs) Handles QuotationGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If QuotationGrid.CurrentCell.RowIndex >= 0 Then
-                If QuotationBuilder.Visible = False Then
+                If QuotationForm.Visible = False Then
                     Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells(12).Value.ToString()
                     SessionState.CurrentForm = "Quotation Search"
                     SessionState.DocumentNumber = Quotid
-                    QuotationBuilder.Show(CType(Me, IWin32Window))
+                    QuotationForm.Show(CType(Me, IWin32Window))
                 End If
                 e.Handled = True
             End If
@@ -577,11 +577,11 @@ Public Class SearchQuotationForm
     Private Sub QuotationGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles QuotationGrid.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If QuotationGrid.CurrentCell.RowIndex >= 0 Then
-                If QuotationBuilder.Visible = False Then
+                If QuotationForm.Visible = False Then
                     Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells(12).Value.ToString()
                     SessionState.CurrentForm = "Quotation Search"
                     SessionState.DocumentNumber = Quotid
-                    QuotationBuilder.Show(CType(Me, IWin32Window))
+                    QuotationForm.Show(CType(Me, IWin32Window))
                 End If
             End If
         End If
@@ -728,8 +728,8 @@ Public Class SearchQuotationForm
         SessionState.DocumentType = "QUOTATION"
         SessionState.DocumentNumber = Quotid
         Me.Cursor = Cursors.WaitCursor
-        If PrintPreviewState.Visible = False Then
-            PrintPreviewState.Show(CType(Me, IWin32Window))
+        If PrintPreviewForm2.Visible = False Then
+            PrintPreviewForm2.Show(CType(Me, IWin32Window))
         End If
         Me.Cursor = Cursors.Default
     End Sub

@@ -163,9 +163,9 @@ Public Class SearchRecipesForm
     Private Sub DetailsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewDetailsMenuItem.Click
         ' The default form instance allows one details window at a time. DocumentNumber must be
         ' set before Show.
-        If RecipeParticularsStore.Visible = False Then
+        If AddRecipeForm.Visible = False Then
             SessionState.DocumentNumber = _selectedRecipeId
-            RecipeParticularsStore.Show(Me)
+            AddRecipeForm.Show(Me)
         End If
     End Sub
 
@@ -174,8 +174,8 @@ Public Class SearchRecipesForm
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        If RecipeParticularsStore.Visible = False Then
-            RecipeParticularsStore.Show(Me)
+        If AddRecipeForm.Visible = False Then
+            AddRecipeForm.Show(Me)
         End If
     End Sub
     Private Sub frmsearchrecipes_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
@@ -196,10 +196,10 @@ Public Class SearchRecipesForm
     Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles RecipeGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If RecipeGrid.CurrentCell.RowIndex >= 0 Then
-                If RecipeParticularsStore.Visible = False Then
+                If AddRecipeForm.Visible = False Then
                     _selectedRecipeId = RecipeGrid.Rows(RecipeGrid.CurrentCell.RowIndex).Cells(5).Value.ToString
                     SessionState.DocumentNumber = _selectedRecipeId
-                    RecipeParticularsStore.Show(Me)
+                    AddRecipeForm.Show(Me)
                 End If
                 e.Handled = True
             End If
@@ -321,10 +321,10 @@ Public Class SearchRecipesForm
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles RecipeGrid.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If RecipeGrid.CurrentCell.RowIndex >= 0 Then
-                If RecipeParticularsStore.Visible = False Then
+                If AddRecipeForm.Visible = False Then
                     _selectedRecipeId = RecipeGrid.Rows(RecipeGrid.CurrentCell.RowIndex).Cells(5).Value.ToString
                     SessionState.DocumentNumber = _selectedRecipeId
-                    RecipeParticularsStore.Show(Me)
+                    AddRecipeForm.Show(Me)
                 End If
             End If
         End If

@@ -294,10 +294,10 @@ Public Class SearchSaleReturnsForm
         End If
 
         'Code to open sale invoice search form to select invoice for its return
-        If SaleReturnDiscounts.Visible = False Then
+        If SaleReturnForm.Visible = False Then
             SessionState.CurrentActionName = "Sale Return Search"
             _selectedId = String.Empty
-            SaleReturnDiscounts.Show(Me)
+            SaleReturnForm.Show(Me)
         End If
     End Sub
 
@@ -336,12 +336,12 @@ Public Class SearchSaleReturnsForm
 
     'Open sale return
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
-        If SaleReturnDiscounts.Visible = False Then
+        If SaleReturnForm.Visible = False Then
             ' DocumentNumber and CurrentActionName must be set before Show, because the opened
             ' form reads them.
             SessionState.DocumentNumber = _selectedId
             SessionState.CurrentActionName = "Sale Return Search"
-            SaleReturnDiscounts.Show(Me)
+            SaleReturnForm.Show(Me)
         End If
     End Sub
 
@@ -350,11 +350,11 @@ Public Class SearchSaleReturnsForm
         If e.KeyCode = Keys.Enter Then
             If ReturnsGrid.CurrentCell.RowIndex >= 0 Then
                 'Code to open return
-                If SaleReturnDiscounts.Visible = False Then
+                If SaleReturnForm.Visible = False Then
                     _selectedId = ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                     SessionState.CurrentActionName = "Sale Return Search"
                     SessionState.DocumentNumber = _selectedId
-                    SaleReturnDiscounts.Show(Me)
+                    SaleReturnForm.Show(Me)
                 End If
                 e.Handled = True
             End If
@@ -372,11 +372,11 @@ Public Class SearchSaleReturnsForm
         If e.ColumnIndex <> 0 Then
             If ReturnsGrid.CurrentCell.RowIndex >= 0 Then
                 'Check return form is showing already or not
-                If SaleReturnDiscounts.Visible = False Then
+                If SaleReturnForm.Visible = False Then
                     _selectedId = ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                     SessionState.CurrentActionName = "Sale Return Search"
                     SessionState.DocumentNumber = _selectedId
-                    SaleReturnDiscounts.Show(Me)
+                    SaleReturnForm.Show(Me)
                 End If
             End If
         End If
@@ -460,8 +460,8 @@ Public Class SearchSaleReturnsForm
         SessionState.DocumentType = "SALE RETURN"
         SessionState.DocumentNumber = _selectedId
         Me.Cursor = Cursors.WaitCursor
-        If PrintPreviewState.Visible = False Then
-            PrintPreviewState.Show(Me)
+        If PrintPreviewForm2.Visible = False Then
+            PrintPreviewForm2.Show(Me)
         End If
         Me.Cursor = Cursors.Default
     End Sub

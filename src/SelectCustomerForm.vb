@@ -30,44 +30,44 @@ Public Class SelectCustomerForm
         ' Each flagged caller triggers a load with its own search text. If more than one is
         ' flagged, the later load replaces the grid, so the last flagged caller in this order
         ' decides the rows shown.
-        If AppContext.AppContext.DeliveryNoteBuilder.SelectingCustomer Then
-            LoadDatagridView(AppContext.AppContext.DeliveryNoteBuilder.CustomerSearchText)
+        If My.Forms.DeliveryNoteForm.SearchAddClient Then
+            LoadDatagridView(My.Forms.DeliveryNoteForm.SearchName)
         End If
 
-        If AppContext.AppContext.QuotationBuilder.SelectingCustomer Then
-            LoadDatagridView(AppContext.AppContext.QuotationBuilder.CustomerSearchText)
+        If My.Forms.QuotationForm.isItemSearchFromTvc Then
+            LoadDatagridView(My.Forms.QuotationForm.PendingClientName)
         End If
 
-        If AppContext.AppContext.ProformaInvoiceBuilder.SelectingCustomer Then
-            LoadDatagridView(AppContext.AppContext.ProformaInvoiceBuilder.CustomerSearchText)
+        If My.Forms.ProformaInvoiceForm.ClientSearch Then
+            LoadDatagridView(My.Forms.ProformaInvoiceForm.ClientSearchString)
         End If
 
-        If AppContext.AppContext.InvoiceBuilder.SelectingCustomer Then
-            LoadDatagridView(AppContext.AppContext.InvoiceBuilder.CustomerSearchText)
+        If My.Forms.InvoiceForm2._includeCancelled Then
+            LoadDatagridView(My.Forms.InvoiceForm2._documentType)
         End If
 
-        If AppContext.AppContext.InvoiceProBuilder.SelectingCustomer Then
-            LoadDatagridView(AppContext.AppContext.InvoiceProBuilder.CustomerSearchText)
+        If My.Forms.InvoiceForm._isPaid Then
+            LoadDatagridView(My.Forms.InvoiceForm._invoiceType)
         End If
 
-        If AppContext.AppContext.GridContext.SelectingCustomer Then
-            LoadDatagridView(AppContext.AppContext.GridContext.CustomerSearchText)
+        If My.Forms.BillingForm2.IsClientSearch Then
+            LoadDatagridView(My.Forms.BillingForm2.ClientSearchText)
         End If
 
-        If AppContext.AppContext.ReceiptBuilder.SelectingCustomer Then
-            LoadDatagridView(AppContext.AppContext.ReceiptBuilder.CustomerSearchText)
+        If My.Forms.ClientPaymentForm._multipleClientsFound Then
+            LoadDatagridView(My.Forms.ClientPaymentForm._clientSearchText)
         End If
 
-        If AppContext.AppContext.MainScreen.SelectingCustomer Then
-            LoadDatagridView(AppContext.AppContext.MainScreen.CustomerSearchText)
+        If My.Forms.BillingForm3.IsDineIn Then
+            LoadDatagridView(My.Forms.BillingForm3.ClientMobile)
         End If
 
-        If AppContext.AppContext.CreditNoteBuilder.SelectingCustomer Then
-            LoadDatagridView(AppContext.AppContext.CreditNoteBuilder.CustomerSearchText)
+        If My.Forms.CreditNoteForm.IsGuestSale Then
+            LoadDatagridView(My.Forms.CreditNoteForm.ProductDescription)
         End If
 
-        If AppContext.AppContext.SaleOrderBuilder.SelectingCustomer Then
-            LoadDatagridView(AppContext.AppContext.SaleOrderBuilder.CustomerSearchText)
+        If My.Forms.SaleOrderForm.ShowPicker Then
+            LoadDatagridView(My.Forms.SaleOrderForm.SearchName)
         End If
 
     End Sub
@@ -111,54 +111,54 @@ Public Class SelectCustomerForm
         If e.RowIndex >= 0 Then
             ' The id is passed before the flag is cleared. A caller whose flag is already false is
             ' skipped, so it never receives the id.
-            If AppContext.AppContext.DeliveryNoteBuilder.SelectingCustomer Then
-                AppContext.AppContext.DeliveryNoteBuilder.LoadCustomer(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.DeliveryNoteBuilder.SelectingCustomer = False
+            If My.Forms.DeliveryNoteForm.SearchAddClient Then
+                My.Forms.DeliveryNoteForm.LoadClientById(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
+                My.Forms.DeliveryNoteForm.SearchAddClient = False
             End If
 
-            If AppContext.AppContext.QuotationBuilder.SelectingCustomer Then
-                AppContext.AppContext.QuotationBuilder.LoadCustomer(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.QuotationBuilder.SelectingCustomer = False
+            If My.Forms.QuotationForm.isItemSearchFromTvc Then
+                My.Forms.QuotationForm.LoadClientById(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
+                My.Forms.QuotationForm.isItemSearchFromTvc = False
             End If
 
-            If AppContext.AppContext.InvoiceBuilder.SelectingCustomer Then
-                AppContext.AppContext.InvoiceBuilder.LoadCustomer(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.InvoiceBuilder.SelectingCustomer = False
+            If My.Forms.InvoiceForm2._includeCancelled Then
+                My.Forms.InvoiceForm2.LoadClientById(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
+                My.Forms.InvoiceForm2._includeCancelled = False
             End If
 
-            If AppContext.AppContext.ProformaInvoiceBuilder.SelectingCustomer Then
-                AppContext.AppContext.ProformaInvoiceBuilder.LoadCustomer(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.ProformaInvoiceBuilder.SelectingCustomer = False
+            If My.Forms.ProformaInvoiceForm.ClientSearch Then
+                My.Forms.ProformaInvoiceForm.LoadClientById(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
+                My.Forms.ProformaInvoiceForm.ClientSearch = False
             End If
 
-            If AppContext.AppContext.GridContext.SelectingCustomer Then
-                AppContext.AppContext.GridContext.LoadCustomer(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.GridContext.SelectingCustomer = False
+            If My.Forms.BillingForm2.IsClientSearch Then
+                My.Forms.BillingForm2.LoadClientById(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
+                My.Forms.BillingForm2.IsClientSearch = False
             End If
 
-            If AppContext.AppContext.MainScreen.SelectingCustomer Then
-                AppContext.AppContext.MainScreen.LoadCustomer(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.MainScreen.SelectingCustomer = False
+            If My.Forms.BillingForm3.IsDineIn Then
+                My.Forms.BillingForm3.LoadClientById(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
+                My.Forms.BillingForm3.IsDineIn = False
             End If
 
-            If AppContext.AppContext.ReceiptBuilder.SelectingCustomer Then
-                AppContext.AppContext.ReceiptBuilder.LoadCustomer(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.ReceiptBuilder.SelectingCustomer = False
+            If My.Forms.ClientPaymentForm._multipleClientsFound Then
+                My.Forms.ClientPaymentForm.SelectClientById(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
+                My.Forms.ClientPaymentForm._multipleClientsFound = False
             End If
 
-            If AppContext.AppContext.CreditNoteBuilder.SelectingCustomer Then
-                AppContext.AppContext.CreditNoteBuilder.LoadCustomer(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.CreditNoteBuilder.SelectingCustomer = False
+            If My.Forms.CreditNoteForm.IsGuestSale Then
+                My.Forms.CreditNoteForm.LoadClientById(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
+                My.Forms.CreditNoteForm.IsGuestSale = False
             End If
 
-            If AppContext.AppContext.InvoiceProBuilder.SelectingCustomer Then
-                AppContext.AppContext.InvoiceProBuilder.LoadCustomer(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.InvoiceProBuilder.SelectingCustomer = False
+            If My.Forms.InvoiceForm._isPaid Then
+                My.Forms.InvoiceForm.LoadClientById(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
+                My.Forms.InvoiceForm._isPaid = False
             End If
 
-            If AppContext.AppContext.SaleOrderBuilder.SelectingCustomer Then
-                AppContext.AppContext.SaleOrderBuilder.LoadCustomer(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.SaleOrderBuilder.SelectingCustomer = False
+            If My.Forms.SaleOrderForm.ShowPicker Then
+                My.Forms.SaleOrderForm.LoadClientById(CustomerGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
+                My.Forms.SaleOrderForm.ShowPicker = False
             End If
 
             ' Closing also runs the Closing handler, which clears any flags still set.
@@ -169,54 +169,54 @@ Public Class SelectCustomerForm
     Private Sub CustomerGrid_KeyDown(sender As Object, e As KeyEventArgs) Handles CustomerGrid.KeyDown
         ' CurrentCell is Nothing when the search returned no rows, so Enter then does nothing.
         If e.KeyCode = Keys.Enter AndAlso CustomerGrid.CurrentCell IsNot Nothing Then
-            If AppContext.AppContext.DeliveryNoteBuilder.SelectingCustomer Then
-                AppContext.AppContext.DeliveryNoteBuilder.LoadCustomer(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.DeliveryNoteBuilder.SelectingCustomer = False
+            If My.Forms.DeliveryNoteForm.SearchAddClient Then
+                My.Forms.DeliveryNoteForm.LoadClientById(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
+                My.Forms.DeliveryNoteForm.SearchAddClient = False
             End If
 
-            If AppContext.AppContext.QuotationBuilder.SelectingCustomer Then
-                AppContext.AppContext.QuotationBuilder.LoadCustomer(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.QuotationBuilder.SelectingCustomer = False
+            If My.Forms.QuotationForm.isItemSearchFromTvc Then
+                My.Forms.QuotationForm.LoadClientById(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
+                My.Forms.QuotationForm.isItemSearchFromTvc = False
             End If
 
-            If AppContext.AppContext.ProformaInvoiceBuilder.SelectingCustomer Then
-                AppContext.AppContext.ProformaInvoiceBuilder.LoadCustomer(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.ProformaInvoiceBuilder.SelectingCustomer = False
+            If My.Forms.ProformaInvoiceForm.ClientSearch Then
+                My.Forms.ProformaInvoiceForm.LoadClientById(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
+                My.Forms.ProformaInvoiceForm.ClientSearch = False
             End If
 
-            If AppContext.AppContext.InvoiceBuilder.SelectingCustomer Then
-                AppContext.AppContext.InvoiceBuilder.LoadCustomer(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.InvoiceBuilder.SelectingCustomer = False
+            If My.Forms.InvoiceForm2._includeCancelled Then
+                My.Forms.InvoiceForm2.LoadClientById(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
+                My.Forms.InvoiceForm2._includeCancelled = False
             End If
 
-            If AppContext.AppContext.GridContext.SelectingCustomer Then
-                AppContext.AppContext.GridContext.LoadCustomer(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.GridContext.SelectingCustomer = False
+            If My.Forms.BillingForm2.IsClientSearch Then
+                My.Forms.BillingForm2.LoadClientById(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
+                My.Forms.BillingForm2.IsClientSearch = False
             End If
 
-            If AppContext.AppContext.MainScreen.SelectingCustomer Then
-                AppContext.AppContext.MainScreen.LoadCustomer(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.MainScreen.SelectingCustomer = False
+            If My.Forms.BillingForm3.IsDineIn Then
+                My.Forms.BillingForm3.LoadClientById(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
+                My.Forms.BillingForm3.IsDineIn = False
             End If
 
-            If AppContext.AppContext.ReceiptBuilder.SelectingCustomer Then
-                AppContext.AppContext.ReceiptBuilder.LoadCustomer(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.ReceiptBuilder.SelectingCustomer = False
+            If My.Forms.ClientPaymentForm._multipleClientsFound Then
+                My.Forms.ClientPaymentForm.SelectClientById(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
+                My.Forms.ClientPaymentForm._multipleClientsFound = False
             End If
 
-            If AppContext.AppContext.CreditNoteBuilder.SelectingCustomer Then
-                AppContext.AppContext.CreditNoteBuilder.LoadCustomer(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.CreditNoteBuilder.SelectingCustomer = False
+            If My.Forms.CreditNoteForm.IsGuestSale Then
+                My.Forms.CreditNoteForm.LoadClientById(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
+                My.Forms.CreditNoteForm.IsGuestSale = False
             End If
 
-            If AppContext.AppContext.InvoiceProBuilder.SelectingCustomer Then
-                AppContext.AppContext.InvoiceProBuilder.LoadCustomer(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.InvoiceProBuilder.SelectingCustomer = False
+            If My.Forms.InvoiceForm._isPaid Then
+                My.Forms.InvoiceForm.LoadClientById(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
+                My.Forms.InvoiceForm._isPaid = False
             End If
 
-            If AppContext.AppContext.SaleOrderBuilder.SelectingCustomer Then
-                AppContext.AppContext.SaleOrderBuilder.LoadCustomer(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
-                AppContext.AppContext.SaleOrderBuilder.SelectingCustomer = False
+            If My.Forms.SaleOrderForm.ShowPicker Then
+                My.Forms.SaleOrderForm.LoadClientById(CustomerGrid.Rows(CustomerGrid.CurrentCell.RowIndex).Cells(5).Value.ToString())
+                My.Forms.SaleOrderForm.ShowPicker = False
             End If
 
             e.Handled = True
@@ -231,44 +231,44 @@ Public Class SelectCustomerForm
     ''' the id the next time this dialog opens.
     ''' </summary>
     Private Sub frmselectclient_closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If AppContext.AppContext.QuotationBuilder.SelectingCustomer Then
-            AppContext.AppContext.QuotationBuilder.SelectingCustomer = False
+        If My.Forms.QuotationForm.isItemSearchFromTvc Then
+            My.Forms.QuotationForm.isItemSearchFromTvc = False
         End If
 
-        If AppContext.AppContext.ProformaInvoiceBuilder.SelectingCustomer Then
-            AppContext.AppContext.ProformaInvoiceBuilder.SelectingCustomer = False
+        If My.Forms.ProformaInvoiceForm.ClientSearch Then
+            My.Forms.ProformaInvoiceForm.ClientSearch = False
         End If
 
-        If AppContext.AppContext.InvoiceBuilder.SelectingCustomer Then
-            AppContext.AppContext.InvoiceBuilder.SelectingCustomer = False
+        If My.Forms.InvoiceForm2._includeCancelled Then
+            My.Forms.InvoiceForm2._includeCancelled = False
         End If
 
-        If AppContext.AppContext.GridContext.SelectingCustomer Then
-            AppContext.AppContext.GridContext.SelectingCustomer = False
+        If My.Forms.BillingForm2.IsClientSearch Then
+            My.Forms.BillingForm2.IsClientSearch = False
         End If
 
-        If AppContext.AppContext.MainScreen.SelectingCustomer Then
-            AppContext.AppContext.MainScreen.SelectingCustomer = False
+        If My.Forms.BillingForm3.IsDineIn Then
+            My.Forms.BillingForm3.IsDineIn = False
         End If
 
-        If AppContext.AppContext.ReceiptBuilder.SelectingCustomer Then
-            AppContext.AppContext.ReceiptBuilder.SelectingCustomer = False
+        If My.Forms.ClientPaymentForm._multipleClientsFound Then
+            My.Forms.ClientPaymentForm._multipleClientsFound = False
         End If
 
-        If AppContext.AppContext.DeliveryNoteBuilder.SelectingCustomer Then
-            AppContext.AppContext.DeliveryNoteBuilder.SelectingCustomer = False
+        If My.Forms.DeliveryNoteForm.SearchAddClient Then
+            My.Forms.DeliveryNoteForm.SearchAddClient = False
         End If
 
-        If AppContext.AppContext.CreditNoteBuilder.SelectingCustomer Then
-            AppContext.AppContext.CreditNoteBuilder.SelectingCustomer = False
+        If My.Forms.CreditNoteForm.IsGuestSale Then
+            My.Forms.CreditNoteForm.IsGuestSale = False
         End If
 
-        If AppContext.AppContext.InvoiceProBuilder.SelectingCustomer Then
-            AppContext.AppContext.InvoiceProBuilder.SelectingCustomer = False
+        If My.Forms.InvoiceForm._isPaid Then
+            My.Forms.InvoiceForm._isPaid = False
         End If
 
-        If AppContext.AppContext.SaleOrderBuilder.SelectingCustomer Then
-            AppContext.AppContext.SaleOrderBuilder.SelectingCustomer = False
+        If My.Forms.SaleOrderForm.ShowPicker Then
+            My.Forms.SaleOrderForm.ShowPicker = False
         End If
     End Sub
 

@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports System.Data.SqlServerCe
-Imports AppContext
 
 Public Class SelectItemForm
     Private CONNECTION_STRING As String = BillingData.GetConnectionString()
@@ -27,32 +26,32 @@ Public Class SelectItemForm
 
         ' The first active flag in this order decides which caller's key is searched. If none is
         ' set, the grid stays empty.
-        If (QuotationBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            Call LoadItemAccordingToSerialSearch(QuotationBuilder.SEARCH_SERIAL_KEY)
+        If (QuotationForm.IsSerialSelection = True) Then
+            Call LoadItemAccordingToSerialSearch(QuotationForm.SerialSearchText)
 
-        ElseIf (QuotationParticularEditBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            Call LoadItemAccordingToSerialSearch(QuotationParticularEditBuilder.SEARCH_SERIAL_KEY)
+        ElseIf (QuotationParticularsEditForm.SERIAL_SEARCH_ACTIVE = True) Then
+            Call LoadItemAccordingToSerialSearch(QuotationParticularsEditForm.SEARCH_SERIAL_KEY)
 
-        ElseIf (ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            Call LoadItemAccordingToSerialSearch(ProformaInvoiceBuilder.SEARCH_SERIAL_KEY)
+        ElseIf (ProformaInvoiceForm.IsSerialSearch = True) Then
+            Call LoadItemAccordingToSerialSearch(ProformaInvoiceForm.SerialSearchText)
 
-        ElseIf (ItemsPanel.SERIAL_SEARCH_ACTIVE = True) Then
-            Call LoadItemAccordingToSerialSearch(ItemsPanel.SEARCH_SERIAL_KEY)
+        ElseIf (ProformaParticularForm.SERIAL_SEARCH_ACTIVE = True) Then
+            Call LoadItemAccordingToSerialSearch(ProformaParticularForm.SEARCH_SERIAL_KEY)
 
-        ElseIf (InvoiceBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            Call LoadItemAccordingToSerialSearch(InvoiceBuilder.SEARCH_SERIAL_KEY)
+        ElseIf (InvoiceForm2._includeCancelled = True) Then
+            Call LoadItemAccordingToSerialSearch(InvoiceForm2._deliveryTerms)
 
-        ElseIf (InvoiceParticularEditBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            Call LoadItemAccordingToSerialSearch(InvoiceParticularEditBuilder.SEARCH_SERIAL_KEY)
+        ElseIf (InvoiceParticularsEditForm.SERIAL_SEARCH_ACTIVE = True) Then
+            Call LoadItemAccordingToSerialSearch(InvoiceParticularsEditForm.SEARCH_SERIAL_KEY)
 
-        ElseIf (InvoiceProBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            Call LoadItemAccordingToSerialSearch(InvoiceProBuilder.SEARCH_SERIAL_KEY)
+        ElseIf (InvoiceForm._isPaid = True) Then
+            Call LoadItemAccordingToSerialSearch(InvoiceForm._invoiceDate)
 
-        ElseIf DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE = True Then
-            Call LoadItemAccordingToSerialSearch(DeliveryNoteBuilder.SEARCH_SERIAL_KEY)
+        ElseIf DeliveryNoteForm._showSerialSelection = True Then
+            Call LoadItemAccordingToSerialSearch(DeliveryNoteForm._serialSearchText)
 
-        ElseIf (ActionMenuForm.SERIAL_SEARCH_ACTIVE = True) Then
-            Call LoadItemAccordingToSerialSearch(ActionMenuForm.SEARCH_SERIAL_KEY)
+        ElseIf (EditDeliveryChallanParticularsForm.SERIAL_SEARCH_ACTIVE = True) Then
+            Call LoadItemAccordingToSerialSearch(EditDeliveryChallanParticularsForm.SEARCH_SERIAL_KEY)
 
         End If
     End Sub
@@ -166,26 +165,26 @@ Public Class SelectItemForm
     ''' </summary>
     Private Sub ItemsGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
-            If QuotationBuilder.SERIAL_SEARCH_ACTIVE Then
-                QuotationBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
-                QuotationBuilder.SERIAL_SEARCH_ACTIVE = False
+            If QuotationForm.IsSerialSelection Then
+                QuotationForm.LoadProduct(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                QuotationForm.IsSerialSelection = False
                 Me.Close()
-            ElseIf ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE Then
-                ProformaInvoiceBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
-                ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE = False
+            ElseIf ProformaInvoiceForm.IsSerialSearch Then
+                ProformaInvoiceForm.LoadProductBySerial(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                ProformaInvoiceForm.IsSerialSearch = False
                 Me.Close()
-            ElseIf InvoiceBuilder.SERIAL_SEARCH_ACTIVE Then
-                InvoiceBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
-                InvoiceBuilder.SERIAL_SEARCH_ACTIVE = False
+            ElseIf InvoiceForm2._includeCancelled Then
+                InvoiceForm2.LoadStockItem(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                InvoiceForm2._includeCancelled = False
                 Me.Close()
-            ElseIf InvoiceProBuilder.SERIAL_SEARCH_ACTIVE Then
-                InvoiceProBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
-                InvoiceProBuilder.SERIAL_SEARCH_ACTIVE = False
+            ElseIf InvoiceForm._isPaid Then
+                InvoiceForm.LoadProductDetails(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                InvoiceForm._isPaid = False
                 Me.Close()
 
-            ElseIf DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE Then
-                DeliveryNoteBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
-                DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE = False
+            ElseIf DeliveryNoteForm._showSerialSelection Then
+                DeliveryNoteForm.LoadProduct(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                DeliveryNoteForm._showSerialSelection = False
                 Me.Close()
 
             End If
@@ -198,29 +197,29 @@ Public Class SelectItemForm
     ''' </summary>
     Private Sub ItemsGrid_KeyDown(sender As Object, e As KeyEventArgs) Handles ItemsGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If QuotationBuilder.SERIAL_SEARCH_ACTIVE Then
-                QuotationBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
-                QuotationBuilder.SERIAL_SEARCH_ACTIVE = False
+            If QuotationForm.IsSerialSelection Then
+                QuotationForm.LoadProduct(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                QuotationForm.IsSerialSelection = False
             End If
 
-            If ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE Then
-                ProformaInvoiceBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
-                ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE = False
+            If ProformaInvoiceForm.IsSerialSearch Then
+                ProformaInvoiceForm.LoadProductBySerial(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                ProformaInvoiceForm.IsSerialSearch = False
             End If
 
-            If InvoiceBuilder.SERIAL_SEARCH_ACTIVE Then
-                InvoiceBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
-                InvoiceBuilder.SERIAL_SEARCH_ACTIVE = False
+            If InvoiceForm2._includeCancelled Then
+                InvoiceForm2.LoadStockItem(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                InvoiceForm2._includeCancelled = False
             End If
 
-            If InvoiceProBuilder.SERIAL_SEARCH_ACTIVE Then
-                InvoiceProBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
-                InvoiceProBuilder.SERIAL_SEARCH_ACTIVE = False
+            If InvoiceForm._isPaid Then
+                InvoiceForm.LoadProductDetails(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                InvoiceForm._isPaid = False
             End If
 
-            If DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE Then
-                DeliveryNoteBuilder.SetSelectedSerialKey(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
-                DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE = False
+            If DeliveryNoteForm._showSerialSelection Then
+                DeliveryNoteForm.LoadProduct(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                DeliveryNoteForm._showSerialSelection = False
             End If
 
             e.Handled = True
@@ -233,24 +232,24 @@ Public Class SelectItemForm
     ''' stale caller.
     ''' </summary>
     Private Sub SelectItemForm_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
-        If (QuotationBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            QuotationBuilder.SERIAL_SEARCH_ACTIVE = False
-        ElseIf (QuotationParticularEditBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            QuotationParticularEditBuilder.SERIAL_SEARCH_ACTIVE = False
-        ElseIf (ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            ProformaInvoiceBuilder.SERIAL_SEARCH_ACTIVE = False
-        ElseIf (ItemsPanel.SERIAL_SEARCH_ACTIVE = True) Then
-            ItemsPanel.SERIAL_SEARCH_ACTIVE = False
-        ElseIf (InvoiceBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            InvoiceBuilder.SERIAL_SEARCH_ACTIVE = False
-        ElseIf (InvoiceProBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            InvoiceProBuilder.SERIAL_SEARCH_ACTIVE = False
-        ElseIf (InvoiceParticularEditBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            InvoiceParticularEditBuilder.SERIAL_SEARCH_ACTIVE = False
-        ElseIf (DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE = True) Then
-            DeliveryNoteBuilder.SERIAL_SEARCH_ACTIVE = False
-        ElseIf (ActionMenuForm.SERIAL_SEARCH_ACTIVE = True) Then
-            ActionMenuForm.SERIAL_SEARCH_ACTIVE = False
+        If (QuotationForm.IsSerialSelection = True) Then
+            QuotationForm.IsSerialSelection = False
+        ElseIf (QuotationParticularsEditForm.SERIAL_SEARCH_ACTIVE = True) Then
+            QuotationParticularsEditForm.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (ProformaInvoiceForm.IsSerialSearch = True) Then
+            ProformaInvoiceForm.IsSerialSearch = False
+        ElseIf (ProformaParticularForm.SERIAL_SEARCH_ACTIVE = True) Then
+            ProformaParticularForm.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (InvoiceForm2._includeCancelled = True) Then
+            InvoiceForm2._includeCancelled = False
+        ElseIf (InvoiceForm._isPaid = True) Then
+            InvoiceForm._isPaid = False
+        ElseIf (InvoiceParticularsEditForm.SERIAL_SEARCH_ACTIVE = True) Then
+            InvoiceParticularsEditForm.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (DeliveryNoteForm._showSerialSelection = True) Then
+            DeliveryNoteForm._showSerialSelection = False
+        ElseIf (EditDeliveryChallanParticularsForm.SERIAL_SEARCH_ACTIVE = True) Then
+            EditDeliveryChallanParticularsForm.SERIAL_SEARCH_ACTIVE = False
         End If
     End Sub
 

@@ -62,7 +62,7 @@ Public Class SerialEditForm
         ' so the next form opened starts without them.
         If AppContext.AppContext.SessionState.DocumentType = "PURCHASE" Then
             FillProducts(AppContext.AppContext.SessionState.DocumentNumber)
-            FillDetails(AppContext.AppContext.PurchaseEntryForm.SelectedSerialId)
+            FillDetails(My.Forms.PurchaseEntryForm.EdiId)
             AppContext.AppContext.SessionState.DocumentType = String.Empty
             AppContext.AppContext.SessionState.DocumentNumber = String.Empty
         Else
@@ -266,7 +266,7 @@ Public Class SerialEditForm
                     .CommandType = System.Data.CommandType.Text
                     .CommandText = query
                     ' This is the same Id that FillDetails loaded.
-                    .Parameters.AddWithValue("@Id", AppContext.AppContext.PurchaseEntryForm.SelectedSerialId)
+                    .Parameters.AddWithValue("@Id", My.Forms.PurchaseEntryForm.EdiId)
                     .Parameters.AddWithValue("@ProductId", productid)
                     .Parameters.AddWithValue("@SerialNo", serialno)
 
@@ -321,8 +321,8 @@ Public Class SerialEditForm
             End If
 
             ' Reloading and flagging the parent lets the open bill see the changed serial.
-            AppContext.AppContext.PurchaseEntryForm.LoadSerials()
-            AppContext.AppContext.PurchaseEntryForm.SerialsModified = True
+            My.Forms.PurchaseEntryForm.LoadSerials()
+            My.Forms.PurchaseEntryForm.isSrlSave = True
             Select Case Defaults.SerialLabel
                 Case "Part No"
                     message = String.Format("Part Number Successfully Updated", productname, serialno)
@@ -334,7 +334,7 @@ Public Class SerialEditForm
             End Select
             MessageBox.Show(message, "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             DatabaseLogging.LogEvent(message, "User", "Purchase Serial Save")
-            AppContext.AppContext.PurchaseEntryForm.Focus()
+            My.Forms.PurchaseEntryForm.Focus()
             Me.Close()
         End If
     End Sub
@@ -366,7 +366,7 @@ Public Class SerialEditForm
     ''' </summary>
     Private Sub SerialEditForm_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         isviewclose = True
-        AppContext.AppContext.PurchaseEntryForm.Focus()
+        My.Forms.PurchaseEntryForm.Focus()
     End Sub
 
 #End Region

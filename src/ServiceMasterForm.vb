@@ -249,12 +249,12 @@ Public Class ServiceMasterForm
         End If
         ' From the item search, the rights are checked against Current.Mode before any field is
         ' validated.
-        If AppContext.AppContext.Current.Mode = String.Empty And _frmname = "Item Search" AndAlso UserRights.IsAllowed("item_master", "Add") = False Then
+        If My.Forms.ItemSearchForm._selectedItemId = String.Empty And _frmname = "Item Search" AndAlso UserRights.IsAllowed("item_master", "Add") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) ' Show permission message if not permitted
             Exit Sub
         End If
 
-        If AppContext.AppContext.Current.Mode <> String.Empty And _frmname = "Item Search" AndAlso UserRights.IsAllowed("item_master", "Update") = False Then
+        If My.Forms.ItemSearchForm._selectedItemId <> String.Empty And _frmname = "Item Search" AndAlso UserRights.IsAllowed("item_master", "Update") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) ' Show permission message if not permitted
             Exit Sub
         End If
@@ -501,16 +501,16 @@ Public Class ServiceMasterForm
                         Totaldata()
                         'save as close
                         If ServiceId = String.Empty AndAlso _frmname = "Item Search" Then
-                            AppContext.AppContext.Current.RefreshProductList()
-                            AppContext.AppContext.Current.SetStatusMessage(String.Format("You successfully added new service '{0}' !!", servicename))
+                            My.Forms.ItemSearchForm.RefreshItems()
+                            My.Forms.ItemSearchForm.ShowMessage(String.Format("You successfully added new service '{0}' !!", servicename))
                             DatabaseLogging.LogEvent(String.Format("'{0}' service added successfully", servicename), "User", "Service Save 1")
-                            AppContext.AppContext.Current.Focus()
+                            My.Forms.ItemSearchForm.Focus()
                             Me.Close()
                         ElseIf ServiceId <> String.Empty AndAlso _frmname = "Item Search" Then
-                            AppContext.AppContext.Current.RefreshProductList()
-                            AppContext.AppContext.Current.SetStatusMessage(String.Format("You successfully updated service '{0}' !!", _oldname))
+                            My.Forms.ItemSearchForm.RefreshItems()
+                            My.Forms.ItemSearchForm.ShowMessage(String.Format("You successfully updated service '{0}' !!", _oldname))
                             DatabaseLogging.LogEvent(String.Format("'{0}' service updated successfully", _oldname), "User", "Service Save 2")
-                            AppContext.AppContext.Current.Focus()
+                            My.Forms.ItemSearchForm.Focus()
                             Me.Close()
                         Else
                             MessageBox.Show(String.Format("Service '{0}' Added Successfully", servicename), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -668,7 +668,7 @@ Public Class ServiceMasterForm
     Private Sub frmservicemaster_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             If Not Me.Owner Is Nothing AndAlso Me.Owner.Name = "frmsearchproduct" Then
-                AppContext.AppContext.Current.Focus()
+                My.Forms.ItemSearchForm.Focus()
             End If
             Me.Close()
             e.Handled = True
@@ -811,7 +811,7 @@ Public Class ServiceMasterForm
             End If
         Else
             If Not Me.Owner Is Nothing AndAlso Me.Owner.Name = "frmsearchproduct" Then
-                AppContext.AppContext.Current.Focus()
+                My.Forms.ItemSearchForm.Focus()
             End If
         End If
         ServiceId = Nothing

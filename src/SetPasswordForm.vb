@@ -3,7 +3,7 @@ Public Class SetPasswordForm
     Private dbpath As String = BillingData.GetConnectionString()
     Private Sub frmsetnewpassword_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
-        If AppContext.AppContext.CacheRefresher.CurrentUserName <> String.Empty Then Me.Text = AppContext.AppContext.CacheRefresher.CurrentUserName & " - Set Password"
+        If My.Forms.CacheRefresher.CurrentUserName <> String.Empty Then Me.Text = My.Forms.CacheRefresher.CurrentUserName & " - Set Password"
     End Sub
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
         If UserRights.IsRestrictedMode = False Then
@@ -25,7 +25,7 @@ Public Class SetPasswordForm
             Exit Sub
         End If
         PasswordErrorIcon.Visible = False : ConfirmErrorIcon.Visible = False
-        Dim UserName As String = AppContext.AppContext.CacheRefresher.CurrentUserName
+        Dim UserName As String = My.Forms.CacheRefresher.CurrentUserName
         Dim ConfirmPassword As String = Trim(ConfirmTextBox.Text)
         Dim Password As String = Trim(PasswordTextBox.Text)
         If ConfirmPassword <> Password Then

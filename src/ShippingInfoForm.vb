@@ -105,23 +105,23 @@ Public Class ShippingInfoForm
                 PurchaseEntryForm.gridbtnmisc = Trim(MiscBox.Text)
             Case "INVOICE"
 
-                InvoiceBuilder.gridbtndelnote = Trim(DeliveryNoteBox.Text)
-                InvoiceBuilder.gridbtnvehno = Trim(VehicleNoBox.Text)
+                InvoiceForm2.ShippingReferenceNo = Trim(DeliveryNoteBox.Text)
+                InvoiceForm2.ShippingVehicleNo = Trim(VehicleNoBox.Text)
 
-                InvoiceBuilder.gridbtnshippingmethod = CStr(ShippingMethodCombo.SelectedItem)
-                InvoiceBuilder.gridbtntransname = Trim(TransporterNameBox.Text)
-                InvoiceBuilder.gridbtntransgstin = Trim(TransporterGstinBox.Text)
-                InvoiceBuilder.gridbtnmisc = Trim(MiscBox.Text)
+                InvoiceForm2.ShippingMethod = CStr(ShippingMethodCombo.SelectedItem)
+                InvoiceForm2.ShippingTransporter = Trim(TransporterNameBox.Text)
+                InvoiceForm2.ShippingTransporterGstin = Trim(TransporterGstinBox.Text)
+                InvoiceForm2.ShippingMisc = Trim(MiscBox.Text)
 
             Case "PRO INVOICE"
 
-                InvoiceProBuilder.gridbtndelnote = Trim(DeliveryNoteBox.Text)
-                InvoiceProBuilder.gridbtnvehno = Trim(VehicleNoBox.Text)
+                InvoiceForm.DeliveryNoteNo = Trim(DeliveryNoteBox.Text)
+                InvoiceForm.ShippingVehicleNo = Trim(VehicleNoBox.Text)
 
-                InvoiceProBuilder.gridbtnshippingmethod = CStr(ShippingMethodCombo.SelectedItem)
-                InvoiceProBuilder.gridbtntransname = Trim(TransporterNameBox.Text)
-                InvoiceProBuilder.gridbtntransgstin = Trim(TransporterGstinBox.Text)
-                InvoiceProBuilder.gridbtnmisc = Trim(MiscBox.Text)
+                InvoiceForm.Shipping = CStr(ShippingMethodCombo.SelectedItem)
+                InvoiceForm.ShippingTransporter = Trim(TransporterNameBox.Text)
+                InvoiceForm.ShippingTransporterGSTIN = Trim(TransporterGstinBox.Text)
+                InvoiceForm.Misc = Trim(MiscBox.Text)
 
         End Select
 

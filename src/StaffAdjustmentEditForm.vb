@@ -26,7 +26,7 @@ Public Class StaffAdjustmentEditForm
         Else
             ' Without a handed-over id there is nothing to edit, so the form closes and focus
             ' returns to the staff list.
-            AppContext.AppContext.StaffListForm.Focus()
+            My.Forms.StaffAdjustmentForm.Focus()
             Me.Close()
         End If
     End Sub
@@ -62,7 +62,7 @@ Public Class StaffAdjustmentEditForm
         conn.Close()
     End Sub
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
-        If AppContext.AppContext.CurrentStaffAccount.IsAccountDisabled = True Then
+        If My.Forms.CurrentStaffAccount.IsAccountDisabled = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -81,7 +81,7 @@ Public Class StaffAdjustmentEditForm
             AmountErrorPictureBox.Visible = False
         End If
         If AppContext.AppContext.SessionState.ConfirmActions = True Then
-            If MessageBox.Show("Are you sure to update adjustment for staff '" & AppContext.AppContext.CurrentStaffAccount.StaffName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
+            If MessageBox.Show("Are you sure to update adjustment for staff '" & My.Forms.CurrentStaffAccount.StaffName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
         End If
 
         Dim adjtype As String = String.Empty
@@ -186,13 +186,13 @@ Public Class StaffAdjustmentEditForm
 
         ' The account is flagged as changed and reloaded, and the staff list is refreshed, so the
         ' views show the new balance.
-        AppContext.AppContext.CurrentStaffAccount.HasChanges = True
+        My.Forms.CurrentStaffAccount.HasChanges = True
         MessageBox.Show(String.Format("Adjustment Updated Successfully", adjtype), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogEvent(String.Format("Adjustment updated successfully in '{1}' staff account", adjtype, AppContext.AppContext.CurrentStaffAccount.StaffName), "User", "Staff Adj Update")
-        AppContext.AppContext.CurrentStaffAccount.ClearEntries()
-        AppContext.AppContext.CurrentStaffAccount.LoadAccount(AppContext.AppContext.CurrentStaffAccount.StaffId)
-        AppContext.AppContext.StaffListForm.RefreshStaffList()
-        AppContext.AppContext.StaffListForm.Focus()
+        DatabaseLogging.LogEvent(String.Format("Adjustment updated successfully in '{1}' staff account", adjtype, My.Forms.CurrentStaffAccount.StaffName), "User", "Staff Adj Update")
+        My.Forms.CurrentStaffAccount.ClearEntries()
+        My.Forms.CurrentStaffAccount.LoadAccount(My.Forms.CurrentStaffAccount.StaffId)
+        My.Forms.StaffAdjustmentForm.RefreshGrid()
+        My.Forms.StaffAdjustmentForm.Focus()
 
         Me.Close()
     End Sub

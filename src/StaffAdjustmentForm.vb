@@ -448,16 +448,16 @@ Public Class StaffAdjustmentForm
     Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles AdjustmentGrid.CellDoubleClick
         ' The detail form finds its row through SessionState.DocumentNumber. A second open is
         ' skipped while it is visible.
-        If e.RowIndex >= 0 AndAlso StaffAdjustmentDetailForm.Visible = False Then
+        If e.RowIndex >= 0 AndAlso StaffAdjustmentEditForm.Visible = False Then
             SessionState.DocumentNumber = AdjustmentGrid.Rows(e.RowIndex).Cells(4).Value.ToString
-            StaffAdjustmentDetailForm.Show(Me)
+            StaffAdjustmentEditForm.Show(Me)
         End If
     End Sub
 
     Private Sub ToolStripMenuEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditMenuItem.Click
-        If StaffAdjustmentDetailForm.Visible = False Then
+        If StaffAdjustmentEditForm.Visible = False Then
             SessionState.DocumentNumber = tempSelId
-            StaffAdjustmentDetailForm.Show(Me)
+            StaffAdjustmentEditForm.Show(Me)
         End If
     End Sub
 

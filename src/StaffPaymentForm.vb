@@ -536,16 +536,16 @@ Public Class StaffPaymentForm
     Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles PaymentsGrid.CellDoubleClick
         ' The Id reaches the edit form through SessionState.DocumentNumber, set before Show. Only
         ' one edit form is opened at a time.
-        If e.RowIndex >= 0 AndAlso Not frmstaffeditstatement.Visible Then
+        If e.RowIndex >= 0 AndAlso Not PaymentEditForm.Visible Then
             SessionState.DocumentNumber = PaymentsGrid.Rows(e.RowIndex).Cells(4).Value.ToString()
-            frmstaffeditstatement.Show(Me)
+            PaymentEditForm.Show(Me)
         End If
     End Sub
 
     Private Sub ToolStripMenuEdit_Click(sender As Object, e As EventArgs) Handles EditMenuItem.Click
-        If Not frmstaffeditstatement.Visible Then
+        If Not PaymentEditForm.Visible Then
             SessionState.DocumentNumber = syncUniqueId
-            frmstaffeditstatement.Show(Me)
+            PaymentEditForm.Show(Me)
         End If
     End Sub
 

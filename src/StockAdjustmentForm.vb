@@ -1473,7 +1473,7 @@ Public Class StockAdjustmentForm
 
             If Not Me.Owner Is Nothing Then
                 If Me.Owner.Name = "frmsearchstockadjustments" Then
-                    AppContext.AppContext.frmsearchstockadjustments.Focus()
+                    My.Forms.StockAdjustmentSearchForm.Focus()
                 End If
             End If
 
@@ -1506,18 +1506,18 @@ Public Class StockAdjustmentForm
             If Not Me.Owner Is Nothing Then
                 If Me.Owner.Name = "frmsearchstockadjustments" Then
                     If updatedsave = True And UPDATESTATUS = True Then
-                        AppContext.AppContext.frmsearchstockadjustments.saveCheck(String.Format("Stock adjustment of '{0}' added and updated successfully!!", accountProductName))
-                        AppContext.AppContext.frmsearchstockadjustments.aftersavefocus()
+                        My.Forms.StockAdjustmentSearchForm.ShowMessage(String.Format("Stock adjustment of '{0}' added and updated successfully!!", accountProductName))
+                        My.Forms.StockAdjustmentSearchForm.RefreshAndFocusSearch()
                     End If
 
                     If updatedsave = False And UPDATESTATUS = True Then
-                        AppContext.AppContext.frmsearchstockadjustments.saveCheck(String.Format("Stock adjustment of '{0}' added successfully!!", accountProductName))
-                        AppContext.AppContext.frmsearchstockadjustments.aftersavefocus()
+                        My.Forms.StockAdjustmentSearchForm.ShowMessage(String.Format("Stock adjustment of '{0}' added successfully!!", accountProductName))
+                        My.Forms.StockAdjustmentSearchForm.RefreshAndFocusSearch()
                     End If
 
                     If updatedsave = True And UPDATESTATUS = False Then
-                        AppContext.AppContext.frmsearchstockadjustments.saveCheck(String.Format("Stock adjustment of '{0}' updated successfully!!", accountProductName))
-                        AppContext.AppContext.frmsearchstockadjustments.aftersavefocus()
+                        My.Forms.StockAdjustmentSearchForm.ShowMessage(String.Format("Stock adjustment of '{0}' updated successfully!!", accountProductName))
+                        My.Forms.StockAdjustmentSearchForm.RefreshAndFocusSearch()
                     End If
 
                 End If
@@ -1526,18 +1526,18 @@ Public Class StockAdjustmentForm
             If Not Me.Owner Is Nothing Then
                 If Me.Owner.Name = "frmsearchstockadjustments" Then
                     If updatedsave = True And UPDATESTATUS = True Then
-                        AppContext.AppContext.frmsearchstockadjustments.saveCheck(String.Format("Stock adjustment of '{0}' added and updated successfully!!", accountProductName))
-                        AppContext.AppContext.frmsearchstockadjustments.aftersavefocus()
+                        My.Forms.StockAdjustmentSearchForm.ShowMessage(String.Format("Stock adjustment of '{0}' added and updated successfully!!", accountProductName))
+                        My.Forms.StockAdjustmentSearchForm.RefreshAndFocusSearch()
                     End If
 
                     If updatedsave = False And UPDATESTATUS = True Then
-                        AppContext.AppContext.frmsearchstockadjustments.saveCheck(String.Format("Stock adjustment of '{0}' added successfully!!", accountProductName))
-                        AppContext.AppContext.frmsearchstockadjustments.aftersavefocus()
+                        My.Forms.StockAdjustmentSearchForm.ShowMessage(String.Format("Stock adjustment of '{0}' added successfully!!", accountProductName))
+                        My.Forms.StockAdjustmentSearchForm.RefreshAndFocusSearch()
                     End If
 
                     If updatedsave = True And UPDATESTATUS = False Then
-                        AppContext.AppContext.frmsearchstockadjustments.saveCheck(String.Format("Stock adjustment of '{0}' updated successfully!!", accountProductName))
-                        AppContext.AppContext.frmsearchstockadjustments.aftersavefocus()
+                        My.Forms.StockAdjustmentSearchForm.ShowMessage(String.Format("Stock adjustment of '{0}' updated successfully!!", accountProductName))
+                        My.Forms.StockAdjustmentSearchForm.RefreshAndFocusSearch()
                     End If
                 End If
             End If

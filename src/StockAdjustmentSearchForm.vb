@@ -197,9 +197,9 @@ Public Class StockAdjustmentSearchForm
     Private Sub DetailsToolStripMenu_Click(sender As Object, e As EventArgs) Handles ViewDetailsItem.Click
         ' The Visible check keeps a single default instance of the detail form. The row id reaches
         ' it through SessionState.DocumentNumber.
-        If frmstockadjustment.Visible = False Then
+        If StockAdjustmentForm.Visible = False Then
             SessionState.DocumentNumber = _selectedId
-            frmstockadjustment.Show(Me)
+            StockAdjustmentForm.Show(Me)
         End If
     End Sub
 
@@ -208,9 +208,9 @@ Public Class StockAdjustmentSearchForm
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        If frmstockadjustment.Visible = False Then
+        If StockAdjustmentForm.Visible = False Then
             _selectedId = String.Empty
-            frmstockadjustment.Show(Me)
+            StockAdjustmentForm.Show(Me)
         End If
     End Sub
 
@@ -249,10 +249,10 @@ Public Class StockAdjustmentSearchForm
     Private Sub DataGridView1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles AdjustmentsGrid.KeyDown
         ' Enter opens the current row, and Delete goes through the confirming single-row path.
         If e.KeyCode = Keys.Enter AndAlso AdjustmentsGrid.CurrentCell.RowIndex >= 0 Then
-            If frmstockadjustment.Visible = False Then
+            If StockAdjustmentForm.Visible = False Then
                 _selectedId = AdjustmentsGrid.Rows(AdjustmentsGrid.CurrentCell.RowIndex).Cells(9).Value.ToString
                 SessionState.DocumentNumber = _selectedId
-                frmstockadjustment.Show(Me)
+                StockAdjustmentForm.Show(Me)
             End If
             e.Handled = True
         End If
@@ -431,10 +431,10 @@ Public Class StockAdjustmentSearchForm
             Exit Sub
         End If
         If AdjustmentsGrid.CurrentCell.RowIndex >= 0 Then
-            If frmstockadjustment.Visible = False Then
+            If StockAdjustmentForm.Visible = False Then
                 _selectedId = AdjustmentsGrid.Rows(AdjustmentsGrid.CurrentCell.RowIndex).Cells(9).Value.ToString
                 SessionState.DocumentNumber = _selectedId
-                frmstockadjustment.Show(Me)
+                StockAdjustmentForm.Show(Me)
             End If
         End If
     End Sub

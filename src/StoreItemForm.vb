@@ -401,7 +401,7 @@ Public Class StoreItemForm
     Private Sub StoreItemForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             If Owner IsNot Nothing Then
-                AppContext.AppContext.MainForm.Focus()
+                My.Forms.OnlineStoreForm.Focus()
             End If
             Close()
             e.Handled = True
@@ -1062,7 +1062,7 @@ Public Class StoreItemForm
             _updateonlinestoreitem = False
             ' This lets the main form know the store item list changed. DialogResult OK below does
             ' the same for the caller.
-            AppContext.AppContext.MainForm.StoreItemsChanged = True
+            My.Forms.OnlineStoreForm.DataChanged = True
             _initialstocksync = False
 
             'for add item exported to online store success message
@@ -1154,7 +1154,7 @@ Public Class StoreItemForm
     ''' the add.
     ''' </summary>
     Public Function HasReachedItemLimit() As Boolean
-        If AppUtilities.GetOnlineStoreItemCount(0) >= AppContext.AppContext.MainForm.MaxOnlineStoreItems Then
+        If AppUtilities.GetOnlineStoreItemCount(0) >= My.Forms.OnlineStoreForm.MaxOnlineStoreItems Then
             Return True
         End If
         Return False

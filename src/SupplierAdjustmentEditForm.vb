@@ -34,7 +34,7 @@ Public Class SupplierAdjustmentEditForm
 
         Else
 
-            SupplierListView.Focus()
+            SupplierAdjustmentForm.Focus()
             Me.Close()
 
         End If
@@ -90,7 +90,7 @@ Public Class SupplierAdjustmentEditForm
 
     Private Sub SaveAdjust(sender As Object, e As EventArgs) Handles SaveButton.Click
 
-        If SupplierSession.accountdisabled Then
+        If AccountsForm._accountActive Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -119,7 +119,7 @@ Public Class SupplierAdjustmentEditForm
 
         If SessionState.ConfirmActions Then
             ' With ConfirmActions off, the save runs without asking.
-            If MessageBox.Show("Are you sure to update adjustment for supplier '" & SupplierSession.suppliername & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+            If MessageBox.Show("Are you sure to update adjustment for supplier '" & AccountsForm._supplierName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
             End If
         End If
@@ -249,16 +249,16 @@ Public Class SupplierAdjustmentEditForm
         If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
 
         ' Set before the supplier screens are refreshed, so they can tell a save happened.
-        SupplierSession.saved = True
+        AccountsForm._refreshRequired = True
         MessageBox.Show(String.Format("Adjustment Updated Successfully", adjtype), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-        DatabaseLogging.LogEvent(String.Format("Adjustment updated successfully in '{1}' supplier account", adjtype, SupplierSession.suppliername), "User", "Supp Adj Update")
+        DatabaseLogging.LogEvent(String.Format("Adjustment updated successfully in '{1}' supplier account", adjtype, AccountsForm._supplierName), "User", "Supp Adj Update")
 
         ' Reloads the supplier record and list so the changed balance shows.
-        SupplierSession.loadstates()
-        SupplierSession.showrecord(SupplierSession.currentselectedsupplier)
-        SupplierListView.loadgridfromform()
-        SupplierListView.Focus()
+        AccountsForm.RefreshLedger()
+        AccountsForm.ShowBalance(AccountsForm._supplierId)
+        SupplierAdjustmentForm.LoadAdjustments()
+        SupplierAdjustmentForm.Focus()
 
         Me.Close()
 

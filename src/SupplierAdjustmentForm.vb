@@ -54,15 +54,15 @@ Public Class SupplierAdjustmentForm
         SignLabel.Text = Defaults.CurrencySymbol
 
         'CLOSE IF NO SUPPLIER IS SELECTED
-        If SupplierSession.returnid = String.Empty Then
+        If AccountsForm._supplierId = String.Empty Then
             Me.Close()
             Exit Sub
         End If
 
         ' The load query and the save use this copy of the supplier Id.
-        acid = SupplierSession.returnid
+        acid = AccountsForm._supplierId
 
-        Me.Text = SupplierSession.returnmanuname & " (ID : " & SupplierSession.returnid & ") - Supplier Account Adjustments"
+        Me.Text = AccountsForm._supplierName & " (ID : " & AccountsForm._supplierId & ") - Supplier Account Adjustments"
 
         'CALL THE METHOD TO GET DATA INTO A DATATABLE FOR TAKING CARE OF GRID
         LoadAdjustments()
@@ -170,7 +170,7 @@ Public Class SupplierAdjustmentForm
     ''' </summary>
     Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
 
-        If SupplierSession.returndisable = True Then MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
+        If AccountsForm._accountActive = True Then MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
 
         'CHECK FOR ADD RIGHTS
         If UserRights.IsAllowed("supplier_account_adj", "Add") = False Then
@@ -350,13 +350,13 @@ Public Class SupplierAdjustmentForm
         LoadAdjustments()
 
         'INVOKE REFRESH METHOD SO THAT DATA IS FRESH ON THE BALANCE SHEET
-        SupplierSession.refreshdata()
+        AccountsForm.RefreshLedger()
 
         'RELOAD SUPPLIER BALANCE SHEET PASSING SUPPLIER ID
-        SupplierSession.balancesheetreload(AccountId)
+        AccountsForm.ShowBalance(AccountId)
 
         'CONFIRMATION OF SUCCESSFULLY SAVED FUNCTION
-        SupplierSession.trcheck = True
+        AccountsForm._refreshRequired = True
 
         'SHOW MESSAGE TO USER
         MessageBox.Show(String.Format("'{0}' Added Successfully", AdjType), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -415,7 +415,7 @@ Public Class SupplierAdjustmentForm
     ''' </summary>
     Private Sub SupplierAdjustmentForm_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
-            SupplierSession.Focus()
+            AccountsForm.Focus()
             Me.Close()
             e.Handled = True
         End If
@@ -445,7 +445,7 @@ Public Class SupplierAdjustmentForm
             End If
         Else
             'RETURN FOCUS TO THE SUPPLIER DETAILS
-            SupplierSession.Focus()
+            AccountsForm.Focus()
         End If
 
         dt = Nothing
@@ -513,17 +513,17 @@ Public Class SupplierAdjustmentForm
         If e.RowIndex >= 0 Then
             ' Opens the edit form only when it is not already showing. The row Id is handed over
             ' through SessionState.DocumentNumber.
-            If frmsuppaccountadjustedit.Visible = False Then
+            If SupplierAdjustmentEditForm.Visible = False Then
                 SessionState.DocumentNumber = RecentGrid.Rows.Item(e.RowIndex).Cells(4).Value.ToString
-                frmsuppaccountadjustedit.Show(Me)
+                SupplierAdjustmentEditForm.Show(Me)
             End If
         End If
     End Sub
 
     Private Sub EditMenuItem_Click(sender As Object, e As EventArgs) Handles EditMenuItem.Click
-        If frmsuppaccountadjustedit.Visible = False Then
+        If SupplierAdjustmentEditForm.Visible = False Then
             SessionState.DocumentNumber = rowIdAlertS
-            frmsuppaccountadjustedit.Show(Me)
+            SupplierAdjustmentEditForm.Show(Me)
         End If
     End Sub
 
@@ -533,7 +533,7 @@ Public Class SupplierAdjustmentForm
     ''' </summary>
     Private Sub DeleteMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
 
-        If SupplierSession.returndisable = True Then MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
+        If AccountsForm._accountActive = True Then MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
 
         'CHECK FOR DELETE RIGHTS
         If UserRights.IsAllowed("supplier_account_adj", "Delete") = False Then
@@ -639,17 +639,17 @@ Public Class SupplierAdjustmentForm
 
         If con.State = ConnectionState.Open Then con.Close()
 
-        SupplierSession.trcheck = True
+        AccountsForm._refreshRequired = True
 
         'CONFIRMATION MESSAGEBOX AFTER SUCCESSFULL DELETION
         MessageBox.Show(String.Format("Selected Adjustment Deleted Successfully", ""), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogEvent(String.Format("ID : '{0}' adjustment deleted successfully in '{1}' supplier account", rowIdAlertS, SupplierSession.returnmanuname), "User", "Supp Adj Delete")
+        DatabaseLogging.LogEvent(String.Format("ID : '{0}' adjustment deleted successfully in '{1}' supplier account", rowIdAlertS, AccountsForm._supplierName), "User", "Supp Adj Delete")
 
         'REFRESH SUPPLIER DETAILS
-        SupplierSession.refreshdata()
+        AccountsForm.RefreshLedger()
 
         'RELOAD SUPPLIER BALANCE SHEET PASSING SUPPLIER ID
-        SupplierSession.balancesheetreload(SupplierSession.returnid)
+        AccountsForm.ShowBalance(AccountsForm._supplierId)
 
 
         'REFRESH LOADDATA

@@ -261,16 +261,16 @@ Partial Public Class SupplierCreditNoteForm
             If Owner IsNot Nothing Then
                 If Owner.Name = "frmsearchsuppcreditnote" Then
                     If _isLoaded = True And _isAdded = True Then
-                        AppContext.AppContext.MainForm7.ShowStatus("Credit note '" & _creditNoteNo & "' added and updated successfully!!")
-                        AppContext.AppContext.MainForm7.RefreshGrid()
+                        My.Forms.frmsearchsuppcreditnote.showmessage("Credit note '" & _creditNoteNo & "' added and updated successfully!!")
+                        My.Forms.frmsearchsuppcreditnote.FocusTxt()
                     End If
                     If _isLoaded = False And _isAdded = True Then
-                        AppContext.AppContext.MainForm7.ShowStatus("Credit note '" & _creditNoteNo & "' added successfully!!")
-                        AppContext.AppContext.MainForm7.RefreshGrid()
+                        My.Forms.frmsearchsuppcreditnote.showmessage("Credit note '" & _creditNoteNo & "' added successfully!!")
+                        My.Forms.frmsearchsuppcreditnote.FocusTxt()
                     End If
                     If _isLoaded = True And _isAdded = False Then
-                        AppContext.AppContext.MainForm7.ShowStatus("Credit note '" & _creditNoteNo & "' updated successfully!!")
-                        AppContext.AppContext.MainForm7.RefreshGrid()
+                        My.Forms.frmsearchsuppcreditnote.showmessage("Credit note '" & _creditNoteNo & "' updated successfully!!")
+                        My.Forms.frmsearchsuppcreditnote.FocusTxt()
                     End If
                 End If
             End If
@@ -285,7 +285,7 @@ Partial Public Class SupplierCreditNoteForm
             If Owner IsNot Nothing Then
                 If Owner.Name = "frmsearchsuppcreditnote" Then
                     ' Focus goes back to the search form before this form closes.
-                    AppContext.AppContext.MainForm7.Focus()
+                    My.Forms.frmsearchsuppcreditnote.Focus()
                 End If
             End If
             Me.Close()

@@ -198,7 +198,7 @@ Partial Public Class SupplierCreditNoteForm
                 If reader("Expr1") IsNot DBNull.Value AndAlso CInt(reader("Expr1").ToString()) > 1 Then
                     PendingSearchWord = Trim(CodeTextBox.Text)
                     SerialPickerRequested = True
-                    AppContext.AppContext.SerialPickerForm.Show(Me)
+                    My.Forms.MatchingItemsForm.Show(Me)
                     reader.Close()
                     Connection.Close()
                     Exit Sub

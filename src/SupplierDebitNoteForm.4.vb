@@ -214,9 +214,9 @@ Partial Public Class SupplierDebitNoteForm
         ' code is pending. Nothing is shown when both flags are false.
         If _pendingItemCode <> String.Empty AndAlso Owner IsNot Nothing AndAlso Owner.Name = "frmsearchsuppdebitnote" Then
             'It means that note is saved successfully in database
-            If _isLocked = True And _isAdded = True Then AppContext.AppContext.DebitNoteSearchForm.ShowStatusMessage("Debit note '" & _debitNoteNo & "' added and updated successfully!!") : AppContext.AppContext.DebitNoteSearchForm.RefreshList()
-            If _isLocked = False And _isAdded = True Then AppContext.AppContext.DebitNoteSearchForm.ShowStatusMessage("Debit note '" & _debitNoteNo & "' added successfully!!") : AppContext.AppContext.DebitNoteSearchForm.RefreshList()
-            If _isLocked = True And _isAdded = False Then AppContext.AppContext.DebitNoteSearchForm.ShowStatusMessage("Debit note '" & _debitNoteNo & "' updated successfully!!") : AppContext.AppContext.DebitNoteSearchForm.RefreshList()
+            If _isLocked = True And _isAdded = True Then My.Forms.SearchDebitNotesForm.ShowStatusMessage("Debit note '" & _debitNoteNo & "' added and updated successfully!!") : My.Forms.SearchDebitNotesForm.FocusSearch()
+            If _isLocked = False And _isAdded = True Then My.Forms.SearchDebitNotesForm.ShowStatusMessage("Debit note '" & _debitNoteNo & "' added successfully!!") : My.Forms.SearchDebitNotesForm.FocusSearch()
+            If _isLocked = True And _isAdded = False Then My.Forms.SearchDebitNotesForm.ShowStatusMessage("Debit note '" & _debitNoteNo & "' updated successfully!!") : My.Forms.SearchDebitNotesForm.FocusSearch()
         End If
         ' Set the closing flag before disposing, so the Leave handler does nothing on controls
         ' being released.
@@ -226,7 +226,7 @@ Partial Public Class SupplierDebitNoteForm
     Private Sub OnFormKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Windows.Forms.Keys.Escape Then
             ' Return focus to the search form before closing.
-            If Owner IsNot Nothing Then If Owner.Name = "frmsearchsuppdebitnote" Then AppContext.AppContext.DebitNoteSearchForm.Focus()
+            If Owner IsNot Nothing Then If Owner.Name = "frmsearchsuppdebitnote" Then My.Forms.SearchDebitNotesForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Windows.Forms.Keys.A And e.Modifiers = Windows.Forms.Keys.Control Then

@@ -209,7 +209,7 @@ Partial Public Class SupplierDebitNoteForm
                     If Qty > 1 Then
                         _searchWord = Trim(CodeTextBox.Text)
                         _isNewRecord = True
-                        SerialPickerForm.Show(Me)
+                        MatchingItemsForm.Show(Me)
                         reader.Close()
                         _sqlConnection.Close()
                         Exit Sub

@@ -207,10 +207,10 @@ Public Class SupplierSearchForm
         End If
         ' SupplierSession is one shared form. It opens only when it is not already showing;
         ' otherwise the click does nothing.
-        If AppContext.AppContext.SupplierSession.Visible = False Then
+        If My.Forms.AccountsForm.Visible = False Then
             AppContext.AppContext.SessionState.SourceScreen = "Supplier Search"
             _selectedSupplierId = String.Empty
-            AppContext.AppContext.SupplierSession.Show(Me)
+            My.Forms.AccountsForm.Show(Me)
         End If
     End Sub
 
@@ -245,10 +245,10 @@ Public Class SupplierSearchForm
     End Sub
 
     Private Sub DetailsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DetailsToolStripMenuItem.Click
-        If (AppContext.AppContext.SupplierSession.Visible = False) Then
+        If (My.Forms.AccountsForm.Visible = False) Then
             AppContext.AppContext.SessionState.SourceScreen = "Supplier Search"
             AppContext.AppContext.SessionState.SelectedId = _selectedSupplierId
-            AppContext.AppContext.SupplierSession.Show(Me)
+            My.Forms.AccountsForm.Show(Me)
         End If
     End Sub
 
@@ -256,11 +256,11 @@ Public Class SupplierSearchForm
     Private Sub DataGridView_SR_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView1.KeyDown
         If e.KeyCode = Keys.Enter Then
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
-                If AppContext.AppContext.SupplierSession.Visible = False Then
+                If My.Forms.AccountsForm.Visible = False Then
                     _selectedSupplierId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(8).Value.ToString
                     AppContext.AppContext.SessionState.SourceScreen = "Supplier Search"
                     AppContext.AppContext.SessionState.SelectedId = _selectedSupplierId
-                    AppContext.AppContext.SupplierSession.Show(Me)
+                    My.Forms.AccountsForm.Show(Me)
                 End If
                 e.Handled = True
             End If
@@ -440,11 +440,11 @@ Public Class SupplierSearchForm
     Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
-                If AppContext.AppContext.SupplierSession.Visible = False Then
+                If My.Forms.AccountsForm.Visible = False Then
                     _selectedSupplierId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(8).Value.ToString
                     AppContext.AppContext.SessionState.SourceScreen = "Supplier Search"
                     AppContext.AppContext.SessionState.SelectedId = _selectedSupplierId
-                    AppContext.AppContext.SupplierSession.Show(Me)
+                    My.Forms.AccountsForm.Show(Me)
                 End If
             End If
         End If

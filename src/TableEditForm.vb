@@ -13,8 +13,8 @@ Public Class TableEditForm
     Private Sub TableEditForm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
-        If MainForm8.txttableid <> String.Empty Then
-            LoadTableDataInControls(MainForm8.txttableid)
+        If TableMasterForm._selectedId <> String.Empty Then
+            LoadTableDataInControls(TableMasterForm._selectedId)
         Else
             Me.Close()
         End If
@@ -70,7 +70,7 @@ Public Class TableEditForm
     ''' </summary>
     Private Sub designation_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            MainForm8.Focus()
+            TableMasterForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -126,7 +126,7 @@ Public Class TableEditForm
                     .Parameters.AddWithValue("@TableName", TableName)
                     .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
-                    .Parameters.AddWithValue("@Id", MainForm8.txttableid)
+                    .Parameters.AddWithValue("@Id", TableMasterForm._selectedId)
                 End With
                 Try
                     cmd.ExecuteNonQuery()
@@ -138,14 +138,14 @@ Public Class TableEditForm
                     MessageBox.Show($"Table Name '{TableNameFromDb}' Updated Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     DatabaseLogging.LogEvent($"Table name '{TableNameFromDb}' updated successfully",
                                                        "User", "Table Master Edit Save")
-                    MainForm8.fillgrid()
-                    MainForm8.Focus()
+                    TableMasterForm.ReloadTables()
+                    TableMasterForm.Focus()
                     ' Refresh the snapshot before closing so the Closing handler sees no unsaved
                     ' edits and does not ask to discard them.
                     Call SetValuesInStringBuilder()
                     ' Clearing the selected id means the next open without a new selection closes
                     ' at once.
-                    MainForm8.txttableid = String.Empty
+                    TableMasterForm._selectedId = String.Empty
                     Me.Close()
                 Catch ex As Exception
                     Try
@@ -174,7 +174,7 @@ Public Class TableEditForm
         Dim sqlstr As String = "Select TableName from TableMaster where TableName = @TableName and Deleted = 0 and Not Id = @Id"
         sqlcomm = New SqlCeCommand(sqlstr, sqlconn)
         sqlcomm.Parameters.AddWithValue("TableName", TableName)
-        sqlcomm.Parameters.AddWithValue("Id", MainForm8.txttableid)
+        sqlcomm.Parameters.AddWithValue("Id", TableMasterForm._selectedId)
         Dim sqlread As SqlCeDataReader = sqlcomm.ExecuteReader
 
         If sqlread.Read Then
@@ -208,7 +208,7 @@ Public Class TableEditForm
                 Exit Sub
             End If
         Else
-            MainForm8.Focus()
+            TableMasterForm.Focus()
         End If
         INT_DataCheck1 = Nothing
         INT_DataCheck = Nothing

@@ -222,18 +222,18 @@ Public Class TableMasterForm
         End If
         ' TableEditForm is a shared instance. It is shown only when not already visible, so a
         ' second request does nothing.
-        If AppContext.AppContext.TableEditForm.Visible = False Then AppContext.AppContext.TableEditForm.Show(Me)
+        If My.Forms.TableEditForm.Visible = False Then My.Forms.TableEditForm.Show(Me)
     End Sub
 
     Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles RecordsGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If RecordsGrid.CurrentCell.RowIndex >= 0 Then
-                If AppContext.AppContext.TableEditForm.Visible = False Then
+                If My.Forms.TableEditForm.Visible = False Then
                     If Not UserRights.IsAllowed("table_master", "Update") Then
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Else
                         _selectedId = RecordsGrid.Rows(RecordsGrid.CurrentCell.RowIndex).Cells(2).Value.ToString()
-                        AppContext.AppContext.TableEditForm.Show(Me)
+                        My.Forms.TableEditForm.Show(Me)
                     End If
                 End If
                 ' Marking Enter as handled stops the grid from moving to the next row, so the
@@ -309,13 +309,13 @@ Public Class TableMasterForm
 
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles RecordsGrid.CellDoubleClick
         If RecordsGrid.CurrentCell.RowIndex >= 0 Then
-            If AppContext.AppContext.TableEditForm.Visible = False Then
+            If My.Forms.TableEditForm.Visible = False Then
                 If Not UserRights.IsAllowed("table_master", "Update") Then
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
                 _selectedId = RecordsGrid.Rows(RecordsGrid.CurrentCell.RowIndex).Cells(2).Value.ToString()
-                AppContext.AppContext.TableEditForm.Show(Me)
+                My.Forms.TableEditForm.Show(Me)
             End If
         End If
     End Sub

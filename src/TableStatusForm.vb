@@ -197,21 +197,21 @@ Public Class TableStatusForm
     Private Sub TableGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles TableGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
             ' The form hands the selected table to the main screen and closes.
-            AppContext.AppContext.MainScreen.LoadOldBill(TableGrid.Rows(e.RowIndex).Cells(0).Value.ToString, True, True)
+            My.Forms.BillingForm3.LoadTableItems(TableGrid.Rows(e.RowIndex).Cells(0).Value.ToString, True, True)
             Close()
         End If
     End Sub
 
     Private Sub TableGrid_KeyDown(sender As Object, e As KeyEventArgs) Handles TableGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
-            AppContext.AppContext.MainScreen.LoadOldBill(TableGrid.Rows(TableGrid.CurrentCell.RowIndex).Cells(0).Value.ToString, True, True)
+            My.Forms.BillingForm3.LoadTableItems(TableGrid.Rows(TableGrid.CurrentCell.RowIndex).Cells(0).Value.ToString, True, True)
             Close()
         End If
     End Sub
 
     Private Sub TableStatusForm_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
-            AppContext.AppContext.MainScreen.Focus()
+            My.Forms.BillingForm3.Focus()
             Close()
             e.Handled = True
         End If
@@ -327,6 +327,6 @@ Public Class TableStatusForm
         FetchData()
         MessageBox.Show(String.Format("All Tables Cleared Successfully!!", String.Empty), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
         ' The main screen is told to refresh its table availability.
-        AppContext.AppContext.MainScreen.AvailableTable()
+        My.Forms.BillingForm3.AvailableTable()
     End Sub
 End Class

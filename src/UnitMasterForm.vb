@@ -320,8 +320,8 @@ Public Class UnitMasterForm
         End If
 
         ' Only one edit form is opened. If it is already visible, the click does nothing.
-        If frmmodifyunitmaster.Visible = False Then
-            frmmodifyunitmaster.Show(Me)
+        If EditUnitForm.Visible = False Then
+            EditUnitForm.Show(Me)
         End If
 
     End Sub
@@ -331,12 +331,12 @@ Public Class UnitMasterForm
         If e.KeyCode = Keys.Enter Then
 
             If UnitGrid.CurrentCell.RowIndex >= 0 Then
-                If frmmodifyunitmaster.Visible = False Then
+                If EditUnitForm.Visible = False Then
 
                     'Security Check
                     If UserRights.IsAllowed("unit_master", "Update") Then
                         Unitid = UnitGrid.Rows(UnitGrid.CurrentCell.RowIndex).Cells(2).Value.ToString
-                        frmmodifyunitmaster.Show(Me)
+                        EditUnitForm.Show(Me)
                     Else
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
@@ -447,7 +447,7 @@ Public Class UnitMasterForm
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles UnitGrid.CellDoubleClick
 
         If UnitGrid.CurrentCell.RowIndex >= 0 Then
-            If Not frmmodifyunitmaster.Visible Then
+            If Not EditUnitForm.Visible Then
 
                 'Security Check
                 If UserRights.IsAllowed("unit_master", "Update") Then
@@ -457,7 +457,7 @@ Public Class UnitMasterForm
                 End If
 
                 Unitid = UnitGrid.Rows(UnitGrid.CurrentCell.RowIndex).Cells(2).Value.ToString
-                frmmodifyunitmaster.Show(Me)
+                EditUnitForm.Show(Me)
 
             End If
         End If

@@ -26,7 +26,7 @@ Public Class UpdateForm
         Dim defaultpath As String = String.Empty
         DownloadProgressBar.Visible = True
         downloader = New WebClient
-        downloader.DownloadFileAsync(New Uri(url), AppContext.AppInfo.Info.DirectoryPath & "\" & filename)
+        downloader.DownloadFileAsync(New Uri(url), My.Application.Info.DirectoryPath & "\" & filename)
     End Sub
 
     Private Sub downloader_DownloadProgressChanged(sender As Object, e As DownloadProgressChangedEventArgs) Handles downloader.DownloadProgressChanged
@@ -39,9 +39,9 @@ Public Class UpdateForm
 
     Private Sub downloader_DownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles downloader.DownloadFileCompleted
         If isDownlaod = True Then
-            ZipFile.ExtractToDirectory(AppContext.AppInfo.Info.DirectoryPath & "\" & Me.filetodownload, AppContext.AppInfo.Info.DirectoryPath)
+            ZipFile.ExtractToDirectory(My.Application.Info.DirectoryPath & "\" & Me.filetodownload, My.Application.Info.DirectoryPath)
             Dim myProcess As New Process()
-            myProcess.StartInfo.FileName = AppContext.AppInfo.Info.DirectoryPath & "\" & "vcredist_x86.exe"
+            myProcess.StartInfo.FileName = My.Application.Info.DirectoryPath & "\" & "vcredist_x86.exe"
             myProcess.StartInfo.WorkingDirectory = "C:\temp\"
             myProcess.StartInfo.Arguments = " /q /norestart"
             myProcess.Start()

@@ -252,7 +252,7 @@ Public Class WhatsAppWidgetForm
         If e.KeyCode = Keys.Escape Then
             ' Focus goes back to the main control only when this form has an owner.
             If Me.Owner IsNot Nothing Then
-                AppContext.AppContext.MainFocusControl.Focus()
+                My.Forms.MainFocusControl.Focus()
             End If
             Me.Close()
             e.Handled = True

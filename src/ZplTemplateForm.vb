@@ -177,7 +177,7 @@ Public Class ZplTemplateForm
                 ' The owner is matched by its Name string. Focus returns to the product search box
                 ' before this form closes.
                 If Me.Owner.Name = "frmproductmaster" Then
-                    AppContext.AppContext.kskSearchProdutName.Focus()
+                    My.Forms.ProductEntryForm.Focus()
                 End If
             End If
             Me.Close()

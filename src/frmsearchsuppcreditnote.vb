@@ -245,11 +245,11 @@ Public Class frmsearchsuppcreditnote
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        If frmsuppcreditnote.Visible = False Then
+        If SupplierCreditNoteForm.Visible = False Then
             ''New Entry
             SessionState.wno = "Supplier Credit Note Search"
             eid = String.Empty
-            frmsuppcreditnote.Show(Me)
+            SupplierCreditNoteForm.Show(Me)
 
         End If
     End Sub
@@ -282,21 +282,21 @@ Public Class frmsearchsuppcreditnote
     End Sub
 
     Private Sub DetailsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsToolStripMenuItem.Click
-        If frmsuppcreditnote.Visible = False Then
+        If SupplierCreditNoteForm.Visible = False Then
             SessionState.wno = "Supplier Credit Note Search"
             SessionState.DocumentNumber = eid
-            frmsuppcreditnote.Show(Me)
+            SupplierCreditNoteForm.Show(Me)
         End If
     End Sub
 
     Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView1.KeyDown
         If e.KeyCode = Keys.Enter Then
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
-                If frmsuppcreditnote.Visible = False Then
+                If SupplierCreditNoteForm.Visible = False Then
                     eid = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(12).Value.ToString
                     SessionState.wno = "Supplier Credit Note Search"
                     SessionState.DocumentNumber = eid
-                    frmsuppcreditnote.Show(Me)
+                    SupplierCreditNoteForm.Show(Me)
                 End If
                 e.Handled = True
             End If
@@ -516,11 +516,11 @@ Public Class frmsearchsuppcreditnote
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
-                If frmsuppcreditnote.Visible = False Then
+                If SupplierCreditNoteForm.Visible = False Then
                     eid = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(12).Value.ToString
                     SessionState.wno = "Supplier Credit Note Search"
                     SessionState.DocumentNumber = eid
-                    frmsuppcreditnote.Show(Me)
+                    SupplierCreditNoteForm.Show(Me)
                 End If
             End If
         End If

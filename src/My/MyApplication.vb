@@ -21,12 +21,12 @@ Partial Class MyApplication
 
     <Global.System.Diagnostics.DebuggerStepThrough()>
     Protected Overrides Sub OnCreateMainForm()
-        Me.MainForm = My.Forms.HomeForm
+        Me.MainForm = My.Forms.DatabaseUpgradeForm
     End Sub
 
     <Global.System.Diagnostics.DebuggerStepThrough()>
     Protected Overrides Sub OnCreateSplashScreen()
-        Me.SplashScreen = My.Forms.SplashForm
+        Me.SplashScreen = My.Forms.SplashScreen
     End Sub
 
     Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
@@ -44,11 +44,11 @@ Partial Class MyApplication
             Else
                 My.Forms.SessionState.Activate()
             End If
-        ElseIf My.Forms.HomeForm.Visible Then
-            If My.Forms.HomeForm.WindowState = FormWindowState.Minimized Then
-                My.Forms.HomeForm.WindowState = FormWindowState.Maximized
+        ElseIf My.Forms.DatabaseUpgradeForm.Visible Then
+            If My.Forms.DatabaseUpgradeForm.WindowState = FormWindowState.Minimized Then
+                My.Forms.DatabaseUpgradeForm.WindowState = FormWindowState.Maximized
             Else
-                My.Forms.HomeForm.Activate()
+                My.Forms.DatabaseUpgradeForm.Activate()
             End If
         ElseIf My.Forms.DashboardForm.Visible Then
             If My.Forms.DashboardForm.WindowState = FormWindowState.Minimized Then
