@@ -67,11 +67,11 @@ Partial Public Class DatabaseUpgradeForm
 
 #End Region
 
-    Private Sub OpenHelpLink(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub OpenHelpLink(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles HelpLink.LinkClicked
         System.Diagnostics.Process.Start(AppInfo.HelpUrl)
     End Sub
 
-    Private Sub TogglePasswordVisibility(sender As Object, e As EventArgs)
+    Private Sub TogglePasswordVisibility(sender As Object, e As EventArgs) Handles PrivacyButton.Click
         If PasswordTextBox.UseSystemPasswordChar = True Then
             PasswordTextBox.UseSystemPasswordChar = False
             PrivacyButton.Image = ImageResources.IconEyeClose24

@@ -7,6 +7,24 @@ Partial Public Class DatabaseUpgradeForm
     Private _cachedMessage As String
     Private _isLoaded As Boolean
 
+    ''' <summary>
+    ''' Opens the default company's data file the way OnCompanySelected opens another's: the
+    ''' company list is shown and filled only when more than one company is enabled, and the file
+    ''' is brought to the current version before anyone signs in.
+    ''' </summary>
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
+        _connectionString = BillingData.GetConnectionString()
+        _connection = New SqlServerCe.SqlCeConnection(_connectionString)
+        If CanConnectToDatabase() = False Then
+            LoginButton.Enabled = False
+            Exit Sub
+        End If
+        Dim multiCompany As Boolean = IsMultiCompanyEnabled()
+        CompanyComboBox.Visible = multiCompany
+        If multiCompany Then LoadCompanies()
+        UpgradeDatabase()
+    End Sub
+
     Public Function IsMultiCompanyEnabled() As Boolean
         _connection.Open()
         Dim cmdCheckMultiCompany As String = "Select CompanyName from CompanySetup"
@@ -89,7 +107,7 @@ Partial Public Class DatabaseUpgradeForm
     End Function
 
     'User Text changed
-    Private Sub ToggleUsernameHint(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToggleUsernameHint(ByVal sender As Object, ByVal e As EventArgs) Handles UserNameTextBox.TextChanged
         If UserNameTextBox.TextLength > 0 Then
             UserNameLabel.Visible = False
         Else
@@ -97,7 +115,7 @@ Partial Public Class DatabaseUpgradeForm
         End If
     End Sub
     'pwd text changed
-    Private Sub TogglePasswordHint(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub TogglePasswordHint(ByVal sender As Object, ByVal e As EventArgs) Handles PasswordTextBox.TextChanged
         If PasswordTextBox.TextLength > 0 Then
             PasswordLabel.Visible = False
         Else
@@ -105,7 +123,7 @@ Partial Public Class DatabaseUpgradeForm
         End If
     End Sub
     'Check text button
-    Private Sub AuthenticateUser(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AuthenticateUser(ByVal sender As Object, ByVal e As EventArgs) Handles LoginButton.Click
         Dim username As String = Trim(UserNameTextBox.Text).ToUpper()
         Dim password As String = Trim(PasswordTextBox.Text)
 
@@ -195,21 +213,21 @@ Partial Public Class DatabaseUpgradeForm
     End Sub
 
     'Tab follow multiple keys
-    Private Sub OnUsernameKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub OnUsernameKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles UserNameTextBox.KeyDown
         If e.KeyCode = Keys.Enter Then
             Me.PasswordTextBox.Focus()
             e.Handled = True
         End If
     End Sub
     'Enter keydow
-    Private Sub OnPasswordKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub OnPasswordKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles PasswordTextBox.KeyDown
         If e.KeyCode = Keys.Enter Then
             LoginButton.PerformClick()
             e.Handled = True
         End If
     End Sub
     'Excape keydown from login
-    Private Sub OnEscapeKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub OnEscapeKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
             e.Handled = True
@@ -217,18 +235,18 @@ Partial Public Class DatabaseUpgradeForm
     End Sub
 
     'Forced to upper
-    Private Sub ConvertUsernameToUpper(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ConvertUsernameToUpper(ByVal sender As Object, ByVal e As EventArgs) Handles UserNameTextBox.Leave
         UserNameTextBox.Text = UserNameTextBox.Text.ToUpper
     End Sub
-    Private Sub FocusUsername(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FocusUsername(ByVal sender As Object, ByVal e As EventArgs) Handles UserNameLabel.Click
         UserNameTextBox.Focus()
     End Sub
-    Private Sub FocusPassword(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FocusPassword(ByVal sender As Object, ByVal e As EventArgs) Handles PasswordLabel.Click
         PasswordTextBox.Focus()
     End Sub
 
     'Force to Upper
-    Private Sub OnUsernameKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+    Private Sub OnUsernameKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles UserNameTextBox.KeyPress
         If Char.IsLower(e.KeyChar) Then
             UserNameTextBox.SelectedText = Char.ToUpper(e.KeyChar)
             e.Handled = True
@@ -236,13 +254,13 @@ Partial Public Class DatabaseUpgradeForm
     End Sub
 
     'Application exit code
-    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If e.CloseReason = CloseReason.UserClosing And _isLoaded = False Then
             Application.Exit()
         End If
     End Sub
 
-    Private Sub OnCompanyLinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
+    Private Sub OnCompanyLinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles ForgotPasswordLink.LinkClicked
         If My.Forms.frmselectDB.Visible = False Then
             My.Forms.frmselectDB.DoNotUseHere = _cachedMessage
             My.Forms.frmselectDB.Show(Me)
@@ -334,7 +352,7 @@ Partial Public Class DatabaseUpgradeForm
 
         UpgradeDatabase()
     End Sub
-    Private Sub OnManageLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub OnManageLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ManageCompaniesLink.LinkClicked
         If My.Forms.CompanyManagementForm.Visible = False Then
             Call My.Forms.CompanyManagementForm.Show()
             _isLoaded = True
