@@ -64,8 +64,8 @@ Public Class BankAccountForm
 #Region "LOAD : BANK ACCOUNTS"
 
     Private Sub AddBankAccountLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddBankAccountLabel.Click
-        Dim frm As New TitleDialog
-        frm.sde = "Bank Ledger"
+        Dim frm As New AddBankAccountForm
+        frm.LedgerType = "Bank Ledger"
         ' The account list is reloaded only when the dialog returns OK.
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             loadfrmbankaccount()

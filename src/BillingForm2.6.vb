@@ -10,7 +10,7 @@ Partial Public Class BillingForm2
     ''' </summary>
     Friend Sub SaveSaleInvoice(ByVal _SaveType As String, ByVal _ConsiderClient As Boolean, ByVal _AmtPaidPayMode1 As Decimal, ByVal _AmtPaidPayMode1Details As String, ByVal _AmtPaidPayMode1TxnId As String, ByVal _AmtPaidPayMode2 As Decimal, ByVal _AmtPaidPayMode2Details As String, ByVal _AmtPaidPayMode2TxnId As String, ByVal _AdjPoints As String, ByVal _PointsExpiryDays As String, ByVal _AdjPointsValue As String, ByVal _PointValuePass As String)
 
-        Dim newInv As New BillSummary(Nothing)
+        Dim newInv As New DocumentCustomer()
 
         'Check if limit exceeded for lite version
         If AccessControl.IsAdminMode = True Then
@@ -52,10 +52,10 @@ Partial Public Class BillingForm2
         Dim _InvoiceType As String = SelectedInvoiceType
         Dim _InvoiceSeq As String = String.Empty
 
-        newInv._billDate = String.Empty
-        newInv._customerPhone = String.Empty
-        newInv._clientType = String.Empty
-        newInv._customerName = Trim(MobileBox.Text)
+        newInv.DocumentNo = String.Empty
+        newInv.CustomerName = String.Empty
+        newInv.ClientId = String.Empty
+        newInv.MobileNo = Trim(MobileBox.Text)
         Dim _Address As String = _customerAddress
         Dim _PoS As String = Defaults.SmtpHost
         Dim _ClientGSTIN As String = String.Empty
@@ -80,18 +80,18 @@ Partial Public Class BillingForm2
         _DocReference = String.Empty
         _DocReferenceNo = String.Empty
 
-        ' For a client sale, _AccountId and newInv._clientType hold the same id. Every ledger,
+        ' For a client sale, _AccountId and newInv.ClientId hold the same id. Every ledger,
         ' points and payment row for this sale is keyed by it.
         If _ConsiderClient = True Then
-            newInv._customerPhone = Trim(ClientComboBox.Text)
-            newInv._clientType = CStr(GetClientId(newInv._customerPhone, newInv._customerName))
+            newInv.CustomerName = Trim(ClientComboBox.Text)
+            newInv.ClientId = CStr(GetClientId(newInv.CustomerName, newInv.MobileNo))
             _AccountType = "CLIENT"
-            _AccountId = newInv._clientType
+            _AccountId = newInv.ClientId
 
             If Defaults.ExportPdf = True Then
                 Dim _OpeningBalance As Decimal
                 Dim _PendingAmt As Decimal
-                _OpeningBalance = BillingData.GetAccountBalance(newInv._clientType, "CLIENT")
+                _OpeningBalance = BillingData.GetAccountBalance(newInv.ClientId, "CLIENT")
                 ' The printed outstanding is the account balance less TotalPaid, plus
                 ' EditedInvoiceTotal, plus this sale's two payments and the points value, less
                 ' GrandTotal. For example, balance 500, TotalPaid 0, EditedInvoiceTotal 0, paid
@@ -114,7 +114,7 @@ Partial Public Class BillingForm2
                 End If
             End If
 
-            If DatabaseChecks.IsPartyAvailable(newInv._clientType, "CLIENT") = True Then
+            If DatabaseChecks.IsPartyAvailable(newInv.ClientId, "CLIENT") = True Then
                 MessageBox.Show("Oops!! Customer account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             Else
@@ -127,7 +127,7 @@ Partial Public Class BillingForm2
                             Exit Sub
                         End If
                     End If
-                    Dim _IsLimitSet As Boolean = DatabaseChecks.IsCreditAllowedClient(newInv._clientType)
+                    Dim _IsLimitSet As Boolean = DatabaseChecks.IsCreditAllowedClient(newInv.ClientId)
                     If _IsLimitSet = False Then
                         ' The credit policy is read from DashboardForm._dateFormat. "Stop" refuses
                         ' the sale, and "Warn" asks and lets the user go on. Any other value lets
@@ -149,7 +149,7 @@ Partial Public Class BillingForm2
                         ' A credit-allowed client whose limit is zero, negative or non-numeric is
                         ' treated like a client with no credit at all. Val turns text it cannot
                         ' parse into 0.
-                        Dim CreditLimit As Decimal = Val(BillingData.GetClientCreditLimit(newInv._clientType))
+                        Dim CreditLimit As Decimal = Val(BillingData.GetClientCreditLimit(newInv.ClientId))
                         If CreditLimit <= 0 Then
                             If DashboardForm._dateFormat = "Stop" Then
                                 If GrandTotal > Val(_AmtPaidPayMode1 + _AmtPaidPayMode2 + Val(_AdjPointsValue)) Then
@@ -164,7 +164,7 @@ Partial Public Class BillingForm2
                                 End If
                             End If
                         Else
-                            Dim PendingBalance As Decimal = BillingData.GetAccountBalance(newInv._clientType, "CLIENT")
+                            Dim PendingBalance As Decimal = BillingData.GetAccountBalance(newInv.ClientId, "CLIENT")
 
                             ' Headroom is the limit plus what is paid now, less the current
                             ' balance taken as a positive amount, less this invoice. For example,
@@ -193,7 +193,7 @@ Partial Public Class BillingForm2
                 End If
             End If
         Else
-            newInv._customerPhone = "CASH"
+            newInv.CustomerName = "CASH"
             ' A counter sale counts only the two payments. Points are redeemed only against a
             ' client account, so _AdjPointsValue plays no part here.
             If GrandTotal > Val(_AmtPaidPayMode1 + _AmtPaidPayMode2) Then
@@ -312,7 +312,7 @@ Partial Public Class BillingForm2
                                 InvDate = CDate(drInv("TaxInvIDResetDate"))
                             End If
                             If Not drInv("TaxInvoiceSeq") Is DBNull.Value Or Not drInv("TaxInvoiceNoFormat") Is DBNull.Value Then
-                                newInv._billDate = TemplateFormatter.ExpandTemplate(drInv("TaxInvoiceSeq"), drInv("TaxInvoiceNoFormat"), Resetmonthlyseq, InvDate)
+                                newInv.DocumentNo = TemplateFormatter.ExpandTemplate(drInv("TaxInvoiceSeq"), drInv("TaxInvoiceNoFormat"), Resetmonthlyseq, InvDate)
                                 _InvoiceSeq = TemplateFormatter.IncrementCounter(drInv("TaxInvoiceSeq"), Resetmonthlyseq, InvDate)
                             Else
                                 drInv.Close()
@@ -343,7 +343,7 @@ Partial Public Class BillingForm2
                                 InvDate = CDate(drInv("BillIDResetDate"))
                             End If
                             If Not drInv("BillSeq") Is DBNull.Value Or Not drInv("BillIDFormat") Is DBNull.Value Then
-                                newInv._billDate = TemplateFormatter.ExpandTemplate(drInv("BillSeq"), drInv("BillIDFormat"), Resetmonthlyseq, InvDate)
+                                newInv.DocumentNo = TemplateFormatter.ExpandTemplate(drInv("BillSeq"), drInv("BillIDFormat"), Resetmonthlyseq, InvDate)
                                 _InvoiceSeq = TemplateFormatter.IncrementCounter(drInv("BillSeq"), Resetmonthlyseq, InvDate)
                             Else
                                 drInv.Close()
@@ -377,7 +377,7 @@ Partial Public Class BillingForm2
                                 ' For this invoice type the template is expanded and incremented
                                 ' with Now. The GST and Bill of Supply branches use the date read
                                 ' from AppSettings.
-                                newInv._billDate = TemplateFormatter.ExpandTemplate(drInv("InvoiceSeq"), drInv("InvoiceNoFormat"), Resetmonthlyseq, Now)
+                                newInv.DocumentNo = TemplateFormatter.ExpandTemplate(drInv("InvoiceSeq"), drInv("InvoiceNoFormat"), Resetmonthlyseq, Now)
                                 _InvoiceSeq = TemplateFormatter.IncrementCounter(drInv("InvoiceSeq"), Resetmonthlyseq, Now)
                             Else
                                 drInv.Close()
@@ -474,7 +474,7 @@ Partial Public Class BillingForm2
         Else
             ' An edited invoice keeps its existing number, and no invoice counter is read or
             ' advanced.
-            newInv._billDate = EditedInvoiceNo
+            newInv.DocumentNo = EditedInvoiceNo
         End If
 
         xSql = String.Empty
@@ -495,15 +495,15 @@ Partial Public Class BillingForm2
             cmd.CommandText = xSql
             cmd.Parameters.AddWithValue("@Id", EditedInvTranId)
             cmd.Parameters.AddWithValue("@InvoiceType", _InvoiceType)
-            cmd.Parameters.AddWithValue("@InvoiceNo", newInv._billDate)
+            cmd.Parameters.AddWithValue("@InvoiceNo", newInv.DocumentNo)
             cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
             cmd.Parameters.AddWithValue("@ClientGSTIN", _ClientGSTIN)
-            ' ClientName takes newInv._customerPhone and MobileNo takes newInv._customerName.
+            ' ClientName takes newInv.CustomerName and MobileNo takes newInv.MobileNo.
             ' TmpDocuments and PaymentRegister use the same pairing, so any change has to be made
             ' in all of them together.
-            cmd.Parameters.AddWithValue("@ClientName", newInv._customerPhone)
+            cmd.Parameters.AddWithValue("@ClientName", newInv.CustomerName)
             cmd.Parameters.AddWithValue("@ClientState", _PoS)
-            cmd.Parameters.AddWithValue("@MobileNo", newInv._customerName)
+            cmd.Parameters.AddWithValue("@MobileNo", newInv.MobileNo)
             cmd.Parameters.AddWithValue("@Address", _Address)
             If _SoldById <> String.Empty Then
                 cmd.Parameters.AddWithValue("@SoldBy", _SoldById)
@@ -663,10 +663,10 @@ Partial Public Class BillingForm2
             cmd.Connection = _connection
             cmd.CommandType = CommandType.Text
             cmd.CommandText = xSql
-            cmd.Parameters.AddWithValue("@DocumentNo", newInv._billDate)
+            cmd.Parameters.AddWithValue("@DocumentNo", newInv.DocumentNo)
             cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
-            cmd.Parameters.AddWithValue("@ClientName", newInv._customerPhone)
-            cmd.Parameters.AddWithValue("@MobileNo", newInv._customerName)
+            cmd.Parameters.AddWithValue("@ClientName", newInv.CustomerName)
+            cmd.Parameters.AddWithValue("@MobileNo", newInv.MobileNo)
             cmd.Parameters.AddWithValue("@Address", _Address)
             cmd.Parameters.AddWithValue("@GSTIN", _ClientGSTIN)
             cmd.Parameters.AddWithValue("@State", _PoS)
@@ -775,7 +775,7 @@ Partial Public Class BillingForm2
             End Try
         End Using
 
-        newInv._pointsBase = 0
+        newInv.PointsEarned = 0
         '------------------------------------------------------------------
         If DashboardForm.LoyaltyEnabled = True Then
             If EditedInvTranId <> String.Empty Then
@@ -807,11 +807,11 @@ Partial Public Class BillingForm2
                 End Using
             End If
             ' _AccountId is set only for client sales, so counter sales never earn or redeem
-            ' points. Zero earned points writes no row, and newInv._pointsBase stays 0, which also
+            ' points. Zero earned points writes no row, and newInv.PointsEarned stays 0, which also
             ' suppresses the points alert after commit.
             If _AccountId <> String.Empty Then
-                newInv._pointsBase = CDec(InvoiceService.CalculatePointsEarned(GrandTotal))
-                If newInv._pointsBase > 0 Then
+                newInv.PointsEarned = CDec(InvoiceService.CalculatePointsEarned(GrandTotal))
+                If newInv.PointsEarned > 0 Then
                     xSql = String.Empty
                     xSql += "INSERT INTO PointsEarned (TranDate, InvoiceNo, DocTranId, TranType, ClientID, InvoiceAmt, PointsEarned, ExpiringOn) "
                     xSql += "VALUES (@TranDate, @InvoiceNo, @DocTranId, @TranType, @ClientID, @InvoiceAmt, @PointsEarned, @ExpiringOn)"
@@ -823,10 +823,10 @@ Partial Public Class BillingForm2
                         cmd.Parameters.AddWithValue("@DocTranId", _InvTranId)
                         cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
                         cmd.Parameters.AddWithValue("@TranType", "SALE")
-                        cmd.Parameters.AddWithValue("@InvoiceNo", newInv._billDate)
+                        cmd.Parameters.AddWithValue("@InvoiceNo", newInv.DocumentNo)
                         cmd.Parameters.AddWithValue("@ClientId", _AccountId)
                         cmd.Parameters.AddWithValue("@InvoiceAmt", GrandTotal)
-                        cmd.Parameters.AddWithValue("@PointsEarned", newInv._pointsBase)
+                        cmd.Parameters.AddWithValue("@PointsEarned", newInv.PointsEarned)
                         ' Val reads the expiry days, so 90 expires the points on today plus 90
                         ' days. A blank, zero, negative or non-numeric value stores NULL, so the
                         ' points have no expiry date.
@@ -974,7 +974,7 @@ Partial Public Class BillingForm2
                     ' as TranId, and finally SpentPoints, which stores it as AccountAdjId.
                     ' Reordering would link rows to an empty id.
                     _AccountAdjId = String.Empty
-                    Dim _RedeemDescription As String = "Point Redemption For Invoice No. " + newInv._billDate
+                    Dim _RedeemDescription As String = "Point Redemption For Invoice No. " + newInv.DocumentNo
 
                     xSql = String.Empty
                     xSql += "INSERT INTO AccountAdjustments (AccountType, AccountId, AdjType, AdjAmt, AdjDate, Remarks, CreatedBy, CreatedOn) "
@@ -1061,7 +1061,7 @@ Partial Public Class BillingForm2
                         cmd.CommandText = xSql
                         cmd.Parameters.AddWithValue("@InvTranId", _InvTranId)
                         cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
-                        cmd.Parameters.AddWithValue("@InvoiceNo", newInv._billDate)
+                        cmd.Parameters.AddWithValue("@InvoiceNo", newInv.DocumentNo)
                         cmd.Parameters.AddWithValue("@ClientId", _AccountId)
                         cmd.Parameters.AddWithValue("@InvoiceAmt", GrandTotal)
                         cmd.Parameters.AddWithValue("@PointsUsed", Val(_AdjPoints))
@@ -1227,7 +1227,7 @@ Partial Public Class BillingForm2
                 cmd.CommandType = CommandType.Text
                 cmd.CommandText = xSql
                 cmd.Parameters.AddWithValue("@InvTranId", _InvTranId)
-                cmd.Parameters.AddWithValue("@InvoiceNo", newInv._billDate)
+                cmd.Parameters.AddWithValue("@InvoiceNo", newInv.DocumentNo)
                 cmd.Parameters.AddWithValue("@ItemSerialNo", _ItemSerialNo)
                 cmd.Parameters.AddWithValue("@ItemId", _ItemId)
                 cmd.Parameters.AddWithValue("@ItemName", _ItemName)
@@ -1415,7 +1415,7 @@ Partial Public Class BillingForm2
                 cmd.CommandText = xSql
                 With cmd
                     .Parameters.AddWithValue("@InvoiceTranId", _InvTranId)
-                    .Parameters.AddWithValue("@InvoiceNo", newInv._billDate)
+                    .Parameters.AddWithValue("@InvoiceNo", newInv.DocumentNo)
                     .Parameters.AddWithValue("@TotalName", r("Text").ToString)
                     .Parameters.AddWithValue("@TotalAmount", r("Amount").ToString)
                 End With
@@ -1509,7 +1509,7 @@ Partial Public Class BillingForm2
 
         ' Stock and ledger rows share this description. For example, a GST invoice numbered X
         ' reads "GST Sale (Invoice No.: X)".
-        Dim PreDescription As String = String.Format("{0} Sale (Invoice No.: {1})", _InvoiceType, newInv._billDate)
+        Dim PreDescription As String = String.Format("{0} Sale (Invoice No.: {1})", _InvoiceType, newInv.DocumentNo)
 
         xSql = String.Empty
 
@@ -1605,7 +1605,7 @@ Partial Public Class BillingForm2
                     cmd.CommandType = CommandType.Text
                     cmd.CommandText = xSql
                     cmd.Parameters.AddWithValue("@AccountType", "CLIENT")
-                    cmd.Parameters.AddWithValue("@AccountId", newInv._clientType)
+                    cmd.Parameters.AddWithValue("@AccountId", newInv.ClientId)
                     cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
                     cmd.Parameters.AddWithValue("@Description", PreDescription)
                     cmd.Parameters.AddWithValue("@DrAmt", GrandTotal)
@@ -1670,7 +1670,7 @@ Partial Public Class BillingForm2
                     cmd.CommandType = CommandType.Text
                     cmd.CommandText = xSql
                     cmd.Parameters.AddWithValue("@AccountType", "CLIENT")
-                    cmd.Parameters.AddWithValue("@AccountId", newInv._clientType)
+                    cmd.Parameters.AddWithValue("@AccountId", newInv.ClientId)
                     cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
                     cmd.Parameters.AddWithValue("@Description", PreDescription)
                     cmd.Parameters.AddWithValue("@DrAmt", GrandTotal)
@@ -1703,7 +1703,7 @@ Partial Public Class BillingForm2
         Dim _PMode1 As String = _AmtPaidPayMode1Details
         Dim _PMode1TxnID As String = _AmtPaidPayMode1TxnId
         Dim _PMode1Amt As String = CStr(_AmtPaidPayMode1)
-        Dim _PaymentRemarks As String = "Sale Invoice (Invoice No. " + newInv._billDate + ")"
+        Dim _PaymentRemarks As String = "Sale Invoice (Invoice No. " + newInv.DocumentNo + ")"
         '-----------------------------------------
         'Invoice Amount Received
         Select Case _AmtPaidPayMode1Details
@@ -1917,16 +1917,16 @@ Partial Public Class BillingForm2
                 cmd.CommandType = CommandType.Text
                 cmd.CommandText = xSql
                 cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
-                cmd.Parameters.AddWithValue("@FullName", newInv._customerPhone)
-                cmd.Parameters.AddWithValue("@MobileNo", newInv._customerName)
+                cmd.Parameters.AddWithValue("@FullName", newInv.CustomerName)
+                cmd.Parameters.AddWithValue("@MobileNo", newInv.MobileNo)
                 ' A counter sale's payment is recorded with AccountType "SALE" and a NULL
                 ' AccountId. Only client payments get the matching ledger credit below.
-                If newInv._clientType = String.Empty Then
+                If newInv.ClientId = String.Empty Then
                     cmd.Parameters.AddWithValue("@AccountType", "SALE")
                     cmd.Parameters.AddWithValue("@AccountId", DBNull.Value)
                 Else
                     cmd.Parameters.AddWithValue("@AccountType", "CLIENT")
-                    cmd.Parameters.AddWithValue("@AccountId", newInv._clientType)
+                    cmd.Parameters.AddWithValue("@AccountId", newInv.ClientId)
                 End If
                 cmd.Parameters.AddWithValue("@ReceiptNo", ReceiptNo)
                 cmd.Parameters.AddWithValue("@PaymentMode", _PMode1)
@@ -1961,7 +1961,7 @@ Partial Public Class BillingForm2
             ' Client payments are credited to the ledger with TranType "Payments" and the new
             ' PaymentRegister id as TranId. That key is what the edit path uses to find and delete
             ' them.
-            If newInv._clientType <> String.Empty Then
+            If newInv.ClientId <> String.Empty Then
                 xSql = String.Empty
 
                 xSql += "INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId, CreatedBy, CreatedOn) "
@@ -1972,7 +1972,7 @@ Partial Public Class BillingForm2
                     cmd.CommandType = CommandType.Text
                     cmd.CommandText = xSql
                     cmd.Parameters.AddWithValue("@AccountType", "CLIENT")
-                    cmd.Parameters.AddWithValue("@AccountId", newInv._clientType)
+                    cmd.Parameters.AddWithValue("@AccountId", newInv.ClientId)
                     cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
                     cmd.Parameters.AddWithValue("@Description", _AmtPayTxnDt)
                     cmd.Parameters.AddWithValue("@CrAmt", _PMode1Amt)
@@ -2006,7 +2006,7 @@ Partial Public Class BillingForm2
         Dim _PMode2 As String = _AmtPaidPayMode2Details
         Dim _PMode2TxnID As String = _AmtPaidPayMode2TxnId
         Dim _PMode2Amt As String = CStr(_AmtPaidPayMode2)
-        Dim _PaymentRemarks2 As String = "Sale Invoice (Invoice No. " + newInv._billDate + ")"
+        Dim _PaymentRemarks2 As String = "Sale Invoice (Invoice No. " + newInv.DocumentNo + ")"
         '-----------------------------------------
 
         Select Case _AmtPaidPayMode2Details
@@ -2135,14 +2135,14 @@ Partial Public Class BillingForm2
                 cmd.CommandType = CommandType.Text
                 cmd.CommandText = xSql
                 cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
-                cmd.Parameters.AddWithValue("@FullName", newInv._customerPhone)
-                cmd.Parameters.AddWithValue("@MobileNo", newInv._customerName)
-                If newInv._clientType = String.Empty Then
+                cmd.Parameters.AddWithValue("@FullName", newInv.CustomerName)
+                cmd.Parameters.AddWithValue("@MobileNo", newInv.MobileNo)
+                If newInv.ClientId = String.Empty Then
                     cmd.Parameters.AddWithValue("@AccountType", "SALE")
                     cmd.Parameters.AddWithValue("@AccountId", DBNull.Value)
                 Else
                     cmd.Parameters.AddWithValue("@AccountType", "CLIENT")
-                    cmd.Parameters.AddWithValue("@AccountId", newInv._clientType)
+                    cmd.Parameters.AddWithValue("@AccountId", newInv.ClientId)
                 End If
                 cmd.Parameters.AddWithValue("@ReceiptNo", ReceiptNo2)
                 cmd.Parameters.AddWithValue("@PaymentMode", _PMode2)
@@ -2174,7 +2174,7 @@ Partial Public Class BillingForm2
                     Exit Sub
                 End Try
             End Using
-            If newInv._clientType <> String.Empty Then
+            If newInv.ClientId <> String.Empty Then
                 xSql = String.Empty
 
                 xSql += "INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId, CreatedBy, CreatedOn) "
@@ -2185,7 +2185,7 @@ Partial Public Class BillingForm2
                     cmd.CommandType = CommandType.Text
                     cmd.CommandText = xSql
                     cmd.Parameters.AddWithValue("@AccountType", "CLIENT")
-                    cmd.Parameters.AddWithValue("@AccountId", newInv._clientType)
+                    cmd.Parameters.AddWithValue("@AccountId", newInv.ClientId)
                     cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
                     cmd.Parameters.AddWithValue("@Description", _AmtPayTxnId)
                     cmd.Parameters.AddWithValue("@CrAmt", _PMode2Amt)
@@ -2269,38 +2269,38 @@ Partial Public Class BillingForm2
             If Trim(MobileBox.Text) <> "" And Val(Trim(MobileBox.Text)) >= 6000000000 Then
                 If Defaults.VendorCode = "HITECH" And DashboardForm.SmsEnabled = True Then
 
-                    Dim ihm As New InvoiceNotice(Nothing)
-                    ihm._summary = newInv
-                    ihm._invoiceNumber = "Rs " + AppUtilities.FormatAmount(GrandTotal) + "/-"
+                    Dim ihm As New DocumentSmsJob("Invoice Generated")
+                    ihm.Customer = newInv
+                    ihm.AmountText = "Rs " + AppUtilities.FormatAmount(GrandTotal) + "/-"
 
-                    If Not ihm._summary._clientType = String.Empty Then
+                    If Not ihm.Customer.ClientId = String.Empty Then
                         ' Each alert runs on its own new Thread, which is a foreground thread by
                         ' default. The form returns at once, but the process stays alive until the
                         ' send finishes.
-                        Dim chatThread11 As New Threading.Thread(AddressOf ihm.SendClientInvoice)
+                        Dim chatThread11 As New Threading.Thread(AddressOf ihm.SendWithClient)
                         chatThread11.Start()
                     Else
-                        ' newInv is the same object the alert job reads. Changing _customerPhone
+                        ' newInv is the same object the alert job reads. Changing CustomerName
                         ' here happens after commit, so the "CASH" value already written to the
                         ' tables is unaffected, and only the greeting in the message changes.
-                        If ihm._summary._customerPhone = "Cash" OrElse ihm._summary._customerPhone = "CASH" Then
-                            ihm._summary._customerPhone = "Sir/Madam"
+                        If ihm.Customer.CustomerName = "Cash" OrElse ihm.Customer.CustomerName = "CASH" Then
+                            ihm.Customer.CustomerName = "Sir/Madam"
                         End If
-                        Dim chatThread11 As New Threading.Thread(AddressOf ihm.SendInvoice)
+                        Dim chatThread11 As New Threading.Thread(AddressOf ihm.SendWithoutClient)
                         chatThread11.Start()
                     End If
 
                     ' The points message is sent only for a client sale that earned points in this
-                    ' save (_pointsBase > 0). It reuses the same InvoiceNotice, so its summary is
-                    ' the one changed above.
+                    ' save (PointsEarned > 0). It reuses the same customer data, so the name is the
+                    ' one changed above.
                     If DashboardForm.LoyaltyEnabled = True Then
-                        If Not ihm._summary._clientType = String.Empty Then
-                            If ihm._summary._clientType <> String.Empty Then
-                                If ihm._summary._pointsBase > 0 Then
-                                    Dim pem As New PointsNotificationJob(Nothing)
-                                    pem._invoiceNotice = ihm
-                                    pem._pointBalance = InvoiceService.GetRewardPointBalance(pem._invoiceNotice._summary._clientType)
-                                    Dim chatThread13 As New Threading.Thread(AddressOf pem.SendRewardNotice)
+                        If Not ihm.Customer.ClientId = String.Empty Then
+                            If ihm.Customer.ClientId <> String.Empty Then
+                                If ihm.Customer.PointsEarned > 0 Then
+                                    Dim pem As New RewardPointsSmsJob()
+                                    pem.Customer = ihm.Customer
+                                    pem.PointBalance = InvoiceService.GetRewardPointBalance(pem.Customer.ClientId)
+                                    Dim chatThread13 As New Threading.Thread(AddressOf pem.SendPointsEarned)
                                     chatThread13.Start()
                                 End If
                             End If
@@ -2314,30 +2314,30 @@ Partial Public Class BillingForm2
                     ' the licence and the loyalty setting.
                     If DashboardForm.IsLicensed Then
                         If BillingData.IsSmsAutoSend("Invoice Generated") Then
-                            Dim ihm As New InvoiceAlert(Nothing)
-                            ihm._summary = newInv
-                            ihm._invoiceAmount = "Rs " + AppUtilities.FormatAmount(GrandTotal) + "/-"
+                            Dim ihm As New DocumentSmsJob("Invoice Generated")
+                            ihm.Customer = newInv
+                            ihm.AmountText = "Rs " + AppUtilities.FormatAmount(GrandTotal) + "/-"
 
-                            If Not ihm._summary._clientType = String.Empty Then
-                                Dim chatThread11 As New Threading.Thread(AddressOf ihm.SendClientInvoiceAlert)
+                            If Not ihm.Customer.ClientId = String.Empty Then
+                                Dim chatThread11 As New Threading.Thread(AddressOf ihm.SendWithClient)
                                 chatThread11.Start()
                             Else
-                                If ihm._summary._customerPhone = "Cash" OrElse ihm._summary._customerPhone = "CASH" Then
-                                    ihm._summary._customerPhone = "Sir/Madam"
+                                If ihm.Customer.CustomerName = "Cash" OrElse ihm.Customer.CustomerName = "CASH" Then
+                                    ihm.Customer.CustomerName = "Sir/Madam"
                                 End If
-                                Dim chatThread11 As New Threading.Thread(AddressOf ihm.SendInvoiceAlert)
+                                Dim chatThread11 As New Threading.Thread(AddressOf ihm.SendWithoutClient)
                                 chatThread11.Start()
                             End If
                         End If
 
                         If DashboardForm.LoyaltyEnabled = True Then
-                            If Not newInv._clientType = String.Empty Then
-                                If newInv._clientType <> String.Empty Then
-                                    If newInv._pointsBase > 0 Then
-                                        Dim pem As New PointsWhatsAppJob(Nothing)
-                                        pem._rewardSummary = newInv
-                                        pem._pointBalance = InvoiceService.GetRewardPointBalance(pem._rewardSummary._clientType)
-                                        Dim chatThread13 As New Threading.Thread(AddressOf pem.SendRewardAlert)
+                            If Not newInv.ClientId = String.Empty Then
+                                If newInv.ClientId <> String.Empty Then
+                                    If newInv.PointsEarned > 0 Then
+                                        Dim pem As New RewardPointsSmsJob()
+                                        pem.Customer = newInv
+                                        pem.PointBalance = InvoiceService.GetRewardPointBalance(pem.Customer.ClientId)
+                                        Dim chatThread13 As New Threading.Thread(AddressOf pem.SendPointsEarned)
                                         chatThread13.Start()
                                     End If
                                 End If
@@ -2348,9 +2348,9 @@ Partial Public Class BillingForm2
                 End If
             End If
 
-            DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' saved successfully", newInv._billDate), "User", "Invoice Save")
+            DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' saved successfully", newInv.DocumentNo), "User", "Invoice Save")
         Else
-            DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' updated successfully", newInv._billDate), "User", "Invoice Save")
+            DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' updated successfully", newInv.DocumentNo), "User", "Invoice Save")
         End If
 
         ' A _SaveType of "Save" only clears the form. Any other value prints when
@@ -2365,7 +2365,7 @@ Partial Public Class BillingForm2
                 ' Whether the bill prints as CLIENT or COUNTER is decided by the two text boxes
                 ' being filled, not by _ConsiderClient.
                 If Trim(MobileBox.Text) <> "" And Trim(ClientComboBox.Text) <> "" Then
-                    PrintPosInvoice(Defaults.InvoiceTemplate, _InvoiceType, "CLIENT", newInv._clientType, CStr(_InvTranId))
+                    PrintPosInvoice(Defaults.InvoiceTemplate, _InvoiceType, "CLIENT", newInv.ClientId, CStr(_InvTranId))
                 Else
                     PrintPosInvoice(Defaults.InvoiceTemplate, _InvoiceType, "COUNTER", "", CStr(_InvTranId))
                 End If

@@ -72,7 +72,7 @@ Partial Public Class CustomerAccountForm
                     .Parameters.AddWithValue("@Id", _clientId2)
                     .Parameters.AddWithValue("@Deleted", True)
                     .Parameters.AddWithValue("@Status", "INACTIVE")
-                    .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                    .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                 End With
 
@@ -141,7 +141,7 @@ Partial Public Class CustomerAccountForm
         'Set Continue Edit Flag
         _suppressReload = True
 
-        If Defaults.DefaultChannel = "HITECH" Then
+        If Defaults.VendorCode = "HITECH" Then
             MessageBox.Show("Presently this function is not available for HITECH SMS route!!" & Environment.NewLine _
                               & Environment.NewLine & "You need to contact vendor to purchase this feature.", "User Alert",
                               MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -179,7 +179,7 @@ Partial Public Class CustomerAccountForm
         SessionState.DocumentType = "CLIENT"
         SessionState.DocumentNumber = _clientId2
 
-        Dim xfrm As New SmsComposerForm
+        Dim xfrm As New SmsSenderForm
         xfrm.ShowDialog()
     End Sub
 
@@ -369,7 +369,7 @@ Partial Public Class CustomerAccountForm
                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
                 .Parameters.AddWithValue("@Description", "Account Write-Off")
                 .Parameters.AddWithValue("@CrAmt", strAmt)
-                .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
             End With
 

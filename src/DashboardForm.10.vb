@@ -63,9 +63,9 @@ Partial Public Class DashboardForm
                             _lastSyncMessage = "Item Tag"
                         End If
                         If reader("TaxState") IsNot DBNull.Value Then
-                            Defaults.LocalTaxState = reader("TaxState").ToString
+                            Defaults.SmtpHost = reader("TaxState").ToString
                         Else
-                            Defaults.LocalTaxState = ""
+                            Defaults.SmtpHost = ""
                         End If
                         If reader("RoundoffTotal") IsNot DBNull.Value Then
                             If reader("RoundoffTotal") Then
@@ -169,7 +169,7 @@ Partial Public Class DashboardForm
                         _attendanceDate = "Non GST"
                         _isDefaultPrinter = False
                         _lastSyncMessage = "Item Tag"
-                        Defaults.LocalTaxState = ""
+                        Defaults.SmtpHost = ""
                         _isCashSale = True
                         _defaultTaxRate = 0
                         _isBarcodeEnabled = True
@@ -263,10 +263,10 @@ Partial Public Class DashboardForm
         If i >= 0 Then
             Defaults.ShipToName = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
-        Defaults.DefaultChannel = "HITECH"
+        Defaults.VendorCode = "HITECH"
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "SMS API ROUTE")).FirstOrDefault)
         If i >= 0 Then
-            Defaults.DefaultChannel = dtAppConfig.Rows(i).Item("ConfigValue")
+            Defaults.VendorCode = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
         Defaults.AutoUpdate = True
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "ENABLE CLOUD SYNC")).FirstOrDefault)
@@ -299,17 +299,17 @@ Partial Public Class DashboardForm
         ' The flags that default to False are set True only by the exact value "YES", and any
         ' other value leaves them False. The flags that default to True are cleared by any value
         ' other than "YES" when the key exists.
-        Defaults.SearchMode = "Serial No"
+        Defaults.SerialLabel = "Serial No"
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "INVENTORY IDENTIFIER")).FirstOrDefault)
         If i >= 0 Then
-            Defaults.SearchMode = dtAppConfig.Rows(i).Item("ConfigValue")
+            Defaults.SerialLabel = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
         ' This must run after the INVENTORY IDENTIFIER lookup. "Serial No" gives the prefix "S/N:
         ' ". Any other identifier is used as given, so "IMEI" gives "IMEI: ".
-        If Defaults.SearchMode = "Serial No" Then
+        If Defaults.SerialLabel = "Serial No" Then
             OrderDocumentBuilder._notes = "S/N: "
         Else
-            OrderDocumentBuilder._notes = Defaults.SearchMode & ": "
+            OrderDocumentBuilder._notes = Defaults.SerialLabel & ": "
         End If
         ' _businessType decides the menu labels at the end of this method, and only the exact
         ' value "Restaurant" switches them.
@@ -402,11 +402,11 @@ Partial Public Class DashboardForm
                 Defaults.ShowLogo = True
             End If
         End If
-        Defaults.ExpiryEnabled = False
+        Defaults.ShowUnitColumn = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "BATCH EXPIRY DATE")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                Defaults.ExpiryEnabled = True
+                Defaults.ShowUnitColumn = True
             End If
         End If
         _isChartLoaded = False
@@ -749,9 +749,9 @@ Partial Public Class DashboardForm
                 Defaults.EnableAudit = False
             End If
         End If
-        ' This depends on Defaults.ExpiryEnabled from the BATCH EXPIRY DATE lookup, so it must
+        ' This depends on Defaults.ShowUnitColumn from the BATCH EXPIRY DATE lookup, so it must
         ' stay after that lookup.
-        If Defaults.ExpiryEnabled = True Then
+        If Defaults.ShowUnitColumn = True Then
             MenuItem08.Visible = True
             MenuItem09.Visible = True
         Else
@@ -811,14 +811,14 @@ Partial Public Class DashboardForm
                 Defaults.DefaultDiscount = dtAppConfig.Rows(i).Item("ConfigValue").ToString
             End If
         End If
-        Defaults.ItemFontName = "Segoe UI"
+        Defaults.FontFamily = "Segoe UI"
         ' "YES" selects a font with wide Unicode coverage. Any other value selects Segoe UI.
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "MULTILANG ITEM NAME")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                Defaults.ItemFontName = "Arial Unicode MS"
+                Defaults.FontFamily = "Arial Unicode MS"
             Else
-                Defaults.ItemFontName = "Segoe UI"
+                Defaults.FontFamily = "Segoe UI"
             End If
         End If
         Defaults.ShowHsnColumn = False
@@ -899,16 +899,16 @@ Partial Public Class DashboardForm
                 Using reader As SqlCeDataReader = cmd.ExecuteReader
                     If reader.Read Then
                         If reader.Item("ConfigValue") IsNot DBNull.Value Then
-                            Defaults.SignatoryName = reader.Item("ConfigValue").ToString
-                            If Defaults.SignatoryName = "" Then
+                            Defaults.LicenseKey = reader.Item("ConfigValue").ToString
+                            If Defaults.LicenseKey = "" Then
                             Else
                                 Found = True
                             End If
                         Else
-                            Defaults.SignatoryName = String.Empty
+                            Defaults.LicenseKey = String.Empty
                         End If
                     Else
-                        Defaults.SignatoryName = String.Empty
+                        Defaults.LicenseKey = String.Empty
                     End If
                 End Using
             End Using
@@ -925,12 +925,12 @@ Partial Public Class DashboardForm
                     Using reader As SqlCeDataReader = cmd.ExecuteReader
                         If reader.Read Then
                             If reader.Item("CompanyName") IsNot DBNull.Value Then
-                                Defaults.SignatoryName = "For, " & reader.Item("CompanyName").ToString
+                                Defaults.LicenseKey = "For, " & reader.Item("CompanyName").ToString
                             Else
-                                Defaults.SignatoryName = "Authorized Signatory"
+                                Defaults.LicenseKey = "Authorized Signatory"
                             End If
                         Else
-                            Defaults.SignatoryName = "Authorized Signatory"
+                            Defaults.LicenseKey = "Authorized Signatory"
                         End If
                     End Using
                 End Using
@@ -938,8 +938,8 @@ Partial Public Class DashboardForm
         End If
         ' This also catches a signatory made only of spaces. Such a value set Found, skipped the
         ' company lookup, and is replaced here.
-        If Trim(Defaults.SignatoryName) = "" Then
-            Defaults.SignatoryName = "Authorized Signatory"
+        If Trim(Defaults.LicenseKey) = "" Then
+            Defaults.LicenseKey = "Authorized Signatory"
         End If
         ' In the restaurant layout, OneClickImage is hidden. The other branch does not show it
         ' again, so it keeps its earlier state.

@@ -574,7 +574,7 @@ Partial Public Class DashboardForm
     End Sub
 
     Private Sub ShowRestoreForm(sender As Object, e As EventArgs) Handles RestoreMenuItem.Click
-        Dim nc As New RestoreForm
+        Dim nc As New RestoreDatabaseForm
         nc.ShowDialog()
     End Sub
     ''' <summary>

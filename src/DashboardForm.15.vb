@@ -104,7 +104,7 @@ Partial Public Class DashboardForm
                     With lcmd
                         .Parameters.AddWithValue("@TranDate", Now.Date)
                         .Parameters.AddWithValue("@DaySlab", lCurrentSlide)
-                        .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                        .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     End With
 
                     Using ladpt As New SqlCeDataAdapter(lcmd)
@@ -168,7 +168,7 @@ Partial Public Class DashboardForm
                             ' the 12th at 00:00 count.
                             .Parameters.AddWithValue("@TranDate", Now.Date.AddDays(-8))
                             .Parameters.AddWithValue("@DaySlab", lCurrentSlide)
-                            .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                            .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                         End With
 
                         Using ladpt2 As New SqlCeDataAdapter(lcmd2)
@@ -225,7 +225,7 @@ Partial Public Class DashboardForm
                     cmd1.CommandType = CommandType.Text
                     cmd1.CommandText = lUpdateQuery
 
-                    cmd1.Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                    cmd1.Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
 
                     ' On failure the transaction is rolled back and the method returns. The
                     ' context menu stays empty, and the cache stays empty for the next call.
@@ -260,7 +260,7 @@ Partial Public Class DashboardForm
                             .Parameters.AddWithValue("@PageName", lRowView("PageName").ToString)
                             .Parameters.AddWithValue("@DaySlab", lCurrentSlide)
                             .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
-                            .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                            .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                         End With
 
                         Try
@@ -382,7 +382,7 @@ Partial Public Class DashboardForm
                     ' FavouriteRanking. The log window test at 158 is a greater-than comparison,
                     ' so it still works with times.
                     .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now
-                    .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                    .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                 End With
 
                 Try
@@ -636,16 +636,16 @@ Partial Public Class DashboardForm
             If lCheck = False And lCheckExpired = False Then
                 SharingButton.Visible = True
 
-                Dim objSFrm As SharingConsoleForm
-                objSFrm = New SharingConsoleForm()
+                Dim objSFrm As SharingConsoleForm2
+                objSFrm = New SharingConsoleForm2()
                 objSFrm.ShowDialog()
             End If
         End If
     End Sub
 
     Private Sub OpenReportClick(sender As Object, e As EventArgs) Handles UpgradeButton.Click
-        Dim objSFrm As UpgradePacksForm
-        objSFrm = New UpgradePacksForm()
+        Dim objSFrm As UpgradeOptionsForm
+        objSFrm = New UpgradeOptionsForm()
         objSFrm.ShowDialog()
     End Sub
 
@@ -654,8 +654,8 @@ Partial Public Class DashboardForm
     End Sub
 
     Private Sub OpenReportAltClick(sender As Object, e As EventArgs) Handles UpgradeButton2.Click
-        Dim objSFrm As UpgradePacksForm
-        objSFrm = New UpgradePacksForm()
+        Dim objSFrm As UpgradeOptionsForm
+        objSFrm = New UpgradeOptionsForm()
         objSFrm.ShowDialog()
     End Sub
 End Class

@@ -70,7 +70,7 @@ Module DatabaseLogging
                         .Parameters.Add("@SendOn", SqlDbType.DateTime).Value = Now.Date
                         .Parameters.AddWithValue("@Content", pContent)
                         .Parameters.AddWithValue("@Status", pStaus)
-                        .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                        .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                         .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                     End With
                     Try

@@ -9,7 +9,7 @@ Partial Public Class DeliveryNoteForm
     ''' closes the form after saving, and any other mode goes on to print preview.
     ''' </summary>
     Private Sub SaveDeliveryNote(ByVal mode As String)
-        Dim noteData As New DeliveryNoteData
+        Dim noteData As New DocumentCustomer
         ' The edition check applies only to new notes in admin mode. Updates skip it.
         If _documentNo = String.Empty AndAlso AccessControl.IsAdminMode = True Then
             If AccessControl.IsRoleValid("delivery.note") = False Then
@@ -877,33 +877,33 @@ Partial Public Class DeliveryNoteForm
             If Trim(MobileTextBox.Text) <> "" And Val(Trim(MobileTextBox.Text)) >= 6000000000 Then
                 If SessionState.SmsEnabled = True Then
                     If Defaults.VendorCode = "HITECH" And DashboardForm.IsLicensed = True Then
-                        Dim clientNote As New ClientNote
-                        clientNote.Header = noteData
-                        clientNote.ClientName = "Rs " & AppUtilities.FormatAmount(GrandTotal) & "/-"
+                        Dim clientNote As New DocumentSmsJob("Delivery Note Generated")
+                        clientNote.Customer = noteData
+                        clientNote.AmountText = "Rs " & AppUtilities.FormatAmount(GrandTotal) & "/-"
                         If ClientRadio.Checked = True Then
                             ' Thread defaults to a foreground thread, so the process stays alive
                             ' until the notification finishes.
-                            Dim smsThread As New Thread(AddressOf clientNote.NotifyClient)
+                            Dim smsThread As New Thread(AddressOf clientNote.SendWithClient)
                             smsThread.Start()
                         Else
                             ' A guest named Cash or CASH is addressed as Sir/Madam in the message.
-                            If clientNote.Header.CustomerName = "Cash" OrElse clientNote.Header.CustomerName = "CASH" Then clientNote.Header.CustomerName = "Sir/Madam"
-                            Dim smsThread As New Thread(AddressOf clientNote.NotifyInternal)
+                            If clientNote.Customer.CustomerName = "Cash" OrElse clientNote.Customer.CustomerName = "CASH" Then clientNote.Customer.CustomerName = "Sir/Madam"
+                            Dim smsThread As New Thread(AddressOf clientNote.SendWithoutClient)
                             smsThread.Start()
                         End If
                     ElseIf SessionState.SmsEnabled = True And DashboardForm.IsLicensed = True Then
                         ' This branch sends only when automatic sending is switched on for the
                         ' "Delivery Note Generated" event.
                         If BillingData.IsSmsAutoSend("Delivery Note Generated") = True Then
-                            Dim notifier As New EmailNotifier
-                            notifier.Header = noteData
-                            notifier.ItemDescription = "Rs " & AppUtilities.FormatAmount(GrandTotal) & "/-"
+                            Dim notifier As New DocumentSmsJob("Delivery Note Generated")
+                            notifier.Customer = noteData
+                            notifier.AmountText = "Rs " & AppUtilities.FormatAmount(GrandTotal) & "/-"
                             If ClientRadio.Checked = True Then
-                                Dim notifyThread As New Thread(AddressOf notifier.NotifyClient)
+                                Dim notifyThread As New Thread(AddressOf notifier.SendWithClient)
                                 notifyThread.Start()
                             Else
-                                If notifier.Header.CustomerName = "Cash" OrElse notifier.Header.CustomerName = "CASH" Then notifier.Header.CustomerName = "Sir/Madam"
-                                Dim notifyThread As New Thread(AddressOf notifier.NotifyInternal)
+                                If notifier.Customer.CustomerName = "Cash" OrElse notifier.Customer.CustomerName = "CASH" Then notifier.Customer.CustomerName = "Sir/Madam"
+                                Dim notifyThread As New Thread(AddressOf notifier.SendWithoutClient)
                                 notifyThread.Start()
                             End If
                         End If

@@ -197,7 +197,7 @@ Public Class DeviceManagementForm
                     .Parameters.AddWithValue("@ConnType", connType)
                     .Parameters.AddWithValue("@RecordTimings", recordtimings)
                     .Parameters.AddWithValue("@Active", active)
-                    .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                    .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                     Try
                         .ExecuteNonQuery()

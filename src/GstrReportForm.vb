@@ -48,7 +48,7 @@ Public Class GstrReportForm
             Exit Sub
         End If
 
-        GSTStateCode = Defaults.LocalTaxState
+        GSTStateCode = Defaults.SmtpHost
         loadgstr31()
         loadgstr32()
         ' With AutoGenerateColumns off, only the designer columns appear, and they bind by
@@ -593,7 +593,7 @@ Public Class GstrReportForm
         For Each row As DataRow In consumedtable.Rows
 
 
-            If row("PlaceofSupply").ToString = Defaults.LocalTaxState Then
+            If row("PlaceofSupply").ToString = Defaults.SmtpHost Then
                 totalingintrastate += Val(row("SubTotal"))
                 If Not row("ShippingAmt") Is DBNull.Value Then
                     totalingintrastate += Val(row("ShippingAmt"))
@@ -624,7 +624,7 @@ Public Class GstrReportForm
 
         For Each row As DataRow In consumedtable.Rows
 
-            If row("PlaceofSupply").ToString = Defaults.LocalTaxState Then
+            If row("PlaceofSupply").ToString = Defaults.SmtpHost Then
                 totalingintrastate += Val(row("SubTotal"))
                 If Not row("ShippingAmt") Is DBNull.Value Then
                     totalingintrastate += Val(row("ShippingAmt"))

@@ -335,7 +335,7 @@ Partial Public Class IndirectExpenseForm
                     .Parameters.AddWithValue("@POOrderNo", r_po_order_no)
                     .Parameters.AddWithValue("@ShippingCessRate", _defaultCessRate)
                     .Parameters.AddWithValue("@DocTaxMethod", _docTaxMethod.ToString())
-                    .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                    .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     ' The update text maps @CreatedBy and @CreatedOn to UpdatedBy and UpdatedOn,
                     ' so the same parameters serve both paths.
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now()
@@ -485,7 +485,7 @@ Partial Public Class IndirectExpenseForm
                         .Parameters.AddWithValue("@IGSTRate", igstRate)
                         .Parameters.AddWithValue("@CessRate", cessRate)
                         .Parameters.AddWithValue("@Description", description)
-                        .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                        .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                         .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now()
 
                     End With
@@ -626,7 +626,7 @@ Partial Public Class IndirectExpenseForm
 
                     .Parameters.AddWithValue("@TranType", "Indirect Expense")
                     .Parameters.AddWithValue("@TranId", GstTranId)
-                    .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                    .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now()
 
                 End With
@@ -722,7 +722,7 @@ Partial Public Class IndirectExpenseForm
                         .Parameters.AddWithValue("@Amount", r_amt_payment)
 
                         .Parameters.AddWithValue("@Remarks", "")
-                        .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                        .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                         .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now()
                     End With
                     Try
@@ -785,7 +785,7 @@ Partial Public Class IndirectExpenseForm
 
                         .Parameters.AddWithValue("@TranType", "Indirect Exp Payment")
                         .Parameters.AddWithValue("@TranId", paymentID)
-                        .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                        .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                         .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now()
                     End With
 

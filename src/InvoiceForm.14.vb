@@ -14,7 +14,7 @@ Partial Public Class InvoiceForm
     ''' shows a generic message and returns, so nothing is half-written.
     ''' </summary>
     Private Sub SaveInvoice(ByVal saveMode As String)
-        Dim details As New InvoiceDetails(Nothing)
+        Dim details As New DocumentCustomer()
         Dim warrantyExpiry As DateTime
 
         ' The whole save is skipped while InvoiceParticularEditBuilder is visible, so a save can't
@@ -234,13 +234,13 @@ Partial Public Class InvoiceForm
                 Dim invoiceType As String = TypeComboBox.SelectedItem.ToString
                 Dim invoiceSequence As String = String.Empty
 
-                details.InvoiceNo = String.Empty
-                details.CustomerAddress = String.Empty
-                details.CustomerCode = String.Empty
-                ' details.CustomerName carries the mobile number and details.CustomerAddress the
+                details.DocumentNo = String.Empty
+                details.CustomerName = String.Empty
+                details.ClientId = String.Empty
+                ' details.MobileNo carries the mobile number and details.CustomerName the
                 ' client name. The SaleInvoices and PaymentRegister parameters below map them that
                 ' way, as MobileNo and ClientName/FullName.
-                details.CustomerName = Trim(MobileTextBox.Text)
+                details.MobileNo = Trim(MobileTextBox.Text)
                 Dim address As String = Trim(AddressTextBox.Text)
                 Dim state As String = Trim(StateComboBox.Text)
                 Dim clientGstin As String = Trim(ClientGstinTextBox.Text).ToUpper
@@ -274,12 +274,12 @@ Partial Public Class InvoiceForm
                 ' Only a customer sale gets an account. accountType "CLIENT" and a non-empty
                 ' accountId later enable the ledger debit, reward points and the payment credits.
                 If BillToComboBox.SelectedItem = "Customer A/c" Then
-                    details.CustomerAddress = Trim(ClientCombo.Text)
+                    details.CustomerName = Trim(ClientCombo.Text)
                     ' The client code comes from the typed name together with the mobile number.
-                    details.CustomerCode = FindClientId(details.CustomerAddress, details.CustomerName)
+                    details.ClientId = FindClientId(details.CustomerName, details.MobileNo)
 
                     accountType = "CLIENT"
-                    accountId = details.CustomerCode
+                    accountId = details.ClientId
 
                     ' Redemption limits are checked in this order: minimum invoice value
                     ' (_billAddress), minimum points (_paymentReference), maximum points
@@ -289,7 +289,7 @@ Partial Public Class InvoiceForm
                         If Val(RedeemPointsBox.Text) > 0 Then
                             If GrandTotal < Val(_billAddress) Then
                                 RedeemPointsBox.Focus()
-                                MessageBox.Show("Minimum invoice value for reward points redemption is " & Defaults.CurrencySymbol2 & " " & Val(_billAddress).ToString("N2", Globalization.CultureInfo.GetCultureInfo("en-IN")), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                                MessageBox.Show("Minimum invoice value for reward points redemption is " & Defaults.CurrencySymbol & " " & Val(_billAddress).ToString("N2", Globalization.CultureInfo.GetCultureInfo("en-IN")), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 Exit Sub
                             End If
 
@@ -315,10 +315,10 @@ Partial Public Class InvoiceForm
 
                     ' This call runs before the transaction below is opened. Whatever it stores is
                     ' not undone when a later check or a rollback stops the save.
-                    ClientRegisterStore.UpdateClientDetails(details.CustomerCode, address, "", clientGstin)
+                    ClientRegisterStore.UpdateClientDetails(details.ClientId, address, "", clientGstin)
 
                     If Defaults.ExportPdf Then
-                        Dim balance As Decimal = BillingData.GetAccountBalance(details.CustomerCode, "CLIENT")
+                        Dim balance As Decimal = BillingData.GetAccountBalance(details.ClientId, "CLIENT")
                         balance = balance - TotalPaid
                         balance = balance + TotalAmount
                         balance = balance + CDec(Val(Trim(AmountPaidBox.Text))) + CDec(Val(Trim(AmountPaidBox2.Text))) + CDec(Val(_cardType))
@@ -326,15 +326,15 @@ Partial Public Class InvoiceForm
                         Dim balanceText As String = String.Empty
                         If balance < 0 Then
                             Dim absoluteBalance As Decimal = balance * (-1)
-                            balanceText = Defaults.CurrencySymbol2 & " " & absoluteBalance.ToString("N2", Globalization.CultureInfo.GetCultureInfo("en-IN")) & " Dr"
+                            balanceText = Defaults.CurrencySymbol & " " & absoluteBalance.ToString("N2", Globalization.CultureInfo.GetCultureInfo("en-IN")) & " Dr"
                         Else
-                            balanceText = Defaults.CurrencySymbol2 & " " & balance.ToString("N2", Globalization.CultureInfo.GetCultureInfo("en-IN")) & " Cr"
+                            balanceText = Defaults.CurrencySymbol & " " & balance.ToString("N2", Globalization.CultureInfo.GetCultureInfo("en-IN")) & " Cr"
                         End If
                     End If
 
                     ' IsPartyAvailable returning True blocks the save with the "needs to be
                     ' enabled" message.
-                    If DatabaseChecks.IsPartyAvailable(details.CustomerCode, "CLIENT") Then
+                    If DatabaseChecks.IsPartyAvailable(details.ClientId, "CLIENT") Then
                         MessageBox.Show("Oops!! Customer account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     Else
@@ -352,7 +352,7 @@ Partial Public Class InvoiceForm
                             ' refuses a sale not fully covered, and "Warn" asks first. Any other
                             ' value lets the sale through. The amount covered is both paid boxes
                             ' plus the redemption value in _cardType.
-                            Dim creditAllowed As Boolean = DatabaseChecks.IsCreditAllowedClient(details.CustomerCode)
+                            Dim creditAllowed As Boolean = DatabaseChecks.IsCreditAllowedClient(details.ClientId)
 
                             If creditAllowed = False Then
                                 If AppContext.AppContext.SessionState._dateFormat = "Stop" Then
@@ -372,7 +372,7 @@ Partial Public Class InvoiceForm
                             End If
 
                             If creditAllowed = True Then
-                                Dim creditLimit As Decimal = CDec(Val(BillingData.GetClientCreditLimit(details.CustomerCode)))
+                                Dim creditLimit As Decimal = CDec(Val(BillingData.GetClientCreditLimit(details.ClientId)))
                                 ' A zero or negative credit limit is handled like a customer with
                                 ' no credit allowed.
                                 If creditLimit <= 0 Then
@@ -394,7 +394,7 @@ Partial Public Class InvoiceForm
                                     ' The balance enters with its sign. Limit 10000, paid 2000,
                                     ' balance -5000 and total 8000 give 10000 + 2000 - 5000 - 8000
                                     ' = -1000, which triggers Stop or Warn.
-                                    Dim currentBalance As Decimal = BillingData.GetAccountBalance(details.CustomerCode, "CLIENT")
+                                    Dim currentBalance As Decimal = BillingData.GetAccountBalance(details.ClientId, "CLIENT")
                                     Dim availableCredit As Decimal = creditLimit + CDec(Val(Trim(AmountPaidBox.Text)) + Val(Trim(AmountPaidBox2.Text)) + Val(_cardType)) + currentBalance - GrandTotal
                                     If availableCredit < 0 Then
                                         If AppContext.AppContext.SessionState._dateFormat = "Stop" Then
@@ -414,9 +414,9 @@ Partial Public Class InvoiceForm
                     End If
 
                 Else
-                    ' A cash sale leaves details.CustomerCode empty. Later, each payment row is
+                    ' A cash sale leaves details.ClientId empty. Later, each payment row is
                     ' then stored with AccountType "SALE", and no ledger credit is written.
-                    details.CustomerAddress = Trim(ClientBox.Text)
+                    details.CustomerName = Trim(ClientBox.Text)
                     If GrandTotal > CDec(Val(Trim(AmountPaidBox.Text)) + Val(Trim(AmountPaidBox2.Text))) Then
                         If UserRights.HasPermission("customer_credit_sale", "View") Then
                             MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -670,14 +670,14 @@ Partial Public Class InvoiceForm
 
                     ' A new invoice takes its number from the text box, and an edit keeps
                     ' InvoiceNumber.
-                    details.InvoiceNo = Trim(InvoiceNumberTextBox.Text)
+                    details.DocumentNo = Trim(InvoiceNumberTextBox.Text)
                 Else
-                    details.InvoiceNo = InvoiceNumber
+                    details.DocumentNo = InvoiceNumber
                 End If
 
                 ' An empty number rolls back and closes the form instead of saving an invoice
                 ' without a number.
-                If details.InvoiceNo = "" Then
+                If details.DocumentNo = "" Then
                     transaction.Rollback()
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Me.Close()
@@ -706,7 +706,7 @@ Partial Public Class InvoiceForm
                         .Parameters.AddWithValue("@Id", _documentNumber)
                         .Parameters.AddWithValue("@EngineType", "PRO")
                         .Parameters.AddWithValue("@InvoiceType", invoiceType)
-                        .Parameters.AddWithValue("@InvoiceNo", details.InvoiceNo)
+                        .Parameters.AddWithValue("@InvoiceNo", details.DocumentNo)
                         .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = InvoiceDatePicker.Value.Date
                         .Parameters.Add("@DueDate", SqlDbType.DateTime).Value = DueDatePicker.Value.Date
                         ' Non GST invoices store a NULL GSTIN, even when one was typed.
@@ -715,9 +715,9 @@ Partial Public Class InvoiceForm
                         Else
                             .Parameters.AddWithValue("@ClientGSTIN", clientGstin)
                         End If
-                        .Parameters.AddWithValue("@ClientName", details.CustomerAddress)
+                        .Parameters.AddWithValue("@ClientName", details.CustomerName)
                         .Parameters.AddWithValue("@ClientState", state)
-                        .Parameters.AddWithValue("@MobileNo", details.CustomerName)
+                        .Parameters.AddWithValue("@MobileNo", details.MobileNo)
                         .Parameters.AddWithValue("@Address", address)
                         If Not soldBy = String.Empty Then
                             .Parameters.AddWithValue("@SoldBy", soldBy)
@@ -854,7 +854,7 @@ Partial Public Class InvoiceForm
                         .Parameters.AddWithValue("@DocTaxMethod", _rowIndex.ToString)
                         .Parameters.AddWithValue("@StockTrackerId", stockTrackerId)
 
-                        .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                        .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                         .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                         .Parameters.AddWithValue("@ShowStatus", True)
                     End With
@@ -936,9 +936,9 @@ Partial Public Class InvoiceForm
                 End If
 
 
-                ' details.InvoiceAmount carries the reward points earned, not the bill amount. The
+                ' details.PointsEarned carries the reward points earned, not the bill amount. The
                 ' notifier branches after commit send points messages only when it is above zero.
-                details.InvoiceAmount = 0
+                details.PointsEarned = 0
                 If AppContext.AppContext.SessionState.LoyaltyEnabled = True Then
                     ' Before an edit recomputes points, it removes the points earned by its
                     ' earlier save, so a re-saved invoice is not credited twice.
@@ -979,9 +979,9 @@ Partial Public Class InvoiceForm
                     ' Points are earned only on customer sales, from
                     ' CalculateRewardPoints(GrandTotal). A result of zero writes no row.
                     If Not accountId = String.Empty Then
-                        details.InvoiceAmount = CDec(CalculateRewardPoints(GrandTotal))
+                        details.PointsEarned = CDec(CalculateRewardPoints(GrandTotal))
 
-                        If details.InvoiceAmount > 0 Then
+                        If details.PointsEarned > 0 Then
                             sql = String.Empty
                             sql = sql & "INSERT INTO PointsEarned (TranDate, InvoiceNo, DocTranId, TranType, ClientID, InvoiceAmt, PointsEarned, ExpiringOn) "
                             sql = sql & "VALUES (@TranDate, @InvoiceNo, @DocTranId, @TranType, @ClientID, @InvoiceAmt, @PointsEarned, @ExpiringOn)"
@@ -996,10 +996,10 @@ Partial Public Class InvoiceForm
                                     .Parameters.AddWithValue("@DocTranId", invoiceTranId)
                                     .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = InvoiceDatePicker.Value.Date
                                     .Parameters.AddWithValue("@TranType", "SALE")
-                                    .Parameters.AddWithValue("@InvoiceNo", details.InvoiceNo)
+                                    .Parameters.AddWithValue("@InvoiceNo", details.DocumentNo)
                                     .Parameters.AddWithValue("@ClientId", accountId)
                                     .Parameters.AddWithValue("@InvoiceAmt", GrandTotal)
-                                    .Parameters.AddWithValue("@PointsEarned", details.InvoiceAmount)
+                                    .Parameters.AddWithValue("@PointsEarned", details.PointsEarned)
                                     ' Points expire _city days after the invoice date, so "365"
                                     ' gives the invoice date plus 365 days. Zero or blank stores
                                     ' no expiry date.
@@ -1160,7 +1160,7 @@ Partial Public Class InvoiceForm
                     If Not accountId = String.Empty Then
                         If Val(RedeemPointsBox.Text) > 0 Then
                             adjustmentId = String.Empty
-                            Dim redemptionRemarks As String = "Point Redemption For Invoice No. " & details.InvoiceNo
+                            Dim redemptionRemarks As String = "Point Redemption For Invoice No. " & details.DocumentNo
 
                             'CREDIT CLIENT By Reverse Adjustment
                             sql = String.Empty
@@ -1182,7 +1182,7 @@ Partial Public Class InvoiceForm
                                     .Parameters.Add("@AdjDate", SqlDbType.DateTime).Value = InvoiceDatePicker.Value.Date
                                     .Parameters.AddWithValue("@Remarks", redemptionRemarks)
 
-                                    .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                                    .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                                 End With
 
@@ -1225,7 +1225,7 @@ Partial Public Class InvoiceForm
                                     .Parameters.AddWithValue("@TranType", "Adjustments")
                                     .Parameters.AddWithValue("@TranId", adjustmentId)
 
-                                    .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                                    .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                                 End With
 
@@ -1261,7 +1261,7 @@ Partial Public Class InvoiceForm
                                     .CommandText = sql
                                     .Parameters.AddWithValue("@InvTranId", invoiceTranId)
                                     .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = InvoiceDatePicker.Value.Date
-                                    .Parameters.AddWithValue("@InvoiceNo", details.InvoiceNo)
+                                    .Parameters.AddWithValue("@InvoiceNo", details.DocumentNo)
                                     .Parameters.AddWithValue("@ClientId", accountId)
                                     .Parameters.AddWithValue("@InvoiceAmt", GrandTotal)
                                     .Parameters.AddWithValue("@PointsUsed", Val(RedeemPointsBox.Text))
@@ -1577,7 +1577,7 @@ Partial Public Class InvoiceForm
                             .CommandType = CommandType.Text
                             .CommandText = sql
                             .Parameters.AddWithValue("@InvTranId", invoiceTranId)
-                            .Parameters.AddWithValue("@InvoiceNo", details.InvoiceNo)
+                            .Parameters.AddWithValue("@InvoiceNo", details.DocumentNo)
                             .Parameters.AddWithValue("@ItemSerialNo", itemSerialNo)
                             .Parameters.AddWithValue("@ItemId", itemId)
                             .Parameters.AddWithValue("@ItemName", itemName)
@@ -1622,7 +1622,7 @@ Partial Public Class InvoiceForm
                             .Parameters.AddWithValue("@SerialNo", serialNo)
                             .Parameters.AddWithValue("@IsIGSTInvoice", isIgstInvoice)
 
-                            .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                            .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                             .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
 
                         End With
@@ -1662,7 +1662,7 @@ Partial Public Class InvoiceForm
                         End If
                     End If
 
-                    If Defaults.ExpiryEnabled = True Then
+                    If Defaults.ShowUnitColumn = True Then
                         If Not expiryDate = String.Empty Then
                             If AppUtilities.IsPrintExpiryEnabled(itemId) Then
                                 If serialShown Then
@@ -1730,7 +1730,7 @@ Partial Public Class InvoiceForm
                         cmd.CommandText = sql
                         With cmd
                             .Parameters.AddWithValue("@InvoiceTranId", invoiceTranId)
-                            .Parameters.AddWithValue("@InvoiceNo", details.InvoiceNo)
+                            .Parameters.AddWithValue("@InvoiceNo", details.DocumentNo)
                             .Parameters.AddWithValue("@TotalName", taxRow("Text").ToString)
                             .Parameters.AddWithValue("@TotalAmount", taxRow("Amount").ToString)
                         End With
@@ -1795,7 +1795,7 @@ Partial Public Class InvoiceForm
 
                 ' description is reused as the ledger text, for example "GST Sale (Invoice No.:
                 ' 12)". The stock and customer register rows below share it.
-                description = String.Format("{0} Sale (Invoice No.: {1})", invoiceType, details.InvoiceNo)
+                description = String.Format("{0} Sale (Invoice No.: {1})", invoiceType, details.DocumentNo)
 
 
                 'OPEN INVENTORY REGISTER TO INSERT ITEM HISTORY
@@ -1823,7 +1823,7 @@ Partial Public Class InvoiceForm
                             .Parameters.AddWithValue("@DrQty", qty)
                             .Parameters.AddWithValue("@StockTrackerId", stockTrackerId)
 
-                            .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                            .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                             .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                         End With
 
@@ -1895,14 +1895,14 @@ Partial Public Class InvoiceForm
                             cmd.CommandText = sql
                             With cmd
                                 .Parameters.AddWithValue("@AccountType", "CLIENT")
-                                .Parameters.AddWithValue("@AccountId", details.CustomerCode)
+                                .Parameters.AddWithValue("@AccountId", details.ClientId)
                                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = InvoiceDatePicker.Value.Date
                                 .Parameters.AddWithValue("@Description", description)
                                 .Parameters.AddWithValue("@DrAmt", GrandTotal)
                                 .Parameters.AddWithValue("@TranType", "Sale")
                                 .Parameters.AddWithValue("@TranId", invoiceTranId.ToString)
 
-                                .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                                .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                             End With
 
@@ -1970,14 +1970,14 @@ Partial Public Class InvoiceForm
                             cmd.CommandText = sql
                             With cmd
                                 .Parameters.AddWithValue("@AccountType", "CLIENT")
-                                .Parameters.AddWithValue("@AccountId", details.CustomerCode)
+                                .Parameters.AddWithValue("@AccountId", details.ClientId)
                                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = InvoiceDatePicker.Value.Date
                                 .Parameters.AddWithValue("@Description", description)
                                 .Parameters.AddWithValue("@DrAmt", GrandTotal)
                                 .Parameters.AddWithValue("@TranType", "Sale")
                                 .Parameters.AddWithValue("@TranId", invoiceTranId.ToString)
 
-                                .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                                .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                             End With
 
@@ -2145,13 +2145,13 @@ Partial Public Class InvoiceForm
                                         .Parameters.AddWithValue("@EmpId", soldBy)
                                         .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = InvoiceDatePicker.Value.Date
                                         .Parameters.AddWithValue("@InvTranId", invoiceTranId.ToString)
-                                        .Parameters.AddWithValue("@InvoiceNo", details.InvoiceNo)
-                                        .Parameters.AddWithValue("@Description", String.Format("{0} Sale (Invoice No.: {1})", invoiceType, details.InvoiceNo))
+                                        .Parameters.AddWithValue("@InvoiceNo", details.DocumentNo)
+                                        .Parameters.AddWithValue("@Description", String.Format("{0} Sale (Invoice No.: {1})", invoiceType, details.DocumentNo))
                                         .Parameters.AddWithValue("@Amount", DiscountValue)
                                         .Parameters.AddWithValue("@CommissionEarned", commissionEarned)
                                         .Parameters.AddWithValue("@FinalAmt", GrandTotal)
 
-                                        .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                                        .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                                         .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                                     End With
 
@@ -2284,13 +2284,13 @@ Partial Public Class InvoiceForm
                                         .Parameters.AddWithValue("@EmpId", soldBy)
                                         .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = InvoiceDatePicker.Value.Date
                                         .Parameters.AddWithValue("@InvTranId", invoiceTranId.ToString)
-                                        .Parameters.AddWithValue("@InvoiceNo", details.InvoiceNo)
-                                        .Parameters.AddWithValue("@Description", String.Format("{0} Sale (Invoice No.: {1})", invoiceType, details.InvoiceNo))
+                                        .Parameters.AddWithValue("@InvoiceNo", details.DocumentNo)
+                                        .Parameters.AddWithValue("@Description", String.Format("{0} Sale (Invoice No.: {1})", invoiceType, details.DocumentNo))
                                         .Parameters.AddWithValue("@Amount", DiscountValue)
                                         .Parameters.AddWithValue("@CommissionEarned", commissionEarned)
                                         .Parameters.AddWithValue("@FinalAmt", GrandTotal)
 
-                                        .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                                        .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                                         .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                                     End With
 
@@ -2321,7 +2321,7 @@ Partial Public Class InvoiceForm
                 Dim paymentMode As String = String.Empty
                 Dim paymentRef As String = Trim(TransactionIdBox.Text)
                 Dim paidAmount As String = Trim(AmountPaidBox.Text)
-                Dim paymentRemarks As String = "Sale Invoice (Invoice No. " & details.InvoiceNo & ")"
+                Dim paymentRemarks As String = "Sale Invoice (Invoice No. " & details.DocumentNo & ")"
 
                 ' The mode and description are built from the selected payment mode. Any mode not
                 ' listed is stored by its own text and described as "Bank Payment". The reference
@@ -2590,16 +2590,16 @@ Partial Public Class InvoiceForm
                             .CommandType = CommandType.Text
                             .CommandText = sql
                             .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = PaymentDatePicker.Value.Date
-                            .Parameters.AddWithValue("@FullName", details.CustomerAddress)
-                            .Parameters.AddWithValue("@MobileNo", details.CustomerName)
+                            .Parameters.AddWithValue("@FullName", details.CustomerName)
+                            .Parameters.AddWithValue("@MobileNo", details.MobileNo)
                             ' A cash sale records the payment under AccountType "SALE" with no
                             ' account id.
-                            If details.CustomerCode = String.Empty Then
+                            If details.ClientId = String.Empty Then
                                 .Parameters.AddWithValue("@AccountType", "SALE")
                                 .Parameters.AddWithValue("@AccountId", DBNull.Value)
                             Else
                                 .Parameters.AddWithValue("@AccountType", "CLIENT")
-                                .Parameters.AddWithValue("@AccountId", details.CustomerCode)
+                                .Parameters.AddWithValue("@AccountId", details.ClientId)
                             End If
                             .Parameters.AddWithValue("@ReceiptNo", receiptNo)
                             .Parameters.AddWithValue("@PaymentMode", paymentMode)
@@ -2609,7 +2609,7 @@ Partial Public Class InvoiceForm
                             .Parameters.AddWithValue("@InvoiceTranId", invoiceTranId.ToString)
                             .Parameters.AddWithValue("@Remarks", paymentRemarks)
 
-                            .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                            .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                             .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                         End With
 
@@ -2637,7 +2637,7 @@ Partial Public Class InvoiceForm
                     End Using
 
                     'ENTER IN ACCOUNT REGISTER AGAINST RECEIPT INSERTION
-                    If details.CustomerCode <> String.Empty Then
+                    If details.ClientId <> String.Empty Then
                         sql = String.Empty
                         sql = sql & "INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId, CreatedBy, CreatedOn) "
                         sql = sql & "VALUES (@AccountType, @AccountId, @TranDate, @Description, @CrAmt, @TranType, @TranId, @CreatedBy, @CreatedOn)"
@@ -2649,14 +2649,14 @@ Partial Public Class InvoiceForm
                             cmd.CommandText = sql
                             With cmd
                                 .Parameters.AddWithValue("@AccountType", "CLIENT")
-                                .Parameters.AddWithValue("@AccountId", details.CustomerCode)
+                                .Parameters.AddWithValue("@AccountId", details.ClientId)
                                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = PaymentDatePicker.Value.Date
                                 .Parameters.AddWithValue("@Description", paymentDescription)
                                 .Parameters.AddWithValue("@CrAmt", paidAmount)
                                 .Parameters.AddWithValue("@TranType", "Payments")
                                 .Parameters.AddWithValue("@TranId", paymentId.ToString)
 
-                                .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                                .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                             End With
 
@@ -2685,7 +2685,7 @@ Partial Public Class InvoiceForm
                 Dim secondMode As String = String.Empty
                 Dim secondRef As String = Trim(TransactionIdBox2.Text)
                 Dim secondAmount As String = Trim(AmountPaidBox2.Text)
-                Dim secondRemarks As String = "Sale Invoice (Invoice No. " & details.InvoiceNo & ")"
+                Dim secondRemarks As String = "Sale Invoice (Invoice No. " & details.DocumentNo & ")"
 
                 Select Case PaymentModeBox2.SelectedItem
                     Case "Cash"
@@ -2835,14 +2835,14 @@ Partial Public Class InvoiceForm
                             .CommandType = CommandType.Text
                             .CommandText = sql
                             .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = PaymentDatePicker2.Value.Date
-                            .Parameters.AddWithValue("@FullName", details.CustomerAddress)
-                            .Parameters.AddWithValue("@MobileNo", details.CustomerName)
-                            If details.CustomerCode = String.Empty Then
+                            .Parameters.AddWithValue("@FullName", details.CustomerName)
+                            .Parameters.AddWithValue("@MobileNo", details.MobileNo)
+                            If details.ClientId = String.Empty Then
                                 .Parameters.AddWithValue("@AccountType", "SALE")
                                 .Parameters.AddWithValue("@AccountId", DBNull.Value)
                             Else
                                 .Parameters.AddWithValue("@AccountType", "CLIENT")
-                                .Parameters.AddWithValue("@AccountId", details.CustomerCode)
+                                .Parameters.AddWithValue("@AccountId", details.ClientId)
                             End If
                             .Parameters.AddWithValue("@ReceiptNo", receiptNo)
                             .Parameters.AddWithValue("@PaymentMode", secondMode)
@@ -2852,7 +2852,7 @@ Partial Public Class InvoiceForm
                             .Parameters.AddWithValue("@InvoiceTranId", invoiceTranId.ToString)
                             .Parameters.AddWithValue("@Remarks", secondRemarks)
 
-                            .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                            .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                             .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                         End With
 
@@ -2878,7 +2878,7 @@ Partial Public Class InvoiceForm
                     End Using
 
                     'ENTER IN ACCOUNT REGISTER AGAINST RECEIPT INSERTION
-                    If details.CustomerCode <> String.Empty Then
+                    If details.ClientId <> String.Empty Then
                         sql = String.Empty
                         sql = sql & "INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId, CreatedBy, CreatedOn) "
                         sql = sql & "VALUES (@AccountType, @AccountId, @TranDate, @Description, @CrAmt, @TranType, @TranId, @CreatedBy, @CreatedOn)"
@@ -2890,14 +2890,14 @@ Partial Public Class InvoiceForm
                             cmd.CommandText = sql
                             With cmd
                                 .Parameters.AddWithValue("@AccountType", "CLIENT")
-                                .Parameters.AddWithValue("@AccountId", details.CustomerCode)
+                                .Parameters.AddWithValue("@AccountId", details.ClientId)
                                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = PaymentDatePicker2.Value.Date
                                 .Parameters.AddWithValue("@Description", secondDescription)
                                 .Parameters.AddWithValue("@CrAmt", secondAmount)
                                 .Parameters.AddWithValue("@TranType", "Payments")
                                 .Parameters.AddWithValue("@TranId", paymentId.ToString)
 
-                                .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                                .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                             End With
 
@@ -2975,8 +2975,8 @@ Partial Public Class InvoiceForm
                             cmd.CommandText = sql
                             With cmd
                                 .Parameters.AddWithValue("@TranDate", SqlDbType.DateTime).Value = InvoiceDatePicker.Value.Date
-                                .Parameters.AddWithValue("@CustomerName", details.CustomerAddress)
-                                .Parameters.AddWithValue("@DocumentNo", details.InvoiceNo)
+                                .Parameters.AddWithValue("@CustomerName", details.CustomerName)
+                                .Parameters.AddWithValue("@DocumentNo", details.DocumentNo)
                                 .Parameters.AddWithValue("@TranType", "SALE")
                                 ' The taxable value excludes the collected TCS. For example, a
                                 ' total of 10100 with 100 TCS gives 10000.
@@ -2986,7 +2986,7 @@ Partial Public Class InvoiceForm
                                 .Parameters.AddWithValue("@TCSRate", tcsRate)
                                 .Parameters.AddWithValue("@TranId", invoiceTranId)
 
-                                .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                                .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                             End With
 
@@ -3154,42 +3154,42 @@ Partial Public Class InvoiceForm
                 DebitNoteTotal = 0
 
                 If _documentNumber = String.Empty Then
-                    _clientEmail = details.InvoiceNo
+                    _clientEmail = details.DocumentNo
                     _isEditMode = True
                     ' Messages go out only for new invoices with a mobile value of at least
                     ' 6000000000, and only after commit. A messaging failure can't undo the save.
                     If Trim(MobileTextBox.Text) <> "" And Val(Trim(MobileTextBox.Text)) >= 6000000000 Then
-                        If Defaults.DefaultChannel = "HITECH" And AppContext.AppContext.SessionState.SmsEnabled Then
-                            Dim smsNotifier As New InvoiceClientNotifier(Nothing)
-                            smsNotifier.Details = details
-                            smsNotifier.CustomerContact = "Rs " & AppUtilities.FormatAmount2(GrandTotal) & "/-"
+                        If Defaults.VendorCode = "HITECH" And AppContext.AppContext.SessionState.SmsEnabled Then
+                            Dim smsNotifier As New DocumentSmsJob("Invoice Generated")
+                            smsNotifier.Customer = details
+                            smsNotifier.AmountText = "Rs " & AppUtilities.FormatAmount(GrandTotal) & "/-"
 
                             If BillToComboBox.SelectedItem = "Customer A/c" Then
                                 ' Each notifier runs on its own Thread. Such threads are
                                 ' foreground by default, so an unfinished send keeps the process
                                 ' alive after the form closes.
-                                Dim smsThread As New Thread(AddressOf smsNotifier.NotifyInvoiceWithClient)
+                                Dim smsThread As New Thread(AddressOf smsNotifier.SendWithClient)
                                 smsThread.Start()
                             Else
                                 ' A cash customer named "Cash" or "CASH" is replaced by
                                 ' "Sir/Madam" before the notifier reads the name.
-                                If smsNotifier.Details.CustomerAddress = "Cash" OrElse smsNotifier.Details.CustomerAddress = "CASH" Then
-                                    smsNotifier.Details.CustomerAddress = "Sir/Madam"
+                                If smsNotifier.Customer.CustomerName = "Cash" OrElse smsNotifier.Customer.CustomerName = "CASH" Then
+                                    smsNotifier.Customer.CustomerName = "Sir/Madam"
                                 End If
-                                Dim smsThread As New Thread(AddressOf smsNotifier.NotifyInvoiceWithoutClient)
+                                Dim smsThread As New Thread(AddressOf smsNotifier.SendWithoutClient)
                                 smsThread.Start()
                             End If
 
                             ' A points message follows only for customer sales that earned points,
-                            ' as counted in details.InvoiceAmount.
+                            ' as counted in details.PointsEarned.
                             If AppContext.AppContext.SessionState.LoyaltyEnabled Then
                                 If BillToComboBox.SelectedItem = "Customer A/c" Then
-                                    If Not smsNotifier.Details.CustomerCode = String.Empty Then
-                                        If smsNotifier.Details.InvoiceAmount > 0 Then
-                                            Dim rewardNotifier As New RewardNotifier(Nothing)
-                                            rewardNotifier.Context = smsNotifier
-                                            rewardNotifier.PointsEarned = GetClientBalance(rewardNotifier.Context.Details.CustomerCode)
-                                            Dim rewardThread As New Thread(AddressOf rewardNotifier.NotifyRewardPointsEarned)
+                                    If Not smsNotifier.Customer.ClientId = String.Empty Then
+                                        If smsNotifier.Customer.PointsEarned > 0 Then
+                                            Dim rewardNotifier As New RewardPointsSmsJob()
+                                            rewardNotifier.Customer = smsNotifier.Customer
+                                            rewardNotifier.PointBalance = GetClientBalance(rewardNotifier.Customer.ClientId)
+                                            Dim rewardThread As New Thread(AddressOf rewardNotifier.SendPointsEarned)
                                             rewardThread.Start()
                                         End If
                                     End If
@@ -3197,30 +3197,30 @@ Partial Public Class InvoiceForm
                             End If
                         ElseIf AppContext.AppContext.SessionState.SmsEnabled AndAlso DashboardForm.IsLicensed Then
                             If BillingData.IsSmsAutoSend("Invoice Generated") = True Then
-                                Dim messageNotifier As New EmailNotifier(Nothing)
-                                messageNotifier.Details = details
-                                messageNotifier.CustomerContact = "Rs " & AppUtilities.FormatAmount2(GrandTotal) & "/-"
+                                Dim messageNotifier As New DocumentSmsJob("Invoice Generated")
+                                messageNotifier.Customer = details
+                                messageNotifier.AmountText = "Rs " & AppUtilities.FormatAmount(GrandTotal) & "/-"
 
                                 If BillToComboBox.SelectedItem = "Customer A/c" Then
-                                    Dim messageThread As New Thread(AddressOf messageNotifier.NotifyInvoiceWithClientAlt)
+                                    Dim messageThread As New Thread(AddressOf messageNotifier.SendWithClient)
                                     messageThread.Start()
                                 Else
-                                    If messageNotifier.Details.CustomerAddress = "Cash" OrElse messageNotifier.Details.CustomerAddress = "CASH" Then
-                                        messageNotifier.Details.CustomerAddress = "Sir/Madam"
+                                    If messageNotifier.Customer.CustomerName = "Cash" OrElse messageNotifier.Customer.CustomerName = "CASH" Then
+                                        messageNotifier.Customer.CustomerName = "Sir/Madam"
                                     End If
-                                    Dim messageThread As New Thread(AddressOf messageNotifier.NotifyInvoiceWithoutClientAlt)
+                                    Dim messageThread As New Thread(AddressOf messageNotifier.SendWithoutClient)
                                     messageThread.Start()
                                 End If
                             End If
 
                             If AppContext.AppContext.SessionState.LoyaltyEnabled Then
                                 If BillToComboBox.SelectedItem = "Customer A/c" Then
-                                    If Not details.CustomerCode = String.Empty Then
-                                        If details.InvoiceAmount > 0 Then
-                                            Dim pointsNotifier As New PointsNotifier(Nothing)
-                                            pointsNotifier.Details = details
-                                            pointsNotifier.PointsSummary = GetClientBalance(pointsNotifier.Details.CustomerCode)
-                                            Dim pointsThread As New Thread(AddressOf pointsNotifier.NotifyRewardPointsSummary)
+                                    If Not details.ClientId = String.Empty Then
+                                        If details.PointsEarned > 0 Then
+                                            Dim pointsNotifier As New RewardPointsSmsJob()
+                                            pointsNotifier.Customer = details
+                                            pointsNotifier.PointBalance = GetClientBalance(pointsNotifier.Customer.ClientId)
+                                            Dim pointsThread As New Thread(AddressOf pointsNotifier.SendPointsEarned)
                                             pointsThread.Start()
                                         End If
                                     End If
@@ -3229,12 +3229,12 @@ Partial Public Class InvoiceForm
                         End If
                     End If
 
-                    DatabaseLogging.LogMessage(String.Format("Invoice No.'{0}' saved successfully", details.InvoiceNo), "User", "Invoice Save")
+                    DatabaseLogging.LogMessage(String.Format("Invoice No.'{0}' saved successfully", details.DocumentNo), "User", "Invoice Save")
                 Else
-                    _clientEmail = details.InvoiceNo
+                    _clientEmail = details.DocumentNo
                     _isLoaded = True
 
-                    DatabaseLogging.LogMessage(String.Format("Invoice No.'{0}' updated successfully", details.InvoiceNo), "User", "Invoice Save")
+                    DatabaseLogging.LogMessage(String.Format("Invoice No.'{0}' updated successfully", details.DocumentNo), "User", "Invoice Save")
                 End If
 
                 AppContext.AppContext.SessionState.RefreshInvoiceSummary()
@@ -3242,7 +3242,7 @@ Partial Public Class InvoiceForm
                 ' When the client dashboard opened this form, it is refreshed for the saved
                 ' customer.
                 If Owner IsNot Nothing AndAlso Owner.Name = "frmclientdashboard" Then
-                    My.Forms.CustomerAccountForm.RefreshBalance(details.CustomerCode)
+                    My.Forms.CustomerAccountForm.RefreshBalance(details.ClientId)
                 End If
 
 
@@ -3277,9 +3277,9 @@ Partial Public Class InvoiceForm
                     If AppContext.AppContext.SessionState._isAutoBackupEnabled = True Or Defaults.InvoiceTemplate.Contains("mm") = True Then
                         Me.Cursor = Windows.Forms.Cursors.WaitCursor
                         If BillToComboBox.SelectedItem = "Customer A/c" Then
-                            PrintInvoice(Defaults.InvoiceTemplate, invoiceType, "CLIENT", details.CustomerCode)
+                            PrintInvoice(Defaults.InvoiceTemplate, invoiceType, "CLIENT", details.ClientId)
                         Else
-                            PrintInvoice(Defaults.InvoiceTemplate, invoiceType, "COUNTER", details.CustomerCode)
+                            PrintInvoice(Defaults.InvoiceTemplate, invoiceType, "COUNTER", details.ClientId)
                         End If
 
                         Me.Cursor = Windows.Forms.Cursors.Default

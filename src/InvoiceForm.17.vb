@@ -173,7 +173,7 @@ Partial Public Class InvoiceForm
     ''' </summary>
     Private Sub ShowAccountBalance(ByVal clientId As String)
         Dim xwSales As Decimal = BillingData.GetAccountBalance(clientId, "CLIENT")
-        Dim creditLimit = AppUtilities.GetClientCreditLimit(clientId)
+        Dim creditLimit = BillingData.GetClientCreditLimit(clientId)
         Dim limitAllowed As Decimal = Val(creditLimit)
         ' A negative balance uses up credit. For example, a limit of 50,000 with a balance of
         ' -12,000 leaves 38,000. A balance of zero or more leaves the limit unchanged.

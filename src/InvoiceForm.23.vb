@@ -531,7 +531,7 @@ Partial Public Class InvoiceForm
         ' to the due date.
         AppContext.AppContext.SessionState.DocumentType = Trim(Me.ItemTextBox.Text)
         AppContext.AppContext.SessionState.DocumentNumber = "Expert Invoice"
-        Dim fform As New ClientViewForm
+        Dim fform As New SalePriceForm
         fform.ShowDialog(Me)
         Me.DueDatePicker.Focus()
     End Sub

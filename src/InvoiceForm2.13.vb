@@ -182,16 +182,12 @@ Partial Public Class InvoiceForm2
         ' are "GST", "Bill of Supply" and "Non GST".
         Dim invoiceType As String = TypeComboBox.SelectedItem.ToString
         Dim nextSeq As String = String.Empty
-        Dim invoice As New InvoiceData(Nothing)
+        Dim invoice As New DocumentCustomer()
 
-        invoice.CustomerAddress = String.Empty
-        invoice.CustomerPhone = String.Empty
-        invoice.CustomerCode = String.Empty
-        ' From here the invoice object's fields carry other values than their names say.
-        ' CustomerName holds the mobile number, CustomerPhone gets the client name, and
-        ' CustomerCode gets the client id. CustomerAddress later gets the invoice number. The
-        ' parameters below bind them in that way.
-        invoice.CustomerName = Trim(MobileTextBox.Text)
+        invoice.DocumentNo = String.Empty
+        invoice.CustomerName = String.Empty
+        invoice.ClientId = String.Empty
+        invoice.MobileNo = Trim(MobileTextBox.Text)
 
         Dim address As String = Trim(AddressTextBox.Text)
         Dim clientState As String = Trim(StateComboBox.Text)
@@ -227,10 +223,10 @@ Partial Public Class InvoiceForm2
         Dim invoiceTranId As Integer
         Dim transaction As SqlCeTransaction
         If ClientRadioButton.Checked = True Then
-            invoice.CustomerPhone = Trim(ClientComboBox.Text)
-            invoice.CustomerCode = CStr(FindClientId(invoice.CustomerPhone, invoice.CustomerName))
+            invoice.CustomerName = Trim(ClientComboBox.Text)
+            invoice.ClientId = CStr(FindClientId(invoice.CustomerName, invoice.MobileNo))
             accountType = "CLIENT"
-            accountId = invoice.CustomerCode
+            accountId = invoice.ClientId
 
             'Customer Sale
             '=============
@@ -266,13 +262,13 @@ Partial Public Class InvoiceForm2
 
             'Insert / update customer 
             '========================
-            ClientRegisterStore.UpdateClientDetails(invoice.CustomerCode, address, String.Empty, clientGstin)
+            ClientRegisterStore.UpdateClientDetails(invoice.ClientId, address, String.Empty, clientGstin)
 
             'Validations for customer sale
             '=============================
 
             If Defaults.ExportPdf = True Then
-                Dim balance As Decimal = BillingData.GetAccountBalance(invoice.CustomerCode, "CLIENT")
+                Dim balance As Decimal = BillingData.GetAccountBalance(invoice.ClientId, "CLIENT")
                 balance = balance - _balanceAmount
                 balance = balance + _totalAmount
                 balance = balance + CDec(Val(Trim(InvoiceAmountPaidTextBox.Text))) + CDec(Val(Trim(SecondAmountPaidBox.Text))) + CDec(Val(_currencySymbol2))
@@ -286,7 +282,7 @@ Partial Public Class InvoiceForm2
                 End If
             End If
 
-            If DatabaseChecks.IsPartyAvailable(invoice.CustomerCode, "CLIENT") = True Then
+            If DatabaseChecks.IsPartyAvailable(invoice.ClientId, "CLIENT") = True Then
                 'Customer account is disabled
                 MessageBox.Show("Oops!! Customer account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
@@ -302,7 +298,7 @@ Partial Public Class InvoiceForm2
                     End If
                 End If
 
-                Dim creditAllowed As Boolean = DatabaseChecks.IsCreditAllowedClient(invoice.CustomerCode)
+                Dim creditAllowed As Boolean = DatabaseChecks.IsCreditAllowedClient(invoice.ClientId)
 
                 If creditAllowed = False Then
                     'Validations regarding credit sale when user has not given explicit permission
@@ -322,7 +318,7 @@ Partial Public Class InvoiceForm2
                 Else
                     'EXPLICIT PERMISSION REGARDING CREDIT LIMIT ALREADY GRANTED. HANDLE VALIDATIONS!!
                     '================================================================================
-                    Dim creditLimit As Decimal = CDec(Val(BillingData.GetClientCreditLimit(invoice.CustomerCode)))
+                    Dim creditLimit As Decimal = CDec(Val(BillingData.GetClientCreditLimit(invoice.ClientId)))
 
                     ' A limit of zero or less is treated the same as no credit permission.
                     If creditLimit <= 0 Then
@@ -341,7 +337,7 @@ Partial Public Class InvoiceForm2
                     Else
                         'Credit Limit > 0. Check due amount before proceeding
                         '====================================================
-                        Dim dueAmount As Decimal = BillingData.GetAccountBalance(invoice.CustomerCode, "CLIENT")
+                        Dim dueAmount As Decimal = BillingData.GetAccountBalance(invoice.ClientId, "CLIENT")
                         ' The save is blocked or warned when limit + paid + balance - total falls
                         ' below zero. Example: limit 5000, paid 0, balance -3000 and total 2500
                         ' give 5000 + 0 - 3000 - 2500 = -500, so the policy applies. With a 1500
@@ -360,7 +356,7 @@ Partial Public Class InvoiceForm2
                 End If
             End If
         Else
-            invoice.CustomerPhone = Trim(ClientNameTextBox.Text)
+            invoice.CustomerName = Trim(ClientNameTextBox.Text)
             ' Guest sales leave out _currencySymbol2 from the paid sum, because redemption only
             ' applies to client sales.
             If _basePrice > CDec(Val(Trim(InvoiceAmountPaidTextBox.Text)) + Val(Trim(SecondAmountPaidBox.Text))) Then
@@ -632,18 +628,18 @@ Partial Public Class InvoiceForm2
                 End Using
             End If
 
-            ' CustomerAddress now holds the invoice number. Every later table that stores
+            ' DocumentNo now holds the invoice number. Every later table that stores
             ' InvoiceNo, as well as the remarks and log lines, reads it from here.
-            invoice.CustomerAddress = Trim(InvoiceNoTextBox.Text)
+            invoice.DocumentNo = Trim(InvoiceNoTextBox.Text)
         Else
             ' On an update the invoice number is _customerCode, not the text box, so editing
             ' InvoiceNoTextBox does not renumber an existing invoice.
-            invoice.CustomerAddress = _customerCode
+            invoice.DocumentNo = _customerCode
         End If
 
         ' An empty invoice number rolls back everything written so far, including the counter
         ' updates, and closes the form.
-        If invoice.CustomerAddress = "" Then
+        If invoice.DocumentNo = "" Then
             transaction.Rollback()
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
@@ -677,7 +673,7 @@ Partial Public Class InvoiceForm2
                 .Parameters.AddWithValue("@Id", _alternateRedeemRate)
 
                 .Parameters.AddWithValue("@InvoiceType", invoiceType)
-                .Parameters.AddWithValue("@InvoiceNo", invoice.CustomerAddress)
+                .Parameters.AddWithValue("@InvoiceNo", invoice.DocumentNo)
 
                 ' .Date drops the time of day, so TranDate and DueDate store midnight.
                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
@@ -690,9 +686,9 @@ Partial Public Class InvoiceForm2
                     .Parameters.AddWithValue("@ClientGSTIN", clientGstin)
                 End If
 
-                .Parameters.AddWithValue("@ClientName", invoice.CustomerPhone)
+                .Parameters.AddWithValue("@ClientName", invoice.CustomerName)
                 .Parameters.AddWithValue("@ClientState", clientState)
-                .Parameters.AddWithValue("@MobileNo", invoice.CustomerName)
+                .Parameters.AddWithValue("@MobileNo", invoice.MobileNo)
 
                 .Parameters.AddWithValue("@Address", address)
                 If soldBy <> String.Empty Then
@@ -908,7 +904,7 @@ Partial Public Class InvoiceForm2
 
         'Update Points Earned
         '====================
-        invoice.PointsBalance = 0
+        invoice.PointsEarned = 0
 
         ' Loyalty rows are only touched when the program is enabled. If it is later switched off,
         ' editing an invoice leaves its old points rows in place.
@@ -955,9 +951,9 @@ Partial Public Class InvoiceForm2
             ' accountId is only set for client sales, so guests never earn points.
             If accountId <> String.Empty Then
                 ' Points are calculated on the final total, not on the subtotal.
-                invoice.PointsBalance = CDec(CalculatePointsEarned(_basePrice)) 'Points Earned
+                invoice.PointsEarned = CDec(CalculatePointsEarned(_basePrice)) 'Points Earned
 
-                If invoice.PointsBalance > 0 Then
+                If invoice.PointsEarned > 0 Then
                     query = String.Empty
                     query += "INSERT INTO PointsEarned (TranDate, InvoiceNo, DocTranId, TranType, ClientID, InvoiceAmt, PointsEarned, ExpiringOn) "
                     query += "VALUES (@TranDate, @InvoiceNo, @DocTranId, @TranType, @ClientID, @InvoiceAmt, @PointsEarned, @ExpiringOn)"
@@ -972,10 +968,10 @@ Partial Public Class InvoiceForm2
                             .Parameters.AddWithValue("@DocTranId", invoiceTranId)
                             .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                             .Parameters.AddWithValue("@TranType", "SALE")
-                            .Parameters.AddWithValue("@InvoiceNo", invoice.CustomerAddress)
+                            .Parameters.AddWithValue("@InvoiceNo", invoice.DocumentNo)
                             .Parameters.AddWithValue("@ClientId", accountId)
                             .Parameters.AddWithValue("@InvoiceAmt", _basePrice)
-                            .Parameters.AddWithValue("@PointsEarned", invoice.PointsBalance)
+                            .Parameters.AddWithValue("@PointsEarned", invoice.PointsEarned)
 
                             ' The expiry date is the invoice date plus Val(_expenseName) days. For
                             ' example, a 15 March invoice with "365" expires on 14 March of the
@@ -1155,7 +1151,7 @@ Partial Public Class InvoiceForm2
             ' cannot change.
             If accountId <> String.Empty AndAlso Val(RedeemPointsBox.Text) > 0 Then
                 adjustmentId = String.Empty
-                Dim redemptionRemarks As String = "Point Redemption For Invoice No. " & invoice.CustomerAddress
+                Dim redemptionRemarks As String = "Point Redemption For Invoice No. " & invoice.DocumentNo
 
                 'Add Credit Note for redeemed points
                 '===================================
@@ -1267,7 +1263,7 @@ Partial Public Class InvoiceForm2
 
                         .Parameters.AddWithValue("@InvTranId", invoiceTranId)
                         .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
-                        .Parameters.AddWithValue("@InvoiceNo", invoice.CustomerAddress)
+                        .Parameters.AddWithValue("@InvoiceNo", invoice.DocumentNo)
                         .Parameters.AddWithValue("@ClientId", accountId)
                         .Parameters.AddWithValue("@InvoiceAmt", _basePrice)
                         .Parameters.AddWithValue("@PointsUsed", Val(RedeemPointsBox.Text))
@@ -1599,7 +1595,7 @@ Partial Public Class InvoiceForm2
                     .CommandText = query
 
                     .Parameters.AddWithValue("@InvTranId", invoiceTranId)
-                    .Parameters.AddWithValue("@InvoiceNo", invoice.CustomerAddress)
+                    .Parameters.AddWithValue("@InvoiceNo", invoice.DocumentNo)
                     .Parameters.AddWithValue("@ItemSerialNo", itemSerialNo)
                     .Parameters.AddWithValue("@ItemId", itemId)
                     .Parameters.AddWithValue("@ItemName", itemName)
@@ -1748,7 +1744,7 @@ Partial Public Class InvoiceForm2
 
                 With cmd
                     .Parameters.AddWithValue("@InvoiceTranId", invoiceTranId)
-                    .Parameters.AddWithValue("@InvoiceNo", invoice.CustomerAddress)
+                    .Parameters.AddWithValue("@InvoiceNo", invoice.DocumentNo)
                     .Parameters.AddWithValue("@TotalName", row.Item("Text").ToString)
                     .Parameters.AddWithValue("@TotalAmount", row.Item("Amount").ToString)
                 End With
@@ -1814,7 +1810,7 @@ Partial Public Class InvoiceForm2
 
         'Save data into stock register
         '=============================
-        description = String.Format("{0} Sale (Invoice No.: {1})", invoiceType, invoice.CustomerAddress)
+        description = String.Format("{0} Sale (Invoice No.: {1})", invoiceType, invoice.DocumentNo)
         query = String.Empty
         query += "INSERT INTO ItemRegister (Type, TranId, TranType, TranDate, ItemId, Description, DrQty,"
         query += " StockTrackerId, CreatedBy, CreatedOn) "
@@ -1922,7 +1918,7 @@ Partial Public Class InvoiceForm2
 
                     With cmd
                         .Parameters.AddWithValue("@AccountType", "CLIENT")
-                        .Parameters.AddWithValue("@AccountId", invoice.CustomerCode)
+                        .Parameters.AddWithValue("@AccountId", invoice.ClientId)
                         .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                         .Parameters.AddWithValue("@Description", description)
                         .Parameters.AddWithValue("@DrAmt", _basePrice)
@@ -2000,7 +1996,7 @@ Partial Public Class InvoiceForm2
 
                 With cmd
                     .Parameters.AddWithValue("@AccountType", "CLIENT")
-                    .Parameters.AddWithValue("@AccountId", invoice.CustomerCode)
+                    .Parameters.AddWithValue("@AccountId", invoice.ClientId)
                     .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                     .Parameters.AddWithValue("@Description", description)
                     .Parameters.AddWithValue("@DrAmt", _basePrice)
@@ -2178,8 +2174,8 @@ Partial Public Class InvoiceForm2
                                 .Parameters.AddWithValue("@EmpId", soldBy)
                                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                                 .Parameters.AddWithValue("@InvTranId", invoiceTranId.ToString)
-                                .Parameters.AddWithValue("@InvoiceNo", invoice.CustomerAddress)
-                                .Parameters.AddWithValue("@Description", String.Format("{0} Sale (Invoice No.: {1})", invoiceType, invoice.CustomerAddress))
+                                .Parameters.AddWithValue("@InvoiceNo", invoice.DocumentNo)
+                                .Parameters.AddWithValue("@Description", String.Format("{0} Sale (Invoice No.: {1})", invoiceType, invoice.DocumentNo))
                                 .Parameters.AddWithValue("@Amount", CurrentTotal)
                                 .Parameters.AddWithValue("@CommissionEarned", commission)
                                 .Parameters.AddWithValue("@FinalAmt", _basePrice)
@@ -2314,8 +2310,8 @@ Partial Public Class InvoiceForm2
                             .Parameters.AddWithValue("@EmpId", soldBy)
                             .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                             .Parameters.AddWithValue("@InvTranId", invoiceTranId.ToString)
-                            .Parameters.AddWithValue("@InvoiceNo", invoice.CustomerAddress)
-                            .Parameters.AddWithValue("@Description", String.Format("{0} Sale (Invoice No.: {1})", invoiceType, invoice.CustomerAddress))
+                            .Parameters.AddWithValue("@InvoiceNo", invoice.DocumentNo)
+                            .Parameters.AddWithValue("@Description", String.Format("{0} Sale (Invoice No.: {1})", invoiceType, invoice.DocumentNo))
                             .Parameters.AddWithValue("@Amount", CurrentTotal)
                             .Parameters.AddWithValue("@CommissionEarned", commission)
                             .Parameters.AddWithValue("@FinalAmt", _basePrice)
@@ -2353,7 +2349,7 @@ Partial Public Class InvoiceForm2
         Dim paymentMode As String = String.Empty
         Dim paymentRef As String = Trim(TransactionIdTextBox.Text)
         Dim paidAmount As String = Trim(InvoiceAmountPaidTextBox.Text) 'cash amt recvd
-        Dim paymentRemarks As String = "Sale Invoice (Invoice No. " & invoice.CustomerAddress & ")"
+        Dim paymentRemarks As String = "Sale Invoice (Invoice No. " & invoice.DocumentNo & ")"
         Dim paymentId As Long
 
         ' PaymentModeComboBox must have a selection: an unset item reaches Case Else and ToString
@@ -2644,17 +2640,17 @@ Partial Public Class InvoiceForm2
                     .CommandText = query
 
                     .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = PayDatePicker.Value.Date
-                    .Parameters.AddWithValue("@FullName", invoice.CustomerPhone)
-                    .Parameters.AddWithValue("@MobileNo", invoice.CustomerName)
+                    .Parameters.AddWithValue("@FullName", invoice.CustomerName)
+                    .Parameters.AddWithValue("@MobileNo", invoice.MobileNo)
 
                     ' Guest payments are stored with AccountType "SALE" and no account id, and
                     ' they get no ledger entry.
-                    If invoice.CustomerCode = String.Empty Then
+                    If invoice.ClientId = String.Empty Then
                         .Parameters.AddWithValue("@AccountType", "SALE")
                         .Parameters.AddWithValue("@AccountId", DBNull.Value)
                     Else
                         .Parameters.AddWithValue("@AccountType", "CLIENT")
-                        .Parameters.AddWithValue("@AccountId", invoice.CustomerCode)
+                        .Parameters.AddWithValue("@AccountId", invoice.ClientId)
                     End If
 
                     .Parameters.AddWithValue("@ReceiptNo", receiptNo)
@@ -2698,7 +2694,7 @@ Partial Public Class InvoiceForm2
 
             'Enter Payment Entry in Account Register
             '=======================================
-            If invoice.CustomerCode <> String.Empty Then
+            If invoice.ClientId <> String.Empty Then
                 query = String.Empty
                 query += "INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId, CreatedBy, CreatedOn) "
                 query += "VALUES (@AccountType, @AccountId, @TranDate, @Description, @CrAmt, @TranType, @TranId, @CreatedBy, @CreatedOn)"
@@ -2711,7 +2707,7 @@ Partial Public Class InvoiceForm2
 
                     With cmd
                         .Parameters.AddWithValue("@AccountType", "CLIENT")
-                        .Parameters.AddWithValue("@AccountId", invoice.CustomerCode)
+                        .Parameters.AddWithValue("@AccountId", invoice.ClientId)
                         .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = PayDatePicker.Value.Date
                         .Parameters.AddWithValue("@Description", paymentDescription)
                         .Parameters.AddWithValue("@CrAmt", paidAmount)
@@ -2750,7 +2746,7 @@ Partial Public Class InvoiceForm2
         Dim secondPaymentMode As String = String.Empty
         Dim secondPaymentRef As String = Trim(SecondTranIdBox.Text)
         Dim secondPaidAmount As String = Trim(SecondAmountPaidBox.Text)
-        Dim secondPaymentRemarks As String = "Sale Invoice (Invoice No. " & invoice.CustomerAddress & ")"
+        Dim secondPaymentRemarks As String = "Sale Invoice (Invoice No. " & invoice.DocumentNo & ")"
 
         Select Case SecondPaymentModeBox.SelectedItem
             Case "Cash"
@@ -2914,15 +2910,15 @@ Partial Public Class InvoiceForm2
                     .CommandText = query
 
                     .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = SecondPayDatePicker.Value.Date
-                    .Parameters.AddWithValue("@FullName", invoice.CustomerPhone)
-                    .Parameters.AddWithValue("@MobileNo", invoice.CustomerName)
+                    .Parameters.AddWithValue("@FullName", invoice.CustomerName)
+                    .Parameters.AddWithValue("@MobileNo", invoice.MobileNo)
 
-                    If invoice.CustomerCode = String.Empty Then
+                    If invoice.ClientId = String.Empty Then
                         .Parameters.AddWithValue("@AccountType", "SALE")
                         .Parameters.AddWithValue("@AccountId", DBNull.Value)
                     Else
                         .Parameters.AddWithValue("@AccountType", "CLIENT")
-                        .Parameters.AddWithValue("@AccountId", invoice.CustomerCode)
+                        .Parameters.AddWithValue("@AccountId", invoice.ClientId)
                     End If
 
                     .Parameters.AddWithValue("@ReceiptNo", secondReceiptNo)
@@ -2960,7 +2956,7 @@ Partial Public Class InvoiceForm2
                 End Try
             End Using
 
-            If invoice.CustomerCode <> String.Empty Then
+            If invoice.ClientId <> String.Empty Then
                 query = String.Empty
                 query += "INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId, CreatedBy, CreatedOn) "
                 query += "VALUES (@AccountType, @AccountId, @TranDate, @Description, @CrAmt, @TranType, @TranId, @CreatedBy, @CreatedOn)"
@@ -2973,7 +2969,7 @@ Partial Public Class InvoiceForm2
 
                     With cmd
                         .Parameters.AddWithValue("@AccountType", "CLIENT")
-                        .Parameters.AddWithValue("@AccountId", invoice.CustomerCode)
+                        .Parameters.AddWithValue("@AccountId", invoice.ClientId)
                         .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = SecondPayDatePicker.Value.Date
                         .Parameters.AddWithValue("@Description", secondPaymentDescription)
                         .Parameters.AddWithValue("@CrAmt", secondPaidAmount)
@@ -3154,7 +3150,7 @@ Partial Public Class InvoiceForm2
         _debitNotesTotal = 0
 
         If _alternateRedeemRate = String.Empty Then
-            _invoiceNumber = invoice.CustomerAddress
+            _invoiceNumber = invoice.DocumentNo
             _isEditMode = True
 
             ' Text alerts go only to new invoices with a mobile number that Val reads as
@@ -3162,57 +3158,57 @@ Partial Public Class InvoiceForm2
             ' keeps running until they finish.
             If Trim(MobileTextBox.Text) <> "" And Val(Trim(MobileTextBox.Text)) >= 6000000000 Then
                 If Defaults.VendorCode = "HITECH" And My.Forms.SessionState.SmsEnabled = True Then
-                    Dim notifyState As New InvoiceNotifyState(Nothing)
+                    Dim notifyState As New DocumentSmsJob("Invoice Generated")
                     With notifyState
                         .Customer = invoice
-                        .RecipientName = "Rs " & AppUtilities.FormatAmount(_basePrice) & "/-"
+                        .AmountText = "Rs " & AppUtilities.FormatAmount(_basePrice) & "/-"
                     End With
 
                     If ClientRadioButton.Checked = True Then
-                        Dim thd As ThreadStart = New ThreadStart(AddressOf notifyState.SendInvoiceWithClient)
+                        Dim thd As ThreadStart = New ThreadStart(AddressOf notifyState.SendWithClient)
                         Dim th As Thread = New Thread(thd)
                         th.Start()
                     Else
                         ' Guest sales named "Cash" or "CASH" are addressed as "Sir/Madam" in the
                         ' message.
-                        If notifyState.Customer.CustomerPhone = "Cash" OrElse notifyState.Customer.CustomerPhone = "CASH" Then notifyState.Customer.CustomerPhone = "Sir/Madam"
-                        Dim thd1 As ThreadStart = New ThreadStart(AddressOf notifyState.SendInvoiceWithoutClient)
+                        If notifyState.Customer.CustomerName = "Cash" OrElse notifyState.Customer.CustomerName = "CASH" Then notifyState.Customer.CustomerName = "Sir/Madam"
+                        Dim thd1 As ThreadStart = New ThreadStart(AddressOf notifyState.SendWithoutClient)
                         Dim th1 As Thread = New Thread(thd1)
                         th1.Start()
                     End If
 
                     'ONLY FOR CUSTOMER SALE
                     '======================
-                    If My.Forms.SessionState.LoyaltyEnabled AndAlso ClientRadioButton.Checked AndAlso notifyState.Customer.CustomerCode <> String.Empty Then
+                    If My.Forms.SessionState.LoyaltyEnabled AndAlso ClientRadioButton.Checked AndAlso notifyState.Customer.ClientId <> String.Empty Then
                         'Send SMS for Points Earned
                         '==========================
-                        If notifyState.Customer.PointsBalance > 0 Then
-                            Dim rewardState As New RewardNotifyState(Nothing)
+                        If notifyState.Customer.PointsEarned > 0 Then
+                            Dim rewardState As New RewardPointsSmsJob()
                             With rewardState
-                                .Invoice = notifyState
-                                .PointsEarned = GetAvailablePoints(.Invoice.Customer.CustomerCode)
+                                .Customer = notifyState.Customer
+                                .PointBalance = GetAvailablePoints(.Customer.ClientId)
                             End With
 
-                            Dim thd As ThreadStart = New ThreadStart(AddressOf rewardState.SendRewardPoints)
+                            Dim thd As ThreadStart = New ThreadStart(AddressOf rewardState.SendPointsEarned)
                             Dim th As Thread = New Thread(thd)
                             th.Start()
                         End If
                     End If
                 ElseIf My.Forms.SessionState.SmsEnabled = True AndAlso DashboardForm.IsLicensed = True Then
                     If BillingData.IsSmsAutoSend("Invoice Generated") = True Then
-                        Dim alertState As New InvoiceAlertState(Nothing)
+                        Dim alertState As New DocumentSmsJob("Invoice Generated")
                         With alertState
                             .Customer = invoice
-                            .Email = "Rs " & AppUtilities.FormatAmount(_basePrice) & "/-"
+                            .AmountText = "Rs " & AppUtilities.FormatAmount(_basePrice) & "/-"
                         End With
 
                         If ClientRadioButton.Checked = True Then
-                            Dim thd As ThreadStart = New ThreadStart(AddressOf alertState.SendInvoiceWithClient)
+                            Dim thd As ThreadStart = New ThreadStart(AddressOf alertState.SendWithClient)
                             Dim th As Thread = New Thread(thd)
                             th.Start()
                         Else
-                            If alertState.Customer.CustomerPhone = "Cash" OrElse alertState.Customer.CustomerPhone = "CASH" Then alertState.Customer.CustomerPhone = "Sir/Madam"
-                            Dim thd1 As ThreadStart = New ThreadStart(AddressOf alertState.SendInvoiceWithoutClient)
+                            If alertState.Customer.CustomerName = "Cash" OrElse alertState.Customer.CustomerName = "CASH" Then alertState.Customer.CustomerName = "Sir/Madam"
+                            Dim thd1 As ThreadStart = New ThreadStart(AddressOf alertState.SendWithoutClient)
                             Dim th1 As Thread = New Thread(thd1)
                             th1.Start()
                         End If
@@ -3220,18 +3216,18 @@ Partial Public Class InvoiceForm2
 
                     'ONLY FOR CUSTOMER SALE
                     '======================
-                    If My.Forms.SessionState.LoyaltyEnabled AndAlso ClientRadioButton.Checked AndAlso invoice.CustomerCode <> String.Empty Then
+                    If My.Forms.SessionState.LoyaltyEnabled AndAlso ClientRadioButton.Checked AndAlso invoice.ClientId <> String.Empty Then
                         'Send SMS for Points Earned
                         '==========================
-                        If invoice.PointsBalance > 0 Then
+                        If invoice.PointsEarned > 0 Then
 
-                            Dim rewardAlert As New RewardAlertState(Nothing)
+                            Dim rewardAlert As New RewardPointsSmsJob()
                             With rewardAlert
                                 .Customer = invoice
-                                .RewardPointsEarned = GetAvailablePoints(.Customer.CustomerCode)
+                                .PointBalance = GetAvailablePoints(.Customer.ClientId)
                             End With
 
-                            Dim thd As ThreadStart = New ThreadStart(AddressOf rewardAlert.SendRewardPoints)
+                            Dim thd As ThreadStart = New ThreadStart(AddressOf rewardAlert.SendPointsEarned)
                             Dim th As Thread = New Thread(thd)
                             th.Start()
                         End If
@@ -3239,12 +3235,12 @@ Partial Public Class InvoiceForm2
                 End If
             End If
 
-            DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' saved successfully", invoice.CustomerAddress), "User", "Invoice Save")
+            DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' saved successfully", invoice.DocumentNo), "User", "Invoice Save")
         Else
-            _invoiceNumber = invoice.CustomerAddress
+            _invoiceNumber = invoice.DocumentNo
             _isFiltered = True
 
-            DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' updated successfully", invoice.CustomerAddress), "User", "Invoice Save")
+            DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' updated successfully", invoice.DocumentNo), "User", "Invoice Save")
         End If
 
         My.Forms.SessionState.RefreshInvoiceSummary()
@@ -3252,7 +3248,7 @@ Partial Public Class InvoiceForm2
         ' Me.Owner is dereferenced here without a check, so the form must have an owner when a
         ' save reaches this point.
         If Me.Owner.Name = "frmclientdashboard" Then
-            My.Forms.CustomerAccountForm.RefreshBalance(invoice.CustomerCode)
+            My.Forms.CustomerAccountForm.RefreshBalance(invoice.ClientId)
         End If
 
         ' "Save" never prints. With _isAutoBackupEnabled on, a new invoice resets the form for the
@@ -3278,9 +3274,9 @@ Partial Public Class InvoiceForm2
                 Me.Cursor = Cursors.WaitCursor
 
                 If ClientRadioButton.Checked = True Then
-                    PrintInvoice(Defaults.InvoiceTemplate, invoiceType, "CLIENT", invoice.CustomerCode)
+                    PrintInvoice(Defaults.InvoiceTemplate, invoiceType, "CLIENT", invoice.ClientId)
                 Else
-                    PrintInvoice(Defaults.InvoiceTemplate, invoiceType, "COUNTER", invoice.CustomerCode)
+                    PrintInvoice(Defaults.InvoiceTemplate, invoiceType, "COUNTER", invoice.ClientId)
                 End If
 
                 Me.Cursor = Cursors.Default

@@ -253,7 +253,7 @@ Partial Public Class InvoiceForm2
 
         Dim balance As Decimal = BillingData.GetAccountBalance(accountId, "CLIENT")
         '9.2.4
-        Dim creditLimitText As String = AppUtilities.GetClientCreditLimit(accountId)
+        Dim creditLimitText As String = BillingData.GetClientCreditLimit(accountId)
         Dim availableCredit As Decimal = Val(creditLimitText)
 
         '5.7

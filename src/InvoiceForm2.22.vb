@@ -75,7 +75,7 @@ Partial Public Class InvoiceForm2
                 StateComboBox.Text = reader("ClientState").ToString
                 ' Auto refresh is on only when the client's state equals the local tax state. When
                 ' ClientState is null, the flag keeps its current value.
-                If Defaults.LocalTaxState = StateComboBox.Text Then
+                If Defaults.SmtpHost = StateComboBox.Text Then
                     _autoRefresh = True
                 Else
                     _autoRefresh = False
@@ -407,7 +407,7 @@ Partial Public Class InvoiceForm2
             End If
 
             'expiry date
-            If Defaults.ExpiryEnabled = True Then
+            If Defaults.ShowUnitColumn = True Then
                 If Not expiryDate = String.Empty Then
                     If AppUtilities.IsPrintExpiryEnabled(itemId) = True Then
                         If serialShown = True Then
@@ -688,7 +688,7 @@ Partial Public Class InvoiceForm2
 
         SessionState.DocumentType = Trim(ItemTextBox.Text)
         SessionState.DocumentNumber = "Invoice"
-        Dim clientView As New ClientViewForm
+        Dim clientView As New SalePriceForm
         clientView.ShowDialog(Me)
         ' After the client view closes, focus returns to the due date.
         Me.DueDatePicker.Focus()

@@ -11,8 +11,8 @@ Partial Public Class OnlineStoreForm
     ''' above the connection that uses it; both run before InitializeComponent.
     ''' </summary>
     Dim _connection As New SqlCeConnection(_connectionString)
-    Dim _apiUrl As String = Defaults.CurrencySymbol2
-    Friend CreatedByUser As String = Defaults.CurrentUserId
+    Dim _apiUrl As String = Defaults.CurrencySymbol
+    Friend CreatedByUser As String = Defaults.CompanyName
     Friend StoreId As String = String.Empty
     Dim _storeUrl As String = String.Empty
     Dim _businessName As String = String.Empty

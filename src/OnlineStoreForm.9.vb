@@ -46,7 +46,7 @@ Partial Public Class OnlineStoreForm
                     ' Sync = True marks the row as still to be sent to the online store.
                     ' SyncPendingLabel reflects this.
                     .Parameters.AddWithValue("@Sync", True)
-                    .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                    .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now()
                 End With
 
@@ -145,7 +145,7 @@ Partial Public Class OnlineStoreForm
                     .Parameters.AddWithValue("@Id", ID)
                     .Parameters.AddWithValue("@OutofStock", True)
                     .Parameters.AddWithValue("@Sync", True)
-                    .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                    .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now()
                 End With
 
@@ -596,7 +596,7 @@ Partial Public Class OnlineStoreForm
                     Else
                         .Parameters.AddWithValue("@SalePrice", salePrice)
                     End If
-                    .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                    .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now()
                 End With
                 Try

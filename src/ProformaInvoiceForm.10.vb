@@ -15,7 +15,7 @@ Partial Public Class ProformaInvoiceForm
     ''' </summary>
     Private Sub SaveInvoice(mode As String)
 
-        Dim details As New ClientDetails(Nothing)
+        Dim details As New DocumentCustomer()
         ' A CLOSED invoice is left unchanged, and the method returns without a message.
         If Not _invoiceStatus = "CLOSED" Then
             ' The Lite check applies only to new documents, so existing ones can still be edited.
@@ -157,12 +157,9 @@ Partial Public Class ProformaInvoiceForm
                     ' throw here.
                     Dim invoiceType As String = TypeComboBox.SelectedItem.ToString
                     Dim nextSequence As String = String.Empty
-                    ' From here on, details carries the document's values under its own field
-                    ' names. ClientEmail holds the document number, ClientName the mobile text,
-                    ' CustomerName the name shown on the document and ClientPhone the client id.
-                    ' The same object is handed to the notification after the commit.
-                    details.ClientEmail = String.Empty : details.CustomerName = String.Empty : details.ClientPhone = String.Empty
-                    details.ClientName = Trim(MobileTextBox.Text)
+                    ' The same details object is handed to the notification after the commit.
+                    details.DocumentNo = String.Empty : details.CustomerName = String.Empty : details.ClientId = String.Empty
+                    details.MobileNo = Trim(MobileTextBox.Text)
                     Dim address As String = Trim(AddressTextBox.Text)
                     Dim state As String = Trim(StateComboBox.Text)
                     Dim gstin As String = Trim(ClientGstinTextBox.Text).ToUpper
@@ -189,14 +186,14 @@ Partial Public Class ProformaInvoiceForm
                     ' the check below stops the save.
                     If ClientRadioButton.Checked Then
                         details.CustomerName = Trim(ClientComboBox.Text)
-                        details.ClientPhone = CStr(GetClientId(details.CustomerName, details.ClientName))
+                        details.ClientId = CStr(GetClientId(details.CustomerName, details.MobileNo))
                         accountType = "CLIENT"
-                        accountId = details.ClientPhone
-                        ClientRegisterStore.UpdateClientDetails(details.ClientPhone, address, String.Empty, gstin)
+                        accountId = details.ClientId
+                        ClientRegisterStore.UpdateClientDetails(details.ClientId, address, String.Empty, gstin)
                         ' A True result from IsPartyAvailable stops the save with the "needs to be
                         ' enabled" message. Nothing has been written inside the transaction yet,
                         ' because it is not opened until further down.
-                        If DatabaseChecks.IsPartyAvailable(details.ClientPhone, "CLIENT") Then
+                        If DatabaseChecks.IsPartyAvailable(details.ClientId, "CLIENT") Then
                             MessageBox.Show("Oops!! Customer account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Exit Sub
                         End If
@@ -270,7 +267,7 @@ Partial Public Class ProformaInvoiceForm
                                         ' current counter and the format. IncrementCounter gives
                                         ' the value written back to PerformaInvSeq below.
                                         If Not (reader("PerformaInvSeq") Is DBNull.Value) Or Not (reader("PerformaInvIDFormat") Is DBNull.Value) Then
-                                            details.ClientEmail = TemplateFormatter.ExpandTemplate(CStr(reader("PerformaInvSeq")), CStr(reader("PerformaInvIDFormat")), resetMonthly, resetDate)
+                                            details.DocumentNo = TemplateFormatter.ExpandTemplate(CStr(reader("PerformaInvSeq")), CStr(reader("PerformaInvIDFormat")), resetMonthly, resetDate)
                                             nextSequence = TemplateFormatter.IncrementCounter(CStr(reader("PerformaInvSeq")), resetMonthly, resetDate)
                                         Else
                                             reader.Close()
@@ -343,7 +340,7 @@ Partial Public Class ProformaInvoiceForm
                         End Using
                     Else
                         ' An edit keeps its existing document number.
-                        details.ClientEmail = _invoiceNo
+                        details.DocumentNo = _invoiceNo
                     End If
                     strQuery = String.Empty
                     If _invoiceId = String.Empty Then
@@ -363,10 +360,10 @@ Partial Public Class ProformaInvoiceForm
                             .CommandType = CommandType.Text
                             .CommandText = strQuery
                             .Parameters.AddWithValue("@InvoiceType", invoiceType)
-                            .Parameters.AddWithValue("@PerformaInvNo", details.ClientEmail)
+                            .Parameters.AddWithValue("@PerformaInvNo", details.DocumentNo)
                             .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DocumentDatePicker.Value.Date
                             .Parameters.Add("@ValidTill", SqlDbType.DateTime).Value = ValidTillPicker.Value.Date
-                            .Parameters.AddWithValue("@MobileNo", details.ClientName)
+                            .Parameters.AddWithValue("@MobileNo", details.MobileNo)
                             .Parameters.AddWithValue("@ClientName", details.CustomerName)
                             .Parameters.AddWithValue("@State", state)
                             .Parameters.AddWithValue("@Address", address)
@@ -463,7 +460,7 @@ Partial Public Class ProformaInvoiceForm
                                 .Parameters.AddWithValue("@ShippingTaxRate", DBNull.Value)
                             End If
                             .Parameters.AddWithValue("@DocTaxMethod", _docTaxMethod.ToString)
-                            .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                            .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                             .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                             .Parameters.AddWithValue("@Id", _invoiceId)
                             .Parameters.AddWithValue("@ShowStatus", True)
@@ -535,10 +532,10 @@ Partial Public Class ProformaInvoiceForm
                             .CommandType = CommandType.Text
                             .CommandText = strQuery
 
-                            .Parameters.AddWithValue("@DocumentNo", details.ClientEmail)
+                            .Parameters.AddWithValue("@DocumentNo", details.DocumentNo)
                             .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DocumentDatePicker.Value.Date
                             .Parameters.AddWithValue("@ClientName", details.CustomerName)
-                            .Parameters.AddWithValue("@MobileNo", details.ClientName)
+                            .Parameters.AddWithValue("@MobileNo", details.MobileNo)
                             .Parameters.AddWithValue("@Address", address)
                             .Parameters.AddWithValue("@GSTIN", gstin)
                             .Parameters.AddWithValue("@State", state)
@@ -565,7 +562,7 @@ Partial Public Class ProformaInvoiceForm
                             Else
                                 .Parameters.AddWithValue("@DocLine2Val", docReferenceNo)
                             End If
-                            .Parameters.AddWithValue("@UserId", Defaults.CurrentUserId)
+                            .Parameters.AddWithValue("@UserId", Defaults.CompanyName)
                             .Parameters.AddWithValue("@AmtWords", amountInWords)
                             .Parameters.AddWithValue("@DeliveryTerms", deliveryTerms)
                             .Parameters.AddWithValue("@DocumentName", "PROFORMA INVOICE")
@@ -719,7 +716,7 @@ Partial Public Class ProformaInvoiceForm
                                 .CommandText = strQuery
 
                                 .Parameters.AddWithValue("@PInvTranId", tranId)
-                                .Parameters.AddWithValue("@PerformaInvNo", details.ClientEmail)
+                                .Parameters.AddWithValue("@PerformaInvNo", details.DocumentNo)
                                 .Parameters.AddWithValue("@ItemSerialNo", serialNo)
                                 .Parameters.AddWithValue("@ItemId", itemId)
                                 .Parameters.AddWithValue("@ItemName", itemName)
@@ -742,7 +739,7 @@ Partial Public Class ProformaInvoiceForm
                                 .Parameters.AddWithValue("@IGSTRate", igstRate)
                                 .Parameters.AddWithValue("@CessRate", cessRate)
                                 .Parameters.AddWithValue("@Description", description)
-                                .Parameters.AddWithValue("@CreatedBy", Defaults.CurrentUserId)
+                                .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                                 Try
                                     .ExecuteNonQuery()
@@ -878,7 +875,7 @@ Partial Public Class ProformaInvoiceForm
                                 .CommandType = CommandType.Text
                                 .CommandText = strQuery
                                 .Parameters.AddWithValue("@PerInvTranId", tranId)
-                                .Parameters.AddWithValue("@PerformaInvNo", details.ClientEmail)
+                                .Parameters.AddWithValue("@PerformaInvNo", details.DocumentNo)
                                 .Parameters.AddWithValue("@TotalName", row("Text").ToString)
                                 .Parameters.AddWithValue("@TotalAmount", row("Amount").ToString)
                                 Try
@@ -929,7 +926,7 @@ Partial Public Class ProformaInvoiceForm
                     Next
                     ' The client record is written again inside the transaction. A rollback undoes
                     ' this address, state and GSTIN update, but not the earlier one.
-                    If ClientRadioButton.Checked And Not details.ClientPhone = String.Empty Then
+                    If ClientRadioButton.Checked And Not details.ClientId = String.Empty Then
                         strQuery = String.Empty
                         strQuery = strQuery & "UPDATE ClientRegister SET Address = @Address, State = @State, GSTIN = @GSTIN WHERE ClientId = @ClientId"
                         Using cmd As New SqlCeCommand()
@@ -941,7 +938,7 @@ Partial Public Class ProformaInvoiceForm
                                 .Parameters.AddWithValue("@Address", address)
                                 .Parameters.AddWithValue("@State", state)
                                 .Parameters.AddWithValue("@GSTIN", gstin)
-                                .Parameters.AddWithValue("@ClientId", details.ClientPhone)
+                                .Parameters.AddWithValue("@ClientId", details.ClientId)
                                 Try
                                     .ExecuteNonQuery()
                                 Catch ex As Exception
@@ -969,51 +966,51 @@ Partial Public Class ProformaInvoiceForm
                     ' Text messages are considered only for new documents. They use the same
                     ' mobile threshold as the format check above.
                     If _invoiceId = String.Empty Then
-                        _savedInvoiceNo = details.ClientEmail
+                        _savedInvoiceNo = details.DocumentNo
                         _isSaved = True
                         If Not Trim(MobileTextBox.Text) = "" And Val(Trim(MobileTextBox.Text)) >= 6000000000 Then
                             ' The first branch needs the default channel to match and SMS to be
                             ' on. The agent branch also needs a license and auto-send enabled for
                             ' "Proforma Invoice Generated".
-                            If Defaults.DefaultChannel = "WELTAZO" And AppContext.AppContext.SessionState.SmsEnabled Then
-                                Dim notice As New ClientNotification(Nothing)
-                                notice.Client = details
-                                ' Recipient carries the amount text: "Rs ", the total formatted by
-                                ' FormatAmount2, then "/-".
-                                notice.Recipient = "Rs " & AppUtilities.FormatAmount2(_grandTotal) & "/-"
+                            If Defaults.VendorCode = "WELTAZO" And AppContext.AppContext.SessionState.SmsEnabled Then
+                                Dim notice As New DocumentSmsJob("Proforma Invoice Generated")
+                                notice.Customer = details
+                                ' AmountText carries the amount: "Rs ", the total formatted by
+                                ' FormatAmount, then "/-".
+                                notice.AmountText = "Rs " & AppUtilities.FormatAmount(_grandTotal) & "/-"
                                 If ClientRadioButton.Checked Then
                                     ' Sending runs on its own thread and is not waited on. The
                                     ' save is already committed, and a sending failure cannot undo
                                     ' it. A new Thread is a foreground thread by default, so the
                                     ' process stays alive until sending ends.
-                                    Dim sendThread As Threading.Thread = New Threading.Thread(AddressOf notice.SendWithClientTag)
+                                    Dim sendThread As Threading.Thread = New Threading.Thread(AddressOf notice.SendWithClient)
                                     sendThread.Start()
                                 Else
                                     ' A guest named "Cash" or "CASH" is addressed as "Sir/Madam"
                                     ' in the message.
-                                    If notice.Client.CustomerName = "Cash" OrElse notice.Client.CustomerName = "CASH" Then notice.Client.CustomerName = "Sir/Madam"
-                                    Dim sendThread As Threading.Thread = New Threading.Thread(AddressOf notice.SendWithoutClientTag)
+                                    If notice.Customer.CustomerName = "Cash" OrElse notice.Customer.CustomerName = "CASH" Then notice.Customer.CustomerName = "Sir/Madam"
+                                    Dim sendThread As Threading.Thread = New Threading.Thread(AddressOf notice.SendWithoutClient)
                                     sendThread.Start()
                                 End If
                             ElseIf AppContext.AppContext.SessionState.SmsEnabled And DashboardForm.IsLicensed AndAlso BillingData.IsSmsAutoSend("Proforma Invoice Generated") Then
-                                Dim agentNotice As New AgentNotification(Nothing)
-                                agentNotice.Client = details
-                                agentNotice.Recipient = "Rs " & AppUtilities.FormatAmount2(_grandTotal) & "/-"
+                                Dim agentNotice As New DocumentSmsJob("Proforma Invoice Generated")
+                                agentNotice.Customer = details
+                                agentNotice.AmountText = "Rs " & AppUtilities.FormatAmount(_grandTotal) & "/-"
                                 If ClientRadioButton.Checked Then
-                                    Dim agentThread As Threading.Thread = New Threading.Thread(AddressOf agentNotice.SendAgentWithClientTag)
+                                    Dim agentThread As Threading.Thread = New Threading.Thread(AddressOf agentNotice.SendWithClient)
                                     agentThread.Start()
                                 Else
-                                    If agentNotice.Client.CustomerName = "Cash" OrElse agentNotice.Client.CustomerName = "CASH" Then agentNotice.Client.CustomerName = "Sir/Madam"
-                                    Dim agentThread As Threading.Thread = New Threading.Thread(AddressOf agentNotice.SendAgentWithoutClientTag)
+                                    If agentNotice.Customer.CustomerName = "Cash" OrElse agentNotice.Customer.CustomerName = "CASH" Then agentNotice.Customer.CustomerName = "Sir/Madam"
+                                    Dim agentThread As Threading.Thread = New Threading.Thread(AddressOf agentNotice.SendWithoutClient)
                                     agentThread.Start()
                                 End If
                             End If
                         End If
-                        DatabaseLogging.LogMessage(String.Format("Proforma Invoice No.'{0}' saved successfully", details.ClientEmail), "User", "Performa Inv Save")
+                        DatabaseLogging.LogMessage(String.Format("Proforma Invoice No.'{0}' saved successfully", details.DocumentNo), "User", "Performa Inv Save")
                     Else
-                        _savedInvoiceNo = details.ClientEmail
+                        _savedInvoiceNo = details.DocumentNo
                         _isUpdated = True
-                        DatabaseLogging.LogMessage(String.Format("Proforma Invoice No.'{0}' updated successfully", details.ClientEmail), "User", "Performa Inv Save")
+                        DatabaseLogging.LogMessage(String.Format("Proforma Invoice No.'{0}' updated successfully", details.DocumentNo), "User", "Performa Inv Save")
                     End If
                     ' Any mode other than "Save" records the document type and tranId for the
                     ' preview. The preview opens only when the owner is one of the two names below

@@ -215,7 +215,7 @@ Partial Public Class PurchaseEntryForm
             ShowAccountBalance(CStr(reader("Id")))
             If reader("TaxState") IsNot DBNull.Value Then
                 _supplierTaxState = reader("TaxState").ToString
-                If reader("TaxState").ToString = Defaults.LocalTaxState Then
+                If reader("TaxState").ToString = Defaults.SmtpHost Then
                     _isIntraState = True
                 Else
                     _isIntraState = False
@@ -422,7 +422,7 @@ Partial Public Class PurchaseEntryForm
             If reader("TaxState") IsNot DBNull.Value Then
                 _supplierTaxState = reader("TaxState").ToString
                 ' Here intra-state means the supplier's tax state equals the trimmed place of
-                ' supply. LoadSupplierTaxState compares against Defaults.LocalTaxState instead.
+                ' supply. LoadSupplierTaxState compares against Defaults.SmtpHost instead.
                 If reader("TaxState").ToString = Trim(StateComboBox.Text) Then
                     _isIntraState = True
                 Else

@@ -4,7 +4,7 @@ Partial Public Class QuotationForm
     Inherits Form
 
     Private Sub SaveQuotation(ByVal action As String)
-        Dim quoteData As New QuotationData
+        Dim quoteData As New DocumentCustomer
         ' A closed quotation returns silently, before any rights check or message.
         If _quotationStatus = "CLOSED" Then Return
         ' An empty _quotationId marks a new quotation. That choice selects the Add or Update right
@@ -83,10 +83,10 @@ Partial Public Class QuotationForm
             ' save stops with an exception.
             Dim quotationType As String = CmbType.SelectedItem.ToString 'Quotation Type
             Dim nextSeq As String = String.Empty
-            quoteData._customerAddress = String.Empty 'Quotation No
-            quoteData._customerPhone = String.Empty 'Client Name
-            quoteData._customerEmail = String.Empty 'Client Id
-            quoteData._customerName = Trim(TxtMobile.Text) 'Mobile No
+            quoteData.DocumentNo = String.Empty 'Quotation No
+            quoteData.CustomerName = String.Empty 'Client Name
+            quoteData.ClientId = String.Empty 'Client Id
+            quoteData.MobileNo = Trim(TxtMobile.Text) 'Mobile No
             Dim address As String = Trim(TxtAddress.Text) 'Address
             Dim state As String = Trim(CmbState.Text) 'State
             Dim gstin As String = Trim(TxtClientGstin.Text).ToUpper 'Client GSTIN
@@ -107,17 +107,17 @@ Partial Public Class QuotationForm
                 docReferenceNo = String.Empty
             End If
             If RbClient.Checked = True Then
-                quoteData._customerPhone = Trim(CmbClient.Text)
+                quoteData.CustomerName = Trim(CmbClient.Text)
                 ' The client id is looked up by client name and mobile number together.
-                quoteData._customerEmail = CStr(GetClientId(quoteData._customerPhone, quoteData._customerName))
+                quoteData.ClientId = CStr(GetClientId(quoteData.CustomerName, quoteData.MobileNo))
                 accountType = "CLIENT"
-                accountId = quoteData._customerEmail
-                ClientRegisterStore.UpdateClientDetails(quoteData._customerEmail, address, String.Empty, gstin)
+                accountId = quoteData.ClientId
+                ClientRegisterStore.UpdateClientDetails(quoteData.ClientId, address, String.Empty, gstin)
                 ' When IsPartyAvailable returns True for this client, the save stops before any
                 ' transaction is opened.
-                If DatabaseChecks.IsPartyAvailable(quoteData._customerEmail, "CLIENT") = True Then MessageBox.Show("Oops!! Customer account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
+                If DatabaseChecks.IsPartyAvailable(quoteData.ClientId, "CLIENT") = True Then MessageBox.Show("Oops!! Customer account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
             Else
-                quoteData._customerPhone = Trim(TxtClient.Text)
+                quoteData.CustomerName = Trim(TxtClient.Text)
             End If
             Dim tranId As Integer
             Dim amountInWords As String = String.Empty
@@ -162,11 +162,11 @@ Partial Public Class QuotationForm
                             End If
                             If reader("QuotIDResetDate") IsNot DBNull.Value Then resetDate = CDate(reader("QuotIDResetDate"))
                             If reader("QuotationSeq") IsNot DBNull.Value Or reader("QuotationIDFormat") IsNot DBNull.Value Then
-                                ' From here on quoteData._customerAddress holds the quotation
+                                ' From here on quoteData.DocumentNo holds the quotation
                                 ' number. The number is built from the current sequence, then the
                                 ' following sequence is computed from the same reset flag and
                                 ' date, so a monthly reset affects both the same way.
-                                quoteData._customerAddress = TemplateFormatter.ExpandTemplate(CStr(reader("QuotationSeq")), CStr(reader("QuotationIDFormat")), resetMonthly, resetDate)
+                                quoteData.DocumentNo = TemplateFormatter.ExpandTemplate(CStr(reader("QuotationSeq")), CStr(reader("QuotationIDFormat")), resetMonthly, resetDate)
                                 nextSeq = TemplateFormatter.IncrementCounter(CStr(reader("QuotationSeq")), resetMonthly, resetDate)
                             Else
                                 reader.Close()
@@ -235,7 +235,7 @@ Partial Public Class QuotationForm
                 End Using
             Else
                 ' An update keeps the number it was loaded with and never advances the sequence.
-                quoteData._customerAddress = _pendingQuoteNo
+                quoteData.DocumentNo = _pendingQuoteNo
             End If
             sql = String.Empty
             ' The update statement writes the user and time into UpdatedBy and UpdatedOn. It
@@ -249,11 +249,11 @@ Partial Public Class QuotationForm
                     .CommandType = CommandType.Text
                     .CommandText = sql
                     .Parameters.AddWithValue("@QuotationType", quotationType)
-                    .Parameters.AddWithValue("@QuotationNo", quoteData._customerAddress)
+                    .Parameters.AddWithValue("@QuotationNo", quoteData.DocumentNo)
                     .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DtpDate.Value.Date
                     .Parameters.Add("@ValidTill", SqlDbType.DateTime).Value = ValidTillPicker.Value.Date
-                    .Parameters.AddWithValue("@MobileNo", quoteData._customerName)
-                    .Parameters.AddWithValue("@ClientName", quoteData._customerPhone)
+                    .Parameters.AddWithValue("@MobileNo", quoteData.MobileNo)
+                    .Parameters.AddWithValue("@ClientName", quoteData.CustomerName)
                     .Parameters.AddWithValue("@State", state)
                     .Parameters.AddWithValue("@Address", address)
                     ' A "Non GST" quotation stores no GSTIN even if one was typed, although the
@@ -372,10 +372,10 @@ Partial Public Class QuotationForm
                     .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = sql
-                    .Parameters.AddWithValue("@DocumentNo", quoteData._customerAddress)
+                    .Parameters.AddWithValue("@DocumentNo", quoteData.DocumentNo)
                     .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DtpDate.Value.Date
-                    .Parameters.AddWithValue("@ClientName", quoteData._customerPhone)
-                    .Parameters.AddWithValue("@MobileNo", quoteData._customerName)
+                    .Parameters.AddWithValue("@ClientName", quoteData.CustomerName)
+                    .Parameters.AddWithValue("@MobileNo", quoteData.MobileNo)
                     .Parameters.AddWithValue("@Address", address)
                     .Parameters.AddWithValue("@State", state)
                     If gstin = "" Then
@@ -557,7 +557,7 @@ Partial Public Class QuotationForm
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         .Parameters.AddWithValue("@QuotTranId", tranId)
-                        .Parameters.AddWithValue("@QuotationNo", quoteData._customerAddress)
+                        .Parameters.AddWithValue("@QuotationNo", quoteData.DocumentNo)
                         .Parameters.AddWithValue("@ItemSerialNo", itemSerialNo)
                         .Parameters.AddWithValue("@ItemId", itemId)
                         .Parameters.AddWithValue("@ItemName", itemName)
@@ -710,7 +710,7 @@ Partial Public Class QuotationForm
                     SqlceCommand.CommandText = sql
                     With SqlceCommand
                         .Parameters.AddWithValue("@QuotationTranId", tranId)
-                        .Parameters.AddWithValue("@QuotationNo", quoteData._customerAddress)
+                        .Parameters.AddWithValue("@QuotationNo", quoteData.DocumentNo)
                         .Parameters.AddWithValue("@TotalName", dr.Item("Text").ToString)
                         .Parameters.AddWithValue("@TotalAmount", dr.Item("Amount").ToString)
                     End With
@@ -760,7 +760,7 @@ Partial Public Class QuotationForm
 
             ' The client's address, state and GSTIN are written back inside the transaction, so
             ' they commit or roll back with the quotation.
-            If RbClient.Checked = True And quoteData._customerEmail <> String.Empty Then
+            If RbClient.Checked = True And quoteData.ClientId <> String.Empty Then
                 sql = String.Empty
                 sql = sql & "UPDATE ClientRegister SET Address = @Address, State = @State, GSTIN = @GSTIN WHERE ClientId = @ClientId"
                 Using SqlceCommand As New SqlServerCe.SqlCeCommand()
@@ -772,7 +772,7 @@ Partial Public Class QuotationForm
                         .Parameters.AddWithValue("@Address", address)
                         .Parameters.AddWithValue("@State", state)
                         .Parameters.AddWithValue("@GSTIN", gstin)
-                        .Parameters.AddWithValue("@ClientId", quoteData._customerEmail)
+                        .Parameters.AddWithValue("@ClientId", quoteData.ClientId)
                     End With
                     Try
                         SqlceCommand.ExecuteNonQuery()
@@ -796,49 +796,49 @@ Partial Public Class QuotationForm
             If _connection.State = ConnectionState.Open Then _connection.Close()
             RecurringButton.Visible = True
             If _quotationId = String.Empty Then
-                _savedQuoteNo = quoteData._customerAddress
+                _savedQuoteNo = quoteData.DocumentNo
                 _isNewSaved = True
                 ' Text-message notices go only to new quotations and use the same 6000000000
                 ' threshold as the format check above.
                 If Trim(TxtMobile.Text) <> "" And Val(Trim(TxtMobile.Text)) >= 6000000000 Then
                     If Defaults.VendorCode = "HITECH" And AppContext.AppContext.SessionState.SmsEnabled Then
-                        Dim sender As New ClientQuoteSender
-                        sender._details = quoteData
-                        sender._amountText = "Rs " & AppUtilities.FormatAmount(GrandTotal) & "/-"
+                        Dim sender As New DocumentSmsJob("Quotation Generated")
+                        sender.Customer = quoteData
+                        sender.AmountText = "Rs " & AppUtilities.FormatAmount(GrandTotal) & "/-"
                         If RbClient.Checked = True Then
                             ' The notice is sent on its own thread after the commit, so a slow or
                             ' failing send never delays or undoes the save.
-                            Dim smsThread As New Thread(AddressOf sender.SendClientQuote)
+                            Dim smsThread As New Thread(AddressOf sender.SendWithClient)
                             smsThread.Start()
                         Else
                             ' A guest entered as "Cash" or "CASH" is addressed as "Sir/Madam" in
                             ' the message. Other spellings are sent as typed.
-                            If sender._details._customerPhone = "Cash" OrElse sender._details._customerPhone = "CASH" Then sender._details._customerPhone = "Sir/Madam"
-                            Dim smsThread As New Thread(AddressOf sender.SendQuoteWithoutClient)
+                            If sender.Customer.CustomerName = "Cash" OrElse sender.Customer.CustomerName = "CASH" Then sender.Customer.CustomerName = "Sir/Madam"
+                            Dim smsThread As New Thread(AddressOf sender.SendWithoutClient)
                             smsThread.Start()
                         End If
                     ElseIf AppContext.AppContext.SessionState.SmsEnabled And DashboardForm.IsLicensed Then
                         If BillingData.IsSmsAutoSend("Quotation Generated") = True Then
-                            Dim sender As New CompanyQuoteSender
-                            sender._details = quoteData
-                            sender._amountText = "Rs " & AppUtilities.FormatAmount(GrandTotal) & "/-"
+                            Dim sender As New DocumentSmsJob("Quotation Generated")
+                            sender.Customer = quoteData
+                            sender.AmountText = "Rs " & AppUtilities.FormatAmount(GrandTotal) & "/-"
                             If RbClient.Checked = True Then
-                                Dim smsThread As New Thread(AddressOf sender.SendCompanyQuote)
+                                Dim smsThread As New Thread(AddressOf sender.SendWithClient)
                                 smsThread.Start()
                             Else
-                                If sender._details._customerPhone = "Cash" OrElse sender._details._customerPhone = "CASH" Then sender._details._customerPhone = "Sir/Madam"
-                                Dim smsThread As New Thread(AddressOf sender.SendCompanyQuoteWithoutClient)
+                                If sender.Customer.CustomerName = "Cash" OrElse sender.Customer.CustomerName = "CASH" Then sender.Customer.CustomerName = "Sir/Madam"
+                                Dim smsThread As New Thread(AddressOf sender.SendWithoutClient)
                                 smsThread.Start()
                             End If
                         End If
                     End If
                 End If
 
-                DatabaseLogging.LogEvent(String.Format("Quotation No.'{0}' saved successfully", quoteData._customerAddress), "User", "Quotation Save")
+                DatabaseLogging.LogEvent(String.Format("Quotation No.'{0}' saved successfully", quoteData.DocumentNo), "User", "Quotation Save")
             Else
-                _savedQuoteNo = quoteData._customerAddress
+                _savedQuoteNo = quoteData.DocumentNo
                 _isUpdated = True
-                DatabaseLogging.LogEvent(String.Format("Quotation No.'{0}' updated successfully", quoteData._customerAddress), "User", "Quotation Save")
+                DatabaseLogging.LogEvent(String.Format("Quotation No.'{0}' updated successfully", quoteData.DocumentNo), "User", "Quotation Save")
             End If
             ' The "Save" action only closes the form. Any other action goes on to the print
             ' preview.

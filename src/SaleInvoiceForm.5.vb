@@ -9,7 +9,7 @@ Partial Public Class SaleInvoiceForm
     ''' </summary>
     Private Sub SaveInvoice(ByVal action As String)
 
-        Dim invoiceInfo As New InvoiceHeader
+        Dim invoiceInfo As New DocumentCustomer
 
         ' These checks run before the confirmation prompt, so the user is never asked to confirm a
         ' save that would then be refused.
@@ -192,9 +192,9 @@ Partial Public Class SaleInvoiceForm
         Dim invType As String = TypeCombo.SelectedItem.ToString
         Dim invSeq As String = String.Empty
         Dim invTranId As Integer
-        invoiceInfo.InvoiceTotal = String.Empty
-        invoiceInfo.InvoiceCode = Trim(ClientBox.Text)
-        invoiceInfo.InvoiceTitle = Trim(MobileBox.Text)
+        invoiceInfo.DocumentNo = String.Empty
+        invoiceInfo.CustomerName = Trim(ClientBox.Text)
+        invoiceInfo.MobileNo = Trim(MobileBox.Text)
 
         Dim clientState As String = Defaults.SmtpHost
 
@@ -317,7 +317,7 @@ Partial Public Class SaleInvoiceForm
                             ' counter. IncrementCounter gives the counter value to store for the
                             ' next invoice. Both get the same reset flag and date, so they agree
                             ' on whether a reset applies.
-                            invoiceInfo.InvoiceTotal = TemplateFormatter.ExpandTemplate(dr("TaxInvoiceSeq"), dr("TaxInvoiceNoFormat"), resetInvSeq, resetInvSeqDate)
+                            invoiceInfo.DocumentNo = TemplateFormatter.ExpandTemplate(dr("TaxInvoiceSeq"), dr("TaxInvoiceNoFormat"), resetInvSeq, resetInvSeqDate)
                             invSeq = TemplateFormatter.IncrementCounter(dr("TaxInvoiceSeq"), resetInvSeq, resetInvSeqDate)
                         Else
                             dr.Close()
@@ -352,7 +352,7 @@ Partial Public Class SaleInvoiceForm
                         End If
 
                         If dr("BillSeq") IsNot DBNull.Value Or dr("BillIDFormat") IsNot DBNull.Value Then
-                            invoiceInfo.InvoiceTotal = TemplateFormatter.ExpandTemplate(dr("BillSeq"), dr("BillIDFormat"), resetInvSeq, resetInvSeqDate)
+                            invoiceInfo.DocumentNo = TemplateFormatter.ExpandTemplate(dr("BillSeq"), dr("BillIDFormat"), resetInvSeq, resetInvSeqDate)
                             invSeq = TemplateFormatter.IncrementCounter(dr("BillSeq"), resetInvSeq, resetInvSeqDate)
                         Else
                             dr.Close()
@@ -385,7 +385,7 @@ Partial Public Class SaleInvoiceForm
                         If dr("InvoiceSeq") IsNot DBNull.Value Or dr("InvoiceNoFormat") IsNot DBNull.Value Then
                             ' This branch covers every type other than "GST" and "Bill of Supply".
                             ' It uses the current time instead of a stored reset date.
-                            invoiceInfo.InvoiceTotal = TemplateFormatter.ExpandTemplate(dr("InvoiceSeq"), dr("InvoiceNoFormat"), resetInvSeq, Now)
+                            invoiceInfo.DocumentNo = TemplateFormatter.ExpandTemplate(dr("InvoiceSeq"), dr("InvoiceNoFormat"), resetInvSeq, Now)
                             invSeq = TemplateFormatter.IncrementCounter(dr("InvoiceSeq"), resetInvSeq, Now)
                         Else
                             dr.Close()
@@ -503,12 +503,12 @@ Partial Public Class SaleInvoiceForm
                 .CommandText = sqlQuery
 
                 .Parameters.AddWithValue("@InvoiceType", invType)
-                .Parameters.AddWithValue("@InvoiceNo", invoiceInfo.InvoiceTotal)
+                .Parameters.AddWithValue("@InvoiceNo", invoiceInfo.DocumentNo)
                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
                 .Parameters.AddWithValue("@ClientGSTIN", DBNull.Value)
-                .Parameters.AddWithValue("@ClientName", invoiceInfo.InvoiceCode)
+                .Parameters.AddWithValue("@ClientName", invoiceInfo.CustomerName)
                 .Parameters.AddWithValue("@ClientState", clientState)
-                .Parameters.AddWithValue("@MobileNo", invoiceInfo.InvoiceTitle)
+                .Parameters.AddWithValue("@MobileNo", invoiceInfo.MobileNo)
                 .Parameters.AddWithValue("@Address", DBNull.Value)
                 .Parameters.AddWithValue("@SoldBy", DBNull.Value)
                 .Parameters.AddWithValue("@AccountType", DBNull.Value)
@@ -682,7 +682,7 @@ Partial Public Class SaleInvoiceForm
                     .CommandText = sqlQuery2
 
                     .Parameters.AddWithValue("@InvTranId", invTranId)
-                    .Parameters.AddWithValue("@InvoiceNo", invoiceInfo.InvoiceTotal)
+                    .Parameters.AddWithValue("@InvoiceNo", invoiceInfo.DocumentNo)
                     .Parameters.AddWithValue("@ItemSerialNo", itemSerialNo)
                     .Parameters.AddWithValue("@ItemId", itemId)
                     .Parameters.AddWithValue("@ItemName", particularItemNameOrg)
@@ -794,7 +794,7 @@ Partial Public Class SaleInvoiceForm
                     .CommandText = sqlQuery
 
                     .Parameters.AddWithValue("@InvoiceTranId", invTranId)
-                    .Parameters.AddWithValue("@InvoiceNo", invoiceInfo.InvoiceTotal)
+                    .Parameters.AddWithValue("@InvoiceNo", invoiceInfo.DocumentNo)
                     .Parameters.AddWithValue("@TotalName", drData("Text").ToString)
                     .Parameters.AddWithValue("@TotalAmount", drData("Amount").ToString)
 
@@ -822,7 +822,7 @@ Partial Public Class SaleInvoiceForm
 
         ' For example, "GST Sale (Invoice No.: INV/12)". The same text goes on every
         ' stock-register row of this invoice.
-        Dim regDescription As String = String.Format("{0} Sale (Invoice No.: {1})", invType, invoiceInfo.InvoiceTotal)
+        Dim regDescription As String = String.Format("{0} Sale (Invoice No.: {1})", invType, invoiceInfo.DocumentNo)
 
         sqlQuery = String.Empty
         sqlQuery = sqlQuery & "INSERT INTO ItemRegister (Type, TranId, TranType, TranDate, ItemId, "
@@ -884,7 +884,7 @@ Partial Public Class SaleInvoiceForm
         ' A counter sale is recorded as fully paid in cash for the whole total. That is why the
         ' invoice status below is always PAID.
         Dim receiptAmt As String = _totalAmount.ToString
-        Dim receiptRemarks As String = "Sale Invoice (Invoice No. " & invoiceInfo.InvoiceTotal & ")"
+        Dim receiptRemarks As String = "Sale Invoice (Invoice No. " & invoiceInfo.DocumentNo & ")"
         Dim tempStr1 As String = String.Empty
         Dim resetSeq1 As Boolean = False
         Dim resetSeq1Date As Date = Now
@@ -993,8 +993,8 @@ Partial Public Class SaleInvoiceForm
 
 
                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
-                .Parameters.AddWithValue("@FullName", invoiceInfo.InvoiceCode)
-                .Parameters.AddWithValue("@MobileNo", invoiceInfo.InvoiceTitle)
+                .Parameters.AddWithValue("@FullName", invoiceInfo.CustomerName)
+                .Parameters.AddWithValue("@MobileNo", invoiceInfo.MobileNo)
                 .Parameters.AddWithValue("@AccountType", "SALE")
                 .Parameters.AddWithValue("@AccountId", DBNull.Value)
                 .Parameters.AddWithValue("@ReceiptNo", tempStr1)
@@ -1091,29 +1091,29 @@ Partial Public Class SaleInvoiceForm
         ' a new thread so the form is not held up while the message goes out.
         If Trim(MobileBox.Text) <> "" And Val(Trim(MobileBox.Text)) >= 6000000000 Then
             If Defaults.VendorCode = "HITECH" And AppContext.AppContext.SessionState.SmsEnabled = True Then
-                Dim sendInvoiceMessage9 As New InvoiceNotifierOne
-                sendInvoiceMessage9._invoiceInfo = invoiceInfo
+                Dim sendInvoiceMessage9 As New DocumentSmsJob("Invoice Generated")
+                sendInvoiceMessage9.Customer = invoiceInfo
                 ' The amount text has the form "Rs 1,250.00/-", using whatever
                 ' AppUtilities.FormatAmount returns.
                 sendInvoiceMessage9.AmountText = "Rs " & AppUtilities.FormatAmount(_totalAmount) & "/-"
                 ' A walk-in customer named "Cash" or "CASH" is addressed as "Sir/Madam" in the
                 ' message. Other spellings are sent unchanged.
-                If sendInvoiceMessage9._invoiceInfo.InvoiceCode = "Cash" OrElse sendInvoiceMessage9._invoiceInfo.InvoiceCode = "CASH" Then
-                    sendInvoiceMessage9._invoiceInfo.InvoiceCode = "Sir/Madam"
+                If sendInvoiceMessage9.Customer.CustomerName = "Cash" OrElse sendInvoiceMessage9.Customer.CustomerName = "CASH" Then
+                    sendInvoiceMessage9.Customer.CustomerName = "Sir/Madam"
                 End If
-                Dim tr9 = New Threading.Thread(AddressOf sendInvoiceMessage9.NotifyInvoiceGenerated)
+                Dim tr9 = New Threading.Thread(AddressOf sendInvoiceMessage9.SendWithoutClient)
                 tr9.Start()
             Else
                 If AppContext.AppContext.SessionState.SmsEnabled = True Then
                     If DashboardForm.IsLicensed = True Then
                         If BillingData.IsSmsAutoSend("Invoice Generated") Then
-                            Dim sendInvoiceMessage9 As New InvoiceNotifier
-                            sendInvoiceMessage9._invoiceInfo = invoiceInfo
-                            sendInvoiceMessage9.InvoiceReference = "Rs " & AppUtilities.FormatAmount(_totalAmount) & "/-"
-                            If sendInvoiceMessage9._invoiceInfo.InvoiceCode = "Cash" OrElse sendInvoiceMessage9._invoiceInfo.InvoiceCode = "CASH" Then
-                                sendInvoiceMessage9._invoiceInfo.InvoiceCode = "Sir/Madam"
+                            Dim sendInvoiceMessage9 As New DocumentSmsJob("Invoice Generated")
+                            sendInvoiceMessage9.Customer = invoiceInfo
+                            sendInvoiceMessage9.AmountText = "Rs " & AppUtilities.FormatAmount(_totalAmount) & "/-"
+                            If sendInvoiceMessage9.Customer.CustomerName = "Cash" OrElse sendInvoiceMessage9.Customer.CustomerName = "CASH" Then
+                                sendInvoiceMessage9.Customer.CustomerName = "Sir/Madam"
                             End If
-                            Dim tr9 = New Threading.Thread(AddressOf sendInvoiceMessage9.NotifyInvoiceGenerated)
+                            Dim tr9 = New Threading.Thread(AddressOf sendInvoiceMessage9.SendWithoutClient)
                             tr9.Start()
                         End If
                     End If
@@ -1121,7 +1121,7 @@ Partial Public Class SaleInvoiceForm
             End If
         End If
 
-        Call DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' saved successfully", invoiceInfo.InvoiceTotal), "User", "Invoice Save")
+        Call DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' saved successfully", invoiceInfo.DocumentNo), "User", "Invoice Save")
 
         AppContext.AppContext.SessionState.RefreshInvoiceSummary()
 

@@ -11,7 +11,7 @@ Partial Public Class SaleOrderForm
     ''' exits.
     ''' </summary>
     Private Sub SaveSaleOrder(ByVal mode As String)
-        Dim header As New SaleOrderHeader()
+        Dim header As New DocumentCustomer()
 
         ' Closed documents are skipped silently, with no message.
         If (_documentStatus = "CLOSED") Then
@@ -162,13 +162,10 @@ Partial Public Class SaleOrderForm
         ' result is compared later with "GST" and "Non GST".
         Dim orderType As String = ClientTypeBox.SelectedItem.ToString
         Dim newSeq As String = String.Empty
-        ' The header fields hold other data here. Remarks holds the order number, ReferenceName
-        ' the mobile, ReferenceCode the customer name and ClientCode the client id. The notifiers
-        ' at 952 and 966 read them in that sense.
-        header.Remarks = String.Empty
-        header.ReferenceCode = String.Empty
-        header.ClientCode = String.Empty
-        header.ReferenceName = Trim(MobileTextBox.Text)
+        header.DocumentNo = String.Empty
+        header.CustomerName = String.Empty
+        header.ClientId = String.Empty
+        header.MobileNo = Trim(MobileTextBox.Text)
         Dim address As String = Trim(AddressTextBox.Text)
         Dim state As String = Trim(StateBox.Text)
         ' GSTIN is upper-cased so the order, staging row and client record store the same form.
@@ -189,24 +186,24 @@ Partial Public Class SaleOrderForm
             docReferenceNo = String.Empty
         End If
         If ClientRadioButton.Checked Then
-            header.ReferenceCode = Trim(ClientBox.Text)
+            header.CustomerName = Trim(ClientBox.Text)
 
-            header.ClientCode = CStr(FindClientId(header.ReferenceCode, header.ReferenceName))
+            header.ClientId = CStr(FindClientId(header.CustomerName, header.MobileNo))
 
             accountType = "CLIENT"
-            accountId = header.ClientCode
+            accountId = header.ClientId
             ' This runs before the transaction at 206 begins, so it is not part of it. A later
             ' rollback or early exit does not undo it, including the exit at 175.
-            ClientRegisterStore.UpdateClientDetails(header.ClientCode, address, String.Empty, gstin)
+            ClientRegisterStore.UpdateClientDetails(header.ClientId, address, String.Empty, gstin)
 
             ' A True result from IsPartyAvailable blocks the save with the "enabled first"
             ' message. Do not invert this test without checking what that helper returns.
-            If DatabaseChecks.IsPartyAvailable(header.ClientCode, "CLIENT") Then
+            If DatabaseChecks.IsPartyAvailable(header.ClientId, "CLIENT") Then
                 MessageBox.Show("Oops!! Customer account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
         Else
-            header.ReferenceCode = Trim(ClientTextBox.Text)
+            header.CustomerName = Trim(ClientTextBox.Text)
         End If
 
         Dim orderId As Integer
@@ -274,7 +271,7 @@ Partial Public Class SaleOrderForm
                             ' The order number is built from the counter as read. newSeq is the
                             ' incremented value written back at 277, so the next order receives
                             ' the next number.
-                            header.Remarks = TemplateFormatter.ExpandTemplate(CStr(reader("SaleOrderSeq")), CStr(reader("SaleOrderIDFormat")), resetMonthly, resetDate)
+                            header.DocumentNo = TemplateFormatter.ExpandTemplate(CStr(reader("SaleOrderSeq")), CStr(reader("SaleOrderIDFormat")), resetMonthly, resetDate)
                             newSeq = TemplateFormatter.IncrementCounter(CStr(reader("SaleOrderSeq")), resetMonthly, resetDate)
                         Else
                             reader.Close()
@@ -346,7 +343,7 @@ Partial Public Class SaleOrderForm
                 End Try
             End Using
         Else
-            header.Remarks = _clientName
+            header.DocumentNo = _clientName
         End If
 
         ' One parameter set serves both statements. The insert ignores @Id. The update ignores
@@ -382,11 +379,11 @@ Partial Public Class SaleOrderForm
                 .CommandText = query
 
                 .Parameters.AddWithValue("@OrderType", orderType)
-                .Parameters.AddWithValue("@OrderNo", header.Remarks)
+                .Parameters.AddWithValue("@OrderNo", header.DocumentNo)
                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                 .Parameters.Add("@ValidTill", SqlDbType.DateTime).Value = ValidTillPicker.Value.Date
-                .Parameters.AddWithValue("@MobileNo", header.ReferenceName)
-                .Parameters.AddWithValue("@ClientName", header.ReferenceCode)
+                .Parameters.AddWithValue("@MobileNo", header.MobileNo)
+                .Parameters.AddWithValue("@ClientName", header.CustomerName)
                 .Parameters.AddWithValue("@State", state)
                 .Parameters.AddWithValue("@Address", address)
                 .Parameters.AddWithValue("@ClientGSTIN", gstin)
@@ -560,10 +557,10 @@ Partial Public Class SaleOrderForm
                 .CommandType = CommandType.Text
                 .CommandText = query
 
-                .Parameters.AddWithValue("@DocumentNo", header.Remarks)
+                .Parameters.AddWithValue("@DocumentNo", header.DocumentNo)
                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
-                .Parameters.AddWithValue("@ClientName", header.ReferenceCode)
-                .Parameters.AddWithValue("@MobileNo", header.ReferenceName)
+                .Parameters.AddWithValue("@ClientName", header.CustomerName)
+                .Parameters.AddWithValue("@MobileNo", header.MobileNo)
                 .Parameters.AddWithValue("@Address", address)
                 .Parameters.AddWithValue("@GSTIN", gstin)
                 .Parameters.AddWithValue("@State", state)
@@ -772,7 +769,7 @@ Partial Public Class SaleOrderForm
                     .CommandText = query
 
                     .Parameters.AddWithValue("@OrderTranId", orderId)
-                    .Parameters.AddWithValue("@OrderNo", header.Remarks)
+                    .Parameters.AddWithValue("@OrderNo", header.DocumentNo)
                     .Parameters.AddWithValue("@ItemSerialNo", serialNo)
                     .Parameters.AddWithValue("@ItemId", itemId)
                     .Parameters.AddWithValue("@ItemName", itemName)
@@ -947,7 +944,7 @@ Partial Public Class SaleOrderForm
                     .CommandText = query
 
                     .Parameters.AddWithValue("@OrderTranId", orderId)
-                    .Parameters.AddWithValue("@OrderNo", header.Remarks)
+                    .Parameters.AddWithValue("@OrderNo", header.DocumentNo)
                     .Parameters.AddWithValue("@TotalName", totalRow("Text").ToString)
                     .Parameters.AddWithValue("@TotalAmount", totalRow("Amount").ToString)
                 End With
@@ -1000,7 +997,7 @@ Partial Public Class SaleOrderForm
 
         ' The client record update joins the transaction, so it is undone with the order on
         ' failure.
-        If ClientRadioButton.Checked And header.ClientCode <> String.Empty Then
+        If ClientRadioButton.Checked And header.ClientId <> String.Empty Then
             query = String.Empty
             query += "UPDATE ClientRegister SET Address = @Address, State = @State, GSTIN = @GSTIN WHERE ClientId = @ClientId"
             Using clientCommand As New SqlCeCommand
@@ -1012,7 +1009,7 @@ Partial Public Class SaleOrderForm
                     .Parameters.AddWithValue("@Address", address)
                     .Parameters.AddWithValue("@State", state)
                     .Parameters.AddWithValue("@GSTIN", gstin)
-                    .Parameters.AddWithValue("@ClientId", header.ClientCode)
+                    .Parameters.AddWithValue("@ClientId", header.ClientId)
                 End With
                 Try
                     clientCommand.ExecuteNonQuery()
@@ -1041,46 +1038,46 @@ Partial Public Class SaleOrderForm
 
         If _docNumber = String.Empty Then
             ' _clientMobile receives the order number, not a mobile number.
-            _clientMobile = header.Remarks
+            _clientMobile = header.DocumentNo
             _isAdded = True
 
             ' SMS notices go out only for new orders, using the same mobile threshold as the check
             ' at 106.
             If Trim(MobileTextBox.Text) <> "" Then
                 If Val(Trim(MobileTextBox.Text)) >= 6000000000 Then
-                    ' The vendor-code branch uses ClientSaleNotifier. Otherwise SMS needs a
+                    ' The vendor-code branch needs only SMS to be on. Otherwise SMS needs a
                     ' licence and the "Sale Order Generated" auto-send setting.
                     If Defaults.VendorCode = "HITECH" And AppContext.AppContext.SessionState.SmsEnabled Then
-                        Dim notifier As New ClientSaleNotifier()
-                        notifier._header = header
-                        ' ClientName carries the amount text for the message, built as "Rs " plus
+                        Dim notifier As New DocumentSmsJob("Sale Order Generated")
+                        notifier.Customer = header
+                        ' AmountText carries the amount text for the message, built as "Rs " plus
                         ' the formatted total plus "/-".
-                        notifier.ClientName = "Rs " & AppUtilities.FormatAmount(_grandTotal) & "/-"
+                        notifier.AmountText = "Rs " & AppUtilities.FormatAmount(_grandTotal) & "/-"
 
                         If ClientRadioButton.Checked Then
                             ' The notice is sent on a separate thread so closing the form does not
                             ' wait for it.
-                            Dim notifyThread As New Threading.Thread(AddressOf notifier.NotifyClientSale)
+                            Dim notifyThread As New Threading.Thread(AddressOf notifier.SendWithClient)
                             notifyThread.Start()
                         Else
                             ' A walk-in customer named "Cash" or "CASH" is addressed as
                             ' "Sir/Madam". Other spellings are sent as entered.
-                            If notifier._header.ReferenceCode = "Cash" OrElse notifier._header.ReferenceCode = "CASH" Then notifier._header.ReferenceCode = "Sir/Madam"
-                            Dim notifyThread As New Threading.Thread(AddressOf notifier.NotifySale)
+                            If notifier.Customer.CustomerName = "Cash" OrElse notifier.Customer.CustomerName = "CASH" Then notifier.Customer.CustomerName = "Sir/Madam"
+                            Dim notifyThread As New Threading.Thread(AddressOf notifier.SendWithoutClient)
                             notifyThread.Start()
                         End If
                     ElseIf AppContext.AppContext.SessionState.SmsEnabled And DashboardForm.IsLicensed Then
                         If BillingData.IsSmsAutoSend("Sale Order Generated") Then
-                            Dim receipt As New EmailReceipt()
-                            receipt._header = header
-                            receipt.ProductName = "Rs " & AppUtilities.FormatAmount(_grandTotal) & "/-"
+                            Dim receipt As New DocumentSmsJob("Sale Order Generated")
+                            receipt.Customer = header
+                            receipt.AmountText = "Rs " & AppUtilities.FormatAmount(_grandTotal) & "/-"
 
                             If ClientRadioButton.Checked Then
-                                Dim notifyThread As New Threading.Thread(AddressOf receipt.NotifyProductClientSale)
+                                Dim notifyThread As New Threading.Thread(AddressOf receipt.SendWithClient)
                                 notifyThread.Start()
                             Else
-                                If receipt._header.ReferenceCode = "Cash" OrElse receipt._header.ReferenceCode = "CASH" Then receipt._header.ReferenceCode = "Sir/Madam"
-                                Dim notifyThread As New Threading.Thread(AddressOf receipt.NotifyProductSale)
+                                If receipt.Customer.CustomerName = "Cash" OrElse receipt.Customer.CustomerName = "CASH" Then receipt.Customer.CustomerName = "Sir/Madam"
+                                Dim notifyThread As New Threading.Thread(AddressOf receipt.SendWithoutClient)
                                 notifyThread.Start()
                             End If
                         End If
@@ -1088,11 +1085,11 @@ Partial Public Class SaleOrderForm
                 End If
             End If
 
-            DatabaseLogging.LogEvent(String.Format("Sale Order No.'{0}' saved successfully", header.Remarks), "User", "Sale Order Save")
+            DatabaseLogging.LogEvent(String.Format("Sale Order No.'{0}' saved successfully", header.DocumentNo), "User", "Sale Order Save")
         Else
-            _clientMobile = header.Remarks
+            _clientMobile = header.DocumentNo
             _isLoaded = True
-            DatabaseLogging.LogEvent(String.Format("Sale Order No.'{0}' updated successfully", header.Remarks), "User", "Sale Order Save")
+            DatabaseLogging.LogEvent(String.Format("Sale Order No.'{0}' updated successfully", header.DocumentNo), "User", "Sale Order Save")
         End If
 
         ' Any mode other than "Save" sets the session document type and number before the preview

@@ -44,7 +44,7 @@ Public Class StockSummaryForm
 
         ' The default range is the last 30 days up to today. Only the date part is kept for the
         ' queries.
-        FromPicker.Value = AppUtilities.AddDays2(Now(), -30)
+        FromPicker.Value = AppUtilities.AddDaysTo(Now(), -30)
         UpToPicker.Value = Now()
 
         OpeningDate = FromPicker.Value.Date
@@ -505,22 +505,22 @@ Public Class StockSummaryForm
             ' Opening stock is all credits minus all debits dated before the From date. SUM over
             ' no matching rows gives DBNull, which is replaced with 0. IIf evaluates both
             ' branches, so each Compute runs twice.
-            ItemOpeningStock = AppUtilities.FormatAmount2(CDec(IIf(IsDBNull(OpenStockTable.Compute("SUM(CrQty)", "ItemId = '" & ItemId & "'")), "0", OpenStockTable.Compute("SUM(CrQty)", "ItemId = '" & ItemId & "'"))) - IIf(IsDBNull(OpenStockTable.Compute("SUM(DrQty)", "ItemId = '" & ItemId & "'")), "0", OpenStockTable.Compute("SUM(DrQty)", "ItemId = '" & ItemId & "'")))
+            ItemOpeningStock = AppUtilities.FormatAmount(CDec(IIf(IsDBNull(OpenStockTable.Compute("SUM(CrQty)", "ItemId = '" & ItemId & "'")), "0", OpenStockTable.Compute("SUM(CrQty)", "ItemId = '" & ItemId & "'"))) - IIf(IsDBNull(OpenStockTable.Compute("SUM(DrQty)", "ItemId = '" & ItemId & "'")), "0", OpenStockTable.Compute("SUM(DrQty)", "ItemId = '" & ItemId & "'")))
 
             ' Inward is the sum of CrQty inside the period. Outward, on the next statement, is the
             ' sum of DrQty in the same period.
-            ItemMovementStock = AppUtilities.FormatAmount2(IIf(IsDBNull(CurrentStockTable.Compute("SUM(CrQty)", "ItemId = '" & ItemId & "'")), "0", CurrentStockTable.Compute("SUM(CrQty)", "ItemId = '" & ItemId & "'")))
+            ItemMovementStock = AppUtilities.FormatAmount(IIf(IsDBNull(CurrentStockTable.Compute("SUM(CrQty)", "ItemId = '" & ItemId & "'")), "0", CurrentStockTable.Compute("SUM(CrQty)", "ItemId = '" & ItemId & "'")))
 
-            ItemCurrentStock = AppUtilities.FormatAmount2(IIf(IsDBNull(CurrentStockTable.Compute("SUM(DrQty)", "ItemId = '" & ItemId & "'")), "0", CurrentStockTable.Compute("SUM(DrQty)", "ItemId = '" & ItemId & "'")))
+            ItemCurrentStock = AppUtilities.FormatAmount(IIf(IsDBNull(CurrentStockTable.Compute("SUM(DrQty)", "ItemId = '" & ItemId & "'")), "0", CurrentStockTable.Compute("SUM(DrQty)", "ItemId = '" & ItemId & "'")))
 
             ' Closing is opening plus inward minus outward. For example, opening 10, inward 5 and
-            ' outward 3 give closing 12. The inputs are the formatted strings, so FormatAmount2
+            ' outward 3 give closing 12. The inputs are the formatted strings, so FormatAmount
             ' output must stay convertible back with CDec.
-            ItemClosingStock = AppUtilities.FormatAmount2(CDec(ItemOpeningStock) + CDec(ItemMovementStock) - CDec(ItemCurrentStock))
+            ItemClosingStock = AppUtilities.FormatAmount(CDec(ItemOpeningStock) + CDec(ItemMovementStock) - CDec(ItemCurrentStock))
 
             ' Net change is closing minus opening. In the example above it is 12 - 10 = 2, which
             ' equals inward minus outward.
-            ItemNetChange = AppUtilities.FormatAmount2(CDec(ItemClosingStock) - CDec(ItemOpeningStock))
+            ItemNetChange = AppUtilities.FormatAmount(CDec(ItemClosingStock) - CDec(ItemOpeningStock))
 
             If item("ReorderingLevel") IsNot DBNull.Value Then
                 ' Reorder level greater than or equal to closing flags the item, so stock exactly
@@ -773,7 +773,7 @@ Public Class StockSummaryForm
     ''' last bound copy.
     ''' </summary>
     Private Sub ResetButton_Click(sender As Object, e As EventArgs) Handles ResetButton.Click
-        FromPicker.Value = AppUtilities.AddDays2(Now(), -30)
+        FromPicker.Value = AppUtilities.AddDaysTo(Now(), -30)
         UpToPicker.Value = Now()
 
         OpeningDate = FromPicker.Value.Date

@@ -29,7 +29,7 @@ Public Class TcsReceivableReportForm
         If UserRights.HasPermission("tcs_receivable_report", "View") = False Then MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning) : Me.Close() : Exit Sub
 
         ' The default range is the last 30 days up to today.
-        FromDatePicker.Value = AppUtilities.AddDays2(Now, -30)
+        FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -30)
         UptoDatePicker.Value = Now
 
         datefrom = FromDatePicker.Value.Date
@@ -277,7 +277,7 @@ Public Class TcsReceivableReportForm
 
         SearchKeywordBox.Text = ""
         ' The dates are reset to the same default range used at load.
-        FromDatePicker.Value = AppUtilities.AddDays2(Now, -30)
+        FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -30)
         UptoDatePicker.Value = Now
 
         datefrom = FromDatePicker.Value.Date

@@ -52,7 +52,7 @@ Public Class UsedPointsReportForm
         End If
 
         ' By default the form opens on the last seven days, including today.
-        FromPicker.Value = AppUtilities.AddDays2(Now, -7)
+        FromPicker.Value = AppUtilities.AddDaysTo(Now, -7)
         UpToPicker.Value = Now
         frmsearchdatefrom = FromPicker.Value.Date
         frmsearchdateto = UpToPicker.Value.Date
@@ -509,7 +509,7 @@ Public Class UsedPointsReportForm
         InvoiceTextBox.Text = ""
         ContactTextBox.Text = ""
 
-        FromPicker.Value = AppUtilities.AddDays2(Now, -7)
+        FromPicker.Value = AppUtilities.AddDaysTo(Now, -7)
         UpToPicker.Value = Now
 
         Call LoadReport()
@@ -565,8 +565,8 @@ Public Class UsedPointsReportForm
 
     Private Sub btnyesterday_Click(sender As Object, e As EventArgs) Handles YesterdayLabel.Click
         hidepopup()
-        FromPicker.Value = AppUtilities.AddDays2(Now, -1)
-        UpToPicker.Value = AppUtilities.AddDays2(Now, -1)
+        FromPicker.Value = AppUtilities.AddDaysTo(Now, -1)
+        UpToPicker.Value = AppUtilities.AddDaysTo(Now, -1)
 
         Call LoadReport()
 
@@ -575,7 +575,7 @@ Public Class UsedPointsReportForm
 
     Private Sub btn7days_Click(sender As Object, e As EventArgs) Handles SevenDaysLabel.Click
         hidepopup()
-        FromPicker.Value = AppUtilities.AddDays2(Now, -7)
+        FromPicker.Value = AppUtilities.AddDaysTo(Now, -7)
         UpToPicker.Value = Now
 
         Call LoadReport()
@@ -585,7 +585,7 @@ Public Class UsedPointsReportForm
 
     Private Sub btn30days_Click(sender As Object, e As EventArgs) Handles ThirtyDaysLabel.Click
         hidepopup()
-        FromPicker.Value = AppUtilities.AddDays2(Now, -30)
+        FromPicker.Value = AppUtilities.AddDaysTo(Now, -30)
         UpToPicker.Value = Now
         Call LoadReport()
 

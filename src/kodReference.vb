@@ -67,6 +67,11 @@ Module Defaults
     Friend ShowExpiry As Boolean = False
     Friend ShowMrp As Boolean = False
     Friend ShowWarranty As Boolean = False
+    ''' <summary>
+    ''' Whether a paid subscription plan is active. Nothing visible sets it, so the features it guards
+    ''' stay closed.
+    ''' </summary>
+    Friend HasSubscription As Boolean = False
 End Module
 Module ApiContext
     Friend ApiUserId As String = String.Empty
