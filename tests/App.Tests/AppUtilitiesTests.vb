@@ -1,0 +1,57 @@
+Imports System.Globalization
+Imports System.Threading
+
+Public Class AppUtilitiesTests
+    <Fact>
+    Public Sub ConvertAmountToWordsSpellsRupeesInLakhsAndCroresWithPaise()
+        Assert.Equal("Rupees One Lakh Twenty Five Thousand Fifty and Fifty Paise Only", AppUtilities.ConvertAmountToWords(125050.5D))
+        Assert.Equal("Rupees Twelve Lakh Thirty Four Thousand Five Hundred Sixty Seven and Eighty Nine Paise Only", AppUtilities.ConvertAmountToWords(1234567.89D))
+        Assert.Equal("Rupees One Hundred Crore Only", AppUtilities.ConvertAmountToWords(1000000000D))
+        Assert.Equal("Rupees Twenty One Only", AppUtilities.ConvertAmountToWords(21))
+        Assert.Equal("Rupees Zero Only", AppUtilities.ConvertAmountToWords(0D))
+        ' Paise round to two places and carry into the rupees.
+        Assert.Equal("Rupees One Only", AppUtilities.ConvertAmountToWords(0.999D))
+        Assert.Equal("Minus Rupees Fifteen Only", AppUtilities.ConvertAmountToWords(-15D))
+    End Sub
+
+    <Fact>
+    Public Sub IsValidGstinChecksFormatAndCheckCharacter()
+        Assert.True(AppUtilities.IsValidGstin("27AAPFU0939F1ZV"))
+        Assert.True(AppUtilities.IsValidGstin("29aagcb7383j1z4"))
+        Assert.False(AppUtilities.IsValidGstin("27AAPFU0939F1ZW"))
+        Assert.False(AppUtilities.IsValidGstin("27AAPFU0939F1Z"))
+        Assert.False(AppUtilities.IsValidGstin("2AAAPFU0939F1ZV"))
+    End Sub
+
+    <Fact>
+    Public Sub IsValidMobileNumberTakesTenDigitsStartingSixToNine()
+        Assert.True(AppUtilities.IsValidMobileNumber("9876543210"))
+        Assert.True(AppUtilities.IsValidMobileNumber("6000000000"))
+        Assert.False(AppUtilities.IsValidMobileNumber("5876543210"))
+        Assert.False(AppUtilities.IsValidMobileNumber("987654321"))
+        Assert.False(AppUtilities.IsValidMobileNumber("98765 43210"))
+    End Sub
+
+    <Fact>
+    Public Sub MonthHelpersGiveMidnightOfTheFirstAndLastDay()
+        Assert.Equal(New Date(2024, 3, 1), AppUtilities.GetFirstDayOfMonth(New Date(2024, 3, 31, 23, 0, 0)))
+        Assert.Equal(New Date(2024, 2, 29), AppUtilities.GetLastDayOfMonth(New Date(2024, 2, 15, 10, 30, 0)))
+        ' The numbering series reset on the day after the month's last day.
+        Assert.Equal(New Date(2024, 1, 1), AppUtilities.GetLastDayOfMonth(New Date(2023, 12, 15)).AddDays(1))
+        Assert.Equal(New Date(2024, 2, 29), AppUtilities.AddDaysTo(New Date(2024, 3, 1), -1))
+    End Sub
+
+    <Fact>
+    Public Sub FormatHelpersWriteTheSameTextInAnyCulture()
+        Dim saved As CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
+        Try
+            Assert.Equal("03/05/2024", AppUtilities.FormatDateMdy(New Date(2024, 3, 5)))
+            Assert.Equal("1000", AppUtilities.FormatAmount(1000.0D))
+            Assert.Equal("12.5", AppUtilities.FormatAmount(12.5D))
+            Assert.Equal("951.43", AppUtilities.FormatAmount(951.43D))
+        Finally
+            Thread.CurrentThread.CurrentCulture = saved
+        End Try
+    End Sub
+End Class
