@@ -8,6 +8,6 @@ Friend Class TileClickHelper
     Friend ClickPoint As Point
 
     Friend Function ContainsClickPoint(ByVal element As TileItemElementViewInfo) As Boolean
-        Return element.EntireElementBounds.Contains(ClickPoint)
+        Return element.Bounds.Contains(ClickPoint)
     End Function
 End Class
