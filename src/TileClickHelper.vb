@@ -1,4 +1,4 @@
-Imports DevExpress.XtraEditors.ViewInfo
+Imports DevExpress.XtraEditors
 
 ''' <summary>
 ''' Holds where a click on the cart's tile view landed, in the grid's own coordinates, while the
