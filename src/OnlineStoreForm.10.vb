@@ -56,7 +56,7 @@ Partial Public Class OnlineStoreForm
 
     End Function
 
-    Private Sub OnCustomNodeCellStyle(sender As Object, e As GetCustomNodeCellStyleEventArgs) Handles CategoriesTree.NodeCellStyle
+    Private Sub OnCustomNodeCellStyle(sender As Object, e As GetCustomNodeCellStyleEventArgs) Handles CategoryTreeList.NodeCellStyle
 
         ' Rows without a parent are top-level categories and are drawn bold.
         If (e.Node.Item("ParentId") Is DBNull.Value) Then
@@ -84,7 +84,7 @@ Partial Public Class OnlineStoreForm
 
     End Sub
 
-    Private Sub OnNodeCellClick(sender As Object, e As RowCellClickEventArgs) Handles CategoriesTree.RowCellClick
+    Private Sub OnNodeCellClick(sender As Object, e As RowCellClickEventArgs) Handles CategoryTreeList.RowCellClick
         Dim x As Integer = Control.MousePosition.X - Me.Location.X - 5
         Dim y As Integer = Control.MousePosition.Y - Me.Location.Y - 23
 

@@ -34,7 +34,7 @@ Partial Public Class OnlineStoreForm
         CouponKeywordTextBox.Focus()
     End Sub
 
-    Private Sub ReloadCoupons(sender As Object, e As EventArgs) Handles RefreshCouponsButton.Click
+    Private Sub ReloadCoupons(sender As Object, e As EventArgs) Handles CouponSearchButton.Click
         SearchCoupons()
     End Sub
 
@@ -42,7 +42,7 @@ Partial Public Class OnlineStoreForm
     ''' A status change reruns the search, then returns focus to the keyword box so typing can
     ''' continue.
     ''' </summary>
-    Private Sub ReloadAndFocusSearch(sender As Object, e As EventArgs) Handles CouponStatusComboBox.SelectedIndexChanged
+    Private Sub ReloadAndFocusSearch(sender As Object, e As EventArgs) Handles CouponFilterCombo.SelectedIndexChanged
         SearchCoupons()
         CouponKeywordTextBox.Focus()
     End Sub
@@ -66,7 +66,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub DeleteSelectedCoupons(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles DeleteSelectedLink.LinkClicked
+    Private Sub DeleteSelectedCoupons(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CouponDeleteLink.LinkClicked
 
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -192,7 +192,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub EnableSelectedCoupons(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles EnableSelectedLink.LinkClicked
+    Private Sub EnableSelectedCoupons(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CouponEnabledLink.LinkClicked
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
@@ -276,7 +276,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub DisableSelectedCoupons(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles DisableSelectedLink.LinkClicked
+    Private Sub DisableSelectedCoupons(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CouponDisabledLink.LinkClicked
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
@@ -407,7 +407,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub SelectAllFromLink(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles SelectAllLink.LinkClicked
+    Private Sub SelectAllFromLink(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CouponSelectLink.LinkClicked
         CouponsGrid.CurrentCell = CouponsGrid.Rows(CouponsGrid.CurrentCell.RowIndex).Cells(1)
         CouponsGrid.ClearSelection()
         ' Setting CouponSelectCheckBox.Checked inside ApplySelectAll would raise CheckedChanged
@@ -459,7 +459,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub ExportToExcel(sender As Object, e As EventArgs) Handles ExportExcelButton.Click
+    Private Sub ExportToExcel(sender As Object, e As EventArgs) Handles ExportCouponsButton.Click
         Dim result = MessageBox.Show("Are you sure to export data in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If (result = Windows.Forms.DialogResult.No) Then Return
 

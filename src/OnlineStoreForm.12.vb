@@ -160,7 +160,7 @@ Partial Public Class OnlineStoreForm
     ''' prompts because its height is below 1000. Answering No leaves the logo and _logoChanged
     ''' untouched.
     ''' </summary>
-    Private Sub BrowseLogoImage(sender As Object, e As EventArgs) Handles btnSelectLogo.Click
+    Private Sub BrowseLogoImage(sender As Object, e As EventArgs) Handles SelectLogoButton.Click
 
         Dim fdialog As New OpenFileDialog()
 
@@ -207,14 +207,14 @@ Partial Public Class OnlineStoreForm
     ''' Removing the logo counts as a change. The placeholder is assigned, but the box is hidden and
     ''' NoLogoLabel shown.
     ''' </summary>
-    Private Sub ResetLogoImage(sender As Object, e As EventArgs) Handles btnRemoveLogo.Click
+    Private Sub ResetLogoImage(sender As Object, e As EventArgs) Handles RemoveLogoButton.Click
         LogoPictureBox.BackgroundImage = ImageResources.IconLogoPlaceholderNew
         LogoPictureBox.Visible = False
         NoLogoLabel.Visible = True
         _logoChanged = True
     End Sub
 
-    Private Sub BrowseBannerImage(sender As Object, e As EventArgs) Handles btnSelectBanner.Click
+    Private Sub BrowseBannerImage(sender As Object, e As EventArgs) Handles SelectBannerButton.Click
 
         Dim fdialog As New OpenFileDialog()
 
@@ -261,7 +261,7 @@ Partial Public Class OnlineStoreForm
     ''' <summary>
     ''' Removing the banner counts as a change, just as removing the logo does.
     ''' </summary>
-    Private Sub ResetBannerImage(sender As Object, e As EventArgs) Handles btnRemoveBanner.Click
+    Private Sub ResetBannerImage(sender As Object, e As EventArgs) Handles RemoveBannerButton.Click
         BannerPictureBox.BackgroundImage = ImageResources.IconLogoPlaceholderNew
         BannerPictureBox.Visible = False
         NoBannerLabel.Visible = True

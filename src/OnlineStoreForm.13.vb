@@ -5,7 +5,7 @@ Imports System.Drawing.Imaging
 Partial Public Class OnlineStoreForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub SaveStoreInfo(ByVal sender As Object, ByVal e As EventArgs) Handles SaveStoreInfoButton.Click
+    Private Sub SaveStoreInfo(ByVal sender As Object, ByVal e As EventArgs) Handles StoreInfoSaveButton.Click
         Dim logo, banner As Byte()
         ' All three save handlers check the sync flag first, then the "Add" right. A save that
         ' starts during a sync exits before anything is touched.
@@ -234,7 +234,7 @@ Partial Public Class OnlineStoreForm
         LoadStoreDetails()
     End Sub
 
-    Private Sub SaveSocialMediaAndSeo(ByVal sender As Object, ByVal e As EventArgs) Handles SaveSeoButton.Click
+    Private Sub SaveSocialMediaAndSeo(ByVal sender As Object, ByVal e As EventArgs) Handles StoreSeoButton.Click
         If _syncInProgress = True Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -310,7 +310,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub SaveStoreSettings(ByVal sender As Object, ByVal e As EventArgs) Handles SaveSettingsButton.Click
+    Private Sub SaveStoreSettings(ByVal sender As Object, ByVal e As EventArgs) Handles StoreConfigButton.Click
         If _syncInProgress = True Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub

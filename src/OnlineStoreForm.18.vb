@@ -400,7 +400,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub HandleReturnKeyFirstButton(sender As Object, e As KeyEventArgs) Handles ItemSearchTextBox.KeyDown
+    Private Sub HandleReturnKeyFirstButton(sender As Object, e As KeyEventArgs) Handles ItemKeywordBox.KeyDown
         ' Enter runs the matching search. Marking the key handled keeps the text box from
         ' processing it further.
         If e.KeyCode = Keys.Enter Then
@@ -409,7 +409,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub HandleReturnKeySecondButton(sender As Object, e As KeyEventArgs) Handles CouponSearchTextBox.KeyDown
+    Private Sub HandleReturnKeySecondButton(sender As Object, e As KeyEventArgs) Handles CouponKeywordTextBox.KeyDown
         If e.KeyCode = Keys.Enter Then
             CouponSearchButton.PerformClick()
             e.Handled = True
@@ -487,7 +487,7 @@ Partial Public Class OnlineStoreForm
         fyilt.ShowDialog()
     End Sub
 
-    Private Sub ShowInventoryDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles PaymentGatewayLink.LinkClicked
+    Private Sub ShowInventoryDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LivePaymentGatewayLink.LinkClicked
         Dim fyilt As New PaymentGatewayForm()
         fyilt._storeId = StoreId
         fyilt._apiCredentials = ApiCredentials
@@ -495,7 +495,7 @@ Partial Public Class OnlineStoreForm
         fyilt.ShowDialog()
     End Sub
 
-    Private Sub ShowExpenseDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles EmailSettingsLink.LinkClicked
+    Private Sub ShowExpenseDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveEmailGatewayLink.LinkClicked
         Dim fyilt As New EmailSettingsForm()
         fyilt._storeId = StoreId
         fyilt._authToken = ApiCredentials
@@ -503,7 +503,7 @@ Partial Public Class OnlineStoreForm
         fyilt.ShowDialog()
     End Sub
 
-    Private Sub ShowTaxDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles WhatsAppWidgetLink.LinkClicked
+    Private Sub ShowTaxDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveChatWidgetLink.LinkClicked
         Dim fyilt As New WhatsAppWidgetForm()
         fyilt._storeId = StoreId
         fyilt._authToken = ApiCredentials
@@ -512,7 +512,7 @@ Partial Public Class OnlineStoreForm
     End Sub
 
 
-    Private Sub ShowCustomerListDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles StoreBannersLink.LinkClicked
+    Private Sub ShowCustomerListDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveBannerLink.LinkClicked
         Dim fyilt As New StoreBannersForm()
         fyilt.StoreId = StoreId
         fyilt.ApiCredentials = ApiCredentials
@@ -520,7 +520,7 @@ Partial Public Class OnlineStoreForm
         fyilt.ShowDialog()
     End Sub
 
-    Private Sub ShowSalesDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles DeliverySettingsLink.LinkClicked
+    Private Sub ShowSalesDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveDeliveryLink.LinkClicked
         Dim fyilt As New DeliverySettingsForm()
         fyilt._storeId = StoreId
         fyilt._credentials = ApiCredentials
@@ -529,7 +529,7 @@ Partial Public Class OnlineStoreForm
     End Sub
 
 
-    Private Sub ShowPurchaseDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles StoreLocationLink.LinkClicked
+    Private Sub ShowPurchaseDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveLocationLink.LinkClicked
         Dim fyilt As New StoreLocationForm()
         fyilt.StoreId = StoreId
         fyilt._apiCredentials = ApiCredentials
@@ -537,7 +537,7 @@ Partial Public Class OnlineStoreForm
         fyilt.ShowDialog()
     End Sub
 
-    Private Sub ShowPaymentDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LogoUploadLink.LinkClicked
+    Private Sub ShowPaymentDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveLogoLink.LinkClicked
         Dim fyilt As New LogoUploadForm()
         fyilt._storeId = StoreId
         fyilt._authKey = ApiCredentials
@@ -545,7 +545,7 @@ Partial Public Class OnlineStoreForm
         fyilt.ShowDialog()
     End Sub
 
-    Private Sub ShowReturnsDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles MiscSettingsLink.LinkClicked
+    Private Sub ShowReturnsDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveMiscLink.LinkClicked
         Dim fyilt As New StoreMiscSettingsForm()
         fyilt._storeId = StoreId
         fyilt._apiCredentials = ApiCredentials
@@ -558,7 +558,7 @@ Partial Public Class OnlineStoreForm
         Me.Text = "Online Store Control Center - Syncing..." & e.ProgressPercentage & "%"
     End Sub
 
-    Private Sub OpenPaymentLink(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles PaymentLink.LinkClicked
+    Private Sub OpenPaymentLink(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ActivateRazorpayLink.LinkClicked
         Process.Start("https://rzp.io/i/Im5Xxb8U")
     End Sub
 

@@ -302,7 +302,7 @@ Partial Public Class OnlineStoreForm
     ''' This runs on the worker thread, so it touches no controls. It opens its own connection
     ''' instead of _connection, and the grid is bound in OnOrdersLoaded.
     ''' </summary>
-    Private Sub LoadOrdersInBackground(sender As Object, e As DoWorkEventArgs) Handles OrdersWorker.DoWork
+    Private Sub LoadOrdersInBackground(sender As Object, e As DoWorkEventArgs) Handles OnlineOrdersWorker.DoWork
 
         Dim text As String = String.Empty
         ' In Visual Basic, "=" treats Nothing as equal to String.Empty, so an unset SearchText
@@ -394,7 +394,7 @@ Partial Public Class OnlineStoreForm
 
 #Region " Event : OnOrdersLoaded "
 
-    Private Sub OnOrdersLoaded(sender As Object, e As RunWorkerCompletedEventArgs) Handles OrdersWorker.RunWorkerCompleted
+    Private Sub OnOrdersLoaded(sender As Object, e As RunWorkerCompletedEventArgs) Handles OnlineOrdersWorker.RunWorkerCompleted
 
         ' A close requested while loading is deferred to this point. The flag is cleared so a
         ' later completion does not close the form again.

@@ -416,7 +416,7 @@ Partial Public Class OnlineStoreForm
             RefreshOrders()
         End If
     End Sub
-    Private Sub DeleteSelectedOrders(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles DeleteSelectedLink.LinkClicked
+    Private Sub DeleteSelectedOrders(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles DeleteLink.LinkClicked
         ' Bulk delete is blocked during a store sync, like the grid keys.
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)

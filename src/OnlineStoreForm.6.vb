@@ -12,7 +12,7 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Partial Public Class OnlineStoreForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub RejectSelectedOrders(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles getlatestrecords.LinkClicked
+    Private Sub RejectSelectedOrders(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles RejectLink.LinkClicked
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -92,7 +92,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub OnSelectAllLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles selectallcheckbox.LinkClicked
+    Private Sub OnSelectAllLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles SelectLink.LinkClicked
         OrdersGrid.CurrentCell = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(1)
         OrdersGrid.ClearSelection()
         ' The handler is detached while SetAllRowsChecked changes SelectCheckBox.Checked.
@@ -135,7 +135,7 @@ Partial Public Class OnlineStoreForm
         SetAllRowsChecked()
     End Sub
 
-    Private Sub OnEditOrderClicked(sender As Object, e As EventArgs) Handles ipickuphistory.Click
+    Private Sub OnEditOrderClicked(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -151,7 +151,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub OnConvertOrderClicked(sender As Object, e As EventArgs) Handles Iview.Click
+    Private Sub OnConvertOrderClicked(sender As Object, e As EventArgs) Handles ConvertToInvoiceMenuItem.Click
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -178,7 +178,7 @@ Partial Public Class OnlineStoreForm
         End Select
     End Sub
 
-    Private Sub OnOpenOrderClicked(sender As Object, e As EventArgs) Handles iliveview.Click
+    Private Sub OnOpenOrderClicked(sender As Object, e As EventArgs) Handles RejectMenuItem.Click
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -201,7 +201,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub OnEditSaleOrderClicked(sender As Object, e As EventArgs) Handles pickeditem.Click
+    Private Sub OnEditSaleOrderClicked(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -233,7 +233,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub OnExportExcelClicked(sender As Object, e As EventArgs) Handles exportasexcel.Click
+    Private Sub OnExportExcelClicked(sender As Object, e As EventArgs) Handles ExportOrdersButton.Click
         If MessageBox.Show("Are you sure to export data in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If

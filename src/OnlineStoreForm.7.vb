@@ -389,7 +389,7 @@ Partial Public Class OnlineStoreForm
         ItemKeywordBox.Focus()
     End Sub
 
-    Private Sub OnFilterChanged(sender As Object, e As EventArgs) Handles RefreshItemsButton.Click
+    Private Sub OnFilterChanged(sender As Object, e As EventArgs) Handles ItemSearchButton.Click
         ReloadItems()
     End Sub
 

@@ -140,7 +140,7 @@ Partial Public Class OnlineStoreForm
 
     End Sub
 
-    Private Sub EnableSelectedItems(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LNKALLITMEN.LinkClicked
+    Private Sub EnableSelectedItems(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkItemEnabled.LinkClicked
 
         If _syncInProgress = True Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -230,7 +230,7 @@ Partial Public Class OnlineStoreForm
 
     End Sub
 
-    Private Sub DisableSelectedItems(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LNKALLITMDIS.LinkClicked
+    Private Sub DisableSelectedItems(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ItemDisabledLink.LinkClicked
 
         If _syncInProgress = True Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -310,7 +310,7 @@ Partial Public Class OnlineStoreForm
 
     End Sub
 
-    Private Sub SyncStockWithOnline(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LNKSYNCQTY.LinkClicked
+    Private Sub SyncStockWithOnline(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ItemSyncQtyLink.LinkClicked
 
         If _syncInProgress = True Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -416,7 +416,7 @@ Partial Public Class OnlineStoreForm
     End Sub
 
 
-    Private Sub SetSelectedStock(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LNKSETSTK.LinkClicked
+    Private Sub SetSelectedStock(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ItemSetQtyLink.LinkClicked
 
         If _syncInProgress = True Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -547,7 +547,7 @@ Partial Public Class OnlineStoreForm
 
     End Sub
 
-    Private Sub HandleDeleteClick(sender As Object, e As EventArgs) Handles DeleteStoreItemToolStripMenuItem.Click
+    Private Sub HandleDeleteClick(sender As Object, e As EventArgs) Handles MarkHotDealMenuItem.Click
         If _syncInProgress = True Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub

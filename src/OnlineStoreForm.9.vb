@@ -95,7 +95,7 @@ Partial Public Class OnlineStoreForm
 
     End Sub
 
-    Private Sub OnMarkHotDealClick(sender As Object, e As EventArgs) Handles OutOfStockButton.Click
+    Private Sub OnMarkHotDealClick(sender As Object, e As EventArgs) Handles MarkOutOfStockMenuItem.Click
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -245,7 +245,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub OnSelectAllLinkClicked2(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles SelectAllLink.LinkClicked
+    Private Sub OnSelectAllLinkClicked2(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ItemSelectLink.LinkClicked
         ' Moves the current cell to column 1 before the checkbox column is rewritten.
         ItemsGrid.CurrentCell = ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(1)
         ItemsGrid.ClearSelection()
@@ -333,7 +333,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub OnExportExcelClick(sender As Object, e As EventArgs) Handles ExportExcelButton.Click
+    Private Sub OnExportExcelClick(sender As Object, e As EventArgs) Handles ExportItemsButton.Click
         Dim exportTable As DataTable
         Dim rowIndex As Integer
         Dim serialNo As String

@@ -571,7 +571,7 @@ Partial Public Class PrintSettingsForm
     ''' Entering the panel is the save trigger. The flag is cleared even when SaveTaxationSettings
     ''' exits early or fails, so that change is not retried on close.
     ''' </summary>
-    Private Sub SaveIfDirty(ByVal sender As Object, ByVal e As EventArgs) Handles TaxationSettingsPanel.MouseEnter
+    Private Sub SaveIfDirty(ByVal sender As Object, ByVal e As EventArgs) Handles TaxationPanel.MouseEnter
         If _isExporting = True Then
             SaveTaxationSettings()
             _isExporting = False

@@ -11,7 +11,7 @@ Partial Public Class PrintSettingsForm
     ''' Runs only when _isLoaded is True. Otherwise the rights warning is shown and nothing is read
     ''' or written.
     ''' </summary>
-    Private Sub ResetDocumentSequences(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkResetDocSeq.LinkClicked
+    Private Sub ResetDocumentSequences(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ResetSequencesLink.LinkClicked
         If Not _isLoaded Then
             MessageBox.Show("Oops!! It seems that you do not have sufficient rights to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub

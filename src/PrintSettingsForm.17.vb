@@ -502,14 +502,14 @@ Partial Public Class PrintSettingsForm
             e.Handled = True
         End If
     End Sub
-    Private Sub ShowFirstLinkForm(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles PrintOptionsLink.LinkClicked
+    Private Sub ShowFirstLinkForm(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles PosDocumentPrintToolLink.LinkClicked
         ' The default instance is shown only when hidden, so repeated clicks do not show it twice.
         ' Passing Me as owner keeps it above this form, and it closes when this form closes.
         If Not PrintOptionsForm.Visible Then
             PrintOptionsForm.Show(Me)
         End If
     End Sub
-    Private Sub ShowSecondLinkForm(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles PrintLayoutLink.LinkClicked
+    Private Sub ShowSecondLinkForm(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles A4A5DocumentPrintToolLink.LinkClicked
         If Not PrintLayoutForm.Visible Then
             PrintLayoutForm.Show(Me)
         End If
@@ -544,7 +544,7 @@ Partial Public Class PrintSettingsForm
         End If
     End Sub
 
-    Private Sub ShowHelpDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles TcsRatesLink.LinkClicked
+    Private Sub ShowHelpDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkManageTCS2.LinkClicked
         ' A new dialog is created on each click and shown modally, so this form waits until it
         ' closes.
         Dim _TcsRates As New TcsRatesForm
@@ -555,7 +555,7 @@ Partial Public Class PrintSettingsForm
     ''' Admin and non-admin users get the same check. While Defaults.ShowMrp is False the
     ''' limited-version message is shown and the register form never opens.
     ''' </summary>
-    Private Sub ShowPaidFeatureDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles EwayBillRegisterLink.LinkClicked
+    Private Sub ShowPaidFeatureDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkResetGSPDataEWay2.LinkClicked
         If AccessControl.IsAdminMode Then
             If Not Defaults.ShowMrp Then
                 MessageBox.Show("Oops!! It seems that you are trying to use paid feature." & Environment.NewLine & Environment.NewLine & _

@@ -6,7 +6,7 @@ Imports System.Text
 Partial Public Class PrintSettingsForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub BackgroundWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SmsBalanceWorker.RunWorkerCompleted
+    Private Sub BackgroundWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SmsBackgroundWorker.RunWorkerCompleted
         SmsBalanceLabel.Text = _totalAmount.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN"))
         SmsBalanceLabel.Visible = True
         SmsLoadingImage.Visible = False
@@ -554,7 +554,7 @@ Partial Public Class PrintSettingsForm
         Return plainText
     End Function
 
-    Private Sub ShowHelpDialog2(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles SmsHelpLink.LinkClicked
+    Private Sub ShowHelpDialog2(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles SmsPreferencesLink.LinkClicked
         Dim frm As New SmsPreferencesForm
         frm.ShowDialog()
     End Sub

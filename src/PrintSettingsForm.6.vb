@@ -18,17 +18,17 @@ Partial Public Class PrintSettingsForm
     _isAnimated As Boolean
 #End If
     ' tell us the major change in settings
-    Private Sub OnSettingClickedA(sender As Object, e As EventArgs) Handles CmbGeneralOptionA.SelectedIndexChanged
+    Private Sub OnSettingClickedA(sender As Object, e As EventArgs) Handles CmbGeneralUom.SelectedIndexChanged
         ' Set on both a selection change and a text change, so typing into the combo counts as a
         ' change too.
         _hasPendingTaskOne = True 'tell we need to save settings
         '  into the database
     End Sub
-    Private Sub OnSettingClickedB(sender As Object, e As EventArgs) Handles CmbGeneralOptionA.TextChanged
+    Private Sub OnSettingClickedB(sender As Object, e As EventArgs) Handles CmbGeneralUom.TextChanged
         _hasPendingTaskOne = True 'tell we need to save settings
         '  into the database
     End Sub
-    Private Sub OnSettingClickedC(sender As Object, e As EventArgs) Handles TxtGeneralOption.TextChanged
+    Private Sub OnSettingClickedC(sender As Object, e As EventArgs) Handles _txtgeneralpasscode.TextChanged
         _hasPendingTaskOne = True 'tell we need to save settings
         '  into the database
     End Sub
@@ -157,7 +157,7 @@ Partial Public Class PrintSettingsForm
     ''' <summary>
     ''' A selection change in this combo also marks the settings as needing a save.
     ''' </summary>
-    Private Sub OnSettingClickedD(sender As Object, e As EventArgs) Handles CmbGeneralOptionB.SelectedIndexChanged
+    Private Sub OnSettingClickedD(sender As Object, e As EventArgs) Handles CmbGeneralInventoryVal.SelectedIndexChanged
         _hasPendingTaskOne = True 'tell we need to save settings
         '  into the database
     End Sub
@@ -223,7 +223,7 @@ Partial Public Class PrintSettingsForm
     ''' A new RewardProgramForm is made on each click and shown modally, so this screen waits until
     ''' it closes.
     ''' </summary>
-    Private Sub OnLinkOpenDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkRewardProgram.LinkClicked
+    Private Sub OnLinkOpenDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles _btnrewardprogram.LinkClicked
         Dim rewardForm As New RewardProgramForm
         rewardForm.ShowDialog()
     End Sub
@@ -353,7 +353,7 @@ Partial Public Class PrintSettingsForm
         dr.Close()
         _connection.Close()
     End Sub
-    Private Sub OnLinkShowA(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkCompanyInfoA.LinkClicked
+    Private Sub OnLinkShowA(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles SignatureLink.LinkClicked
         ' The company setup window is one shared instance. Showing it only when it is hidden keeps
         ' a second click from calling Show on an open window. All five links share this logic.
         If My.Forms.CompanyInfoForm.Visible = False Then
@@ -361,25 +361,25 @@ Partial Public Class PrintSettingsForm
         End If
     End Sub
 
-    Private Sub OnLinkShowB(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkCompanyInfoB.LinkClicked
+    Private Sub OnLinkShowB(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LogoLink.LinkClicked
         If My.Forms.CompanyInfoForm.Visible = False Then
             My.Forms.CompanyInfoForm.Show(Me)
         End If
     End Sub
 
-    Private Sub OnLinkShowC(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkCompanyInfoC.LinkClicked
+    Private Sub OnLinkShowC(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles EditLink.LinkClicked
         If My.Forms.CompanyInfoForm.Visible = False Then
             My.Forms.CompanyInfoForm.Show(Me)
         End If
     End Sub
 
-    Private Sub OnLinkShowD(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkCompanyInfoD.LinkClicked
+    Private Sub OnLinkShowD(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles GstinLink.LinkClicked
         If My.Forms.CompanyInfoForm.Visible = False Then
             My.Forms.CompanyInfoForm.Show(Me)
         End If
     End Sub
 
-    Private Sub OnLinkShowE(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkCompanyInfoE.LinkClicked
+    Private Sub OnLinkShowE(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles TaxLink.LinkClicked
         If My.Forms.CompanyInfoForm.Visible = False Then
             My.Forms.CompanyInfoForm.Show(Me)
         End If

@@ -23,15 +23,15 @@ Partial Public Class PrintSettingsForm
     ''' SelectedIndexChanged also fires when the selection is set from code, so loading values into
     ''' these combos marks the settings as changed too.
     ''' </summary>
-    Private Sub OnFirstOptionChanged(sender As Object, e As EventArgs) Handles FirstOptionCombo.SelectedIndexChanged
+    Private Sub OnFirstOptionChanged(sender As Object, e As EventArgs) Handles BillingSameSerialActionComboBox.SelectedIndexChanged
         _settingsChanged = True
     End Sub
 
-    Private Sub OnSecondOptionChanged(sender As Object, e As EventArgs) Handles SecondOptionCombo.SelectedIndexChanged
+    Private Sub OnSecondOptionChanged(sender As Object, e As EventArgs) Handles BillingCreditLimitActionComboBox.SelectedIndexChanged
         _settingsChanged = True
     End Sub
 
-    Private Sub OnThirdOptionChanged(sender As Object, e As EventArgs) Handles ThirdOptionCombo.SelectedIndexChanged
+    Private Sub OnThirdOptionChanged(sender As Object, e As EventArgs) Handles BillingDocTypeComboBox.SelectedIndexChanged
         _settingsChanged = True
     End Sub
 
@@ -50,11 +50,11 @@ Partial Public Class PrintSettingsForm
         _settingsChanged = True
     End Sub
 
-    Private Sub OnFourthOptionChanged(sender As Object, e As EventArgs) Handles FourthOptionCombo.SelectedIndexChanged
+    Private Sub OnFourthOptionChanged(sender As Object, e As EventArgs) Handles BillingItemSearchComboBox.SelectedIndexChanged
         _settingsChanged = True
     End Sub
 
-    Private Sub OnFifthOptionChanged(sender As Object, e As EventArgs) Handles FifthOptionCombo.SelectedIndexChanged
+    Private Sub OnFifthOptionChanged(sender As Object, e As EventArgs) Handles SaleLinkingComboBox.SelectedIndexChanged
         _settingsChanged = True
     End Sub
 
@@ -139,31 +139,31 @@ Partial Public Class PrintSettingsForm
     ''' Show(Me) makes this form the owner of the setup window. The Visible check keeps a window
     ''' that is already open from being shown again.
     ''' </summary>
-    Private Sub OpenFirstWindow(sender As Object, e As EventArgs) Handles FirstWindowButton.Click
+    Private Sub OpenFirstWindow(sender As Object, e As EventArgs) Handles SmsToolLink.Click
         If My.Forms.FirstSetupWindow.Visible = False Then
             My.Forms.FirstSetupWindow.Show(Me)
         End If
     End Sub
 
-    Private Sub OpenSecondWindow(sender As Object, e As EventArgs) Handles SecondWindowButton.Click
+    Private Sub OpenSecondWindow(sender As Object, e As EventArgs) Handles EmailToolLink.Click
         If My.Forms.SecondSetupWindow.Visible = False Then
             My.Forms.SecondSetupWindow.Show(Me)
         End If
     End Sub
 
-    Private Sub OpenThirdWindow(sender As Object, e As EventArgs) Handles ThirdWindowButton.Click
+    Private Sub OpenThirdWindow(sender As Object, e As EventArgs) Handles BiometricToolLinkLabel.Click
         If My.Forms.ThirdSetupWindow.Visible = False Then
             My.Forms.ThirdSetupWindow.Show(Me)
         End If
     End Sub
 
-    Private Sub OpenFourthWindow(sender As Object, e As EventArgs) Handles FourthWindowButton.Click
+    Private Sub OpenFourthWindow(sender As Object, e As EventArgs) Handles UserToolLink.Click
         If My.Forms.CacheRefresher.Visible = False Then
             My.Forms.CacheRefresher.Show(Me)
         End If
     End Sub
 
-    Private Sub ResetDatabase(sender As Object, e As EventArgs) Handles ResetDatabaseButton.Click
+    Private Sub ResetDatabase(sender As Object, e As EventArgs) Handles ResetStartButton.Click
         ' When IsAdminMode is set, the reset is refused before any password check or database
         ' access.
         If AccessControl.IsAdminMode = True Then
@@ -616,7 +616,7 @@ Partial Public Class PrintSettingsForm
     ''' The role check applies only when IsAdminMode is set; otherwise browsing is always allowed.
     ''' Cancelling the dialog leaves the current path unchanged.
     ''' </summary>
-    Private Sub BrowseBackupPath(sender As Object, e As EventArgs) Handles BrowsePrimaryPathButton.Click
+    Private Sub BrowseBackupPath(sender As Object, e As EventArgs) Handles PrimaryBrowseLabel.Click
         If AccessControl.IsAdminMode = True Then
             If AccessControl.IsRoleValid("data.backup") = False Then
                 MessageBox.Show("This feature is not available in the Lite Edition. Upgrade to access this feature and enjoy additional benefits.", "Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -629,7 +629,7 @@ Partial Public Class PrintSettingsForm
         End If
     End Sub
 
-    Private Sub BrowseSecondaryBackupPath(sender As Object, e As EventArgs) Handles BrowseSecondaryPathButton.Click
+    Private Sub BrowseSecondaryBackupPath(sender As Object, e As EventArgs) Handles SecondaryBrowseLabel.Click
         If AccessControl.IsAdminMode = True Then
             If AccessControl.IsRoleValid("data.backup") = False Then
                 MessageBox.Show("This feature is not available in the Lite Edition. Upgrade to access this feature and enjoy additional benefits.", "Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)

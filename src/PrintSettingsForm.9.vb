@@ -212,7 +212,7 @@ Partial Public Class PrintSettingsForm
         End If
     End Sub
 
-    Private Sub ConfirmRestoreDatabase(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles RestoreDatabaseLink.LinkClicked
+    Private Sub ConfirmRestoreDatabase(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles BackupRestoreLink.LinkClicked
         Dim donothing = MessageBox.Show("Are you sure to restore database?" & Environment.NewLine & Environment.NewLine & "Warning : This command will shutdown current program and start data restore tool.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If donothing = DialogResult.No Then
             Exit Sub
