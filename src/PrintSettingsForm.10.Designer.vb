@@ -340,86 +340,86 @@ Partial Class PrintSettingsForm
 
         LogoGroup.Controls.Add(LogoPicture)
         SignatureGroup.Controls.Add(SignaturePicture)
-        Stack(PanelCompany, CompanyName, CompanyAddress, CompanyZip, CompanyCountry, CompanyPhone, CompanyEmail, CompanyGstin,
+        LayoutColumn(PanelCompany, CompanyName, CompanyAddress, CompanyZip, CompanyCountry, CompanyPhone, CompanyEmail, CompanyGstin,
             CompanyTaxMethod, EditLink, GstinLink, TaxLink, LogoGroup, LogoLink, SignatureGroup, SignatureLink)
 
-        Stack(Panel11, ImgGeneralExpiryDate)
-        Stack(BillingSale5DetailPanel, ImgGeneralIMEI)
-        Stack(Panel72, ImgGeneralWarranty2)
-        Stack(MultiCompanyPanel, GeneralMultiCompanyButton)
-        Stack(PanelGeneral, Field(CmbGeneralInventoryIdentifier), Field(CmbGeneralInventoryVal), Field(CmbGeneralUom),
-            Field(_txtgeneralpasscode), ImgGeneralSecureAccess, ImgGeneralVirtualAssistant, ImgGeneralPriceCatalog, Panel11,
+        LayoutColumn(Panel11, ImgGeneralExpiryDate)
+        LayoutColumn(BillingSale5DetailPanel, ImgGeneralIMEI)
+        LayoutColumn(Panel72, ImgGeneralWarranty2)
+        LayoutColumn(MultiCompanyPanel, GeneralMultiCompanyButton)
+        LayoutColumn(PanelGeneral, LayoutField(CmbGeneralInventoryIdentifier), LayoutField(CmbGeneralInventoryVal), LayoutField(CmbGeneralUom),
+            LayoutField(_txtgeneralpasscode), ImgGeneralSecureAccess, ImgGeneralVirtualAssistant, ImgGeneralPriceCatalog, Panel11,
             BillingSale5DetailPanel, Panel72, ImgGeneralNegativeStockSale, ImgGeneralMultiUnit2, GeneralManufacturingButton,
             MultiCompanyPanel, GeneralTaskConfirmationButton, ImgGeneralAndroidApp, _btnrewardprogram)
 
-        Stack(BillingSameSerialPanel, BillingSameSerialTitleLabel, Field(BillingSameSerialActionComboBox, BillingSameSerialNoteLabel))
-        Stack(Panel67, Row(_chkbillingavailableserials, Label299), Label298)
-        Stack(BillingPanel, Field(EngineComboBox), Field(BillingDocTypeComboBox), DocumentTypeCheckButton,
-            Field(BillingCreditLimitActionComboBox), Field(BillingItemSearchComboBox), Field(SaleLinkingComboBox),
+        LayoutColumn(BillingSameSerialPanel, BillingSameSerialTitleLabel, LayoutField(BillingSameSerialActionComboBox, BillingSameSerialNoteLabel))
+        LayoutColumn(Panel67, LayoutRow(_chkbillingavailableserials, Label299), Label298)
+        LayoutColumn(BillingPanel, LayoutField(EngineComboBox), LayoutField(BillingDocTypeComboBox), DocumentTypeCheckButton,
+            LayoutField(BillingCreditLimitActionComboBox), LayoutField(BillingItemSearchComboBox), LayoutField(SaleLinkingComboBox),
             BillingChangeSaleLinkingButton, QuickBillingCheckButton, ItemImageCheckButton, AllowDecimalCheckButton,
-            BillingSalePriceChangeButton, Row(SerialCheckButton, SettingsLabel72), SettingsLabel71, BillingRoundOffTotalButton,
+            BillingSalePriceChangeButton, LayoutRow(SerialCheckButton, SettingsLabel72), SettingsLabel71, BillingRoundOffTotalButton,
             BillingExcludeTaxButton, AutoSaveDelTermsCheckButton, PurchaseSalePriceCheckButton, BillingPurchaseLastPriceButton,
             BillingPurchase5PriceButton, BillingSale5PriceButton, BillingSameSerialPanel, Panel67)
 
-        Stack(TaxationPanel, Field(ApparelSlabTextBox, ApparelSignLabel), Field(ApparelRateTextBox),
-            Field(FootwearSlabTextBox, FootwearSignLabel), Field(FootwearRateTextBox), Field(ShippingCessRateTextBox), EnableCessButton,
-            TaxationChangeButton, _chktaxationenableeinvoice, Row(_chktaxationenableewaybill, LinkResetGSPDataEWay2),
-            Row(_chktaxationenabletcs, LinkManageTCS2))
+        LayoutColumn(TaxationPanel, LayoutField(ApparelSlabTextBox, ApparelSignLabel), LayoutField(ApparelRateTextBox),
+            LayoutField(FootwearSlabTextBox, FootwearSignLabel), LayoutField(FootwearRateTextBox), LayoutField(ShippingCessRateTextBox), EnableCessButton,
+            TaxationChangeButton, _chktaxationenableeinvoice, LayoutRow(_chktaxationenableewaybill, LinkResetGSPDataEWay2),
+            LayoutRow(_chktaxationenabletcs, LinkManageTCS2))
 
-        Stack(SequencesPanel,
-            Field(GstInvoiceFormatComboBox, GstInvoiceFormatErrorIcon, GstInvoiceSampleLabel),
-            Field(GstInvoiceSequenceTextBox, GstInvoiceSequenceErrorIcon, GstInvoiceResetMonthlyCheckBox),
-            Field(BillFormatComboBox, BillFormatErrorIcon, BillSampleLabel),
-            Field(BillSequenceTextBox, BillSequenceErrorIcon, BillSeqResetMonthlyCheck),
-            Field(InvoiceNoFormatCombo, InvoiceNoFormatErrorIcon, InvoiceIdSampleLabel),
-            Field(InvoiceSeqTextBox, InvoiceSeqErrorIcon, InvoiceSeqResetMonthlyCheck),
-            Field(SaleReturnNoFormatCombo, SaleReturnNoFormatErrorIcon, SaleReturnIdSampleLabel),
-            Field(SaleReturnSeqTextBox, SaleReturnSeqErrorIcon, SaleReturnSeqResetMonthlyCheck),
-            Field(QuotationNoFormatCombo, QuotationNoFormatErrorIcon, QuotationIdSampleLabel),
-            Field(QuotationSeqTextBox, QuotationSeqErrorIcon, QuotationSeqResetMonthlyCheck),
-            Field(PurchaseInvoiceNoFormatCombo, PurchaseInvoiceNoFormatErrorIcon, PurchaseInvoiceIdSampleLabel),
-            Field(PurchaseInvoiceSeqTextBox, PurchaseInvoiceSeqErrorIcon, PurchaseInvoiceSeqResetMonthlyCheck),
-            Field(ReceiptNoFormatCombo, ReceiptNoFormatErrorIcon, ReceiptIdSampleLabel),
-            Field(ReceiptSeqTextBox, ReceiptSeqErrorIcon, ReceiptSeqResetMonthlyCheck),
-            Field(DeliveryChallanNoFormatCombo, ErrorChallanNoFormatPicture, DeliveryChallanIdSampleLabel),
-            Field(DeliveryChallanSeqTextBox, ErrorDelChallanSeqPicture, ResetSeqMonthlyCheckBox),
-            Field(SaleOrderFormatComboBox, SaleOrderNoFormatErrorPictureBox, SaleOrderIdSampleLabel),
-            Field(SaleOrderSeqTextBox, SaleOrderSeqErrorPictureBox, SaleOrderSeqResetMonthlyCheckBox),
+        LayoutColumn(SequencesPanel,
+            LayoutField(GstInvoiceFormatComboBox, GstInvoiceFormatErrorIcon, GstInvoiceSampleLabel),
+            LayoutField(GstInvoiceSequenceTextBox, GstInvoiceSequenceErrorIcon, GstInvoiceResetMonthlyCheckBox),
+            LayoutField(BillFormatComboBox, BillFormatErrorIcon, BillSampleLabel),
+            LayoutField(BillSequenceTextBox, BillSequenceErrorIcon, BillSeqResetMonthlyCheck),
+            LayoutField(InvoiceNoFormatCombo, InvoiceNoFormatErrorIcon, InvoiceIdSampleLabel),
+            LayoutField(InvoiceSeqTextBox, InvoiceSeqErrorIcon, InvoiceSeqResetMonthlyCheck),
+            LayoutField(SaleReturnNoFormatCombo, SaleReturnNoFormatErrorIcon, SaleReturnIdSampleLabel),
+            LayoutField(SaleReturnSeqTextBox, SaleReturnSeqErrorIcon, SaleReturnSeqResetMonthlyCheck),
+            LayoutField(QuotationNoFormatCombo, QuotationNoFormatErrorIcon, QuotationIdSampleLabel),
+            LayoutField(QuotationSeqTextBox, QuotationSeqErrorIcon, QuotationSeqResetMonthlyCheck),
+            LayoutField(PurchaseInvoiceNoFormatCombo, PurchaseInvoiceNoFormatErrorIcon, PurchaseInvoiceIdSampleLabel),
+            LayoutField(PurchaseInvoiceSeqTextBox, PurchaseInvoiceSeqErrorIcon, PurchaseInvoiceSeqResetMonthlyCheck),
+            LayoutField(ReceiptNoFormatCombo, ReceiptNoFormatErrorIcon, ReceiptIdSampleLabel),
+            LayoutField(ReceiptSeqTextBox, ReceiptSeqErrorIcon, ReceiptSeqResetMonthlyCheck),
+            LayoutField(DeliveryChallanNoFormatCombo, ErrorChallanNoFormatPicture, DeliveryChallanIdSampleLabel),
+            LayoutField(DeliveryChallanSeqTextBox, ErrorDelChallanSeqPicture, ResetSeqMonthlyCheckBox),
+            LayoutField(SaleOrderFormatComboBox, SaleOrderNoFormatErrorPictureBox, SaleOrderIdSampleLabel),
+            LayoutField(SaleOrderSeqTextBox, SaleOrderSeqErrorPictureBox, SaleOrderSeqResetMonthlyCheckBox),
             ResetSequencesLink)
 
-        Stack(Panel70, _chkprintinggenprinttokeno)
-        Stack(Panel71, _chkprintinggenprinttakeawaykot)
-        Stack(PrintingGeneralPanel, Field(WatermarkTextBox), Field(AuthTextBox), Field(CashPrintCountTextBox),
-            Field(ClientPrintCountTextBox), Field(BarcodeEngineComboBox), Field(_cmbprintinggenitemgroup), DocPrintSizeLinkLabel,
+        LayoutColumn(Panel70, _chkprintinggenprinttokeno)
+        LayoutColumn(Panel71, _chkprintinggenprinttakeawaykot)
+        LayoutColumn(PrintingGeneralPanel, LayoutField(WatermarkTextBox), LayoutField(AuthTextBox), LayoutField(CashPrintCountTextBox),
+            LayoutField(ClientPrintCountTextBox), LayoutField(BarcodeEngineComboBox), LayoutField(_cmbprintinggenitemgroup), DocPrintSizeLinkLabel,
             PrintPreviewButton, PrintReceiptButton, PrintPosBillButton, MultiLanguageButton, Panel70, Panel71, _btnprintingQRCodeSetup)
-        Stack(PrintingDocumentPanel, ClientBalanceButton, PrintingDocAmtPaidButton, MrpDiscountButton, PrintingDocStaffNameButton,
+        LayoutColumn(PrintingDocumentPanel, ClientBalanceButton, PrintingDocAmtPaidButton, MrpDiscountButton, PrintingDocStaffNameButton,
             MrpColumnButton, PrintTypeButton, PrintDescButton, PrintingDocMobileButton, PrintingDocDelSalePriceButton,
             _chkprintingdocprintduedate)
-        Stack(PrintingPrintersPanel, Field(PrinterA4ComboBox), Field(PrinterPositionComboBox), Field(BarcodeA4ComboBox),
-            Field(BarcodeZplComboBox))
-        Stack(PrintingTermsPanel, PosDocumentPrintToolLink, A4A5DocumentPrintToolLink)
+        LayoutColumn(PrintingPrintersPanel, LayoutField(PrinterA4ComboBox), LayoutField(PrinterPositionComboBox), LayoutField(BarcodeA4ComboBox),
+            LayoutField(BarcodeZplComboBox))
+        LayoutColumn(PrintingTermsPanel, PosDocumentPrintToolLink, A4A5DocumentPrintToolLink)
         PrintingPanel.Controls.AddRange(New Control() {PrintingGeneralPanel, PrintingDocumentPanel, PrintingPrintersPanel, PrintingTermsPanel})
-        Bar(PrintingPanel, GeneralLinkLabel, DocumentLinkLabel, PrintersLinkLabel, PrintSetupLink)
+        LayoutBar(PrintingPanel, GeneralLinkLabel, DocumentLinkLabel, PrintersLinkLabel, PrintSetupLink)
 
-        Stack(SmsSalePanel, Row(SendInvoiceCheck, SendInvoiceEventLink), Row(SendInvoiceDueCheck, SendInvoiceDueEventLink),
-            Row(SendCustomerBalanceCheck, SendCustomerBalanceEventLink))
-        Stack(SmsMiscPanel, SendProformaCheck, SendQuotationCheck, SendSaleOrderCheck, SendDeliveryCheck, SendPayrecCheck,
+        LayoutColumn(SmsSalePanel, LayoutRow(SendInvoiceCheck, SendInvoiceEventLink), LayoutRow(SendInvoiceDueCheck, SendInvoiceDueEventLink),
+            LayoutRow(SendCustomerBalanceCheck, SendCustomerBalanceEventLink))
+        LayoutColumn(SmsMiscPanel, SendProformaCheck, SendQuotationCheck, SendSaleOrderCheck, SendDeliveryCheck, SendPayrecCheck,
             SendPointsEarnedCheck)
-        Stack(SmsStaffPanel, SendStaffOnboardCheck, SendStaffSalaryCheck, SendStaffBirthdayCheck, SendAnnivCheck)
-        Stack(SmsCustomerPanel, SendCustomerBirthdayCheck, SendCustomerAnnivCheck)
+        LayoutColumn(SmsStaffPanel, SendStaffOnboardCheck, SendStaffSalaryCheck, SendStaffBirthdayCheck, SendAnnivCheck)
+        LayoutColumn(SmsCustomerPanel, SendCustomerBirthdayCheck, SendCustomerAnnivCheck)
         SmsPanel.Controls.AddRange(New Control() {SmsSalePanel, SmsMiscPanel, SmsStaffPanel, SmsCustomerPanel})
-        Bar(SmsPanel, SmsBalanceLabel, SmsLoadingImage, RefreshCreditLink, Field(CreditPurchaseCombo, SmsBuyButton),
+        LayoutBar(SmsPanel, SmsBalanceLabel, SmsLoadingImage, RefreshCreditLink, LayoutField(CreditPurchaseCombo, SmsBuyButton),
             SmsPreferencesLink, SmsToolLink, SmsSaleLabel, SmsStaffLabel, SmsCrmLabel, SmsMiscLabel)
 
-        Stack(EmailPanel, EmailToolLink)
-        Stack(BiometricPanel, BiometricToolLinkLabel)
-        Stack(UsersPanel, UserToolLink)
+        LayoutColumn(EmailPanel, EmailToolLink)
+        LayoutColumn(BiometricPanel, BiometricToolLinkLabel)
+        LayoutColumn(UsersPanel, UserToolLink)
 
-        Stack(GroupCloud2, _chkbackupenablecloud, Field(backupSyncIntervalCombo))
-        Stack(BackupPanel, Field(BackupPrimaryPathBox, PrimaryBrowseLabel), Field(BackupSecondaryPathBox, SecondaryBrowseLabel),
+        LayoutColumn(GroupCloud2, _chkbackupenablecloud, LayoutField(backupSyncIntervalCombo))
+        LayoutColumn(BackupPanel, LayoutField(BackupPrimaryPathBox, PrimaryBrowseLabel), LayoutField(BackupSecondaryPathBox, SecondaryBrowseLabel),
             BackupSmartCheck, BackupSecureTransferCheck, BackupRestoreLink, GroupCloud2)
 
-        Stack(ResetPanel, Field(ResetPasswordBox), ResetExceptSettingsRadio, ResetExceptItemRadio, ResetExceptItemClientRadio,
+        LayoutColumn(ResetPanel, LayoutField(ResetPasswordBox), ResetExceptSettingsRadio, ResetExceptItemRadio, ResetExceptItemClientRadio,
             ResetStartButton)
 
         Panel2.Controls.AddRange(New Control() {PanelCompany, PanelGeneral, BillingPanel, TaxationPanel, SequencesPanel, PrintingPanel,
@@ -433,57 +433,6 @@ Partial Class PrintSettingsForm
         Text = "Configuration"
         ResumeLayout(False)
         PerformLayout()
-    End Sub
-
-    ''' <summary>
-    ''' Puts the controls one under another. A page that fills its parent scrolls; a smaller
-    ''' container grows to hold them.
-    ''' </summary>
-    Private Shared Sub Stack(ByVal container As Control, ByVal ParamArray items() As Control)
-        Dim column As New FlowLayoutPanel With {.FlowDirection = FlowDirection.TopDown, .WrapContents = False}
-        If container.Dock = DockStyle.Fill Then
-            column.Dock = DockStyle.Fill
-            column.AutoScroll = True
-        Else
-            column.AutoSize = True
-            column.AutoSizeMode = AutoSizeMode.GrowAndShrink
-            container.AutoSize = True
-            If TypeOf container Is Panel Then DirectCast(container, Panel).AutoSizeMode = AutoSizeMode.GrowAndShrink
-            If TypeOf container Is GroupBox Then DirectCast(container, GroupBox).AutoSizeMode = AutoSizeMode.GrowAndShrink
-        End If
-        Place(column, items)
-        container.Controls.Add(column)
-    End Sub
-
-    ''' <summary>A line of controls across the top of the container.</summary>
-    Private Shared Sub Bar(ByVal container As Control, ByVal ParamArray items() As Control)
-        Dim line As New FlowLayoutPanel With {.Dock = DockStyle.Top, .AutoSize = True}
-        Place(line, items)
-        container.Controls.Add(line)
-    End Sub
-
-    ''' <summary>The controls side by side.</summary>
-    Private Shared Function Row(ByVal ParamArray items() As Control) As FlowLayoutPanel
-        Dim line As New FlowLayoutPanel With {.AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink, .WrapContents = False}
-        Place(line, items)
-        Return line
-    End Function
-
-    ''' <summary>A box or list after a label that shows its name, with the controls that go with it.</summary>
-    Private Shared Function Field(ByVal input As Control, ByVal ParamArray extras() As Control) As FlowLayoutPanel
-        input.Width = Math.Max(input.Width, 220)
-        Dim line As FlowLayoutPanel = Row(New Control() {input}.Concat(extras).ToArray())
-        Dim caption As New Label With {.Text = input.Name, .Width = 260}
-        line.Controls.Add(caption)
-        line.Controls.SetChildIndex(caption, 0)
-        Return line
-    End Function
-
-    Private Shared Sub Place(ByVal parent As Control, ByVal items() As Control)
-        For Each item As Control In items
-            If TypeOf item Is Label OrElse TypeOf item Is ButtonBase Then item.AutoSize = True
-            parent.Controls.Add(item)
-        Next
     End Sub
 
 End Class
