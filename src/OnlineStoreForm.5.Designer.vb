@@ -302,16 +302,17 @@ Partial Class OnlineStoreForm
 
         SuspendLayout()
         LayoutColumn(OnlineOrdersPanel, LayoutField(VitalStatsComboBox),
-            LayoutRow(StoreVisitsLabel, StoreOrdersReceivedLabel, StoreOrderAmountLabel, StorePendingOrdersLabel, StorePaidAmountLabel,
-                StoreCodAmountLabel, StoreActiveItemsLabel, StoreTotalItemsLabel),
-            LayoutRow(LayoutField(PeriodSelectCombo), LayoutField(FromDatePicker), LayoutField(ToDatePicker)),
-            LayoutRow(LayoutField(FilterCombo), LayoutField(KeywordBox, MaskLabel), SearchButton, ExportOrdersButton, OrderReportLink),
+            LayoutRow(StoreVisitsLabel, StoreOrdersReceivedLabel, StoreOrderAmountLabel, StorePendingOrdersLabel),
+            LayoutRow(StorePaidAmountLabel, StoreCodAmountLabel, StoreActiveItemsLabel, StoreTotalItemsLabel),
+            LayoutField(PeriodSelectCombo), LayoutField(FromDatePicker), LayoutField(ToDatePicker), LayoutField(FilterCombo),
+            LayoutField(KeywordBox, MaskLabel, SearchButton, ExportOrdersButton, OrderReportLink),
             LayoutRow(SelectCheckBox, SelectLink, DeleteLink, RejectLink, OrderAmountLabel, OrderPendingLabel, OrderRejectedLabel),
             OrderLoadingImage, NoOrderRecordsImage, OrdersGrid)
 
         LayoutColumn(ItemsListPanel,
-            LayoutRow(LayoutField(ItemFilterComboBox2), LayoutField(ParentLookUp), LayoutField(ItemFilterComboBox)),
-            LayoutRow(LayoutField(ItemKeywordBox, ItemMaskLabel), ItemSearchButton, AddItemButton, EditItemButton, DeleteItemButton, ExportItemsButton),
+            LayoutField(ItemFilterComboBox2), LayoutField(ParentLookUp), LayoutField(ItemFilterComboBox),
+            LayoutField(ItemKeywordBox, ItemMaskLabel, ItemSearchButton),
+            LayoutRow(AddItemButton, EditItemButton, DeleteItemButton, ExportItemsButton),
             LayoutRow(ItemSelectCheckBox, ItemSelectLink, ItemDeleteLink, LinkItemEnabled, ItemDisabledLink, ItemSyncQtyLink, ItemSetQtyLink,
                 ItemEnabledLabel, ItemDisabledLabel),
             ItemLoadingImage, NoItemRecordsImage, ItemsGrid)
@@ -321,7 +322,8 @@ Partial Class OnlineStoreForm
         LayoutBar(StoreItemsPanel, LinkStoreItemList, LinkStoreItemCategoryLabel, LinkStoreItemCollection)
 
         LayoutColumn(DiscountCouponsPanel,
-            LayoutRow(LayoutField(CouponFilterCombo), LayoutField(CouponKeywordTextBox, CouponMaskLabel), CouponSearchButton, AddCouponButton, ExportCouponsButton),
+            LayoutField(CouponFilterCombo), LayoutField(CouponKeywordTextBox, CouponMaskLabel, CouponSearchButton),
+            LayoutRow(AddCouponButton, ExportCouponsButton),
             LayoutRow(CouponSelectCheckBox, CouponSelectLink, CouponDeleteLink, CouponEnabledLink, CouponDisabledLink, CouponAllLabel,
                 CouponEnabledLabel, CouponDisabledLabel),
             CouponLoadingImage, NoCouponRecordsImage, CouponsGrid)
