@@ -20,10 +20,11 @@ Partial Public Class OnlineStoreForm
     Dim _isBusy As Boolean = False
     Friend DataChanged As Boolean = False
     ''' <summary>
-    ''' FindSystemTimeZoneById throws if this zone id is not registered on the machine, which would
-    ''' make constructing the form fail.
+    ''' The store's zone goes by its Windows id where that is registered and by its time zone
+    ''' database id (Asia/Kolkata) elsewhere, as under Mono.
     ''' </summary>
-    Dim _storeTimeZone As TimeZoneInfo = System.TimeZoneInfo.FindSystemTimeZoneById("India Standard Time")
+    Dim _storeTimeZone As TimeZoneInfo = If(TimeZoneInfo.GetSystemTimeZones().Any(Function(zone) zone.Id = "India Standard Time"),
+        TimeZoneInfo.FindSystemTimeZoneById("India Standard Time"), TimeZoneInfo.FindSystemTimeZoneById("Asia/Kolkata"))
     ''' <summary>
     ''' This Integer field is separate from the String StoreId above and starts at 0.
     ''' </summary>
