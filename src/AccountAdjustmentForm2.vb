@@ -297,9 +297,11 @@ Public Class AccountAdjustmentForm2
         ' doesn't prompt to discard.
         clear_values()
         RefreshAdjustments()
+#If False Then
         My.Forms.CurrentStaffAccount.akde()
         My.Forms.CurrentStaffAccount.akbk(p_acc)
         My.Forms.CurrentStaffAccount.ajzf = True
+#End If
         ' Makes FormClosing refresh the cash or bank book this form was opened from.
         _dataChanged = True
 
@@ -484,7 +486,7 @@ Public Class AccountAdjustmentForm2
                     My.Forms.CashBookReportForm.RefreshLedger()
 
                 Case "BANK BOOK"
-                    My.Forms.bwps.zex()
+                    My.Forms.BankAccountForm.RefreshLedger()
 
             End Select
 
@@ -633,7 +635,9 @@ Public Class AccountAdjustmentForm2
                 cn.Close()
             End If
 
+#If False Then
             My.Forms.CurrentStaffAccount.ajzf = True
+#End If
 
             MessageBox.Show(String.Format("Selected Adjustment Deleted Successfully", ""), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             DatabaseLogging.LogEvent(String.Format("ID : '{0}' adjustment deleted successfully in '{1}' adj account", pSelId, _accountId), "User", "Adj Delete")

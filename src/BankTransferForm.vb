@@ -66,7 +66,7 @@ Public Class BankTransferForm
         If Not cbLedger = String.Empty And _transferSaved Then
             Select Case cbLedger
                 Case "BANK BOOK"
-                    My.Forms.BankBook.RefreshData()
+                    My.Forms.BankAccountForm.RefreshLedger()
             End Select
         End If
     End Sub

@@ -80,7 +80,7 @@ Public Class CashBankTransferForm
         If bookType <> String.Empty And _transferCompleted = True Then
             Select Case bookType
                 Case "BANK BOOK"
-                    My.Forms.BankBookForm.RefreshBook()
+                    My.Forms.BankAccountForm.RefreshLedger()
 
                 Case "CASH BOOK"
                     My.Forms.CashBookReportForm.RefreshLedger()

@@ -24,8 +24,8 @@ Partial Public Class CustomerAccountForm
         _suppressReload = True
 
         'Check User Access Rights
-        If Not UserRights.HasPermission("customer", "Delete") Then
-            MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        If Not UserRights.IsAllowed("customer", "Delete") Then
+            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -93,7 +93,7 @@ Partial Public Class CustomerAccountForm
                     boolDeleted = True
 
                     MessageBox.Show(String.Format("'{0}' Customer Account Deleted Successfully!!", _clientName), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    DatabaseLogging.LogMessage(String.Format("'{0}' client account deleted successfully", _clientName), "User", "Client Dashboard Delete")
+                    DatabaseLogging.LogEvent(String.Format("'{0}' client account deleted successfully", _clientName), "User", "Client Dashboard Delete")
                     Me.Close()
 
                 Catch ex As Exception
@@ -107,7 +107,7 @@ Partial Public Class CustomerAccountForm
                         cmd.Dispose()
                         trnsx.Dispose()
 
-                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Client Dashboard Delete RB")
+                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Client Dashboard Delete RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK,
                                                MessageBoxIcon.Error)
                         Exit Sub
@@ -119,7 +119,7 @@ Partial Public Class CustomerAccountForm
 
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK,
                                    MessageBoxIcon.Error)
-                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Client Dashboard Delete")
+                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Client Dashboard Delete")
                     Exit Sub
 
                 End Try
@@ -136,7 +136,7 @@ Partial Public Class CustomerAccountForm
     ''' Each check shows its own message and stops, so the user is told the first reason SMS cannot
     ''' be used. The order is route, purchase, activation, permission, account state.
     ''' </summary>
-    Private Sub OnSmsClick(sender As Object, e As EventArgs) Handles btnSendSms.Click
+    Private Sub OnSmsClick(sender As Object, e As EventArgs) Handles SmsButton.Click
 
         'Set Continue Edit Flag
         _suppressReload = True
@@ -163,8 +163,8 @@ Partial Public Class CustomerAccountForm
         End If
 
         'Check User Access Rights
-        If Not UserRights.HasPermission("global_allow_sms", "View") Then
-            MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        If Not UserRights.IsAllowed("global_allow_sms", "View") Then
+            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -187,7 +187,7 @@ Partial Public Class CustomerAccountForm
 
 #Region "Send E-Mail"
 
-    Private Sub OnEmailClick(sender As Object, e As EventArgs) Handles btnSendEmail.Click
+    Private Sub OnEmailClick(sender As Object, e As EventArgs) Handles EmailButton.Click
 
         'Set Continue Edit Flag
         _suppressReload = True
@@ -207,8 +207,8 @@ Partial Public Class CustomerAccountForm
         End If
 
         'Check User Access Rights
-        If Not UserRights.HasPermission("global_allow_email", "View") Then
-            MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        If Not UserRights.IsAllowed("global_allow_email", "View") Then
+            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -231,7 +231,7 @@ Partial Public Class CustomerAccountForm
 
 #Region "Open Quotation"
 
-    Private Sub OnOpenClientClick(sender As Object, e As EventArgs) Handles btnOpenClient.Click
+    Private Sub OnOpenClientClick(sender As Object, e As EventArgs) Handles QuotationButton.Click
 
         'Set Continue Edit Flag
         _suppressReload = True
@@ -255,7 +255,7 @@ Partial Public Class CustomerAccountForm
 
 #Region "Open Invoice"
 
-    Private Sub OnOpenPlanClick(sender As Object, e As EventArgs) Handles btnOpenPlan.Click
+    Private Sub OnOpenPlanClick(sender As Object, e As EventArgs) Handles InvoiceButton.Click
 
         'Set Continue Edit Flag
         _suppressReload = True
@@ -311,8 +311,8 @@ Partial Public Class CustomerAccountForm
         End If
 
         'Check User Access Rights
-        If Not UserRights.HasPermission("customer_account_adj", "Update") Then
-            MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        If Not UserRights.IsAllowed("customer_account_adj", "Update") Then
+            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -382,7 +382,7 @@ Partial Public Class CustomerAccountForm
                     myTrans.Rollback()
                 Catch ex1 As Exception
 
-                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Client Writeoff RB")
+                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Client Writeoff RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
@@ -391,7 +391,7 @@ Partial Public Class CustomerAccountForm
 
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK,
                                    MessageBoxIcon.Error)
-                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Client Writeoff Save")
+                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Client Writeoff Save")
                 Exit Sub
             End Try
         End Using
@@ -409,7 +409,7 @@ Partial Public Class CustomerAccountForm
         LoadAccountHistory()
         RefreshBalance(strAcctId)
         MessageBox.Show("Account Write-off Completed Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogMessage(String.Format("'{0}' account writeoff completed successfully", _clientName), "User", "Client Writeoff Save")
+        DatabaseLogging.LogEvent(String.Format("'{0}' account writeoff completed successfully", _clientName), "User", "Client Writeoff Save")
     End Sub
 
 #End Region

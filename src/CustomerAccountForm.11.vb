@@ -320,7 +320,7 @@ Partial Public Class CustomerAccountForm
         AppContext.AppContext.SessionState.RefreshView()
     End Sub
 
-    Private Sub OpenGstSearch(ByVal sender As Object, ByVal e As EventArgs) Handles GstSearchLink.Click
+    Private Sub OpenGstSearch(ByVal sender As Object, ByVal e As EventArgs)
         Process.Start("https://services.gst.gov.in/services/searchtp")
     End Sub
 
@@ -357,7 +357,7 @@ Partial Public Class CustomerAccountForm
         End If
     End Sub
 
-    Private Sub OnFirstFieldKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles JoiningDatePicker.KeyDown
+    Private Sub OnFirstFieldKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         ' Home, End, Up and Down are swallowed so they never reach the picker. The same rule is
         ' repeated for the other two pickers.
         If e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.End OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then

@@ -5,7 +5,7 @@ Partial Public Class CustomerAccountForm
 
     ' WebCam Integration Temp Variable 
 
-    Private Sub LoadImageClick(ByVal sender As Object, ByVal e As EventArgs) Handles LoadImageButton.Click
+    Private Sub LoadImageClick(ByVal sender As Object, ByVal e As EventArgs) Handles UploadButton.Click
         ' Loads The Image File 
         Dim op As New OpenFileDialog
         op.Filter = "JPEG|*.jpg|PNG|*.png|Bitmap|*.bmp"
@@ -111,7 +111,7 @@ Partial Public Class CustomerAccountForm
     End Function
 
     ' Next Button is used to Change the Camera Devices and Search only for one Camera Device 
-    Private Sub SwitchDeviceClick(ByVal sender As Object, ByVal e As EventArgs) Handles SwitchDeviceButton.Click
+    Private Sub SwitchDeviceClick(ByVal sender As Object, ByVal e As EventArgs) Handles VideoDeviceButton.Click
         If _deviceIndexes.Count = 0 Then
             MessageBox.Show("Oops!! No Video Device Available", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Return
@@ -151,7 +151,7 @@ Partial Public Class CustomerAccountForm
 
     End Sub
 
-    Private Sub ShowPlaceholderClick(ByVal sender As Object, ByVal e As EventArgs) Handles CancelCaptureButton.Click
+    Private Sub ShowPlaceholderClick(ByVal sender As Object, ByVal e As EventArgs) Handles RemoveButton.Click
         If CameraFeedPlayer.IsRunning Then
             CameraFeedPlayer.SignalToStop()
             CameraFeedPlayer.WaitForStop()

@@ -4,7 +4,7 @@ Partial Public Class CustomerAccountForm
     Inherits Form
 
     'Saving Client Profile Information
-    Private Sub SaveCustomerProfile(sender As Object, e As EventArgs) Handles SaveButton.Click
+    Private Sub SaveCustomerProfile(sender As Object, e As EventArgs) Handles ProfileSaveButton.Click
         ' This handles both adding and updating a customer. An empty _clientId2 means a new
         ' customer, and every later step branches on it. A disabled account cannot save at all.
         If IsAccountDisabled = True Then
@@ -418,8 +418,8 @@ Partial Public Class CustomerAccountForm
 
             transaction.Dispose()
 
-            ' This records the contact number as saved, for comparison after the save.
-            _savedContactNo = Trim(ContactTextBox.Text)
+            ' The mobile number as saved, which the payment forms read for their SMS.
+            _mobileNo = Trim(ContactTextBox.Text)
 
             If _clientId2 = String.Empty Then
                 ' Setting _clientId2 here makes any further save from this form update the
@@ -432,7 +432,7 @@ Partial Public Class CustomerAccountForm
                 DatabaseLogging.LogEvent(String.Format("New client '{0}' successfully added", fullName), "User", "Client Profile Save")
                 MessageBox.Show(String.Format("New Customer '{0}' Added Successfully", fullName), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                CustomerUpdated = True : LoadClient(_clientId2)
+                Edited = True : LoadClient(_clientId2)
                 Text = _clientName + " (ID : " + _clientId2 + ") - Customer Information"
                 DatabaseLogging.LogEvent(String.Format("'{0}' profile updated successfully", fullName), "User", "Client Profile Save")
                 MessageBox.Show(String.Format("'{0}' Profile Updated Successfully", fullName), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)

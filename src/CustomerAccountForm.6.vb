@@ -215,7 +215,7 @@ Partial Public Class CustomerAccountForm
         End If
     End Sub
 
-    Private Sub ResetAccountPeriod(ByVal sender As Object, ByVal e As EventArgs) Handles AccountHistoryTab.Enter
+    Private Sub ResetAccountPeriod(ByVal sender As Object, ByVal e As EventArgs) Handles AccountsTab.Enter
 
         ' The flag skips exactly one automatic reload and then clears itself, so the next entry to
         ' the tab reloads again.
@@ -236,7 +236,7 @@ Partial Public Class CustomerAccountForm
     End Sub
 
 
-    Private Sub AccountPeriodChanged(ByVal sender As Object, ByVal e As EventArgs) Handles AccountHistoryGoButton.Click
+    Private Sub AccountPeriodChanged(ByVal sender As Object, ByVal e As EventArgs) Handles AccountSearchButton.Click
         _fromDate = AccountFromPicker.Value
         _toDate = AccountToPicker.Value
 
@@ -244,7 +244,7 @@ Partial Public Class CustomerAccountForm
         LoadAccountHistory()
     End Sub
 
-    Private Sub OpenAccountAdjustment(ByVal sender As Object, ByVal e As System.EventArgs) Handles AccountAdjustmentButton.Click
+    Private Sub OpenAccountAdjustment(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdjustmentsButton.Click
         If Not UserRights.IsAllowed("customer_account_adj", "View") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -256,7 +256,7 @@ Partial Public Class CustomerAccountForm
         End If
     End Sub
 
-    Private Sub OpenCustomerPayment(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerPaymentButton.Click
+    Private Sub OpenCustomerPayment(ByVal sender As Object, ByVal e As EventArgs) Handles PaymentButton.Click
         If Not UserRights.IsAllowed("customer_payment", "View") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -566,7 +566,7 @@ Partial Public Class CustomerAccountForm
     End Sub
 
 
-    Private Sub PaymentPeriodChanged(ByVal sender As Object, ByVal e As EventArgs) Handles PaymentHistoryGoButton.Click
+    Private Sub PaymentPeriodChanged(ByVal sender As Object, ByVal e As EventArgs) Handles PaymentHistorySearchButton.Click
         _fromDate = PaymentHistoryFromPicker.Value
         _toDate = PaymentHistoryToPicker.Value
 

@@ -363,7 +363,7 @@ Partial Public Class CustomerAccountForm
     Private Sub LowerCaseOnLeave(sender As Object, e As EventArgs) Handles EmailTextBox.Leave
         EmailTextBox.Text = Trim(EmailTextBox.Text).ToLower
     End Sub
-    Private Sub DigitsOnlyInputKeyPress(sender As Object, e As KeyPressEventArgs) Handles MobileTextBox.KeyPress
+    Private Sub DigitsOnlyInputKeyPress(sender As Object, e As KeyPressEventArgs) Handles ContactTextBox.KeyPress
         If Char.IsNumber(e.KeyChar) OrElse Char.IsControl(e.KeyChar) Then
         Else
             e.Handled = True
@@ -427,7 +427,7 @@ Partial Public Class CustomerAccountForm
     ''' <summary>
     ''' The default range is the last 30 days up to now, including the current time of day.
     ''' </summary>
-    Private Sub SetDefaultDateRange(sender As Object, e As EventArgs) Handles QuotationsTabPage.Enter
+    Private Sub SetDefaultDateRange(sender As Object, e As EventArgs) Handles QuotationsTab.Enter
         If _suppressReload Then
             _suppressReload = False
         Else
@@ -506,7 +506,7 @@ Partial Public Class CustomerAccountForm
             End If
         End If
     End Sub
-    Private Sub PrintQuotation(sender As Object, e As EventArgs) Handles PrintQuotationMenuItem.Click
+    Private Sub PrintQuotation(sender As Object, e As EventArgs) Handles QuotPrintMenuItem.Click
         AppContext.AppContext.SessionState.DocumentType = "QUOTATION"
         AppContext.AppContext.SessionState.DocumentNumber = _accountFilter
         Me.Cursor = Cursors.WaitCursor
@@ -517,7 +517,7 @@ Partial Public Class CustomerAccountForm
         End If
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub PrintClientQuotation(sender As Object, e As EventArgs) Handles ClientQuotationMenuItem.Click
+    Private Sub PrintClientQuotation(sender As Object, e As EventArgs) Handles QuotViewMenuItem.Click
         ' When the quotation builder is already open, the click is ignored and the session values
         ' are left unchanged.
         If My.Forms.QuotationForm.Visible Then
@@ -528,7 +528,7 @@ Partial Public Class CustomerAccountForm
             My.Forms.QuotationForm.Show(Me)
         End If
     End Sub
-    Private Sub ReloadQuotationsByDate(sender As Object, e As EventArgs) Handles ShowQuotationsButton.Click
+    Private Sub ReloadQuotationsByDate(sender As Object, e As EventArgs) Handles QuotationSearchButton.Click
         ' Picker values carry a time of day, and the TranDate comparisons use them as they are.
         _fromDate = QuotationsFromPicker.Value
         _toDate = QuotationsToPicker.Value

@@ -18,7 +18,7 @@ Partial Public Class CustomerAccountForm
     Friend HasChanges As Boolean
     Dim InvoicesTable As DataTable
 
-    Private Sub ExportQuotationsToExcel(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles ExportQuotationsLink.LinkClicked
+    Private Sub ExportQuotationsToExcel(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles ExportQuotLink.LinkClicked
         If QuotationsTable.Rows.Count <= 0 Then
             MessageBox.Show("No data available for export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
@@ -154,7 +154,7 @@ Partial Public Class CustomerAccountForm
         End Try
     End Sub
 
-    Private Sub ApplyDefaultDateRange(ByVal sender As Object, ByVal e As EventArgs) Handles PerformaTabPage.Enter
+    Private Sub ApplyDefaultDateRange(ByVal sender As Object, ByVal e As EventArgs) Handles PerformaInvoicesTab.Enter
         If _suppressReload = True Then
             ' This flag skips exactly one entry. The current range and grid are kept, and the flag
             ' is cleared so the next entry resets again.
@@ -246,7 +246,7 @@ Partial Public Class CustomerAccountForm
         End If
     End Sub
 
-    Private Sub OpenProformaInvoiceView(ByVal sender As Object, ByVal e As EventArgs) Handles ViewPerformaMenuItem.Click
+    Private Sub OpenProformaInvoiceView(ByVal sender As Object, ByVal e As EventArgs) Handles PerformaPrintMenuItem.Click
         AppContext.AppContext.SessionState.DocumentType = "PROFORMA INVOICE"
         AppContext.AppContext.SessionState.DocumentNumber = SelectedInvoiceNo
         Cursor = Cursors.WaitCursor
@@ -257,7 +257,7 @@ Partial Public Class CustomerAccountForm
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub OpenClientInvoiceView(ByVal sender As Object, ByVal e As EventArgs) Handles EditPerformaMenuItem.Click
+    Private Sub OpenClientInvoiceView(ByVal sender As Object, ByVal e As EventArgs) Handles PerformaViewMenuItem.Click
         ' The document number and mode are set only when the builder is closed, so an open builder
         ' keeps its document.
         If My.Forms.ProformaInvoiceForm.Visible = False Then
@@ -267,7 +267,7 @@ Partial Public Class CustomerAccountForm
         End If
     End Sub
 
-    Private Sub OnDateRangeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ShowPerformaButton.Click
+    Private Sub OnDateRangeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles PerformaSearchButton.Click
         _fromDate = PerformaFromPicker.Value
         _toDate = PerformaToPicker.Value
         PerformaGroup.Text = "Proforma Invoice History (" & Format(_fromDate, "dd-MM-yyyy") & " to " & Format(_toDate, "dd-MM-yyyy") & ")"
@@ -380,14 +380,14 @@ Partial Public Class CustomerAccountForm
         End If
     End Sub
 
-    Private Sub ResetAlertForm(ByVal sender As Object, ByVal e As EventArgs) Handles AlertTabPage.Enter
+    Private Sub ResetAlertForm(ByVal sender As Object, ByVal e As EventArgs) Handles AlertsTab.Enter
         ' Setting index 0 fires ToggleChequeField, which clears and disables the cheque box.
         AlertPayTypeCombo.SelectedIndex = 0
         AlertDatePicker.Focus()
         LoadAlerts()
     End Sub
 
-    Private Sub SaveAlert(ByVal sender As Object, ByVal e As EventArgs) Handles SaveAlertButton.Click
+    Private Sub SaveAlert(ByVal sender As Object, ByVal e As EventArgs) Handles AlertSaveButton.Click
         ' The checks run in this order: account enabled, Add right, required fields, then
         ' confirmation.
         If IsAccountDisabled = True Then
@@ -583,7 +583,7 @@ Partial Public Class CustomerAccountForm
         End If
     End Sub
 
-    Private Sub OpenAlertEditor(ByVal sender As Object, ByVal e As EventArgs) Handles EditAlertMenuItem.Click
+    Private Sub OpenAlertEditor(ByVal sender As Object, ByVal e As EventArgs) Handles AlertMenuItem.Click
         If IsAccountDisabled = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub

@@ -7,7 +7,7 @@ Partial Public Class CustomerAccountForm
 
     Friend isEdited As Boolean
 
-    Private Sub DeleteSelectedAlert(sender As Object, e As EventArgs) Handles DeleteAlertButton.Click
+    Private Sub DeleteSelectedAlert(sender As Object, e As EventArgs) Handles WorkoutDeleteMenuItem.Click
         ' The checks run in a fixed order: account enabled, then delete rights, then confirmation.
         ' No data is touched until all three pass.
         If IsAccountDisabled Then
@@ -77,7 +77,7 @@ Partial Public Class CustomerAccountForm
     ''' <summary>
     ''' Accepts digits, control keys such as backspace, and any number of points.
     ''' </summary>
-    Private Sub AllowNumericKeyPress(sender As Object, e As KeyPressEventArgs) Handles AlertNumberBox.KeyPress
+    Private Sub AllowNumericKeyPress(sender As Object, e As KeyPressEventArgs) Handles AlertChequeNoBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
         End If
@@ -106,7 +106,7 @@ Partial Public Class CustomerAccountForm
         End If
     End Sub
 
-    Private Sub ExportPaymentAlertsToExcel(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ExportAlertsLink.LinkClicked
+    Private Sub ExportPaymentAlertsToExcel(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ExportAlertLink.LinkClicked
         If AlertsTable.Rows.Count <= 0 Then
             MessageBox.Show("No data available for export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -279,7 +279,7 @@ Partial Public Class CustomerAccountForm
         End If
     End Sub
 
-    Private Sub DateRangeChanged(sender As Object, e As EventArgs) Handles ShowInvoicesButton.Click
+    Private Sub DateRangeChanged(sender As Object, e As EventArgs) Handles InvoiceSearchButton.Click
         ' The picker values include time of day, and LoadInvoiceGrid widens both bounds by a day.
         _fromDate = InvoicesFromPicker.Value
         _toDate = InvoiceToPicker.Value
@@ -342,7 +342,7 @@ Partial Public Class CustomerAccountForm
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub ExportSelectedInvoice(sender As Object, e As EventArgs) Handles ExportInvoiceMenuItem.Click
+    Private Sub ExportSelectedInvoice(sender As Object, e As EventArgs) Handles DeleteInvoiceMenuItem.Click
         ' Passes the invoice value from the last row click together with the client name.
         DeleteInvoice(_addressText, _clientName)
     End Sub
@@ -432,7 +432,7 @@ Partial Public Class CustomerAccountForm
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub OpenClientDashboard(sender As Object, e As EventArgs) Handles RemindersButton.Click
+    Private Sub OpenClientDashboard(sender As Object, e As EventArgs) Handles ReminderPicture.Click
         ' Both session values are set before the modal reminder form is shown.
         SessionState.DocumentType = "CLIENT DASHBOARD"
         SessionState.DocumentNumber = _clientId2

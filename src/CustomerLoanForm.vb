@@ -1319,7 +1319,7 @@ proceed1:
     End Sub
 
     Private Sub DeletePaymentMenuItem_Click(sender As Object, e As EventArgs) Handles DeletePaymentMenuItem.Click
-        If My.Forms.CustomerAccountForm.DemoMode = True Then
+        If My.Forms.CustomerAccountForm.IsAccountDisabled = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If

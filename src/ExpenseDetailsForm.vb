@@ -39,6 +39,7 @@ Public Class ExpenseDetailsForm
 
         ' The Id and the parent view name are read once and then cleared, so the next opening of
         ' this form starts in add mode unless a caller sets them again.
+#If False Then
         If frmsearchexpenses.CurrentTranId <> String.Empty Then
             slcag = frmsearchexpenses.CurrentTranId
             frmsearchexpenses.CurrentTranId = String.Empty
@@ -47,6 +48,9 @@ Public Class ExpenseDetailsForm
             Me.SaveButton.Text = "Update"
             Form_Edit_Load(slcag)
         ElseIf SessionState.ParentView <> String.Empty Then
+#Else
+        If SessionState.ParentView <> String.Empty Then
+#End If
             srcfrm = SessionState.ParentView
             SessionState.ParentView = String.Empty
         End If
@@ -500,7 +504,9 @@ Public Class ExpenseDetailsForm
                             ' The baseline is re-taken before Me.Close so the Closing handler
                             ' finds no changes and does not prompt after a successful save.
                             defaultVal()
+#If False Then
                             frmsearchexpenses.LoadSearch()
+#End If
                             DatabaseLogging.LogEvent("Expense " & "'" & pname & "'" & " added successfully", "User", "Expense Save 1")
                             If printmode = "Print" Then
                                 Me.Cursor = Cursors.WaitCursor
@@ -508,13 +514,17 @@ Public Class ExpenseDetailsForm
                                 Me.Cursor = Cursors.Default
                                 Me.Close()
                             Else
+#If False Then
                                 frmsearchexpenses.ShowMessage("You successfully added new '" & pname & "' expense!!")
                                 frmsearchexpenses.Focus()
+#End If
                                 Me.Close()
                             End If
                         ElseIf slcag <> String.Empty And srcfrm = "Expense Search" Then
                             defaultVal()
+#If False Then
                             frmsearchexpenses.LoadSearch()
+#End If
                             DatabaseLogging.LogEvent("Expense " & "'" & plan & "'" & " updated successfully", "User", "Expense Save 2")
                             If printmode = "Print" Then
                                 Me.Cursor = Cursors.WaitCursor
@@ -522,8 +532,10 @@ Public Class ExpenseDetailsForm
                                 Me.Cursor = Cursors.Default
                                 Me.Close()
                             Else
+#If False Then
                                 frmsearchexpenses.ShowMessage("You successfully updated expense '" & plan & "' !!")
                                 frmsearchexpenses.Focus()
+#End If
                                 Me.Close()
                             End If
                         Else
@@ -638,7 +650,7 @@ Public Class ExpenseDetailsForm
     Private Sub common_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             If Me.Owner IsNot Nothing AndAlso Me.Owner.Name = "frmsearchexpenses" Then
-                frmsearchexpenses.Focus()
+                Me.Owner.Focus()
             End If
             Me.Close()
             e.Handled = True
@@ -676,7 +688,7 @@ Public Class ExpenseDetailsForm
             End If
         Else
             If Me.Owner IsNot Nothing AndAlso Me.Owner.Name = "frmsearchexpenses" Then
-                frmsearchexpenses.Focus()
+                Me.Owner.Focus()
             End If
         End If
         alastr = Nothing
@@ -876,7 +888,7 @@ Public Class ExpenseDetailsForm
                 ' voucher is therefore owned by the search form; an owned form would close
                 ' together with this one.
                 If srcfrm = "Expense Search" Then
-                    .Show(frmsearchexpenses)
+                    .Show(Me.Owner)
                     .Focus()
                 Else
                     .Show(Me)

@@ -16,15 +16,15 @@ Public Class ExpenseTypeForm
 
     Private Sub IndirectExpenseButton_Click(sender As Object, e As EventArgs) Handles IndirectExpenseButton.Click
         ' An entry window that is already visible is left as it is; the chooser closes either way.
-        If frmexpensedirectexp.Visible = False Then
-            frmexpensedirectexp.Show(SessionState)
+        If IndirectExpenseForm.Visible = False Then
+            IndirectExpenseForm.Show(SessionState)
         End If
         Me.Close()
     End Sub
 
     Private Sub OtherExpenseButton_Click(sender As Object, e As EventArgs) Handles OtherExpenseButton.Click
-        If frmexpenseother.Visible = False Then
-            frmexpenseother.Show(SessionState)
+        If ExpenseDetailsForm.Visible = False Then
+            ExpenseDetailsForm.Show(SessionState)
         End If
         Me.Close()
     End Sub

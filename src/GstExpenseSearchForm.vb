@@ -35,7 +35,7 @@ Public Class GstExpenseSearchForm
 
     Private Sub GstExpenseSearchForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         'Form Icon...
-        Me.Icon = Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
+        Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
         'Check feature availability...
         If (Not UserRights.IsAllowed("indirect_expense", "View")) Then
@@ -933,7 +933,7 @@ Public Class GstExpenseSearchForm
             Dim sheet As ExcelWorksheet = pck.Workbook.Worksheets.Add("Indirect Expenses")
             sheet.Cells("A1").LoadFromDataTable(DtBills, True)
 
-            sheet.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+            sheet.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
             sheet.Column(4).Style.Numberformat.Format = "dd-MMM-yy"
             sheet.Column(11).Style.Numberformat.Format = "0.00"
             sheet.Column(1).Width = 15
@@ -966,7 +966,7 @@ Public Class GstExpenseSearchForm
             range.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
             range.Style.VerticalAlignment = ExcelVerticalAlignment.Center
             range.Style.Fill.PatternType = ExcelFillStyle.Solid
-            range.Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+            range.Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
 
             Dim SFD As New SaveFileDialog
             ' Dashes become underscores, giving a name such as

@@ -42,8 +42,6 @@ Partial Public Class IndirectExpenseForm
     Friend WithEvents CessColumn As DataGridViewTextBoxColumn
     Friend WithEvents TotalPriceColumn As DataGridViewTextBoxColumn
 
-    Dim _taxRateTable As DataTable
-
     Private Sub LoadForm(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
@@ -157,10 +155,10 @@ Partial Public Class IndirectExpenseForm
     End Sub
 
     Private Sub AddTaxColumns()
-        _taxRateTable.Columns.Add("Type", GetType(String))
-        _taxRateTable.Columns.Add("GstPercent", GetType(String))
-        _taxRateTable.Columns.Add("Text", GetType(String))
-        _taxRateTable.Columns.Add("Amount", GetType(Decimal))
+        _taxSummary.Columns.Add("Type", GetType(String))
+        _taxSummary.Columns.Add("GstPercent", GetType(String))
+        _taxSummary.Columns.Add("Text", GetType(String))
+        _taxSummary.Columns.Add("Amount", GetType(Decimal))
 
     End Sub
 

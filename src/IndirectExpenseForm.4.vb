@@ -6,7 +6,7 @@ Partial Public Class IndirectExpenseForm
     ''' Rows are Type, GSTPercent, label and Amount, in that column order, as the Rows.Add calls and
     ''' the subtotal row fill them.
     ''' </summary>
-    Dim _taxSummary As DataTable
+    Dim _taxSummary As New DataTable
     ''' <summary>
     ''' Rebuilds the tax summary from ItemsTable and binds it to ItemsGrid. Same-state suppliers get
     ''' CGST and SGST rows, others get IGST rows. Cess, shipping, round-off and the total follow,

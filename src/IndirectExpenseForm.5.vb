@@ -51,7 +51,7 @@ Partial Public Class IndirectExpenseForm
         ApplyGstMode()
     End Sub
 
-    Private Sub SaveExpenseItem(sender As Object, e As EventArgs) Handles AddItemButton.Click
+    Private Sub SaveExpenseItem(sender As Object, e As EventArgs) Handles AddButton.Click
         ' Either the Add or the Update right is enough to add a line.
         If Not (UserRights.IsAllowed("indirect_expense", "Add") Or UserRights.IsAllowed("indirect_expense", "Update")) Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -20,8 +20,8 @@ Partial Public Class IndirectExpenseForm
                 End If
             End If
             If _currentItemName = String.Empty Then
-                If Not UserRights.HasPermission("indirect_expense", "Add") Then
-                    MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                If Not UserRights.IsAllowed("indirect_expense", "Add") Then
+                    MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
                 If SessionState.ConfirmActions Then
@@ -31,8 +31,8 @@ Partial Public Class IndirectExpenseForm
                 End If
 
             Else
-                If Not UserRights.HasPermission("indirect_expense", "Update") Then
-                    MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                If Not UserRights.IsAllowed("indirect_expense", "Update") Then
+                    MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
                 If SessionState.ConfirmActions Then
@@ -360,7 +360,7 @@ Partial Public Class IndirectExpenseForm
                     Try
                         myTrans.Rollback()
                     Catch ex2 As Exception
-                        DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 4 RB")
+                        DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 4 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                         Exit Sub
@@ -369,7 +369,7 @@ Partial Public Class IndirectExpenseForm
                         _connection.Close()
                     End If
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "IndExp Save 4")
+                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "IndExp Save 4")
 
                     Exit Sub
                 End Try
@@ -397,7 +397,7 @@ Partial Public Class IndirectExpenseForm
                             myTrans.Rollback()
                         Catch ex2 As Exception
                             SaveButton.Enabled = True
-                            DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 8 RB")
+                            DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 8 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                             Exit Sub
@@ -406,7 +406,7 @@ Partial Public Class IndirectExpenseForm
                             _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "IndExp Save 8")
+                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "IndExp Save 8")
 
                         Exit Sub
                     End Try
@@ -496,14 +496,14 @@ Partial Public Class IndirectExpenseForm
                         Try
                             myTrans.Rollback()
                         Catch ex2 As Exception
-                            DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 9 RB")
+                            DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 9 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                         If _connection.State = ConnectionState.Open Then
                             _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "IndExp Save 9")
+                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "IndExp Save 9")
 
                         Exit Sub
                     End Try
@@ -533,7 +533,7 @@ Partial Public Class IndirectExpenseForm
                             myTrans.Rollback()
                         Catch ex2 As Exception
                             SaveButton.Enabled = True
-                            DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 12 RB")
+                            DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 12 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                             Exit Sub
@@ -542,7 +542,7 @@ Partial Public Class IndirectExpenseForm
                             _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "IndExp Save 12")
+                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "IndExp Save 12")
 
                         Exit Sub
                     End Try
@@ -553,9 +553,9 @@ Partial Public Class IndirectExpenseForm
             try_query = try_query & "INSERT INTO IndirectExpSubTotals (IndirectTranId, TotalName, TotalAmount) "
             try_query = try_query & "VALUES (@IndirectTranId, @TotalName, @TotalAmount)"
 
-            ' Each row of dtIndirectExpSubTotals becomes one subtotal, with its Text as the name
+            ' Each row of _taxSummary becomes one subtotal, with its Text as the name
             ' and its Amount as the value.
-            For Each row As DataRow In dtIndirectExpSubTotals.Rows
+            For Each row As DataRow In _taxSummary.Rows
                 Using cmdST As New SqlCeCommand
                     With cmdST
                         .Transaction = myTrans
@@ -574,13 +574,13 @@ Partial Public Class IndirectExpenseForm
                         Try
                             myTrans.Rollback()
                         Catch ex2 As Exception
-                            DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 13 RB")
+                            DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 13 RB")
                         End Try
                         If _connection.State = ConnectionState.Open Then
                             _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "IndExp Save 13")
+                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "IndExp Save 13")
 
                         Exit Sub
                     End Try
@@ -637,7 +637,7 @@ Partial Public Class IndirectExpenseForm
                     Try
                         myTrans.Rollback()
                     Catch ex2 As Exception
-                        DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 4 RB")
+                        DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 4 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                         Exit Sub
@@ -646,7 +646,7 @@ Partial Public Class IndirectExpenseForm
                         _connection.Close()
                     End If
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "IndExp Entry Save 4")
+                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "IndExp Entry Save 4")
 
                     Exit Sub
                 End Try
@@ -739,7 +739,7 @@ Partial Public Class IndirectExpenseForm
                         Try
                             myTrans.Rollback()
                         Catch ex2 As Exception
-                            DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 17 RB")
+                            DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 17 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                             Exit Sub
@@ -748,7 +748,7 @@ Partial Public Class IndirectExpenseForm
                             _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "IndExp Save 17")
+                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "IndExp Save 17")
 
                         Exit Sub
                     End Try
@@ -795,7 +795,7 @@ Partial Public Class IndirectExpenseForm
                         Try
                             myTrans.Rollback()
                         Catch ex2 As Exception
-                            DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 16 RB")
+                            DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 16 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                             Exit Sub
@@ -804,7 +804,7 @@ Partial Public Class IndirectExpenseForm
                             _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "IndExp Save 16")
+                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "IndExp Save 16")
 
                         Exit Sub
                     End Try
@@ -834,7 +834,7 @@ Partial Public Class IndirectExpenseForm
                         Try
                             myTrans.Rollback()
                         Catch ex2 As Exception
-                            DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 18 RB")
+                            DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 18 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                             Exit Sub
@@ -843,7 +843,7 @@ Partial Public Class IndirectExpenseForm
                             _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "IndExp Save 18")
+                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "IndExp Save 18")
 
                         Exit Sub
                     End Try
@@ -866,7 +866,7 @@ Partial Public Class IndirectExpenseForm
                         Try
                             myTrans.Rollback()
                         Catch ex2 As Exception
-                            DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 20 RB")
+                            DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "IndExp Save 20 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                             Exit Sub
@@ -875,7 +875,7 @@ Partial Public Class IndirectExpenseForm
                             _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "IndExp Save 20")
+                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "IndExp Save 20")
 
                         Exit Sub
                     End Try
@@ -895,14 +895,14 @@ Partial Public Class IndirectExpenseForm
                 _currentItemName = GstTranId.ToString
                 _currentClientName = r_po_order_no
                 _hasSaved = True
-                DatabaseLogging.LogMessage(String.Format("Indirect expense ID'{0}' saved successfully", GstTranId), "User", "IndExp Save")
+                DatabaseLogging.LogEvent(String.Format("Indirect expense ID'{0}' saved successfully", GstTranId), "User", "IndExp Save")
 
 
                 MessageBox.Show(String.Format("Indirect Expense Added Successfully", r_po_order_no), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 _currentClientName = ""
                 _isEditing = True
-                DatabaseLogging.LogMessage(String.Format("Indirect expense ID '{0}' updated successfully", GstTranId), "User", "IndExp Save")
+                DatabaseLogging.LogEvent(String.Format("Indirect expense ID '{0}' updated successfully", GstTranId), "User", "IndExp Save")
 
             End If
             ' Only a source of "Save" closes without printing. Other sources first record the

@@ -762,12 +762,12 @@ Partial Public Class IndirectExpenseForm
         End Select
     End Sub
 
-    Private Sub OpenLookupDialog(sender As Object, e As EventArgs) Handles btncompany.Click
+    Private Sub OpenLookupDialog(sender As Object, e As EventArgs) Handles CalcButton.Click
         Dim frm As New GstCalculatorForm
         frm.ShowDialog(Me)
     End Sub
 
-    Private Sub OpenRelatedDocuments(sender As Object, e As EventArgs) Handles BtnViewAttachment.Click
+    Private Sub OpenRelatedDocuments(sender As Object, e As EventArgs) Handles ReminderButton.Click
         AppContext.AppContext.SessionState.DocumentType = "INDIRECT EXPENSE"
         ' The document number passed on is _currentItemName, so it should be set before this
         ' button is used.
