@@ -66,7 +66,9 @@ Public Class CancelInvoiceForm
 
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
 
+#If False Then
         Call New SaveeInvoice().CancelEInvoice(_invoiceId)
+#End If
 
     End Sub
 

@@ -22,7 +22,7 @@ Partial Public Class InvoiceForm
             ItemsGridView.Columns(13).HeaderText = "Total Amt."
             ItemsGridView.Columns(13).DefaultCellStyle.Padding = New Padding(0, 0, 20, 0)
             ItemsGridView.Columns(1).Width = 642
-            xho()
+            CalculateUntaxedSummary()
         End If
         If TypeComboBox.SelectedItem.ToString = "GST" Then
             ' Only a _rowIndex of 0 or 1 gets the taxed layout. Any other value hides columns 7
@@ -45,7 +45,7 @@ Partial Public Class InvoiceForm
                 ItemsGridView.Columns(13).HeaderText = "Amt. Bef. Tax"
                 ItemsGridView.Columns(13).DefaultCellStyle.Padding = New Padding(0, 0, 0, 0)
                 ItemsGridView.Columns(1).Width = 321
-                xhn()
+                CalculateGstSummary()
             Else
                 CessBox.Enabled = False
                 CessBox.TabStop = False
@@ -56,7 +56,7 @@ Partial Public Class InvoiceForm
                 ItemsGridView.Columns(7).Visible = False
                 ItemsGridView.Columns(8).Visible = False
                 ItemsGridView.Columns(1).Width = 388
-                xho()
+                CalculateUntaxedSummary()
             End If
         End If
         If BillToComboBox.SelectedItem = "Cash A/c" Then

@@ -676,7 +676,7 @@ Partial Public Class InvoiceForm
             Exit Sub
         End If
     End Sub
-    Private Sub ShowSideReport(sender As Object, e As EventArgs) Handles CustomerAccountButton.Click
+    Private Sub ShowSideReport(sender As Object, e As EventArgs)
         ' An already visible account form is left as it is rather than shown again.
         If CustomerAccountForm.Visible = False Then
             If BillToComboBox.SelectedItem = "Customer A/c" Then

@@ -36,8 +36,8 @@ Partial Public Class InvoiceForm
             ' New invoices need the "Add" right on "invoice", and edits need "Update". Each path
             ' asks its own confirmation only when ConfirmActions is set.
             If _documentNumber = String.Empty Then
-                If Not UserRights.HasPermission("invoice", "Add") Then
-                    MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                If Not UserRights.IsAllowed("invoice", "Add") Then
+                    MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
 
@@ -55,8 +55,8 @@ Partial Public Class InvoiceForm
                     End If
                 End If
             Else
-                If Not UserRights.HasPermission("invoice", "Update") Then
-                    MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                If Not UserRights.IsAllowed("invoice", "Update") Then
+                    MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
 
@@ -342,8 +342,8 @@ Partial Public Class InvoiceForm
                         ' customer's credit.
                         If _documentNumber = String.Empty Then
                             If GrandTotal > CDec(Val(Trim(AmountPaidBox.Text)) + Val(Trim(AmountPaidBox2.Text))) + Val(_cardType) Then
-                                If UserRights.HasPermission("customer_credit_sale", "View") Then
-                                    MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                                If UserRights.IsAllowed("customer_credit_sale", "View") Then
+                                    MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                     Exit Sub
                                 End If
                             End If
@@ -418,8 +418,8 @@ Partial Public Class InvoiceForm
                     ' then stored with AccountType "SALE", and no ledger credit is written.
                     details.CustomerName = Trim(ClientBox.Text)
                     If GrandTotal > CDec(Val(Trim(AmountPaidBox.Text)) + Val(Trim(AmountPaidBox2.Text))) Then
-                        If UserRights.HasPermission("customer_credit_sale", "View") Then
-                            MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        If UserRights.IsAllowed("customer_credit_sale", "View") Then
+                            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             Exit Sub
                         End If
                     End If
@@ -506,7 +506,7 @@ Partial Public Class InvoiceForm
                             Try
                                 transaction.Rollback()
                             Catch ex1 As Exception
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 0 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 0 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
@@ -516,7 +516,7 @@ Partial Public Class InvoiceForm
                             End If
 
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 0")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 0")
                             Exit Sub
                         End Try
                     End Using
@@ -593,7 +593,7 @@ Partial Public Class InvoiceForm
                                     Try
                                         transaction.Rollback()
                                     Catch ex3 As Exception
-                                        DatabaseLogging.LogMessage(ex3.ToString.Substring(0, 250), "Error", "Invoice Save 3 RB")
+                                        DatabaseLogging.LogEvent(ex3.ToString.Substring(0, 250), "Error", "Invoice Save 3 RB")
                                         MessageBox.Show("Incorrect Invoice Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
@@ -601,7 +601,7 @@ Partial Public Class InvoiceForm
                                         _connection.Close()
                                     End If
                                     MessageBox.Show("Incorrect Invoice Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage("Incorrect Invoice Settings Found!!", "Error", "Invoice Save 3")
+                                    DatabaseLogging.LogEvent("Incorrect Invoice Settings Found!!", "Error", "Invoice Save 3")
                                     Exit Sub
                                 End If
                             End Using
@@ -654,7 +654,7 @@ Partial Public Class InvoiceForm
                                 Try
                                     transaction.Rollback()
                                 Catch ex1 As Exception
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 4 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 4 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
@@ -662,7 +662,7 @@ Partial Public Class InvoiceForm
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 4")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 4")
                                 Exit Sub
                             End Try
                         End Using
@@ -881,7 +881,7 @@ Partial Public Class InvoiceForm
                         Try
                             transaction.Rollback()
                         Catch ex1 As Exception
-                            DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 5 RB")
+                            DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 5 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
@@ -891,7 +891,7 @@ Partial Public Class InvoiceForm
                         End If
 
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 5")
+                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 5")
                         Exit Sub
                     End Try
                 End Using
@@ -921,7 +921,7 @@ Partial Public Class InvoiceForm
                                 transaction.Rollback()
                             Catch ex1 As Exception
                                 SaveButton.Enabled = True
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
@@ -929,7 +929,7 @@ Partial Public Class InvoiceForm
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
                             Exit Sub
                         End Try
                     End Using
@@ -961,7 +961,7 @@ Partial Public Class InvoiceForm
                                     transaction.Rollback()
                                 Catch ex1 As Exception
                                     SaveButton.Enabled = True
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
@@ -969,7 +969,7 @@ Partial Public Class InvoiceForm
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
                                 Exit Sub
                             End Try
                         End Using
@@ -1016,7 +1016,7 @@ Partial Public Class InvoiceForm
                                     Try
                                         transaction.Rollback()
                                     Catch ex1 As Exception
-                                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 5.1 RB")
+                                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 5.1 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
@@ -1024,7 +1024,7 @@ Partial Public Class InvoiceForm
                                         _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 5.1")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 5.1")
                                     Exit Sub
                                 End Try
                             End Using
@@ -1075,7 +1075,7 @@ Partial Public Class InvoiceForm
                                         transaction.Rollback()
                                     Catch ex1 As Exception
                                         SaveButton.Enabled = True
-                                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
+                                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
@@ -1083,7 +1083,7 @@ Partial Public Class InvoiceForm
                                         _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
                                     Exit Sub
                                 End Try
                             End Using
@@ -1105,7 +1105,7 @@ Partial Public Class InvoiceForm
                                         transaction.Rollback()
                                     Catch ex1 As Exception
                                         SaveButton.Enabled = True
-                                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
+                                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
@@ -1113,7 +1113,7 @@ Partial Public Class InvoiceForm
                                         _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
                                     Exit Sub
                                 End Try
                             End Using
@@ -1138,7 +1138,7 @@ Partial Public Class InvoiceForm
                                         transaction.Rollback()
                                     Catch ex1 As Exception
                                         SaveButton.Enabled = True
-                                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
+                                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
@@ -1146,7 +1146,7 @@ Partial Public Class InvoiceForm
                                         _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
                                     Exit Sub
                                 End Try
                             End Using
@@ -1194,7 +1194,7 @@ Partial Public Class InvoiceForm
                                     Try
                                         transaction.Rollback()
                                     Catch ex1 As Exception
-                                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Client Adjustment RB")
+                                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Client Adjustment RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
@@ -1202,7 +1202,7 @@ Partial Public Class InvoiceForm
                                         _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Client Adjustment Save")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Client Adjustment Save")
                                     Exit Sub
                                 End Try
                             End Using
@@ -1235,7 +1235,7 @@ Partial Public Class InvoiceForm
                                     Try
                                         transaction.Rollback()
                                     Catch ex1 As Exception
-                                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Client Adjustment 2 RB")
+                                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Client Adjustment 2 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
@@ -1243,7 +1243,7 @@ Partial Public Class InvoiceForm
                                         _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Client Adjustment 2 Save")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Client Adjustment 2 Save")
                                     Exit Sub
                                 End Try
                             End Using
@@ -1288,7 +1288,7 @@ Partial Public Class InvoiceForm
                                     Try
                                         transaction.Rollback()
                                     Catch ex1 As Exception
-                                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 5.1 RB")
+                                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 5.1 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
@@ -1296,7 +1296,7 @@ Partial Public Class InvoiceForm
                                         _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 5.1")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 5.1")
                                     Exit Sub
                                 End Try
                             End Using
@@ -1339,7 +1339,7 @@ Partial Public Class InvoiceForm
                             Try
                                 transaction.Rollback()
                             Catch ex1 As Exception
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 5.1 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 5.1 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
@@ -1347,7 +1347,7 @@ Partial Public Class InvoiceForm
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 5.1")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 5.1")
                             Exit Sub
                         End Try
                     End Using
@@ -1374,7 +1374,7 @@ Partial Public Class InvoiceForm
                                 transaction.Rollback()
                             Catch ex1 As Exception
                                 SaveButton.Enabled = True
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
@@ -1382,7 +1382,7 @@ Partial Public Class InvoiceForm
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
                             Exit Sub
                         End Try
                     End Using
@@ -1418,7 +1418,7 @@ Partial Public Class InvoiceForm
                             Try
                                 transaction.Rollback()
                             Catch ex1 As Exception
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 5.2 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 5.2 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
@@ -1426,7 +1426,7 @@ Partial Public Class InvoiceForm
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 5.2")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 5.2")
                             Exit Sub
                         End Try
                     End Using
@@ -1453,7 +1453,7 @@ Partial Public Class InvoiceForm
                                 transaction.Rollback()
                             Catch ex1 As Exception
                                 SaveButton.Enabled = True
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 9 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
@@ -1461,7 +1461,7 @@ Partial Public Class InvoiceForm
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 9")
                             Exit Sub
                         End Try
                     End Using
@@ -1633,14 +1633,14 @@ Partial Public Class InvoiceForm
                             Try
                                 transaction.Rollback()
                             Catch ex1 As Exception
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 10 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 10 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             End Try
                             If _connection.State = ConnectionState.Open Then
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 10")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 10")
                             Exit Sub
                         End Try
                     End Using
@@ -1701,7 +1701,7 @@ Partial Public Class InvoiceForm
                                 transaction.Rollback()
                             Catch ex1 As Exception
                                 SaveButton.Enabled = True
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 13 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 13 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
@@ -1709,7 +1709,7 @@ Partial Public Class InvoiceForm
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 13")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 13")
                             Exit Sub
                         End Try
                     End Using
@@ -1741,13 +1741,13 @@ Partial Public Class InvoiceForm
                             Try
                                 transaction.Rollback()
                             Catch ex1 As Exception
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 14 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 14 RB")
                             End Try
                             If _connection.State = ConnectionState.Open Then
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 14")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 14")
                             Exit Sub
                         End Try
                     End Using
@@ -1778,7 +1778,7 @@ Partial Public Class InvoiceForm
                             Try
                                 transaction.Rollback()
                             Catch ex1 As Exception
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 16 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 16 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
@@ -1786,7 +1786,7 @@ Partial Public Class InvoiceForm
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 16")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 16")
                             Exit Sub
                         End Try
 
@@ -1833,7 +1833,7 @@ Partial Public Class InvoiceForm
                             Try
                                 transaction.Rollback()
                             Catch ex1 As Exception
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 17 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 17 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
@@ -1841,7 +1841,7 @@ Partial Public Class InvoiceForm
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 17")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 17")
                             Exit Sub
                         End Try
                     End Using
@@ -1912,14 +1912,14 @@ Partial Public Class InvoiceForm
                                 Try
                                     transaction.Rollback()
                                 Catch ex1 As Exception
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 18 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 18 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 End Try
                                 If _connection.State = ConnectionState.Open Then
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 18")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 18")
                                 Exit Sub
                             End Try
                         End Using
@@ -1942,7 +1942,7 @@ Partial Public Class InvoiceForm
                                 Try
                                     transaction.Rollback()
                                 Catch ex1 As Exception
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 19 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 19 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
@@ -1950,7 +1950,7 @@ Partial Public Class InvoiceForm
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 19")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 19")
                                 Exit Sub
                             End Try
                         End Using
@@ -1987,14 +1987,14 @@ Partial Public Class InvoiceForm
                                 Try
                                     transaction.Rollback()
                                 Catch ex1 As Exception
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 20 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 20 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 End Try
                                 If _connection.State = ConnectionState.Open Then
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 20")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 20")
                                 Exit Sub
                             End Try
                         End Using
@@ -2022,7 +2022,7 @@ Partial Public Class InvoiceForm
                                 Try
                                     transaction.Rollback()
                                 Catch ex1 As Exception
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 21 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 21 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
@@ -2030,7 +2030,7 @@ Partial Public Class InvoiceForm
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 21")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 21")
                                 Exit Sub
                             End Try
                         End Using
@@ -2161,7 +2161,7 @@ Partial Public Class InvoiceForm
                                         Try
                                             transaction.Rollback()
                                         Catch ex1 As Exception
-                                            DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 22 RB")
+                                            DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 22 RB")
                                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                             Exit Sub
                                         End Try
@@ -2169,7 +2169,7 @@ Partial Public Class InvoiceForm
                                             _connection.Close()
                                         End If
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 22")
+                                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 22")
                                         Exit Sub
                                     End Try
                                 End Using
@@ -2194,7 +2194,7 @@ Partial Public Class InvoiceForm
                                     Try
                                         transaction.Rollback()
                                     Catch ex1 As Exception
-                                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 23 RB")
+                                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 23 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
@@ -2202,7 +2202,7 @@ Partial Public Class InvoiceForm
                                         _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 23")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 23")
                                     Exit Sub
                                 End Try
                             End Using
@@ -2300,7 +2300,7 @@ Partial Public Class InvoiceForm
                                         Try
                                             transaction.Rollback()
                                         Catch ex1 As Exception
-                                            DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 24 RB")
+                                            DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 24 RB")
                                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                             Exit Sub
                                         End Try
@@ -2308,7 +2308,7 @@ Partial Public Class InvoiceForm
                                             _connection.Close()
                                         End If
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 24")
+                                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 24")
                                         Exit Sub
                                     End Try
                                 End Using
@@ -2427,7 +2427,7 @@ Partial Public Class InvoiceForm
                             Try
                                 transaction.Rollback()
                             Catch ex1 As Exception
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 30 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 30 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
@@ -2435,7 +2435,7 @@ Partial Public Class InvoiceForm
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 30")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 30")
                             Exit Sub
                         End Try
                     End Using
@@ -2462,7 +2462,7 @@ Partial Public Class InvoiceForm
                                 Try
                                     transaction.Rollback()
                                 Catch ex1 As Exception
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 30.1 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 30.1 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
@@ -2470,7 +2470,7 @@ Partial Public Class InvoiceForm
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 30.1")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 30.1")
                                 Exit Sub
                             End Try
                         End Using
@@ -2563,7 +2563,7 @@ Partial Public Class InvoiceForm
                                 Try
                                     transaction.Rollback()
                                 Catch ex1 As Exception
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 30 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 30 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
@@ -2571,7 +2571,7 @@ Partial Public Class InvoiceForm
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 30")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 30")
                                 Exit Sub
                             End Try
                         End Using
@@ -2623,7 +2623,7 @@ Partial Public Class InvoiceForm
                             Try
                                 transaction.Rollback()
                             Catch ex1 As Exception
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 31 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 31 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
@@ -2631,7 +2631,7 @@ Partial Public Class InvoiceForm
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 31")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 31")
                             Exit Sub
                         End Try
                     End Using
@@ -2666,7 +2666,7 @@ Partial Public Class InvoiceForm
                                 Try
                                     transaction.Rollback()
                                 Catch ex1 As Exception
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 32 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 32 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
@@ -2674,7 +2674,7 @@ Partial Public Class InvoiceForm
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 32")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 32")
                                 Exit Sub
                             End Try
                         End Using
@@ -2808,7 +2808,7 @@ Partial Public Class InvoiceForm
                                 Try
                                     transaction.Rollback()
                                 Catch ex1 As Exception
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 30 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 30 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
@@ -2816,7 +2816,7 @@ Partial Public Class InvoiceForm
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 30")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 30")
                                 Exit Sub
                             End Try
                         End Using
@@ -2864,7 +2864,7 @@ Partial Public Class InvoiceForm
                             Try
                                 transaction.Rollback()
                             Catch ex1 As Exception
-                                DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 31 RB")
+                                DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 31 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
@@ -2872,7 +2872,7 @@ Partial Public Class InvoiceForm
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 31")
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 31")
                             Exit Sub
                         End Try
                     End Using
@@ -2907,7 +2907,7 @@ Partial Public Class InvoiceForm
                                 Try
                                     transaction.Rollback()
                                 Catch ex1 As Exception
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 32 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 32 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
@@ -2915,7 +2915,7 @@ Partial Public Class InvoiceForm
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 32")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 32")
                                 Exit Sub
                             End Try
                         End Using
@@ -2943,7 +2943,7 @@ Partial Public Class InvoiceForm
                             transaction.Rollback()
                         Catch ex1 As Exception
                             SaveButton.Enabled = True
-                            DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice S 32.1 RB")
+                            DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice S 32.1 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
@@ -2951,7 +2951,7 @@ Partial Public Class InvoiceForm
                             _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice S 32.1")
+                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice S 32.1")
                         Exit Sub
                     End Try
                 End Using
@@ -2996,7 +2996,7 @@ Partial Public Class InvoiceForm
                                 Try
                                     transaction.Rollback()
                                 Catch ex1 As Exception
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice S 32.3 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice S 32.3 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
@@ -3004,7 +3004,7 @@ Partial Public Class InvoiceForm
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice S 32.3")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice S 32.3")
                                 Exit Sub
                             End Try
                         End Using
@@ -3040,7 +3040,7 @@ Partial Public Class InvoiceForm
                         Try
                             transaction.Rollback()
                         Catch ex1 As Exception
-                            DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 33 RB")
+                            DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 33 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
@@ -3048,7 +3048,7 @@ Partial Public Class InvoiceForm
                             _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 33")
+                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 33")
                         Exit Sub
                     End Try
                 End Using
@@ -3084,7 +3084,7 @@ Partial Public Class InvoiceForm
                                     Try
                                         transaction.Rollback()
                                     Catch ex1 As Exception
-                                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 34 RB")
+                                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 34 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
@@ -3092,7 +3092,7 @@ Partial Public Class InvoiceForm
                                         _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 34")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 34")
                                     Exit Sub
                                 End Try
                             End Using
@@ -3124,7 +3124,7 @@ Partial Public Class InvoiceForm
                                 Try
                                     transaction.Rollback()
                                 Catch ex1 As Exception
-                                    DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 35 RB")
+                                    DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Invoice Save 35 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
@@ -3132,7 +3132,7 @@ Partial Public Class InvoiceForm
                                     _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Invoice Save 35")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice Save 35")
                                 Exit Sub
                             End Try
                         End Using
@@ -3229,12 +3229,12 @@ Partial Public Class InvoiceForm
                         End If
                     End If
 
-                    DatabaseLogging.LogMessage(String.Format("Invoice No.'{0}' saved successfully", details.DocumentNo), "User", "Invoice Save")
+                    DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' saved successfully", details.DocumentNo), "User", "Invoice Save")
                 Else
                     _clientEmail = details.DocumentNo
                     _isLoaded = True
 
-                    DatabaseLogging.LogMessage(String.Format("Invoice No.'{0}' updated successfully", details.DocumentNo), "User", "Invoice Save")
+                    DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' updated successfully", details.DocumentNo), "User", "Invoice Save")
                 End If
 
                 AppContext.AppContext.SessionState.RefreshInvoiceSummary()

@@ -173,7 +173,7 @@ Partial Public Class InvoiceForm
 
             ' A False result stops here, before any table is read and before the printer is
             ' touched.
-            If OrderDocumentBuilder.CanPrint(_contactName, "DIRECT") = False Then Exit Sub
+            If OrderDocumentBuilder.PrepareInvoiceDocument(_contactName, "DIRECT") = False Then Exit Sub
 
             'Get Tables
             InvoicePrinter2.SaveDocumentSetup(CurrentVoucherId, "INVOICE", "Classic")

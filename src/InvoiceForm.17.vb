@@ -211,7 +211,7 @@ Partial Public Class InvoiceForm
         If _isBalanceShown Then ClientInfoLabel.Visible = False
     End Sub
 
-    Private Sub OpenExpertInvoiceDialog(sender As Object, e As EventArgs) Handles ExpertInvoiceButton.Click
+    Private Sub OpenExpertInvoiceDialog(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
 
         ' Index 1 is the "GST" entry in the mapping set in ResetInvoiceForm. "And" evaluates both
         ' sides.

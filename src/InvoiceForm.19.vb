@@ -331,7 +331,7 @@ Partial Public Class InvoiceForm
                 TransactionIdBox.Text = ""
         End Select
     End Sub
-    Private Sub RefreshSummary(sender As Object, e As EventArgs) Handles ReceivedAmountBox.TextChanged
+    Private Sub RefreshSummary(sender As Object, e As EventArgs) Handles AmountPaidBox.TextChanged
         UpdateBalanceLabel()
     End Sub
 
@@ -458,7 +458,7 @@ Partial Public Class InvoiceForm
         If DiscountValue <= 0 Then Exit Sub
         ApplyTaxModeLayout()
     End Sub
-    Private Sub FocusNextField(sender As Object, e As System.EventArgs) Handles CodeLabel.Click
+    Private Sub FocusNextField(sender As Object, e As System.EventArgs) Handles BarcodeLabel.Click
         CodeTextBox.Focus()
     End Sub
     Private Sub FilterDiscountAmountKeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles AllDiscountAmountBox.KeyPress

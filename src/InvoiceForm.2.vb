@@ -320,7 +320,7 @@ Partial Public Class InvoiceForm
         ' Columns are added on every call. A second call on the same table would throw because the
         ' column names repeat.
         DefineItemsTableColumns()
-        RunStartupCheck()
+        RunStartupCheck2()
 
         ' Auto-generation is off so the grid keeps its designed columns instead of adding one per
         ' _itemsTable column.

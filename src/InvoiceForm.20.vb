@@ -117,7 +117,7 @@ Partial Public Class InvoiceForm
             End If
         End If
     End Sub
-    Private Sub OnNewProductClick(sender As Object, e As EventArgs) Handles NewProductButton.Click
+    Private Sub OnNewProductClick(sender As Object, e As EventArgs) Handles AddItemButton.Click
         ' Focus is set before the modal dialog opens, so the item box is the active control once
         ' the dialog closes.
         ItemTextBox.Focus()

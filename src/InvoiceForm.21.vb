@@ -220,7 +220,7 @@ Partial Public Class InvoiceForm
     ''' <summary>
     ''' A click in the summary grid clears the item grid's selection.
     ''' </summary>
-    Private Sub ClearGridSelection(sender As Object, e As DataGridViewCellEventArgs) Handles SummaryGridView.CellClick
+    Private Sub ClearGridSelection(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid.CellClick
         Me.ItemsGridView.ClearSelection()
     End Sub
 
@@ -238,7 +238,7 @@ Partial Public Class InvoiceForm
         vieWInvForm.ShowDialog()
     End Sub
 
-    Private Sub OpenPreviewClick(sender As Object, e As EventArgs) Handles GstCalculatorButton.Click
+    Private Sub OpenPreviewClick(sender As Object, e As EventArgs) Handles CalcButton.Click
         Dim tridCN As New GstCalculatorForm
         tridCN.ShowDialog(Me)
     End Sub

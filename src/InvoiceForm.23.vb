@@ -424,7 +424,7 @@ Partial Public Class InvoiceForm
         End If
     End Sub
 #End Region
-    Private Sub ConfirmReset(ByVal sender As Object, ByVal e As EventArgs) Handles ResetButton.Click
+    Private Sub ConfirmReset(ByVal sender As Object, ByVal e As EventArgs) Handles CancelButton.Click
         ' No is the default button, so pressing Enter does not reset the transaction.
         If MessageBox.Show("Are you sure to reset the current transaction?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
             Return
@@ -432,10 +432,10 @@ Partial Public Class InvoiceForm
         ResetInvoiceForm()
         ClearItemInputs()
     End Sub
-    Private Sub ShowHelpWindow(ByVal sender As Object, ByVal e As EventArgs) Handles ShowHelpButton.Click
-        ' The help panel is shown only when hidden, so repeated clicks do not show it again.
-        If My.Forms.HelpPanel.Visible = False Then
-            My.Forms.HelpPanel.Show(Me)
+    Private Sub ShowHelpWindow(ByVal sender As Object, ByVal e As EventArgs) Handles SearchHoldButton.Click
+        ' The held-invoice list is shown only when hidden, so repeated clicks do not show it again.
+        If My.Forms.HoldInvoicesForm.Visible = False Then
+            My.Forms.HoldInvoicesForm.Show(Me)
         End If
     End Sub
     Private Sub OpenInvoiceProDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
@@ -526,7 +526,7 @@ Partial Public Class InvoiceForm
         End If
         Me.HintProvider.SetToolTip(Me.ShippingLink, toolstrip)
     End Sub
-    Private Sub OpenExpertInvoiceDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ExpertInvoiceLink.LinkClicked
+    Private Sub OpenExpertInvoiceDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CreditPeriodLink.LinkClicked
         ' Unlike the area calculator, this dialog opens even with a blank item. Focus then moves
         ' to the due date.
         AppContext.AppContext.SessionState.DocumentType = Trim(Me.ItemTextBox.Text)
@@ -547,10 +547,10 @@ Partial Public Class InvoiceForm
     ''' DropDownClosed fires even when the selection is unchanged, so the flag is set on any open
     ''' and close.
     ''' </summary>
-    Private Sub MarkSaleRateEdited(sender As Object, e As EventArgs) Handles SaleRateComboBox.DropDownClosed
+    Private Sub MarkSaleRateEdited(sender As Object, e As EventArgs) Handles ItemTaxBox.DropDownClosed
         _isPrintPreview = True
     End Sub
-    Private Sub MarkDiscountEdited(sender As Object, e As EventArgs) Handles DiscountTypeComboBox.DropDownClosed
+    Private Sub MarkDiscountEdited(sender As Object, e As EventArgs) Handles CessBox.DropDownClosed
         _isDiscountEdited = True
     End Sub
     Private Sub OnParticularsBound(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs) Handles ItemsGridView.DataBindingComplete
@@ -575,7 +575,7 @@ Partial Public Class InvoiceForm
     ''' <summary>
     ''' The shipping info dialog receives the current details but nothing is copied back from it.
     ''' </summary>
-    Private Sub PrintProInvoice(ByVal sender As Object, ByVal e As EventArgs) Handles ShippingDetailsButton.Click
+    Private Sub PrintProInvoice(ByVal sender As Object, ByVal e As EventArgs) Handles MoreOptionsButton.Click
         Dim frm As New ShippingInfoForm With {
             ._documentType = "PRO INVOICE",
             ._deliveryNote = DeliveryNoteNo,

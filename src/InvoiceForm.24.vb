@@ -55,25 +55,25 @@ Partial Public Class InvoiceForm
 
     End Sub
 
-    Private Sub BlockHomeEndArrowKeys(sender As Object, e As KeyEventArgs) Handles TaxAmountBox.KeyDown
+    Private Sub BlockHomeEndArrowKeys(sender As Object, e As KeyEventArgs) Handles InvoiceDatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub BlockHomeEndArrowKeysOnRedeem(sender As Object, e As KeyEventArgs) Handles RedeemAmountBox.KeyDown
+    Private Sub BlockHomeEndArrowKeysOnRedeem(sender As Object, e As KeyEventArgs) Handles DueDatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub BlockHomeEndArrowKeysOnBalance(sender As Object, e As KeyEventArgs) Handles BalanceAmountBox.KeyDown
+    Private Sub BlockHomeEndArrowKeysOnBalance(sender As Object, e As KeyEventArgs) Handles PaymentDatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub BlockHomeEndArrowKeysOnReward(sender As Object, e As KeyEventArgs) Handles RewardAmountBox.KeyDown
+    Private Sub BlockHomeEndArrowKeysOnReward(sender As Object, e As KeyEventArgs) Handles PaymentDatePicker2.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
@@ -386,7 +386,7 @@ Partial Public Class InvoiceForm
         End If
     End Sub
 
-    Private Sub FocusRedeemBox(sender As Object, e As EventArgs) Handles RedeemPanel.Enter
+    Private Sub FocusRedeemBox(sender As Object, e As EventArgs) Handles RewardTab.Enter
         RedeemPointsBox.Focus()
     End Sub
 

@@ -155,11 +155,11 @@ Partial Public Class InvoiceForm
 
     End Sub
 
-    Private Sub OpenDiscountDialog(ByVal sender As Object, ByVal e As EventArgs) Handles DiscountButton.Click
+    Private Sub OpenDiscountDialog(ByVal sender As Object, ByVal e As EventArgs) Handles ItemDiscountMenuItem.Click
         ' The dialog opens only when there is at least one line, and it is given GrandTotal.
         If _itemsTable.Rows.Count > 0 Then
             Dim f As New DiscountDialog
-            f._totalAmount = Me.GrandTotal
+            f.mamt = Me.GrandTotal
             Dim r As DialogResult = f.ShowDialog(Me)
             If r = Windows.Forms.DialogResult.OK Then
                 ' An empty value or any other type leaves the lines unchanged.
@@ -313,13 +313,13 @@ Partial Public Class InvoiceForm
     Private Sub OnQtyKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles UomComboBox.KeyDown
         Me.HandleEnterAsTab(sender, e)
     End Sub
-    Private Sub OnUomKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles UnitBox.KeyDown
+    Private Sub OnUomKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ItemTaxBox.KeyDown
         Me.HandleEnterAsTab(sender, e)
     End Sub
-    Private Sub OnRateKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RateTextBox.KeyDown
+    Private Sub OnRateKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CessBox.KeyDown
         Me.HandleEnterAsTab(sender, e)
     End Sub
-    Private Sub OnTaxKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TaxComboBox.KeyDown
+    Private Sub OnTaxKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ShippingTaxBox.KeyDown
         Me.HandleEnterAsTab(sender, e)
     End Sub
     Private Sub HandleEnterAsTab(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
@@ -393,10 +393,10 @@ Partial Public Class InvoiceForm
 
     End Sub
 
-    Private Sub OnRecalculateClick(ByVal sender As Object, ByVal e As EventArgs) Handles TaxModeComboBox.SelectedIndexChanged
+    Private Sub OnRecalculateClick(ByVal sender As Object, ByVal e As EventArgs) Handles TcsCombo.SelectedIndexChanged
         Me.ApplyTaxModeLayout()
     End Sub
-    Private Sub OnProfitMarginReportClick(ByVal sender As Object, ByVal e As EventArgs) Handles ProfitMarginMenuItem.Click
+    Private Sub OnProfitMarginReportClick(ByVal sender As Object, ByVal e As EventArgs) Handles ProfitButton.Click
 
         ' The user right is checked before the item count, so a user without the right sees only
         ' the access message.
@@ -446,7 +446,7 @@ Partial Public Class InvoiceForm
         End If
     End Sub
 
-    Private Sub OnCloseClick(ByVal sender As Object, ByVal e As EventArgs) Handles CloseMenuItem.Click
+    Private Sub OnCloseClick(ByVal sender As Object, ByVal e As EventArgs) Handles CloseButton.Click
         Me.Close()
         Return
     End Sub
@@ -475,6 +475,7 @@ Partial Public Class InvoiceForm
             Exit Sub
         End If
 
+#If False Then
         Dim ew As New GenerateEwayBillForm
 
         ' A client id is passed only when billing to a customer account.
@@ -499,6 +500,7 @@ Partial Public Class InvoiceForm
                 PrintEWayBillMenuItem.PerformClick()
             End If
         End If
+#End If
     End Sub
 
     Public Function ValidateStockAvailability() As Boolean
@@ -546,19 +548,19 @@ Partial Public Class InvoiceForm
         Return True
     End Function
 
-    Private Sub OnFilterAllClick(ByVal sender As Object, ByVal e As EventArgs) Handles PriceCategory1MenuItem.Click
+    Private Sub OnFilterAllClick(ByVal sender As Object, ByVal e As EventArgs) Handles SalePrice1MenuItem.Click
         ' Menu items map to price categories 0, 1 and 2, and the price label is refreshed each
         ' time.
         Me._priceCategory = 0
         Me.UpdatePriceLabel()
     End Sub
 
-    Private Sub OnFilterPendingClick(ByVal sender As Object, ByVal e As EventArgs) Handles PriceCategory2MenuItem.Click
+    Private Sub OnFilterPendingClick(ByVal sender As Object, ByVal e As EventArgs) Handles SalePrice2MenuItem.Click
         Me._priceCategory = 1
         Me.UpdatePriceLabel()
     End Sub
 
-    Private Sub OnFilterCancelledClick(ByVal sender As Object, ByVal e As EventArgs) Handles PriceCategory3MenuItem.Click
+    Private Sub OnFilterCancelledClick(ByVal sender As Object, ByVal e As EventArgs) Handles SalePrice3MenuItem.Click
         Me._priceCategory = 2
         Me.UpdatePriceLabel()
     End Sub

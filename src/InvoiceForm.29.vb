@@ -91,11 +91,11 @@ Partial Public Class InvoiceForm
         End If
     End Sub
 
-    Private Sub OnFormPaint(sender As Object, e As PaintEventArgs) Handles blkx.Paint
+    Private Sub OnFormPaint(sender As Object, e As PaintEventArgs)
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles bllb.Click
+    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 

@@ -62,7 +62,7 @@ Partial Public Class InvoiceForm
             End If
         End If
     End Sub
-    Private Sub AddItemToInvoice(ByVal sender As Object, ByVal e As EventArgs) Handles AddItemButton.Click
+    Private Sub AddItemToInvoice(ByVal sender As Object, ByVal e As EventArgs) Handles AddButton.Click
         ' Either the Add or the Update right is enough to add a line.
         If Not UserRights.IsAllowed("invoice", "Add") And Not UserRights.IsAllowed("invoice", "Update") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

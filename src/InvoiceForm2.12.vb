@@ -82,12 +82,12 @@ Partial Public Class InvoiceForm2
             e.Handled = True
 
         ElseIf e.KeyCode = Keys.F1 Then
-            ShowHelpPanel()
+            ShowProductSearch()
             e.Handled = True
         End If
     End Sub
 
-    Private Sub ShowSearchPanel(sender As Object, e As EventArgs) Handles EditMenuItem.Click
+    Private Sub ShowSearchPanel(sender As Object, e As EventArgs) Handles ModifyMenuItem.Click
         ' Show with an owner raises an error if the form is already visible, hence the check.
         If My.Forms.InvoiceParticularsEditForm.Visible = False Then
             My.Forms.InvoiceParticularsEditForm.Show(Me)

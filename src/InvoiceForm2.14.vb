@@ -161,12 +161,12 @@ Partial Public Class InvoiceForm2
                     _report = InvoicePrinter2.Rpta4Web1Report
             End Select
 
-            ' These fields are assigned on every call, just before BuildDocument, so they always
+            ' These fields are assigned on every call, just before PrepareInvoiceDocument, so they always
             ' carry this template's billing mode and flag when the build runs.
             OrderDocumentBuilder._label = sBillingMode
             OrderDocumentBuilder._isReady = bIsTaxIncQuantity
             ' A False result ends the print silently, and the user gets no message.
-            If OrderDocumentBuilder.BuildDocument(_paymentRef, "DIRECT") = False Then Exit Sub
+            If OrderDocumentBuilder.PrepareInvoiceDocument(_paymentRef, "DIRECT") = False Then Exit Sub
 
             ' Runs after the build and before the Tmp tables are read, so the reads below see
             ' whatever both steps left in them.

@@ -392,7 +392,7 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    Private Sub OnRecalcRequested(sender As Object, e As System.EventArgs) Handles PaidAmountTextBox.TextChanged
+    Private Sub OnRecalcRequested(sender As Object, e As System.EventArgs) Handles InvoiceAmountPaidTextBox.TextChanged
         RefreshBalance()
     End Sub
     ''' <summary>
@@ -547,7 +547,7 @@ Partial Public Class InvoiceForm2
         If CurrentTotal > 0 Then ApplyTaxLayout()
 
     End Sub
-    Private Sub FocusNextControl(sender As Object, e As System.EventArgs) Handles DiscountNextButton.Click
+    Private Sub FocusNextControl(sender As Object, e As System.EventArgs) Handles BarcodeLabel.Click
 
         CodeTextBox.Focus()
     End Sub

@@ -98,7 +98,7 @@ Partial Public Class InvoiceForm2
         End If
     End Sub
 
-    Private Sub HandleSearchClick(sender As Object, e As EventArgs) Handles AddProductButton.Click
+    Private Sub HandleSearchClick(sender As Object, e As EventArgs) Handles ItemAddButton.Click
         ItemTextBox.Focus()
         OpenProductEntry()
     End Sub

@@ -222,7 +222,7 @@ Partial Public Class InvoiceForm2
 
 #End Region
 
-    Private Sub DetailsGrid_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DetailsGrid.CellClick
+    Private Sub DetailsGrid_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid2.CellClick
         ItemsGrid.ClearSelection()
     End Sub
 
@@ -240,7 +240,7 @@ Partial Public Class InvoiceForm2
         PaymentHistory.ShowDialog()
     End Sub
 
-    Private Sub GstCalculatorButton_Click(sender As Object, e As EventArgs) Handles GstCalculatorButton.Click
+    Private Sub GstCalculatorButton_Click(sender As Object, e As EventArgs) Handles CalculatorButton.Click
         Dim Calculator As New GstCalculatorForm
         Calculator.ShowDialog(Me)
     End Sub

@@ -545,7 +545,7 @@ Partial Public Class InvoiceForm2
 #End Region
 
     'Reset
-    Private Sub ConfirmAndResetTransaction(sender As Object, e As EventArgs) Handles NewDocButton.Click
+    Private Sub ConfirmAndResetTransaction(sender As Object, e As EventArgs) Handles CancelButton.Click
 
         ' No is the default button, so pressing Enter does not reset the transaction.
         If MessageBox.Show("Are you sure to reset the current transaction?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = _
@@ -558,17 +558,17 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    'Open Help Panel
-    Private Sub ShowHelpPanel(sender As Object, e As EventArgs) Handles DocumentsButton1.Click
+    'Open held invoices
+    Private Sub ShowHelpPanel(sender As Object, e As EventArgs) Handles SearchHoldButton.Click
 
-        If (HelpPanel.Visible = False) Then
-            HelpPanel.Show(Me)
+        If (HoldInvoicesForm.Visible = False) Then
+            HoldInvoicesForm.Show(Me)
         End If
 
     End Sub
 
     'invoice link
-    Private Sub OpenInvoiceLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles TotalLabelLinkLabel.LinkClicked
+    Private Sub OpenInvoiceLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
 
         ' Nothing opens unless ItemTextBox has non-blank text. That text is passed on through
         ' SessionState.DocumentType.
@@ -684,7 +684,7 @@ Partial Public Class InvoiceForm2
     End Sub
 
     'client view
-    Private Sub OpenClientLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LastBillLinkLabel.LinkClicked
+    Private Sub OpenClientLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CreditPeriodLink.LinkClicked
 
         SessionState.DocumentType = Trim(ItemTextBox.Text)
         SessionState.DocumentNumber = "Invoice"
@@ -705,11 +705,11 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    Private Sub MarkSearchEdited(sender As Object, e As EventArgs) Handles SearchComboBox.DropDownClosed
-        _searchEdited = True
+    Private Sub MarkSearchEdited(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
+        _skipItemTaxEnter = True
     End Sub
 
-    Private Sub MarkNoteEdited(sender As Object, e As EventArgs) Handles NoteComboBox.DropDownClosed
+    Private Sub MarkNoteEdited(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
         _isCancelled = True
     End Sub
 
@@ -738,7 +738,7 @@ Partial Public Class InvoiceForm2
     End Sub
 
     'Shipping Doc
-    Private Sub OpenTransportDetails(sender As Object, e As EventArgs) Handles TransportButton.Click
+    Private Sub OpenTransportDetails(sender As Object, e As EventArgs) Handles MoreOptionsButton.Click
 
         Dim transportForm As New ShippingInfoForm
         ' The current transport values are passed in to prefill the form.
@@ -755,7 +755,7 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    Private Sub SearchItemsForClient(sender As Object, e As EventArgs) Handles ItemNameTextBox.Enter
+    Private Sub SearchItemsForClient(sender As Object, e As EventArgs) Handles SalePriceTextBox.Enter
 
         If Not Trim(ItemTextBox.Text) = "" Then
             ' The suggestions shown are past sales of this item to the current client.
@@ -764,7 +764,7 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    Private Sub HideSuggestions(sender As Object, e As EventArgs) Handles ItemNameTextBox.Leave
+    Private Sub HideSuggestions(sender As Object, e As EventArgs) Handles SalePriceTextBox.Leave
         TransactionsGrid.Visible = False
     End Sub
 
@@ -799,7 +799,7 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    Private Sub OnSearchKeyDown2(sender As Object, e As KeyEventArgs) Handles ItemNameTextBox.KeyDown
+    Private Sub OnSearchKeyDown2(sender As Object, e As KeyEventArgs) Handles SalePriceTextBox.KeyDown
         ' Each Up or Down press switches between this client's sales and all sales of the item.
         ' The field starts unset, so the first press shows all sales.
         If e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
@@ -847,7 +847,7 @@ Partial Public Class InvoiceForm2
     End Sub
 
     'Party
-    Private Sub FocusPartyOnTab(sender As Object, e As PreviewKeyDownEventArgs) Handles PartyComboBox.PreviewKeyDown
+    Private Sub FocusPartyOnTab(sender As Object, e As PreviewKeyDownEventArgs)
 
         ' Tab from the party box jumps to SoldByComboBox. The matching KeyDown handler swallows
         ' the key.
@@ -858,7 +858,7 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    Private Sub SuppressTabKeyInParty(sender As Object, e As KeyEventArgs) Handles PartyComboBox.KeyDown
+    Private Sub SuppressTabKeyInParty(sender As Object, e As KeyEventArgs)
 
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
@@ -887,7 +887,7 @@ Partial Public Class InvoiceForm2
     End Sub
 
     'Contact
-    Private Sub FocusMobileOnTab(sender As Object, e As PreviewKeyDownEventArgs) Handles ContactTextBox.PreviewKeyDown
+    Private Sub FocusMobileOnTab(sender As Object, e As PreviewKeyDownEventArgs)
 
         ' Tab from the contact box jumps to MobileTextBox.
         If e.KeyCode = Keys.Tab Then
@@ -897,7 +897,7 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    Private Sub SuppressTabKeyInMobile(sender As Object, e As KeyEventArgs) Handles ContactTextBox.KeyDown
+    Private Sub SuppressTabKeyInMobile(sender As Object, e As KeyEventArgs)
 
         If e.KeyCode = Keys.Tab Then
             e.Handled = True

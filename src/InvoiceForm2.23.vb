@@ -9,7 +9,7 @@ Partial Public Class InvoiceForm2
     ''' With the first entry in TypeComboBox selected, Tab jumps straight to CodeTextBox. IsInputKey
     ''' makes Tab arrive as an ordinary key, so the form's own tab-order move does not also run.
     ''' </summary>
-    Private Sub PaymentTypePreviewKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles PaymentTypeBox.PreviewKeyDown
+    Private Sub PaymentTypePreviewKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs)
         If TypeComboBox.SelectedIndex = 0 Then
             If e.KeyCode = System.Windows.Forms.Keys.Tab Then
                 CodeTextBox.Focus()
@@ -21,7 +21,7 @@ Partial Public Class InvoiceForm2
     ''' With the first entry in TypeComboBox selected, Tab is marked handled here, so the box does
     ''' not act on it itself.
     ''' </summary>
-    Private Sub PaymentTypeKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PaymentTypeEntryBox.KeyDown
+    Private Sub PaymentTypeKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If TypeComboBox.SelectedIndex = 0 Then
             If e.KeyCode = System.Windows.Forms.Keys.Tab Then
                 e.Handled = True
@@ -115,22 +115,22 @@ Partial Public Class InvoiceForm2
     ''' Home, End, Up and Down are swallowed on this box and on the three below. Every other key
     ''' passes through.
     ''' </summary>
-    Private Sub BlockNavigationKeysOnBill(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BillAmountBox.KeyDown
+    Private Sub BlockNavigationKeysOnBill(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
     End Sub
-    Private Sub BlockNavigationKeysOnPoints(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PointsAmountBox.KeyDown
+    Private Sub BlockNavigationKeysOnPoints(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DueDatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
     End Sub
-    Private Sub BlockNavigationKeysOnCash(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CashAmountBox.KeyDown
+    Private Sub BlockNavigationKeysOnCash(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PayDatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
     End Sub
-    Private Sub BlockNavigationKeysOnRedeem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RedeemAmountBox.KeyDown
+    Private Sub BlockNavigationKeysOnRedeem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SecondPayDatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
@@ -419,7 +419,7 @@ Partial Public Class InvoiceForm2
             _currencySymbol2 = String.Empty
         End If
     End Sub
-    Private Sub FocusPointsBox(ByVal sender As Object, ByVal e As System.EventArgs) Handles RedeemPanel.Enter
+    Private Sub FocusPointsBox(ByVal sender As Object, ByVal e As System.EventArgs) Handles RewardTab.Enter
         RedeemPointsBox.Focus()
     End Sub
     Private Sub FocusPointsIfVisible(ByVal sender As Object, ByVal e As System.EventArgs) Handles RedeemPointsBox.VisibleChanged

@@ -172,13 +172,13 @@ RatioRowTotalDone:
         End If
     End Sub
 
-    Private Sub DiscountButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles busy.Click
+    Private Sub DiscountButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemwiseDiscountMenuItem.Click
         If ItemsTable.Rows.Count <= 0 Then
             Exit Sub
         End If
 
         Dim lo As New DiscountDialog
-        lo.log = _basePrice
+        lo.mamt = _basePrice
         Dim dig As DialogResult = lo.ShowDialog(Me)
         If dig = Windows.Forms.DialogResult.OK Then
 
@@ -284,7 +284,7 @@ RatioRowTotalDone:
         End If
     End Sub
 
-    Private Sub ProductSearchButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butk.Click
+    Private Sub ProductSearchButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ItemSearchButton.Click
         ItemTextBox.Focus()
         Call ShowProductSearch()
     End Sub
@@ -318,7 +318,7 @@ RatioRowTotalDone:
         End If
     End Sub
 
-    Private Sub InputTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bumo.TextChanged
+    Private Sub InputTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 

@@ -279,7 +279,7 @@ Partial Public Class InvoiceForm2
                     Case "Invoice Clone"
                         LoadSaleInvoice(_alternateRedeemRate)
                     Case "Convert Delivery Note"
-                        ConvertDeliveryNote(_alternateRedeemRate)
+                        LoadTransactionDetails(_alternateRedeemRate)
                     Case "Delivery Note Merged Invoice"
                         LoadDeliveryNotes(_alternateRedeemRate)
                 End Select
@@ -514,10 +514,10 @@ Partial Public Class InvoiceForm2
         UomComboBox.ValueMember = "UnitName"
         UomComboBox.DisplayMember = "UnitName"
         UomComboBox.DataSource = BillingData.LoadLookupTable("unit")
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         UomComboBox.Text = ""
         IsUnitChanging = False
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
 
     End Sub
     Private Sub BindEmployees()

@@ -169,10 +169,10 @@ Partial Public Class InvoiceForm2
         ItemTaxComboBox.Text = ""
         ' UnitChanged is detached so that blanking the unit does not trigger unit handling, and
         ' IsUnitChanging is reset before the handler comes back.
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UnitChanged
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         UomComboBox.Text = ""
         IsUnitChanging = False
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UnitChanged
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         MrpTextBox.Text = ""
         QuantityTextBox.Text = ""
         SalePriceTextBox.Text = ""
@@ -240,7 +240,7 @@ Partial Public Class InvoiceForm2
                         End If
                         ' Rebuilding or setting the unit must not fire UnitChanged. The handler is
                         ' re-attached only after IsUnitChanging is reset.
-                        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UnitChanged
+                        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
                         ' When Defaults.ShowLogo is set, the unit list is rebuilt from UoM and
                         ' SecondUnit. Otherwise only the text is set and the existing list is
                         ' kept.
@@ -265,7 +265,7 @@ Partial Public Class InvoiceForm2
                             End If
                             IsUnitChanging = False
                         End If
-                        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UnitChanged
+                        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
 
                         If RetailPrice = String.Empty Then
                             If Dr.Item("MRP") IsNot DBNull.Value Then

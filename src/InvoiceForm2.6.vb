@@ -126,7 +126,7 @@ Partial Public Class InvoiceForm2
                             End If
                             ' The unit handler is detached while the unit list and text are
                             ' rebuilt, so no unit change fires during loading.
-                            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitSelectedIndexChanged
+                            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
                             ' With ShowLogo on, the combo list is rebuilt with the main unit and
                             ' any second unit. Otherwise only the displayed text is set.
                             If Defaults.ShowLogo = True Then
@@ -149,7 +149,7 @@ Partial Public Class InvoiceForm2
                                 End If
                                 IsUnitChanging = False
                             End If
-                            AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitSelectedIndexChanged
+                            AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
                             Dim productCategory As String = BillingData.GetProductType(productId)
                             ' productKind is looked up by the name just written to ItemTextBox,
                             ' while productCategory uses the Id. The low rate needs productKind

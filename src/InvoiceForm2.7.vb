@@ -179,7 +179,7 @@ Partial Public Class InvoiceForm2
                         ' The unit handler is detached while the list and text are rewritten, so
                         ' filling them does not run OnUomSelectedIndexChanged. It is attached
                         ' again right after.
-                        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnUomSelectedIndexChanged
+                        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
                         If Defaults.ShowLogo Then
                             ' DataSource is cleared first because WinForms does not allow Items to
                             ' change while a data source is bound. The list then holds the base
@@ -203,7 +203,7 @@ Partial Public Class InvoiceForm2
                             End If
                             IsUnitChanging = False
                         End If
-                        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnUomSelectedIndexChanged
+                        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
                         ' productType comes from the product Id and itemType from the name now in
                         ' ItemTextBox. The Apparel and Footwear rate rules below need itemType =
                         ' "Product" as well as the matching productType.
@@ -626,7 +626,7 @@ Partial Public Class InvoiceForm2
                             RemoveHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
                             ItemTextBox.Text = reader("ProductName").ToString
                         End If
-                        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnUomSelectedIndexChanged
+                        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
                         If Defaults.ShowLogo Then
                             UomComboBox.DataSource = Nothing
                             UomComboBox.Items.Clear()
@@ -646,7 +646,7 @@ Partial Public Class InvoiceForm2
                             End If
                             IsUnitChanging = False
                         End If
-                        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnUomSelectedIndexChanged
+                        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
                         ' The barcode path always prices from ProductMaster. There is no serial
                         ' row, so no serial number or IMEI is filled.
                         If Not (reader("MRP") Is DBNull.Value) Then

@@ -5,7 +5,7 @@ Partial Public Class InvoiceForm2
     ''' Adds the entered item to ItemsTable. Each check exits on the first failure, so ItemsTable
     ''' changes only after every check has passed.
     ''' </summary>
-    Private Sub AddItemClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddItemButton.Click
+    Private Sub AddItemClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
         ' The user is stopped only when they have neither the Add nor the Update right; either one
         ' is enough.
         If Not UserRights.IsAllowed("invoice", "Add") And Not UserRights.IsAllowed("invoice", "Update") Then
@@ -264,10 +264,10 @@ Partial Public Class InvoiceForm2
     ''' </summary>
     Private Sub ResetItemInputs()
         ItemTextBox.Text = ""
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomSelectionChanged
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         UomComboBox.Text = ""
         IsUnitChanging = False
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomSelectionChanged
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         MrpTextBox.Text = ""
         QuantityTextBox.Text = ""
         SalePriceTextBox.Text = ""

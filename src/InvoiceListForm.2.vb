@@ -411,7 +411,7 @@ Partial Public Class InvoiceListForm
         MyBase.Dispose()
     End Sub
 
-    Private Sub OnSelectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenMenuItem.Click
+    Private Sub OnSelectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailsMenuItem.Click
         ' In point-of-sale mode the chosen invoice is always loaded into GridContext and this list
         ' closes. GridContext is shown first only when it is not already visible.
         If AppContext.AppContext.SessionState.BillingMode = "Point of Sale" Then

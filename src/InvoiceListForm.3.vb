@@ -543,7 +543,7 @@ Partial Public Class InvoiceListForm
         End If
     End Sub
 
-    Private Sub DeleteButtonClick(sender As Object, e As EventArgs) Handles tsdel.Click
+    Private Sub DeleteButtonClick(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         If ResultsGrid.CurrentCell.RowIndex >= 0 Then
             _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
             ' The button always takes the interactive path. Column 5 supplies the name shown in

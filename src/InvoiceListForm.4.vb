@@ -137,7 +137,7 @@ Partial Public Class InvoiceListForm
   ''' <summary>
   ''' This also sets _selectedInvoiceId, which printing and cloning use afterwards.
   ''' </summary>
-  Private Sub HandleMarkPaidCellClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles bvha.Click
+  Private Sub HandleMarkPaidCellClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MarkAsPaidMenuItem.Click
     If ResultsGrid.CurrentCell.RowIndex >= 0 Then
       _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
       MarkInvoicePaid(_selectedInvoiceId, ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString, True)
@@ -223,7 +223,7 @@ Partial Public Class InvoiceListForm
   ''' <summary>
   ''' Editions other than General and Professional open no builder.
   ''' </summary>
-  Private Sub HandleCloneClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles bvhb.Click
+  Private Sub HandleCloneClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles CreateInvoiceCloneMenuItem2.Click
     Select Case AppContext.AppContext.SessionState.Edition
       Case "General"
         If My.Forms.InvoiceForm2.Visible = False Then
@@ -339,12 +339,12 @@ Partial Public Class InvoiceListForm
     KeywordTextBox.Focus()
   End Sub
 
-  Private Sub HandleSearchReset(ByVal sender As Object, ByVal e As System.EventArgs) Handles SearchByComboBox.SelectedIndexChanged
+  Private Sub HandleSearchReset(ByVal sender As Object, ByVal e As System.EventArgs) Handles FilterComboBox2.SelectedIndexChanged
     RefreshInvoices()
     KeywordTextBox.Focus()
   End Sub
 
-  Private Sub HandleDeleteLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles DeleteLinkLabel.LinkClicked
+  Private Sub HandleDeleteLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles DeleteLink2.LinkClicked
     If UserRights.IsAllowed("invoice", "Delete") = False Then
       MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Else
@@ -392,7 +392,7 @@ Partial Public Class InvoiceListForm
     End If
   End Sub
 
-  Private Sub HandleMarkPaidLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles MarkPaidLinkLabel.LinkClicked
+  Private Sub HandleMarkPaidLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles PaidLink.LinkClicked
     If UserRights.IsAllowed("invoice", "Update") = False Then
       MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Else
@@ -427,7 +427,7 @@ Partial Public Class InvoiceListForm
     End If
   End Sub
 
-  Private Sub HandleSelectAllLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles SelectAllLinkLabel.LinkClicked
+  Private Sub HandleSelectAllLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles SelectLink2.LinkClicked
 
     ResultsGrid.CurrentCell = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(1)
     ResultsGrid.ClearSelection()

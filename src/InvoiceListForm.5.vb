@@ -8,7 +8,7 @@ Partial Public Class InvoiceListForm
     Private frmDate As Date
     Private ReportRange As Boolean
 
-    Private Sub ExportToExcel(sender As Object, e As EventArgs) Handles btnExportExcel.Click
+    Private Sub ExportToExcel(sender As Object, e As EventArgs) Handles ExcelButton.Click
         ' Export runs only when ReportRange is False; otherwise the click does nothing.
         If Me.ReportRange = False Then
             Dim dialog As DialogResult = MessageBox.Show("Are you sure to export data in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
@@ -48,7 +48,7 @@ Partial Public Class InvoiceListForm
                     Dim pck As New ExcelPackage
                     Dim table As ExcelWorksheet = pck.Workbook.Worksheets.Add("Invoices")
                     table.Cells("A1").LoadFromDataTable(dt1, True)
-                    table.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+                    table.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
                     ' Ordinal n becomes sheet column n+1 because Excel columns start at 1. For
                     ' example, TranDate at ordinal 4 lands in column 5, TotalAmount at 10 in
                     ' column 11, and DueDate and CreatedOn at 11 and 12 in columns 12 and 13.
@@ -123,7 +123,7 @@ Partial Public Class InvoiceListForm
         End If
     End Sub
 
-    Private Sub OpenInvoiceGenerator(sender As Object, e As EventArgs) Handles btnGenerateFromInvoice.Click
+    Private Sub OpenInvoiceGenerator(sender As Object, e As EventArgs) Handles ConvertToDeliveryNoteMenuItem2.Click
         ' The builder opens only if it is not already showing, and this form then closes.
         If DeliveryNoteForm.Visible = False Then
             SessionState.DocumentNumber = _selectedInvoiceId
@@ -142,7 +142,7 @@ Partial Public Class InvoiceListForm
         Dim igstAmt As Decimal = 0
         Dim cgstAmt As Decimal = 0
         Dim discAmt As Decimal = 0
-        ' A missing row leaves every value at its default and returns without opening anything.
+        ' A missing row leaves every value at its default and returns without printing anything.
         Dim sqlGetInv As String = "Select * from SaleInvoices where Id = @Id"
 
         Dim cmd As New SqlCeCommand(sqlGetInv, _connection)
@@ -178,13 +178,13 @@ Partial Public Class InvoiceListForm
         End If
         reader.Close()
 
-        ' A non-empty AccountId opens the invoice in CLIENT mode. Without one, the call below
-        ' opens it in COUNTER mode with an empty customer name.
+        ' A non-empty AccountId prints the invoice in CLIENT mode. Without one, the call below
+        ' prints it in COUNTER mode with an empty customer name.
         If custName <> String.Empty Then
-            OpenInvoice(Defaults.InvoiceTemplate, invType, "CLIENT", custName, ClientId, invCode, docTaxMethod, igstAmt, cgstAmt, discAmt)
+            PrintInvoiceDirect(Defaults.InvoiceTemplate, invType, "CLIENT", custName, ClientId, invCode, docTaxMethod, igstAmt, cgstAmt, discAmt)
             Exit Sub
         End If
-        OpenInvoice(Defaults.InvoiceTemplate, invType, "COUNTER", custName, ClientId, invCode, docTaxMethod, igstAmt, cgstAmt, discAmt)
+        PrintInvoiceDirect(Defaults.InvoiceTemplate, invType, "COUNTER", custName, ClientId, invCode, docTaxMethod, igstAmt, cgstAmt, discAmt)
     End Sub
 
 End Class

@@ -157,7 +157,7 @@ Partial Public Class InvoiceListForm
             OrderDocumentBuilder._label = O
             OrderDocumentBuilder._isReady = N
             ' A False result ends the method silently. No data is loaded and no error is shown.
-            If OrderDocumentBuilder.PreparePrinter(F, "DIRECT") = False Then
+            If OrderDocumentBuilder.PrepareInvoiceDocument(F, "DIRECT") = False Then
                 Exit Sub
             End If
             ' This runs before the temp tables below are read, including TmpDocumentSetup.
@@ -530,7 +530,7 @@ Partial Public Class InvoiceListForm
             ' without detail.
             Dim ar As Byte() = _report.Render("PDF")
             ' N tells the PDF printer this is a receipt layout.
-            PdfPrinting.PrintPdf(ar, N, _paidText, _dueText, _overdueText, _totalText, 0)
+            PdfPrinting.PrintPdf(ar, N, _paidText, _addressText, _overdueText, _totalText, 0)
         Catch ex As Exception
             ' Every failure, from database, report or printer, ends here with the same message.
             ' The exception is not rethrown or logged.

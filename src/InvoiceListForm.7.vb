@@ -11,7 +11,7 @@ Partial Public Class InvoiceListForm
 #Region "Document Printing"
     Dim _selectedIds As String, _totalToPrint As Integer, _printedCount As Integer, _cancelPrint As Boolean
 
-    Private Sub PrintSelectedLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles PrintSelectedLink.LinkClicked
+    Private Sub PrintSelectedLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkPrint.LinkClicked
         Dim dialogResult As New DialogResult
         dialogResult = MessageBox.Show(String.Format("Are you sure to print all selected invoice(s)?" + Environment.NewLine + Environment.NewLine +
             "Important : This process may take sometime to complete depending upon number of documents selected and hardware configuration.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
@@ -102,7 +102,7 @@ Partial Public Class InvoiceListForm
         End If
     End Sub
 
-    Private Sub CancelPrintLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CancelPrintLink.LinkClicked
+    Private Sub CancelPrintLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkCancel.LinkClicked
         Dim dialogResult As New DialogResult
         dialogResult = MessageBox.Show(String.Format("Are you sure to stop printing selected invocie(s)?", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If dialogResult <> Windows.Forms.DialogResult.No Then

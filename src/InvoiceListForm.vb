@@ -117,7 +117,7 @@ Partial Public Class InvoiceListForm
     ''' Field initializers run before the body of New, and so before InitializeComponent. If reading
     ''' the connection string throws, the form cannot be created at all.
     ''' </summary>
-    Private _connectionString As String = BillingData.GetConnectionString2()
+    Private _connectionString As String = BillingData.GetConnectionString()
     ''' <summary>
     ''' Creating the connection does not open it. Whatever code uses it must open it first.
     ''' </summary>

@@ -378,17 +378,17 @@ Partial Public Class InvoicePrintPreview
                         End Select
                 End Select
             End If
-            ' These shared fields are assigned before PrepareDocument is called. A False result
+            ' These shared fields are assigned before PrepareInvoiceDocument is called. A False result
             ' ends the preview with no message and an empty viewer.
             OrderDocumentBuilder._label = grosstotal
             OrderDocumentBuilder._isReady = custompaperemail
-            If OrderDocumentBuilder.PrepareDocument(id, "DIRECT") = False Then Exit Sub
+            If OrderDocumentBuilder.PrepareInvoiceDocument(id, "DIRECT") = False Then Exit Sub
             InvoicePrinter2.SaveDocumentSetup(invoicetype, "INVOICE", "Classic")
             Dim sqlcmdstring As String
 
             sqlcmdstring = "Select * from TmpDocumentParticulars"
 
-            ' The Tmp tables are read only after PrepareDocument and SaveDocumentSetup have run.
+            ' The Tmp tables are read only after PrepareInvoiceDocument and SaveDocumentSetup have run.
             ' Each read opens its own connection and does not use sqlsaleconn.
             Using sqlconnection As New SqlCeConnection(sqlconstring)
                 Using cmd As New SqlCeCommand(sqlcmdstring, sqlconnection)

@@ -28,9 +28,9 @@ Module InvoicePrinter
     ''' Replaced by the chosen layout's report object on every render.
     ''' </summary>
     Dim _report As LocalReport = New LocalReport
-    Dim _showTitle As Boolean = True
-    Dim _showTime As Boolean = False
-    Dim _showUser As Boolean = False
+    Friend _showTitle As Boolean = True
+    Friend _showTime As Boolean = False
+    Friend _showUser As Boolean = False
 
     ''' <summary>
     ''' Output is cleared first so a PDF from an earlier call is never returned again. With no
@@ -86,7 +86,7 @@ Module InvoicePrinter
             ' and the GST summary.
             If dr1("DocTaxMethod") IsNot DBNull.Value Then taxmethod = dr1("DocTaxMethod")
             ' The invoice id, not a date, is what is passed on as docdate and reaches
-            ' PrepareDocument.
+            ' PrepareInvoiceDocument.
             docdate = ducode
         Else
             ' The reader and the shared module connection must both be closed on every way out.
@@ -255,11 +255,11 @@ Module InvoicePrinter
 
             ' If preparation fails, nothing is rendered and Output stays empty, as
             ' RenderPendingInvoice set it.
-            If Not OrderDocumentBuilder.PrepareDocument(docdate, "DIRECT") Then
+            If Not OrderDocumentBuilder.PrepareInvoiceDocument(docdate, "DIRECT") Then
                 Return
             End If
 
-            ' The Tmp* tables are read only after PrepareDocument and SaveDocumentSetup have run;
+            ' The Tmp* tables are read only after PrepareInvoiceDocument and SaveDocumentSetup have run;
             ' keep that order.
             InvoicePrinter2.SaveDocumentSetup(documenttype, "INVOICE", "Classic")
 

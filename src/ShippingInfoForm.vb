@@ -96,13 +96,13 @@ Public Class ShippingInfoForm
 
             Case "PURCHASE"
 
-                PurchaseEntryForm.gridbtndelnote = Trim(DeliveryNoteBox.Text)
-                PurchaseEntryForm.gridbtnvehno = Trim(VehicleNoBox.Text)
+                PurchaseEntryForm.DeliveryNote = Trim(DeliveryNoteBox.Text)
+                PurchaseEntryForm.VehicleNo = Trim(VehicleNoBox.Text)
 
-                PurchaseEntryForm.gridbtnshippingmethod = CStr(ShippingMethodCombo.SelectedItem)
-                PurchaseEntryForm.gridbtntransname = Trim(TransporterNameBox.Text)
-                PurchaseEntryForm.gridbtntransgstin = Trim(TransporterGstinBox.Text)
-                PurchaseEntryForm.gridbtnmisc = Trim(MiscBox.Text)
+                PurchaseEntryForm.DeliveryDate = CStr(ShippingMethodCombo.SelectedItem)
+                PurchaseEntryForm.BuyerName = Trim(TransporterNameBox.Text)
+                PurchaseEntryForm.ApproverName = Trim(TransporterGstinBox.Text)
+                PurchaseEntryForm.Department = Trim(MiscBox.Text)
             Case "INVOICE"
 
                 InvoiceForm2.ShippingReferenceNo = Trim(DeliveryNoteBox.Text)
