@@ -7,4 +7,12 @@ Module AccessControl
     Private remoteConnection As New SqlServerCe.SqlCeConnection(BillingData.GetRemoteSetting())
     Public IsAdminMode As Boolean = False
     Public IsReadOnly As Boolean = False
+
+    ''' <summary>
+    ''' Whether the licensed edition grants a feature ("report.export", "data.backup", ...). Callers ask
+    ''' only in the Lite edition (IsAdminMode), which grants none of them.
+    ''' </summary>
+    Public Function IsRoleValid(ByVal role As String) As Boolean
+        Return False
+    End Function
 End Module

@@ -93,9 +93,11 @@ Public Class AddUserForm
                             iCommand.ExecuteNonQuery()
                             sTransaction.Commit(CommitMode.Immediate)
                             con.Close()
+#If False Then
                             My.Forms.CacheRefresher.RefreshUsers()
                             My.Forms.CacheRefresher.RefreshUserNames()
                             My.Forms.CacheRefresher.RefreshUserRights()
+#End If
                             DatabaseLogging.LogEvent(String.Format("'{0}' user successfully added", usname), "User", "Add User Save")
                             MessageBox.Show(String.Format("New User '{0}' Saved Successfully!!", usname), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             Me.Close()

@@ -174,6 +174,18 @@ Module BackupManager
         End Try
 
     End Sub
+    ''' <summary>
+    ''' Sends the compacted copy to the upload address with the token as a query value. The upload
+    ''' runs in the background; OnUploadProgressChanged and OnUploadFileCompleted report on it.
+    ''' </summary>
+    Private Sub UploadBackupFile(ByVal url As String, ByVal token As String)
+        RemoveHandler _webClient.UploadProgressChanged, AddressOf OnUploadProgressChanged
+        RemoveHandler _webClient.UploadFileCompleted, AddressOf OnUploadFileCompleted
+        AddHandler _webClient.UploadProgressChanged, AddressOf OnUploadProgressChanged
+        AddHandler _webClient.UploadFileCompleted, AddressOf OnUploadFileCompleted
+        _statusMessage = "Uploading backup ..."
+        _webClient.UploadFileAsync(New Uri(url & "?token=" & Uri.EscapeDataString(token.Trim())), "POST", _backupFolder & _backupFileName, _backupFileName)
+    End Sub
     Public Function CanOpenDatabase() As Boolean
         Try
             _backupConnection.Open()

@@ -425,10 +425,10 @@ Public Class CompanyInfoForm
                                 MessageBox.Show("Company Information Saved Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 DatabaseLogging.LogEvent("Company information saved successfully", "User", "Company Information Save")
 
-                                ' After commit, the main form reloads its state code and the
+                                ' After commit, the main form reloads its settings (the tax state with them) and the
                                 ' invoice printer reloads the logo, so both pick up the new
                                 ' profile.
-                                DashboardForm.ReadStateCode()
+                                DashboardForm.LoadSettings()
 
                                 InvoicePrinter2.LoadCompanyLogo()
                                 Me.Close()

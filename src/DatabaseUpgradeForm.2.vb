@@ -129,47 +129,47 @@ Partial Public Class DatabaseUpgradeForm
                         Case "32"
                             sdrSettings.Close()
                             _connection.Close()
-                            UpgradeToVersion33()
+                            UpgradeTo33()
 
                         Case "33"
                             sdrSettings.Close()
                             _connection.Close()
-                            UpgradeToVersion34()
+                            UpgradeTo34()
 
                         Case "34"
                             sdrSettings.Close()
                             _connection.Close()
-                            UpgradeToVersion35()
+                            UpgradeTo35()
 
                         Case "35"
                             sdrSettings.Close()
                             _connection.Close()
-                            UpgradeToVersion36()
+                            UpgradeTo36()
 
                         Case "36"
                             sdrSettings.Close()
                             _connection.Close()
-                            UpgradeToVersion37()
+                            UpgradeTo37()
 
                         Case "37"
                             sdrSettings.Close()
                             _connection.Close()
-                            UpgradeToVersion38()
+                            UpgradeTo38()
 
                         Case "38"
                             sdrSettings.Close()
                             _connection.Close()
-                            UpgradeToVersion39()
+                            UpgradeTo39()
 
                         Case "39"
                             sdrSettings.Close()
                             _connection.Close()
-                            UpgradeToVersion40()
+                            UpgradeTo40()
 
                         Case "40"
                             sdrSettings.Close()
                             _connection.Close()
-                            UpgradeToVersion41()
+                            UpgradeTo41()
 
                         Case "41"
                             sdrSettings.Close()

@@ -6,7 +6,7 @@ Partial Public Class DatabaseUpgradeForm
     ''' <summary>
     ''' Upgrades the database to schema version 32 inside one transaction on _connection. The method
     ''' assumes none of the tables or columns exist yet. Running it on a database that already has
-    ''' them fails at step 1, rolls back and exits the application. UpgradeChecking runs only when
+    ''' them fails at step 1, rolls back and exits the application. UpgradeTo33 runs only when
     ''' every step succeeds.
     ''' </summary>
     Private Sub ApplySchemaUpgrade32()
@@ -307,7 +307,7 @@ Partial Public Class DatabaseUpgradeForm
         _connection.Close()
         ' This is reached only after the commit and close above, so whatever it reads sees version
         ' 32 on disk.
-        UpgradeChecking()
+        UpgradeTo33()
     End Sub
 
 End Class

@@ -261,9 +261,9 @@ Partial Public Class DatabaseUpgradeForm
     End Sub
 
     Private Sub OnCompanyLinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles ForgotPasswordLink.LinkClicked
-        If My.Forms.frmselectDB.Visible = False Then
-            My.Forms.frmselectDB.DoNotUseHere = _cachedMessage
-            My.Forms.frmselectDB.Show(Me)
+        If My.Forms.ResetPasswordForm.Visible = False Then
+            My.Forms.ResetPasswordForm._userName = _cachedMessage
+            My.Forms.ResetPasswordForm.Show(Me)
         End If
     End Sub
 

@@ -88,7 +88,7 @@ Partial Public Class DatabaseUpgradeForm2
 
     Private Sub ConfirmAndRestoreDatabase(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles RestoreLink.LinkClicked
         ' Any answer other than No proceeds, but nothing happens while the backup form is shown.
-        If MessageBox.Show("Are you sure to restore database?" & Environment.NewLine & Environment.NewLine & "Warning : This command will shutdown current program and start data restore tool.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.No AndAlso Not My.Forms.BackupForm.Visible Then
+        If MessageBox.Show("Are you sure to restore database?" & Environment.NewLine & Environment.NewLine & "Warning : This command will shutdown current program and start data restore tool.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.No AndAlso Not My.Forms.BackupProgressForm.Visible Then
             ' This replaces the file's whole contents and is written before the restart, so the
             ' new instance can find it.
             File.WriteAllText(Path.Combine(Application.StartupPath, "misc.config"), "Restore=1")

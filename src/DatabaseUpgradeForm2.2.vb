@@ -10,7 +10,7 @@ Partial Public Class DatabaseUpgradeForm2
         End If
     End Sub
 
-    Private Sub HandleLinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles bipy.LinkClicked
+    Private Sub HandleLinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles WebsiteLink.LinkClicked
         System.Diagnostics.Process.Start(AppInfo.ruc)
     End Sub
 

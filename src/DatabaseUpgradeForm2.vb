@@ -344,10 +344,12 @@ Partial Public Class DatabaseUpgradeForm2
     Private Sub OnQuickStartClick(sender As Object, e As EventArgs) Handles QuickStartButton.Click
         _exitRequested = True
         If LiteEditionRadio.Checked Then
-            My.Forms.LiteForm.Show()
+            My.Forms.LicenseActivationForm.Show()
             Me.Close()
         Else
+#If False Then
             My.Forms.LimitsForm.Show()
+#End If
             Me.Close()
         End If
     End Sub

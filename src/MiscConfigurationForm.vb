@@ -815,7 +815,7 @@ Public Class MiscConfigurationForm
         ' Reloads the settings in the running session so that new prints use the saved values
         ' without a restart.
         AppContext.AppContext.SessionState.RefreshSettings()
-        My.Forms.MainWindow.Focus()
+        My.Forms.PrintSettingsForm.Focus()
         Me.Close()
 
     End Sub
@@ -1012,7 +1012,7 @@ Public Class MiscConfigurationForm
         MessageBox.Show("Field Mapping Configuration Saved Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
         AppContext.AppContext.SessionState.RefreshSettings()
-        My.Forms.MainWindow.Focus()
+        My.Forms.PrintSettingsForm.Focus()
         Me.Close()
 
     End Sub
@@ -1145,7 +1145,7 @@ Public Class MiscConfigurationForm
         If ReadSCon.State = ConnectionState.Open Then ReadSCon.Close()
         MessageBox.Show("Restro Configuration Saved Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         AppContext.AppContext.SessionState.RefreshSettings()
-        My.Forms.MainWindow.Focus()
+        My.Forms.PrintSettingsForm.Focus()
         Me.Close()
     End Sub
 
@@ -1614,7 +1614,7 @@ Public Class MiscConfigurationForm
         If ReadSCon.State = ConnectionState.Open Then ReadSCon.Close()
         MessageBox.Show("Weight Machine (Label Based) Configuration Saved Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         AppContext.AppContext.SessionState.RefreshSettings()
-        My.Forms.MainWindow.Focus()
+        My.Forms.PrintSettingsForm.Focus()
         Me.Close()
     End Sub
 
@@ -1950,7 +1950,7 @@ Public Class MiscConfigurationForm
         MessageBox.Show("Terms Tag Configuration Saved Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
         AppContext.AppContext.SessionState.RefreshSettings()
-        My.Forms.MainWindow.Focus()
+        My.Forms.PrintSettingsForm.Focus()
         Me.Close()
 
     End Sub

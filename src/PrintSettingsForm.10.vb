@@ -615,7 +615,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFour = True Then
             ' This check runs after the print and _hasPendingTaskFive saves, so those groups are
             ' already written when it returns False. Only the backup preferences are left unsaved.
-            If ValidateAndSaveFormats() = False Then
+            If SavePrinterSettings() = False Then
                 Exit Sub
             End If
             _hasPendingTaskFour = False

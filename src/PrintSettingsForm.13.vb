@@ -402,7 +402,7 @@ Partial Public Class PrintSettingsForm
         _connection.Close()
         ' Cleared after all four combo texts have been assigned. The form therefore starts with
         ' the flag False whatever the assignments above set.
-        Printer_Changed_Flag = False
+        _hasPendingTaskFour = False
     End Sub
 #End Region
 End Class

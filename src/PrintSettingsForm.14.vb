@@ -256,19 +256,19 @@ Partial Class PrintSettingsForm
     ''' from code.
     ''' </summary>
     Private Sub PrinterA4ComboBox_TextChanged(sender As Object, e As EventArgs) Handles PrinterA4ComboBox.TextChanged
-        _printersChanged = True
+        _hasPendingTaskFour = True
     End Sub
 
     Private Sub PrinterPositionComboBox_TextChanged(sender As Object, e As EventArgs) Handles PrinterPositionComboBox.TextChanged
-        _printersChanged = True
+        _hasPendingTaskFour = True
     End Sub
 
     Private Sub BarcodeA4ComboBox_TextChanged(sender As Object, e As EventArgs) Handles BarcodeA4ComboBox.TextChanged
-        _printersChanged = True
+        _hasPendingTaskFour = True
     End Sub
 
     Private Sub BarcodeZplComboBox_TextChanged(sender As Object, e As EventArgs) Handles BarcodeZplComboBox.TextChanged
-        _printersChanged = True
+        _hasPendingTaskFour = True
     End Sub
 
     'Load Form Properties

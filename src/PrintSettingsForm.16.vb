@@ -309,9 +309,9 @@ Partial Public Class PrintSettingsForm
     Private Sub OnInvoiceTypeLinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles DocPrintSizeLinkLabel.LinkClicked
         Dim db As PrintTemplateForm
         db = New PrintTemplateForm()
-        db.SelectedTemplate = DocPrintSizeLinkLabel.Text
+        db.strSelectedDocType = DocPrintSizeLinkLabel.Text
         If db.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            DocPrintSizeLinkLabel.Text = db.SelectedTemplate
+            DocPrintSizeLinkLabel.Text = db.strSelectedDocType
             data_added = True
         End If
     End Sub

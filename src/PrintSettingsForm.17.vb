@@ -505,13 +505,13 @@ Partial Public Class PrintSettingsForm
     Private Sub ShowFirstLinkForm(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles PosDocumentPrintToolLink.LinkClicked
         ' The default instance is shown only when hidden, so repeated clicks do not show it twice.
         ' Passing Me as owner keeps it above this form, and it closes when this form closes.
-        If Not PrintOptionsForm.Visible Then
-            PrintOptionsForm.Show(Me)
+        If Not PosManagerForm.Visible Then
+            PosManagerForm.Show(Me)
         End If
     End Sub
     Private Sub ShowSecondLinkForm(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles A4A5DocumentPrintToolLink.LinkClicked
-        If Not PrintLayoutForm.Visible Then
-            PrintLayoutForm.Show(Me)
+        If Not HeaderPrintSetupForm.Visible Then
+            HeaderPrintSetupForm.Show(Me)
         End If
     End Sub
     ''' <summary>
@@ -520,8 +520,8 @@ Partial Public Class PrintSettingsForm
     ''' </summary>
     Private Sub OnFormKeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.F10 Then
-            If Not AdvancedSettingsForm.Visible Then
-                AdvancedSettingsForm.Show(Me)
+            If Not MiscConfigurationForm.Visible Then
+                MiscConfigurationForm.Show(Me)
             End If
             e.Handled = True
         Else

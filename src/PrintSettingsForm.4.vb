@@ -85,9 +85,9 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            ' A failed document-settings check stops the switch in the same way, after everything
+            ' A failed printer save stops the switch in the same way, after everything
             ' above has been saved. The backup preferences stay pending.
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
         If _configChanged Then SaveBackupPreferences() : _configChanged = False
@@ -114,7 +114,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
         If _configChanged Then SaveBackupPreferences() : _configChanged = False
@@ -139,7 +139,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
         If _configChanged Then SaveBackupPreferences() : _configChanged = False
@@ -175,7 +175,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
         If _configChanged Then SaveBackupPreferences() : _configChanged = False
@@ -208,7 +208,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
         If _configChanged Then SaveBackupPreferences() : _configChanged = False
@@ -235,7 +235,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
         If _configChanged Then SaveBackupPreferences() : _configChanged = False
@@ -265,7 +265,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
         If _configChanged Then SaveBackupPreferences() : _configChanged = False
@@ -301,7 +301,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
         If _configChanged Then SaveBackupPreferences() : _configChanged = False
@@ -326,7 +326,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
         If _configChanged Then SaveBackupPreferences() : _configChanged = False
@@ -351,7 +351,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
         If _configChanged Then SaveBackupPreferences() : _configChanged = False
@@ -376,7 +376,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
         If _configChanged Then SaveBackupPreferences() : _configChanged = False
@@ -405,7 +405,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
         If _configChanged Then SaveBackupPreferences() : _configChanged = False
@@ -427,9 +427,9 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            ' If document settings fail validation, the sub-panel does not change and the current
+            ' If the printer save fails, the sub-panel does not change and the current
             ' one stays visible.
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
 
@@ -464,7 +464,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
 
@@ -496,7 +496,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
 
@@ -528,7 +528,7 @@ Partial Public Class PrintSettingsForm
         If _hasPendingTaskFive Then SaveSettings2() : _hasPendingTaskFive = False
         If _hasPendingTaskSix Then SavePrintSettings() : _hasPendingTaskSix = False
         If _hasPendingTaskFour Then
-            If Not ValidateAndSaveDocumentSettings() Then Exit Sub
+            If Not SavePrinterSettings() Then Exit Sub
             _hasPendingTaskFour = False
         End If
 

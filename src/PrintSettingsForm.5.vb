@@ -15,7 +15,7 @@ Partial Class PrintSettingsForm
 
             ' The unit is upper-cased before the empty check, so "pcs" is saved as "PCS". Only a
             ' completely empty box falls back to "NOS".
-            _defaultUom = CmbGeneralUom.Text.ToUpper
+            _optionText = CmbGeneralUom.Text.ToUpper
             ' _pageTitle carries the selected valuation method, which is written below under the
             ' "INVENTORY VALUATION" key. With no selection, CStr gives Nothing, and in Visual
             ' Basic Nothing compares equal to "", so the default on the next lines still applies.
@@ -24,7 +24,7 @@ Partial Class PrintSettingsForm
 
             ' These defaults mean a blank selection never writes an empty value for these three
             ' keys. The delete passcode further down has no such default.
-            If _defaultUom = String.Empty Then _defaultUom = "NOS"
+            If _optionText = String.Empty Then _optionText = "NOS"
             If _selectedItemKey = "" Then _selectedItemKey = "Serial No"
             If _pageTitle = "" Then _pageTitle = "FIFO"
             ' Turning on multi-company always forces SecureStartup on as well. It is never forced
@@ -165,7 +165,7 @@ Partial Class PrintSettingsForm
                 cmdUom.CommandType = CommandType.Text
                 cmdUom.CommandText = sql
                 With cmdUom
-                    .Parameters.AddWithValue("@ConfigValue", _defaultUom)
+                    .Parameters.AddWithValue("@ConfigValue", _optionText)
                     .Parameters.AddWithValue("@ConfigType", "DEFAULT UOM")
                 End With
                 Try
@@ -606,7 +606,7 @@ Partial Class PrintSettingsForm
             End Using
 
             sql = String.Empty
-            If _multiUnitSet = True Then
+            If _multiUnitFlag = True Then
                 sql += "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 sql += "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -666,7 +666,7 @@ Partial Class PrintSettingsForm
             _imeiFlag = True
             _deletePasscodeEnabled = True
             _isAllSelected = True
-            _multiUnitSet = True
+            _multiUnitFlag = True
             ' The shared settings cache is reloaded only after the commit and close. Without this,
             ' the rest of the application would keep using the values that were cached before this
             ' save.

@@ -140,27 +140,29 @@ Partial Public Class PrintSettingsForm
     ''' that is already open from being shown again.
     ''' </summary>
     Private Sub OpenFirstWindow(sender As Object, e As EventArgs) Handles SmsToolLink.Click
-        If My.Forms.FirstSetupWindow.Visible = False Then
-            My.Forms.FirstSetupWindow.Show(Me)
+        If My.Forms.SmsManagerForm.Visible = False Then
+            My.Forms.SmsManagerForm.Show(Me)
         End If
     End Sub
 
     Private Sub OpenSecondWindow(sender As Object, e As EventArgs) Handles EmailToolLink.Click
-        If My.Forms.SecondSetupWindow.Visible = False Then
-            My.Forms.SecondSetupWindow.Show(Me)
+        If My.Forms.EmailManagerForm.Visible = False Then
+            My.Forms.EmailManagerForm.Show(Me)
         End If
     End Sub
 
     Private Sub OpenThirdWindow(sender As Object, e As EventArgs) Handles BiometricToolLinkLabel.Click
-        If My.Forms.ThirdSetupWindow.Visible = False Then
-            My.Forms.ThirdSetupWindow.Show(Me)
+        If My.Forms.DeviceManagementForm.Visible = False Then
+            My.Forms.DeviceManagementForm.Show(Me)
         End If
     End Sub
 
     Private Sub OpenFourthWindow(sender As Object, e As EventArgs) Handles UserToolLink.Click
+#If False Then
         If My.Forms.CacheRefresher.Visible = False Then
             My.Forms.CacheRefresher.Show(Me)
         End If
+#End If
     End Sub
 
     Private Sub ResetDatabase(sender As Object, e As EventArgs) Handles ResetStartButton.Click

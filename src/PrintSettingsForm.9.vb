@@ -217,9 +217,9 @@ Partial Public Class PrintSettingsForm
         If donothing = DialogResult.No Then
             Exit Sub
         End If
-        ' This check runs after the user confirms. While the busy panel is shown, the click does
+        ' This check runs after the user confirms. While the backup tool is shown, the click does
         ' nothing and gives no message.
-        If My.Forms.BusyPanel.Visible = True Then Exit Sub
+        If My.Forms.BackupProgressForm.Visible = True Then Exit Sub
         ' WriteAllText replaces the whole file. Application.Restart ends this process, so the
         ' restore marker has to be written before it.
         File.WriteAllText(Path.Combine(Application.StartupPath, "misc.config"), "Restore=1")

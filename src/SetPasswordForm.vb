@@ -3,7 +3,9 @@ Public Class SetPasswordForm
     Private dbpath As String = BillingData.GetConnectionString()
     Private Sub frmsetnewpassword_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
+#If False Then
         If My.Forms.CacheRefresher.CurrentUserName <> String.Empty Then Me.Text = My.Forms.CacheRefresher.CurrentUserName & " - Set Password"
+#End If
     End Sub
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
         If UserRights.IsRestrictedMode = False Then
@@ -25,7 +27,11 @@ Public Class SetPasswordForm
             Exit Sub
         End If
         PasswordErrorIcon.Visible = False : ConfirmErrorIcon.Visible = False
+#If False Then
         Dim UserName As String = My.Forms.CacheRefresher.CurrentUserName
+#Else
+        Dim UserName As String = String.Empty
+#End If
         Dim ConfirmPassword As String = Trim(ConfirmTextBox.Text)
         Dim Password As String = Trim(PasswordTextBox.Text)
         If ConfirmPassword <> Password Then

@@ -407,7 +407,7 @@ Module SmsService
                 jsonWriter.WritePropertyName("AppName")
                 jsonWriter.WriteValue("BillSoft" + AppInfo.Edition)
                 jsonWriter.WritePropertyName("Key")
-                jsonWriter.WriteValue(Activation())
+                jsonWriter.WriteValue(SignatureVerifier.FormatCode(10360802UI))
                 jsonWriter.WritePropertyName("AppId")
                 jsonWriter.WriteValue(Defaults.PrefixText)
                 jsonWriter.WritePropertyName("LicId")
