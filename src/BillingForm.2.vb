@@ -377,7 +377,7 @@ Partial Public Class BillingForm
     Private Sub OnGroupTileClick(sender As Object, e As TileViewItemClickEventArgs) Handles ItemsTileView.ItemClick
         ' Tile clicks are ignored while any of these overlay controls or the reservation search
         ' form is visible.
-        If My.Forms.SplashContainerControl5.Visible = False AndAlso My.Forms.SplashContainerControl4.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.SplashContainerControl6.Visible = False AndAlso My.Forms.SplashContainerControl7.Visible = False Then
+        If My.Forms.TableStatusForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ClosureReportForm.Visible = False AndAlso My.Forms.SaleHistoryForm.Visible = False Then
 
             Dim tileView As TileView = TryCast(sender, TileView)
             ' The hit test uses the current mouse position, so a click between tiles finds no item
@@ -466,7 +466,7 @@ Partial Public Class BillingForm
 
     Private Sub OnItemTileClick(sender As Object, e As TileViewItemClickEventArgs) Handles OrderTileView.ItemClick
 
-        If My.Forms.SplashContainerControl5.Visible = False AndAlso My.Forms.SplashContainerControl4.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.SplashContainerControl6.Visible = False AndAlso My.Forms.SplashContainerControl7.Visible = False Then
+        If My.Forms.TableStatusForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ClosureReportForm.Visible = False AndAlso My.Forms.SaleHistoryForm.Visible = False Then
 
             Dim tileView As TileView = TryCast(sender, TileView)
             Dim pt As Point = tileView.GridControl.PointToClient(MousePosition)

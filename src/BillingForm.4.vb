@@ -303,7 +303,7 @@ Partial Public Class BillingForm
     Private Sub OnTileItemClick(ByVal sender As Object, ByVal e As TileViewItemClickEventArgs) Handles CartTileView.ItemClick
         Dim helper As New TileClickHelper()
         ' Clicks on cart tiles are ignored while any of these popup forms is visible.
-        If Not My.Forms.PaymentForm.Visible AndAlso Not My.Forms.CustomerSearchForm.Visible AndAlso Not My.Forms.ReservationSearchForm.Visible AndAlso Not My.Forms.ItemSearchForm.Visible AndAlso Not My.Forms.TableTransferForm.Visible Then
+        If Not My.Forms.PaymentForm.Visible AndAlso Not My.Forms.KotHistoryForm.Visible AndAlso Not My.Forms.ReservationSearchForm.Visible AndAlso Not My.Forms.ItemSearchForm.Visible AndAlso Not My.Forms.SaleHistoryForm.Visible Then
             Dim view As TileView = TryCast(sender, TileView)
             ' The focused row handle is used directly as an index into BillItems.Rows. This relies
             ' on the grid listing BillItems in its own row order.

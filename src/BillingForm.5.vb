@@ -256,7 +256,7 @@ Partial Public Class BillingForm
         RecalculateTotals()
     End Sub
 
-    Private Sub EditBillDetails(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BillDetailsButton.Click
+    Private Sub EditBillDetails(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomerButton.Click
         Dim customerForm As New AddCustomerForm
         ' Each value goes out and comes back through the same dialog member, so a cancelled dialog
         ' leaves all four unchanged.
@@ -274,7 +274,7 @@ Partial Public Class BillingForm
 
     Private Sub SwitchToDineIn(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DineInButton.Click
         ' The switch is ignored while any of these forms is visible.
-        If My.Forms.SettlementForm.Visible = False AndAlso My.Forms.CustomerSearchForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.HeldBillsForm.Visible = False Then
+        If My.Forms.TableStatusForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.SaleHistoryForm.Visible = False Then
             If OrderType <> "Dine-in" Then
                 If AppContext.AppContext.SessionState.ConfirmActions Then
                     If MessageBox.Show("Are you sure to switch to dine-in billing?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
@@ -326,7 +326,7 @@ Partial Public Class BillingForm
 
     Private Sub SwitchToTakeAway(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TakeAwayButton.Click
         ' The switch is ignored while any of these forms is visible.
-        If My.Forms.SettlementForm.Visible = False AndAlso My.Forms.CustomerSearchForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.HeldBillsForm.Visible = False Then
+        If My.Forms.TableStatusForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.SaleHistoryForm.Visible = False Then
             If OrderType <> "Take Away" Then
                 If AppContext.AppContext.SessionState.ConfirmActions Then
                     If MessageBox.Show("Are you sure to switch to take away billing?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
@@ -379,7 +379,7 @@ Partial Public Class BillingForm
     End Sub
 
     Private Sub PrintKot(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KotButton.Click
-        If My.Forms.SettlementForm.Visible = False AndAlso My.Forms.CustomerSearchForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.HeldBillsForm.Visible = False Then
+        If My.Forms.TableStatusForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.SaleHistoryForm.Visible = False Then
             ' Index 0 is the no-table entry, and a ticket needs a held table.
             If TableComboBox.SelectedIndex = 0 Then
                 MessageBox.Show("You need to select table number first for generating KoT!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -472,7 +472,7 @@ Partial Public Class BillingForm
                 Exit Sub
             End If
             Dim kotForm As New KotPrintForm
-            kotForm._employeeId = CustomerPhone
+            kotForm.sServedBy = CustomerPhone
             kotForm._tableId = TableComboBox.SelectedValue
             kotForm._tableNo = CType(TableComboBox.SelectedItem, DataRowView)("TableName")
             kotForm._itemsTable = KotItems
@@ -482,13 +482,13 @@ Partial Public Class BillingForm
         End If
     End Sub
 
-    Private Sub OpenHoldTable(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HoldTableButton.Click
-        If My.Forms.SettlementForm.Visible = False AndAlso My.Forms.CustomerSearchForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.HeldBillsForm.Visible = False Then
-            ' With no table chosen there is no held order to show.
+    Private Sub OpenHoldTable(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearTableMenuItem.Click
+        If My.Forms.TableStatusForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.SaleHistoryForm.Visible = False Then
+            ' With no table chosen there is no table to clear.
             If TableComboBox.SelectedIndex = 0 Then
                 Exit Sub
             End If
-            ShowHoldTable(TableComboBox.SelectedValue, CType(TableComboBox.SelectedItem, DataRowView)("TableName"), True)
+            ClearTable(TableComboBox.SelectedValue, CType(TableComboBox.SelectedItem, DataRowView)("TableName"), True)
         End If
     End Sub
 End Class

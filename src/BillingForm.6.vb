@@ -139,9 +139,9 @@ Partial Public Class BillingForm
     End Sub
 
 
-    Private Sub btnSwapTable_Click(sender As Object, e As EventArgs) Handles btnSwapTable.Click
+    Private Sub btnSwapTable_Click(sender As Object, e As EventArgs) Handles SwapTableMenuItem.Click
         ' The swap is refused while any of these lookup forms is open.
-        If My.Forms.ItemLookupForm.Visible OrElse My.Forms.KotHistoryForm.Visible OrElse My.Forms.ReservationSearchForm.Visible OrElse My.Forms.CustomerLookupForm.Visible OrElse My.Forms.NotesEntryForm.Visible Then Exit Sub
+        If My.Forms.TableStatusForm.Visible OrElse My.Forms.KotHistoryForm.Visible OrElse My.Forms.ReservationSearchForm.Visible OrElse My.Forms.ClosureReportForm.Visible OrElse My.Forms.SaleHistoryForm.Visible Then Exit Sub
         ' Index 0 of the table list is not treated as a table to move.
         If TableComboBox.SelectedIndex = 0 Then Exit Sub
         ' The dialog's theme follows _isBillSettled. The source table's id and name come from the

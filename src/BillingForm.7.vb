@@ -6,7 +6,7 @@ Partial Public Class BillingForm
     Private Sub GenerateBillClick(sender As Object, e As EventArgs) Handles GenerateBillButton.Click
         ' The action silently does nothing while any search window is visible, so a bill cannot be
         ' generated while a lookup is still open.
-        If My.Forms.SelectCustomerForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.BillSearchForm.Visible = False AndAlso My.Forms.SupplierSearchForm.Visible = False Then
+        If My.Forms.SelectCustomerForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ClosureReportForm.Visible = False AndAlso My.Forms.SupplierSearchForm.Visible = False Then
             If BillItems.Rows.Count = 0 Then
                 System.Windows.Forms.MessageBox.Show("Add atleast one item in the bill/invoice", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ElseIf BillAmount <= 0 Then

@@ -139,7 +139,7 @@ Partial Public Class BillingForm
 
             ' If this check fails, the method returns before any table is read or anything is
             ' rendered.
-            If Not OrderDocumentBuilder.kwh(printMode, "DIRECT") Then
+            If Not OrderDocumentBuilder.PrepareInvoiceDocument(printMode, "DIRECT") Then
                 Return
             End If
 

@@ -230,7 +230,7 @@ Partial Public Class BillingForm2
             End If
         End If
     End Sub
-    Private Sub ToggleDarkTheme(sender As Object, e As EventArgs) Handles NightModeButton.Click
+    Private Sub ToggleDarkTheme(sender As Object, e As EventArgs) Handles NightModePicture.Click
         If NgtMdF = False Then
             NgtMdF = True
         Else
@@ -414,7 +414,7 @@ Partial Public Class BillingForm2
             RecommendationsPanel.Visible = False
         End If
     End Sub
-    Private Sub RequestSuggestions(sender As Object, e As EventArgs) Handles SuggestButton.Click
+    Private Sub RequestSuggestions(sender As Object, e As EventArgs) Handles PrimaryActionButton.Click
         StartSuggestionSearch()
     End Sub
     Private Sub SelectSuggestionOne(sender As Object, e As EventArgs) Handles Recommend1Button.Click

@@ -181,14 +181,14 @@ Partial Public Class BillingForm2
 
         ' The handler is detached while the list is bound and cleared, so binding and the Text
         ' reset below do not raise cbo1_SelectedIndexChanged as if a client had been picked.
-        RemoveHandler ClientComboBox.SelectedIndexChanged, AddressOf cbo1_SelectedIndexChanged
+        RemoveHandler ClientComboBox.SelectedIndexChanged, AddressOf ClientComboBox_SelectedIndexChanged
         ClientComboBox.DataSource = dscustomer.Tables(0)
         ClientComboBox.ValueMember = "FullName"
         ClientComboBox.DisplayMember = "FullName"
         ' Binding selects the first name by default; clearing Text leaves no client chosen when
         ' the screen opens.
         ClientComboBox.Text = ""
-        AddHandler ClientComboBox.SelectedIndexChanged, AddressOf cbo1_SelectedIndexChanged
+        AddHandler ClientComboBox.SelectedIndexChanged, AddressOf ClientComboBox_SelectedIndexChanged
 
     End Sub
     Private Sub LoadGroups()

@@ -304,7 +304,7 @@ Partial Public Class BillingForm2
 
     Private Sub RefreshTaxTotals()
         If invoiceGstType = "Non GST" OrElse invoiceGstType = "Bill of Supply" Then
-            DisplayNonGSTCalc()
+            CalculateTotals()
         End If
 
 
@@ -316,7 +316,7 @@ Partial Public Class BillingForm2
 
                 BuildTaxSummary()
             Else
-                DisplayNonGSTCalc()
+                CalculateTotals()
             End If
         End If
 

@@ -614,7 +614,7 @@ Partial Public Class BillingForm2
         End Using
 
     End Sub
-    Private Sub GenerateBillButton_Click(sender As Object, e As EventArgs) Handles GenerateBillButton.Click
+    Private Sub GenerateBillButton_Click(sender As Object, e As EventArgs) Handles GenerateButton.Click
         If (ParticularsTable.Rows.Count = 0) Then
             MessageBox.Show("Add atleast one item in the bill/invoice", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub

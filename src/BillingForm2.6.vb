@@ -4,7 +4,7 @@ Partial Public Class BillingForm2
     Inherits Form
 
     ''' <summary>
-    ''' Saves a new invoice, or updates the one named by EditedInvTranId, and then prints or clears
+    ''' Saves a new invoice, or updates the one named by _invoiceTranId, and then prints or clears
     ''' the bill. The amounts, points and expiry days are read with Val, so blank or non-numeric
     ''' text counts as 0. Any failure after the transaction starts rolls back every change.
     ''' </summary>
@@ -20,10 +20,10 @@ Partial Public Class BillingForm2
             End If
         End If
 
-        ' An empty EditedInvTranId means a new invoice. Any other value is the Id of the invoice
+        ' An empty _invoiceTranId means a new invoice. Any other value is the Id of the invoice
         ' being edited. This choice decides the rights check, numbering, credit checks and every
         ' delete-and-rewrite step below.
-        If EditedInvTranId = String.Empty Then
+        If _invoiceTranId = String.Empty Then
             If UserRights.IsAllowed("invoice", "Add") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
@@ -49,7 +49,7 @@ Partial Public Class BillingForm2
         End If
 
         Dim _StockTrackerId As String = String.Empty
-        Dim _InvoiceType As String = SelectedInvoiceType
+        Dim _InvoiceType As String = InvoiceKind
         Dim _InvoiceSeq As String = String.Empty
 
         newInv.DocumentNo = String.Empty
@@ -71,7 +71,7 @@ Partial Public Class BillingForm2
         Dim _IsIGSTInvoice As Boolean = False
 
         ' Intra-state sales store False and others True. The flag is written on every line item.
-        If IsLocalSale = True Then
+        If IsGSTType = True Then
             _IsIGSTInvoice = False
         Else
             _IsIGSTInvoice = True
@@ -93,12 +93,12 @@ Partial Public Class BillingForm2
                 Dim _PendingAmt As Decimal
                 _OpeningBalance = BillingData.GetAccountBalance(newInv.ClientId, "CLIENT")
                 ' The printed outstanding is the account balance less TotalPaid, plus
-                ' EditedInvoiceTotal, plus this sale's two payments and the points value, less
-                ' GrandTotal. For example, balance 500, TotalPaid 0, EditedInvoiceTotal 0, paid
+                ' _invoiceTotal, plus this sale's two payments and the points value, less
+                ' GrandTotal. For example, balance 500, TotalPaid 0, _invoiceTotal 0, paid
                 ' 300, points 0 and total 1000 give −200. That prints as "200.00 Dr", while a
                 ' result of zero or more prints with "Cr".
                 _OpeningBalance = _OpeningBalance - TotalPaid
-                _OpeningBalance = _OpeningBalance + EditedInvoiceTotal
+                _OpeningBalance = _OpeningBalance + _invoiceTotal
                 _OpeningBalance = _OpeningBalance + _AmtPaidPayMode1 + _AmtPaidPayMode2 + Val(_AdjPointsValue)
                 _OpeningBalance = _OpeningBalance - GrandTotal
                 If _OpeningBalance < 0 Then
@@ -120,7 +120,7 @@ Partial Public Class BillingForm2
             Else
                 ' Credit checks run only for new invoices. An edit can raise the total of a client
                 ' invoice without passing the limit or Stop/Warn rules again.
-                If EditedInvTranId = String.Empty Then
+                If _invoiceTranId = String.Empty Then
                     If GrandTotal > Val(_AmtPaidPayMode1 + _AmtPaidPayMode2 + Val(_AdjPointsValue)) Then
                         If UserRights.IsAllowed("customer_credit_sale", "View") = True Then
                             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -227,7 +227,7 @@ Partial Public Class BillingForm2
         _connection.Open()
         Dim transaction As SqlCeTransaction = _connection.BeginTransaction
 
-        If EditedInvTranId = String.Empty Then
+        If _invoiceTranId = String.Empty Then
             Using cmd = New SqlCeCommand
                 cmd.Transaction = transaction
                 cmd.Connection = _connection
@@ -281,7 +281,7 @@ Partial Public Class BillingForm2
         End If
 
 
-        If EditedInvTranId = String.Empty Then
+        If _invoiceTranId = String.Empty Then
             Dim Resetmonthlyseq As Boolean = False
             Dim InvDate As DateTime = Now
 
@@ -474,11 +474,11 @@ Partial Public Class BillingForm2
         Else
             ' An edited invoice keeps its existing number, and no invoice counter is read or
             ' advanced.
-            newInv.DocumentNo = EditedInvoiceNo
+            newInv.DocumentNo = _invoiceNo
         End If
 
         xSql = String.Empty
-        If EditedInvTranId = String.Empty Then
+        If _invoiceTranId = String.Empty Then
             xSql += "INSERT INTO SaleInvoices (InvoiceType, InvoiceNo, TranDate, SoldBy, ClientName, MobileNo, Address, ClientGSTIN, ClientState, SubTotalAmount, CgstAmt, SgstAmt, IgstAmt, RoundOff, ShippingAmt, DiscountAmt, TotalAmount, Remarks, StockTrackerId, AccountType, AccountId, DeliveryTerms, DocReference, DocReferenceNo, DocTaxMethod, ShowStatus, CreatedBy, CreatedOn) "
             xSql += "VALUES (@InvoiceType, @InvoiceNo, @TranDate, @SoldBy, @ClientName, @MobileNo, @Address, @ClientGSTIN, @ClientState, @SubTotalAmount, @CgstAmt, @SgstAmt, @IgstAmt, @RoundOff, @ShippingAmt, @DiscountAmt, @TotalAmount, @Remarks, @StockTrackerId, @AccountType, @AccountId, @DeliveryTerms, @DocReference, @DocReferenceNo, @DocTaxMethod, @ShowStatus, @CreatedBy, @CreatedOn)"
         Else
@@ -493,7 +493,7 @@ Partial Public Class BillingForm2
             cmd.Connection = _connection
             cmd.CommandType = CommandType.Text
             cmd.CommandText = xSql
-            cmd.Parameters.AddWithValue("@Id", EditedInvTranId)
+            cmd.Parameters.AddWithValue("@Id", _invoiceTranId)
             cmd.Parameters.AddWithValue("@InvoiceType", _InvoiceType)
             cmd.Parameters.AddWithValue("@InvoiceNo", newInv.DocumentNo)
             cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
@@ -519,15 +519,15 @@ Partial Public Class BillingForm2
             End If
             ' Amounts of zero or below are stored as NULL, not 0. Anything that reads these
             ' columns has to handle NULL for "none".
-            If SubTotal <= 0 Then
+            If mainSubTotal <= 0 Then
                 cmd.Parameters.AddWithValue("@SubTotalAmount", DBNull.Value)
             Else
-                cmd.Parameters.AddWithValue("@SubTotalAmount", SubTotal)
+                cmd.Parameters.AddWithValue("@SubTotalAmount", mainSubTotal)
             End If
-            If TotalDiscount <= 0 Then
+            If discountTotal <= 0 Then
                 cmd.Parameters.AddWithValue("@DiscountAmt", DBNull.Value)
             Else
-                cmd.Parameters.AddWithValue("@DiscountAmt", TotalDiscount)
+                cmd.Parameters.AddWithValue("@DiscountAmt", discountTotal)
             End If
             If _cgstAmount <= 0 Then
                 cmd.Parameters.AddWithValue("@CgstAmt", DBNull.Value)
@@ -553,10 +553,10 @@ Partial Public Class BillingForm2
                 cmd.Parameters.AddWithValue("@RoundOff", RoundOff)
             End If
 
-            If TotalShipping <= 0 Then
+            If AdditionalChargeTotal <= 0 Then
                 cmd.Parameters.AddWithValue("@ShippingAmt", DBNull.Value)
             Else
-                cmd.Parameters.AddWithValue("@ShippingAmt", TotalShipping)
+                cmd.Parameters.AddWithValue("@ShippingAmt", AdditionalChargeTotal)
             End If
             If GrandTotal <= 0 Then
                 cmd.Parameters.AddWithValue("@TotalAmount", DBNull.Value)
@@ -590,8 +590,8 @@ Partial Public Class BillingForm2
             cmd.Parameters.AddWithValue("@ShowStatus", True)
             Try
                 cmd.ExecuteNonQuery()
-                If EditedInvTranId <> String.Empty Then
-                    _InvTranId = CInt(EditedInvTranId)
+                If _invoiceTranId <> String.Empty Then
+                    _InvTranId = CInt(_invoiceTranId)
                     ' Edits skip the Trackers step, so _StockTrackerId is still empty at this
                     ' point. It is read back from the saved invoice so that the old ItemRegister
                     ' rows can be deleted and the new ones tagged with the same id. The command
@@ -670,10 +670,10 @@ Partial Public Class BillingForm2
             cmd.Parameters.AddWithValue("@Address", _Address)
             cmd.Parameters.AddWithValue("@GSTIN", _ClientGSTIN)
             cmd.Parameters.AddWithValue("@State", _PoS)
-            If SubTotal <= 0 Then
+            If mainSubTotal <= 0 Then
                 cmd.Parameters.AddWithValue("@SubTotalAmount", DBNull.Value)
             Else
-                cmd.Parameters.AddWithValue("@SubTotalAmount", SubTotal)
+                cmd.Parameters.AddWithValue("@SubTotalAmount", mainSubTotal)
             End If
             If GrandTotal <= 0 Then
                 cmd.Parameters.AddWithValue("@TotalAmount", DBNull.Value)
@@ -778,7 +778,7 @@ Partial Public Class BillingForm2
         newInv.PointsEarned = 0
         '------------------------------------------------------------------
         If DashboardForm.LoyaltyEnabled = True Then
-            If EditedInvTranId <> String.Empty Then
+            If _invoiceTranId <> String.Empty Then
                 xSql = String.Empty
                 xSql += "Delete from PointsEarned where DocTranId = @Id and TranType = 'SALE'"
                 Using cmd = New SqlCeCommand
@@ -786,7 +786,7 @@ Partial Public Class BillingForm2
                     cmd.Connection = _connection
                     cmd.CommandType = CommandType.Text
                     cmd.CommandText = xSql
-                    cmd.Parameters.AddWithValue("@Id", EditedInvTranId)
+                    cmd.Parameters.AddWithValue("@Id", _invoiceTranId)
                     Try
                         cmd.ExecuteNonQuery()
                     Catch ex As Exception
@@ -862,13 +862,13 @@ Partial Public Class BillingForm2
             ' AccountAdjustments credit note, and the AccountRegister "Adjustments" entry keyed by
             ' that adjustment id. The id must be read before the SpentPoints row is deleted,
             ' because that row is the only link to the other two.
-            If EditedInvTranId <> String.Empty Then
+            If _invoiceTranId <> String.Empty Then
                 Using cmd = New SqlCeCommand
                     cmd.Transaction = transaction
                     cmd.Connection = _connection
                     cmd.CommandType = CommandType.Text
                     cmd.CommandText = "Select AccountAdjId from SpentPoints where InvTranId = @Id"
-                    cmd.Parameters.AddWithValue("@Id", EditedInvTranId)
+                    cmd.Parameters.AddWithValue("@Id", _invoiceTranId)
                     Using drt As SqlCeDataReader = cmd.ExecuteReader
                         If drt.Read = True Then
                             If drt("AccountAdjId") IsNot DBNull.Value Then
@@ -887,7 +887,7 @@ Partial Public Class BillingForm2
                         cmd.Connection = _connection
                         cmd.CommandType = CommandType.Text
                         cmd.CommandText = xSql
-                        cmd.Parameters.AddWithValue("@Id", EditedInvTranId)
+                        cmd.Parameters.AddWithValue("@Id", _invoiceTranId)
                         Try
                             cmd.ExecuteNonQuery()
                         Catch ex As Exception
@@ -1070,7 +1070,7 @@ Partial Public Class BillingForm2
                         ' A new invoice stores the point rate passed in. An edit keeps the rate
                         ' loaded from the original invoice (PointValue) when there is one, so
                         ' re-saving does not price the redeemed points at a different rate.
-                        If EditedInvTranId = String.Empty Then
+                        If _invoiceTranId = String.Empty Then
                             cmd.Parameters.AddWithValue("@PointValue", Val(_PointValuePass))
                         Else
                             If PointValue = String.Empty Then
@@ -1129,7 +1129,7 @@ Partial Public Class BillingForm2
             End Try
         End Using
 
-        If EditedInvTranId <> String.Empty Then
+        If _invoiceTranId <> String.Empty Then
             xSql = String.Empty
             ' Line items for an edit are replaced, not merged. All old lines are deleted, and the
             ' grid's current rows are inserted with the same invoice id.
@@ -1139,7 +1139,7 @@ Partial Public Class BillingForm2
                 cmd.Connection = _connection
                 cmd.CommandType = CommandType.Text
                 cmd.CommandText = xSql
-                cmd.Parameters.AddWithValue("@Id", EditedInvTranId)
+                cmd.Parameters.AddWithValue("@Id", _invoiceTranId)
                 Try
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
@@ -1185,7 +1185,7 @@ Partial Public Class BillingForm2
         ' Each grid row is written twice. The stored line uses the grid name. The print copy uses
         ' the product print name and HSN, and the description is filtered by the item's print
         ' settings.
-        For Each r As DataRow In SaleItemsTable.Rows
+        For Each r As DataRow In billItemDT.Rows
             _ItemSerialNo = r("Id").ToString
             _ItemId = r("ItemId").ToString
             _ItemName = r("ItemName").ToString
@@ -1370,9 +1370,9 @@ Partial Public Class BillingForm2
             End Try
         End Using
 
-        If EditedInvTranId <> String.Empty Then
+        If _invoiceTranId <> String.Empty Then
             xSql = String.Empty
-            ' On an edit, the old summary rows are removed before the current SummaryTable rows
+            ' On an edit, the old summary rows are removed before the current taxCalcDT rows
             ' are inserted. Totals are never added on top of the previous save's totals.
             xSql += "Delete from SaleInvoiceSubTotals where InvoiceTranId = @Id"
             Using cmd = New SqlCeCommand
@@ -1380,7 +1380,7 @@ Partial Public Class BillingForm2
                 cmd.Connection = _connection
                 cmd.CommandType = CommandType.Text
                 cmd.CommandText = xSql
-                cmd.Parameters.AddWithValue("@Id", EditedInvTranId)
+                cmd.Parameters.AddWithValue("@Id", _invoiceTranId)
                 Try
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
@@ -1407,7 +1407,7 @@ Partial Public Class BillingForm2
         xSql = String.Empty
         xSql += "INSERT INTO SaleInvoiceSubTotals (InvoiceTranId, InvoiceNo, TotalName, TotalAmount) "
         xSql += "VALUES (@InvoiceTranId, @InvoiceNo, @TotalName, @TotalAmount)"
-        For Each r As DataRow In SummaryTable.Rows
+        For Each r As DataRow In taxCalcDT.Rows
             Using cmd = New SqlCeCommand
                 cmd.Transaction = transaction
                 cmd.Connection = _connection
@@ -1475,7 +1475,7 @@ Partial Public Class BillingForm2
 
         xSql = String.Empty
 
-        If EditedInvTranId <> String.Empty Then
+        If _invoiceTranId <> String.Empty Then
             ' All ItemRegister rows with this tracker id are removed and then inserted again from
             ' the current grid. Stock for an edited invoice always matches its new lines,
             ' including lines that were removed.
@@ -1515,7 +1515,7 @@ Partial Public Class BillingForm2
 
         xSql += "INSERT INTO ItemRegister (Type, TranId, TranType, TranDate, ItemId, Description, DrQty, StockTrackerId, CreatedBy, CreatedOn) "
         xSql += "VALUES (@Type, @TranId, @TranType, @TranDate, @ItemId, @Description, @DrQty, @StockTrackerId, @CreatedBy, @CreatedOn)"
-        For Each r As DataRow In SaleItemsTable.Rows
+        For Each r As DataRow In billItemDT.Rows
             _ItemId = r("ItemId").ToString
             _Qty = r("Qty").ToString
             Using cmd = New SqlCeCommand
@@ -1526,13 +1526,13 @@ Partial Public Class BillingForm2
                 cmd.Parameters.AddWithValue("@Type", "SALE")
                 cmd.Parameters.AddWithValue("@TranId", _InvTranId)
                 cmd.Parameters.AddWithValue("@TranType", _InvoiceType)
-                ' Stock rows for an edit keep the original invoice date (EditedInvDate). Re-saving
+                ' Stock rows for an edit keep the original invoice date (_invoiceDate). Re-saving
                 ' therefore does not move the stock movement to today, while new invoices use
                 ' today's date.
-                If EditedInvTranId = String.Empty Then
+                If _invoiceTranId = String.Empty Then
                     cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
                 Else
-                    cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = EditedInvDate.Date
+                    cmd.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = _invoiceDate.Date
                 End If
                 cmd.Parameters.AddWithValue("@ItemId", _ItemId)
                 cmd.Parameters.AddWithValue("@Description", PreDescription)
@@ -1567,7 +1567,7 @@ Partial Public Class BillingForm2
         ' updated, or inserted if none exists. An edit that is now a counter sale deletes the row,
         ' and a new client sale inserts one. The update does not change TranDate, so the ledger
         ' keeps the original sale date.
-        If EditedInvTranId <> String.Empty Then
+        If _invoiceTranId <> String.Empty Then
             'REMOVE FROM A/C Ledger
             If _ConsiderClient = True Then
                 Dim _Existing As Boolean = False
@@ -1727,7 +1727,7 @@ Partial Public Class BillingForm2
 
         Dim dt As New DataTable
         xSql = String.Empty
-        If EditedInvTranId <> String.Empty Then
+        If _invoiceTranId <> String.Empty Then
             xSql = String.Empty
             ' This assigns to the Payment1Id and Payment2Id fields themselves, not local copies.
             ' After this save they hold "-1" wherever they were empty.
@@ -2263,7 +2263,7 @@ Partial Public Class BillingForm2
 
         ' Alerts go out only for new invoices and only after commit. A failed message can never
         ' undo the sale, and editing an invoice never sends a second alert.
-        If EditedInvTranId = String.Empty Then
+        If _invoiceTranId = String.Empty Then
             ' Alerts are sent only when MobileBox holds a number of at least 6000000000. Blank
             ' text, or text that Val cannot read as a number, counts as 0 and sends nothing.
             If Trim(MobileBox.Text) <> "" And Val(Trim(MobileBox.Text)) >= 6000000000 Then
@@ -2365,9 +2365,9 @@ Partial Public Class BillingForm2
                 ' Whether the bill prints as CLIENT or COUNTER is decided by the two text boxes
                 ' being filled, not by _ConsiderClient.
                 If Trim(MobileBox.Text) <> "" And Trim(ClientComboBox.Text) <> "" Then
-                    PrintPosInvoice(Defaults.InvoiceTemplate, _InvoiceType, "CLIENT", newInv.ClientId, CStr(_InvTranId))
+                    printinv(Defaults.InvoiceTemplate, _InvoiceType, "CLIENT", newInv.ClientId, CStr(_InvTranId))
                 Else
-                    PrintPosInvoice(Defaults.InvoiceTemplate, _InvoiceType, "COUNTER", "", CStr(_InvTranId))
+                    printinv(Defaults.InvoiceTemplate, _InvoiceType, "COUNTER", "", CStr(_InvTranId))
                 End If
                 Cursor = Cursors.Default
                 ResetForm()

@@ -168,8 +168,8 @@ Partial Public Class BillingForm2
             OrderDocumentBuilder._isReady = PrintPreview
 
             ' Outside DIRECT mode nothing is loaded, rendered or printed.
-            If OrderDocumentBuilder.IsPrintMode(printMode, "DIRECT") = True Then
-                InvoicePrinter2.SaveDocumentSetup(_documentType, "INVOICE", "Classic")
+            If OrderDocumentBuilder.PrepareInvoiceDocument(printMode, "DIRECT") = True Then
+                InvoicePrinter2.SaveDocumentSetup(InvoiceKind, "INVOICE", "Classic")
                 Dim tq As String = "Select * from TmpDocumentParticulars"
                 ' Each table gets its own connection. Fill opens a closed connection and closes it
                 ' again, so no explicit Open is needed.
@@ -186,8 +186,8 @@ Partial Public Class BillingForm2
                 Using t1 As New SqlCeConnection(ConnectionString)
                     Using tx As New SqlCeCommand(tq, t1)
                         Using q As New SqlCeDataAdapter(tx)
-                            _posSettingsTable = New DataTable
-                            q.Fill(_posSettingsTable)
+                            _companyTable = New DataTable
+                            q.Fill(_companyTable)
                         End Using
                     End Using
                 End Using
@@ -208,8 +208,8 @@ Partial Public Class BillingForm2
                 Using t1 As New SqlCeConnection(ConnectionString)
                     Using tx As New SqlCeCommand(tq, t1)
                         Using q As New SqlCeDataAdapter(tx)
-                            _documentTable = New DataTable
-                            q.Fill(_documentTable)
+                            _taxTable = New DataTable
+                            q.Fill(_taxTable)
                         End Using
                     End Using
                 End Using
@@ -218,8 +218,8 @@ Partial Public Class BillingForm2
                 Using t1 As New SqlCeConnection(ConnectionString)
                     Using tx As New SqlCeCommand(tq, t1)
                         Using q As New SqlCeDataAdapter(tx)
-                            _setupTable = New DataTable
-                            q.Fill(_setupTable)
+                            _billItemsTable = New DataTable
+                            q.Fill(_billItemsTable)
                         End Using
                     End Using
                 End Using
@@ -231,10 +231,10 @@ Partial Public Class BillingForm2
                 ' The names given to ReportDataSource must match the dataset names inside the
                 ' chosen report definition.
                 _printReport.DataSources.Add(New ReportDataSource("Particulars", _particularsTable))
-                _printReport.DataSources.Add(New ReportDataSource("PoSSettings", _posSettingsTable))
+                _printReport.DataSources.Add(New ReportDataSource("PoSSettings", _companyTable))
 
-                _printReport.DataSources.Add(New ReportDataSource("MainData", _documentTable))
-                _printReport.DataSources.Add(New ReportDataSource("Setup", _setupTable))
+                _printReport.DataSources.Add(New ReportDataSource("MainData", _taxTable))
+                _printReport.DataSources.Add(New ReportDataSource("Setup", _billItemsTable))
                 _printReport.DataSources.Add(New ReportDataSource("DataSet1", InvoicePrinter2._logoSignatureTable))
                 _printReport.DataSources.Add(New ReportDataSource("GSTSummary", InvoicePrinter2._gstSummaryTable))
                 If a4print = True Then
@@ -260,9 +260,9 @@ Partial Public Class BillingForm2
                     End If
                 End If
                 Dim dgrid As String = String.Empty
-                ' The grid type is keyed on _documentType, not on billCategory. A document type
+                ' The grid type is keyed on InvoiceKind, not on billCategory. A document type
                 ' not listed here leaves dgrid empty.
-                Select Case _documentType
+                Select Case InvoiceKind
                     Case "Non GST"
                         If Defaults.SendEmails = True Then
                             dgrid = "MRP"
@@ -562,17 +562,17 @@ Partial Public Class BillingForm2
                     PrintTitle = AppContext.AppContext.SessionState.InvoiceTitle
                 End If
                 ' Scale modes are 0 for "Fit", 1 for any other PrintFit value, and 2 for a custom
-                ' scale. PrintScaleValue is written only in mode 2. Val reads the leading number,
+                ' scale. PrintPaperSize is written only in mode 2. Val reads the leading number,
                 ' so "125%" gives 125 and non-numeric text gives 0.
                 If AppContext.AppContext.SessionState.PrintScale = String.Empty Then
                     If AppContext.AppContext.SessionState.PrintFit = "Fit" Then
-                        PrintScaleMode = CStr(0)
+                        PrintLayout = CStr(0)
                     Else
-                        PrintScaleMode = CStr(1)
+                        PrintLayout = CStr(1)
                     End If
                 Else
-                    PrintScaleMode = CStr(2)
-                    PrintScaleValue = CStr(Val(AppContext.AppContext.SessionState.PrintScale))
+                    PrintLayout = CStr(2)
+                    PrintPaperSize = CStr(Val(AppContext.AppContext.SessionState.PrintScale))
                 End If
                 ' Only copyType "CLIENT" uses ClientCopies, and every other value uses
                 ' InvoiceCopies. An empty or non-numeric setting becomes "0".

@@ -193,16 +193,16 @@ Partial Public Class BillingForm2
             Dim rod As SqlCeDataReader = cmd.ExecuteReader
             If rod.Read Then
                 If rod.Item("FullName") IsNot DBNull.Value Then
-                    ' OnClientSelected is detached while the name is set, so filling the box from
-                    ' this lookup does not start the client-selection logic.
-                    RemoveHandler ClientComboBox.SelectedIndexChanged, AddressOf OnClientSelected
+                    ' ClientComboBox_SelectedIndexChanged is detached while the name is set, so
+                    ' filling the box from this lookup does not start the client-selection logic.
+                    RemoveHandler ClientComboBox.SelectedIndexChanged, AddressOf ClientComboBox_SelectedIndexChanged
                     ClientComboBox.Text = rod.Item("FullName").ToString
-                    AddHandler ClientComboBox.SelectedIndexChanged, AddressOf OnClientSelected
+                    AddHandler ClientComboBox.SelectedIndexChanged, AddressOf ClientComboBox_SelectedIndexChanged
                 End If
 
 
-                ' Points are loaded for the matched client even when that client has no name.
-                LoadClientPoints(rod.Item("ClientId").ToString)
+                ' The balance is shown for the matched client even when that client has no name.
+                ShowClientBalance(rod.Item("ClientId").ToString)
 
             End If
             rod.Close()
@@ -270,25 +270,25 @@ Partial Public Class BillingForm2
     End Sub
 
 
-    Private Sub OnCloseClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+    Private Sub OnCloseClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackPictureBox.Click
         Close()
     End Sub
 
-    Private Sub OnExitClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitButton.Click
+    Private Sub OnExitClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BottomPanel.Click
         Close()
     End Sub
 
-    Private Sub OnClearClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearButton.Click
+    Private Sub OnClearClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemovePictureBox.Click
         ResetForm()
     End Sub
 
-    Private Sub OnNewClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewButton.Click
+    Private Sub OnNewClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GstPanel.Click
         ResetForm()
     End Sub
 
-    Private Sub ShowItemwiseSaleReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemwiseSaleReportButton.Click
-        ' The toolbar button and the menu item share the same permission key and behaviour. Keep
-        ' the two handlers in step.
+    Private Sub ShowItemwiseSaleReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddPictureBox.Click
+        ' The card's image and its panel share the same permission key and behaviour. Keep the
+        ' two handlers in step.
         If UserRights.IsAllowed("itemwise_sale_report", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
@@ -298,7 +298,7 @@ Partial Public Class BillingForm2
         End If
     End Sub
 
-    Private Sub ShowItemwiseSaleReportFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemwiseSaleReportMenuItem.Click
+    Private Sub ShowItemwiseSaleReportFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContactPanel.Click
         If UserRights.IsAllowed("itemwise_sale_report", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
@@ -308,7 +308,7 @@ Partial Public Class BillingForm2
         End If
     End Sub
 
-    Private Sub ShowCashBook(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CashBookButton.Click
+    Private Sub ShowCashBook(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeletePictureBox.Click
         If UserRights.IsAllowed("cash_book_report", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
@@ -318,7 +318,7 @@ Partial Public Class BillingForm2
         End If
     End Sub
 
-    Private Sub ShowCashBookFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CashBookMenuItem.Click
+    Private Sub ShowCashBookFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuantityPanel.Click
         If UserRights.IsAllowed("cash_book_report", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
@@ -328,7 +328,7 @@ Partial Public Class BillingForm2
         End If
     End Sub
 
-    Private Sub ShowInvoiceList(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InvoiceListButton.Click
+    Private Sub ShowInvoiceList(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClientPictureBox.Click
         If UserRights.IsAllowed("invoice", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
@@ -339,7 +339,7 @@ Partial Public Class BillingForm2
         End If
     End Sub
 
-    Private Sub ShowInvoiceListFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InvoiceListMenuItem.Click
+    Private Sub ShowInvoiceListFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddressPanel.Click
         If UserRights.IsAllowed("invoice", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
@@ -350,7 +350,7 @@ Partial Public Class BillingForm2
         End If
     End Sub
 
-    Private Sub ShowCustomerList(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomerListButton.Click
+    Private Sub ShowCustomerList(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductPictureBox.Click
         If UserRights.IsAllowed("customer", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
@@ -361,7 +361,7 @@ Partial Public Class BillingForm2
         End If
     End Sub
 
-    Private Sub ShowCustomerListFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomerListMenuItem.Click
+    Private Sub ShowCustomerListFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductImagePanel.Click
         If UserRights.IsAllowed("customer", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
@@ -507,10 +507,10 @@ Partial Public Class BillingForm2
             ' data.
             RemoveHandler MobileBox.Leave, AddressOf LoadClientByMobile
 
-            RemoveHandler MobileBox.TextChanged, AddressOf OnMobileTextChanged
-            RemoveHandler ClientComboBox.Leave, AddressOf OnClientLeave
-            RemoveHandler ClientComboBox.SelectedIndexChanged, AddressOf OnClientSelected
-            RemoveHandler ClientComboBox.TextChanged, AddressOf OnClientTextChanged
+            RemoveHandler MobileBox.TextChanged, AddressOf MobileBox_TextChanged
+            RemoveHandler ClientComboBox.Leave, AddressOf ClientComboBox_Leave
+            RemoveHandler ClientComboBox.SelectedIndexChanged, AddressOf ClientComboBox_SelectedIndexChanged
+            RemoveHandler ClientComboBox.TextChanged, AddressOf ClientComboBox_TextChanged
             If reader.Item("MobileNo") IsNot DBNull.Value Then
                 MobileBox.Text = reader.Item("MobileNo").ToString
                 ' The saved client name is shown only when the invoice also has a non-blank mobile
@@ -533,10 +533,10 @@ Partial Public Class BillingForm2
             ' branch that removed them.
             AddHandler MobileBox.Leave, AddressOf LoadClientByMobile
 
-            AddHandler MobileBox.TextChanged, AddressOf OnMobileTextChanged
-            AddHandler ClientComboBox.Leave, AddressOf OnClientLeave
-            AddHandler ClientComboBox.SelectedIndexChanged, AddressOf OnClientSelected
-            AddHandler ClientComboBox.TextChanged, AddressOf OnClientTextChanged
+            AddHandler MobileBox.TextChanged, AddressOf MobileBox_TextChanged
+            AddHandler ClientComboBox.Leave, AddressOf ClientComboBox_Leave
+            AddHandler ClientComboBox.SelectedIndexChanged, AddressOf ClientComboBox_SelectedIndexChanged
+            AddHandler ClientComboBox.TextChanged, AddressOf ClientComboBox_TextChanged
 
             If reader.Item("TranDate") IsNot DBNull.Value Then
                 _invoiceDate = CDate(reader.Item("TranDate"))

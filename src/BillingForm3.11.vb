@@ -13,9 +13,9 @@ Partial Public Class BillingForm3
 
     Private Sub OpenDetailOnCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ParticularsGrid.CellDoubleClick
         ' Only column 0 responds, and only while none of these dialogs is visible.
-        If (My.Forms.PaymentForm.Visible = False AndAlso My.Forms.KotForm.Visible = False AndAlso
-            My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.TableShiftForm.Visible = False AndAlso
-            My.Forms.TableMergeForm.Visible = False) AndAlso e.ColumnIndex = 0 Then
+        If (My.Forms.PaymentForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso
+            My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ClosureReportForm.Visible = False AndAlso
+            My.Forms.SaleHistoryForm.Visible = False) AndAlso e.ColumnIndex = 0 Then
             OrderCount = ParticularsGrid.CurrentCell.RowIndex
             Dim viewOrder As EditRestroItemForm = New EditRestroItemForm
             viewOrder._isDarkTheme = _darkMode
@@ -73,7 +73,7 @@ Partial Public Class BillingForm3
             e.Handled = True
         End If
     End Sub
-    Private Sub DispatchLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles bops.Tick
+    Private Sub DispatchLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerPrinterStatus.Tick
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 End Class

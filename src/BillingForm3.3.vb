@@ -59,7 +59,7 @@ Partial Public Class BillingForm3
     Private Sub OnGroupCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles CategoryGrid.CellClick
         ' Clicks are ignored while any of these five dialogs is open, and on the header row
         ' (RowIndex -1).
-        If My.Forms.SettlementForm.Visible = False AndAlso My.Forms.HoldBillsForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.CustomerSearchForm.Visible = False AndAlso My.Forms.TableTransferForm.Visible = False AndAlso e.RowIndex >= 0 Then
+        If My.Forms.TableStatusForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ClosureReportForm.Visible = False AndAlso My.Forms.SaleHistoryForm.Visible = False AndAlso e.RowIndex >= 0 Then
             Dim startPoint As Integer = CInt(MousePosition.X - Me.Location.X - 5)
             Dim endPoint As Integer = CInt(MousePosition.Y - Me.Location.Y - 23)
             Dim locationOnForm As Point = New Point(startPoint, endPoint)
@@ -240,7 +240,7 @@ Partial Public Class BillingForm3
         End If
     End Sub
 
-    Private Sub OnClockTick(sender As System.Object, e As System.EventArgs) Handles ClockTimer.Tick
+    Private Sub OnClockTick(sender As System.Object, e As System.EventArgs) Handles TimerTime.Tick
         TimeLabel.Text = Format(Now, "dd MMMM yyyy") & "          " & Now.ToLongTimeString
     End Sub
 
@@ -264,7 +264,7 @@ Partial Public Class BillingForm3
     End Sub
 
     Private Sub OnProductCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid.CellClick
-        If My.Forms.SettlementForm.Visible = False AndAlso My.Forms.HoldBillsForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.CustomerSearchForm.Visible = False AndAlso My.Forms.TableTransferForm.Visible = False AndAlso e.RowIndex >= 0 Then
+        If My.Forms.TableStatusForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ClosureReportForm.Visible = False AndAlso My.Forms.SaleHistoryForm.Visible = False AndAlso e.RowIndex >= 0 Then
 
             ' The grid row index is used directly as an OrderItemsTable row index, so this relies
             ' on the grid showing the table's rows in their own order.

@@ -10,7 +10,7 @@ Partial Public Class BillingForm3
     Private Sub GridCellClicked(sender As Object, e As DataGridViewCellEventArgs) Handles ParticularsGrid.CellClick
         ' Clicks are ignored while any of these windows is showing; the grid has not been disabled
         ' yet, so nothing needs restoring.
-        If My.Forms.bxcq.Visible OrElse My.Forms.bwty.Visible OrElse My.Forms.ReservationSearchForm.Visible OrElse My.Forms.bwza.Visible OrElse My.Forms.bwzb.Visible Then Exit Sub
+        If My.Forms.TableStatusForm.Visible OrElse My.Forms.KotHistoryForm.Visible OrElse My.Forms.ReservationSearchForm.Visible OrElse My.Forms.ClosureReportForm.Visible OrElse My.Forms.SaleHistoryForm.Visible Then Exit Sub
         ' The grid stays disabled and the loading image shown until the work is done. Every Exit
         ' Sub below restores both first.
         ParticularsGrid.Enabled = False
@@ -369,7 +369,7 @@ Partial Public Class BillingForm3
     End Sub
 
     Private Sub ClearTableLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ClearTableLinkLabel.LinkClicked
-        If My.Forms.bxcq.Visible OrElse My.Forms.bwty.Visible OrElse My.Forms.ReservationSearchForm.Visible OrElse My.Forms.bwza.Visible OrElse My.Forms.bwzb.Visible Then Exit Sub
+        If My.Forms.TableStatusForm.Visible OrElse My.Forms.KotHistoryForm.Visible OrElse My.Forms.ReservationSearchForm.Visible OrElse My.Forms.ClosureReportForm.Visible OrElse My.Forms.SaleHistoryForm.Visible Then Exit Sub
         ' Index 0 is the placeholder, so there is no table to clear.
         If TableComboBox.SelectedIndex = 0 Then Exit Sub
         ' The table name is read from the DataRowView behind the selected item and is used only in
@@ -474,53 +474,53 @@ Partial Public Class BillingForm3
         RecalculateTotals()
     End Sub
 
-    Private Sub OnBillingFirstClick(sender As Object, e As EventArgs) Handles bonm.Click
+    Private Sub OnBillingFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage4.Click
         ShowBillingForm()
     End Sub
 
-    Private Sub OnBillingSecondClick(sender As Object, e As EventArgs) Handles bonl.Click
+    Private Sub OnBillingSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel4.Click
         ShowBillingForm()
     End Sub
     Private Sub ShowBillingForm()
         ' Only one of these windows is shown at a time; the request is ignored while any of them
         ' is visible.
-        If My.Forms.bxcq.Visible Or My.Forms.bwty.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.bwza.Visible Or My.Forms.bwzb.Visible Then Exit Sub
+        If My.Forms.TableStatusForm.Visible Or My.Forms.KotHistoryForm.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.ClosureReportForm.Visible Or My.Forms.SaleHistoryForm.Visible Then Exit Sub
         ' The dark mode flag is passed before Show so the window opens in the matching theme.
-        My.Forms.bxcq.aemt = _darkMode
-        My.Forms.bxcq.Show(Me)
+        My.Forms.TableStatusForm._isDarkMode = _darkMode
+        My.Forms.TableStatusForm.Show(Me)
     End Sub
 
-    Private Sub OnReportFirstClick(sender As Object, e As EventArgs) Handles bone.Click
+    Private Sub OnReportFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage2.Click
         ShowReportForm()
     End Sub
 
-    Private Sub OnReportSecondClick(sender As Object, e As EventArgs) Handles bond.Click
+    Private Sub OnReportSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel2.Click
         ShowReportForm()
     End Sub
     Private Sub ShowReportForm()
-        If My.Forms.bxcq.Visible Or My.Forms.bwty.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.bwza.Visible Or My.Forms.bwzb.Visible Then Exit Sub
-        My.Forms.bwty.utu = _darkMode
-        My.Forms.bwty.Show(Me)
+        If My.Forms.TableStatusForm.Visible Or My.Forms.KotHistoryForm.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.ClosureReportForm.Visible Or My.Forms.SaleHistoryForm.Visible Then Exit Sub
+        My.Forms.KotHistoryForm._darkTheme = _darkMode
+        My.Forms.KotHistoryForm.Show(Me)
     End Sub
 
-    Private Sub OnSettingsFirstClick(sender As Object, e As EventArgs) Handles bonq.Click
+    Private Sub OnSettingsFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage5.Click
         ShowSettingsForm()
     End Sub
 
-    Private Sub OnSettingsSecondClick(sender As Object, e As EventArgs) Handles bonp.Click
+    Private Sub OnSettingsSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel5.Click
         ShowSettingsForm()
     End Sub
     Private Sub ShowSettingsForm()
-        If My.Forms.bxcq.Visible Or My.Forms.bwty.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.bwza.Visible Or My.Forms.bwzb.Visible Then Exit Sub
+        If My.Forms.TableStatusForm.Visible Or My.Forms.KotHistoryForm.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.ClosureReportForm.Visible Or My.Forms.SaleHistoryForm.Visible Then Exit Sub
         My.Forms.ReservationSearchForm._darkTheme = _darkMode
         My.Forms.ReservationSearchForm.Show(Me)
     End Sub
 
-    Private Sub OnPendingFirstClick(sender As Object, e As EventArgs) Handles bonh.Click
+    Private Sub OnPendingFirstClick(sender As Object, e As EventArgs) Handles ItemCardPanel3.Click
         OpenIfNoPendingTables()
     End Sub
 
-    Private Sub OnPendingSecondClick(sender As Object, e As EventArgs) Handles boni.Click
+    Private Sub OnPendingSecondClick(sender As Object, e As EventArgs) Handles ItemCardImage3.Click
         OpenIfNoPendingTables()
     End Sub
     ''' <summary>
@@ -528,7 +528,7 @@ Partial Public Class BillingForm3
     ''' held item anywhere blocks it.
     ''' </summary>
     Private Sub OpenIfNoPendingTables()
-        If My.Forms.bxcq.Visible Or My.Forms.bwty.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.bwza.Visible Or My.Forms.bwzb.Visible Then Exit Sub
+        If My.Forms.TableStatusForm.Visible Or My.Forms.KotHistoryForm.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.ClosureReportForm.Visible Or My.Forms.SaleHistoryForm.Visible Then Exit Sub
         _connection.Open()
         Dim ReadDr As SqlCeDataReader
         Dim squery As String = String.Empty
@@ -544,11 +544,11 @@ Partial Public Class BillingForm3
         ReadDr.Close()
         _connection.Close()
         If Pendtk0 <= 0 Then
-            If My.Forms.bwza.Visible = True Then
+            If My.Forms.ClosureReportForm.Visible = True Then
                 Exit Sub
             End If
-            My.Forms.bwza.umf = _darkMode
-            My.Forms.bwza.Show(Me)
+            My.Forms.ClosureReportForm._useDarkTheme = _darkMode
+            My.Forms.ClosureReportForm.Show(Me)
         Else
             MessageBox.Show("You need to first clear pending table transactions!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -556,11 +556,11 @@ Partial Public Class BillingForm3
         Exit Sub
     End Sub
 
-    Private Sub OnInvoiceFirstClick(sender As Object, e As EventArgs) Handles bona.Click
+    Private Sub OnInvoiceFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage.Click
         OpenInvoiceIfPermitted()
     End Sub
 
-    Private Sub OnInvoiceSecondClick(sender As Object, e As EventArgs) Handles bomz.Click
+    Private Sub OnInvoiceSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel.Click
         OpenInvoiceIfPermitted()
     End Sub
     Private Sub OpenInvoiceIfPermitted()
@@ -570,20 +570,20 @@ Partial Public Class BillingForm3
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        If My.Forms.bxcq.Visible Or My.Forms.bwty.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.bwza.Visible Or My.Forms.bwzb.Visible Then Exit Sub
-        My.Forms.bwzb.upj = _darkMode
-        My.Forms.bwzb.Show(Me)
+        If My.Forms.TableStatusForm.Visible Or My.Forms.KotHistoryForm.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.ClosureReportForm.Visible Or My.Forms.SaleHistoryForm.Visible Then Exit Sub
+        My.Forms.SaleHistoryForm._darkTheme = _darkMode
+        My.Forms.SaleHistoryForm.Show(Me)
     End Sub
 
-    Private Sub OnClearFirstClick(sender As Object, e As EventArgs) Handles bonu.Click
+    Private Sub OnClearFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage6.Click
         OpenClearFormIfIdle()
     End Sub
 
-    Private Sub OnClearSecondClick(sender As Object, e As EventArgs) Handles bont.Click
+    Private Sub OnClearSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel6.Click
         OpenClearFormIfIdle()
     End Sub
     Private Sub OpenClearFormIfIdle()
-        If My.Forms.bxcq.Visible Or My.Forms.bwty.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.bwza.Visible Or My.Forms.bwzb.Visible Then Exit Sub
+        If My.Forms.TableStatusForm.Visible Or My.Forms.KotHistoryForm.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.ClosureReportForm.Visible Or My.Forms.SaleHistoryForm.Visible Then Exit Sub
         ConfirmAndClose()
     End Sub
 

@@ -13,12 +13,12 @@ Partial Public Class BillingForm3
         Me.Close()
     End Sub
 
-    Private Sub SwapTable(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles boqe.LinkClicked
+    Private Sub SwapTable(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles SwapTableLinkLabel.LinkClicked
         ' A swap is blocked while payment or any history or search form is open.
         If My.Forms.PaymentForm.Visible Then
             Return
         End If
-        If My.Forms.KotHistoryForm.Visible OrElse My.Forms.ReservationSearchForm.Visible OrElse My.Forms.OrderHistoryForm.Visible OrElse My.Forms.SaleHistoryForm.Visible Then
+        If My.Forms.KotHistoryForm.Visible OrElse My.Forms.ReservationSearchForm.Visible OrElse My.Forms.ClosureReportForm.Visible OrElse My.Forms.SaleHistoryForm.Visible Then
             Return
         End If
         ' Index 0 is the entry for no table chosen.
@@ -138,9 +138,9 @@ Partial Public Class BillingForm3
         TableComboBox.SelectedValue = ct._toTableId
     End Sub
 
-    Private Sub GenerateKot(ByVal sender As Object, ByVal e As System.EventArgs) Handles bopt.Click
+    Private Sub GenerateKot(ByVal sender As Object, ByVal e As System.EventArgs) Handles KotButton.Click
         ' KoT generation is skipped while payment or any history or search form is open.
-        If Not My.Forms.PaymentForm.Visible AndAlso Not My.Forms.KotHistoryForm.Visible AndAlso Not My.Forms.ReservationSearchForm.Visible AndAlso Not My.Forms.OrderHistoryForm.Visible AndAlso Not My.Forms.SaleHistoryForm.Visible Then
+        If Not My.Forms.PaymentForm.Visible AndAlso Not My.Forms.KotHistoryForm.Visible AndAlso Not My.Forms.ReservationSearchForm.Visible AndAlso Not My.Forms.ClosureReportForm.Visible AndAlso Not My.Forms.SaleHistoryForm.Visible Then
             If TableComboBox.SelectedIndex = 0 Then
                 MessageBox.Show("You need to select table number first for generating KoT!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return
@@ -235,7 +235,7 @@ Partial Public Class BillingForm3
                 Return
             End If
             ' The printed-KoT rows are passed along together with the pending items.
-            Dim kotForm As New KotPrintForm With {._employeeId = _employeeId, ._tableId = CStr(TableComboBox.SelectedValue), ._tableNo = CStr(DirectCast(TableComboBox.SelectedItem, DataRowView)("TableName")), ._itemsTable = _itemsTable, ._holdTable = kotPrintTable, ._kotType = "Dine-in"}
+            Dim kotForm As New KotPrintForm With {.sServedBy = _employeeId, ._tableId = CStr(TableComboBox.SelectedValue), ._tableNo = CStr(DirectCast(TableComboBox.SelectedItem, DataRowView)("TableName")), ._itemsTable = _itemsTable, ._holdTable = kotPrintTable, ._kotType = "Dine-in"}
             kotForm.ShowDialog()
         End If
     End Sub

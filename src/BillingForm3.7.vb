@@ -8,18 +8,18 @@ Partial Public Class BillingForm3
     ''' positive. Entered customer details must resolve to a client id before the payment dialog
     ''' opens.
     ''' </summary>
-    Private Sub GenerateBillClick(ByVal sender As Object, ByVal e As EventArgs) Handles GenerateBillButton.Click
+    Private Sub GenerateBillClick(ByVal sender As Object, ByVal e As EventArgs) Handles GenerateButton.Click
 
         ' While any of these five forms is visible, the click does nothing and shows no message.
-        If Not (My.Forms.LookupForm1.Visible) Then
+        If Not (My.Forms.TableStatusForm.Visible) Then
 
-            If Not (My.Forms.LookupForm2.Visible) Then
+            If Not (My.Forms.KotHistoryForm.Visible) Then
 
                 If Not (My.Forms.ReservationSearchForm.Visible) Then
 
-                    If Not (My.Forms.LookupForm3.Visible) Then
+                    If Not (My.Forms.ClosureReportForm.Visible) Then
 
-                        If Not (My.Forms.LookupForm4.Visible) Then
+                        If Not (My.Forms.SaleHistoryForm.Visible) Then
 
                             If _orderItems.Rows.Count = 0 Then
 

@@ -134,7 +134,7 @@ Partial Public Class BillingForm3
             ' template's values even when the method returns at the next step.
             OrderDocumentBuilder._label = amountField
             OrderDocumentBuilder._isReady = newLayout
-            If Not OrderDocumentBuilder.MatchesMode(printMode, "DIRECT") Then
+            If Not OrderDocumentBuilder.PrepareInvoiceDocument(printMode, "DIRECT") Then
                 Exit Sub
             End If
             InvoicePrinter2.SaveDocumentSetup(ServedBy, "INVOICE", "Classic")
@@ -159,8 +159,8 @@ Partial Public Class BillingForm3
             End Using
             qsettings = "Select * from TmpDocuments"
             Using connw As New SqlCeConnection(_connectionString), comw As New SqlCeCommand(qsettings, connw), adptr As New SqlCeDataAdapter(comw)
-                _mainDataTable = New DataTable
-                adptr.Fill(_mainDataTable)
+                _reportTableThree = New DataTable
+                adptr.Fill(_reportTableThree)
             End Using
             qsettings = "Select * from TmpDocumentSetup"
             Using connw As New SqlCeConnection(_connectionString), comw As New SqlCeCommand(qsettings, connw), adptr As New SqlCeDataAdapter(comw)
@@ -175,7 +175,7 @@ Partial Public Class BillingForm3
             ' fails.
             _kotReport.DataSources.Add(New ReportDataSource("Particulars", _printTable))
             _kotReport.DataSources.Add(New ReportDataSource("PoSSettings", _reportTableOne))
-            _kotReport.DataSources.Add(New ReportDataSource("MainData", _mainDataTable))
+            _kotReport.DataSources.Add(New ReportDataSource("MainData", _reportTableThree))
             _kotReport.DataSources.Add(New ReportDataSource("Setup", _reportTableFour))
             _kotReport.DataSources.Add(New ReportDataSource("DataSet1", InvoicePrinter2._logoSignatureTable))
             _kotReport.DataSources.Add(New ReportDataSource("GSTSummary", InvoicePrinter2._gstSummaryTable))

@@ -7,12 +7,12 @@ Partial Public Class BillingForm3
     Private _customerName As String
     Private _printerName As String
 
-    Private Sub ExportInBackground(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles boqw.DoWork
+    Private Sub ExportInBackground(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundPrintWorker.DoWork
         ' Val keeps only the leading number, so "3 copies" becomes "3" and a blank or non-numeric
         ' count becomes "0".
         PdfPrinting.PrintPdf(_fileContent, True, _printerName, _databaseName, _reportTitleText, _password, CStr(Val(_copyCount)))
     End Sub
-    Private Sub OnExportCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles boqw.RunWorkerCompleted
+    Private Sub OnExportCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundPrintWorker.RunWorkerCompleted
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
     Friend Sub ResetOrderForm()
@@ -41,6 +41,14 @@ Partial Public Class BillingForm3
         ' Items are cleared first so the totals are recalculated for an empty order.
         RecalculateTotals()
         ItemSearchBox.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Called once every table has been cleared: the table choice goes back to none, which
+    ''' empties the order of the table shown. A take-away order, with no table chosen, stays.
+    ''' </summary>
+    Friend Sub AvailableTable()
+        TableComboBox.SelectedIndex = 0
     End Sub
 
     Public Function FindClientId(ByVal fullName As String, ByVal mobileNo As String) As Object

@@ -308,7 +308,7 @@ Public Class KotHistoryForm
     Private Sub DataGridView_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView.KeyDown
         If e.KeyCode = Keys.Enter Then
             If DataGridView.CurrentCell.RowIndex >= 0 Then
-                If My.Forms.ClientMenuStrip.Visible = False Then
+                If ContextMenuStrip1.Visible = False Then
                     _selectedKotNo = DataGridView.Rows(DataGridView.CurrentCell.RowIndex).Cells(2).Value.ToString
                     DetailsMenuItem.PerformClick()
                 End If
@@ -443,7 +443,7 @@ Public Class KotHistoryForm
     Private Sub DataGridView_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView.CellDoubleClick
         If Not e.ColumnIndex = 0 Then
             If DataGridView.CurrentCell.RowIndex >= 0 Then
-                If Not My.Forms.ClientMenuStrip.Visible Then
+                If Not ContextMenuStrip1.Visible Then
                     _selectedKotNo = DataGridView.Rows(DataGridView.CurrentCell.RowIndex).Cells(2).Value.ToString
                     DetailsMenuItem.PerformClick()
                 End If

@@ -101,7 +101,7 @@ Public Class KotPrintForm
             Dim tra As SqlCeTransaction
             tra = cn.BeginTransaction
             ' Each kitchen row must carry Id and KitchenName.
-            For Each itmkitchy As DataRow In My.Forms.BillingForm3.dtGrid.Rows
+            For Each itmkitchy As DataRow In My.Forms.BillingForm3.ParticularsTable.Rows
                 _printItemsTable.Rows.Clear()
                 _printItemsTable.AcceptChanges()
                 For Each itmpart As DataRow In _itemsTable.Rows

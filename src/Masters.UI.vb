@@ -140,10 +140,10 @@ Partial Public Class BillingForm3
                 ocmd.ExecuteNonQuery()
                 oclsTransaction.Commit(CommitMode.Immediate)
                 _connection.Close()
-                ' ClearCustomerFields empties the customer boxes, so the new name is kept first
-                ' and put back to leave the new customer shown.
+                ' SetComboClientName reloads the customer list and empties the box, so the new
+                ' name is kept first and put back to leave the new customer shown.
                 Dim msCreatedClientNm As String = Trim(ClientComboBox.Text)
-                Call ClearCustomerFields()
+                Call SetComboClientName()
                 ClientComboBox.Text = msCreatedClientNm
             Catch ex As Exception
                 Try
@@ -161,24 +161,23 @@ Partial Public Class BillingForm3
         End Using
     End Sub
     ''' <summary>
-    ''' Flips between the light and dark theme. It does nothing while any of the listed panels or
-    ''' the reservation search on AppContext is visible, so the colours never change behind an
-    ''' overlay.
+    ''' Flips between the light and dark theme. It does nothing while any of the overlay windows
+    ''' opened from the side cards is visible, so the colours never change behind an overlay.
     ''' </summary>
-    Private Sub ToggleTheme(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox10.Click
-        If My.Forms.Panel7.Visible Then
+    Private Sub ToggleTheme(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NightModePictureBox.Click
+        If My.Forms.TableStatusForm.Visible Then
             Exit Sub
         End If
-        If My.Forms.pnlMessage.Visible Then
+        If My.Forms.KotHistoryForm.Visible Then
             Exit Sub
         End If
         If My.Forms.ReservationSearchForm.Visible Then
             Exit Sub
         End If
-        If My.Forms.Panel3.Visible Then
+        If My.Forms.ClosureReportForm.Visible Then
             Exit Sub
         End If
-        If My.Forms.pnlSubmenu.Visible Then
+        If My.Forms.SaleHistoryForm.Visible Then
             Exit Sub
         End If
         If _darkMode = False Then
@@ -350,19 +349,19 @@ Partial Public Class BillingForm3
     ''' fields and tax type choice.
     ''' </summary>
     Private Sub SwitchToDineIn(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DineInButton.Click
-        If My.Forms.Panel7.Visible Then
+        If My.Forms.TableStatusForm.Visible Then
             Exit Sub
         End If
-        If My.Forms.pnlMessage.Visible Then
+        If My.Forms.KotHistoryForm.Visible Then
             Exit Sub
         End If
         If My.Forms.ReservationSearchForm.Visible Then
             Exit Sub
         End If
-        If My.Forms.Panel3.Visible Then
+        If My.Forms.ClosureReportForm.Visible Then
             Exit Sub
         End If
-        If My.Forms.pnlSubmenu.Visible Then
+        If My.Forms.SaleHistoryForm.Visible Then
             Exit Sub
         End If
         If _orderType = "Dine-in" Then
@@ -434,19 +433,19 @@ Partial Public Class BillingForm3
     ''' the strip. The order, customer fields, tax type, table and staff selection are all reset.
     ''' </summary>
     Private Sub SwitchToTakeAway(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TakeAwayButton.Click
-        If My.Forms.Panel7.Visible Then
+        If My.Forms.TableStatusForm.Visible Then
             Exit Sub
         End If
-        If My.Forms.pnlMessage.Visible Then
+        If My.Forms.KotHistoryForm.Visible Then
             Exit Sub
         End If
         If My.Forms.ReservationSearchForm.Visible Then
             Exit Sub
         End If
-        If My.Forms.Panel3.Visible Then
+        If My.Forms.ClosureReportForm.Visible Then
             Exit Sub
         End If
-        If My.Forms.pnlSubmenu.Visible Then
+        If My.Forms.SaleHistoryForm.Visible Then
             Exit Sub
         End If
         If _orderType = "Take Away" Then

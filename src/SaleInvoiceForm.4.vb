@@ -493,7 +493,7 @@ Partial Public Class SaleInvoiceForm
         End If
     End Sub
 
-    Private Sub FilterDigitsKeyPress(sender As Object, e As KeyPressEventArgs) Handles NumberBox.KeyPress
+    Private Sub FilterDigitsKeyPress(sender As Object, e As KeyPressEventArgs) Handles MobileBox.KeyPress
         If Not [Char].IsNumber(e.KeyChar) AndAlso Not [Char].IsControl(e.KeyChar) Then
             e.Handled = True
         End If

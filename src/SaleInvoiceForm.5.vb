@@ -99,11 +99,11 @@ Partial Public Class SaleInvoiceForm
             End If
         End If
 
-        ' The serial number is appended after any description, with _serialNoPrefix, only for
+        ' The serial number is appended after any description, with serialtext, only for
         ' items whose print-serial flag is set.
         If Trim(SerialNoBox.Text) <> "" Then
             If AppUtilities.IsPrintSerialEnabled(_pendingCode) = True Then
-                particularItemName = particularItemName & Environment.NewLine & _serialNoPrefix & particularSerialNo
+                particularItemName = particularItemName & Environment.NewLine & serialtext & particularSerialNo
             End If
         End If
 
@@ -150,20 +150,20 @@ Partial Public Class SaleInvoiceForm
 
         Dim itemCount As Integer = 0
 
-        ' Every row in _itemTable receives the values and tax rates from the entry boxes. The
+        ' Every row in dtGSTDetails receives the values and tax rates from the entry boxes. The
         ' amounts saved later come from the row's own TotalPrice column.
-        For Each rw As DataRow In _itemTable.Rows
-            _itemTable.Rows(itemCount).Item("Description") = particularDescription
-            _itemTable.Rows(itemCount).Item("ItemNameDescription") = particularItemName
-            _itemTable.Rows(itemCount).Item("SerialNo") = particularSerialNo
-            _itemTable.Rows(itemCount).Item("DiscountPercent") = discountPercent
-            _itemTable.Rows(itemCount).Item("SalePrice") = particularPrice
-            _itemTable.Rows(itemCount).Item("Qty") = particularQty
-            _itemTable.Rows(itemCount).Item("UoM") = particularUoM
-            _itemTable.Rows(itemCount).Item("Igstrate") = igstRate
-            _itemTable.Rows(itemCount).Item("Cgstrate") = cgstRate
-            _itemTable.Rows(itemCount).Item("Sgstrate") = sgstRate
-            _itemTable.Rows(itemCount).Item("ExpiryDate") = _expiryDate
+        For Each rw As DataRow In dtGSTDetails.Rows
+            dtGSTDetails.Rows(itemCount).Item("Description") = particularDescription
+            dtGSTDetails.Rows(itemCount).Item("ItemNameDescription") = particularItemName
+            dtGSTDetails.Rows(itemCount).Item("SerialNo") = particularSerialNo
+            dtGSTDetails.Rows(itemCount).Item("DiscountPercent") = discountPercent
+            dtGSTDetails.Rows(itemCount).Item("SalePrice") = particularPrice
+            dtGSTDetails.Rows(itemCount).Item("Qty") = particularQty
+            dtGSTDetails.Rows(itemCount).Item("UoM") = particularUoM
+            dtGSTDetails.Rows(itemCount).Item("Igstrate") = igstRate
+            dtGSTDetails.Rows(itemCount).Item("Cgstrate") = cgstRate
+            dtGSTDetails.Rows(itemCount).Item("Sgstrate") = sgstRate
+            dtGSTDetails.Rows(itemCount).Item("ExpiryDate") = expiryDate
 
             ' An empty or zero discount keeps the entered price text unchanged, with no rounding.
             If discountPercent = String.Empty OrElse Val(discountPercent) = 0 Then
@@ -178,7 +178,7 @@ Partial Public Class SaleInvoiceForm
                 particularFinalPrice = roundedFinalPrice.ToString
             End If
 
-            _itemTable.Rows(itemCount).Item("FinalSalePrice") = particularFinalPrice
+            dtGSTDetails.Rows(itemCount).Item("FinalSalePrice") = particularFinalPrice
 
             itemCount = itemCount + 1
         Next
@@ -201,10 +201,10 @@ Partial Public Class SaleInvoiceForm
         ' CInt rounds, so this test is true only when the amount has no fraction. Then the whole
         ' amount goes to the Integer overload: 1250.0 goes as 1250. An amount beyond the Integer
         ' range makes CInt throw before the connection is opened.
-        If _totalAmount = CInt(_totalAmount) Then
-            AppUtilities.ConvertAmountToWords(CInt(_totalAmount))
+        If _totalbillamount = CInt(_totalbillamount) Then
+            AppUtilities.ConvertAmountToWords(CInt(_totalbillamount))
         Else
-            AppUtilities.ConvertAmountToWords(_totalAmount)
+            AppUtilities.ConvertAmountToWords(_totalbillamount)
         End If
 
         Dim sqlQuery As String = String.Empty
@@ -515,21 +515,21 @@ Partial Public Class SaleInvoiceForm
                 .Parameters.AddWithValue("@AccountId", DBNull.Value)
                 ' Subtotal and total become NULL only when negative, so zero is stored. Tax, IGST,
                 ' shipping and cess amounts become NULL when zero or negative.
-                If _subTotal < 0 Then
+                If dtNetAmount < 0 Then
                     .Parameters.AddWithValue("@SubTotalAmount", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@SubTotalAmount", _subTotal)
+                    .Parameters.AddWithValue("@SubTotalAmount", dtNetAmount)
                 End If
 
-                If _cgstAmount <= 0 Then
+                If _totalcgstvalue <= 0 Then
                     .Parameters.AddWithValue("@CgstAmt", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@CgstAmt", _cgstAmount)
+                    .Parameters.AddWithValue("@CgstAmt", _totalcgstvalue)
                 End If
-                If _sgstAmount <= 0 Then
+                If _totalsgstvalue <= 0 Then
                     .Parameters.AddWithValue("@SgstAmt", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@SgstAmt", _sgstAmount)
+                    .Parameters.AddWithValue("@SgstAmt", _totalsgstvalue)
                 End If
                 If _quantity <= 0 Then
                     .Parameters.AddWithValue("@IgstAmt", DBNull.Value)
@@ -547,10 +547,10 @@ Partial Public Class SaleInvoiceForm
                 Else
                     .Parameters.AddWithValue("@ShippingAmt", _adjustmentAmount)
                 End If
-                If _totalAmount < 0 Then
+                If _totalbillamount < 0 Then
                     .Parameters.AddWithValue("@TotalAmount", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@TotalAmount", _totalAmount)
+                    .Parameters.AddWithValue("@TotalAmount", _totalbillamount)
                 End If
                 If _cessAmount <= 0 Then
                     .Parameters.AddWithValue("@CessAmt", DBNull.Value)
@@ -562,7 +562,7 @@ Partial Public Class SaleInvoiceForm
                 .Parameters.AddWithValue("@DeliveryTerms", DBNull.Value)
                 .Parameters.AddWithValue("@DocReference", DBNull.Value)
                 .Parameters.AddWithValue("@DocReferenceNo", DBNull.Value)
-                .Parameters.AddWithValue("@DocTaxMethod", _taxMethod.ToString)
+                .Parameters.AddWithValue("@DocTaxMethod", supplyMode.ToString)
                 ' The same tranStockId is written on the invoice, each particular and each
                 ' ItemRegister row. This links the stock movement to the sale.
                 .Parameters.AddWithValue("@StockTrackerId", tranStockId)
@@ -625,7 +625,7 @@ Partial Public Class SaleInvoiceForm
         sqlQuery2 = sqlQuery2 & "@Discount, @Amount, @CGSTRate, @SGSTRate, @IGSTRate, @Description, @StockTrackerId, "
         sqlQuery2 = sqlQuery2 & "@SerialNo, @IsIGSTInvoice, @MRP, @ExpiryDate, @CessRate)"
 
-        For Each drData As DataRow In _itemTable.Rows
+        For Each drData As DataRow In dtGSTDetails.Rows
 
             itemSerialNo = drData("Id").ToString
             itemId = drData("ItemId").ToString
@@ -653,10 +653,10 @@ Partial Public Class SaleInvoiceForm
             particularExpiry = drData("ExpiryDate").ToString
 
             If invType = "GST" Then
-                ' Line tax rates are stored only for GST invoices with _taxMethod 0 or 1. In every
+                ' Line tax rates are stored only for GST invoices with supplyMode 0 or 1. In every
                 ' other case DBNull.Value.ToString yields an empty string, so the columns receive
                 ' "" rather than a database NULL.
-                If _taxMethod = 1 OrElse _taxMethod = 0 Then
+                If supplyMode = 1 OrElse supplyMode = 0 Then
                     particularTaxRate = drData("CgstRate").ToString
                     particularIgstTaxRate = drData("IgstRate").ToString
                     particularCessRate = drData("CessRate").ToString
@@ -748,9 +748,9 @@ Partial Public Class SaleInvoiceForm
                 If AppUtilities.IsPrintSerialEnabled(itemId) = True Then
                     sNoPrint = True
                     If particularDescription = String.Empty Then
-                        particularDescription = _serialNoPrefix & particularSerialNo
+                        particularDescription = serialtext & particularSerialNo
                     Else
-                        particularDescription = particularDescription & Environment.NewLine & _serialNoPrefix & particularSerialNo
+                        particularDescription = particularDescription & Environment.NewLine & serialtext & particularSerialNo
                     End If
                 End If
             End If
@@ -781,9 +781,9 @@ Partial Public Class SaleInvoiceForm
         sqlQuery = "INSERT INTO SaleInvoiceSubTotals (InvoiceTranId, InvoiceNo, TotalName, TotalAmount) "
         sqlQuery = sqlQuery & "VALUES (@InvoiceTranId, @InvoiceNo, @TotalName, @TotalAmount)"
 
-        ' Each subtotal row from _subTotalTable becomes one line keyed by the new invoice Id and
+        ' Each subtotal row from dtAmtGrid becomes one line keyed by the new invoice Id and
         ' number text.
-        For Each drData As DataRow In _subTotalTable.Rows
+        For Each drData As DataRow In dtAmtGrid.Rows
 
             Using sqlComm5 As New SqlCeCommand
                 With sqlComm5
@@ -829,7 +829,7 @@ Partial Public Class SaleInvoiceForm
         sqlQuery = sqlQuery & "Description, DrQty, StockTrackerId, CreatedBy, CreatedOn) "
         sqlQuery = sqlQuery & "VALUES (@Type, @TranId, @TranType, @TranDate, @ItemId, @Description, @DrQty, @StockTrackerId, @CreatedBy, @CreatedOn)"
 
-        For Each drData As DataRow In _itemTable.Rows
+        For Each drData As DataRow In dtGSTDetails.Rows
 
             itemId = drData("ItemId").ToString
             particularQty = drData("Qty").ToString
@@ -883,7 +883,7 @@ Partial Public Class SaleInvoiceForm
         Dim receiptPaymentRef As String = String.Empty
         ' A counter sale is recorded as fully paid in cash for the whole total. That is why the
         ' invoice status below is always PAID.
-        Dim receiptAmt As String = _totalAmount.ToString
+        Dim receiptAmt As String = _totalbillamount.ToString
         Dim receiptRemarks As String = "Sale Invoice (Invoice No. " & invoiceInfo.DocumentNo & ")"
         Dim tempStr1 As String = String.Empty
         Dim resetSeq1 As Boolean = False
@@ -1095,7 +1095,7 @@ Partial Public Class SaleInvoiceForm
                 sendInvoiceMessage9.Customer = invoiceInfo
                 ' The amount text has the form "Rs 1,250.00/-", using whatever
                 ' AppUtilities.FormatAmount returns.
-                sendInvoiceMessage9.AmountText = "Rs " & AppUtilities.FormatAmount(_totalAmount) & "/-"
+                sendInvoiceMessage9.AmountText = "Rs " & AppUtilities.FormatAmount(_totalbillamount) & "/-"
                 ' A walk-in customer named "Cash" or "CASH" is addressed as "Sir/Madam" in the
                 ' message. Other spellings are sent unchanged.
                 If sendInvoiceMessage9.Customer.CustomerName = "Cash" OrElse sendInvoiceMessage9.Customer.CustomerName = "CASH" Then
@@ -1109,7 +1109,7 @@ Partial Public Class SaleInvoiceForm
                         If BillingData.IsSmsAutoSend("Invoice Generated") Then
                             Dim sendInvoiceMessage9 As New DocumentSmsJob("Invoice Generated")
                             sendInvoiceMessage9.Customer = invoiceInfo
-                            sendInvoiceMessage9.AmountText = "Rs " & AppUtilities.FormatAmount(_totalAmount) & "/-"
+                            sendInvoiceMessage9.AmountText = "Rs " & AppUtilities.FormatAmount(_totalbillamount) & "/-"
                             If sendInvoiceMessage9.Customer.CustomerName = "Cash" OrElse sendInvoiceMessage9.Customer.CustomerName = "CASH" Then
                                 sendInvoiceMessage9.Customer.CustomerName = "Sir/Madam"
                             End If

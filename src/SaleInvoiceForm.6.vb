@@ -37,125 +37,126 @@ Partial Public Class SaleInvoiceForm
             ' Trend 1 with every flag False.
             Select Case Defaults.InvoiceTemplate
                 Case "A4 Trend 1"
-                    rpt8 = InvoicePrinter2.Rpta4Web1Report
+                    _report = InvoicePrinter2.Rpta4Web1Report
                 Case "A4 Trend 2"
-                    rpt8 = InvoicePrinter2.Rpta4Web2Report
+                    _report = InvoicePrinter2.Rpta4Web2Report
                     checksubtotal = True
                 Case "A4 Trend 3"
-                    rpt8 = InvoicePrinter2.Rpta4Web3Report
+                    _report = InvoicePrinter2.Rpta4Web3Report
                     checksubtotal = True
                 Case "A4 Trend 4"
-                    rpt8 = InvoicePrinter2.Rpta4Web4Report
+                    _report = InvoicePrinter2.Rpta4Web4Report
                     checksubtotal = True
                 Case "A4 Trend 5"
-                    rpt8 = InvoicePrinter2.Rpta4Web5Report
+                    _report = InvoicePrinter2.Rpta4Web5Report
                     checksubtotal = True
                 Case "A4 Trend 6"
-                    rpt8 = InvoicePrinter2.Rpta4Web6Report
+                    _report = InvoicePrinter2.Rpta4Web6Report
                 Case "A4 Classic 1"
-                    rpt8 = InvoicePrinter2.Rpta4ClassicReport
+                    _report = InvoicePrinter2.Rpta4ClassicReport
                 Case "A4 Classic 2"
-                    rpt8 = InvoicePrinter2.Rpta4Classic2Report
+                    _report = InvoicePrinter2.Rpta4Classic2Report
                 Case "A5 Classic 1"
-                    rpt8 = InvoicePrinter2.Rpta5ClassicReport
+                    _report = InvoicePrinter2.Rpta5ClassicReport
                 Case "A5 Classic 2"
-                    rpt8 = InvoicePrinter2.Rpta5Classic2Report
+                    _report = InvoicePrinter2.Rpta5Classic2Report
                 Case "58mm Classic 1"
-                    rpt8 = InvoicePrinter2.Pos58mmReport
+                    _report = InvoicePrinter2.Pos58mmReport
                     checkmrp = True
                     checkledger = True
                     ledgerformat = "POSFINALAMOUNT"
                 Case "58mm Classic 2"
-                    rpt8 = InvoicePrinter2.Pos58mmReport
+                    _report = InvoicePrinter2.Pos58mmReport
                     checkmrp = False
                     checkledger = True
                     ledgerformat = "POSFINALAMOUNT"
                 Case "58mm Trend 1"
                     checksubtotal = True
-                    rpt8 = InvoicePrinter2.Pos58mmReport
+                    _report = InvoicePrinter2.Pos58mmReport
                     checkmrp = True
                     checkledger = True
                     ledgerformat = "POSNETAMOUNT"
                 Case "58mm Trend 2"
                     checksubtotal = True
-                    rpt8 = InvoicePrinter2.Pos58mmReport
+                    _report = InvoicePrinter2.Pos58mmReport
                     checkmrp = False
                     checkledger = True
                     ledgerformat = "POSNETAMOUNT"
                 Case "72mm Classic 1"
-                    rpt8 = InvoicePrinter2.Pos72mmReport
+                    _report = InvoicePrinter2.Pos72mmReport
                     checkmrp = True
                     checkledger = True
                     ledgerformat = "POSFINALAMOUNT"
                 Case "72mm Classic 2"
-                    rpt8 = InvoicePrinter2.Pos72mmReport
+                    _report = InvoicePrinter2.Pos72mmReport
                     checkmrp = False
                     checkledger = True
                     ledgerformat = "POSFINALAMOUNT"
                 Case "72mm Classic 3"
-                    rpt8 = InvoicePrinter2.Pos72mmReport
+                    _report = InvoicePrinter2.Pos72mmReport
                     checkmrp = True
                     checkledger = True
                     ledgerformat = "POSFINALAMOUNT"
                 Case "72mm Classic 4"
-                    rpt8 = InvoicePrinter2.Pos72mmReport
+                    _report = InvoicePrinter2.Pos72mmReport
                     checkmrp = False
                     checkledger = True
                     ledgerformat = "POSFINALAMOUNT"
                 Case "72mm Classic 5"
-                    rpt8 = InvoicePrinter2.Pos72mmReport
+                    _report = InvoicePrinter2.Pos72mmReport
                     checkmrp = True
                     checkledger = True
                     ledgerformat = "POSFINALAMOUNT"
                 Case "72mm Classic 6"
-                    rpt8 = InvoicePrinter2.Pos72mmReport
+                    _report = InvoicePrinter2.Pos72mmReport
                     checkmrp = False
                     checkledger = True
                     ledgerformat = "POSFINALAMOUNT"
                 Case "72mm Trend 1"
                     checksubtotal = True
-                    rpt8 = InvoicePrinter2.Pos72mmReport
+                    _report = InvoicePrinter2.Pos72mmReport
                     checkmrp = True
                     checkledger = True
                     ledgerformat = "POSNETAMOUNT"
                 Case "72mm Trend 2"
                     checksubtotal = True
-                    rpt8 = InvoicePrinter2.Pos72mmReport
+                    _report = InvoicePrinter2.Pos72mmReport
                     checkmrp = False
                     checkledger = True
                     ledgerformat = "POSNETAMOUNT"
                 Case "72mm Trend 3"
                     checksubtotal = True
-                    rpt8 = InvoicePrinter2.Pos72mmReport
+                    _report = InvoicePrinter2.Pos72mmReport
                     checkmrp = True
                     checkledger = True
                     ledgerformat = "POSNETAMOUNT"
                 Case "72mm Trend 4"
                     checksubtotal = True
-                    rpt8 = InvoicePrinter2.Pos72mmReport
+                    _report = InvoicePrinter2.Pos72mmReport
                     checkmrp = False
                     checkledger = True
                     ledgerformat = "POSNETAMOUNT"
                 Case "72mm Trend 5"
                     checksubtotal = True
-                    rpt8 = InvoicePrinter2.Pos72mmReport
+                    _report = InvoicePrinter2.Pos72mmReport
                     checkmrp = True
                     checkledger = True
                     ledgerformat = "POSNETAMOUNT"
                 Case "72mm Trend 6"
                     checksubtotal = True
-                    rpt8 = InvoicePrinter2.Pos72mmReport
+                    _report = InvoicePrinter2.Pos72mmReport
                     checkmrp = False
                     checkledger = True
                     ledgerformat = "POSNETAMOUNT"
                 Case Else
-                    rpt8 = InvoicePrinter2.Rpta4Web1Report
+                    _report = InvoicePrinter2.Rpta4Web1Report
             End Select
-            ' Both fields are assigned before the uadmin check, so they hold this template's
-            ' values even when that check stops the print. A False result exits with no message.
+            ' Both fields are assigned before the PrepareInvoiceDocument check, so they hold this
+            ' template's values even when that check stops the print. A False result exits with no
+            ' message.
             OrderDocumentBuilder._label = ledgerformat
             OrderDocumentBuilder._isReady = checkledger
-            If Not OrderDocumentBuilder.uadmin(servicetype, "DIRECT") Then
+            If Not OrderDocumentBuilder.PrepareInvoiceDocument(servicetype, "DIRECT") Then
                 Exit Sub
             End If
             ' This runs before the Tmp tables are read, so the reads below see whatever it leaves
@@ -165,7 +166,7 @@ Partial Public Class SaleInvoiceForm
             ' TmpDocumentSubTotals, whatever the field names suggest. Each read uses its own
             ' connection, which Fill opens and closes.
             qrystr = "Select * from TmpDocumentParticulars"
-            Using conn As New SqlCeConnection(strCon)
+            Using conn As New SqlCeConnection(_connectionString)
                 Using cmd As New SqlCeCommand(qrystr, conn)
                     Using da As New SqlCeDataAdapter(cmd)
                         TypesTable = New DataTable
@@ -174,16 +175,16 @@ Partial Public Class SaleInvoiceForm
                 End Using
             End Using
             qrystr = "Select * from PoSSettings"
-            Using conn As New SqlCeConnection(strCon)
+            Using conn As New SqlCeConnection(_connectionString)
                 Using cmd As New SqlCeCommand(qrystr, conn)
                     Using da As New SqlCeDataAdapter(cmd)
-                        prtdt2 = New DataTable
-                        da.Fill(prtdt2)
+                        _unitsTable = New DataTable
+                        da.Fill(_unitsTable)
                     End Using
                 End Using
             End Using
             qrystr = "Select * from TmpDocumentSubTotals"
-            Using conn As New SqlCeConnection(strCon)
+            Using conn As New SqlCeConnection(_connectionString)
                 Using cmd As New SqlCeCommand(qrystr, conn)
                     Using da As New SqlCeDataAdapter(cmd)
                         ProductsTable = New DataTable
@@ -192,39 +193,39 @@ Partial Public Class SaleInvoiceForm
                 End Using
             End Using
             qrystr = "Select * from TmpDocuments"
-            Using conn As New SqlCeConnection(strCon)
+            Using conn As New SqlCeConnection(_connectionString)
                 Using cmd As New SqlCeCommand(qrystr, conn)
                     Using da As New SqlCeDataAdapter(cmd)
-                        prtdt5 = New DataTable
-                        da.Fill(prtdt5)
+                        _settingsTable = New DataTable
+                        da.Fill(_settingsTable)
                     End Using
                 End Using
             End Using
             qrystr = "Select * from TmpDocumentSetup"
-            Using conn As New SqlCeConnection(strCon)
+            Using conn As New SqlCeConnection(_connectionString)
                 Using cmd As New SqlCeCommand(qrystr, conn)
                     Using da As New SqlCeDataAdapter(cmd)
-                        prtdt6 = New DataTable
-                        da.Fill(prtdt6)
+                        _taxTable = New DataTable
+                        da.Fill(_taxTable)
                     End Using
                 End Using
             End Using
-            ' rpt8 is assigned from a field of InvoicePrinter2, so sources from an earlier print
+            ' _report is assigned from a field of InvoicePrinter2, so sources from an earlier print
             ' could still be attached to it. Clearing first keeps each dataset name bound to
             ' exactly one table. The names must match the datasets defined in the report.
-            rpt8.DataSources.Clear()
-            rpt8.DataSources.Add(New ReportDataSource("Particulars", TypesTable))
-            rpt8.DataSources.Add(New ReportDataSource("PoSSettings", prtdt2))
-            rpt8.DataSources.Add(New ReportDataSource("MainData", prtdt5))
-            rpt8.DataSources.Add(New ReportDataSource("Setup", prtdt6))
-            rpt8.DataSources.Add(New ReportDataSource("DataSet1", InvoicePrinter2._logoSignatureTable))
-            rpt8.DataSources.Add(New ReportDataSource("GSTSummary", InvoicePrinter2._gstSummaryTable))
+            _report.DataSources.Clear()
+            _report.DataSources.Add(New ReportDataSource("Particulars", TypesTable))
+            _report.DataSources.Add(New ReportDataSource("PoSSettings", _unitsTable))
+            _report.DataSources.Add(New ReportDataSource("MainData", _settingsTable))
+            _report.DataSources.Add(New ReportDataSource("Setup", _taxTable))
+            _report.DataSources.Add(New ReportDataSource("DataSet1", InvoicePrinter2._logoSignatureTable))
+            _report.DataSources.Add(New ReportDataSource("GSTSummary", InvoicePrinter2._gstSummaryTable))
             ' Templates with checksubtotal get InvoicePrinter2._totalSummaryTable. All others get
             ' the raw TmpDocumentSubTotals rows.
             If checksubtotal Then
-                rpt8.DataSources.Add(New ReportDataSource("SubTotals", InvoicePrinter2._totalSummaryTable))
+                _report.DataSources.Add(New ReportDataSource("SubTotals", InvoicePrinter2._totalSummaryTable))
             Else
-                rpt8.DataSources.Add(New ReportDataSource("SubTotals", ProductsTable))
+                _report.DataSources.Add(New ReportDataSource("SubTotals", ProductsTable))
             End If
             Dim hsncaption As String
             Dim gridtype As String
@@ -236,12 +237,12 @@ Partial Public Class SaleInvoiceForm
             Dim rptp6 As ReportParameter
             Dim rptp8 As ReportParameter
             Dim rptp9 As ReportParameter
-            ' The caption stays "NONE" unless doctype is "GST" and doccountry is 0 or 1. In that
-            ' case it is "IGST" when _quantity > 0 and sincomeint = 0, and "CGST" otherwise.
+            ' The caption stays "NONE" unless doctype is "GST" and supplyMode is 0 or 1. In that
+            ' case it is "IGST" when _quantity > 0 and _totalcgstvalue = 0, and "CGST" otherwise.
             hsncaption = "NONE"
             If doctype = "GST" Then
-                If doccountry = 1 OrElse doccountry = 0 Then
-                    If _quantity > 0 And sincomeint = 0 Then
+                If supplyMode = 1 OrElse supplyMode = 0 Then
+                    If _quantity > 0 And _totalcgstvalue = 0 Then
                         hsncaption = "IGST"
                     Else
                         hsncaption = "CGST"
@@ -250,7 +251,7 @@ Partial Public Class SaleInvoiceForm
             End If
             gridtype = String.Empty
             ' Any TypeCombo text other than these three leaves gridtype empty. Defaults.SendEmails
-            ' chooses between the MRP and BASIC grids. A GST invoice with doccountry outside 0 and
+            ' chooses between the MRP and BASIC grids. A GST invoice with supplyMode outside 0 and
             ' 1 gets the non-tax grid.
             Select Case TypeCombo.SelectedItem.ToString()
                 Case "Non GST"
@@ -260,7 +261,7 @@ Partial Public Class SaleInvoiceForm
                         gridtype = "BASIC"
                     End If
                 Case "GST"
-                    If doccountry = 1 OrElse doccountry = 0 Then
+                    If supplyMode = 1 OrElse supplyMode = 0 Then
                         If Defaults.SendEmails Then
                             gridtype = "TAXMRP"
                         Else
@@ -295,9 +296,9 @@ Partial Public Class SaleInvoiceForm
             ' path.
             If Not checkledger Then
                 If checksubtotal Then
-                    rpt8.SetParameters(New ReportParameter() {rptp3, rptp5, rptp6, rptp9, rptp8, rptp2, rptp1, rptp15})
+                    _report.SetParameters(New ReportParameter() {rptp3, rptp5, rptp6, rptp9, rptp8, rptp2, rptp1, rptp15})
                 Else
-                    rpt8.SetParameters(New ReportParameter() {rptp3, rptp5, rptp6, rptp9, rptp8, rptp1, rptp15})
+                    _report.SetParameters(New ReportParameter() {rptp3, rptp5, rptp6, rptp9, rptp8, rptp1, rptp15})
                 End If
             Else
                 ' Thermal layouts recompute hsncaption and gridtype from scratch, replacing the
@@ -328,8 +329,8 @@ Partial Public Class SaleInvoiceForm
                         End If
                     Case "58mm Trend 1"
                         If doctype = "GST" Then
-                            If doccountry = 1 OrElse doccountry = 0 Then
-                                If _quantity > 0 And sincomeint = 0 Then
+                            If supplyMode = 1 OrElse supplyMode = 0 Then
+                                If _quantity > 0 And _totalcgstvalue = 0 Then
                                     hsncaption = "IGST"
                                 Else
                                     hsncaption = "CGST"
@@ -344,8 +345,8 @@ Partial Public Class SaleInvoiceForm
                         End If
                     Case "58mm Trend 2"
                         If doctype = "GST" Then
-                            If doccountry = 1 OrElse doccountry = 0 Then
-                                If _quantity > 0 And sincomeint = 0 Then
+                            If supplyMode = 1 OrElse supplyMode = 0 Then
+                                If _quantity > 0 And _totalcgstvalue = 0 Then
                                     hsncaption = "IGST"
                                 Else
                                     hsncaption = "CGST"
@@ -401,8 +402,8 @@ Partial Public Class SaleInvoiceForm
                         End If
                     Case "72mm Trend 1"
                         If doctype = "GST" Then
-                            If doccountry = 1 OrElse doccountry = 0 Then
-                                If _quantity > 0 And sincomeint = 0 Then
+                            If supplyMode = 1 OrElse supplyMode = 0 Then
+                                If _quantity > 0 And _totalcgstvalue = 0 Then
                                     hsncaption = "IGST"
                                 Else
                                     hsncaption = "CGST"
@@ -416,8 +417,8 @@ Partial Public Class SaleInvoiceForm
                         End If
                     Case "72mm Trend 2"
                         If doctype = "GST" Then
-                            If doccountry = 1 OrElse doccountry = 0 Then
-                                If _quantity > 0 And sincomeint = 0 Then
+                            If supplyMode = 1 OrElse supplyMode = 0 Then
+                                If _quantity > 0 And _totalcgstvalue = 0 Then
                                     hsncaption = "IGST"
                                 Else
                                     hsncaption = "CGST"
@@ -431,8 +432,8 @@ Partial Public Class SaleInvoiceForm
                         End If
                     Case "72mm Trend 3"
                         If doctype = "GST" Then
-                            If doccountry = 1 OrElse doccountry = 0 Then
-                                If _quantity > 0 And sincomeint = 0 Then
+                            If supplyMode = 1 OrElse supplyMode = 0 Then
+                                If _quantity > 0 And _totalcgstvalue = 0 Then
                                     hsncaption = "IGST"
                                 Else
                                     hsncaption = "CGST"
@@ -446,8 +447,8 @@ Partial Public Class SaleInvoiceForm
                         End If
                     Case "72mm Trend 4"
                         If doctype = "GST" Then
-                            If doccountry = 1 OrElse doccountry = 0 Then
-                                If _quantity > 0 And sincomeint = 0 Then
+                            If supplyMode = 1 OrElse supplyMode = 0 Then
+                                If _quantity > 0 And _totalcgstvalue = 0 Then
                                     hsncaption = "IGST"
                                 Else
                                     hsncaption = "CGST"
@@ -461,8 +462,8 @@ Partial Public Class SaleInvoiceForm
                         End If
                     Case "72mm Trend 5"
                         If doctype = "GST" Then
-                            If doccountry = 1 OrElse doccountry = 0 Then
-                                If _quantity > 0 And sincomeint = 0 Then
+                            If supplyMode = 1 OrElse supplyMode = 0 Then
+                                If _quantity > 0 And _totalcgstvalue = 0 Then
                                     hsncaption = "IGST"
                                 Else
                                     hsncaption = "CGST"
@@ -476,8 +477,8 @@ Partial Public Class SaleInvoiceForm
                         End If
                     Case "72mm Trend 6"
                         If doctype = "GST" Then
-                            If doccountry = 1 OrElse doccountry = 0 Then
-                                If _quantity > 0 And sincomeint = 0 Then
+                            If supplyMode = 1 OrElse supplyMode = 0 Then
+                                If _quantity > 0 And _totalcgstvalue = 0 Then
                                     hsncaption = "IGST"
                                 Else
                                     hsncaption = "CGST"
@@ -507,9 +508,9 @@ Partial Public Class SaleInvoiceForm
                 End If
                 rptp16 = New ReportParameter("GSTSummary", hsncaption)
                 rptp17 = New ReportParameter("GridType", gridtype)
-                rptp18 = New ReportParameter("ShowUser", CStr(showUser))
-                rptp19 = New ReportParameter("ShowTime", CStr(showTime))
-                rptp20 = New ReportParameter("ShowTitle", CStr(showTitle))
+                rptp18 = New ReportParameter("ShowUser", CStr(printOperatorName))
+                rptp19 = New ReportParameter("ShowTime", CStr(printTime))
+                rptp20 = New ReportParameter("ShowTitle", CStr(printDocType))
                 rptp21 = New ReportParameter("ShowClientInfo", CStr(checkmrp))
                 Dim discountVal As String = String.Empty
                 ' BillingMode is set to this template's ledgerformat immediately before the call.
@@ -522,11 +523,11 @@ Partial Public Class SaleInvoiceForm
                 Dim rptp23 As New ReportParameter("LedgerBalance", balstr)
                 ' This set has no DocType, Signatory, PrintType, PrintAcknowledgement or TermsTag.
                 ' ShowBranding (rptp3) is shared with the other path.
-                rpt8.SetParameters(New ReportParameter() {rptp3, rptp20, rptp18, rptp19, rptp21, rptp17, rptp22, rptp16, rptp23})
+                _report.SetParameters(New ReportParameter() {rptp3, rptp20, rptp18, rptp19, rptp21, rptp17, rptp22, rptp16, rptp23})
             End If
             ' MemoryStream wraps the rendered array without copying it. Clearing bytarr only drops
             ' the local reference; the stream still holds the bytes.
-            Dim bytarr As Byte() = rpt8.Render("PDF")
+            Dim bytarr As Byte() = _report.Render("PDF")
             Dim memstream As New MemoryStream(bytarr)
             bytarr = Nothing
 

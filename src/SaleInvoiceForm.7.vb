@@ -30,7 +30,7 @@ Partial Public Class SaleInvoiceForm
         ClientBox.Text = AppUtilities.ToTitleCase(Trim(ClientBox.Text))
     End Sub
 
-    Private Sub OpenSaleDialogOnEnter(sender As Object, e As EventArgs) Handles SalePriceButton.Click
+    Private Sub OpenSaleDialogOnEnter(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
         If Trim(ItemLabel.Text) <> String.Empty Then
             SalePriceBox.Focus()
             ' The dialog opens only for a positive price.
@@ -63,7 +63,7 @@ Partial Public Class SaleInvoiceForm
         End If
     End Sub
 
-    Private Sub OpenSaleDetailsOnEnter(sender As Object, e As EventArgs) Handles DiscountButton.Click
+    Private Sub OpenSaleDetailsOnEnter(sender As Object, e As EventArgs) Handles DiscountCalcButton.Click
         If Trim(ItemLabel.Text) <> String.Empty And Trim(SalePriceBox.Text) <> String.Empty Then
             DiscountBox.Focus()
             If Val(SalePriceBox.Text) > 0 Then

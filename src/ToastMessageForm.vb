@@ -41,7 +41,7 @@ Public Class ToastMessageForm
         lifeTimer.Interval = msecs
         message = msg
         Me.title = title
-        Me.animator = New WindowAnimator(Me, WindowAnimator.AnimationMode.Slide, WindowAnimator.AnimationDirection.Up, 500)
+        Me.animator = New WindowAnimator(Me, WindowAnimator.AnimationMode.Slide, WindowAnimator.AnimationDirection.VerticalNegative, 500)
     End Sub
 
 #End Region
@@ -49,7 +49,11 @@ Public Class ToastMessageForm
 #Region " Methods "
 
     Public Sub ShowToast()
-        previousForegroundWindow = GetForegroundWindow() 'to get the foreground window before the message in opened
+        Try
+            previousForegroundWindow = GetForegroundWindow() 'to get the foreground window before the message in opened
+        Catch ex As TypeLoadException
+            ' Mono on Linux has no such user32 call; the toast shows all the same.
+        End Try
         MyBase.Show()
     End Sub
 
@@ -77,7 +81,7 @@ Public Class ToastMessageForm
     Private Sub PopupForm_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         Me.isShown = True
-        Me.animator.Direction = WindowAnimator.AnimationDirection.Down
+        Me.animator.Direction = WindowAnimator.AnimationDirection.VerticalPositive
     End Sub
 
     Private Sub ToastMessage_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed

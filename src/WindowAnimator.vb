@@ -41,10 +41,23 @@ Public NotInheritable Class WindowAnimator
 
 #End Region
 
-    <DllImport("user32")>
-    Private Shared Function AnimateWindow(ByVal hand As IntPtr,
+    <DllImport("user32", EntryPoint:="AnimateWindow")>
+    Private Shared Function AnimateWindowNative(ByVal hand As IntPtr,
                                           ByVal time As Integer,
                                           ByVal flags As Integer) As Boolean
+    End Function
+
+    ''' <summary>
+    ''' Where user32 or its AnimateWindow is missing (Mono on Linux throws a TypeLoadException:
+    ''' DllNotFoundException or EntryPointNotFoundException), the form shows and hides without the
+    ''' effect.
+    ''' </summary>
+    Private Shared Function AnimateWindow(ByVal hand As IntPtr, ByVal time As Integer, ByVal flags As Integer) As Boolean
+        Try
+            Return AnimateWindowNative(hand, time, flags)
+        Catch ex As TypeLoadException
+            Return False
+        End Try
     End Function
 
     ''' <summary>

@@ -57,11 +57,11 @@ Public Class frmtablereservation
             CmbMin.SelectedItem = "00"
         End If
         ' Modify
-        If ReservationSearchForm.SelectedReservationId <> String.Empty Then
+        If ReservationSearchForm.SelectedId <> String.Empty Then
             ' The shared id is cleared once it is read, so the next time this form opens it starts
             ' as a new booking unless the search form sets the id again.
-            reservationId = ReservationSearchForm.SelectedReservationId
-            ReservationSearchForm.SelectedReservationId = String.Empty
+            reservationId = ReservationSearchForm.SelectedId
+            ReservationSearchForm.SelectedId = String.Empty
             'old page query 
             sourcePage = SessionState.CallerPage
             SessionState.CallerPage = String.Empty
@@ -333,21 +333,21 @@ Public Class frmtablereservation
                         ' message box is shown here.
                         If reservationId = String.Empty And sourcePage = "Reservation Search" Then
                             'search page refresh
-                            ReservationSearchForm.RefreshResults()
+                            ReservationSearchForm.ReloadReservations()
                             'Reminder
                             DatabaseLogging.LogEvent(String.Format("Table reservation ID : '{0}' added successfully", MyRowId), "User", "Reservation Save 1")
                             'confirm message
-                            ReservationSearchForm.ShowConfirmation(String.Format("You successfully added new table reservation for '{0}'!!", name))
+                            ReservationSearchForm.ShowMessage(String.Format("You successfully added new table reservation for '{0}'!!", name))
                             'close
                             ReservationSearchForm.Focus()
                             Me.Close()
                         ElseIf reservationId <> String.Empty And sourcePage = "Reservation Search" Then
                             'search page refresh
-                            ReservationSearchForm.RefreshResults()
+                            ReservationSearchForm.ReloadReservations()
                             'Reminder
                             DatabaseLogging.LogEvent(String.Format("Table reservation ID : '{0}' updated successfully", MyRowId), "User", "Reservation Save 1")
                             'confirm message
-                            ReservationSearchForm.ShowConfirmation(String.Format("You successfully updated new table reservation for '{0}'!!", name))
+                            ReservationSearchForm.ShowMessage(String.Format("You successfully updated new table reservation for '{0}'!!", name))
                             'close
                             ReservationSearchForm.Focus()
                             Me.Close()
@@ -494,11 +494,11 @@ Public Class frmtablereservation
                     ' open after the commit.
                     If reservationId <> String.Empty And sourcePage = "Reservation Search" Then
                         'search page refresh
-                        ReservationSearchForm.RefreshResults()
+                        ReservationSearchForm.ReloadReservations()
                         'Reminder
                         DatabaseLogging.LogEvent(String.Format("Table reservation ID : '{0}' cancelled successfully", reservationId), "User", "Reservation C 1")
                         'confirm message
-                        ReservationSearchForm.ShowConfirmation(String.Format("You successfully cancelled table reservation of '{0}'!!", Trim(TxtName.Text)))
+                        ReservationSearchForm.ShowMessage(String.Format("You successfully cancelled table reservation of '{0}'!!", Trim(TxtName.Text)))
                         'close
                         ReservationSearchForm.Focus()
                         Me.Close()
@@ -591,11 +591,11 @@ Public Class frmtablereservation
                     ' opened from the search page.
                     If reservationId <> String.Empty And sourcePage = "Reservation Search" Then
                         'search page refresh
-                        ReservationSearchForm.RefreshResults()
+                        ReservationSearchForm.ReloadReservations()
                         'Reminder
                         DatabaseLogging.LogEvent(String.Format("Table reservation ID : '{0}' arrived successfully", reservationId), "User", "Reservation A 1")
                         'confirm message
-                        ReservationSearchForm.ShowConfirmation(String.Format("You successfully mark table reservation of '{0}' as 'ARRIVED'!!", Trim(TxtName.Text)))
+                        ReservationSearchForm.ShowMessage(String.Format("You successfully mark table reservation of '{0}' as 'ARRIVED'!!", Trim(TxtName.Text)))
                         'close
                         ReservationSearchForm.Focus()
                         Me.Close()
