@@ -169,7 +169,7 @@ Partial Public Class BarcodeForm
 
                         i = i + 1
                         ' The port is opened, cleared and closed once per label.
-                        OpenPort(My.Forms.BarcodePrinter.PortName)
+                        OpenPort(DashboardForm._feedbackEmailAddress)
                         ClearBuffer()
                         SendCommand(bgr)
                         ClosePort()

@@ -31,7 +31,7 @@ Partial Public Class BarcodeForm
     End Sub
 
 
-    Private Sub ShowBarcodeEntry(sender As Object, e As EventArgs) Handles bchv.Click
+    Private Sub ShowBarcodeEntry(sender As Object, e As EventArgs) Handles TemplatesButton.Click
         ' The entry window opens only when IsRestrictedMode is True. Otherwise access is refused.
         If Not UserRights.IsRestrictedMode Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -41,18 +41,18 @@ Partial Public Class BarcodeForm
         ' SessionState.jgf picks which entry window opens. A window already on screen is left as
         ' is.
         If Not AppContext.AppContext.SessionState.jgf Then
-            If Not My.Forms.bwpy.Visible Then
-                My.Forms.bwpy.Show(Me)
+            If Not My.Forms.BarcodeTemplatesForm.Visible Then
+                My.Forms.BarcodeTemplatesForm.Show(Me)
             End If
         Else
-            If Not My.Forms.bwpz.Visible Then
-                My.Forms.bwpz.Show(Me)
+            If Not My.Forms.ZplTemplateForm.Visible Then
+                My.Forms.ZplTemplateForm.Show(Me)
             End If
         End If
 
     End Sub
 
-    Private Sub OnDigitsKeyPress(sender As Object, e As KeyPressEventArgs) Handles bchm.KeyPress
+    Private Sub OnDigitsKeyPress(sender As Object, e As KeyPressEventArgs) Handles QtyTextBox.KeyPress
         ' Control characters such as Backspace pass so editing still works. Char.IsNumber also
         ' accepts non-ASCII numeric characters.
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
@@ -61,7 +61,7 @@ Partial Public Class BarcodeForm
 
     End Sub
 
-    Private Sub OnDigitsKeyPressSecond(sender As Object, e As KeyPressEventArgs) Handles bchy.KeyPress
+    Private Sub OnDigitsKeyPressSecond(sender As Object, e As KeyPressEventArgs) Handles FromTextBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
         End If
@@ -90,7 +90,7 @@ Partial Public Class BarcodeForm
         RowIndex = ProductsGrid.CurrentCell.RowIndex
     End Sub
 
-    Private Sub OnRemoveProductClick(ByVal sender As Object, ByVal e As EventArgs) Handles bcig.Click
+    Private Sub OnRemoveProductClick(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteMenuItem.Click
 
         ' No is the default button. Any answer other than No deletes the row.
         If MessageBox.Show("Are you sure to remove selected product?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) _

@@ -1112,13 +1112,13 @@ Public Class BillOfMaterialForm
         If Not Me.Owner Is Nothing Then
             If Me.Owner.Name = "frmsearchbom" Then
                 If boolupdate = False And boolnewsave = True Then
-                    BomSearchForm.strpassinv("BoM No. '" & ssavedbomno & "' added successfully!!")
-                    BomSearchForm.strsearchinv()
+                    BomSearchForm.ShowMessage("BoM No. '" & ssavedbomno & "' added successfully!!")
+                    BomSearchForm.RefreshBoms()
                 End If
 
                 If boolupdate = True And boolnewsave = False Then
-                    BomSearchForm.strpassinv("BoM No. '" & ssavedbomno & "' updated successfully!!")
-                    BomSearchForm.strsearchinv()
+                    BomSearchForm.ShowMessage("BoM No. '" & ssavedbomno & "' updated successfully!!")
+                    BomSearchForm.RefreshBoms()
                 End If
             End If
         End If

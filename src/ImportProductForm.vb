@@ -759,9 +759,9 @@ Public Class ImportProductForm
 
     Private Sub ErrorsLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ErrorsLabel.Click
         ' Opens the message window only once; clicking again while it is open does nothing.
-        If frmimportproduct_validate.Visible = False Then
-            frmimportproduct_validate.Show(Me)
-            frmimportproduct_validate.DisplayValidation(lblVerification)
+        If ImportErrorSummaryForm.Visible = False Then
+            ImportErrorSummaryForm.Show(Me)
+            ImportErrorSummaryForm.SetErrorText(lblVerification)
         End If
     End Sub
 

@@ -8,7 +8,7 @@ Imports OfficeOpenXml.Style
 Partial Public Class InventoryForm
     Inherits Form
 
-    Private Sub OnBackgroundProgressChanged(ByVal sender As Object, ByVal e As ProgressChangedEventArgs) Handles SearchWorker.ProgressChanged
+    Private Sub OnBackgroundProgressChanged(ByVal sender As Object, ByVal e As ProgressChangedEventArgs) Handles BackgroundSearchWorker.ProgressChanged
 
         ' The worker sets _currentStep. This handler runs on the UI thread, so only the label text
         ' depends on it.
@@ -25,7 +25,7 @@ Partial Public Class InventoryForm
 
     End Sub
 
-    Private Sub OnBackgroundCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles SearchWorker.RunWorkerCompleted
+    Private Sub OnBackgroundCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundSearchWorker.RunWorkerCompleted
 
         ' Closing waits for the worker to finish. The flag is reset so that a later completion
         ' does not close the form again.
@@ -118,7 +118,7 @@ Partial Public Class InventoryForm
         _clientFilter = TypeComboBox.SelectedItem
     End Sub
 
-    Private Sub OnTodayClick(ByVal sender As Object, ByVal e As EventArgs) Handles TodayButton.Click
+    Private Sub OnTodayClick(ByVal sender As Object, ByVal e As EventArgs) Handles TodayLabel.Click
         ' Each preset sets both pickers and then clicks Search, so the search runs with the new
         ' range.
         FromPicker.Value = Now
@@ -126,19 +126,19 @@ Partial Public Class InventoryForm
         SearchButton.PerformClick()
     End Sub
 
-    Private Sub OnYesterdayClick(ByVal sender As Object, ByVal e As EventArgs) Handles YesterdayButton.Click
+    Private Sub OnYesterdayClick(ByVal sender As Object, ByVal e As EventArgs) Handles YesterdayLabel.Click
         FromPicker.Value = AppUtilities.AddDaysTo(Now, -1)
         UptoPicker.Value = AppUtilities.AddDaysTo(Now, -1)
         SearchButton.PerformClick()
     End Sub
 
-    Private Sub OnLast7DaysClick(ByVal sender As Object, ByVal e As EventArgs) Handles Last7DaysButton.Click
+    Private Sub OnLast7DaysClick(ByVal sender As Object, ByVal e As EventArgs) Handles SevenDaysLabel.Click
         FromPicker.Value = AppUtilities.AddDaysTo(Now, -7)
         UptoPicker.Value = Now
         SearchButton.PerformClick()
     End Sub
 
-    Private Sub OnLast30DaysClick(ByVal sender As Object, ByVal e As EventArgs) Handles Last30DaysButton.Click
+    Private Sub OnLast30DaysClick(ByVal sender As Object, ByVal e As EventArgs) Handles ThirtyDaysLabel.Click
         FromPicker.Value = AppUtilities.AddDaysTo(Now, -30)
         UptoPicker.Value = Now
         SearchButton.PerformClick()
@@ -196,7 +196,7 @@ Partial Public Class InventoryForm
         _isSearching = True
     End Sub
 
-    Private Sub OnExportPdfClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExportPdfButton.Click
+    Private Sub OnExportPdfClick(ByVal sender As Object, ByVal e As EventArgs) Handles PdfExportButton.Click
         If _isBusy = False Then
             ' The default button is No, so pressing Enter cancels the action.
             If MessageBox.Show("Are you sure to export search results in pdf format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
@@ -298,7 +298,7 @@ Partial Public Class InventoryForm
 
     End Sub
 
-    Private Sub OnExportExcelClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExportExcelButton.Click
+    Private Sub OnExportExcelClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelExportButton.Click
         If _isBusy = False Then
             If _detailTable.Rows.Count <= 0 Then
                 MessageBox.Show("No data available for export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -316,7 +316,7 @@ Partial Public Class InventoryForm
                                 ' With the header flag set, row 1 gets the DataTable column names,
                                 ' and the cells below overwrite them with display headings.
                                 .Cells("A1").LoadFromDataTable(_detailTable, True)
-                                .Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+                                .Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
 
                                 'Set Column
                                 .Column(1).Width = 15
@@ -352,7 +352,7 @@ Partial Public Class InventoryForm
                                     .Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
                                     .Style.VerticalAlignment = ExcelVerticalAlignment.Center
                                     .Style.Fill.PatternType = ExcelFillStyle.Solid
-                                    .Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+                                    .Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
                                 End With
                             End With
 

@@ -127,6 +127,60 @@ Partial Public Class ItemwiseSerialsForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' Runs on the worker thread. Lists, item by item, the serials entered by purchase or stock
+    ''' adjustment credit that are neither sold nor taken out again (purchase return or stock
+    ''' adjustment debit): a bold numbered header row for the item, one row a serial and a TOTAL
+    ''' row with the item's count. dt1 is then filled from dat for print and export.
+    ''' </summary>
+    Private Sub LoadWorker_DoWork(sender As Object, e As DoWorkEventArgs)
+        Dim cmdtext As String = "Select SS.SerialNo, SS.ProductId, SS.CreatedOn, SS.SalePrice, SS.MRP, PM.ProductName from StockSerials SS, ProductMaster PM where SS.ProductId = PM.Id and SS.Deleted = 0 and (SS.AccountType = 'PURCHASE' OR SS.AccountType = 'STOCK ADJUSTMENT CREDIT')"
+        If searchgroupid <> String.Empty Then cmdtext &= " and PM.GroupName = @GroupId"
+        If searchbrandid <> String.Empty Then cmdtext &= " and PM.Brand = @BrandId"
+        If searchkeyword <> String.Empty Then cmdtext &= " and PM.ProductName like @SearchKeyword"
+        cmdtext &= " Order By PM.ProductName ASC, SS.Id ASC"
+        Dim serials As New DataTable
+        Dim takenout As New DataTable
+        Using cmd As New SqlCeCommand(cmdtext, cn1)
+            cmd.Parameters.AddWithValue("GroupId", searchgroupid)
+            cmd.Parameters.AddWithValue("BrandId", searchbrandid)
+            cmd.Parameters.AddWithValue("SearchKeyword", "%" & searchkeyword & "%")
+            Using sda As New SqlCeDataAdapter(cmd)
+                sda.Fill(serials)
+            End Using
+        End Using
+        Using cmd As New SqlCeCommand("Select SerialNo, ProductId from StockSerials where Deleted = 0 and (AccountType = 'PURCHASE RETURN' OR AccountType = 'STOCK ADJUSTMENT DEBIT')", cn1)
+            Using sda As New SqlCeDataAdapter(cmd)
+                sda.Fill(takenout)
+            End Using
+        End Using
+        Dim outkeys As New HashSet(Of String)
+        For Each dr As DataRow In takenout.Rows
+            outkeys.Add(dr("ProductId").ToString & "|" & dr("SerialNo").ToString)
+        Next
+
+        Dim count As Integer = 0
+        Dim itemname As String = Nothing
+        Dim itemstock As Integer = 0
+        For Each dr As DataRow In serials.Rows
+            If outkeys.Contains(dr("ProductId").ToString & "|" & dr("SerialNo").ToString) Then Continue For
+            If BillingData.IsSerialSold(dr("SerialNo").ToString) Then Continue For
+            If dr("ProductName").ToString <> itemname Then
+                If itemname IsNot Nothing Then dat.Rows.Add(String.Empty, "TOTAL", String.Empty, itemstock.ToString, DBNull.Value, DBNull.Value, True, itemname)
+                count += 1
+                itemname = dr("ProductName").ToString
+                itemstock = 0
+                dat.Rows.Add(count.ToString, itemname, String.Empty, String.Empty, DBNull.Value, DBNull.Value, True, itemname)
+            End If
+            itemstock += 1
+            Dim entrydate As String = If(dr("CreatedOn") Is DBNull.Value, String.Empty, Format(CDate(dr("CreatedOn")), "dd-MMM-yy"))
+            dat.Rows.Add(String.Empty, dr("SerialNo").ToString, entrydate, "1", dr("SalePrice"), dr("MRP"), False, String.Empty)
+        Next
+        If itemname IsNot Nothing Then dat.Rows.Add(String.Empty, "TOTAL", String.Empty, itemstock.ToString, DBNull.Value, DBNull.Value, True, itemname)
+
+        convertlist()
+    End Sub
+
     Private Sub LoadWorker_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles LoadWorker.RunWorkerCompleted
         ' FormClosing cancelled an earlier close while the worker ran. Closing now succeeds
         ' because the worker is no longer busy.

@@ -578,14 +578,14 @@ Partial Public Class ProductEntryForm
             ' After saving from "Item Search", the list is refreshed, a notification is shown and
             ' the form closes.
             If ProductId = String.Empty And CurrentScreen = "Item Search" Then
-                RefreshProductList()
+                FillExistingItems()
                 My.Forms.ItemSearchForm.RefreshItems()
                 My.Forms.ItemSearchForm.ShowMessage($"You successfully added new product '{pProductName}' !!")
                 DatabaseLogging.LogEvent($"'{pProductName}' product added successfully", "User", "Product Save 1")
                 My.Forms.ItemSearchForm.Focus()
                 Close()
             ElseIf ProductId <> String.Empty And CurrentScreen = "Item Search" Then
-                RefreshProductList()
+                FillExistingItems()
                 My.Forms.ItemSearchForm.RefreshItems()
                 My.Forms.ItemSearchForm.ShowMessage($"You successfully updated product '{_loadedProductName}' !!")
                 DatabaseLogging.LogEvent($"'{_loadedProductName}' product updated successfully", "User", "Product Save 2")
@@ -604,7 +604,7 @@ Partial Public Class ProductEntryForm
                 ' Otherwise the form is cleared and kept open for the next entry, with focus on
                 ' the group field.
                 ClearFields()
-                RefreshProductList()
+                FillExistingItems()
                 GroupComboBox.Focus()
             End If
         End If

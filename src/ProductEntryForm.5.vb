@@ -151,10 +151,10 @@ Partial Public Class ProductEntryForm
             ' The database is checked again because the dialog may have closed without saving.
             ' Then the box is cleared instead of keeping a group that does not exist.
             If DatabaseChecks.GroupNameExists(Trim(GroupComboBox.Text)) Then
-                ' LoadGroups refills the list and may reset the text, so the name is kept and put
+                ' FillGroupInfo refills the list and may reset the text, so the name is kept and put
                 ' back before the rates are loaded.
                 Dim groupName = Trim(GroupComboBox.Text)
-                LoadGroups()
+                FillGroupInfo()
                 GroupComboBox.Text = groupName
                 LoadGroupTaxRates(Trim(GroupComboBox.Text))
             Else
@@ -217,7 +217,7 @@ Partial Public Class ProductEntryForm
                             DatabaseLogging.LogEvent(String.Format("Brand '{0}' added successfully", brandName), "User", "Product Save Brand")
                             ' The brand list is reloaded so the new brand can be picked, and the
                             ' typed name is restored after the reload.
-                            LoadBrands()
+                            FillBrand()
                             BrandComboBox.Text = brandName
                         Catch ex As Exception
                             ' If the rollback itself fails, the error is logged and the method
@@ -484,7 +484,7 @@ Partial Public Class ProductEntryForm
     Private Sub HandleFormClosing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         ' When IsClosing is set the form closes with no unsaved-changes prompt.
         If Me.IsClosing = True Then Exit Sub
-        CaptureCurrentData()
+        FillChangedItems()
         ' Changes are found by comparing the snapshot taken on load with one taken now. A
         ' difference asks before discarding.
         If AppUtilities.AreStringBuildersDifferent(Me.OriginalData, Me.CurrentData) = True Then
@@ -542,17 +542,17 @@ Partial Public Class ProductEntryForm
     '___________________  FOR AFORGENET.VIDEO.DIRECTSHOW
 #End Region
 #Region "Functions"
-    Private Sub ShowImagePanel(sender As Object, e As EventArgs) Handles ImageButton.Click
+    Private Sub ShowImagePanel(sender As Object, e As EventArgs) Handles BtnImage.Click
         PanelImage.Dock = DockStyle.Fill
         PanelImage.Visible = True
         LoadProductImage()
     End Sub
-    Private Sub ShowImagePanelOnClick(sender As Object, e As EventArgs) Handles ImageMenuButton.Click
+    Private Sub ShowImagePanelOnClick(sender As Object, e As EventArgs) Handles ImageCapture.Click
         PanelImage.Dock = DockStyle.Fill
         PanelImage.Visible = True
         LoadProductImage()
     End Sub
-    Private Sub HideImagePanel(sender As Object, e As EventArgs) Handles CloseImageButton.Click
+    Private Sub HideImagePanel(sender As Object, e As EventArgs) Handles BtnImageClose.Click
         PanelImage.Dock = DockStyle.None
         PanelImage.Visible = False
         ResetImagePanel()
@@ -621,7 +621,7 @@ Partial Public Class ProductEntryForm
         imageReader.Dispose()
         imageCommand.Dispose()
     End Sub
-    Private Sub BrowseImageFile(sender As Object, e As EventArgs) Handles BrowseImageButton.Click
+    Private Sub BrowseImageFile(sender As Object, e As EventArgs) Handles BtnUpload.Click
         Dim imageDialog As New OpenFileDialog
         imageDialog.Filter = "JPEG|*.jpg;*.jpeg|PNG|*.png|Bitmap|*.bmp"
         If imageDialog.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
@@ -653,7 +653,7 @@ Partial Public Class ProductEntryForm
     ''' One button does both jobs. While the picture is shown it starts the live preview, and while
     ''' the preview is shown it takes a snapshot.
     ''' </summary>
-    Private Sub ToggleCamera(sender As Object, e As EventArgs) Handles CameraButton.Click
+    Private Sub ToggleCamera(sender As Object, e As EventArgs) Handles BtnCapture.Click
         DeviceIndexes.Clear()
         Dim deviceIndex As Integer
         If ImageProfile.Visible Then

@@ -18,7 +18,7 @@ Partial Public Class ProductEntryForm
     ''' Cycles only between device positions 0 and 1, so with three or more cameras the rest are
     ''' never chosen. The choice is saved before the feed restarts.
     ''' </summary>
-    Private Sub ToggleVideoDevice(sender As Object, e As EventArgs) Handles BtnSwitchCamera.Click
+    Private Sub ToggleVideoDevice(sender As Object, e As EventArgs) Handles BtnVideoDevice.Click
 
         ' No device and a single device both stop here, so the running feed is only touched when a
         ' second camera exists.
@@ -56,7 +56,7 @@ Partial Public Class ProductEntryForm
     ''' On the Item Search screen an empty Mode needs the Add right and a non-empty Mode needs
     ''' Update. Every path also needs Add, so an Update-only user is refused here.
     ''' </summary>
-    Private Sub SaveProductImage(sender As Object, e As EventArgs) Handles BtnSaveImage.Click
+    Private Sub SaveProductImage(sender As Object, e As EventArgs) Handles BtnImageSave.Click
         If My.Forms.ItemSearchForm._selectedItemId = String.Empty And CurrentScreen = "Item Search" Then
             If UserRights.IsAllowed("item_master", "Add") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -155,7 +155,7 @@ Partial Public Class ProductEntryForm
     ''' The confirmation is asked before the delete right is checked, so a refused user is asked
     ''' first and then turned away.
     ''' </summary>
-    Private Sub DeleteProductImage(sender As Object, e As EventArgs) Handles BtnDeleteImage.Click
+    Private Sub DeleteProductImage(sender As Object, e As EventArgs) Handles BtnImageDelete.Click
         If MessageBox.Show("Are you sure to delete product image?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
             Return
         ElseIf UserRights.IsAllowed("item_master", "delete") = False Then
@@ -229,7 +229,7 @@ Partial Public Class ProductEntryForm
     ''' <summary>
     ''' The panel is undocked before hiding so it no longer claims its docked area when shown again.
     ''' </summary>
-    Private Sub HideImagePanel2(sender As Object, e As EventArgs) Handles BtnCloseImage.Click
+    Private Sub HideImagePanel2(sender As Object, e As EventArgs) Handles BtnCancel.Click
         PanelImage.Dock = DockStyle.None
         PanelImage.Visible = False
         Call ResetImagePanel()
@@ -294,7 +294,7 @@ Partial Public Class ProductEntryForm
     ''' The dialog gets the trimmed sale price and the two selected ids. They are read back only on
     ''' OK, so Cancel keeps the previous values.
     ''' </summary>
-    Private Sub OpenUnitDialog(sender As Object, e As EventArgs) Handles BtnSalePrices.Click
+    Private Sub OpenUnitDialog(sender As Object, e As EventArgs) Handles ImageCatalog.Click
         Dim itemNoAdd As New PriceCatalogForm
 
         itemNoAdd.SalePriceBox.Text = Trim(SalePriceBox.Text)
@@ -430,7 +430,7 @@ Partial Public Class ProductEntryForm
                         DatabaseLogging.LogEvent(String.Format("Location '{0}' added successfully", location), "User", "Product Save Location")
                         ' The list is reloaded and the text set again afterwards, so the new name
                         ' stays selected after the refresh.
-                        Call LoadLocations()
+                        Call FillLocationRack()
                         CmbLocation.Text = location
                     Catch ex As Exception
                         Try
@@ -454,7 +454,7 @@ Partial Public Class ProductEntryForm
     ''' <summary>
     ''' The unit dialog needs both a primary unit and a sale price, since it is built from them.
     ''' </summary>
-    Private Sub OpenPriceDialog(sender As Object, e As EventArgs) Handles BtnUnitSettings.Click
+    Private Sub OpenPriceDialog(sender As Object, e As EventArgs) Handles MultiUnitLabel.Click
         If Trim(Cmbuom.Text) = "" OrElse Trim(SalePriceBox.Text) = "" Then
             MessageBox.Show("Please select primary unit and enter sale price first!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -487,7 +487,7 @@ Partial Public Class ProductEntryForm
         Cmbuom.Focus()
     End Sub
 
-    Private Sub AllowNumericKeys(sender As Object, e As KeyPressEventArgs) Handles TxtNumericEntry.KeyPress
+    Private Sub AllowNumericKeys(sender As Object, e As KeyPressEventArgs) Handles WarrantyTextBox.KeyPress
         ' Only digits and control characters such as Backspace get through, so a decimal point,
         ' minus sign and spaces are blocked while typing.
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
@@ -495,7 +495,7 @@ Partial Public Class ProductEntryForm
         End If
     End Sub
 
-    Private Sub ForwardFormEvent(sender As Object, e As EventArgs) Handles TxtPriceEntry.Leave
+    Private Sub ForwardFormEvent(sender As Object, e As EventArgs) Handles WarrantyTextBox.Leave
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 End Class
