@@ -15,4 +15,24 @@ Module AccessControl
     Public Function IsRoleValid(ByVal role As String) As Boolean
         Return False
     End Function
+    ''' <summary>
+    ''' The Lite edition's limit checks: invoices (IsManager), customers (IsViewer), items (IsAccountant),
+    ''' expenses (IsStaffUser), suppliers (IsCashier). Callers ask only in the Lite edition (IsAdminMode). The
+    ''' limits are not in the program, so each counts as reached there.
+    ''' </summary>
+    Public Function IsManager() As Boolean
+        Return True
+    End Function
+    Public Function IsViewer() As Boolean
+        Return True
+    End Function
+    Public Function IsAccountant() As Boolean
+        Return True
+    End Function
+    Public Function IsStaffUser() As Boolean
+        Return True
+    End Function
+    Public Function IsCashier() As Boolean
+        Return True
+    End Function
 End Module

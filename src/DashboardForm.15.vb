@@ -477,7 +477,7 @@ Partial Public Class DashboardForm
     ''' whether the item can be used.
     ''' </summary>
     Private Sub ApplyMenuIcons()
-        If AccessControl.IsLite = True Then
+        If AccessControl.IsAdminMode = True Then
             MenuItem092.Image = ImageResources.LockImage
             MenuItem082.Image = ImageResources.LockImage
             MenuItem072.Image = ImageResources.LockImage
@@ -596,7 +596,7 @@ Partial Public Class DashboardForm
     ''' inactive, or has a null IsActive, and has not expired.
     ''' </summary>
     Private Sub ShowWelcomePackIfNeeded()
-        If AccessControl.IsLite = True Then
+        If AccessControl.IsAdminMode = True Then
 
             ' This starts True, so when no welcome.pack row exists the dialog is never shown.
             Dim lCheck As Boolean = True

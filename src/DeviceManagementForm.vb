@@ -99,7 +99,7 @@ Public Class DeviceManagementForm
         ' Gate order: the Lite edition is refused outright; otherwise a subscription is required
         ' and it must have ShowCustomerPo set. btnconnect_Click applies only the ShowCustomerPo
         ' check, and only when a subscription exists.
-        If AccessControl.IsLite = True Then
+        If AccessControl.IsAdminMode = True Then
             MessageBox.Show("This feature is not available in the Lite Edition. Upgrade to access this feature and enjoy additional benefits.", "Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         Else

@@ -34,7 +34,7 @@ Public Class GstrReportForm
     ''' setgstr4databinding.
     ''' </summary>
     Private Sub frmgstr3b_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        If AccessControl.IsLite Then
+        If AccessControl.IsAdminMode Then
             Me.Close()
             MessageBox.Show("This feature is not available in the Lite Edition. Upgrade to access this feature and enjoy additional benefits.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -910,7 +910,7 @@ Public Class GstrReportForm
     ''' removed tabs, and both links stop working through ExportDisabled.
     ''' </summary>
     Private Sub GstrReportForm_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
-        If AccessControl.IsLite AndAlso AccessControl.IsRoleValid("report.export") = False Then
+        If AccessControl.IsAdminMode AndAlso AccessControl.IsRoleValid("report.export") = False Then
             Table31Grid.ClipboardCopyMode = DataGridViewClipboardCopyMode.Disable
             Table4Grid.ClipboardCopyMode = DataGridViewClipboardCopyMode.Disable
             Table5Grid.ClipboardCopyMode = DataGridViewClipboardCopyMode.Disable

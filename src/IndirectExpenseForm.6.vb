@@ -14,7 +14,7 @@ Partial Public Class IndirectExpenseForm
             ' An empty _currentItemName means a new expense. Otherwise it holds the Id of the
             ' expense being edited and is used as @Id below.
             If _currentItemName = String.Empty Then
-                If AccessControl.IsLite AndAlso AccessControl.IsStaffUser() Then
+                If AccessControl.IsAdminMode AndAlso AccessControl.IsStaffUser() Then
                     MessageBox.Show("Oops!! It seems that you have exceeded limit." & Environment.NewLine & Environment.NewLine & "You are using lite version of this application which is available free of cost. However, you may activate license to use full version application without any limitation.", "Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If

@@ -22,9 +22,9 @@ Partial Public Class InvoiceForm
         If Not My.Forms.InvoiceParticularsEditForm.Visible Then
             If _documentNumber = String.Empty Then
                 ' The lite limit applies only to new invoices, and only when both
-                ' AccessControl.IsLite and AccessControl.IsManager() return True. Edits pass
+                ' AccessControl.IsAdminMode and AccessControl.IsManager() return True. Edits pass
                 ' without this check.
-                If AccessControl.IsLite Then
+                If AccessControl.IsAdminMode Then
                     If AccessControl.IsManager() Then
                         MessageBox.Show("Oops!! It seems that you have exceeded invoice limit." & Environment.NewLine & Environment.NewLine &
                                  "You are using lite version of this application which is available free of cost. However, you may activate license to use full version application without any limitation.", "Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)

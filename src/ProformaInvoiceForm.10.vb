@@ -19,7 +19,7 @@ Partial Public Class ProformaInvoiceForm
         ' A CLOSED invoice is left unchanged, and the method returns without a message.
         If Not _invoiceStatus = "CLOSED" Then
             ' The Lite check applies only to new documents, so existing ones can still be edited.
-            If _invoiceId = String.Empty AndAlso AccessControl.IsLite AndAlso Not AccessControl.IsRoleValid("proforma.invoice") Then
+            If _invoiceId = String.Empty AndAlso AccessControl.IsAdminMode AndAlso Not AccessControl.IsRoleValid("proforma.invoice") Then
                 MessageBox.Show("This feature is not available in the Lite Edition.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             Else

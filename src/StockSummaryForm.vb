@@ -792,7 +792,7 @@ Public Class StockSummaryForm
     Private Sub StockSummaryForm_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         ' The Lite edition without the export role loses clipboard copy and the four export, print
         ' and email actions.
-        If AccessControl.IsLite = True Then
+        If AccessControl.IsAdminMode = True Then
             If AccessControl.IsRoleValid("report.export") = False Then
                 StockGrid.SelectionMode = DataGridViewSelectionMode.CellSelect
                 StockGrid.MultiSelect = False

@@ -309,7 +309,7 @@ Public Class TcsReceivableReportForm
 
         ' Export, print, email and copying are restricted only in the Lite edition, and only when
         ' the export role is absent.
-        If AccessControl.IsLite = True Then
+        If AccessControl.IsAdminMode = True Then
             If AccessControl.IsRoleValid("report.export") = False Then
 
                 'restrict the export, copy, and print options in case of lite edition

@@ -864,7 +864,7 @@ Public Class UsedPointsReportForm
     Private Sub frmreportusedpoints_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
         'This means app will be lite version i.e. evaluation version
-        If AccessControl.IsLite = True AndAlso AccessControl.IsRoleValid("report.export") = False Then
+        If AccessControl.IsAdminMode = True AndAlso AccessControl.IsRoleValid("report.export") = False Then
 
             ' In Lite without the export role, selection is limited to one cell and clipboard copy
             ' is turned off.
