@@ -486,10 +486,9 @@ Partial Public Class AccountsForm
     End Function
 
     ''' <summary>
-    ''' Handles Enter, so it runs whenever ResetButton receives focus, including by tabbing, not
-    ''' only on click.
+    ''' Runs whenever the Accounts tab is entered.
     ''' </summary>
-    Private Sub HandleResetClick(sender As Object, e As EventArgs) Handles ResetButton.Enter
+    Private Sub HandleResetClick(sender As Object, e As EventArgs) Handles AccountsTab.Enter
         RefreshLedger()
     End Sub
 
@@ -497,7 +496,7 @@ Partial Public Class AccountsForm
     ''' Shows the list only if it is hidden, with this form as owner. A visible list is left as it
     ''' is.
     ''' </summary>
-    Private Sub ShowLinkedWindow(sender As Object, e As EventArgs) Handles SupplierListButton.Click
+    Private Sub ShowLinkedWindow(sender As Object, e As EventArgs) Handles AdjustmentsButton.Click
         If Not My.Forms.SupplierAdjustmentForm.Visible Then
             My.Forms.SupplierAdjustmentForm.Show(Me)
         End If

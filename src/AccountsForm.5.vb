@@ -200,10 +200,10 @@ Partial Public Class AccountsForm
         End If
     End Sub
 
-    Private Sub ShowOwnerPanel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub ShowOwnerPanel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaymentButton.Click
 
-        If frmprogressmeter.Visible = False Then
-            frmprogressmeter.Show(Me)
+        If PaymentForm3.Visible = False Then
+            PaymentForm3.Show(Me)
         End If
 
     End Sub
@@ -212,7 +212,7 @@ Partial Public Class AccountsForm
     ''' Every time the Payments tab is entered, the range resets to the last 30 days and overrides
     ''' whatever the pickers held.
     ''' </summary>
-    Private Sub SetLastMonthRange(ByVal sender As Object, ByVal e As EventArgs) Handles PaymentsTabPage.Enter
+    Private Sub SetLastMonthRange(ByVal sender As Object, ByVal e As EventArgs) Handles PaymentHistoryTab.Enter
 
         'Set temp default from and to dates
         _fromDate = AppUtilities.AddDaysTo(System.DateTime.[Now], -30)
@@ -229,7 +229,7 @@ Partial Public Class AccountsForm
 
     End Sub
 
-    Private Sub ApplyDateRange(ByVal sender As Object, ByVal e As EventArgs) Handles ShowPaymentsButton.Click
+    Private Sub ApplyDateRange(ByVal sender As Object, ByVal e As EventArgs) Handles PaymentSearchButton.Click
 
         'Set from and to dates
         _fromDate = PaymentFromDatePicker.Value
@@ -646,9 +646,9 @@ Partial Public Class AccountsForm
     End Sub
 
     ''' <summary>
-    ''' Runs on every entry to the Ledger tab, not only on first load.
+    ''' Runs on every entry to the Recent Purchases tab, not only on first load.
     ''' </summary>
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles LedgerTabPage.Enter
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles RecentPurchasesTab.Enter
         StartLoadingSuppliers()
     End Sub
 
@@ -657,7 +657,7 @@ Partial Public Class AccountsForm
     ''' purchases by Id.
     ''' </summary>
     Private Sub LoadRecentPurchases(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _
-        supplierloadtransaction.DoWork
+        BackgroundLoadPurchases.DoWork
         Using connection1 As New SqlCeConnection(_connectionString)
             Using command As New SqlCeCommand("SELECT TOP 10 PurchaseType, PBillNo, PurchaseDate, SubTotal, CGST, SGST, IGST, ShippingAmt, RoundOff, TotalAmount, Remarks, PurchaseId from ProductPurchases P " _
               & "WHERE Deleted = 0 and SupplierId = @SupplierId Order By Id Desc", connection1)

@@ -4,7 +4,6 @@ Partial Public Class AccountsForm
     Inherits Form
 
     Dim issaved As Boolean
-    Dim srcmastertbl As DataTable
 
     Private Sub OnWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundLoadPurchases.RunWorkerCompleted
         ' A close was deferred while this worker ran. IsBusy is already false here, so calling
@@ -16,7 +15,7 @@ Partial Public Class AccountsForm
             Exit Sub
         End If
         ImageLoadingPurch.Visible = False
-        If (srcmastertbl.Rows.Count <= 0) Then
+        If (transactiondata.Rows.Count <= 0) Then
             ImageNoPurchaseRecords.Visible = True
             DataGridViewPurchases.Visible = False
         Else
@@ -36,7 +35,7 @@ Partial Public Class AccountsForm
         DataGridViewPurchases.Columns(11).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
         ' Set before DataSource so the bound rows take the 35-pixel height.
         DataGridViewPurchases.RowTemplate.Height = 35
-        DataGridViewPurchases.DataSource = srcmastertbl
+        DataGridViewPurchases.DataSource = transactiondata
         DataGridViewPurchases.ClearSelection()
 
     End Sub
@@ -63,7 +62,7 @@ Partial Public Class AccountsForm
         End If
     End Sub
 
-    Private Sub OpenDashboardClick(sender As Object, e As EventArgs) Handles ButtonDashboard.Click
+    Private Sub OpenDashboardClick(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' ReminderForm reads these session values, so they must be set before ShowDialog.
         AppContext.AppContext.SessionState.DocumentType = "SUPPLIER DASHBOARD"
         AppContext.AppContext.SessionState.DocumentNumber = _supplierId
@@ -135,7 +134,7 @@ Partial Public Class AccountsForm
 
     End Sub
 
-    Private Sub OpenGstSearchLink(sender As Object, e As EventArgs) Handles LinkGstSearch.Click
+    Private Sub OpenGstSearchLink(sender As Object, e As EventArgs) Handles LblStatus.Click
 
         Process.Start("https://services.gst.gov.in/services/searchtp")
     End Sub

@@ -161,7 +161,7 @@ Partial Class AddPurchasePaymentForm
         Me.SaveButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.SaveButton.Font = New System.Drawing.Font("Segoe UI", 10.0!)
         Me.SaveButton.ForeColor = System.Drawing.Color.White
-        Me.SaveButton.Image = ImageResources.SaveButtonImage
+        Me.SaveButton.Image = ImageResources.IconSave24
         Me.SaveButton.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.SaveButton.Location = New System.Drawing.Point(6, 16)
         Me.SaveButton.Name = "btnsave"

@@ -29,7 +29,7 @@ Public Class EditPurchaseParticularsForm
             UnitComboBox.DropDownStyle = ComboBoxStyle.Simple
         End If
 
-        If PurchaseEntryForm.SubTypeCombo = "Non GST" OrElse PurchaseEntryForm.SubTypeCombo = "Bill of Supply" Then
+        If PurchaseEntryForm.Reference = "Non GST" OrElse PurchaseEntryForm.Reference = "Bill of Supply" Then
             CessComboBox.Enabled = False
             CessComboBox.TabStop = False
             CessComboBox.Text = ""
@@ -39,7 +39,7 @@ Public Class EditPurchaseParticularsForm
 
         ' Tax is editable only on a GST bill where the company has a GSTIN. Cess is editable only
         ' on a GST bill with cess enabled. Any other sub type locks both.
-        If PurchaseEntryForm.SubTypeCombo = "GST" Then
+        If PurchaseEntryForm.Reference = "GST" Then
             If SessionState.mycompanygstin Then
                 TaxComboBox.Enabled = True
                 TaxComboBox.TabStop = True
@@ -93,23 +93,23 @@ Public Class EditPurchaseParticularsForm
 
     ''' <summary>
     ''' Reads the row at PurchaseEntryForm.SelectedRowIndex, which must exist in
-    ''' PurchaseEntryForm.PurchaseItems. The price box shows PriceBeforeDiscount, and Val turns a
+    ''' PurchaseEntryForm.ItemsTable. The price box shows PriceBeforeDiscount, and Val turns a
     ''' non-numeric value into 0.
     ''' </summary>
     Private Sub callbindproduct()
-        frmEditPurchaseParticularItemId = PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("ItemId").ToString
-        ProductNameLabel.Text = PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("ItemName").ToString
-        UnitComboBox.Text = PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("UoM").ToString
-        QuantityBox.Text = PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("Qty").ToString
-        PurchasePriceBox.Text = AppUtilities.FormatAmount(CDec(Val(PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("PriceBeforeDiscount").ToString)))
-        TotalPriceBox.Text = PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("Totalprice").ToString
-        DiscountBox.Text = PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("DiscountPercent").ToString
-        DescriptionBox.Text = PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("Description").ToString
+        frmEditPurchaseParticularItemId = PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("ItemId").ToString
+        ProductNameLabel.Text = PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("ItemName").ToString
+        UnitComboBox.Text = PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("UoM").ToString
+        QuantityBox.Text = PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("Qty").ToString
+        PurchasePriceBox.Text = AppUtilities.FormatAmount(CDec(Val(PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("PriceBeforeDiscount").ToString)))
+        TotalPriceBox.Text = PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("Totalprice").ToString
+        DiscountBox.Text = PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("DiscountPercent").ToString
+        DescriptionBox.Text = PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("Description").ToString
         ' On non-GST bills tax and cess stay blank, so saving stores cess 0 and takes tax from the
         ' product's own rates.
-        If PurchaseEntryForm.SubTypeCombo = "GST" Then
-            CessComboBox.Text = PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("CessRate").ToString
-            TaxComboBox.Text = PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("IgstRate").ToString
+        If PurchaseEntryForm.Reference = "GST" Then
+            CessComboBox.Text = PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("CessRate").ToString
+            TaxComboBox.Text = PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("IgstRate").ToString
         End If
     End Sub
 
@@ -227,20 +227,20 @@ Public Class EditPurchaseParticularsForm
             End If
         End If
 
-        ' The row must be fully written before UpdateTotals recalculates the bill from it.
-        PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("UoM") = uom
-        PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("Qty") = qty
-        PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("PurchasePrice") = purchaseafterdisc
-        PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("TotalPrice") = net_amt
-        PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("CgstRate") = Val(cgst)
-        PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("sgstRate") = Val(sgst)
-        PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("IgstRate") = Val(igst)
-        PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("PriceBeforeDiscount") = purchase
-        PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("CessRate") = comboitemtax
-        PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("DiscountPercent") = discount
-        PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("Description") = dsc
-        PurchaseEntryForm.PurchaseItems.Rows(PurchaseEntryForm.SelectedRowIndex)("ItemNameDescription") = nam
-        PurchaseEntryForm.UpdateTotals()
+        ' The row must be fully written before BindItems recalculates the bill from it.
+        PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("UoM") = uom
+        PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("Qty") = qty
+        PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("PurchasePrice") = purchaseafterdisc
+        PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("TotalPrice") = net_amt
+        PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("CgstRate") = Val(cgst)
+        PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("sgstRate") = Val(sgst)
+        PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("IgstRate") = Val(igst)
+        PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("PriceBeforeDiscount") = purchase
+        PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("CessRate") = comboitemtax
+        PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("DiscountPercent") = discount
+        PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("Description") = dsc
+        PurchaseEntryForm.ItemsTable.Rows(PurchaseEntryForm.SelectedRowIndex)("ItemNameDescription") = nam
+        PurchaseEntryForm.BindItems()
         PurchaseEntryForm.Focus()
         Me.Close()
     End Sub

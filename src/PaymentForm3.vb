@@ -838,7 +838,7 @@ Public Class PaymentForm3
         AccountsForm._refreshRequired = True
 
         MessageBox.Show(String.Format("Selected Payment Deleted Successfully", ""), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogEvent(String.Format("ID : '{0}' payment deleted successfully in '{1}' supplier account", selectedPaymentId, CustomerAccountForm.SelectedAccountName), "User", "Supp Payment Delete")
+        DatabaseLogging.LogEvent(String.Format("ID : '{0}' payment deleted successfully in '{1}' supplier account", selectedPaymentId, AccountsForm._supplierName), "User", "Supp Payment Delete")
 
         AccountsForm.RefreshLedger()
         AccountsForm.ShowBalance(AccountsForm._supplierId)

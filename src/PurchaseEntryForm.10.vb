@@ -6,7 +6,6 @@ Partial Public Class PurchaseEntryForm
 #Region "Form Variable"
     Friend isSrlSave As Boolean
     Friend searchWord As String
-    Dim stkAdjItems As DataTable
 
 #End Region
 
@@ -269,9 +268,9 @@ Partial Public Class PurchaseEntryForm
                 If dr.Item("ProductName") IsNot DBNull.Value Then
                     ' The TextChanged handler is detached while the name is filled, so it does not
                     ' run for this assignment. It is reattached straight after.
-                    RemoveHandler ItemNameBox.TextChanged, AddressOf ItemNameBox_TextChanged
+                    RemoveHandler ItemNameBox.TextChanged, AddressOf checkinput
                     ItemNameBox.Text = dr.Item("ProductName").ToString
-                    AddHandler ItemNameBox.TextChanged, AddressOf ItemNameBox_TextChanged
+                    AddHandler ItemNameBox.TextChanged, AddressOf checkinput
                 End If
 
 
@@ -347,9 +346,9 @@ Partial Public Class PurchaseEntryForm
             If dr.Read Then
 
                 If dr.Item("ProductName") IsNot DBNull.Value Then
-                    RemoveHandler ItemNameBox.TextChanged, AddressOf ItemNameBox_TextChanged
+                    RemoveHandler ItemNameBox.TextChanged, AddressOf checkinput
                     ItemNameBox.Text = dr.Item("ProductName").ToString
-                    AddHandler ItemNameBox.TextChanged, AddressOf ItemNameBox_TextChanged
+                    AddHandler ItemNameBox.TextChanged, AddressOf checkinput
                 End If
 
                 If dr.Item("UoM") IsNot DBNull.Value Then
@@ -455,9 +454,9 @@ Partial Public Class PurchaseEntryForm
                     Dim dr As SqlCeDataReader = cmd1.ExecuteReader()
                     If dr.Read Then
                         If dr.Item("ProductName") IsNot DBNull.Value Then
-                            RemoveHandler ItemNameBox.TextChanged, AddressOf ItemNameBox_TextChanged
+                            RemoveHandler ItemNameBox.TextChanged, AddressOf checkinput
                             ItemNameBox.Text = dr.Item("ProductName").ToString
-                            AddHandler ItemNameBox.TextChanged, AddressOf ItemNameBox_TextChanged
+                            AddHandler ItemNameBox.TextChanged, AddressOf checkinput
                         End If
                         If dr.Item("UoM") IsNot DBNull.Value Then
                             UnitComboBox.Text = dr.Item("UoM").ToString
@@ -519,9 +518,9 @@ Partial Public Class PurchaseEntryForm
                     Dim rdr As SqlCeDataReader = cmd1.ExecuteReader()
                     If rdr.Read Then
                         If rdr.Item("ProductName") IsNot DBNull.Value Then
-                            RemoveHandler ItemNameBox.TextChanged, AddressOf ItemNameBox_TextChanged
+                            RemoveHandler ItemNameBox.TextChanged, AddressOf checkinput
                             ItemNameBox.Text = rdr.Item("ProductName").ToString
-                            AddHandler ItemNameBox.TextChanged, AddressOf ItemNameBox_TextChanged
+                            AddHandler ItemNameBox.TextChanged, AddressOf checkinput
                         End If
                         If rdr.Item("UoM") IsNot DBNull.Value Then
                             UnitComboBox.Text = rdr.Item("UoM").ToString
@@ -620,19 +619,19 @@ Partial Public Class PurchaseEntryForm
         Dim prsnm As String = CType(SerialProductComboBox.SelectedItem, DataRowView)("ProductName")
         If Defaults.ShowUnitColumn Then
             ' The label reads added/purchased. With ShowUnitColumn the count sums Qty of the
-            ' product's stkAdjItems rows; otherwise it counts those rows. For example, 3 added
+            ' product's Pdt rows; otherwise it counts those rows. For example, 3 added
             ' against 5 purchased shows "3/5 Added" as formatted by FormatAmount. Quotes in the
             ' name are doubled for the filter expression, so Men's Shoe becomes Men''s Shoe.
-            ' stkAdjItems must already be filled here.
-            UnitCost = IIf(IsDBNull(stkAdjItems.Compute("Sum(Qty)", "ProductName = '" & prsnm.Replace("'", "''") & "'")), "0", stkAdjItems.Compute("Sum(Qty)", "ProductName = '" & prsnm.Replace("'", "''") & "'"))
+            ' Pdt must already be filled here.
+            UnitCost = IIf(IsDBNull(Pdt.Compute("Sum(Qty)", "ProductName = '" & prsnm.Replace("'", "''") & "'")), "0", Pdt.Compute("Sum(Qty)", "ProductName = '" & prsnm.Replace("'", "''") & "'"))
         Else
-            UnitCost = IIf(IsDBNull(stkAdjItems.Compute("Count(Id)", "ProductName = '" & prsnm.Replace("'", "''") & "'")), "0", stkAdjItems.Compute("Count(Id)", "ProductName = '" & prsnm.Replace("'", "''") & "'"))
+            UnitCost = IIf(IsDBNull(Pdt.Compute("Count(Id)", "ProductName = '" & prsnm.Replace("'", "''") & "'")), "0", Pdt.Compute("Count(Id)", "ProductName = '" & prsnm.Replace("'", "''") & "'"))
         End If
         TotalSerialsLabel.Text = AppUtilities.FormatAmount(UnitCost) & "/" & AppUtilities.FormatAmount(Quantity) & " Added"
     End Sub
 
     'Balance Show
-    Private Sub HideBalanceLabel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SupplierNameBox.TextChanged
+    Private Sub HideBalanceLabel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VendorComboBox.TextChanged
         ' Any edit of the supplier name hides a balance already shown, so it never sits beside a
         ' different supplier.
         If BalanceShown Then

@@ -3,7 +3,6 @@ Imports System.Data.SqlServerCe
 Partial Public Class PurchaseEntryForm
     Inherits Form
 
-    Friend particulartable As DataTable
     Private giTotalShippingAmt As Decimal
     Private dbTaxState As String
     Private IsGSTEnabled As Boolean
@@ -13,7 +12,6 @@ Partial Public Class PurchaseEntryForm
     Private sePmntVoucherNo As String
     Private giPRPrevPayment As Decimal
     Private itemsdatatable As DataTable
-    Public DeliveryNote As String
 
     ''' <summary>
     ''' Fills the form from a saved purchase order. It reads the header, then the first payment,
@@ -192,10 +190,10 @@ Partial Public Class PurchaseEntryForm
                 Particulars = ProdName & Environment.NewLine & Description
             End If
 
-            ' The argument order must match the column order of particulartable. CType fails on an
+            ' The argument order must match the column order of ItemsTable. CType fails on an
             ' ItemId that is not an integer, and this includes an empty one. Rate goes in twice:
             ' once through Val, where non-numeric text becomes 0, and once as the raw text.
-            particulartable.Rows.Add(srNo, CType(HSNCode, Integer), ProdName, Unit, Qty, Val(Rate), lAmount, CgstRate, SgstRate, IgstRate, CessRate, lDiscountAmt, Rate, Description, Particulars)
+            ItemsTable.Rows.Add(srNo, CType(HSNCode, Integer), ProdName, Unit, Qty, Val(Rate), lAmount, CgstRate, SgstRate, IgstRate, CessRate, lDiscountAmt, Rate, Description, Particulars)
 
             srNo += 1
         Next
@@ -226,14 +224,14 @@ Partial Public Class PurchaseEntryForm
         _connection.Close()
 
         'Assign Particulars to datagridview
-        ItemsGrid.DataSource = particulartable
+        ItemsGrid.DataSource = ItemsTable
         ItemsGrid.ClearSelection()
         Call UpdateTaxColumns()
         ' Balance is the grand total minus this payment and the earlier payment. For example, 1000
         ' - (300 + 200) = 500.
         BalanceTextBox.Text = (_grandTotal - Val(Val(PaidAmountTextBox.Text) + giPRPrevPayment))
 
-        Call AssignBarcodeData(VendorComboBox.Text)
+        Call LoadSupplierTaxState(VendorComboBox.Text)
 
     End Sub
 
@@ -248,7 +246,7 @@ Partial Public Class PurchaseEntryForm
         End If
     End Sub
 
-    Private Sub SalePriceButton_Click(sender As Object, e As EventArgs) Handles SalePriceButton.Click
+    Private Sub SalePriceButton_Click(sender As Object, e As EventArgs) Handles CatalogPicture.Click
         Dim NameFrm As New PriceCatalogForm
         NameFrm.SalePriceBox.Text = Trim(SalePriceTextBox.Text)
         NameFrm.SalePrice2Box.Text = _salePrice2
@@ -329,10 +327,10 @@ Partial Public Class PurchaseEntryForm
         DueDatePicker.Value = DatePicker.Value.AddDays(Val(CreditPeriodComboBox.Text))
     End Sub
 
-    Private Sub ShippingInfoButton_Click(sender As Object, e As EventArgs) Handles ShippingInfoButton.Click
+    Private Sub ShippingInfoButton_Click(sender As Object, e As EventArgs) Handles MoreOptionsButton.Click
         Dim Pmntfrm As New ShippingInfoForm
         Pmntfrm._documentType = "PURCHASE"
-        Pmntfrm._deliveryNote = DeliveryNote
+        Pmntfrm._deliveryNote = DeliveryNoteNo
         Pmntfrm._vehicleNo = VehicleNo
         Pmntfrm._shippingMethod = DeliveryDate
         Pmntfrm._transporterName = BuyerName
@@ -510,7 +508,7 @@ Partial Public Class PurchaseEntryForm
         End If
     End Sub
 
-    Private Sub CodeLabel_Click(sender As Object, e As EventArgs) Handles CodeLabel.Click
+    Private Sub CodeLabel_Click(sender As Object, e As EventArgs) Handles BarcodeLabel.Click
         CodeTextBox.Focus()
     End Sub
 

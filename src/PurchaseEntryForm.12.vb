@@ -7,7 +7,7 @@ Partial Public Class PurchaseEntryForm
         If e.KeyData = Keys.Tab Then
             ValidateAndLookupItem()
             UnitComboBox.Focus()
-            ShowPopFields()
+            hideitemslist()
             ' Marking Tab as an input key stops the form's tab order from moving focus, so focus
             ' stays on the explicit UnitComboBox move.
             e.IsInputKey = True
@@ -23,7 +23,7 @@ Partial Public Class PurchaseEntryForm
         If DatabaseChecks.ProductNameExists(Trim(ItemNameBox.Text)) Then FillItemByName(Trim(ItemNameBox.Text))
     End Sub
 
-    Private Sub OnAddProductLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AddProductLink.LinkClicked
+    Private Sub OnAddProductLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AddItemLink.LinkClicked
         ' These are set before the dialog opens. Afterwards DocumentNumber is read as the new
         ' product name only when DocumentType reads "Product Added".
         AppContext.AppContext.SessionState.DocumentType = "Product"
@@ -44,7 +44,7 @@ Partial Public Class PurchaseEntryForm
         If DatabaseChecks.ProductNameExists(ItemNameBox.Text) Then
             Dim tmpText As String = ItemNameBox.Text
             LookupCache.Clear()
-            ClearPopFields()
+            loadingitems()
 
             ItemNameBox.Text = tmpText
             FillItemByName(ItemNameBox.Text)
@@ -117,35 +117,37 @@ Partial Public Class PurchaseEntryForm
     End Sub
 
 
-    Private Sub ForwardToEventHandler(sender As Object, e As EventArgs) Handles RateBox.Enter
+    Private Sub ForwardToEventHandler(sender As Object, e As EventArgs)
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
 
-    Private Sub OpenPurchaseView(sender As Object, e As EventArgs) Handles AddItemPicture.Click
+    Private Sub OpenPurchaseView(sender As Object, e As EventArgs) Handles BarcodeButton.Click
         AppContext.AppContext.SessionState.DocumentType = "PURCHASE"
         AppContext.AppContext.SessionState.DocumentNumber = ItemCode
 
-        ' With the scanner option on, the template dialog is skipped and BillNo is left as it was.
+        ' With the scanner option on, the template dialog is skipped and SelectedTemplate is left
+        ' as it was.
         If AppContext.AppContext.SessionState.PurchaseScanner = True Then
-            If (Not My.Forms.PurchaseViewForm.Visible) Then
-                My.Forms.PurchaseViewForm.Show(Me)
+            If (Not My.Forms.BarcodeForm.Visible) Then
+                My.Forms.BarcodeForm.Show(Me)
             End If
             Exit Sub
         End If
 
         Dim obj As New BarcodeTemplateForm
 
-        ' BillNo is replaced only when the view is hidden, so an already open view keeps its bill.
+        ' SelectedTemplate is replaced only when the view is hidden, so an already open view keeps
+        ' its template.
         If obj.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            If Not My.Forms.PurchaseViewForm.Visible Then
-                My.Forms.PurchaseViewForm.BillNo = obj._selectedCode
-                My.Forms.PurchaseViewForm.Show(Me)
+            If Not My.Forms.BarcodeForm.Visible Then
+                My.Forms.BarcodeForm.SelectedTemplate = obj._selectedCode
+                My.Forms.BarcodeForm.Show(Me)
             End If
         End If
     End Sub
 
-    Private Sub OpenInfoDialog(sender As Object, e As EventArgs) Handles InfoButton.Click
+    Private Sub OpenInfoDialog(sender As Object, e As EventArgs) Handles CalculateButton.Click
         Dim ObjGstCalc As New GstCalculatorForm
 
         ObjGstCalc.ShowDialog(Me)
@@ -168,7 +170,7 @@ Partial Public Class PurchaseEntryForm
         ImeiTwoBox.Text = Trim(ImeiTwoBox.Text.ToUpper)
     End Sub
 
-    Private Sub RefreshSuggestions(sender As Object, e As EventArgs) Handles ItemSearchBox.Enter
+    Private Sub RefreshSuggestions(sender As Object, e As EventArgs) Handles PurchasePriceBox.Enter
         ' Entering the box shows the supplier view but does not update ViewName.
         If Not Trim(ItemNameBox.Text) = "" Then ShowSuggestions("PURCHASEITEMSUPPLIER", BillingData.GetActiveSupplierIdByCompany(Trim(VendorComboBox.Text)), BillingData.GetProductIdByName(Trim(ItemNameBox.Text)))
     End Sub
@@ -204,11 +206,11 @@ Partial Public Class PurchaseEntryForm
 
     End Sub
 
-    Private Sub HideSuggestionGrid(sender As Object, e As EventArgs) Handles ItemSearchBox.Leave
+    Private Sub HideSuggestionGrid(sender As Object, e As EventArgs) Handles PurchasePriceBox.Leave
         TransactionsGrid.Visible = False
     End Sub
 
-    Private Sub NavigateSuggestions(sender As Object, e As KeyEventArgs) Handles ItemSearchBox.KeyDown
+    Private Sub NavigateSuggestions(sender As Object, e As KeyEventArgs) Handles PurchasePriceBox.KeyDown
         If e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
             If Not Trim(ItemNameBox.Text) = "" Then
                 ' Each Up or Down press swaps between the supplier-filtered history and the
@@ -241,13 +243,13 @@ Partial Public Class PurchaseEntryForm
         End If
     End Sub
 
-    Private Sub BlockSupplierNavigationKeys(sender As Object, e As KeyEventArgs) Handles SupplierBox.KeyDown
+    Private Sub BlockSupplierNavigationKeys(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.End OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub AdvanceFocusOnTabFirst(sender As Object, e As PreviewKeyDownEventArgs) Handles TabFieldOne.PreviewKeyDown
+    Private Sub AdvanceFocusOnTabFirst(sender As Object, e As PreviewKeyDownEventArgs) Handles EwayBillTextBox.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             CodeTextBox.Focus()
             ' Tab goes to CodeTextBox instead of the next control in the tab order. The KeyDown
@@ -256,29 +258,29 @@ Partial Public Class PurchaseEntryForm
         End If
     End Sub
 
-    Private Sub ConsumeTabKeyFirst(sender As Object, e As KeyEventArgs) Handles TabFieldOne.KeyDown
+    Private Sub ConsumeTabKeyFirst(sender As Object, e As KeyEventArgs) Handles EwayBillTextBox.KeyDown
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 
-    Private Sub AdvanceFocusOnTabSecond(sender As Object, e As PreviewKeyDownEventArgs) Handles TabFieldTwo.PreviewKeyDown
+    Private Sub AdvanceFocusOnTabSecond(sender As Object, e As PreviewKeyDownEventArgs)
         If e.KeyCode = Keys.Tab Then
             ApplyDiscountCheckBox.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub ConsumeTabKeySecond(sender As Object, e As KeyEventArgs) Handles TabFieldTwo.KeyDown
+    Private Sub ConsumeTabKeySecond(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 
-    Private Sub AdvanceFocusOnTabThird(sender As Object, e As PreviewKeyDownEventArgs) Handles TabFieldThree.PreviewKeyDown
+    Private Sub AdvanceFocusOnTabThird(sender As Object, e As PreviewKeyDownEventArgs)
         If e.KeyCode = Keys.Tab Then
             DatePicker.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub ConsumeTabKeyThird(sender As Object, e As KeyEventArgs) Handles TabFieldThree.KeyDown
+    Private Sub ConsumeTabKeyThird(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 

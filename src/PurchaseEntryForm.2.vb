@@ -49,7 +49,6 @@ Partial Public Class PurchaseEntryForm
     Private ContactPhone As String = String.Empty
     Private _remarks As String = String.Empty
     Private _previousPaid As Decimal = Nothing
-    Private _itemsTable As New DataTable
     Private LookupCache As New Dictionary(Of String, String)
     Private IsSaved As Boolean = False
     Private HasProductNames As Boolean = False

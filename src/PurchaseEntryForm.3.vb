@@ -5,7 +5,6 @@ Partial Public Class PurchaseEntryForm
     Inherits Form
 
     'DECLARATIONS
-    Friend dsItemDetails As DataTable
     Dim previousState As String
     Dim sameState As Boolean
 
@@ -55,26 +54,26 @@ Partial Public Class PurchaseEntryForm
         Select Case AppContext.AppContext.SessionState.BizType
             Case "GST"
                 ' The handler is detached so that setting the type during load does not run
-                ' OnPurchaseTypeChanged. Index 0 is Non GST, 1 is GST and 2 is Bill of Supply, and
-                ' Reference is set to match.
-                RemoveHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf OnPurchaseTypeChanged
+                ' PurchaseTypeComboBox_SelectedIndexChanged. Index 0 is Non GST, 1 is GST and 2 is
+                ' Bill of Supply, and Reference is set to match.
+                RemoveHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf PurchaseTypeComboBox_SelectedIndexChanged
                 PurchaseTypeComboBox.SelectedIndex = 1
                 Reference = "GST"
-                AddHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf OnPurchaseTypeChanged
+                AddHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf PurchaseTypeComboBox_SelectedIndexChanged
             Case "Bill of Supply"
-                RemoveHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf OnPurchaseTypeChanged
+                RemoveHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf PurchaseTypeComboBox_SelectedIndexChanged
                 PurchaseTypeComboBox.SelectedIndex = 2
                 Reference = "Bill of Supply"
-                AddHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf OnPurchaseTypeChanged
+                AddHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf PurchaseTypeComboBox_SelectedIndexChanged
             Case Else
-                RemoveHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf OnPurchaseTypeChanged
+                RemoveHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf PurchaseTypeComboBox_SelectedIndexChanged
                 PurchaseTypeComboBox.SelectedIndex = 0
                 Reference = "Non GST"
-                AddHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf OnPurchaseTypeChanged
+                AddHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf PurchaseTypeComboBox_SelectedIndexChanged
         End Select
 
         'FUNCTIONS CALLED TO PERFORM TASKS
-        LoadGlobalSettings()
+        loadingitems()
         LoadSuppliers()
         LoadStates()
         LoadUnits()
@@ -153,14 +152,14 @@ Partial Public Class PurchaseEntryForm
                 ' later loads of the form start empty.
                 localInvId = AppContext.AppContext.SessionState.DocumentNumber
                 AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-                OpenPurchaseOrder(localInvId)
+                loadorderdetails(localInvId)
                 AppContext.AppContext.SessionState.FormName = String.Empty
             End If
         Else
             ' The edit number is cleared the same way, so the form opens the invoice only once.
             ItemCode = AppContext.AppContext.SessionState.EditInvoiceNo
             AppContext.AppContext.SessionState.EditInvoiceNo = String.Empty
-            OpenInvoice(ItemCode)
+            LoadPurchase(ItemCode)
             UpdateTaxColumns()
         End If
         Me.ResumeLayout()
@@ -245,21 +244,21 @@ Partial Public Class PurchaseEntryForm
     ''' The column order here is the order AddItemToBill relies on when it adds a row.
     ''' </summary>
     Private Sub AddItemColumns()
-        dsItemDetails.Columns.Add("Id", GetType(Integer))
-        dsItemDetails.Columns.Add("ItemId", GetType(Integer))
-        dsItemDetails.Columns.Add("ItemName", GetType(String))
-        dsItemDetails.Columns.Add("UoM", GetType(String))
-        dsItemDetails.Columns.Add("Qty", GetType(String))
-        dsItemDetails.Columns.Add("PurchasePrice", GetType(Decimal))
-        dsItemDetails.Columns.Add("TotalPrice", GetType(String))
-        dsItemDetails.Columns.Add("CgstRate", GetType(String))
-        dsItemDetails.Columns.Add("SgstRate", GetType(String))
-        dsItemDetails.Columns.Add("IgstRate", GetType(String))
-        dsItemDetails.Columns.Add("CessRate", GetType(String))
-        dsItemDetails.Columns.Add("DiscountPercent", GetType(String))
-        dsItemDetails.Columns.Add("PriceBeforeDiscount", GetType(Decimal))
-        dsItemDetails.Columns.Add("Description", GetType(String))
-        dsItemDetails.Columns.Add("ItemNameDescription", GetType(String))
+        ItemsTable.Columns.Add("Id", GetType(Integer))
+        ItemsTable.Columns.Add("ItemId", GetType(Integer))
+        ItemsTable.Columns.Add("ItemName", GetType(String))
+        ItemsTable.Columns.Add("UoM", GetType(String))
+        ItemsTable.Columns.Add("Qty", GetType(String))
+        ItemsTable.Columns.Add("PurchasePrice", GetType(Decimal))
+        ItemsTable.Columns.Add("TotalPrice", GetType(String))
+        ItemsTable.Columns.Add("CgstRate", GetType(String))
+        ItemsTable.Columns.Add("SgstRate", GetType(String))
+        ItemsTable.Columns.Add("IgstRate", GetType(String))
+        ItemsTable.Columns.Add("CessRate", GetType(String))
+        ItemsTable.Columns.Add("DiscountPercent", GetType(String))
+        ItemsTable.Columns.Add("PriceBeforeDiscount", GetType(Decimal))
+        ItemsTable.Columns.Add("Description", GetType(String))
+        ItemsTable.Columns.Add("ItemNameDescription", GetType(String))
     End Sub
 
     Private Sub AddTaxColumns()
@@ -281,12 +280,12 @@ Partial Public Class PurchaseEntryForm
     Private Sub LoadSuppliers()
         ' Binding a data source changes the selection, so the handler is detached while binding.
         ' The empty text then clears the row that was picked automatically.
-        RemoveHandler VendorComboBox.SelectedIndexChanged, AddressOf OnVendorChanged
+        RemoveHandler VendorComboBox.SelectedIndexChanged, AddressOf VendorComboBox_SelectedIndexChanged
         VendorComboBox.ValueMember = "Id"
         VendorComboBox.DisplayMember = "CompanyName"
         VendorComboBox.DataSource = BillingData.LoadLookupTable("supplier")
         VendorComboBox.Text = ""
-        AddHandler VendorComboBox.SelectedIndexChanged, AddressOf OnVendorChanged
+        AddHandler VendorComboBox.SelectedIndexChanged, AddressOf VendorComboBox_SelectedIndexChanged
     End Sub
 
     ''' <summary>
@@ -593,7 +592,7 @@ Partial Public Class PurchaseEntryForm
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
-    Private Sub AddItemToBill(sender As Object, e As EventArgs) Handles btnAddItem.Click
+    Private Sub AddItemToBill(sender As Object, e As EventArgs) Handles AddButton.Click
 
         ' The add is refused only when the user has neither the Add nor the Update right on
         ' purchase bills.
@@ -720,10 +719,10 @@ Partial Public Class PurchaseEntryForm
                 Dim rowId As Integer
                 ' Row ids follow the row count, so a merged line uses no id. Both branches give
                 ' count + 1.
-                If dsItemDetails.Rows.Count <= 0 Then
+                If ItemsTable.Rows.Count <= 0 Then
                     rowId = 1
                 Else
-                    rowId = dsItemDetails.Rows.Count + 1
+                    rowId = ItemsTable.Rows.Count + 1
                 End If
 
                 Dim cgst As String = String.Empty
@@ -771,13 +770,13 @@ Partial Public Class PurchaseEntryForm
                 ' unit price after discount match. The same product at another price or discount
                 ' gets its own row. When no row matches, FirstOrDefault yields Nothing and the
                 ' index comes back negative.
-                I = dsItemDetails.Rows.IndexOf(dsItemDetails.Select(String.Format("ItemId = {0} and PurchasePrice = {1}", ProductId, paidOnPrice)).FirstOrDefault())
+                I = ItemsTable.Rows.IndexOf(ItemsTable.Select(String.Format("ItemId = {0} and PurchasePrice = {1}", ProductId, paidOnPrice)).FirstOrDefault())
 
                 If I < 0 Then
                     ' Values are positional and must follow the column order set in
                     ' AddItemColumns. Adding, removing or reordering a column there shifts every
                     ' value after it.
-                    dsItemDetails.Rows.Add(New Object() {rowId,
+                    ItemsTable.Rows.Add(New Object() {rowId,
                                             ProductId,
                                             itemName,
                                             unit,
@@ -798,20 +797,20 @@ Partial Public Class PurchaseEntryForm
                         ' On a merge only Qty and TotalPrice are summed. Unit, tax rates, cess,
                         ' discount and description keep the values of the row first added. Qty is
                         ' a String column, so the sum is stored back as text.
-                        dsItemDetails.Rows(I).Item("Qty") = CType(qty, Decimal) + CType(dsItemDetails.Rows(I).Item("Qty"), Decimal)
+                        ItemsTable.Rows(I).Item("Qty") = CType(qty, Decimal) + CType(ItemsTable.Rows(I).Item("Qty"), Decimal)
                     Else
-                        dsItemDetails.Rows(I).Item("Qty") = CType(qty, Integer) + CType(dsItemDetails.Rows(I).Item("Qty"), Integer)
+                        ItemsTable.Rows(I).Item("Qty") = CType(qty, Integer) + CType(ItemsTable.Rows(I).Item("Qty"), Integer)
                     End If
                     ' Example: an existing row of 2 at 450.00 plus a new entry of 1 at 225.00
                     ' gives 675.00. The per-unit price stays 225.
-                    dsItemDetails.Rows(I).Item("TotalPrice") = CType(totalPrice, Decimal) + CType(dsItemDetails.Rows(I).Item("TotalPrice"), Decimal)
+                    ItemsTable.Rows(I).Item("TotalPrice") = CType(totalPrice, Decimal) + CType(ItemsTable.Rows(I).Item("TotalPrice"), Decimal)
                 End If
 
                 'Set Format and Datasource
 
                 ItemsGrid.Columns(4).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
                 ItemsGrid.Columns(5).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
-                ItemsGrid.DataSource = CType(dsItemDetails, DataTable)
+                ItemsGrid.DataSource = CType(ItemsTable, DataTable)
                 ItemsGrid.ClearSelection()
 
                 ' The inputs are cleared before the tax columns are recalculated, and focus

@@ -34,7 +34,7 @@ Partial Public Class PurchaseEntryForm
             ItemsGrid.Columns(6).Visible = False
             ItemsGrid.Columns(7).Visible = False
             ItemsGrid.Columns(1).Width = 482
-            BuildNonTaxSummary()
+            ComputeTotals()
         End If
         If PurchaseTypeComboBox.SelectedItem.ToString = "GST" Then
             ' Cess and item tax are only ever enabled here. When a session flag is off, the box

@@ -9,7 +9,6 @@ Partial Public Class PurchaseEntryForm
     Inherits System.Windows.Forms.Form
     Dim _purchaseId As String
     Friend IsUpdated As Boolean
-    Friend ParticularsTable As DataTable
     'Sum Variables
     Dim _extraCharges As Decimal
     Dim _miscAmount As Decimal
@@ -18,7 +17,6 @@ Partial Public Class PurchaseEntryForm
     Dim _status As String
     Dim _paymentId As String
     Dim _previousPayments As Decimal
-    Dim _productsTable As DataTable
     Public DeliveryNoteNo As String
     Public VehicleNo As String
     Private Sub ComputeTotals()
@@ -32,7 +30,7 @@ Partial Public Class PurchaseEntryForm
         TaxRate = Nothing
         SupplierTable.Clear()
         SubTotal = Nothing
-        For Each particular As DataRow In ParticularsTable.Rows
+        For Each particular As DataRow In ItemsTable.Rows
             ' Every particular needs a TotalPrice that converts to Decimal, otherwise CDec throws.
             SubTotal += CDec(particular("TotalPrice").ToString)
         Next
@@ -97,24 +95,24 @@ Partial Public Class PurchaseEntryForm
         _shippingAmount = Val(ShippingAmountTextBox.Text)
         If ShippingCheckBox.Checked Then UpdateTaxColumns()
     End Sub
-    Private Sub RemoveParticularButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RemoveParticularButton.Click
+    Private Sub RemoveParticularButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteMenuItem.Click
         Dim rowNumber As Integer
         Dim rowIndex As Integer
         If Not AppContext.SessionState.ConfirmActions OrElse MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
             ' The confirmation defaults to No. With ConfirmActions off, the row is removed without
             ' asking. The removal reaches the database only when the document is saved.
-            ParticularsTable.Rows(SelectedRowIndex).Delete()
+            ItemsTable.Rows(SelectedRowIndex).Delete()
             rowNumber = 1
             rowIndex = 0
             ' Ids are rewritten 1..n in current row order so that numbering stays contiguous after
             ' a removal.
-            For Each particular As DataRow In ParticularsTable.Rows
-                ParticularsTable.Rows(rowIndex)("Id") = rowNumber
+            For Each particular As DataRow In ItemsTable.Rows
+                ItemsTable.Rows(rowIndex)("Id") = rowNumber
                 rowNumber += 1
                 rowIndex += 1
             Next
             rowIndex = 0
-            ItemsGrid.DataSource = ParticularsTable
+            ItemsGrid.DataSource = ItemsTable
             ItemsGrid.ClearSelection()
             UpdateTaxColumns()
             MessageBox.Show("Selected Particular Removed!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -231,7 +229,7 @@ Partial Public Class PurchaseEntryForm
     Private Sub BillNoBox_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles BillNoBox.LostFocus
         BillNoBox.Text = BillNoBox.Text.ToUpper
     End Sub
-    Private Sub EditParticularsButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EditParticularsButton.Click
+    Private Sub EditParticularsButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ModifyMenuItem.Click
         Dim editForm As EditPurchaseParticularsForm
         editForm = New EditPurchaseParticularsForm()
         editForm.ShowDialog()
@@ -305,7 +303,7 @@ Partial Public Class PurchaseEntryForm
             ' CBool needs a non-null ShowStatus value.
             If CBool(reader("ShowStatus")) Then
                 If reader("Status") IsNot DBNull.Value Then _status = reader("Status").ToString
-                ShowBillStatus(_status)
+                ProcessStatus(_status)
             End If
             ' This needs PurchaseType to have matched one of the three types above, so that
             ' SelectedItem is set.
@@ -408,9 +406,9 @@ Partial Public Class PurchaseEntryForm
             description = particular("Description").ToString
             If description = "" Then displayName = productName Else displayName = productName & Environment.NewLine & description
 
-            ' Values must follow the column order of ParticularsTable. CInt and CDec throw on an
+            ' Values must follow the column order of ItemsTable. CInt and CDec throw on an
             ' empty ProductId or PurchasePrice. Id is renumbered from 1 in load order.
-            ParticularsTable.Rows.Add(rowNumber, CInt(productId), productName, uom, quantity, CDec(purchasePrice), totalPrice, cgstRate, sgstRate, igstRate, cessRate, discount, priceBeforeDiscount, description, displayName)
+            ItemsTable.Rows.Add(rowNumber, CInt(productId), productName, uom, quantity, CDec(purchasePrice), totalPrice, cgstRate, sgstRate, igstRate, cessRate, discount, priceBeforeDiscount, description, displayName)
             rowNumber += 1
         Next
 
@@ -435,7 +433,7 @@ Partial Public Class PurchaseEntryForm
         End If
         reader.Close()
         _connection.Close()
-        ItemsGrid.DataSource = ParticularsTable
+        ItemsGrid.DataSource = ItemsTable
         ItemsGrid.ClearSelection()
         UpdateTaxColumns()
         BarcodeButton.Enabled = True
@@ -506,8 +504,8 @@ Partial Public Class PurchaseEntryForm
         VendorComboBox.Dispose()
         ItemsListBox.Dispose()
         LookupCache.Clear()
-        _productsTable.Dispose()
-        ParticularsTable.Dispose()
+        itemsdatatable.Dispose()
+        ItemsTable.Dispose()
         SupplierTable.Dispose()
     End Sub
     Private Sub PurchaseEntryForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing

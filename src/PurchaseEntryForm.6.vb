@@ -1,7 +1,6 @@
 Partial Public Class PurchaseEntryForm
     Inherits Form
 
-    Friend PurchaseItemsTable As DataTable
 
     Private Sub SearchFormKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
 
@@ -135,7 +134,7 @@ Partial Public Class PurchaseEntryForm
 
     Private Sub ResetSearchFields()
         SupplierTable.Clear()
-        PurchaseItemsTable.Clear()
+        ItemsTable.Clear()
         ShippingCheckBox.Checked = False
         BillNoBox.Text = ""
         RemarksTextBox.Text = ""

@@ -154,8 +154,8 @@ Partial Public Class PurchaseEntryForm
             End If
         End If
 
-        ' Every item row stores IsIGSTInvoice, which is the inverse of _isLocalSupply.
-        If _isLocalSupply = True Then
+        ' Every item row stores IsIGSTInvoice, which is the inverse of _isIntraState.
+        If _isIntraState = True Then
             isIgstInvoice = False
         Else
             isIgstInvoice = True
@@ -472,8 +472,8 @@ Partial Public Class PurchaseEntryForm
                 .CommandType = CommandType.Text
                 .CommandText = query
                 .Parameters.AddWithValue("@PurchaseId", tranId)
-                .Parameters.AddWithValue("@DeliveryNoteNo", _deliveryNoteNo)
-                .Parameters.AddWithValue("@VehicleNo", _vehicleNo)
+                .Parameters.AddWithValue("@DeliveryNoteNo", DeliveryNoteNo)
+                .Parameters.AddWithValue("@VehicleNo", VehicleNo)
                 .Parameters.AddWithValue("@Shipping", DeliveryDate)
                 .Parameters.AddWithValue("@Transporter", BuyerName)
                 .Parameters.AddWithValue("@TransporterGSTIN", ApproverName)
@@ -562,9 +562,9 @@ Partial Public Class PurchaseEntryForm
             "@PurchasePrice, @TotalPrice, @CGSTRate, @SGSTRate, " &
             "@IGSTRate, @StockTrackerId, @IsIGSTInvoice, @CreatedBy, @CreatedOn, " &
             "@CessRate, @PriceBeforeDiscount, @Discount, @Description)"
-        ' Rows come from _itemsTable, with one insert per row. All rows share tranId, purchaseId
+        ' Rows come from ItemsTable, with one insert per row. All rows share tranId, purchaseId
         ' and stockTrackerId.
-        For Each row As DataRow In _itemsTable.Rows
+        For Each row As DataRow In ItemsTable.Rows
             itemId = row("ItemId").ToString()
             uom = row("UoM").ToString()
             qty = row("Qty").ToString()
@@ -754,7 +754,7 @@ Partial Public Class PurchaseEntryForm
         query = query & "VALUES (@Type, @TranId, @TranType, @TranDate, " &
             "@ItemId, @Description, @CrQty, @StockTrackerId, @CreatedBy, @CreatedOn)"
 
-        For Each itemRow As DataRow In _itemsTable.Rows
+        For Each itemRow As DataRow In ItemsTable.Rows
             itemId = itemRow("ItemId").ToString()
             qty = itemRow("Qty").ToString()
             Using cmd As New SqlCeCommand
@@ -1180,9 +1180,9 @@ Partial Public Class PurchaseEntryForm
         If ItemCode = String.Empty Then
             ' Both the link type and the link id must be set. Only a type of "PO" builds a query,
             ' so other types skip the update.
-            If _linkedDocType <> String.Empty And _linkedDocId <> String.Empty Then
+            If seSuppDebAcc <> String.Empty And seSuppPoyId <> String.Empty Then
                 query = String.Empty
-                If _linkedDocType = "PO" Then
+                If seSuppDebAcc = "PO" Then
                     query = "Update PurchaseOrders set isClosed = @isClosed where Id = @Id"
                 End If
 
@@ -1193,7 +1193,7 @@ Partial Public Class PurchaseEntryForm
                             .Connection = _connection
                             .CommandType = CommandType.Text
                             .CommandText = query
-                            .Parameters.AddWithValue("@Id", _linkedDocId)
+                            .Parameters.AddWithValue("@Id", seSuppPoyId)
                             .Parameters.AddWithValue("@isClosed", True)
 
                             Try
@@ -1396,7 +1396,7 @@ Partial Public Class PurchaseEntryForm
         ' every failure exits earlier.
         SessionState.RefreshDashboard()
 
-        ShowPaymentStatus(paymentStatus)
+        ProcessStatus(paymentStatus)
 
         ' This marks the extras row as existing, so the next save updates it.
         IsPaid = True
@@ -1439,7 +1439,7 @@ Partial Public Class PurchaseEntryForm
         Else
             ' The bill was already saved once, so only the update flag and log differ from the
             ' first-save path.
-            _isUpdated = True
+            IsUpdated = True
             DatabaseLogging.LogEvent(String.Format("Purchase Bill No.'{0}' updated successfully. Purchase Id :{1}", billNo, purchaseId), "User", "Purchase Entry Save")
             If action = "Save" Then
                 MessageBox.Show(String.Format("Purchase Bill '{0}' Updated Successfully", purchaseId), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -63,7 +63,7 @@ Partial Public Class PurchaseEntryForm
         If Not supplier_name_not_available AndAlso Trim(VendorComboBox.Text) <> "" Then
             VendorComboBox.Text = AppUtilities.ToTitleCase(Trim(VendorComboBox.Text))
             If DatabaseChecks.SupplierNameExists(Trim(VendorComboBox.Text)) Then
-                ListSupplier(Trim(VendorComboBox.Text))
+                LoadSupplierTaxState(Trim(VendorComboBox.Text))
             Else
                 Dim MsgResult1 = MessageBox.Show("You entered a new supplier name '" & Trim(VendorComboBox.Text) & "' which does not exist in database. Do you like to add new supplier?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If MsgResult1 = DialogResult.No Then
@@ -91,7 +91,7 @@ Partial Public Class PurchaseEntryForm
                         Dim TmpStr = Trim(VendorComboBox.Text)
                         LoadSuppliers()
                         VendorComboBox.Text = TmpStr
-                        ListSupplier(Trim(VendorComboBox.Text))
+                        LoadSupplierTaxState(Trim(VendorComboBox.Text))
                     Else
                         VendorComboBox.Text = ""
                         VendorComboBox.Focus()
@@ -155,7 +155,7 @@ Partial Public Class PurchaseEntryForm
     End Sub
 
 #End Region
-    Private Sub SaveItemSerial(sender As Object, e As EventArgs) Handles SaveSerialButton.Click
+    Private Sub SaveItemSerial(sender As Object, e As EventArgs) Handles SerialSaveButton.Click
         ' In admin mode the identifiers role must be valid as well; without it the feature is
         ' refused.
         If AccessControl.IsAdminMode AndAlso Not AccessControl.IsRoleValid("inventory.identifiers") Then

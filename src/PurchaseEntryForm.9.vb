@@ -3,7 +3,6 @@ Imports System.Data.SqlServerCe
 Partial Public Class PurchaseEntryForm
     Inherits Form
 
-    Dim ConStr As String
     Friend EdiId As String
     Dim EditModelNo As String
     Friend UpdateSNo As Boolean
@@ -35,7 +34,7 @@ Partial Public Class PurchaseEntryForm
         If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.SerialAverageWise = True Then
             Sql = "SELECT SS.Id, PM.ProductName, SS.SerialNo, SS.IMEI1, SS.IMEI2, SS.SalePrice, SS.SalePrice2, SS.SalePrice3, SS.MinSalePrice, SS.MRP from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
         End If
-        Using mainCon As New SqlCeConnection(ConStr)
+        Using mainCon As New SqlCeConnection(_connectionString)
             Using cmd As New SqlCeCommand(Sql, mainCon)
                 With cmd
                     .Parameters.AddWithValue("AccountId", ItemCode)
@@ -300,7 +299,7 @@ Partial Public Class PurchaseEntryForm
 
 #End Region
 
-    Private Sub ResetInputs(sender As Object, e As EventArgs) Handles ClearButton.Click
+    Private Sub ResetInputs(sender As Object, e As EventArgs) Handles SerialResetButton.Click
         ' SelectedIndex 0 requires the combo to hold at least one item.
         SerialProductComboBox.SelectedIndex = 0
         SerialNoBox.Text = ""
@@ -372,7 +371,7 @@ Partial Public Class PurchaseEntryForm
 #End Region
 
 #Region "Add New Product"
-    Private Sub OpenPurchaseEntry(sender As Object, e As EventArgs) Handles AddProductButton.Click
+    Private Sub OpenPurchaseEntry(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' Session state is set before the modal dialog opens, so it holds this purchase's document
         ' for as long as the dialog runs.
         AppContext.AppContext.SessionState.DocumentType = "PURCHASE"
@@ -454,7 +453,7 @@ Partial Public Class PurchaseEntryForm
     ''' <summary>
     ''' This uses the EdiId captured by the last CellClick on a row.
     ''' </summary>
-    Private Sub OpenSerialEditor(sender As Object, e As EventArgs) Handles EditMenuItem.Click
+    Private Sub OpenSerialEditor(sender As Object, e As EventArgs) Handles SerialMenuItem.Click
         If UserRights.IsAllowed("purchase_bill", "Update") = True Then
         Else
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -211,7 +211,7 @@ Partial Public Class PurchaseEntryForm
     Friend VendorCode As String
     Dim _billType As String
     Friend IsFromOrder As Boolean
-    Friend ItemsTable As DataTable
+    Friend ItemsTable As New DataTable
     ''' <summary>
     ''' An Integer field starts at 0, which is also the index of the first grid row. Code that needs
     ''' a "no row selected" state has to set a negative value explicitly, or it will act on row 0.

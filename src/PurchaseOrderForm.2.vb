@@ -5,15 +5,9 @@ Partial Public Class PurchaseOrderForm
 
     ' Declaration Part
 
-    ' Database Connection Part
-    Private conn As SqlCeConnection
 
     ' Declaration For The Variable Part
-    Private global_operation_related_id As String
     Dim global_continuity As Integer
-    Friend purchase_table_value As DataTable
-    Friend global_transaction_type As String
-    Private total_tax_table_value As DataTable
     Dim ignore_item_selection As Boolean
 
     ' Page Load Section
@@ -59,17 +53,17 @@ Partial Public Class PurchaseOrderForm
                 ' cases in RefreshTaxFieldVisibility.
                 RemoveHandler TypeCombo.SelectedIndexChanged, AddressOf OnGstTypeChanged
                 TypeCombo.SelectedIndex = 1
-                global_transaction_type = "GST"
+                sOType = "GST"
                 AddHandler TypeCombo.SelectedIndexChanged, AddressOf OnGstTypeChanged
             Case "Bill of Supply"
                 RemoveHandler TypeCombo.SelectedIndexChanged, AddressOf OnGstTypeChanged
                 TypeCombo.SelectedIndex = 2
-                global_transaction_type = "Bill of Supply"
+                sOType = "Bill of Supply"
                 AddHandler TypeCombo.SelectedIndexChanged, AddressOf OnGstTypeChanged
             Case Else
                 RemoveHandler TypeCombo.SelectedIndexChanged, AddressOf OnGstTypeChanged
                 TypeCombo.SelectedIndex = 0
-                global_transaction_type = "Non GST"
+                sOType = "Non GST"
                 AddHandler TypeCombo.SelectedIndexChanged, AddressOf OnGstTypeChanged
         End Select
 
@@ -132,10 +126,10 @@ Partial Public Class PurchaseOrderForm
         Else
             ' The document number is copied and then cleared, so it is used once and a later new
             ' order starts empty.
-            global_operation_related_id = AppContext.AppContext.SessionState.DocumentNumber
+            _orderId = AppContext.AppContext.SessionState.DocumentNumber
             ' To set the data to empty string
             AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-            LoadPurchaseOrder(global_operation_related_id)
+            LoadPurchaseOrder(_orderId)
         End If
 
 
@@ -169,28 +163,28 @@ Partial Public Class PurchaseOrderForm
     ''' </summary>
     Private Sub ConfigureItemsTable()
         ' To Create Columns
-        purchase_table_value.Columns.Add("Id", GetType(Integer))
-        purchase_table_value.Columns.Add("ItemId", GetType(Integer))
-        purchase_table_value.Columns.Add("ItemName", GetType(String))
-        purchase_table_value.Columns.Add("UoM", GetType(String))
-        purchase_table_value.Columns.Add("Qty", GetType(String))
-        purchase_table_value.Columns.Add("PurchasePrice", GetType(Decimal))
-        purchase_table_value.Columns.Add("TotalPrice", GetType(String))
-        purchase_table_value.Columns.Add("CgstRate", GetType(String))
-        purchase_table_value.Columns.Add("SgstRate", GetType(String))
-        purchase_table_value.Columns.Add("IgstRate", GetType(String))
-        purchase_table_value.Columns.Add("CessRate", GetType(String))
-        purchase_table_value.Columns.Add("DiscountPercent", GetType(String))
-        purchase_table_value.Columns.Add("Description", GetType(String))
-        purchase_table_value.Columns.Add("ItemNameDescription", GetType(String))
+        ItemsTable.Columns.Add("Id", GetType(Integer))
+        ItemsTable.Columns.Add("ItemId", GetType(Integer))
+        ItemsTable.Columns.Add("ItemName", GetType(String))
+        ItemsTable.Columns.Add("UoM", GetType(String))
+        ItemsTable.Columns.Add("Qty", GetType(String))
+        ItemsTable.Columns.Add("PurchasePrice", GetType(Decimal))
+        ItemsTable.Columns.Add("TotalPrice", GetType(String))
+        ItemsTable.Columns.Add("CgstRate", GetType(String))
+        ItemsTable.Columns.Add("SgstRate", GetType(String))
+        ItemsTable.Columns.Add("IgstRate", GetType(String))
+        ItemsTable.Columns.Add("CessRate", GetType(String))
+        ItemsTable.Columns.Add("DiscountPercent", GetType(String))
+        ItemsTable.Columns.Add("Description", GetType(String))
+        ItemsTable.Columns.Add("ItemNameDescription", GetType(String))
     End Sub
 
     Private Sub ConfigureTaxSummaryTable()
         ' To Create Columns
-        total_tax_table_value.Columns.Add("Type", GetType(String))
-        total_tax_table_value.Columns.Add("GstPercent", GetType(String))
-        total_tax_table_value.Columns.Add("Text", GetType(String))
-        total_tax_table_value.Columns.Add("Amount", GetType(Decimal))
+        TaxSummaryTable.Columns.Add("Type", GetType(String))
+        TaxSummaryTable.Columns.Add("GstPercent", GetType(String))
+        TaxSummaryTable.Columns.Add("Text", GetType(String))
+        TaxSummaryTable.Columns.Add("Amount", GetType(Decimal))
     End Sub
 
     ' To Set The Currency Symbol Labels
@@ -387,9 +381,9 @@ Partial Public Class PurchaseOrderForm
 
     ' To Fill The General Information Of Item By Its Id
     Private Sub LoadProductById(product_id As String)
-        conn.Open()
+        _connection.Open()
         Dim query As String = "select UoM, PurchasePrice, CessRate from ProductMaster where Id = @Id and Deleted = 0 and Status = 1"
-        Dim command As SqlCeCommand = New SqlCeCommand(query, conn)
+        Dim command As SqlCeCommand = New SqlCeCommand(query, _connection)
         command.Parameters.AddWithValue("Id", product_id)
         Dim reader As SqlCeDataReader = command.ExecuteReader()
         If reader.Read() Then
@@ -445,14 +439,14 @@ Partial Public Class PurchaseOrderForm
             ProductDiscountBox.Text = ""
         End If
         reader.Close()
-        conn.Close()
+        _connection.Close()
     End Sub
 
     ' To Fill The General Information Of Item By Its Name
     Private Sub LoadProductByName(product_name As String)
-        conn.Open()
+        _connection.Open()
         Dim query As String = "select UoM, PurchasePrice, CessRate, IGSTRate from ProductMaster where ProductName = @Name and Deleted = 0 and Status = 1"
-        Dim command As SqlCeCommand = New SqlCeCommand(query, conn)
+        Dim command As SqlCeCommand = New SqlCeCommand(query, _connection)
         command.Parameters.AddWithValue("Name", product_name)
         Dim reader As SqlCeDataReader = command.ExecuteReader()
         If reader.Read() Then
@@ -513,7 +507,7 @@ Partial Public Class PurchaseOrderForm
             ProductDiscountBox.Text = ""
         End If
         reader.Close()
-        conn.Close()
+        _connection.Close()
     End Sub
 
     ' Function During Text Changed Of Quantity
@@ -544,7 +538,7 @@ Partial Public Class PurchaseOrderForm
     End Sub
 
     ' Function For The Add Button
-    Private Sub AddItemToOrder(sender As Object, e As EventArgs) Handles AddItemButton.Click
+    Private Sub AddItemToOrder(sender As Object, e As EventArgs) Handles AddButton2.Click
         ' Either the Add or the Update right is enough to add a line.
         If Not UserRights.IsAllowed("purchase_order", "Add") And Not UserRights.IsAllowed("purchase_order", "Update") Then
             Call MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -661,10 +655,10 @@ Partial Public Class PurchaseOrderForm
             Dim s_no_continuity As Integer
             ' The serial is the row count plus one, for example 3 rows gives 4. A merged line adds
             ' no row, so it takes no serial.
-            If purchase_table_value.Rows.Count <= 0 Then ' purchase_table_value defines the name of the temp table
+            If ItemsTable.Rows.Count <= 0 Then ' ItemsTable defines the name of the temp table
                 s_no_continuity = 1 ' set's the continuity to 1
             Else
-                s_no_continuity = purchase_table_value.Rows.Count + 1
+                s_no_continuity = ItemsTable.Rows.Count + 1
             End If
             ' Gets The value added into the Datagridview and the Database Matches
 
@@ -715,26 +709,26 @@ Partial Public Class PurchaseOrderForm
             Dim index As Integer = 0
             ' To check the selected id and part rate
 
-            index = purchase_table_value.Rows.IndexOf((purchase_table_value.Select(String.Format("ItemId = {0} and PurchasePrice = {1} and Description = '{2}'", product_id, purchase_rate, part_description))).FirstOrDefault)
+            index = ItemsTable.Rows.IndexOf((ItemsTable.Select(String.Format("ItemId = {0} and PurchasePrice = {1} and Description = '{2}'", product_id, purchase_rate, part_description))).FirstOrDefault)
             If index < 0 Then
                 ' For adding the datas
                 part_description = part_description.Replace("''", "'")
-                purchase_table_value.Rows.Add(s_no_continuity, product_id, product_name, purchase_unit, purchase_quantity, purchase_rate, purchase_amount, cgst_rate, sgst_rate, igst_rate, cess_rate, discount_percent, part_description, part_name_description)
+                ItemsTable.Rows.Add(s_no_continuity, product_id, product_name, purchase_unit, purchase_quantity, purchase_rate, purchase_amount, cgst_rate, sgst_rate, igst_rate, cess_rate, discount_percent, part_description, part_name_description)
             Else
                 ' For editing the existing row
                 If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
                     ' On a merge only Qty and TotalPrice change. The first row's unit, discount,
                     ' cess and tax rates stay as they were. For example, Qty "3" plus 2 gives 5,
                     ' and 150.00 plus 100.00 gives 250.00.
-                    purchase_table_value.Rows(index)("Qty") = CDec(purchase_quantity) + CDec(purchase_table_value.Rows(index)("Qty"))
+                    ItemsTable.Rows(index)("Qty") = CDec(purchase_quantity) + CDec(ItemsTable.Rows(index)("Qty"))
                 Else
-                    purchase_table_value.Rows(index)("Qty") = CInt(purchase_quantity) + CInt(purchase_table_value.Rows(index)("Qty"))
+                    ItemsTable.Rows(index)("Qty") = CInt(purchase_quantity) + CInt(ItemsTable.Rows(index)("Qty"))
                 End If
 
 
-                purchase_table_value.Rows(index)("TotalPrice") = CDec(purchase_amount) + CDec(purchase_table_value.Rows(index)("TotalPrice"))
+                ItemsTable.Rows(index)("TotalPrice") = CDec(purchase_amount) + CDec(ItemsTable.Rows(index)("TotalPrice"))
             End If
-            ItemsGrid2.DataSource = purchase_table_value
+            ItemsGrid2.DataSource = ItemsTable
             ItemsGrid2.ClearSelection()
             ClearItemInputs()
             ApplyTaxTypeLayout()
@@ -813,9 +807,9 @@ Partial Public Class PurchaseOrderForm
 
     ' Function For Reset All The Item Related Information
     Public Sub RefreshItemGrid()
-        ' Other forms call this to rebind the grid after changing purchase_table_value, and it
+        ' Other forms call this to rebind the grid after changing ItemsTable, and it
         ' reapplies the tax layout and totals.
-        ItemsGrid2.DataSource = purchase_table_value
+        ItemsGrid2.DataSource = ItemsTable
         ItemsGrid2.ClearSelection()
         ApplyTaxTypeLayout()
     End Sub

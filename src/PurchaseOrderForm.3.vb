@@ -3,8 +3,7 @@ Imports System.Globalization
 Partial Public Class PurchaseOrderForm
     Inherits System.Windows.Forms.Form
 
-    Friend ParticularsTable As DataTable
-    Dim TaxSummaryTable As DataTable
+    Dim TaxSummaryTable As New DataTable
     Dim SubTotalAmount As Decimal
     Dim DiscountAmount As Decimal
     Dim RoundOffAmount As Decimal
@@ -31,7 +30,7 @@ Partial Public Class PurchaseOrderForm
         Dim rowIndex As Integer
         Dim isNew As Boolean = True
         SubTotalAmount = 0
-        For Each dr As DataRow In ParticularsTable.Rows
+        For Each dr As DataRow In ItemsTable.Rows
             ' Every line item must have a TotalPrice that CDec can convert. A blank or null value
             ' stops the recalculation with an exception.
             SubTotalAmount += CDec(dr("TotalPrice").ToString())
@@ -319,7 +318,7 @@ Partial Public Class PurchaseOrderForm
         CessTotal = 0
         TaxSummaryTable.Clear()
         SubTotalAmount = 0
-        For Each dr As DataRow In ParticularsTable.Rows
+        For Each dr As DataRow In ItemsTable.Rows
             SubTotalAmount += CDec(dr("TotalPrice").ToString())
         Next
         Dim netTotal As Decimal
@@ -372,25 +371,25 @@ Partial Public Class PurchaseOrderForm
         End If
     End Sub
 
-    Private Sub RemoveSelectedParticular(sender As Object, e As EventArgs) Handles RemoveParticularButton.Click
+    Private Sub RemoveSelectedParticular(sender As Object, e As EventArgs) Handles DeleteMenuItem2.Click
         If AppContext.AppContext.SessionState.ConfirmActions Then
             ' No is the default button, so pressing Enter keeps the row.
             If MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Exit Sub
             End If
         End If
-        ParticularsTable.Rows(SelectedRowIndex).Delete()
+        ItemsTable.Rows(SelectedRowIndex).Delete()
         Dim y As Integer = 1
         Dim i As Integer = 0
         ' Ids are renumbered 1, 2, 3 and so on in the current row order, so they stay contiguous
         ' after a removal.
-        For Each dr As DataRow In ParticularsTable.Rows
-            ParticularsTable.Rows(i).Item("Id") = y
+        For Each dr As DataRow In ItemsTable.Rows
+            ItemsTable.Rows(i).Item("Id") = y
             y += 1
             i += 1
         Next
         i = 0
-        ItemsGrid2.DataSource = ParticularsTable
+        ItemsGrid2.DataSource = ItemsTable
         ItemsGrid2.ClearSelection()
         ApplyTaxTypeLayout()
         MessageBox.Show("Selected Particular Removed!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)

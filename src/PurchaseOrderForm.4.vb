@@ -7,10 +7,8 @@ Partial Public Class PurchaseOrderForm
     Private _orderNumber As String
     Private _isAdded As Boolean
     Private _isUpdated As Boolean
-    Private _totalsTable As DataTable
     Private _gstin As String
     Private _isClosing As Boolean
-    Private _itemLookup As Dictionary(Of String, String)
     Private _isCessValid As Boolean
 
     ''' <summary>
@@ -176,7 +174,7 @@ Partial Public Class PurchaseOrderForm
         End If
     End Sub
 
-    Private Sub OnAddItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles bnbg.Click
+    Private Sub OnAddItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles ModifyMenuItem.Click
         Dim editForm As New PurchaseParticularEditForm
         editForm.ShowDialog()
     End Sub
@@ -205,11 +203,11 @@ Partial Public Class PurchaseOrderForm
 
     Private Sub FormatTotalRows(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles ItemsGrid3.CellFormatting
         ' Formatting can be raised for rows outside the totals table, so those are skipped.
-        If e.RowIndex < 0 OrElse e.RowIndex > _totalsTable.Rows.Count - 1 Then
+        If e.RowIndex < 0 OrElse e.RowIndex > TaxSummaryTable.Rows.Count - 1 Then
             Return
         End If
         ' Reads through DefaultView so the row matches the grid's displayed order.
-        Dim rowType As String = _totalsTable.DefaultView(e.RowIndex)("Type").ToString()
+        Dim rowType As String = TaxSummaryTable.DefaultView(e.RowIndex)("Type").ToString()
         If rowType = "SUBTOTAL" Then
             ItemsGrid3.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 9, FontStyle.Bold)
             ItemsGrid3.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 9, FontStyle.Bold)
@@ -244,11 +242,11 @@ Partial Public Class PurchaseOrderForm
 
     Private Sub ReleaseResources()
         ItemsList.Dispose()
-        _itemLookup.Clear()
+        _productNames.Clear()
         _lowStockTable.Dispose()
         VendorCombo.Dispose()
         ItemsTable.Dispose()
-        _totalsTable.Dispose()
+        TaxSummaryTable.Dispose()
     End Sub
 
     Private Sub OnFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing

@@ -9,12 +9,12 @@ Partial Public Class PurchaseOrderForm
     ''' </summary>
     Private Sub SavePurchaseOrder(ByVal action As String)
         ' A closed order cannot be saved, and this exit shows no message.
-        If _orderStatus = "CLOSED" Then
+        If sPurchaseOrderStatus = "CLOSED" Then
             Exit Sub
         End If
 
-        ' An empty _existingId means a new order. Otherwise the row with that Id is updated.
-        If _existingId = String.Empty Then        'Check for permissions against ADD New
+        ' An empty _orderId means a new order. Otherwise the row with that Id is updated.
+        If _orderId = String.Empty Then        'Check for permissions against ADD New
             ' Only the add path checks the "purchase.order" role in admin mode. Updates rely on
             ' the "Update" right alone.
             If AccessControl.IsAdminMode = True Then
@@ -80,7 +80,7 @@ Partial Public Class PurchaseOrderForm
         End If
 
         'Check whether shipping tax rate is entered
-        If ShippingCheck.Checked And Trim(ShippingTaxCombo.Text) = "" And _taxType = "GST" Then
+        If ShippingCheck.Checked And Trim(ShippingTaxCombo.Text) = "" And sOType = "GST" Then
             missingField = True
             ShippingTaxErrorIcon2.Visible = True
             ShippingTaxErrorIcon2.Location = New Point(ShippingTaxCombo.Location.X + 75, ShippingTaxCombo.Location.Y)
@@ -244,7 +244,7 @@ Partial Public Class PurchaseOrderForm
         Dim orderId As Integer
 
         'Read new order no. from settings
-        If _existingId = String.Empty Then
+        If _orderId = String.Empty Then
             Dim resetMonthly As Boolean = False
             ' Now is used as the reset date when the setting is NULL.
             Dim resetDate As Date = Now
@@ -359,13 +359,13 @@ Partial Public Class PurchaseOrderForm
             End Using
         Else        'If ExId <> Blank
             ' Edits keep their stored order number, and the counter is not touched.
-            orderNo = _existingOrderNo
+            orderNo = _orderNumber
         End If
 
         'Insert into Purchase Order Table
         sql = String.Empty
 
-        If _existingId = String.Empty Then
+        If _orderId = String.Empty Then
             sql += "INSERT INTO PurchaseOrders (OrderType, OrderNo, TranDate, MobileNo, SupplierId, SupplierName, " &
                 "State, Address, GSTIN, ValidTill, SubTotalAmount, CgstAmt, SgstAmt, IgstAmt, CessAmt, ShippingAmt, " &
                 "RoundOff, TotalAmount, Remarks, DeliveryTerms, DocReference, DocReferenceNo, DocTaxMethod, " &
@@ -406,13 +406,13 @@ Partial Public Class PurchaseOrderForm
                 .Parameters.AddWithValue("@Address", address)
                 .Parameters.AddWithValue("@GSTIN", gstNo)
 
-                ' NULL rules differ per column. SubTotal and GrandTotal become NULL only when
+                ' NULL rules differ per column. SubTotalAmount and GrandTotal become NULL only when
                 ' negative, so zero is stored. Tax and shipping amounts become NULL at zero or
                 ' below.
-                If SubTotal < 0 Then
+                If SubTotalAmount < 0 Then
                     .Parameters.AddWithValue("@SubTotalAmount", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@SubTotalAmount", SubTotal)
+                    .Parameters.AddWithValue("@SubTotalAmount", SubTotalAmount)
                 End If
 
                 If CgstTotal <= 0 Then
@@ -445,11 +445,11 @@ Partial Public Class PurchaseOrderForm
                     .Parameters.AddWithValue("@TotalAmount", GrandTotal)
                 End If
 
-                ' RoundOff and Cess become NULL only at exactly zero, so negative values are kept.
-                If RoundOff = 0 Then
+                ' RoundOffAmount and Cess become NULL only at exactly zero, so negative values are kept.
+                If RoundOffAmount = 0 Then
                     .Parameters.AddWithValue("@RoundOff", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@RoundOff", RoundOff)
+                    .Parameters.AddWithValue("@RoundOff", RoundOffAmount)
                 End If
 
                 If CessTotal = 0 Then
@@ -458,7 +458,7 @@ Partial Public Class PurchaseOrderForm
                     .Parameters.AddWithValue("@CessAmt", CessTotal)
                 End If
 
-                .Parameters.AddWithValue("@ShippingCessRate", _shippingCessRate)
+                .Parameters.AddWithValue("@ShippingCessRate", ShippingCessRate)
 
                 If remarks <> String.Empty Then
                     .Parameters.AddWithValue("@Remarks", remarks)
@@ -490,24 +490,24 @@ Partial Public Class PurchaseOrderForm
                     .Parameters.AddWithValue("@ShippingTaxRate", DBNull.Value)
                 End If
 
-                .Parameters.AddWithValue("@DocTaxMethod", _taxMethod.ToString)
+                .Parameters.AddWithValue("@DocTaxMethod", DocTaxingMethod.ToString)
                 .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
-                .Parameters.AddWithValue("@Id", _existingId)
+                .Parameters.AddWithValue("@Id", _orderId)
                 .Parameters.AddWithValue("@ShowStatus", True)
 
                 Try
                     .ExecuteNonQuery()
 
-                    If _existingId = String.Empty Then
+                    If _orderId = String.Empty Then
                         ' @@IDENTITY is read on the same connection and transaction straight after
                         ' the INSERT, so it returns the new order's Id. Nothing may be executed
                         ' between the two calls, or the Id of a different row could come back.
                         .CommandText = "Select @@IDENTITY"
                         orderId = Convert.ToInt32(.ExecuteScalar())
                     Else
-                        ' _existingId is a String and is converted to Integer here.
-                        orderId = _existingId
+                        ' _orderId is a String and is converted to Integer here.
+                        orderId = _orderId
                     End If
                 Catch ex As Exception
                     Try
@@ -595,10 +595,10 @@ Partial Public Class PurchaseOrderForm
 
                 ' The print table stores NULL for zero totals as well, unlike the order row, which
                 ' keeps a zero subtotal or total.
-                If SubTotal <= 0 Then
+                If SubTotalAmount <= 0 Then
                     .Parameters.AddWithValue("@SubTotalAmount", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@SubTotalAmount", SubTotal)
+                    .Parameters.AddWithValue("@SubTotalAmount", SubTotalAmount)
                 End If
 
                 If GrandTotal <= 0 Then
@@ -695,8 +695,8 @@ Partial Public Class PurchaseOrderForm
         End Using
 
         'Delete Particulars Table if Edit
-        If _existingId <> String.Empty Then
-            ' On edit, all old item rows are deleted and every row of _itemsTable is inserted
+        If _orderId <> String.Empty Then
+            ' On edit, all old item rows are deleted and every row of ItemsTable is inserted
             ' again. The stored items therefore always match the form's table, including removed
             ' lines.
             sql = String.Empty
@@ -708,7 +708,7 @@ Partial Public Class PurchaseOrderForm
                     .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = sql
-                    .Parameters.AddWithValue("@Id", _existingId)
+                    .Parameters.AddWithValue("@Id", _orderId)
 
                     Try
                         .ExecuteNonQuery()
@@ -750,7 +750,7 @@ Partial Public Class PurchaseOrderForm
         sql += "VALUES (@OrderTranId, @OrderNo, @ItemSerialNo, @ItemId, @ItemName, @Qty, @Unit, @PurchasePrice, " &
             "@Amount, @CGSTRate, @SGSTRate, @IGSTRate, @CessRate, @Discount, @Description)"
 
-        For Each dtr As DataRow In _itemsTable.Rows
+        For Each dtr As DataRow In ItemsTable.Rows
             serialNo = dtr("Id").ToString        'ID field
             itemId = dtr("ItemId").ToString    'ItemId
             itemName = dtr("ItemName").ToString  'Item Name
@@ -912,9 +912,9 @@ Partial Public Class PurchaseOrderForm
         End Using
 
         'Delete Sub Totals Table if Edit
-        If _existingId <> String.Empty Then
+        If _orderId <> String.Empty Then
             ' Subtotal rows are replaced the same way as item rows: delete all for this order,
-            ' then insert every row of _subTotalsTable.
+            ' then insert every row of TaxSummaryTable.
             sql = String.Empty
             sql += "Delete from PurchaseOrderSubTotals where OrderTranId = @Id"
 
@@ -924,7 +924,7 @@ Partial Public Class PurchaseOrderForm
                     .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = sql
-                    .Parameters.AddWithValue("@Id", _existingId)
+                    .Parameters.AddWithValue("@Id", _orderId)
 
                     Try
                         .ExecuteNonQuery()
@@ -955,7 +955,7 @@ Partial Public Class PurchaseOrderForm
 
         sql += "VALUES (@OrderTranId, @OrderNo, @TotalName, @TotalAmount)"
 
-        For Each dtr2 As DataRow In _subTotalsTable.Rows
+        For Each dtr2 As DataRow In TaxSummaryTable.Rows
             Using commd As New SqlCeCommand
                 With commd
                     .Transaction = trans
@@ -1248,16 +1248,16 @@ Partial Public Class PurchaseOrderForm
 
         If _connection.State = ConnectionState.Open Then _connection.Close()
 
-        ' Setting _existingId after the first save makes another save on this form update the same
+        ' Setting _orderId after the first save makes another save on this form update the same
         ' order instead of inserting a second one.
-        If _existingId = String.Empty Then
-            _existingId = orderId.ToString
-            _savedOrderNo = orderNo
-            _orderAdded = True
+        If _orderId = String.Empty Then
+            _orderId = orderId.ToString
+            _orderNumber = orderNo
+            _isAdded = True
             DatabaseLogging.LogEvent(String.Format("Purchase Order No.'{0}' saved successfully", orderNo), "User", "PO Save")
         Else
-            _savedOrderNo = orderNo
-            _orderUpdated = True
+            _orderNumber = orderNo
+            _isUpdated = True
             DatabaseLogging.LogEvent(String.Format("Purchase Order No.'{0}' updated successfully", orderNo), "User", "PO Save")
         End If
 

@@ -3,15 +3,9 @@ Imports System.Data.SqlServerCe
 Partial Public Class PurchaseOrderForm
     Inherits Form
 
-    Dim constr As String
-    Dim constr1 As SqlCeConnection
-    Dim sEditID As String
-    Dim sLastUsedPurchaseOrder As String
     Dim DocTaxingMethod As Integer
 
-    Friend dtPurchaseOrderParticulars As DataTable
     Friend sOType As String
-    Dim sSupGSTIN As String
     Dim AcceptBarCodeScannerEntry As Boolean
     Dim sPurchaseOrderStatus As String
 
@@ -90,15 +84,15 @@ Partial Public Class PurchaseOrderForm
             Dim CMD As SqlCeCommand
             Dim DRD As SqlCeDataReader
 
-            ' constr1 must be closed on entry, since opening an open SqlCeConnection throws. Every
+            ' _connection must be closed on entry, since opening an open SqlCeConnection throws. Every
             ' path below closes it again.
-            constr1.Open()
+            _connection.Open()
 
             'Verify Product Code
 
             sSQL = "Select Id, ProductName, PurchasePrice, UoM, CessRate, IGSTRate from ProductMaster where ProductCode = @ProductCode and Deleted = 0 and Status = 1"
 
-            CMD = New SqlCeCommand(sSQL, constr1)
+            CMD = New SqlCeCommand(sSQL, _connection)
             CMD.Parameters.AddWithValue("ProductCode", sText)
 
             DRD = CMD.ExecuteReader
@@ -177,7 +171,7 @@ Partial Public Class PurchaseOrderForm
             End If
 
             DRD.Close()
-            constr1.Close()
+            _connection.Close()
         End If
     End Sub
 
@@ -193,13 +187,13 @@ Partial Public Class PurchaseOrderForm
             Dim CMD As SqlCeCommand
             Dim DRD As SqlCeDataReader
 
-            constr1.Open()
+            _connection.Open()
 
             'Verify Product Code
 
             sSQL = "Select Id, ProductName, PurchasePrice, UoM, CessRate, IGSTRate from ProductMaster where Id = @Id and Status = 1"
 
-            CMD = New SqlCeCommand(sSQL, constr1)
+            CMD = New SqlCeCommand(sSQL, _connection)
             CMD.Parameters.AddWithValue("Id", sText)
 
             DRD = CMD.ExecuteReader
@@ -262,7 +256,7 @@ Partial Public Class PurchaseOrderForm
             End If
 
             DRD.Close()
-            constr1.Close()
+            _connection.Close()
         End If
     End Sub
 
@@ -282,12 +276,12 @@ Partial Public Class PurchaseOrderForm
 
         ClearItemFields()
 
-        constr1.Open()
+        _connection.Open()
 
         'Verify Serial Number
         sSQL = "Select Count(ProductId) as Expr1 from StockSerials where SerialNo like @SearchWord and Deleted = 0 and (AccountType = 'PURCHASE' or AccountType = 'STOCK ADJUSTMENT CREDIT') and (Not AccountType = 'STOCK ADJUSTMENT DEBIT' OR Not AccountType = 'PURCHASE RETURN')"
 
-        CMD = New SqlCeCommand(sSQL, constr1)
+        CMD = New SqlCeCommand(sSQL, _connection)
         ' The trailing % makes this a prefix match, so "AB" also matches "AB123". The count and
         ' the row query below must use the same pattern.
         CMD.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox2.Text) & "%")
@@ -303,13 +297,13 @@ Partial Public Class PurchaseOrderForm
                     _isSaved = True
                     My.Forms.MatchingItemsForm.Show(Me)
                     DRD.Close()
-                    constr1.Close()
+                    _connection.Close()
                     Exit Sub
                 End If
             End If
         Else
             DRD.Close()
-            constr1.Close()
+            _connection.Close()
             Exit Sub
         End If
 
@@ -319,7 +313,7 @@ Partial Public Class PurchaseOrderForm
 
         sSQL = "Select SerialNo, ProductId from StockSerials where SerialNo like @SearchWord and Deleted = 0 and (AccountType = 'PURCHASE' or AccountType = 'STOCK ADJUSTMENT CREDIT') and (Not AccountType = 'STOCK ADJUSTMENT DEBIT' OR Not AccountType = 'PURCHASE RETURN')"
 
-        CMD = New SqlCeCommand(sSQL, constr1)
+        CMD = New SqlCeCommand(sSQL, _connection)
         CMD.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox2.Text) & "%")
 
         DRD = CMD.ExecuteReader
@@ -333,7 +327,7 @@ Partial Public Class PurchaseOrderForm
             If Not DRD.Item("ProductId") Is System.DBNull.Value Then
                 sSQL = "Select Id, ProductName, PurchasePrice, UoM, CessRate, IGSTRate from ProductMaster where Id = @Id and Status = 1"
 
-                CMD = New SqlCeCommand(sSQL, constr1)
+                CMD = New SqlCeCommand(sSQL, _connection)
                 ' The parameter value is taken from the open reader before it is closed. Only then
                 ' can the next reader run on the same connection.
                 CMD.Parameters.AddWithValue("@Id", DRD.Item("ProductId"))
@@ -398,7 +392,7 @@ Partial Public Class PurchaseOrderForm
         'BarCode
         sSQL = "Select TOP 1 ProductId from BarcodeAutoSaved where BarcodeId = @SearchWord ORDER BY ID DESC"
 
-        CMD = New SqlCeCommand(sSQL, constr1)
+        CMD = New SqlCeCommand(sSQL, _connection)
         CMD.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox2.Text))
 
         DRD = CMD.ExecuteReader
@@ -407,7 +401,7 @@ Partial Public Class PurchaseOrderForm
             If Not DRD.Item("ProductId") Is System.DBNull.Value Then
                 sSQL = "Select Id, ProductName, PurchasePrice, UoM, CessRate, IGSTRate from ProductMaster where Id = @Id and Status = 1"
 
-                CMD = New SqlCeCommand(sSQL, constr1)
+                CMD = New SqlCeCommand(sSQL, _connection)
                 CMD.Parameters.AddWithValue("@Id", DRD.Item("ProductId"))
 
                 DRD.Close()
@@ -463,13 +457,13 @@ Partial Public Class PurchaseOrderForm
             ' No barcode match ends the lookup here, and any fields filled from the serial lookup
             ' stay as they are.
             DRD.Close()
-            constr1.Close()
+            _connection.Close()
             Exit Sub
         End If
 
         DRD.Close()
 
-        constr1.Close()
+        _connection.Close()
     End Sub
 
     Private Sub OnDocReferenceChanged(sender As Object, e As EventArgs) Handles ReferenceCheck.CheckedChanged
@@ -495,7 +489,7 @@ Partial Public Class PurchaseOrderForm
         ' The reminder dialog receives the document type and number through shared session state,
         ' so both are set before ShowDialog.
         AppContext.AppContext.SessionState.DocumentType = "PURCHASE ORDER"
-        AppContext.AppContext.SessionState.DocumentNumber = sEditID
+        AppContext.AppContext.SessionState.DocumentNumber = _orderId
 
         Dim reminder As New ReminderForm
         reminder.ShowDialog()
@@ -511,7 +505,7 @@ Partial Public Class PurchaseOrderForm
             Exit Sub
         End If
 
-        constr1.Open()
+        _connection.Open()
         Dim sSQL As String
         Dim CMD As SqlCeCommand
         Dim DRD As SqlCeDataReader
@@ -520,7 +514,7 @@ Partial Public Class PurchaseOrderForm
         Dim sSupName As String = String.Empty
 
         sSQL = "Select * from PurchaseOrders where Id = @Id"
-        CMD = New SqlCeCommand(sSQL, constr1)
+        CMD = New SqlCeCommand(sSQL, _connection)
         CMD.Parameters.AddWithValue("Id", sOrderId)
         DRD = CMD.ExecuteReader
 
@@ -534,7 +528,7 @@ Partial Public Class PurchaseOrderForm
             End If
 
             If Not DRD.Item("OrderNo") Is System.DBNull.Value Then
-                sLastUsedPurchaseOrder = DRD.Item("OrderNo").ToString
+                _orderNumber = DRD.Item("OrderNo").ToString
             End If
 
             If Not DRD.Item("TranDate") Is System.DBNull.Value Then
@@ -552,9 +546,9 @@ Partial Public Class PurchaseOrderForm
             End If
 
             If Not DRD.Item("GSTIN") Is System.DBNull.Value Then
-                sSupGSTIN = DRD.Item("GSTIN").ToString
+                _gstin = DRD.Item("GSTIN").ToString
             Else
-                sSupGSTIN = String.Empty
+                _gstin = String.Empty
             End If
 
             If Not DRD.Item("SupplierName") Is System.DBNull.Value Then
@@ -626,13 +620,13 @@ Partial Public Class PurchaseOrderForm
                 ApplyStatusStyle(sPurchaseOrderStatus)
             End If
 
-            Me.Text = sSupName & " (Purchase Order No.: " & sLastUsedPurchaseOrder & ", Type : " & sPurchaseType & ") - Purchase Order Details"
+            Me.Text = sSupName & " (Purchase Order No.: " & _orderNumber & ", Type : " & sPurchaseType & ") - Purchase Order Details"
         End If
 
         DRD.Close()
 
         sSQL = "Select * from PaymentRegister WHERE POrderId = @Id"
-        CMD = New SqlCeCommand(sSQL, constr1)
+        CMD = New SqlCeCommand(sSQL, _connection)
         CMD.Parameters.AddWithValue("Id", sOrderId)
         DRD = CMD.ExecuteReader
         ' Only the first payment row for the order is shown.
@@ -656,7 +650,7 @@ Partial Public Class PurchaseOrderForm
         Dim dt As New DataTable
 
         ' Fill the DataTable.
-        Using connection As New SqlCeConnection(constr)
+        Using connection As New SqlCeConnection(_connectionString)
             Using command As New SqlCeCommand(
                 sSQL, connection)
                 command.Parameters.AddWithValue("@Id", sOrderId)
@@ -726,10 +720,10 @@ Partial Public Class PurchaseOrderForm
                 End If
             End If
 
-            ' Values must follow the column order of dtPurchaseOrderParticulars. ItemId and
+            ' Values must follow the column order of ItemsTable. ItemId and
             ' PurchasePrice must be numeric and not empty, or CInt and CDec throw. Rows are
             ' appended to whatever the table already holds.
-            dtPurchaseOrderParticulars.Rows.Add(i, CInt(sItemId), sItemName, sUnit, sQty, CDec(sPurchasePrice), sAmount, sCGSTRate, sSGSTRate, sIGSTRate, sCessRate, sDiscount, sDescription, sDescriptionCombine)
+            ItemsTable.Rows.Add(i, CInt(sItemId), sItemName, sUnit, sQty, CDec(sPurchasePrice), sAmount, sCGSTRate, sSGSTRate, sIGSTRate, sCessRate, sDiscount, sDescription, sDescriptionCombine)
 
             i = i + 1
         Next
@@ -743,7 +737,7 @@ Partial Public Class PurchaseOrderForm
         AddHandler VendorCombo.Leave, AddressOf OnSupplierLeave
 
         sSQL = "Select TaxState from SupplierRegister where CompanyName = @CompanyName"
-        CMD = New SqlCeCommand(sSQL, constr1)
+        CMD = New SqlCeCommand(sSQL, _connection)
         CMD.Parameters.AddWithValue("@CompanyName", VendorCombo.Text)
         DRD = CMD.ExecuteReader
 
@@ -764,10 +758,10 @@ Partial Public Class PurchaseOrderForm
 
         DRD.Close()
 
-        constr1.Close()
+        _connection.Close()
 
         ' Bound after all rows are added.
-        ItemsGrid2.DataSource = dtPurchaseOrderParticulars
+        ItemsGrid2.DataSource = ItemsTable
         ItemsGrid2.ClearSelection()
 
         ApplyTaxTypeLayout()

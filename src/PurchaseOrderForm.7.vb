@@ -2,7 +2,7 @@ Partial Public Class PurchaseOrderForm
     Inherits Form
 
     Dim _skipProductLookup As Boolean
-    Dim _productNames As Dictionary(Of String, String)
+    Dim _productNames As New Dictionary(Of String, String)
     Dim _keepSuggestions As Boolean
     Dim _isPending As Boolean
     ''' <summary>
@@ -207,7 +207,7 @@ Partial Public Class PurchaseOrderForm
         End If
     End Sub
 
-    Private Sub FocusItemField(sender As Object, e As EventArgs) Handles CodeFocusLabel.Click
+    Private Sub FocusItemField(sender As Object, e As EventArgs) Handles BarcodeLabel2.Click
         CodeTextBox2.Focus()
     End Sub
 
@@ -409,7 +409,7 @@ Partial Public Class PurchaseOrderForm
     ''' Session state carries data both ways. "Product" goes in before the dialog. After it,
     ''' "Product Added" means DocumentNumber holds the new product's name. Both are reset once read.
     ''' </summary>
-    Private Sub AddProductLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles AddProductLink.LinkClicked
+    Private Sub AddProductLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles AddItemLink.LinkClicked
         AppContext.AppContext.SessionState.DocumentType = "Product"
         AppContext.AppContext.SessionState.DocumentNumber = ""
 
@@ -491,7 +491,7 @@ Partial Public Class PurchaseOrderForm
         lowStocksForm.ShowDialog()
     End Sub
 
-    Private Sub OpenOptionsDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles GstCalculatorButton.Click
+    Private Sub OpenOptionsDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles CalcButton.Click
         Dim gstCalculator As New GstCalculatorForm
         gstCalculator.ShowDialog(Me)
     End Sub
@@ -581,36 +581,36 @@ Partial Public Class PurchaseOrderForm
     ''' Tab from this field goes straight to CodeTextBox2. SuppressTabKey stops the same Tab from
     ''' being handled again.
     ''' </summary>
-    Private Sub NextFieldPreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles HeaderField.PreviewKeyDown
+    Private Sub NextFieldPreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles StateCombo.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             CodeTextBox2.Focus()
             e.IsInputKey = True
         End If
     End Sub
-    Private Sub SuppressTabKey(sender As Object, e As KeyEventArgs) Handles HeaderField.KeyDown
+    Private Sub SuppressTabKey(sender As Object, e As KeyEventArgs) Handles StateCombo.KeyDown
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
     ''' <summary>
     ''' Tab from this field goes to ReferenceCheck. The KeyDown handler below swallows the Tab.
     ''' </summary>
-    Private Sub QuantityPreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles QuantityField.PreviewKeyDown
+    Private Sub QuantityPreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs)
         If e.KeyCode = Keys.Tab Then
             ReferenceCheck.Focus()
             e.IsInputKey = True
         End If
     End Sub
-    Private Sub SuppressTabKeyOnGrid(sender As Object, e As KeyEventArgs) Handles QuantityField.KeyDown
+    Private Sub SuppressTabKeyOnGrid(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
     ''' <summary>
     ''' Blocks End, Home, Up and Down so these keys cannot change the selection.
     ''' </summary>
-    Private Sub BlockCursorKeys(sender As Object, e As KeyEventArgs) Handles SelectorCombo.KeyDown
+    Private Sub BlockCursorKeys(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.End OrElse e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
             e.Handled = True
         End If
     End Sub
-    Private Sub BlockCursorKeysOnGrid(sender As Object, e As KeyEventArgs) Handles SelectorGrid.KeyDown
+    Private Sub BlockCursorKeysOnGrid(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.End OrElse e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
             e.Handled = True
         End If

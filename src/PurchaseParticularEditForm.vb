@@ -96,25 +96,25 @@ Public Class PurchaseParticularEditForm
     ''' index must not change while this dialog is open.
     ''' </summary>
     Private Sub ftautofillentry()
-        itemid = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("ItemId").ToString
+        itemid = PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("ItemId").ToString
 
 
-        ProductNameLabel.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("ItemName").ToString
-        UnitOfMeasureComboBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("UoM").ToString
-        QuantityTextBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("Qty").ToString
-        PurchasePriceTextBox.Text = AppUtilities.FormatAmount(Val(PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("PurchasePrice").ToString))
+        ProductNameLabel.Text = PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("ItemName").ToString
+        UnitOfMeasureComboBox.Text = PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("UoM").ToString
+        QuantityTextBox.Text = PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("Qty").ToString
+        PurchasePriceTextBox.Text = AppUtilities.FormatAmount(Val(PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("PurchasePrice").ToString))
         ' Set after the price, because setting the price recalculates the amount; this order keeps
         ' the stored total on screen.
-        TotalPriceTextBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("Totalprice").ToString
-        DiscountTextBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("DiscountPercent").ToString
-        DescriptionTextBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("Description").ToString
+        TotalPriceTextBox.Text = PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("Totalprice").ToString
+        DiscountTextBox.Text = PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("DiscountPercent").ToString
+        DescriptionTextBox.Text = PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("Description").ToString
 
 
         ' Cess and tax are loaded only for GST parties, so for others the cess box stays blank and
         ' is saved as 0.
         If PurchaseOrderForm.sOType = "GST" Then
-            CessComboBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("CessRate").ToString
-            ItemTaxComboBox.Text = PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("IgstRate").ToString
+            CessComboBox.Text = PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("CessRate").ToString
+            ItemTaxComboBox.Text = PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("IgstRate").ToString
         End If
     End Sub
 
@@ -244,20 +244,20 @@ Public Class PurchaseParticularEditForm
 
             ' All columns of the row are written together; ItemNameDescription must agree with
             ' Description as worked out above.
-            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("UoM") = uom
-            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("Qty") = qty
-            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("PurchasePrice") = purchaseprice
-            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("TotalPrice") = totalprice
-            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("CgstRate") = cgstrate
-            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("sgstRate") = sgstrate
-            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("IgstRate") = igstrate
-            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("DiscountPercent") = itemdiscount
-            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("CessRate") = itemcess
-            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("Description") = description
-            PurchaseOrderForm.purchase_table_value.Rows(PurchaseOrderForm.selectedrowindex)("ItemNameDescription") = itemnamedescription
+            PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("UoM") = uom
+            PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("Qty") = qty
+            PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("PurchasePrice") = purchaseprice
+            PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("TotalPrice") = totalprice
+            PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("CgstRate") = cgstrate
+            PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("sgstRate") = sgstrate
+            PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("IgstRate") = igstrate
+            PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("DiscountPercent") = itemdiscount
+            PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("CessRate") = itemcess
+            PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("Description") = description
+            PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("ItemNameDescription") = itemnamedescription
 
-            ' Description may have changed, so the parent's tooltips are rebuilt.
-            PurchaseOrderForm.buyPopulateDescriptionTooltip()
+            ' The parent rebinds its grid and recomputes its totals from the changed row.
+            PurchaseOrderForm.RefreshItemGrid()
             PurchaseOrderForm.Focus()
             Me.Close()
 

@@ -23,10 +23,7 @@ Partial Public Class PurchaseReturnForm
     Friend WithEvents TcsLabel As System.Windows.Forms.Label
     Friend WithEvents TcsComboBox As System.Windows.Forms.ComboBox
 
-    Private _connection As SqlCeConnection
-    Private _returnNo As String
-    Friend TaxType As String
-    Friend GridItemsTable As DataTable
+    Friend GridItemsTable As New DataTable
 
     Private Sub FormLoaded(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -79,19 +76,19 @@ Partial Public Class PurchaseReturnForm
             Case "GST"
                 RemoveHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf ReturnTypeChanged
                 Me.PurchaseTypeComboBox.SelectedIndex = 1
-                TaxType = "GST"
+                ReturnTypeName = "GST"
                 AddHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf ReturnTypeChanged
 
             Case "Bill of Supply"
                 RemoveHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf ReturnTypeChanged
                 Me.PurchaseTypeComboBox.SelectedIndex = 2
-                TaxType = "Bill of Supply"
+                ReturnTypeName = "Bill of Supply"
                 AddHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf ReturnTypeChanged
 
             Case Else
                 RemoveHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf ReturnTypeChanged
                 Me.PurchaseTypeComboBox.SelectedIndex = 0
-                TaxType = "Non GST"
+                ReturnTypeName = "Non GST"
                 AddHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf ReturnTypeChanged
 
         End Select
@@ -174,9 +171,9 @@ Partial Public Class PurchaseReturnForm
             ApplyTaxMode()
 
         Else
-            _returnNo = AppContext.AppContext.SessionState.PendingReturnNo
+            _returnId = AppContext.AppContext.SessionState.PendingReturnNo
             AppContext.AppContext.SessionState.PendingReturnNo = String.Empty
-            LoadReturn(_returnNo)
+            LoadReturn(_returnId)
             ApplyTaxMode()
         End If
     End Sub
@@ -237,13 +234,13 @@ Partial Public Class PurchaseReturnForm
         sql = "SELECT TcsName, TcsName FROM TcsRates order by id desc"
 
         ' The shared connection is opened only around the fill and closed again.
-        Me._connection.Open()
-        cmd = New SqlCeCommand(sql, Me._connection)
+        Me.sqlconn.Open()
+        cmd = New SqlCeCommand(sql, Me.sqlconn)
         da.SelectCommand = cmd
         da.Fill(ds)
         da.Dispose()
         cmd.Dispose()
-        Me._connection.Close()
+        Me.sqlconn.Close()
 
         Dim dr As DataRow = ds.Tables(0).NewRow
         dr("TcsName") = "0"
@@ -493,9 +490,9 @@ Partial Public Class PurchaseReturnForm
     ''' </summary>
     Private Sub LoadProductByIdDetails(ByVal as_productmasterid As String)
 
-        Me._connection.Open()
+        Me.sqlconn.Open()
         Dim query As String = "select UoM, PurchasePrice, CessRate from ProductMaster where Id = @Id and Deleted = 0 and Status = 1"
-        Dim sql_command As SqlCeCommand = New SqlCeCommand(query, Me._connection)
+        Dim sql_command As SqlCeCommand = New SqlCeCommand(query, Me.sqlconn)
         sql_command.Parameters.AddWithValue("Id", as_productmasterid)
         Dim sql_datareader As SqlCeDataReader = sql_command.ExecuteReader
         If (sql_datareader.Read) Then
@@ -552,7 +549,7 @@ Partial Public Class PurchaseReturnForm
             Me.ProductDiscountBox.Text = ""
         End If
         sql_datareader.Close()
-        Me._connection.Close()
+        Me.sqlconn.Close()
 
     End Sub
 
@@ -562,9 +559,9 @@ Partial Public Class PurchaseReturnForm
     ''' </summary>
     Private Sub LoadProductByName(ByVal as_productname As String)
 
-        Me._connection.Open()
+        Me.sqlconn.Open()
         Dim query As String = "select UoM, PurchasePrice, CessRate, IGSTRate from ProductMaster where ProductName = @Name and Deleted = 0 and Status = 1"
-        Dim sql_command As SqlCeCommand = New SqlCeCommand(query, Me._connection)
+        Dim sql_command As SqlCeCommand = New SqlCeCommand(query, Me.sqlconn)
         sql_command.Parameters.AddWithValue("Name", as_productname)
         Dim sql_datareader As SqlCeDataReader = sql_command.ExecuteReader
         If (sql_datareader.Read) Then
@@ -625,7 +622,7 @@ Partial Public Class PurchaseReturnForm
             Me.ProductDiscountBox.Text = ""
         End If
         sql_datareader.Close()
-        Me._connection.Close()
+        Me.sqlconn.Close()
 
     End Sub
 

@@ -2,7 +2,7 @@ Partial Public Class PurchaseReturnForm
     Inherits Form
 
 
-    Private Sub AddItemClick(sender As Object, e As EventArgs) Handles AddItemButton.Click
+    Private Sub AddItemClick(sender As Object, e As EventArgs) Handles AddButton.Click
 
         If UserRights.IsAllowed("purchase_return", "Add") = False And UserRights.IsAllowed("purchase_return", "Update") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -110,10 +110,10 @@ Partial Public Class PurchaseReturnForm
         ' Both branches give the row count plus one. A merged line adds no row, so it takes no
         ' number.
         Dim LineNo As Integer
-        If ItemsTable.Rows.Count <= 0 Then
+        If GridItemsTable.Rows.Count <= 0 Then
             LineNo = 1
         Else
-            LineNo = ItemsTable.Rows.Count + 1
+            LineNo = GridItemsTable.Rows.Count + 1
         End If
 
         Dim StateTaxPerc As String = String.Empty
@@ -163,24 +163,24 @@ Partial Public Class PurchaseReturnForm
         ' An item already listed at the same purchase price is merged into its row by adding
         ' quantity and total; the same item at a different price gets its own row. IndexOf returns
         ' -1 when Select finds no match.
-        rowIndex = ItemsTable.Rows.IndexOf(ItemsTable.Select($"ItemId = {ProductCode} and PurchasePrice = {PurPrice}").FirstOrDefault())
+        rowIndex = GridItemsTable.Rows.IndexOf(GridItemsTable.Select($"ItemId = {ProductCode} and PurchasePrice = {PurPrice}").FirstOrDefault())
         If rowIndex < 0 Then
-            ItemsTable.Rows.Add(LineNo, ProductCode, ProductName, HSNCode, Qty, PurPrice, TotalPrice, StateTaxPerc, CentralTaxPerc, TotalTaxPerc, GPriceExcl, GPerc, Desc, ProdName)
+            GridItemsTable.Rows.Add(LineNo, ProductCode, ProductName, HSNCode, Qty, PurPrice, TotalPrice, StateTaxPerc, CentralTaxPerc, TotalTaxPerc, GPriceExcl, GPerc, Desc, ProdName)
         Else
             If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
-                ItemsTable.Rows(rowIndex)("Qty") = CDec(Qty) + CDec(ItemsTable.Rows(rowIndex)("Qty"))
+                GridItemsTable.Rows(rowIndex)("Qty") = CDec(Qty) + CDec(GridItemsTable.Rows(rowIndex)("Qty"))
             Else
                 ' In whole-number mode CInt rounds a fractional quantity before adding it.
-                ItemsTable.Rows(rowIndex)("Qty") = CInt(Qty) + CInt(ItemsTable.Rows(rowIndex)("Qty"))
+                GridItemsTable.Rows(rowIndex)("Qty") = CInt(Qty) + CInt(GridItemsTable.Rows(rowIndex)("Qty"))
             End If
-            ItemsTable.Rows(rowIndex)("TotalPrice") = CDec(TotalPrice) + CDec(ItemsTable.Rows(rowIndex)("TotalPrice"))
+            GridItemsTable.Rows(rowIndex)("TotalPrice") = CDec(TotalPrice) + CDec(GridItemsTable.Rows(rowIndex)("TotalPrice"))
         End If
 
         ' Quantity and price columns use Indian digit grouping.
         ItemsGrid.Columns(4).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
         ItemsGrid.Columns(5).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
 
-        ItemsGrid.DataSource = ItemsTable
+        ItemsGrid.DataSource = GridItemsTable
         ItemsGrid.ClearSelection()
         ' Inputs are cleared before ApplyTaxMode so the item box is empty and the tax combo is not
         ' refilled with the rate of the item just added.
@@ -232,7 +232,7 @@ Partial Public Class PurchaseReturnForm
 
 
     Public Sub RefreshGrid()
-        ItemsGrid.DataSource = ItemsTable
+        ItemsGrid.DataSource = GridItemsTable
         ItemsGrid.ClearSelection()
         ApplyTaxMode()
     End Sub

@@ -3,12 +3,10 @@ Imports System.Globalization
 Partial Public Class PurchaseReturnForm
     Inherits System.Windows.Forms.Form
 
-    Friend ParticularsTable As DataTable
-    Friend SelectedParticularIndex As Integer
     Dim _shippingAmount As Decimal
 
     ''' <summary>
-    ''' Rebuilds ItemsTable from ParticularsTable with one row per GST type and rate, then cess,
+    ''' Rebuilds ItemsTable from GridItemsTable with one row per GST type and rate, then cess,
     ''' shipping, TCS and round-off, with SUBTOTAL first and TOTAL last. Every accumulator is reset
     ''' first so repeated calls do not add to earlier results.
     ''' </summary>
@@ -30,7 +28,7 @@ Partial Public Class PurchaseReturnForm
         _grossAmount = 0
         ' Every particular needs a numeric TotalPrice, because CDec throws on blank text. GST and
         ' cess are charged on TotalPrice, so 1000 at CGST 9 adds 90.
-        For Each row As DataRow In ParticularsTable.Rows
+        For Each row As DataRow In GridItemsTable.Rows
             _grossAmount += CDec(row("TotalPrice").ToString)
             If IsSameState = True Then
                 cgstRate = row("CGSTRate").ToString
@@ -357,7 +355,7 @@ Partial Public Class PurchaseReturnForm
         ItemsTable.Clear()
 
         _grossAmount = 0
-        For Each row As DataRow In ParticularsTable.Rows
+        For Each row As DataRow In GridItemsTable.Rows
             _grossAmount += CDec(row("TotalPrice").ToString)
         Next
 
@@ -421,25 +419,25 @@ Partial Public Class PurchaseReturnForm
     End Sub
 
     ''' <summary>
-    ''' Removes the particular at SelectedParticularIndex, which must be a valid row index, then
+    ''' Removes the particular at SelectedRowIndex, which must be a valid row index, then
     ''' renumbers the rest and recalculates. Answering No to the confirmation leaves the table
     ''' untouched.
     ''' </summary>
-    Private Sub RemoveParticular(ByVal sender As Object, ByVal e As EventArgs) Handles RemoveParticularButton.Click
+    Private Sub RemoveParticular(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteMenuItem.Click
         If AppContext.AppContext.SessionState.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
         End If
 
-        ParticularsTable.Rows(SelectedParticularIndex).Delete()
+        GridItemsTable.Rows(SelectedRowIndex).Delete()
 
         ' Ids are rewritten as 1, 2, 3 and so on in row order, so the numbering has no gap after
         ' the removal.
         Dim serialNo As Integer = 1
         Dim rowIndex As Integer = 0
-        For Each row As DataRow In ParticularsTable.Rows
-            ParticularsTable.Rows(rowIndex)("Id") = serialNo
+        For Each row As DataRow In GridItemsTable.Rows
+            GridItemsTable.Rows(rowIndex)("Id") = serialNo
             serialNo = serialNo + 1
             rowIndex = rowIndex + 1
         Next
@@ -447,7 +445,7 @@ Partial Public Class PurchaseReturnForm
         rowIndex = 0
 
         ' The grid is bound again so it shows the renumbered rows before ApplyTaxMode runs.
-        ItemsGrid.DataSource = ParticularsTable
+        ItemsGrid.DataSource = GridItemsTable
         ItemsGrid.ClearSelection()
         ApplyTaxMode()
         MessageBox.Show("Selected Particular Removed!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -3,14 +3,10 @@ Imports System.Data.SqlServerCe
 Partial Public Class PurchaseReturnForm
     Inherits Form
 
-    Private ConnectionString As String
-    Private Connection As SqlCeConnection
-    Private EditReturnId As String
     Private ReturnId As String
     Private StockTrackerId As String
     Private IsAdded As Boolean
     Friend ReturnTypeName As String
-    Friend ReturnItemsTable As DataTable
     Friend SelectedRowIndex As Integer
 
     Private Sub FilterRateKeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityBox.KeyPress
@@ -135,9 +131,9 @@ Partial Public Class PurchaseReturnForm
     End Sub
 
     Private Sub LoadSupplierTaxState(companyName As String)
-        Connection.Open()
+        sqlconn.Open()
         Dim query As String = "Select TaxState from SupplierRegister where CompanyName = @Name"
-        Dim taxCommand As New SqlCeCommand(query, Connection)
+        Dim taxCommand As New SqlCeCommand(query, sqlconn)
         taxCommand.Parameters.AddWithValue("Name", companyName)
 
         Dim reader As SqlCeDataReader = taxCommand.ExecuteReader
@@ -156,24 +152,24 @@ Partial Public Class PurchaseReturnForm
 
         End If
         reader.Close()
-        Connection.Close()
+        sqlconn.Close()
     End Sub
 
     Private Sub ToUpperBillNo(sender As Object, e As EventArgs) Handles BillNoBox.LostFocus
         BillNoBox.Text = BillNoBox.Text.ToUpper
     End Sub
 
-    Private Sub OpenItemDialog(sender As Object, e As EventArgs) Handles EditItemButton.Click
+    Private Sub OpenItemDialog(sender As Object, e As EventArgs) Handles ModifyMenuItem.Click
         Dim editForm As New PurchaseReturnEditForm
         editForm.ShowDialog()
     End Sub
 
     Private Sub LoadReturn(pReturnId As String)
-        Connection.Open()
+        sqlconn.Open()
         ' This is an inner join on the supplier, so a return whose supplier row is missing reads
         ' as no row at all.
         Dim query As String = "select P.ReturnId, P.ReturnType, P.RBillNo, P.PlaceofSupply, P.PurchaseBillNo, P.SupplierId, S.CompanyName, P.ReturnDate, P.Remarks, P.DiscountAmt, P.ShippingAmt, P.StockTrackerId, P.ShippingCessRate, P.ShippingTaxRate, P.TCS from ProductPurchaseReturns P, SupplierRegister S where S.Id = P.SupplierId and P.Id = @Id"
-        Dim returnCommand As New SqlCeCommand(query, Connection)
+        Dim returnCommand As New SqlCeCommand(query, sqlconn)
         returnCommand.Parameters.AddWithValue("@Id", pReturnId)
         Dim reader As SqlCeDataReader = returnCommand.ExecuteReader
 
@@ -210,7 +206,7 @@ Partial Public Class PurchaseReturnForm
             End If
             If reader("SupplierId") IsNot DBNull.Value Then
                 ' Detach SupplierChanged while the supplier text is set. Otherwise it would call
-                ' LoadSupplierTaxState, which opens the shared Connection while it is already
+                ' LoadSupplierTaxState, which opens the shared sqlconn while it is already
                 ' open, and ADO.NET throws on that.
                 RemoveHandler VendorComboBox.SelectedIndexChanged, AddressOf SupplierChanged
                 VendorComboBox.SelectedText = reader("CompanyName").ToString
@@ -246,7 +242,7 @@ Partial Public Class PurchaseReturnForm
 
         'LOADING INCOMING PAYMENT MODE DETAILS
         query = "Select * from PaymentRegister WHERE PReturnId = @Id"
-        Dim paymentCommand As New SqlCeCommand(query, Connection)
+        Dim paymentCommand As New SqlCeCommand(query, sqlconn)
         paymentCommand.Parameters.AddWithValue("Id", pReturnId)
         reader = paymentCommand.ExecuteReader
         If reader.Read Then
@@ -283,9 +279,9 @@ Partial Public Class PurchaseReturnForm
         Dim description As String
         Dim displayName As String
 
-        ' The item lines are filled through a separate connection, so the shared Connection's
+        ' The item lines are filled through a separate connection, so the shared sqlconn's
         ' state does not matter here.
-        Using particularsConnection As New SqlCeConnection(ConnectionString)
+        Using particularsConnection As New SqlCeConnection(constring)
             Using particularsCommand As New SqlCeCommand(query, particularsConnection)
                 particularsCommand.Parameters.AddWithValue("@Id", pReturnId)
                 Using adapter As New SqlCeDataAdapter(particularsCommand)
@@ -294,7 +290,7 @@ Partial Public Class PurchaseReturnForm
             End Using
         End Using
 
-        Connection.Close()
+        sqlconn.Close()
 
         rowNumber = 1
         cessRate = String.Empty
@@ -302,9 +298,9 @@ Partial Public Class PurchaseReturnForm
         description = String.Empty
         displayName = String.Empty
 
-        ' GetProductName and the supplier query below both run on this shared Connection, so it
+        ' GetProductName and the supplier query below both run on this shared sqlconn, so it
         ' must stay open until the loop and the reader finish.
-        Connection.Open()
+        sqlconn.Open()
         For Each dr As DataRow In particulars.Rows
             productName = String.Empty
             uom = String.Empty
@@ -350,15 +346,15 @@ Partial Public Class PurchaseReturnForm
                 End If
             End If
 
-            ' The argument order must match ReturnItemsTable's column order. productId and
+            ' The argument order must match GridItemsTable's column order. productId and
             ' purchasePrice are converted, so an empty or non-numeric value throws here. The other
             ' values stay as strings.
-            ReturnItemsTable.Rows.Add(rowNumber, CInt(productId), productName, uom, qty, CDec(purchasePrice), totalPrice, cgstRate, sgstRate, igstRate, cessRate, discount, description, displayName)
+            GridItemsTable.Rows.Add(rowNumber, CInt(productId), productName, uom, qty, CDec(purchasePrice), totalPrice, cgstRate, sgstRate, igstRate, cessRate, discount, description, displayName)
             rowNumber += 1
         Next
 
         query = "Select TaxState from SupplierRegister where CompanyName = @CompanyName"
-        Dim taxCommand As New SqlCeCommand(query, Connection)
+        Dim taxCommand As New SqlCeCommand(query, sqlconn)
         taxCommand.Parameters.AddWithValue("@CompanyName", VendorComboBox.Text)
 
         reader = taxCommand.ExecuteReader
@@ -381,21 +377,21 @@ Partial Public Class PurchaseReturnForm
         End If
         reader.Close()
 
-        Connection.Close()
+        sqlconn.Close()
 
-        ItemsGrid.DataSource = ReturnItemsTable
+        ItemsGrid.DataSource = GridItemsTable
         ItemsGrid.ClearSelection()
         ' Run again after binding so the tax mode also applies to the rows now in the grid.
         ApplyTaxMode()
     End Sub
 
     ''' <summary>
-    ''' Requires Connection to be open. Returns Nothing when the product row is missing or its name
+    ''' Requires sqlconn to be open. Returns Nothing when the product row is missing or its name
     ''' is null. The parameter is reused to hold the result.
     ''' </summary>
     Public Function GetProductName(pProductId As String) As String
         Dim query As String = "select ProductName from ProductMaster where Id = @Id"
-        Dim productCommand As New SqlCeCommand(query, Connection)
+        Dim productCommand As New SqlCeCommand(query, sqlconn)
         productCommand.Parameters.AddWithValue("Id", pProductId)
         Dim reader As SqlCeDataReader = productCommand.ExecuteReader
         If reader.Read Then
@@ -467,14 +463,14 @@ Partial Public Class PurchaseReturnForm
         LookupCache.Clear()
         SerialsTable.Dispose()
         VendorComboBox.Dispose()
-        ReturnItemsTable.Dispose()
+        GridItemsTable.Dispose()
         ItemsTable.Dispose()
     End Sub
 
     Private Sub OnFormClosing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        ' This reads as (EditReturnId = String.Empty) = False, i.e. true only for a non-empty id.
+        ' This reads as (_returnId = String.Empty) = False, i.e. true only for a non-empty id.
         ' In VB, Nothing also compares equal to String.Empty.
-        If EditReturnId = String.Empty = False Then
+        If _returnId = String.Empty = False Then
             If Me.Owner IsNot Nothing AndAlso Me.Owner.Name = "frmsearchpurchasereturns" Then
                 ' Each combination of the flags gets its own status message. When neither is set,
                 ' the search list is not reloaded.
@@ -589,7 +585,7 @@ Partial Public Class PurchaseReturnForm
 
     Private Sub ClearForm()
         ItemsTable.Clear()
-        ReturnItemsTable.Clear()
+        GridItemsTable.Clear()
         ShippingCheckBox.Checked = False
         BillNoBox.Text = ""
         RemarksBox.Text = ""
@@ -599,11 +595,11 @@ Partial Public Class PurchaseReturnForm
     End Sub
 
     Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles PrintButton.Click
-        ProcessBill("Print")
+        SavePurchaseReturn("Print")
     End Sub
 
     Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles SaveButton.Click
-        ProcessBill("Save")
+        SavePurchaseReturn("Save")
     End Sub
 
 End Class

@@ -4,14 +4,14 @@ Partial Public Class PurchaseReturnForm
     Inherits Form
 
     ''' <summary>
-    ''' Saves or updates the purchase return on the form. A blank _returnRecordId means a new
+    ''' Saves or updates the purchase return on the form. A blank _returnId means a new
     ''' return, and each later step branches on it. The action argument chooses between a
     ''' confirmation message and the print preview.
     ''' </summary>
     Private Sub SavePurchaseReturn(action As String)
         ' Adding needs the "Add" right and editing needs the "Update" right. The confirmation
         ' prompt appears only when ConfirmActions is set.
-        If _returnRecordId = String.Empty Then
+        If _returnId = String.Empty Then
             If UserRights.IsAllowed("purchase_return", "Add") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
@@ -62,7 +62,7 @@ Partial Public Class PurchaseReturnForm
         End If
 
         ' A shipping tax rate is required only for GST bills that include shipping.
-        If ShippingCheckBox.Checked = True And Trim(ShippingTaxCombo.Text) = "" And _billType = "GST" Then
+        If ShippingCheckBox.Checked = True And Trim(ShippingTaxCombo.Text) = "" And ReturnTypeName = "GST" Then
             hasErrors = True
             ErrorShippingTaxIcon.Visible = True
         Else
@@ -80,7 +80,7 @@ Partial Public Class PurchaseReturnForm
             GoTo Finish
         End If
 
-        ' Rows are counted on the grid, but the rows that get saved come from _itemsTable.
+        ' Rows are counted on the grid, but the rows that get saved come from GridItemsTable.
         If ItemsGrid.RowCount <= 0 Then
             ItemBox.Focus()
             MessageBox.Show("Please add atleast one item in purchase return!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -223,16 +223,16 @@ Partial Public Class PurchaseReturnForm
 
         ' Every write from here on shares one transaction. Each failure rolls back, closes the
         ' connection, logs and jumps to Finish, so nothing is saved partially.
-        _connection.Open()
-        Dim transaction As SqlCeTransaction = _connection.BeginTransaction()
+        sqlconn.Open()
+        Dim transaction As SqlCeTransaction = sqlconn.BeginTransaction()
 
         ' A new return takes its ids from the Trackers row: each id is the stored value plus one.
         ' An empty table, or a NULL column, starts that counter at 1. The new values are written
         ' back near the end of the transaction.
-        If _returnRecordId = String.Empty Then
+        If _returnId = String.Empty Then
             Using command As New SqlCeCommand
                 command.Transaction = transaction
-                command.Connection = _connection
+                command.Connection = sqlconn
                 command.CommandType = CommandType.Text
                 command.CommandText = "Select StockTrackId, PurchaseReturnTrackId from Trackers"
                 Using reader As SqlCeDataReader = command.ExecuteReader
@@ -264,7 +264,7 @@ Partial Public Class PurchaseReturnForm
         sql = String.Empty
         ' The update leaves ReturnId, StockTrackerId and TaxMethod as they were at creation; only
         ' the insert writes them.
-        If _returnRecordId <> String.Empty Then
+        If _returnId <> String.Empty Then
             sql = sql & "Update ProductPurchaseReturns set RBillNo = @RBillNo, SupplierId = @SupplierId, ReturnDate = @ReturnDate, PlaceofSupply = @PlaceofSupply, PurchaseBillNo = @PurchaseBillNo, Remarks = @Remarks, SubTotal = @SubTotal, CGST = @CGST, SGST = @SGST, IGST = @IGST, CessAmt = @CessAmt, ShippingAmt = @ShippingAmt, RoundOff = @RoundOff, TotalAmount = @TotalAmount, ReturnType = @ReturnType, ShippingTaxRate = @ShippingTaxRate, ShippingCessRate = @ShippingCessRate, TCS = @TCS, TCSAmt = @TCSAmt, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn where Id = @Id"
         Else
             sql = sql & "INSERT INTO ProductPurchaseReturns (ReturnId, RBillNo, SupplierId, ReturnDate, PlaceofSupply, PurchaseBillNo, Remarks, SubTotal, CGST, SGST, IGST, CessAmt, ShippingAmt, RoundOff, TotalAmount, ReturnType, ShippingTaxRate, ShippingCessRate, StockTrackerId, TaxMethod, TCS, TCSAmt, CreatedBy, CreatedOn) "
@@ -276,12 +276,12 @@ Partial Public Class PurchaseReturnForm
         Using command As New SqlCeCommand
             With command
                 .Transaction = transaction
-                .Connection = _connection
+                .Connection = sqlconn
                 .CommandType = CommandType.Text
                 .CommandText = sql
                 ' The insert text has no @Id, so this value matters only to the update and to the
                 ' read-backs after it.
-                .Parameters.AddWithValue("@Id", _returnRecordId)
+                .Parameters.AddWithValue("@Id", _returnId)
                 .Parameters.AddWithValue("@ReturnId", returnId)
                 .Parameters.AddWithValue("@RBillNo", billNo)
                 .Parameters.AddWithValue("@SupplierId", supplierId)
@@ -381,17 +381,17 @@ Partial Public Class PurchaseReturnForm
                     ' path both locals are still empty. They are read back from the stored row
                     ' because the item rows, the stock movements and the narration below all need
                     ' them.
-                    If _returnRecordId <> String.Empty Then
+                    If _returnId <> String.Empty Then
                         .CommandText = "Select ReturnId from ProductPurchaseReturns where Id = @Id"
                         returnId = Convert.ToString(.ExecuteScalar())
                         .CommandText = "Select StockTrackerId from ProductPurchaseReturns where Id = @Id"
                         stockTrackerId = Convert.ToString(.ExecuteScalar())
 
-                        ' This assignment converts _returnRecordId to Integer implicitly, so on
+                        ' This assignment converts _returnId to Integer implicitly, so on
                         ' the update path it must hold the numeric Id of the
                         ' ProductPurchaseReturns row. Saving a new return sets it that way further
                         ' down.
-                        returnTranId = _returnRecordId
+                        returnTranId = _returnId
                     Else
                         ' @@IDENTITY is read on the same connection and inside the same
                         ' transaction as the insert, so it returns the Id just generated for the
@@ -409,8 +409,8 @@ Partial Public Class PurchaseReturnForm
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         GoTo Finish
                     End Try
-                    If _connection.State = ConnectionState.Open Then
-                        _connection.Close()
+                    If sqlconn.State = ConnectionState.Open Then
+                        sqlconn.Close()
                     End If
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "P Return Entry Save 1")
@@ -420,14 +420,14 @@ Partial Public Class PurchaseReturnForm
         End Using
 
         ' On update, the old item rows are marked Deleted by StockTrackerId rather than removed.
-        ' The loop below then re-inserts every row from _itemsTable, so that table must hold the
+        ' The loop below then re-inserts every row from GridItemsTable, so that table must hold the
         ' complete item list, not just the changes.
-        If _returnRecordId <> String.Empty Then
+        If _returnId <> String.Empty Then
             sql = String.Empty
             sql = sql & "UPDATE PurchaseReturnParticulars SET Deleted = @Deleted, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn WHERE StockTrackerId = @StockTrackerId"
             Using command As New SqlCeCommand
                 command.Transaction = transaction
-                command.Connection = _connection
+                command.Connection = sqlconn
                 command.CommandType = CommandType.Text
                 command.CommandText = sql
 
@@ -446,8 +446,8 @@ Partial Public Class PurchaseReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             GoTo Finish
                         End Try
-                        If _connection.State = ConnectionState.Open Then
-                            _connection.Close()
+                        If sqlconn.State = ConnectionState.Open Then
+                            sqlconn.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "P Return Save 2")
@@ -474,9 +474,9 @@ Partial Public Class PurchaseReturnForm
         sql = sql & "INSERT INTO PurchaseReturnParticulars (ReturnTranId, ReturnId, ReturnType, RBillNo, ProductId, UoM, Qty, PurchasePrice, TotalPrice, CGSTRate, SGSTRate, IGSTRate, StockTrackerId, IsIGSTInvoice, CreatedBy, CreatedOn, CessRate, Discount, Description) "
         sql = sql & "VALUES (@ReturnTranId, @ReturnId, @ReturnType, @RBillNo, @ProductId, @UoM, @Qty, @PurchasePrice, @TotalPrice, @CGSTRate, @SGSTRate, @IGSTRate, @StockTrackerId, @IsIGSTInvoice, @CreatedBy, @CreatedOn, @CessRate, @Discount, @Description)"
 
-        ' Each row of _itemsTable must provide ItemId, UoM, Qty, PurchasePrice, TotalPrice,
+        ' Each row of GridItemsTable must provide ItemId, UoM, Qty, PurchasePrice, TotalPrice,
         ' DiscountPercent and Description, plus the four rate columns for GST.
-        For Each row As DataRow In _itemsTable.Rows
+        For Each row As DataRow In GridItemsTable.Rows
             itemId = row("ItemId").ToString()
             uom = row("UoM").ToString()
             qty = row("Qty").ToString()
@@ -501,7 +501,7 @@ Partial Public Class PurchaseReturnForm
             Using command As New SqlCeCommand
                 With command
                     .Transaction = transaction
-                    .Connection = _connection
+                    .Connection = sqlconn
                     .CommandType = CommandType.Text
                     .CommandText = sql
                     .Parameters.AddWithValue("@ReturnTranId", returnTranId.ToString)
@@ -533,8 +533,8 @@ Partial Public Class PurchaseReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             GoTo Finish
                         End Try
-                        If _connection.State = ConnectionState.Open Then
-                            _connection.Close()
+                        If sqlconn.State = ConnectionState.Open Then
+                            sqlconn.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "P Return Save 3")
@@ -548,15 +548,15 @@ Partial Public Class PurchaseReturnForm
         ' Bill No. R7 (ID : PR-42)". An empty bill number drops the "No." part.
         Dim narration As String = String.Empty
         If billNo = String.Empty Then
-            narration = String.Format("{0} Purchase Return Bill (ID : {1})", _billType, returnId)
+            narration = String.Format("{0} Purchase Return Bill (ID : {1})", ReturnTypeName, returnId)
         Else
-            narration = String.Format("{0} Purchase Return Bill No. {2} (ID : {1})", _billType, returnId, billNo)
+            narration = String.Format("{0} Purchase Return Bill No. {2} (ID : {1})", ReturnTypeName, returnId, billNo)
         End If
 
         ' The supplier credit is matched on TranType "Purchase Return" plus the header Id.
         ' Updating by that pair changes the existing entry instead of adding a new one.
         sql = String.Empty
-        If _returnRecordId <> String.Empty Then
+        If _returnId <> String.Empty Then
             sql = sql & "Update AccountRegister SET AccountType = @AccountType, AccountId = @AccountId, TranDate = @TranDate, Description = @Description, CrAmt = @CrAmt, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn where TranType = @TranType and TranId = @TranId"
         Else
             sql = sql & "INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId, CreatedBy, CreatedOn) "
@@ -566,7 +566,7 @@ Partial Public Class PurchaseReturnForm
         Using command As New SqlCeCommand
             With command
                 .Transaction = transaction
-                .Connection = _connection
+                .Connection = sqlconn
                 .CommandType = CommandType.Text
                 .CommandText = sql
                 .Parameters.AddWithValue("@AccountType", "SUPPLIER")
@@ -594,8 +594,8 @@ Partial Public Class PurchaseReturnForm
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         GoTo Finish
                     End Try
-                    If _connection.State = ConnectionState.Open Then
-                        _connection.Close()
+                    If sqlconn.State = ConnectionState.Open Then
+                        sqlconn.Close()
                     End If
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "P Return Save 4")
@@ -607,12 +607,12 @@ Partial Public Class PurchaseReturnForm
         ' Previous stock movements for this return are soft-deleted by StockTrackerId before the
         ' current items are written again. Without this step, each update would add the returned
         ' quantities to stock a second time.
-        If _returnRecordId <> String.Empty Then
+        If _returnId <> String.Empty Then
             sql = String.Empty
             sql = sql & "UPDATE ItemRegister SET Deleted = @Deleted, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn WHERE StockTrackerId = @StockTrackerId"
             Using command As New SqlCeCommand
                 command.Transaction = transaction
-                command.Connection = _connection
+                command.Connection = sqlconn
                 command.CommandType = CommandType.Text
                 command.CommandText = sql
 
@@ -631,8 +631,8 @@ Partial Public Class PurchaseReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             GoTo Finish
                         End Try
-                        If _connection.State = ConnectionState.Open Then
-                            _connection.Close()
+                        If sqlconn.State = ConnectionState.Open Then
+                            sqlconn.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "P Return Save 5")
@@ -646,14 +646,14 @@ Partial Public Class PurchaseReturnForm
         sql = sql & "INSERT INTO ItemRegister (Type, TranId, TranType, TranDate, ItemId, Description, DrQty, StockTrackerId, CreatedBy, CreatedOn) "
         sql = sql & "VALUES (@Type, @TranId, @TranType, @TranDate, @ItemId, @Description, @DrQty, @StockTrackerId, @CreatedBy, @CreatedOn)"
 
-        For Each row As DataRow In _itemsTable.Rows
+        For Each row As DataRow In GridItemsTable.Rows
             itemId = row("ItemId").ToString()
             qty = row("Qty").ToString()
 
             Using command As New SqlCeCommand
                 With command
                     .Transaction = transaction
-                    .Connection = _connection
+                    .Connection = sqlconn
                     .CommandType = CommandType.Text
                     .CommandText = sql
                     .Parameters.AddWithValue("@Type", "PURCHASE RETURN")
@@ -680,8 +680,8 @@ Partial Public Class PurchaseReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             GoTo Finish
                         End Try
-                        If _connection.State = ConnectionState.Open Then
-                            _connection.Close()
+                        If sqlconn.State = ConnectionState.Open Then
+                            sqlconn.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "P Return Save 6")
@@ -695,11 +695,11 @@ Partial Public Class PurchaseReturnForm
         ' The incremented counters are written back to Trackers only for a new return. Because
         ' this happens inside the same transaction as the reads, a rollback at any step leaves
         ' both counters unchanged.
-        If _returnRecordId = String.Empty Then
+        If _returnId = String.Empty Then
             sql = sql & "Update Trackers SET StockTrackId = @StockTrackId, PurchaseReturnTrackId = @PurchaseReturnTrackId"
             Using command As New SqlCeCommand
                 command.Transaction = transaction
-                command.Connection = _connection
+                command.Connection = sqlconn
                 command.CommandType = CommandType.Text
                 command.CommandText = sql
 
@@ -716,8 +716,8 @@ Partial Public Class PurchaseReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             GoTo Finish
                         End Try
-                        If _connection.State = ConnectionState.Open Then
-                            _connection.Close()
+                        If sqlconn.State = ConnectionState.Open Then
+                            sqlconn.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "P Return Save 7")
@@ -738,7 +738,7 @@ Partial Public Class PurchaseReturnForm
         Using command As New SqlCeCommand
             With command
                 .Transaction = transaction
-                .Connection = _connection
+                .Connection = sqlconn
                 .CommandType = CommandType.Text
                 .CommandText = sql
                 .Parameters.AddWithValue("@TranId", returnTranId.ToString)
@@ -773,7 +773,7 @@ Partial Public Class PurchaseReturnForm
             Using command As New SqlCeCommand
                 With command
                     .Transaction = transaction
-                    .Connection = _connection
+                    .Connection = sqlconn
                     .CommandType = CommandType.Text
                     .CommandText = sql
                     .Parameters.AddWithValue("@AccountType", "SUPPLIER")
@@ -804,8 +804,8 @@ Partial Public Class PurchaseReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             GoTo Finish
                         End Try
-                        If _connection.State = ConnectionState.Open Then
-                            _connection.Close()
+                        If sqlconn.State = ConnectionState.Open Then
+                            sqlconn.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "PO Save 17")
@@ -825,7 +825,7 @@ Partial Public Class PurchaseReturnForm
             Using command As New SqlCeCommand
                 With command
                     .Transaction = transaction
-                    .Connection = _connection
+                    .Connection = sqlconn
                     .CommandType = CommandType.Text
                     .CommandText = sql
                     .Parameters.AddWithValue("@AccountType", "SUPPLIER")
@@ -854,8 +854,8 @@ Partial Public Class PurchaseReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             GoTo Finish
                         End Try
-                        If _connection.State = ConnectionState.Open Then
-                            _connection.Close()
+                        If sqlconn.State = ConnectionState.Open Then
+                            sqlconn.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "PO Save 16")
@@ -871,7 +871,7 @@ Partial Public Class PurchaseReturnForm
             Using command As New SqlCeCommand
                 With command
                     .Transaction = transaction
-                    .Connection = _connection
+                    .Connection = sqlconn
                     .CommandType = CommandType.Text
                     .CommandText = sql
                     .Parameters.AddWithValue("@TranType", "PR Payment")
@@ -886,8 +886,8 @@ Partial Public Class PurchaseReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             GoTo Finish
                         End Try
-                        If _connection.State = ConnectionState.Open Then
-                            _connection.Close()
+                        If sqlconn.State = ConnectionState.Open Then
+                            sqlconn.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "PO Save 19")
@@ -901,7 +901,7 @@ Partial Public Class PurchaseReturnForm
             Using command As New SqlCeCommand
                 With command
                     .Transaction = transaction
-                    .Connection = _connection
+                    .Connection = sqlconn
                     .CommandType = CommandType.Text
                     .CommandText = sql
                     .Parameters.AddWithValue("@Id", returnTranId.ToString)
@@ -915,8 +915,8 @@ Partial Public Class PurchaseReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             GoTo Finish
                         End Try
-                        If _connection.State = ConnectionState.Open Then
-                            _connection.Close()
+                        If sqlconn.State = ConnectionState.Open Then
+                            sqlconn.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "PO Save 20")
@@ -934,7 +934,7 @@ Partial Public Class PurchaseReturnForm
         Using command As New SqlCeCommand
             With command
                 .Transaction = transaction
-                .Connection = _connection
+                .Connection = sqlconn
                 .CommandType = CommandType.Text
                 .CommandText = sql
                 .Parameters.AddWithValue("@Id", returnTranId)
@@ -949,8 +949,8 @@ Partial Public Class PurchaseReturnForm
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         GoTo Finish
                     End Try
-                    If _connection.State = ConnectionState.Open Then
-                        _connection.Close()
+                    If sqlconn.State = ConnectionState.Open Then
+                        sqlconn.Close()
                     End If
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice S 32.1")
@@ -970,7 +970,7 @@ Partial Public Class PurchaseReturnForm
             Using command As New SqlCeCommand
                 With command
                     .Transaction = transaction
-                    .Connection = _connection
+                    .Connection = sqlconn
                     .CommandType = CommandType.Text
                     .CommandText = sql
                     ' The assignment replaces the value given to AddWithValue, so the parameter
@@ -1006,8 +1006,8 @@ Partial Public Class PurchaseReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             GoTo Finish
                         End Try
-                        If _connection.State = ConnectionState.Open Then
-                            _connection.Close()
+                        If sqlconn.State = ConnectionState.Open Then
+                            sqlconn.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice S 32.3")
@@ -1020,17 +1020,17 @@ Partial Public Class PurchaseReturnForm
         ' CommitMode.Immediate flushes the committed changes to the database file before
         ' returning.
         transaction.Commit(CommitMode.Immediate)
-        If _connection.State = ConnectionState.Open Then
-            _connection.Close()
+        If sqlconn.State = ConnectionState.Open Then
+            sqlconn.Close()
         End If
 
-        ' After the first save, the new Id is kept in _returnRecordId. Saving again from the same
+        ' After the first save, the new Id is kept in _returnId. Saving again from the same
         ' form then takes the update path instead of inserting a second return.
-        If _returnRecordId = String.Empty Then
-            _returnNumber = returnId
-            _stockTrackerId = stockTrackerId
-            _isSaved = True
-            _returnRecordId = returnTranId.ToString
+        If _returnId = String.Empty Then
+            Me.ReturnId = returnId
+            Me.StockTrackerId = stockTrackerId
+            IsAdded = True
+            _returnId = returnTranId.ToString
             EnablePartNumberPanel()
             Me.Text = VendorComboBox.Text & " (Return Id : " & returnId & ", Type : " & returnType & ") - Purchase Return Bill"
             DatabaseLogging.LogEvent(String.Format("Purchase return Bill No.'{0}' saved successfully. Purchase Return Id :{1}", billNo, returnId), "User", "Purchase Return Save")

@@ -3,9 +3,7 @@ Imports System.Data.SqlServerCe
 Partial Public Class PurchaseReturnForm
     Inherits System.Windows.Forms.Form
 
-    Dim _connectionString As String
     Dim _returnId As String
-    Dim _stockTrackerId As String
     Friend SelectedSerialId As String
     Dim _selectedSerialNo As String
     Dim _selectedProductName As String
@@ -168,15 +166,15 @@ Partial Public Class PurchaseReturnForm
         ' Only products on this return's non-deleted lines are listed, newest line first.
         SQL = "SELECT PP.ProductId, PM.ProductName FROM PurchaseReturnParticulars PP, ProductMaster PM WHERE PP.ProductId = PM.Id and PP.ReturnTranId = @ReturnTranId and PP.Deleted = 0 ORDER BY PP.Id desc"
 
-        _connection.Open()
-        cmdpd = New SqlCeCommand(SQL, _connection)
+        sqlconn.Open()
+        cmdpd = New SqlCeCommand(SQL, sqlconn)
         ' An unset return id is sent as an empty string so the parameter always has a value.
         cmdpd.Parameters.AddWithValue("@ReturnTranId", If(_returnId, String.Empty))
         sdapd.SelectCommand = cmdpd
         sdapd.Fill(ds)
         sdapd.Dispose()
         cmdpd.Dispose()
-        _connection.Close()
+        sqlconn.Close()
 
         ' A placeholder row with ProductId "0" is put at index 0. Validation treats SelectedIndex
         ' 0 as no product chosen, so the row must stay first.
@@ -191,7 +189,7 @@ Partial Public Class PurchaseReturnForm
         SerialProductComboBox.SelectedIndex = 0
 
     End Sub
-    Private Sub SaveSerial(sender As System.Object, e As System.EventArgs) Handles SaveSerialButton.Click
+    Private Sub SaveSerial(sender As System.Object, e As System.EventArgs) Handles SerialSaveButton.Click
         If UserRights.IsAllowed("purchase_return", "Add") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return
@@ -301,12 +299,12 @@ Partial Public Class PurchaseReturnForm
             End If
         End If
 
-        ' This uses the shared _connection, which must be closed when the method ends so the next
+        ' This uses the shared sqlconn, which must be closed when the method ends so the next
         ' Open does not fail.
-        _connection.Open()
+        sqlconn.Open()
 
         Dim tranbh As SqlCeTransaction
-        tranbh = _connection.BeginTransaction
+        tranbh = sqlconn.BeginTransaction
 
         Dim sqlbi As String
         sqlbi = String.Empty
@@ -317,7 +315,7 @@ Partial Public Class PurchaseReturnForm
         Using cmdbi As New SqlCeCommand
             With cmdbi
                 .Transaction = tranbh
-                .Connection = _connection
+                .Connection = sqlconn
                 .CommandType = CommandType.Text
                 .CommandText = sqlbi
                 .Parameters.AddWithValue("@AccountType", "PURCHASE RETURN")
@@ -338,7 +336,7 @@ Partial Public Class PurchaseReturnForm
                     .Parameters.AddWithValue("@Qty", _lastBillNo)
                 End If
 
-                .Parameters.AddWithValue("@StockTrackerId", _stockTrackerId)
+                .Parameters.AddWithValue("@StockTrackerId", StockTrackerId)
                 ' CreatedBy records Defaults.CompanyName.
                 .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
@@ -356,7 +354,7 @@ Partial Public Class PurchaseReturnForm
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
-                If _connection.State = ConnectionState.Open Then _connection.Close()
+                If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Purchase R Serial Save")
 
@@ -369,7 +367,7 @@ Partial Public Class PurchaseReturnForm
         ' commit instead of deferring it.
         tranbh.Commit(CommitMode.Immediate)
 
-        If _connection.State = ConnectionState.Open Then _connection.Close()
+        If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
         ' The grid is reloaded only after the commit, so it shows the new row.
         LoadSerialGrid()
         IsEditing = True
@@ -397,7 +395,7 @@ Partial Public Class PurchaseReturnForm
     Public Sub LoadSerialGrid()
 
 
-        ' This uses a fresh connection rather than _connection, so it can run while the shared one
+        ' This uses a fresh connection rather than sqlconn, so it can run while the shared one
         ' is closed. Elsewhere cells 1, 2 and 3 are read as serial no, product name and id, so the
         ' select order must match the grid's bound columns after cell 0.
         Dim SQL As String = "SELECT SS.SerialNo, PM.ProductName, SS.Id from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
@@ -409,7 +407,7 @@ Partial Public Class PurchaseReturnForm
 
         Dim dt As New DataTable
 
-        Using cn As New SqlCeConnection(_connectionString)
+        Using cn As New SqlCeConnection(constring)
             Using cmd As New SqlCeCommand(SQL, cn)
                 With cmd
                     .Parameters.AddWithValue("AccountId", _returnId)
@@ -482,12 +480,12 @@ Partial Public Class PurchaseReturnForm
         End If
     End Sub
 
-    Private Sub ResetItemSelection(sender As System.Object, e As System.EventArgs) Handles ClearSerialButton.Click
+    Private Sub ResetItemSelection(sender As System.Object, e As System.EventArgs) Handles SerialResetButton.Click
         SerialProductComboBox.SelectedIndex = 0
         SerialNoBox.Text = ""
     End Sub
 
-    Private Sub ShowRelatedForm(sender As System.Object, e As System.EventArgs) Handles RemindersButton.Click
+    Private Sub ShowRelatedForm(sender As System.Object, e As System.EventArgs) Handles ReminderButton.Click
         AppContext.AppContext.SessionState.DocumentType = "PURCHASE RETURN"
         AppContext.AppContext.SessionState.DocumentNumber = _returnId
         Dim vn As New ReminderForm
@@ -567,7 +565,7 @@ Partial Public Class PurchaseReturnForm
         End If
     End Sub
 
-    Private Sub AddSerial(sender As System.Object, e As System.EventArgs) Handles ViewSerialsMenuItem.Click
+    Private Sub AddSerial(sender As System.Object, e As System.EventArgs) Handles EditSerialMenuItem.Click
         If UserRights.IsAllowed("purchase_return", "Update") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return
@@ -625,10 +623,10 @@ Partial Public Class PurchaseReturnForm
             End If
         End If
 
-        _connection.Open()
+        sqlconn.Open()
 
         Dim tranbh As SqlCeTransaction
-        tranbh = _connection.BeginTransaction
+        tranbh = sqlconn.BeginTransaction
 
         Dim sqlbi As String
         sqlbi = String.Empty
@@ -642,7 +640,7 @@ Partial Public Class PurchaseReturnForm
         Using cmdbi As New SqlCeCommand
             With cmdbi
                 .Transaction = tranbh
-                .Connection = _connection
+                .Connection = sqlconn
                 .CommandType = CommandType.Text
                 .CommandText = sqlbi
                 .Parameters.AddWithValue("@Id", SelectedSerialId)
@@ -661,7 +659,7 @@ Partial Public Class PurchaseReturnForm
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
-                If _connection.State = ConnectionState.Open Then _connection.Close()
+                If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Purchase R Serial Del")
 
@@ -672,7 +670,7 @@ Partial Public Class PurchaseReturnForm
 
         tranbh.Commit(CommitMode.Immediate)
 
-        If _connection.State = ConnectionState.Open Then _connection.Close()
+        If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
         LoadSerialGrid()
         IsEditing = True
 

@@ -11,7 +11,6 @@ Partial Public Class PurchaseReturnForm 'purchase return
     ''' Each method opens this shared connection and closes it before returning. Opening a
     ''' connection that is already open throws, so every exit path has to close it.
     ''' </summary>
-    Dim cn As SqlCeConnection
 
     Dim AccountId As String
 
@@ -67,9 +66,9 @@ Partial Public Class PurchaseReturnForm 'purchase return
         End If
 
 
-        cn.Open()
+        sqlconn.Open()
 
-        Dim transaction As SqlCeTransaction = cn.BeginTransaction()
+        Dim transaction As SqlCeTransaction = sqlconn.BeginTransaction()
         Dim query As String = String.Empty
         query = query & "INSERT INTO StockSerials (AccountType, AccountId, ProductId, SerialNo, StockTrackerId, ExpiryDate, Qty, CreatedBy, CreatedOn)"
         query = query & " VALUES (@AccountType, @AccountId, @ProductId, @SerialNo, @StockTrackerId, @ExpiryDate, @Qty, @CreatedBy, @CreatedOn)"
@@ -77,7 +76,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
         Using add As New SqlCeCommand
             With add
                 .Transaction = transaction
-                .Connection = cn
+                .Connection = sqlconn
                 .CommandType = CommandType.Text
                 .CommandText = query
                 .Parameters.AddWithValue("@AccountType", "PURCHASE RETURN")
@@ -121,7 +120,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
                     Exit Sub
                 End Try
 
-                If cn.State = ConnectionState.Open Then cn.Close()
+                If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error) 'Error Message
                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Purchase R Serial Save")
                 Exit Sub
@@ -133,7 +132,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
         ' database file at once rather than deferring it.
         transaction.Commit(CommitMode.Immediate)
 
-        If cn.State = ConnectionState.Open Then cn.Close()
+        If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
 
         LoadSerialGrid()
         ' Marks the form as changed after a serial is stored.
@@ -220,9 +219,9 @@ Partial Public Class PurchaseReturnForm 'purchase return
         If code = "" Then Exit Sub
         ClearProductFields()
 
-        cn.Open()
+        sqlconn.Open()
         Dim query As String = "Select Id, ProductName, PurchasePrice, UoM, CessRate, IGSTRate from ProductMaster where ProductCode = @ProductCode and Deleted = 0 and Status = 1"
-        Dim add As New SqlCeCommand(query, cn)
+        Dim add As New SqlCeCommand(query, sqlconn)
         add.Parameters.AddWithValue("ProductCode", code)
         Dim reader As SqlCeDataReader = add.ExecuteReader
 
@@ -294,7 +293,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
         End If
 
         reader.Close()
-        cn.Close()
+        sqlconn.Close()
     End Sub
 
     ''' <summary>
@@ -305,9 +304,9 @@ Partial Public Class PurchaseReturnForm 'purchase return
         If id = "" Then Exit Sub
         ClearProductFields()
 
-        cn.Open()
+        sqlconn.Open()
         Dim query As String = "Select Id, ProductName, PurchasePrice, UoM, CessRate, IGSTRate from ProductMaster where Id = @Id and Status = 1"
-        Dim add As New SqlCeCommand(query, cn)
+        Dim add As New SqlCeCommand(query, sqlconn)
 
         add.Parameters.AddWithValue("Id", id)
         Dim reader As SqlCeDataReader = add.ExecuteReader
@@ -368,7 +367,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
         End If
 
         reader.Close()
-        cn.Close()
+        sqlconn.Close()
     End Sub
 
     ''' <summary>
@@ -380,10 +379,10 @@ Partial Public Class PurchaseReturnForm 'purchase return
         If Trim(CodeBox.Text) = "" Then Exit Sub
         ClearProductFields()
 
-        cn.Open()
+        sqlconn.Open()
         Dim query As String
         query = "Select Count(ProductId) as Expr1 from StockSerials where SerialNo like @SearchWord and Deleted = 0 and (AccountType = 'PURCHASE' or AccountType = 'STOCK ADJUSTMENT CREDIT') and (Not AccountType = 'STOCK ADJUSTMENT DEBIT' OR Not AccountType = 'PURCHASE RETURN')"
-        Dim countCmd As New SqlCeCommand(query, cn)
+        Dim countCmd As New SqlCeCommand(query, sqlconn)
         countCmd.Parameters.AddWithValue("@SearchWord", Trim(CodeBox.Text) & "%")
         Dim reader As SqlCeDataReader = countCmd.ExecuteReader
 
@@ -398,10 +397,10 @@ Partial Public Class PurchaseReturnForm 'purchase return
 
                 My.Forms.MatchingItemsForm.Show(Me)
                 reader.Close()
-                cn.Close()
+                sqlconn.Close()
                 Exit Sub
             End If
-        Else : reader.Close() : cn.Close() : Exit Sub
+        Else : reader.Close() : sqlconn.Close() : Exit Sub
         End If
 
         reader.Close()
@@ -410,7 +409,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
         Dim serialNo As String
         Dim productId As String
         query = "Select SerialNo, ProductId from StockSerials where SerialNo like @SearchWord and Deleted = 0 and (AccountType = 'PURCHASE' or AccountType = 'STOCK ADJUSTMENT CREDIT') and (Not AccountType = 'STOCK ADJUSTMENT DEBIT' OR Not AccountType = 'PURCHASE RETURN')"
-        Dim add As New SqlCeCommand(query, cn)
+        Dim add As New SqlCeCommand(query, sqlconn)
         add.Parameters.AddWithValue("@SearchWord", Trim(CodeBox.Text) & "%")
         reader = add.ExecuteReader
 
@@ -424,7 +423,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
 
                 query = "Select Id, ProductName, PurchasePrice, UoM, CessRate, IGSTRate from ProductMaster where Id = @Id and Status = 1"
                 reader.Close()
-                Dim productCmd As New SqlCeCommand(query, cn)
+                Dim productCmd As New SqlCeCommand(query, sqlconn)
                 productCmd.Parameters.AddWithValue("@Id", productId)
                 reader = productCmd.ExecuteReader
 
@@ -481,7 +480,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
         ' Runs even when a serial matched. The newest row wins (highest ID), so a barcode saved
         ' again for another product points to the latest one.
         query = "Select TOP 1 ProductId from BarcodeAutoSaved where BarcodeId = @SearchWord ORDER BY ID DESC"
-        Dim barcodeCmd As New SqlCeCommand(query, cn)
+        Dim barcodeCmd As New SqlCeCommand(query, sqlconn)
         barcodeCmd.Parameters.AddWithValue("@SearchWord", Trim(CodeBox.Text))
         reader = barcodeCmd.ExecuteReader
 
@@ -491,7 +490,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
 
                 query = "Select Id, ProductName, PurchasePrice, UoM, CessRate, IGSTRate from ProductMaster where Id = @Id and Status = 1"
                 reader.Close()
-                Dim productCmd As New SqlCeCommand(query, cn)
+                Dim productCmd As New SqlCeCommand(query, sqlconn)
                 productCmd.Parameters.AddWithValue("@Id", productId)
                 reader = productCmd.ExecuteReader
 
@@ -542,12 +541,12 @@ Partial Public Class PurchaseReturnForm 'purchase return
         Else
             ' No barcode row: whatever the serial lookup filled in is kept.
             reader.Close()
-            cn.Close()
+            sqlconn.Close()
             Exit Sub
         End If
 
         reader.Close()
-        cn.Close()
+        sqlconn.Close()
     End Sub
 
     Private Sub ClearSerialInput(ByVal sender As Object, ByVal e As System.EventArgs) Handles SerialProductComboBox.SelectedIndexChanged

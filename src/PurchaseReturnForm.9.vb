@@ -31,11 +31,11 @@ Partial Public Class PurchaseReturnForm
             CessCombo.Select(CessCombo.Text.Length, 0)
         End If
     End Sub
-    Private Sub FocusStockBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CodeLabel.Click
+    Private Sub FocusStockBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BarcodeLabel.Click
         CodeBox.Focus()
     End Sub
 
-    Private Sub FocusRateBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SerialNoLabel.Click
+    Private Sub FocusRateBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SerialBarcodeLabel.Click
         SerialNoBox.Focus()
     End Sub
 
@@ -250,7 +250,7 @@ Partial Public Class PurchaseReturnForm
 
 #End Region
 
-    Private Sub OpenAddProductDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AddProductLink.LinkClicked
+    Private Sub OpenAddProductDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AddItemLink.LinkClicked
         ' Session state passes values to ProductEntryForm. "Product Added" after the dialog means
         ' DocumentNumber holds the new product name.
         AppContext.AppContext.SessionState.DocumentType = "Product"
@@ -333,40 +333,40 @@ Partial Public Class PurchaseReturnForm
     ''' The PreviewKeyDown and KeyDown pair moves focus on Tab and marks the key handled so it goes
     ''' no further. The same pattern repeats for the two boxes below.
     ''' </summary>
-    Private Sub AdvanceToStockBoxOnTab(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles BeforeCodeBox.PreviewKeyDown
+    Private Sub AdvanceToStockBoxOnTab(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles BillNumberBox.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             CodeBox.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabOnStockBox(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BeforeCodeBox.KeyDown
+    Private Sub SuppressTabOnStockBox(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BillNumberBox.KeyDown
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub AdvanceToSqlBoxOnTab(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles BeforeShippingBox.PreviewKeyDown
+    Private Sub AdvanceToSqlBoxOnTab(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs)
         If e.KeyCode = Keys.Tab Then
             ShippingCheckBox.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabOnSqlBox(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BeforeShippingBox.KeyDown
+    Private Sub SuppressTabOnSqlBox(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub AdvanceToRvBoxOnTab(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles BeforeDateBox.PreviewKeyDown
+    Private Sub AdvanceToRvBoxOnTab(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs)
         If e.KeyCode = Keys.Tab Then
             DatePicker.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabOnRvBox(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BeforeDateBox.KeyDown
+    Private Sub SuppressTabOnRvBox(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If

@@ -199,4 +199,22 @@ Public Class SearchPurchaseReturnsForm
     Private Sub frmreportsearchpurchasereturns_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         TxtKeyword.Focus()
     End Sub
+
+    ''' <summary>
+    ''' Writes the listed purchase returns to an Excel file that the user names.
+    ''' </summary>
+    Private Sub BtnExport_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+        Using xlPackage As New OfficeOpenXml.ExcelPackage()
+            Dim worksheet As OfficeOpenXml.ExcelWorksheet = xlPackage.Workbook.Worksheets.Add("Purchase Returns")
+            worksheet.Cells("A1").LoadFromDataTable(dt, True)
+            worksheet.Row(1).Style.Font.Bold = True
+            Using saveFileDialog1 As New SaveFileDialog()
+                saveFileDialog1.FileName = "Purchase_Returns_" & Format(startdate, "dd_MM_yyyy") & "_to_" & Format(enddate, "dd_MM_yyyy")
+                saveFileDialog1.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
+                If saveFileDialog1.ShowDialog() = DialogResult.OK Then
+                    System.IO.File.WriteAllBytes(saveFileDialog1.FileName, xlPackage.GetAsByteArray())
+                End If
+            End Using
+        End Using
+    End Sub
 End Class

@@ -1,7 +1,7 @@
 Partial Public Class SupplierCreditNoteForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnAddItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles AddItemButton.Click
+    Private Sub OnAddItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles AddButton.Click
         ' Either the Add or the Update right is enough to add a line.
         If UserRights.IsAllowed("purchase_credit_note", "Add") = False And UserRights.IsAllowed("purchase_credit_note", "Update") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -573,7 +573,7 @@ Partial Public Class SupplierCreditNoteForm
         ItemGrid.FirstDisplayedScrollingRowIndex = ItemGrid.RowCount - 1
     End Sub
 
-    Private Sub OnRemoveItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles RemoveItemButton.Click
+    Private Sub OnRemoveItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteMenuItem.Click
         Dim serialNo As Integer
         Dim rowIndex As Integer
         ' With confirmations off, the line is removed without asking. When asking, No is the

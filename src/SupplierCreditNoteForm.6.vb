@@ -591,7 +591,7 @@ Partial Public Class SupplierCreditNoteForm
             CessComboBox.Select(CessComboBox.Text.Length, 0)
         End If
     End Sub
-    Private Sub FocusSearchBox(sender As Object, e As EventArgs) Handles CodeSearchButton.Click
+    Private Sub FocusSearchBox(sender As Object, e As EventArgs) Handles BarcodeLabel.Click
         CodeTextBox.Focus()
     End Sub
 

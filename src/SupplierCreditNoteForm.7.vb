@@ -209,7 +209,7 @@ Partial Public Class SupplierCreditNoteForm
         _codeBoxActive = True
     End Sub
 
-    Private Sub MarkDescriptionBoxEntered(sender As Object, e As EventArgs) Handles DescriptionComboBox.DropDownClosed
+    Private Sub MarkDescriptionBoxEntered(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
         _descriptionBoxActive = True
     End Sub
 
@@ -240,7 +240,7 @@ Partial Public Class SupplierCreditNoteForm
         TypeComboBox.Focus()
     End Sub
 
-    Private Sub FocusAlternateField(sender As Object, e As PreviewKeyDownEventArgs) Handles CategoryCodeTextBox.PreviewKeyDown
+    Private Sub FocusAlternateField(sender As Object, e As PreviewKeyDownEventArgs) Handles StateComboBox.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             CodeTextBox.Focus()
             e.IsInputKey = True
@@ -251,19 +251,19 @@ Partial Public Class SupplierCreditNoteForm
     ''' <summary>
     ''' Swallows the Tab so that nothing acts on it after focus was sent to CodeTextBox.
     ''' </summary>
-    Private Sub SuppressTabKey(sender As Object, e As KeyEventArgs) Handles CategoryCodeTextBox.KeyDown
+    Private Sub SuppressTabKey(sender As Object, e As KeyEventArgs) Handles StateComboBox.KeyDown
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 
-    Private Sub RoutePreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles ProductCodeTextBox.PreviewKeyDown
+    Private Sub RoutePreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs)
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
-    Private Sub SuppressTabOnKeyDown(sender As Object, e As KeyEventArgs) Handles ProductCodeTextBox.KeyDown
+    Private Sub SuppressTabOnKeyDown(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 
-    Private Sub SuppressListNavigationKeys(sender As Object, e As KeyEventArgs) Handles SerialNoTextBox.KeyDown
+    Private Sub SuppressListNavigationKeys(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.End OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
             e.Handled = True
         End If
@@ -271,7 +271,7 @@ Partial Public Class SupplierCreditNoteForm
     End Sub
 
 
-    Private Sub ShowDetailsDialog(sender As Object, e As EventArgs) Handles GstCalculatorButton.Click
+    Private Sub ShowDetailsDialog(sender As Object, e As EventArgs) Handles CalcButton.Click
         Dim FX As New GstCalculatorForm
 
         ' Modal, with this form as owner.

@@ -601,7 +601,7 @@ Partial Public Class SupplierDebitNoteForm
         ItemsGrid.FirstDisplayedScrollingRowIndex = ItemsGrid.RowCount - 1
     End Sub
 
-    Private Sub RemoveItemClick(sender As Object, e As EventArgs) Handles RemoveItemButton.Click
+    Private Sub RemoveItemClick(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         If AppContext.AppContext.SessionState.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                 Exit Sub

@@ -90,7 +90,7 @@ Partial Public Class SupplierDebitNoteForm
                 If DatabaseChecks.SupplierNameExists(Trim(VendorComboBox.Text)) Then
                     ' Keep the name first, because reloading the list may reset the combo text.
                     Dim supplierName As String = Trim(VendorComboBox.Text)
-                    LoadSupplierList()
+                    LoadSuppliers()
                     VendorComboBox.Text = supplierName
                     LoadSupplierDetails(Trim(VendorComboBox.Text))
                 Else

@@ -674,7 +674,7 @@ Partial Public Class SupplierDebitNoteForm
         End If
     End Sub
 
-    Private Sub FocusProductSearch(sender As Object, e As EventArgs) Handles CodeSearchButton.Click
+    Private Sub FocusProductSearch(sender As Object, e As EventArgs) Handles BarcodeLabel.Click
         CodeTextBox.Focus()
     End Sub
 

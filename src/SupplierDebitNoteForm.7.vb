@@ -134,7 +134,7 @@ Partial Public Class SupplierDebitNoteForm
             Else
                 ItemTextBox.Text = AppUtilities.ToTitleCase(Trim(ItemTextBox.Text))
                 If DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text)) Then
-                    LoadProduct(Trim(ItemTextBox.Text))
+                    FillProductByName(Trim(ItemTextBox.Text))
                 End If
             End If
         End If
@@ -180,7 +180,7 @@ Partial Public Class SupplierDebitNoteForm
     Private Sub OnFirstFieldEnter(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
         _firstFieldEntered = True
     End Sub
-    Private Sub OnSecondFieldEnter(sender As Object, e As EventArgs) Handles SecondaryComboBox.DropDownClosed
+    Private Sub OnSecondFieldEnter(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
         _isSaved = True
     End Sub
     Private Sub UpdateCaptionFromMode(sender As Object, e As EventArgs) Handles TaggingRadioButton.CheckedChanged
@@ -206,8 +206,8 @@ Partial Public Class SupplierDebitNoteForm
     Private Sub FocusValueBox(sender As Object, e As EventArgs) Handles Me.Shown
         TransactionTypeBox.Focus()
     End Sub
-    Private Sub OnPreviewTabToNext(sender As Object, e As PreviewKeyDownEventArgs) Handles ReferenceBox.PreviewKeyDown
-        ' Tab from ReferenceBox jumps straight to CodeTextBox rather than following the tab order.
+    Private Sub OnPreviewTabToNext(sender As Object, e As PreviewKeyDownEventArgs) Handles StateComboBox.PreviewKeyDown
+        ' Tab from StateComboBox jumps straight to CodeTextBox rather than following the tab order.
         ' The KeyDown handler below swallows the same key.
         If e.KeyCode = Keys.Tab Then
             CodeTextBox.Focus()
@@ -215,29 +215,29 @@ Partial Public Class SupplierDebitNoteForm
         End If
     End Sub
 
-    Private Sub OnTabKeySwallow(sender As Object, e As KeyEventArgs) Handles ReferenceBox.KeyDown
+    Private Sub OnTabKeySwallow(sender As Object, e As KeyEventArgs) Handles StateComboBox.KeyDown
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
     End Sub
 
 
-    Private Sub OnPreviewKeyDownGuarded(sender As Object, e As PreviewKeyDownEventArgs) Handles DetailInputBox.PreviewKeyDown
+    Private Sub OnPreviewKeyDownGuarded(sender As Object, e As PreviewKeyDownEventArgs)
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
-    Private Sub OnTabKeySwallowAlt(sender As Object, e As KeyEventArgs) Handles DetailInputBox.KeyDown
+    Private Sub OnTabKeySwallowAlt(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
     End Sub
-    Private Sub OnNavigationKeyDown(sender As Object, e As KeyEventArgs) Handles FixedSelectionBox.KeyDown
+    Private Sub OnNavigationKeyDown(sender As Object, e As KeyEventArgs)
         ' Home, End, Up and Down are swallowed, so the selection here cannot be changed from the
         ' keyboard.
         If e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.End OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
             e.Handled = True
         End If
     End Sub
-    Private Sub OnOpenDetailsClick(sender As Object, e As EventArgs) Handles GstCalculatorButton.Click
+    Private Sub OnOpenDetailsClick(sender As Object, e As EventArgs) Handles CalculateButton.Click
         Dim calculator As New GstCalculatorForm
         ' The calculator is modal with this form as owner, and this handler waits until it closes.
         calculator.ShowDialog(Me)

@@ -800,7 +800,7 @@ Public Class frmsearchsuppcreditnote
             Dim worksheet As ExcelWorksheet = xlPackage.Workbook.Worksheets.Add("Supplier Credit Notes")
             ' load the table starting from cell A1 the headers are in the table
             worksheet.Cells("A1").LoadFromDataTable(GridTable, True)
-            worksheet.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+            worksheet.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
 
             'formatting
             worksheet.Column(4).Style.Numberformat.Format = "dd-MMM-yy"
@@ -843,7 +843,7 @@ Public Class frmsearchsuppcreditnote
             headerCells.Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
             headerCells.Style.VerticalAlignment = OfficeOpenXml.Style.ExcelVerticalAlignment.Center
             headerCells.Style.Fill.PatternType = OfficeOpenXml.Style.ExcelFillStyle.Solid
-            headerCells.Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+            headerCells.Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
 
             Dim saveFileDialog1 As New SaveFileDialog()
             ' The file name contains the searched period in dd_MM_yyyy form, with underscores
