@@ -12,6 +12,7 @@ Partial Public Class PurchaseEntryForm
     Private sePmntVoucherNo As String
     Private giPRPrevPayment As Decimal
     Private itemsdatatable As DataTable
+    Public DeliveryNote As String
 
     ''' <summary>
     ''' Fills the form from a saved purchase order. It reads the header, then the first payment,
@@ -330,7 +331,7 @@ Partial Public Class PurchaseEntryForm
     Private Sub ShippingInfoButton_Click(sender As Object, e As EventArgs) Handles MoreOptionsButton.Click
         Dim Pmntfrm As New ShippingInfoForm
         Pmntfrm._documentType = "PURCHASE"
-        Pmntfrm._deliveryNote = DeliveryNoteNo
+        Pmntfrm._deliveryNote = DeliveryNote
         Pmntfrm._vehicleNo = VehicleNo
         Pmntfrm._shippingMethod = DeliveryDate
         Pmntfrm._transporterName = BuyerName

@@ -17,7 +17,6 @@ Partial Public Class PurchaseEntryForm
     Dim _status As String
     Dim _paymentId As String
     Dim _previousPayments As Decimal
-    Public DeliveryNoteNo As String
     Public VehicleNo As String
     Private Sub ComputeTotals()
         ' Assigning Nothing to a Decimal sets it to 0. The summary rows are cleared so that each
@@ -346,7 +345,7 @@ Partial Public Class PurchaseEntryForm
         ' ApproverName, and Misc to Department.
         If reader.Read Then
             IsPaid = True
-            If Not reader("DeliveryNoteNo") Is DBNull.Value Then DeliveryNoteNo = reader("DeliveryNoteNo").ToString
+            If Not reader("DeliveryNoteNo") Is DBNull.Value Then DeliveryNote = reader("DeliveryNoteNo").ToString
             If Not reader("VehicleNo") Is DBNull.Value Then VehicleNo = reader("VehicleNo").ToString
             If Not reader("Shipping") Is DBNull.Value Then DeliveryDate = reader("Shipping").ToString
             If Not reader("Transporter") Is DBNull.Value Then BuyerName = reader("Transporter").ToString

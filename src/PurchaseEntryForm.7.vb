@@ -472,7 +472,7 @@ Partial Public Class PurchaseEntryForm
                 .CommandType = CommandType.Text
                 .CommandText = query
                 .Parameters.AddWithValue("@PurchaseId", tranId)
-                .Parameters.AddWithValue("@DeliveryNoteNo", DeliveryNoteNo)
+                .Parameters.AddWithValue("@DeliveryNoteNo", DeliveryNote)
                 .Parameters.AddWithValue("@VehicleNo", VehicleNo)
                 .Parameters.AddWithValue("@Shipping", DeliveryDate)
                 .Parameters.AddWithValue("@Transporter", BuyerName)
