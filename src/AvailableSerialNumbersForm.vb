@@ -64,6 +64,33 @@ Public Class AvailableSerialNumbersForm
 
 
     ''' <summary>
+    ''' Fills dt with the product's serials taken into stock by a purchase or a stock adjustment
+    ''' credit and not sold since. Price level 1 and 2 show the second and third sale price.
+    ''' </summary>
+    Private Sub LoadWorker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+        Dim priceColumn As String = "SalePrice"
+        Select Case _priceLevel
+            Case "1"
+                priceColumn = "SalePrice2"
+            Case "2"
+                priceColumn = "SalePrice3"
+        End Select
+        Dim sel As String = "Select SerialNo, IMEI1, IMEI2, " & priceColumn & " as SalePrice, MinSalePrice, MRP from StockSerials where ProductId = @ProductId and Deleted = 0 and (AccountType = 'PURCHASE' OR AccountType = 'STOCK ADJUSTMENT CREDIT') Order By Id Desc"
+        Using conn As New SqlCeConnection(ConString)
+            Using cmd As New SqlCeCommand(sel, conn)
+                cmd.Parameters.AddWithValue("ProductId", _productId)
+                Using da As New SqlCeDataAdapter(cmd)
+                    dt = New DataTable
+                    da.Fill(dt)
+                End Using
+            End Using
+        End Using
+        For i As Integer = dt.Rows.Count - 1 To 0 Step -1
+            If BillingData.IsSerialSold(dt.Rows(i)("SerialNo").ToString) Then dt.Rows.RemoveAt(i)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' A close requested while loading is postponed until this point. Closing here raises
     ''' FormClosing again, and that time the worker is idle, so the close goes through.
     ''' </summary>

@@ -57,6 +57,32 @@ Public Class AvailableSerialNumbersForm2
             MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
     End Sub
+    ''' <summary>
+    ''' Fills the serial table with the product's serials taken into stock by a purchase or a stock
+    ''' adjustment credit and not sold since. Tier 1 and 2 show the second and third sale price.
+    ''' </summary>
+    Private Sub LoadWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        Dim priceColumn As String = "SalePrice"
+        Select Case Me._priceTier
+            Case "1"
+                priceColumn = "SalePrice2"
+            Case "2"
+                priceColumn = "SalePrice3"
+        End Select
+        Dim query As String = "Select SerialNo, " & priceColumn & " as SalePrice, MinSalePrice, MRP from StockSerials where ProductId = @ProductId and Deleted = 0 and (AccountType = 'PURCHASE' OR AccountType = 'STOCK ADJUSTMENT CREDIT') Order By Id Desc"
+        Using conn As New SqlCeConnection(Me._connectionString)
+            Using cmd As New SqlCeCommand(query, conn)
+                cmd.Parameters.AddWithValue("ProductId", Me._productId)
+                Using da As New SqlCeDataAdapter(cmd)
+                    Me._serialTable = New DataTable
+                    da.Fill(Me._serialTable)
+                End Using
+            End Using
+        End Using
+        For i As Integer = Me._serialTable.Rows.Count - 1 To 0 Step -1
+            If BillingData.IsSerialSold(Me._serialTable.Rows(i)("SerialNo").ToString) Then Me._serialTable.Rows.RemoveAt(i)
+        Next
+    End Sub
     Private Sub LoadWorker_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles LoadWorker.RunWorkerCompleted
         ' FormClosing cancelled the first close while the worker was running. The close is issued
         ' again here once the worker has finished.

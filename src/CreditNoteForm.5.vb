@@ -169,7 +169,7 @@ Partial Public Class CreditNoteForm
         UpdateTaxControls()
     End Sub
 
-    Private Sub AddItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddItemCN.Click
+    Private Sub AddItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
         ' Either the Add or the Update right is enough to add a line.
         If Not UserRights.IsAllowed("sale_credit_note", "Add") And Not UserRights.IsAllowed("sale_credit_note", "Update") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -396,11 +396,11 @@ Partial Public Class CreditNoteForm
     ''' <summary>
     ''' Print and Save both go through SaveCreditNote and differ only in the mode string.
     ''' </summary>
-    Private Sub PrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintCN.Click
+    Private Sub PrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click
         SaveCreditNote("Print")
     End Sub
 
-    Private Sub SaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveCN.Click
+    Private Sub SaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         SaveCreditNote("Save")
     End Sub
 

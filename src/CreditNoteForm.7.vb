@@ -42,7 +42,7 @@ Partial Public Class CreditNoteForm
         End If
     End Sub
 
-    Private Sub RemoveSelectedParticular(sender As Object, e As EventArgs) Handles RemoveParticularButton.Click
+    Private Sub RemoveSelectedParticular(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         ' The confirmation prompt appears only when the session asks for confirmations. Otherwise
         ' the line is removed straight away.
         If AppContext.AppContext.SessionState.ConfirmActions = True Then
@@ -405,7 +405,7 @@ Partial Public Class CreditNoteForm
         End If
     End Sub
 
-    Private Sub MarkRateEdited(sender As Object, e As EventArgs) Handles RateComboBox.DropDownClosed
+    Private Sub MarkRateEdited(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
         IsMobileRequired = True
     End Sub
 
@@ -605,7 +605,7 @@ Partial Public Class CreditNoteForm
 #End Region
 
 
-    Private Sub ShowSecondaryDialog(sender As Object, e As EventArgs) Handles GstCalculatorButton.Click
+    Private Sub ShowSecondaryDialog(sender As Object, e As EventArgs) Handles CalcButton.Click
         Dim calculator As New GstCalculatorForm
         ' Modal and owned by this form, so the credit note form cannot be used until the
         ' calculator closes.

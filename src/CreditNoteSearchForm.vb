@@ -938,7 +938,7 @@ select_all_tick:
                 Dim ws As ExcelWorksheet = p.Workbook.Worksheets.Add("Credit Notes")
                 ws.Cells("A1").LoadFromDataTable(dt, True)
                 '' Change the font of excel sheet
-                ws.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+                ws.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
                 ''Formatting Cells - Numberformats
                 ''Date
                 ws.Column(4).Style.Numberformat.Format = "dd-MMM-yy"
@@ -979,7 +979,7 @@ select_all_tick:
                 headercell.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
                 headercell.Style.VerticalAlignment = ExcelVerticalAlignment.Center
                 headercell.Style.Fill.PatternType = ExcelFillStyle.Solid
-                headercell.Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+                headercell.Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
 
                 Dim sfd As New SaveFileDialog
 

@@ -67,7 +67,7 @@ Partial Public Class DebitNoteForm
         UpdateTaxControls()
     End Sub
 
-    Private Sub AddItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddItemButton.Click
+    Private Sub AddItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
 
         ' Either the Add right or the Update right is enough to add lines.
         If UserRights.IsAllowed("sale_debit_note", "Add") = False And UserRights.IsAllowed("sale_debit_note", "Update") = False Then

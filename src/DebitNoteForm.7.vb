@@ -27,7 +27,7 @@ Partial Public Class DebitNoteForm
         End If
     End Sub
 
-    Private Sub DeleteSelectedParticular(sender As Object, e As EventArgs) Handles RemoveParticularMenuItem.Click
+    Private Sub DeleteSelectedParticular(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         ' The prompt appears only when ConfirmActions is on, and its default button is No. The
         ' deletion is kept only in memory until the document is saved.
         If AppContext.AppContext.SessionState.ConfirmActions Then
@@ -375,7 +375,7 @@ Partial Public Class DebitNoteForm
             CessComboBox.Select(CessComboBox.Text.Length, 0)
         End If
     End Sub
-    Private Sub MarkRateEdited(ByVal sender As Object, ByVal e As EventArgs) Handles ItemComboBox.DropDownClosed
+    Private Sub MarkRateEdited(ByVal sender As Object, ByVal e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
         _isDirty = True
     End Sub
 
@@ -571,7 +571,7 @@ Partial Public Class DebitNoteForm
         _isClosing = True
         DisposeControls()
     End Sub
-    Private Sub OpenReferenceDialog(sender As Object, e As EventArgs) Handles GstCalculatorButton.Click
+    Private Sub OpenReferenceDialog(sender As Object, e As EventArgs) Handles CalculateButton.Click
         Dim cn As New GstCalculatorForm
         cn.ShowDialog(Me)
     End Sub

@@ -935,7 +935,7 @@ Partial Public Class SaleOrderForm
         query += "INSERT INTO SaleOrderSubTotals (OrderTranId, OrderNo, TotalName, TotalAmount) "
         query += "VALUES (@OrderTranId, @OrderNo, @TotalName, @TotalAmount)"
 
-        For Each totalRow As DataRow In SubTotalsTable.Rows
+        For Each totalRow As DataRow In _summaryTable.Rows
             Using subTotalCommand As New SqlCeCommand
                 With subTotalCommand
                     .Transaction = transaction

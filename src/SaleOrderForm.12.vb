@@ -111,9 +111,9 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub HandleDigitKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles ItemQuantityTextBox.KeyPress
+    Private Sub HandleDigitKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MobileTextBox.KeyPress
 
-        '''''''''''''''''''''''''''''item's quantity control
+        '''''''''''''''''''''''''''''mobile number: digits only
         If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False Then
             e.Handled = True
         End If
@@ -345,7 +345,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub ShowItemPanel(ByVal sender As Object, ByVal e As EventArgs) Handles EditItemButton.Click
+    Private Sub ShowItemPanel(ByVal sender As Object, ByVal e As EventArgs) Handles ModifyMenuItem.Click
 
         '''''''''''''''''''''''''''''show editor if it is not already visible
         If My.Forms.EditSaleOrderParticularsForm.Visible = False Then
@@ -584,7 +584,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub OpenSaleDetailDialog(ByVal sender As Object, ByVal e As EventArgs) Handles SalePriceButton.Click
+    Private Sub OpenSaleDetailDialog(ByVal sender As Object, ByVal e As EventArgs) Handles SalePriceCalcButton.Click
 
         ' Opens only with an item entered and ClientTypeBox at index 1.
         If Trim(ItemTextBox.Text) <> "" And ClientTypeBox.SelectedIndex = 1 Then
@@ -638,7 +638,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub OpenDiscountDialog(ByVal sender As Object, ByVal e As EventArgs) Handles DiscountButton.Click
+    Private Sub OpenDiscountDialog(ByVal sender As Object, ByVal e As EventArgs) Handles DiscountCalcButton.Click
 
         If Trim(ItemTextBox.Text) <> "" And Trim(SalePriceTextBox.Text) <> "" Then
 
@@ -665,7 +665,7 @@ Partial Public Class SaleOrderForm
             If CodeRadioButton.Checked Then
                 Try
                     ' Any failure during lookup is ignored, and Tab moves on as usual.
-                    LookupItemCode(Trim(CodeTextBox.Text))
+                    LoadProductByCode(Trim(CodeTextBox.Text))
                 Catch ex As Exception
 
                 End Try
@@ -908,7 +908,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub FocusRateField(ByVal sender As Object, ByVal e As EventArgs) Handles CodeLabel.Click
+    Private Sub FocusRateField(ByVal sender As Object, ByVal e As EventArgs) Handles TaggingTextLabel.Click
 
         CodeTextBox.Focus()
 

@@ -205,7 +205,7 @@ Partial Public Class SaleOrderForm
     End Sub
 
 
-    Private Sub OnAddProductClick(sender As Object, e As EventArgs) Handles AddProductButton.Click
+    Private Sub OnAddProductClick(sender As Object, e As EventArgs) Handles AddItemButton.Click
 
         AddProduct()
 
@@ -280,7 +280,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub OnOpenOptionsClick(sender As Object, e As EventArgs) Handles GstCalculatorButton.Click
+    Private Sub OnOpenOptionsClick(sender As Object, e As EventArgs) Handles CalculateButton.Click
 
         Dim gstForm As New GstCalculatorForm
         gstForm.ShowDialog(Me)
@@ -368,13 +368,13 @@ Partial Public Class SaleOrderForm
     ''' Paired handlers: PreviewKeyDown marks Tab as input and moves focus to a chosen control.
     ''' KeyDown then swallows Tab so the default tab order does not move focus a second time.
     ''' </summary>
-    Private Sub OnFirstFieldTabHandled(sender As Object, e As KeyEventArgs) Handles ClientAddressTextBox.KeyDown
+    Private Sub OnFirstFieldTabHandled(sender As Object, e As KeyEventArgs) Handles ClientGstinTextBox.KeyDown
         If (e.KeyCode = Keys.Tab) Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub OnSecondFieldTabKey(sender As Object, e As PreviewKeyDownEventArgs) Handles ClientAddressTextBox.PreviewKeyDown
+    Private Sub OnSecondFieldTabKey(sender As Object, e As PreviewKeyDownEventArgs) Handles ClientGstinTextBox.PreviewKeyDown
         If (e.KeyCode = Keys.Tab) Then
             CodeTextBox.Focus()
             e.IsInputKey = True
@@ -385,14 +385,14 @@ Partial Public Class SaleOrderForm
         DatePicker.Focus()
     End Sub
 
-    Private Sub OnFourthFieldTabKey(sender As Object, e As PreviewKeyDownEventArgs) Handles OtherChargesTextBox.PreviewKeyDown
+    Private Sub OnFourthFieldTabKey(sender As Object, e As PreviewKeyDownEventArgs) Handles AddButton.PreviewKeyDown
         If (e.KeyCode = Keys.Tab) Then
             ApplyDiscountCheckBox.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub OnFifthFieldTabHandled(sender As Object, e As KeyEventArgs) Handles OtherChargesTextBox.KeyDown
+    Private Sub OnFifthFieldTabHandled(sender As Object, e As KeyEventArgs) Handles AddButton.KeyDown
         If (e.KeyCode = Keys.Tab) Then
             e.Handled = True
         End If
@@ -412,16 +412,16 @@ Partial Public Class SaleOrderForm
     End Sub
 
     ''' <summary>
-    ''' Tab from the close button wraps back to the date, closing the keyboard loop.
+    ''' Tab from the save button wraps back to the date, closing the keyboard loop.
     ''' </summary>
-    Private Sub OnEighthFieldTabKey(sender As Object, e As PreviewKeyDownEventArgs) Handles CloseButton.PreviewKeyDown
+    Private Sub OnEighthFieldTabKey(sender As Object, e As PreviewKeyDownEventArgs) Handles SaveButton.PreviewKeyDown
         If (e.KeyCode = Keys.Tab) Then
             DatePicker.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub OnNinthFieldTabHandled(sender As Object, e As KeyEventArgs) Handles CloseButton.KeyDown
+    Private Sub OnNinthFieldTabHandled(sender As Object, e As KeyEventArgs) Handles SaveButton.KeyDown
         If (e.KeyCode = Keys.Tab) Then
             e.Handled = True
         End If
@@ -431,7 +431,7 @@ Partial Public Class SaleOrderForm
     ''' The Tab jump to the code box applies only when the first client type is selected; other
     ''' types use the normal tab order.
     ''' </summary>
-    Private Sub OnTypeTabKey(sender As Object, e As PreviewKeyDownEventArgs) Handles ClientDetailTextBox.PreviewKeyDown
+    Private Sub OnTypeTabKey(sender As Object, e As PreviewKeyDownEventArgs) Handles StateBox.PreviewKeyDown
         If (ClientTypeBox.SelectedIndex = 0) Then
             If (e.KeyCode = Keys.Tab) Then
                 CodeTextBox.Focus()
@@ -440,7 +440,7 @@ Partial Public Class SaleOrderForm
         End If
     End Sub
 
-    Private Sub OnTypeTabHandled(sender As Object, e As KeyEventArgs) Handles ClientDetailTextBox.KeyDown
+    Private Sub OnTypeTabHandled(sender As Object, e As KeyEventArgs) Handles StateBox.KeyDown
         If (ClientTypeBox.SelectedIndex = 0) Then
             If (e.KeyCode = Keys.Tab) Then
                 e.Handled = True
@@ -457,7 +457,7 @@ Partial Public Class SaleOrderForm
         End If
     End Sub
 
-    Private Sub BlockNavigationKeysCopy(sender As Object, e As KeyEventArgs) Handles DueDatePicker.KeyDown
+    Private Sub BlockNavigationKeysCopy(sender As Object, e As KeyEventArgs) Handles ValidTillPicker.KeyDown
         If (e.KeyCode = Keys.Home) Or (e.KeyCode = Keys.End) Or (e.KeyCode = Keys.Down) Or (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
@@ -603,14 +603,14 @@ Partial Public Class SaleOrderForm
     ''' <summary>
     ''' Needs at least one line. A blank value from the dialog applies nothing.
     ''' </summary>
-    Private Sub OnDiscountButtonClick(sender As Object, e As EventArgs) Handles DiscountMenuItem.Click
+    Private Sub OnDiscountButtonClick(sender As Object, e As EventArgs) Handles ItemwiseDiscountMenuItem.Click
 
         If Not (ItemsTable.Rows.Count > 0) Then
             Exit Sub
         End If
 
         Dim discountForm As New DiscountDialog
-        discountForm.TotalAmount = _grandTotal
+        discountForm.mamt = _grandTotal
 
         If discountForm.ShowDialog(Me) = DialogResult.OK Then
 
@@ -778,7 +778,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub OnLookupClick(sender As Object, e As EventArgs) Handles ProductLookupButton.Click
+    Private Sub OnLookupClick(sender As Object, e As EventArgs) Handles SearchItemButton.Click
         OpenReferenceLookup()
     End Sub
 

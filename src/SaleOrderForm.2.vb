@@ -24,8 +24,6 @@ Partial Public Class SaleOrderForm
     Friend WithEvents SearchItemButton As System.Windows.Forms.PictureBox
     Friend WithEvents AreaCalculatorLink As System.Windows.Forms.LinkLabel
 
-    Dim _taxTable As DataTable
-
     Private Sub InitializeForm(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         Me.Icon = Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
@@ -183,7 +181,7 @@ Partial Public Class SaleOrderForm
             AddHandler StateBox.SelectedIndexChanged, AddressOf StateSelectionChanged
         End If
 
-        ' Columns are added, not replaced. ItemsTable and _taxTable must already exist, and a
+        ' Columns are added, not replaced. ItemsTable and _summaryTable must already exist, and a
         ' second call throws because the column names would be duplicated.
         BuildItemColumns()
         BuildTaxColumns() 'datatable for tax
@@ -266,10 +264,10 @@ Partial Public Class SaleOrderForm
     End Sub
 
     Private Sub BuildTaxColumns()
-        _taxTable.Columns.Add("Type", GetType(String))
-        _taxTable.Columns.Add("GstPercent", GetType(String))
-        _taxTable.Columns.Add("Text", GetType(String))
-        _taxTable.Columns.Add("Amount", GetType(Decimal))
+        _summaryTable.Columns.Add("Type", GetType(String))
+        _summaryTable.Columns.Add("GstPercent", GetType(String))
+        _summaryTable.Columns.Add("Text", GetType(String))
+        _summaryTable.Columns.Add("Amount", GetType(Decimal))
 
     End Sub
 
@@ -647,7 +645,7 @@ Partial Public Class SaleOrderForm
             If CodeRadioButton.Checked = True Then
 
                 Try
-                    SearchByItemCode(Trim(CodeTextBox.Text))
+                    LoadProductByCode(Trim(CodeTextBox.Text))
                 Catch ex As Exception
 
                 End Try

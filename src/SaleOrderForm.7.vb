@@ -3,7 +3,7 @@ Partial Class SaleOrderForm
 
 #Region "Item Billing Grid"
 
-    Private Sub AddItemClicked(sender As Object, e As EventArgs) Handles btncustadd.Click
+    Private Sub AddItemClicked(sender As Object, e As EventArgs) Handles AddButton.Click
         ' Either Add or Update right is enough to add a line.
         If UserRights.IsAllowed("sale_order", "Add") = False And UserRights.IsAllowed("sale_order", "Update") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -12,7 +12,7 @@ Imports DevExpress.XtraEditors.Repository
 Partial Public Class SaleOrderForm
     Inherits Form
 
-    Private _summaryTable As DataTable
+    Private _summaryTable As New DataTable
 
     ''' <summary>
     ''' Rebuilds the tax breakdown and all totals from ItemsTable and the shipping, discount and

@@ -918,7 +918,7 @@ Public Class SaleOrderSearchForm
             Dim excel = New ExcelPackage()
             Dim worksheet = excel.Workbook.Worksheets.Add("Sale Orders")
             worksheet.Cells("A1").LoadFromDataTable(exportData, True)
-            worksheet.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+            worksheet.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
             worksheet.Column(5).Style.Numberformat.Format = "dd-MMM-yy"
             worksheet.Column(12).Style.Numberformat.Format = "dd-MMM-yy"
             worksheet.Column(11).Style.Numberformat.Format = "0.00"

@@ -718,7 +718,7 @@ aftersequence:
         ClientNameTextBox.Text = AppUtilities.ToTitleCase(Trim(ClientNameTextBox.Text))
     End Sub
 
-    Private Sub InvokeAction(sender As Object, e As EventArgs) Handles ProductEntryTextBox.Leave
+    Private Sub InvokeAction(sender As Object, e As EventArgs) Handles ProductNameComboBox.Leave
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 

@@ -77,7 +77,7 @@ Partial Public Class SaleReturnForm
         End If
     End Sub
 
-    Private Sub OnSaleReturnClick(sender As Object, e As EventArgs) Handles DiscountButton.Click
+    Private Sub OnSaleReturnClick(sender As Object, e As EventArgs) Handles DiscountCalcIcon.Click
         If Trim(ProductNameComboBox.Text) <> "" And Trim(SalePriceTextBox.Text) <> "" Then
             ProductDiscountTextBox.Focus()
             If Val(SalePriceTextBox.Text) > 0 Then
@@ -106,7 +106,7 @@ Partial Public Class SaleReturnForm
         End If
     End Sub
 
-    Private Sub OnReturnItemChanged(sender As Object, e As EventArgs) Handles SalePriceButton.Click
+    Private Sub OnReturnItemChanged(sender As Object, e As EventArgs) Handles SalePriceCalcIcon.Click
         ' Index 1 is GST in the mapping that ResetForm uses, so the price dialog only opens for
         ' GST invoices.
         If Trim(ProductNameComboBox.Text) <> "" And TypeComboBox.SelectedIndex = 1 Then

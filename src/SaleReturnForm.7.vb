@@ -80,8 +80,8 @@ Partial Public Class SaleReturnForm
                 ShippingErrorIcon.Visible = False
             End If
 
-            ' A shipping tax rate is required only when shipping is ticked and _taxType is "GST".
-            If ShippingCheckBox.Checked = True And Trim(ShippingTaxComboBox.Text) = "" And _taxType = "GST" Then
+            ' A shipping tax rate is required only when shipping is ticked and InvoiceSaleType is "GST".
+            If ShippingCheckBox.Checked = True And Trim(ShippingTaxComboBox.Text) = "" And InvoiceSaleType = "GST" Then
                 reqflag = True
                 ShippingTaxErrorPicture.Visible = True
             Else
@@ -409,7 +409,7 @@ Partial Public Class SaleReturnForm
             Else
                 ' An edited return keeps its existing number, and the sequence in AppSettings is
                 ' left untouched.
-                retno = _existingReturnNo
+                retno = RetNoWithoutPrefix
             End If
 
             strsq = String.Empty
@@ -535,7 +535,7 @@ Partial Public Class SaleReturnForm
                     Else
                         .Parameters.AddWithValue("@ShippingTaxRate", DBNull.Value)
                     End If
-                    .Parameters.AddWithValue("@DocTaxMethod", _taxMethod.ToString)
+                    .Parameters.AddWithValue("@DocTaxMethod", invoiceDateAllow.ToString)
                     .Parameters.AddWithValue("@StockTrackerId", sstkid)
                     .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
@@ -613,9 +613,9 @@ Partial Public Class SaleReturnForm
                     End Using
                 End If
 
-                ' Points are written only when the resolved client account equals _rewardClientId.
+                ' Points are written only when the resolved client account equals RewardClientId.
                 ' Guest returns never reach this, because accopid stays empty.
-                If accopid <> String.Empty And accopid = _rewardClientId Then
+                If accopid <> String.Empty And accopid = RewardClientId Then
 
                     Dim ptsegn As Decimal = CalculateRewardPoints(_grandTotal)
 
@@ -915,11 +915,11 @@ Partial Public Class SaleReturnForm
                 If runit2 = String.Empty Then
                     runit2 = rqty
                 End If
-                ' Rates are copied only for "GST" returns whose _taxMethod is 0 or 1. In every
+                ' Rates are copied only for "GST" returns whose invoiceDateAllow is 0 or 1. In every
                 ' other case they become DBNull.Value.ToString, which is an empty string. So these
                 ' rows get blank text in the rate columns, not database nulls.
                 If binl = "GST" Then
-                    If _taxMethod = 1 OrElse _taxMethod = 0 Then
+                    If invoiceDateAllow = 1 OrElse invoiceDateAllow = 0 Then
                         rcgtxrt = rrow14("CgstRate").ToString
                         rsgtxrt = rrow14("SgstRate").ToString
                         ritgtxrt = rrow14("IgstRate").ToString
@@ -1016,9 +1016,9 @@ Partial Public Class SaleReturnForm
                     If AppUtilities.IsPrintSerialEnabled(ritmcde) = True Then
                         iu = True
                         If rdesp = String.Empty Then
-                            rdesp = _serialNoPrefix & rsnum
+                            rdesp = serialCaption & rsnum
                         Else
-                            rdesp = rdesp & Environment.NewLine & _serialNoPrefix & rsnum
+                            rdesp = rdesp & Environment.NewLine & serialCaption & rsnum
                         End If
                     End If
                 End If

@@ -62,13 +62,13 @@ Partial Public Class SaleReturnForm
 
     End Sub
 
-    Private Sub ShowSidePanel(sender As Object, e As EventArgs) Handles OpenParticularMenuItem.Click
+    Private Sub ShowSidePanel(sender As Object, e As EventArgs) Handles ModifyParticularMenuItem.Click
         If My.Forms.SaleReturnParticularsForm.Visible = False Then
             My.Forms.SaleReturnParticularsForm.Show(Me)
         End If
     End Sub
 
-    Private Sub RemoveSelectedItem(sender As Object, e As EventArgs) Handles RemoveParticularMenuItem.Click
+    Private Sub RemoveSelectedItem(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
 
         ' Asks for confirmation only when confirmations are on. No is the default button, so
         ' pressing Enter does not remove the row.
@@ -228,7 +228,7 @@ Partial Public Class SaleReturnForm
             End If
 
             If Not dr("DocTaxMethod") Is DBNull.Value Then
-                DocTaxMethod = CType(dr("DocTaxMethod"), Integer)
+                invoiceDateAllow = CType(dr("DocTaxMethod"), Integer)
             End If
 
             If Not dr("ShippingCessRate") Is DBNull.Value Then
@@ -429,7 +429,7 @@ Partial Public Class SaleReturnForm
 
                 If AppUtilities.IsPrintSerialEnabled(ItemId) Then
                     isSerialNoDisp = True
-                    loadGSTRate = loadGSTRate & Environment.NewLine & SerialNoLabel & SerialNo
+                    loadGSTRate = loadGSTRate & Environment.NewLine & serialCaption & SerialNo
                 End If
 
             End If
@@ -602,12 +602,12 @@ Partial Public Class SaleReturnForm
         End If
     End Sub
 
-    Private Sub MarkQtyEdited(sender As Object, e As EventArgs) Handles QtyComboBox.DropDownClosed
+    Private Sub MarkQtyEdited(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
         _isReminderSet = True
     End Sub
 
     Private Sub MarkRateEdited(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
-        _isRateEdited = True
+        iscessdropdownopening = True
     End Sub
 
     Private Sub FocusNextField(sender As Object, e As EventArgs) Handles Me.Shown
@@ -798,7 +798,7 @@ SnapBackSelectionCustom:
 
     End Sub
 
-    Private Sub ShowReturnDialog(sender As Object, e As EventArgs) Handles GstCalculatorButton.Click
+    Private Sub ShowReturnDialog(sender As Object, e As EventArgs) Handles CalcButton.Click
 
         Dim obj As New GstCalculatorForm
         obj.ShowDialog(Me)

@@ -29,20 +29,20 @@ Public Class SelectItemForm
         If (QuotationForm.IsSerialSelection = True) Then
             Call LoadItemAccordingToSerialSearch(QuotationForm.SerialSearchText)
 
-        ElseIf (QuotationParticularsEditForm.SERIAL_SEARCH_ACTIVE = True) Then
-            Call LoadItemAccordingToSerialSearch(QuotationParticularsEditForm.SEARCH_SERIAL_KEY)
+        ElseIf (QuotationParticularsEditForm._isDirty = True) Then
+            Call LoadItemAccordingToSerialSearch(QuotationParticularsEditForm._pendingMessage)
 
         ElseIf (ProformaInvoiceForm.IsSerialSearch = True) Then
             Call LoadItemAccordingToSerialSearch(ProformaInvoiceForm.SerialSearchText)
 
-        ElseIf (ProformaParticularForm.SERIAL_SEARCH_ACTIVE = True) Then
-            Call LoadItemAccordingToSerialSearch(ProformaParticularForm.SEARCH_SERIAL_KEY)
+        ElseIf (ProformaParticularForm._isUpdating = True) Then
+            Call LoadItemAccordingToSerialSearch(ProformaParticularForm._itemTitle)
 
         ElseIf (InvoiceForm2._includeCancelled = True) Then
             Call LoadItemAccordingToSerialSearch(InvoiceForm2._deliveryTerms)
 
-        ElseIf (InvoiceParticularsEditForm.SERIAL_SEARCH_ACTIVE = True) Then
-            Call LoadItemAccordingToSerialSearch(InvoiceParticularsEditForm.SEARCH_SERIAL_KEY)
+        ElseIf (InvoiceParticularsEditForm._isInitialized = True) Then
+            Call LoadItemAccordingToSerialSearch(InvoiceParticularsEditForm.strSenderFormName)
 
         ElseIf (InvoiceForm._isPaid = True) Then
             Call LoadItemAccordingToSerialSearch(InvoiceForm._invoiceDate)
@@ -50,8 +50,11 @@ Public Class SelectItemForm
         ElseIf DeliveryNoteForm._showSerialSelection = True Then
             Call LoadItemAccordingToSerialSearch(DeliveryNoteForm._serialSearchText)
 
-        ElseIf (EditDeliveryChallanParticularsForm.SERIAL_SEARCH_ACTIVE = True) Then
-            Call LoadItemAccordingToSerialSearch(EditDeliveryChallanParticularsForm.SEARCH_SERIAL_KEY)
+        ElseIf (EditDeliveryChallanParticularsForm._hasChanges = True) Then
+            Call LoadItemAccordingToSerialSearch(EditDeliveryChallanParticularsForm.purchaseqty)
+
+        ElseIf SaleOrderForm.ShowPicker = True Then
+            Call LoadItemAccordingToSerialSearch(SaleOrderForm._clientGstin)
 
         End If
     End Sub
@@ -187,6 +190,11 @@ Public Class SelectItemForm
                 DeliveryNoteForm._showSerialSelection = False
                 Me.Close()
 
+            ElseIf SaleOrderForm.ShowPicker Then
+                SaleOrderForm.LoadProductById(Me.ItemsGrid.Rows(e.RowIndex).Cells(5).Value.ToString)
+                SaleOrderForm.ShowPicker = False
+                Me.Close()
+
             End If
         End If
     End Sub
@@ -222,6 +230,11 @@ Public Class SelectItemForm
                 DeliveryNoteForm._showSerialSelection = False
             End If
 
+            If SaleOrderForm.ShowPicker Then
+                SaleOrderForm.LoadProductById(Me.ItemsGrid.Rows(Me.ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
+                SaleOrderForm.ShowPicker = False
+            End If
+
             e.Handled = True
             Me.Close()
         End If
@@ -234,22 +247,24 @@ Public Class SelectItemForm
     Private Sub SelectItemForm_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         If (QuotationForm.IsSerialSelection = True) Then
             QuotationForm.IsSerialSelection = False
-        ElseIf (QuotationParticularsEditForm.SERIAL_SEARCH_ACTIVE = True) Then
-            QuotationParticularsEditForm.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (QuotationParticularsEditForm._isDirty = True) Then
+            QuotationParticularsEditForm._isDirty = False
         ElseIf (ProformaInvoiceForm.IsSerialSearch = True) Then
             ProformaInvoiceForm.IsSerialSearch = False
-        ElseIf (ProformaParticularForm.SERIAL_SEARCH_ACTIVE = True) Then
-            ProformaParticularForm.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (ProformaParticularForm._isUpdating = True) Then
+            ProformaParticularForm._isUpdating = False
         ElseIf (InvoiceForm2._includeCancelled = True) Then
             InvoiceForm2._includeCancelled = False
         ElseIf (InvoiceForm._isPaid = True) Then
             InvoiceForm._isPaid = False
-        ElseIf (InvoiceParticularsEditForm.SERIAL_SEARCH_ACTIVE = True) Then
-            InvoiceParticularsEditForm.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (InvoiceParticularsEditForm._isInitialized = True) Then
+            InvoiceParticularsEditForm._isInitialized = False
         ElseIf (DeliveryNoteForm._showSerialSelection = True) Then
             DeliveryNoteForm._showSerialSelection = False
-        ElseIf (EditDeliveryChallanParticularsForm.SERIAL_SEARCH_ACTIVE = True) Then
-            EditDeliveryChallanParticularsForm.SERIAL_SEARCH_ACTIVE = False
+        ElseIf (EditDeliveryChallanParticularsForm._hasChanges = True) Then
+            EditDeliveryChallanParticularsForm._hasChanges = False
+        ElseIf (SaleOrderForm.ShowPicker = True) Then
+            SaleOrderForm.ShowPicker = False
         End If
     End Sub
 
