@@ -396,18 +396,18 @@ Public Class SaleOrderSearchForm
     Private Sub ConvertMenuItem_Click(sender As Object, e As EventArgs) Handles ConvertMenuItem.Click
         Select Case SessionState.ComputingMode
             Case "General"
-                If InvoiceBuilder.Visible = False Then
+                If InvoiceForm2.Visible = False Then
                     SessionState.DocumentNumber = _selectedOrderId
                     SessionState.ChangeRecord = "Convert Sale Order"
-                    InvoiceBuilder.Show(SessionState)
+                    InvoiceForm2.Show(SessionState)
                     Me.Close()
                     Exit Sub
                 End If
             Case "Professional"
-                If InvoiceProBuilder.Visible = False Then
+                If InvoiceForm.Visible = False Then
                     SessionState.DocumentNumber = _selectedOrderId
                     SessionState.ChangeRecord = "Convert Sale Order"
-                    InvoiceProBuilder.Show(SessionState)
+                    InvoiceForm.Show(SessionState)
                     Me.Close()
                 End If
         End Select
