@@ -65,7 +65,8 @@ Public Class AvailableSerialNumbersForm
 
     ''' <summary>
     ''' Fills dt with the product's serials taken into stock by a purchase or a stock adjustment
-    ''' credit and not sold since. Price level 1 and 2 show the second and third sale price.
+    ''' credit, neither taken out again (purchase return or stock adjustment debit) nor sold.
+    ''' Price level 1 and 2 show the second and third sale price.
     ''' </summary>
     Private Sub LoadWorker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
         Dim priceColumn As String = "SalePrice"
@@ -75,7 +76,7 @@ Public Class AvailableSerialNumbersForm
             Case "2"
                 priceColumn = "SalePrice3"
         End Select
-        Dim sel As String = "Select SerialNo, IMEI1, IMEI2, " & priceColumn & " as SalePrice, MinSalePrice, MRP from StockSerials where ProductId = @ProductId and Deleted = 0 and (AccountType = 'PURCHASE' OR AccountType = 'STOCK ADJUSTMENT CREDIT') Order By Id Desc"
+        Dim sel As String = "Select SerialNo, IMEI1, IMEI2, " & priceColumn & " as SalePrice, MinSalePrice, MRP from StockSerials where ProductId = @ProductId and Deleted = 0 and (AccountType = 'PURCHASE' OR AccountType = 'STOCK ADJUSTMENT CREDIT') and SerialNo not in (Select SerialNo from StockSerials where ProductId = @ProductId and Deleted = 0 and SerialNo IS NOT NULL and (AccountType = 'PURCHASE RETURN' OR AccountType = 'STOCK ADJUSTMENT DEBIT')) Order By Id Desc"
         Using conn As New SqlCeConnection(ConString)
             Using cmd As New SqlCeCommand(sel, conn)
                 cmd.Parameters.AddWithValue("ProductId", _productId)

@@ -59,7 +59,8 @@ Public Class AvailableSerialNumbersForm2
     End Sub
     ''' <summary>
     ''' Fills the serial table with the product's serials taken into stock by a purchase or a stock
-    ''' adjustment credit and not sold since. Tier 1 and 2 show the second and third sale price.
+    ''' adjustment credit, neither taken out again (purchase return or stock adjustment debit) nor
+    ''' sold. Tier 1 and 2 show the second and third sale price.
     ''' </summary>
     Private Sub LoadWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
         Dim priceColumn As String = "SalePrice"
@@ -69,7 +70,7 @@ Public Class AvailableSerialNumbersForm2
             Case "2"
                 priceColumn = "SalePrice3"
         End Select
-        Dim query As String = "Select SerialNo, " & priceColumn & " as SalePrice, MinSalePrice, MRP from StockSerials where ProductId = @ProductId and Deleted = 0 and (AccountType = 'PURCHASE' OR AccountType = 'STOCK ADJUSTMENT CREDIT') Order By Id Desc"
+        Dim query As String = "Select SerialNo, " & priceColumn & " as SalePrice, MinSalePrice, MRP from StockSerials where ProductId = @ProductId and Deleted = 0 and (AccountType = 'PURCHASE' OR AccountType = 'STOCK ADJUSTMENT CREDIT') and SerialNo not in (Select SerialNo from StockSerials where ProductId = @ProductId and Deleted = 0 and SerialNo IS NOT NULL and (AccountType = 'PURCHASE RETURN' OR AccountType = 'STOCK ADJUSTMENT DEBIT')) Order By Id Desc"
         Using conn As New SqlCeConnection(Me._connectionString)
             Using cmd As New SqlCeCommand(query, conn)
                 cmd.Parameters.AddWithValue("ProductId", Me._productId)
