@@ -396,18 +396,18 @@ Public Class SaleOrderSearchForm
     Private Sub ConvertMenuItem_Click(sender As Object, e As EventArgs) Handles ConvertMenuItem.Click
         Select Case SessionState.ComputingMode
             Case "General"
-                If InvoiceBuilder.Visible = False Then
+                If InvoiceForm2.Visible = False Then
                     SessionState.DocumentNumber = _selectedOrderId
                     SessionState.ChangeRecord = "Convert Sale Order"
-                    InvoiceBuilder.Show(SessionState)
+                    InvoiceForm2.Show(SessionState)
                     Me.Close()
                     Exit Sub
                 End If
             Case "Professional"
-                If InvoiceProBuilder.Visible = False Then
+                If InvoiceForm.Visible = False Then
                     SessionState.DocumentNumber = _selectedOrderId
                     SessionState.ChangeRecord = "Convert Sale Order"
-                    InvoiceProBuilder.Show(SessionState)
+                    InvoiceForm.Show(SessionState)
                     Me.Close()
                 End If
         End Select
@@ -918,7 +918,7 @@ Public Class SaleOrderSearchForm
             Dim excel = New ExcelPackage()
             Dim worksheet = excel.Workbook.Worksheets.Add("Sale Orders")
             worksheet.Cells("A1").LoadFromDataTable(exportData, True)
-            worksheet.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+            worksheet.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
             worksheet.Column(5).Style.Numberformat.Format = "dd-MMM-yy"
             worksheet.Column(12).Style.Numberformat.Format = "dd-MMM-yy"
             worksheet.Column(11).Style.Numberformat.Format = "0.00"
