@@ -44,7 +44,7 @@ Friend Module ActivityChart
                     ' An empty list still adds the series to the chart, so it keeps its name,
                     ' style and crosshair pattern.
                     If SaleData IsNot Nothing AndAlso SaleData.Any() Then
-                        For Each data In SaleData
+                        For Each data As KeyValuePair(Of Date, Double) In SaleData
                             saleSeries.Points.Add(New DevExpress.XtraCharts.SeriesPoint(data.Key, New Double() {data.Value}))
                         Next
                     End If
@@ -58,7 +58,7 @@ Friend Module ActivityChart
                     End With
 
                     If PurchaseData IsNot Nothing AndAlso PurchaseData.Any() Then
-                        For Each data In PurchaseData
+                        For Each data As KeyValuePair(Of Date, Double) In PurchaseData
                             purchaseSeries.Points.Add(New DevExpress.XtraCharts.SeriesPoint(data.Key, New Double() {data.Value}))
                         Next
                     End If
@@ -69,7 +69,7 @@ Friend Module ActivityChart
                     End With
 
                     If Expenses IsNot Nothing AndAlso Expenses.Any() Then
-                        For Each data In Expenses
+                        For Each data As KeyValuePair(Of Date, Double) In Expenses
                             expenseSeries.Points.Add(New DevExpress.XtraCharts.SeriesPoint(data.Key, New Double() {data.Value}))
                         Next
                     End If
@@ -80,7 +80,7 @@ Friend Module ActivityChart
                     End With
 
                     If Received IsNot Nothing AndAlso Received.Any() Then
-                        For Each data In Received
+                        For Each data As KeyValuePair(Of Date, Double) In Received
                             addAmountSeries.Points.Add(New DevExpress.XtraCharts.SeriesPoint(data.Key, New Double() {data.Value}))
                         Next
                     End If
@@ -93,7 +93,7 @@ Friend Module ActivityChart
                 Case "Sale"
                     Await Task.WhenAll({Task.Run(Sub() SaleData = GetSalesSummaries())})
                     If SaleData IsNot Nothing AndAlso SaleData.Any() Then
-                        For Each data In SaleData
+                        For Each data As KeyValuePair(Of Date, Double) In SaleData
                             saleSeries.Points.Add(New DevExpress.XtraCharts.SeriesPoint(data.Key, New Double() {data.Value}))
                         Next
                     End If
@@ -106,7 +106,7 @@ Friend Module ActivityChart
                 Case "Purchase"
                     Await Task.WhenAll({Task.Run(Sub() PurchaseData = GetPurchaseSummaries())})
                     If PurchaseData IsNot Nothing AndAlso PurchaseData.Any() Then
-                        For Each data In PurchaseData
+                        For Each data As KeyValuePair(Of Date, Double) In PurchaseData
                             purchaseSeries.Points.Add(New DevExpress.XtraCharts.SeriesPoint(data.Key, New Double() {data.Value}))
                         Next
                     End If
@@ -119,7 +119,7 @@ Friend Module ActivityChart
                 Case "Expense"
                     Await Task.WhenAll({Task.Run(Sub() Expenses = GetTotalExpenses())})
                     If Expenses IsNot Nothing AndAlso Expenses.Any() Then
-                        For Each data In Expenses
+                        For Each data As KeyValuePair(Of Date, Double) In Expenses
                             expenseSeries.Points.Add(New DevExpress.XtraCharts.SeriesPoint(data.Key, New Double() {data.Value}))
                         Next
                     End If
@@ -132,7 +132,7 @@ Friend Module ActivityChart
                 Case "Amount Received"
                     Await Task.WhenAll({Task.Run(Sub() Received = GetReceivedAmounts())})
                     If Received IsNot Nothing AndAlso Received.Any() Then
-                        For Each data In Received
+                        For Each data As KeyValuePair(Of Date, Double) In Received
                             addAmountSeries.Points.Add(New DevExpress.XtraCharts.SeriesPoint(data.Key, New Double() {data.Value}))
                         Next
                     End If

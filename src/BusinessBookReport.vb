@@ -1212,7 +1212,7 @@ Public Class BusinessBookReport
                         ' Row 1 holds the column names and data starts in row 2. Row 2 is always
                         ' the opening balance row.
                         ws.Cells("A1").LoadFromDataTable(BusinessBookTable, True)
-                        ws.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+                        ws.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
                         ws.Cells("B2").Style.Font.Bold = True
                         ws.Cells("C2").Style.Font.Bold = True
                         ws.Cells("D2").Style.Font.Bold = True

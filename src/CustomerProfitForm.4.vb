@@ -1,7 +1,7 @@
 Partial Public Class CustomerProfitForm
     Inherits Form
 
-    Private Sub OnProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles reportWorker.ProgressChanged
+    Private Sub OnProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles SearchWorker.ProgressChanged
         ' STEP 2 shows no percentage. Any other step leaves the text unchanged.
         Select Case _currentStep
             Case "STEP 1"
@@ -13,7 +13,7 @@ Partial Public Class CustomerProfitForm
         End Select
     End Sub
 
-    Private Sub OnWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles reportWorker.RunWorkerCompleted
+    Private Sub OnWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SearchWorker.RunWorkerCompleted
         ' A close requested while the worker was running is carried out only here, after the work
         ' has finished.
         If _closeRequested Then
@@ -89,22 +89,22 @@ Partial Public Class CustomerProfitForm
         _clientFilter = TypeComboBox.SelectedItem
     End Sub
 
-    Private Sub SetRangeToToday(ByVal sender As Object, ByVal e As System.EventArgs) Handles TodayButton.Click
+    Private Sub SetRangeToToday(ByVal sender As Object, ByVal e As System.EventArgs) Handles TodayLabel.Click
         FromDatePicker.Value = Now
         UptoDatePicker.Value = Now
         SearchButton.PerformClick()
     End Sub
-    Private Sub SetRangeToYesterday(ByVal sender As Object, ByVal e As System.EventArgs) Handles YesterdayButton.Click
+    Private Sub SetRangeToYesterday(ByVal sender As Object, ByVal e As System.EventArgs) Handles YesterdayLabel.Click
         FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -1)
         UptoDatePicker.Value = AppUtilities.AddDaysTo(Now, -1)
         SearchButton.PerformClick()
     End Sub
-    Private Sub SetRangeToLastWeek(ByVal sender As Object, ByVal e As System.EventArgs) Handles LastWeekButton.Click
+    Private Sub SetRangeToLastWeek(ByVal sender As Object, ByVal e As System.EventArgs) Handles Last7DaysLabel.Click
         FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -7)
         UptoDatePicker.Value = Now
         SearchButton.PerformClick()
     End Sub
-    Private Sub SetRangeToLastMonth(ByVal sender As Object, ByVal e As System.EventArgs) Handles LastMonthButton.Click
+    Private Sub SetRangeToLastMonth(ByVal sender As Object, ByVal e As System.EventArgs) Handles Last30DaysLabel.Click
         FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -30)
         UptoDatePicker.Value = Now
         SearchButton.PerformClick()

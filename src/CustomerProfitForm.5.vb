@@ -145,7 +145,7 @@ thr:
 
     End Sub
 
-    Private Sub OnExportExcelClick(sender As Object, e As EventArgs) Handles btnExportExcel.Click
+    Private Sub OnExportExcelClick(sender As Object, e As EventArgs) Handles ExportExcelButton.Click
 
         If _isBusy Then
 
@@ -172,7 +172,7 @@ thr:
 
             rrr.Cells("A1").LoadFromDataTable(_reportTable, True)
             ' The font is set after loading so it applies to every cell.
-            rrr.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+            rrr.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
             rrr.Column(1).Width = 20
             rrr.Column(1).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
             rrr.Column(2).Width = 20
@@ -204,7 +204,7 @@ thr:
             vExl.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
             vExl.Style.VerticalAlignment = ExcelVerticalAlignment.Center
             vExl.Style.Fill.PatternType = ExcelFillStyle.Solid
-            vExl.Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+            vExl.Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
 
             Dim sfd As New SaveFileDialog()
             Dim vDateFrom As String = Microsoft.VisualBasic.Format(_fromDate, "dd-MM-yyyy").Replace("-", "_")

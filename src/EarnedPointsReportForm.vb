@@ -38,7 +38,7 @@ Public Class EarnedPointsReportForm
 
     Private Sub EarnedPointsReportForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Me.Icon = Drawing.Icon.ExtractAssociatedIcon(System.Windows.Forms.Application.ExecutablePath)    ' Shows icon in taskbar
+        Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(System.Windows.Forms.Application.ExecutablePath)    ' Shows icon in taskbar
 
         'PERMISSIONS - NO VIEW RIGHT
         If UserRights.IsAllowed("earned_point_report", "View") = False Then
@@ -702,7 +702,7 @@ Public Class EarnedPointsReportForm
             ExcelWorkSheet.Cells("A1").LoadFromDataTable(AllDataDisplay, True)    'Load from datatable                 
 
             ' This font applies to every cell and is set before the header row is made bold below.
-            ExcelWorkSheet.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+            ExcelWorkSheet.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
             ExcelWorkSheet.Column(1).Width = 10
             ExcelWorkSheet.Column(2).Width = 20
             ExcelWorkSheet.Column(3).Width = 20
@@ -737,7 +737,7 @@ Public Class EarnedPointsReportForm
                 .Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
                 .Style.VerticalAlignment = ExcelVerticalAlignment.Center
                 .Style.Fill.PatternType = ExcelFillStyle.Solid
-                .Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+                .Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
             End With
 
             Dim Sfd As New SaveFileDialog

@@ -21,7 +21,7 @@ Public Class ExpiredItemsReportForm
     Dim pdfFilePath As String = String.Empty
 
     Private Sub frmreportexpireditems_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Icon = Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
+        Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         ' Checked before any loading starts. Exit Sub keeps the rest of Load from running on a
         ' form that is closing.
         If UserRights.IsAllowed("expired_item_batchwise_report", "View") = False Then

@@ -24,6 +24,7 @@ Public Class GstSearchForm
     Private Sub SearchButton_Click(sender As Object, e As EventArgs) Handles SearchButton.Click
         Select Case _reportType
             Case "GSTR1"
+#If False Then
                 If Not frmGstr1.Visible Then
 
                     frmGstr1.mFromDate = FromPicker.Value.Date
@@ -33,6 +34,7 @@ Public Class GstSearchForm
                     Me.Hide()
 
                 End If
+#End If
 
             Case "GSTR3B"
                 If Not GstrReportForm.Visible Then

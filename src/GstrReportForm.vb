@@ -6,7 +6,7 @@ Imports System.Data.SqlServerCe
 
 Public Class GstrReportForm
 
-    Dim ConString As String = BillingData.GetConnectionString2()
+    Dim ConString As String = BillingData.GetConnectionString()
 
     Dim ConSQLCE As New SqlCeConnection(ConString)
     ''' <summary>
@@ -42,8 +42,8 @@ Public Class GstrReportForm
 
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
-        If UserRights.HasPermission("gstr3b_report", "View") = False Then
-            MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        If UserRights.IsAllowed("gstr3b_report", "View") = False Then
+            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Me.Close()
             Exit Sub
         End If
@@ -775,7 +775,7 @@ Public Class GstrReportForm
             rangeTable3_1Header.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
             rangeTable3_1Header.Style.VerticalAlignment = ExcelVerticalAlignment.Center
             rangeTable3_1Header.Style.Fill.PatternType = ExcelFillStyle.Solid
-            rangeTable3_1Header.Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+            rangeTable3_1Header.Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
 
             'Table 4 Sheet
             Dim G4 As ExcelWorksheet
@@ -808,7 +808,7 @@ Public Class GstrReportForm
             rangeTable4Header.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
             rangeTable4Header.Style.VerticalAlignment = ExcelVerticalAlignment.Center
             rangeTable4Header.Style.Fill.PatternType = ExcelFillStyle.Solid
-            rangeTable4Header.Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+            rangeTable4Header.Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
 
             G4.Cells("A2").Style.Font.Bold = True
             G4.Cells("A8").Style.Font.Bold = True
@@ -844,7 +844,7 @@ Public Class GstrReportForm
             rangeTable5Header.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
             rangeTable5Header.Style.VerticalAlignment = ExcelVerticalAlignment.Center
             rangeTable5Header.Style.Fill.PatternType = ExcelFillStyle.Solid
-            rangeTable5Header.Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+            rangeTable5Header.Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
 
             G5.Cells("A4").Style.Font.Bold = True
             G5.Cells("B4").Style.Font.Bold = True
@@ -901,7 +901,7 @@ Public Class GstrReportForm
 
         Catch ex As Exception
             Cursor = Cursors.Default
-            MessageBox.Show(InvoicePrinter2.ExportFailedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

@@ -38,7 +38,7 @@ Public Class ItemwiseBatchReportForm
 
     Private Sub frmreportavailablebatchno_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Uses the icon embedded in the running executable.
-        Me.Icon = Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
+        Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         ' The rights check runs before any data is loaded. A denied user only sees the message.
         If UserRights.IsAllowed("available_batch_report", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -568,7 +568,7 @@ Public Class ItemwiseBatchReportForm
                 allcolumns.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
                 allcolumns.Style.VerticalAlignment = ExcelVerticalAlignment.Center
                 allcolumns.Style.Fill.PatternType = ExcelFillStyle.Solid
-                allcolumns.Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+                allcolumns.Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
 
                 Dim sfd As New SaveFileDialog
                 sfd.FileName = "Itemwise_Available_Batches"

@@ -54,7 +54,6 @@ Partial Public Class ItemwiseProfitForm
     Friend WithEvents GroupLabel2 As System.Windows.Forms.Label
     Friend WithEvents ToolTipHelper As System.Windows.Forms.ToolTip
 
-    Dim _uptoDate As Date
     Dim IsLITE As Boolean
 
     Private Sub FormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -87,7 +86,7 @@ Partial Public Class ItemwiseProfitForm
         Me.DateFromPicker.Value = Now
         Me.DateToPicker.Value = Now
         _fromDate = Me.DateFromPicker.Value.Date
-        _uptoDate = Me.DateToPicker.Value.Date
+        _toDate = Me.DateToPicker.Value.Date
 
         Me.TypeComboBox2.SelectedIndex = 0
 
@@ -199,7 +198,7 @@ Partial Public Class ItemwiseProfitForm
         Me.DateFromPicker.Value = Now
         Me.DateToPicker.Value = Now
         _fromDate = Me.DateFromPicker.Value.Date
-        _uptoDate = Me.DateToPicker.Value.Date
+        _toDate = Me.DateToPicker.Value.Date
         ' The search uses the reset values as if Search were pressed.
         Me.SearchButton.PerformClick()
 
@@ -250,7 +249,7 @@ Partial Public Class ItemwiseProfitForm
                 DataGridView1.Visible = False
                 ' Dates are read on the UI thread here because the worker must not touch controls.
                 _fromDate = DateFromPicker.Value.Date
-                _uptoDate = DateToPicker.Value.Date
+                _toDate = DateToPicker.Value.Date
                 FilterBrand = "ALL"
                 BackgroundSearch.RunWorkerAsync()
             Else
@@ -287,7 +286,7 @@ Partial Public Class ItemwiseProfitForm
             DataGridView1.DataSource = _salesTable.Copy
             DataGridView1.Visible = False
             _fromDate = DateFromPicker.Value.Date
-            _uptoDate = DateToPicker.Value.Date
+            _toDate = DateToPicker.Value.Date
             ' "CUSTOM" means at least one of group or brand was entered.
             FilterBrand = "CUSTOM"
             BackgroundSearch.RunWorkerAsync()

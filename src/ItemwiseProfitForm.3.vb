@@ -80,7 +80,7 @@ Partial Public Class ItemwiseProfitForm
             Dim count As Integer = 0
             ' Rows.Add is positional, so the values must follow the SELECT column order.
             Dim tempTable As DataTable = dt.Clone()
-            CurrentStep = "STEP 1"
+            _currentStep = "STEP 1"
             totalRows = dt.Rows.Count
             For Each rw As DataRow In dt.Rows
                 ItemId = rw("ItemId").ToString
@@ -134,7 +134,7 @@ Partial Public Class ItemwiseProfitForm
             End Using
 
             tempTable = returnTable.Clone()
-            CurrentStep = "STEP 2"
+            _currentStep = "STEP 2"
             rowCount = 0
             totalRows = returnTable.Rows.Count
             ' This reports the last STEP 1 value. Nothing inside the STEP 2 loops reports
@@ -210,14 +210,14 @@ Partial Public Class ItemwiseProfitForm
                 Using conn As New SqlCeConnection(_connectionString)
                     Using cmd As New SqlCeCommand(query, conn)
                         Using adapter As New SqlCeDataAdapter(cmd)
-                            PurchaseTable = New DataTable
-                            adapter.Fill(PurchaseTable)
+                            BrandTable = New DataTable
+                            adapter.Fill(BrandTable)
                         End Using
                     End Using
                 End Using
 
                 Dim PurchasePrice As Decimal = 0D
-                For Each rw As DataRow In PurchaseTable.Rows
+                For Each rw As DataRow In BrandTable.Rows
                     ' With no PriceBeforeDiscount the stored PurchasePrice is used as it is.
                     If rw("PriceBeforeDiscount") Is DBNull.Value Then
                         PurchasePrice = Val(rw("PurchasePrice"))
@@ -301,7 +301,7 @@ Partial Public Class ItemwiseProfitForm
             End If
 
             'FINAL STEP START
-            CurrentStep = "FINAL"
+            _currentStep = "FINAL"
 
             'Set FinalStep Progress Variables Here ---------------
             totalRows = dt.Rows.Count
@@ -327,7 +327,7 @@ Partial Public Class ItemwiseProfitForm
                     GW_Margin = 0D
                     cost_price = 0D
                     grossAmount = Val(rw("Amount"))
-                    If CostingMethod = "AVCO" Then
+                    If _sessionValue = "AVCO" Then
                         ' AVCO takes the average unit cost as of today, not as of _toDate, and
                         ' multiplies it by the net quantity.
                         cost_price = BillingData.GetAverageUnitCost(rw("ItemId").ToString, Now.Date)
@@ -378,6 +378,6 @@ Partial Public Class ItemwiseProfitForm
         End Try
         ' Runs after success or a caught failure alike.
         IsFiltered = True
-        UpdateSearchProgress()
+        RefreshItemsTable()
     End Sub
 End Class

@@ -16,7 +16,7 @@ Partial Public Class ItemwiseProfitForm
     ''' <summary>
     ''' The text shown depends on which step the worker last set; step 2 ignores the percentage.
     ''' </summary>
-    Private Sub BackgroundWorker1_ProgressChanged(sender As Object, e As ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
+    Private Sub BackgroundWorker1_ProgressChanged(sender As Object, e As ProgressChangedEventArgs) Handles BackgroundSearch.ProgressChanged
         Select Case _currentStep
             Case _
                 "STEP 1"
@@ -37,7 +37,7 @@ Partial Public Class ItemwiseProfitForm
     ''' When IsBusy is set, the finished run is thrown away and the form closes, so no labels or
     ''' grid are touched; the flag is cleared afterwards.
     ''' </summary>
-    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundSearch.RunWorkerCompleted
         If IsBusy = True Then
             Close()
             IsBusy = False
@@ -308,7 +308,7 @@ Partial Public Class ItemwiseProfitForm
         End Try
     End Sub
 
-    Private Sub ExportExcelButton_Click(sender As Object, e As EventArgs) Handles ExportExcelButton.Click
+    Private Sub ExportExcelButton_Click(sender As Object, e As EventArgs) Handles ExcelExportButton2.Click
         If _isLoading = True Then
 
         Else

@@ -339,12 +339,12 @@ Public Class ItemwisePurchaseSummaryForm
         If Not (datarowview("SNo") = String.Empty) Then
             Me.ResultsGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = SystemColors.InactiveCaption
             If CBool(datarowview("isBold")) = True Then
-                Me.ResultsGrid.Rows(e.RowIndex).DefaultCellStyle.Font = New Drawing.Font("Segoe UI", 9, FontStyle.Bold)
+                Me.ResultsGrid.Rows(e.RowIndex).DefaultCellStyle.Font = New System.Drawing.Font("Segoe UI", 9, FontStyle.Bold)
             End If
         Else
             Me.ResultsGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.White
             If CBool(datarowview("isBold")) = True Then
-                Me.ResultsGrid.Rows(e.RowIndex).DefaultCellStyle.Font = New Drawing.Font("Segoe UI", 9, FontStyle.Bold)
+                Me.ResultsGrid.Rows(e.RowIndex).DefaultCellStyle.Font = New System.Drawing.Font("Segoe UI", 9, FontStyle.Bold)
                 Me.ResultsGrid.Rows(e.RowIndex).Cells(1).Style.ForeColor = Color.Red
                 Me.ResultsGrid.Rows(e.RowIndex).Cells(4).Style.ForeColor = Color.Red
                 Me.ResultsGrid.Rows(e.RowIndex).Cells(9).Style.ForeColor = Color.Red

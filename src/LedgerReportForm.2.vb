@@ -28,7 +28,7 @@ Partial Public Class LedgerReportForm
     Friend WithEvents BalanceColumn2 As DataGridViewTextBoxColumn
 
     Dim OpeningText As String
-    Private LedgerTable As DataTable
+    Private LedgerTable As New DataTable
     Friend AccountName As String
     Private SafeAccountName As String
 
@@ -60,17 +60,17 @@ Partial Public Class LedgerReportForm
             Case "CLIENT"
                 Text = AccountName & " - Customer Ledger Report"
                 If UserRights.IsAllowed("customer_ledger_report", "View") = False Then _
-                    MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", vbOKOnly, vbExclamation) : Me.Close() : Exit Sub
+                    MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Me.Close() : Exit Sub
 
             Case "SUPPLIER"
                 Text = AccountName & " - Supplier Ledger Report"
                 If UserRights.IsAllowed("supplier_ledger_report", "View") = False Then _
-                    MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", vbOKOnly, vbExclamation) : Me.Close() : Exit Sub
+                    MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Me.Close() : Exit Sub
 
             Case "STAFF"
                 Text = AccountName & " - Staff Ledger Report"
                 If UserRights.IsAllowed("staff_ledger_report", "View") = False Then _
-                    MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", vbOKOnly, vbExclamation) : Me.Close() : Exit Sub
+                    MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Me.Close() : Exit Sub
 
         End Select
 
@@ -112,7 +112,7 @@ Partial Public Class LedgerReportForm
         Else
 
             MessageBox.Show("Please wait....application busy in previous command!! Try Again", _
-            "Oops", vbOKOnly, vbExclamation)
+            "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End If
 

@@ -50,12 +50,12 @@ Partial Public Class LedgerReportForm
             OBC = Decimal.Zero
             OBD = Decimal.Zero
             While 1 = 1
-                ' LedgerConnection must be closed on entry. It is closed again on the normal path.
-                LedgerConnection.Open()
+                ' SQLConnect must be closed on entry. It is closed again on the normal path.
+                SQLConnect.Open()
                 ' SUM returns NULL when no rows match, so OBC stays zero.
                 SQL = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate < @TranDate"
                 Dim rDr As SqlCeDataReader
-                Dim rCmd = New SqlCeCommand(SQL, LedgerConnection)
+                Dim rCmd = New SqlCeCommand(SQL, SQLConnect)
                 rCmd.Parameters.AddWithValue("@AccountType", "CLIENT")
                 rCmd.Parameters.AddWithValue("@AccountId", ClientCode)
                 rCmd.Parameters.AddWithValue("@TranDate", FromDate)
@@ -67,7 +67,7 @@ Partial Public Class LedgerReportForm
                 End If
                 rDr.Close()
                 SQL = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate < @TranDate"
-                rCmd = New SqlCeCommand(SQL, LedgerConnection)
+                rCmd = New SqlCeCommand(SQL, SQLConnect)
                 rCmd.Parameters.AddWithValue("@AccountType", "CLIENT")
                 rCmd.Parameters.AddWithValue("@AccountId", ClientCode)
                 rCmd.Parameters.AddWithValue("@TranDate", FromDate)
@@ -82,7 +82,7 @@ Partial Public Class LedgerReportForm
                 ' Opening Balance entries dated inside the period count toward the opening line
                 ' rather than appearing as transactions.
                 SQL = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
-                rCmd = New SqlCeCommand(SQL, LedgerConnection)
+                rCmd = New SqlCeCommand(SQL, SQLConnect)
                 rCmd.Parameters.AddWithValue("@AccountType", "CLIENT")
                 rCmd.Parameters.AddWithValue("@AccountId", ClientCode)
                 rCmd.Parameters.AddWithValue("@From", FromDate)
@@ -96,7 +96,7 @@ Partial Public Class LedgerReportForm
                 rDr.Close()
                 OBC1 = Decimal.Zero
                 SQL = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
-                rCmd = New SqlCeCommand(SQL, LedgerConnection)
+                rCmd = New SqlCeCommand(SQL, SQLConnect)
                 rCmd.Parameters.AddWithValue("@AccountType", "CLIENT")
                 rCmd.Parameters.AddWithValue("@AccountId", ClientCode)
                 rCmd.Parameters.AddWithValue("@From", FromDate)
@@ -108,7 +108,7 @@ Partial Public Class LedgerReportForm
                     End If
                 End If
                 rDr.Close()
-                LedgerConnection.Close()
+                SQLConnect.Close()
                 Exit While
             End While
             ' Opening balance is credits minus debits. Example: credits 5,000.00 before the

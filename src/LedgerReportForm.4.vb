@@ -36,12 +36,12 @@ Partial Public Class LedgerReportForm
         OpeningCredit = 0
         credit = 0
         Dim dr As SqlCeDataReader
-        LedgerConnection.Open()
+        SQLConnect.Open()
 
         ' Everything dated before the range start counts toward the opening figure, including
         ' earlier Opening Balance entries.
         Dim sql1 = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate < @TranDate"
-        Dim cmd1 As New SqlCeCommand(sql1, LedgerConnection)
+        Dim cmd1 As New SqlCeCommand(sql1, SQLConnect)
 
         'Search Parameters
         With cmd1.Parameters
@@ -61,7 +61,7 @@ Partial Public Class LedgerReportForm
         dr.Close()
 
         Dim sql2 = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate < @TranDate"
-        Dim cmd2 As New SqlCeCommand(sql2, LedgerConnection)
+        Dim cmd2 As New SqlCeCommand(sql2, SQLConnect)
 
         'Search Parameters
         With cmd2.Parameters
@@ -82,7 +82,7 @@ Partial Public Class LedgerReportForm
         Dim debitval As Decimal = 0
 
         Dim sql3 = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
-        Dim cmd3 As New SqlCeCommand(sql3, LedgerConnection)
+        Dim cmd3 As New SqlCeCommand(sql3, SQLConnect)
 
         'Search Parameters
         With cmd3.Parameters
@@ -103,7 +103,7 @@ Partial Public Class LedgerReportForm
         Dim creditval As Decimal = 0
 
         Dim sql4 = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
-        Dim cmd4 As New SqlCeCommand(sql4, LedgerConnection)
+        Dim cmd4 As New SqlCeCommand(sql4, SQLConnect)
 
         'Search Parameters
         With cmd4.Parameters
@@ -121,7 +121,7 @@ Partial Public Class LedgerReportForm
         End If
         dr.Close()
 
-        LedgerConnection.Close()
+        SQLConnect.Close()
 
         ' Example: earlier credits 5,000 plus in-range opening credit 1,000, less earlier debits
         ' 2,000, gives credit = 4,000 in the credit column. A result of -1,500 shows as 1,500 in

@@ -23,13 +23,13 @@ Partial Public Class LedgerReportForm
         Credit = 0 : Debit = 0 : Results = 0 : MR = 0
         Dim newRow As DataRow
         Dim Total As Decimal
-        LedgerConnection.Open()
+        SQLConnect.Open()
 
         Dim SQUERY As String = ""
         ' Payment, return and purchase types are left out here because the sums below add them to
         ' the opposite side: CrAmt of these other types feeds Debit and their DrAmt feeds Credit.
         SQUERY = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate < @TranDate and Not TranType = 'Purchase' and NOT TranType = 'Payments' and NOT TranType = 'Purchase Payment' and NOT TranType = 'Purchase Return' and NOT TranType = 'PR Payment' and NOT TranType = 'PO Payment' and NOT TranType = 'Indirect Exp Payment' and NOT TranType = 'Indirect Expense'"
-        Dim sqlcmd As New SqlCeCommand(SQUERY, LedgerConnection)
+        Dim sqlcmd As New SqlCeCommand(SQUERY, SQLConnect)
         sqlcmd.Parameters.AddWithValue("@AccountType", "SUPPLIER")
         sqlcmd.Parameters.AddWithValue("@AccountId", ClientCode)
         sqlcmd.Parameters.AddWithValue("@TranDate", FromDate)
@@ -43,7 +43,7 @@ Partial Public Class LedgerReportForm
         End If
         reader.Close()
         SQUERY = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate < @TranDate and Not TranType = 'Purchase' and NOT TranType = 'Payments' and NOT TranType = 'Purchase Payment' and NOT TranType = 'Purchase Return' and NOT TranType = 'PR Payment' and NOT TranType = 'PO Payment' and NOT TranType = 'Indirect Exp Payment' and NOT TranType = 'Indirect Expense'"
-        sqlcmd = New SqlCeCommand(SQUERY, LedgerConnection)
+        sqlcmd = New SqlCeCommand(SQUERY, SQLConnect)
         sqlcmd.Parameters.AddWithValue("@AccountType", "SUPPLIER")
         sqlcmd.Parameters.AddWithValue("@AccountId", ClientCode)
         sqlcmd.Parameters.AddWithValue("@TranDate", FromDate)
@@ -58,7 +58,7 @@ Partial Public Class LedgerReportForm
         ' Payments and returns put CrAmt on the credit side, the reverse of the other types summed
         ' above.
         SQUERY = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate < @TranDate and (TranType = 'Payments' OR TranType = 'Purchase Payment' OR TranType = 'Purchase Return' OR TranType = 'PO Payment' OR TranType = 'Indirect Exp Payment')"
-        sqlcmd = New SqlCeCommand(SQUERY, LedgerConnection)
+        sqlcmd = New SqlCeCommand(SQUERY, SQLConnect)
         sqlcmd.Parameters.AddWithValue("@AccountType", "SUPPLIER")
         sqlcmd.Parameters.AddWithValue("@AccountId", ClientCode)
         sqlcmd.Parameters.AddWithValue("@TranDate", FromDate)
@@ -72,7 +72,7 @@ Partial Public Class LedgerReportForm
 
         ' Purchases, refunds received and expense payments put DrAmt on the debit side.
         SQUERY = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate < @TranDate and (TranType = 'Purchase' OR TranType = 'PR Payment' OR TranType = 'Indirect Exp Payment')"
-        sqlcmd = New SqlCeCommand(SQUERY, LedgerConnection)
+        sqlcmd = New SqlCeCommand(SQUERY, SQLConnect)
         sqlcmd.Parameters.AddWithValue("@AccountType", "SUPPLIER")
         sqlcmd.Parameters.AddWithValue("@AccountId", ClientCode)
         sqlcmd.Parameters.AddWithValue("@TranDate", FromDate)
@@ -90,7 +90,7 @@ Partial Public Class LedgerReportForm
         ' out of the item list below.
         Query = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
 
-        sqlcmd = New SqlCeCommand(Query, LedgerConnection)
+        sqlcmd = New SqlCeCommand(Query, SQLConnect)
         sqlcmd.Parameters.AddWithValue("@AccountType", "SUPPLIER")
         sqlcmd.Parameters.AddWithValue("@AccountId", ClientCode)
         sqlcmd.Parameters.AddWithValue("@From", FromDate)
@@ -104,7 +104,7 @@ Partial Public Class LedgerReportForm
         reader.Close()
         Dim OpeningCr As Decimal = 0
         Query = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
-        sqlcmd = New SqlCeCommand(Query, LedgerConnection)
+        sqlcmd = New SqlCeCommand(Query, SQLConnect)
         sqlcmd.Parameters.AddWithValue("@AccountType", "SUPPLIER")
         sqlcmd.Parameters.AddWithValue("@AccountId", ClientCode)
         sqlcmd.Parameters.AddWithValue("@From", FromDate)
@@ -116,7 +116,7 @@ Partial Public Class LedgerReportForm
             End If
         End If
         reader.Close()
-        LedgerConnection.Close()
+        SQLConnect.Close()
         ' Example: other CrAmt 1,000 + OpeningCr 0 + MR 3,000 = Debit 4,000; other DrAmt 500 +
         ' OpeningDr 200 + Results 2,500 = Credit 3,200; Total 800 goes in column 3.
         Debit = Debit + OpeningCr + MR

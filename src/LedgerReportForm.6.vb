@@ -14,11 +14,11 @@ Partial Public Class LedgerReportForm
     Dim rptload As Boolean
     Dim cmpinforeporttable As DataTable
     Dim exporttimerpath As String
-    Private Sub RunSearch(sender As Object, e As EventArgs) Handles dtlfilterdate.Click
+    Private Sub RunSearch(sender As Object, e As EventArgs) Handles SearchButton.Click
         RefreshLedger()
     End Sub
 
-    Private Sub SetLastWeekRange(sender As Object, e As EventArgs) Handles dtlfilterthisweek.Click
+    Private Sub SetLastWeekRange(sender As Object, e As EventArgs) Handles ResetButton.Click
         ' This preset sets the same seven-day range as SetLastSevenDaysRange. Both end at the
         ' current time of day.
         FromDatePicker.Value = AppUtilities.AddDaysTo(Microsoft.VisualBasic.DateAndTime.Now, -7)
@@ -26,24 +26,24 @@ Partial Public Class LedgerReportForm
         RefreshLedger()
     End Sub
 
-    Private Sub SetTodayRange(sender As Object, e As EventArgs) Handles dtlfiltertoday.Click
+    Private Sub SetTodayRange(sender As Object, e As EventArgs) Handles TodayLabel.Click
         FromDatePicker.Value = Microsoft.VisualBasic.DateAndTime.Now
         ToDatePicker.Value = Microsoft.VisualBasic.DateAndTime.Now
         RefreshLedger()
     End Sub
 
-    Private Sub SetYesterdayRange(sender As Object, e As EventArgs) Handles dtlfilteryesterday.Click
+    Private Sub SetYesterdayRange(sender As Object, e As EventArgs) Handles YesterdayLabel.Click
         FromDatePicker.Value = AppUtilities.AddDaysTo(Microsoft.VisualBasic.DateAndTime.Now, -1)
         ToDatePicker.Value = AppUtilities.AddDaysTo(Microsoft.VisualBasic.DateAndTime.Now, -1)
         RefreshLedger()
     End Sub
-    Private Sub SetLastSevenDaysRange(sender As Object, e As EventArgs) Handles dtlfilterlastweek.Click
+    Private Sub SetLastSevenDaysRange(sender As Object, e As EventArgs) Handles Last7DaysLabel.Click
         FromDatePicker.Value = AppUtilities.AddDaysTo(Microsoft.VisualBasic.DateAndTime.Now, -7)
         ToDatePicker.Value = Microsoft.VisualBasic.DateAndTime.Now
         RefreshLedger()
     End Sub
 
-    Private Sub SetLastThirtyDaysRange(sender As Object, e As EventArgs) Handles dtlfilterlastmonth.Click
+    Private Sub SetLastThirtyDaysRange(sender As Object, e As EventArgs) Handles Last30DaysLabel.Click
         FromDatePicker.Value = AppUtilities.AddDaysTo(Microsoft.VisualBasic.DateAndTime.Now, -30)
         ToDatePicker.Value = Microsoft.VisualBasic.DateAndTime.Now
         RefreshLedger()

@@ -11,9 +11,9 @@ Public Class LedgerSelectForm
             Exit Sub
         End If
 
-        ' Set before Show so the report form has its ledger type when it opens.
-        LedgerReportForm.vLedgerType = "CLIENT"
-        LedgerReportForm.Show(SessionState)
+        ' Set before Show so the search form has its ledger type when it opens.
+        SearchLedgerForm.Category = "CLIENT"
+        SearchLedgerForm.Show(SessionState)
         Me.Close()
     End Sub
     Private Sub btnsupplierledger_Click(sender As Object, e As EventArgs) Handles SupplierButton.Click
@@ -22,8 +22,8 @@ Public Class LedgerSelectForm
             Exit Sub
         End If
 
-        LedgerReportForm.vLedgerType = "SUPPLIER"
-        LedgerReportForm.Show(SessionState)
+        SearchLedgerForm.Category = "SUPPLIER"
+        SearchLedgerForm.Show(SessionState)
         Me.Close()
     End Sub
     Private Sub btnstaffLedger_Click(sender As Object, e As EventArgs) Handles StaffButton.Click
@@ -32,8 +32,8 @@ Public Class LedgerSelectForm
             Exit Sub
         End If
 
-        LedgerReportForm.vLedgerType = "STAFF"
-        LedgerReportForm.Show(SessionState)
+        SearchLedgerForm.Category = "STAFF"
+        SearchLedgerForm.Show(SessionState)
         Me.Close()
     End Sub
     Private Sub btncashledger_Click(sender As Object, e As EventArgs) Handles CashButton.Click

@@ -157,7 +157,7 @@ Partial Public Class ProfitLossSummaryForm
 
     End Sub
 
-    Private Sub SetRangeToToday(sender As Object, e As System.EventArgs) Handles TodayButton.Click
+    Private Sub SetRangeToToday(sender As Object, e As System.EventArgs) Handles TodayLabel.Click
         ' The time part of Now is dropped, because the search takes only .Date.
         FromPicker.Value = Now
         UpToPicker.Value = Now
@@ -165,26 +165,26 @@ Partial Public Class ProfitLossSummaryForm
         SearchButton.PerformClick()
     End Sub
 
-    Private Sub SetRangeToYesterday(sender As Object, e As System.EventArgs) Handles YesterdayButton.Click
+    Private Sub SetRangeToYesterday(sender As Object, e As System.EventArgs) Handles YesterdayLabel.Click
         FromPicker.Value = AppUtilities.AddDaysTo(Now, -1)
         UpToPicker.Value = AppUtilities.AddDaysTo(Now, -1)
         SearchButton.PerformClick()
     End Sub
 
-    Private Sub SetRangeToLastWeek(sender As Object, e As System.EventArgs) Handles LastWeekButton.Click
+    Private Sub SetRangeToLastWeek(sender As Object, e As System.EventArgs) Handles Last7DaysLabel.Click
         FromPicker.Value = AppUtilities.AddDaysTo(Now, -7)
         UpToPicker.Value = Now
         SearchButton.PerformClick()
     End Sub
 
-    Private Sub SetRangeToLastMonth(sender As Object, e As System.EventArgs) Handles LastMonthButton.Click
-        ' This covers the same 30 days ending today as LastThirtyDaysButton.
+    Private Sub SetRangeToLastMonth(sender As Object, e As System.EventArgs) Handles ThirtyDaysLabel.Click
+        ' This covers the same 30 days ending today as SetRangeToLastThirtyDays.
         FromPicker.Value = AppUtilities.AddDaysTo(Now, -30)
         UpToPicker.Value = Now
         SearchButton.PerformClick()
     End Sub
 
-    Private Sub SetRangeToLastThirtyDays(sender As Object, e As System.EventArgs) Handles LastThirtyDaysButton.Click
+    Private Sub SetRangeToLastThirtyDays(sender As Object, e As System.EventArgs)
         FromPicker.Value = AppUtilities.AddDaysTo(Now, -30)
         UpToPicker.Value = Now
         SearchButton.PerformClick()
@@ -308,7 +308,7 @@ Partial Public Class ProfitLossSummaryForm
 
     End Sub
 
-    Private Sub ExportToExcel(sender As Object, e As System.EventArgs) Handles ExportExcelButton.Click
+    Private Sub ExportToExcel(sender As Object, e As System.EventArgs) Handles ExcelExportButton.Click
         If ReportTable.Rows.Count <= 0 Then
             MessageBox.Show("No data available for export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub

@@ -11,12 +11,12 @@ Partial Public Class ProfitLossSummaryForm
         ' All four totals are zeroed first because every branch below adds to them, so a reload
         ' would otherwise stack on the previous run.
         _totalSold = 0
-        RevaluationTotal = 0
+        _totalCost = 0
         _netAmount = 0
-        AppreciationTotal = 0
+        _totalProfit = 0
         Dim klass As New DataTable
         Dim sqry As String = "SELECT DISTINCT AssetAcName from AssetRegister WHERE TranDate >= @FromDate and TranDate <= @ToDate"
-        Using getassets As New SqlCeConnection(ConnectionString)
+        Using getassets As New SqlCeConnection(_connectionString)
             Using cmdd As New SqlCeCommand(sqry, getassets)
                 cmdd.Parameters.AddWithValue("FromDate", FromDate)
                 cmdd.Parameters.AddWithValue("ToDate", ToDate2)
@@ -33,7 +33,7 @@ Partial Public Class ProfitLossSummaryForm
                 ' account's figure.
                 saleTotal = 0
                 sqry = "SELECT Sum(Amount) as Expr1 from AssetRegister WHERE AssetAcId = @AssetAccount and TranType = 'Sale' and TranDate >= @FromDate and TranDate <= @ToDate"
-                Using cnx As New SqlCeConnection(ConnectionString)
+                Using cnx As New SqlCeConnection(_connectionString)
                     Using cmdx As New SqlCeCommand(sqry, cnx)
                         cmdx.Parameters.AddWithValue("FromDate", FromDate)
                         cmdx.Parameters.AddWithValue("ToDate", ToDate2)
@@ -54,7 +54,7 @@ Partial Public Class ProfitLossSummaryForm
                 If saleTotal > 0 Then
                     Dim tbx As New DataTable
                     sqry = "SELECT TranType, Amount from AssetRegister WHERE AssetAcName = @AssetAccount order by id asc"
-                    Using bxs As New SqlCeConnection(ConnectionString)
+                    Using bxs As New SqlCeConnection(_connectionString)
                         Using cmdg As New SqlCeCommand(sqry, bxs)
                             cmdg.Parameters.AddWithValue("FromDate", FromDate)
                             cmdg.Parameters.AddWithValue("ToDate", ToDate2)
@@ -76,12 +76,12 @@ Partial Public Class ProfitLossSummaryForm
                             Case "Depreciate"
                                 amt = amt - Val(srow("Amount"))
                             Case "Sale"
-                                ' With book value 1000, a sale of 800 adds 200 to RevaluationTotal
+                                ' With book value 1000, a sale of 800 adds 200 to _totalCost
                                 ' and a sale of 1200 adds 200 to _totalSold. An equal sale adds 0
                                 ' through the Else branch.
                                 If amt > Val(srow("Amount")) Then
                                     amt = amt - Val(srow("Amount"))
-                                    RevaluationTotal = RevaluationTotal + amt
+                                    _totalCost = _totalCost + amt
                                     ' Only the first Sale row is counted. Later rows are never
                                     ' read.
                                     Exit For
@@ -94,7 +94,7 @@ Partial Public Class ProfitLossSummaryForm
                     Next
                 Else
                     sqry = "Select Sum(Amount) As Expr1 from AssetRegister WHERE AssetAcId = @AssetAccount And TranType = 'Appreciate' and TranDate >= @FromDate and TranDate <= @ToDate"
-                    Using apps As New SqlCeConnection(ConnectionString)
+                    Using apps As New SqlCeConnection(_connectionString)
                         Using cmdh As New SqlCeCommand(sqry, apps)
                             cmdh.Parameters.AddWithValue("FromDate", FromDate)
                             cmdh.Parameters.AddWithValue("ToDate", ToDate2)
@@ -104,7 +104,7 @@ Partial Public Class ProfitLossSummaryForm
                                 While rd.Read
                                     If rd("Expr1") IsNot DBNull.Value Then
                                         ' Sums across all unsold accounts, not per account.
-                                        AppreciationTotal = AppreciationTotal + CDec(rd("Expr1"))
+                                        _totalProfit = _totalProfit + CDec(rd("Expr1"))
                                     End If
                                 End While
                                 rd.Close()
@@ -112,7 +112,7 @@ Partial Public Class ProfitLossSummaryForm
                         End Using
                     End Using
                     sqry = "SELECT Sum(Amount) as Expr1 from AssetRegister WHERE AssetAcId = @AssetAccount and TranType = 'Depreciate' and TranDate >= @FromDate and TranDate <= @ToDate"
-                    Using cnsf As New SqlCeConnection(ConnectionString)
+                    Using cnsf As New SqlCeConnection(_connectionString)
                         Using cmdr As New SqlCeCommand(sqry, cnsf)
                             cmdr.Parameters.AddWithValue("FromDate", FromDate)
                             cmdr.Parameters.AddWithValue("ToDate", ToDate2)

@@ -673,7 +673,7 @@ Public Class PurchaseReportForm
                     ' The table's headers are Col1 to Col7, so row 1 is overwritten below with
                     ' readable labels.
                     sheet.Cells("A1").LoadFromDataTable(_reportTable, True)
-                    sheet.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+                    sheet.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
                     sheet.Column(1).Width = 10
                     sheet.Column(2).Width = 15
                     sheet.Column(3).Width = 15

@@ -705,7 +705,7 @@ Public Class SalesReportForm
             range1.Style.HorizontalAlignment = Style.ExcelHorizontalAlignment.Center
             range1.Style.VerticalAlignment = Style.ExcelVerticalAlignment.Center
             range1.Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-            range1.Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+            range1.Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
 
             Dim saveexc As New SaveFileDialog()
             Dim str As String = Format(dt1, "dd-MM-yyyy").Replace("-", "_")

@@ -819,7 +819,7 @@ Public Class StockAdjustmentReportForm
             ' LoadFromDataTable writes the Col1..Col7 names as row 1. Those headers are
             ' overwritten below with display names.
             Ews.Cells("A1").LoadFromDataTable(dtadjustmentrecords2, True)
-            Ews.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+            Ews.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
 
             Ews.Column(1).Width = 15
             Ews.Column(1).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center

@@ -48,9 +48,11 @@ Public Class StockAvailabilityForm
 
     Public Sub New()
         InitializeComponent()
+#If False Then
         ' DoWork is attached here rather than with Handles; without this line RunWorkerAsync would
         ' run no work.
         AddHandler LoadWorker.DoWork, AddressOf LoadWorker_DoWork
+#End If
     End Sub
 
     Private Sub StockAvailabilityForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -141,9 +141,9 @@ Public Class StockReportForm
             If CDec(dt.DefaultView(e.RowIndex)("Balance").ToString()) < 0 Then
                 ' Column 3 is Current Stock. Negative balances show red, while zero and positive
                 ' show green.
-                StockGrid.Rows(e.RowIndex).Cells(3).Style.ForeColor = Drawing.Color.Red
+                StockGrid.Rows(e.RowIndex).Cells(3).Style.ForeColor = System.Drawing.Color.Red
             Else
-                StockGrid.Rows(e.RowIndex).Cells(3).Style.ForeColor = Drawing.Color.Green
+                StockGrid.Rows(e.RowIndex).Cells(3).Style.ForeColor = System.Drawing.Color.Green
             End If
         End If
     End Sub

@@ -5,7 +5,7 @@ Imports System.Globalization
 Imports OfficeOpenXml
 
 Public Class StockSummaryForm
-    Private ApplicationDBConnectionString As String = BillingData.GetConnectionString2()
+    Private ApplicationDBConnectionString As String = BillingData.GetConnectionString()
     Dim sqlConnection As SqlCeConnection = New SqlCeConnection(ApplicationDBConnectionString)
     Private CurrencySymbol As String = CultureInfo.CreateSpecificCulture("en-IN").NumberFormat.CurrencySymbol
     Private ProductList As DataTable = New DataTable
@@ -36,8 +36,8 @@ Public Class StockSummaryForm
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
         ' Without view permission the form closes before any data is loaded.
-        If UserRights.HasPermission("stock_summary_report", "View") = False Then
-            MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        If UserRights.IsAllowed("stock_summary_report", "View") = False Then
+            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Me.Close()
             Exit Sub
         End If
@@ -739,7 +739,7 @@ Public Class StockSummaryForm
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            MessageBox.Show(InvoicePrinter2.ExportFailedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Me.Cursor = Cursors.Default

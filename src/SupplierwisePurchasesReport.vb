@@ -205,4 +205,22 @@ Public Class SupplierwisePurchasesReport
         End If
     End Sub
 
+    ''' <summary>
+    ''' Writes the search results to the Excel file that the user names, the column names on the first row.
+    ''' </summary>
+    Private Sub BtnExport_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+        Dim saveDialog As New SaveFileDialog With {.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*",
+            .FileName = "Supplierwise_Purchases_" & Format(sDateFrom, "dd_MM_yyyy") & "_to_" & Format(sDateto, "dd_MM_yyyy")}
+        If saveDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Try
+            Using package As New OfficeOpenXml.ExcelPackage()
+                Dim worksheet = package.Workbook.Worksheets.Add("Supplierwise Purchases")
+                worksheet.Cells("A1").LoadFromDataTable(sdt, True)
+                worksheet.Row(1).Style.Font.Bold = True
+                package.SaveAs(New IO.FileInfo(saveDialog.FileName))
+            End Using
+        Catch ex As Exception
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
 End Class

@@ -3,7 +3,7 @@ Imports System.Globalization
 
 Public Class TcsReceivableReportForm
 
-    Dim connbackground As String = BillingData.GetConnectionString2()
+    Dim connbackground As String = BillingData.GetConnectionString()
     Dim sqlconnbackground As New SqlCeConnection(connbackground)
     ''' <summary>
     ''' This holds the en-IN currency symbol that prefixes both total labels.
@@ -26,7 +26,7 @@ Public Class TcsReceivableReportForm
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
         ' Without view rights the form closes during Load, before dates are set or a search runs.
-        If UserRights.HasPermission("tcs_receivable_report", "View") = False Then MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning) : Me.Close() : Exit Sub
+        If UserRights.IsAllowed("tcs_receivable_report", "View") = False Then MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning) : Me.Close() : Exit Sub
 
         ' The default range is the last 30 days up to today.
         FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -30)
@@ -526,7 +526,7 @@ Public Class TcsReceivableReportForm
 
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
-                MessageBox.Show(InvoicePrinter2.ExportFailedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             Me.Cursor = Cursors.Default

@@ -8,7 +8,7 @@ Imports System.Globalization
 
 Public Class UsedPointsReportForm
 
-    Dim frmdb As String = BillingData.GetConnectionString2()
+    Dim frmdb As String = BillingData.GetConnectionString()
     Dim frmcon As New SqlCeConnection(frmdb)
     ''' <summary>
     ''' Built once from en-IN so that the labels always use the rupee symbol, whatever the machine
@@ -45,8 +45,8 @@ Public Class UsedPointsReportForm
         Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
         ' Closing from Load stops the form before any search or settings read.
-        If UserRights.HasPermission("used_point_report", "View") = False Then
-            MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        If UserRights.IsAllowed("used_point_report", "View") = False Then
+            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Me.Close()
             Exit Sub
         End If
@@ -852,7 +852,7 @@ Public Class UsedPointsReportForm
 
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
-                MessageBox.Show(InvoicePrinter2.ExportFailedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             Me.Cursor = Cursors.Default
