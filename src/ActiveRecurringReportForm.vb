@@ -26,7 +26,7 @@ Public Class ActiveRecurringReportForm
         End If
 
         ' This replaces the designer icon with the executable's own icon.
-        Me.Icon = Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
+        Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
         If UserRights.IsAllowed("active_recurring_report", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -475,7 +475,7 @@ Public Class ActiveRecurringReportForm
                 sheet.Cells("A1").LoadFromDataTable(DataTableRptActiveInv, True)
 
                 'Formatting
-                sheet.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+                sheet.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
 
                 'Set Columns Width
                 sheet.Column(1).Width = 10
@@ -512,7 +512,7 @@ Public Class ActiveRecurringReportForm
                 DateTitleFormat.Style.HorizontalAlignment = Style.ExcelHorizontalAlignment.Center
                 DateTitleFormat.Style.VerticalAlignment = Style.ExcelVerticalAlignment.Center
                 DateTitleFormat.Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                DateTitleFormat.Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+                DateTitleFormat.Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
 
                 'File Save
                 Dim b1 As New SaveFileDialog()

@@ -53,7 +53,7 @@ Partial Public Class DeliveryNoteForm
         If ClientRadio.Checked = True And Trim(ClientComboBox.Text) = "" Then l = True : ErrorClientPicture.Visible = True
         If ClientRadio.Checked = True And Trim(MobileTextBox.Text) = "" Then l = True : ErrorMobilePicture.Visible = True Else ErrorMobilePicture.Visible = False
         If ShippingCheckBox.Checked = True And Trim(ShippingAmountTextBox.Text) = "" Then l = True : ShippingErrorPictureBox.Visible = True Else ShippingErrorPictureBox.Visible = False
-        If ShippingCheckBox.Checked = True And Trim(ShippingTaxComboBox.Text) = "" And _gstType = "GST" Then l = True : ShippingTaxErrorPictureBox.Visible = True Else ShippingTaxErrorPictureBox.Visible = False
+        If ShippingCheckBox.Checked = True And Trim(ShippingTaxComboBox.Text) = "" And _gstMode = "GST" Then l = True : ShippingTaxErrorPictureBox.Visible = True Else ShippingTaxErrorPictureBox.Visible = False
         If ReferenceCheckBox.Checked = True And Trim(ReferenceTextBox.Text) = "" Then l = True : ErrorDocRefPicture.Visible = True Else ErrorDocRefPicture.Visible = False
         If l = True Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning) : Exit Sub
         If FirstGrid.RowCount <= 0 Then
@@ -328,10 +328,10 @@ Partial Public Class DeliveryNoteForm
                 End If
                 ' Round off and cess become NULL only at exactly zero. Negative values are stored,
                 ' since a round off may go either way.
-                If RoundOffTotal = 0 Then
+                If RoundOffAmount = 0 Then
                     .Parameters.AddWithValue("@RoundOff", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@RoundOff", RoundOffTotal)
+                    .Parameters.AddWithValue("@RoundOff", RoundOffAmount)
                 End If
                 If CessTotal = 0 Then
                     .Parameters.AddWithValue("@CessAmt", DBNull.Value)
@@ -371,7 +371,7 @@ Partial Public Class DeliveryNoteForm
                 Else
                     .Parameters.AddWithValue("@ShippingTaxRate", DBNull.Value)
                 End If
-                .Parameters.AddWithValue("@DocTaxMethod", _gstMode.ToString)
+                .Parameters.AddWithValue("@DocTaxMethod", _taxMethod.ToString)
                 .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                 .Parameters.AddWithValue("@Id", _documentNo)
@@ -598,10 +598,10 @@ Partial Public Class DeliveryNoteForm
             If uiUnit = String.Empty Then uiUnit = unit
             If uiQty = String.Empty Then uiQty = qty
 
-            ' Item tax rates are copied only for GST notes whose _gstMode is 0 or 1. Every other
+            ' Item tax rates are copied only for GST notes whose _taxMethod is 0 or 1. Every other
             ' case stores empty rates.
             If noteType = "GST" Then
-                If _gstMode = 1 OrElse _gstMode = 0 Then
+                If _taxMethod = 1 OrElse _taxMethod = 0 Then
                     cgstRate = i("CgstRate").ToString
                     sgstRate = i("SgstRate").ToString
                     igstRate = i("IgstRate").ToString
@@ -869,8 +869,8 @@ Partial Public Class DeliveryNoteForm
         transaction.Commit(CommitMode.Immediate)
         If _connection.State = ConnectionState.Open Then _connection.Close()
         If _documentNo = String.Empty Then
-            _savedDocumentNo = noteData.DocumentNo
-            _isSaved = True
+            sdocid = noteData.DocumentNo
+            bnew_v = True
             ' SMS goes out only for new notes, and only for mobile numbers meeting the same
             ' threshold used in validation. It is sent after the commit, so a failed message
             ' cannot undo the save.
@@ -912,8 +912,8 @@ Partial Public Class DeliveryNoteForm
             End If
             DatabaseLogging.LogEvent(String.Format("Delivery Note No.'{0}' saved successfully", noteData.DocumentNo), "User", "Del Note Save")
         Else
-            _savedDocumentNo = noteData.DocumentNo
-            _isUpdated = True
+            sdocid = noteData.DocumentNo
+            bmod_v = True
             DatabaseLogging.LogEvent(String.Format("Delivery Note No.'{0}' updated successfully", noteData.DocumentNo), "User", "Del Note Save")
         End If
         ' In Save mode the form closes here and no preview opens.

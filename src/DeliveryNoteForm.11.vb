@@ -772,7 +772,7 @@ Partial Public Class DeliveryNoteForm
             End If
 
             If rslt("DocTaxMethod") IsNot DBNull.Value Then
-                _gstMode = CInt(rslt("DocTaxMethod"))
+                _taxMethod = CInt(rslt("DocTaxMethod"))
             End If
 
             If rslt("ShippingCessRate") IsNot DBNull.Value Then

@@ -171,7 +171,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnOpenItemsClick(sender As Object, e As EventArgs) Handles ItemsButton.Click
+    Private Sub OnOpenItemsClick(sender As Object, e As EventArgs) Handles ModifyMenuItem.Click
         If Not My.Forms.EditDeliveryChallanParticularsForm.Visible Then
             My.Forms.EditDeliveryChallanParticularsForm.Show(Me)
         End If
@@ -317,7 +317,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnLookupClick(sender As Object, e As EventArgs) Handles SalePriceButton.Click
+    Private Sub OnLookupClick(sender As Object, e As EventArgs) Handles SalePriceCalPicture.Click
         If Trim(ItemTextBox.Text) <> "" And TypeComboBox.SelectedIndex = 1 Then
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0 Then
@@ -351,7 +351,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnDetailsClick(sender As Object, e As EventArgs) Handles DiscountCalcButton.Click
+    Private Sub OnDetailsClick(sender As Object, e As EventArgs) Handles DiscountCalPicture.Click
         If Trim(ItemTextBox.Text) <> "" And Trim(SalePriceTextBox.Text) <> "" Then
             ProductDiscountTextBox.Focus()
             If Val(SalePriceTextBox.Text) > 0 Then

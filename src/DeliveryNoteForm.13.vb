@@ -35,7 +35,7 @@ Partial Public Class DeliveryNoteForm
 
     End Sub
 
-    Private Sub OnAddProductClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddProductButton.Click
+    Private Sub OnAddProductClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemAddButton2.Click
         OpenProductDialog()
     End Sub
 
@@ -90,7 +90,7 @@ Partial Public Class DeliveryNoteForm
 
     End Sub
 
-    Private Sub OnInfoButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InfoButton.Click
+    Private Sub OnInfoButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalcButton.Click
         Dim enter = New GstCalculatorForm
         enter.ShowDialog(Me)
     End Sub
@@ -99,7 +99,7 @@ Partial Public Class DeliveryNoteForm
         _isPriceSelected = True
     End Sub
 
-    Private Sub OnDiscountTextEdited(sender As Object, e As EventArgs) Handles DiscountComboBox.DropDownClosed
+    Private Sub OnDiscountTextEdited(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
         _isDiscountDirty = True
     End Sub
 
@@ -175,14 +175,14 @@ Partial Public Class DeliveryNoteForm
         DatePicker.Focus()
     End Sub
 
-    Private Sub FocusBoupOnTab(sender As Object, e As PreviewKeyDownEventArgs) Handles PreDiscountField.PreviewKeyDown
+    Private Sub FocusBoupOnTab(sender As Object, e As PreviewKeyDownEventArgs) Handles AddButton.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             ApplyDiscountCheckBox.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabKeyDownBoup(sender As Object, e As KeyEventArgs) Handles PreDiscountField.KeyDown
+    Private Sub SuppressTabKeyDownBoup(sender As Object, e As KeyEventArgs) Handles AddButton.KeyDown
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
@@ -201,14 +201,14 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub FocusBoszOnTab(sender As Object, e As PreviewKeyDownEventArgs) Handles PreDateField.PreviewKeyDown
+    Private Sub FocusBoszOnTab(sender As Object, e As PreviewKeyDownEventArgs) Handles SaveButton.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             DatePicker.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabKeyDownBosz(sender As Object, e As KeyEventArgs) Handles PreDateField.KeyDown
+    Private Sub SuppressTabKeyDownBosz(sender As Object, e As KeyEventArgs) Handles SaveButton.KeyDown
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
@@ -244,7 +244,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub SuppressListNavigationKeys(sender As Object, e As KeyEventArgs) Handles ListComboBox.KeyDown
+    Private Sub SuppressListNavigationKeys(sender As Object, e As KeyEventArgs) Handles ValidTillPicker.KeyDown
         If e.KeyCode = Keys.Home Or e.KeyCode = Keys.End Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Up Then
             e.Handled = True
         End If
@@ -356,10 +356,10 @@ Partial Public Class DeliveryNoteForm
         End Select
     End Sub
 
-    Private Sub OnBulkDiscountClicked(sender As Object, e As EventArgs) Handles BulkDiscountButton.Click
+    Private Sub OnBulkDiscountClicked(sender As Object, e As EventArgs) Handles ItemwiseDiscountMenuItem2.Click
         If _itemsTable.Rows.Count > 0 Then
             Dim dcrssreport As New DiscountDialog
-            dcrssreport._totalAmount = GrandTotal
+            dcrssreport.mamt = GrandTotal
             If dcrssreport.ShowDialog(Me) = DialogResult.OK Then
                 ' A discount is applied only when a value was returned, and the type must be
                 ' exactly "Percent" or "Amount".
@@ -503,7 +503,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnClientSearchClicked(sender As Object, e As EventArgs) Handles ClientSearchButton.Click
+    Private Sub OnClientSearchClicked(sender As Object, e As EventArgs) Handles ItemSearchButton.Click
         OpenClientSelector()
     End Sub
 

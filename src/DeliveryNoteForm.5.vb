@@ -12,7 +12,7 @@ Partial Public Class DeliveryNoteForm
         If Trim(CodeTextBox.Text) = "" Then Return
         RemoveHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
         _isEditing = True
-        _isScanning = True
+        _isLoadingItem = True
         ClearItemInputs()
         _connection.Open()
         ' SerialNo is matched with LIKE and a trailing %, so "AB1" also counts "AB10" and "AB11".

@@ -264,7 +264,7 @@ Partial Public Class DeliveryNoteForm
         If (TypeComboBox.SelectedItem.ToString() = "GST") Then
             ' Only GST modes 0 and 1 show tax columns. Any other mode totals without GST even on a
             ' GST bill.
-            If (_gstMode = 1 OrElse _gstMode = 0) Then
+            If (_taxMethod = 1 OrElse _taxMethod = 0) Then
                 If (AppContext.AppContext.SessionState.GstCessEnabled) Then
                     CessComboBox.Enabled = True
                 End If

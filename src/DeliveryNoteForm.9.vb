@@ -82,14 +82,14 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles bosb.Click
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles SaveButton.Click
 
         SaveDeliveryNote("Save")
 
 
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles borz.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles PrintButton.Click
 
         SaveDeliveryNote("Print")
 

@@ -250,6 +250,8 @@ Partial Public Class DeliveryNoteForm
     Dim _baseQuantity As Decimal = Nothing
     Dim _baseUnit As String = String.Empty
     Dim _barcodeText As String = String.Empty
+    Friend _serialSearchText As String = String.Empty
+    Friend _showSerialSelection As Boolean = False
 
     ''' <summary>
     ''' The string fields are set to String.Empty before InitializeComponent runs, so any

@@ -19,7 +19,7 @@ Public Class DeliveryNoteSearchForm
     Dim in_export_to_excel As Boolean = False
 
     Private Sub frmcustomers_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.Icon = Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
+        Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         ' Without view rights the form closes from inside Load, and nothing else is set up.
         If UserRights.IsAllowed("delivery_note", "View") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -13,6 +13,8 @@ Public Class EditDeliveryChallanParticularsForm
   Dim olditemid As String = String.Empty
   Dim unitedited As Boolean = False
   Dim selectedvalue As Decimal = 0
+  Friend SERIAL_SEARCH_ACTIVE As Boolean = False
+  Friend SEARCH_SERIAL_KEY As String = String.Empty
 
   Private Sub EditDeliveryChallanParticularsForm_Load(sender As Object, e As EventArgs) Handles Me.Load
     Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(System.Windows.Forms.Application.ExecutablePath)

@@ -9,7 +9,7 @@ Partial Public Class ProformaInvoiceForm
     Inherits Form
 
     ''' <summary>
-    ''' Saves the proforma invoice on the form. An empty _invoiceId means a new document; otherwise
+    ''' Saves the proforma invoice on the form. An empty _documentNo means a new document; otherwise
     ''' it holds the Id of the row being updated. When mode is "Save" the form closes after saving.
     ''' Any other mode also opens the print preview for the saved document.
     ''' </summary>
@@ -17,17 +17,17 @@ Partial Public Class ProformaInvoiceForm
 
         Dim details As New DocumentCustomer()
         ' A CLOSED invoice is left unchanged, and the method returns without a message.
-        If Not _invoiceStatus = "CLOSED" Then
+        If Not InvoiceClosedStatus = "CLOSED" Then
             ' The Lite check applies only to new documents, so existing ones can still be edited.
-            If _invoiceId = String.Empty AndAlso AccessControl.IsAdminMode AndAlso Not AccessControl.IsRoleValid("proforma.invoice") Then
+            If _documentNo = String.Empty AndAlso AccessControl.IsAdminMode AndAlso Not AccessControl.IsRoleValid("proforma.invoice") Then
                 MessageBox.Show("This feature is not available in the Lite Edition.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             Else
                 ' New documents need the Add right and edits need the Update right. A confirmation
                 ' is asked only when ConfirmActions is on.
-                If _invoiceId = String.Empty Then
-                    If Not UserRights.HasPermission("proforma_invoice", "Add") Then
-                        MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                If _documentNo = String.Empty Then
+                    If Not UserRights.IsAllowed("proforma_invoice", "Add") Then
+                        MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     End If
                     If AppContext.AppContext.SessionState.ConfirmActions Then
@@ -37,8 +37,8 @@ Partial Public Class ProformaInvoiceForm
                         End If
                     End If
                 Else
-                    If Not UserRights.HasPermission("proforma_invoice", "Update") Then
-                        MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If Not UserRights.IsAllowed("proforma_invoice", "Update") Then
+                        MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     End If
                     If AppContext.AppContext.SessionState.ConfirmActions Then
@@ -85,7 +85,7 @@ Partial Public Class ProformaInvoiceForm
                 Else
                     ShippingErrorIcon.Visible = False
                 End If
-                If ShippingCheckBox.Checked And Trim(ShippingTaxComboBox.Text) = "" And _gstMode = "GST" Then
+                If ShippingCheckBox.Checked And Trim(ShippingTaxComboBox.Text) = "" And _ratetaxinclusive = "GST" Then
                     hasErrors = True
                     ShippingTaxErrorIcon.Visible = True
                 Else
@@ -139,7 +139,7 @@ Partial Public Class ProformaInvoiceForm
                     End If
 
                     ' A negative grand total is refused, while zero is allowed.
-                    If _grandTotal < 0 Then
+                    If _billAmount < 0 Then
                         MessageBox.Show("Total amount cannot be less than zero!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     End If
@@ -208,10 +208,10 @@ Partial Public Class ProformaInvoiceForm
                     ' and goes in as 1500, while 1500.5 converts to 1500 (banker's rounding),
                     ' fails the test and goes in unconverted. A total above Int32.MaxValue makes
                     ' Convert.ToInt32 throw OverflowException, before any connection is opened.
-                    If _grandTotal = Convert.ToInt32(_grandTotal) Then
-                        amountInWords = AppUtilities.ConvertAmountToWords(Convert.ToInt32(_grandTotal))
+                    If _billAmount = Convert.ToInt32(_billAmount) Then
+                        amountInWords = AppUtilities.ConvertAmountToWords(Convert.ToInt32(_billAmount))
                     Else
-                        amountInWords = AppUtilities.ConvertAmountToWords(_grandTotal)
+                        amountInWords = AppUtilities.ConvertAmountToWords(_billAmount)
                     End If
                     ' The earlier blank-text check does not cover text that parses to zero. This
                     ' check needs the parsed shipping amount to be above zero whenever shipping is
@@ -235,8 +235,8 @@ Partial Public Class ProformaInvoiceForm
                     ' 250 characters of the exception under a numbered source tag, and leaves.
                     _connection.Open()
                     Dim transaction As SqlCeTransaction = _connection.BeginTransaction
-                    ' Only new documents take a number from AppSettings. Edits keep _invoiceNo.
-                    If _invoiceId = String.Empty Then
+                    ' Only new documents take a number from AppSettings. Edits keep PerformaSeq.
+                    If _documentNo = String.Empty Then
                         Dim resetMonthly As Boolean = False
                         Dim resetDate As Date = Now
                         Using settingsCmd As New SqlCeCommand()
@@ -274,13 +274,13 @@ Partial Public Class ProformaInvoiceForm
                                             Try
                                                 transaction.Rollback()
                                             Catch ex As Exception
-                                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 1 RB")
+                                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 1 RB")
                                                 MessageBox.Show("Incorrect Quotation Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                                 Exit Sub
                                             End Try
                                             If _connection.State = ConnectionState.Open Then _connection.Close()
                                             MessageBox.Show("Incorrect Performa Invoice Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                            DatabaseLogging.LogMessage("Incorrect performa invoice settings found!!", "Error", "Performa Inv Save 1")
+                                            DatabaseLogging.LogEvent("Incorrect performa invoice settings found!!", "Error", "Performa Inv Save 1")
                                             Exit Sub
                                         End If
                                     Else
@@ -288,13 +288,13 @@ Partial Public Class ProformaInvoiceForm
                                         Try
                                             transaction.Rollback()
                                         Catch ex As Exception
-                                            DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 2 RB")
+                                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 2 RB")
                                             MessageBox.Show("Incorrect Performa Invoice Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                             Exit Sub
                                         End Try
                                         If _connection.State = ConnectionState.Open Then _connection.Close()
                                         MessageBox.Show("Incorrect Performa Invoice Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                        DatabaseLogging.LogMessage("Incorrect Performa Invoice Settings Found!!", "Error", "Performa Inv Save 2")
+                                        DatabaseLogging.LogEvent("Incorrect Performa Invoice Settings Found!!", "Error", "Performa Inv Save 2")
                                         Exit Sub
                                     End If
                                 End Using
@@ -327,23 +327,23 @@ Partial Public Class ProformaInvoiceForm
                                     Try
                                         transaction.Rollback()
                                     Catch ex2 As Exception
-                                        DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 3 RB")
+                                        DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 3 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
                                     If _connection.State = ConnectionState.Open Then _connection.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 3")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 3")
                                     Exit Sub
                                 End Try
                             End With
                         End Using
                     Else
                         ' An edit keeps its existing document number.
-                        details.DocumentNo = _invoiceNo
+                        details.DocumentNo = PerformaSeq
                     End If
                     strQuery = String.Empty
-                    If _invoiceId = String.Empty Then
+                    If _documentNo = String.Empty Then
                         ' One parameter set serves both statements. The INSERT writes CreatedBy,
                         ' CreatedOn, DocTaxMethod and ShowStatus. The UPDATE writes the same user
                         ' and time into UpdatedBy and UpdatedOn and leaves DocTaxMethod and
@@ -409,17 +409,17 @@ Partial Public Class ProformaInvoiceForm
                             Else
                                 .Parameters.AddWithValue("@DiscountAmt", _discountAmount)
                             End If
-                            If _grandTotal < 0 Then
+                            If _billAmount < 0 Then
                                 .Parameters.AddWithValue("@TotalAmount", DBNull.Value)
                             Else
-                                .Parameters.AddWithValue("@TotalAmount", _grandTotal)
+                                .Parameters.AddWithValue("@TotalAmount", _billAmount)
                             End If
                             ' Round-off and cess become NULL only when exactly zero; negative
                             ' values are stored as they are.
-                            If _roundOff = 0 Then
+                            If _roundOffAmount = 0 Then
                                 .Parameters.AddWithValue("@RoundOff", DBNull.Value)
                             Else
-                                .Parameters.AddWithValue("@RoundOff", _roundOff)
+                                .Parameters.AddWithValue("@RoundOff", _roundOffAmount)
                             End If
                             If _cessTotal = 0 Then
                                 .Parameters.AddWithValue("@CessAmt", DBNull.Value)
@@ -462,7 +462,7 @@ Partial Public Class ProformaInvoiceForm
                             .Parameters.AddWithValue("@DocTaxMethod", _docTaxMethod.ToString)
                             .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                             .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
-                            .Parameters.AddWithValue("@Id", _invoiceId)
+                            .Parameters.AddWithValue("@Id", _documentNo)
                             .Parameters.AddWithValue("@ShowStatus", True)
                             Try
                                 .ExecuteNonQuery()
@@ -470,23 +470,23 @@ Partial Public Class ProformaInvoiceForm
                                 ' connection and transaction right after the INSERT. No other
                                 ' insert may run between the two statements, or tranId would point
                                 ' at that other row. For edits, tranId is simply the existing Id.
-                                If _invoiceId = String.Empty Then
+                                If _documentNo = String.Empty Then
                                     .CommandText = "Select @@IDENTITY"
                                     tranId = Convert.ToInt32(.ExecuteScalar)
                                 Else
-                                    tranId = CInt(_invoiceId)
+                                    tranId = CInt(_documentNo)
                                 End If
                             Catch ex As Exception
                                 Try
                                     transaction.Rollback()
                                 Catch ex2 As Exception
-                                    DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 4 RB")
+                                    DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 4 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
                                 If _connection.State = ConnectionState.Open Then _connection.Close()
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 4")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 4")
                                 Exit Sub
                             End Try
                         End With
@@ -510,13 +510,13 @@ Partial Public Class ProformaInvoiceForm
                                     transaction.Rollback()
                                 Catch ex2 As Exception
                                     SaveButton.Enabled = True
-                                    DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 5 RB")
+                                    DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 5 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
                                 If _connection.State = ConnectionState.Open Then _connection.Close()
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 5")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 5")
                                 Exit Sub
                             End Try
                         End With
@@ -547,10 +547,10 @@ Partial Public Class ProformaInvoiceForm
                             Else
                                 .Parameters.AddWithValue("@SubTotalAmount", _totalAmount)
                             End If
-                            If _grandTotal <= 0 Then
+                            If _billAmount <= 0 Then
                                 .Parameters.AddWithValue("@TotalAmount", DBNull.Value)
                             Else
-                                .Parameters.AddWithValue("@TotalAmount", _grandTotal)
+                                .Parameters.AddWithValue("@TotalAmount", _billAmount)
                             End If
                             If docReference = String.Empty Then
                                 .Parameters.AddWithValue("@DocLine2Text", DBNull.Value)
@@ -584,13 +584,13 @@ Partial Public Class ProformaInvoiceForm
                                     transaction.Rollback()
                                 Catch ex2 As Exception
                                     SaveButton.Enabled = True
-                                    DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 6 RB")
+                                    DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 6 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
                                 If _connection.State = ConnectionState.Open Then _connection.Close()
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 6")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 6")
                                 Exit Sub
                             End Try
                         End With
@@ -611,13 +611,13 @@ Partial Public Class ProformaInvoiceForm
                                     transaction.Rollback()
                                 Catch ex2 As Exception
                                     SaveButton.Enabled = True
-                                    DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 7 RB")
+                                    DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 7 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
                                 If _connection.State = ConnectionState.Open Then _connection.Close()
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 7")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 7")
                                 Exit Sub
                             End Try
                         End With
@@ -625,7 +625,7 @@ Partial Public Class ProformaInvoiceForm
                     ' Editing replaces items rather than merging them. Every particular row for
                     ' this Id is deleted here, and the loop below inserts the current item set
                     ' again under the same tranId.
-                    If Not _invoiceId = String.Empty Then
+                    If Not _documentNo = String.Empty Then
                         strQuery = String.Empty
                         strQuery = strQuery & "Delete from PerformaInvParticulars where PInvTranId = @Id"
                         Using cmd As New SqlCeCommand()
@@ -634,7 +634,7 @@ Partial Public Class ProformaInvoiceForm
                                 .Connection = _connection
                                 .CommandType = CommandType.Text
                                 .CommandText = strQuery
-                                .Parameters.AddWithValue("@Id", _invoiceId)
+                                .Parameters.AddWithValue("@Id", _documentNo)
                                 Try
                                     .ExecuteNonQuery()
                                 Catch ex As Exception
@@ -642,13 +642,13 @@ Partial Public Class ProformaInvoiceForm
                                         transaction.Rollback()
                                     Catch ex2 As Exception
                                         SaveButton.Enabled = True
-                                        DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 8 RB")
+                                        DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 8 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
                                     If _connection.State = ConnectionState.Open Then _connection.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 8")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 8")
                                     Exit Sub
                                 End Try
                             End With
@@ -747,12 +747,12 @@ Partial Public Class ProformaInvoiceForm
                                     Try
                                         transaction.Rollback()
                                     Catch ex2 As Exception
-                                        DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 9 RB")
+                                        DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 9 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     End Try
                                     If _connection.State = ConnectionState.Open Then _connection.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 9")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 9")
                                     Exit Sub
                                 End Try
                             End With
@@ -795,13 +795,13 @@ Partial Public Class ProformaInvoiceForm
                                     Try
                                         transaction.Rollback()
                                     Catch ex2 As Exception
-                                        DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 10 RB")
+                                        DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 10 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
                                     If _connection.State = ConnectionState.Open Then _connection.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 10")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 10")
                                     Exit Sub
                                 End Try
                             End With
@@ -822,20 +822,20 @@ Partial Public Class ProformaInvoiceForm
                                     transaction.Rollback()
                                 Catch ex2 As Exception
                                     SaveButton.Enabled = True
-                                    DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 11 RB")
+                                    DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 11 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
                                 If _connection.State = ConnectionState.Open Then _connection.Close()
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 11")
+                                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 11")
                                 Exit Sub
                             End Try
                         End With
                     End Using
                     ' Subtotals follow the same replace-all rule as items. The old rows for this
                     ' Id go, and the TaxTable rows are written again.
-                    If Not _invoiceId = String.Empty Then
+                    If Not _documentNo = String.Empty Then
                         strQuery = String.Empty
                         strQuery = strQuery & "Delete from PerformaInvoiceSubTotals where PerInvTranId = @Id"
                         Using cmd As New SqlCeCommand()
@@ -844,7 +844,7 @@ Partial Public Class ProformaInvoiceForm
                                 .Connection = _connection
                                 .CommandType = CommandType.Text
                                 .CommandText = strQuery
-                                .Parameters.AddWithValue("@Id", _invoiceId)
+                                .Parameters.AddWithValue("@Id", _documentNo)
                                 Try
                                     .ExecuteNonQuery()
                                 Catch ex As Exception
@@ -852,13 +852,13 @@ Partial Public Class ProformaInvoiceForm
                                         transaction.Rollback()
                                     Catch ex2 As Exception
                                         SaveButton.Enabled = True
-                                        DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 12 RB")
+                                        DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 12 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
                                     If _connection.State = ConnectionState.Open Then _connection.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 12")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 12")
                                     Exit Sub
                                 End Try
                             End With
@@ -884,11 +884,11 @@ Partial Public Class ProformaInvoiceForm
                                     Try
                                         transaction.Rollback()
                                     Catch ex2 As Exception
-                                        DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 13 RB")
+                                        DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 13 RB")
                                     End Try
                                     If _connection.State = ConnectionState.Open Then _connection.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 13")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 13")
                                     Exit Sub
                                 End Try
                             End With
@@ -911,13 +911,13 @@ Partial Public Class ProformaInvoiceForm
                                         Try
                                             transaction.Rollback()
                                         Catch ex2 As Exception
-                                            DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 14 RB")
+                                            DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 14 RB")
                                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                             Exit Sub
                                         End Try
                                         If _connection.State = ConnectionState.Open Then _connection.Close()
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                        DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 14")
+                                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 14")
                                         Exit Sub
                                     End Try
                                 End With
@@ -946,13 +946,13 @@ Partial Public Class ProformaInvoiceForm
                                         transaction.Rollback()
                                     Catch ex2 As Exception
                                         SaveButton.Enabled = True
-                                        DatabaseLogging.LogMessage(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 15 RB")
+                                        DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 15 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
                                     If _connection.State = ConnectionState.Open Then _connection.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 15")
+                                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 15")
                                     Exit Sub
                                 End Try
                             End With
@@ -965,9 +965,9 @@ Partial Public Class ProformaInvoiceForm
                     If _connection.State = ConnectionState.Open Then _connection.Close()
                     ' Text messages are considered only for new documents. They use the same
                     ' mobile threshold as the format check above.
-                    If _invoiceId = String.Empty Then
-                        _savedInvoiceNo = details.DocumentNo
-                        _isSaved = True
+                    If _documentNo = String.Empty Then
+                        docno = details.DocumentNo
+                        createclicked = True
                         If Not Trim(MobileTextBox.Text) = "" And Val(Trim(MobileTextBox.Text)) >= 6000000000 Then
                             ' The first branch needs the default channel to match and SMS to be
                             ' on. The agent branch also needs a license and auto-send enabled for
@@ -977,7 +977,7 @@ Partial Public Class ProformaInvoiceForm
                                 notice.Customer = details
                                 ' AmountText carries the amount: "Rs ", the total formatted by
                                 ' FormatAmount, then "/-".
-                                notice.AmountText = "Rs " & AppUtilities.FormatAmount(_grandTotal) & "/-"
+                                notice.AmountText = "Rs " & AppUtilities.FormatAmount(_billAmount) & "/-"
                                 If ClientRadioButton.Checked Then
                                     ' Sending runs on its own thread and is not waited on. The
                                     ' save is already committed, and a sending failure cannot undo
@@ -995,7 +995,7 @@ Partial Public Class ProformaInvoiceForm
                             ElseIf AppContext.AppContext.SessionState.SmsEnabled And DashboardForm.IsLicensed AndAlso BillingData.IsSmsAutoSend("Proforma Invoice Generated") Then
                                 Dim agentNotice As New DocumentSmsJob("Proforma Invoice Generated")
                                 agentNotice.Customer = details
-                                agentNotice.AmountText = "Rs " & AppUtilities.FormatAmount(_grandTotal) & "/-"
+                                agentNotice.AmountText = "Rs " & AppUtilities.FormatAmount(_billAmount) & "/-"
                                 If ClientRadioButton.Checked Then
                                     Dim agentThread As Threading.Thread = New Threading.Thread(AddressOf agentNotice.SendWithClient)
                                     agentThread.Start()
@@ -1006,11 +1006,11 @@ Partial Public Class ProformaInvoiceForm
                                 End If
                             End If
                         End If
-                        DatabaseLogging.LogMessage(String.Format("Proforma Invoice No.'{0}' saved successfully", details.DocumentNo), "User", "Performa Inv Save")
+                        DatabaseLogging.LogEvent(String.Format("Proforma Invoice No.'{0}' saved successfully", details.DocumentNo), "User", "Performa Inv Save")
                     Else
-                        _savedInvoiceNo = details.DocumentNo
-                        _isUpdated = True
-                        DatabaseLogging.LogMessage(String.Format("Proforma Invoice No.'{0}' updated successfully", details.DocumentNo), "User", "Performa Inv Save")
+                        docno = details.DocumentNo
+                        break = True
+                        DatabaseLogging.LogEvent(String.Format("Proforma Invoice No.'{0}' updated successfully", details.DocumentNo), "User", "Performa Inv Save")
                     End If
                     ' Any mode other than "Save" records the document type and tranId for the
                     ' preview. The preview opens only when the owner is one of the two names below

@@ -268,7 +268,7 @@ Partial Public Class ProformaInvoiceForm
             Return
         End If
     End Sub
-    Private Sub OnShowPanelClick(sender As Object, e As EventArgs) Handles ShowPanelButton.Click
+    Private Sub OnShowPanelClick(sender As Object, e As EventArgs) Handles ModifyItemMenuItem.Click
         If My.Forms.ProformaParticularForm.Visible = False Then
             Call My.Forms.ProformaParticularForm.Show(Me)
         End If
@@ -438,7 +438,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OnItemNameLeave(sender As Object, e As EventArgs) Handles SalePriceButton.Click
+    Private Sub OnItemNameLeave(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
         If Trim(ItemTextBox.Text) <> "" And TypeComboBox.SelectedIndex = 1 Then
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0 Then
@@ -476,7 +476,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OnRateLeave(sender As Object, e As EventArgs) Handles DiscountButton.Click
+    Private Sub OnRateLeave(sender As Object, e As EventArgs) Handles DiscountCalcButton.Click
         If Trim(ItemTextBox.Text) <> "" And Trim(SalePriceTextBox.Text) <> "" Then
             ProductDiscountTextBox.Focus()
             If Val(SalePriceTextBox.Text) > 0 Then

@@ -136,7 +136,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub MoveFocusToSearch(ByVal sender As Object, ByVal e As EventArgs) Handles FocusSearchButton.Click
+    Private Sub MoveFocusToSearch(ByVal sender As Object, ByVal e As EventArgs) Handles BarcodeLabel.Click
         CodeTextBox.Focus()
     End Sub
 
@@ -327,7 +327,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OnAddProductClick(ByVal sender As Object, ByVal e As EventArgs) Handles AddProductButton.Click
+    Private Sub OnAddProductClick(ByVal sender As Object, ByVal e As EventArgs) Handles AddItemButton.Click
         OpenNewProductDialog()
     End Sub
 
@@ -383,7 +383,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OpenSettingsDialog(ByVal sender As Object, ByVal e As EventArgs) Handles GstCalculatorButton.Click
+    Private Sub OpenSettingsDialog(ByVal sender As Object, ByVal e As EventArgs) Handles CalcButton.Click
         Dim calculatorForm As New GstCalculatorForm
         calculatorForm.ShowDialog(Me)
     End Sub
@@ -450,14 +450,14 @@ Partial Public Class ProformaInvoiceForm
     End Sub
 
     ''' <summary>
-    ''' Together with the PreviewKeyDown below, Tab from the narration box goes to CodeTextBox.
+    ''' Together with the PreviewKeyDown below, Tab from the GSTIN box goes to CodeTextBox.
     ''' IsInputKey turns Tab into a KeyDown, and Handled here stops any further handling.
     ''' </summary>
-    Private Sub SuppressTabOnSearch(ByVal sender As Object, ByVal e As KeyEventArgs) Handles NarrationTextBox.KeyDown
+    Private Sub SuppressTabOnSearch(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ClientGstinTextBox.KeyDown
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 
-    Private Sub PreviewTabToSaleField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles NarrationTextBox.PreviewKeyDown
+    Private Sub PreviewTabToSaleField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles ClientGstinTextBox.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             CodeTextBox.Focus()
             e.IsInputKey = True
@@ -473,38 +473,38 @@ Partial Public Class ProformaInvoiceForm
         DocumentDatePicker.Focus()
     End Sub
 
-    Private Sub PreviewTabToFlagField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles TermsTextBox.PreviewKeyDown
+    Private Sub PreviewTabToFlagField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles AddButton.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             ApplyDiscountCheckBox.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabOnSaleField(ByVal sender As Object, ByVal e As KeyEventArgs) Handles TermsTextBox.KeyDown
+    Private Sub SuppressTabOnSaleField(ByVal sender As Object, ByVal e As KeyEventArgs) Handles AddButton.KeyDown
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 
-    Private Sub PreviewTabToDiscountField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles PaidAmountTextBox.PreviewKeyDown
+    Private Sub PreviewTabToDiscountField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles RemarksTextBox.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             PrintButton.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabOnDiscount(ByVal sender As Object, ByVal e As KeyEventArgs) Handles PaidAmountTextBox.KeyDown
+    Private Sub SuppressTabOnDiscount(ByVal sender As Object, ByVal e As KeyEventArgs) Handles RemarksTextBox.KeyDown
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 
 #Region "Sale Bar Code Item Textbox"
 
-    Private Sub PreviewTabToSearchField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles BarcodeTextBox.PreviewKeyDown
+    Private Sub PreviewTabToSearchField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles SaveButton.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             DocumentDatePicker.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabOnSearchField(ByVal sender As Object, ByVal e As KeyEventArgs) Handles BarcodeTextBox.KeyDown
+    Private Sub SuppressTabOnSearchField(ByVal sender As Object, ByVal e As KeyEventArgs) Handles SaveButton.KeyDown
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 
@@ -535,7 +535,7 @@ Partial Public Class ProformaInvoiceForm
             OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up) Then e.Handled = True
     End Sub
 
-    Private Sub SuppressArrowKeys(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DueDatePicker.KeyDown
+    Private Sub SuppressArrowKeys(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ValidTillPicker.KeyDown
         If (e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.End _
             OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up) Then e.Handled = True
     End Sub
@@ -624,13 +624,13 @@ Partial Public Class ProformaInvoiceForm
     End Sub
 
     ''' <summary>
-    ''' Acts only with items on the bill. The dialog receives the net amount, and a Percent or
+    ''' Acts only with items on the bill. The dialog receives the bill total, and a Percent or
     ''' Amount result carrying a value is applied.
     ''' </summary>
-    Private Sub OpenDiscountDialog(ByVal sender As Object, ByVal e As EventArgs) Handles DiscountMenuItem.Click
+    Private Sub OpenDiscountDialog(ByVal sender As Object, ByVal e As EventArgs) Handles ItemwiseDiscountMenuItem.Click
         If ItemsTable.Rows.Count > 0 Then
             Dim discountDialog As New DiscountDialog
-            discountDialog._billAmount = _netAmount
+            discountDialog.mamt = _billAmount
             Dim result As DialogResult = discountDialog.ShowDialog(Me)
             If result = Windows.Forms.DialogResult.OK Then
                 Dim selectedValue As String = discountDialog._selectedValue
@@ -751,7 +751,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OnPickerClick(ByVal sender As Object, ByVal e As EventArgs) Handles PickItemMenuItem.Click
+    Private Sub OnPickerClick(ByVal sender As Object, ByVal e As EventArgs) Handles SearchItemButton.Click
         OpenItemPicker()
     End Sub
 

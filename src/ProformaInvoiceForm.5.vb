@@ -13,18 +13,18 @@ Partial Public Class ProformaInvoiceForm
             ' Setting ItemTextBox.Text below would otherwise run FilterProductList as if the user
             ' were typing a name. The exits below add the handler back.
             RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductList
-            IsSearchingItem = True
-            IsLoadingItem = True
+            blnAutoLoading = True
+            RepostOnKeyChange = True
             ClearItemFields()
-            ' DbConnection is shared. Each Exit Sub below and the normal end close it, because the
+            ' sqlcon is shared. Each Exit Sub below and the normal end close it, because the
             ' next search opens it again, and Open on a connection that is already open throws.
-            DbConnection.Open()
+            sqlcon.Open()
             ' SerialNo is matched as a prefix, so a code of "AB1" also counts "AB12" and "AB1X".
             ' More than one match means the code is ambiguous and the user has to pick from the
             ' dialog. This filter must stay identical to the one in the row query below, or the
             ' count and the row that is read could disagree.
             Dim GcQuery As String = "Select Count(ProductId) as Expr1 from StockSerials where SerialNo like @SearchWord and Deleted = 0 and (AccountType = 'PURCHASE' or AccountType = 'STOCK ADJUSTMENT CREDIT') and (Not AccountType = 'STOCK ADJUSTMENT DEBIT' OR Not AccountType = 'PURCHASE RETURN')"
-            Dim processagt_countrows As New SqlCeCommand(GcQuery, DbConnection)
+            Dim processagt_countrows As New SqlCeCommand(GcQuery, sqlcon)
             ' The trimmed code plus "%" gives the prefix match. Passing it as a parameter keeps
             ' the typed text out of the SQL string.
             processagt_countrows.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox.Text) & "%")
@@ -42,14 +42,14 @@ Partial Public Class ProformaInvoiceForm
                         ' the search when the dialog opens.
                         My.Forms.SelectItemForm.Show(Me)
                         Rea.Close()
-                        DbConnection.Close()
+                        sqlcon.Close()
                         AddHandler ItemTextBox.TextChanged, AddressOf FilterProductList
                         Exit Sub
                     End If
                 End If
             Else
                 Rea.Close()
-                DbConnection.Close()
+                sqlcon.Close()
                 AddHandler ItemTextBox.TextChanged, AddressOf FilterProductList
                 Exit Sub
             End If
@@ -64,7 +64,7 @@ Partial Public Class ProformaInvoiceForm
             ' This uses the same filter as the count. With exactly one match it reads that row;
             ' with zero it reads nothing.
             GcQuery = "Select Id, SerialNo, ProductId, SalePrice, MinSalePrice, MRP, SalePrice2, SalePrice3 from StockSerials where SerialNo like @SearchWord and Deleted = 0 and (AccountType = 'PURCHASE' or AccountType = 'STOCK ADJUSTMENT CREDIT') and (Not AccountType = 'STOCK ADJUSTMENT DEBIT' OR Not AccountType = 'PURCHASE RETURN')"
-            Dim processagt As New SqlCeCommand(GcQuery, DbConnection)
+            Dim processagt As New SqlCeCommand(GcQuery, sqlcon)
             processagt.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox.Text) & "%")
             Rea = processagt.ExecuteReader
 
@@ -75,10 +75,10 @@ Partial Public Class ProformaInvoiceForm
                 If Not Rea("SerialNo") Is DBNull.Value Then
                     BarcodeValue = Rea("SerialNo").ToString
                 End If
-                ' PriceLevel picks the price column: 0 takes SalePrice, 1 takes SalePrice2, 2
+                ' PriceListNumber picks the price column: 0 takes SalePrice, 1 takes SalePrice2, 2
                 ' takes SalePrice3, and any other value falls back to SalePrice. The same mapping
                 ' is used for the product-price array and the ProductMaster row below.
-                Select Case PriceLevel
+                Select Case PriceListNumber
                     Case 0
                         If Not Rea("SalePrice") Is DBNull.Value Then
                             BarcodeSalePrice = AppUtilities.FormatAmount(Rea("SalePrice"))
@@ -122,7 +122,7 @@ Partial Public Class ProformaInvoiceForm
                             Else
                                 BarcodeMinSalePrice = String.Empty
                             End If
-                            Select Case PriceLevel
+                            Select Case PriceListNumber
                                 Case 0
                                     BarcodeSalePrice = hms(2)
                                 Case 1
@@ -146,7 +146,7 @@ Partial Public Class ProformaInvoiceForm
                     ' ProductMaster query.
                     Dim ProductIdValue As Object = Rea("ProductId")
                     Rea.Close()
-                    Dim processagt_item As New SqlCeCommand(GcQuery, DbConnection)
+                    Dim processagt_item As New SqlCeCommand(GcQuery, sqlcon)
                     processagt_item.Parameters.AddWithValue("@ProductId", ProductIdValue)
                     Rea = processagt_item.ExecuteReader
 
@@ -173,14 +173,14 @@ Partial Public Class ProformaInvoiceForm
                             If Not Rea("SecondUnit") Is DBNull.Value Then
                                 UomComboBox.Items.Add(Rea("SecondUnit").ToString)
                             End If
-                            IsUomChanged = False
+                            ListeningPageNumber = False
                         Else
                             If Not Rea("UoM") Is DBNull.Value Then
                                 UomComboBox.Text = Rea("UoM").ToString
                             Else
                                 UomComboBox.Text = ""
                             End If
-                            IsUomChanged = False
+                            ListeningPageNumber = False
                         End If
                         AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessQuantityChange
                         Dim ProductCategory1 As String = BillingData.GetProductType(Rea("Id").ToString)
@@ -266,7 +266,7 @@ PdLine:
                             ' this time to the chosen level's sale price. ItemTaxRate keeps the
                             ' rate actually used, so a reduced apparel or footwear rate reaches
                             ' ItemTaxComboBox.
-                            Select Case PriceLevel
+                            Select Case PriceListNumber
                                 Case 0
                                     If Not Rea("SalePrice") Is DBNull.Value Then
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
@@ -633,9 +633,9 @@ PdLine_6:
                         Else
                             MrpTextBox.Text = barcodeMRP
                         End If
-                        ' When prices include tax, ItemMinSalePrice holds the minimum price after
+                        ' When prices include tax, PrevMinPrice holds the minimum price after
                         ' conversion to net, not the stored value.
-                        ItemMinSalePrice = BarcodeMinSalePrice
+                        PrevMinPrice = BarcodeMinSalePrice
                         ' The serial row's Id is passed with the source "STOCK SERIALS" and a
                         ' quantity of "1". The ProductMaster path passes "PRODUCT MASTER" and an
                         ' empty id instead.
@@ -643,7 +643,7 @@ PdLine_6:
                         ' Clearing the code after a match leaves the box empty for the next entry.
                         CodeTextBox.Text = ""
                         Rea.Close()
-                        DbConnection.Close()
+                        sqlcon.Close()
                         Exit Sub
                     End If
                 End If
@@ -655,7 +655,7 @@ PdLine_6:
             ' This is an exact match, with no wildcard. TOP 1 with ORDER BY ID DESC makes the most
             ' recently saved row win when a barcode was saved more than once.
             GcQuery = "Select TOP 1 ProductId from BarcodeAutoSaved where BarcodeId = @SearchWord ORDER BY ID DESC"
-            Dim processagt_BarcodeId As New SqlCeCommand(GcQuery, DbConnection)
+            Dim processagt_BarcodeId As New SqlCeCommand(GcQuery, sqlcon)
             processagt_BarcodeId.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox.Text))
             Rea = processagt_BarcodeId.ExecuteReader
 
@@ -664,7 +664,7 @@ PdLine_6:
                     GcQuery = "Select Id, ProductName, SalePrice, UoM, SaleDiscount, Description, SerialTracking, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IgstRate, SecondUnit from ProductMaster where InternalProduct = 0 and Status = 1 and Id = @ProductId"
                     Dim ProductIdValue As Object = Rea("ProductId")
                     Rea.Close()
-                    Dim processagt_item As New SqlCeCommand(GcQuery, DbConnection)
+                    Dim processagt_item As New SqlCeCommand(GcQuery, sqlcon)
                     processagt_item.Parameters.AddWithValue("@ProductId", ProductIdValue)
                     Rea = processagt_item.ExecuteReader
 
@@ -686,14 +686,14 @@ PdLine_6:
                             If Not Rea("SecondUnit") Is DBNull.Value Then
                                 UomComboBox.Items.Add(Rea("SecondUnit").ToString)
                             End If
-                            IsUomChanged = False
+                            ListeningPageNumber = False
                         Else
                             If Not Rea("UoM") Is DBNull.Value Then
                                 UomComboBox.Text = Rea("UoM").ToString
                             Else
                                 UomComboBox.Text = ""
                             End If
-                            IsUomChanged = False
+                            ListeningPageNumber = False
                         End If
                         AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessQuantityChange
                         ' With no serial row, MRP, minimum price and sale price all come from
@@ -747,7 +747,7 @@ PdLine_7:
                                 End If
                             End If
                         End If
-                        Select Case PriceLevel
+                        Select Case PriceListNumber
                             Case 0
                                 If Not Rea("SalePrice") Is DBNull.Value Then
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
@@ -991,7 +991,7 @@ PdLine_11:
                             MrpTextBox.Text = barcodeMRP
                         End If
 
-                        ItemMinSalePrice = BarcodeMinSalePrice
+                        PrevMinPrice = BarcodeMinSalePrice
                         ' No stock serial row was used, so the serial id is empty.
                         ShowStockInfo(Rea("Id").ToString, "PRODUCT MASTER", String.Empty, barcodeMRP, BarcodeMinSalePrice, Trim(UomComboBox.Text), "1")
                     End If
@@ -1000,7 +1000,7 @@ PdLine_11:
                 ' No saved barcode matched either. The MRP and minimum price set here are whatever
                 ' a rejected serial row left behind, or empty.
                 Rea.Close()
-                DbConnection.Close()
+                sqlcon.Close()
                 If barcodeMRP <> String.Empty Then
                     If Val(barcodeMRP) = CInt(barcodeMRP) Then
                         MrpTextBox.Text = CInt(barcodeMRP)
@@ -1011,7 +1011,7 @@ PdLine_11:
                     MrpTextBox.Text = barcodeMRP
                 End If
 
-                ItemMinSalePrice = BarcodeMinSalePrice
+                PrevMinPrice = BarcodeMinSalePrice
                 AddHandler ItemTextBox.TextChanged, AddressOf FilterProductList
                 Exit Sub
             End If
@@ -1019,7 +1019,7 @@ PdLine_11:
             ' barcode's ProductId is null or its product is internal or inactive. In those two
             ' cases no item field is filled.
             Rea.Close()
-            DbConnection.Close()
+            sqlcon.Close()
             AddHandler ItemTextBox.TextChanged, AddressOf FilterProductList
         End If
     End Sub

@@ -16,7 +16,7 @@ Partial Public Class ProformaInvoiceForm
 
 #Region " 3. Add Product Detail to Grid Table "
     '-- Add Inwarded Product To Grid Table --
-    Private Sub AddItemClick(sender As Object, e As EventArgs) Handles AddItemButton.Click
+    Private Sub AddItemClick(sender As Object, e As EventArgs) Handles AddButton.Click
         ' Either right is enough to add a line.
         If UserRights.IsAllowed("proforma_invoice", "Add") = False And UserRights.IsAllowed("proforma_invoice", "Update") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -64,11 +64,11 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles buux.Click
+    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         SaveInvoice("Save")
     End Sub
 
-    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles buww.Click
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintButton.Click
         SaveInvoice("Print")
     End Sub
 

@@ -234,6 +234,8 @@ Partial Public Class ProformaInvoiceForm
     Dim shippingtotax As Decimal = 0D
     Dim strNoteValuePrevious As String = String.Empty
     Dim strNoteValueAfter As String = String.Empty
+    Friend SerialSearchText As String = String.Empty
+    Friend IsSerialSearch As Boolean = False
 
     ''' <summary>
     ''' InitializeComponent must run before any control field is used. Until it does, every

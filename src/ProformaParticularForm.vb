@@ -16,6 +16,8 @@ Public Class ProformaParticularForm
     Dim _itemId As String = String.Empty
     Dim _priceStored As Boolean = False
     Dim _storedSalePrice As Decimal = Nothing
+    Friend SERIAL_SEARCH_ACTIVE As Boolean = False
+    Friend SEARCH_SERIAL_KEY As String = String.Empty
 
     Private Sub frmperformashortcut_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)

@@ -20,12 +20,12 @@ Partial Public Class QuotationForm
     Private Sub TvcMobileField_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtMobile.Leave
         If RbClient.Checked = True Then
             Dim nmo() As String = BillingData.GetClientByMobile(Trim(TxtMobile.Text))
-            ' The handler is detached while the name is set from code, so that TvcNameSelectChange
-            ' does not run for a change the user did not make. It is attached again straight
-            ' after.
-            RemoveHandler CmbClient.SelectedIndexChanged, AddressOf TvcNameSelectChange
+            ' The handler is detached while the name is set from code, so that
+            ' CmbClient_SelectedIndexChanged does not run for a change the user did not make. It
+            ' is attached again straight after.
+            RemoveHandler CmbClient.SelectedIndexChanged, AddressOf CmbClient_SelectedIndexChanged
             CmbClient.Text = nmo(0)
-            AddHandler CmbClient.SelectedIndexChanged, AddressOf TvcNameSelectChange
+            AddHandler CmbClient.SelectedIndexChanged, AddressOf CmbClient_SelectedIndexChanged
             CmbState.Text = nmo(1)
             TxtClientGstin.Text = nmo(2)
             TxtAddress.Text = nmo(3)
@@ -100,9 +100,8 @@ Partial Public Class QuotationForm
     Private Sub TvcNameSearchResults()
         If Trim(CmbClient.Text) = "" Then Exit Sub
 
-        ' Clears the current client fields before searching, so a failed search leaves them empty
-        ' rather than stale.
-        TvcInvoiceSearchClear()
+        ' Clears the item entry fields before searching.
+        ClearItemFields()
 
         connection.Open()
         Dim query As String = "Select Count(ClientId) as Expr1 from ClientRegister where FullName like @SearchWord and Deleted = 0"
@@ -150,9 +149,9 @@ Partial Public Class QuotationForm
         If reader.Read = True Then
 
             If reader("FullName") IsNot DBNull.Value Then
-                RemoveHandler CmbClient.SelectedIndexChanged, AddressOf TvcNameSelectChange
+                RemoveHandler CmbClient.SelectedIndexChanged, AddressOf CmbClient_SelectedIndexChanged
                 CmbClient.Text = reader("FullName").ToString
-                AddHandler CmbClient.SelectedIndexChanged, AddressOf TvcNameSelectChange
+                AddHandler CmbClient.SelectedIndexChanged, AddressOf CmbClient_SelectedIndexChanged
             End If
             If reader("Address") IsNot DBNull.Value Then
                 TxtAddress.Text = reader("Address").ToString
@@ -443,9 +442,9 @@ Partial Public Class QuotationForm
                 RbClient.Checked = True
 
                 If (reader("ClientName") IsNot DBNull.Value) Then
-                    RemoveHandler CmbClient.SelectedIndexChanged, AddressOf TvcNameSelectChange
+                    RemoveHandler CmbClient.SelectedIndexChanged, AddressOf CmbClient_SelectedIndexChanged
                     CmbClient.Text = reader("ClientName").ToString
-                    AddHandler CmbClient.SelectedIndexChanged, AddressOf TvcNameSelectChange
+                    AddHandler CmbClient.SelectedIndexChanged, AddressOf CmbClient_SelectedIndexChanged
                     customerName = reader("ClientName").ToString
                 End If
 
@@ -718,7 +717,7 @@ Partial Public Class QuotationForm
         End Select
     End Sub
 
-    Private Sub TvcInvoiceItemNameChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbItemName.GotFocus
+    Private Sub TvcInvoiceItemNameChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProductDescriptionBox.GotFocus
         DescriptionLabel.Visible = False
     End Sub
 End Class

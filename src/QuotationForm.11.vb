@@ -84,7 +84,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub AllowOnlyDigitsKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtClientPhone.KeyPress
+    Private Sub AllowOnlyDigitsKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtMobile.KeyPress
 
         If Not Char.IsNumber(e.KeyChar) And Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
@@ -332,7 +332,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub ShowPanelIfHidden(ByVal sender As Object, ByVal e As System.EventArgs) Handles EditToolStripMenuItem.Click
+    Private Sub ShowPanelIfHidden(ByVal sender As Object, ByVal e As System.EventArgs) Handles ModifyParticularToolStripMenuItem.Click
 
         If Not My.Forms.QuotationParticularsEditForm.Visible Then
 
@@ -573,7 +573,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub OpenItemLookup(ByVal sender As Object, ByVal e As System.EventArgs) Handles SalePriceButton.Click
+    Private Sub OpenItemLookup(ByVal sender As Object, ByVal e As System.EventArgs) Handles SalePriceCalcIcon.Click
 
         ' The sale price dialog opens only for the type at index 1, and only when an item name is
         ' present.
@@ -631,7 +631,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub OpenDiscountDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles DiscountButton.Click
+    Private Sub OpenDiscountDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles DiscountCalcIcon.Click
 
         If Trim(ItemBox.Text) <> "" And Trim(SalePriceBox.Text) <> "" Then
 
@@ -970,7 +970,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub FocusNextFieldOnEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles CodeLabel.Click
+    Private Sub FocusNextFieldOnEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles BarcodeLabel.Click
 
         TxtCode.Focus()
 

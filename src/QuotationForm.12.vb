@@ -168,7 +168,7 @@ Partial Public Class QuotationForm
             End If
         End If
     End Sub
-    Private Sub OnAddProductClick(sender As Object, e As EventArgs) Handles lbladdcategory.Click
+    Private Sub OnAddProductClick(sender As Object, e As EventArgs) Handles AddItemButton.Click
         ShowAddProductDialog()
     End Sub
 
@@ -218,7 +218,7 @@ Partial Public Class QuotationForm
             End If
         End If
     End Sub
-    Private Sub OnOpenLookupClick(sender As Object, e As EventArgs) Handles lblGstCalculator.Click
+    Private Sub OnOpenLookupClick(sender As Object, e As EventArgs) Handles CalcButton.Click
         Dim gstCalculator As New GstCalculatorForm()
         gstCalculator.ShowDialog(Me)
     End Sub
@@ -226,7 +226,7 @@ Partial Public Class QuotationForm
         ProductTypeDropDownClose = True
     End Sub
 
-    Private Sub OnPriceEdited(sender As Object, e As EventArgs) Handles cmbBrand.DropDownClosed
+    Private Sub OnPriceEdited(sender As Object, e As EventArgs) Handles CessCombo.DropDownClosed
         brandDropDownClose = True
     End Sub
 
@@ -236,7 +236,7 @@ Partial Public Class QuotationForm
     ''' </summary>
     Private Sub OnLookupRequested(sender As Object, e As EventArgs) Handles SalePriceBox.Enter
         If Trim(ItemBox.Text) <> "" Then
-            LoadSuggestions("SALEITEMCLIENT", CStr(GetClientId(Trim(CmbClient.Text), Trim(TxtMobile.Text))), BillingData.GetProductIdByName(Trim(ItemBox.Text)))
+            LoadSuggestions("SALEITEMCLIENT", CStr(TvcGetSelectedClientIdWithFullNameAndMobile(Trim(CmbClient.Text), Trim(TxtMobile.Text))), BillingData.GetProductIdByName(Trim(ItemBox.Text)))
         End If
     End Sub
 
@@ -271,7 +271,7 @@ Partial Public Class QuotationForm
         If e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
             If Trim(ItemBox.Text) <> "" Then
                 If LastClientTable = "SALEITEM" Then
-                    LoadSuggestions("SALEITEMCLIENT", CStr(GetClientId(Trim(CmbClient.Text), Trim(TxtMobile.Text))), BillingData.GetProductIdByName(Trim(ItemBox.Text)))
+                    LoadSuggestions("SALEITEMCLIENT", CStr(TvcGetSelectedClientIdWithFullNameAndMobile(Trim(CmbClient.Text), Trim(TxtMobile.Text))), BillingData.GetProductIdByName(Trim(ItemBox.Text)))
                     LastClientTable = "SALEITEMCLIENT"
                 Else
                     LoadSuggestions("SALEITEM", String.Empty, BillingData.GetProductIdByName(Trim(ItemBox.Text)))
@@ -283,7 +283,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub SuppressFirstFieldTab(sender As Object, e As KeyEventArgs) Handles txtClientApprovedName.KeyDown
+    Private Sub SuppressFirstFieldTab(sender As Object, e As KeyEventArgs) Handles TxtClientGstin.KeyDown
 
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
@@ -292,10 +292,10 @@ Partial Public Class QuotationForm
 
     ''' <summary>
     ''' Setting IsInputKey sends Tab to KeyDown, where it is swallowed, so focus goes to the
-    ''' explicitly chosen control instead of the tab order. The same pattern is used for txtUom,
-    ''' txtRate and txtLastField.
+    ''' explicitly chosen control instead of the tab order. The same pattern is used for BtnAdd,
+    ''' TxtRemarks and SaveButton.
     ''' </summary>
-    Private Sub OnFirstFieldPreviewTab(sender As Object, e As PreviewKeyDownEventArgs) Handles txtClientApprovedName.PreviewKeyDown
+    Private Sub OnFirstFieldPreviewTab(sender As Object, e As PreviewKeyDownEventArgs) Handles TxtClientGstin.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             TxtCode.Focus()
             e.IsInputKey = True
@@ -309,38 +309,38 @@ Partial Public Class QuotationForm
         DtpDate.Focus()
     End Sub
 
-    Private Sub OnSecondFieldPreviewTab(sender As Object, e As PreviewKeyDownEventArgs) Handles txtUom.PreviewKeyDown
+    Private Sub OnSecondFieldPreviewTab(sender As Object, e As PreviewKeyDownEventArgs) Handles BtnAdd.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             ApplyDiscountCheck.Focus()
             e.IsInputKey = True
         End If
     End Sub
-    Private Sub SuppressSecondFieldTab(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtUom.KeyDown
+    Private Sub SuppressSecondFieldTab(ByVal sender As Object, ByVal e As KeyEventArgs) Handles BtnAdd.KeyDown
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
     End Sub
-    Private Sub OnThirdFieldPreviewTab(sender As Object, e As PreviewKeyDownEventArgs) Handles txtRate.PreviewKeyDown
+    Private Sub OnThirdFieldPreviewTab(sender As Object, e As PreviewKeyDownEventArgs) Handles TxtRemarks.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             PrintButton.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressThirdFieldTab(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtRate.KeyDown
+    Private Sub SuppressThirdFieldTab(ByVal sender As Object, ByVal e As KeyEventArgs) Handles TxtRemarks.KeyDown
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub OnFourthFieldPreviewTab(sender As Object, e As PreviewKeyDownEventArgs) Handles txtLastField.PreviewKeyDown
+    Private Sub OnFourthFieldPreviewTab(sender As Object, e As PreviewKeyDownEventArgs) Handles SaveButton.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             DtpDate.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressFourthFieldTab(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtLastField.KeyDown
+    Private Sub SuppressFourthFieldTab(ByVal sender As Object, ByVal e As KeyEventArgs) Handles SaveButton.KeyDown
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
@@ -353,7 +353,7 @@ Partial Public Class QuotationForm
         End If
     End Sub
 
-    Private Sub SuppressGridNavigation(ByVal sender As Object, ByVal e As KeyEventArgs) Handles cmbOptions.KeyDown
+    Private Sub SuppressGridNavigation(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ValidTillPicker.KeyDown
         If e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.End OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
             e.Handled = True
         End If
@@ -462,10 +462,10 @@ Partial Public Class QuotationForm
                 End If
         End Select
     End Sub
-    Private Sub OnAdjustDiscountClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnApplyDisc.Click
+    Private Sub OnAdjustDiscountClick(ByVal sender As Object, ByVal e As EventArgs) Handles ItemwiseDiscountMenuItem.Click
         If ProductDtb.Rows.Count > 0 Then
             Dim formgetdisc As New DiscountDialog()
-            formgetdisc.log = GrandTotal
+            formgetdisc.mamt = GrandTotal
             If formgetdisc.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 If formgetdisc._selectedValue <> String.Empty And formgetdisc._selectedType = "Percent" Then
                     ApplyDiscount("PERCENT", formgetdisc._selectedValue)
@@ -599,20 +599,20 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub OnSelectClientClick(ByVal sender As Object, ByVal e As EventArgs) Handles lblSelectTemplate.Click
+    Private Sub OnSelectClientClick(ByVal sender As Object, ByVal e As EventArgs) Handles RecurringButton.Click
         ' On OK, the template code is stored and shown, IsFirstLoad is set, and _pendingQuoteNo is
         ' copied into transportAddress.
         Dim tempSelect As New RecurringSettingForm
         tempSelect._quotationId = strMainTemInvCode
         If tempSelect.ShowDialog() = Windows.Forms.DialogResult.OK Then
             strTemplateCode = tempSelect._resultStatus
-            ShowTempInvName(strTemplateCode)
+            TvcEditShowDocumentStatusAction(strTemplateCode)
             IsFirstLoad = True
             transportAddress = _pendingQuoteNo
         End If
     End Sub
 
-    Private Sub OnChangeClientClick(ByVal sender As Object, ByVal e As EventArgs) Handles lblNewClient.Click
+    Private Sub OnChangeClientClick(ByVal sender As Object, ByVal e As EventArgs) Handles SearchItemButton.Click
         ChangeClient()
     End Sub
 
@@ -697,7 +697,7 @@ Partial Public Class QuotationForm
         End If
     End Sub
 
-    Private Sub ShowQuotationReport(sender As Object, e As EventArgs) Handles btnClickMarginReport.Click
+    Private Sub ShowQuotationReport(sender As Object, e As EventArgs) Handles ProfitButton.Click
         ' The rights check comes first, so a user without rights never reaches the row check.
         If Not UserRights.IsAllowed("invoicewise_profit_margin_report", "View") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -189,7 +189,7 @@ Partial Public Class QuotationForm
             ProfitButton.Enabled = False
             _quotationNumber = AppContext.AppContext.SessionState.DocumentNumber
             AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-            LoadQuotation(_quotationNumber)
+            TvcEditPopulateGridWithParticulars(_quotationNumber)
         End If
 
         ' Checking a radio button runs its handler, which sets the caption. If RbTagging is
@@ -265,7 +265,7 @@ Partial Public Class QuotationForm
         Dim reader As SqlCeDataReader = cmd.ExecuteReader
         If reader.Read Then
             If reader("FullName") IsNot DBNull.Value Then
-                ' Setting the text with the handler detached keeps FillSelectedClient from
+                ' Setting the text with the handler detached keeps TvcNameSearchResults from
                 ' querying the same client a second time.
                 RemoveHandler CmbClient.SelectedIndexChanged, AddressOf CmbClient_SelectedIndexChanged
                 CmbClient.Text = reader("FullName").ToString
@@ -429,12 +429,12 @@ Partial Public Class QuotationForm
         If RbClient.Checked = True Then
             LblMobileMandatory.Visible = True
             TxtClient.Visible = False
-            ' ValidateClientEntry is detached while the combo is shown and blanked, then
+            ' TvcNameField_LostFocus is detached while the combo is shown and blanked, then
             ' reattached for the user's own edits.
-            RemoveHandler CmbClient.Leave, AddressOf ValidateClientEntry
+            RemoveHandler CmbClient.Leave, AddressOf TvcNameField_LostFocus
             CmbClient.Visible = True
             CmbClient.Text = ""
-            AddHandler CmbClient.Leave, AddressOf ValidateClientEntry
+            AddHandler CmbClient.Leave, AddressOf TvcNameField_LostFocus
         End If
     End Sub
 
@@ -443,7 +443,7 @@ Partial Public Class QuotationForm
             ' Typed text that matches no list item leaves SelectedIndex at -1, so nothing is
             ' filled for it.
             If CmbClient.SelectedIndex >= 0 Then
-                FillSelectedClient()
+                TvcNameSearchResults()
             End If
         End If
     End Sub

@@ -16,7 +16,7 @@ Partial Public Class QuotationForm
         ' Detached so filling ItemBox below does not re-run the suggestion filter; it is
         ' re-attached on every path, including when no product is found.
         RemoveHandler ItemBox.TextChanged, AddressOf FilterSuggestions
-        ResetItemFields()
+        ClearItemFields()
         Dim mrpText As String = String.Empty
         Dim gstText As String = String.Empty
         Dim batchText As String = String.Empty

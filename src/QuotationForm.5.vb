@@ -19,18 +19,18 @@ Partial Public Class QuotationForm
             RemoveHandler ItemBox.TextChanged, AddressOf FilterSuggestions
             ' These flags are set before the fields are cleared, and nothing in this method resets
             ' them.
-            IsBarcodeScanned = True
-            SuppressItemSearch = True
+            isProductLoading = True
+            IsItemselected = True
             ClearItemFields()
 
             ' One connection serves every command in this method. Each Exit Sub below is preceded
             ' by closing the reader and the connection.
-            SqlConn.Open()
+            sqlceConn.Open()
             ' SerialNo is matched as a prefix, since a trailing % is appended to the scanned text
             ' below, so a short code can match several serials. The count decides whether the user
             ' must pick one.
             Dim query As String = "Select Count(ProductId) as Expr1 from StockSerials where SerialNo like @SearchWord and Deleted = 0 and (AccountType = 'PURCHASE' or AccountType = 'STOCK ADJUSTMENT CREDIT') and (Not AccountType = 'STOCK ADJUSTMENT DEBIT' OR Not AccountType = 'PURCHASE RETURN')"
-            Dim countCommand As New SqlCeCommand(query, SqlConn)
+            Dim countCommand As New SqlCeCommand(query, sqlceConn)
             countCommand.Parameters.AddWithValue("@SearchWord", Trim(TxtCode.Text) & "%")
 
             Dim reader As SqlCeDataReader = countCommand.ExecuteReader
@@ -48,14 +48,14 @@ Partial Public Class QuotationForm
                         IsSerialSelection = True
                         SelectItemForm.Show(Me)
                         reader.Close()
-                        SqlConn.Close()
+                        sqlceConn.Close()
                         AddHandler ItemBox.TextChanged, AddressOf FilterSuggestions
                         Exit Sub
                     End If
                 End If
             Else
                 reader.Close()
-                SqlConn.Close()
+                sqlceConn.Close()
                 AddHandler ItemBox.TextChanged, AddressOf FilterSuggestions
                 Exit Sub
             End If
@@ -70,7 +70,7 @@ Partial Public Class QuotationForm
 
             ' Uses the same filter as the count, and only the first row returned is read.
             query = "Select Id, SerialNo, ProductId, SalePrice, MinSalePrice, MRP, SalePrice2, SalePrice3 from StockSerials where SerialNo like @SearchWord and Deleted = 0 and (AccountType = 'PURCHASE' or AccountType = 'STOCK ADJUSTMENT CREDIT') and (Not AccountType = 'STOCK ADJUSTMENT DEBIT' OR Not AccountType = 'PURCHASE RETURN')"
-            Dim serialCommand As New SqlCeCommand(query, SqlConn)
+            Dim serialCommand As New SqlCeCommand(query, sqlceConn)
             serialCommand.Parameters.AddWithValue("@SearchWord", Trim(TxtCode.Text) & "%")
 
             reader = serialCommand.ExecuteReader
@@ -181,14 +181,14 @@ Partial Public Class QuotationForm
 
                 ' Provisional value; it is set again below once the minimum price has been
                 ' stripped of tax.
-                CurrentMinSalePrice = minSalePrice
+                Me.minSalePrice = minSalePrice
 
                 ' The product id is bound as a parameter before the serial reader is closed on the
                 ' next lines; reading reader.Item after Close would fail, so these two steps must
                 ' stay in this order.
                 If reader.Item("ProductId") Is DBNull.Value = False Then
                     query = "Select Id, ProductName, SalePrice, UoM, SaleDiscount, Description, SerialTracking, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IGSTRate, SecondUnit from ProductMaster where InternalProduct = 0 and Status = 1 and Id = @ProductId"
-                    Dim productCommand As New SqlCeCommand(query, SqlConn)
+                    Dim productCommand As New SqlCeCommand(query, sqlceConn)
                     productCommand.Parameters.AddWithValue("@ProductId", reader.Item("ProductId"))
                     reader.Close()
                     reader = productCommand.ExecuteReader
@@ -220,12 +220,12 @@ Partial Public Class QuotationForm
                             End If
                             ' The primary unit is the one shown, so the second-unit flag is
                             ' cleared.
-                            IsSecondUnit = False
+                            secondUnitSelected = False
                         Else
                             If reader.Item("UoM") Is DBNull.Value = False Then
                                 UnitOfMeasureCombo.Text = reader.Item("UoM").ToString
                             End If
-                            IsSecondUnit = False
+                            secondUnitSelected = False
                         End If
                         AddHandler UnitOfMeasureCombo.SelectedIndexChanged, AddressOf ProcessLineUpdate
 
@@ -743,7 +743,7 @@ Partial Public Class QuotationForm
 
                         ' By now minSalePrice is the figure shown on screen, net of tax for
                         ' inclusive GST prices.
-                        CurrentMinSalePrice = minSalePrice
+                        Me.minSalePrice = minSalePrice
 
                         ' Source "STOCK SERIALS" with the serial id ties this line to a specific
                         ' serial. The quantity passed is always "1", whatever QuantityBox holds.
@@ -753,7 +753,7 @@ Partial Public Class QuotationForm
                         ' next scan.
                         TxtCode.Text = ""
                         reader.Close()
-                        SqlConn.Close()
+                        sqlceConn.Close()
                         ' A serial match ends the search. The barcode table below is tried only
                         ' when no serial matched or no product row was returned for it.
                         Exit Sub
@@ -771,7 +771,7 @@ Partial Public Class QuotationForm
             query = "Select TOP 1 ProductId from BarcodeAutoSaved where BarcodeId = @SearchWord ORDER BY ID DESC"
             ' Unlike serials, the barcode must match exactly. If the same barcode was saved more
             ' than once, TOP 1 with ORDER BY ID DESC takes the row with the highest Id.
-            Dim barcodeCommand As New SqlCeCommand(query, SqlConn)
+            Dim barcodeCommand As New SqlCeCommand(query, sqlceConn)
             barcodeCommand.Parameters.AddWithValue("@SearchWord", Trim(TxtCode.Text))
 
             reader = barcodeCommand.ExecuteReader
@@ -780,7 +780,7 @@ Partial Public Class QuotationForm
                     ' Only rows with InternalProduct = 0 and Status = 1 are loaded. Any other
                     ' product id leaves the item fields as they were cleared above.
                     query = "Select Id, ProductName, SalePrice, UoM, SaleDiscount, Description, SerialTracking, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IGSTRate, SecondUnit from ProductMaster where InternalProduct = 0 and Status = 1 and Id = @ProductId"
-                    Dim productCommand As New SqlCeCommand(query, SqlConn)
+                    Dim productCommand As New SqlCeCommand(query, sqlceConn)
                     ' Same order as the serial path: the ProductId value is bound before the
                     ' barcode reader is closed and replaced by the product reader.
                     productCommand.Parameters.AddWithValue("@ProductId", reader.Item("ProductId"))
@@ -806,12 +806,12 @@ Partial Public Class QuotationForm
                             If reader.Item("SecondUnit") Is DBNull.Value = False Then
                                 UnitOfMeasureCombo.Items.Add(reader.Item("SecondUnit").ToString)
                             End If
-                            IsSecondUnit = False
+                            secondUnitSelected = False
                         Else
                             If reader.Item("UoM") Is DBNull.Value = False Then
                                 UnitOfMeasureCombo.Text = reader.Item("UoM").ToString
                             End If
-                            IsSecondUnit = False
+                            secondUnitSelected = False
                         End If
                         AddHandler UnitOfMeasureCombo.SelectedIndexChanged, AddressOf ProcessLineUpdate
 
@@ -1109,7 +1109,7 @@ Partial Public Class QuotationForm
 
                         TxtCode.Text = ""
                         MrpTextBox.Text = mrp
-                        CurrentMinSalePrice = minSalePrice
+                        Me.minSalePrice = minSalePrice
 
                         ' "PRODUCT MASTER" with an empty serial id marks a line not tied to a
                         ' serial. Quantity is passed as "1", as on the serial path.
@@ -1123,13 +1123,13 @@ Partial Public Class QuotationForm
                 reader.Close()
                 ' An unknown barcode leaves the item fields cleared, and no message is shown here;
                 ' only the reader, connection and handler are restored.
-                SqlConn.Close()
+                sqlceConn.Close()
                 AddHandler ItemBox.TextChanged, AddressOf FilterSuggestions
                 Exit Sub
             End If
             ' Reached when the barcode row had no product id or no product row was returned.
             reader.Close()
-            SqlConn.Close()
+            sqlceConn.Close()
             AddHandler ItemBox.TextChanged, AddressOf FilterSuggestions
         End If
     End Sub

@@ -6,7 +6,7 @@ Partial Public Class QuotationForm
     Private Sub SaveQuotation(ByVal action As String)
         Dim quoteData As New DocumentCustomer
         ' A closed quotation returns silently, before any rights check or message.
-        If _quotationStatus = "CLOSED" Then Return
+        If docStatus = "CLOSED" Then Return
         ' An empty _quotationId marks a new quotation. That choice selects the Add or Update right
         ' here, and below it decides numbering, insert versus update, and whether old rows are
         ' deleted.
@@ -47,8 +47,8 @@ Partial Public Class QuotationForm
         Else
             ErrorShipping.Visible = False
         End If
-        ' The shipping tax rate is required only while _taxMode is "GST".
-        If ChkShipping.Checked And Trim(ShippingTaxCombo.Text) = "" And _taxMode = "GST" Then
+        ' The shipping tax rate is required only while _selectedBillType is "GST".
+        If ChkShipping.Checked And Trim(ShippingTaxCombo.Text) = "" And _selectedBillType = "GST" Then
             hasError = True : ShippingTaxErrorIcon.Visible = True
         Else
             ShippingTaxErrorIcon.Visible = False
@@ -109,7 +109,7 @@ Partial Public Class QuotationForm
             If RbClient.Checked = True Then
                 quoteData.CustomerName = Trim(CmbClient.Text)
                 ' The client id is looked up by client name and mobile number together.
-                quoteData.ClientId = CStr(GetClientId(quoteData.CustomerName, quoteData.MobileNo))
+                quoteData.ClientId = CStr(TvcGetSelectedClientIdWithFullNameAndMobile(quoteData.CustomerName, quoteData.MobileNo))
                 accountType = "CLIENT"
                 accountId = quoteData.ClientId
                 ClientRegisterStore.UpdateClientDetails(quoteData.ClientId, address, String.Empty, gstin)
@@ -268,15 +268,15 @@ Partial Public Class QuotationForm
                     ' negative, and RoundOff and Cess whenever they are exactly zero, including
                     ' negative round-offs being kept.
                     If _subTotal < 0 Then .Parameters.AddWithValue("@SubTotalAmount", DBNull.Value) Else .Parameters.AddWithValue("@SubTotalAmount", _subTotal)
-                    If _cgstAmount <= 0 Then .Parameters.AddWithValue("@CgstAmt", DBNull.Value) Else .Parameters.AddWithValue("@CgstAmt", _cgstAmount)
-                    If _sgstAmount <= 0 Then .Parameters.AddWithValue("@SgstAmt", DBNull.Value) Else .Parameters.AddWithValue("@SgstAmt", _sgstAmount)
-                    If _igstAmount <= 0 Then .Parameters.AddWithValue("@IgstAmt", DBNull.Value) Else .Parameters.AddWithValue("@IgstAmt", _igstAmount)
+                    If CgstAmount <= 0 Then .Parameters.AddWithValue("@CgstAmt", DBNull.Value) Else .Parameters.AddWithValue("@CgstAmt", CgstAmount)
+                    If SgstAmount <= 0 Then .Parameters.AddWithValue("@SgstAmt", DBNull.Value) Else .Parameters.AddWithValue("@SgstAmt", SgstAmount)
+                    If IgstAmount <= 0 Then .Parameters.AddWithValue("@IgstAmt", DBNull.Value) Else .Parameters.AddWithValue("@IgstAmt", IgstAmount)
                     If _shippingAmount <= 0 Then .Parameters.AddWithValue("@ShippingAmt", DBNull.Value) Else .Parameters.AddWithValue("@ShippingAmt", _shippingAmount)
-                    If _discountAmount <= 0 Then .Parameters.AddWithValue("@DiscountAmt", DBNull.Value) Else .Parameters.AddWithValue("@DiscountAmt", _discountAmount)
+                    If DiscountAmount <= 0 Then .Parameters.AddWithValue("@DiscountAmt", DBNull.Value) Else .Parameters.AddWithValue("@DiscountAmt", DiscountAmount)
                     If GrandTotal < 0 Then .Parameters.AddWithValue("@TotalAmount", DBNull.Value) Else .Parameters.AddWithValue("@TotalAmount", GrandTotal)
-                    If _roundOff = 0 Then .Parameters.AddWithValue("@RoundOff", DBNull.Value) Else .Parameters.AddWithValue("@RoundOff", _roundOff)
-                    If _cessAmount = 0 Then .Parameters.AddWithValue("@CessAmt", DBNull.Value) Else .Parameters.AddWithValue("@CessAmt", _cessAmount)
-                    .Parameters.AddWithValue("@ShippingCessRate", _shippingCessRate)
+                    If RoundOffAmount = 0 Then .Parameters.AddWithValue("@RoundOff", DBNull.Value) Else .Parameters.AddWithValue("@RoundOff", RoundOffAmount)
+                    If CessAmount = 0 Then .Parameters.AddWithValue("@CessAmt", DBNull.Value) Else .Parameters.AddWithValue("@CessAmt", CessAmount)
+                    .Parameters.AddWithValue("@ShippingCessRate", VariableDefaultDiscount)
                     If remarks <> String.Empty Then .Parameters.AddWithValue("@Remarks", remarks) Else .Parameters.AddWithValue("@Remarks", DBNull.Value)
                     If deliveryTerms <> String.Empty Then .Parameters.AddWithValue("@DeliveryTerms", deliveryTerms) Else .Parameters.AddWithValue("@DeliveryTerms", DBNull.Value)
                     If accountType = String.Empty Then
@@ -301,7 +301,7 @@ Partial Public Class QuotationForm
                     Else
                         .Parameters.AddWithValue("@ShippingTaxRate", DBNull.Value)
                     End If
-                    .Parameters.AddWithValue("@DocTaxMethod", _docTaxMethod.ToString)
+                    .Parameters.AddWithValue("@DocTaxMethod", vatMethod.ToString)
 
                     .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
@@ -528,10 +528,10 @@ Partial Public Class QuotationForm
                 If uiUom = String.Empty Then uiUom = unit
                 If uiQty = String.Empty Then uiQty = qty
                 If quotationType = "GST" Then
-                    ' Item tax rates are carried only for a "GST" quotation whose _docTaxMethod is
+                    ' Item tax rates are carried only for a "GST" quotation whose vatMethod is
                     ' 0 or 1. Every other combination writes empty rates to both the register and
                     ' the print table.
-                    If _docTaxMethod = 1 OrElse _docTaxMethod = 0 Then
+                    If vatMethod = 1 OrElse vatMethod = 0 Then
                         cgstRate = dr.Item("CgstRate").ToString
                         sgstRate = dr.Item("SgstRate").ToString
                         igstRate = dr.Item("IgstRate").ToString
@@ -796,8 +796,8 @@ Partial Public Class QuotationForm
             If _connection.State = ConnectionState.Open Then _connection.Close()
             RecurringButton.Visible = True
             If _quotationId = String.Empty Then
-                _savedQuoteNo = quoteData.DocumentNo
-                _isNewSaved = True
+                _quotationNo = quoteData.DocumentNo
+                _wasAdded = True
                 ' Text-message notices go only to new quotations and use the same 6000000000
                 ' threshold as the format check above.
                 If Trim(TxtMobile.Text) <> "" And Val(Trim(TxtMobile.Text)) >= 6000000000 Then
@@ -836,8 +836,8 @@ Partial Public Class QuotationForm
 
                 DatabaseLogging.LogEvent(String.Format("Quotation No.'{0}' saved successfully", quoteData.DocumentNo), "User", "Quotation Save")
             Else
-                _savedQuoteNo = quoteData.DocumentNo
-                _isUpdated = True
+                _quotationNo = quoteData.DocumentNo
+                _wasUpdated = True
                 DatabaseLogging.LogEvent(String.Format("Quotation No.'{0}' updated successfully", quoteData.DocumentNo), "User", "Quotation Save")
             End If
             ' The "Save" action only closes the form. Any other action goes on to the print

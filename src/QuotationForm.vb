@@ -181,6 +181,8 @@ Partial Public Class QuotationForm
     Dim MarginVal As Decimal = Nothing
     Dim _baseDimension As String = String.Empty
     Dim Disappearing As String = String.Empty
+    Friend SerialSearchText As String = String.Empty
+    Friend IsSerialSelection As Boolean = False
 
 #End Region
 

@@ -20,6 +20,8 @@ Public Class QuotationParticularsEditForm
     Dim presentitemid As String = String.Empty
     Dim After_Changing_Uom_Bydefault_SalePrice_Reset As Boolean = False
     Dim _olduom As Decimal = 0
+    Friend SERIAL_SEARCH_ACTIVE As Boolean = False
+    Friend SEARCH_SERIAL_KEY As String = String.Empty
     Private Sub frmeditquotationparticulars_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 

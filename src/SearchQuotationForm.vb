@@ -995,7 +995,7 @@ uncheck:
             ws.Cells("A1").LoadFromDataTable(dtnew, True)
 
             'Calibri Font for whole sheet
-            ws.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+            ws.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
             'Format the header row
             '------------------------------
             ''Set Date format
@@ -1039,7 +1039,7 @@ uncheck:
             r.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
             r.Style.VerticalAlignment = ExcelVerticalAlignment.Center
             r.Style.Fill.PatternType = ExcelFillStyle.Solid
-            r.Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+            r.Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
 
             Dim fd As New SaveFileDialog
             ' Builds names of the form Quotations_dd_MM_yyyy_to_dd_MM_yyyy from the period of the
