@@ -60,14 +60,14 @@ Public Class AboutForm
     ''' </summary>
     Private Sub frmabout_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
-            SessionState.Focus()
+            DashboardForm.Focus()
             Me.Close()
             e.Handled = True
         End If
     End Sub
 
     Private Sub lblstatus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LicenseStatusLabel.Click
-        System.Diagnostics.Process.Start("https://www.licenseportal.example/app/licstatus/" & SessionState.LicenseId)
+        System.Diagnostics.Process.Start("https://www.licenseportal.example/app/licstatus/" & DashboardForm.LicenseUserId)
     End Sub
 
     Private Sub lblterms_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LicenseTermsLabel.Click

@@ -145,7 +145,7 @@ Public Class AccountAdjustmentForm
                 ' be typed.
                 If Trim(AmountTextBox.Text) = "" Then
                     AmountErrorPicture.Visible = True
-                    If SessionState.ConfirmActions = True Then
+                    If DashboardForm.ConfirmActions = True Then
                         MessageBox.Show("Adjustment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
 
@@ -155,7 +155,7 @@ Public Class AccountAdjustmentForm
 
                     AmountErrorPicture.Visible = False
 
-                    If SessionState.ConfirmActions = True Then
+                    If DashboardForm.ConfirmActions = True Then
                         If MessageBox.Show("Are you sure to save account adjustment for customer '" & CustomerAccountForm._clientName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                             Exit Sub
                         End If
@@ -493,9 +493,9 @@ Public Class AccountAdjustmentForm
         If e.RowIndex >= 0 Then
             ' Only one edit window is opened at a time; a click while it is showing does nothing.
             If AdjustmentEditForm.Visible = False Then
-                ' The edit form reads the selected adjustment Id from SessionState.DocumentNumber,
+                ' The edit form reads the selected adjustment Id from DashboardForm.DocumentNumber,
                 ' so it must be set before Show.
-                SessionState.DocumentNumber = RecentAdjustmentsGrid.Rows(e.RowIndex).Cells(4).Value.ToString()
+                DashboardForm.DocumentNumber = RecentAdjustmentsGrid.Rows(e.RowIndex).Cells(4).Value.ToString()
                 AdjustmentEditForm.Show(Me)
             End If
         End If
@@ -504,7 +504,7 @@ Public Class AccountAdjustmentForm
     Private Sub EditMenuItem_Click(sender As Object, e As EventArgs) Handles EditMenuItem.Click
         'Edit Entries
         If AdjustmentEditForm.Visible = False Then
-            SessionState.DocumentNumber = AdjustmentId
+            DashboardForm.DocumentNumber = AdjustmentId
             AdjustmentEditForm.Show(Me)
         End If
     End Sub
@@ -522,14 +522,14 @@ Public Class AccountAdjustmentForm
             If UserRights.IsAllowed("customer_account_adj", "Delete") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Else
-                If SessionState.ConfirmActions = True Then
+                If DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to delete selected adjustment entry?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
                 End If
 
                 ' Ask for password if require
-                If SessionState.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
+                If DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
 
                     ' Reached only when no approval code is configured or the passcode dialog
                     ' returned OK.
@@ -624,7 +624,7 @@ Public Class AccountAdjustmentForm
 
                     CustomerAccountForm.RefreshBalance(CustomerAccountForm._clientId2)
 
-                    SessionState.ReloadData()
+                    DashboardForm.RefreshClientBalances()
                     RefreshRecentAdjustments()
 
                 End If

@@ -69,9 +69,9 @@ Public Class AccountAdjustmentForm2
         ' The document type is consumed once: it is copied to under_tag and then cleared, so the
         ' next form opened doesn't inherit it. Values other than the three listed leave under_tag
         ' empty.
-        If AppContext.AppContext.SessionState.DocumentType <> String.Empty Then
+        If My.Forms.DashboardForm.DocumentType <> String.Empty Then
 
-            Select Case AppContext.AppContext.SessionState.DocumentType
+            Select Case My.Forms.DashboardForm.DocumentType
 
                 Case "DAY BOOK"
                     under_tag = "DAY BOOK"
@@ -83,7 +83,7 @@ Public Class AccountAdjustmentForm2
                     under_tag = "BANK BOOK"
 
             End Select
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
 
         getdefaultdata()
@@ -207,7 +207,7 @@ Public Class AccountAdjustmentForm2
         If Trim(AmountTextBox.Text) = "" Then
 
             AmountErrorIcon.Visible = True
-            If AppContext.AppContext.SessionState.ConfirmActions Then MessageBox.Show("Adjustment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            If My.Forms.DashboardForm.ConfirmActions Then MessageBox.Show("Adjustment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             AmountTextBox.Focus()
             Exit Sub
 
@@ -215,7 +215,7 @@ Public Class AccountAdjustmentForm2
 
         AmountErrorIcon.Visible = False
 
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
 
             If MessageBox.Show("Are you sure to save account adjustment entry?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
@@ -575,7 +575,7 @@ Public Class AccountAdjustmentForm2
         End If
 
 
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
 
             ' Button2 makes No the default, so a stray Enter doesn't delete.
             If MessageBox.Show("Are you sure to delete selected adjustment entry?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
@@ -586,7 +586,7 @@ Public Class AccountAdjustmentForm2
 
         ' The passcode is asked only when an approval code is configured; with none set, the
         ' delete goes straight through.
-        If (AppContext.AppContext.SessionState.ApprovalCode = String.Empty OrElse (New PasscodeForm).ShowDialog() = DialogResult.OK) Then
+        If (My.Forms.DashboardForm.ApprovalCode = String.Empty OrElse (New PasscodeForm).ShowDialog() = DialogResult.OK) Then
 
             cn.Open()
             Dim trn As SqlCeTransaction = cn.BeginTransaction()

@@ -12,25 +12,25 @@ Partial Public Class AccountsForm
         SignLabel.Text = Defaults.CurrencySymbol
         ' An empty RecordId means a new supplier. The account tabs and buttons are removed because
         ' there is no saved record for them to use.
-        If AppContext.AppContext.SessionState.RecordId = String.Empty Then
+        If My.Forms.DashboardForm.SelectedId = String.Empty Then
             DisableExtendedTabs()
             AccountStatusLabel.Text = "UNSAVED"
             Me.Text = "New Supplier Information"
             StateComboBox.Text = Defaults.SmtpHost
             TaxStateComboBox.Text = Defaults.SmtpHost
-            If AppContext.AppContext.SessionState.DocumentType = "Supplier" Then
-                CompanyNameTextBox.Text = AppContext.AppContext.SessionState.DocumentNumber
+            If My.Forms.DashboardForm.DocumentType = "Supplier" Then
+                CompanyNameTextBox.Text = My.Forms.DashboardForm.DocumentNumber
                 ' DocumentType and DocumentNumber are cleared here so the company name prefill
                 ' happens only once. _closeAfterSave is set only on this path.
-                AppContext.AppContext.SessionState.DocumentType = String.Empty
-                AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+                My.Forms.DashboardForm.DocumentType = String.Empty
+                My.Forms.DashboardForm.DocumentNumber = String.Empty
                 _closeAfterSave = True
             End If
         Else
-            _supplierId = AppContext.AppContext.SessionState.RecordId
+            _supplierId = My.Forms.DashboardForm.SelectedId
             ' RecordId is cleared as soon as it is read, so the next form that checks it does not
             ' open this supplier again.
-            AppContext.AppContext.SessionState.RecordId = String.Empty
+            My.Forms.DashboardForm.SelectedId = String.Empty
             LoadSupplier(_supplierId)
             ' _supplierName stays unset when CompanyName is null, so the title then starts with "
             ' (ID : ".

@@ -27,7 +27,7 @@ Partial Public Class AccountsForm
 
                 ' Confirmation is asked only when ConfirmActions is on. Answering No cancels
                 ' without changing any field.
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     If MessageBox.Show(String.Format("Are you sure to save new supplier '{0}'?", Trim(CompanyNameTextBox.Text)), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
@@ -39,7 +39,7 @@ Partial Public Class AccountsForm
                 Exit Sub
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show(String.Format("Are you sure to update supplier '{0}'?", _supplierName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub
                 End If
@@ -98,7 +98,7 @@ Partial Public Class AccountsForm
             ' The message and exit happen only when ConfirmActions is on. With it off, control
             ' falls to the end of the method. Either way nothing is saved while a required field
             ' is empty.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If

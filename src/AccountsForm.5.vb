@@ -424,7 +424,7 @@ Partial Public Class AccountsForm
 
         ' The passcode dialog appears only when an approval code is set. Anything other than OK
         ' cancels the delete.
-        If SessionState.ApprovalCode <> [String].Empty Then
+        If DashboardForm.ApprovalCode <> [String].Empty Then
             Dim pwd As New PasscodeForm()
             If pwd.ShowDialog() <> DialogResult.OK Then
                 Return

@@ -64,8 +64,8 @@ Partial Public Class AccountsForm
 
     Private Sub OpenDashboardClick(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' ReminderForm reads these session values, so they must be set before ShowDialog.
-        AppContext.AppContext.SessionState.DocumentType = "SUPPLIER DASHBOARD"
-        AppContext.AppContext.SessionState.DocumentNumber = _supplierId
+        My.Forms.DashboardForm.DocumentType = "SUPPLIER DASHBOARD"
+        My.Forms.DashboardForm.DocumentNumber = _supplierId
         Dim sfd As New ReminderForm
         sfd.ShowDialog()
 

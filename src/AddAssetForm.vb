@@ -62,7 +62,7 @@ Public Class AddAssetForm
             Else
                 ErrorAcNameIcon.Visible = False
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Else
@@ -77,7 +77,7 @@ Public Class AddAssetForm
             Dim OpBalance As String = Val(OpeningBalanceBox.Text)
             Dim YesOrNo As DialogResult
             ' Without ConfirmActions, saving proceeds with no prompt.
-            If (AppContext.AppContext.SessionState.ConfirmActions) Then
+            If (My.Forms.DashboardForm.ConfirmActions) Then
                 YesOrNo = MessageBox.Show(String.Format("Are you sure to save asset account '{0}' ?", AsAcName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If YesOrNo = DialogResult.No Then
                     Exit Sub

@@ -43,7 +43,7 @@ Public Class AddCapitalAccountForm
                 ErrorAcNamePictureBox.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
 
@@ -58,7 +58,7 @@ Public Class AddCapitalAccountForm
         AcNameTextBox.Text = AppUtilities.ToTitleCase(Trim(AcNameTextBox.Text))
         Dim asg As String = Trim(AcNameTextBox.Text)
 
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             If MessageBox.Show(String.Format("Are you sure to save capital account '{0}' ?", asg), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 Return
             End If

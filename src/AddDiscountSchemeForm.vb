@@ -30,13 +30,13 @@ Public Class AddDiscountSchemeForm
 
         ' An empty DocumentNumber means a new scheme. The items tab stays hidden until a save
         ' produces an Id. A non-empty value is the Id of the scheme to edit.
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
             HideSchemeItemstab()
         Else
-            DiscountSchemeId = AppContext.AppContext.SessionState.DocumentNumber
+            DiscountSchemeId = My.Forms.DashboardForm.DocumentNumber
             ' Clearing the session value stops the next form that opens from treating itself as an
             ' edit of this scheme.
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
 
             LoadDiscountSchemeDetails(DiscountSchemeId)
         End If
@@ -184,7 +184,7 @@ Public Class AddDiscountSchemeForm
         If FoundRequiredFields = True Then
             ' With ConfirmActions off, the warning is skipped but the save still stops; only the
             ' error icons show why.
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
 
@@ -192,11 +192,11 @@ Public Class AddDiscountSchemeForm
         End If
 
         If DiscountSchemeId = String.Empty Then
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show("Are you sure to save discount scheme '" & Trim(NameTextBox.Text) & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
             End If
         Else
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show("Are you sure to update discount scheme '" & Trim(NameTextBox.Text) & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
             End If
         End If

@@ -134,7 +134,7 @@ Public Class AddLoanAccountForm
                 BankErrorIcon.Visible = False
             End If
             ' With confirmations switched off, only the error icons signal the missing fields.
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             Exit Sub
@@ -166,7 +166,7 @@ Public Class AddLoanAccountForm
         Dim s_remark As String = String.Empty
 
         'Ask user Confirmation to save
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             If MessageBox.Show(String.Format("Are you sure to save loan account '{0}' ?", s_acname), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If

@@ -97,7 +97,7 @@ Public Class AddOtherIncomeForm
                 End If
                 ' Saving happens only in the Else branch, so a missing field never saves.
                 ' ConfirmActions only decides whether the message appears.
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
@@ -112,7 +112,7 @@ Public Class AddOtherIncomeForm
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     End If
-                    If AppContext.AppContext.SessionState.ConfirmActions AndAlso MessageBox.Show(String.Format("Are you sure to add income for other income account '{0}' ?", _incomeAccountName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+                    If My.Forms.DashboardForm.ConfirmActions AndAlso MessageBox.Show(String.Format("Are you sure to add income for other income account '{0}' ?", _incomeAccountName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
                 Else
@@ -120,7 +120,7 @@ Public Class AddOtherIncomeForm
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     End If
-                    If AppContext.AppContext.SessionState.ConfirmActions AndAlso MessageBox.Show(String.Format("Are you sure to update income for income account '{0}' ?", _incomeAccountName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+                    If My.Forms.DashboardForm.ConfirmActions AndAlso MessageBox.Show(String.Format("Are you sure to update income for income account '{0}' ?", _incomeAccountName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
                 End If

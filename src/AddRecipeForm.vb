@@ -72,9 +72,9 @@ Public Class AddRecipeForm
 
         ' A document number in the session means edit mode. It is cleared at once so the next
         ' recipe form opens empty.
-        If AppContext.AppContext.SessionState.DocumentNumber <> String.Empty Then
-            _recipeId = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+        If My.Forms.DashboardForm.DocumentNumber <> String.Empty Then
+            _recipeId = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             ' Suppresses the ingredient TextChanged suggestions until LoadRecipe finishes.
             _isLoading = True
             LoadRecipe(_recipeId)
@@ -425,7 +425,7 @@ Public Class AddRecipeForm
     Private Sub QuantityTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityTextBox.KeyPress
         ' Decimal entry depends on a session setting. The same setting picks CDec or CInt when
         ' quantities are merged in AddButton_Click.
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = "." Then
                 e.Handled = True
             End If
@@ -518,7 +518,7 @@ Public Class AddRecipeForm
         If existingIndex < 0 Then
             _ingredientsTable.Rows.Add(serialNo, CInt(itemId), itemName, unit, quantity, description)
         Else
-            If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+            If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
                 ' Qty is a string column, so the sum is stored back as text: "1.5" added to an
                 ' existing "2" stores "3.5".
                 _ingredientsTable.Rows(existingIndex)("Qty") = CDec(quantity) + CDec(_ingredientsTable.Rows(existingIndex)("Qty"))
@@ -609,7 +609,7 @@ Public Class AddRecipeForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             Else
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to save new recipe?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
@@ -620,7 +620,7 @@ Public Class AddRecipeForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             Else
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to update recipe?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
@@ -641,7 +641,7 @@ Public Class AddRecipeForm
         If isMissing = True Then
             ' With a missing prepared item nothing is saved either way, since the save sits in the
             ' Else branch. Only the message depends on ConfirmActions.
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If

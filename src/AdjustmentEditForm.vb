@@ -22,11 +22,11 @@ Public Class AdjustmentEditForm
         CurrencySignLabel.Text = Defaults.CurrencySymbol
 
         'Fetching transaction id
-        If SessionState.DocumentNumber <> String.Empty Then
+        If DashboardForm.DocumentNumber <> String.Empty Then
             ' The document number is cleared as soon as it is read, so a later opening of this
             ' form does not pick up a stale id.
-            id = SessionState.DocumentNumber
-            SessionState.DocumentNumber = String.Empty
+            id = DashboardForm.DocumentNumber
+            DashboardForm.DocumentNumber = String.Empty
             fetchdata()
         Else
             'Focus Box
@@ -117,7 +117,7 @@ Public Class AdjustmentEditForm
             ErrorAmtPictureBox.Visible = True
             ' The error icon is always shown, but the message box only appears when confirmations
             ' are turned on.
-            If SessionState.ConfirmActions = True Then MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            If DashboardForm.ConfirmActions = True Then MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             'Focus
             AmountTextBox.Focus()
             Exit Sub
@@ -126,7 +126,7 @@ Public Class AdjustmentEditForm
 
         ' The user is asked only when confirmations are on. Otherwise the update goes ahead
         ' directly.
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
 
             Dim confirm As DialogResult = MessageBox.Show("Are you sure to update adjustment for customer '" + CustomerAccountForm._clientName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If confirm = DialogResult.No Then Exit Sub
@@ -236,7 +236,7 @@ Public Class AdjustmentEditForm
         CustomerAccountForm.RefreshBalance(CustomerAccountForm._clientId2)
         ' The shared session state is reset only after the dashboard has reloaded the ledger for
         ' the current member.
-        SessionState.ResetState()
+        DashboardForm.RefreshClientBalances()
         AccountAdjustmentForm.RefreshRecentAdjustments()
 
         'Focus Box

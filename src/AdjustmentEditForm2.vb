@@ -59,14 +59,14 @@ Public Class AdjustmentEditForm2
             ErrorAmountPicture.Visible = True
             ' The alert shows only when ConfirmActions is on. Otherwise the error icon is the only
             ' sign of the problem.
-            If AppContext.AppContext.SessionState.ConfirmActions Then MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            If My.Forms.DashboardForm.ConfirmActions Then MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             AmountTextBox.Focus()
             Exit Sub
         Else
             ErrorAmountPicture.Visible = False
         End If
         ' With ConfirmActions off, the update runs without asking.
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             Dim result As Integer = MessageBox.Show("Are you sure to update adjustment??", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If result = DialogResult.No Then Exit Sub
         End If

@@ -20,15 +20,15 @@ Public Class AlertEditForm
     Private Sub FormLoad() Handles MyBase.Load
         Me.Icon = Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         ' No account number was handed over, so the form closes without querying.
-        If AppContext.SessionState.AccountNumber = String.Empty Then
+        If My.Forms.DashboardForm.SelectedId = String.Empty Then
             Me.Close()
         Else
-            accountNo = AppContext.SessionState.AccountNumber
+            accountNo = My.Forms.DashboardForm.SelectedId
             ' Both session values are cleared once read, so the next form opened does not pick up
             ' the same handover.
-            AppContext.SessionState.AccountNumber = String.Empty
-            alertId = AppContext.SessionState.DocumentNumber
-            AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.SelectedId = String.Empty
+            alertId = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             ShowAlert(alertId)
         End If
     End Sub
@@ -123,12 +123,12 @@ Public Class AlertEditForm
         End If
         ' With errors nothing is saved. The message appears only when ConfirmActions is on.
         If hasErrors Then
-            If AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
         Else
-            If AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show("Are you sure to update alert?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub
                 End If

@@ -58,7 +58,7 @@ Public Class AppreciateForm
                 AmountErrorIcon.Visible = False
 
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
@@ -69,7 +69,7 @@ Public Class AppreciateForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     If MessageBox.Show(String.Format("Are you sure to add appreciation for asset account '{0}' ?", _assetAccountId), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
@@ -79,7 +79,7 @@ Public Class AppreciateForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     If MessageBox.Show(String.Format("Are you sure to update appreciation for asset account '{0}' ?", _assetAccountId), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If

@@ -3,12 +3,12 @@ Public Class AreaCalculatorForm
     Dim stxt As String = String.Empty
 
     Private Sub AreaCalculatorForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' The opener stores its document tag in SessionState.DocumentNumber before showing this
+        ' The opener stores its document tag in DashboardForm.DocumentNumber before showing this
         ' form; OkButton_Click routes the values by this tag.
-        stxt = AppContext.AppContext.SessionState.DocumentNumber
+        stxt = My.Forms.DashboardForm.DocumentNumber
         ' Cleared right after reading, so a later opening without a new tag does not reuse this
         ' one.
-        AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+        My.Forms.DashboardForm.DocumentNumber = String.Empty
         WidthTextBox.Focus()
     End Sub
 

@@ -44,9 +44,9 @@ Public Class AssembledItemForm
         ' DocumentNumber carries the Id of an assembly to edit. It is cleared once read, so the
         ' next open of this form starts a new entry. A non-empty RowId marks edit mode throughout
         ' the form.
-        If SessionState.DocumentNumber <> String.Empty Then
-            RowId = SessionState.DocumentNumber
-            SessionState.DocumentNumber = String.Empty
+        If DashboardForm.DocumentNumber <> String.Empty Then
+            RowId = DashboardForm.DocumentNumber
+            DashboardForm.DocumentNumber = String.Empty
             LoadDetails(RowId)
         End If
     End Sub
@@ -420,7 +420,7 @@ Public Class AssembledItemForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show("Are you sure to save new assembled item?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
             End If
         Else
@@ -428,7 +428,7 @@ Public Class AssembledItemForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show("Are you sure to update assembled item?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
             End If
         End If
@@ -449,7 +449,7 @@ Public Class AssembledItemForm
         ' The message appears only when ConfirmActions is on; otherwise the error icons are the
         ' only sign. Nothing is saved in either case.
         If VETF = True Then
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -988,7 +988,7 @@ Public Class AssembledItemForm
                             PrintPreviewForm.Show(AssembledSearchForm)
                         End If
                         If Owner.Name = "frmdashboard" Then
-                            PrintPreviewForm.Show(SessionState)
+                            PrintPreviewForm.Show(DashboardForm)
                         End If
                     End If
                 End If

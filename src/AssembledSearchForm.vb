@@ -222,7 +222,7 @@ Public Class AssembledSearchForm
     Private Sub DetailsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailsMenuItem.Click
         If Not AssembledItemForm.Visible Then
             ' DocumentNumber must be set before Show so the entry form opens this record.
-            SessionState.DocumentNumber = _selectedAssembledNo
+            DashboardForm.DocumentNumber = _selectedAssembledNo
             AssembledItemForm.Show(Me)
         End If
     End Sub
@@ -263,7 +263,7 @@ Public Class AssembledSearchForm
             If ResultGrid.CurrentCell.RowIndex >= 0 Then
                 If Not AssembledItemForm.Visible Then
                     _selectedAssembledNo = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
-                    SessionState.DocumentNumber = _selectedAssembledNo
+                    DashboardForm.DocumentNumber = _selectedAssembledNo
                     AssembledItemForm.Show(Me)
                 End If
 
@@ -294,7 +294,7 @@ Public Class AssembledSearchForm
 
         ' The passcode is asked for only on a single delete, and only when an approval code is
         ' set.
-        If Not AskConfirm OrElse SessionState.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        If Not AskConfirm OrElse DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
             constr.Open()
 
@@ -472,7 +472,7 @@ Public Class AssembledSearchForm
             If ResultGrid.CurrentCell.RowIndex >= 0 Then
                 If Not AssembledItemForm.Visible Then
                     _selectedAssembledNo = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
-                    SessionState.DocumentNumber = _selectedAssembledNo
+                    DashboardForm.DocumentNumber = _selectedAssembledNo
                     AssembledItemForm.Show(Me)
                 End If
             End If
@@ -673,7 +673,7 @@ Public Class AssembledSearchForm
 
         If MessageBox.Show(String.Format("Are you sure to delete selected assembled item(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then Exit Sub
 
-        If SessionState.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        If DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' Moving the current cell ends any pending checkbox edit, so the loop below reads the
             ' committed value in Cells(0).
             ResultGrid.CurrentCell = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(1)

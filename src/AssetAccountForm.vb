@@ -441,7 +441,7 @@ Public Class AssetAccountForm
 
         ' The passcode dialog appears only when an approval code is set. OrElse skips it when the
         ' code is empty.
-        If AppContext.AppContext.SessionState.ApprovalCode = "" OrElse New PasscodeForm().ShowDialog = DialogResult.OK Then
+        If My.Forms.DashboardForm.ApprovalCode = "" OrElse New PasscodeForm().ShowDialog = DialogResult.OK Then
             Dim deleteQuery As String = String.Empty
             deleteQuery = "Delete From AssetRegister WHERE Id = @Id"
 
@@ -501,7 +501,7 @@ Public Class AssetAccountForm
 
         ' Both deletes run in one transaction on sqlcs. The asset row and its register rows are
         ' removed together or not at all.
-        If AppContext.AppContext.SessionState.ApprovalCode = "" OrElse New PasscodeForm().ShowDialog = DialogResult.OK Then
+        If My.Forms.DashboardForm.ApprovalCode = "" OrElse New PasscodeForm().ShowDialog = DialogResult.OK Then
             sqlcs.Open()
             Dim tx As SqlCeTransaction = sqlcs.BeginTransaction()
             Dim strSQL As String = String.Empty

@@ -60,7 +60,7 @@ Public Class AssetDepreciateForm
             End If
             ' With ConfirmActions off, an empty amount only shows the error icon and the dialog
             ' stays open without saving.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return
             End If
@@ -73,7 +73,7 @@ Public Class AssetDepreciateForm
                 Else
                     ' The prompt appears only when ConfirmActions is on. Answering No returns
                     ' before any database work.
-                    If AppContext.AppContext.SessionState.ConfirmActions AndAlso MessageBox.Show(String.Format("Are you sure to add depreciation for asset account '{0}' ?", _assetAccountId), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+                    If My.Forms.DashboardForm.ConfirmActions AndAlso MessageBox.Show(String.Format("Are you sure to add depreciation for asset account '{0}' ?", _assetAccountId), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Return
                     End If
                 End If
@@ -82,7 +82,7 @@ Public Class AssetDepreciateForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Return
                 Else
-                    If AppContext.AppContext.SessionState.ConfirmActions AndAlso MessageBox.Show(String.Format("Are you sure to update depreciation for asset account '{0}' ?", _assetAccountId), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+                    If My.Forms.DashboardForm.ConfirmActions AndAlso MessageBox.Show(String.Format("Are you sure to update depreciation for asset account '{0}' ?", _assetAccountId), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Return
                     End If
                 End If

@@ -114,7 +114,7 @@ Public Class AssetSaleForm
             End If
             ' The warning box is shown only when ConfirmActions is on, but the error icons appear
             ' either way.
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            If My.Forms.DashboardForm.ConfirmActions = True Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         Else
             Me.AmountErrorIcon.Visible = False
@@ -129,7 +129,7 @@ Public Class AssetSaleForm
                 Exit Sub
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show($"Are you sure to add sale for asset account '{_assetAccountId}' ?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub
                 End If
@@ -140,7 +140,7 @@ Public Class AssetSaleForm
                 Exit Sub
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show($"Are you sure to update sale for asset account '{_assetAccountId}' ?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub
                 End If

@@ -2,7 +2,7 @@ Imports System.Data.SqlServerCe
 
 ''' <summary>
 ''' Dialog listing one day's entry and exit times for the register row whose Id is passed in
-''' SessionState.DocumentNumber.
+''' DashboardForm.DocumentNumber.
 ''' </summary>
 Public Class AttendanceTimingsForm
 
@@ -20,12 +20,12 @@ Public Class AttendanceTimingsForm
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
         ' With no Id handed over, there is nothing to show and the dialog closes.
-        If AppContext.AppContext.SessionState.DocumentNumber <> String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber <> String.Empty Then
 
             'Get Reference 
-            EmpId = AppContext.AppContext.SessionState.DocumentNumber
+            EmpId = My.Forms.DashboardForm.DocumentNumber
             ' Clear the handoff value so a later dialog does not reuse this Id.
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
 
             GetReference()
             GetReferenceName()

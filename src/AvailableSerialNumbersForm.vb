@@ -222,7 +222,7 @@ Public Class AvailableSerialNumbersForm
             If _gstType = "Non GST" OrElse _gstType = "Bill of Supply" Then
                 ' Val reads only the leading number, so text that is not numeric becomes 0.
                 _salePrice = AppUtilities.FormatAmount(Val(_salePrice))
-            ElseIf AppContext.AppContext.SessionState.SalePriceExclusiveOfTax = True Then
+            ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                 _salePrice = AppUtilities.FormatAmount(Val(_salePrice))
             Else
                 Dim str() As String = BillingData.GetProductTaxRatesByName(_productCode)
@@ -244,7 +244,7 @@ Public Class AvailableSerialNumbersForm
         If _minSalePrice <> String.Empty Then
             If _gstType = "Non GST" OrElse _gstType = "Bill of Supply" Then
                 _minSalePrice = AppUtilities.FormatAmount(Val(_minSalePrice))
-            ElseIf AppContext.AppContext.SessionState.SalePriceExclusiveOfTax = True Then
+            ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                 _minSalePrice = AppUtilities.FormatAmount(Val(_minSalePrice))
             Else
                 Dim str() As String = BillingData.GetProductTaxRatesByName(_productCode)
@@ -275,7 +275,7 @@ Public Class AvailableSerialNumbersForm
         ' The catalogue is only consulted when at least one of the three prices is still empty.
         ' Values already chosen from the grid are never overwritten.
         If _salePrice = String.Empty OrElse _minSalePrice = String.Empty OrElse _mrp = String.Empty Then
-            If AppContext.AppContext.SessionState.UseLatestProductPrices = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim units As String() = BillingData.GetProductPrices(_productId)
                 ' Nothing is taken from these prices unless element 2, the base sale price, is
                 ' present. Prices taken here are used as returned, without the tax conversion.
@@ -321,7 +321,7 @@ Public Class AvailableSerialNumbersForm
                     If _salePrice <> String.Empty Then
                         If _gstType = "Non GST" OrElse _gstType = "Bill of Supply" Then
                             _salePrice = AppUtilities.FormatAmount(Val(_salePrice))
-                        ElseIf AppContext.AppContext.SessionState.SalePriceExclusiveOfTax = True Then
+                        ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                             _salePrice = AppUtilities.FormatAmount(Val(_salePrice))
                         Else
                             Dim str() As String = BillingData.GetProductTaxRatesByName(_productCode)
@@ -342,7 +342,7 @@ Public Class AvailableSerialNumbersForm
                     If _minSalePrice <> String.Empty Then
                         If _gstType = "Non GST" OrElse _gstType = "Bill of Supply" Then
                             _minSalePrice = AppUtilities.FormatAmount(Val(_minSalePrice))
-                        ElseIf AppContext.AppContext.SessionState.SalePriceExclusiveOfTax = True Then
+                        ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                             _minSalePrice = AppUtilities.FormatAmount(Val(_minSalePrice))
                         Else
                             Dim str() As String = BillingData.GetProductTaxRatesByName(_productCode)

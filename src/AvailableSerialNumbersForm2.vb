@@ -178,7 +178,7 @@ Public Class AvailableSerialNumbersForm2
             If Me._taxType = "Non GST" OrElse Me._taxType = "Bill of Supply" Then
                 'Not considering Bill tax, compute saleprice
                 Me._salePrice = AppUtilities.FormatAmount(Val(Me._salePrice))
-            ElseIf AppContext.AppContext.SessionState.PricesIncludeTax Then
+            ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                 'Setup Says, bill already includes tax, so considering saleprice as final amount only
                 Me._salePrice = AppUtilities.FormatAmount(Val(Me._salePrice))
             Else
@@ -204,7 +204,7 @@ Public Class AvailableSerialNumbersForm2
             If Me._taxType = "Non GST" OrElse Me._taxType = "Bill of Supply" Then
                 'Not considering Bill tax, compute saleprice
                 Me._minSalePrice = AppUtilities.FormatAmount(Val(Me._minSalePrice))
-            ElseIf AppContext.AppContext.SessionState.PricesIncludeTax Then
+            ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                 'Setup Says, bill already includes tax, so considering saleprice as final amount only
                 Me._minSalePrice = AppUtilities.FormatAmount(Val(Me._minSalePrice))
             Else
@@ -234,7 +234,7 @@ Public Class AvailableSerialNumbersForm2
         ' The fallback runs only when at least one of the three prices is still empty. Values that
         ' are already set are never overwritten.
         If Me._salePrice = String.Empty OrElse Me._minSalePrice = String.Empty OrElse Me._mrp = String.Empty Then
-            If AppContext.AppContext.SessionState.UseSavedPrices Then
+            If My.Forms.DashboardForm.UseProductPriceList Then
                 Dim igs() As String = BillingData.GetProductPrices(Me._productId)
                 ' A saved record is used only when its default sale price (index 2) is present.
                 ' Saved prices are copied exactly as stored, with no tax adjustment or formatting.
@@ -288,7 +288,7 @@ Public Class AvailableSerialNumbersForm2
                         If Me._taxType = "Non GST" OrElse Me._taxType = "Bill of Supply" Then
                             'Not considering Bill tax, compute saleprice
                             Me._salePrice = AppUtilities.FormatAmount(Val(Me._salePrice))
-                        ElseIf AppContext.AppContext.SessionState.PricesIncludeTax Then
+                        ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                             'Setup Says, bill already includes tax, so considering saleprice as final amount only
                             Me._salePrice = AppUtilities.FormatAmount(Val(Me._salePrice))
                         Else
@@ -315,7 +315,7 @@ Public Class AvailableSerialNumbersForm2
                         If Me._taxType = "Non GST" OrElse Me._taxType = "Bill of Supply" Then
                             'Not considering Bill tax, compute saleprice
                             Me._minSalePrice = AppUtilities.FormatAmount(Val(Me._minSalePrice))
-                        ElseIf AppContext.AppContext.SessionState.PricesIncludeTax Then
+                        ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                             'Setup Says, bill already includes tax, so considering saleprice as final amount only
                             Me._minSalePrice = AppUtilities.FormatAmount(Val(Me._minSalePrice))
                         Else

@@ -1194,7 +1194,7 @@ Public Class BankAccountForm
         frm._accountName = BankName
         frm._accountType = "BANK"
         ' The session document type is set before each dialog opens.
-        AppContext.AppContext.SessionState.DocumentType = "BANK BOOK"
+        My.Forms.DashboardForm.DocumentType = "BANK BOOK"
         frm.ShowDialog()
     End Sub
 
@@ -1207,7 +1207,7 @@ Public Class BankAccountForm
         frmfundtransfercash._sourceAccount = AcName
         frmfundtransfercash._targetAccount = BankName
         frmfundtransfercash._transferNote = "BANK"
-        AppContext.AppContext.SessionState.DocumentType = "BANK BOOK"
+        My.Forms.DashboardForm.DocumentType = "BANK BOOK"
         frmfundtransfercash.ShowDialog()
     End Sub
 
@@ -1216,7 +1216,7 @@ Public Class BankAccountForm
         frmfundtransferbankbank._fromAccount = AcName
         frmfundtransferbankbank._pendingRemark = BankName
         frmfundtransferbankbank._placeholder = "BANK"
-        AppContext.AppContext.SessionState.DocumentType = "BANK BOOK"
+        My.Forms.DashboardForm.DocumentType = "BANK BOOK"
         frmfundtransferbankbank.ShowDialog()
     End Sub
 

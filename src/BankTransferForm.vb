@@ -35,13 +35,13 @@ Public Class BankTransferForm
         CurrencySignLabel.Text = Defaults.CurrencySymbol
         DatePicker.Value = Now.Date
 
-        If AppContext.AppContext.SessionState.DocumentType = String.Empty Then
+        If My.Forms.DashboardForm.DocumentType = String.Empty Then
         Else
             cbLedger = "BANK BOOK"
             setacc()
             ' Cleared so the document type is used only once and does not carry over to the next
             ' form that reads it.
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
 
         AmountBox.Focus()
@@ -134,7 +134,7 @@ Public Class BankTransferForm
                         AccountErrorIcon.Visible = False
                     End If
 
-                    If AppContext.AppContext.SessionState.ConfirmActions Then
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         MessageBox.Show("Please enter amount to transfer!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                     Exit Sub
@@ -159,7 +159,7 @@ Public Class BankTransferForm
         toLedger = CStr(AccountCombo.SelectedItem)
         remarksdetail = "Amount transferred from " & fromLedger & " to " & toLedger
 
-        If Not AppContext.AppContext.SessionState.ConfirmActions Then
+        If Not My.Forms.DashboardForm.ConfirmActions Then
             If MessageBox.Show("Are you sure to transfer " & Defaults.CurrencySymbol & " " & oldamt & " to '" + toLedger + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
             End If

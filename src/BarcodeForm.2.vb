@@ -35,7 +35,7 @@ Partial Public Class BarcodeForm
     DefineItemsTable()
     ' Setting the index runs ApplyTemplate, which loads the header and line templates.
     TemplateTypeCombo.SelectedIndex = 0
-    If AppContext.AppContext.SessionState.IsZplPrinter = True Then
+    If My.Forms.DashboardForm.UseZplBarcode = True Then
       Caption38.Visible = False
       FromTextBox.Visible = False
       Caption2.Visible = True
@@ -61,17 +61,17 @@ Partial Public Class BarcodeForm
       ' This runs ApplyTemplate again only when the index differs from the one already set.
       TemplateTypeCombo.SelectedIndex = index
     End If
-    If AppContext.AppContext.SessionState.DocumentType = "PURCHASE" Then
+    If My.Forms.DashboardForm.DocumentType = "PURCHASE" Then
       Me.Text = "Purchased Items Barcode Generator"
       ' ProductCode is reused as the "PURCHASE" marker and TemplateName as the purchase
       ' transaction id. The session values are cleared next, so the purchase is not picked up
       ' again by a later open of this form.
-      ProductCode = AppContext.AppContext.SessionState.DocumentType : TemplateName = AppContext.AppContext.SessionState.DocumentNumber
-      AppContext.AppContext.SessionState.DocumentNumber = String.Empty : AppContext.AppContext.SessionState.DocumentType = String.Empty : AppContext.AppContext.SessionState.DocumentReference = String.Empty
+      ProductCode = My.Forms.DashboardForm.DocumentType : TemplateName = My.Forms.DashboardForm.DocumentNumber
+      My.Forms.DashboardForm.DocumentNumber = String.Empty : My.Forms.DashboardForm.DocumentType = String.Empty : My.Forms.DashboardForm.CallerForm = String.Empty
     End If
     LoadProducts() : LoadCompanyName() : ProductsGrid.AutoGenerateColumns = False : LoadNextTrackId()
     If ProductCode = "PURCHASE" Then
-      If AppContext.AppContext.SessionState.IsZplPrinter = True Then
+      If My.Forms.DashboardForm.UseZplBarcode = True Then
         AddPurchaseRows()
       Else
         If SelectedTemplate <> String.Empty Then
@@ -134,7 +134,7 @@ Partial Public Class BarcodeForm
   Private Sub ApplyTemplate(ByVal sender As Object, ByVal e As EventArgs) Handles TemplateTypeCombo.SelectedIndexChanged
     _sqlConnection.Open()
     Dim querysearch As String
-    If AppContext.AppContext.SessionState.IsZplPrinter = True Then
+    If My.Forms.DashboardForm.UseZplBarcode = True Then
       querysearch = "Select * from BarcodeTemplates WHERE TemplateName = 'ZPL TEMPLATE 1'"
     Else
       querysearch = "Select * from BarcodeTemplates WHERE TemplateName = @TemplateName"

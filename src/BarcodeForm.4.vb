@@ -711,7 +711,7 @@ Partial Public Class BarcodeForm
 
         _sqlConnection.Close()
         ' After the loop pageNo is PageCount + 1, so a run of two pages passes "3".
-        DashboardForm.DialogTitle = CStr(pageNo)
+        DashboardForm.DocumentType = CStr(pageNo)
 
         If Not PreviewForm.Visible Then
             PreviewForm.Show(DashboardForm)

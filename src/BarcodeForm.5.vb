@@ -197,7 +197,7 @@ Partial Public Class BarcodeForm
 
                     ' When _feedbackEmailAddress is empty, the print dialog opens for every single
                     ' label. Otherwise its value is passed as the printer name.
-                    If DashboardForm._feedbackEmailAddress = String.Empty Then
+                    If DashboardForm.ZplPrinterName = String.Empty Then
                         Dim pd As New PrintDialog
                         pd.PrinterSettings = New PrinterSettings
 
@@ -205,7 +205,7 @@ Partial Public Class BarcodeForm
                             RawPrinterService.SendStringToPrinter(pd.PrinterSettings.PrinterName, txt)
                         End If
                     Else
-                        RawPrinterService.SendStringToPrinter(DashboardForm._feedbackEmailAddress, txt)
+                        RawPrinterService.SendStringToPrinter(DashboardForm.ZplPrinterName, txt)
                     End If
 
                     If IncrementCheckBox.Checked Then

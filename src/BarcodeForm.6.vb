@@ -169,7 +169,7 @@ Partial Public Class BarcodeForm
 
                         i = i + 1
                         ' The port is opened, cleared and closed once per label.
-                        OpenPort(DashboardForm._feedbackEmailAddress)
+                        OpenPort(DashboardForm.ZplPrinterName)
                         ClearBuffer()
                         SendCommand(bgr)
                         ClosePort()

@@ -38,9 +38,9 @@ Partial Public Class BarcodeForm
             Exit Sub
         End If
 
-        ' SessionState.jgf picks which entry window opens. A window already on screen is left as
+        ' DashboardForm.UseZplBarcode picks which entry window opens. A window already on screen is left as
         ' is.
-        If Not AppContext.AppContext.SessionState.jgf Then
+        If Not My.Forms.DashboardForm.UseZplBarcode Then
             If Not My.Forms.BarcodeTemplatesForm.Visible Then
                 My.Forms.BarcodeTemplatesForm.Show(Me)
             End If

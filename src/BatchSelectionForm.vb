@@ -202,7 +202,7 @@ Public Class BatchSelectionForm
                 'Take out'
                 SelectedSalePrice = AppUtilities.FormatAmount(Val(SelectedSalePrice))
             Else
-                If AppContext.AppContext.SessionState.GBL_General_DontDoTaxCalculations = True Then
+                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     SelectedSalePrice = AppUtilities.FormatAmount(Val(SelectedSalePrice))
                 Else
                     Dim x As String = BillingData.GetProductTaxRatesByName(ProductName)(2)
@@ -226,7 +226,7 @@ Public Class BatchSelectionForm
                 'Take out'
                 SelectedMinSalePrice = AppUtilities.FormatAmount(Val(SelectedMinSalePrice))
             Else
-                If AppContext.AppContext.SessionState.GBL_General_DontDoTaxCalculations = True Then
+                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     SelectedMinSalePrice = AppUtilities.FormatAmount(Val(SelectedMinSalePrice))
                 Else
                     Dim x As String = BillingData.GetProductTaxRatesByName(ProductName)(2)
@@ -248,7 +248,7 @@ Public Class BatchSelectionForm
         ' Fallback runs when any of the three prices is empty. It fills only the empty ones, first
         ' from GetProductPrices and then from ProductMaster.
         If SelectedSalePrice = String.Empty OrElse SelectedMinSalePrice = String.Empty OrElse SelectedMrp = String.Empty Then
-            If AppContext.AppContext.SessionState.GBL_AutoFillBatchDetails = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim GetOneBatch() As String = BillingData.GetProductPrices(ProductId)
                 ' Element 2 is the base sale price and gates the whole set. Elements 0, 1, 3 and 4
                 ' are MRP, minimum sale price, and the level 1 and level 2 sale prices. These
@@ -295,7 +295,7 @@ Public Class BatchSelectionForm
                             'Take out'
                             SelectedSalePrice = AppUtilities.FormatAmount(Val(SelectedSalePrice))
                         Else
-                            If AppContext.AppContext.SessionState.GBL_General_DontDoTaxCalculations = True Then
+                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                 SelectedSalePrice = AppUtilities.FormatAmount(Val(SelectedSalePrice))
                             Else
                                 Dim x As String = BillingData.GetProductTaxRatesByName(ProductName)(2)
@@ -319,7 +319,7 @@ Public Class BatchSelectionForm
                             'Take out'
                             SelectedMinSalePrice = AppUtilities.FormatAmount(Val(SelectedMinSalePrice))
                         Else
-                            If AppContext.AppContext.SessionState.GBL_General_DontDoTaxCalculations = True Then
+                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                 SelectedMinSalePrice = AppUtilities.FormatAmount(Val(SelectedMinSalePrice))
                             Else
                                 Dim x As String = BillingData.GetProductTaxRatesByName(ProductName)(2)

@@ -53,13 +53,13 @@ Public Class BillOfMaterialForm
 
         BalanceLabel.Text = "Price Per Unit : " & Defaults.CurrencySymbol & " 0.00"
 
-        ' A non-empty SessionState.DocumentNumber means this form opens an existing record with
+        ' A non-empty DashboardForm.DocumentNumber means this form opens an existing record with
         ' that Id. The value is taken and cleared at once, so the next time this form opens it
         ' starts as a new record. bprint stays True while the record loads and is set back to
         ' False at the end of populatestockbalance.
-        If SessionState.DocumentNumber <> String.Empty Then
-            sidpi = SessionState.DocumentNumber
-            SessionState.DocumentNumber = String.Empty
+        If DashboardForm.DocumentNumber <> String.Empty Then
+            sidpi = DashboardForm.DocumentNumber
+            DashboardForm.DocumentNumber = String.Empty
             bprint = True
             populatestockbalance(sidpi)
         End If
@@ -588,7 +588,7 @@ Public Class BillOfMaterialForm
         If irowIndex < 0 Then
             _componentTable.Rows.Add(srowposi, CType(sitemid, Integer), sitemname, sUoM, sqty, CType(ssaleprice, Decimal), stotprice)
         Else
-            If SessionState.DecimalQuantityEnabled Then
+            If DashboardForm.DecimalQuantityEnabled Then
                 ' For a merge, quantity and total are added to the existing row, and the price is
                 ' not touched. Example: the row has qty 2 and total 20.00 at 10.00; adding qty 3
                 ' gives qty 5 and total 50.00. Qty is a String column, so the sum is stored back
@@ -724,7 +724,7 @@ Public Class BillOfMaterialForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 If MessageBox.Show("Are you sure to save new bill of material?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
@@ -734,7 +734,7 @@ Public Class BillOfMaterialForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 If MessageBox.Show("Are you sure to update bill of material?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
@@ -756,7 +756,7 @@ Public Class BillOfMaterialForm
         ' Either way nothing is saved when the finished item is empty. The message appears only
         ' when ConfirmActions is on.
         If bcheck Then
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -1095,7 +1095,7 @@ Public Class BillOfMaterialForm
                         PrintPreviewForm.Show(BomSearchForm)
                     End If
                     If Me.Owner.Name = "frmdashboard" Then
-                        PrintPreviewForm.Show(SessionState)
+                        PrintPreviewForm.Show(DashboardForm)
                     End If
                 End If
             End If
@@ -1400,7 +1400,7 @@ Public Class BillOfMaterialForm
     ''' digits and control keys pass.
     ''' </summary>
     Private Sub txtqty_KeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityTextBox.KeyPress
-        If SessionState.DecimalQuantityEnabled Then
+        If DashboardForm.DecimalQuantityEnabled Then
             If Char.IsNumber(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False AndAlso e.KeyChar <> "." Then
                 e.Handled = True
                 Exit Sub

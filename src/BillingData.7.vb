@@ -88,7 +88,7 @@ Partial Module BillingData
             End Select
             ' Prices from GetProductPrices replace the row's prices only when its tier-0 price is
             ' present. In that case an empty MRP or minimum price there clears the row's value.
-            If AppContext.SessionState._isIndicatorBusy Then
+            If My.Forms.DashboardForm.UseProductPriceList Then
                 prices = GetProductPrices(Keyword)
                 If prices(2) <> String.Empty Then
                     If prices(0) <> String.Empty Then
@@ -119,7 +119,7 @@ Partial Module BillingData
                 ' These bill types keep the price as stored, with no tax taken out.
                 If Billtype = "Non GST" OrElse Billtype = "Bill of Supply" Then
                     ItemPrice = AppUtilities.FormatAmount(CDec(Val(ItemPrice)))
-                ElseIf AppContext.SessionState._isEmailEnabled Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                     ItemPrice = AppUtilities.FormatAmount(CDec(Val(ItemPrice)))
                     ItemGst = GetProductTaxRatesByName(r("ProductName").ToString)(2)
                 Else
@@ -128,15 +128,15 @@ Partial Module BillingData
                     taxRate = GetProductTaxRatesByName(r("ProductName").ToString)(2)
                     If productType = "Product" Then
                         If productCategory = "Apparel" Then
-                            If AppContext.SessionState._currencySymbol2 <> String.Empty Then
-                                If CDec(Val(ItemPrice)) <= Val(AppContext.SessionState._currencySymbol2) Then
-                                    taxRate = AppContext.SessionState._anydeskId
+                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                If CDec(Val(ItemPrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                    taxRate = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             End If
                         ElseIf productCategory = "Footwear" Then
-                            If AppContext.SessionState._headerText <> String.Empty Then
-                                If CDec(Val(ItemPrice)) <= Val(AppContext.SessionState._headerText) Then
-                                    taxRate = AppContext.SessionState._receiptPrinterName
+                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                If CDec(Val(ItemPrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                    taxRate = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If
@@ -163,7 +163,7 @@ Partial Module BillingData
             If MinPrice <> String.Empty Then
                 If Billtype = "Non GST" OrElse Billtype = "Bill of Supply" Then
                     MinPrice = AppUtilities.FormatAmount(CDec(Val(MinPrice)))
-                ElseIf AppContext.SessionState._isEmailEnabled Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                     MinPrice = AppUtilities.FormatAmount(CDec(Val(MinPrice)))
                 Else
                     ' The minimum price is checked against the thresholds on its own value, so it
@@ -172,15 +172,15 @@ Partial Module BillingData
                     minTaxRate = GetProductTaxRatesByName(r("ProductName").ToString)(2)
                     If productType = "Product" Then
                         If productCategory = "Apparel" Then
-                            If AppContext.SessionState._currencySymbol2 <> String.Empty Then
-                                If CDec(Val(MinPrice)) <= Val(AppContext.SessionState._currencySymbol2) Then
-                                    minTaxRate = AppContext.SessionState._anydeskId
+                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                If CDec(Val(MinPrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                    minTaxRate = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             End If
                         ElseIf productCategory = "Footwear" Then
-                            If AppContext.SessionState._headerText <> String.Empty Then
-                                If CDec(Val(MinPrice)) <= Val(AppContext.SessionState._headerText) Then
-                                    minTaxRate = AppContext.SessionState._receiptPrinterName
+                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                If CDec(Val(MinPrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                    minTaxRate = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If
@@ -202,7 +202,7 @@ Partial Module BillingData
                 Description = r("Description").ToString
             End If
             ' Cess is filled only for GST bills and only while this session flag is set.
-            If AppContext.SessionState._isInsightsLoaded Then
+            If My.Forms.DashboardForm.GstCessEnabled Then
                 If Billtype = "GST" Then
                     If r("CessRate") IsNot DBNull.Value Then
                         Dim cstRate = r("CessRate")

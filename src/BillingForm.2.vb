@@ -78,7 +78,7 @@ Partial Public Class BillingForm
 
             ' With updation enabled, GetProductPrices can replace the sale price (index 2) and the
             ' MRP (index 0), but only when index 2 is non-empty.
-            If AppContext.AppContext.SessionState.IsUpdationEnabled = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim ProdDet() As String = BillingData.GetProductPrices(v("Id"))
                 If ProdDet(2) <> String.Empty Then
                     If ProdDet(0) <> String.Empty Then
@@ -184,7 +184,7 @@ Partial Public Class BillingForm
         TakeAwayButton.Width = 251
 
         ' Only the exact text "Dine-in" selects dine-in, and any other value gives take-away.
-        If AppContext.AppContext.SessionState.DefaultOrderType = "Dine-in" Then
+        If My.Forms.DashboardForm.DefaultOrderType = "Dine-in" Then
             TakeAwayButton.ForeColor = Color.Black
             TakeAwayButton.BackColor = Color.Gainsboro
             TakeAwayButton.Image = ImageResources.IconTakeawayBlack18
@@ -204,8 +204,8 @@ Partial Public Class BillingForm
 
         ' When one order type is shown, the remaining button takes the full 499 width. The
         ' take-away-only layout also hides KotButton and lets GenerateBillButton fill its place.
-        If AppContext.AppContext.SessionState.ShowBothOrderTypes = False Then
-            If AppContext.AppContext.SessionState.DefaultOrderType = "Dine-in" Then
+        If My.Forms.DashboardForm.AllowBothOrderTypes = False Then
+            If My.Forms.DashboardForm.DefaultOrderType = "Dine-in" Then
                 TakeAwayButton.Visible = False
                 DineInButton.Width = 499
             Else
@@ -218,7 +218,7 @@ Partial Public Class BillingForm
             End If
         End If
 
-        Select Case AppContext.AppContext.SessionState.DefaultBillType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 BillType = "GST"
                 TaxLabel.Visible = True

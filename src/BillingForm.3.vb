@@ -44,7 +44,7 @@ Partial Public Class BillingForm
 
             ' Tax is removed only when a price was given, the bill is taxable and prices are
             ' entered tax-inclusive. Otherwise the price passes through unchanged.
-            If salePrice <> String.Empty AndAlso BillType <> "Non GST" AndAlso BillType <> "Bill of Supply" AndAlso AppContext.AppContext.SessionState.TaxExclusivePricing = False Then
+            If salePrice <> String.Empty AndAlso BillType <> "Non GST" AndAlso BillType <> "Bill of Supply" AndAlso My.Forms.DashboardForm.SalePriceExcludesTax = False Then
                 If igstRate <> "" Then
                     ' Tax is taken out of the inclusive price using the IGST rate alone. With a
                     ' rate of 5 and a price of 105, 105 / 1.05 gives 100.00.

@@ -129,7 +129,7 @@ Partial Public Class BillingForm
         ' _adjustment is not reset here, so it carries over between recalculations.
         grandTotal += _adjustment
         grandTotal = Math.Round(grandTotal, 2)
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             ' Math.Round uses banker's rounding by default. 1040.40 becomes 1040, 1040.50 becomes
             ' 1040 and 1041.50 becomes 1042.
             Dim roundedTotal As Long = Convert.ToInt64(Math.Round(grandTotal, 0))
@@ -173,7 +173,7 @@ Partial Public Class BillingForm
         Dim saving As Decimal = 0D
         Dim totalSaving As Decimal = 0D
         Dim taxValue As Decimal = 0D
-        If AppContext.AppContext.SessionState.ShowMrpSaving Then
+        If My.Forms.DashboardForm.ShowMrpSavings Then
             For Each billRow As DataRow In BillItems.Rows
                 If billRow("MRP") IsNot DBNull.Value AndAlso billRow("MRP").ToString <> "" Then
                     mrp = billRow("MRP").ToString
@@ -235,7 +235,7 @@ Partial Public Class BillingForm
         grandTotal -= _discount
         grandTotal += _adjustment
         grandTotal = Math.Round(grandTotal, 2)
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             Dim roundedTotal As Long = Convert.ToInt64(Math.Round(grandTotal, 0))
             If roundedTotal = grandTotal Then
                 BillAmount = grandTotal
@@ -270,7 +270,7 @@ Partial Public Class BillingForm
         Dim mrp As String = String.Empty
         Dim saving As Decimal = 0D
         Dim totalSaving As Decimal = 0D
-        If AppContext.AppContext.SessionState.ShowMrpSaving Then
+        If My.Forms.DashboardForm.ShowMrpSavings Then
             For Each billRow As DataRow In BillItems.Rows
                 If billRow("MRP") IsNot DBNull.Value AndAlso billRow("MRP").ToString <> "" Then
                     mrp = billRow("MRP").ToString

@@ -276,7 +276,7 @@ Partial Public Class BillingForm
         ' The switch is ignored while any of these forms is visible.
         If My.Forms.TableStatusForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.SaleHistoryForm.Visible = False Then
             If OrderType <> "Dine-in" Then
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     If MessageBox.Show("Are you sure to switch to dine-in billing?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
@@ -296,7 +296,7 @@ Partial Public Class BillingForm
                 ' fields and discount.
                 BillItems.Rows.Clear()
                 BillItems.AcceptChanges()
-                Select Case AppContext.AppContext.SessionState.DefaultBillType
+                Select Case My.Forms.DashboardForm.DefaultInvoiceType
                     Case "GST"
                         BillType = "GST"
                     Case "Bill of Supply"
@@ -328,7 +328,7 @@ Partial Public Class BillingForm
         ' The switch is ignored while any of these forms is visible.
         If My.Forms.TableStatusForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.SaleHistoryForm.Visible = False Then
             If OrderType <> "Take Away" Then
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     If MessageBox.Show("Are you sure to switch to take away billing?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
@@ -350,7 +350,7 @@ Partial Public Class BillingForm
                 ' fields and discount.
                 BillItems.Rows.Clear()
                 BillItems.AcceptChanges()
-                Select Case AppContext.AppContext.SessionState.DefaultBillType
+                Select Case My.Forms.DashboardForm.DefaultInvoiceType
                     Case "GST"
                         BillType = "GST"
                     Case "Bill of Supply"

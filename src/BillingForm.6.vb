@@ -11,7 +11,7 @@ Partial Public Class BillingForm
     Private Sub ClearTable(tableId As String, tableName As String, showMessages As Boolean)
         ' The question is asked only when showMessages and the session's ConfirmActions are both
         ' set. Answering No leaves the database and the bill grid untouched.
-        If showMessages AndAlso AppContext.AppContext.SessionState.ConfirmActions AndAlso MessageBox.Show("Are you sure To clear table '" & tableName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+        If showMessages AndAlso My.Forms.DashboardForm.ConfirmActions AndAlso MessageBox.Show("Are you sure To clear table '" & tableName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
             Exit Sub
         End If
         _connection.Open()

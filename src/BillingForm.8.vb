@@ -516,7 +516,7 @@ Partial Public Class BillingForm
                 ' The discount text is filled only in read-only mode, and BillingMode is set
                 ' before it is formatted. In all other modes, the report gets an empty Discount
                 ' value.
-                If AppContext.AppContext.SessionState._isReadOnlyMode Then
+                If My.Forms.DashboardForm.ShowMrpSavings Then
                     AppUtilities.BillingMode = posGrid
                     Discount = AppUtilities.FormatDiscountTotal("", _discount)
                 End If
@@ -545,8 +545,8 @@ Partial Public Class BillingForm
             _logoBytes = _kotReport.Render("PDF")
             REM ############################ Report Render Over ###########################################
 
-            If AppContext.AppContext.SessionState._shopAddress <> String.Empty Then
-                _companyFooter = AppContext.AppContext.SessionState._shopAddress
+            If My.Forms.DashboardForm.PosPrinterName <> String.Empty Then
+                _companyFooter = My.Forms.DashboardForm.PosPrinterName
             Else
                 ' An empty shop address stops here, after the report has already been rendered.
                 ' The background print is not started.
@@ -558,15 +558,15 @@ Partial Public Class BillingForm
             ' Any other scale option counts as "Actual". With a URL, it holds "2" and
             ' _companyTaxId holds Val of the URL: "12abc" gives "12" and a non-numeric URL gives
             ' "0".
-            If AppContext.AppContext.SessionState._smsGatewayUrl = String.Empty Then
-                If AppContext.AppContext.SessionState._printScaleOption = "Fit" Then
+            If My.Forms.DashboardForm.PrintScale = String.Empty Then
+                If My.Forms.DashboardForm.PrintScaleMode = "Fit" Then
                     _companyContact = "Fit"
                 Else
                     _companyContact = "Actual"
                 End If
             Else
                 _companyContact = CStr(2)
-                _companyTaxId = CStr(Val(AppContext.AppContext.SessionState._smsGatewayUrl))
+                _companyTaxId = CStr(Val(My.Forms.DashboardForm.PrintScale))
             End If
 
             ' Only the exact, case-sensitive value "CLIENT" reads _reportDataSource. Every other
@@ -574,9 +574,9 @@ Partial Public Class BillingForm
             ' "0".
             Select Case copyFor
                 Case "CLIENT"
-                    _receiptHeader = CStr(Val(AppContext.AppContext.SessionState._reportDataSource))
+                    _receiptHeader = CStr(Val(My.Forms.DashboardForm.ClientCopies))
                 Case Else
-                    _receiptHeader = CStr(Val(AppContext.AppContext.SessionState._reportFileName))
+                    _receiptHeader = CStr(Val(My.Forms.DashboardForm.InvoiceCopies))
             End Select
 
             ' Only one background print runs at a time, since RunWorkerAsync throws on a busy

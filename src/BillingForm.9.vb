@@ -146,11 +146,11 @@ Partial Public Class BillingForm
             ' A printer set on the kitchen wins over the session default. If neither is set, a
             ' message is shown and the method exits, so the remaining tickets are not printed.
             If printerName = String.Empty Then
-                If AppContext.AppContext.SessionState.KotPrinter = String.Empty Then
+                If My.Forms.DashboardForm.KotPrinter = String.Empty Then
                     MessageBox.Show("Oops!! It seems that you are yet to configure printer for KoT.", "Error", MessageBoxButtons.OK, MessageBoxIcon.[Error])
                     Exit Sub
                 Else
-                    printerSettings.PrinterName = AppContext.AppContext.SessionState.KotPrinter
+                    printerSettings.PrinterName = My.Forms.DashboardForm.KotPrinter
                 End If
             Else
                 printerSettings.PrinterName = printerName

@@ -138,10 +138,10 @@ Partial Public Class BillingForm
     ''' The session values are copied when the form is constructed. The session must be populated
     ''' before this form is created, and later changes to the session are not seen by an open form.
     ''' </summary>
-    Dim _companyTitle As String = AppContext.AppContext.SessionState.CompanyTitle
-    Dim _companyFooter As String = AppContext.AppContext.SessionState.CompanyFooter
-    Dim _companyTaxId As String = AppContext.AppContext.SessionState.CompanyTaxId
-    Dim _companyContact As String = AppContext.AppContext.SessionState.CompanyContact
+    Dim _companyTitle As String = My.Forms.DashboardForm.InvoicePrinterName
+    Dim _companyFooter As String = My.Forms.DashboardForm.PosPrinterName
+    Dim _companyTaxId As String = My.Forms.DashboardForm.PrintScale
+    Dim _companyContact As String = My.Forms.DashboardForm.PrintScaleMode
     Dim _receiptHeader As String = String.Empty
     Dim _billReport As New Microsoft.Reporting.WinForms.LocalReport
 

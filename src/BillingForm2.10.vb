@@ -109,7 +109,7 @@ Partial Public Class BillingForm2
     End Sub
     Private Sub ProcessBarcodeKeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         If ItemSearchBox.Focused = False Then
-            If AppContext.AppContext.SessionState.BarcodeScanEnabled = True Then
+            If My.Forms.DashboardForm.BarcodeScanEnabled = True Then
                 ' Outside admin mode scanning is always allowed; in admin mode the "barcode.scan"
                 ' role is required.
                 If AccessControl.IsAdminMode = False OrElse AccessControl.IsRoleValid("barcode.scan") Then
@@ -160,7 +160,7 @@ Partial Public Class BillingForm2
         ' Hold and unhold only act while DbNm is empty.
         If DbNm = String.Empty Then
             If LstHoldCstFlg = False Then
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     Dim res As DialogResult = MessageBox.Show("Are you sure to hold items?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If res = DialogResult.No Then
                         Exit Sub
@@ -183,7 +183,7 @@ Partial Public Class BillingForm2
                     HoldButton.Text = "Unhold"
                 End If
             Else
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     Dim res As DialogResult = MessageBox.Show("Are you sure to unhold items?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If res = DialogResult.No Then
                         Exit Sub
@@ -467,7 +467,7 @@ Partial Public Class BillingForm2
             _connection.Close()
             ' A multi-price entry replaces the sale price only when its third value is set. Its
             ' MRP then comes from the first value, or is left blank.
-            If AppContext.AppContext.SessionState.MultiPriceEnabled = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim _2ppr() As String = BillingData.GetProductPrices(FoundID)
                 If _2ppr(2) <> String.Empty Then
                     If _2ppr(0) <> String.Empty Then

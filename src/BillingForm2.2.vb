@@ -64,7 +64,7 @@ Partial Public Class BillingForm2
         Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         LogoPictureBox.BackgroundImage = CType(ImageResources.ResourceManager.GetObject(AppInfo.LogoImageName), Image)
         LogoPictureBox.Location = New System.Drawing.Point(5, 3)
-        BillType = AppContext.AppContext.SessionState.BillType
+        BillType = My.Forms.DashboardForm.DefaultInvoiceType
 
         ApplyInvoiceKindLayout()
         CurrencySignLabel.Text = Defaults.CurrencySymbol
@@ -89,7 +89,7 @@ Partial Public Class BillingForm2
 
         ' There is no Case Else, so a setting matching none of these three leaves every search
         ' mode unchecked.
-        Select Case AppContext.AppContext.SessionState.DefaultItemSearchBy
+        Select Case My.Forms.DashboardForm.DefaultItemSearchBy
             Case "Item Code"
                 CodeRadioButton.Checked = True
             Case "Item Name"

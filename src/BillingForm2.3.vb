@@ -90,7 +90,7 @@ Partial Public Class BillingForm2
             End If
             ' prices(2) is the price-list sale price and prices(0) its MRP. The list is used only
             ' when it has a sale price, and then that price replaces the product's own.
-            If AppContext.AppContext.SessionState.UseProductPriceList = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim prices As String() = BillingData.GetProductPrices(row.Item("Id"))
                 If prices(2) <> String.Empty Then
                     ' A blank list MRP leaves mrp empty, so the MRP stored on the product stays in
@@ -140,12 +140,12 @@ Partial Public Class BillingForm2
             ' to 11. Character 6 is never read. For "000123401500" the code part is "00123" and
             ' the weight part is "01500". The barcode must reach the stop positions or Substring
             ' throws; RunSearch only sends 12-character entries here.
-            itemCode = barcode.Substring(Val(AppContext.AppContext.SessionState.ItemCodeStart), Val(AppContext.AppContext.SessionState.ItemCodeStop) - Val(AppContext.AppContext.SessionState.ItemCodeStart))
+            itemCode = barcode.Substring(Val(My.Forms.DashboardForm.ItemCodeStart), Val(My.Forms.DashboardForm.ItemCodeStop) - Val(My.Forms.DashboardForm.ItemCodeStart))
             ' Val drops leading zeros, so "00123" becomes "123" and matches only a ProductCode
             ' stored without them.
             itemCode = Val(itemCode)
 
-            weight = barcode.Substring(Val(AppContext.AppContext.SessionState.WeightStart), Val(AppContext.AppContext.SessionState.WeightStop) - Val(AppContext.AppContext.SessionState.WeightStart))
+            weight = barcode.Substring(Val(My.Forms.DashboardForm.WeightStart), Val(My.Forms.DashboardForm.WeightStop) - Val(My.Forms.DashboardForm.WeightStart))
             ' The weight field is read as grams and becomes the quantity, so "01500" gives a
             ' quantity of 1.5.
             weight = Val(weight) / 1000
@@ -171,7 +171,7 @@ Partial Public Class BillingForm2
             For Each row As DataRow In ProductsTable.Rows
                 price = String.Empty
                 mrp = String.Empty
-                If AppContext.AppContext.SessionState.UseProductPriceList = True Then
+                If My.Forms.DashboardForm.UseProductPriceList = True Then
                     Dim prices As String() = BillingData.GetProductPrices(row.Item("Id"))
                     If prices(2) <> String.Empty Then
                         If prices(0) <> String.Empty Then
@@ -304,7 +304,7 @@ Partial Public Class BillingForm2
                     ProductsTable.Rows(rowIndex)("MRP") = mrp
 
                 Else
-                    If AppContext.AppContext.SessionState.UseProductPriceList = True Then
+                    If My.Forms.DashboardForm.UseProductPriceList = True Then
                         Dim prices As String() = BillingData.GetProductPrices(row.Item("Id"))
                         If prices(2) <> String.Empty Then
                             If prices(0) <> String.Empty Then
@@ -413,15 +413,15 @@ Partial Public Class BillingForm2
                 ' replacing any values held there. It means 12 characters starting with "0", item
                 ' code from 1 to 6 and weight from 7 to 12, each start included and each stop
                 ' excluded.
-                AppContext.AppContext.SessionState.BarcodeDigits = "12" 'Barcode Digits
-                AppContext.AppContext.SessionState.BarcodeStartChar = "0" 'Start Character
-                AppContext.AppContext.SessionState.ItemCodeStart = "1" 'Item Code Start
-                AppContext.AppContext.SessionState.ItemCodeStop = "6" 'Item Code Stop
-                AppContext.AppContext.SessionState.WeightStart = "7" 'Weight Start
-                AppContext.AppContext.SessionState.WeightStop = "12" 'Weight Stop
+                My.Forms.DashboardForm.BarcodeDigits = "12" 'Barcode Digits
+                My.Forms.DashboardForm.BarcodeStartChar = "0" 'Start Character
+                My.Forms.DashboardForm.ItemCodeStart = "1" 'Item Code Start
+                My.Forms.DashboardForm.ItemCodeStop = "6" 'Item Code Stop
+                My.Forms.DashboardForm.WeightStart = "7" 'Weight Start
+                My.Forms.DashboardForm.WeightStop = "12" 'Weight Stop
                 ' Only a 12-character entry starting with "0" is treated as a weighed barcode.
                 ' Anything else goes to the serial and auto-saved barcode search.
-                If Val(AppContext.AppContext.SessionState.BarcodeDigits) = Trim(ItemSearchBox.Text).Length And Trim(ItemSearchBox.Text).StartsWith(AppContext.AppContext.SessionState.BarcodeStartChar) Then
+                If Val(My.Forms.DashboardForm.BarcodeDigits) = Trim(ItemSearchBox.Text).Length And Trim(ItemSearchBox.Text).StartsWith(My.Forms.DashboardForm.BarcodeStartChar) Then
                     LookupByBarcode(Trim(ItemSearchBox.Text))
                 Else
                     SearchBySerial(Trim(ItemSearchBox.Text))
@@ -578,22 +578,22 @@ Partial Public Class BillingForm2
                 productType = BillingData.GetProductType(row.Item("ItemId").ToString)
                 ' The conversion runs only when stored prices include tax. When they already
                 ' exclude it, the unformatted OrgSalePrice becomes the line price.
-                If AppContext.AppContext.SessionState.PricesExcludeTax = False Then
+                If My.Forms.DashboardForm.SalePriceExcludesTax = False Then
                     If itemType = "Product" Then
                         If productType = "Apparel" Then
                             ' Apparel and footwear at or below the configured price limit take the
                             ' reduced rate instead of IgstRate. The limit is compared with the
                             ' tax-inclusive price, and an empty limit setting turns the reduction
                             ' off.
-                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                If Convert.ToDouble(CDec(Val(price))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                    taxRate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                If Convert.ToDouble(CDec(Val(price))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                    taxRate = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             End If
                         ElseIf productType = "Footwear" Then
-                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                If Convert.ToDouble(CDec(Val(price))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                    taxRate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                If Convert.ToDouble(CDec(Val(price))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                    taxRate = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If

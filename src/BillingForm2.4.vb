@@ -40,10 +40,10 @@ Partial Public Class BillingForm2
             Dim prodMRP As New QuantityDialog2
 
             If prodMRP.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ' The value read from SessionState.DocumentType is passed on as the quantity. It
+                ' The value read from DashboardForm.DocumentType is passed on as the quantity. It
                 ' is cleared so a later click does not pick it up again.
-                Dim itemMRP As String = AppContext.AppContext.SessionState.DocumentType
-                AppContext.AppContext.SessionState.DocumentType = String.Empty
+                Dim itemMRP As String = My.Forms.DashboardForm.DocumentType
+                My.Forms.DashboardForm.DocumentType = String.Empty
                 Dim mrp As String = String.Empty
 
                 ' Zero, negative or non-numeric quantities add nothing.
@@ -127,7 +127,7 @@ Partial Public Class BillingForm2
         Dim productReturnSold As Boolean = BillingData.IsSerialTracked(itemId)
         Dim itemType As String = BillingData.GetProductTypeByName(itemName)
 
-        If Not AppContext.AppContext.SessionState.AllowNegativeStock = True Then
+        If Not My.Forms.DashboardForm.NegativeStockSaleAllowed = True Then
             If itemType <> "Service" Then
                 ' Stock is checked against this addition's quantity alone. Services, and sessions
                 ' that allow negative stock, skip the check.
@@ -155,14 +155,14 @@ Partial Public Class BillingForm2
                         ' rate, split evenly into CGST and SGST at two decimals. For example, 5
                         ' gives 2.5 and 2.5. The limit is compared with the price as passed in,
                         ' before any inclusive-tax conversion.
-                        If AppContext.AppContext.SessionState.ApparelExemptLimit <> String.Empty AndAlso CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelExemptLimit) Then
-                            itemIGST = AppContext.AppContext.SessionState.ApparelExemptIgst
+                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                            itemIGST = My.Forms.DashboardForm.ApparelTaxRate
                             itemCGST = Math.Round((Val(itemIGST) / 2), 2)
                             itemSGST = itemCGST
                         End If
                     ElseIf itemType2 = "Footwear" Then
-                        If AppContext.AppContext.SessionState.FootwearExemptLimit <> String.Empty AndAlso CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearExemptLimit) Then
-                            itemIGST = AppContext.AppContext.SessionState.FootwearExemptIgst
+                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                            itemIGST = My.Forms.DashboardForm.FootwearTaxRate
                             itemCGST = Math.Round((Val(itemIGST) / 2), 2)
                             itemSGST = itemCGST
                         End If
@@ -170,17 +170,17 @@ Partial Public Class BillingForm2
                 End If
 
             Else
-                If Not AppContext.AppContext.SessionState.TaxExclusivePricing Then 'inclusive calc if needed
+                If Not My.Forms.DashboardForm.SalePriceExcludesTax Then 'inclusive calc if needed
                     If itemType = "Product" Then
                         If itemType2 = "Apparel" Then
-                            If AppContext.AppContext.SessionState.ApparelExemptLimit <> String.Empty AndAlso CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelExemptLimit) Then
-                                itemIGST = AppContext.AppContext.SessionState.ApparelExemptIgst
+                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                itemIGST = My.Forms.DashboardForm.ApparelTaxRate
                                 itemCGST = Math.Round((Val(itemIGST) / 2), 2)
                                 itemSGST = itemCGST
                             End If
                         ElseIf itemType2 = "Footwear" Then
-                            If AppContext.AppContext.SessionState.FootwearExemptLimit <> String.Empty AndAlso CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearExemptLimit) Then
-                                itemIGST = AppContext.AppContext.SessionState.FootwearExemptIgst
+                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                itemIGST = My.Forms.DashboardForm.FootwearTaxRate
                                 itemCGST = Math.Round((Val(itemIGST) / 2), 2)
                                 itemSGST = itemCGST
                             End If
@@ -480,7 +480,7 @@ Partial Public Class BillingForm2
 
         itemTotal = Decimal.Round(itemTotal, 2)
 
-        If AppContext.AppContext.SessionState.RoundOffInvoice = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             ' Decimal.Round uses banker's rounding by default, so a total ending in exactly .50
             ' goes to the even whole number. 100.50 becomes 100 and 101.50 becomes 102.
             Dim totRound As Int64 = Convert.ToInt64(Decimal.Round(itemTotal, 0))
@@ -539,7 +539,7 @@ Partial Public Class BillingForm2
         Dim grandTotalSavings As Decimal = 0
         Dim itemIGSTRate As Decimal = 0
 
-        If AppContext.AppContext.SessionState.ShowItemSavings = True Then
+        If My.Forms.DashboardForm.ShowMrpSavings = True Then
             For Each rRow As DataRow In billItemDT.Rows
                 If rRow.Item("MRP") IsNot DBNull.Value Then
                     If rRow.Item("MRP").ToString <> "" Then

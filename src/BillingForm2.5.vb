@@ -55,7 +55,7 @@ Partial Public Class BillingForm2
 
         Dim roundedValue As Int64
 
-        If (SessionState.RoundOffEnabled = True) Then
+        If (DashboardForm.RoundOffTotalBillAmount = True) Then
             roundedValue = Convert.ToInt64(Math.Round(netTotal, 0))
 
             If (CDec(roundedValue) = netTotal) Then
@@ -114,7 +114,7 @@ Partial Public Class BillingForm2
         saving = 0
         totalSaving = 0
 
-        If (SessionState.ShowMrpSavings = True) Then
+        If (DashboardForm.ShowMrpSavings = True) Then
             For Each item As DataRow In ParticularsTable.Rows
                 ' Lines with a null, empty or non-positive MRP add nothing to the saving.
                 If (item("MRP") IsNot DBNull.Value) Then

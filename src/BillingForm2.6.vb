@@ -129,16 +129,16 @@ Partial Public Class BillingForm2
                     End If
                     Dim _IsLimitSet As Boolean = DatabaseChecks.IsCreditAllowedClient(newInv.ClientId)
                     If _IsLimitSet = False Then
-                        ' The credit policy is read from DashboardForm._dateFormat. "Stop" refuses
+                        ' The credit policy is read from DashboardForm.CreditLimitAction. "Stop" refuses
                         ' the sale, and "Warn" asks and lets the user go on. Any other value lets
                         ' an underpaid sale through with no message. This pattern repeats in every
                         ' branch below.
-                        If DashboardForm._dateFormat = "Stop" Then
+                        If DashboardForm.CreditLimitAction = "Stop" Then
                             If GrandTotal > Val(_AmtPaidPayMode1 + _AmtPaidPayMode2 + Val(_AdjPointsValue)) Then
                                 MessageBox.Show("Credit sale not allowed to this client!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 Exit Sub
                             End If
-                        ElseIf DashboardForm._dateFormat = "Warn" Then
+                        ElseIf DashboardForm.CreditLimitAction = "Warn" Then
                             If GrandTotal > Val(_AmtPaidPayMode1 + _AmtPaidPayMode2 + Val(_AdjPointsValue)) Then
                                 If MessageBox.Show("Credit sale not allowed to this client. Do you still want to continue?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                                     Exit Sub
@@ -151,12 +151,12 @@ Partial Public Class BillingForm2
                         ' parse into 0.
                         Dim CreditLimit As Decimal = Val(BillingData.GetClientCreditLimit(newInv.ClientId))
                         If CreditLimit <= 0 Then
-                            If DashboardForm._dateFormat = "Stop" Then
+                            If DashboardForm.CreditLimitAction = "Stop" Then
                                 If GrandTotal > Val(_AmtPaidPayMode1 + _AmtPaidPayMode2 + Val(_AdjPointsValue)) Then
                                     MessageBox.Show("Credit sale not allowed to this client!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                     Exit Sub
                                 End If
-                            ElseIf DashboardForm._dateFormat = "Warn" Then
+                            ElseIf DashboardForm.CreditLimitAction = "Warn" Then
                                 If GrandTotal > Val(_AmtPaidPayMode1 + _AmtPaidPayMode2 + Val(_AdjPointsValue)) Then
                                     If MessageBox.Show("Credit sale not allowed to this client. Do you still want to continue?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                                         Exit Sub
@@ -179,10 +179,10 @@ Partial Public Class BillingForm2
                                 PendingBalance = PendingBalance * -1
                             End If
                             If _BalanceAmt - PendingBalance - GrandTotal < 0 Then
-                                If DashboardForm._dateFormat = "Stop" Then
+                                If DashboardForm.CreditLimitAction = "Stop" Then
                                     MessageBox.Show("Credit sale not allowed to this client!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                     Exit Sub
-                                ElseIf DashboardForm._dateFormat = "Warn" Then
+                                ElseIf DashboardForm.CreditLimitAction = "Warn" Then
                                     If MessageBox.Show("Credit sale not allowed to this client. Do you still want to continue?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                                         Exit Sub
                                     End If
@@ -777,7 +777,7 @@ Partial Public Class BillingForm2
 
         newInv.PointsEarned = 0
         '------------------------------------------------------------------
-        If DashboardForm.LoyaltyEnabled = True Then
+        If DashboardForm.RewardPointsEnabled = True Then
             If _invoiceTranId <> String.Empty Then
                 xSql = String.Empty
                 xSql += "Delete from PointsEarned where DocTranId = @Id and TranType = 'SALE'"
@@ -2293,7 +2293,7 @@ Partial Public Class BillingForm2
                     ' The points message is sent only for a client sale that earned points in this
                     ' save (PointsEarned > 0). It reuses the same customer data, so the name is the
                     ' one changed above.
-                    If DashboardForm.LoyaltyEnabled = True Then
+                    If DashboardForm.RewardPointsEnabled = True Then
                         If Not ihm.Customer.ClientId = String.Empty Then
                             If ihm.Customer.ClientId <> String.Empty Then
                                 If ihm.Customer.PointsEarned > 0 Then
@@ -2330,7 +2330,7 @@ Partial Public Class BillingForm2
                             End If
                         End If
 
-                        If DashboardForm.LoyaltyEnabled = True Then
+                        If DashboardForm.RewardPointsEnabled = True Then
                             If Not newInv.ClientId = String.Empty Then
                                 If newInv.ClientId <> String.Empty Then
                                     If newInv.PointsEarned > 0 Then

@@ -540,7 +540,7 @@ Partial Public Class BillingForm2
                     Dim DisplayDiscount As String = String.Empty
                     ' BillingMode is assigned only when discounts are shown. Otherwise it keeps
                     ' its earlier value and Discount is sent as an empty string.
-                    If AppContext.AppContext.SessionState.ShowDiscount = True Then
+                    If My.Forms.DashboardForm.ShowMrpSavings = True Then
                         AppUtilities.BillingMode = ph
                         DisplayDiscount = AppUtilities.FormatDiscountTotal(String.Empty, _discountAmount)
                     End If
@@ -558,29 +558,29 @@ Partial Public Class BillingForm2
                 ' print job is started.
                 PrintData = _printReport.Render("PDF")
                 ' An empty InvoiceTitle leaves PrintTitle at its previous value.
-                If AppContext.AppContext.SessionState.InvoiceTitle <> String.Empty Then
-                    PrintTitle = AppContext.AppContext.SessionState.InvoiceTitle
+                If My.Forms.DashboardForm.PosPrinterName <> String.Empty Then
+                    PrintTitle = My.Forms.DashboardForm.PosPrinterName
                 End If
                 ' Scale modes are 0 for "Fit", 1 for any other PrintFit value, and 2 for a custom
                 ' scale. PrintPaperSize is written only in mode 2. Val reads the leading number,
                 ' so "125%" gives 125 and non-numeric text gives 0.
-                If AppContext.AppContext.SessionState.PrintScale = String.Empty Then
-                    If AppContext.AppContext.SessionState.PrintFit = "Fit" Then
+                If My.Forms.DashboardForm.PrintScale = String.Empty Then
+                    If My.Forms.DashboardForm.PrintScaleMode = "Fit" Then
                         PrintLayout = CStr(0)
                     Else
                         PrintLayout = CStr(1)
                     End If
                 Else
                     PrintLayout = CStr(2)
-                    PrintPaperSize = CStr(Val(AppContext.AppContext.SessionState.PrintScale))
+                    PrintPaperSize = CStr(Val(My.Forms.DashboardForm.PrintScale))
                 End If
                 ' Only copyType "CLIENT" uses ClientCopies, and every other value uses
                 ' InvoiceCopies. An empty or non-numeric setting becomes "0".
                 Select Case copyType
                     Case "CLIENT"
-                        PrintCopies = CStr(Val(AppContext.AppContext.SessionState.ClientCopies))
+                        PrintCopies = CStr(Val(My.Forms.DashboardForm.ClientCopies))
                     Case Else
-                        PrintCopies = CStr(Val(AppContext.AppContext.SessionState.InvoiceCopies))
+                        PrintCopies = CStr(Val(My.Forms.DashboardForm.InvoiceCopies))
                 End Select
                 ' If the worker is still busy, this invoice is neither printed nor queued, and the
                 ' operator has to print again.

@@ -74,7 +74,7 @@ Partial Public Class BillingForm2
 
         ' InvoiceKind is decided here from the session's InvoiceMode, together with BillType for
         ' "GST". Any mode other than "GST" or "Bill of Supply" becomes "Non GST".
-        Select Case AppContext.AppContext.SessionState.InvoiceMode
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
 
                 NonGstButton.ForeColor = Color.Black
@@ -152,9 +152,9 @@ Partial Public Class BillingForm2
 
         ' When only one invoice kind is allowed, the other button is hidden and the remaining one
         ' spans the full 499 pixel width.
-        If AppContext.AppContext.SessionState.AllowBothInvoiceKinds = False Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange = False Then
 
-            If AppContext.AppContext.SessionState.InvoiceMode = "GST" OrElse AppContext.AppContext.SessionState.InvoiceMode = "Bill of Supply" Then
+            If My.Forms.DashboardForm.DefaultInvoiceType = "GST" OrElse My.Forms.DashboardForm.DefaultInvoiceType = "Bill of Supply" Then
 
                 NonGstButton.Visible = False
                 GstButton.Location = New Point(0, 0)
@@ -172,13 +172,13 @@ Partial Public Class BillingForm2
     Private Sub ConfirmClose(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The user is asked only when there are held items and confirmations are enabled.
         ' Answering No cancels the close.
-        If _hasHeldItems AndAlso AppContext.AppContext.SessionState.ConfirmActions AndAlso MessageBox.Show("Closing will clear holded items. Are you sure to close billing?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+        If _hasHeldItems AndAlso My.Forms.DashboardForm.ConfirmActions AndAlso MessageBox.Show("Closing will clear holded items. Are you sure to close billing?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
             e.Cancel = True
             Exit Sub
         End If
         ' Every close that goes ahead clears the held items, including closes where no
         ' confirmation was asked.
-        AppContext.AppContext.SessionState.ClearHeldItems()
+        My.Forms.DashboardForm.RefreshInvoiceSummary()
     End Sub
 
     Private Sub LoadClientByMobile(ByVal sender As Object, ByVal e As System.EventArgs) Handles MobileBox.Leave
@@ -221,7 +221,7 @@ Partial Public Class BillingForm2
         End If
 
         If e.KeyCode = Keys.F4 And e.Modifiers = Keys.Alt Then
-            AppContext.AppContext.SessionState.Focus()
+            My.Forms.DashboardForm.Focus()
             Close()
             e.Handled = True
         End If
@@ -232,7 +232,7 @@ Partial Public Class BillingForm2
             If My.Forms.SearchCustomersForm.Visible = False Then
                 ' CallerMode is set to "PoS" before Show on every path that opens the customer or
                 ' invoice list from this form.
-                AppContext.AppContext.SessionState.CallerMode = "PoS"
+                My.Forms.DashboardForm.CallerForm = "PoS"
                 My.Forms.SearchCustomersForm.Show(Me)
             End If
             e.Handled = True
@@ -260,7 +260,7 @@ Partial Public Class BillingForm2
 
         If e.KeyCode = Keys.H And e.Modifiers = Keys.Alt Then
             If My.Forms.InvoiceListForm.Visible = False Then
-                AppContext.AppContext.SessionState.CallerMode = "PoS"
+                My.Forms.DashboardForm.CallerForm = "PoS"
                 My.Forms.InvoiceListForm.Show(Me)
             End If
             e.Handled = True
@@ -333,7 +333,7 @@ Partial Public Class BillingForm2
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
             If My.Forms.InvoiceListForm.Visible = False Then
-                AppContext.AppContext.SessionState.CallerMode = "PoS"
+                My.Forms.DashboardForm.CallerForm = "PoS"
                 My.Forms.InvoiceListForm.Show(Me)
             End If
         End If
@@ -344,7 +344,7 @@ Partial Public Class BillingForm2
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
             If My.Forms.InvoiceListForm.Visible = False Then
-                AppContext.AppContext.SessionState.CallerMode = "PoS"
+                My.Forms.DashboardForm.CallerForm = "PoS"
                 My.Forms.InvoiceListForm.Show(Me)
             End If
         End If
@@ -355,7 +355,7 @@ Partial Public Class BillingForm2
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
             If My.Forms.SearchCustomersForm.Visible = False Then
-                AppContext.AppContext.SessionState.CallerMode = "PoS"
+                My.Forms.DashboardForm.CallerForm = "PoS"
                 My.Forms.SearchCustomersForm.Show(Me)
             End If
         End If
@@ -366,7 +366,7 @@ Partial Public Class BillingForm2
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
             If My.Forms.SearchCustomersForm.Visible = False Then
-                AppContext.AppContext.SessionState.CallerMode = "PoS"
+                My.Forms.DashboardForm.CallerForm = "PoS"
                 My.Forms.SearchCustomersForm.Show(Me)
             End If
         End If
@@ -558,7 +558,7 @@ Partial Public Class BillingForm2
         PointValue = String.Empty
         ' Spent points are read only when points are active and the invoice carries an AccountId.
         ' Only the first matching row is used.
-        If AppContext.AppContext.SessionState.IsPointsActive = True Then
+        If My.Forms.DashboardForm.RewardPointsEnabled = True Then
             If AccountId <> String.Empty Then
                 sqlstr = "Select PointsUsed, PointValue from SpentPoints where InvTranId = @Id"
                 sqlcmd = New SqlCeCommand(sqlstr, _connection)

@@ -11,7 +11,6 @@ Imports System.Object
 Imports Microsoft.PointOfService
 Imports Microsoft.Reporting.WinForms
 
-Imports AppContext.SessionState
 Imports System.Collections.Generic
 Imports System.Xml.XPath
 
@@ -266,10 +265,10 @@ Partial Public Class BillingForm2
     ''' These four values are read once when the form is created. Later changes to their sources do
     ''' not reach these fields.
     ''' </summary>
-    Dim _printHeader As String = jhj
-    Dim PrintTitle As String = jhk
-    Dim _userName As String = jhe
-    Dim _userRole As String = jhf
+    Dim _printHeader As String = DashboardForm.InvoicePrinterName
+    Dim PrintTitle As String = DashboardForm.PosPrinterName
+    Dim _userName As String = DashboardForm.PrintScale
+    Dim _userRole As String = DashboardForm.PrintScaleMode
     Dim PrintCopies As String = String.Empty
     Dim PrintPreview As Boolean = False
     ''' <summary>

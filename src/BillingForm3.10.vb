@@ -168,11 +168,11 @@ Partial Public Class BillingForm3
                 ' When neither the kitchen nor the session gives a printer name, Return leaves the
                 ' whole method, so kitchens after this one get no ticket either.
                 If (KotPrinter = String.Empty) Then
-                    If AppContext.AppContext.SessionState._shopAddress = String.Empty Then
+                    If My.Forms.DashboardForm.PosPrinterName = String.Empty Then
                         MessageBox.Show("Oops!! It seems that you are yet to configure printer for KoT.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
                     Else
-                        prntsetting.PrinterName = AppContext.AppContext.SessionState._shopAddress
+                        prntsetting.PrinterName = My.Forms.DashboardForm.PosPrinterName
                     End If
                 Else
                     prntsetting.PrinterName = KotPrinter

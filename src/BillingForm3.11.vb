@@ -8,7 +8,7 @@ Partial Public Class BillingForm3
         End If
     End Sub
     Private Sub ShutdownOnClose(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        My.Forms.SessionState.ShutdownApplication()
+        My.Forms.DashboardForm.RefreshInvoiceSummary()
     End Sub
 
     Private Sub OpenDetailOnCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ParticularsGrid.CellDoubleClick

@@ -100,7 +100,7 @@ Partial Public Class BillingForm3
 
         ' Any other stored value matches neither case, leaving both radio buttons as the designer
         ' set them.
-        Select Case AppContext.AppContext.SessionState.BillingScanType
+        Select Case My.Forms.DashboardForm.DefaultItemSearchBy
             Case "Item Code"
                 CodeRadioButton.Checked = True
             Case "Item Name"

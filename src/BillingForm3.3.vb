@@ -163,7 +163,7 @@ Partial Public Class BillingForm3
                 mrp = r("MRP").ToString
             End If
 
-            If AppContext.SessionState.UsePriceList Then
+            If My.Forms.DashboardForm.UseProductPriceList Then
                 ' With price lists on, a non-empty prices(2) replaces the sale price. prices(0)
                 ' then supplies the MRP. If prices(0) is empty, the MRP column keeps the database
                 ' value, because it is written back only when non-empty.
@@ -353,7 +353,7 @@ Partial Public Class BillingForm3
         ' rate of 5 and a price of 105 give 105 / 1.05 = 100.00, rounded to two places before
         ' formatting. Bills of type Non GST or Bill of Supply, or a session where prices exclude
         ' tax, keep the price as passed in.
-        If salePrice <> String.Empty AndAlso ServedBy <> "Non GST" AndAlso ServedBy <> "Bill of Supply" AndAlso Not AppContext.SessionState.PriceExcludesTax Then
+        If salePrice <> String.Empty AndAlso ServedBy <> "Non GST" AndAlso ServedBy <> "Bill of Supply" AndAlso Not My.Forms.DashboardForm.SalePriceExcludesTax Then
             If igstRate <> "" Then
                 Dim rate As Decimal = CDec(igstRate) / 100
                 rate = rate + 1

@@ -142,7 +142,7 @@ Partial Public Class BillingForm3
         billTotal += _cgstAmount
         billTotal = Math.Round(billTotal, 2)
         ' With round-off disabled, BillAmount keeps its paise and no round-off row is added.
-        If Not AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If Not My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             BillAmount = billTotal
             GoTo ShowSummary
         End If
@@ -199,7 +199,7 @@ ShowSummary:
         saving = 0
         totalSaving = 0
         taxOnSale = 0
-        If AppContext.AppContext.SessionState.ShowMrpSavings = True Then
+        If My.Forms.DashboardForm.ShowMrpSavings = True Then
             For Each itemRow As DataRow In _orderItems.Rows
                 If Not itemRow("MRP") Is DBNull.Value Then
                     If itemRow("MRP").ToString() <> "" Then
@@ -262,7 +262,7 @@ ShowSummary:
         billTotal -= _discountAmount
         billTotal += _cgstAmount
         billTotal = Math.Round(billTotal, 2)
-        If Not AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If Not My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             BillAmount = billTotal
             GoTo ShowSummary
         End If
@@ -307,7 +307,7 @@ ShowSummary:
         mrp = String.Empty
         saving = 0
         totalSaving = 0
-        If AppContext.AppContext.SessionState.ShowMrpSavings = True Then
+        If My.Forms.DashboardForm.ShowMrpSavings = True Then
             For Each itemRow As DataRow In _orderItems.Rows
                 If Not itemRow("MRP") Is DBNull.Value Then
                     If itemRow("MRP").ToString() <> "" Then

@@ -383,7 +383,7 @@ Partial Public Class BillingForm3
     ''' message and, when ConfirmActions is set, the confirmation prompt.
     ''' </summary>
     Private Sub ClearTable(tbid As String, tanm As String, seckd As Boolean)
-        If seckd = True AndAlso AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If seckd = True AndAlso My.Forms.DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure To clear table '" & tanm & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = vbNo Then
                 Exit Sub
             End If

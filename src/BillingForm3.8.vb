@@ -395,7 +395,7 @@ Partial Public Class BillingForm3
                 ' Discount text is filled only in this dashboard mode. In every other mode the
                 ' parameter is an empty string. AppUtilities.BillingMode stays set to this
                 ' template's amount field after the call.
-                If DashboardForm._isReadOnlyMode Then
+                If DashboardForm.ShowMrpSavings Then
                     AppUtilities.BillingMode = amountField
                     discountText = AppUtilities.FormatDiscountTotal("", _discountAmount)
                 End If
@@ -423,33 +423,33 @@ Partial Public Class BillingForm3
 
             ' An empty value here means no bill printer is set up. The print stops after the
             ' warning.
-            If DashboardForm._shopAddress = String.Empty Then
+            If DashboardForm.PosPrinterName = String.Empty Then
                 MessageBox.Show("Oops!! It seems that you are yet to configure printer for bill.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
-            _databaseName = DashboardForm._shopAddress
+            _databaseName = DashboardForm.PosPrinterName
 
             ' With no value here, the scale is "Fit" only for the exact text "Fit"; anything else
             ' becomes "Actual". With a value, Val keeps its leading number, so "3x" gives "3" and
             ' non-numeric text gives "0".
-            If DashboardForm._smsGatewayUrl = String.Empty Then
-                If DashboardForm._printScaleOption = "Fit" Then
+            If DashboardForm.PrintScale = String.Empty Then
+                If DashboardForm.PrintScaleMode = "Fit" Then
                     _password = "Fit"
                 Else
                     _password = "Actual"
                 End If
             Else
                 _password = CStr(2)
-                _reportTitleText = CStr(Val(DashboardForm._smsGatewayUrl))
+                _reportTitleText = CStr(Val(DashboardForm.PrintScale))
             End If
 
             ' Client copies read their count from _reportDataSource, and every other copy type
             ' reads from _reportFileName. Val turns non-numeric text into "0".
             Select Case copyType
                 Case "CLIENT"
-                    _copyCount = CStr(Val(DashboardForm._reportDataSource))
+                    _copyCount = CStr(Val(DashboardForm.ClientCopies))
                 Case Else
-                    _copyCount = CStr(Val(DashboardForm._reportFileName))
+                    _copyCount = CStr(Val(DashboardForm.InvoiceCopies))
             End Select
 
             ' Only one print runs at a time. A request made while the worker is busy is dropped,

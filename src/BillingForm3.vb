@@ -249,10 +249,10 @@ Partial Public Class BillingForm3
     ''' These four values are copied from the session state when the form is constructed. Strings
     ''' are immutable, so later changes to the session state are not seen by an open form.
     ''' </summary>
-    Private _serverName As String = AppContext.AppContext.SessionState.ServerName
-    Private _databaseName As String = AppContext.AppContext.SessionState.DatabaseName
-    Private _reportTitleText As String = AppContext.AppContext.SessionState.ReportTitle
-    Private _password As String = AppContext.AppContext.SessionState.Password
+    Private _serverName As String = My.Forms.DashboardForm.InvoicePrinterName
+    Private _databaseName As String = My.Forms.DashboardForm.PosPrinterName
+    Private _reportTitleText As String = My.Forms.DashboardForm.PrintScale
+    Private _password As String = My.Forms.DashboardForm.PrintScaleMode
     ''' <summary>
     ''' The copy count is kept as text and must be converted before it is used as a number.
     ''' </summary>

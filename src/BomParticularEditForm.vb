@@ -66,7 +66,7 @@ Public Class BomParticularEditForm
         Dim rate As String = Val(Trim(PurchasePriceBox.Text)).ToString
         Dim amt As String = Val(Trim(TotalPriceBox.Text)).ToString
 
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             If MessageBox.Show(String.Format("Are you sure to update particular?", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
@@ -97,7 +97,7 @@ Public Class BomParticularEditForm
                 ErrorAmountIcon.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
@@ -204,7 +204,7 @@ Public Class BomParticularEditForm
     End Sub
 
     Private Sub txtqty_KeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
                 If e.KeyChar <> "."c Then
                     e.Handled = True

@@ -196,7 +196,7 @@ Public Class BomSearchForm
 
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
         If BillOfMaterialForm.Visible = False Then
-            SessionState.DocumentNumber = _selectedId
+            DashboardForm.DocumentNumber = _selectedId
             BillOfMaterialForm.Show(Me)
         End If
     End Sub
@@ -240,7 +240,7 @@ Public Class BomSearchForm
             If BomGrid.CurrentCell.RowIndex >= 0 Then
                 If BillOfMaterialForm.Visible = False Then
                     _selectedId = BomGrid.Rows(BomGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
-                    SessionState.DocumentNumber = _selectedId
+                    DashboardForm.DocumentNumber = _selectedId
                     BillOfMaterialForm.Show(Me)
                 End If
                 e.Handled = True
@@ -269,7 +269,7 @@ Public Class BomSearchForm
         If kbv = True AndAlso MessageBox.Show(String.Format("Are you sure to delete Bill of Material of '{0}'?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", jtb), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
 
         ' The passcode form is shown only while the session holds no approval code.
-        If SessionState.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode = String.Empty Then
             If New PasscodeForm().ShowDialog() <> DialogResult.OK Then Exit Sub
         End If
 
@@ -366,7 +366,7 @@ Public Class BomSearchForm
             If BomGrid.CurrentCell.RowIndex >= 0 Then
                 If BillOfMaterialForm.Visible = False Then
                     _selectedId = BomGrid.Rows(BomGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
-                    SessionState.DocumentNumber = _selectedId
+                    DashboardForm.DocumentNumber = _selectedId
                     BillOfMaterialForm.Show(Me)
                 End If
             End If
@@ -571,7 +571,7 @@ Public Class BomSearchForm
 
         If MessageBox.Show(String.Format("Are you sure to delete selected Bill of Material(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
 
-        If SessionState.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode = String.Empty Then
             If New PasscodeForm().ShowDialog() <> DialogResult.OK Then Exit Sub
         End If
 

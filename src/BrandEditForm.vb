@@ -90,7 +90,7 @@ Public Class BrandEditForm
         End If
 
         ' The prompt appears only when ConfirmActions is on.
-        If AppContext.AppContext.SessionState.ConfirmActions = False Then
+        If My.Forms.DashboardForm.ConfirmActions = False Then
 
         Else
             Dim updateconfirm As DialogResult = MessageBox.Show($"Are you sure to update brand name '{dblastvalue}'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)

@@ -133,7 +133,7 @@ Public Class BrandMasterForm
 
         ' The confirmation shows only when the session asks for it, and it comes before the
         ' duplicate check.
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             If MessageBox.Show("Are you sure to save brand name '" + brandname + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
             End If
@@ -291,7 +291,7 @@ Public Class BrandMasterForm
 
         ' The passcode is asked only when an approval code is set. Any result other than OK stops
         ' the delete.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim fd As New PasscodeForm
             Dim dr As DialogResult = fd.ShowDialog()
             If dr <> Windows.Forms.DialogResult.OK Then

@@ -77,7 +77,7 @@ Public Class CancelEWayBillForm
         End If
 
         If hasError Then
-            If AppContext.AppContext.SessionState._isAmtPaidLoaded Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            If My.Forms.DashboardForm.ConfirmActions Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
 
@@ -87,7 +87,7 @@ Public Class CancelEWayBillForm
             writer.Formatting = Formatting.Indented
             writer.WriteStartObject()
             writer.WritePropertyName("access_token")
-            writer.WriteValue(AppContext.AppContext.SessionState.AppId)
+            writer.WriteValue(My.Forms.DashboardForm.AppId)
             writer.WritePropertyName("userGstin")
             writer.WriteValue(ApiContext.UserGstin)
             writer.WritePropertyName("eway_bill_number")

@@ -332,7 +332,7 @@ Public Class CapitalAccountForm
             Exit Sub
         Else
             ' An empty ApprovalCode means no passcode is required.
-            If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+            If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
             Else
                 Dim form As New PasscodeForm
                 If form.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -392,7 +392,7 @@ Public Class CapitalAccountForm
         If MsgDelete = Windows.Forms.DialogResult.No Then
             Exit Sub
         Else
-            If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+            If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
             Else
                 Dim form As New PasscodeForm
                 If form.ShowDialog = Windows.Forms.DialogResult.OK Then

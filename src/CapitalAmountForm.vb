@@ -91,7 +91,7 @@ Public Class CapitalAmountForm
             Else
                 ErrorAmtIcon.Visible = False
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
@@ -103,7 +103,7 @@ Public Class CapitalAmountForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 Else
-                    If AppContext.AppContext.SessionState.ConfirmActions Then
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         If MessageBox.Show(String.Format("Are you sure to add capital amount to this account '{0}' ?", _capitalAccountName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then Exit Sub
                     End If
                 End If
@@ -112,7 +112,7 @@ Public Class CapitalAmountForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 Else
-                    If AppContext.AppContext.SessionState.ConfirmActions Then
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         If MessageBox.Show(String.Format("Are you sure to update capital amount of this account '{0}' ?", _capitalAccountName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then Exit Sub
                     End If
                 End If

@@ -117,7 +117,7 @@ Public Class CapitalEntryForm
                 AmountErrorIcon.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
@@ -145,7 +145,7 @@ Public Class CapitalEntryForm
             ' selection (-1) fail the check.
             If pMode = True And PayModeComboBox.SelectedIndex <= 0 Then
                 PayModeErrorIcon.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
@@ -160,7 +160,7 @@ Public Class CapitalEntryForm
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     Else
-                        If AppContext.AppContext.SessionState.ConfirmActions Then
+                        If My.Forms.DashboardForm.ConfirmActions Then
                             If MessageBox.Show(String.Format("Are you sure to add '{1}' entry to this account '{0}'?", _accountName, TransactionTypeComboBox.SelectedItem), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
                         End If
                     End If
@@ -169,7 +169,7 @@ Public Class CapitalEntryForm
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     Else
-                        If AppContext.AppContext.SessionState.ConfirmActions Then
+                        If My.Forms.DashboardForm.ConfirmActions Then
                             If MessageBox.Show(String.Format("Are you sure to update '{1}' entry of this account '{0}'?", _accountName, TransactionTypeComboBox.SelectedItem), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
                         End If
                     End If

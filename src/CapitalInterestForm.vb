@@ -81,7 +81,7 @@ Public Class CapitalInterestForm
 
             ' Nothing is saved on an empty amount whether or not this message shows, because the
             ' save sits in the Else branch.
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -92,7 +92,7 @@ Public Class CapitalInterestForm
                     MessageBox.Show(AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
-                    If AppContext.AppContext.SessionState.ConfirmActions Then
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         If MessageBox.Show($"Are you sure to add capital interest to this account '{CapitalAccountId}' ?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                             Exit Sub
                         End If
@@ -103,7 +103,7 @@ Public Class CapitalInterestForm
                     MessageBox.Show(AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
-                    If AppContext.AppContext.SessionState.ConfirmActions Then
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         If MessageBox.Show($"Are you sure to update capital interest of this account '{CapitalAccountId}' ?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                             Exit Sub
                         End If

@@ -70,7 +70,7 @@ Public Class CapitalShareForm
             Else
                 ErrorPictureBox.Visible = False
             End If
-            If (AppContext.AppContext.SessionState.ConfirmActions) Then
+            If (My.Forms.DashboardForm.ConfirmActions) Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
@@ -85,7 +85,7 @@ Public Class CapitalShareForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 Else
-                    If (AppContext.AppContext.SessionState.ConfirmActions) Then
+                    If (My.Forms.DashboardForm.ConfirmActions) Then
                         Dim k As Integer = MessageBox.Show(String.Format("Are you sure to add share to this account '{0}' ?", _capitalAccountId), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If k = DialogResult.No Then
                             Exit Sub
@@ -99,7 +99,7 @@ Public Class CapitalShareForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 Else
-                    If (AppContext.AppContext.SessionState.ConfirmActions) Then
+                    If (My.Forms.DashboardForm.ConfirmActions) Then
                         Dim k As Integer = MessageBox.Show(String.Format("Are you sure to update share of this account '{0}' ?", _capitalAccountId), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If k = DialogResult.No Then
                             Exit Sub

@@ -35,8 +35,8 @@ Public Class CashBankTransferForm
         CurrencySignLabel.Text = Defaults.CurrencySymbol
         DatePicker.Value = Now.Date
 
-        If AppContext.AppContext.SessionState.DocumentType <> String.Empty Then
-            Select Case AppContext.AppContext.SessionState.DocumentType
+        If My.Forms.DashboardForm.DocumentType <> String.Empty Then
+            Select Case My.Forms.DashboardForm.DocumentType
                 Case "DAY BOOK"
                     bookType = "DAY BOOK"
                     LoadBankAccounts()
@@ -56,7 +56,7 @@ Public Class CashBankTransferForm
 
             ' DocumentType is cleared once it is read, so the next form that opens does not
             ' inherit it. If it was empty, bookType stays empty.
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
         AmountTextBox.Focus()
     End Sub
@@ -142,7 +142,7 @@ Public Class CashBankTransferForm
                     End If
                     ' The error icons always reflect the check. The message box appears only when
                     ' ConfirmActions is True.
-                    If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                    If My.Forms.DashboardForm.ConfirmActions = True Then
                         MessageBox.Show("All fields are mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                     Exit Sub
@@ -164,7 +164,7 @@ Public Class CashBankTransferForm
                     Else
                         AccountErrorPicture.Visible = False
                     End If
-                    If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                    If My.Forms.DashboardForm.ConfirmActions = True Then
                         MessageBox.Show("All fields are mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                     Exit Sub
@@ -181,7 +181,7 @@ Public Class CashBankTransferForm
                         AmountErrorPicture.Visible = False
                     End If
 
-                    If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                    If My.Forms.DashboardForm.ConfirmActions = True Then
                         MessageBox.Show("Please enter amount to transfer!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                     Exit Sub
@@ -210,7 +210,7 @@ Public Class CashBankTransferForm
 
 
         ' The Yes/No prompt is shown only when ConfirmActions is False.
-        If AppContext.AppContext.SessionState.ConfirmActions = False Then
+        If My.Forms.DashboardForm.ConfirmActions = False Then
             If MessageBox.Show("Are you sure to transfer " & Defaults.CurrencySymbol & " " & amount & " to '" & toAccount & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If

@@ -1466,7 +1466,7 @@ Public Class CashBookReportForm
         adjustmentForm._accountId = "Cash"
         adjustmentForm._accountName = "Cash"
         adjustmentForm._accountType = "CASH"
-        AppContext.AppContext.SessionState.DocumentType = "CASH BOOK"
+        My.Forms.DashboardForm.DocumentType = "CASH BOOK"
         adjustmentForm.ShowDialog()
     End Sub
     ''' <summary>
@@ -1711,7 +1711,7 @@ Public Class CashBookReportForm
         transferForm._sourceAccount = "Cash"
         transferForm._targetAccount = "Cash"
         transferForm._transferNote = "CASH"
-        AppContext.AppContext.SessionState.DocumentType = "CASH BOOK"
+        My.Forms.DashboardForm.DocumentType = "CASH BOOK"
         transferForm.ShowDialog()
     End Sub
     ''' <summary>

@@ -30,18 +30,18 @@ Public Class CashTransferForm
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         lbls1_load()
         Me.Text = "Add Cash Transfer"
-        ' TId and SessionState.Tr are cleared right after being read. The next opening of this
+        ' TId and DashboardForm.CallerForm are cleared right after being read. The next opening of this
         ' form then starts in add mode unless they are set again.
         If CashTransferSearchForm._selectedId <> String.Empty Then
             _recid = CashTransferSearchForm._selectedId
             CashTransferSearchForm._selectedId = String.Empty
-            _trid = SessionState.Tr
-            SessionState.Tr = String.Empty
+            _trid = DashboardForm.CallerForm
+            DashboardForm.CallerForm = String.Empty
             SaveButton.Text = "Update"
             Load_data(_recid)
-        ElseIf SessionState.Tr <> String.Empty Then
-            _trid = SessionState.Tr
-            SessionState.Tr = String.Empty
+        ElseIf DashboardForm.CallerForm <> String.Empty Then
+            _trid = DashboardForm.CallerForm
+            DashboardForm.CallerForm = String.Empty
         End If
         ' The first snapshot must be taken after Load_data, so that values loaded from the
         ' database count as unchanged. Taken earlier, every opened record would look edited when

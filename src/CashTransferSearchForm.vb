@@ -191,7 +191,7 @@ Public Class CashTransferSearchForm
 
     Private Sub DetailsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
         If Not CashTransferForm.Visible Then
-            SessionState.OpenModeString = "Cash Transfer Search"
+            DashboardForm.CallerForm = "Cash Transfer Search"
             CashTransferForm.Show(Me)
         End If
     End Sub
@@ -203,7 +203,7 @@ Public Class CashTransferSearchForm
                 If Not CashTransferForm.Visible Then
                     _selectedId = TransfersGrid.Rows(TransfersGrid.CurrentCell.RowIndex).Cells(5).Value.ToString
 
-                    SessionState.OpenModeString = "Cash Transfer Search"
+                    DashboardForm.CallerForm = "Cash Transfer Search"
                     CashTransferForm.Show(Me)
 
                 End If
@@ -226,7 +226,7 @@ Public Class CashTransferSearchForm
         If TransfersGrid.CurrentCell.RowIndex >= 0 Then
             If Not CashTransferForm.Visible Then
                 _selectedId = TransfersGrid.Rows(TransfersGrid.CurrentCell.RowIndex).Cells(5).Value.ToString
-                SessionState.OpenModeString = "Cash Transfer Search"
+                DashboardForm.CallerForm = "Cash Transfer Search"
                 CashTransferForm.Show(Me)
             End If
         End If

@@ -220,11 +220,11 @@ Public Class CategoryForm
         If CategoryId = String.Empty Then
             ' The confirmation prompt is only shown when the session's ConfirmActions setting is
             ' on.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show(String.Format("Are you sure to save category '{0}'?", category), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
             End If
         Else
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show(String.Format("Are you sure to update category '{0}'?", category), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
             End If
         End If

@@ -43,7 +43,7 @@ Public Class ClientPaymentForm
         ' Users with the global date lock right cannot change the payment date.
         If UserRights.IsAllowed("global_date_lock", "View") Then DatePicker.Enabled = False
         Me.SuspendLayout()
-        If Not DashboardForm._isCloudSyncEnabled Then
+        If Not DashboardForm.AskUserToPrintReceipt Then
             PrintButton.Visible = False
             SaveButton.Location = New Point(666, 204)
         End If
@@ -424,12 +424,12 @@ Public Class ClientPaymentForm
     Private Sub save(ByVal passaction As String)
 
         ' Mobile, customer and amount are required. The warning box appears only when
-        ' DashboardForm._isAmtPaidLoaded is True; otherwise only the error icons are shown.
+        ' DashboardForm.ConfirmActions is True; otherwise only the error icons are shown.
         If Trim(MobileTextBox.Text) = "" OrElse Trim(ClientComboBox.Text) = "" OrElse Trim(AmountTextBox.Text) = "" Then
             If Trim(MobileTextBox.Text) = "" Then MobileErrorPicture.Visible = True Else MobileErrorPicture.Visible = False
             If Trim(ClientComboBox.Text) = "" Then ClientErrorPicture.Visible = True Else ClientErrorPicture.Visible = False
             If Trim(AmountTextBox.Text) = "" Then AmountErrorPicture.Visible = True Else AmountErrorPicture.Visible = False
-            If DashboardForm._isAmtPaidLoaded Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            If DashboardForm.ConfirmActions Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         Else
             MobileErrorPicture.Visible = False
@@ -496,9 +496,9 @@ Public Class ClientPaymentForm
                 confirmationtext = confirmationtext & clientcity & " (" & clientstate & ")" & Environment.NewLine
             End If
 
-            ' When DashboardForm._isAmtPaidLoaded is False, no confirmation is asked and the save
+            ' When DashboardForm.ConfirmActions is False, no confirmation is asked and the save
             ' goes straight ahead.
-            If DashboardForm._isAmtPaidLoaded Then
+            If DashboardForm.ConfirmActions Then
                 Dim dialogresult As Windows.Forms.DialogResult = MessageBox.Show(confirmationtext, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If dialogresult = Windows.Forms.DialogResult.No Then
                     Exit Sub
@@ -866,7 +866,7 @@ Public Class ClientPaymentForm
             If Trim(MobileTextBox.Text) = "" Then MobileErrorPicture.Visible = True Else MobileErrorPicture.Visible = False
             If Trim(ClientComboBox.Text) = "" Then ClientErrorPicture.Visible = True Else ClientErrorPicture.Visible = False
             If Trim(AmountTextBox.Text) = "" Then AmountErrorPicture.Visible = True Else AmountErrorPicture.Visible = False
-            If DashboardForm._isAmtPaidLoaded Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            If DashboardForm.ConfirmActions Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         Else
             MobileErrorPicture.Visible = False
@@ -938,7 +938,7 @@ Public Class ClientPaymentForm
                 confirmationtext = confirmationtext & clientcity & " (" & clientstate & ")" & Environment.NewLine
             End If
 
-            If DashboardForm._isAmtPaidLoaded Then
+            If DashboardForm.ConfirmActions Then
                 Dim dialogresult As Windows.Forms.DialogResult = MessageBox.Show(confirmationtext, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If dialogresult = Windows.Forms.DialogResult.No Then
                     Exit Sub
@@ -1505,7 +1505,7 @@ Public Class ClientPaymentForm
         cnte.Open()
 
         Dim sqlR As String
-        If DashboardForm._businessType = "Point of Sale" Then
+        If DashboardForm.BusinessType = "Point of Sale" Then
             sqlR = "Select CompanyName as CompanyName, CompanyAddress as Address from PoSSettings"
             Dim commandR As SqlCeCommand = New SqlCeCommand(sqlR, cnte)
             Dim readerR As SqlCeDataReader = commandR.ExecuteReader()
@@ -1676,7 +1676,7 @@ Public Class ClientPaymentForm
             cnte.Close()
         End If
 
-        If DashboardForm._businessType = "Point of Sale" Then
+        If DashboardForm.BusinessType = "Point of Sale" Then
             Me.Cursor = Cursors.WaitCursor
             printPoSPaymentReceipt()
             Me.Cursor = Cursors.Default
@@ -1763,22 +1763,22 @@ Public Class ClientPaymentForm
 
             Dim Printset As New PrinterSettings()
 
-            ' A non-empty DashboardForm._shopAddress is used as the printer name. A new
+            ' A non-empty DashboardForm.PosPrinterName is used as the printer name. A new
             ' PrinterSettings otherwise targets the default printer.
-            If Not DashboardForm._shopAddress = String.Empty Then
-                Printset.PrinterName = DashboardForm._shopAddress
+            If Not DashboardForm.PosPrinterName = String.Empty Then
+                Printset.PrinterName = DashboardForm.PosPrinterName
             End If
 
             Dim ppS As New PdfPrinterSettings(Printset)
             ppS.PageOrientation = PdfPrintPageOrientation.Portrait
 
-            ' A non-empty DashboardForm._smsGatewayUrl is read with Val as a custom print scale;
+            ' A non-empty DashboardForm.PrintScale is read with Val as a custom print scale;
             ' empty prints at actual size.
-            If DashboardForm._smsGatewayUrl = String.Empty Then
+            If DashboardForm.PrintScale = String.Empty Then
                 ppS.ScaleMode = PdfPrintScaleMode.ActualSize
             Else
                 ppS.ScaleMode = PdfPrintScaleMode.CustomScale
-                ppS.Scale = Val(DashboardForm._smsGatewayUrl)
+                ppS.Scale = Val(DashboardForm.PrintScale)
             End If
 
             pdfViewer1.ShowPrintStatusDialog = False

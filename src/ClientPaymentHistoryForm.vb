@@ -683,7 +683,7 @@ Public Class ClientPaymentHistoryForm
     Private Sub ResultsGrid_CellMouseMove(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ResultsGrid.CellMouseMove
         ' The hover note is shown only when the session can write; it reads cells 8 and 9 of the
         ' hovered row.
-        If AppContext.AppContext.SessionState.CanWrite = True Then
+        If My.Forms.DashboardForm.ShowRecordInfoMouseHover = True Then
             If e.RowIndex >= 0 Then
                 Dim xCoordinate, yCoordinate As Integer
 

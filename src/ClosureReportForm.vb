@@ -466,7 +466,7 @@ Public Class ClosureReportForm
         PdfViewer.LoadDocument(ms)
 
         Dim pDialogSettings As System.Drawing.Printing.PrinterSettings = New System.Drawing.Printing.PrinterSettings
-        pDialogSettings.PrinterName = Global.AppContext.AppContext.SessionState.PrinterNameThermal72mm
+        pDialogSettings.PrinterName = My.Forms.DashboardForm.PosPrinterName
         Dim printSettings As DevExpress.Pdf.PdfPrinterSettings = New DevExpress.Pdf.PdfPrinterSettings(pDialogSettings)
         printSettings.PageOrientation = DevExpress.Pdf.PdfPrintPageOrientation.Portrait
         ' Fit scales the PDF page to the printable area of the printer named in session state.

@@ -340,7 +340,7 @@ Public Class CollectionEditForm
             End If
             ' The alert appears only when ConfirmActions is on. Otherwise the icons are the only
             ' feedback.
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             Exit Sub
@@ -350,9 +350,9 @@ Public Class CollectionEditForm
         End If
         'check confirmation
         If _collectionId = String.Empty Then
-            If (AppContext.AppContext.SessionState.ConfirmActions = True AndAlso MessageBox.Show(String.Format("Are you sure to save collection '{0}'?", nomCat), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No) Then Exit Sub
+            If (My.Forms.DashboardForm.ConfirmActions = True AndAlso MessageBox.Show(String.Format("Are you sure to save collection '{0}'?", nomCat), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No) Then Exit Sub
         Else
-            If (AppContext.AppContext.SessionState.ConfirmActions = True AndAlso MessageBox.Show(String.Format("Are you sure to update collection '{0}'?", nomCat), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No) Then Exit Sub
+            If (My.Forms.DashboardForm.ConfirmActions = True AndAlso MessageBox.Show(String.Format("Are you sure to update collection '{0}'?", nomCat), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No) Then Exit Sub
         End If
         Dim display As String = String.Empty
         Dim onsearch As Boolean = False

@@ -255,7 +255,7 @@ Public Class CouponForm
             ' Saving happens only in the Else branch, so a click with missing required fields
             ' never writes; the message shows only when confirmations are on, otherwise only the
             ' error icons appear.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -271,7 +271,7 @@ Public Class CouponForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
-                    If AppContext.AppContext.SessionState.ConfirmActions Then
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         If MessageBox.Show(String.Format("Are you sure to update discount coupon '{0}'?", Trim(CouponCodeBox.Text)), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                             Exit Sub
                         End If
@@ -282,7 +282,7 @@ Public Class CouponForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
-                    If AppContext.AppContext.SessionState.ConfirmActions Then
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         If MessageBox.Show(String.Format("Are you sure to add discount coupon '{0}'?", Trim(CouponCodeBox.Text)), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                             Exit Sub
                         End If

@@ -59,7 +59,7 @@ Partial Public Class CreditNoteForm
             SalePriceBox.ReadOnly = True
         End If
 
-        If AppContext.AppContext.SessionState.RewardsEnabled Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             LoadRewardSettings()
         End If
 
@@ -74,14 +74,14 @@ Partial Public Class CreditNoteForm
         ClientTextBox.Text = ""
         ClientTextBox.Visible = True
 
-        SelectedRowIndex = AppContext.AppContext.SessionState.StyleId
+        SelectedRowIndex = My.Forms.DashboardForm.DefaultTaxMethod
 
         ' Dates up to one year ahead can be picked.
         DatePicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
 
         'load values from sale config variables
         RemoveHandler TypeComboBox.SelectedIndexChanged, AddressOf OnTaxModeChanged
-        Select Case AppContext.AppContext.SessionState.BillingMode
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 TypeComboBox.SelectedIndex = 1
                 SearchText = "GST"
@@ -94,7 +94,7 @@ Partial Public Class CreditNoteForm
         End Select
         AddHandler TypeComboBox.SelectedIndexChanged, AddressOf OnTaxModeChanged
 
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+        If My.Forms.DashboardForm.GstCessEnabled = True Then
             CessComboBox.Enabled = True
             CessComboBox.TabStop = True
         Else
@@ -102,7 +102,7 @@ Partial Public Class CreditNoteForm
             CessComboBox.TabStop = False
         End If
 
-        If AppContext.AppContext.SessionState.ItemTaxEnabled = True Then
+        If My.Forms.DashboardForm.ItemTaxEditable = True Then
             ItemTaxComboBox.Enabled = True
             ItemTaxComboBox.TabStop = True
         Else
@@ -112,7 +112,7 @@ Partial Public Class CreditNoteForm
 
         ' Focus goes to the first enabled control, which is the date when the tax mode cannot be
         ' changed.
-        If AppContext.AppContext.SessionState.PayMethodsEnabled <> True Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange <> True Then
             Me.TypeComboBox.Enabled = False
             Me.DatePicker.Focus()
         Else
@@ -121,7 +121,7 @@ Partial Public Class CreditNoteForm
         End If
 
         ' A CreditMode of 1 starts with a client. Any other value starts as a cash sale.
-        If AppContext.AppContext.SessionState.CreditMode = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             ClientRadioButton.Checked = True
         Else
             GuestRadioButton.Checked = True
@@ -130,7 +130,7 @@ Partial Public Class CreditNoteForm
             ClientTextBox.Text = "CASH"
         End If
 
-        If AppContext.AppContext.SessionState.PaymentDetailsEnabled = True Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange = True Then
             ClientRadioButton.Enabled = True
             GuestRadioButton.Enabled = True
         Else
@@ -164,23 +164,23 @@ Partial Public Class CreditNoteForm
         ' An empty DocumentNumber opens a new note; otherwise the stored note is loaded. Both
         ' paths read HoldCustomer once and then clear it, so a later opening does not pick up the
         ' same value.
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
-            If AppContext.AppContext.SessionState.HoldCustomer <> String.Empty Then
-                ItemName = AppContext.AppContext.SessionState.HoldCustomer
-                AppContext.AppContext.SessionState.HoldCustomer = String.Empty
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
+            If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+                ItemName = My.Forms.DashboardForm.CallerForm
+                My.Forms.DashboardForm.CallerForm = String.Empty
             End If
 
             UpdateTaxControls()
-            ItemUnit = AppContext.AppContext.SessionState.HoldDeliveryNote
-            AppContext.AppContext.SessionState.HoldDeliveryNote = String.Empty
+            ItemUnit = My.Forms.DashboardForm.SelectedId
+            My.Forms.DashboardForm.SelectedId = String.Empty
         Else
-            If AppContext.AppContext.SessionState.HoldCustomer <> String.Empty Then
-                ItemName = AppContext.AppContext.SessionState.HoldCustomer
-                AppContext.AppContext.SessionState.HoldCustomer = String.Empty
+            If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+                ItemName = My.Forms.DashboardForm.CallerForm
+                My.Forms.DashboardForm.CallerForm = String.Empty
             End If
-            ItemCode = AppContext.AppContext.SessionState.DocumentNumber
+            ItemCode = My.Forms.DashboardForm.DocumentNumber
             ' The number is cleared before loading, so the next form opened starts as a new note.
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             LoadCreditNote(ItemCode)
         End If
 

@@ -27,8 +27,8 @@ Partial Public Class CreditNoteForm
             ' Only row indexes 0 and 1 get the GST summary. Any other GST selection falls through
             ' to the plain totals.
             If SelectedRowIndex = 1 OrElse SelectedRowIndex = 0 Then
-                If AppContext.AppContext.SessionState.GstCessEnabled Then CessComboBox.Enabled = True
-                If AppContext.AppContext.SessionState.ItemTaxEnabled Then ItemTaxComboBox.Enabled = True
+                If My.Forms.DashboardForm.GstCessEnabled Then CessComboBox.Enabled = True
+                If My.Forms.DashboardForm.ItemTaxEditable Then ItemTaxComboBox.Enabled = True
                 ' Index 0 is skipped, so the first entry never triggers a rate lookup. The rate
                 ' shown is the third value returned for the item name.
                 If ProductNameCombo.SelectedIndex > 0 Then
@@ -221,7 +221,7 @@ Partial Public Class CreditNoteForm
 
         SubTotInc = Math.Round(SubTotInc, 2)
 
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             ' Math.Round on a Decimal rounds halves to even. 1234.40 becomes 1234 with "Round Off
             ' (-)" 0.40 and DiscountAmount -0.40. 1234.60 becomes 1235 with "Round Off (+)" 0.60.
             ' 1234.50 becomes 1234.
@@ -288,7 +288,7 @@ Partial Public Class CreditNoteForm
 
         SubTotInc = Math.Round(SubTotInc, 2)
 
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             Dim RSubTotInc As Long = Convert.ToInt64(Math.Round(SubTotInc, 0))
             If (RSubTotInc = SubTotInc) Then
                 CessAmount = SubTotInc

@@ -202,7 +202,7 @@ Partial Public Class CreditNoteForm
     Private Sub RestrictAmountKeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityBox.KeyPress
         ' With decimal quantities on, the field accepts digits, control keys and one dot, with at
         ' most three decimals. Otherwise only digits and control keys get through.
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
                 e.Handled = True
                 Exit Sub
@@ -269,8 +269,8 @@ Partial Public Class CreditNoteForm
 
     Private Sub OpenCreditNoteDialog(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' The document type and number go into session state before ReminderForm is created.
-        AppContext.AppContext.SessionState.DocumentType = "CREDIT NOTE"
-        AppContext.AppContext.SessionState.DocumentNumber = ItemCode
+        My.Forms.DashboardForm.DocumentType = "CREDIT NOTE"
+        My.Forms.DashboardForm.DocumentNumber = ItemCode
         Dim frmcredit As New ReminderForm
         frmcredit.ShowDialog()
     End Sub
@@ -392,7 +392,7 @@ Partial Public Class CreditNoteForm
             ProductDiscountTextBox.Focus()
 
             If Val(SalePriceBox.Text) > 0 Then
-                AppContext.AppContext.SessionState.DocumentNumber = "Credit Note"
+                My.Forms.DashboardForm.DocumentNumber = "Credit Note"
                 Dim discountForm As New DiscountCalculatorForm
                 discountForm.ShowDialog(Me)
             End If
@@ -418,8 +418,8 @@ Partial Public Class CreditNoteForm
             SalePriceBox.Focus()
 
             If Val(SalePriceBox.Text) >= 0 Then
-                AppContext.AppContext.SessionState.DocumentType = Trim(ProductNameCombo.Text)
-                AppContext.AppContext.SessionState.DocumentNumber = "Credit Note"
+                My.Forms.DashboardForm.DocumentType = Trim(ProductNameCombo.Text)
+                My.Forms.DashboardForm.DocumentNumber = "Credit Note"
                 Dim priceForm As New SalePriceForm
                 priceForm.ShowDialog(Me)
             End If
@@ -577,7 +577,7 @@ Partial Public Class CreditNoteForm
         End If
         ' Loyalty points are loaded while the connection is still open, and it is closed before
         ' LoadProducts runs.
-        If AppContext.AppContext.SessionState.LoyaltyPointsEnabled = True Then
+        If My.Forms.DashboardForm.RewardPointsEnabled = True Then
             LoadPointsEarned(InvoiceId)
         End If
 

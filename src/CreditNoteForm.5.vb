@@ -73,7 +73,7 @@ Partial Public Class CreditNoteForm
                 ProductDescriptionTextBox.Text = ""
             End If
 
-            If AppContext.AppContext.SessionState.GstCessEnabled = True AndAlso TypeComboBox.SelectedItem.ToString = "GST" AndAlso Not (drP("CessRate") Is DBNull.Value) Then
+            If My.Forms.DashboardForm.GstCessEnabled = True AndAlso TypeComboBox.SelectedItem.ToString = "GST" AndAlso Not (drP("CessRate") Is DBNull.Value) Then
                 CessComboBox.Text = Val(drP("CessRate"))
                 ' A zero cess rate is shown as blank.
                 If CessComboBox.Text = "0" Then
@@ -118,7 +118,7 @@ Partial Public Class CreditNoteForm
         DatePicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
         ClientGstinTextBox.Text = ""
         ReasonCombo.SelectedIndex = 0
-        Dim taxType = AppContext.AppContext.SessionState.SelectedModuleOnLicense
+        Dim taxType = My.Forms.DashboardForm.DefaultInvoiceType
         Select Case taxType
             Case "GST"
                 ' Detaching the handler keeps this programmatic selection from running
@@ -140,7 +140,7 @@ Partial Public Class CreditNoteForm
         End Select
         ' A CashSaleMode of 1 starts on a named client. Any other value starts as a guest labelled
         ' CASH.
-        If AppContext.AppContext.SessionState.CashSaleMode = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             ClientRadioButton.Checked = True
         Else
             GuestRadioButton.Checked = True
@@ -148,7 +148,7 @@ Partial Public Class CreditNoteForm
         End If
 
         ' Users can switch between cash and credit only when the EditCashCreditMode setting is on.
-        If AppContext.AppContext.SessionState.EditCashCreditMode = True Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange = True Then
             ClientRadioButton.Enabled = True
             GuestRadioButton.Enabled = True
         Else
@@ -229,7 +229,7 @@ Partial Public Class CreditNoteForm
                 SalePriceErrorIcon.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             Exit Sub
@@ -308,7 +308,7 @@ Partial Public Class CreditNoteForm
             Dim nstGstRte As String = taxRates(1)
             Dim igstRte As String = taxRates(2)
             ' An edited tax rate is taken as IGST and split evenly, e.g. 12 gives 6 and 6.
-            If AppContext.AppContext.SessionState.ItemTaxEditable = True AndAlso ItemTaxComboBox.Text <> "" Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True AndAlso ItemTaxComboBox.Text <> "" Then
                 igstRte = Trim(ItemTaxComboBox.Text)
                 stGstRte = Math.Round(Val(igstRte) / 2, 2)
                 nstGstRte = stGstRte
@@ -320,18 +320,18 @@ Partial Public Class CreditNoteForm
             If itmType = "Product" Then
                 If uqc = "Apparel" Then
                     ' An empty threshold turns the price-based rate rule off for that category.
-                    If Not AppContext.AppContext.SessionState.ClothingGstThreshold = String.Empty Then
-                        If Val(discAmt) <= Val(AppContext.AppContext.SessionState.ClothingGstThreshold) Then
-                            igstRte = AppContext.AppContext.SessionState.ClothingGstRate
-                            stGstRte = Math.Round(Val(AppContext.AppContext.SessionState.ClothingGstRate) / 2, 2)
+                    If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                        If Val(discAmt) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                            igstRte = My.Forms.DashboardForm.ApparelTaxRate
+                            stGstRte = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                             nstGstRte = stGstRte
                         End If
                     End If
                 ElseIf uqc = "Footwear" Then
-                    If Not AppContext.AppContext.SessionState.FootwearGstThreshold = String.Empty Then
-                        If Val(discAmt) <= Val(AppContext.AppContext.SessionState.FootwearGstThreshold) Then
-                            igstRte = AppContext.AppContext.SessionState.FootwearGstRate
-                            stGstRte = Math.Round(Val(AppContext.AppContext.SessionState.FootwearGstRate) / 2, 2)
+                    If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                        If Val(discAmt) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                            igstRte = My.Forms.DashboardForm.FootwearTaxRate
+                            stGstRte = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                             nstGstRte = stGstRte
                         End If
                     End If
@@ -348,7 +348,7 @@ Partial Public Class CreditNoteForm
                 ItemsTable.Rows.Add(indexNo, CInt(itemId), CInt(productId), itemName, unit, qty, CDec(salePrice), amount, stGstRte, nstGstRte, igstRte, discountPercent, desc, itemDesc, String.Empty, CDec(discAmt), CDec(Val(mrp)), String.Empty, cessRate, UIUnit, UIQty)
             Else
                 ' With decimal quantities off, both quantities are added as integers.
-                If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+                If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
                     ItemsTable.Rows(rowPos)("Qty") = CDec(qty) + CDec(ItemsTable.Rows(rowPos)("Qty"))
                     ItemsTable.Rows(rowPos)("UIQty") = CDec(UIQty) + CDec(ItemsTable.Rows(rowPos)("UIQty"))
                 Else

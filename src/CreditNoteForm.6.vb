@@ -25,7 +25,7 @@ Partial Public Class CreditNoteForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
-            If AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show("Are you sure to save new credit note?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub
                 End If
@@ -35,7 +35,7 @@ Partial Public Class CreditNoteForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
-            If AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show("Are you sure to update credit note?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub
                 End If
@@ -468,7 +468,7 @@ Partial Public Class CreditNoteForm
         End Using
 
         'Earn Points
-        If AppContext.SessionState.EarnPointsEnabled = True Then ' Earn Points
+        If My.Forms.DashboardForm.RewardPointsEnabled = True Then ' Earn Points
 
             ' On edit, the note's earlier points rows are removed first so a re-save does not add
             ' a second entry. TranType 'CREDIT NOTE' must match the value inserted below.
@@ -1723,8 +1723,8 @@ Partial Public Class CreditNoteForm
         Else
 
             Cursor = Cursors.WaitCursor
-            AppContext.SessionState.DocumentType = "CREDIT NOTE"
-            AppContext.SessionState.DocumentNumber = newid.ToString
+            My.Forms.DashboardForm.DocumentType = "CREDIT NOTE"
+            My.Forms.DashboardForm.DocumentNumber = newid.ToString
 
             Cursor = Cursors.WaitCursor
             ' The preview opens only if it is not already visible and the owner is one of the two
@@ -1735,7 +1735,7 @@ Partial Public Class CreditNoteForm
                         Case "frmsearchcreditnotes"
                             My.Forms.PrintPreviewForm2.Show(My.Forms.CreditNoteSearchForm)
                         Case "frmdashboard"
-                            My.Forms.PrintPreviewForm2.Show(AppContext.SessionState)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.DashboardForm)
                     End Select
                 End If
             End If

@@ -45,7 +45,7 @@ Partial Public Class CreditNoteForm
     Private Sub RemoveSelectedParticular(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         ' The confirmation prompt appears only when the session asks for confirmations. Otherwise
         ' the line is removed straight away.
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to remove selected particular?" & System.Environment.NewLine & System.Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
@@ -209,7 +209,7 @@ Partial Public Class CreditNoteForm
 
         ' LoadPointsEarned does not open a connection itself, so it must run while _connection is
         ' still open.
-        If AppContext.AppContext.SessionState.RewardsEnabled = True Then
+        If My.Forms.DashboardForm.RewardPointsEnabled = True Then
             'READ Points Earned
             LoadPointsEarned(InvoiceId)
         End If

@@ -51,15 +51,15 @@ Public Class CreditNoteSearchForm
         End Select
 
         ' Remember which form opened this one
-        If SessionState.SourceForm <> String.Empty Then
+        If DashboardForm.CallerForm <> String.Empty Then
             ' The source form name is consumed once and cleared from the session.
-            callerName = SessionState.SourceForm
-            SessionState.SourceForm = String.Empty
+            callerName = DashboardForm.CallerForm
+            DashboardForm.CallerForm = String.Empty
         End If
         ' From a dashboard search the filter and period stay unset, so the first search covers all
         ' note types. The session values are cleared so forms opened later do not pick them up
         ' again.
-        If SessionState.DocumentType <> "Dashboard Search" Then
+        If DashboardForm.DocumentType <> "Dashboard Search" Then
             ' The filter handler is detached so setting the filter does not search before the
             ' dates are set. Setting the period below fires its own handler, which fills the dates
             ' and starts the first search.
@@ -71,11 +71,11 @@ Public Class CreditNoteSearchForm
             AddHandler FilterComboBox.SelectedIndexChanged, AddressOf cmbfilter_SelectedIndexChanged
         Else
             ' Check if any search string is left searched before
-            If SessionState.DocumentNumber <> String.Empty Then
-                KeywordTextBox.Text = SessionState.DocumentNumber
+            If DashboardForm.DocumentNumber <> String.Empty Then
+                KeywordTextBox.Text = DashboardForm.DocumentNumber
                 ' clear the search string so that it should not interfere the later popups
-                SessionState.DocumentType = String.Empty
-                SessionState.DocumentNumber = String.Empty
+                DashboardForm.DocumentType = String.Empty
+                DashboardForm.DocumentNumber = String.Empty
 
                 SearchButton.PerformClick()
             End If
@@ -265,7 +265,7 @@ Public Class CreditNoteSearchForm
         End If
 
         If CreditNoteForm.Visible = False Then
-            SessionState.SourceForm = "Credit Note Search"
+            DashboardForm.CallerForm = "Credit Note Search"
             _selectedNoteId = String.Empty
             CreditNoteForm.Show(Me)
         End If
@@ -292,8 +292,8 @@ Public Class CreditNoteSearchForm
     Private Sub EditToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailsMenuItem.Click
         If CreditNoteForm.Visible = False Then
             '' credit note id needs to be passed first
-            SessionState.DocumentNumber = _selectedNoteId
-            SessionState.SourceForm = "Credit Note Search"
+            DashboardForm.DocumentNumber = _selectedNoteId
+            DashboardForm.CallerForm = "Credit Note Search"
             '' Show Credit Note Menu
             CreditNoteForm.Show(Me)
         End If
@@ -307,8 +307,8 @@ Public Class CreditNoteSearchForm
             If ResultGrid.CurrentCell.RowIndex >= 0 Then
                 If CreditNoteForm.Visible = False Then
                     _selectedNoteId = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
-                    SessionState.SourceForm = "Credit Note Search"
-                    SessionState.DocumentNumber = _selectedNoteId
+                    DashboardForm.CallerForm = "Credit Note Search"
+                    DashboardForm.DocumentNumber = _selectedNoteId
                     CreditNoteForm.Show(Me)
                 End If
 
@@ -331,8 +331,8 @@ Public Class CreditNoteSearchForm
             If ResultGrid.CurrentCell.RowIndex >= 0 Then
                 If CreditNoteForm.Visible = False Then
                     _selectedNoteId = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
-                    SessionState.SourceForm = "Credit Note Search"
-                    SessionState.DocumentNumber = _selectedNoteId
+                    DashboardForm.CallerForm = "Credit Note Search"
+                    DashboardForm.DocumentNumber = _selectedNoteId
                     CreditNoteForm.Show(Me)
                 End If
             End If
@@ -409,8 +409,8 @@ Public Class CreditNoteSearchForm
     Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles PrintExportEmailMenuItem.Click
 
         '' Set Shared module value source form
-        SessionState.DocumentType = "CREDIT NOTE"
-        SessionState.DocumentNumber = _selectedNoteId
+        DashboardForm.DocumentType = "CREDIT NOTE"
+        DashboardForm.DocumentNumber = _selectedNoteId
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -443,7 +443,7 @@ Public Class CreditNoteSearchForm
             If MessageBox.Show(String.Format("Are you sure to delete credit note issued to '{0}'?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", clientname), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         End If
         ' Ask for the passcode if one is set
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcode As New PasscodeForm
             Dim passcodeResult As DialogResult = passcode.ShowDialog()
             If passcodeResult <> Windows.Forms.DialogResult.OK Then
@@ -803,7 +803,7 @@ Public Class CreditNoteSearchForm
         If MessageBox.Show(String.Format("Are you sure to delete selected credit note(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
 
         '' Ask for the passcode if one is set
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcode As New PasscodeForm
             Dim passcodeResult As DialogResult = passcode.ShowDialog()
             If passcodeResult <> Windows.Forms.DialogResult.OK Then

@@ -41,7 +41,7 @@ Partial Public Class CustomerAccountForm
         End If
 
         'Check Admin User
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
 
             Dim xfrm As New PasscodeForm
             If xfrm.ShowDialog <> Windows.Forms.DialogResult.OK Then
@@ -148,7 +148,7 @@ Partial Public Class CustomerAccountForm
             Exit Sub
         End If
 
-        If Not SessionState.SmsEnabled Then
+        If Not DashboardForm.SmsEnabled Then
             MessageBox.Show("SMS Feature Not Available!!" & Environment.NewLine _
                               & Environment.NewLine & "You need to contact vendor to purchase this feature.", "User Alert",
                               MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -176,8 +176,8 @@ Partial Public Class CustomerAccountForm
         End If
 
         ' Set before the composer opens, so the session holds this client as the current document.
-        SessionState.DocumentType = "CLIENT"
-        SessionState.DocumentNumber = _clientId2
+        DashboardForm.DocumentType = "CLIENT"
+        DashboardForm.DocumentNumber = _clientId2
 
         Dim xfrm As New SmsSenderForm
         xfrm.ShowDialog()
@@ -192,14 +192,14 @@ Partial Public Class CustomerAccountForm
         'Set Continue Edit Flag
         _suppressReload = True
 
-        If Not SessionState.EmailSetupEnabled Then
+        If Not DashboardForm.EmailFeatureAvailable Then
             MessageBox.Show("Email Feature Not Available!!" & Environment.NewLine _
                             & Environment.NewLine & "You need to contact vendor to purchase this feature.", "User Alert",
                             MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
-        If Not SessionState.EmailActive Then
+        If Not DashboardForm.EmailFeatureActive Then
             MessageBox.Show("Email Feature Not Active!!" & Environment.NewLine _
                             & Environment.NewLine & "You need to activate this feature in Email Management.", "User Alert",
                             MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -244,7 +244,7 @@ Partial Public Class CustomerAccountForm
         End If
 
         ' Receives the client id, not a name, before the quotation screen is shown.
-        SessionState._companyName = _clientId2
+        DashboardForm.SelectedId = _clientId2
 
         If Not QuotationForm.Visible Then
             QuotationForm.Show(Me)
@@ -267,10 +267,10 @@ Partial Public Class CustomerAccountForm
             Exit Sub
         End If
 
-        SessionState._companyName = _clientId2
+        DashboardForm.SelectedId = _clientId2
 
         ' For a business type other than General or Professional, no invoice screen opens.
-        Select Case SessionState._businessType
+        Select Case DashboardForm.BusinessType
             Case "General"
                 If Not InvoiceBuilder.Visible Then
                     InvoiceBuilder.Show(Me)

@@ -31,7 +31,7 @@ Partial Public Class CustomerAccountForm
 
         ' The passcode is asked only when an approval code is set. Cancelling it exits before the
         ' connection is opened.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim formpass As New PasscodeForm
             If formpass.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
                 Exit Sub
@@ -317,7 +317,7 @@ Partial Public Class CustomerAccountForm
         ' show rows from a transaction that is still open.
         RefreshBalance(_clientId2)
         LoadInvoiceGrid()
-        AppContext.AppContext.SessionState.RefreshView()
+        My.Forms.DashboardForm.RefreshSummary()
     End Sub
 
     Private Sub OpenGstSearch(ByVal sender As Object, ByVal e As EventArgs)

@@ -37,7 +37,7 @@ Partial Public Class CustomerAccountForm
 
         ' With price categories hidden, Remarks moves up 34 pixels (125 to 91) and grows from 76
         ' to 110 high. Its bottom edge stays at 201 in both layouts.
-        If AppContext.AppContext.SessionState.UsePriceCategory = False Then
+        If My.Forms.DashboardForm.UsePriceCategory = False Then
             PriceCategoryLabel.Visible = False
             PriceCategoryComboBox.Visible = False
             RemarksLabel.Location = New Point(21, 94)
@@ -46,22 +46,22 @@ Partial Public Class CustomerAccountForm
         Else
             ' Items are added in price-slot order, so index 0 is sale price 1. A blank caption
             ' gets a default name.
-            If AppContext.AppContext.SessionState.SalePrice1Caption = String.Empty Then
+            If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                 PriceCategoryComboBox.Items.Add("General")
             Else
-                PriceCategoryComboBox.Items.Add(AppContext.AppContext.SessionState.SalePrice1Caption)
+                PriceCategoryComboBox.Items.Add(My.Forms.DashboardForm.PriceLevel1Name)
             End If
 
-            If AppContext.AppContext.SessionState.SalePrice2Caption = String.Empty Then
+            If My.Forms.DashboardForm.PriceLevel2Name = String.Empty Then
                 PriceCategoryComboBox.Items.Add("Sale Price 2")
             Else
-                PriceCategoryComboBox.Items.Add(AppContext.AppContext.SessionState.SalePrice2Caption)
+                PriceCategoryComboBox.Items.Add(My.Forms.DashboardForm.PriceLevel2Name)
             End If
 
-            If AppContext.AppContext.SessionState.SalePrice3Caption = String.Empty Then
+            If My.Forms.DashboardForm.PriceLevel3Name = String.Empty Then
                 PriceCategoryComboBox.Items.Add("Sale Price 3")
             Else
-                PriceCategoryComboBox.Items.Add(AppContext.AppContext.SessionState.SalePrice3Caption)
+                PriceCategoryComboBox.Items.Add(My.Forms.DashboardForm.PriceLevel3Name)
             End If
 
             PriceCategoryLabel.Visible = True
@@ -74,13 +74,13 @@ Partial Public Class CustomerAccountForm
         End If
 
         ' An empty ID means a new customer, so only the basic details are shown.
-        If AppContext.AppContext.SessionState.CustomerIdToOpen = String.Empty Then
+        If My.Forms.DashboardForm.SelectedId = String.Empty Then
             HideOptionalTabs()
         Else
-            _clientId2 = AppContext.AppContext.SessionState.CustomerIdToOpen
+            _clientId2 = My.Forms.DashboardForm.SelectedId
             ' The ID is consumed here so the next open of this form does not reload the same
             ' customer.
-            AppContext.AppContext.SessionState.CustomerIdToOpen = String.Empty
+            My.Forms.DashboardForm.SelectedId = String.Empty
             ' The handler is detached while the record loads, so filling in the stored GSTIN does
             ' not raise ClearGstinDetails. It is reattached straight after.
             RemoveHandler GstinTextBox.TextChanged, AddressOf ClearGstinDetails
@@ -101,9 +101,9 @@ Partial Public Class CustomerAccountForm
 
         ' FormSource is read once and cleared. When it is empty, _salesMode keeps its previous
         ' value.
-        If AppContext.AppContext.SessionState.FormSource <> String.Empty Then
-            _salesMode = AppContext.AppContext.SessionState.FormSource
-            AppContext.AppContext.SessionState.FormSource = String.Empty
+        If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+            _salesMode = My.Forms.DashboardForm.CallerForm
+            My.Forms.DashboardForm.CallerForm = String.Empty
         End If
 
 
@@ -123,9 +123,9 @@ Partial Public Class CustomerAccountForm
             Exit Sub
         End If
 
-        If AppContext.AppContext.SessionState.BusinessType = "Point of Sale" OrElse AppContext.AppContext.SessionState.BusinessType = "Restaurant" Then
+        If My.Forms.DashboardForm.BusinessType = "Point of Sale" OrElse My.Forms.DashboardForm.BusinessType = "Restaurant" Then
             ' Restaurants have no proforma invoices, so that tab is dropped.
-            If AppContext.AppContext.SessionState.BusinessType = "Restaurant" Then MainTabControl.TabPages.Remove(PerformaInvoicesTab)
+            If My.Forms.DashboardForm.BusinessType = "Restaurant" Then MainTabControl.TabPages.Remove(PerformaInvoicesTab)
             InvoiceButton.Visible = False
             QuotationButton.Visible = False
             SmsButton.Location = New Point(9, 21)
@@ -163,7 +163,7 @@ Partial Public Class CustomerAccountForm
         MainTabControl.TabPages.Add(PaymentHistoryTab)
         MainTabControl.TabPages.Add(InvoicesTab)
         ' This matches the Restaurant rule in the load handler.
-        If AppContext.AppContext.SessionState.BusinessType <> "Restaurant" Then MainTabControl.TabPages.Add(PerformaInvoicesTab)
+        If My.Forms.DashboardForm.BusinessType <> "Restaurant" Then MainTabControl.TabPages.Add(PerformaInvoicesTab)
         MainTabControl.TabPages.Add(QuotationsTab)
         MainTabControl.TabPages.Add(AlertsTab)
         AccountInfoGroupBox.Visible = True
@@ -171,7 +171,7 @@ Partial Public Class CustomerAccountForm
         ReminderPicture.Visible = True
 
         ' This is the same button layout as in the load handler. Keep the two in step.
-        If AppContext.AppContext.SessionState.BusinessType = "Point of Sale" OrElse AppContext.AppContext.SessionState.BusinessType = "Restaurant" Then
+        If My.Forms.DashboardForm.BusinessType = "Point of Sale" OrElse My.Forms.DashboardForm.BusinessType = "Restaurant" Then
             InvoiceButton.Visible = False
             QuotationButton.Visible = False
             SmsButton.Location = New Point(9, 21)

@@ -56,7 +56,7 @@ Partial Public Class CustomerAccountForm
             ' Only the message depends on ConfirmActions. Either way this branch saves nothing,
             ' because all saving is in the Else part, so a missing field always ends the save with
             ' just the error markers shown.
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning) : Exit Sub
+            If My.Forms.DashboardForm.ConfirmActions = True Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning) : Exit Sub
         Else
 
             ' All markers are cleared first, so markers from an earlier failed attempt do not
@@ -106,7 +106,7 @@ Partial Public Class CustomerAccountForm
             If _clientId2 = String.Empty Then
                 ' The confirmation prompt appears only when ConfirmActions is on. The uniqueness
                 ' check runs either way.
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then If MessageBox.Show("Are you sure to create new customer account?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
+                If My.Forms.DashboardForm.ConfirmActions = True Then If MessageBox.Show("Are you sure to create new customer account?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
                 ' A True result is treated as the number already belonging to another account, and
                 ' the save stops.
                 If DatabaseChecks.IsMobileNoUnique(Trim(ContactTextBox.Text), "CLIENT", "SAVE", "") = True Then
@@ -115,7 +115,7 @@ Partial Public Class CustomerAccountForm
                     Exit Sub
                 End If
             Else
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then If MessageBox.Show("Are you sure to update customer profile information?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
+                If My.Forms.DashboardForm.ConfirmActions = True Then If MessageBox.Show("Are you sure to update customer profile information?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
                 ' On update the current ID is passed along with "UPDATE". This differs from the
                 ' add path, which passes an empty ID.
                 If DatabaseChecks.IsMobileNoUnique(Trim(ContactTextBox.Text), "CLIENT", "UPDATE", _clientId2) = True Then

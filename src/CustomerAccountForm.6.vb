@@ -84,7 +84,7 @@ Partial Public Class CustomerAccountForm
                 End If
             End If
 
-            If AppContext.AppContext.SessionState.UsePriceCategory Then
+            If My.Forms.DashboardForm.UsePriceCategory Then
                 If Not dr("PriceCategory") Is DBNull.Value Then
                     ' The stored value is used directly as the combo index, and a null falls back
                     ' to the first item. This only applies when the session uses price categories.

@@ -308,7 +308,7 @@ Partial Public Class CustomerAccountForm
         clcmd.Dispose()
         cltran.Dispose()
         ' The voucher form looks up the receipt by this payment Id.
-        AppContext.AppContext.SessionState.DocumentNumber = _imagePath
+        My.Forms.DashboardForm.DocumentNumber = _imagePath
         Me.Cursor = Cursors.WaitCursor
         ' If the voucher form is already open, the table is still refreshed but the form is not
         ' shown again.
@@ -507,8 +507,8 @@ Partial Public Class CustomerAccountForm
         End If
     End Sub
     Private Sub PrintQuotation(sender As Object, e As EventArgs) Handles QuotPrintMenuItem.Click
-        AppContext.AppContext.SessionState.DocumentType = "QUOTATION"
-        AppContext.AppContext.SessionState.DocumentNumber = _accountFilter
+        My.Forms.DashboardForm.DocumentType = "QUOTATION"
+        My.Forms.DashboardForm.DocumentNumber = _accountFilter
         Me.Cursor = Cursors.WaitCursor
         If My.Forms.PrintPreviewForm2.Visible Then
 
@@ -523,8 +523,8 @@ Partial Public Class CustomerAccountForm
         If My.Forms.QuotationForm.Visible Then
 
         Else
-            AppContext.AppContext.SessionState.DocumentNumber = _accountFilter
-            AppContext.AppContext.SessionState.DocumentTitle = "Client Quotation"
+            My.Forms.DashboardForm.DocumentNumber = _accountFilter
+            My.Forms.DashboardForm.CallerForm = "Client Quotation"
             My.Forms.QuotationForm.Show(Me)
         End If
     End Sub

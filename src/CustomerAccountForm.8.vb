@@ -247,8 +247,8 @@ Partial Public Class CustomerAccountForm
     End Sub
 
     Private Sub OpenProformaInvoiceView(ByVal sender As Object, ByVal e As EventArgs) Handles PerformaPrintMenuItem.Click
-        AppContext.AppContext.SessionState.DocumentType = "PROFORMA INVOICE"
-        AppContext.AppContext.SessionState.DocumentNumber = SelectedInvoiceNo
+        My.Forms.DashboardForm.DocumentType = "PROFORMA INVOICE"
+        My.Forms.DashboardForm.DocumentNumber = SelectedInvoiceNo
         Cursor = Cursors.WaitCursor
         ' If the preview is already visible it is not shown again. Only the session values change.
         If My.Forms.PrintPreviewForm2.Visible = False Then
@@ -261,8 +261,8 @@ Partial Public Class CustomerAccountForm
         ' The document number and mode are set only when the builder is closed, so an open builder
         ' keeps its document.
         If My.Forms.ProformaInvoiceForm.Visible = False Then
-            AppContext.AppContext.SessionState.DocumentNumber = SelectedInvoiceNo
-            AppContext.AppContext.SessionState.InvoiceMode = "Client Proforma Invoice"
+            My.Forms.DashboardForm.DocumentNumber = SelectedInvoiceNo
+            My.Forms.DashboardForm.CallerForm = "Client Proforma Invoice"
             My.Forms.ProformaInvoiceForm.Show(Me)
         End If
     End Sub
@@ -417,13 +417,13 @@ Partial Public Class CustomerAccountForm
         If hasErrors = True Then
             ' With ConfirmActions off, a validation failure shows only the error icons and no
             ' message, and a valid alert saves without asking.
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
             Exit Sub
         Else
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show("Are you sure to save new alert?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub
                 End If
@@ -598,8 +598,8 @@ Partial Public Class CustomerAccountForm
         If My.Forms.AlertEditForm.Visible = False Then
             ' The editor receives the alert Id and the account Id through session state, not
             ' through parameters.
-            AppContext.AppContext.SessionState.DocumentNumber = SelectedAlertId
-            AppContext.AppContext.SessionState.AccountId = _clientId2
+            My.Forms.DashboardForm.DocumentNumber = SelectedAlertId
+            My.Forms.DashboardForm.SelectedId = _clientId2
             My.Forms.AlertEditForm.Show(Me)
         End If
     End Sub

@@ -211,7 +211,7 @@ Partial Public Class CustomerAccountForm
 
         ' The print item is only hidden here, never shown again by this form, once the print type
         ' or plan is a PoS one.
-        If BillingData.GetPrintInvoiceType("").Contains("PoS") OrElse SessionState.User_PoS_Plan_Name = "Point of Sale" Then
+        If BillingData.GetPrintInvoiceType("").Contains("PoS") OrElse DashboardForm.BusinessType = "Point of Sale" Then
             PrintInvoiceMenuItem.Visible = False
         End If
 
@@ -295,7 +295,7 @@ Partial Public Class CustomerAccountForm
             Dim x As Integer = MousePosition.X - Me.Location.X - 5
             Dim y As Integer = MousePosition.Y - Me.Location.Y - 23
             Dim loc As Point = New Point(x, y)
-            If _salesMode <> "PoS" AndAlso SessionState.User_PoS_Plan_Name <> "Point of Sale" AndAlso SessionState.User_PoS_Plan_Name <> "Restaurant" Then
+            If _salesMode <> "PoS" AndAlso DashboardForm.BusinessType <> "Point of Sale" AndAlso DashboardForm.BusinessType <> "Restaurant" Then
                 InvoiceContextMenu.Show(Me, loc)
                 ' _addressText is only refreshed when the menu is shown. In PoS, Point of Sale and
                 ' Restaurant modes it keeps the value from an earlier click.
@@ -305,19 +305,19 @@ Partial Public Class CustomerAccountForm
     End Sub
 
     Private Sub OpenInvoicePreview(sender As Object, e As EventArgs) Handles ViewInvoiceMenuItem.Click
-        Select Case SessionState.User_PoS_Plan_Name
+        Select Case DashboardForm.BusinessType
             Case "General"
                 ' Only the General and Professional plans open a preview. Other plans do nothing,
                 ' and an already visible builder is not reopened.
                 If Not InvoiceBuilder.Visible Then
-                    SessionState.DocumentNumber = _addressText 'Invoice ID
-                    SessionState.DocumentSource = "Client Invoice"
+                    DashboardForm.DocumentNumber = _addressText 'Invoice ID
+                    DashboardForm.CallerForm = "Client Invoice"
                     InvoiceBuilder.Show(Me)
                 End If
             Case "Professional"
                 If Not InvoiceProBuilder.Visible Then
-                    SessionState.DocumentNumber = _addressText 'Invoice ID
-                    SessionState.DocumentSource = "Client Invoice"
+                    DashboardForm.DocumentNumber = _addressText 'Invoice ID
+                    DashboardForm.CallerForm = "Client Invoice"
                     InvoiceProBuilder.Show(Me)
                 End If
         End Select
@@ -327,11 +327,11 @@ Partial Public Class CustomerAccountForm
         ' Only the text "Bill of Supply" selects the bill document type. Any other value prints as
         ' an invoice.
         If InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(2).Value.ToString = "Bill of Supply" Then
-            SessionState.DocumentType = "BILL OF SUPPLY"
+            DashboardForm.DocumentType = "BILL OF SUPPLY"
         Else
-            SessionState.DocumentType = "INVOICE"
+            DashboardForm.DocumentType = "INVOICE"
         End If
-        SessionState.DocumentNumber = _addressText
+        DashboardForm.DocumentNumber = _addressText
         Me.Cursor = Cursors.WaitCursor
 
         If PrintPreviewForm2.Visible = False Then
@@ -434,8 +434,8 @@ Partial Public Class CustomerAccountForm
 
     Private Sub OpenClientDashboard(sender As Object, e As EventArgs) Handles ReminderPicture.Click
         ' Both session values are set before the modal reminder form is shown.
-        SessionState.DocumentType = "CLIENT DASHBOARD"
-        SessionState.DocumentNumber = _clientId2
+        DashboardForm.DocumentType = "CLIENT DASHBOARD"
+        DashboardForm.DocumentNumber = _clientId2
         Dim cf As New ReminderForm
         cf.ShowDialog()
     End Sub

@@ -19,7 +19,7 @@ Public Class CustomerAmountDueReport
     Dim searchname As String = String.Empty
     Dim notifyenable As Boolean = False
     Dim date_till As DateTime
-    Dim global_allow_print_sale_thermal As Boolean = AppContext.AppContext.SessionState.SmsEnabled
+    Dim global_allow_print_sale_thermal As Boolean = My.Forms.DashboardForm.SmsEnabled
     Dim global_msg_tran_sms As Boolean = DashboardForm.IsLicensed
     Dim isliteedition As Boolean = False
     Dim totalsmscnt As Integer = 0
@@ -406,7 +406,7 @@ Public Class CustomerAmountDueReport
     Private Sub ConvertGridToDatatableForContacts()
         ' The SMS-enabled and licensed checks apply to every vendor code except this one.
         If Defaults.VendorCode <> "HITECH" Then
-            If AppContext.AppContext.SessionState.SmsEnabled = False Then
+            If My.Forms.DashboardForm.SmsEnabled = False Then
                 MessageBox.Show("SMS Feature Not Available!!" & Environment.NewLine & Environment.NewLine & "You need to contact vendor to purchase this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If

@@ -43,11 +43,11 @@ Public Class CustomerLoanForm
 
         ' The document number in session state is consumed and cleared, so the next opening of
         ' this form starts as a new loan unless it is set again.
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
 
         Else
-            _loanId = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            _loanId = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
         End If
 
         If _loanId <> String.Empty Then
@@ -244,7 +244,7 @@ Public Class CustomerLoanForm
                 EmiErrorIcon.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -254,7 +254,7 @@ Public Class CustomerLoanForm
             AmountErrorIcon.Visible = False
             EmiErrorIcon.Visible = False
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 Dim message As String = String.Format("Are you sure to add customer loan for '{0}'?", Trim(CustomerComboBox.Text))
                 If MessageBox.Show(message, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub
@@ -1329,7 +1329,7 @@ proceed1:
             Exit Sub
         End If
 
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             Dim message As String = String.Concat("Are you sure to delete selected payment entry?", Environment.NewLine, Environment.NewLine, "Warning : You won't be able to undo this change.")
             If MessageBox.Show(message, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Exit Sub
@@ -1338,7 +1338,7 @@ proceed1:
 
         ' When an approval code is set, the passcode dialog must return OK before anything is
         ' deleted.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             If (New PasscodeForm).ShowDialog() <> DialogResult.OK Then
                 Exit Sub
             End If
@@ -1700,7 +1700,7 @@ proceed1:
         End If
 
         ' Lets other screens reload their loan lists after the status and schedule change.
-        AppContext.AppContext.SessionState.RefreshLoans()
+        My.Forms.DashboardForm.RefreshClientBalances()
 
         loademischedule()
 

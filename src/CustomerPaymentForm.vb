@@ -178,7 +178,7 @@ Public Class CustomerPaymentForm
             ErrorAmountIcon.Visible = True
             ' With ConfirmActions off, a missing amount is signalled only by the error icon and
             ' the focus change.
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             AmountTextBox.Focus()
@@ -187,7 +187,7 @@ Public Class CustomerPaymentForm
             ErrorAmountIcon.Visible = False
         End If
 
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             Dim DialogResult As DialogResult = MessageBox.Show("Are you sure to save payment for customer '" + CustomerAccountForm._clientName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If DialogResult = Windows.Forms.DialogResult.No Then Exit Sub
         End If
@@ -444,7 +444,7 @@ Public Class CustomerPaymentForm
         ResetControls()
         RefreshRecentPayments()
         CustomerAccountForm.isEdited = True
-        If SessionState.ClientAlertOnPayment = True Then
+        If DashboardForm.SmsEnabled = True Then
             If DashboardForm.IsLicensed = True Then
                 If BillingData.IsSmsAutoSend("Payment Received") = True Then
                     Dim _customerMobile As String = CustomerAccountForm._mobileNo
@@ -462,8 +462,8 @@ Public Class CustomerPaymentForm
         DatabaseLogging.LogEvent(String.Format("'{0}' payment added successfully in '{1}' account", paymentDesc, CustomerAccountForm._clientName), "User", "Client Payment Save")
         CustomerAccountForm.LoadAccountHistory()
         CustomerAccountForm.RefreshBalance(AccountId)
-        SessionState.ReloadNewNDueData()
-        If SessionState.AskUserToPrintReceipt Then
+        DashboardForm.RefreshInvoiceSummary()
+        If DashboardForm.AskUserToPrintReceipt Then
             ' The receipt is printed from the stored row found by lastId, because ResetControls
             ' has already cleared the fields.
             PrintReceipt(CStr(lastId), AccountId)
@@ -488,7 +488,7 @@ Public Class CustomerPaymentForm
         Dim dr As SqlCeDataReader
         ' Point of Sale takes the company from PoSSettings; any other print type uses
         ' HeaderPrintSetup.
-        If SessionState.PrintType = "Point of Sale" Then
+        If DashboardForm.BusinessType = "Point of Sale" Then
             Prints = "Select CompanyName as CompanyName, CompanyAddress as Address from PoSSettings"
             cmd = New SqlCeCommand(Prints, Cn)
             dr = cmd.ExecuteReader
@@ -638,7 +638,7 @@ Public Class CustomerPaymentForm
         cuTrans.Commit(CommitMode.Immediate)
         If Cn.State = ConnectionState.Open Then Cn.Close()
 
-        If SessionState.PrintType = "Point of Sale" Then
+        If DashboardForm.BusinessType = "Point of Sale" Then
             Cursor = Cursors.WaitCursor
             PrintPaymentReceipt()
             Cursor = Cursors.Default
@@ -708,18 +708,18 @@ Public Class CustomerPaymentForm
             _pdfViewer.LoadDocument(strmtbp)
             Dim _dotprintSetting As New System.Drawing.Printing.PrinterSettings
             ' An empty PrintRpt leaves PrinterSettings on the system default printer.
-            If SessionState.PrintRpt <> String.Empty Then
-                _dotprintSetting.PrinterName = SessionState.PrintRpt
+            If DashboardForm.InvoicePrinterName <> String.Empty Then
+                _dotprintSetting.PrinterName = DashboardForm.InvoicePrinterName
             End If
             Dim _PDFprintSetting As New PdfPrinterSettings(_dotprintSetting)
             _PDFprintSetting.PageOrientation = PdfPrintPageOrientation.Portrait
             ' An empty PrintScale prints at actual size. Otherwise Val reads the leading number,
             ' so "90" gives a scale of 90.
-            If SessionState.PrintScale = String.Empty Then
+            If DashboardForm.PrintScale = String.Empty Then
                 _PDFprintSetting.ScaleMode = PdfPrintScaleMode.ActualSize
             Else
                 _PDFprintSetting.ScaleMode = PdfPrintScaleMode.CustomScale
-                _PDFprintSetting.Scale = Val(SessionState.PrintScale)
+                _PDFprintSetting.Scale = Val(DashboardForm.PrintScale)
             End If
             ' No print dialog or status window is shown; the job goes straight to the printer.
             _pdfViewer.ShowPrintStatusDialog = False
@@ -845,8 +845,8 @@ Public Class CustomerPaymentForm
     Private Sub RecentPaymentsGrid_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles RecentPaymentsGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
             If EditPaymentForm.Visible = False Then
-                ' The update form receives the payment Id through SessionState.DocumentNumber.
-                SessionState.DocumentNumber = RecentPaymentsGrid.Rows(e.RowIndex).Cells(5).Value.ToString
+                ' The update form receives the payment Id through DashboardForm.DocumentNumber.
+                DashboardForm.DocumentNumber = RecentPaymentsGrid.Rows(e.RowIndex).Cells(5).Value.ToString
                 EditPaymentForm.Show(Me)
             End If
         End If
@@ -860,7 +860,7 @@ Public Class CustomerPaymentForm
         End If
 
         If EditPaymentForm.Visible = False Then
-            SessionState.DocumentNumber = _KeyValue
+            DashboardForm.DocumentNumber = _KeyValue
             EditPaymentForm.Show(Me)
         End If
     End Sub
@@ -903,13 +903,13 @@ Public Class CustomerPaymentForm
             Exit Sub
         End If
 
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             Dim DialogResult As DialogResult = MessageBox.Show("Are you sure to delete selected payment entry?" + Environment.NewLine + Environment.NewLine + "Warning : You won't be able to undo this change.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             If DialogResult = Windows.Forms.DialogResult.No Then Exit Sub
         End If
 
         ' A passcode is asked for only when an approval code is configured.
-        If SessionState.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode = String.Empty Then
         Else
             Dim obj As New PasscodeForm()
             If obj.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -1001,7 +1001,7 @@ Public Class CustomerPaymentForm
         DatabaseLogging.LogEvent(String.Format("ID : '{0}' payment deleted successfully in '{1}' client account", _KeyValue, CustomerAccountForm._clientName), "User", "Client Payment Delete")
         CustomerAccountForm.LoadAccountHistory()
         CustomerAccountForm.RefreshBalance(CustomerAccountForm._clientId2)
-        SessionState.ReloadNewNDueData()
+        DashboardForm.RefreshInvoiceSummary()
         RefreshRecentPayments()
     End Sub
 

@@ -85,7 +85,7 @@ Partial Public Class CustomerProfitForm
     ''' This is read once per form instance. A later change to the session value is not seen by an
     ''' open form.
     ''' </summary>
-    Private _defaultTypeFilter As String = AppContext.SessionState.jfy
+    Private _defaultTypeFilter As String = My.Forms.DashboardForm.CostingType
     Private _currentStep As String = String.Empty
 
     ''' <summary>

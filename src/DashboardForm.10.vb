@@ -19,9 +19,9 @@ Partial Public Class DashboardForm
                 sqlConnection.Open()
                 Using reader As SqlCeDataReader = cmd.ExecuteReader
                     ' With no row at all, the Else branch applies its own defaults, which differ
-                    ' from the per-column null defaults. For example, _isCashSale and
-                    ' _isBarcodeEnabled become True here but False when only the column is null.
-                    ' InvoiceTemplate, _dateFormat and _reportPeriod are not set in that branch,
+                    ' from the per-column null defaults. For example, RoundOffTotalBillAmount and
+                    ' AllowCustomerTypeChange become True here but False when only the column is null.
+                    ' InvoiceTemplate, CreditLimitAction and SerialDuplicateAction are not set in that branch,
                     ' so they keep their earlier values.
                     If reader.Read Then
                         ' Reading a column by name throws if the column is missing from the table.
@@ -32,35 +32,35 @@ Partial Public Class DashboardForm
                             Defaults.InvoiceTemplate = "A4 Trend 1"
                         End If
                         If reader("InvoiceType") IsNot DBNull.Value Then
-                            _attendanceDate = reader("InvoiceType").ToString
+                            DefaultInvoiceType = reader("InvoiceType").ToString
                         Else
-                            _attendanceDate = "Non GST"
+                            DefaultInvoiceType = "Non GST"
                         End If
                         If reader("CreditLimitAction") IsNot DBNull.Value Then
-                            _dateFormat = reader("CreditLimitAction").ToString
+                            CreditLimitAction = reader("CreditLimitAction").ToString
                         Else
-                            _dateFormat = "Nothing"
+                            CreditLimitAction = "Nothing"
                         End If
                         If reader("SameSerialAction") IsNot DBNull.Value Then
-                            _reportPeriod = reader("SameSerialAction").ToString
+                            SerialDuplicateAction = reader("SameSerialAction").ToString
                         Else
-                            _reportPeriod = "Warn"
+                            SerialDuplicateAction = "Warn"
                         End If
                         If reader("InvoiceTypeOptional") IsNot DBNull.Value Then
                             ' The Object value is converted to Boolean by Visual Basic. A value
                             ' that cannot convert throws instead of falling back to the default.
                             If reader("InvoiceTypeOptional") Then
-                                _isDefaultPrinter = True
+                                AllowInvoiceTypeChange = True
                             Else
-                                _isDefaultPrinter = False
+                                AllowInvoiceTypeChange = False
                             End If
                         Else
-                            _isDefaultPrinter = False
+                            AllowInvoiceTypeChange = False
                         End If
                         If reader("ProductSearchBy") IsNot DBNull.Value Then
-                            _lastSyncMessage = reader("ProductSearchBy").ToString
+                            DefaultItemSearchBy = reader("ProductSearchBy").ToString
                         Else
-                            _lastSyncMessage = "Item Tag"
+                            DefaultItemSearchBy = "Item Tag"
                         End If
                         If reader("TaxState") IsNot DBNull.Value Then
                             Defaults.SmtpHost = reader("TaxState").ToString
@@ -69,66 +69,66 @@ Partial Public Class DashboardForm
                         End If
                         If reader("RoundoffTotal") IsNot DBNull.Value Then
                             If reader("RoundoffTotal") Then
-                                _isCashSale = True
+                                RoundOffTotalBillAmount = True
                             Else
-                                _isCashSale = False
+                                RoundOffTotalBillAmount = False
                             End If
                         Else
-                            _isCashSale = False
+                            RoundOffTotalBillAmount = False
                         End If
                         If reader("QtyDecimalAllowed") IsNot DBNull.Value Then
                             If reader("QtyDecimalAllowed") Then
-                                _isDiscountEnabled = True
+                                DecimalQuantityEnabled = True
                             Else
-                                _isDiscountEnabled = False
+                                DecimalQuantityEnabled = False
                             End If
                         Else
                             ' This column, like NegativeSale and SalePriceTaxExclude, defaults to
                             ' True when null. The other Boolean columns here default to False.
-                            _isDiscountEnabled = True
+                            DecimalQuantityEnabled = True
                         End If
                         If reader("SaleLinking") IsNot DBNull.Value Then
                             ' The raw column value is assigned, so its conversion depends on the
                             ' field's declared type.
-                            _defaultTaxRate = reader("SaleLinking")
+                            DefaultCustomerType = reader("SaleLinking")
                         Else
-                            _defaultTaxRate = 0
+                            DefaultCustomerType = 0
                         End If
                         If reader("CanChangeLinking") IsNot DBNull.Value Then
                             If reader("CanChangeLinking") Then
-                                _isBarcodeEnabled = True
+                                AllowCustomerTypeChange = True
                             Else
-                                _isBarcodeEnabled = False
+                                AllowCustomerTypeChange = False
                             End If
                         Else
-                            _isBarcodeEnabled = False
+                            AllowCustomerTypeChange = False
                         End If
                         If reader("NegativeSale") IsNot DBNull.Value Then
                             If reader("NegativeSale") Then
-                                _isSmsEnabled = True
+                                NegativeStockSaleAllowed = True
                             Else
-                                _isSmsEnabled = False
+                                NegativeStockSaleAllowed = False
                             End If
                         Else
-                            _isSmsEnabled = True
+                            NegativeStockSaleAllowed = True
                         End If
                         If reader("SalePriceTaxExclude") IsNot DBNull.Value Then
                             If reader("SalePriceTaxExclude") Then
-                                _isEmailEnabled = True
+                                SalePriceExcludesTax = True
                             Else
-                                _isEmailEnabled = False
+                                SalePriceExcludesTax = False
                             End If
                         Else
-                            _isEmailEnabled = True
+                            SalePriceExcludesTax = True
                         End If
                         If reader("QuickAdd") IsNot DBNull.Value Then
                             If reader("QuickAdd") Then
-                                _isBackupEnabled = True
+                                AutoAddItem = True
                             Else
-                                _isBackupEnabled = False
+                                AutoAddItem = False
                             End If
                         Else
-                            _isBackupEnabled = False
+                            AutoAddItem = False
                         End If
                         If reader("ClientDueOnInvoice") IsNot DBNull.Value Then
                             If reader("ClientDueOnInvoice") Then
@@ -143,42 +143,42 @@ Partial Public Class DashboardForm
                         ' stores True. A null column stores False.
                         If reader("DirectPrint") IsNot DBNull.Value Then
                             If reader("DirectPrint") Then
-                                _isAutoBackupEnabled = False
+                                ShowPrintPreview = False
                             Else
-                                _isAutoBackupEnabled = True
+                                ShowPrintPreview = True
                             End If
                         Else
-                            _isAutoBackupEnabled = False
+                            ShowPrintPreview = False
                         End If
                         If reader("RewardProgramActive") IsNot DBNull.Value Then
                             If reader("RewardProgramActive") Then
-                                LoyaltyEnabled = True
+                                RewardPointsEnabled = True
                             Else
-                                LoyaltyEnabled = False
+                                RewardPointsEnabled = False
                             End If
                         Else
-                            LoyaltyEnabled = False
+                            RewardPointsEnabled = False
                         End If
                         If reader("YearSeq") IsNot DBNull.Value Then
-                            _expenseReportTitle = Val(reader("YearSeq").ToString) + 1
+                            FinancialYearSeq = Val(reader("YearSeq").ToString) + 1
                         Else
-                            _expenseReportTitle = "0"
+                            FinancialYearSeq = "0"
                         End If
-                        _expenseReportTitle = String.Empty
+                        FinancialYearSeq = String.Empty
                     Else
-                        _attendanceDate = "Non GST"
-                        _isDefaultPrinter = False
-                        _lastSyncMessage = "Item Tag"
+                        DefaultInvoiceType = "Non GST"
+                        AllowInvoiceTypeChange = False
+                        DefaultItemSearchBy = "Item Tag"
                         Defaults.SmtpHost = ""
-                        _isCashSale = True
-                        _defaultTaxRate = 0
-                        _isBarcodeEnabled = True
-                        _isSmsEnabled = True
-                        _isEmailEnabled = True
-                        _isBackupEnabled = False
+                        RoundOffTotalBillAmount = True
+                        DefaultCustomerType = 0
+                        AllowCustomerTypeChange = True
+                        NegativeStockSaleAllowed = True
+                        SalePriceExcludesTax = True
+                        AutoAddItem = False
                         Defaults.ExportPdf = False
-                        _isAutoBackupEnabled = False
-                        LoyaltyEnabled = False
+                        ShowPrintPreview = False
+                        RewardPointsEnabled = False
                     End If
                 End Using
             End Using
@@ -191,12 +191,12 @@ Partial Public Class DashboardForm
                     If reader.Read Then
                         If reader("TaxationMethod") IsNot DBNull.Value Then
                             ' A null column and a missing row both give 0.
-                            _decimalPlaces = reader("TaxationMethod").ToString
+                            DefaultTaxMethod = reader("TaxationMethod").ToString
                         Else
-                            _decimalPlaces = 0
+                            DefaultTaxMethod = 0
                         End If
                     Else
-                        _decimalPlaces = 0
+                        DefaultTaxMethod = 0
                     End If
                 End Using
             End Using
@@ -282,19 +282,19 @@ Partial Public Class DashboardForm
         If i >= 0 Then
             Defaults.BackupInterval = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
-        ' No default is assigned before this lookup. When the key is absent, _deviceIpAddress
+        ' No default is assigned before this lookup. When the key is absent, ApprovalCode
         ' keeps whatever it held before.
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "DELETE PASSCODE")).FirstOrDefault)
         If i >= 0 Then
-            _deviceIpAddress = dtAppConfig.Rows(i).Item("ConfigValue")
+            ApprovalCode = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
-        If _deviceIpAddress.Length <= 0 Then
-            _deviceIpAddress = String.Empty
+        If ApprovalCode.Length <= 0 Then
+            ApprovalCode = String.Empty
         End If
-        _lastBackupDate = "FIFO"
+        CostingType = "FIFO"
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "INVENTORY VALUATION")).FirstOrDefault)
         If i >= 0 Then
-            _lastBackupDate = dtAppConfig.Rows(i).Item("ConfigValue")
+            CostingType = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
         ' The flags that default to False are set True only by the exact value "YES", and any
         ' other value leaves them False. The flags that default to True are cleared by any value
@@ -311,23 +311,23 @@ Partial Public Class DashboardForm
         Else
             OrderDocumentBuilder._notes = Defaults.SerialLabel & ": "
         End If
-        ' _businessType decides the menu labels at the end of this method, and only the exact
+        ' BusinessType decides the menu labels at the end of this method, and only the exact
         ' value "Restaurant" switches them.
-        _businessType = "General"
+        BusinessType = "General"
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "INVOICE MECHANISM")).FirstOrDefault)
         If i >= 0 Then
-            _businessType = dtAppConfig.Rows(i).Item("ConfigValue")
+            BusinessType = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
-        _lastErrorMessage = "Dine-in"
+        DefaultOrderType = "Dine-in"
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "RESTRO BILL TYPE")).FirstOrDefault)
         If i >= 0 Then
-            _lastErrorMessage = dtAppConfig.Rows(i).Item("ConfigValue")
+            DefaultOrderType = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
-        _isErrorReportSent = True
+        AllowBothOrderTypes = True
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "RESTRO BILL TYPE OPTIONAL")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "NO" Then
-                _isErrorReportSent = False
+                AllowBothOrderTypes = False
             End If
         End If
         Defaults.ShowTerms = False
@@ -356,25 +356,25 @@ Partial Public Class DashboardForm
         If i >= 0 Then
             Defaults.GroupBy = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
-        _isBarcodeScanning = False
+        ShowItemImage = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "SHOW IMAGE DURING INVOICE")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isBarcodeScanning = True
+                ShowItemImage = True
             End If
         End If
-        _isRefreshRunning = False
+        ShowItemHistory = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "LAST 5 SALE TRAN")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isRefreshRunning = True
+                ShowItemHistory = True
             End If
         End If
-        _isAttendanceSyncing = False
+        ShowPurchaseHistory = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "LAST 5 PURCHASE TRAN")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isAttendanceSyncing = True
+                ShowPurchaseHistory = True
             End If
         End If
         _isNotifyEnabled = False
@@ -409,11 +409,11 @@ Partial Public Class DashboardForm
                 Defaults.ShowUnitColumn = True
             End If
         End If
-        _isChartLoaded = False
+        ImeiTrackingEnabled = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "ENABLE IMEI")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isChartLoaded = True
+                ImeiTrackingEnabled = True
             End If
         End If
         ' One key drives two settings, and both are always set together.
@@ -460,42 +460,42 @@ Partial Public Class DashboardForm
         If i >= 0 Then
             Defaults.BankAccount = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
-        _isCancelRequested = False
+        ShowAvailableSerials = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "SHOW AVAILABLE SERIALS")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isCancelRequested = True
+                ShowAvailableSerials = True
             End If
         End If
-        _quickSearchText = String.Empty
+        BarcodeStartChar = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "LBWMStartsWithChar")).FirstOrDefault)
         If i >= 0 Then
-            _quickSearchText = dtAppConfig.Rows(i).Item("ConfigValue")
+            BarcodeStartChar = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
-        _selectedSearchType = String.Empty
+        ItemCodeStart = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "LBWMItemRangeStart")).FirstOrDefault)
         If i >= 0 Then
-            _selectedSearchType = dtAppConfig.Rows(i).Item("ConfigValue")
+            ItemCodeStart = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
-        _selectedMonth = String.Empty
+        ItemCodeStop = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "LBWMItemRangeEnd")).FirstOrDefault)
         If i >= 0 Then
-            _selectedMonth = dtAppConfig.Rows(i).Item("ConfigValue")
+            ItemCodeStop = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
-        _selectedRecentActivityType = String.Empty
+        WeightStart = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "LBWMQtyRangeStart")).FirstOrDefault)
         If i >= 0 Then
-            _selectedRecentActivityType = dtAppConfig.Rows(i).Item("ConfigValue")
+            WeightStart = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
-        _selectedQuickInfoSearchType = String.Empty
+        WeightStop = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "LBWMQtyRangeEnd")).FirstOrDefault)
         If i >= 0 Then
-            _selectedQuickInfoSearchType = dtAppConfig.Rows(i).Item("ConfigValue")
+            WeightStop = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
-        _selectedBranch = String.Empty
+        BarcodeDigits = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "LBWMTotalChars")).FirstOrDefault)
         If i >= 0 Then
-            _selectedBranch = dtAppConfig.Rows(i).Item("ConfigValue")
+            BarcodeDigits = dtAppConfig.Rows(i).Item("ConfigValue")
         End If
         Defaults.AllowNegativeStock = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "PRINT DUE DATE")).FirstOrDefault)
@@ -513,13 +513,13 @@ Partial Public Class DashboardForm
                 Defaults.ShowSerialColumn = False
             End If
         End If
-        _isCloudSyncEnabled = True
+        AskUserToPrintReceipt = True
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "PRINT PAYMENT RECEIPT")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isCloudSyncEnabled = True
+                AskUserToPrintReceipt = True
             Else
-                _isCloudSyncEnabled = False
+                AskUserToPrintReceipt = False
             End If
         End If
         Defaults.ShowRate = True
@@ -540,11 +540,11 @@ Partial Public Class DashboardForm
                 _isLogoVisible = False
             End If
         End If
-        _isReadOnlyMode = False
+        ShowMrpSavings = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "ENABLE MRP DISCOUNT")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isReadOnlyMode = True
+                ShowMrpSavings = True
             End If
         End If
         ' When the key exists, "YES" hides the help item and any other value shows it. When the
@@ -581,33 +581,33 @@ Partial Public Class DashboardForm
                 Defaults.ShowBarcode = False
             End If
         End If
-        _isExportEnabled = False
+        UseZplBarcode = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "ENABLE ZPL BARCODE")).FirstOrDefault)
         If i >= 0 Then
             ' "YES" and "Zebra" both select the Zebra model, and "TSC" selects TSC. Any other
-            ' value only clears _isExportEnabled and leaves _printerModel unchanged. An absent key
+            ' value only clears UseZplBarcode and leaves _printerModel unchanged. An absent key
             ' also leaves _printerModel unchanged.
             Select Case dtAppConfig.Rows(i).Item("ConfigValue").ToString
                 Case "YES"
-                    _isExportEnabled = True
+                    UseZplBarcode = True
                     _printerModel = "Zebra"
                 Case "Zebra"
-                    _isExportEnabled = True
+                    UseZplBarcode = True
                     _printerModel = "Zebra"
                 Case "TSC"
-                    _isExportEnabled = True
+                    UseZplBarcode = True
                     _printerModel = "TSC"
                 Case Else
-                    _isExportEnabled = False
+                    UseZplBarcode = False
             End Select
         End If
-        _isPrintHeaderEnabled = True
+        ShowRecordInfoMouseHover = True
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "VIRTUAL ASSISTANT")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isPrintHeaderEnabled = True
+                ShowRecordInfoMouseHover = True
             Else
-                _isPrintHeaderEnabled = False
+                ShowRecordInfoMouseHover = False
             End If
         End If
         ManufacturingEnabled = False
@@ -633,13 +633,13 @@ Partial Public Class DashboardForm
                 Defaults.ShowDiscountColumn = True
             End If
         End If
-        _isConfirmDeleteRequired = True
+        AutoFillDeliveryTerms = True
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "AUTOSAVE DEL TERMS")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isConfirmDeleteRequired = True
+                AutoFillDeliveryTerms = True
             Else
-                _isConfirmDeleteRequired = False
+                AutoFillDeliveryTerms = False
             End If
         End If
         _isDeviceLogRunning = False
@@ -651,94 +651,94 @@ Partial Public Class DashboardForm
                 _isDeviceLogRunning = False
             End If
         End If
-        _deliveryAddress = String.Empty
+        PosInvoiceParam = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "POS INVOICE PARAM")).FirstOrDefault)
         If i >= 0 Then
-            _deliveryAddress = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            PosInvoiceParam = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _deviceCommKey = String.Empty
+        InvoiceParam = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "INVOICE PARAM")).FirstOrDefault)
         If i >= 0 Then
-            _deviceCommKey = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            InvoiceParam = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _smsGatewayUrl = String.Empty
+        PrintScale = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "V2 SCALE FACTOR")).FirstOrDefault)
         If i >= 0 Then
-            _smsGatewayUrl = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            PrintScale = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _printScaleOption = "Actual Size"
+        PrintScaleMode = "Actual Size"
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "V2 SCALE MODE")).FirstOrDefault)
         If i >= 0 Then
-            _printScaleOption = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            PrintScaleMode = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _shopName = String.Empty
+        InvoicePrinterName = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "PRINTER A4")).FirstOrDefault)
         If i >= 0 Then
-            _shopName = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            InvoicePrinterName = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _shopAddress = String.Empty
+        PosPrinterName = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "PRINTER POS")).FirstOrDefault)
         If i >= 0 Then
-            _shopAddress = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            PosPrinterName = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _emailSenderAddress = String.Empty
+        BarcodePrinterName = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "PRINTER BARCODE")).FirstOrDefault)
         If i >= 0 Then
-            _emailSenderAddress = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            BarcodePrinterName = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _feedbackEmailAddress = String.Empty
+        ZplPrinterName = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "PRINTER ZPL")).FirstOrDefault)
         If i >= 0 Then
-            _feedbackEmailAddress = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            ZplPrinterName = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _currencySymbol2 = String.Empty
+        ApparelPriceLimit = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "APPAREL GST SLAB LIMIT")).FirstOrDefault)
         If i >= 0 Then
-            _currencySymbol2 = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            ApparelPriceLimit = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _anydeskId = String.Empty
+        ApparelTaxRate = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "APPAREL GST SLAB PERCENT")).FirstOrDefault)
         If i >= 0 Then
-            _anydeskId = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            ApparelTaxRate = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _headerText = String.Empty
+        FootwearPriceLimit = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "FOOTWEAR GST SLAB LIMIT")).FirstOrDefault)
         If i >= 0 Then
-            _headerText = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            FootwearPriceLimit = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _receiptPrinterName = String.Empty
+        FootwearTaxRate = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "FOOTWEAR GST SLAB PERCENT")).FirstOrDefault)
         If i >= 0 Then
-            _receiptPrinterName = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            FootwearTaxRate = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _isIndicatorBusy = False
+        UseProductPriceList = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "PRICE FROM PURCHASE")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isIndicatorBusy = True
+                UseProductPriceList = True
             End If
         End If
-        _isPrivacyAccepted = False
+        ShowLastPurchasePrice = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "LAST PURCHASE PRICE")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isPrivacyAccepted = True
+                ShowLastPurchasePrice = True
             End If
         End If
-        _reportDataSource = String.Empty
+        ClientCopies = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "INVOICE COUNT CLIENT")).FirstOrDefault)
         If i >= 0 Then
-            _reportDataSource = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            ClientCopies = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _reportFileName = String.Empty
+        InvoiceCopies = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "INVOICE COUNT COUNTER")).FirstOrDefault)
         If i >= 0 Then
-            _reportFileName = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            InvoiceCopies = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
-        _discountCode = String.Empty
+        DefaultUnit = String.Empty
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "DEFAULT UOM")).FirstOrDefault)
         If i >= 0 Then
-            _discountCode = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+            DefaultUnit = dtAppConfig.Rows(i).Item("ConfigValue").ToString
         End If
         Defaults.EnableAudit = True
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "PRINT POS INVOICE")).FirstOrDefault)
@@ -758,47 +758,47 @@ Partial Public Class DashboardForm
             MenuItem08.Visible = False
             MenuItem09.Visible = False
         End If
-        _isBiometricEnabled = False
+        UsePriceCategory = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "SALE PRICE CATALOG")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isBiometricEnabled = True
+                UsePriceCategory = True
             End If
         End If
-        _barcodeText = "Retail"
+        PriceLevel1Name = "Retail"
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "FIELD MAP GENERAL SALE PRICE")).FirstOrDefault)
         If i >= 0 Then
             ' A present but empty value falls back to the same label used when the key is absent.
             ' The two sale price label lookups below behave the same way.
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "" Then
-                _barcodeText = "Retail"
+                PriceLevel1Name = "Retail"
             Else
-                _barcodeText = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+                PriceLevel1Name = dtAppConfig.Rows(i).Item("ConfigValue").ToString
             End If
         End If
-        _employeeCode = "Agent"
+        PriceLevel2Name = "Agent"
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "FIELD MAP SALE PRICE 2")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "" Then
-                _employeeCode = "Agent"
+                PriceLevel2Name = "Agent"
             Else
-                _employeeCode = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+                PriceLevel2Name = dtAppConfig.Rows(i).Item("ConfigValue").ToString
             End If
         End If
-        _employeeName = "Wholesale"
+        PriceLevel3Name = "Wholesale"
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "FIELD MAP SALE PRICE 3")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "" Then
-                _employeeName = "Wholesale"
+                PriceLevel3Name = "Wholesale"
             Else
-                _employeeName = dtAppConfig.Rows(i).Item("ConfigValue").ToString
+                PriceLevel3Name = dtAppConfig.Rows(i).Item("ConfigValue").ToString
             End If
         End If
-        _isInsightsLoaded = False
+        GstCessEnabled = False
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "ENABLE CESS")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isInsightsLoaded = True
+                GstCessEnabled = True
             End If
         End If
         ' The value is kept as text without numeric validation, and an empty value becomes "0".
@@ -828,22 +828,22 @@ Partial Public Class DashboardForm
                 Defaults.ShowHsnColumn = True
             End If
         End If
-        _isAutoPrint = True
+        ShowDeliveryPrice = True
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "SHOW DELIVERY PRICE")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isAutoPrint = True
+                ShowDeliveryPrice = True
             Else
-                _isAutoPrint = False
+                ShowDeliveryPrice = False
             End If
         End If
-        _isExpenseMode = True
+        AllowQuickProductAdd = True
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "QUICK ITEM ADD")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isExpenseMode = True
+                AllowQuickProductAdd = True
             Else
-                _isExpenseMode = False
+                AllowQuickProductAdd = False
             End If
         End If
         _isAlertPending = False
@@ -860,22 +860,22 @@ Partial Public Class DashboardForm
                 _isDueListLoaded = True
             End If
         End If
-        _isAmtPaidLoaded = True
+        ConfirmActions = True
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "SHOW CONFIRMATION")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isAmtPaidLoaded = True
+                ConfirmActions = True
             Else
-                _isAmtPaidLoaded = False
+                ConfirmActions = False
             End If
         End If
-        _isSaleMode = True
+        ItemTaxEditable = True
         i = dtAppConfig.Rows.IndexOf(dtAppConfig.Select(String.Format("ConfigType = '{0}'", "ENABLE TAX CHANGE")).FirstOrDefault)
         If i >= 0 Then
             If dtAppConfig.Rows(i).Item("ConfigValue").ToString = "YES" Then
-                _isSaleMode = True
+                ItemTaxEditable = True
             Else
-                _isSaleMode = False
+                ItemTaxEditable = False
             End If
         End If
         Defaults.ShowPageNumbers = True
@@ -943,7 +943,7 @@ Partial Public Class DashboardForm
         End If
         ' In the restaurant layout, OneClickImage is hidden. The other branch does not show it
         ' again, so it keeps its earlier state.
-        If _businessType = "Restaurant" Then
+        If BusinessType = "Restaurant" Then
             FirstSeparator.Visible = True
             MenuItem262.Text = "Point of Sale"
             InvoiceButton.Text = "Point of Sale"

@@ -21,7 +21,7 @@ Partial Public Class DashboardForm
                 ' Unrecognised business types fall back to InvoiceBuilder. Exit Select here leaves
                 ' only the inner Select, so F1 is marked handled even when the form is already
                 ' open.
-                Select Case _businessType
+                Select Case BusinessType
                     Case "General"
                         If InvoiceForm2.Visible = True Then Exit Select
                         InvoiceForm2.Show(Me)
@@ -70,7 +70,7 @@ Partial Public Class DashboardForm
     ''' </summary>
     Private Sub RefreshStatusData()
         LoadBackupSettings()
-        If EmailSetupEnabled Then
+        If EmailFeatureAvailable Then
             LoadEmailSetup()
         End If
         If SmsEnabled Then
@@ -146,15 +146,15 @@ Partial Public Class DashboardForm
                     If rdr.Read() Then
                         If rdr("Active") IsNot DBNull.Value Then
                             If rdr("Active") Then
-                                EmailActive = True
+                                EmailFeatureActive = True
                             Else
-                                EmailActive = False
+                                EmailFeatureActive = False
                             End If
                         Else
-                            EmailActive = False
+                            EmailFeatureActive = False
                         End If
                     Else
-                        EmailActive = False
+                        EmailFeatureActive = False
                     End If
 
                 End Using

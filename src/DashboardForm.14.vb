@@ -362,14 +362,14 @@ Partial Public Class DashboardForm
         End If
     End Sub
     ''' <summary>
-    ''' The window opens only in restricted mode. DialogTitle is set before Show so
+    ''' The window opens only in restricted mode. DocumentType is set before Show so
     ''' BackupLocationForm can read it while loading.
     ''' </summary>
     Private Sub OpenBackupLocation(sender As Object, e As EventArgs) Handles BackupLocationMenuItem.Click
         If UserRights.IsRestrictedMode Then
             If HasOtherOpenForms() = False Then
                 If My.Forms.BackupLocationForm.Visible = False Then
-                    DialogTitle = "BACKUP LOCATION"
+                    DocumentType = "BACKUP LOCATION"
                     My.Forms.BackupLocationForm.Show(Me)
                 End If
             End If

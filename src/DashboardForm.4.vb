@@ -92,7 +92,7 @@ Partial Public Class DashboardForm
             MenuItem262.Visible = True
 
             'don't apply for restaurant
-            If _businessType = "Restaurant" Then
+            If BusinessType = "Restaurant" Then
                 ' For restaurants the one-click image stays disabled even when the user may add
                 ' invoices. InvoiceButton is not affected.
                 OneClickImage.Enabled = False
@@ -207,7 +207,7 @@ Partial Public Class DashboardForm
         ' For restaurants the proforma group is hidden whatever the rights, and it does not count
         ' towards showing the Sales entry. The record and list entries above are still set from
         ' rights.
-        If _businessType = "Restaurant" Then
+        If BusinessType = "Restaurant" Then
             MenuItem302.Visible = False
         Else
             If (UserRights.IsAllowed("proforma_invoice", "Add") = False AndAlso UserRights.IsAllowed("proforma_invoice", "View") = False) Then
@@ -290,7 +290,7 @@ Partial Public Class DashboardForm
 
         ' For restaurants the delivery note group is hidden whatever the rights and does not count
         ' towards the Sales entry.
-        If _businessType = "Restaurant" Then
+        If BusinessType = "Restaurant" Then
             MenuItem292.Visible = False
         Else
             If UserRights.IsAllowed("delivery_note", "Add") = False AndAlso UserRights.IsAllowed("delivery_note", "View") = False Then
@@ -317,7 +317,7 @@ Partial Public Class DashboardForm
 
         ' For restaurants the sale order group is hidden whatever the rights and does not count
         ' towards the Sales entry.
-        If _businessType = "Restaurant" Then
+        If BusinessType = "Restaurant" Then
             MenuItem312.Visible = False
         Else
             If UserRights.IsAllowed("sale_order", "Add") = False AndAlso UserRights.IsAllowed("sale_order", "View") = False Then
@@ -1222,7 +1222,7 @@ Partial Public Class DashboardForm
         End If
 
         '-------customer points----------
-        If LoyaltyEnabled = True Then
+        If RewardPointsEnabled = True Then
             If UserRights.IsAllowed("earned_point_report", "View") = False Then
                 SeventeenthMenuItem.Visible = False
             Else
@@ -1353,7 +1353,7 @@ Partial Public Class DashboardForm
         End If
 
         ' For restaurants the barcode entry is hidden whatever the rights.
-        If _businessType = "Restaurant" Then
+        If BusinessType = "Restaurant" Then
             MenuItem07.Visible = False
         Else
             If UserRights.IsAllowed("generate_barcode", "View") = True Then
@@ -1386,7 +1386,7 @@ Partial Public Class DashboardForm
         ' For restaurants the import group is hidden and the method returns. Anything placed after
         ' this point runs only for other business types, so entries that apply to every type
         ' belong above this check.
-        If _businessType = "Restaurant" Then
+        If BusinessType = "Restaurant" Then
             MenuItem03.Visible = False
             Exit Sub
         End If

@@ -68,7 +68,7 @@ Partial Public Class DashboardForm
         ' Recipe, kitchen and table entries exist only for the "Restaurant" business type. The
         ' match is exact. Any other value takes the Else branch and hides all four entries,
         ' whatever rights the user holds.
-        If _businessType = "Restaurant" Then
+        If BusinessType = "Restaurant" Then
             If Not UserRights.IsAllowed("recipe_master", "View") Then
                 TwentiethMenuItem.Visible = False
             Else
@@ -419,17 +419,17 @@ Partial Public Class DashboardForm
     Private Sub OnUnpaidInvoiceClick(ByVal sender As Object, ByVal e As EventArgs)
         If UserRights.IsAllowed("invoice", "View") Then
             If HasOtherOpenForms() = False Then
-                If _businessType = "Restaurant" Then
+                If BusinessType = "Restaurant" Then
                     If SaleHistoryForm.Visible = False Then
-                        ' DialogTitle is set before Show, so the title is already in place when
+                        ' DocumentType is set before Show, so the title is already in place when
                         ' the list starts up. Both invoice lists and the purchase list share this
                         ' one field, and nothing here clears it afterwards.
-                        DialogTitle = "UNPAID INVOICE"
+                        DocumentType = "UNPAID INVOICE"
                         SaleHistoryForm.Show(Me)
                     End If
                 Else
                     If InvoiceListForm.Visible = False Then
-                        DialogTitle = "UNPAID INVOICE"
+                        DocumentType = "UNPAID INVOICE"
                         InvoiceListForm.Show(Me)
                     End If
                 End If
@@ -444,14 +444,14 @@ Partial Public Class DashboardForm
     Private Sub OnOverdueInvoiceClick(ByVal sender As Object, ByVal e As EventArgs)
         If UserRights.IsAllowed("invoice", "View") Then
             If HasOtherOpenForms() = False Then
-                If _businessType = "Restaurant" Then
+                If BusinessType = "Restaurant" Then
                     If SaleHistoryForm.Visible = False Then
-                        DialogTitle = "OVERDUE INVOICE"
+                        DocumentType = "OVERDUE INVOICE"
                         SaleHistoryForm.Show(Me)
                     End If
                 Else
                     If InvoiceListForm.Visible = False Then
-                        DialogTitle = "OVERDUE INVOICE"
+                        DocumentType = "OVERDUE INVOICE"
                         InvoiceListForm.Show(Me)
                     End If
                 End If
@@ -461,13 +461,13 @@ Partial Public Class DashboardForm
 
     ''' <summary>
     ''' The purchase_bill View right gates the unpaid purchase view. The plain purchase bill list
-    ''' handler further down checks no right and leaves DialogTitle as it is.
+    ''' handler further down checks no right and leaves DocumentType as it is.
     ''' </summary>
     Private Sub OnUnpaidPurchaseClick(ByVal sender As Object, ByVal e As EventArgs)
         If UserRights.IsAllowed("purchase_bill", "View") Then
             If HasOtherOpenForms() = False Then
                 If SearchPurchasesForm.Visible = False Then
-                    DialogTitle = "UNPAID PURCHASE"
+                    DocumentType = "UNPAID PURCHASE"
                     SearchPurchasesForm.Show(Me)
                 End If
             End If
@@ -950,12 +950,12 @@ Partial Public Class DashboardForm
     End Sub
 
     ''' <summary>
-    ''' This handler checks no user right and does not set DialogTitle, unlike the unpaid and
+    ''' This handler checks no user right and does not set DocumentType, unlike the unpaid and
     ''' overdue handlers that open the same lists.
     ''' </summary>
     Private Sub OnInvoiceListClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
-            If _businessType = "Restaurant" Then
+            If BusinessType = "Restaurant" Then
                 If SaleHistoryForm.Visible = False Then
                     SaleHistoryForm.Show(Me)
                 End If

@@ -592,7 +592,7 @@ Partial Public Class DashboardForm
         If HasOtherOpenForms() = False Then
             ' The comparison is exact and case-sensitive. A value such as "general" or an empty
             ' string goes to Case Else, which opens the same InvoiceBuilder as "General".
-            Select Case _businessType
+            Select Case BusinessType
                 Case "General"
                     If InvoiceForm2.Visible = False Then InvoiceForm2.Show(Me)
                     Exit Select
@@ -616,7 +616,7 @@ Partial Public Class DashboardForm
         If HasOtherOpenForms() = False Then
             ' Only the exact text "Restaurant" opens the restaurant report. Every other business
             ' type, including an unset one, gets InvoiceList.
-            If _businessType = "Restaurant" Then
+            If BusinessType = "Restaurant" Then
                 If FrmRestaurantSalesReport.Visible = False Then
                     FrmRestaurantSalesReport.Show(Me)
                 End If
@@ -644,7 +644,7 @@ Partial Public Class DashboardForm
 
     Private Sub OpenReportByBusinessTypeReverse(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfco.Click
         If HasOtherOpenForms() = False Then
-            Select Case _businessType
+            Select Case BusinessType
                 Case "General"
                     If InvoiceForm2.Visible = False Then InvoiceForm2.Show(Me)
                     Exit Select

@@ -215,9 +215,9 @@ Partial Public Class DashboardForm
 
 	Private Sub ShowSelectedActions(ByVal sender As Object, ByVal e As EventArgs) Handles ViewLedgerMenuItem.Click
 		If Not My.Forms.CustomerAccountForm.Visible Then
-			' Hands the clicked ClientId over through _companyName. If the member form is already
+			' Hands the clicked ClientId over through SelectedId. If the member form is already
 			' visible, the click does nothing.
-			Me._companyName = _lastSearchKey
+			Me.SelectedId = _lastSearchKey
 			My.Forms.CustomerAccountForm.Show(Me)
 		End If
 	End Sub

@@ -205,46 +205,46 @@ Partial Public Class DashboardForm
             Case "Search in Invoice"
                 ' With no View right the search ends quietly and the keyword stays in the box.
                 If UserRights.IsAllowed("invoice", "View") = False Then Exit Sub
-                If _businessType = "Restaurant" Then
+                If BusinessType = "Restaurant" Then
                     ' A list that is already visible is not shown again, and the keyword is kept.
                     If SaleHistoryForm.Visible = True Then Exit Sub
-                    ' DialogTitle and SearchText are set and the box is cleared before the list
+                    ' DocumentType and DocumentNumber are set and the box is cleared before the list
                     ' form is shown.
-                    DialogTitle = "Dashboard Search"
-                    SearchText = Trim(_txtkeyword.Text)
+                    DocumentType = "Dashboard Search"
+                    DocumentNumber = Trim(_txtkeyword.Text)
                     _txtkeyword.Text = ""
                     SaleHistoryForm.Show(Me)
                 Else
                     If InvoiceListForm.Visible = True Then Exit Sub
-                    DialogTitle = "Dashboard Search"
-                    SearchText = Trim(_txtkeyword.Text)
+                    DocumentType = "Dashboard Search"
+                    DocumentNumber = Trim(_txtkeyword.Text)
                     _txtkeyword.Text = ""
                     InvoiceListForm.Show(Me)
                 End If
             Case "Search in Customer"
                 If UserRights.IsAllowed("customer", "View") = False Then Exit Sub
                 If SearchCustomersForm.Visible = True Then Exit Sub
-                DialogTitle = "Dashboard Search"
-                SearchText = Trim(_txtkeyword.Text)
+                DocumentType = "Dashboard Search"
+                DocumentNumber = Trim(_txtkeyword.Text)
                 _txtkeyword.Text = ""
                 SearchCustomersForm.Show(Me)
             Case "Search in Supplier"
                 If UserRights.IsAllowed("supplier", "View") = False Then Exit Sub
                 If SupplierSearchForm.Visible = True Then Exit Sub
-                DialogTitle = "Dashboard Search"
-                SearchText = Trim(_txtkeyword.Text)
+                DocumentType = "Dashboard Search"
+                DocumentNumber = Trim(_txtkeyword.Text)
                 _txtkeyword.Text = ""
                 SupplierSearchForm.Show(Me)
             Case "Search in Tag"
                 If SerialSearchForm.Visible = True Then Exit Sub
-                DialogTitle = "Dashboard Search"
-                SearchText = Trim(_txtkeyword.Text)
+                DocumentType = "Dashboard Search"
+                DocumentNumber = Trim(_txtkeyword.Text)
                 _txtkeyword.Text = ""
                 SerialSearchForm.Show(Me)
             Case "Search in Stock"
                 If StockList.Visible = True Then Exit Sub
-                DialogTitle = "Dashboard Search"
-                SearchText = Trim(_txtkeyword.Text)
+                DocumentType = "Dashboard Search"
+                DocumentNumber = Trim(_txtkeyword.Text)
                 _txtkeyword.Text = ""
                 StockList.Show(Me)
             Case Else
@@ -305,8 +305,8 @@ Partial Public Class DashboardForm
     Private Sub OpenSettingsDialog(sender As Object, e As EventArgs) Handles SettingsButton.Click
         ' Clears the search fields, so the last search's title and keyword are not left set while
         ' the modal dialog is open.
-        DialogTitle = String.Empty
-        SearchText = String.Empty
+        DocumentType = String.Empty
+        DocumentNumber = String.Empty
         Dim reminderDialog As New ReminderForm
         reminderDialog.ShowDialog()
     End Sub

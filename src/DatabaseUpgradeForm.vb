@@ -146,7 +146,7 @@ Partial Public Class DatabaseUpgradeForm
                     Defaults.CompanyName = drUser("UserName").ToString()
                 End If
                 If drUser("Id") IsNot DBNull.Value Then
-                    AppContext.AppContext.SessionState.UserId = drUser("Id").ToString()
+                    My.Forms.DashboardForm.UserId = drUser("Id").ToString()
                 End If
                 If drUser("ReadAccess") IsNot DBNull.Value Then
                     If CBool(drUser("ReadAccess")) Then
@@ -155,22 +155,22 @@ Partial Public Class DatabaseUpgradeForm
                 End If
                 If drUser("Admin") IsNot DBNull.Value Then
                     If CBool(drUser("Admin")) Then
-                        AppContext.AppContext.SessionState.IsAdmin = True
+                        My.Forms.DashboardForm.HasAdminRights = True
                         UserRights.IsRestrictedMode = True
                     End If
                 End If
                 drUser.Close()
                 _connection.Close()
 
-                Dim CheckACC As Boolean = UserHasAccessRights(AppContext.AppContext.SessionState.UserId)
+                Dim CheckACC As Boolean = UserHasAccessRights(My.Forms.DashboardForm.UserId)
                 If CheckACC = False And UserRights.IsRestrictedMode = False Then
                     MessageBox.Show("User access rights are not assigned to this user." & Environment.NewLine & Environment.NewLine & "Ask your administrator for assigning applicable access rights.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Else
 
 
                     DatabaseLogging.LogEvent("User '" + Defaults.CompanyName + "' logged in successfully", "Security", "Login")
-                    AppContext.AppContext.SessionState.SelectedCompany = BillingData.ComponentCode
-                    AppContext.AppContext.SessionState.Show()
+                    My.Forms.DashboardForm.CompanyCode = BillingData.ComponentCode
+                    My.Forms.DashboardForm.Show()
                     _isLoaded = True
                     Me.Close()
                 End If

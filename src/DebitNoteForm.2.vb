@@ -56,7 +56,7 @@ Partial Public Class DebitNoteForm
         Else
             SalePriceTextBox.ReadOnly = True
         End If
-        If AppContext.AppContext.SessionState.RewardPointsEnabled = True Then
+        If My.Forms.DashboardForm.RewardPointsEnabled = True Then
             LoadRewardSettings()
         End If
         ShowEmptyTotals()
@@ -67,14 +67,14 @@ Partial Public Class DebitNoteForm
         ClientCombo.Visible = False
         ClientTextBox.Text = ""
         ClientTextBox.Visible = True
-        _gstMode = AppContext.AppContext.SessionState.DefaultGstMode
+        _gstMode = My.Forms.DashboardForm.DefaultTaxMethod
         ' The note date can be set at most 365 days ahead of now.
         DateTimePicker.MaxDate = AppUtilities.AddDaysTo(Now(), 365)
 
         ' The handler is detached so that setting the default type does not run
         ' OnInvoiceTypeChanged. That is why _invoiceType is set by hand in each case.
         RemoveHandler TypeComboBox.SelectedIndexChanged, AddressOf OnInvoiceTypeChanged
-        Select Case AppContext.AppContext.SessionState.DefaultInvoiceType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 TypeComboBox.SelectedIndex = 1
                 _invoiceType = "GST"
@@ -87,14 +87,14 @@ Partial Public Class DebitNoteForm
         End Select
         AddHandler TypeComboBox.SelectedIndexChanged, AddressOf OnInvoiceTypeChanged
 
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+        If My.Forms.DashboardForm.GstCessEnabled = True Then
             CessComboBox.Enabled = True
             CessComboBox.TabStop = True
         Else
             CessComboBox.Enabled = False
             CessComboBox.TabStop = False
         End If
-        If AppContext.AppContext.SessionState.IgstEnabled = True Then
+        If My.Forms.DashboardForm.ItemTaxEditable = True Then
             ItemTaxComboBox.Enabled = True
             ItemTaxComboBox.TabStop = True
         Else
@@ -102,7 +102,7 @@ Partial Public Class DebitNoteForm
             ItemTaxComboBox.TabStop = False
         End If
         ' When the type is locked, focus starts on the date instead.
-        If AppContext.AppContext.SessionState.AllowInvoiceTypeChange = False Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange = False Then
             TypeComboBox.Enabled = False
             DateTimePicker.Focus()
         Else
@@ -111,13 +111,13 @@ Partial Public Class DebitNoteForm
         End If
         ' Only the value 1 selects a registered client. Every other value falls back to a cash
         ' guest named "CASH".
-        If AppContext.AppContext.SessionState.DefaultCustomerType = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             ClientRadio.Checked = True
         Else
             GuestRadio.Checked = True
             ClientTextBox.Text = "CASH"
         End If
-        If AppContext.AppContext.SessionState.AllowCustomerTypeChange = True Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange = True Then
             ClientRadio.Enabled = True
             GuestRadio.Enabled = True
         Else
@@ -145,21 +145,21 @@ Partial Public Class DebitNoteForm
         ' An empty DocumentNumber means a new note. Otherwise the existing note with that number
         ' is loaded. Each session value is cleared once it is read, so it is used by one form
         ' opening only.
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
-            If AppContext.AppContext.SessionState.ClientMobile <> String.Empty Then
-                _clientMobileValue = AppContext.AppContext.SessionState.ClientMobile
-                AppContext.AppContext.SessionState.ClientMobile = String.Empty
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
+            If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+                _clientMobileValue = My.Forms.DashboardForm.CallerForm
+                My.Forms.DashboardForm.CallerForm = String.Empty
             End If
             UpdateTaxControls()
-            _clientAddressValue = AppContext.AppContext.SessionState.ClientAddress
-            AppContext.AppContext.SessionState.ClientAddress = String.Empty
+            _clientAddressValue = My.Forms.DashboardForm.SelectedId
+            My.Forms.DashboardForm.SelectedId = String.Empty
         Else
-            If AppContext.AppContext.SessionState.ClientMobile <> String.Empty Then
-                _clientMobileValue = AppContext.AppContext.SessionState.ClientMobile
-                AppContext.AppContext.SessionState.ClientMobile = String.Empty
+            If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+                _clientMobileValue = My.Forms.DashboardForm.CallerForm
+                My.Forms.DashboardForm.CallerForm = String.Empty
             End If
-            _clientNameValue = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            _clientNameValue = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             LoadDebitNote(_clientNameValue)
         End If
         Me.ResumeLayout()

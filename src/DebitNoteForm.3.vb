@@ -30,10 +30,10 @@ Partial Public Class DebitNoteForm
             ' A "GST" bill only gets the tax summary when _gstMode is 0 or 1. Any other mode falls
             ' back to the summary without tax.
             If _gstMode = 1 OrElse _gstMode = 0 Then
-                If SessionState.GstCessEnabled Then
+                If DashboardForm.GstCessEnabled Then
                     CessComboBox.Enabled = True
                 End If
-                If SessionState.AllowItemWiseOtherCharges Then
+                If DashboardForm.ItemTaxEditable Then
                     ItemTaxComboBox.Enabled = True
                 End If
 
@@ -227,7 +227,7 @@ Partial Public Class DebitNoteForm
         billAmount = billAmount + _additionalCharges
         billAmount = Math.Round(billAmount, 2)
 
-        If SessionState.RoundOffTotalBillAmount Then
+        If DashboardForm.RoundOffTotalBillAmount Then
             ' Math.Round on a Decimal uses banker's rounding, so a half goes to the even number.
             ' For example, 1234.50 becomes 1234, which adds a "Round Off (-)" row of 0.50, while
             ' 1235.50 becomes 1236 with "Round Off (+)" 0.50.
@@ -296,7 +296,7 @@ Partial Public Class DebitNoteForm
         subTotal = subTotal + _additionalCharges
         subTotal = Math.Round(subTotal, 2)
 
-        If SessionState.RoundOffTotalBillAmount Then
+        If DashboardForm.RoundOffTotalBillAmount Then
             Dim roundBillAMount As Int64 = Convert.ToInt64(Math.Round(subTotal, 0))
             If CDec(roundBillAMount) = subTotal Then
                 _grandTotal = subTotal

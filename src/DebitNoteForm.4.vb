@@ -230,7 +230,7 @@ Partial Public Class DebitNoteForm
 
     Private Sub FilterDecimalKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles QuantityTextBox.KeyPress
         ' With decimal quantities off, only digits and control keys such as Backspace pass.
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not (Char.IsControl(e.KeyChar)) AndAlso e.KeyChar <> "." Then
                 e.Handled = True
             End If
@@ -297,7 +297,7 @@ Partial Public Class DebitNoteForm
     Private Sub OpenDebitNoteDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReminderButton.Click
         ' Document type and number are put in the session before ShowDialog, so they are set when
         ' the dialog opens.
-        AppContext.AppContext.SessionState.DocumentType = "DEBIT NOTE" : AppContext.AppContext.SessionState.DocumentNumber = _clientNameValue
+        My.Forms.DashboardForm.DocumentType = "DEBIT NOTE" : My.Forms.DashboardForm.DocumentNumber = _clientNameValue
         Dim oReminderForm As ReminderForm = New ReminderForm
         oReminderForm.ShowDialog()
     End Sub
@@ -559,7 +559,7 @@ Partial Public Class DebitNoteForm
             cdr.Close()
         End If
 
-        If AppContext.AppContext.SessionState.LoyaltyPointsEnabled = True Then
+        If My.Forms.DashboardForm.RewardPointsEnabled = True Then
             LoadPointsEarned(_invoiceId)
         End If
 
@@ -684,7 +684,7 @@ Partial Public Class DebitNoteForm
             Else
                 QuantityTextBox.Text = ""
             End If
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 ' TypeComboBox needs a selected item here; SelectedItem.ToString on Nothing
                 ' throws.
                 If TypeComboBox.SelectedItem.ToString = "GST" Then

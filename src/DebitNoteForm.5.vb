@@ -16,7 +16,7 @@ Partial Public Class DebitNoteForm
         ClientGstinTextBox.Text = ""
         ReasonCombo.SelectedIndex = 0
 
-        Select Case AppContext.AppContext.SessionState.DefaultInvoiceType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 ' The handler is detached so that setting the default type does not run
                 ' OnInvoiceTypeChanged. _invoiceType is set directly instead.
@@ -37,13 +37,13 @@ Partial Public Class DebitNoteForm
         End Select
 
         ' Any value other than 1 selects a guest customer named CASH.
-        If AppContext.AppContext.SessionState.DefaultCustomerType = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             ClientRadio.Checked = True
         Else
             GuestRadio.Checked = True
             ClientTextBox.Text = "CASH"
         End If
-        If AppContext.AppContext.SessionState.AllowCustomerTypeChange Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange Then
             ClientRadio.Enabled = True
             GuestRadio.Enabled = True
         Else
@@ -123,7 +123,7 @@ Partial Public Class DebitNoteForm
                 Me.SalePriceErrorIcon.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -205,7 +205,7 @@ Partial Public Class DebitNoteForm
 
             ' A typed rate replaces the product's rate only when the session allows it and the box
             ' is not empty.
-            If AppContext.AppContext.SessionState.ItemTaxOverride = True AndAlso ItemTaxComboBox.Text <> "" Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True AndAlso ItemTaxComboBox.Text <> "" Then
                 cgstp = Trim(ItemTaxComboBox.Text)
                 cgstr = Math.Round(Val(cgstp) / 2, 2)
                 csgstr = cgstr
@@ -217,16 +217,16 @@ Partial Public Class DebitNoteForm
             If productType = "Product" Then
                 Select Case itemCategory
                     Case "Apparel"
-                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Val(priceAfterDiscount) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                            cgstp = AppContext.AppContext.SessionState.ApparelTaxRate
-                            cgstr = Math.Round(Val(AppContext.AppContext.SessionState.ApparelTaxRate) / 2, 2)
+                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(priceAfterDiscount) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                            cgstp = My.Forms.DashboardForm.ApparelTaxRate
+                            cgstr = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                             csgstr = cgstr
                         End If
 
                     Case "Footwear"
-                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Val(priceAfterDiscount) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                            cgstp = AppContext.AppContext.SessionState.FootwearTaxRate
-                            cgstr = Math.Round(Val(AppContext.AppContext.SessionState.FootwearTaxRate) / 2, 2)
+                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(priceAfterDiscount) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                            cgstp = My.Forms.DashboardForm.FootwearTaxRate
+                            cgstr = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                             csgstr = cgstr
                         End If
 
@@ -249,7 +249,7 @@ Partial Public Class DebitNoteForm
             Else '----: Found
 
                 ' In integer mode, both quantities are summed with CInt.
-                If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+                If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
                     _invoiceItems.Rows(loc_ndx).Item("Qty") = CDec(qty) + CDec(_invoiceItems.Rows(loc_ndx).Item("Qty"))
                     _invoiceItems.Rows(loc_ndx).Item("UIQty") = CDec(uiQty) + CDec(_invoiceItems.Rows(loc_ndx).Item("UIQty"))
                 Else

@@ -28,7 +28,7 @@ Partial Public Class DebitNoteForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show("Are you sure to save new debit note?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
@@ -38,7 +38,7 @@ Partial Public Class DebitNoteForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show("Are you sure to update debit note?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
@@ -510,7 +510,7 @@ Step2:
         ' Reward points for this note are rebuilt from scratch on each save. In edit mode the
         ' earlier PointsEarned rows for this note are deleted first, so re-saving never adds the
         ' points twice.
-        If AppContext.AppContext.SessionState.RewardPointsEnabled = True Then
+        If My.Forms.DashboardForm.RewardPointsEnabled = True Then
             If _clientNameValue <> String.Empty Then
                 sql = String.Empty
                 sql = sql & "Delete from PointsEarned where "
@@ -1787,7 +1787,7 @@ Step10:
 
         ' The preview reads the document type and the note Id from the session state. These two
         ' values must be set before the preview form is shown.
-        Me.Cursor = Cursors.WaitCursor : AppContext.AppContext.SessionState.DocumentType = "DEBIT NOTE" : AppContext.AppContext.SessionState.DocumentNumber = noteId.ToString : Me.Cursor = Cursors.WaitCursor
+        Me.Cursor = Cursors.WaitCursor : My.Forms.DashboardForm.DocumentType = "DEBIT NOTE" : My.Forms.DashboardForm.DocumentNumber = noteId.ToString : Me.Cursor = Cursors.WaitCursor
 
         ' The preview opens only when this form has an owner and no preview is already visible.
         ' The preview's owner is picked by the owner form's name; any other owner gets no preview.
@@ -1797,7 +1797,7 @@ Step10:
                     Case "frmsearchdebitnote"
                         My.Forms.PrintPreviewForm2.Show(My.Forms.SearchDebitNoteForm)
                     Case "frmdashboard"
-                        My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
+                        My.Forms.PrintPreviewForm2.Show(My.Forms.DashboardForm)
 
                 End Select
 

@@ -30,7 +30,7 @@ Partial Public Class DebitNoteForm
     Private Sub DeleteSelectedParticular(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         ' The prompt appears only when ConfirmActions is on, and its default button is No. The
         ' deletion is kept only in memory until the document is saved.
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             If MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Exit Sub
             End If
@@ -181,7 +181,7 @@ Partial Public Class DebitNoteForm
         End If
         ' LoadPointsEarned runs on _connection, so it has to run before that connection is closed
         ' below.
-        If AppContext.AppContext.SessionState.RewardPointsEnabled Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             LoadPointsEarned(_invoiceId)
         End If
         sql = "SELECT * from DebitNoteParticulars where NoteTranId = @Id and Deleted = 0 Order By Id ASC"

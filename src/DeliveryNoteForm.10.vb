@@ -24,7 +24,7 @@ Partial Public Class DeliveryNoteForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             Else
-                If SessionState.ConfirmActions = True Then
+                If DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to save new delivery note?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
@@ -35,7 +35,7 @@ Partial Public Class DeliveryNoteForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             Else
-                If SessionState.ConfirmActions = True Then
+                If DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to update delivery note?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
@@ -875,7 +875,7 @@ Partial Public Class DeliveryNoteForm
             ' threshold used in validation. It is sent after the commit, so a failed message
             ' cannot undo the save.
             If Trim(MobileTextBox.Text) <> "" And Val(Trim(MobileTextBox.Text)) >= 6000000000 Then
-                If SessionState.SmsEnabled = True Then
+                If DashboardForm.SmsEnabled = True Then
                     If Defaults.VendorCode = "HITECH" And DashboardForm.IsLicensed = True Then
                         Dim clientNote As New DocumentSmsJob("Delivery Note Generated")
                         clientNote.Customer = noteData
@@ -891,7 +891,7 @@ Partial Public Class DeliveryNoteForm
                             Dim smsThread As New Thread(AddressOf clientNote.SendWithoutClient)
                             smsThread.Start()
                         End If
-                    ElseIf SessionState.SmsEnabled = True And DashboardForm.IsLicensed = True Then
+                    ElseIf DashboardForm.SmsEnabled = True And DashboardForm.IsLicensed = True Then
                         ' This branch sends only when automatic sending is switched on for the
                         ' "Delivery Note Generated" event.
                         If BillingData.IsSmsAutoSend("Delivery Note Generated") = True Then
@@ -919,9 +919,9 @@ Partial Public Class DeliveryNoteForm
         ' In Save mode the form closes here and no preview opens.
         If mode = "Save" Then Me.Close() : Exit Sub
         Me.Cursor = Cursors.WaitCursor
-        SessionState.DocumentType = "DELIVERY NOTE"
+        DashboardForm.DocumentType = "DELIVERY NOTE"
         ' The preview receives the header row Id, not the note number.
-        SessionState.DocumentNumber = noteId.ToString
+        DashboardForm.DocumentNumber = noteId.ToString
         Me.Cursor = Cursors.WaitCursor
         If Me.Owner IsNot Nothing Then
             ' The preview opens only for the two owner names listed. Any other owner just closes
@@ -932,7 +932,7 @@ Partial Public Class DeliveryNoteForm
                     Case "frmsearchdeliverychallan"
                         PrintPreviewForm2.Show(DeliveryNoteSearchForm)
                     Case "frmdashboard"
-                        PrintPreviewForm2.Show(SessionState)
+                        PrintPreviewForm2.Show(DashboardForm)
                 End Select
             End If
         End If

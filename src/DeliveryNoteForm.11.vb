@@ -62,7 +62,7 @@ Partial Public Class DeliveryNoteForm
 
                 ' PriceCategory is read only when price categories are in use; otherwise
                 ' _priceLevel keeps its earlier value.
-                If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+                If My.Forms.DashboardForm.UsePriceCategory = True Then
 
                     If rslt("PriceCategory") IsNot DBNull.Value Then
 
@@ -265,7 +265,7 @@ Partial Public Class DeliveryNoteForm
 
             End If
 
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
 
                 If rslt("PriceCategory") IsNot DBNull.Value Then
 
@@ -336,7 +336,7 @@ Partial Public Class DeliveryNoteForm
 
             End If
 
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
 
                 If rslt("PriceCategory") IsNot DBNull.Value Then
 
@@ -793,7 +793,7 @@ Partial Public Class DeliveryNoteForm
         rslt.Close()
 
         'check price category
-        If ClientId <> String.Empty And AppContext.AppContext.SessionState.UsePriceCategory = True Then
+        If ClientId <> String.Empty And My.Forms.DashboardForm.UsePriceCategory = True Then
 
             sqlStr = "Select PriceCategory from ClientRegister where ClientId = @ClientId"
 
@@ -971,7 +971,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
     Private Sub FilterPriceKeyPress(sender As Object, e As KeyPressEventArgs) Handles QtyTextBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
                 e.Handled = True
                 Exit Sub

@@ -76,8 +76,8 @@ Partial Public Class DeliveryNoteForm
     End Sub
 
     Private Sub OnPrintClick2(sender As Object, e As EventArgs) Handles ReminderButton.Click
-        AppContext.AppContext.SessionState.DocumentType = "DELIVERY NOTE"
-        AppContext.AppContext.SessionState.DocumentNumber = _documentNo
+        My.Forms.DashboardForm.DocumentType = "DELIVERY NOTE"
+        My.Forms.DashboardForm.DocumentNumber = _documentNo
         Dim reminder As New ReminderForm()
         reminder.ShowDialog()
     End Sub
@@ -200,7 +200,7 @@ Partial Public Class DeliveryNoteForm
         Dim id, rowIndex As Integer
         ' The prompt is skipped when ConfirmActions is off. Button2 (No) is the default, so a
         ' stray Enter keeps the line, and any answer other than No removes it.
-        If Not AppContext.AppContext.SessionState.ConfirmActions OrElse MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
+        If Not My.Forms.DashboardForm.ConfirmActions OrElse MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
             ' _rowCount is used as a direct index into _itemsTable.Rows, so grid row order must
             ' match table row order. A sorted or filtered grid would remove the wrong line.
             _itemsTable.Rows(_rowCount).Delete()
@@ -321,10 +321,10 @@ Partial Public Class DeliveryNoteForm
         If Trim(ItemTextBox.Text) <> "" And TypeComboBox.SelectedIndex = 1 Then
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0 Then
-                ' Values are handed to the dialog through shared SessionState. This overwrites
+                ' Values are handed to the dialog through shared DashboardForm. This overwrites
                 ' whatever document type and number were stored before.
-                AppContext.AppContext.SessionState.DocumentType = Trim(ItemTextBox.Text)
-                AppContext.AppContext.SessionState.DocumentNumber = "Delivery Note"
+                My.Forms.DashboardForm.DocumentType = Trim(ItemTextBox.Text)
+                My.Forms.DashboardForm.DocumentNumber = "Delivery Note"
                 Dim priceForm As New SalePriceForm()
                 priceForm.ShowDialog(Me)
             End If
@@ -355,7 +355,7 @@ Partial Public Class DeliveryNoteForm
         If Trim(ItemTextBox.Text) <> "" And Trim(SalePriceTextBox.Text) <> "" Then
             ProductDiscountTextBox.Focus()
             If Val(SalePriceTextBox.Text) > 0 Then
-                AppContext.AppContext.SessionState.DocumentNumber = "Delivery Note"
+                My.Forms.DashboardForm.DocumentNumber = "Delivery Note"
                 Dim calculator As New DiscountCalculatorForm()
                 calculator.ShowDialog(Me)
             End If
@@ -401,29 +401,29 @@ Partial Public Class DeliveryNoteForm
     Private Sub UpdatePriceLevelLabel()
         Select Case _priceLevel
             Case 0
-                If AppContext.AppContext.SessionState.SalePriceName1 = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     PriceSelectLink.Text = "General"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.SalePriceName1
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel1Name
                 End If
             Case 1
-                If AppContext.AppContext.SessionState.SalePriceName2 = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel2Name = String.Empty Then
                     PriceSelectLink.Text = "Sale Price 2"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.SalePriceName2
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel2Name
                 End If
             Case 2
-                If AppContext.AppContext.SessionState.SalePriceName3 = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel3Name = String.Empty Then
                     PriceSelectLink.Text = "Sale Price 3"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.SalePriceName3
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel3Name
                 End If
             ' Out-of-range levels display the first price name. _priceLevel itself is not reset.
             Case Else
-                If AppContext.AppContext.SessionState.SalePriceName1 = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     PriceSelectLink.Text = "General"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.SalePriceName1
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel1Name
                 End If
         End Select
     End Sub

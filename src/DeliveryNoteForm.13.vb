@@ -42,15 +42,15 @@ Partial Public Class DeliveryNoteForm
     Private Sub OpenProductDialog()
         ' This hands off through the session state. On return, a DocumentType of "Product Added"
         ' means DocumentNumber holds the new product name. Both are cleared once read.
-        AppContext.AppContext.SessionState.DocumentType = "Product"
-        AppContext.AppContext.SessionState.DocumentNumber = ""
+        My.Forms.DashboardForm.DocumentType = "Product"
+        My.Forms.DashboardForm.DocumentNumber = ""
         Dim pro As New ProductEntryForm
         pro.ShowDialog()
 
-        If AppContext.AppContext.SessionState.DocumentType = "Product Added" Then
-            ItemTextBox.Text = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+        If My.Forms.DashboardForm.DocumentType = "Product Added" Then
+            ItemTextBox.Text = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
 
         ' The item list is reloaded only when the name exists, and the typed name is put back
@@ -119,7 +119,7 @@ Partial Public Class DeliveryNoteForm
 
     Private Sub ShowLookupResults(ByVal tTableName As String, ByVal tClientName As String, ByVal tToCheck As String)
         ' History is shown only when ShowPriceHistory is on and the typed name is a known product.
-        If AppContext.AppContext.SessionState.ShowPriceHistory AndAlso DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text)) Then
+        If My.Forms.DashboardForm.ShowItemHistory AndAlso DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text)) Then
             Dim dtt As DataTable = BillingData.GetItemHistory(tTableName, tToCheck, tClientName)
             If dtt.Rows.Count > 0 Then
                 TransactionsGrid.RowTemplate.Height = 19
@@ -780,8 +780,8 @@ Partial Public Class DeliveryNoteForm
     Private Sub OnDeliveryNoteLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkAreaCalculator.LinkClicked
         ' This dialog is handed the item name in DocumentType and the caller in DocumentNumber,
         ' the reverse of the product dialog's use.
-        AppContext.AppContext.SessionState.DocumentType = Trim(ItemTextBox.Text)
-        AppContext.AppContext.SessionState.DocumentNumber = "Delivery Note"
+        My.Forms.DashboardForm.DocumentType = Trim(ItemTextBox.Text)
+        My.Forms.DashboardForm.DocumentNumber = "Delivery Note"
         Dim ent As New AreaCalculatorForm
         ent.ShowDialog(Me)
     End Sub

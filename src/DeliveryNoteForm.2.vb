@@ -37,7 +37,7 @@ Partial Public Class DeliveryNoteForm
         ' Layout is suspended across the whole load and resumed at the end, so every control
         ' change below is laid out once.
         Me.SuspendLayout()
-        If AppContext.AppContext.SessionState.UsePriceCategory Then
+        If My.Forms.DashboardForm.UsePriceCategory Then
             PriceSelectLink.Visible = True
             UpdatePriceLevelLabel()
         End If
@@ -72,11 +72,11 @@ Partial Public Class DeliveryNoteForm
         ClientComboBox.Visible = False
         ClientTextBox.Text = ""
         ClientTextBox.Visible = True
-        _lastPurchaseBillId = AppContext.AppContext.SessionState.LastPurchaseBillId
+        _lastPurchaseBillId = My.Forms.DashboardForm.DefaultTaxMethod
         ' Both pickers accept dates up to 365 days after the current time.
         ValidTillPicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
         DatePicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
-        Select Case AppContext.AppContext.SessionState.DefaultTaxType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 ' TaxTypeChanged is detached while the index is set, so _gstMode is assigned by
                 ' hand and its shipping-tax visibility logic does not run during load. Indexes 0,
@@ -97,7 +97,7 @@ Partial Public Class DeliveryNoteForm
                 _gstMode = "Non GST"
                 AddHandler TypeComboBox.SelectedIndexChanged, AddressOf TaxTypeChanged
         End Select
-        If AppContext.AppContext.SessionState.GstCessEnabled Then
+        If My.Forms.DashboardForm.GstCessEnabled Then
             CessComboBox.Enabled = True
             CessComboBox.TabStop = True
         Else
@@ -105,7 +105,7 @@ Partial Public Class DeliveryNoteForm
             CessComboBox.TabStop = False
         End If
 
-        If AppContext.AppContext.SessionState.DefaultIgst Then
+        If My.Forms.DashboardForm.ItemTaxEditable Then
             ItemTaxComboBox.Enabled = True
             ItemTaxComboBox.TabStop = True
         Else
@@ -113,7 +113,7 @@ Partial Public Class DeliveryNoteForm
             ItemTaxComboBox.TabStop = False
         End If
 
-        If AppContext.AppContext.SessionState.TaxSelectionEnabled Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange Then
             TypeComboBox.Enabled = True
             TypeComboBox.Focus()
         Else
@@ -122,13 +122,13 @@ Partial Public Class DeliveryNoteForm
         End If
 
         ' Only InvoiceFrom = 1 starts in client mode; any other value starts in guest mode.
-        If AppContext.AppContext.SessionState.InvoiceFrom = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             ClientRadio.Checked = True
         Else
             GuestRadio.Checked = True
         End If
 
-        If AppContext.AppContext.SessionState.InvoiceTypeEnabled Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange Then
             ClientRadio.Enabled = True
             GuestRadio.Enabled = True
         Else
@@ -160,19 +160,19 @@ Partial Public Class DeliveryNoteForm
         HideItemPanel()
 
         ' Only a new note applies the tax columns here; the two loading paths skip this call.
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
             ApplyTaxColumns()
         Else
-            _documentNo = AppContext.AppContext.SessionState.DocumentNumber
+            _documentNo = My.Forms.DashboardForm.DocumentNumber
             ' The session number is cleared as soon as it is read, so the next opening of the form
             ' starts as a new note.
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             ' When the source is an invoice, _documentNo is emptied after loading. The invoice
             ' only seeds the contents, and the form keeps no existing note number. The source flag
             ' is also cleared so it does not carry over.
-            If AppContext.AppContext.SessionState.DocumentSource = "Generate From Invoice" Then
+            If My.Forms.DashboardForm.CallerForm = "Generate From Invoice" Then
                 LoadInvoice(_documentNo)
-                AppContext.AppContext.SessionState.DocumentSource = String.Empty
+                My.Forms.DashboardForm.CallerForm = String.Empty
                 _documentNo = String.Empty
             Else
                 LoadDeliveryNote(_documentNo)
@@ -180,7 +180,7 @@ Partial Public Class DeliveryNoteForm
         End If
         ' Any ItemSearchBy other than "Item Code", including an empty value, selects the tagging
         ' search.
-        If AppContext.AppContext.SessionState.ItemSearchBy = "Item Code" Then CodeRadio.Checked = True Else TaggingRadio.Checked = True
+        If My.Forms.DashboardForm.DefaultItemSearchBy = "Item Code" Then CodeRadio.Checked = True Else TaggingRadio.Checked = True
 
         Me.ResumeLayout()
     End Sub
@@ -393,7 +393,7 @@ Partial Public Class DeliveryNoteForm
             If drtVal("Address") IsNot DBNull.Value Then AddressTextBox.Text = drtVal("Address").ToString
             If drtVal("State") IsNot DBNull.Value Then StateComboBox.Text = drtVal("State").ToString
             If drtVal("GSTIN") IsNot DBNull.Value Then ClientGstinTextBox.Text = drtVal("GSTIN").ToString
-            If AppContext.AppContext.SessionState.UsePriceCategory Then
+            If My.Forms.DashboardForm.UsePriceCategory Then
                 If drtVal("PriceCategory") IsNot DBNull.Value Then
                     ' Val turns non-numeric text into 0, and CInt rounds half to even. For example
                     ' "2.7" gives 3, and "2.5" gives 2.

@@ -86,7 +86,7 @@ Partial Public Class DeliveryNoteForm
                     Case Else
                         If reader("SalePrice") IsNot DBNull.Value Then salePrice = reader("SalePrice").ToString
                 End Select
-                If AppContext.AppContext.SessionState.PriceListEnabled Then
+                If My.Forms.DashboardForm.UseProductPriceList Then
                     Dim prices As String() = BillingData.GetProductPrices(productCode)
                     ' The price list overrides the product only when it has a level-0 price. In
                     ' that case MRP and minimum price come from the list even when the list leaves
@@ -131,7 +131,7 @@ Partial Public Class DeliveryNoteForm
                     If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Val(salePrice)))
                     Else
-                        If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Val(salePrice)))
                             ' When prices already exclude tax, the product's own rate is used and
                             ' the reduced apparel and footwear rates are never applied.
@@ -140,18 +140,18 @@ Partial Public Class DeliveryNoteForm
                             Dim gst As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                             If productType = "Product" Then
                                 If productCategory = "Apparel" Then
-                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> "" Then
+                                    If My.Forms.DashboardForm.ApparelPriceLimit <> "" Then
                                         ' The reduced rate is chosen by comparing the
                                         ' tax-inclusive price with the limit. A price equal to the
                                         ' limit still gets the reduced rate.
-                                        If Convert.ToDouble(CDec(Val(salePrice))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                            gst = AppContext.AppContext.SessionState.ApparelLowTaxRate
+                                        If Convert.ToDouble(CDec(Val(salePrice))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                            gst = My.Forms.DashboardForm.ApparelTaxRate
                                         End If
                                     End If
                                 ElseIf productCategory = "Footwear" Then
-                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> "" Then
-                                        If Convert.ToDouble(CDec(Val(salePrice))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                            gst = AppContext.AppContext.SessionState.FootwearLowTaxRate
+                                    If My.Forms.DashboardForm.FootwearPriceLimit <> "" Then
+                                        If Convert.ToDouble(CDec(Val(salePrice))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                            gst = My.Forms.DashboardForm.FootwearTaxRate
                                         End If
                                     End If
                                 End If
@@ -178,24 +178,24 @@ Partial Public Class DeliveryNoteForm
                     If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                         minSalePrice = AppUtilities.FormatAmount(CDec(Val(minSalePrice)))
                     Else
-                        If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                             minSalePrice = AppUtilities.FormatAmount(CDec(Val(minSalePrice)))
                         Else
                             Dim gst As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                             If productType = "Product" Then
                                 If productCategory = "Apparel" Then
-                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> "" Then
+                                    If My.Forms.DashboardForm.ApparelPriceLimit <> "" Then
                                         ' The slab is decided by the minimum price itself, so it
                                         ' can fall under a different rate than the sale price.
                                         ' taxRate is not changed here.
-                                        If Convert.ToDouble(CDec(Val(minSalePrice))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                            gst = AppContext.AppContext.SessionState.ApparelLowTaxRate
+                                        If Convert.ToDouble(CDec(Val(minSalePrice))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                            gst = My.Forms.DashboardForm.ApparelTaxRate
                                         End If
                                     End If
                                 ElseIf productCategory = "Footwear" Then
-                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> "" Then
-                                        If Convert.ToDouble(CDec(Val(minSalePrice))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                            gst = AppContext.AppContext.SessionState.FootwearLowTaxRate
+                                    If My.Forms.DashboardForm.FootwearPriceLimit <> "" Then
+                                        If Convert.ToDouble(CDec(Val(minSalePrice))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                            gst = My.Forms.DashboardForm.FootwearTaxRate
                                         End If
                                     End If
                                 End If
@@ -244,7 +244,7 @@ Partial Public Class DeliveryNoteForm
                 End If
                 ' The cess rate is filled only for GST lines, and only when cess is enabled for
                 ' the session.
-                If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                If My.Forms.DashboardForm.GstCessEnabled = True Then
                     If TypeComboBox.SelectedItem.ToString = "GST" Then
                         If reader("CessRate") IsNot DBNull.Value Then
                             CessComboBox.Text = CStr(Val(reader("CessRate")))

@@ -83,7 +83,7 @@ Partial Public Class DeliveryNoteForm
             ' Entry 0 is the MRP, 1 the minimum sale price, and 2 to 4 the sale prices for levels
             ' 0 to 2. When entry 2 is empty, the serial's MRP and minimum price are kept.
             ' Otherwise both are replaced, even by empty values.
-            If salePrice = String.Empty AndAlso AppContext.AppContext.SessionState.UseProductPrices Then
+            If salePrice = String.Empty AndAlso My.Forms.DashboardForm.UseProductPriceList Then
                 Dim prices() As String = BillingData.GetProductPrices(productId)
                 If prices(2) <> String.Empty Then
                     '0 - mrp, 1 - retail rate
@@ -182,7 +182,7 @@ Partial Public Class DeliveryNoteForm
                                         ' Prices stored without tax are shown as they are.
                                         ' Otherwise tax is taken out here as net = price / (1 +
                                         ' rate / 100).
-                                        If AppContext.AppContext.SessionState.PricesExcludeTax Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                             minSalePrice = AppUtilities.FormatAmount(dr2.Item("MinSalePrice"))
                                         Else
                                             ' The rate is the third entry of the product's tax
@@ -196,12 +196,12 @@ Partial Public Class DeliveryNoteForm
                                             Dim rate As String = BillingData.GetProductTaxRatesByName(dr2.Item("ProductName").ToString())(2)
                                             If itemType = "Product" Then
                                                 If productType = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit)) Then
-                                                        rate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit)) Then
+                                                        rate = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 ElseIf productType = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit)) Then
-                                                        rate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit)) Then
+                                                        rate = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -240,7 +240,7 @@ Partial Public Class DeliveryNoteForm
                                                 ' With tax-exclusive prices the line gets the
                                                 ' product's own rate. The apparel and footwear rates
                                                 ' apply only when tax is removed here.
-                                                If AppContext.AppContext.SessionState.PricesExcludeTax Then
+                                                If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(dr2.Item("SalePrice"))
                                                     lineTaxRate = BillingData.GetProductTaxRatesByName(dr2.Item("ProductName").ToString())(2)
                                                 Else
@@ -248,12 +248,12 @@ Partial Public Class DeliveryNoteForm
                                                     Dim rate As String = BillingData.GetProductTaxRatesByName(dr2.Item("ProductName").ToString())(2)
                                                     If itemType = "Product" Then
                                                         If productType = "Apparel" Then
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit)) Then
-                                                                rate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit)) Then
+                                                                rate = My.Forms.DashboardForm.ApparelTaxRate
                                                             End If
                                                         ElseIf productType = "Footwear" Then
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit)) Then
-                                                                rate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit)) Then
+                                                                rate = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         End If
                                                     End If
@@ -280,7 +280,7 @@ Partial Public Class DeliveryNoteForm
                                             If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(dr2.Item("SalePrice2"))
                                             Else
-                                                If AppContext.AppContext.SessionState.PricesExcludeTax Then
+                                                If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(dr2.Item("SalePrice2"))
                                                     lineTaxRate = BillingData.GetProductTaxRatesByName(dr2.Item("ProductName").ToString())(2)
                                                 Else
@@ -288,12 +288,12 @@ Partial Public Class DeliveryNoteForm
                                                     Dim rate As String = BillingData.GetProductTaxRatesByName(dr2.Item("ProductName").ToString())(2)
                                                     If itemType = "Product" Then
                                                         If productType = "Apparel" Then
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit)) Then
-                                                                rate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit)) Then
+                                                                rate = My.Forms.DashboardForm.ApparelTaxRate
                                                             End If
                                                         ElseIf productType = "Footwear" Then
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit)) Then
-                                                                rate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit)) Then
+                                                                rate = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         End If
                                                     End If
@@ -326,7 +326,7 @@ Partial Public Class DeliveryNoteForm
                                             If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(dr2.Item("SalePrice3"))
                                             Else
-                                                If AppContext.AppContext.SessionState.PricesExcludeTax Then
+                                                If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(dr2.Item("SalePrice3"))
                                                     lineTaxRate = BillingData.GetProductTaxRatesByName(dr2.Item("ProductName").ToString())(2)
                                                 Else
@@ -334,12 +334,12 @@ Partial Public Class DeliveryNoteForm
                                                     Dim rate As String = BillingData.GetProductTaxRatesByName(dr2.Item("ProductName").ToString())(2)
                                                     If itemType = "Product" Then
                                                         If productType = "Apparel" Then
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit)) Then
-                                                                rate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit)) Then
+                                                                rate = My.Forms.DashboardForm.ApparelTaxRate
                                                             End If
                                                         ElseIf productType = "Footwear" Then
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit)) Then
-                                                                rate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit)) Then
+                                                                rate = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         End If
                                                     End If
@@ -371,7 +371,7 @@ Partial Public Class DeliveryNoteForm
                                             If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(dr2.Item("SalePrice"))
                                             Else
-                                                If AppContext.AppContext.SessionState.PricesExcludeTax Then
+                                                If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(dr2.Item("SalePrice"))
                                                     lineTaxRate = BillingData.GetProductTaxRatesByName(dr2.Item("ProductName").ToString())(2)
                                                 Else
@@ -379,12 +379,12 @@ Partial Public Class DeliveryNoteForm
                                                     Dim rate As String = BillingData.GetProductTaxRatesByName(dr2.Item("ProductName").ToString())(2)
                                                     If itemType = "Product" Then
                                                         If productType = "Apparel" Then
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit)) Then
-                                                                rate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit)) Then
+                                                                rate = My.Forms.DashboardForm.ApparelTaxRate
                                                             End If
                                                         ElseIf productType = "Footwear" Then
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit)) Then
-                                                                rate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(dr2.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit)) Then
+                                                                rate = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         End If
                                                     End If
@@ -413,19 +413,19 @@ Partial Public Class DeliveryNoteForm
                                     If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                         minSalePrice = AppUtilities.FormatAmount(minSalePrice)
                                     Else
-                                        If AppContext.AppContext.SessionState.PricesExcludeTax Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                             minSalePrice = AppUtilities.FormatAmount(minSalePrice)
                                         Else
 
                                             Dim rate As String = BillingData.GetProductTaxRatesByName(dr2.Item("ProductName").ToString())(2)
                                             If itemType = "Product" Then
                                                 If productType = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(minSalePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit)) Then
-                                                        rate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(minSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit)) Then
+                                                        rate = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 ElseIf productType = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(minSalePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit)) Then
-                                                        rate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(minSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit)) Then
+                                                        rate = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -449,7 +449,7 @@ Partial Public Class DeliveryNoteForm
                                 If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(salePrice)
                                 Else
-                                    If AppContext.AppContext.SessionState.PricesExcludeTax Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(salePrice)
                                         lineTaxRate = BillingData.GetProductTaxRatesByName(dr2.Item("ProductName").ToString())(2)
                                     Else
@@ -457,12 +457,12 @@ Partial Public Class DeliveryNoteForm
                                         Dim rate As String = BillingData.GetProductTaxRatesByName(dr2.Item("ProductName").ToString())(2)
                                         If itemType = "Product" Then
                                             If productType = "Apparel" Then
-                                                If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit)) Then
-                                                    rate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit)) Then
+                                                    rate = My.Forms.DashboardForm.ApparelTaxRate
                                                 End If
                                             ElseIf productType = "Footwear" Then
-                                                If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit)) Then
-                                                    rate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso (Convert.ToDouble(CDec(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit)) Then
+                                                    rate = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -520,7 +520,7 @@ Partial Public Class DeliveryNoteForm
 
                             ' Cess is filled only when cess is enabled and the line is GST.
                             ' Otherwise the cess box is not touched.
-                            If AppContext.AppContext.SessionState.GstCessEnabled Then
+                            If My.Forms.DashboardForm.GstCessEnabled Then
                                 'calculate CESS rate
                                 If TypeComboBox.SelectedItem.ToString() = "GST" Then
                                     If dr2.Item("CessRate") IsNot DBNull.Value Then
@@ -564,7 +564,7 @@ Partial Public Class DeliveryNoteForm
             AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
 
             ' Hiding stock info only skips the step below. Everything above has already run.
-            If AppContext.AppContext.SessionState.HideStockInfo Then
+            If My.Forms.DashboardForm.AutoAddItem Then
                 Exit Sub
             End If
             If found Then

@@ -93,7 +93,7 @@ Partial Public Class DeliveryNoteForm
             ' A serial with no price at the chosen level may take its prices from the product
             ' master. This happens only when UseProductMasterPrices is on.
             If salePrice = String.Empty Then
-                If AppContext.AppContext.SessionState.UseProductMasterPrices = True Then
+                If My.Forms.DashboardForm.UseProductPriceList = True Then
                     Dim PriceData As String()
                     ' PriceData is read by position: 0 is MRP, 1 is the minimum price, and 2 to 4
                     ' are the three level prices.
@@ -183,7 +183,7 @@ Partial Public Class DeliveryNoteForm
                             Else
                                 ' With PriceExclusiveOfTax on, stored prices already exclude tax
                                 ' and need no conversion.
-                                If AppContext.AppContext.SessionState.PriceExclusiveOfTax = True Then
+                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     minSalePrice = AppUtilities.FormatAmount(CDec(reader("MinSalePrice")))
                                 Else
                                     ' Rate index 2 from GetProductTaxRatesByName is the rate used
@@ -192,21 +192,21 @@ Partial Public Class DeliveryNoteForm
                                     theTaxrate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                     If theProductType = "Product" Then
                                         If theProductGroup = "Apparel" Then
-                                            If Not AppContext.AppContext.SessionState.ApparelRateThreshold = String.Empty Then
+                                            If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
                                                 ' The threshold is compared with the tax-inclusive
                                                 ' stored price. Val turns a non-numeric threshold
                                                 ' into 0. The minimum price is checked on its own,
                                                 ' so with a threshold of 1000, a sale price of 1200
                                                 ' keeps the normal rate while a minimum of 950 takes
                                                 ' the reduced rate.
-                                                If CDec(reader("MinSalePrice")) <= Val(AppContext.AppContext.SessionState.ApparelRateThreshold) Then
-                                                    theTaxrate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                If CDec(reader("MinSalePrice")) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                    theTaxrate = My.Forms.DashboardForm.ApparelTaxRate
                                                 End If
                                             End If
                                         ElseIf theProductGroup = "Footwear" Then
-                                            If Not AppContext.AppContext.SessionState.FootwearRateThreshold = String.Empty Then
-                                                If CDec(reader("MinSalePrice")) <= Val(AppContext.AppContext.SessionState.FootwearRateThreshold) Then
-                                                    theTaxrate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                            If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                If CDec(reader("MinSalePrice")) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                    theTaxrate = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -234,7 +234,7 @@ Partial Public Class DeliveryNoteForm
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                     Else
-                                        If AppContext.AppContext.SessionState.PriceExclusiveOfTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                             forTaxCalculation = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         Else
@@ -242,15 +242,15 @@ Partial Public Class DeliveryNoteForm
                                             theTaxrate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             If theProductType = "Product" Then
                                                 If theProductGroup = "Apparel" Then
-                                                    If Not AppContext.AppContext.SessionState.ApparelRateThreshold = String.Empty Then
-                                                        If CDec(reader("SalePrice")) <= Val(AppContext.AppContext.SessionState.ApparelRateThreshold) Then
-                                                            theTaxrate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                    If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                        If CDec(reader("SalePrice")) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            theTaxrate = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf theProductGroup = "Footwear" Then
-                                                    If Not AppContext.AppContext.SessionState.FootwearRateThreshold = String.Empty Then
-                                                        If CDec(reader("SalePrice")) <= Val(AppContext.AppContext.SessionState.FootwearRateThreshold) Then
-                                                            theTaxrate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                    If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                        If CDec(reader("SalePrice")) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            theTaxrate = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -276,7 +276,7 @@ Partial Public Class DeliveryNoteForm
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                     Else
-                                        If AppContext.AppContext.SessionState.PriceExclusiveOfTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                             forTaxCalculation = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         Else
@@ -284,15 +284,15 @@ Partial Public Class DeliveryNoteForm
                                             theTaxrate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             If theProductType = "Product" Then
                                                 If theProductGroup = "Apparel" Then
-                                                    If Not AppContext.AppContext.SessionState.ApparelRateThreshold = String.Empty Then
-                                                        If CDec(reader("SalePrice2")) <= Val(AppContext.AppContext.SessionState.ApparelRateThreshold) Then
-                                                            theTaxrate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                    If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                        If CDec(reader("SalePrice2")) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            theTaxrate = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf theProductGroup = "Footwear" Then
-                                                    If Not AppContext.AppContext.SessionState.FootwearRateThreshold = String.Empty Then
-                                                        If CDec(reader("SalePrice2")) <= Val(AppContext.AppContext.SessionState.FootwearRateThreshold) Then
-                                                            theTaxrate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                    If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                        If CDec(reader("SalePrice2")) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            theTaxrate = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -322,7 +322,7 @@ Partial Public Class DeliveryNoteForm
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                     Else
-                                        If AppContext.AppContext.SessionState.PriceExclusiveOfTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                             forTaxCalculation = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         Else
@@ -330,15 +330,15 @@ Partial Public Class DeliveryNoteForm
                                             theTaxrate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             If theProductType = "Product" Then
                                                 If theProductGroup = "Apparel" Then
-                                                    If Not AppContext.AppContext.SessionState.ApparelRateThreshold = String.Empty Then
-                                                        If CDec(reader("SalePrice3")) <= Val(AppContext.AppContext.SessionState.ApparelRateThreshold) Then
-                                                            theTaxrate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                    If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                        If CDec(reader("SalePrice3")) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            theTaxrate = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf theProductGroup = "Footwear" Then
-                                                    If Not AppContext.AppContext.SessionState.FootwearRateThreshold = String.Empty Then
-                                                        If CDec(reader("SalePrice3")) <= Val(AppContext.AppContext.SessionState.FootwearRateThreshold) Then
-                                                            theTaxrate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                    If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                        If CDec(reader("SalePrice3")) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            theTaxrate = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -365,7 +365,7 @@ Partial Public Class DeliveryNoteForm
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                     Else
-                                        If AppContext.AppContext.SessionState.PriceExclusiveOfTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                             forTaxCalculation = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         Else
@@ -373,15 +373,15 @@ Partial Public Class DeliveryNoteForm
                                             theTaxrate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             If theProductType = "Product" Then
                                                 If theProductGroup = "Apparel" Then
-                                                    If Not AppContext.AppContext.SessionState.ApparelRateThreshold = String.Empty Then
-                                                        If CDec(reader("SalePrice")) <= Val(AppContext.AppContext.SessionState.ApparelRateThreshold) Then
-                                                            theTaxrate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                    If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                        If CDec(reader("SalePrice")) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            theTaxrate = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf theProductGroup = "Footwear" Then
-                                                    If Not AppContext.AppContext.SessionState.FootwearRateThreshold = String.Empty Then
-                                                        If CDec(reader("SalePrice")) <= Val(AppContext.AppContext.SessionState.FootwearRateThreshold) Then
-                                                            theTaxrate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                    If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                        If CDec(reader("SalePrice")) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            theTaxrate = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -407,22 +407,22 @@ Partial Public Class DeliveryNoteForm
                             If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                 minSalePrice = AppUtilities.FormatAmount(CDec(minSalePrice))
                             Else
-                                If AppContext.AppContext.SessionState.PriceExclusiveOfTax = True Then
+                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     minSalePrice = AppUtilities.FormatAmount(CDec(minSalePrice))
                                 Else
                                     Dim theTaxrate As String
                                     theTaxrate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                     If theProductType = "Product" Then
                                         If theProductGroup = "Apparel" Then
-                                            If Not AppContext.AppContext.SessionState.ApparelRateThreshold = String.Empty Then
-                                                If CDec(minSalePrice) <= Val(AppContext.AppContext.SessionState.ApparelRateThreshold) Then
-                                                    theTaxrate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                            If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                If CDec(minSalePrice) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                    theTaxrate = My.Forms.DashboardForm.ApparelTaxRate
                                                 End If
                                             End If
                                         ElseIf theProductGroup = "Footwear" Then
-                                            If Not AppContext.AppContext.SessionState.FootwearRateThreshold = String.Empty Then
-                                                If CDec(minSalePrice) <= Val(AppContext.AppContext.SessionState.FootwearRateThreshold) Then
-                                                    theTaxrate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                            If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                If CDec(minSalePrice) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                    theTaxrate = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -444,7 +444,7 @@ Partial Public Class DeliveryNoteForm
                         If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(salePrice))
                         Else
-                            If AppContext.AppContext.SessionState.PriceExclusiveOfTax = True Then
+                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                 salePrice = AppUtilities.FormatAmount(CDec(salePrice))
                                 forTaxCalculation = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                             Else
@@ -452,15 +452,15 @@ Partial Public Class DeliveryNoteForm
                                 theTaxrate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                 If theProductType = "Product" Then
                                     If theProductGroup = "Apparel" Then
-                                        If Not AppContext.AppContext.SessionState.ApparelRateThreshold = String.Empty Then
-                                            If CDec(salePrice) <= Val(AppContext.AppContext.SessionState.ApparelRateThreshold) Then
-                                                theTaxrate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                        If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                            If CDec(salePrice) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                theTaxrate = My.Forms.DashboardForm.ApparelTaxRate
                                             End If
                                         End If
                                     ElseIf theProductGroup = "Footwear" Then
-                                        If Not AppContext.AppContext.SessionState.FootwearRateThreshold = String.Empty Then
-                                            If CDec(salePrice) <= Val(AppContext.AppContext.SessionState.FootwearRateThreshold) Then
-                                                theTaxrate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                        If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                            If CDec(salePrice) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                theTaxrate = My.Forms.DashboardForm.FootwearTaxRate
                                             End If
                                         End If
                                     End If
@@ -510,7 +510,7 @@ Partial Public Class DeliveryNoteForm
                     End If
                     ' Cess is filled only for GST lines and only when cess is enabled. Otherwise
                     ' the combo keeps its previous text.
-                    If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                    If My.Forms.DashboardForm.GstCessEnabled = True Then
                         If TypeComboBox.SelectedItem.ToString = "GST" Then
                             If Not reader("CessRate") Is System.DBNull.Value Then
                                 CessComboBox.Text = Val(reader("CessRate"))
@@ -607,22 +607,22 @@ Partial Public Class DeliveryNoteForm
                         If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                             minSalePrice = AppUtilities.FormatAmount(CDec(reader("MinSalePrice")))
                         Else
-                            If AppContext.AppContext.SessionState.PriceExclusiveOfTax = True Then
+                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                 minSalePrice = AppUtilities.FormatAmount(CDec(reader("MinSalePrice")))
                             Else
                                 Dim theTaxrate As String
                                 theTaxrate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                 If theProductType = "Product" Then
                                     If theProductGroup = "Apparel" Then
-                                        If Not AppContext.AppContext.SessionState.ApparelRateThreshold = String.Empty Then
-                                            If CDec(reader("MinSalePrice")) <= Val(AppContext.AppContext.SessionState.ApparelRateThreshold) Then
-                                                theTaxrate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                        If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                            If CDec(reader("MinSalePrice")) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                theTaxrate = My.Forms.DashboardForm.ApparelTaxRate
                                             End If
                                         End If
                                     ElseIf theProductGroup = "Footwear" Then
-                                        If Not AppContext.AppContext.SessionState.FootwearRateThreshold = String.Empty Then
-                                            If CDec(reader("MinSalePrice")) <= Val(AppContext.AppContext.SessionState.FootwearRateThreshold) Then
-                                                theTaxrate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                        If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                            If CDec(reader("MinSalePrice")) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                theTaxrate = My.Forms.DashboardForm.FootwearTaxRate
                                             End If
                                         End If
                                     End If
@@ -645,7 +645,7 @@ Partial Public Class DeliveryNoteForm
                                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                 Else
-                                    If AppContext.AppContext.SessionState.PriceExclusiveOfTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                         forTaxCalculation = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                     Else
@@ -653,15 +653,15 @@ Partial Public Class DeliveryNoteForm
                                         theTaxrate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         If theProductType = "Product" Then
                                             If theProductGroup = "Apparel" Then
-                                                If Not AppContext.AppContext.SessionState.ApparelRateThreshold = String.Empty Then
-                                                    If CDec(reader("SalePrice")) <= Val(AppContext.AppContext.SessionState.ApparelRateThreshold) Then
-                                                        theTaxrate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                    If CDec(reader("SalePrice")) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        theTaxrate = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             ElseIf theProductGroup = "Footwear" Then
-                                                If Not AppContext.AppContext.SessionState.FootwearRateThreshold = String.Empty Then
-                                                    If CDec(reader("SalePrice")) <= Val(AppContext.AppContext.SessionState.FootwearRateThreshold) Then
-                                                        theTaxrate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                    If CDec(reader("SalePrice")) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        theTaxrate = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -684,7 +684,7 @@ Partial Public Class DeliveryNoteForm
                                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                 Else
-                                    If AppContext.AppContext.SessionState.PriceExclusiveOfTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                         forTaxCalculation = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                     Else
@@ -692,15 +692,15 @@ Partial Public Class DeliveryNoteForm
                                         theTaxrate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         If theProductType = "Product" Then
                                             If theProductGroup = "Apparel" Then
-                                                If Not AppContext.AppContext.SessionState.ApparelRateThreshold = String.Empty Then
-                                                    If CDec(reader("SalePrice2")) <= Val(AppContext.AppContext.SessionState.ApparelRateThreshold) Then
-                                                        theTaxrate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                    If CDec(reader("SalePrice2")) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        theTaxrate = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             ElseIf theProductGroup = "Footwear" Then
-                                                If Not AppContext.AppContext.SessionState.FootwearRateThreshold = String.Empty Then
-                                                    If CDec(reader("SalePrice2")) <= Val(AppContext.AppContext.SessionState.FootwearRateThreshold) Then
-                                                        theTaxrate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                    If CDec(reader("SalePrice2")) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        theTaxrate = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -727,7 +727,7 @@ Partial Public Class DeliveryNoteForm
                                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                 Else
-                                    If AppContext.AppContext.SessionState.PriceExclusiveOfTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                         forTaxCalculation = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                     Else
@@ -735,15 +735,15 @@ Partial Public Class DeliveryNoteForm
                                         theTaxrate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         If theProductType = "Product" Then
                                             If theProductGroup = "Apparel" Then
-                                                If Not AppContext.AppContext.SessionState.ApparelRateThreshold = String.Empty Then
-                                                    If CDec(reader("SalePrice3")) <= Val(AppContext.AppContext.SessionState.ApparelRateThreshold) Then
-                                                        theTaxrate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                    If CDec(reader("SalePrice3")) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        theTaxrate = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             ElseIf theProductGroup = "Footwear" Then
-                                                If Not AppContext.AppContext.SessionState.FootwearRateThreshold = String.Empty Then
-                                                    If CDec(reader("SalePrice3")) <= Val(AppContext.AppContext.SessionState.FootwearRateThreshold) Then
-                                                        theTaxrate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                    If CDec(reader("SalePrice3")) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        theTaxrate = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -770,7 +770,7 @@ Partial Public Class DeliveryNoteForm
                                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                 Else
-                                    If AppContext.AppContext.SessionState.PriceExclusiveOfTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                         forTaxCalculation = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                     Else
@@ -778,15 +778,15 @@ Partial Public Class DeliveryNoteForm
                                         theTaxrate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         If theProductType = "Product" Then
                                             If theProductGroup = "Apparel" Then
-                                                If Not AppContext.AppContext.SessionState.ApparelRateThreshold = String.Empty Then
-                                                    If CDec(reader("SalePrice")) <= Val(AppContext.AppContext.SessionState.ApparelRateThreshold) Then
-                                                        theTaxrate = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                    If CDec(reader("SalePrice")) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        theTaxrate = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             ElseIf theProductGroup = "Footwear" Then
-                                                If Not AppContext.AppContext.SessionState.FootwearRateThreshold = String.Empty Then
-                                                    If CDec(reader("SalePrice")) <= Val(AppContext.AppContext.SessionState.FootwearRateThreshold) Then
-                                                        theTaxrate = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                    If CDec(reader("SalePrice")) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        theTaxrate = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -830,7 +830,7 @@ Partial Public Class DeliveryNoteForm
                         TotalPriceTextBox.Text = AppUtilities.FormatAmount(Decimal.Round(tmpQty, 2))
                         TotalPriceTextBox.Text = AppUtilities.FormatAmount(tmpQty)
                     End If
-                    If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                    If My.Forms.DashboardForm.GstCessEnabled = True Then
                         If TypeComboBox.SelectedItem.ToString = "GST" Then
                             If Not reader("CessRate") Is System.DBNull.Value Then
                                 CessComboBox.Text = Val(reader("CessRate"))

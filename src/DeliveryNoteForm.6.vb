@@ -87,7 +87,7 @@ Partial Public Class DeliveryNoteForm
             ' catalogue ones, but only if index 2 is set. Index 0 is the MRP, 1 the minimum price,
             ' and 2 to 4 the three price levels. An empty MRP or minimum here also clears the
             ' catalogue value.
-            If AppContext.AppContext.SessionState.UseProductTaxPrices Then
+            If My.Forms.DashboardForm.UseProductPriceList Then
                 Dim prices As String() = BillingData.GetProductPrices(productId)
                 If prices(2) <> String.Empty Then
                     If prices(0) <> String.Empty Then
@@ -123,7 +123,7 @@ Partial Public Class DeliveryNoteForm
                 Else
                     ' With PricesIncludeTax set, the price is shown as stored and only the rate is
                     ' recorded. Otherwise the stored price is divided down to a net price below.
-                    If AppContext.AppContext.SessionState.PricesIncludeTax Then
+                    If My.Forms.DashboardForm.SalePriceExcludesTax Then
                         SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(salePrice))
                         taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString)(2)
                     Else
@@ -134,15 +134,15 @@ Partial Public Class DeliveryNoteForm
                         If department = "Product" Then
                             Select Case productType
                                 Case "Apparel"
-                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                        If CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                            gstRate = AppContext.AppContext.SessionState.ApparelLowerTaxRate
+                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                        If CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                            gstRate = My.Forms.DashboardForm.ApparelTaxRate
                                         End If
                                     End If
                                 Case "Footwear"
-                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                        If CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                            gstRate = AppContext.AppContext.SessionState.FootwearLowerTaxRate
+                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                        If CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                            gstRate = My.Forms.DashboardForm.FootwearTaxRate
                                         End If
                                     End If
                             End Select
@@ -173,22 +173,22 @@ Partial Public Class DeliveryNoteForm
                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                     minPrice = AppUtilities.FormatAmount(Val(minPrice))
                 Else
-                    If AppContext.AppContext.SessionState.PricesIncludeTax Then
+                    If My.Forms.DashboardForm.SalePriceExcludesTax Then
                         minPrice = AppUtilities.FormatAmount(Val(minPrice))
                     Else
                         Dim gstRate As String = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString)(2)
                         If department = "Product" Then
                             Select Case productType
                                 Case "Apparel"
-                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                        If CDec(Val(minPrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                            gstRate = AppContext.AppContext.SessionState.ApparelLowerTaxRate
+                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                        If CDec(Val(minPrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                            gstRate = My.Forms.DashboardForm.ApparelTaxRate
                                         End If
                                     End If
                                 Case "Footwear"
-                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                        If CDec(Val(minPrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                            gstRate = AppContext.AppContext.SessionState.FootwearLowerTaxRate
+                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                        If CDec(Val(minPrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                            gstRate = My.Forms.DashboardForm.FootwearTaxRate
                                         End If
                                     End If
                             End Select
@@ -243,7 +243,7 @@ Partial Public Class DeliveryNoteForm
             End If
             ' Cess is filled only when cess is enabled and the line is GST. Otherwise the cess box
             ' keeps its previous text.
-            If AppContext.AppContext.SessionState.GstCessEnabled Then
+            If My.Forms.DashboardForm.GstCessEnabled Then
                 If TypeComboBox.SelectedItem.ToString = "GST" Then
                     If reader.Item("CessRate") IsNot System.DBNull.Value Then
                         CessComboBox.Text = Val(reader.Item("CessRate"))
@@ -369,7 +369,7 @@ Partial Public Class DeliveryNoteForm
                         salePrice = AppUtilities.FormatAmount(reader.Item("SalePrice"))
                     End If
             End Select
-            If AppContext.AppContext.SessionState.UseProductTaxPrices Then
+            If My.Forms.DashboardForm.UseProductPriceList Then
                 ' Per-product prices are keyed by the row's Id even though the lookup was by name.
                 Dim prices As String() = BillingData.GetProductPrices(reader.Item("Id").ToString)
                 If prices(2) <> String.Empty Then
@@ -401,7 +401,7 @@ Partial Public Class DeliveryNoteForm
                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(salePrice))
                 Else
-                    If AppContext.AppContext.SessionState.PricesIncludeTax Then
+                    If My.Forms.DashboardForm.SalePriceExcludesTax Then
                         SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(salePrice))
                         taxRate = BillingData.GetProductTaxRatesByName(productName)(2)
                     Else
@@ -409,15 +409,15 @@ Partial Public Class DeliveryNoteForm
                         If department = "Product" Then
                             Select Case productType
                                 Case "Apparel"
-                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                        If CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                            gstRate = AppContext.AppContext.SessionState.ApparelLowerTaxRate
+                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                        If CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                            gstRate = My.Forms.DashboardForm.ApparelTaxRate
                                         End If
                                     End If
                                 Case "Footwear"
-                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                        If CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                            gstRate = AppContext.AppContext.SessionState.FootwearLowerTaxRate
+                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                        If CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                            gstRate = My.Forms.DashboardForm.FootwearTaxRate
                                         End If
                                     End If
                             End Select
@@ -444,22 +444,22 @@ Partial Public Class DeliveryNoteForm
                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                     minPrice = AppUtilities.FormatAmount(Val(minPrice))
                 Else
-                    If AppContext.AppContext.SessionState.PricesIncludeTax Then
+                    If My.Forms.DashboardForm.SalePriceExcludesTax Then
                         minPrice = AppUtilities.FormatAmount(Val(minPrice))
                     Else
                         Dim gstRate As String = BillingData.GetProductTaxRatesByName(productName)(2)
                         If department = "Product" Then
                             Select Case productType
                                 Case "Apparel"
-                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                        If CDec(Val(minPrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                            gstRate = AppContext.AppContext.SessionState.ApparelLowerTaxRate
+                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                        If CDec(Val(minPrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                            gstRate = My.Forms.DashboardForm.ApparelTaxRate
                                         End If
                                     End If
                                 Case "Footwear"
-                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                        If CDec(Val(minPrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                            gstRate = AppContext.AppContext.SessionState.FootwearLowerTaxRate
+                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                        If CDec(Val(minPrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                            gstRate = My.Forms.DashboardForm.FootwearTaxRate
                                         End If
                                     End If
                             End Select
@@ -506,7 +506,7 @@ Partial Public Class DeliveryNoteForm
                 TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(lineTotal, 2))
                 TotalPriceTextBox.Text = AppUtilities.FormatAmount(lineTotal)
             End If
-            If AppContext.AppContext.SessionState.GstCessEnabled Then
+            If My.Forms.DashboardForm.GstCessEnabled Then
                 If TypeComboBox.SelectedItem.ToString = "GST" Then
                     If reader.Item("CessRate") IsNot System.DBNull.Value Then
                         CessComboBox.Text = Val(reader.Item("CessRate"))

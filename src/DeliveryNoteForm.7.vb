@@ -26,12 +26,12 @@ Partial Public Class DeliveryNoteForm
 
         If (Not DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text))) Then
             ErrorProductPicture.Visible = True
-            If (AppContext.AppContext.SessionState.FifoStockEnabled) Then
-                If (AppContext.AppContext.SessionState.ConfirmActions) Then
+            If (My.Forms.DashboardForm.AllowQuickProductAdd) Then
+                If (My.Forms.DashboardForm.ConfirmActions) Then
                     MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
             Else
-                If (AppContext.AppContext.SessionState.ConfirmActions) Then
+                If (My.Forms.DashboardForm.ConfirmActions) Then
                     MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
             End If
@@ -88,7 +88,7 @@ Partial Public Class DeliveryNoteForm
             Else
                 ErrorSalePricePicture.Visible = False
             End If
-            If (AppContext.AppContext.SessionState.ConfirmActions) Then
+            If (My.Forms.DashboardForm.ConfirmActions) Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             Exit Sub
@@ -152,7 +152,7 @@ Partial Public Class DeliveryNoteForm
         Dim cgstPer = result(2)
         ' A typed rate replaces the product's rate. cgstPer holds the full rate, and taxPer and
         ' sgstPer each hold half of it. For example, 18 gives 9 and 9.
-        If (AppContext.AppContext.SessionState.OtherTaxPercentEnabled AndAlso ItemTaxComboBox.Text <> "") Then
+        If (My.Forms.DashboardForm.ItemTaxEditable AndAlso ItemTaxComboBox.Text <> "") Then
             cgstPer = Trim(ItemTaxComboBox.Text)
             taxPer = Math.Round(Val(cgstPer) / 2, 2)
             sgstPer = taxPer
@@ -162,15 +162,15 @@ Partial Public Class DeliveryNoteForm
         ' turns it off.
         If (itemCat = "Product") Then
             If (itemtype = "Apparel") Then
-                If (AppContext.AppContext.SessionState.ApparelLowerTaxCutoff <> String.Empty AndAlso Val(prdNet) <= Val(AppContext.AppContext.SessionState.ApparelLowerTaxCutoff)) Then
-                    cgstPer = AppContext.AppContext.SessionState.ApparelLowerTaxPercent
-                    taxPer = Math.Round(Val(AppContext.AppContext.SessionState.ApparelLowerTaxPercent) / 2, 2)
+                If (My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(prdNet) <= Val(My.Forms.DashboardForm.ApparelPriceLimit)) Then
+                    cgstPer = My.Forms.DashboardForm.ApparelTaxRate
+                    taxPer = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                     sgstPer = taxPer
                 End If
             ElseIf (itemtype = "Footwear") Then
-                If (AppContext.AppContext.SessionState.FootwearLowerTaxCutoff <> String.Empty AndAlso Val(prdNet) <= Val(AppContext.AppContext.SessionState.FootwearLowerTaxCutoff)) Then
-                    cgstPer = AppContext.AppContext.SessionState.FootwearLowerTaxPercent
-                    taxPer = Math.Round(Val(AppContext.AppContext.SessionState.FootwearLowerTaxPercent) / 2, 2)
+                If (My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(prdNet) <= Val(My.Forms.DashboardForm.FootwearPriceLimit)) Then
+                    cgstPer = My.Forms.DashboardForm.FootwearTaxRate
+                    taxPer = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                     sgstPer = taxPer
                 End If
             End If
@@ -191,7 +191,7 @@ Partial Public Class DeliveryNoteForm
         Else
             ' A merge adds only Qty, UIQty and TotalPrice. The first row's discount, tax, MRP,
             ' cess and unit are kept.
-            If (AppContext.AppContext.SessionState.DecimalQuantityEnabled) Then
+            If (My.Forms.DashboardForm.DecimalQuantityEnabled) Then
                 _itemsTable.Rows(index)("Qty") = CDec(prdQty) + CDec(_itemsTable.Rows(index)("Qty"))
                 _itemsTable.Rows(index)("UIQty") = CDec(uiQty) + CDec(_itemsTable.Rows(index)("UIQty"))
             Else
@@ -265,10 +265,10 @@ Partial Public Class DeliveryNoteForm
             ' Only GST modes 0 and 1 show tax columns. Any other mode totals without GST even on a
             ' GST bill.
             If (_taxMethod = 1 OrElse _taxMethod = 0) Then
-                If (AppContext.AppContext.SessionState.GstCessEnabled) Then
+                If (My.Forms.DashboardForm.GstCessEnabled) Then
                     CessComboBox.Enabled = True
                 End If
-                If (AppContext.AppContext.SessionState.OtherTaxPercentEnabled) Then
+                If (My.Forms.DashboardForm.ItemTaxEditable) Then
                     ItemTaxComboBox.Enabled = True
                 End If
                 ' This refills the tax box from the product's rate. Right after an add, the item

@@ -257,7 +257,7 @@ Partial Public Class DeliveryNoteForm
         ' Shipping is added after the discount, so the discount never reduces the shipping charge.
         netAmount = netAmount + ShippingCharge
         netAmount = Math.Round(netAmount, 2)
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             ' Math.Round on a Decimal rounds halves to even, so 100.50 becomes 100 and 101.50
             ' becomes 102. For 1234.40 this adds "Round Off (-)" 0.40, sets RoundOffAmount to
             ' -0.40 and GrandTotal to 1234.
@@ -333,7 +333,7 @@ Partial Public Class DeliveryNoteForm
         netAmount = netAmount - DiscountAmount
         netAmount = netAmount + ShippingCharge
         netAmount = Math.Round(netAmount, 2)
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             Dim roundedAmount As Int64 = Math.Round(netAmount, 0)
             If CDec(roundedAmount) = netAmount Then
                 GrandTotal = netAmount

@@ -37,7 +37,7 @@ Public Class DeliveryNoteSearchForm
         PeriodComboBox.SelectedIndex = 3
         AddHandler TypeFilterComboBox.SelectedIndexChanged, AddressOf cmbfiltertype_SelectedIndexChanged
         ' In Point of Sale mode, the convert item and the merge link are hidden.
-        If SessionState.BillingMode = "Point of Sale" Then
+        If DashboardForm.BusinessType = "Point of Sale" Then
             ConvertMenuItem.Visible = False
             MergeInvoiceLink.Visible = False
         End If
@@ -222,7 +222,7 @@ Public Class DeliveryNoteSearchForm
             Exit Sub
         End If
         If DeliveryNoteForm.Visible = False Then
-            SessionState.OpenedFrom = "Delivery Note Search"
+            DashboardForm.CallerForm = "Delivery Note Search"
             ' Clears the Id left over from an earlier row click before the builder opens for a new
             ' note.
             stringExportID = String.Empty
@@ -252,8 +252,8 @@ Public Class DeliveryNoteSearchForm
 
     Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
         If DeliveryNoteForm.Visible = False Then
-            SessionState.DocumentNumber = stringExportID
-            SessionState.OpenedFrom = "Delivery Note Search"
+            DashboardForm.DocumentNumber = stringExportID
+            DashboardForm.CallerForm = "Delivery Note Search"
             DeliveryNoteForm.Show(Me)
         End If
     End Sub
@@ -262,8 +262,8 @@ Public Class DeliveryNoteSearchForm
         If e.KeyCode = Keys.Enter AndAlso DeliveryGrid.CurrentCell.RowIndex >= 0 Then
             If DeliveryNoteForm.Visible = False Then
                 stringExportID = DeliveryGrid.Rows(DeliveryGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-                SessionState.OpenedFrom = "Delivery Note Search"
-                SessionState.DocumentNumber = stringExportID
+                DashboardForm.CallerForm = "Delivery Note Search"
+                DashboardForm.DocumentNumber = stringExportID
                 DeliveryNoteForm.Show(Me)
             End If
             e.Handled = True
@@ -294,7 +294,7 @@ Public Class DeliveryNoteSearchForm
                                                             MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             If resactres = Windows.Forms.DialogResult.No Then Exit Sub
             ' The passcode prompt appears only when an approval code is configured.
-            If SessionState.ApprovalCode <> String.Empty Then
+            If DashboardForm.ApprovalCode <> String.Empty Then
                 Dim pwdform As New PasscodeForm
                 If pwdform.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
             End If
@@ -391,8 +391,8 @@ Public Class DeliveryNoteSearchForm
             If DeliveryGrid.CurrentCell.RowIndex >= 0 Then
                 If DeliveryNoteForm.Visible = False Then
                     stringExportID = DeliveryGrid.Rows(DeliveryGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    SessionState.OpenedFrom = "Delivery Note Search"
-                    SessionState.DocumentNumber = stringExportID
+                    DashboardForm.CallerForm = "Delivery Note Search"
+                    DashboardForm.DocumentNumber = stringExportID
                     DeliveryNoteForm.Show(Me)
                 End If
             End If
@@ -475,8 +475,8 @@ Public Class DeliveryNoteSearchForm
     ''' Prints the note whose row was clicked last, through stringExportID.
     ''' </summary>
     Private Sub PrintMenuItem_Click(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
-        SessionState.DocumentType = "DELIVERY NOTE"
-        SessionState.DocumentNumber = stringExportID
+        DashboardForm.DocumentType = "DELIVERY NOTE"
+        DashboardForm.DocumentNumber = stringExportID
         Me.Cursor = Cursors.WaitCursor
         If PrintPreviewForm2.Visible = False Then
             PrintPreviewForm2.Show(Me)
@@ -489,19 +489,19 @@ Public Class DeliveryNoteSearchForm
     ''' search form closes once the builder is shown.
     ''' </summary>
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ConvertMenuItem.Click
-        Select Case SessionState.BillingMode
+        Select Case DashboardForm.BusinessType
             Case "General"
                 If InvoiceBuilder.Visible = False Then
-                    SessionState.DocumentNumber = stringExportID
-                    SessionState.OpenedFrom = "Convert Delivery Note"
-                    InvoiceBuilder.Show(SessionState)
+                    DashboardForm.DocumentNumber = stringExportID
+                    DashboardForm.CallerForm = "Convert Delivery Note"
+                    InvoiceBuilder.Show(DashboardForm)
                     Me.Close()
                 End If
             Case "Professional"
                 If InvoiceProBuilder.Visible = False Then
-                    SessionState.DocumentNumber = stringExportID
-                    SessionState.OpenedFrom = "Convert Delivery Note"
-                    InvoiceProBuilder.Show(SessionState)
+                    DashboardForm.DocumentNumber = stringExportID
+                    DashboardForm.CallerForm = "Convert Delivery Note"
+                    InvoiceProBuilder.Show(DashboardForm)
                     Me.Close()
                 End If
         End Select
@@ -613,7 +613,7 @@ Public Class DeliveryNoteSearchForm
                                                         "User Confirmation", MessageBoxButtons.YesNo,
                                                         MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If resactres = Windows.Forms.DialogResult.No Then Exit Sub
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             Dim pwdform As New PasscodeForm
             If pwdform.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End If
@@ -660,7 +660,7 @@ Public Class DeliveryNoteSearchForm
         For Each row As DataGridViewRow In DeliveryGrid.Rows
             If Convert.ToBoolean(row.Cells(0).Value) Then
                 ' Builds a comma list of Ids with a trailing comma, for example "12,15,". It is
-                ' handed on through SessionState.DocumentNumber.
+                ' handed on through DashboardForm.DocumentNumber.
                 testselect = testselect & row.Cells(12).Value.ToString & ","
                 ' Each selected row is compared with the type of the row before it. The first row
                 ' to differ stops the merge before anything is opened.
@@ -672,19 +672,19 @@ Public Class DeliveryNoteSearchForm
                 intcount = intcount + 1
             End If
         Next
-        Select Case SessionState.BillingMode
+        Select Case DashboardForm.BusinessType
             Case "General"
                 If InvoiceBuilder.Visible = False Then
-                    SessionState.DocumentNumber = testselect
-                    SessionState.OpenedFrom = "Delivery Note Merged Invoice"
-                    InvoiceBuilder.Show(SessionState)
+                    DashboardForm.DocumentNumber = testselect
+                    DashboardForm.CallerForm = "Delivery Note Merged Invoice"
+                    InvoiceBuilder.Show(DashboardForm)
                     Me.Close()
                 End If
             Case "Professional"
                 If InvoiceProBuilder.Visible = False Then
-                    SessionState.DocumentNumber = testselect
-                    SessionState.OpenedFrom = "Delivery Note Merged Invoice"
-                    InvoiceProBuilder.Show(SessionState)
+                    DashboardForm.DocumentNumber = testselect
+                    DashboardForm.CallerForm = "Delivery Note Merged Invoice"
+                    InvoiceProBuilder.Show(DashboardForm)
                     Me.Close()
                 End If
         End Select

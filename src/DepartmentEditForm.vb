@@ -97,7 +97,7 @@ Public Class DepartmentEditForm
 
         ' The confirmation is asked before the duplicate check, so the user may confirm and then
         ' still be refused.
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             If MessageBox.Show(String.Format("Are you sure to update department name '{0}'?", oldDepartmentName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If

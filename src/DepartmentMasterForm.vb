@@ -139,7 +139,7 @@ Public Class DepartmentMasterForm
             Exit Sub
         End If
         '--- Ask User For Confirmation ----'
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             Dim dr As DialogResult
             dr = MessageBox.Show(String.Format("Are you sure to save department name '{0}'?", TrimName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If (dr = DialogResult.No) Then
@@ -290,7 +290,7 @@ Public Class DepartmentMasterForm
         Else
             '--- Yes Button Pressed --'
             '--- Check Authentication ----'
-            If SessionState.ApprovalCode = String.Empty Then
+            If DashboardForm.ApprovalCode = String.Empty Then
                 '--- Ignore Authentication & Proceed ---'
             Else
                 Dim AuthProcess As New PasscodeForm

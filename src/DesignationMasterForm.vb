@@ -110,7 +110,7 @@ Public Class DesignationMasterForm
             Exit Sub
         End If
         ' This confirmation depends on a setting. Delete always asks.
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             If MessageBox.Show(String.Format("Are you sure to save designation name '{0}'?", designationName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
             End If
@@ -190,7 +190,7 @@ Public Class DesignationMasterForm
     Private Sub DesignationMasterForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             ' Focus goes back to the session form before this one closes.
-            AppContext.AppContext.SessionState.Focus()
+            My.Forms.DashboardForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -254,7 +254,7 @@ Public Class DesignationMasterForm
             Exit Sub
         End If
         ' With no approval code configured, the passcode dialog is skipped.
-        If AppContext.AppContext.SessionState.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
+        If My.Forms.DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
             Dim sql As String = String.Empty
             ' This is a soft delete: the row stays with Deleted set and update audit values.
             ' DesignationExists ignores deleted rows, so the name can be added again.

@@ -854,7 +854,7 @@ Public Class DeviceManagementForm
     ''' </summary>
     Private Sub frmbiometricmanager_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            AppContext.AppContext.SessionState.Focus()
+            My.Forms.DashboardForm.Focus()
             Me.Close()
             e.Handled = True
         End If

@@ -6,8 +6,8 @@ Public Class DiscountCalculatorForm
     Private Sub DiscountCalculatorForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Take the caller's marker and clear it at once, so a later dialog opened without setting
         ' it does not reuse it.
-        form = SessionState.DocumentNumber
-        SessionState.DocumentNumber = String.Empty
+        form = DashboardForm.DocumentNumber
+        DashboardForm.DocumentNumber = String.Empty
         CurrencyLabel.Text = Defaults.CurrencySymbol
     End Sub
 

@@ -298,9 +298,9 @@ Public Class DiscountSchemeSearchForm
 
     Private Sub DetailsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailsMenuItem.Click
         ' Only one details form is open at a time. The scheme Id is passed to it through
-        ' SessionState.DocumentNumber.
+        ' DashboardForm.DocumentNumber.
         If AddDiscountSchemeForm.Visible = False Then
-            SessionState.DocumentNumber = _selectedId
+            DashboardForm.DocumentNumber = _selectedId
             AddDiscountSchemeForm.Show(Me)
         End If
     End Sub
@@ -351,7 +351,7 @@ Public Class DiscountSchemeSearchForm
             If Not DataGrid.CurrentCell.RowIndex < 0 Then
                 If AddDiscountSchemeForm.Visible = False Then
                     _selectedId = DataGrid.Rows(DataGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
-                    SessionState.DocumentNumber = _selectedId
+                    DashboardForm.DocumentNumber = _selectedId
                     AddDiscountSchemeForm.Show(Me)
                 End If
             End If
@@ -365,7 +365,7 @@ Public Class DiscountSchemeSearchForm
             If DataGrid.CurrentCell.RowIndex >= 0 Then
                 If AddDiscountSchemeForm.Visible = False Then
                     _selectedId = DataGrid.Rows(DataGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
-                    SessionState.DocumentNumber = _selectedId
+                    DashboardForm.DocumentNumber = _selectedId
                     AddDiscountSchemeForm.Show(Me)
                 End If
                 e.Handled = True
@@ -417,7 +417,7 @@ Public Class DiscountSchemeSearchForm
             End If
 
             'For Master Approval
-            If SessionState.ApprovalCode = String.Empty Then
+            If DashboardForm.ApprovalCode = String.Empty Then
             Else
                 result = New PasscodeForm().ShowDialog
                 If result <> DialogResult.OK Then
@@ -507,7 +507,7 @@ Public Class DiscountSchemeSearchForm
         "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         ' Any answer other than No goes ahead with the delete.
         If msgresult <> DialogResult.No Then
-            If SessionState.ApprovalCode = String.Empty Then
+            If DashboardForm.ApprovalCode = String.Empty Then
             Else
                 result = New PasscodeForm().ShowDialog
                 If result <> DialogResult.OK Then

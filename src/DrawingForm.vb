@@ -74,7 +74,7 @@ Public Class DrawingForm
             Else
                 AmountErrorIcon.Visible = False
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -89,7 +89,7 @@ Public Class DrawingForm
             End If
             ' The question is asked only when the ConfirmActions setting is on. Otherwise the
             ' write goes ahead.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 Dim answer As DialogResult = MessageBox.Show(String.Format("Are you sure to add drawing to this account '{0}' ?", _accountName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If answer = DialogResult.No Then
                     Exit Sub
@@ -100,7 +100,7 @@ Public Class DrawingForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 Dim answer As DialogResult = MessageBox.Show(String.Format("Are you sure to update drawing of this account '{0}' ?", _accountName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If answer = DialogResult.No Then
                     Exit Sub

@@ -65,7 +65,7 @@ Public Class DrawingInterestForm
 
             ' The missing-field message appears only when confirmations are on. Either way nothing
             ' is saved.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", _
                                "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
@@ -85,7 +85,7 @@ Public Class DrawingInterestForm
                 Exit Sub
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show("Are you sure to add drawing interest to this account '" & _accountId & "' ?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
@@ -97,7 +97,7 @@ Public Class DrawingInterestForm
                 Exit Sub
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show("Are you sure to update drawing interest of this account '" & _accountId & "' ?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If

@@ -53,14 +53,14 @@ Public Class EditDeliveryChallanParticularsForm
 
     ' For GST, each box is enabled by its own session flag. Any other billing type disables both.
     If DeliveryNoteForm._gstMode = "GST" Then
-      If SessionState.ItemTaxEnabled = True Then
+      If DashboardForm.ItemTaxEditable = True Then
         TaxComboBox.Enabled = True
         TaxComboBox.TabStop = True
       Else
         TaxComboBox.Enabled = False
         TaxComboBox.TabStop = False
       End If
-      If SessionState.GstCessEnabled = True Then
+      If DashboardForm.GstCessEnabled = True Then
         CessComboBox.Enabled = True
       Else
         CessComboBox.Enabled = False
@@ -169,7 +169,7 @@ Public Class EditDeliveryChallanParticularsForm
       Else
         SalePriceErrorIcon.Visible = False
       End If
-      If SessionState.ConfirmActions = True Then
+      If DashboardForm.ConfirmActions = True Then
         MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Return
       End If
@@ -227,7 +227,7 @@ Public Class EditDeliveryChallanParticularsForm
 
       ' A non-empty tax combo replaces the product's stored rates. The IGST rate is split in half
       ' for CGST and SGST, rounded to 2 places, so 18 gives 9 and 9 and 5 gives 2.5 and 2.5.
-      If SessionState.ItemTaxEnabled = True Then
+      If DashboardForm.ItemTaxEditable = True Then
         If TaxComboBox.Text <> "" Then
           _igstrate = Trim(TaxComboBox.Text)
           _cgstrate = Math.Round(Val(_igstrate) / 2, 2)
@@ -239,15 +239,15 @@ Public Class EditDeliveryChallanParticularsForm
       ' skips the check.
       If prodtype = "Product" Then
         If prodgrp = "Apparel" Then
-          If SessionState.ApparelThresholdValue <> String.Empty AndAlso Val(_actualproddesc) <= Val(SessionState.ApparelThresholdValue) Then
-            _igstrate = SessionState.ApparelThresholdTaxRate
-            _cgstrate = Math.Round(Val(SessionState.ApparelThresholdTaxRate) / 2, 2)
+          If DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(_actualproddesc) <= Val(DashboardForm.ApparelPriceLimit) Then
+            _igstrate = DashboardForm.ApparelTaxRate
+            _cgstrate = Math.Round(Val(DashboardForm.ApparelTaxRate) / 2, 2)
             _sgstrate = _cgstrate
           End If
         ElseIf prodgrp = "Footwear" Then
-          If SessionState.FootwearThresholdValue <> String.Empty AndAlso Val(_actualproddesc) <= Val(SessionState.FootwearThresholdValue) Then
-            _igstrate = SessionState.FootwearThresholdTaxRate
-            _cgstrate = Math.Round(Val(SessionState.FootwearThresholdTaxRate) / 2, 2)
+          If DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(_actualproddesc) <= Val(DashboardForm.FootwearPriceLimit) Then
+            _igstrate = DashboardForm.FootwearTaxRate
+            _cgstrate = Math.Round(Val(DashboardForm.FootwearTaxRate) / 2, 2)
             _sgstrate = _cgstrate
           End If
         End If
@@ -390,7 +390,7 @@ Public Class EditDeliveryChallanParticularsForm
   ''' anywhere in the box.
   ''' </summary>
   Private Sub QtyTextBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles QtyTextBox.KeyPress
-    If SessionState.DecimalQuantityEnabled = True Then
+    If DashboardForm.DecimalQuantityEnabled = True Then
       If (Char.IsNumber(e.KeyChar) = False) AndAlso (Char.IsControl(e.KeyChar) = False) AndAlso (e.KeyChar <> ".") Then e.Handled = True
       If (QtyTextBox.Text.Contains(".")) And (e.KeyChar = ".") Then
         ' allow only 1 decimal point
@@ -442,8 +442,8 @@ Public Class EditDeliveryChallanParticularsForm
     If ProductNameLabel.Text <> "" And DeliveryNoteForm.TypeComboBox.SelectedIndex = 1 Then
       SalePriceTextBox.Focus()
       If Val(SalePriceTextBox.Text) >= 0 Then
-        SessionState.DocumentType = ProductNameLabel.Text
-        SessionState.DocumentNumber = "Delivery Note Particular Edit"
+        DashboardForm.DocumentType = ProductNameLabel.Text
+        DashboardForm.DocumentNumber = "Delivery Note Particular Edit"
         Dim salediscount As New SalePriceForm
         salediscount.ShowDialog(Me)
       End If
@@ -475,7 +475,7 @@ Public Class EditDeliveryChallanParticularsForm
     If ProductNameLabel.Text <> "" And Trim(SalePriceTextBox.Text) <> "" Then
       DiscountTextBox.Focus()
       If Val(SalePriceTextBox.Text) > 0 Then
-        SessionState.DocumentNumber = "Delivery Note Particular Edit"
+        DashboardForm.DocumentNumber = "Delivery Note Particular Edit"
         Dim saleprodisc As New DiscountCalculatorForm
         saleprodisc.ShowDialog(Me)
       End If
@@ -596,8 +596,8 @@ Public Class EditDeliveryChallanParticularsForm
   End Sub
 
   Private Sub AreaCalculatorLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
-    SessionState.DocumentType = ProductNameLabel.Text
-    SessionState.DocumentNumber = "Delivery Note Particular Edit"
+    DashboardForm.DocumentType = ProductNameLabel.Text
+    DashboardForm.DocumentNumber = "Delivery Note Particular Edit"
     Dim saleareacalc As New AreaCalculatorForm
     saleareacalc.ShowDialog(Me)
   End Sub

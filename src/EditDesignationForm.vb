@@ -92,7 +92,7 @@ Public Class EditDesignationForm
 
         'Proceed After Verification
 
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             ' The prompt names the value loaded at open, not the edited text.
             If MessageBox.Show("Are you sure to update designation name '" & oldNAME & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub

@@ -191,7 +191,7 @@ Public Class EditItemForm
             ' The stock check runs only when the quantity is raised above what the line held when
             ' the form opened. Lowering or keeping the quantity is never blocked.
             If Convert.ToDouble(RetailerQty) < Val(QtyTextBox.Text) Then
-                If AppContext.AppContext.SessionState.NegativeStockSaleAllowed = False Then
+                If My.Forms.DashboardForm.NegativeStockSaleAllowed = False Then
                     If itemcategory1 <> "Service" Then
                         ' The whole new quantity is tested against the stock balance, not just the
                         ' increase.
@@ -218,24 +218,24 @@ Public Class EditItemForm
                 If My.Forms.BillingForm2.BillType = "Non GST" OrElse My.Forms.BillingForm2.BillType = "Bill of Supply" Then
                     ' Apparel products at or below the tier 1 threshold take the tier 1 IGST. SGST
                     ' is half of it, rounded to 2 places: 5 gives 2.5.
-                    If itemcategory1 = "Product" AndAlso FinanceCategoryName = "Apparel" AndAlso AppContext.AppContext.SessionState.TaxTier1Rate <> String.Empty AndAlso Convert.ToDouble(CDec(Val(strrate))) <= Val(AppContext.AppContext.SessionState.TaxTier1Rate) Then
-                        strigstrate = AppContext.AppContext.SessionState.TaxTier1IgstPercent
+                    If itemcategory1 = "Product" AndAlso FinanceCategoryName = "Apparel" AndAlso My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(Val(strrate))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                        strigstrate = My.Forms.DashboardForm.ApparelTaxRate
                         strsgstrate = Math.Round(Val(strigstrate) / 2, 2)
-                    ElseIf itemcategory1 = "Product" AndAlso FinanceCategoryName = "Footwear" AndAlso AppContext.AppContext.SessionState.TaxTier2Rate <> String.Empty AndAlso Convert.ToDouble(CDec(Val(strrate))) <= Val(AppContext.AppContext.SessionState.TaxTier2Rate) Then
-                        strigstrate = AppContext.AppContext.SessionState.TaxTier2IgstPercent
+                    ElseIf itemcategory1 = "Product" AndAlso FinanceCategoryName = "Footwear" AndAlso My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(Val(strrate))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                        strigstrate = My.Forms.DashboardForm.FootwearTaxRate
                         strsgstrate = Math.Round(Val(strigstrate) / 2, 2)
                     End If
                 Else
                     ' In inclusive mode the tier rules are not applied here, so the item's own
                     ' rates stand, and the rate is only reformatted.
-                    If AppContext.AppContext.SessionState.GstRateInclusive Then
+                    If My.Forms.DashboardForm.SalePriceExcludesTax Then
                         strrate = AppUtilities.FormatAmount(Val(strrate))
                     Else
-                        If itemcategory1 = "Product" AndAlso FinanceCategoryName = "Apparel" AndAlso AppContext.AppContext.SessionState.TaxTier1Rate <> String.Empty AndAlso Convert.ToDouble(CDec(Val(strrate))) <= Val(AppContext.AppContext.SessionState.TaxTier1Rate) Then
-                            strigstrate = AppContext.AppContext.SessionState.TaxTier1IgstPercent
+                        If itemcategory1 = "Product" AndAlso FinanceCategoryName = "Apparel" AndAlso My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(Val(strrate))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                            strigstrate = My.Forms.DashboardForm.ApparelTaxRate
                             strsgstrate = Math.Round(Val(strigstrate) / 2, 2)
-                        ElseIf itemcategory1 = "Product" AndAlso FinanceCategoryName = "Footwear" AndAlso AppContext.AppContext.SessionState.TaxTier2Rate <> String.Empty AndAlso Convert.ToDouble(CDec(Val(strrate))) <= Val(AppContext.AppContext.SessionState.TaxTier2Rate) Then
-                            strigstrate = AppContext.AppContext.SessionState.TaxTier2IgstPercent
+                        ElseIf itemcategory1 = "Product" AndAlso FinanceCategoryName = "Footwear" AndAlso My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(Val(strrate))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                            strigstrate = My.Forms.DashboardForm.FootwearTaxRate
                             strsgstrate = Math.Round(Val(strigstrate) / 2, 2)
                         End If
                         ' Strips IGST from the entered rate. For example, 105 at 5% gives 105 /
@@ -306,7 +306,7 @@ Public Class EditItemForm
     ''' checks.
     ''' </summary>
     Private Sub txtsqty_KeyPress(sender As Object, e As KeyPressEventArgs) Handles QtyTextBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso CStr(e.KeyChar) <> "." Then
                 e.Handled = True : Exit Sub
             End If

@@ -91,7 +91,7 @@ Public Class EditLocationForm
         End If
 
         Dim rbt As DialogResult
-        Dim rb As Boolean = SessionState.ConfirmActions
+        Dim rb As Boolean = DashboardForm.ConfirmActions
         If rb = True Then
             ' oldname is the name loaded from the database, so the prompt shows the name being
             ' replaced, not the new one.

@@ -24,9 +24,9 @@ Public Class EditPaymentForm
 
         ' DocumentNumber is cleared once read so a later open of this form does not reuse it; with
         ' none set, the form closes.
-        If SessionState.DocumentNumber <> String.Empty Then
-            id = SessionState.DocumentNumber
-            SessionState.DocumentNumber = String.Empty
+        If DashboardForm.DocumentNumber <> String.Empty Then
+            id = DashboardForm.DocumentNumber
+            DashboardForm.DocumentNumber = String.Empty
             Loadpayments()
         Else
             CustomerPaymentForm.Focus()
@@ -83,14 +83,14 @@ Public Class EditPaymentForm
         ' message shows only when ConfirmActions is on.
         If Trim(AmountBox.Text) = "" Then
             AmountErrorIcon.Visible = True
-            If SessionState.ConfirmActions = True Then MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            If DashboardForm.ConfirmActions = True Then MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             AmountBox.Focus()
             Exit Sub
         Else
             AmountErrorIcon.Visible = False
         End If
 
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to update payment for customer '" + CustomerAccountForm._clientName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
         End If
 
@@ -234,7 +234,7 @@ Public Class EditPaymentForm
         ' Customer views are refreshed only after the commit, never on a failed save.
         CustomerAccountForm.LoadAccountHistory()
         CustomerAccountForm.RefreshBalance(CustomerAccountForm._clientId2)
-        SessionState.WarmInitSale()
+        DashboardForm.RefreshInvoiceSummary()
         CustomerPaymentForm.RefreshRecentPayments()
         CustomerPaymentForm.Focus()
         Me.Close()

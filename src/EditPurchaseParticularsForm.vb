@@ -40,7 +40,7 @@ Public Class EditPurchaseParticularsForm
         ' Tax is editable only on a GST bill where the company has a GSTIN. Cess is editable only
         ' on a GST bill with cess enabled. Any other sub type locks both.
         If PurchaseEntryForm.Reference = "GST" Then
-            If SessionState.mycompanygstin Then
+            If DashboardForm.ItemTaxEditable Then
                 TaxComboBox.Enabled = True
                 TaxComboBox.TabStop = True
             Else
@@ -48,7 +48,7 @@ Public Class EditPurchaseParticularsForm
                 TaxComboBox.TabStop = False
             End If
 
-            If SessionState.GstCessEnabled Then
+            If DashboardForm.GstCessEnabled Then
                 CessComboBox.Enabled = True
             Else
                 CessComboBox.Enabled = False
@@ -136,7 +136,7 @@ Public Class EditPurchaseParticularsForm
         Dim nam As String = String.Empty
         Dim cgst, sgst, igst As String
 
-        If SessionState.ConfirmActions AndAlso MessageBox.Show(String.Format("Are you sure to update particular?", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+        If DashboardForm.ConfirmActions AndAlso MessageBox.Show(String.Format("Are you sure to update particular?", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
             Exit Sub
         End If
         ' A zero quantity or zero amount counts as missing. Each error icon is set separately so
@@ -196,7 +196,7 @@ Public Class EditPurchaseParticularsForm
 
         ' A typed tax rate replaces the product rate and is split equally. For example 18 gives
         ' CGST 9 and SGST 9, and 5 gives 2.5 each.
-        If SessionState.mycompanygstin Then
+        If DashboardForm.ItemTaxEditable Then
             If TaxComboBox.Text <> "" Then
                 igst = Trim(TaxComboBox.Text)
                 cgst = Math.Round(Val(igst) / 2, 2)
@@ -212,16 +212,16 @@ Public Class EditPurchaseParticularsForm
 
             If proName = "Apparel" Then
                 'MRP Based Tax
-                If SessionState.mrpbasedtax <> String.Empty AndAlso Val(Trim(PurchasePriceBox.Text)) <= Val(SessionState.mrpbasedtax) Then
-                    igst = SessionState.DefaultApTax
-                    cgst = Math.Round(Val(SessionState.DefaultApTax) / 2, 2)
+                If DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(Trim(PurchasePriceBox.Text)) <= Val(DashboardForm.ApparelPriceLimit) Then
+                    igst = DashboardForm.ApparelTaxRate
+                    cgst = Math.Round(Val(DashboardForm.ApparelTaxRate) / 2, 2)
                     sgst = cgst
                 End If
 
             ElseIf proName = "Footwear" Then
-                If SessionState.mrpbasedtaxfootwear <> String.Empty AndAlso Val(Trim(PurchasePriceBox.Text)) <= Val(SessionState.mrpbasedtaxfootwear) Then
-                    igst = SessionState.DefaultFootwearTax
-                    cgst = Math.Round(Val(SessionState.DefaultFootwearTax) / 2, 2)
+                If DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(Trim(PurchasePriceBox.Text)) <= Val(DashboardForm.FootwearPriceLimit) Then
+                    igst = DashboardForm.FootwearTaxRate
+                    cgst = Math.Round(Val(DashboardForm.FootwearTaxRate) / 2, 2)
                     sgst = cgst
                 End If
             End If
@@ -347,7 +347,7 @@ Public Class EditPurchaseParticularsForm
         ' With decimal quantities, up to three decimals are allowed. Once three are present,
         ' digits are refused wherever the caret is. Without decimal quantities only digits and
         ' control keys pass.
-        If SessionState.DecimalQuantityEnabled Then
+        If DashboardForm.DecimalQuantityEnabled Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
                 e.Handled = True
                 Exit Sub

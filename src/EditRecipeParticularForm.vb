@@ -41,7 +41,7 @@ Public Class EditRecipeParticularForm
         Qtys = Trim(QuantityTextBox.Text)
         descrips = Trim(DescriptionTextBox.Text)
 
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             If MessageBox.Show(String.Format("Are you sure to update particular?", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
             End If
@@ -56,7 +56,7 @@ Public Class EditRecipeParticularForm
             Else
                 QuantityErrorIcon.Visible = False
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
@@ -78,7 +78,7 @@ Public Class EditRecipeParticularForm
 
 
     Private Sub OnlyNumeric2(sender As Object, e As KeyPressEventArgs) Handles QuantityTextBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
             ' Control characters are let through so Backspace still works.
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso (e.KeyChar <> "."c) Then
                 e.Handled = True

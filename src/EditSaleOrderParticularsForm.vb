@@ -57,14 +57,14 @@ Public Class EditSaleOrderParticularsForm
         ' Only the GST tax type can enable the tax and cess combos. All other types leave both
         ' disabled.
         If SaleOrderForm.SaleType = "GST" Then
-            If SessionState.GstEnabled = True Then
+            If DashboardForm.ItemTaxEditable = True Then
                 ItemTaxCombo.Enabled = True
                 ItemTaxCombo.TabStop = True
             Else
                 ItemTaxCombo.Enabled = False
                 ItemTaxCombo.TabStop = False
             End If
-            If SessionState.GstCessEnabled = True Then
+            If DashboardForm.GstCessEnabled = True Then
                 CessCombo.Enabled = True
             Else
                 CessCombo.Enabled = False
@@ -168,7 +168,7 @@ Public Class EditSaleOrderParticularsForm
             End If
             ' Error icons are always set, but the message box appears only when ConfirmActions is
             ' on.
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
@@ -225,7 +225,7 @@ Public Class EditSaleOrderParticularsForm
         ' A rate typed or picked in the tax combo overrides the product's stored rates, but only
         ' while GST is enabled. IGST is split evenly, so 18 gives CGST 9 and SGST 9, and 5 gives
         ' 2.5 each.
-        If SessionState.GstEnabled AndAlso ItemTaxCombo.Text <> "" Then
+        If DashboardForm.ItemTaxEditable AndAlso ItemTaxCombo.Text <> "" Then
             igstrate = Trim(ItemTaxCombo.Text)
             cgstrate = CStr(Math.Round(Val(igstrate) / 2, 2))
             sgstrate = cgstrate
@@ -237,15 +237,15 @@ Public Class EditSaleOrderParticularsForm
             If itemcategory = "Apparel" Then
                 ' The test uses the discounted unit price, not the line total. With a threshold of
                 ' 1000, a 1100 item at 10% off (990.00) falls into the slab.
-                If SessionState.apparel_slab_thresh1 <> String.Empty AndAlso Val(pricewithtax) <= Val(SessionState.apparel_slab_thresh1) Then
-                    igstrate = SessionState.apparel_slab_rate1
-                    cgstrate = CStr(Math.Round(Val(SessionState.apparel_slab_rate1) / 2, 2))
+                If DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(pricewithtax) <= Val(DashboardForm.ApparelPriceLimit) Then
+                    igstrate = DashboardForm.ApparelTaxRate
+                    cgstrate = CStr(Math.Round(Val(DashboardForm.ApparelTaxRate) / 2, 2))
                     sgstrate = cgstrate
                 End If
             ElseIf itemcategory = "Footwear" Then
-                If SessionState.footwear_slab_thresh1 <> String.Empty AndAlso Val(pricewithtax) <= Val(SessionState.footwear_slab_thresh1) Then
-                    igstrate = SessionState.footwear_slab_rate1
-                    cgstrate = CStr(Math.Round(Val(SessionState.footwear_slab_rate1) / 2, 2))
+                If DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(pricewithtax) <= Val(DashboardForm.FootwearPriceLimit) Then
+                    igstrate = DashboardForm.FootwearTaxRate
+                    cgstrate = CStr(Math.Round(Val(DashboardForm.FootwearTaxRate) / 2, 2))
                     sgstrate = cgstrate
                 End If
             End If
@@ -373,7 +373,7 @@ Public Class EditSaleOrderParticularsForm
     End Sub
 
     Private Sub txtqty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles QtyBox.KeyPress
-        If SessionState.DecimalQuantityEnabled = True Then
+        If DashboardForm.DecimalQuantityEnabled = True Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
                 e.Handled = True
             End If
@@ -421,8 +421,8 @@ Public Class EditSaleOrderParticularsForm
         If ProductNameLabel.Text <> "" And SaleOrderForm.ClientTypeBox.SelectedIndex = 1 Then
             SalePriceBox.Focus()
             If Val(SalePriceBox.Text) >= 0 Then
-                SessionState.DocumentType = ProductNameLabel.Text
-                SessionState.DocumentNumber = "Sale Order Particular Edit"
+                DashboardForm.DocumentType = ProductNameLabel.Text
+                DashboardForm.DocumentNumber = "Sale Order Particular Edit"
                 Dim calculator As New SalePriceForm()
                 calculator.ShowDialog(Me)
             End If
@@ -455,7 +455,7 @@ Public Class EditSaleOrderParticularsForm
         If ProductNameLabel.Text <> "" And Trim(SalePriceBox.Text) <> "" Then
             DiscountBox.Focus()
             If Val(SalePriceBox.Text) > 0 Then
-                SessionState.DocumentNumber = "Sale Order Particular Edit"
+                DashboardForm.DocumentNumber = "Sale Order Particular Edit"
                 Dim calculator As New DiscountCalculatorForm()
                 calculator.ShowDialog(Me)
             End If
@@ -558,8 +558,8 @@ Public Class EditSaleOrderParticularsForm
     End Sub
 
     Private Sub LinkAreaCalculator_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles AreaCalcLink.LinkClicked
-        SessionState.DocumentType = ProductNameLabel.Text
-        SessionState.DocumentNumber = "Sale Order Particular Edit"
+        DashboardForm.DocumentType = ProductNameLabel.Text
+        DashboardForm.DocumentNumber = "Sale Order Particular Edit"
         Dim areacalculator As New AreaCalculatorForm()
         areacalculator.ShowDialog(Me)
     End Sub

@@ -89,7 +89,7 @@ Public Class EditUnitForm
                 UnitNameBox.Focus()
                 Exit Sub
             End If
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 ' Answering No cancels before any database access.
                 If MessageBox.Show(String.Format("Are you sure to update unit name '{0}'?", originalUnitName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub

@@ -248,7 +248,7 @@ Public Class EmailManagerForm
                     objcmd.ExecuteNonQuery()
                     objtrans.Commit(CommitMode.Immediate)
                     objconn.Close()
-                    SessionState.SyncData()
+                    DashboardForm.LoadEmailSetup()
 
                     MessageBox.Show("Email Setup Saved Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     DatabaseLogging.LogEvent("Email Setup Saved Successfully", "User", "Email Setup Save")
@@ -397,7 +397,7 @@ Public Class EmailManagerForm
 
     Private Sub frmEmailMamanger_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            SessionState.Focus()
+            DashboardForm.Focus()
             Me.Close()
             e.Handled = True
         End If

@@ -43,16 +43,16 @@ Public Class ExpenseDetailsForm
         If frmsearchexpenses.CurrentTranId <> String.Empty Then
             slcag = frmsearchexpenses.CurrentTranId
             frmsearchexpenses.CurrentTranId = String.Empty
-            srcfrm = SessionState.ParentView
-            SessionState.ParentView = String.Empty
+            srcfrm = DashboardForm.CallerForm
+            DashboardForm.CallerForm = String.Empty
             Me.SaveButton.Text = "Update"
             Form_Edit_Load(slcag)
-        ElseIf SessionState.ParentView <> String.Empty Then
+        ElseIf DashboardForm.CallerForm <> String.Empty Then
 #Else
-        If SessionState.ParentView <> String.Empty Then
+        If DashboardForm.CallerForm <> String.Empty Then
 #End If
-            srcfrm = SessionState.ParentView
-            SessionState.ParentView = String.Empty
+            srcfrm = DashboardForm.CallerForm
+            DashboardForm.CallerForm = String.Empty
         End If
 
         ' The baseline snapshot is taken last, after any edit record is loaded. Closing an
@@ -391,7 +391,7 @@ Public Class ExpenseDetailsForm
             End If
             ' The error icons are always updated, but the message box appears only when
             ' ConfirmActions is set.
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             Exit Sub
@@ -419,7 +419,7 @@ Public Class ExpenseDetailsForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 If MessageBox.Show("Are you sure to update expense?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
@@ -433,7 +433,7 @@ Public Class ExpenseDetailsForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 If MessageBox.Show("Are you sure to save expense?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If

@@ -115,7 +115,7 @@ Public Class ExpenseEditForm
             Return
         End If
 
-        If SessionState.ConfirmActions Then
+        If DashboardForm.ConfirmActions Then
 
             If MessageBox.Show(String.Format("Are you sure to update expense name '{0}'?", originalName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 Return

@@ -123,7 +123,7 @@ Public Class ExpenseMasterForm
             NameTextBox.Focus()
             Exit Sub
         End If
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             If MessageBox.Show($"Are you sure to save expense name '{expense_name}'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
         End If
 
@@ -282,7 +282,7 @@ Public Class ExpenseMasterForm
 
         ' The passcode prompt appears only when an approval code is set. Cancelling it aborts the
         ' delete.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             If New PasscodeForm().ShowDialog() <> DialogResult.OK Then Exit Sub
         End If
 

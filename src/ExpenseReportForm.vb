@@ -523,7 +523,7 @@ Public Class ExpenseReportForm
         End If
     End Sub
     Private Sub ResultsGrid_CellMouseMove(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ResultsGrid.CellMouseMove
-        If AppContext.AppContext.SessionState.ShowRowHoverInfo = True AndAlso e.RowIndex >= 0 Then
+        If My.Forms.DashboardForm.ShowRecordInfoMouseHover = True AndAlso e.RowIndex >= 0 Then
             Dim mouseLoc As Point = Control.MousePosition
 
             ' Subtracting the form location turns the screen position into form coordinates, so

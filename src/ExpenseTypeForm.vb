@@ -17,14 +17,14 @@ Public Class ExpenseTypeForm
     Private Sub IndirectExpenseButton_Click(sender As Object, e As EventArgs) Handles IndirectExpenseButton.Click
         ' An entry window that is already visible is left as it is; the chooser closes either way.
         If IndirectExpenseForm.Visible = False Then
-            IndirectExpenseForm.Show(SessionState)
+            IndirectExpenseForm.Show(DashboardForm)
         End If
         Me.Close()
     End Sub
 
     Private Sub OtherExpenseButton_Click(sender As Object, e As EventArgs) Handles OtherExpenseButton.Click
         If ExpenseDetailsForm.Visible = False Then
-            ExpenseDetailsForm.Show(SessionState)
+            ExpenseDetailsForm.Show(DashboardForm)
         End If
         Me.Close()
     End Sub

@@ -405,7 +405,7 @@ Public Class FirstSetupForm
         DatabaseLogging.LogEvent("Company information saved successfully", "User", "Company Information Save")
         ' Session information is reloaded only after the commit, so the main screen picks up the
         ' saved company. After that the Closing check finds the company and lets the form close.
-        AppContext.AppContext.SessionState.load_information()
+        My.Forms.DashboardForm.LoadSettings()
         Me.Close()
 
     End Sub

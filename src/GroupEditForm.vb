@@ -31,7 +31,7 @@ Public Class GroupEditForm
 
         ' When cess is switched off, the box is only disabled. Its loaded value is still shown and
         ' is saved back unchanged.
-        If SessionState.GstCessEnabled = True Then
+        If DashboardForm.GstCessEnabled = True Then
 
             CessRateTextBox.Enabled = True
             CessRateTextBox.TabStop = True
@@ -173,7 +173,7 @@ Public Class GroupEditForm
             End If
 
 
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
 
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
@@ -224,7 +224,7 @@ Public Class GroupEditForm
 
             End If
 
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
 
                 If MessageBox.Show(String.Format("Are you sure to update group '{0}' ?", groupname), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub

@@ -49,21 +49,21 @@ Public Class GroupMasterForm
         End If
 
 
-        ' Another form can open this one prefilled through SessionState. The handoff is cleared at
+        ' Another form can open this one prefilled through DashboardForm. The handoff is cleared at
         ' once so a later opening starts empty. TempID stays set, and that turns off editing and
         ' deleting from the grid.
-        If SessionState.DocumentType = "Group" Then
-            _txtgroupname.Text = SessionState.DocumentNumber
-            TempID = SessionState.DocumentNumber
+        If DashboardForm.DocumentType = "Group" Then
+            _txtgroupname.Text = DashboardForm.DocumentNumber
+            TempID = DashboardForm.DocumentNumber
 
-            SessionState.DocumentType = ""
-            SessionState.DocumentNumber = ""
+            DashboardForm.DocumentType = ""
+            DashboardForm.DocumentNumber = ""
 
             IsDBInfoFromOtherForm = True
         End If
 
         ' The cess field can be used only when cess is enabled for the session.
-        If SessionState.GstCessEnabled = True Then
+        If DashboardForm.GstCessEnabled = True Then
             _txtcess.Enabled = True
             _txtcess.TabStop = True
         Else
@@ -206,7 +206,7 @@ Public Class GroupMasterForm
             Else
                 ErrorGroup.Visible = False
             End If
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -232,7 +232,7 @@ Public Class GroupMasterForm
             End If
 
 
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show(String.Format("Are you sure to save group '{0}' ?", GroupBoxName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = vbNo Then
                     Exit Sub
                 End If
@@ -297,8 +297,8 @@ Public Class GroupMasterForm
                             ' the caller as "Group Added".
                             If IsDBInfoFromOtherForm = True Then
                                 GetAddDataWasModified()
-                                SessionState.DocumentType = "Group Added"
-                                SessionState.DocumentNumber = GroupBoxName
+                                DashboardForm.DocumentType = "Group Added"
+                                DashboardForm.DocumentNumber = GroupBoxName
                                 Me.Close()
                             End If
 
@@ -550,7 +550,7 @@ Public Class GroupMasterForm
 
         ' A passcode is asked for only when an approval code is configured. Cancelling the
         ' passcode prompt stops the delete.
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             If New PasscodeForm().ShowDialog() <> DialogResult.OK Then Return
         End If
 

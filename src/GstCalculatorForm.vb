@@ -128,7 +128,7 @@ Public Class GstCalculatorForm
     Private Sub GstCalculatorForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             ' Focus returns to the session window before this form closes on Escape.
-            AppContext.AppContext.SessionState.Focus()
+            My.Forms.DashboardForm.Focus()
             Me.Close()
             e.Handled = True
         End If

@@ -297,7 +297,7 @@ Public Class GstExpenseSearchForm
         End If
 
         If My.Forms.IndirectExpenseForm.Visible = False Then
-            AppContext.AppContext.SessionState.ReportHeading = "GST Expense Search"
+            My.Forms.DashboardForm.CallerForm = "GST Expense Search"
             ' The selected Id is cleared before the shared entry form opens for a new expense. The
             ' form is opened only when it is not already showing.
             _selectedExpenseId = String.Empty
@@ -335,17 +335,17 @@ Public Class GstExpenseSearchForm
 
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
         If My.Forms.IndirectExpenseForm.Visible = False Then
-            AppContext.AppContext.SessionState.ReportHeading = "GST Expense Search"
-            ' The entry form receives the Id to open through SessionState.DocumentNumber.
-            AppContext.AppContext.SessionState.DocumentNumber = _selectedExpenseId
+            My.Forms.DashboardForm.CallerForm = "GST Expense Search"
+            ' The entry form receives the Id to open through DashboardForm.DocumentNumber.
+            My.Forms.DashboardForm.DocumentNumber = _selectedExpenseId
             My.Forms.IndirectExpenseForm.Show(Me)
         End If
     End Sub
 
     Private Sub PrintExportMenuItem_Click(sender As Object, e As EventArgs) Handles PrintExportMenuItem.Click
-        ' The preview reads the document type and number from SessionState.
-        AppContext.AppContext.SessionState.DocumentType = "INDIRECT EXPENSE"
-        AppContext.AppContext.SessionState.DocumentNumber = _selectedExpenseId
+        ' The preview reads the document type and number from DashboardForm.
+        My.Forms.DashboardForm.DocumentType = "INDIRECT EXPENSE"
+        My.Forms.DashboardForm.DocumentNumber = _selectedExpenseId
         Cursor = Cursors.WaitCursor
         If (Not My.Forms.PrintPreviewForm2.Visible) Then
             My.Forms.PrintPreviewForm2.Show(Me)
@@ -361,8 +361,8 @@ Public Class GstExpenseSearchForm
 
                 If My.Forms.IndirectExpenseForm.Visible = False Then
                     _selectedExpenseId = ExpenseGrid.Rows(ExpenseGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    AppContext.AppContext.SessionState.ReportHeading = "GST Expense Search"
-                    AppContext.AppContext.SessionState.DocumentNumber = _selectedExpenseId
+                    My.Forms.DashboardForm.CallerForm = "GST Expense Search"
+                    My.Forms.DashboardForm.DocumentNumber = _selectedExpenseId
                     My.Forms.IndirectExpenseForm.Show(Me)
                 End If
                 e.Handled = True
@@ -398,7 +398,7 @@ Public Class GstExpenseSearchForm
         End If
 
         'Check Authorization...
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty AndAlso (New PasscodeForm()).ShowDialog <> Windows.Forms.DialogResult.OK Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty AndAlso (New PasscodeForm()).ShowDialog <> Windows.Forms.DialogResult.OK Then
             Exit Sub
         End If
 
@@ -630,8 +630,8 @@ Public Class GstExpenseSearchForm
             If ExpenseGrid.CurrentCell.RowIndex >= 0 Then
                 If Not My.Forms.IndirectExpenseForm.Visible Then
                     _selectedExpenseId = ExpenseGrid.Rows(ExpenseGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    AppContext.AppContext.SessionState.ReportHeading = "GST Expense Search"
-                    AppContext.AppContext.SessionState.DocumentNumber = _selectedExpenseId
+                    My.Forms.DashboardForm.CallerForm = "GST Expense Search"
+                    My.Forms.DashboardForm.DocumentNumber = _selectedExpenseId
                     My.Forms.IndirectExpenseForm.Show(Me)
                 End If
             End If
@@ -807,7 +807,7 @@ Public Class GstExpenseSearchForm
         End If
 
         'Check Authorization...
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty AndAlso (New PasscodeForm()).ShowDialog <> Windows.Forms.DialogResult.OK Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty AndAlso (New PasscodeForm()).ShowDialog <> Windows.Forms.DialogResult.OK Then
             Exit Sub
         End If
 

@@ -28,7 +28,7 @@ Public Class GstPurchaseReportForm
         ' the query read them.
         Me.Text = "GST Purchases - Report - " & Format(_fromDate, "dd-MM-yyyy") & " to " & Format(_toDate, "dd-MM-yyyy")
 
-        If SessionState.GstCessEnabled Then IsBasicReport = True
+        If DashboardForm.GstCessEnabled Then IsBasicReport = True
         bindColumns()
     End Sub
     Private Sub bindColumns()
@@ -387,11 +387,11 @@ Public Class GstPurchaseReportForm
 
     Private Sub btnemail_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles EmailLink.LinkClicked
         If Not IsBasicVersion Then
-            If SessionState.license_eMail = False Then
+            If DashboardForm.EmailFeatureAvailable = False Then
                 MessageBox.Show("Email Feature Not Available!!" & Environment.NewLine & Environment.NewLine & "You need to contact vendor to purchase this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
-            If SessionState.isEmailSMS = False Then
+            If DashboardForm.EmailFeatureActive = False Then
                 MessageBox.Show("Email Feature Not Active!!" & Environment.NewLine & Environment.NewLine & "You need to activate this feature in Email Management.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If

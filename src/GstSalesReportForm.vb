@@ -21,7 +21,7 @@ Public Class GstSalesReportForm
             Exit Sub
         End If
         Me.Text = "GST Sales - Report - " & Format(_fromDate, "dd-MM-yyyy") & " to " & Format(_toDate, "dd-MM-yyyy")
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then ec_module_exist = True
+        If My.Forms.DashboardForm.GstCessEnabled = True Then ec_module_exist = True
         Call LoadItems()
     End Sub
 
@@ -478,12 +478,12 @@ DataLoss:
         ' IsLimitedFeatures is set in the Shown handler. When it is True, both links do nothing
         ' without any message.
         If IsLimitedFeatures = False Then
-            If AppContext.AppContext.SessionState.EmailFeatureAvailable = False Then
+            If My.Forms.DashboardForm.EmailFeatureAvailable = False Then
                 MessageBox.Show("Email Feature Not Available!!" & Environment.NewLine & Environment.NewLine &
                                "You need to contact vendor to purchase this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
-            If AppContext.AppContext.SessionState.EmailFeatureActive = False Then
+            If My.Forms.DashboardForm.EmailFeatureActive = False Then
                 MessageBox.Show("Email Feature Not Active!!" & Environment.NewLine & Environment.NewLine &
                                "You need to activate this feature in Email Management.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub

@@ -110,7 +110,7 @@ Public Class HolidayEditForm
         If holidayname = "" Then
             ' The icon always shows. The message box appears only when ConfirmActions is on.
             ErrorIcon.Visible = True
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 MessageBox.Show("Holiday name is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
 
@@ -120,7 +120,7 @@ Public Class HolidayEditForm
             ErrorIcon.Visible = False
         End If
         ' With ConfirmActions off, the update runs without asking.
-        If SessionState.ConfirmActions Then
+        If DashboardForm.ConfirmActions Then
             Dim result As DialogResult = MessageBox.Show(String.Format("Are you sure to update holiday '{0}'?", res), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If result = DialogResult.No Then
                 Exit Sub

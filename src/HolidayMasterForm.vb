@@ -140,7 +140,7 @@ Public Class HolidayMasterForm
         'SAVE Validation       
         If holidayName = "" Then
             NameErrorImage.Visible = True
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 MessageBox.Show("Holiday name is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             HolidayNameTextBox.Focus()
@@ -149,7 +149,7 @@ Public Class HolidayMasterForm
         NameErrorImage.Visible = False
 
         'CONFIRMATION MESSAGE
-        If SessionState.ConfirmActions AndAlso MessageBox.Show("Are you sure to save holiday '" & holidayName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
+        If DashboardForm.ConfirmActions AndAlso MessageBox.Show("Are you sure to save holiday '" & holidayName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
 
         'Unique constraint check
         If (HolidayNameExists(holidayName) = True) Then
@@ -322,7 +322,7 @@ Public Class HolidayMasterForm
         If MessageBox.Show("Are you sure to delete holiday '" & recordName & "'?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
 
         'Authorize user
-        If (SessionState.ApprovalCode <> String.Empty AndAlso New PasscodeForm().ShowDialog() <> DialogResult.OK) Then Exit Sub
+        If (DashboardForm.ApprovalCode <> String.Empty AndAlso New PasscodeForm().ShowDialog() <> DialogResult.OK) Then Exit Sub
 
         Dim deletequery As String = String.Empty
         ' This is a soft delete: the row stays, with Deleted set, and drops out of the grid and

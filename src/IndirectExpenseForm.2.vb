@@ -53,13 +53,13 @@ Partial Public Class IndirectExpenseForm
         ' Layout is suspended while controls are filled. It is resumed at the end of load.
         Me.SuspendLayout()
         Me.Text = "Unsaved Indirect Expense"
-        _docTaxMethod = AppContext.AppContext.SessionState.DocTaxMethod
+        _docTaxMethod = My.Forms.DashboardForm.DefaultTaxMethod
 
         AddItemColumns()
 
         AddTaxColumns()
 
-        Select Case AppContext.AppContext.SessionState.GstBillType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 ' The handler is detached while the index is set so that TaxTypeChanged does not
                 ' run during load. SelectedTaxType is therefore assigned by hand and must stay in
@@ -82,7 +82,7 @@ Partial Public Class IndirectExpenseForm
 
         ' With cess disabled the combo is also removed from the tab order, so keyboard entry skips
         ' it.
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+        If My.Forms.DashboardForm.GstCessEnabled = True Then
             CessCombo.Enabled = True
             CessCombo.TabStop = True
         Else
@@ -90,7 +90,7 @@ Partial Public Class IndirectExpenseForm
             CessCombo.TabStop = False
 
         End If
-        If AppContext.AppContext.SessionState.IgstEnabled = True Then
+        If My.Forms.DashboardForm.ItemTaxEditable = True Then
             ItemTaxCombo.Enabled = True
             ItemTaxCombo.TabStop = True
         Else
@@ -125,11 +125,11 @@ Partial Public Class IndirectExpenseForm
         ExpenseGrid.RowTemplate.Height = 30
         ' A non-empty DocumentNumber opens an existing expense. It is cleared at once so the next
         ' opening of this form starts blank. Only new expenses get ApplyGstMode here.
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
             ApplyGstMode()
         Else
-            _currentItemName = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            _currentItemName = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             LoadExpenseDetails(_currentItemName)
         End If
 

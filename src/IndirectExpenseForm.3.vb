@@ -85,7 +85,7 @@ Partial Public Class IndirectExpenseForm
             End If
 
             ' Cess needs the cess setting, a GST bill and a stored rate, all three.
-            If AppContext.AppContext.SessionState.GstCessEnabled AndAlso TypeCombo.SelectedItem.ToString = "GST" AndAlso Not reader("CessRate") Is DBNull.Value Then
+            If My.Forms.DashboardForm.GstCessEnabled AndAlso TypeCombo.SelectedItem.ToString = "GST" AndAlso Not reader("CessRate") Is DBNull.Value Then
                 CessCombo.Text = Val(reader("CessRate"))
             End If
 
@@ -169,11 +169,11 @@ Partial Public Class IndirectExpenseForm
             RecalculateTotalsSimple()
         End If
         If TypeCombo.SelectedItem.ToString = "GST" Then
-            If AppContext.AppContext.SessionState.GstCessEnabled Then
+            If My.Forms.DashboardForm.GstCessEnabled Then
                 CessCombo.Enabled = True
             End If
 
-            If AppContext.AppContext.SessionState.ItemTaxEnabled Then
+            If My.Forms.DashboardForm.ItemTaxEditable Then
                 ItemTaxCombo.Enabled = True
             End If
 

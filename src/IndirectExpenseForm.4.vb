@@ -238,7 +238,7 @@ Partial Public Class IndirectExpenseForm
         ' Advance reduces the amount due, and shipping is added on top of the taxes.
         total = total - _advanceAmount + _shippingAmount
         total = Math.Round(total, 2)
-        If AppContext.AppContext.SessionState.AutoRoundOff = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             ' Decimal to Long rounds to the nearest whole number, with ties going to the even one.
             ' For example, 1234.60 becomes 1235 with a +0.40 row, 1234.40 becomes 1234 with a
             ' -0.40 row, and 1234.50 becomes 1234.
@@ -294,7 +294,7 @@ Partial Public Class IndirectExpenseForm
         ' The tax totals are zero here, so they add nothing to the total.
         Dim total As Decimal = _itemTotal + _cgstTotal + _paidTotal + _balanceTotal
         total = total - _advanceAmount + _shippingAmount
-        If AppContext.AppContext.SessionState.AutoRoundOff = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             Dim roundedTotal As Long = total
             If roundedTotal < total Then
                 _taxSummary.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(total - roundedTotal, "0.00"))
@@ -354,8 +354,8 @@ Partial Public Class IndirectExpenseForm
                 End If
                 ' These are set before AccountsForm is shown, so they hold the typed name while it
                 ' is open.
-                AppContext.AppContext.SessionState.DocumentType = "Supplier"
-                AppContext.AppContext.SessionState.DocumentNumber = Trim(VendorCombo.Text)
+                My.Forms.DashboardForm.DocumentType = "Supplier"
+                My.Forms.DashboardForm.DocumentNumber = Trim(VendorCombo.Text)
                 Dim accounts As New AccountsForm
                 accounts.ShowDialog()
                 ' Checked again because the dialog can close without saving. Only a supplier that

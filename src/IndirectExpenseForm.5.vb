@@ -102,7 +102,7 @@ Partial Public Class IndirectExpenseForm
 
             ' No item is added on this path either way; the setting only decides whether the
             ' warning is shown.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
@@ -164,7 +164,7 @@ Partial Public Class IndirectExpenseForm
                 ItemsTable.Rows.Add(num, itmId, itemName, unit, quantity, purchasePrice, totalPrice, halfigstrate, halfcgstrate, ingsttotQty, cess, discount, description, itemText, hsn)
             Else
                 'If row is already present
-                If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+                If My.Forms.DashboardForm.DecimalQuantityEnabled Then
                     ItemsTable.Rows(index).Item("Qty") = CDec(quantity) + CDec(ItemsTable.Rows(index).Item("Qty"))
                 Else
                     ItemsTable.Rows(index).Item("Qty") = CInt(quantity) + CInt(ItemsTable.Rows(index).Item("Qty"))

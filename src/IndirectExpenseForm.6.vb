@@ -24,7 +24,7 @@ Partial Public Class IndirectExpenseForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
-                If SessionState.ConfirmActions Then
+                If DashboardForm.ConfirmActions Then
                     If MessageBox.Show("Are you sure to save new indirect expense?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
@@ -35,7 +35,7 @@ Partial Public Class IndirectExpenseForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
-                If SessionState.ConfirmActions Then
+                If DashboardForm.ConfirmActions Then
                     If MessageBox.Show("Are you sure to update indirect expense?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
@@ -913,8 +913,8 @@ Partial Public Class IndirectExpenseForm
             End If
             Cursor = Cursors.WaitCursor
 
-            SessionState.DocumentType = "INDIRECT EXPENSE"
-            SessionState.DocumentNumber = GstTranId.ToString
+            DashboardForm.DocumentType = "INDIRECT EXPENSE"
+            DashboardForm.DocumentNumber = GstTranId.ToString
             Cursor = Cursors.WaitCursor
 
             ' The preview opens only when it is not already visible. It opens only for the two
@@ -924,7 +924,7 @@ Partial Public Class IndirectExpenseForm
                     Case "frmsearchgstexpenses"
                         PrintPreviewForm2.Show(GstExpenseSearchForm)
                     Case "frmdashboard"
-                        PrintPreviewForm2.Show(SessionState)
+                        PrintPreviewForm2.Show(DashboardForm)
                 End Select
             End If
             Cursor = Cursors.Default

@@ -355,7 +355,7 @@ Partial Public Class IndirectExpenseForm
     ''' only in memory until the document is saved.
     ''' </summary>
     Private Sub RemoveSelectedParticular(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             'Confirm User to delete
             If MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.",
                                "User Confirmation",
@@ -466,7 +466,7 @@ Partial Public Class IndirectExpenseForm
     Private Sub FilterPriceKeys(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles QuantityTextBox.KeyPress
         ' Decimal quantities follow the same three-decimal rule. Otherwise only whole digits are
         ' accepted.
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso CStr(e.KeyChar) <> "." Then
                 e.Handled = True
                 Exit Sub
@@ -768,10 +768,10 @@ Partial Public Class IndirectExpenseForm
     End Sub
 
     Private Sub OpenRelatedDocuments(sender As Object, e As EventArgs) Handles ReminderButton.Click
-        AppContext.AppContext.SessionState.DocumentType = "INDIRECT EXPENSE"
+        My.Forms.DashboardForm.DocumentType = "INDIRECT EXPENSE"
         ' The document number passed on is _currentItemName, so it should be set before this
         ' button is used.
-        AppContext.AppContext.SessionState.DocumentNumber = _currentItemName
+        My.Forms.DashboardForm.DocumentNumber = _currentItemName
         Dim frm As New ReminderForm
         frm.ShowDialog()
     End Sub

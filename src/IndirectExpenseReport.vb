@@ -37,7 +37,7 @@ Public Class IndirectExpenseReport
         ' The title shows the inclusive range read by the query.
         Me.Text = "GST Indirect Expenses - Report" & " - " & Format(_fromDate, "dd-MM-yyyy") & " to " & Format(_toDate, "dd-MM-yyyy")
 
-        If AppContext.AppContext.SessionState.GstCessEnabled Then
+        If My.Forms.DashboardForm.GstCessEnabled Then
             IsPremiumUser = True
         End If
 
@@ -437,12 +437,12 @@ Public Class IndirectExpenseReport
     Private Sub LinkLabel_Email_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles SendEmailLink.LinkClicked
         ' Same export-role block as Excel export, checked before the email licence checks.
         If BckWrkRprt = True Then Exit Sub
-        If Not AppContext.AppContext.SessionState.EmailPurchased Then
+        If Not My.Forms.DashboardForm.EmailFeatureAvailable Then
             MessageBox.Show("Email Feature Not Available!!" & Environment.NewLine & Environment.NewLine & "You need to contact vendor to purchase this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
-        If Not AppContext.AppContext.SessionState.EmailActive Then
+        If Not My.Forms.DashboardForm.EmailFeatureActive Then
             MessageBox.Show("Email Feature Not Active!!" & Environment.NewLine & Environment.NewLine & "You need to activate this feature in Email Management.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If

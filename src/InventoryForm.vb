@@ -94,10 +94,10 @@ Partial Public Class InventoryForm
     Private _clientFilter As String = String.Empty
     Private _invoiceFilter As String = String.Empty
     ''' <summary>
-    ''' The currency code is read once when the form is created, so later changes to SessionState do
+    ''' The currency code is read once when the form is created, so later changes to DashboardForm do
     ''' not reach this form.
     ''' </summary>
-    Private _currencyCode As String = SessionState.CurrencyCode
+    Private _currencyCode As String = DashboardForm.CostingType
     Private _currentStep As String = String.Empty
     Private _settingsCache As New Dictionary(Of String, String)
     Private _isBusy As Boolean = False

@@ -28,10 +28,10 @@ Partial Public Class InvoiceForm
             ' Only a _rowIndex of 0 or 1 gets the taxed layout. Any other value hides columns 7
             ' and 8 and leaves the tax fields empty.
             If _rowIndex = 1 OrElse _rowIndex = 0 Then
-                If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                If My.Forms.DashboardForm.GstCessEnabled = True Then
                     CessBox.Enabled = True
                 End If
-                If AppContext.AppContext.SessionState.jgq = True Then
+                If My.Forms.DashboardForm.ItemTaxEditable = True Then
                     ItemTaxBox.Enabled = True
                 End If
                 If Trim(ItemTextBox.Text) <> "" Then

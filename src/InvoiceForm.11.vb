@@ -263,7 +263,7 @@ Partial Public Class InvoiceForm
         ' Shipping is added once, after the discount, so the discount never reduces it.
         totalAmount = totalAmount + ShippingAmount
         totalAmount = Decimal.Round(totalAmount, 2)
-        If AppContext.AppContext.SessionState.RoundOffTotal = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             ' Decimal.Round uses banker's rounding, so 1234.50 becomes 1234 and 1235.50 becomes
             ' 1236. The difference is shown as a Round Off row and kept signed in RoundOffAmount,
             ' so 1234.40 gives -0.40.
@@ -334,7 +334,7 @@ Partial Public Class InvoiceForm
         totalAmount = totalAmount - Discount
         totalAmount = totalAmount + ShippingAmount
         totalAmount = Decimal.Round(totalAmount, 2)
-        If AppContext.AppContext.SessionState.RoundOffTotal = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             Dim roundedTotal As Long = Decimal.Round(totalAmount, 0)
             If roundedTotal = totalAmount Then
                 GrandTotal = totalAmount

@@ -71,7 +71,7 @@ Partial Public Class InvoiceForm
                 End If
                 ' The price category changes only when price categories are enabled. A null value
                 ' resets it to 0.
-                If SessionState.UsePriceCategory = True Then
+                If DashboardForm.UsePriceCategory = True Then
                     If Not selectReader("PriceCategory") Is DBNull.Value Then
                         _priceCategory = Val(selectReader("PriceCategory"))
                     Else
@@ -210,7 +210,7 @@ Partial Public Class InvoiceForm
                         GstVerifiedImage.Visible = False
                     End If
                 End If
-                If SessionState.UsePriceCategory = True Then
+                If DashboardForm.UsePriceCategory = True Then
                     If Not selectReader("PriceCategory") Is DBNull.Value Then
                         _priceCategory = Val(selectReader("PriceCategory"))
                     Else
@@ -258,7 +258,7 @@ Partial Public Class InvoiceForm
                         GstVerifiedImage.Visible = False
                     End If
                 End If
-                If SessionState.UsePriceCategory = True Then
+                If DashboardForm.UsePriceCategory = True Then
                     If Not selectReader("PriceCategory") Is DBNull.Value Then
                         _priceCategory = Val(selectReader("PriceCategory"))
                     Else
@@ -482,7 +482,7 @@ Partial Public Class InvoiceForm
     ''' the dot is refused.
     ''' </summary>
     Private Sub RestrictDecimalInput(sender As Object, e As KeyPressEventArgs) Handles QtyTextBox.KeyPress
-        If SessionState.DecimalQuantityEnabled = True Then
+        If DashboardForm.DecimalQuantityEnabled = True Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
                 e.Handled = True
                 Exit Sub
@@ -587,8 +587,8 @@ Partial Public Class InvoiceForm
     End Sub
     Private Sub OpenInvoiceDialog(sender As Object, e As EventArgs)
         ' The shared document type and number must be set before the dialog opens modally.
-        SessionState.DocumentType = "INVOICE"
-        SessionState.DocumentNumber = _documentNumber
+        DashboardForm.DocumentType = "INVOICE"
+        DashboardForm.DocumentNumber = _documentNumber
         Dim reminderDialog As New ReminderForm
         reminderDialog.ShowDialog()
     End Sub

@@ -47,7 +47,7 @@ Partial Public Class InvoiceForm
     End Sub
 
     Private Sub DeleteSelectedRow(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             ' No is the default button, so pressing Enter keeps the line.
             If MessageBox.Show("Are you sure to remove selected particular?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
         End If

@@ -41,15 +41,15 @@ Partial Public Class InvoiceForm
                     Exit Sub
                 End If
 
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     If MessageBox.Show("Are you sure to save new invoice?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
                 End If
 
                 ' For new invoices, ValidateStockAvailability returning True stops the save. This
-                ' check runs only while SessionState._isSmsEnabled is False.
-                If Not AppContext.AppContext.SessionState._isSmsEnabled Then
+                ' check runs only while DashboardForm.NegativeStockSaleAllowed is False.
+                If Not My.Forms.DashboardForm.NegativeStockSaleAllowed Then
                     If ValidateStockAvailability() Then
                         Exit Sub
                     End If
@@ -60,7 +60,7 @@ Partial Public Class InvoiceForm
                     Exit Sub
                 End If
 
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     If MessageBox.Show("Are you sure to update invoice?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
@@ -145,7 +145,7 @@ Partial Public Class InvoiceForm
             ' With ConfirmActions off, the save stops silently and the coloured fields are the
             ' only feedback.
             If requiredMissing = True Then
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
                 Exit Sub
@@ -285,7 +285,7 @@ Partial Public Class InvoiceForm
                     ' (_billAddress), minimum points (_paymentReference), maximum points
                     ' (_country), then available points (_accountNumber). For example, with
                     ' _paymentReference at 100, entering 80 points is refused.
-                    If AppContext.AppContext.SessionState.LoyaltyEnabled Then
+                    If My.Forms.DashboardForm.RewardPointsEnabled Then
                         If Val(RedeemPointsBox.Text) > 0 Then
                             If GrandTotal < Val(_billAddress) Then
                                 RedeemPointsBox.Focus()
@@ -348,21 +348,21 @@ Partial Public Class InvoiceForm
                                 End If
                             End If
 
-                            ' The credit policy comes from SessionState._dateFormat. "Stop"
+                            ' The credit policy comes from DashboardForm.CreditLimitAction. "Stop"
                             ' refuses a sale not fully covered, and "Warn" asks first. Any other
                             ' value lets the sale through. The amount covered is both paid boxes
                             ' plus the redemption value in _cardType.
                             Dim creditAllowed As Boolean = DatabaseChecks.IsCreditAllowedClient(details.ClientId)
 
                             If creditAllowed = False Then
-                                If AppContext.AppContext.SessionState._dateFormat = "Stop" Then
+                                If My.Forms.DashboardForm.CreditLimitAction = "Stop" Then
                                     If GrandTotal > CDec(Val(Trim(AmountPaidBox.Text)) + Val(Trim(AmountPaidBox2.Text))) + Val(_cardType) Then
                                         MessageBox.Show("Credit sale not allowed to this customer!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                         Exit Sub
                                     End If
                                 End If
 
-                                If AppContext.AppContext.SessionState._dateFormat = "Warn" Then
+                                If My.Forms.DashboardForm.CreditLimitAction = "Warn" Then
                                     If GrandTotal > CDec(Val(Trim(AmountPaidBox.Text)) + Val(Trim(AmountPaidBox2.Text)) + Val(_cardType)) Then
                                         If MessageBox.Show("Credit sale not allowed to this customer. Do you still want to continue?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                                             Exit Sub
@@ -376,14 +376,14 @@ Partial Public Class InvoiceForm
                                 ' A zero or negative credit limit is handled like a customer with
                                 ' no credit allowed.
                                 If creditLimit <= 0 Then
-                                    If AppContext.AppContext.SessionState._dateFormat = "Stop" Then
+                                    If My.Forms.DashboardForm.CreditLimitAction = "Stop" Then
                                         If GrandTotal > CDec(Val(Trim(AmountPaidBox.Text)) + Val(Trim(AmountPaidBox2.Text)) + Val(_cardType)) Then
                                             MessageBox.Show("Credit sale not allowed to this customer!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                             Exit Sub
                                         End If
                                     End If
 
-                                    If AppContext.AppContext.SessionState._dateFormat = "Warn" Then
+                                    If My.Forms.DashboardForm.CreditLimitAction = "Warn" Then
                                         If GrandTotal > CDec(Val(Trim(AmountPaidBox.Text)) + Val(Trim(AmountPaidBox2.Text)) + Val(_cardType)) Then
                                             If MessageBox.Show("Credit sale not allowed to this customer. Do you still want to continue?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                                                 Exit Sub
@@ -397,12 +397,12 @@ Partial Public Class InvoiceForm
                                     Dim currentBalance As Decimal = BillingData.GetAccountBalance(details.ClientId, "CLIENT")
                                     Dim availableCredit As Decimal = creditLimit + CDec(Val(Trim(AmountPaidBox.Text)) + Val(Trim(AmountPaidBox2.Text)) + Val(_cardType)) + currentBalance - GrandTotal
                                     If availableCredit < 0 Then
-                                        If AppContext.AppContext.SessionState._dateFormat = "Stop" Then
+                                        If My.Forms.DashboardForm.CreditLimitAction = "Stop" Then
                                             MessageBox.Show("Credit sale not allowed to this customer!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                             Exit Sub
                                         End If
 
-                                        If AppContext.AppContext.SessionState._dateFormat = "Warn" Then
+                                        If My.Forms.DashboardForm.CreditLimitAction = "Warn" Then
                                             If MessageBox.Show("Credit sale not allowed to this customer. Do you still want to continue?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                                                 Exit Sub
                                             End If
@@ -939,7 +939,7 @@ Partial Public Class InvoiceForm
                 ' details.PointsEarned carries the reward points earned, not the bill amount. The
                 ' notifier branches after commit send points messages only when it is above zero.
                 details.PointsEarned = 0
-                If AppContext.AppContext.SessionState.LoyaltyEnabled = True Then
+                If My.Forms.DashboardForm.RewardPointsEnabled = True Then
                     ' Before an edit recomputes points, it removes the points earned by its
                     ' earlier save, so a re-saved invoice is not credited twice.
                     If Not _documentNumber = String.Empty Then
@@ -3102,11 +3102,11 @@ Partial Public Class InvoiceForm
 
                 'Auto Save Delivery Terms-----------
                 sql = String.Empty
-                ' On new invoices, while SessionState._isConfirmDeleteRequired is True, the
+                ' On new invoices, while DashboardForm.AutoFillDeliveryTerms is True, the
                 ' delivery terms are stored as the auto-saved default. The untrimmed box text is
                 ' what gets saved.
                 If _documentNumber = String.Empty Then
-                    If AppContext.AppContext.SessionState._isConfirmDeleteRequired = True Then
+                    If My.Forms.DashboardForm.AutoFillDeliveryTerms = True Then
                         sql = String.Empty
                         sql = sql & "UPDATE AppSettings SET AutoSavedDelTerms = @AutoSavedDelTerms"
 
@@ -3159,7 +3159,7 @@ Partial Public Class InvoiceForm
                     ' Messages go out only for new invoices with a mobile value of at least
                     ' 6000000000, and only after commit. A messaging failure can't undo the save.
                     If Trim(MobileTextBox.Text) <> "" And Val(Trim(MobileTextBox.Text)) >= 6000000000 Then
-                        If Defaults.VendorCode = "HITECH" And AppContext.AppContext.SessionState.SmsEnabled Then
+                        If Defaults.VendorCode = "HITECH" And My.Forms.DashboardForm.SmsEnabled Then
                             Dim smsNotifier As New DocumentSmsJob("Invoice Generated")
                             smsNotifier.Customer = details
                             smsNotifier.AmountText = "Rs " & AppUtilities.FormatAmount(GrandTotal) & "/-"
@@ -3182,7 +3182,7 @@ Partial Public Class InvoiceForm
 
                             ' A points message follows only for customer sales that earned points,
                             ' as counted in details.PointsEarned.
-                            If AppContext.AppContext.SessionState.LoyaltyEnabled Then
+                            If My.Forms.DashboardForm.RewardPointsEnabled Then
                                 If BillToComboBox.SelectedItem = "Customer A/c" Then
                                     If Not smsNotifier.Customer.ClientId = String.Empty Then
                                         If smsNotifier.Customer.PointsEarned > 0 Then
@@ -3195,7 +3195,7 @@ Partial Public Class InvoiceForm
                                     End If
                                 End If
                             End If
-                        ElseIf AppContext.AppContext.SessionState.SmsEnabled AndAlso DashboardForm.IsLicensed Then
+                        ElseIf My.Forms.DashboardForm.SmsEnabled AndAlso DashboardForm.IsLicensed Then
                             If BillingData.IsSmsAutoSend("Invoice Generated") = True Then
                                 Dim messageNotifier As New DocumentSmsJob("Invoice Generated")
                                 messageNotifier.Customer = details
@@ -3213,7 +3213,7 @@ Partial Public Class InvoiceForm
                                 End If
                             End If
 
-                            If AppContext.AppContext.SessionState.LoyaltyEnabled Then
+                            If My.Forms.DashboardForm.RewardPointsEnabled Then
                                 If BillToComboBox.SelectedItem = "Customer A/c" Then
                                     If Not details.ClientId = String.Empty Then
                                         If details.PointsEarned > 0 Then
@@ -3237,7 +3237,7 @@ Partial Public Class InvoiceForm
                     DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' updated successfully", details.DocumentNo), "User", "Invoice Save")
                 End If
 
-                AppContext.AppContext.SessionState.RefreshInvoiceSummary()
+                My.Forms.DashboardForm.RefreshInvoiceSummary()
 
                 ' When the client dashboard opened this form, it is refreshed for the saved
                 ' customer.
@@ -3250,7 +3250,7 @@ Partial Public Class InvoiceForm
                 ' resets the form for the next one. _isCreditSale is set True before every Close
                 ' in these paths.
                 If saveMode = "Save" Then
-                    If AppContext.AppContext.SessionState._isAutoBackupEnabled Then
+                    If My.Forms.DashboardForm.ShowPrintPreview Then
                         If Not _documentNumber = String.Empty Then
                             'Prevents staying open when save is triggered by Enter in edit mode
                             _isCreditSale = True
@@ -3274,7 +3274,7 @@ Partial Public Class InvoiceForm
                     ' Any other saveMode prints. With _isAutoBackupEnabled on, or a template name
                     ' containing "mm", it prints directly. Otherwise it opens the print preview
                     ' window.
-                    If AppContext.AppContext.SessionState._isAutoBackupEnabled = True Or Defaults.InvoiceTemplate.Contains("mm") = True Then
+                    If My.Forms.DashboardForm.ShowPrintPreview = True Or Defaults.InvoiceTemplate.Contains("mm") = True Then
                         Me.Cursor = Windows.Forms.Cursors.WaitCursor
                         If BillToComboBox.SelectedItem = "Customer A/c" Then
                             PrintInvoice(Defaults.InvoiceTemplate, invoiceType, "CLIENT", details.ClientId)
@@ -3292,16 +3292,16 @@ Partial Public Class InvoiceForm
                             ResetInvoiceForm()
                         End If
                     Else
-                        ' DocumentType and DocumentNumber are stored in SessionState before the
+                        ' DocumentType and DocumentNumber are stored in DashboardForm before the
                         ' form is reset and the preview is shown. invoiceTranId is local, so the
                         ' reset can't clear it.
                         If invoiceType = "Bill of Supply" Then
-                            AppContext.AppContext.SessionState.DocumentType = "BILL OF SUPPLY"
+                            My.Forms.DashboardForm.DocumentType = "BILL OF SUPPLY"
                         Else
-                            AppContext.AppContext.SessionState.DocumentType = "INVOICE"
+                            My.Forms.DashboardForm.DocumentType = "INVOICE"
                         End If
 
-                        AppContext.AppContext.SessionState.DocumentNumber = invoiceTranId.ToString
+                        My.Forms.DashboardForm.DocumentNumber = invoiceTranId.ToString
                         Me.Cursor = Windows.Forms.Cursors.WaitCursor
                         _documentNumber = String.Empty
                         InvoiceNumberTextBox.Text = ""
@@ -3318,7 +3318,7 @@ Partial Public Class InvoiceForm
                                     Case "frmsearchinvoices"
                                         My.Forms.PrintPreviewForm2.Show(My.Forms.InvoiceListForm)
                                     Case "frmdashboard"
-                                        My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
+                                        My.Forms.PrintPreviewForm2.Show(My.Forms.DashboardForm)
                                     Case "frmclientdashboard"
                                         My.Forms.PrintPreviewForm2.Show(My.Forms.CustomerAccountForm)
                                 End Select

@@ -474,7 +474,7 @@ Partial Public Class InvoiceForm
                 Dim discountText As String = String.Empty
                 ' BillingMode is set to amountMode before FormatDiscountTotal is called. With
                 ' ShowPosDiscount off, the Discount parameter is empty.
-                If AppContext.AppContext.SessionState.ShowPosDiscount = True Then
+                If My.Forms.DashboardForm.ShowMrpSavings = True Then
                     AppUtilities.BillingMode = amountMode
                     discountText = AppUtilities.FormatDiscountTotal(String.Empty, Discount)
                 End If
@@ -504,12 +504,12 @@ Partial Public Class InvoiceForm
             Dim printerSettings As New System.Drawing.Printing.PrinterSettings
             ' An empty printer name leaves the new PrinterSettings on the system default printer.
             If isPosTemplate = False Then
-                If AppContext.AppContext.SessionState.InvoicePrinterName <> String.Empty Then
-                    printerSettings.PrinterName = AppContext.AppContext.SessionState.InvoicePrinterName
+                If My.Forms.DashboardForm.InvoicePrinterName <> String.Empty Then
+                    printerSettings.PrinterName = My.Forms.DashboardForm.InvoicePrinterName
                 End If
             Else
-                If AppContext.AppContext.SessionState.PosPrinterName <> String.Empty Then
-                    printerSettings.PrinterName = AppContext.AppContext.SessionState.PosPrinterName
+                If My.Forms.DashboardForm.PosPrinterName <> String.Empty Then
+                    printerSettings.PrinterName = My.Forms.DashboardForm.PosPrinterName
                 End If
             End If
 
@@ -518,8 +518,8 @@ Partial Public Class InvoiceForm
 
             ' An empty PrintScale falls back to PrintScaleMode, and any value other than "Fit"
             ' prints at actual size. A non-empty PrintScale always means a custom scale.
-            If AppContext.AppContext.SessionState.PrintScale = String.Empty Then
-                If AppContext.AppContext.SessionState.PrintScaleMode = "Fit" Then
+            If My.Forms.DashboardForm.PrintScale = String.Empty Then
+                If My.Forms.DashboardForm.PrintScaleMode = "Fit" Then
                     pdfPrintSettings.ScaleMode = PdfPrintScaleMode.FitToPrintableArea
                 Else
                     pdfPrintSettings.ScaleMode = PdfPrintScaleMode.ActualSize
@@ -528,16 +528,16 @@ Partial Public Class InvoiceForm
                 pdfPrintSettings.ScaleMode = PdfPrintScaleMode.CustomScale
                 ' Val reads only the leading number, so "90 pct" gives 90 and text with no leading
                 ' number gives 0.
-                pdfPrintSettings.Scale = Val(AppContext.AppContext.SessionState.PrintScale)
+                pdfPrintSettings.Scale = Val(My.Forms.DashboardForm.PrintScale)
             End If
 
             ' Only "CLIENT" uses ClientCopies; any other copyType uses InvoiceCopies. An empty
             ' setting gives Val 0.
             Select Case copyType
                 Case "CLIENT"
-                    pdfPrintSettings.Settings.Copies = Val(AppContext.AppContext.SessionState.ClientCopies)
+                    pdfPrintSettings.Settings.Copies = Val(My.Forms.DashboardForm.ClientCopies)
                 Case Else
-                    pdfPrintSettings.Settings.Copies = Val(AppContext.AppContext.SessionState.InvoiceCopies)
+                    pdfPrintSettings.Settings.Copies = Val(My.Forms.DashboardForm.InvoiceCopies)
             End Select
 
             ' Printing runs without a status dialog, so failures surface only through the catch

@@ -276,7 +276,7 @@ Partial Public Class InvoiceForm
 
             ' The price category is looked up only for account invoices when price categories are
             ' on. A null category becomes 0, and a missing client row keeps the earlier value.
-            If clid <> String.Empty And AppContext.AppContext.SessionState.UsePriceCategory Then
+            If clid <> String.Empty And My.Forms.DashboardForm.UsePriceCategory Then
                 connStr = "Select PriceCategory from ClientRegister where ClientId = @ClientId"
                 Dim clcreg1 As SqlCeCommand = New SqlCeCommand(connStr, _connection)
                 clcreg1.Parameters.AddWithValue("ClientId", clid)
@@ -297,7 +297,7 @@ Partial Public Class InvoiceForm
             ' enabled. Re-adding places it last among the tabs.
             PointValue = String.Empty
             Me.MainTabControl.TabPages.Remove(Me.RewardTab)
-            If AppContext.AppContext.SessionState.RewardPointsEnabled Then
+            If My.Forms.DashboardForm.RewardPointsEnabled Then
                 Me.MainTabControl.TabPages.Add(Me.RewardTab)
                 ' Spent points are only read for account invoices. With no SpentPoints row,
                 ' PointsUsed and PointValue keep their earlier values.

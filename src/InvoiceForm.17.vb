@@ -19,7 +19,7 @@ Partial Public Class InvoiceForm
         Dim hotType = String.Empty
         Dim rack = String.Empty
         Dim sql As String
-        If AppContext.AppContext.SessionState.ShowItemImage Then
+        If My.Forms.DashboardForm.ShowItemImage Then
             ' The image columns are selected only under ShowItemImage, and the reads below check
             ' the same flag. Both places must change together or the reader is asked for a column
             ' the query never returned.
@@ -37,7 +37,7 @@ Partial Public Class InvoiceForm
             If (productReader("Type") IsNot System.DBNull.Value) Then
                 hotType = productReader("Type").ToString
             End If
-            If (AppContext.AppContext.SessionState.ShowItemImage) Then
+            If (My.Forms.DashboardForm.ShowItemImage) Then
                 If (productReader("ItemImageAvail") IsNot System.DBNull.Value) Then
                     If CBool(productReader("ItemImageAvail")) = True Then
                         If (productReader("ItemImage") IsNot System.DBNull.Value) Then
@@ -70,7 +70,7 @@ Partial Public Class InvoiceForm
             End If
         End If
         Dim rpp As String = String.Empty
-        If (AppContext.AppContext.SessionState.ShowLastPurchasePrice) Then
+        If (My.Forms.DashboardForm.ShowLastPurchasePrice) Then
             ' The latest purchase is chosen by the highest purchase Id, not by date. Rows deleted
             ' in either the purchase header or its line are skipped.
             sql = "Select TOP 1 PP.PurchasePrice from ProductPurchases P, PurchaseParticulars PP where P.Id = PP.PurchaseTranId And PP.ProductId = @Id And P.Deleted = 0 And PP.Deleted = 0 ORDER BY P.ID DESC"
@@ -194,7 +194,7 @@ Partial Public Class InvoiceForm
         ' are edited.
         _isBalanceShown = True
 
-        If AppContext.AppContext.SessionState.ShowRewardPoints Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             RefreshRedeemableAmount(clientId)
         End If
     End Sub
@@ -220,8 +220,8 @@ Partial Public Class InvoiceForm
 
             ' Val returns 0 for empty or non-numeric text, so this check passes for those too.
             If Val(SalePriceTextBox.Text) >= 0 Then
-                AppContext.AppContext.SessionState.DocumentType = Trim(ItemTextBox.Text)
-                AppContext.AppContext.SessionState.DocumentNumber = "Expert Invoice"
+                My.Forms.DashboardForm.DocumentType = Trim(ItemTextBox.Text)
+                My.Forms.DashboardForm.DocumentNumber = "Expert Invoice"
                 Dim salePriceDialog = New SalePriceForm()
                 salePriceDialog.ShowDialog(Me)
             End If
@@ -296,7 +296,7 @@ Partial Public Class InvoiceForm
         AmountPaidBox2.Text = ""
         EwayBillNoTextBox.Text = ""
 
-        Dim inGstType As String = AppContext.AppContext.SessionState.DefaultGstType
+        Dim inGstType As String = My.Forms.DashboardForm.DefaultInvoiceType
         ' TypeComboBox indexes are 0 = Non GST, 1 = GST, 2 = Bill of Supply. The handler is
         ' detached while setting the index so OnTaxTypeChanged does not run during the reset.
         Select Case inGstType
@@ -317,7 +317,7 @@ Partial Public Class InvoiceForm
                 AddHandler TypeComboBox.SelectedIndexChanged, AddressOf OnTaxTypeChanged
         End Select
 
-        If AppContext.AppContext.SessionState.AllowGstTypeChange = False Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange = False Then
             TypeComboBox.Enabled = False
             StateComboBox.Focus()
         Else
@@ -329,7 +329,7 @@ Partial Public Class InvoiceForm
         GenerateInvoiceNumber(CurrentVoucherId)
         Me.Text = "Unsaved Invoice"
 
-        Dim billToDefault As Integer = AppContext.AppContext.SessionState.DefaultBillTo
+        Dim billToDefault As Integer = My.Forms.DashboardForm.DefaultCustomerType
         ' Only 1 selects the customer account. Any other value gives a cash bill named CASH.
         If billToDefault = 1 Then
             BillToComboBox.SelectedItem = "Customer A/c"
@@ -338,7 +338,7 @@ Partial Public Class InvoiceForm
             ClientBox.Text = "CASH"
         End If
 
-        Dim allowBillToChange As Boolean = AppContext.AppContext.SessionState.AllowBillToChange
+        Dim allowBillToChange As Boolean = My.Forms.DashboardForm.AllowCustomerTypeChange
         If allowBillToChange = True Then
             BillToComboBox.Enabled = True
         Else
@@ -561,14 +561,14 @@ Partial Public Class InvoiceForm
     Public Function InvoiceNoExists(ByVal invoiceNo As String) As Boolean
         _connection.Open()
         Dim validatefield As String
-        If AppContext.AppContext.SessionState.FinancialYearSeq = String.Empty Then
+        If My.Forms.DashboardForm.FinancialYearSeq = String.Empty Then
             validatefield = "Select InvoiceNo from SaleInvoices WHERE InvoiceNo = @InvoiceNo and Deleted = 0 and YearSeq is null"
         Else
             validatefield = "Select InvoiceNo from SaleInvoices WHERE InvoiceNo = @InvoiceNo and Deleted = 0 and YearSeq = @YearSeq"
         End If
         Dim checkCommand = New SqlCeCommand(validatefield, _connection)
         checkCommand.Parameters.AddWithValue("InvoiceNo", invoiceNo)
-        checkCommand.Parameters.AddWithValue("YearSeq", AppContext.AppContext.SessionState.FinancialYearSeq)
+        checkCommand.Parameters.AddWithValue("YearSeq", My.Forms.DashboardForm.FinancialYearSeq)
         Dim checkReader As SqlCeDataReader = checkCommand.ExecuteReader()
         If checkReader.Read() Then
             checkReader.Close()

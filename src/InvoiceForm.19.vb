@@ -222,29 +222,29 @@ Partial Public Class InvoiceForm
         ' blank. Any category other than 1 or 2 is labelled like category 0.
         Select Case _priceCategory
             Case 0
-                If AppContext.AppContext.SessionState.SalePrice1Caption = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     GeneralMenuItem.Text = "General"
                 Else
-                    GeneralMenuItem.Text = AppContext.AppContext.SessionState.SalePrice1Caption
+                    GeneralMenuItem.Text = My.Forms.DashboardForm.PriceLevel1Name
                 End If
 
             Case 1
-                If AppContext.AppContext.SessionState.SalePrice2Caption = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel2Name = String.Empty Then
                     GeneralMenuItem.Text = "Sale Price 2"
                 Else
-                    GeneralMenuItem.Text = AppContext.AppContext.SessionState.SalePrice2Caption
+                    GeneralMenuItem.Text = My.Forms.DashboardForm.PriceLevel2Name
                 End If
             Case 2
-                If AppContext.AppContext.SessionState.SalePrice3Caption = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel3Name = String.Empty Then
                     GeneralMenuItem.Text = "Sale Price 3"
                 Else
-                    GeneralMenuItem.Text = AppContext.AppContext.SessionState.SalePrice3Caption
+                    GeneralMenuItem.Text = My.Forms.DashboardForm.PriceLevel3Name
                 End If
             Case Else
-                If AppContext.AppContext.SessionState.SalePrice1Caption = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     GeneralMenuItem.Text = "General"
                 Else
-                    GeneralMenuItem.Text = AppContext.AppContext.SessionState.SalePrice1Caption
+                    GeneralMenuItem.Text = My.Forms.DashboardForm.PriceLevel1Name
                 End If
         End Select
     End Sub

@@ -43,7 +43,7 @@ Partial Public Class InvoiceForm
     Friend WithEvents GstinWorker As BackgroundWorker
 
     ''' <summary>
-    ''' Reads the hand-off values left in SessionState by the opening screen and clears each one
+    ''' Reads the hand-off values left in DashboardForm by the opening screen and clears each one
     ''' after reading. The next form opened therefore starts clean. An empty DocumentNumber means a
     ''' new invoice; otherwise the number is loaded or converted.
     ''' </summary>
@@ -61,13 +61,13 @@ Partial Public Class InvoiceForm
         ' adds the _itemsTable columns that loaded rows are written into.
         ApplyInvoiceSettings()
 
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
-            If AppContext.AppContext.SessionState.ModuleName <> String.Empty Then
-                _clientName = AppContext.AppContext.SessionState.ModuleName
-                AppContext.AppContext.SessionState.ModuleName = String.Empty
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
+            If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+                _clientName = My.Forms.DashboardForm.CallerForm
+                My.Forms.DashboardForm.CallerForm = String.Empty
             End If
 
-            If AppContext.AppContext.SessionState.IsDeliveryNoteEnabled = True Then
+            If My.Forms.DashboardForm.AutoFillDeliveryTerms = True Then
                 DeliveryTermsBox.Text = BillingData.GetAutoSavedDelTerms("")
             End If
 
@@ -75,8 +75,8 @@ Partial Public Class InvoiceForm
             ApplyTaxModeLayout()
 
             ' The value is copied and cleared before use, so it is consumed even when empty.
-            _clientAddress = AppContext.AppContext.SessionState.BranchId
-            AppContext.AppContext.SessionState.BranchId = String.Empty
+            _clientAddress = My.Forms.DashboardForm.SelectedId
+            My.Forms.DashboardForm.SelectedId = String.Empty
             If _clientAddress <> String.Empty Then
                 LoadClientDetails(_clientAddress)
             End If
@@ -85,13 +85,13 @@ Partial Public Class InvoiceForm
             _isCashSale = False
             CancelButton.Visible = True
         Else
-            If AppContext.AppContext.SessionState.ModuleName <> String.Empty Then
-                _clientName = AppContext.AppContext.SessionState.ModuleName
-                AppContext.AppContext.SessionState.ModuleName = String.Empty
+            If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+                _clientName = My.Forms.DashboardForm.CallerForm
+                My.Forms.DashboardForm.CallerForm = String.Empty
             End If
 
-            _documentNumber = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            _documentNumber = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
 
             ' These names mark a conversion or clone from another document rather than reopening a
             ' saved invoice. Any other name reloads the invoice itself.
@@ -165,24 +165,24 @@ Partial Public Class InvoiceForm
         End If
         ' Removing and then re-adding puts the reward tab last, and only when rewards are enabled.
         MainTabControl.TabPages.Remove(RewardTab)
-        If AppContext.AppContext.SessionState.IsRewardEnabled Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             MainTabControl.TabPages.Add(RewardTab)
         End If
-        If AppContext.AppContext.SessionState.UsePriceCategory Then
-            If AppContext.AppContext.SessionState.GeneralTypeLabel = "" Then
+        If My.Forms.DashboardForm.UsePriceCategory Then
+            If My.Forms.DashboardForm.PriceLevel1Name = "" Then
                 SalePrice1MenuItem.Text = "General"
             Else
-                SalePrice1MenuItem.Text = AppContext.AppContext.SessionState.GeneralTypeLabel
+                SalePrice1MenuItem.Text = My.Forms.DashboardForm.PriceLevel1Name
             End If
-            If AppContext.AppContext.SessionState.SalePriceLabel2 = "" Then
+            If My.Forms.DashboardForm.PriceLevel2Name = "" Then
                 SalePrice2MenuItem.Text = "Sale Price 2"
             Else
-                SalePrice2MenuItem.Text = AppContext.AppContext.SessionState.SalePriceLabel2
+                SalePrice2MenuItem.Text = My.Forms.DashboardForm.PriceLevel2Name
             End If
-            If AppContext.AppContext.SessionState.SalePriceLabel3 = "" Then
+            If My.Forms.DashboardForm.PriceLevel3Name = "" Then
                 SalePrice3MenuItem.Text = "Sale Price 3"
             Else
-                SalePrice3MenuItem.Text = AppContext.AppContext.SessionState.SalePriceLabel3
+                SalePrice3MenuItem.Text = My.Forms.DashboardForm.PriceLevel3Name
             End If
             UpdatePriceLabel()
         End If
@@ -217,7 +217,7 @@ Partial Public Class InvoiceForm
             SerialNumberCaption.Visible = False
         End If
 
-        If AppContext.AppContext.SessionState.IsInvoiceSaved Then
+        If My.Forms.DashboardForm.IsInvoiceSaved Then
             Text = "Invoice"
         Else
             Text = "Unsaved Invoice"
@@ -229,7 +229,7 @@ Partial Public Class InvoiceForm
         ClientBox.Text = ""
         ClientBox.Visible = True
 
-        _rowIndex = AppContext.AppContext.SessionState.SelectedRowIndex
+        _rowIndex = My.Forms.DashboardForm.DefaultTaxMethod
         ' Invoice and PO dates can be picked up to 365 days ahead of today.
         InvoiceDatePicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
         PoDatePicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
@@ -237,7 +237,7 @@ Partial Public Class InvoiceForm
         ' The handler is detached so setting SelectedIndex does not run OnTaxTypeChanged during
         ' setup. Index 0 is Non GST, 1 is GST and 2 is Bill of Supply. Any unknown format falls
         ' back to Non GST.
-        Select Case AppContext.AppContext.SessionState.DefaultInvoiceFormat
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 RemoveHandler TypeComboBox.SelectedIndexChanged, AddressOf OnTaxTypeChanged
                 CurrentVoucherId = "GST"
@@ -255,14 +255,14 @@ Partial Public Class InvoiceForm
                 AddHandler TypeComboBox.SelectedIndexChanged, AddressOf OnTaxTypeChanged
         End Select
 
-        If AppContext.AppContext.SessionState.GstCessEnabled Then
+        If My.Forms.DashboardForm.GstCessEnabled Then
             CessBox.Enabled = True
             CessBox.TabStop = True
         Else
             CessBox.Enabled = False
             CessBox.TabStop = False
         End If
-        If AppContext.AppContext.SessionState.IsItemTaxEnabled Then
+        If My.Forms.DashboardForm.ItemTaxEditable Then
             ItemTaxBox.Enabled = True
             ItemTaxBox.TabStop = True
         Else
@@ -270,7 +270,7 @@ Partial Public Class InvoiceForm
             ItemTaxBox.TabStop = False
         End If
         ' Focus goes to the state box whether or not the type can be changed.
-        If AppContext.AppContext.SessionState.IsTypeSelectionEnabled = False Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange = False Then
             TypeComboBox.Enabled = False
             StateComboBox.Focus()
         Else
@@ -279,13 +279,13 @@ Partial Public Class InvoiceForm
         End If
         ' Only payment type 1 selects index 1. Every other value selects index 0 and prefills the
         ' client as CASH.
-        If AppContext.AppContext.SessionState.DefaultInvoicePaymentType = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             BillToComboBox.SelectedIndex = 1
         Else
             BillToComboBox.SelectedIndex = 0
             ClientBox.Text = "CASH"
         End If
-        If AppContext.AppContext.SessionState.IsPaymentTypeEnabled = True Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange = True Then
             BillToComboBox.Enabled = True
         Else
             BillToComboBox.Enabled = False
@@ -306,7 +306,7 @@ Partial Public Class InvoiceForm
         PaymentModeBox.SelectedIndex = 0
         PaymentModeBox2.SelectedIndex = 0
         ReferenceCombo.SelectedIndex = 0
-        If AppContext.AppContext.SessionState.IsRewardEnabled Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             LoadRewardSettings()
         End If
 
@@ -327,7 +327,7 @@ Partial Public Class InvoiceForm
         ItemsGridView.AutoGenerateColumns = False
         ItemsGridView.RowTemplate.MinimumHeight = 30
         ItemsGridView.RowTemplate.Height = 30
-        If AppContext.AppContext.SessionState.InvoiceItemSearch = "Item Code" Then
+        If My.Forms.DashboardForm.DefaultItemSearchBy = "Item Code" Then
             TagTypeBox.SelectedItem = "Item Code"
         Else
             TagTypeBox.SelectedItem = "Item Tag"

@@ -20,7 +20,7 @@ Partial Public Class InvoiceForm
                 ' The unit-column setting decides the picker: with it on, the batch dialog is
                 ' shown; otherwise the serial label and manual bill flag choose between the two
                 ' serial dialogs.
-                If Defaults.ShowUnitColumn And AppContext.AppContext.SessionState.TrackingDuplicateInvoice Then
+                If Defaults.ShowUnitColumn And My.Forms.DashboardForm.ShowAvailableSerials Then
                     Dim Added As New BatchSelectionForm
                     Added.ProductName = Trim(ItemTextBox.Text)
                     Added.PriceLevel = _priceCategory.ToString
@@ -45,7 +45,7 @@ Partial Public Class InvoiceForm
 
                     End If
 
-                ElseIf Defaults.SerialLabel = "Serial No" And Not AppContext.AppContext.SessionState.TrackingManualBillNo And AppContext.AppContext.SessionState.TrackingDuplicateInvoice Then
+                ElseIf Defaults.SerialLabel = "Serial No" And Not My.Forms.DashboardForm.ImeiTrackingEnabled And My.Forms.DashboardForm.ShowAvailableSerials Then
                     ' The dialog is skipped for products not tracked by serial, so the item keeps
                     ' only what LoadProductByName set.
                     If BillingData.IsSerialTracked(BillingData.GetProductIdByName(Trim(ItemTextBox.Text))) Then
@@ -63,7 +63,7 @@ Partial Public Class InvoiceForm
 
                         End If
                     End If
-                ElseIf Defaults.SerialLabel = "Serial No" And AppContext.AppContext.SessionState.TrackingManualBillNo And AppContext.AppContext.SessionState.TrackingDuplicateInvoice Then
+                ElseIf Defaults.SerialLabel = "Serial No" And My.Forms.DashboardForm.ImeiTrackingEnabled And My.Forms.DashboardForm.ShowAvailableSerials Then
                     If BillingData.IsSerialTracked(BillingData.GetProductIdByName(Trim(ItemTextBox.Text))) Then
                         Dim Added As New AvailableSerialNumbersForm
                         Added._productCode = Trim(ItemTextBox.Text)
@@ -124,18 +124,18 @@ Partial Public Class InvoiceForm
         OpenProductEntry()
     End Sub
     Private Sub OpenProductEntry()
-        ' SessionState carries the result: the entry form is opened with type "Product", and this
+        ' DashboardForm carries the result: the entry form is opened with type "Product", and this
         ' code reads "Product Added" plus the new name in DocumentNumber.
-        AppContext.AppContext.SessionState.DocumentType = "Product"
-        AppContext.AppContext.SessionState.DocumentNumber = ""
+        My.Forms.DashboardForm.DocumentType = "Product"
+        My.Forms.DashboardForm.DocumentNumber = ""
         Dim Added As New ProductEntryForm
         Added.ShowDialog()
-        If AppContext.AppContext.SessionState.DocumentType = "Product Added" Then
-            ItemTextBox.Text = AppContext.AppContext.SessionState.DocumentNumber
+        If My.Forms.DashboardForm.DocumentType = "Product Added" Then
+            ItemTextBox.Text = My.Forms.DashboardForm.DocumentNumber
             ' Both values are cleared after being read, so a later entry dialog does not see this
             ' product's name.
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
         If DatabaseChecks.ProductNameExists(ItemTextBox.Text) Then
             ' The lookup is rebuilt to include the new product, and the typed name is kept across

@@ -225,8 +225,8 @@ Partial Public Class InvoiceForm
     End Sub
 
     Private Sub OpenInvoiceClick(sender As Object, e As EventArgs) Handles ReminderButton.Click
-        AppContext.AppContext.SessionState.DocumentType = "INVOICE"
-        AppContext.AppContext.SessionState.DocumentNumber = _documentNumber
+        My.Forms.DashboardForm.DocumentType = "INVOICE"
+        My.Forms.DashboardForm.DocumentNumber = _documentNumber
         Dim domu As New ReminderForm
         domu.ShowDialog()
     End Sub

@@ -439,11 +439,11 @@ Partial Public Class InvoiceForm
         End If
     End Sub
     Private Sub OpenInvoiceProDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
-        ' The item text is passed through SessionState.DocumentType, and DocumentNumber tells the
+        ' The item text is passed through DashboardForm.DocumentType, and DocumentNumber tells the
         ' shared dialog which mode opened it. A blank item opens nothing.
         If Trim(Me.ItemTextBox.Text) <> "" Then
-            AppContext.AppContext.SessionState.DocumentType = Trim(Me.ItemTextBox.Text)
-            AppContext.AppContext.SessionState.DocumentNumber = "Invoice Pro"
+            My.Forms.DashboardForm.DocumentType = Trim(Me.ItemTextBox.Text)
+            My.Forms.DashboardForm.DocumentNumber = "Invoice Pro"
             Dim form As New AreaCalculatorForm
             form.ShowDialog(Me)
         End If
@@ -529,8 +529,8 @@ Partial Public Class InvoiceForm
     Private Sub OpenExpertInvoiceDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CreditPeriodLink.LinkClicked
         ' Unlike the area calculator, this dialog opens even with a blank item. Focus then moves
         ' to the due date.
-        AppContext.AppContext.SessionState.DocumentType = Trim(Me.ItemTextBox.Text)
-        AppContext.AppContext.SessionState.DocumentNumber = "Expert Invoice"
+        My.Forms.DashboardForm.DocumentType = Trim(Me.ItemTextBox.Text)
+        My.Forms.DashboardForm.DocumentNumber = "Expert Invoice"
         Dim fform As New SalePriceForm
         fform.ShowDialog(Me)
         Me.DueDatePicker.Focus()
@@ -602,7 +602,7 @@ Partial Public Class InvoiceForm
     Private Sub ShowSuggestions(ByVal srctyp As String, ByVal cuscode As String, ByVal txt As String)
         ' The grid is touched only when suggestions are on and the typed item name exists.
         ' Otherwise its visibility is left as it was.
-        If AppContext.AppContext.SessionState.ItemSuggestionEnabled = True AndAlso DatabaseChecks.ProductNameExists(Trim(Me.ItemTextBox.Text)) Then
+        If My.Forms.DashboardForm.ShowItemHistory = True AndAlso DatabaseChecks.ProductNameExists(Trim(Me.ItemTextBox.Text)) Then
             Dim itmdtt As DataTable = BillingData.GetItemHistory(srctyp, txt, cuscode)
             If itmdtt.Rows.Count > 0 Then
                 Me.TransactionsGrid.RowTemplate.Height = 19

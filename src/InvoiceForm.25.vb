@@ -279,7 +279,7 @@ Partial Public Class InvoiceForm
                 Exit Sub
             Case "txtcode"
                 ' In item-tag mode the code box handles Enter itself.
-                If AppContext.AppContext.SessionState.ItemTagEnabled And Me.TagTypeBox.SelectedItem = "Item Tag" And _allowItemTag Then
+                If My.Forms.DashboardForm.AutoAddItem And Me.TagTypeBox.SelectedItem = "Item Tag" And _allowItemTag Then
                     Exit Sub
                 End If
             Case "txtqty"
@@ -429,7 +429,7 @@ Partial Public Class InvoiceForm
     End Sub
     Private Sub UpdateButtonStates()
         ' Menu availability follows session and licence flags.
-        If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+        If My.Forms.DashboardForm.UsePriceCategory = True Then
             GeneralMenuItem.Visible = True
         Else
             GeneralMenuItem.Visible = False

@@ -46,7 +46,7 @@ Partial Public Class InvoiceForm
             End If
             ' With price categories off, _priceCategory keeps its previous value. With them on, a
             ' null category resets it to 0.
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
                 If Not sqlRd.Item("PriceCategory") Is DBNull.Value Then
                     ' Val reads the leading number. For example, "2" gives 2, and non-numeric text
                     ' gives 0.
@@ -308,7 +308,7 @@ Partial Public Class InvoiceForm
                     GstVerifiedImage.Visible = False
                 End If
             End If
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
                 If Not sqlRd.Item("PriceCategory") Is DBNull.Value Then
                     _priceCategory = Val(sqlRd("PriceCategory"))
                 Else
@@ -360,7 +360,7 @@ Partial Public Class InvoiceForm
                 ' start with TagPrefix. For example, with TagLength "10", a 10-character entry
                 ' starting with the prefix is taken as a scan. A non-numeric TagLength gives 0, so
                 ' the scan path never matches and the barcode lookup runs instead.
-                If Val(AppContext.AppContext.SessionState.TagLength) = Trim(CodeTextBox.Text).Length And Trim(CodeTextBox.Text).StartsWith(AppContext.AppContext.SessionState.TagPrefix) Then
+                If Val(My.Forms.DashboardForm.BarcodeDigits) = Trim(CodeTextBox.Text).Length And Trim(CodeTextBox.Text).StartsWith(My.Forms.DashboardForm.BarcodeStartChar) Then
                     LoadItemFromScan(Trim(CodeTextBox.Text))
                 Else
                     LookupBarcode()
@@ -379,7 +379,7 @@ Partial Public Class InvoiceForm
 
                 LoadProductByCode(Trim(CodeTextBox.Text))
             ElseIf cmbVal = "Item Tag" Then
-                If Val(AppContext.AppContext.SessionState.TagLength) = Trim(CodeTextBox.Text).Length And Trim(CodeTextBox.Text).StartsWith(AppContext.AppContext.SessionState.TagPrefix) Then
+                If Val(My.Forms.DashboardForm.BarcodeDigits) = Trim(CodeTextBox.Text).Length And Trim(CodeTextBox.Text).StartsWith(My.Forms.DashboardForm.BarcodeStartChar) Then
                     LoadItemFromScan(Trim(CodeTextBox.Text))
                 Else
                     LookupBarcode()

@@ -22,11 +22,11 @@ Partial Public Class InvoiceForm
         ' The end offset is exclusive. With start 2 and end 7 this takes five characters, indexes
         ' 2 to 6. A barcode shorter than the end offset makes Substring throw. Session values that
         ' are not numeric read as 0 through Val.
-        itemCode = item.Substring(Val(AppContext.AppContext.SessionState.ScaleCodeStart), Val(AppContext.AppContext.SessionState.ScaleCodeEnd) - Val(AppContext.AppContext.SessionState.ScaleCodeStart))
+        itemCode = item.Substring(Val(My.Forms.DashboardForm.ItemCodeStart), Val(My.Forms.DashboardForm.ItemCodeStop) - Val(My.Forms.DashboardForm.ItemCodeStart))
         ' Val drops leading zeros, so "00123" becomes "123". ProductCode must be stored in that
         ' form to match.
         itemCode = Val(itemCode)
-        quantity = item.Substring(Val(AppContext.AppContext.SessionState.ScaleQtyStart), Val(AppContext.AppContext.SessionState.ScaleQtyEnd) - Val(AppContext.AppContext.SessionState.ScaleQtyStart))
+        quantity = item.Substring(Val(My.Forms.DashboardForm.WeightStart), Val(My.Forms.DashboardForm.WeightStop) - Val(My.Forms.DashboardForm.WeightStart))
         ' The weight field is read as grams and turned into kilograms, so "01250" becomes 1.25.
         quantity = Val(quantity) / 1000
         Dim strSalePrice As String = String.Empty
@@ -92,7 +92,7 @@ Partial Public Class InvoiceForm
                                 If Me.TypeComboBox.SelectedItem.ToString = "Non GST" Or Me.TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                     strPrice = AppUtilities.FormatAmount(CDec(reader("MinSalePrice")))
                                 Else
-                                    If AppContext.AppContext.SessionState.SalePriceExcludesTax Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                         strPrice = AppUtilities.FormatAmount(CDec(reader("MinSalePrice")))
                                     Else
                                         ' Element 2 of the returned rates is the rate used here
@@ -122,7 +122,7 @@ Partial Public Class InvoiceForm
                                         If Me.TypeComboBox.SelectedItem.ToString = "Non GST" Or Me.TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             Me.SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                         Else
-                                            If AppContext.AppContext.SessionState.SalePriceExcludesTax Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                                 Me.SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                                 ' The rate is still captured when the price already
                                                 ' excludes tax, so the tax box shows it even though
@@ -150,7 +150,7 @@ Partial Public Class InvoiceForm
                                         If Me.TypeComboBox.SelectedItem.ToString = "Non GST" Or Me.TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             Me.SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                         Else
-                                            If AppContext.AppContext.SessionState.SalePriceExcludesTax Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                                 Me.SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                                 tax = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             Else
@@ -178,7 +178,7 @@ Partial Public Class InvoiceForm
                                         If Me.TypeComboBox.SelectedItem.ToString = "Non GST" Or Me.TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             Me.SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                         Else
-                                            If AppContext.AppContext.SessionState.SalePriceExcludesTax Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                                 Me.SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                                 tax = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             Else
@@ -206,7 +206,7 @@ Partial Public Class InvoiceForm
                                         If Me.TypeComboBox.SelectedItem.ToString = "Non GST" Or Me.TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             Me.SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                         Else
-                                            If AppContext.AppContext.SessionState.SalePriceExcludesTax Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                                 Me.SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                                 tax = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             Else
@@ -232,7 +232,7 @@ Partial Public Class InvoiceForm
                                 If Me.TypeComboBox.SelectedItem.ToString = "Non GST" Or Me.TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                     strPrice = AppUtilities.FormatAmount(CDec(strPrice))
                                 Else
-                                    If AppContext.AppContext.SessionState.SalePriceExcludesTax Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                         strPrice = AppUtilities.FormatAmount(CDec(strPrice))
                                     Else
                                         Dim val As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
@@ -251,7 +251,7 @@ Partial Public Class InvoiceForm
                             If Me.TypeComboBox.SelectedItem.ToString = "Non GST" Or Me.TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                 Me.SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(strPrice2))
                             Else
-                                If AppContext.AppContext.SessionState.SalePriceExcludesTax Then
+                                If My.Forms.DashboardForm.SalePriceExcludesTax Then
                                     Me.SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(strPrice2))
                                     tax = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                 Else
@@ -307,7 +307,7 @@ Partial Public Class InvoiceForm
 
                         ' Cess is filled only when session cess is on and the invoice type is GST.
                         ' Otherwise CessBox keeps its cleared value.
-                        If AppContext.AppContext.SessionState.GstCessEnabled Then
+                        If My.Forms.DashboardForm.GstCessEnabled Then
                             If Me.TypeComboBox.SelectedItem.ToString = "GST" Then
                                 If Not reader("CessRate") Is DBNull.Value Then
                                     CessBox.Text = Val(reader("CessRate"))

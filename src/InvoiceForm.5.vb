@@ -88,7 +88,7 @@ Partial Public Class InvoiceForm
             End Select
             ' The price list overrides the master only when its base sale price (index 2) is
             ' present. MRP and minimum price are then replaced outright, even by empty values.
-            If AppContext.AppContext.SessionState.UsePriceList Then
+            If My.Forms.DashboardForm.UseProductPriceList Then
                 Dim prices = BillingData.GetProductPrices(code)
                 If prices(2) <> String.Empty Then
                     If prices(0) <> String.Empty Then
@@ -120,7 +120,7 @@ Partial Public Class InvoiceForm
                 If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Val(salePrice)))
                 Else
-                    If AppContext.AppContext.SessionState.PricesExcludeTax Then
+                    If My.Forms.DashboardForm.SalePriceExcludesTax Then
                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Val(salePrice)))
                         taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                     Else
@@ -130,12 +130,12 @@ Partial Public Class InvoiceForm
                         Dim rate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                         If itemType = "Product" Then
                             If category = "Apparel" Then
-                                If AppContext.AppContext.SessionState.ApparelPriceThreshold <> String.Empty Then
-                                    If CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceThreshold) Then rate = AppContext.AppContext.SessionState.ApparelLowerTaxRate
+                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                    If CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then rate = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             ElseIf category = "Footwear" Then
-                                If AppContext.AppContext.SessionState.FootwearPriceThreshold <> String.Empty Then
-                                    If CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceThreshold) Then rate = AppContext.AppContext.SessionState.FootwearLowerTaxRate
+                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                    If CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then rate = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If
@@ -163,7 +163,7 @@ Partial Public Class InvoiceForm
                 If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                     minSalePrice = AppUtilities.FormatAmount(CDec(Val(minSalePrice)))
                 Else
-                    If AppContext.AppContext.SessionState.PricesExcludeTax Then
+                    If My.Forms.DashboardForm.SalePriceExcludesTax Then
                         minSalePrice = AppUtilities.FormatAmount(CDec(Val(minSalePrice)))
                     Else
                         ' The threshold is checked against the minimum price itself, so its rate
@@ -171,12 +171,12 @@ Partial Public Class InvoiceForm
                         Dim rate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                         If itemType = "Product" Then
                             If category = "Apparel" Then
-                                If AppContext.AppContext.SessionState.ApparelPriceThreshold <> String.Empty Then
-                                    If CDec(Val(minSalePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceThreshold) Then rate = AppContext.AppContext.SessionState.ApparelLowerTaxRate
+                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                    If CDec(Val(minSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then rate = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             ElseIf category = "Footwear" Then
-                                If AppContext.AppContext.SessionState.FootwearPriceThreshold <> String.Empty Then
-                                    If CDec(Val(minSalePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceThreshold) Then rate = AppContext.AppContext.SessionState.FootwearLowerTaxRate
+                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                    If CDec(Val(minSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then rate = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If
@@ -225,7 +225,7 @@ Partial Public Class InvoiceForm
 
             ' Cess is filled only when enabled and the bill is GST. Otherwise CessBox is left as
             ' it is.
-            If AppContext.AppContext.SessionState.GstCessEnabled Then
+            If My.Forms.DashboardForm.GstCessEnabled Then
                 If TypeComboBox.SelectedItem.ToString = "GST" Then
                     If reader("CessRate") IsNot DBNull.Value Then
                         CessBox.Text = CStr(Val(reader("CessRate")))

@@ -59,7 +59,7 @@ Partial Public Class InvoiceForm
 			If tax = String.Empty Then
 				' Without this setting, a serial with no price for the list goes straight to the
 				' ProductMaster prices.
-				If AppContext.AppContext.SessionState.FallbackToProductPrices Then
+				If My.Forms.DashboardForm.UseProductPriceList Then
 					Dim p As String() = BillingData.GetProductPrices(prods)
 					' This parses as (p(2) = "") = False, so the fallback is used only when p(2)
 					' is not empty. If the list is 1 or 2 and p(3) or p(4) is empty, tax stays
@@ -151,7 +151,7 @@ Partial Public Class InvoiceForm
 									Else
 										' With this setting, prices are taken as already
 										' tax-exclusive and the rate is not subtracted.
-										If AppContext.AppContext.SessionState.NeverAddTaxToCostPriceAndDiscountPrice = True Then
+										If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
 											disc = AppUtilities.FormatAmount(dr("MinSalePrice"))
 										Else
 
@@ -162,20 +162,20 @@ Partial Public Class InvoiceForm
 
 											If qromc = "Product" Then
 												If grpnn = "Apparel" Then
-													If AppContext.AppContext.SessionState.SaleTaxDifferencesApparels <> String.Empty Then
+													If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 														' The threshold is compared with the tax-inclusive
 														' price, so a price at or below it uses the lower
 														' apparel rate. A non-numeric threshold gives 0
 														' through Val, so only prices of 0 or less would
 														' match.
-														If Convert.ToDouble(CDec(dr("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesApparels) Then
-															diserel = AppContext.AppContext.SessionState.SaleTaxDifferencesApparelsRate
+														If Convert.ToDouble(CDec(dr("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+															diserel = My.Forms.DashboardForm.ApparelTaxRate
 														End If
 													End If
 												ElseIf grpnn = "Footwear" Then
-													If AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear <> String.Empty Then
-														If Convert.ToDouble(CDec(dr("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear) Then
-															diserel = AppContext.AppContext.SessionState.SaleTaxDifferencesFootwearRate
+													If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+														If Convert.ToDouble(CDec(dr("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+															diserel = My.Forms.DashboardForm.FootwearTaxRate
 														End If
 													End If
 												End If
@@ -202,7 +202,7 @@ Partial Public Class InvoiceForm
 											If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
 												SalePriceTextBox.Text = AppUtilities.FormatAmount(dr("SalePrice"))
 											Else
-												If AppContext.AppContext.SessionState.NeverAddTaxToCostPriceAndDiscountPrice = True Then
+												If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
 													SalePriceTextBox.Text = AppUtilities.FormatAmount(dr("SalePrice"))
 													' NewRate is still set here so the tax box shows the
 													' product's rate even though the price is left as it
@@ -212,15 +212,15 @@ Partial Public Class InvoiceForm
 													Dim kjnmj As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 													If qromc = "Product" Then
 														If grpnn = "Apparel" Then
-															If AppContext.AppContext.SessionState.SaleTaxDifferencesApparels <> String.Empty Then
-																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesApparels) Then
-																	kjnmj = AppContext.AppContext.SessionState.SaleTaxDifferencesApparelsRate
+															If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+																	kjnmj = My.Forms.DashboardForm.ApparelTaxRate
 																End If
 															End If
 														ElseIf grpnn = "Footwear" Then
-															If AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear <> String.Empty Then
-																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear) Then
-																	kjnmj = AppContext.AppContext.SessionState.SaleTaxDifferencesFootwearRate
+															If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+																	kjnmj = My.Forms.DashboardForm.FootwearTaxRate
 																End If
 															End If
 														End If
@@ -245,22 +245,22 @@ Partial Public Class InvoiceForm
 											If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
 												SalePriceTextBox.Text = AppUtilities.FormatAmount(dr("SalePrice2"))
 											Else
-												If AppContext.AppContext.SessionState.NeverAddTaxToCostPriceAndDiscountPrice = True Then
+												If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
 													SalePriceTextBox.Text = AppUtilities.FormatAmount(dr("SalePrice2"))
 													NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 												Else
 													Dim kjnmj As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 													If qromc = "Product" Then
 														If grpnn = "Apparel" Then
-															If AppContext.AppContext.SessionState.SaleTaxDifferencesApparels <> String.Empty Then
-																If Convert.ToDouble(CDec(dr("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesApparels) Then
-																	kjnmj = AppContext.AppContext.SessionState.SaleTaxDifferencesApparelsRate
+															If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+																If Convert.ToDouble(CDec(dr("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+																	kjnmj = My.Forms.DashboardForm.ApparelTaxRate
 																End If
 															End If
 														ElseIf grpnn = "Footwear" Then
-															If AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear <> String.Empty Then
-																If Convert.ToDouble(CDec(dr("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear) Then
-																	kjnmj = AppContext.AppContext.SessionState.SaleTaxDifferencesFootwearRate
+															If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+																If Convert.ToDouble(CDec(dr("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+																	kjnmj = My.Forms.DashboardForm.FootwearTaxRate
 																End If
 															End If
 														End If
@@ -289,22 +289,22 @@ Partial Public Class InvoiceForm
 											If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
 												SalePriceTextBox.Text = AppUtilities.FormatAmount(dr("SalePrice3"))
 											Else
-												If AppContext.AppContext.SessionState.NeverAddTaxToCostPriceAndDiscountPrice = True Then
+												If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
 													SalePriceTextBox.Text = AppUtilities.FormatAmount(dr("SalePrice3"))
 													NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 												Else
 													Dim kjnmj As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 													If qromc = "Product" Then
 														If grpnn = "Apparel" Then
-															If AppContext.AppContext.SessionState.SaleTaxDifferencesApparels <> String.Empty Then
-																If Convert.ToDouble(CDec(dr("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesApparels) Then
-																	kjnmj = AppContext.AppContext.SessionState.SaleTaxDifferencesApparelsRate
+															If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+																If Convert.ToDouble(CDec(dr("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+																	kjnmj = My.Forms.DashboardForm.ApparelTaxRate
 																End If
 															End If
 														ElseIf grpnn = "Footwear" Then
-															If AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear <> String.Empty Then
-																If Convert.ToDouble(CDec(dr("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear) Then
-																	kjnmj = AppContext.AppContext.SessionState.SaleTaxDifferencesFootwearRate
+															If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+																If Convert.ToDouble(CDec(dr("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+																	kjnmj = My.Forms.DashboardForm.FootwearTaxRate
 																End If
 															End If
 														End If
@@ -330,22 +330,22 @@ Partial Public Class InvoiceForm
 											If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
 												SalePriceTextBox.Text = AppUtilities.FormatAmount(dr("SalePrice"))
 											Else
-												If AppContext.AppContext.SessionState.NeverAddTaxToCostPriceAndDiscountPrice = True Then
+												If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
 													SalePriceTextBox.Text = AppUtilities.FormatAmount(dr("SalePrice"))
 													NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 												Else
 													Dim kjnmj As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 													If qromc = "Product" Then
 														If grpnn = "Apparel" Then
-															If AppContext.AppContext.SessionState.SaleTaxDifferencesApparels <> String.Empty Then
-																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesApparels) Then
-																	kjnmj = AppContext.AppContext.SessionState.SaleTaxDifferencesApparelsRate
+															If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+																	kjnmj = My.Forms.DashboardForm.ApparelTaxRate
 																End If
 															End If
 														ElseIf grpnn = "Footwear" Then
-															If AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear <> String.Empty Then
-																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear) Then
-																	kjnmj = AppContext.AppContext.SessionState.SaleTaxDifferencesFootwearRate
+															If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+																	kjnmj = My.Forms.DashboardForm.FootwearTaxRate
 																End If
 															End If
 														End If
@@ -370,24 +370,24 @@ Partial Public Class InvoiceForm
 									If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
 										disc = AppUtilities.FormatAmount(disc)
 									Else
-										If AppContext.AppContext.SessionState.NeverAddTaxToCostPriceAndDiscountPrice = True Then
+										If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
 											disc = AppUtilities.FormatAmount(disc)
 										Else
 											Dim kjnmjo As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 											If qromc = "Product" Then
 												If grpnn = "Apparel" Then
-													If AppContext.AppContext.SessionState.SaleTaxDifferencesApparels <> String.Empty Then
+													If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 														' The threshold is checked against disc itself, so
 														' the minimum price can fall under the lower rate
 														' even when the sale price does not.
-														If Convert.ToDouble(CDec(disc)) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesApparels) Then
-															kjnmjo = AppContext.AppContext.SessionState.SaleTaxDifferencesApparelsRate
+														If Convert.ToDouble(CDec(disc)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+															kjnmjo = My.Forms.DashboardForm.ApparelTaxRate
 														End If
 													End If
 												ElseIf grpnn = "Footwear" Then
-													If AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear <> String.Empty Then
-														If Convert.ToDouble(CDec(disc)) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear) Then
-															kjnmjo = AppContext.AppContext.SessionState.SaleTaxDifferencesFootwearRate
+													If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+														If Convert.ToDouble(CDec(disc)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+															kjnmjo = My.Forms.DashboardForm.FootwearTaxRate
 														End If
 													End If
 												End If
@@ -406,22 +406,22 @@ Partial Public Class InvoiceForm
 								If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
 									SalePriceTextBox.Text = AppUtilities.FormatAmount(tax)
 								Else
-									If AppContext.AppContext.SessionState.NeverAddTaxToCostPriceAndDiscountPrice = True Then
+									If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
 										SalePriceTextBox.Text = AppUtilities.FormatAmount(tax)
 										NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 									Else
 										Dim kjnmj As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 										If qromc = "Product" Then
 											If grpnn = "Apparel" Then
-												If AppContext.AppContext.SessionState.SaleTaxDifferencesApparels <> String.Empty Then
-													If Convert.ToDouble(CDec(tax)) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesApparels) Then
-														kjnmj = AppContext.AppContext.SessionState.SaleTaxDifferencesApparelsRate
+												If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+													If Convert.ToDouble(CDec(tax)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+														kjnmj = My.Forms.DashboardForm.ApparelTaxRate
 													End If
 												End If
 											ElseIf grpnn = "Footwear" Then
-												If AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear <> String.Empty Then
-													If Convert.ToDouble(CDec(tax)) <= Val(AppContext.AppContext.SessionState.SaleTaxDifferencesFootwear) Then
-														kjnmj = AppContext.AppContext.SessionState.SaleTaxDifferencesFootwearRate
+												If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+													If Convert.ToDouble(CDec(tax)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+														kjnmj = My.Forms.DashboardForm.FootwearTaxRate
 													End If
 												End If
 											End If
@@ -481,7 +481,7 @@ Partial Public Class InvoiceForm
 								TotalPriceBox.Text = AppUtilities.FormatAmount(Decimal.Round(altot, 2))
 								TotalPriceBox.Text = AppUtilities.FormatAmount(altot)
 							End If
-							If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+							If My.Forms.DashboardForm.GstCessEnabled = True Then
 								If TypeComboBox.SelectedItem.ToString = "GST" Then
 									If dr("CessRate") IsNot DBNull.Value Then
 										' Cess is filled only for GST with cess enabled. Otherwise
@@ -526,7 +526,7 @@ Partial Public Class InvoiceForm
 
 			' With barcode generation on, the line is added straight away and ShowProductDetails
 			' is skipped. This happens even when no active product row was found.
-			If AppContext.AppContext.SessionState.GenerateBarcode = True Then
+			If My.Forms.DashboardForm.AutoAddItem = True Then
 				_lastMrp = String.Empty
 				_lastMrp = mrp
 				AddButton.PerformClick()

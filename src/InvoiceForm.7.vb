@@ -121,7 +121,7 @@ Partial Public Class InvoiceForm
                 ' When the serial row has no price for the current category and master pricing is
                 ' on, all three prices come from GetProductPrices instead.
                 If salePrice = String.Empty Then
-                    If AppContext.AppContext.SessionState.UseMasterPricing = True Then
+                    If My.Forms.DashboardForm.UseProductPriceList = True Then
                         Dim prices() As String = BillingData.GetProductPrices(reader.Item("ProductId"))
                         ' As used here, prices(0) is the MRP, prices(1) the minimum, and prices(2)
                         ' to prices(4) the sale prices for categories 0 to 2. Nothing is taken
@@ -221,7 +221,7 @@ Partial Public Class InvoiceForm
                                 Else
                                     ' With PriceExcludesTax, the stored prices already exclude tax
                                     ' and are used as they are.
-                                    If AppContext.AppContext.SessionState.PriceExcludesTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         minSalePrice = AppUtilities.FormatAmount(reader.Item("MinSalePrice"))
 
                                     Else
@@ -240,15 +240,15 @@ Partial Public Class InvoiceForm
                                         If itemType = "Product" Then
                                             Select Case productCategory
                                                 Case "Apparel"
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            applicableRate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            applicableRate = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 Case "Footwear"
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            applicableRate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            applicableRate = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                             End Select
@@ -291,7 +291,7 @@ Partial Public Class InvoiceForm
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
 
                                         Else
-                                            If AppContext.AppContext.SessionState.PriceExcludesTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
                                                 ' The rate is still recorded, so ItemTaxBox shows it
                                                 ' for GST invoices.
@@ -302,15 +302,15 @@ Partial Public Class InvoiceForm
                                                 If itemType = "Product" Then
                                                     Select Case productCategory
                                                         Case "Apparel"
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                    applicableRate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                    applicableRate = My.Forms.DashboardForm.ApparelTaxRate
                                                                 End If
                                                             End If
                                                         Case "Footwear"
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                    applicableRate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                    applicableRate = My.Forms.DashboardForm.FootwearTaxRate
                                                                 End If
                                                             End If
                                                     End Select
@@ -341,7 +341,7 @@ Partial Public Class InvoiceForm
                                         If TypeComboBox.SelectedItem.ToString() = "Non GST" Or TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice2"))
                                         Else
-                                            If AppContext.AppContext.SessionState.PriceExcludesTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice2"))
                                                 taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString())(2)
                                             Else
@@ -350,15 +350,15 @@ Partial Public Class InvoiceForm
                                                 If itemType = "Product" Then
                                                     Select Case productCategory
                                                         Case "Apparel"
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                    applicableRate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                    applicableRate = My.Forms.DashboardForm.ApparelTaxRate
                                                                 End If
                                                             End If
                                                         Case "Footwear"
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                    applicableRate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                    applicableRate = My.Forms.DashboardForm.FootwearTaxRate
                                                                 End If
                                                             End If
                                                     End Select
@@ -388,7 +388,7 @@ Partial Public Class InvoiceForm
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice3"))
 
                                         Else
-                                            If AppContext.AppContext.SessionState.PriceExcludesTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice3"))
                                                 taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString())(2)
                                             Else
@@ -397,15 +397,15 @@ Partial Public Class InvoiceForm
                                                 If itemType = "Product" Then
                                                     Select Case productCategory
                                                         Case "Apparel"
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                    applicableRate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                    applicableRate = My.Forms.DashboardForm.ApparelTaxRate
                                                                 End If
                                                             End If
                                                         Case "Footwear"
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                    applicableRate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                    applicableRate = My.Forms.DashboardForm.FootwearTaxRate
                                                                 End If
                                                             End If
                                                     End Select
@@ -435,7 +435,7 @@ Partial Public Class InvoiceForm
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
 
                                         Else
-                                            If AppContext.AppContext.SessionState.PriceExcludesTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
                                                 taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString())(2)
                                             Else
@@ -444,15 +444,15 @@ Partial Public Class InvoiceForm
                                                 If itemType = "Product" Then
                                                     Select Case productCategory
                                                         Case "Apparel"
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                    applicableRate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                    applicableRate = My.Forms.DashboardForm.ApparelTaxRate
                                                                 End If
                                                             End If
                                                         Case "Footwear"
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                    applicableRate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                    applicableRate = My.Forms.DashboardForm.FootwearTaxRate
                                                                 End If
                                                             End If
                                                     End Select
@@ -485,7 +485,7 @@ Partial Public Class InvoiceForm
                                     minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
 
                                 Else
-                                    If AppContext.AppContext.SessionState.PriceExcludesTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
 
                                     Else
@@ -494,15 +494,15 @@ Partial Public Class InvoiceForm
                                         If itemType = "Product" Then
                                             Select Case productCategory
                                                 Case "Apparel"
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(minSalePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            applicableRate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(minSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            applicableRate = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 Case "Footwear"
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(minSalePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            applicableRate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(minSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            applicableRate = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                             End Select
@@ -525,7 +525,7 @@ Partial Public Class InvoiceForm
                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(salePrice)
 
                             Else
-                                If AppContext.AppContext.SessionState.PriceExcludesTax = True Then
+                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     salePrice = AppUtilities.FormatAmount(salePrice)
                                     taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString())(2)
                                 Else
@@ -534,19 +534,19 @@ Partial Public Class InvoiceForm
                                     If itemType = "Product" Then
                                         Select Case productCategory
                                             Case "Apparel"
-                                                If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
+                                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                     ' salePrice is either text already passed through
                                                     ' FormatAmount at the serial-row step or text taken
                                                     ' from GetProductPrices. CDec must be able to parse
                                                     ' it in the current culture.
-                                                    If Convert.ToDouble(CDec(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                        applicableRate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                    If Convert.ToDouble(CDec(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        applicableRate = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             Case "Footwear"
-                                                If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                    If Convert.ToDouble(CDec(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                        applicableRate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                    If Convert.ToDouble(CDec(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        applicableRate = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                         End Select
@@ -590,7 +590,7 @@ Partial Public Class InvoiceForm
                         ' lines start it. Otherwise each IMEI goes on a new line after the
                         ' description, so "Black" with both IMEIs gives three lines.
                         If Defaults.SerialLabel = "Serial No" Then
-                            If AppContext.AppContext.SessionState.ShowImeiInDescription = True Then
+                            If My.Forms.DashboardForm.ImeiTrackingEnabled = True Then
 
                                 If ProductDescriptionBox.Text = "" Then
 
@@ -648,7 +648,7 @@ Partial Public Class InvoiceForm
                         End If
 
                         ' Cess is filled only when cess is enabled and the invoice is GST.
-                        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                        If My.Forms.DashboardForm.GstCessEnabled = True Then
                             If TypeComboBox.SelectedItem.ToString() = "GST" Then
                                 If reader.Item("CessRate") IsNot DBNull.Value Then
                                     CessBox.Text = Val(reader.Item("CessRate"))
@@ -690,7 +690,7 @@ Partial Public Class InvoiceForm
                         ' add runs with the connection closed.
                         reader.Close()
                         _connection.Close()
-                        If AppContext.AppContext.SessionState.AutoAddOnScan = True Then
+                        If My.Forms.DashboardForm.AutoAddItem = True Then
                             ' _allowItemTag is set before the click, so it is already True while
                             ' the Add handler runs.
                             _allowItemTag = True
@@ -770,7 +770,7 @@ Partial Public Class InvoiceForm
                                 minSalePrice = AppUtilities.FormatAmount(reader.Item("MinSalePrice"))
 
                             Else
-                                If AppContext.AppContext.SessionState.PriceExcludesTax = True Then
+                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     minSalePrice = AppUtilities.FormatAmount(reader.Item("MinSalePrice"))
                                 Else
                                     Dim applicableRate As String = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString())(2)
@@ -778,15 +778,15 @@ Partial Public Class InvoiceForm
                                     If itemType = "Product" Then
                                         Select Case productCategory
                                             Case "Apparel"
-                                                If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                    If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                        applicableRate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                    If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        applicableRate = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             Case "Footwear"
-                                                If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                    If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                        applicableRate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                    If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        applicableRate = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                         End Select
@@ -818,7 +818,7 @@ Partial Public Class InvoiceForm
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
 
                                     Else
-                                        If AppContext.AppContext.SessionState.PriceExcludesTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString())(2)
 
@@ -828,15 +828,15 @@ Partial Public Class InvoiceForm
                                             If itemType = "Product" Then
                                                 Select Case productCategory
                                                     Case "Apparel"
-                                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                applicableRate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                applicableRate = My.Forms.DashboardForm.ApparelTaxRate
                                                             End If
                                                         End If
                                                     Case "Footwear"
-                                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                applicableRate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                applicableRate = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         End If
                                                 End Select
@@ -864,7 +864,7 @@ Partial Public Class InvoiceForm
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice2"))
 
                                     Else
-                                        If AppContext.AppContext.SessionState.PriceExcludesTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice2"))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString())(2)
 
@@ -874,15 +874,15 @@ Partial Public Class InvoiceForm
                                             If itemType = "Product" Then
                                                 Select Case productCategory
                                                     Case "Apparel"
-                                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                applicableRate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                applicableRate = My.Forms.DashboardForm.ApparelTaxRate
                                                             End If
                                                         End If
                                                     Case "Footwear"
-                                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                applicableRate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                applicableRate = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         End If
                                                 End Select
@@ -913,7 +913,7 @@ Partial Public Class InvoiceForm
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice3"))
 
                                     Else
-                                        If AppContext.AppContext.SessionState.PriceExcludesTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice3"))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString())(2)
                                         Else
@@ -922,15 +922,15 @@ Partial Public Class InvoiceForm
                                             If itemType = "Product" Then
                                                 Select Case productCategory
                                                     Case "Apparel"
-                                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                applicableRate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                applicableRate = My.Forms.DashboardForm.ApparelTaxRate
                                                             End If
                                                         End If
                                                     Case "Footwear"
-                                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                applicableRate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                applicableRate = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         End If
                                                 End Select
@@ -961,7 +961,7 @@ Partial Public Class InvoiceForm
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
 
                                     Else
-                                        If AppContext.AppContext.SessionState.PriceExcludesTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString())(2)
                                         Else
@@ -970,15 +970,15 @@ Partial Public Class InvoiceForm
                                             If itemType = "Product" Then
                                                 Select Case productCategory
                                                     Case "Apparel"
-                                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                applicableRate = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                applicableRate = My.Forms.DashboardForm.ApparelTaxRate
                                                             End If
                                                         End If
                                                     Case "Footwear"
-                                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                applicableRate = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                applicableRate = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         End If
                                                 End Select
@@ -1034,7 +1034,7 @@ Partial Public Class InvoiceForm
                             TotalPriceBox.Text = AppUtilities.FormatAmount(lineTotal)
                         End If
 
-                        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                        If My.Forms.DashboardForm.GstCessEnabled = True Then
                             If TypeComboBox.SelectedItem.ToString() = "GST" Then
                                 If reader.Item("CessRate") IsNot DBNull.Value Then
                                     CessBox.Text = Val(reader.Item("CessRate"))
@@ -1079,7 +1079,7 @@ Partial Public Class InvoiceForm
             AddHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
 
             ' Auto-add runs only after the reader and connection are closed.
-            If AppContext.AppContext.SessionState.AutoAddOnScan = True Then
+            If My.Forms.DashboardForm.AutoAddItem = True Then
                 _allowItemTag = True
                 AddButton.PerformClick()
             End If

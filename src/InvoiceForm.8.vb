@@ -87,7 +87,7 @@ Partial Public Class InvoiceForm
             End Select
             ' With PrLabelPtr set, GetProductPrices can replace the prices read from the row.
             ' Index 0 is MRP, 1 is the minimum price, and 2 to 4 are the three sale prices.
-            If AppContext.AppContext.SessionState.PrLabelPtr = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim Prs As String() = BillingData.GetProductPrices(drdr.Item("Id").ToString)
                 ' The override applies only when index 2 is non-empty. In that case MRP and the
                 ' minimum price are replaced even when their entries are empty.
@@ -128,7 +128,7 @@ Partial Public Class InvoiceForm
                 ' stored, but the rate is still captured for ItemTaxBox.
                 If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Val(SalePrice)))
-                ElseIf AppContext.AppContext.SessionState.VarInclGSTInPrice = True Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Val(SalePrice)))
                     GstRate = BillingData.GetProductTaxRatesByName(ProdId)(2)
                 Else
@@ -139,15 +139,15 @@ Partial Public Class InvoiceForm
                     If ProdType = "Product" Then
                         Select Case HSNCode
                             Case "Apparel"
-                                If AppContext.AppContext.SessionState.VarApparelInput1 <> String.Empty Then
-                                    If CDec(Val(SalePrice)) <= Val(AppContext.AppContext.SessionState.VarApparelInput1) Then
-                                        gstRateInDecimal = AppContext.AppContext.SessionState.VarApparelOutput1
+                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                    If CDec(Val(SalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        gstRateInDecimal = My.Forms.DashboardForm.ApparelTaxRate
                                     End If
                                 End If
                             Case "Footwear"
-                                If AppContext.AppContext.SessionState.VarFootwearInput1 <> String.Empty Then
-                                    If CDec(Val(SalePrice)) <= Val(AppContext.AppContext.SessionState.VarFootwearInput1) Then
-                                        gstRateInDecimal = AppContext.AppContext.SessionState.VarFootwearOutput1
+                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                    If CDec(Val(SalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        gstRateInDecimal = My.Forms.DashboardForm.FootwearTaxRate
                                     End If
                                 End If
                         End Select
@@ -179,22 +179,22 @@ Partial Public Class InvoiceForm
             If minPrice <> String.Empty Then
                 If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                     minPrice = AppUtilities.FormatAmount(CDec(Val(minPrice)))
-                ElseIf AppContext.AppContext.SessionState.VarInclGSTInPrice = True Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     minPrice = AppUtilities.FormatAmount(CDec(Val(minPrice)))
                 Else
                     Dim gstRateInDecimal As String = BillingData.GetProductTaxRatesByName(ProdId)(2)
                     If ProdType = "Product" Then
                         Select Case HSNCode
                             Case "Apparel"
-                                If AppContext.AppContext.SessionState.VarApparelInput1 <> String.Empty Then
-                                    If CDec(Val(minPrice)) <= Val(AppContext.AppContext.SessionState.VarApparelInput1) Then
-                                        gstRateInDecimal = AppContext.AppContext.SessionState.VarApparelOutput1
+                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                    If CDec(Val(minPrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        gstRateInDecimal = My.Forms.DashboardForm.ApparelTaxRate
                                     End If
                                 End If
                             Case "Footwear"
-                                If AppContext.AppContext.SessionState.VarFootwearInput1 <> String.Empty Then
-                                    If CDec(Val(minPrice)) <= Val(AppContext.AppContext.SessionState.VarFootwearInput1) Then
-                                        gstRateInDecimal = AppContext.AppContext.SessionState.VarFootwearOutput1
+                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                    If CDec(Val(minPrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        gstRateInDecimal = My.Forms.DashboardForm.FootwearTaxRate
                                     End If
                                 End If
                         End Select
@@ -243,7 +243,7 @@ Partial Public Class InvoiceForm
             End If
             ' Cess is filled only for GST invoices with cess enabled and a non-null CessRate. In
             ' any other case CessBox keeps whatever it held before.
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 If TypeComboBox.SelectedItem.ToString() = "GST" Then
                     If Not drdr.Item("CessRate") Is DBNull.Value Then
                         CessBox.Text = Val(drdr.Item("CessRate"))
@@ -362,7 +362,7 @@ Partial Public Class InvoiceForm
                         SalePrice = AppUtilities.FormatAmount(CDec(drdr.Item("SalePrice")))
                     End If
             End Select
-            If AppContext.AppContext.SessionState.PrLabelPtr = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim Prs As String() = BillingData.GetProductPrices(SearchedByPId)
                 If Prs(2) <> String.Empty Then
                     If Prs(0) <> String.Empty Then
@@ -396,7 +396,7 @@ Partial Public Class InvoiceForm
             If SalePrice <> String.Empty Then
                 If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Val(SalePrice)))
-                ElseIf AppContext.AppContext.SessionState.VarInclGSTInPrice = True Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Val(SalePrice)))
                     GstRate = BillingData.GetProductTaxRatesByName(drdr.Item("ProductName").ToString())(2)
                 Else
@@ -404,15 +404,15 @@ Partial Public Class InvoiceForm
                     If ProdType = "Product" Then
                         Select Case HSNCode
                             Case "Apparel"
-                                If AppContext.AppContext.SessionState.VarApparelInput1 <> String.Empty Then
-                                    If CDec(Val(SalePrice)) <= Val(AppContext.AppContext.SessionState.VarApparelInput1) Then
-                                        gstRateInDecimal = AppContext.AppContext.SessionState.VarApparelOutput1
+                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                    If CDec(Val(SalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        gstRateInDecimal = My.Forms.DashboardForm.ApparelTaxRate
                                     End If
                                 End If
                             Case "Footwear"
-                                If AppContext.AppContext.SessionState.VarFootwearInput1 <> String.Empty Then
-                                    If CDec(Val(SalePrice)) <= Val(AppContext.AppContext.SessionState.VarFootwearInput1) Then
-                                        gstRateInDecimal = AppContext.AppContext.SessionState.VarFootwearOutput1
+                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                    If CDec(Val(SalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        gstRateInDecimal = My.Forms.DashboardForm.FootwearTaxRate
                                     End If
                                 End If
                         End Select
@@ -435,22 +435,22 @@ Partial Public Class InvoiceForm
             If minPrice <> String.Empty Then
                 If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                     minPrice = AppUtilities.FormatAmount(CDec(Val(minPrice)))
-                ElseIf AppContext.AppContext.SessionState.VarInclGSTInPrice = True Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     minPrice = AppUtilities.FormatAmount(CDec(Val(minPrice)))
                 Else
                     Dim gstRateInDecimal As String = BillingData.GetProductTaxRatesByName(drdr.Item("ProductName").ToString())(2)
                     If ProdType = "Product" Then
                         Select Case HSNCode
                             Case "Apparel"
-                                If AppContext.AppContext.SessionState.VarApparelInput1 <> String.Empty Then
-                                    If CDec(Val(minPrice)) <= Val(AppContext.AppContext.SessionState.VarApparelInput1) Then
-                                        gstRateInDecimal = AppContext.AppContext.SessionState.VarApparelOutput1
+                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                    If CDec(Val(minPrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        gstRateInDecimal = My.Forms.DashboardForm.ApparelTaxRate
                                     End If
                                 End If
                             Case "Footwear"
-                                If AppContext.AppContext.SessionState.VarFootwearInput1 <> String.Empty Then
-                                    If CDec(Val(minPrice)) <= Val(AppContext.AppContext.SessionState.VarFootwearInput1) Then
-                                        gstRateInDecimal = AppContext.AppContext.SessionState.VarFootwearOutput1
+                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                    If CDec(Val(minPrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        gstRateInDecimal = My.Forms.DashboardForm.FootwearTaxRate
                                     End If
                                 End If
                         End Select
@@ -494,7 +494,7 @@ Partial Public Class InvoiceForm
                 TotalPriceBox.Text = AppUtilities.FormatAmount(Math.Round(TotalAmt, 2))
                 TotalPriceBox.Text = AppUtilities.FormatAmount(TotalAmt)
             End If
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 If TypeComboBox.SelectedItem.ToString() = "GST" Then
                     If Not drdr.Item("CessRate") Is DBNull.Value Then
                         CessBox.Text = Val(drdr.Item("CessRate"))

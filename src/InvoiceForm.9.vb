@@ -71,16 +71,16 @@ Partial Public Class InvoiceForm
         ' An unknown item name always stops the add; ConfirmActions only decides whether a message
         ' is shown.
         If Not DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text)) Then
-            If AppContext.AppContext.SessionState.ValidateItemNames Then
+            If My.Forms.DashboardForm.AllowQuickProductAdd Then
                 ItemTextBox.BackColor = Color.LightSalmon
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     MessageBox.Show(String.Format("Invalid item name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
                 ItemTextBox.Focus()
                 Exit Sub
             Else
                 ItemTextBox.BackColor = Color.LightSalmon
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     MessageBox.Show(String.Format("Invalid item name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
                 ItemTextBox.Focus()
@@ -157,7 +157,7 @@ Partial Public Class InvoiceForm
             QtyTextBox.BackColor = SystemColors.Window
         End If
         If Not isValid Then
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             Exit Sub
@@ -196,12 +196,12 @@ Partial Public Class InvoiceForm
         End If
         ' Any DuplicateSerialMode other than Stop or Warn skips the sold-serial check.
         If isSerialItem And Trim(SerialNumberBox.Text) <> "" Then
-            If AppContext.AppContext.SessionState.DuplicateSerialMode = "Stop" OrElse AppContext.AppContext.SessionState.DuplicateSerialMode = "Warn" Then
+            If My.Forms.DashboardForm.SerialDuplicateAction = "Stop" OrElse My.Forms.DashboardForm.SerialDuplicateAction = "Warn" Then
                 If BillingData.IsSerialSold(serialNo) Then
-                    If AppContext.AppContext.SessionState.DuplicateSerialMode = "Stop" Then
+                    If My.Forms.DashboardForm.SerialDuplicateAction = "Stop" Then
                         MessageBox.Show("Same " + Defaults.SerialLabel + " sale not allowed!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
-                    ElseIf AppContext.AppContext.SessionState.DuplicateSerialMode = "Warn" Then
+                    ElseIf My.Forms.DashboardForm.SerialDuplicateAction = "Warn" Then
                         Dim answer As Integer = MessageBox.Show(Defaults.SerialLabel + " already sold. Do you want to continue?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If answer = Windows.Forms.DialogResult.No Then
                             Exit Sub
@@ -216,12 +216,12 @@ Partial Public Class InvoiceForm
         If Trim(SerialNumberBox.Text) <> "" AndAlso Defaults.SerialLabel = "Serial No" Then
             Dim serialRowIndex As Integer = 0
             serialRowIndex = _itemsTable.Rows.IndexOf(_itemsTable.Select(String.Format("SerialNo = '{0}'", Trim(SerialNumberBox.Text).Replace("'", "''"))).FirstOrDefault())
-            If AppContext.AppContext.SessionState.DuplicateSerialMode = "Stop" OrElse AppContext.AppContext.SessionState.DuplicateSerialMode = "Warn" Then
+            If My.Forms.DashboardForm.SerialDuplicateAction = "Stop" OrElse My.Forms.DashboardForm.SerialDuplicateAction = "Warn" Then
                 If serialRowIndex >= 0 Then
-                    If AppContext.AppContext.SessionState.DuplicateSerialMode = "Stop" Then
+                    If My.Forms.DashboardForm.SerialDuplicateAction = "Stop" Then
                         MessageBox.Show("Same " + Defaults.SerialLabel + " already added in this invoice!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
-                    ElseIf AppContext.AppContext.SessionState.DuplicateSerialMode = "Warn" Then
+                    ElseIf My.Forms.DashboardForm.SerialDuplicateAction = "Warn" Then
                         Dim answer As Integer = MessageBox.Show(Defaults.SerialLabel + " already added in this invoice. Do you want to continue?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If answer = Windows.Forms.DialogResult.No Then
                             Exit Sub
@@ -234,7 +234,7 @@ Partial Public Class InvoiceForm
         ' The stock check counts the base quantity already in the grid for this item plus the new
         ' line, e.g. stock 10, 6 in grid, 5 entered gives -1 and is refused. Service items are
         ' never checked.
-        If Not AppContext.AppContext.SessionState.AllowNegativeStock AndAlso itemType <> "Service" Then
+        If Not My.Forms.DashboardForm.NegativeStockSaleAllowed AndAlso itemType <> "Service" Then
             Dim addedQty As Decimal = 0
             For Each row As DataRow In _itemsTable.Rows
                 If row("ItemName") = itemName Then
@@ -294,7 +294,7 @@ Partial Public Class InvoiceForm
         Dim igstRate As String = taxRates(2)
         ' An edited rate is taken as IGST and split in half for CGST and SGST, e.g. 18 gives 9 and
         ' 9.
-        If AppContext.AppContext.SessionState.EditableItemTax AndAlso ItemTaxBox.Text <> "" Then
+        If My.Forms.DashboardForm.ItemTaxEditable AndAlso ItemTaxBox.Text <> "" Then
             igstRate = Trim(ItemTaxBox.Text)
             cgstRate = Math.Round(Val(igstRate) / 2, 2)
             sgstRate = cgstRate
@@ -304,15 +304,15 @@ Partial Public Class InvoiceForm
         ' off.
         If itemType = "Product" Then
             If productType = "Apparel" Then
-                If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Val(finalPrice) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                    igstRate = AppContext.AppContext.SessionState.ApparelTaxRate
-                    cgstRate = Math.Round(Val(AppContext.AppContext.SessionState.ApparelTaxRate) / 2, 2)
+                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(finalPrice) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                    igstRate = My.Forms.DashboardForm.ApparelTaxRate
+                    cgstRate = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                     sgstRate = cgstRate
                 End If
             ElseIf productType = "Footwear" Then
-                If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Val(finalPrice) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                    igstRate = AppContext.AppContext.SessionState.FootwearTaxRate
-                    cgstRate = Math.Round(Val(AppContext.AppContext.SessionState.FootwearTaxRate) / 2, 2)
+                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(finalPrice) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                    igstRate = My.Forms.DashboardForm.FootwearTaxRate
+                    cgstRate = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                     sgstRate = cgstRate
                 End If
             End If
@@ -354,7 +354,7 @@ Partial Public Class InvoiceForm
         _lastMrp = String.Empty
         ApplyTaxModeLayout()
         CodeTextBox.Text = ""
-        Select Case AppContext.AppContext.SessionState.DefaultSearchField
+        Select Case My.Forms.DashboardForm.DefaultItemSearchBy
             Case "Item Code"
                 TagTypeBox.SelectedItem = "Item Code"
                 CodeTextBox.Focus()

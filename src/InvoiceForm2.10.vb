@@ -282,7 +282,7 @@ Partial Public Class InvoiceForm2
         ' Math.Round on a Decimal also rounds half to even, so 10.125 becomes 10.12.
         grandTotal = Round(grandTotal, 2)
 
-        If AppContext.AppContext.SessionState.jfj Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             ' Decimal.Round uses ToEven, so 100.50 becomes 100 and 101.50 becomes 102. A total of
             ' 100.40 adds "Round Off (-) 0.40" and sets _cashAmount to -0.40.
             Dim roundedTotal As Int64 = Convert.ToInt64(Decimal.Round(grandTotal, 0, MidpointRounding.ToEven))
@@ -372,7 +372,7 @@ Partial Public Class InvoiceForm2
         grandTotal = Round(grandTotal, 2)
 
 
-        If AppContext.AppContext.SessionState.jfj Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             Dim roundedTotal As Int64 = Convert.ToInt64(Decimal.Round(grandTotal, 0, MidpointRounding.ToEven))
             If CDec(roundedTotal) = grandTotal Then
                 _basePrice = grandTotal

@@ -149,7 +149,7 @@ Partial Public Class InvoiceForm2
                     AddressTextBox.Text = reader("Address").ToString()
                 End If
                 ' Outside price-category mode the previous _priceCategory is kept unchanged.
-                If SessionState.UsePriceCategory = True Then
+                If DashboardForm.UsePriceCategory = True Then
                     If Not reader("PriceCategory") Is System.DBNull.Value Then
                         _priceCategory = CInt(Val(reader("PriceCategory")))
                     Else
@@ -283,7 +283,7 @@ Partial Public Class InvoiceForm2
                 If Not reader("State") Is System.DBNull.Value Then
                     StateComboBox.Text = reader("State").ToString()
                 End If
-                If SessionState.UsePriceCategory = True Then
+                If DashboardForm.UsePriceCategory = True Then
                     If Not reader("PriceCategory") Is System.DBNull.Value Then
                         _priceCategory = CInt(Val(reader("PriceCategory")))
                     Else
@@ -328,7 +328,7 @@ Partial Public Class InvoiceForm2
                 If Not reader("State") Is System.DBNull.Value Then
                     StateComboBox.Text = reader("State").ToString()
                 End If
-                If SessionState.UsePriceCategory = True Then
+                If DashboardForm.UsePriceCategory = True Then
                     If Not reader("PriceCategory") Is System.DBNull.Value Then
                         _priceCategory = CInt(Val(reader("PriceCategory")))
                     Else
@@ -574,7 +574,7 @@ Partial Public Class InvoiceForm2
     Private Sub FilterDecimalKeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityTextBox.KeyPress
         ' In decimal mode, digits, control keys and a single dot are allowed. Otherwise only
         ' digits and control keys are, which keeps Backspace working.
-        If SessionState.DecimalQuantityEnabled Then
+        If DashboardForm.DecimalQuantityEnabled Then
             If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso CStr(e.KeyChar) <> "." Then
                 e.Handled = True
                 Exit Sub
@@ -689,10 +689,10 @@ Partial Public Class InvoiceForm2
     End Sub
 
     Private Sub OpenInvoiceDialog(sender As Object, e As EventArgs)
-        ' SessionState is set before the modal dialog opens, so ReminderForm can read the document
+        ' DashboardForm is set before the modal dialog opens, so ReminderForm can read the document
         ' type and number while it is shown.
-        SessionState.DocumentType = "INVOICE"
-        SessionState.DocumentNumber = _alternateRedeemRate
+        DashboardForm.DocumentType = "INVOICE"
+        DashboardForm.DocumentNumber = _alternateRedeemRate
         Dim dragger As New ReminderForm
         dragger.ShowDialog()
     End Sub

@@ -138,7 +138,7 @@ Partial Public Class InvoiceForm2
     Private Sub RemoveSelectedRow(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         Dim indexer As Integer
 
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
 
             ' The default button is No, so pressing Enter at this prompt keeps the row.
             If MessageBox.Show("Are you sure to remove selected particular?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then

@@ -23,7 +23,7 @@ Partial Public Class InvoiceForm2
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             Else
-                If My.Forms.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to save new invoice?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
@@ -34,7 +34,7 @@ Partial Public Class InvoiceForm2
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             Else
-                If My.Forms.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to update invoice?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
@@ -107,7 +107,7 @@ Partial Public Class InvoiceForm2
         ' The message only shows when ConfirmActions is on. Otherwise the error icons are the only
         ' feedback, and the save still stops.
         If hasError = True Then
-            If My.Forms.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             Exit Sub
@@ -230,7 +230,7 @@ Partial Public Class InvoiceForm2
 
             'Customer Sale
             '=============
-            If My.Forms.SessionState.LoyaltyEnabled = True Then 'Loyalty Program Enabled
+            If My.Forms.DashboardForm.RewardPointsEnabled = True Then 'Loyalty Program Enabled
                 ' Redemption checks run in this order: minimum invoice value, minimum points,
                 ' maximum points, then the customer's available points. All values are compared
                 ' through Val, so empty text counts as 0. Example with _dataSourceName "1000",
@@ -303,12 +303,12 @@ Partial Public Class InvoiceForm2
                 If creditAllowed = False Then
                     'Validations regarding credit sale when user has not given explicit permission
                     '=============================================================================
-                    If My.Forms.SessionState._dateFormat = "Stop" Then
+                    If My.Forms.DashboardForm.CreditLimitAction = "Stop" Then
                         If _basePrice > CDec(Val(Trim(InvoiceAmountPaidTextBox.Text)) + Val(Trim(SecondAmountPaidBox.Text))) + Val(_currencySymbol2) Then
                             MessageBox.Show("Credit sale not allowed to this customer!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             Exit Sub
                         End If
-                    ElseIf My.Forms.SessionState._dateFormat = "Warn" Then
+                    ElseIf My.Forms.DashboardForm.CreditLimitAction = "Warn" Then
                         If _basePrice > CDec(Val(Trim(InvoiceAmountPaidTextBox.Text)) + Val(Trim(SecondAmountPaidBox.Text)) + Val(_currencySymbol2)) Then
                             If MessageBox.Show("Credit sale not allowed to this customer. Do you still want to continue?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                                 Exit Sub
@@ -322,12 +322,12 @@ Partial Public Class InvoiceForm2
 
                     ' A limit of zero or less is treated the same as no credit permission.
                     If creditLimit <= 0 Then
-                        If My.Forms.SessionState._dateFormat = "Stop" Then
+                        If My.Forms.DashboardForm.CreditLimitAction = "Stop" Then
                             If _basePrice > CDec(Val(Trim(InvoiceAmountPaidTextBox.Text)) + Val(Trim(SecondAmountPaidBox.Text)) + Val(_currencySymbol2)) Then
                                 MessageBox.Show("Credit sale not allowed to this customer!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 Exit Sub
                             End If
-                        ElseIf My.Forms.SessionState._dateFormat = "Warn" Then
+                        ElseIf My.Forms.DashboardForm.CreditLimitAction = "Warn" Then
                             If _basePrice > CDec(Val(Trim(InvoiceAmountPaidTextBox.Text)) + Val(Trim(SecondAmountPaidBox.Text)) + Val(_currencySymbol2)) Then
                                 If MessageBox.Show("Credit sale not allowed to this customer. Do you still want to continue?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                                     Exit Sub
@@ -343,10 +343,10 @@ Partial Public Class InvoiceForm2
                         ' give 5000 + 0 - 3000 - 2500 = -500, so the policy applies. With a 1500
                         ' total the result is 500 and the sale passes.
                         If creditLimit + CDec(Val(Trim(InvoiceAmountPaidTextBox.Text)) + Val(Trim(SecondAmountPaidBox.Text)) + Val(_currencySymbol2)) + dueAmount - _basePrice < 0 Then
-                            If My.Forms.SessionState._dateFormat = "Stop" Then
+                            If My.Forms.DashboardForm.CreditLimitAction = "Stop" Then
                                 MessageBox.Show("Credit sale not allowed to this customer!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 Exit Sub
-                            ElseIf My.Forms.SessionState._dateFormat = "Warn" Then
+                            ElseIf My.Forms.DashboardForm.CreditLimitAction = "Warn" Then
                                 If MessageBox.Show("Credit sale not allowed to this customer. Do you still want to continue?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                                     Exit Sub
                                 End If
@@ -908,7 +908,7 @@ Partial Public Class InvoiceForm2
 
         ' Loyalty rows are only touched when the program is enabled. If it is later switched off,
         ' editing an invoice leaves its old points rows in place.
-        If My.Forms.SessionState.LoyaltyEnabled = True Then
+        If My.Forms.DashboardForm.RewardPointsEnabled = True Then
             Dim adjustmentId As String
 
             If _alternateRedeemRate <> String.Empty Then
@@ -3100,7 +3100,7 @@ Partial Public Class InvoiceForm2
         If _alternateRedeemRate = String.Empty Then
             ' When _isConfirmDeleteRequired is on, the delivery terms are stored untrimmed in
             ' AppSettings for the next new invoice.
-            If My.Forms.SessionState._isConfirmDeleteRequired Then
+            If My.Forms.DashboardForm.AutoFillDeliveryTerms Then
                 query = String.Empty
                 query += "UPDATE AppSettings SET AutoSavedDelTerms = @AutoSavedDelTerms"
 
@@ -3157,7 +3157,7 @@ Partial Public Class InvoiceForm2
             ' 6000000000 or more. These threads are foreground threads by default, so the process
             ' keeps running until they finish.
             If Trim(MobileTextBox.Text) <> "" And Val(Trim(MobileTextBox.Text)) >= 6000000000 Then
-                If Defaults.VendorCode = "HITECH" And My.Forms.SessionState.SmsEnabled = True Then
+                If Defaults.VendorCode = "HITECH" And My.Forms.DashboardForm.SmsEnabled = True Then
                     Dim notifyState As New DocumentSmsJob("Invoice Generated")
                     With notifyState
                         .Customer = invoice
@@ -3179,7 +3179,7 @@ Partial Public Class InvoiceForm2
 
                     'ONLY FOR CUSTOMER SALE
                     '======================
-                    If My.Forms.SessionState.LoyaltyEnabled AndAlso ClientRadioButton.Checked AndAlso notifyState.Customer.ClientId <> String.Empty Then
+                    If My.Forms.DashboardForm.RewardPointsEnabled AndAlso ClientRadioButton.Checked AndAlso notifyState.Customer.ClientId <> String.Empty Then
                         'Send SMS for Points Earned
                         '==========================
                         If notifyState.Customer.PointsEarned > 0 Then
@@ -3194,7 +3194,7 @@ Partial Public Class InvoiceForm2
                             th.Start()
                         End If
                     End If
-                ElseIf My.Forms.SessionState.SmsEnabled = True AndAlso DashboardForm.IsLicensed = True Then
+                ElseIf My.Forms.DashboardForm.SmsEnabled = True AndAlso DashboardForm.IsLicensed = True Then
                     If BillingData.IsSmsAutoSend("Invoice Generated") = True Then
                         Dim alertState As New DocumentSmsJob("Invoice Generated")
                         With alertState
@@ -3216,7 +3216,7 @@ Partial Public Class InvoiceForm2
 
                     'ONLY FOR CUSTOMER SALE
                     '======================
-                    If My.Forms.SessionState.LoyaltyEnabled AndAlso ClientRadioButton.Checked AndAlso invoice.ClientId <> String.Empty Then
+                    If My.Forms.DashboardForm.RewardPointsEnabled AndAlso ClientRadioButton.Checked AndAlso invoice.ClientId <> String.Empty Then
                         'Send SMS for Points Earned
                         '==========================
                         If invoice.PointsEarned > 0 Then
@@ -3243,7 +3243,7 @@ Partial Public Class InvoiceForm2
             DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' updated successfully", invoice.DocumentNo), "User", "Invoice Save")
         End If
 
-        My.Forms.SessionState.RefreshInvoiceSummary()
+        My.Forms.DashboardForm.RefreshInvoiceSummary()
 
         ' Me.Owner is dereferenced here without a check, so the form must have an owner when a
         ' save reaches this point.
@@ -3254,7 +3254,7 @@ Partial Public Class InvoiceForm2
         ' "Save" never prints. With _isAutoBackupEnabled on, a new invoice resets the form for the
         ' next entry and an update closes it. With it off, the form always closes.
         If saveMode = "Save" Then
-            If My.Forms.SessionState._isAutoBackupEnabled = True Then
+            If My.Forms.DashboardForm.ShowPrintPreview = True Then
                 If _alternateRedeemRate <> String.Empty Then
                     _isDiscountApplied = True
                     Me.Close()
@@ -3270,7 +3270,7 @@ Partial Public Class InvoiceForm2
             ' Direct printing happens when _isAutoBackupEnabled is on or the template name
             ' contains "mm". Otherwise a preview opens under the form that matches the owner's
             ' name.
-            If My.Forms.SessionState._isAutoBackupEnabled = True OrElse Defaults.InvoiceTemplate.Contains("mm") = True Then
+            If My.Forms.DashboardForm.ShowPrintPreview = True OrElse Defaults.InvoiceTemplate.Contains("mm") = True Then
                 Me.Cursor = Cursors.WaitCursor
 
                 If ClientRadioButton.Checked = True Then
@@ -3294,13 +3294,13 @@ Partial Public Class InvoiceForm2
                 '=================
 
                 If invoiceType = "Bill of Supply" Then
-                    My.Forms.SessionState.DocumentType = "BILL OF SUPPLY"
+                    My.Forms.DashboardForm.DocumentType = "BILL OF SUPPLY"
                 Else
-                    My.Forms.SessionState.DocumentType = "INVOICE"
+                    My.Forms.DashboardForm.DocumentType = "INVOICE"
                 End If
 
                 ' The preview is given the row Id, not the invoice number.
-                My.Forms.SessionState.DocumentNumber = invoiceTranId.ToString
+                My.Forms.DashboardForm.DocumentNumber = invoiceTranId.ToString
 
                 Me.Cursor = Cursors.WaitCursor
                 ' Owners other than the three listed names get no preview, and the form still
@@ -3310,7 +3310,7 @@ Partial Public Class InvoiceForm2
                         Case "frmsearchinvoices"
                             My.Forms.PrintPreviewForm2.Show(My.Forms.InvoiceListForm)
                         Case "frmdashboard"
-                            My.Forms.PrintPreviewForm2.Show(My.Forms.SessionState)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.DashboardForm)
                         Case "frmclientdashboard"
                             My.Forms.PrintPreviewForm2.Show(My.Forms.CustomerAccountForm)
                     End Select

@@ -542,7 +542,7 @@ Partial Public Class InvoiceForm2
                 ' BillingMode is set right before the discount is formatted, so it carries this
                 ' template's mode. With the session option off, the Discount parameter is an empty
                 ' string.
-                If AppContext.AppContext.SessionState.ShowDiscountOnPrint = True Then
+                If My.Forms.DashboardForm.ShowMrpSavings = True Then
                     AppUtilities.BillingMode = sBillingMode
                     sDiscount = AppUtilities.FormatDiscountTotal(String.Empty, _discountAmount)
                 End If
@@ -568,12 +568,12 @@ Partial Public Class InvoiceForm2
             ' with.
             Dim printer = New PrinterSettings()
             If bIsTaxIncQuantity = False Then
-                If AppContext.AppContext.SessionState.InvoicePrinterName <> String.Empty Then
-                    printer.PrinterName = AppContext.AppContext.SessionState.InvoicePrinterName
+                If My.Forms.DashboardForm.InvoicePrinterName <> String.Empty Then
+                    printer.PrinterName = My.Forms.DashboardForm.InvoicePrinterName
                 End If
             Else
-                If AppContext.AppContext.SessionState.PosPrinterName <> String.Empty Then
-                    printer.PrinterName = AppContext.AppContext.SessionState.PosPrinterName
+                If My.Forms.DashboardForm.PosPrinterName <> String.Empty Then
+                    printer.PrinterName = My.Forms.DashboardForm.PosPrinterName
                 End If
             End If
             Dim settings = New PdfPrinterSettings(printer)
@@ -581,24 +581,24 @@ Partial Public Class InvoiceForm2
             ' An empty PrintScale selects Fit only when PrintScaleMode is exactly "Fit", and
             ' actual size otherwise. A non-empty PrintScale is read with Val, which takes the
             ' leading number, so "85%" gives 85 and text with no leading digits gives 0.
-            If AppContext.AppContext.SessionState.PrintScale = String.Empty Then
-                If AppContext.AppContext.SessionState.PrintScaleMode = "Fit" Then
+            If My.Forms.DashboardForm.PrintScale = String.Empty Then
+                If My.Forms.DashboardForm.PrintScaleMode = "Fit" Then
                     settings.ScaleMode = PdfPrintScaleMode.Fit
                 Else
                     settings.ScaleMode = PdfPrintScaleMode.ActualSize
                 End If
             Else
                 settings.ScaleMode = PdfPrintScaleMode.CustomScale
-                settings.Scale = Val(AppContext.AppContext.SessionState.PrintScale)
+                settings.Scale = Val(My.Forms.DashboardForm.PrintScale)
             End If
 
             ' Only the "CLIENT" document type uses ClientCopies. Val gives 0 for an empty or
             ' non-numeric setting.
             Select Case sDocumentType
                 Case "CLIENT"
-                    settings.Settings.Copies = Val(AppContext.AppContext.SessionState.ClientCopies)
+                    settings.Settings.Copies = Val(My.Forms.DashboardForm.ClientCopies)
                 Case Else
-                    settings.Settings.Copies = Val(AppContext.AppContext.SessionState.DefaultCopies)
+                    settings.Settings.Copies = Val(My.Forms.DashboardForm.InvoiceCopies)
             End Select
 
             ' Printing runs without the viewer's status dialog, so the user sees nothing while the

@@ -240,7 +240,7 @@ Partial Public Class InvoiceForm2
 
         ' Price category is read only for an account client and only when the session uses price
         ' categories. A null category becomes 0.
-        If Not AccountId = String.Empty And AppContext.AppContext.SessionState.UsePriceCategory = True Then
+        If Not AccountId = String.Empty And My.Forms.DashboardForm.UsePriceCategory = True Then
             Sql = "Select PriceCategory from ClientRegister where ClientId = @ClientId"
             Dim SelCmd As SqlCeCommand
             SelCmd = New SqlCeCommand(Sql, _sqlConnection)
@@ -265,7 +265,7 @@ Partial Public Class InvoiceForm2
         ' The reward tab is taken out first and added back only when PoS is enabled, so it appears
         ' only in that mode.
         MainTabs.TabPages.Remove(RewardTab)
-        If AppContext.AppContext.SessionState.EnablePos Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             MainTabs.TabPages.Add(RewardTab)
             ' Spent and redeemable points are loaded only for account clients. Guest invoices keep
             ' the tab with no point data.

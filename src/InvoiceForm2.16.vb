@@ -31,7 +31,7 @@ Partial Public Class InvoiceForm2
         '5.7
 
         '6.9.9.2
-        If AppContext.AppContext.SessionState.ShowItemImage = True Then
+        If My.Forms.DashboardForm.ShowItemImage = True Then
             ' Image columns are fetched only when images are shown. The image block below checks
             ' the same setting, so those columns are read only when this query selected them.
             query = "Select Type, ItemImage, ItemImageAvail, LocationRack from ProductMaster where Id = @Id"
@@ -57,7 +57,7 @@ Partial Public Class InvoiceForm2
                 itemType = reader("Type").ToString()
             End If
 
-            If AppContext.AppContext.SessionState.ShowItemImage = True Then
+            If My.Forms.DashboardForm.ShowItemImage = True Then
                 If Not reader("ItemImageAvail") Is DBNull.Value Then
                     If CBool(reader("ItemImageAvail")) = True Then
                         '5.5
@@ -105,7 +105,7 @@ Partial Public Class InvoiceForm2
 
         '6.7
         '6.9.9.2
-        If AppContext.AppContext.SessionState.ShowLastPurchasePrice = True Then
+        If My.Forms.DashboardForm.ShowLastPurchasePrice = True Then
             ' "Last" means the non-deleted purchase with the highest Id, not the one with the
             ' latest date.
             query = "Select TOP 1 PP.PurchasePrice from ProductPurchases P, PurchaseParticulars PP where P.Id = PP.PurchaseTranId And PP.ProductId = @Id And P.Deleted = 0 And PP.Deleted = 0 ORDER BY P.ID DESC"
@@ -291,7 +291,7 @@ Partial Public Class InvoiceForm2
         '8.4.3
         'v4.1.8
         '6.0
-        If AppContext.AppContext.SessionState.ShowRewardPoints = True Then
+        If My.Forms.DashboardForm.RewardPointsEnabled = True Then
 
             'v6.5.8.2
             ShowRedeemablePoints(accountId)
@@ -325,7 +325,7 @@ Partial Public Class InvoiceForm2
             'v7.4.8.4
             If Val(SalePriceTextBox.Text) > 0 Then
                 '3.8.2.4 
-                AppContext.AppContext.SessionState.DocumentNumber = "Invoice"
+                My.Forms.DashboardForm.DocumentNumber = "Invoice"
                 ' The form is given no arguments; the session value set above and the owner form
                 ' are all it receives from here.
                 Dim discountForm As New DiscountCalculatorForm
@@ -367,9 +367,9 @@ Partial Public Class InvoiceForm2
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0 Then
                 'v4.1.8
-                AppContext.AppContext.SessionState.DocumentType = Trim(ItemTextBox.Text)
+                My.Forms.DashboardForm.DocumentType = Trim(ItemTextBox.Text)
                 'v3.8.2.4 
-                AppContext.AppContext.SessionState.DocumentNumber = "Invoice"
+                My.Forms.DashboardForm.DocumentNumber = "Invoice"
                 Dim priceForm As New SalePriceForm
                 'v6.5.9.2
                 priceForm.ShowDialog(Me)
@@ -487,7 +487,7 @@ Partial Public Class InvoiceForm2
         SecondAmountPaidBox.Text = ""
         'v6.5
         'v6.9.3.3
-        Dim defaultType As String = AppContext.AppContext.SessionState.DefaultInvoiceType
+        Dim defaultType As String = My.Forms.DashboardForm.DefaultInvoiceType
 
         ' TypeComboBox indexes map to 0 Non GST, 1 GST and 2 Bill of Supply, and GstMode takes the
         ' matching string. GenerateInvoiceNumber below relies on that string, so GstMode must be
@@ -523,7 +523,7 @@ Partial Public Class InvoiceForm2
         End Select
 
         'V4.7.3
-        If AppContext.AppContext.SessionState.AllowInvoiceTypeChange = False Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange = False Then
             TypeComboBox.Enabled = False
             StateComboBox.Focus()
         Else
@@ -539,7 +539,7 @@ Partial Public Class InvoiceForm2
         '3.6.2.1
 
         'v4.2.8
-        If AppContext.AppContext.SessionState.DefaultCustomerType = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             ClientRadioButton.Checked = True
         Else
             GuestRadioButton.Checked = True
@@ -550,7 +550,7 @@ Partial Public Class InvoiceForm2
 
         'V3.4.3
         'v4.2.8
-        If AppContext.AppContext.SessionState.AllowCustomerTypeChange = True Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange = True Then
             ClientRadioButton.Enabled = True
             GuestRadioButton.Enabled = True
         Else
@@ -953,7 +953,7 @@ Partial Public Class InvoiceForm2
         ' Opens the shared connection, so it must be closed when this is called. An empty year
         ' sequence matches only invoices whose YearSeq is null. Deleted invoices are never
         ' matched, so their numbers count as free.
-        If AppContext.AppContext.SessionState.YearSequence = String.Empty Then
+        If My.Forms.DashboardForm.FinancialYearSeq = String.Empty Then
             query = "Select InvoiceNo from SaleInvoices WHERE InvoiceNo = @InvoiceNo and Deleted = 0 and YearSeq is null"
         Else
             query = "Select InvoiceNo from SaleInvoices WHERE InvoiceNo = @InvoiceNo and Deleted = 0 and YearSeq = @YearSeq"
@@ -962,7 +962,7 @@ Partial Public Class InvoiceForm2
         Dim command As New SqlCeCommand(query, _sqlConnection)
         command.Parameters.AddWithValue("InvoiceNo", invoiceNo)
         ' @YearSeq is added in both cases; the first query does not use it.
-        command.Parameters.AddWithValue("YearSeq", AppContext.AppContext.SessionState.YearSequence)
+        command.Parameters.AddWithValue("YearSeq", My.Forms.DashboardForm.FinancialYearSeq)
 
         Dim reader As SqlCeDataReader
         reader = command.ExecuteReader()

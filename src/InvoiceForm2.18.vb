@@ -272,28 +272,28 @@ Partial Public Class InvoiceForm2
         Select Case _priceCategory
             Case 0
 
-                If AppContext.AppContext.SessionState.GeneralPriceName = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     PriceSelectLink.Text = "General"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.GeneralPriceName
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel1Name
                 End If
             Case 1
-                If AppContext.AppContext.SessionState.SalePrice2Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel2Name = String.Empty Then
                     PriceSelectLink.Text = "Sale Price 2"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.SalePrice2Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel2Name
                 End If
             Case 2
-                If AppContext.AppContext.SessionState.SalePrice3Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel3Name = String.Empty Then
                     PriceSelectLink.Text = "Sale Price 3"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.SalePrice3Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel3Name
                 End If
             Case Else
-                If AppContext.AppContext.SessionState.GeneralPriceName = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     PriceSelectLink.Text = "General"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.GeneralPriceName
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel1Name
                 End If
         End Select
 

@@ -20,7 +20,7 @@ Partial Public Class InvoiceForm2
             ' Batch picking takes precedence. The serial pickers run only when the serial label is
             ' exactly "Serial No" and stock tracking is on, and they are split by whether IMEI
             ' tracking is on.
-            If Defaults.ShowUnitColumn And AppContext.AppContext.SessionState.StockTrackingEnabled Then
+            If Defaults.ShowUnitColumn And My.Forms.DashboardForm.ShowAvailableSerials Then
                 Dim Form As New BatchSelectionForm
                 Form.ProductName = Trim(ItemTextBox.Text)
                 Form.PriceLevel = _priceCategory.ToString
@@ -41,7 +41,7 @@ Partial Public Class InvoiceForm2
                     _expiryDate = String.Empty
                     ExpiryDateLabel.Visible = False
                 End If
-            ElseIf Defaults.SerialLabel = "Serial No" And AppContext.AppContext.SessionState.ImeiTrackingEnabled = False And AppContext.AppContext.SessionState.StockTrackingEnabled Then
+            ElseIf Defaults.SerialLabel = "Serial No" And My.Forms.DashboardForm.ImeiTrackingEnabled = False And My.Forms.DashboardForm.ShowAvailableSerials Then
                 If BillingData.IsSerialTracked(BillingData.GetProductIdByName(Trim(ItemTextBox.Text))) Then
                     Dim Form As New AvailableSerialNumbersForm2
                     Form._productName = Trim(ItemTextBox.Text)
@@ -56,7 +56,7 @@ Partial Public Class InvoiceForm2
                         _sqlConnection.Close()
                     End If
                 End If
-            ElseIf Defaults.SerialLabel = "Serial No" And AppContext.AppContext.SessionState.ImeiTrackingEnabled = True And AppContext.AppContext.SessionState.StockTrackingEnabled Then
+            ElseIf Defaults.SerialLabel = "Serial No" And My.Forms.DashboardForm.ImeiTrackingEnabled = True And My.Forms.DashboardForm.ShowAvailableSerials Then
                 If BillingData.IsSerialTracked(BillingData.GetProductIdByName(Trim(ItemTextBox.Text))) Then
                     Dim Form As New AvailableSerialNumbersForm
                     Form._productCode = Trim(ItemTextBox.Text)
@@ -104,16 +104,16 @@ Partial Public Class InvoiceForm2
     End Sub
 
     Private Sub OpenProductEntry()
-        AppContext.AppContext.SessionState.DocumentType = "Product"
-        AppContext.AppContext.SessionState.DocumentNumber = ""
+        My.Forms.DashboardForm.DocumentType = "Product"
+        My.Forms.DashboardForm.DocumentNumber = ""
         Dim Form As New ProductEntryForm
         Form.ShowDialog()
         ' DocumentType "Product Added" is read as a new product whose name is in DocumentNumber.
-        If AppContext.AppContext.SessionState.DocumentType = "Product Added" Then
-            ItemTextBox.Text = AppContext.AppContext.SessionState.DocumentNumber
+        If My.Forms.DashboardForm.DocumentType = "Product Added" Then
+            ItemTextBox.Text = My.Forms.DashboardForm.DocumentNumber
             ' Both values are reset so they are not read again later.
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
         If DatabaseChecks.ProductNameExists(ItemTextBox.Text) Then
             ' The entered name is kept across the reload and set back afterwards. The cache is

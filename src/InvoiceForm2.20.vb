@@ -229,8 +229,8 @@ Partial Public Class InvoiceForm2
     Private Sub ReminderButton_Click(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' ReminderForm reads the document type and number from session state, so both must be set
         ' before it opens.
-        AppContext.AppContext.SessionState.DocumentType = "INVOICE"
-        AppContext.AppContext.SessionState.DocumentNumber = _alternateRedeemRate
+        My.Forms.DashboardForm.DocumentType = "INVOICE"
+        My.Forms.DashboardForm.DocumentNumber = _alternateRedeemRate
         Dim ComponentForm As New ReminderForm
         ComponentForm.ShowDialog()
     End Sub

@@ -571,10 +571,10 @@ Partial Public Class InvoiceForm2
     Private Sub OpenInvoiceLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
 
         ' Nothing opens unless ItemTextBox has non-blank text. That text is passed on through
-        ' SessionState.DocumentType.
+        ' DashboardForm.DocumentType.
         If Not Trim(Me.ItemTextBox.Text) = "" Then
-            SessionState.DocumentType = Trim(ItemTextBox.Text)
-            SessionState.DocumentNumber = "Invoice"
+            DashboardForm.DocumentType = Trim(ItemTextBox.Text)
+            DashboardForm.DocumentNumber = "Invoice"
             Dim areaForm As New AreaCalculatorForm
             areaForm.ShowDialog(Me)
         End If
@@ -686,8 +686,8 @@ Partial Public Class InvoiceForm2
     'client view
     Private Sub OpenClientLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CreditPeriodLink.LinkClicked
 
-        SessionState.DocumentType = Trim(ItemTextBox.Text)
-        SessionState.DocumentNumber = "Invoice"
+        DashboardForm.DocumentType = Trim(ItemTextBox.Text)
+        DashboardForm.DocumentNumber = "Invoice"
         Dim clientView As New SalePriceForm
         clientView.ShowDialog(Me)
         ' After the client view closes, focus returns to the due date.
@@ -773,7 +773,7 @@ Partial Public Class InvoiceForm2
 
         ' When item history is off, or the typed name is not a known product, the grid keeps its
         ' current state.
-        If SessionState.ItemHistoryEnabled = False Then
+        If DashboardForm.ShowItemHistory = False Then
             Exit Sub
         End If
 

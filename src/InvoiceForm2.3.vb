@@ -57,11 +57,11 @@ Partial Public Class InvoiceForm2
         ' Removing the tab and then adding it again shows it only when rewards are on, and
         ' TabPages.Add places it last.
         MainTabs.TabPages.Remove(RewardTab)
-        If AppContext.AppContext.SessionState.RewardsEnabled Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             MainTabs.TabPages.Add(RewardTab)
         End If
 
-        If AppContext.AppContext.SessionState.UsePriceCategory Then
+        If My.Forms.DashboardForm.UsePriceCategory Then
             'Price Category
             PriceSelectLink.Visible = True
             ShowPriceLevelLabel()
@@ -96,7 +96,7 @@ Partial Public Class InvoiceForm2
         Call ApplyCaptionText()
 
         'billing form title
-        If AppContext.AppContext.SessionState.SaveEnabled Then
+        If My.Forms.DashboardForm.IsInvoiceSaved Then
             Me.Text = "Invoice"
         Else
             Me.Text = "Unsaved Invoice"
@@ -110,11 +110,11 @@ Partial Public Class InvoiceForm2
         ClientNameTextBox.Visible = True
 
         'invoice no increment and gorvernment calculation
-        _docTaxMethod = AppContext.AppContext.SessionState.TaxMethod
+        _docTaxMethod = My.Forms.DashboardForm.DefaultTaxMethod
         ' Dates later than 365 days after now cannot be picked.
         DatePicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
 
-        Select Case AppContext.AppContext.SessionState.DefaultBillType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 'gorvernment calculation
                 RemoveHandler TypeComboBox.SelectedIndexChanged, AddressOf OnGstModeChanged
@@ -134,7 +134,7 @@ Partial Public Class InvoiceForm2
         End Select
 
         'cess, igst rate autofill
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+        If My.Forms.DashboardForm.GstCessEnabled = True Then
             CessComboBox.Enabled = True
             CessComboBox.TabStop = True
         Else
@@ -142,7 +142,7 @@ Partial Public Class InvoiceForm2
             CessComboBox.TabStop = False
         End If
 
-        If AppContext.AppContext.SessionState.IgstEnabled = True Then
+        If My.Forms.DashboardForm.ItemTaxEditable = True Then
             ItemTaxComboBox.Enabled = True
             ItemTaxComboBox.TabStop = True
         Else
@@ -150,7 +150,7 @@ Partial Public Class InvoiceForm2
             ItemTaxComboBox.TabStop = False
         End If
 
-        If AppContext.AppContext.SessionState.BillTypeEditable = False Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange = False Then
             TypeComboBox.Enabled = False
             ' Focus has no effect during Load because the form is not yet visible.
             ' HandlePendingItem repeats it on Shown.
@@ -160,7 +160,7 @@ Partial Public Class InvoiceForm2
             StateComboBox.Focus()
         End If
 
-        If AppContext.AppContext.SessionState.DefaultInvoiceMode = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             ClientRadioButton.Checked = True
         Else
             ' The name is set here as well, because CheckedChanged does not fire if the button is
@@ -169,7 +169,7 @@ Partial Public Class InvoiceForm2
             ClientNameTextBox.Text = "CASH"
         End If
 
-        If AppContext.AppContext.SessionState.InvoiceModeEditable = True Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange = True Then
             ClientRadioButton.Enabled = True
             GuestRadioButton.Enabled = True
         Else
@@ -191,7 +191,7 @@ Partial Public Class InvoiceForm2
         PaymentModeComboBox.SelectedIndex = 0
         SecondPaymentModeBox.SelectedIndex = 0
 
-        If AppContext.AppContext.SessionState.RewardsEnabled Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             Call LoadRewardSettings()
         End If
 
@@ -222,17 +222,17 @@ Partial Public Class InvoiceForm2
         Call HideOptionalPanels()
 
         'new/redirect
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
 
             ' The session value is read once and then cleared, so the next opening of the form
             ' does not repeat the conversion.
-            If AppContext.AppContext.SessionState.ConversionMode <> String.Empty Then
-                _conversionMode = AppContext.AppContext.SessionState.ConversionMode
-                AppContext.AppContext.SessionState.ConversionMode = String.Empty
+            If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+                _conversionMode = My.Forms.DashboardForm.CallerForm
+                My.Forms.DashboardForm.CallerForm = String.Empty
             End If
 
             'delivery terms
-            If AppContext.AppContext.SessionState.AutoFillDeliveryTerms Then
+            If My.Forms.DashboardForm.AutoFillDeliveryTerms Then
                 DeliveryTermsTextBox.Text = BillingData.GetAutoSavedDelTerms("")
             End If
             Call GenerateInvoiceNumber(GstMode)
@@ -241,8 +241,8 @@ Partial Public Class InvoiceForm2
 
             ' This is cleared for the same reason. LoadClient runs after BindClients and
             ' BindStates, so their blank-text resets cannot clear what it fills in.
-            _clientIdToLoad = AppContext.AppContext.SessionState.ClientIdToLoad
-            AppContext.AppContext.SessionState.ClientIdToLoad = String.Empty
+            _clientIdToLoad = My.Forms.DashboardForm.SelectedId
+            My.Forms.DashboardForm.SelectedId = String.Empty
 
             'load client
             If _clientIdToLoad <> String.Empty Then
@@ -254,15 +254,15 @@ Partial Public Class InvoiceForm2
             CancelButton.Visible = True
         Else
 
-            If AppContext.AppContext.SessionState.ConversionMode <> String.Empty Then
-                _conversionMode = AppContext.AppContext.SessionState.ConversionMode
-                AppContext.AppContext.SessionState.ConversionMode = String.Empty
+            If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+                _conversionMode = My.Forms.DashboardForm.CallerForm
+                My.Forms.DashboardForm.CallerForm = String.Empty
             End If
 
             ' From here on, a non-empty _alternateRedeemRate tells OnGstModeChanged to keep the
             ' loaded number and not generate a new one.
-            _alternateRedeemRate = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            _alternateRedeemRate = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
 
             ' Every mode in this list needs a matching case below, or the document is opened and
             ' nothing is loaded. Any other mode goes to LoadInvoice.
@@ -298,7 +298,7 @@ Partial Public Class InvoiceForm2
         End If
 
         'Search Item Seting
-        If AppContext.AppContext.SessionState.ItemSearchMode = "Item Code" Then
+        If My.Forms.DashboardForm.DefaultItemSearchBy = "Item Code" Then
             CodeRadioButton.Checked = True
         Else
             TaggingRadioButton.Checked = True
@@ -435,7 +435,7 @@ Partial Public Class InvoiceForm2
             End If
 
             ' The price category changes only when price categories are on. A null value gives 0.
-            If AppContext.AppContext.SessionState.UsePriceCategory Then
+            If My.Forms.DashboardForm.UsePriceCategory Then
                 If client_reader("PriceCategory") IsNot DBNull.Value Then
                     ' Val reads the leading number and gives 0 for text that is not numeric: "2"
                     ' becomes 2, "abc" becomes 0.

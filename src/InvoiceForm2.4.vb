@@ -33,7 +33,7 @@ Partial Public Class InvoiceForm2
 
             ' The tier is read only when UsePriceCategory is on. Otherwise, or when no client
             ' matches, _priceCategory keeps its previous value.
-            If AppContext.AppContext.SessionState.UsePriceCategory Then
+            If My.Forms.DashboardForm.UsePriceCategory Then
                 If dr.Item("PriceCategory") IsNot DBNull.Value Then
                     ' Val turns non-numeric stored text into tier 0.
                     _priceCategory = CInt(Val(dr.Item("PriceCategory")))
@@ -103,7 +103,7 @@ Partial Public Class InvoiceForm2
                     ' Only text exactly SearchTextLength characters long that starts with
                     ' SearchTextStartsWith is split as a weighed-item barcode. Anything else goes
                     ' to the general barcode search. And evaluates both sides.
-                    If (Val(AppContext.AppContext.SessionState.SearchTextLength) = EnterTextLength) And Trim(CodeTextBox.Text).StartsWith(AppContext.AppContext.SessionState.SearchTextStartsWith) Then
+                    If (Val(My.Forms.DashboardForm.BarcodeDigits) = EnterTextLength) And Trim(CodeTextBox.Text).StartsWith(My.Forms.DashboardForm.BarcodeStartChar) Then
                         FillFromBarcode(EnterText)
                     Else
                         ProcessBarcodeSearch()
@@ -139,7 +139,7 @@ Partial Public Class InvoiceForm2
                     Try
                         Dim EnterText = Trim(CodeTextBox.Text)
                         Dim EnterTextLength = Trim(CodeTextBox.Text).Length
-                        If (Val(AppContext.AppContext.SessionState.SearchTextLength) = EnterTextLength) And Trim(CodeTextBox.Text).StartsWith(AppContext.AppContext.SessionState.SearchTextStartsWith) Then
+                        If (Val(My.Forms.DashboardForm.BarcodeDigits) = EnterTextLength) And Trim(CodeTextBox.Text).StartsWith(My.Forms.DashboardForm.BarcodeStartChar) Then
                             FillFromBarcode(EnterText)
                         Else
                             ProcessBarcodeSearch()
@@ -187,7 +187,7 @@ Partial Public Class InvoiceForm2
 
     ''' <summary>
     ''' P1 is a full weighed-item barcode. Code and quantity are cut out by the positions in
-    ''' SessionState, the product is looked up, its price, discount and total are filled in, and
+    ''' DashboardForm, the product is looked up, its price, discount and total are filled in, and
     ''' then the line is added.
     ''' </summary>
     Friend Sub FillFromBarcode(P1 As String)
@@ -205,14 +205,14 @@ Partial Public Class InvoiceForm2
         Dim PQty As String = String.Empty
 
         'P = getting the product code
-        PCode = P1.Substring(CInt(Val(AppContext.AppContext.SessionState.ProductCodeStartsFrom)), CInt(Val(AppContext.AppContext.SessionState.ProductCodeEndsAt) - Val(AppContext.AppContext.SessionState.ProductCodeStartsFrom)))
+        PCode = P1.Substring(CInt(Val(My.Forms.DashboardForm.ItemCodeStart)), CInt(Val(My.Forms.DashboardForm.ItemCodeStop) - Val(My.Forms.DashboardForm.ItemCodeStart)))
         ' Passing the digits through Val drops leading zeros, so "00123" becomes "123", and
         ' non-numeric text becomes "0". ProductCode in ProductMaster has to be stored in that
         ' stripped form to match.
         PCode = CStr(Val(PCode))
 
         'Q = getting the quantity from the barcode and converting it into 3 decimal value
-        PQty = P1.Substring(CInt(Val(AppContext.AppContext.SessionState.QtyStartFrom)), CInt(Val(AppContext.AppContext.SessionState.QtyEndAt) - Val(AppContext.AppContext.SessionState.QtyStartFrom)))
+        PQty = P1.Substring(CInt(Val(My.Forms.DashboardForm.WeightStart)), CInt(Val(My.Forms.DashboardForm.WeightStop) - Val(My.Forms.DashboardForm.WeightStart)))
         ' The quantity digits carry three implied decimals, so "01250" gives 1.25 and "00500"
         ' gives 0.5.
         PQty = CStr(Val(PQty) / 1000)
@@ -279,7 +279,7 @@ Partial Public Class InvoiceForm2
                                 If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                     MinSalePrice = AppUtilities.FormatAmount(CDec(Dr.Item("MinSalePrice")))
                                 Else
-                                    If AppContext.AppContext.SessionState.GstIncluded = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         MinSalePrice = AppUtilities.FormatAmount(CDec(Dr.Item("MinSalePrice")))
                                     Else
                                         ' Element (2) of the product's tax rates feeds the
@@ -316,7 +316,7 @@ Partial Public Class InvoiceForm2
                                         If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Dr.Item("SalePrice")))
                                         Else
-                                            If AppContext.AppContext.SessionState.GstIncluded = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Dr.Item("SalePrice")))
                                                 CessRate = BillingData.GetProductTaxRatesByName(Dr.Item("ProductName").ToString())(2)
                                             Else
@@ -340,7 +340,7 @@ Partial Public Class InvoiceForm2
                                         If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Dr.Item("SalePrice2")))
                                         Else
-                                            If AppContext.AppContext.SessionState.GstIncluded = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Dr.Item("SalePrice2")))
                                                 CessRate = BillingData.GetProductTaxRatesByName(Dr.Item("ProductName").ToString())(2)
                                             Else
@@ -370,7 +370,7 @@ Partial Public Class InvoiceForm2
                                         If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Dr.Item("SalePrice3")))
                                         Else
-                                            If AppContext.AppContext.SessionState.GstIncluded = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Dr.Item("SalePrice3")))
                                                 CessRate = BillingData.GetProductTaxRatesByName(Dr.Item("ProductName").ToString())(2)
                                             Else
@@ -399,7 +399,7 @@ Partial Public Class InvoiceForm2
                                         If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Dr.Item("SalePrice")))
                                         Else
-                                            If AppContext.AppContext.SessionState.GstIncluded = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Dr.Item("SalePrice")))
                                                 CessRate = BillingData.GetProductTaxRatesByName(Dr.Item("ProductName").ToString())(2)
                                             Else
@@ -425,7 +425,7 @@ Partial Public Class InvoiceForm2
                                 If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                     MinSalePrice = AppUtilities.FormatAmount(CDec(MinSalePrice))
                                 Else
-                                    If AppContext.AppContext.SessionState.GstIncluded = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         MinSalePrice = AppUtilities.FormatAmount(CDec(MinSalePrice))
                                     Else
                                         Dim StrProductTaxRate As String = BillingData.GetProductTaxRatesByName(Dr.Item("ProductName").ToString())(2)
@@ -447,7 +447,7 @@ Partial Public Class InvoiceForm2
                             If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(RetailPrice))
                             Else
-                                If AppContext.AppContext.SessionState.GstIncluded = True Then
+                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(RetailPrice))
                                     CessRate = BillingData.GetProductTaxRatesByName(Dr.Item("ProductName").ToString())(2)
                                 Else
@@ -507,7 +507,7 @@ Partial Public Class InvoiceForm2
                             TotalPriceTextBox.Text = AppUtilities.FormatAmount(dblAmount)
                         End If
 
-                        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                        If My.Forms.DashboardForm.GstCessEnabled = True Then
                             If TypeComboBox.SelectedItem.ToString() = "GST" Then
                                 If Dr.Item("CessRate") IsNot DBNull.Value Then
                                     ' The cess value is filled only when GstCessEnabled is on, the

@@ -102,7 +102,7 @@ Partial Public Class InvoiceForm2
                 ' The price list is used only when it has a base price in prices(2). When it does,
                 ' its MRP, minimum price and tier price replace the product master values, even
                 ' where the list values are blank.
-                If AppContext.AppContext.SessionState.ProductPriceListEnabled Then
+                If My.Forms.DashboardForm.UseProductPriceList Then
                     Dim prices As String() = BillingData.GetProductPrices(productCode)
                     If prices(2) <> String.Empty Then
                         If prices(0) <> String.Empty Then
@@ -137,7 +137,7 @@ Partial Public Class InvoiceForm2
                     If Me.TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse Me.TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                         Me.SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Val(salePrice)))
                     Else
-                        If AppContext.AppContext.SessionState.PriceExcludesTax Then
+                        If My.Forms.DashboardForm.SalePriceExcludesTax Then
                             Me.SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Val(salePrice)))
                             taxRate = BillingData.GetProductTaxRatesByName(codereader("ProductName").ToString())(2)
                         Else
@@ -150,13 +150,13 @@ Partial Public Class InvoiceForm2
                                 If productType = "Apparel" Then
 
 
-                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                        slabTaxRate = AppContext.AppContext.SessionState.ApparelLowTaxRate
+                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        slabTaxRate = My.Forms.DashboardForm.ApparelTaxRate
                                     End If
 
                                 ElseIf productType = "Footwear" Then
-                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                        slabTaxRate = AppContext.AppContext.SessionState.FootwearLowTaxRate
+                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        slabTaxRate = My.Forms.DashboardForm.FootwearTaxRate
                                     End If
                                 End If
                             End If
@@ -195,7 +195,7 @@ Partial Public Class InvoiceForm2
                     If Me.TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse Me.TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                         minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
                     Else
-                        If AppContext.AppContext.SessionState.PriceExcludesTax Then
+                        If My.Forms.DashboardForm.SalePriceExcludesTax Then
                             minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
                         Else
                             '--- for price including tax entry --------
@@ -204,13 +204,13 @@ Partial Public Class InvoiceForm2
                                 If productType = "Apparel" Then
 
 
-                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso CDec(Val(minSalePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                        slabTaxRate = AppContext.AppContext.SessionState.ApparelLowTaxRate
+                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso CDec(Val(minSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        slabTaxRate = My.Forms.DashboardForm.ApparelTaxRate
                                     End If
 
                                 ElseIf productType = "Footwear" Then
-                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso CDec(Val(minSalePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                        slabTaxRate = AppContext.AppContext.SessionState.FootwearLowTaxRate
+                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso CDec(Val(minSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        slabTaxRate = My.Forms.DashboardForm.FootwearTaxRate
                                     End If
                                 End If
                             End If
@@ -265,7 +265,7 @@ Partial Public Class InvoiceForm2
                 End If
 
                 ' Cess is filled only when cess is enabled and the bill type is GST.
-                If AppContext.AppContext.SessionState.GstCessEnabled Then
+                If My.Forms.DashboardForm.GstCessEnabled Then
                     If Me.TypeComboBox.SelectedItem.ToString() = "GST" Then
                         If codereader("CessRate") Is DBNull.Value = False Then
                             Me.CessComboBox.Text = CStr(Val(codereader("CessRate")))

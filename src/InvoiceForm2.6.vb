@@ -75,7 +75,7 @@ Partial Public Class InvoiceForm2
             ' The price list is consulted only when the serial row lacks the price for the current
             ' tier. Index 2 must be non-empty before anything is taken from it.
             If salePrice = String.Empty Then
-                If AppContext.AppContext.SessionState.UseProductPriceList = True Then
+                If My.Forms.DashboardForm.UseProductPriceList = True Then
                     ' catRates must hold at least five entries: MRP, minimum price, then the
                     ' prices for tiers 0, 1 and 2.
                     Dim catRates() As String = BillingData.GetProductPrices(productId)
@@ -176,7 +176,7 @@ Partial Public Class InvoiceForm2
                                     Else
                                         ' When stored prices already exclude tax, they are shown
                                         ' as is. Stripping applies only to tax-inclusive prices.
-                                        If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             minSalePrice = AppUtilities.FormatAmount(CDec(MyReader("MinSalePrice")))
                                         Else
                                             ' Index 2 of the product's tax rates is the rate used
@@ -185,21 +185,21 @@ Partial Public Class InvoiceForm2
                                             Dim rate As String = BillingData.GetProductTaxRatesByName(MyReader("ProductName").ToString)(2)
                                             If productKind = "Product" Then
                                                 If productCategory = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                         ' The low-rate test uses the tax-inclusive minimum
                                                         ' price, before any tax is stripped. The limit is
                                                         ' inclusive, so a price equal to the limit still
                                                         ' gets the low rate. Example: with a limit of 1000,
                                                         ' a price of 1000 qualifies and 1000.01 does not.
                                                         ' Val reads a non-numeric limit as 0.
-                                                        If Convert.ToDouble(CDec(MyReader("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            rate = AppContext.AppContext.SessionState.ApparelLowTaxRate
+                                                        If Convert.ToDouble(CDec(MyReader("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            rate = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf productCategory = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(MyReader("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            rate = AppContext.AppContext.SessionState.FootwearLowTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(MyReader("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            rate = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -224,7 +224,7 @@ Partial Public Class InvoiceForm2
                                             If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(MyReader("SalePrice")))
                                             Else
-                                                If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(MyReader("SalePrice")))
                                                     taxRate = BillingData.GetProductTaxRatesByName(MyReader("ProductName").ToString)(2)
                                                 Else
@@ -235,15 +235,15 @@ Partial Public Class InvoiceForm2
                                                     Dim rate As String = BillingData.GetProductTaxRatesByName(MyReader("ProductName").ToString)(2)
                                                     If productKind = "Product" Then
                                                         If productCategory = "Apparel" Then
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(MyReader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                    rate = AppContext.AppContext.SessionState.ApparelLowTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(MyReader("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                    rate = My.Forms.DashboardForm.ApparelTaxRate
                                                                 End If
                                                             End If
                                                         ElseIf productCategory = "Footwear" Then
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(MyReader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                    rate = AppContext.AppContext.SessionState.FootwearLowTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(MyReader("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                    rate = My.Forms.DashboardForm.FootwearTaxRate
                                                                 End If
                                                             End If
                                                         End If
@@ -269,22 +269,22 @@ Partial Public Class InvoiceForm2
                                             If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(MyReader("SalePrice2")))
                                             Else
-                                                If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(MyReader("SalePrice2")))
                                                     taxRate = BillingData.GetProductTaxRatesByName(MyReader("ProductName").ToString)(2)
                                                 Else
                                                     Dim rate As String = BillingData.GetProductTaxRatesByName(MyReader("ProductName").ToString)(2)
                                                     If productKind = "Product" Then
                                                         If productCategory = "Apparel" Then
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(MyReader("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                    rate = AppContext.AppContext.SessionState.ApparelLowTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(MyReader("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                    rate = My.Forms.DashboardForm.ApparelTaxRate
                                                                 End If
                                                             End If
                                                         ElseIf productCategory = "Footwear" Then
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(MyReader("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                    rate = AppContext.AppContext.SessionState.FootwearLowTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(MyReader("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                    rate = My.Forms.DashboardForm.FootwearTaxRate
                                                                 End If
                                                             End If
                                                         End If
@@ -313,22 +313,22 @@ Partial Public Class InvoiceForm2
                                             If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(MyReader("SalePrice3")))
                                             Else
-                                                If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(MyReader("SalePrice3")))
                                                     taxRate = BillingData.GetProductTaxRatesByName(MyReader("ProductName").ToString)(2)
                                                 Else
                                                     Dim rate As String = BillingData.GetProductTaxRatesByName(MyReader("ProductName").ToString)(2)
                                                     If productKind = "Product" Then
                                                         If productCategory = "Apparel" Then
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(MyReader("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                    rate = AppContext.AppContext.SessionState.ApparelLowTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(MyReader("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                    rate = My.Forms.DashboardForm.ApparelTaxRate
                                                                 End If
                                                             End If
                                                         ElseIf productCategory = "Footwear" Then
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(MyReader("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                    rate = AppContext.AppContext.SessionState.FootwearLowTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(MyReader("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                    rate = My.Forms.DashboardForm.FootwearTaxRate
                                                                 End If
                                                             End If
                                                         End If
@@ -354,22 +354,22 @@ Partial Public Class InvoiceForm2
                                             If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(MyReader("SalePrice")))
                                             Else
-                                                If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(MyReader("SalePrice")))
                                                     taxRate = BillingData.GetProductTaxRatesByName(MyReader("ProductName").ToString)(2)
                                                 Else
                                                     Dim rate As String = BillingData.GetProductTaxRatesByName(MyReader("ProductName").ToString)(2)
                                                     If productKind = "Product" Then
                                                         If productCategory = "Apparel" Then
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(MyReader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                    rate = AppContext.AppContext.SessionState.ApparelLowTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(MyReader("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                    rate = My.Forms.DashboardForm.ApparelTaxRate
                                                                 End If
                                                             End If
                                                         ElseIf productCategory = "Footwear" Then
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                                If Convert.ToDouble(CDec(MyReader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                    rate = AppContext.AppContext.SessionState.FootwearLowTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                                If Convert.ToDouble(CDec(MyReader("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                    rate = My.Forms.DashboardForm.FootwearTaxRate
                                                                 End If
                                                             End If
                                                         End If
@@ -395,21 +395,21 @@ Partial Public Class InvoiceForm2
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         minSalePrice = AppUtilities.FormatAmount(CDec(minSalePrice))
                                     Else
-                                        If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             minSalePrice = AppUtilities.FormatAmount(CDec(minSalePrice))
                                         Else
                                             Dim rate As String = BillingData.GetProductTaxRatesByName(MyReader("ProductName").ToString)(2)
                                             If productKind = "Product" Then
                                                 If productCategory = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(minSalePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            rate = AppContext.AppContext.SessionState.ApparelLowTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(minSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            rate = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf productCategory = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(minSalePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            rate = AppContext.AppContext.SessionState.FootwearLowTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(minSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            rate = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -430,22 +430,22 @@ Partial Public Class InvoiceForm2
                                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(salePrice))
                                 Else
-                                    If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(salePrice))
                                         taxRate = BillingData.GetProductTaxRatesByName(MyReader("ProductName").ToString)(2)
                                     Else
                                         Dim rate As String = BillingData.GetProductTaxRatesByName(MyReader("ProductName").ToString)(2)
                                         If productKind = "Product" Then
                                             If productCategory = "Apparel" Then
-                                                If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                    If Convert.ToDouble(CDec(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                        rate = AppContext.AppContext.SessionState.ApparelLowTaxRate
+                                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                    If Convert.ToDouble(CDec(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        rate = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             ElseIf productCategory = "Footwear" Then
-                                                If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                    If Convert.ToDouble(CDec(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                        rate = AppContext.AppContext.SessionState.FootwearLowTaxRate
+                                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                    If Convert.ToDouble(CDec(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        rate = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -510,7 +510,7 @@ Partial Public Class InvoiceForm2
                             End If
                             ' Cess is filled only when cess is enabled, the bill is GST, and the
                             ' product has a cess rate.
-                            If AppContext.AppContext.SessionState.GstCessEnabled = True AndAlso TypeComboBox.SelectedItem.ToString = "GST" AndAlso MyReader("CessRate") IsNot DBNull.Value Then
+                            If My.Forms.DashboardForm.GstCessEnabled = True AndAlso TypeComboBox.SelectedItem.ToString = "GST" AndAlso MyReader("CessRate") IsNot DBNull.Value Then
                                 CessComboBox.Text = Val(MyReader("CessRate"))
                             End If
                             If TypeComboBox.SelectedItem.ToString = "GST" Then
@@ -546,7 +546,7 @@ Partial Public Class InvoiceForm2
             AddHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
             ' LastMrp is set before the click so the Add action sees this item's MRP. The method
             ' returns without showing product info, even when no product loaded.
-            If AppContext.AppContext.SessionState.AutoAddItem = True Then
+            If My.Forms.DashboardForm.AutoAddItem = True Then
                 LastMrp = String.Empty
                 LastMrp = mrp
                 AddButton.PerformClick()

@@ -126,7 +126,7 @@ Partial Public Class InvoiceForm2
                 ' price, so a product with only SalePrice2 or SalePrice3 set is not used even when
                 ' that category is selected.
                 If salePrice = String.Empty Then
-                    If AppContext.AppContext.SessionState.UseProductPricesForSerials = True Then
+                    If My.Forms.DashboardForm.UseProductPriceList = True Then
                         ' Elements of productPrices as used here: 0 is MRP, 1 is the minimum
                         ' price, and 2 to 4 are the sale prices for categories 0 to 2.
                         Dim productPrices() As String = BillingData.GetProductPrices(CStr(reader("ProductId")))
@@ -228,7 +228,7 @@ Partial Public Class InvoiceForm2
                                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                     minSalePrice = AppUtilities.FormatAmount(CDec(reader("MinSalePrice")))
                                 Else
-                                    If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         minSalePrice = AppUtilities.FormatAmount(CDec(reader("MinSalePrice")))
                                     Else
                                         ' The third element of the product's tax rates is the rate
@@ -244,14 +244,14 @@ Partial Public Class InvoiceForm2
                                                 ' as 0. For example, with a limit of 1000, a stored
                                                 ' price of 1000 takes the apparel rate, while
                                                 ' 1000.01 keeps the product rate.
-                                                If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                    rateText = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                    rateText = My.Forms.DashboardForm.ApparelTaxRate
                                                 End If
                                             ElseIf productType = "Footwear" Then
                                                 ' Footwear follows the same rule with its own limit
                                                 ' and rate.
-                                                If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                    rateText = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                    rateText = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -281,19 +281,19 @@ Partial Public Class InvoiceForm2
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                         Else
-                                            If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                                 taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                             Else
                                                 Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                                 If itemType = "Product" Then
                                                     If productType = "Apparel" Then
-                                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            rateText = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            rateText = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     ElseIf productType = "Footwear" Then
-                                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            rateText = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            rateText = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -317,19 +317,19 @@ Partial Public Class InvoiceForm2
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                         Else
-                                            If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                                 taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                             Else
                                                 Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                                 If itemType = "Product" Then
                                                     If productType = "Apparel" Then
-                                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            rateText = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            rateText = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     ElseIf productType = "Footwear" Then
-                                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            rateText = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            rateText = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -355,19 +355,19 @@ Partial Public Class InvoiceForm2
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                         Else
-                                            If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                                 taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                             Else
                                                 Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                                 If itemType = "Product" Then
                                                     If productType = "Apparel" Then
-                                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            rateText = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            rateText = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     ElseIf productType = "Footwear" Then
-                                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            rateText = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            rateText = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -391,19 +391,19 @@ Partial Public Class InvoiceForm2
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                         Else
-                                            If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                                 taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                             Else
                                                 Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                                 If itemType = "Product" Then
                                                     If productType = "Apparel" Then
-                                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            rateText = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            rateText = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     ElseIf productType = "Footwear" Then
-                                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            rateText = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            rateText = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
 
                                                     End If
@@ -429,18 +429,18 @@ Partial Public Class InvoiceForm2
                                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                     minSalePrice = AppUtilities.FormatAmount(CDec(Val(minSalePrice)))
                                 Else
-                                    If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         minSalePrice = AppUtilities.FormatAmount(CDec(Val(minSalePrice)))
                                     Else
                                         Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                         If itemType = "Product" Then
                                             If productType = "Apparel" Then
-                                                If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(minSalePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                    rateText = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(minSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                    rateText = My.Forms.DashboardForm.ApparelTaxRate
                                                 End If
                                             ElseIf productType = "Footwear" Then
-                                                If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(minSalePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                    rateText = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(minSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                    rateText = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -461,19 +461,19 @@ Partial Public Class InvoiceForm2
                             If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(salePrice))
                             Else
-                                If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     salePrice = AppUtilities.FormatAmount(CDec(salePrice))
                                     taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                 Else
                                     Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                     If itemType = "Product" Then
                                         If productType = "Apparel" Then
-                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                rateText = AppContext.AppContext.SessionState.ApparelTaxRate
+                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                rateText = My.Forms.DashboardForm.ApparelTaxRate
                                             End If
                                         ElseIf productType = "Footwear" Then
-                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                rateText = AppContext.AppContext.SessionState.FootwearTaxRate
+                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                rateText = My.Forms.DashboardForm.FootwearTaxRate
                                             End If
                                         End If
                                     End If
@@ -506,7 +506,7 @@ Partial Public Class InvoiceForm2
                         ' after it. For example, IMEIs A and B on an empty description give "IMEI
                         ' : A", a newline, then "IMEI : B".
                         If Defaults.SerialLabel = "Serial No" Then
-                            If AppContext.AppContext.SessionState.ShowImeiInDescription = True Then
+                            If My.Forms.DashboardForm.ImeiTrackingEnabled = True Then
                                 If ProductDescriptionTextBox.Text = "" Then
                                     If imei1 <> String.Empty Then
                                         ProductDescriptionTextBox.Text = "IMEI : " & imei1
@@ -556,7 +556,7 @@ Partial Public Class InvoiceForm2
                         End If
                         ' Cess is filled only when GST cess is enabled and the invoice type is
                         ' "GST". A null CessRate leaves the box unchanged.
-                        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                        If My.Forms.DashboardForm.GstCessEnabled = True Then
                             If TypeComboBox.SelectedItem.ToString = "GST" Then
                                 If Not (reader("CessRate") Is DBNull.Value) Then
                                     CessComboBox.Text = Val(reader("CessRate"))
@@ -596,7 +596,7 @@ Partial Public Class InvoiceForm2
                         ' The connection is closed before Add is clicked, so the add runs with no
                         ' reader open on it. The method then exits, so the barcode lookup never
                         ' runs after a serial match.
-                        If AppContext.AppContext.SessionState.AutoAddScannedItem = True Then
+                        If My.Forms.DashboardForm.AutoAddItem = True Then
                             AddButton.PerformClick()
                         End If
                         Exit Sub
@@ -661,18 +661,18 @@ Partial Public Class InvoiceForm2
                             If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                 minSalePrice = AppUtilities.FormatAmount(CDec(reader("MinSalePrice")))
                             Else
-                                If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     minSalePrice = AppUtilities.FormatAmount(CDec(reader("MinSalePrice")))
                                 Else
                                     Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                     If itemType = "Product" Then
                                         If productType = "Apparel" Then
-                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                rateText = AppContext.AppContext.SessionState.ApparelTaxRate
+                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                rateText = My.Forms.DashboardForm.ApparelTaxRate
                                             End If
                                         ElseIf productType = "Footwear" Then
-                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                rateText = AppContext.AppContext.SessionState.FootwearTaxRate
+                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                rateText = My.Forms.DashboardForm.FootwearTaxRate
                                             End If
                                         End If
                                     End If
@@ -694,19 +694,19 @@ Partial Public Class InvoiceForm2
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                     Else
-                                        If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                         Else
                                             Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                             If itemType = "Product" Then
                                                 If productType = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                        rateText = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        rateText = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 ElseIf productType = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                        rateText = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        rateText = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -727,19 +727,19 @@ Partial Public Class InvoiceForm2
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                     Else
-                                        If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                         Else
                                             Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                             If itemType = "Product" Then
                                                 If productType = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                        rateText = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        rateText = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 ElseIf productType = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                        rateText = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        rateText = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -766,19 +766,19 @@ Partial Public Class InvoiceForm2
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                     Else
-                                        If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                         Else
                                             Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                             If itemType = "Product" Then
                                                 If productType = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                        rateText = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        rateText = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 ElseIf productType = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                        rateText = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        rateText = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -804,19 +804,19 @@ Partial Public Class InvoiceForm2
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                     Else
-                                        If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                         Else
                                             Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                             If itemType = "Product" Then
                                                 If productType = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                        rateText = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        rateText = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 ElseIf productType = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                        rateText = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        rateText = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -860,7 +860,7 @@ Partial Public Class InvoiceForm2
                             TotalPriceTextBox.Text = AppUtilities.FormatAmount(Decimal.Round(lineTotal, 2))
                             TotalPriceTextBox.Text = AppUtilities.FormatAmount(lineTotal)
                         End If
-                        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                        If My.Forms.DashboardForm.GstCessEnabled = True Then
                             If TypeComboBox.SelectedItem.ToString = "GST" Then
                                 If Not (reader("CessRate") Is DBNull.Value) Then
                                     CessComboBox.Text = Val(reader("CessRate"))
@@ -904,7 +904,7 @@ Partial Public Class InvoiceForm2
             AddHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
             ' Add is clicked only after the connection is closed and the search handler is
             ' attached again.
-            If AppContext.AppContext.SessionState.AutoAddScannedItem = True Then
+            If My.Forms.DashboardForm.AutoAddItem = True Then
                 AddButton.PerformClick()
             End If
             Exit Sub

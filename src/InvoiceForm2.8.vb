@@ -78,7 +78,7 @@ Partial Public Class InvoiceForm2
             ' filled. When it is, its MRP and minimum price replace the master values even if they
             ' are empty. Elements 2, 3 and 4 follow the same tier order as _priceCategory, so the
             ' array must hold at least five entries.
-            If AppContext.AppContext.SessionState.UseProductPriceList Then
+            If My.Forms.DashboardForm.UseProductPriceList Then
                 Dim prices() As String = BillingData.GetProductPrices(id)
                 If prices(2) <> String.Empty Then
                     If prices(0) <> String.Empty Then
@@ -113,7 +113,7 @@ Partial Public Class InvoiceForm2
                 ' "Bill of Supply" bills the stored price is shown as is, and taxRate stays empty.
                 If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(salePrice))
-                ElseIf AppContext.AppContext.SessionState.TaxExclusivePricing Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(salePrice))
                     taxRate = BillingData.GetProductTaxRatesByName(rdrtax("ProductName").ToString())(2)
                 Else
@@ -126,15 +126,15 @@ Partial Public Class InvoiceForm2
                     If itemType = "Product" Then
                         Select Case productCategory
                             Case "Apparel"
-                                If AppContext.AppContext.SessionState.ApparelPriceThreshold <> String.Empty Then
-                                    If CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceThreshold) Then
-                                        rate = AppContext.AppContext.SessionState.ApparelLowerTaxRate
+                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                    If CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        rate = My.Forms.DashboardForm.ApparelTaxRate
                                     End If
                                 End If
                             Case "Footwear"
-                                If AppContext.AppContext.SessionState.FootwearPriceThreshold <> String.Empty Then
-                                    If CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceThreshold) Then
-                                        rate = AppContext.AppContext.SessionState.FootwearLowerTaxRate
+                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                    If CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        rate = My.Forms.DashboardForm.FootwearTaxRate
                                     End If
                                 End If
                         End Select
@@ -163,7 +163,7 @@ Partial Public Class InvoiceForm2
             If minSalePrice <> String.Empty Then
                 If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                     minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
-                ElseIf AppContext.AppContext.SessionState.TaxExclusivePricing Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                     minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
                 Else
                     ' The minimum price is tested against the threshold on its own value, so it
@@ -173,15 +173,15 @@ Partial Public Class InvoiceForm2
                     If itemType = "Product" Then
                         Select Case productCategory
                             Case "Apparel"
-                                If AppContext.AppContext.SessionState.ApparelPriceThreshold <> String.Empty Then
-                                    If CDec(Val(minSalePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceThreshold) Then
-                                        rate = AppContext.AppContext.SessionState.ApparelLowerTaxRate
+                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                    If CDec(Val(minSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        rate = My.Forms.DashboardForm.ApparelTaxRate
                                     End If
                                 End If
                             Case "Footwear"
-                                If AppContext.AppContext.SessionState.FootwearPriceThreshold <> String.Empty Then
-                                    If CDec(Val(minSalePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceThreshold) Then
-                                        rate = AppContext.AppContext.SessionState.FootwearLowerTaxRate
+                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                    If CDec(Val(minSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        rate = My.Forms.DashboardForm.FootwearTaxRate
                                     End If
                                 End If
                         End Select
@@ -230,7 +230,7 @@ Partial Public Class InvoiceForm2
             End If
             ' Cess is filled only on GST bills with cess enabled. A null CessRate leaves the
             ' previous cess text.
-            If AppContext.AppContext.SessionState.GstCessEnabled AndAlso TypeComboBox.SelectedItem.ToString() = "GST" Then
+            If My.Forms.DashboardForm.GstCessEnabled AndAlso TypeComboBox.SelectedItem.ToString() = "GST" Then
                 If rdrtax("CessRate") IsNot DBNull.Value Then
                     CessComboBox.Text = Val(rdrtax("CessRate"))
                 End If
@@ -343,7 +343,7 @@ Partial Public Class InvoiceForm2
                         salePrice = AppUtilities.FormatAmount(rdrtax("SalePrice"))
                     End If
             End Select
-            If AppContext.AppContext.SessionState.UseProductPriceList Then
+            If My.Forms.DashboardForm.UseProductPriceList Then
                 Dim prices() As String = BillingData.GetProductPrices(rdrtax("Id").ToString())
                 If prices(2) <> String.Empty Then
                     If prices(0) <> String.Empty Then
@@ -375,7 +375,7 @@ Partial Public Class InvoiceForm2
             If salePrice <> String.Empty Then
                 If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(salePrice))
-                ElseIf AppContext.AppContext.SessionState.TaxExclusivePricing Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(salePrice))
                     taxRate = BillingData.GetProductTaxRatesByName(productname)(2)
                 Else
@@ -383,15 +383,15 @@ Partial Public Class InvoiceForm2
                     If itemType = "Product" Then
                         Select Case productCategory
                             Case "Apparel"
-                                If AppContext.AppContext.SessionState.ApparelPriceThreshold <> String.Empty Then
-                                    If CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceThreshold) Then
-                                        rate = AppContext.AppContext.SessionState.ApparelLowerTaxRate
+                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                    If CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        rate = My.Forms.DashboardForm.ApparelTaxRate
                                     End If
                                 End If
                             Case "Footwear"
-                                If AppContext.AppContext.SessionState.FootwearPriceThreshold <> String.Empty Then
-                                    If CDec(Val(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceThreshold) Then
-                                        rate = AppContext.AppContext.SessionState.FootwearLowerTaxRate
+                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                    If CDec(Val(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        rate = My.Forms.DashboardForm.FootwearTaxRate
                                     End If
                                 End If
                         End Select
@@ -419,22 +419,22 @@ Partial Public Class InvoiceForm2
             If minSalePrice <> String.Empty Then
                 If TypeComboBox.SelectedItem.ToString() = "Non GST" OrElse TypeComboBox.SelectedItem.ToString() = "Bill of Supply" Then
                     minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
-                ElseIf AppContext.AppContext.SessionState.TaxExclusivePricing Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                     minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
                 Else
                     Dim rate As String = BillingData.GetProductTaxRatesByName(productname)(2)
                     If itemType = "Product" Then
                         Select Case productCategory
                             Case "Apparel"
-                                If AppContext.AppContext.SessionState.ApparelPriceThreshold <> String.Empty Then
-                                    If CDec(Val(minSalePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceThreshold) Then
-                                        rate = AppContext.AppContext.SessionState.ApparelLowerTaxRate
+                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                    If CDec(Val(minSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        rate = My.Forms.DashboardForm.ApparelTaxRate
                                     End If
                                 End If
                             Case "Footwear"
-                                If AppContext.AppContext.SessionState.FootwearPriceThreshold <> String.Empty Then
-                                    If CDec(Val(minSalePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceThreshold) Then
-                                        rate = AppContext.AppContext.SessionState.FootwearLowerTaxRate
+                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                    If CDec(Val(minSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        rate = My.Forms.DashboardForm.FootwearTaxRate
                                     End If
                                 End If
                         End Select
@@ -474,7 +474,7 @@ Partial Public Class InvoiceForm2
                 TotalPriceTextBox.Text = AppUtilities.FormatAmount(Decimal.Round(total, 2))
                 TotalPriceTextBox.Text = AppUtilities.FormatAmount(total)
             End If
-            If AppContext.AppContext.SessionState.GstCessEnabled AndAlso TypeComboBox.SelectedItem.ToString() = "GST" Then
+            If My.Forms.DashboardForm.GstCessEnabled AndAlso TypeComboBox.SelectedItem.ToString() = "GST" Then
                 If rdrtax("CessRate") IsNot DBNull.Value Then
                     CessComboBox.Text = Val(rdrtax("CessRate"))
                 End If

@@ -14,14 +14,14 @@ Partial Public Class InvoiceForm2
         End If
         ' An unknown name stops the add whatever ItemNameCheckEnabled holds.
         If DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text)) = False Then
-            If AppContext.AppContext.SessionState.ItemNameCheckEnabled = True Then
+            If My.Forms.DashboardForm.AllowQuickProductAdd = True Then
                 ProductErrorIcon.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then MessageBox.Show(String.Format("Invalid item name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                If My.Forms.DashboardForm.ConfirmActions = True Then MessageBox.Show(String.Format("Invalid item name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 ItemTextBox.Focus()
                 Exit Sub
             Else
                 ProductErrorIcon.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then MessageBox.Show(String.Format("Invalid item name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                If My.Forms.DashboardForm.ConfirmActions = True Then MessageBox.Show(String.Format("Invalid item name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 ItemTextBox.Focus()
                 Exit Sub
             End If
@@ -54,7 +54,7 @@ Partial Public Class InvoiceForm2
             If itemName = "" Then ProductErrorIcon.Visible = True Else ProductErrorIcon.Visible = False
             If quantity = "" Or CDec(Val(quantity)) <= 0 Then QuantityErrorIcon.Visible = True Else QuantityErrorIcon.Visible = False
             If salePrice = "" Or CDec(Val(salePrice)) <= 0 Then SalePriceErrorIcon.Visible = True Else SalePriceErrorIcon.Visible = False
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            If My.Forms.DashboardForm.ConfirmActions = True Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
         UoMErrorIcon.Visible = False
@@ -95,12 +95,12 @@ Partial Public Class InvoiceForm2
         ' Checks serials already sold on earlier invoices. Actions other than "Stop" or "Warn"
         ' skip it.
         If isSerialTracked = True And Not Trim(SerialNoTextBox.Text) = "" Then
-            If AppContext.AppContext.SessionState.SerialDuplicateAction = "Stop" Or AppContext.AppContext.SessionState.SerialDuplicateAction = "Warn" Then
+            If My.Forms.DashboardForm.SerialDuplicateAction = "Stop" Or My.Forms.DashboardForm.SerialDuplicateAction = "Warn" Then
                 If BillingData.IsSerialSold(serialNo) = True Then
-                    If AppContext.AppContext.SessionState.SerialDuplicateAction = "Stop" Then
+                    If My.Forms.DashboardForm.SerialDuplicateAction = "Stop" Then
                         MessageBox.Show("Same " & Defaults.SerialLabel & " sale not allowed!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
-                    ElseIf AppContext.AppContext.SessionState.SerialDuplicateAction = "Warn" Then
+                    ElseIf My.Forms.DashboardForm.SerialDuplicateAction = "Warn" Then
                         If MessageBox.Show(String.Format("{0} already sold. Do you want to continue?", Defaults.SerialLabel), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                             Exit Sub
                         End If
@@ -113,12 +113,12 @@ Partial Public Class InvoiceForm2
         If Not Trim(SerialNoTextBox.Text) = "" And Defaults.SerialLabel = "Serial No" Then
             Dim serialRowIndex As Integer = 0
             serialRowIndex = ItemsTable.Rows.IndexOf(ItemsTable.Select(String.Format("SerialNo = '{0}'", Trim(SerialNoTextBox.Text).Replace("'", "''"))).FirstOrDefault())
-            If AppContext.AppContext.SessionState.SerialDuplicateAction = "Stop" Or AppContext.AppContext.SessionState.SerialDuplicateAction = "Warn" Then
+            If My.Forms.DashboardForm.SerialDuplicateAction = "Stop" Or My.Forms.DashboardForm.SerialDuplicateAction = "Warn" Then
                 If serialRowIndex >= 0 Then
-                    If AppContext.AppContext.SessionState.SerialDuplicateAction = "Stop" Then
+                    If My.Forms.DashboardForm.SerialDuplicateAction = "Stop" Then
                         MessageBox.Show(String.Format("Same {0} already added in this invoice!!", Defaults.SerialLabel), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
-                    ElseIf AppContext.AppContext.SessionState.SerialDuplicateAction = "Warn" Then
+                    ElseIf My.Forms.DashboardForm.SerialDuplicateAction = "Warn" Then
                         If MessageBox.Show(String.Format("{0} already added in this invoice. Do you want to continue?", Defaults.SerialLabel), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                             Exit Sub
                         End If
@@ -130,7 +130,7 @@ Partial Public Class InvoiceForm2
         ' Stock must cover this quantity plus all rows already added under the same name. With
         ' stock 10, 6 already added and 5 new, the result is -1 and the add stops. Quantity here
         ' is after the unit conversion.
-        If AppContext.AppContext.SessionState.AllowNegativeStock = False Then
+        If My.Forms.DashboardForm.NegativeStockSaleAllowed = False Then
             If Not itemType = "Service" Then
                 Dim addedQuantity As Decimal = 0.0
                 For Each row As DataRow In ItemsTable.Rows
@@ -179,7 +179,7 @@ Partial Public Class InvoiceForm2
         Dim igstRate As String = taxRates(2)
         ' A manually chosen rate is taken as IGST and split evenly: 18 gives 9 and 9, 5 gives 2.5
         ' and 2.5.
-        If AppContext.AppContext.SessionState.ItemTaxEditable = True Then
+        If My.Forms.DashboardForm.ItemTaxEditable = True Then
             If Not ItemTaxComboBox.Text = "" Then
                 igstRate = Trim(ItemTaxComboBox.Text) : cgstRate = Math.Round(Val(igstRate) / 2.0, 2) : sgstRate = cgstRate
             End If
@@ -188,15 +188,15 @@ Partial Public Class InvoiceForm2
         ' limit. With limit 1000, a final price of 999 takes the low rate.
         If itemType = "Product" Then
             If productType = "Apparel" Then
-                If Not AppContext.AppContext.SessionState.ApparelPriceLimit = String.Empty Then
-                    If Val(finalSalePrice) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                        igstRate = AppContext.AppContext.SessionState.ApparelLowTaxRate : cgstRate = Math.Round(Val(AppContext.AppContext.SessionState.ApparelLowTaxRate) / 2.0, 2) : sgstRate = cgstRate
+                If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                    If Val(finalSalePrice) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                        igstRate = My.Forms.DashboardForm.ApparelTaxRate : cgstRate = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2.0, 2) : sgstRate = cgstRate
                     End If
                 End If
             ElseIf productType = "Footwear" Then
-                If Not AppContext.AppContext.SessionState.FootwearPriceLimit = String.Empty Then
-                    If Val(finalSalePrice) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                        igstRate = AppContext.AppContext.SessionState.FootwearLowTaxRate : cgstRate = Math.Round(Val(AppContext.AppContext.SessionState.FootwearLowTaxRate) / 2.0, 2) : sgstRate = cgstRate
+                If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                    If Val(finalSalePrice) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                        igstRate = My.Forms.DashboardForm.FootwearTaxRate : cgstRate = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2.0, 2) : sgstRate = cgstRate
                     End If
                 End If
             End If
@@ -235,7 +235,7 @@ Partial Public Class InvoiceForm2
         ' it for the new row.
         ResetItemInputs() : IsScanPending = False : IsLookupSuspended = False : LastMrp = String.Empty : ApplyTaxLayout() : CodeTextBox.Text = ""
         ' Any unknown search mode falls back to tag search.
-        Select Case AppContext.AppContext.SessionState.DefaultSearchMode
+        Select Case My.Forms.DashboardForm.DefaultItemSearchBy
             Case "Item Code"
                 CodeRadioButton.Checked = True
                 CodeTextBox.Focus()
@@ -303,8 +303,8 @@ Partial Public Class InvoiceForm2
         End If
         If TypeComboBox.SelectedItem.ToString = "GST" Then
             If _docTaxMethod = 1 Or _docTaxMethod = 0 Then
-                If AppContext.AppContext.SessionState.GstCessEnabled Then CessComboBox.Enabled = True
-                If AppContext.AppContext.SessionState.ItemTaxEditable Then ItemTaxComboBox.Enabled = True
+                If My.Forms.DashboardForm.GstCessEnabled Then CessComboBox.Enabled = True
+                If My.Forms.DashboardForm.ItemTaxEditable Then ItemTaxComboBox.Enabled = True
                 ' Fills the item tax box only when an item name is still entered.
                 If Not Trim(ItemTextBox.Text) = "" Then
                     Dim taxRates() As String = BillingData.GetProductTaxRatesByName(Trim(ItemTextBox.Text))

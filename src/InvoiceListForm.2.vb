@@ -52,14 +52,14 @@ Partial Public Class InvoiceListForm
 
         ' CallerForm is consumed once and cleared, so a later opening from elsewhere is not
         ' treated as coming from point of sale.
-        If AppContext.AppContext.SessionState.CallerForm <> String.Empty Then
-            _callerMode = AppContext.AppContext.SessionState.CallerForm
-            AppContext.AppContext.SessionState.CallerForm = String.Empty
+        If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+            _callerMode = My.Forms.DashboardForm.CallerForm
+            My.Forms.DashboardForm.CallerForm = String.Empty
         End If
-        If AppContext.AppContext.SessionState.DocumentType <> String.Empty Then _openMode = AppContext.AppContext.SessionState.DocumentType
+        If My.Forms.DashboardForm.DocumentType <> String.Empty Then _openMode = My.Forms.DashboardForm.DocumentType
 
         ' In point-of-sale use, actions that create or convert documents are hidden.
-        If _callerMode = "PoS" OrElse AppContext.AppContext.SessionState.BillingMode = "Point of Sale" Then
+        If _callerMode = "PoS" OrElse My.Forms.DashboardForm.BusinessType = "Point of Sale" Then
             CreateInvoiceCloneMenuItem2.Visible = False
             ConvertToDeliveryNoteMenuItem2.Visible = False
             AddButton.Visible = False
@@ -69,7 +69,7 @@ Partial Public Class InvoiceListForm
         ' Each case detaches the change handlers while it sets the controls, so setup does not
         ' trigger a reset or reload partway through, then re-attaches them. DocumentType is
         ' cleared once it has been used.
-        Select Case AppContext.AppContext.SessionState.DocumentType
+        Select Case My.Forms.DashboardForm.DocumentType
             Case "Dashboard Search"
                 RemoveHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
                 RemoveHandler PeriodComboBox2.SelectedIndexChanged, AddressOf HandleDateRangeChanged
@@ -80,10 +80,10 @@ Partial Public Class InvoiceListForm
                 ' The dashboard search widens the start date back to the first transaction, so the
                 ' keyword is matched across all history.
                 FromDatePicker2.Value = AppUtilities.GetFirstTransactionDate("INVOICE DASHBOARD SEARCH")
-                KeywordTextBox.Text = AppContext.AppContext.SessionState.DocumentNumber
+                KeywordTextBox.Text = My.Forms.DashboardForm.DocumentNumber
 
-                AppContext.AppContext.SessionState.DocumentType = String.Empty
-                AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+                My.Forms.DashboardForm.DocumentType = String.Empty
+                My.Forms.DashboardForm.DocumentNumber = String.Empty
                 AddHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
                 AddHandler PeriodComboBox2.SelectedIndexChanged, AddressOf HandleDateRangeChanged
                 AddHandler FromDatePicker2.ValueChanged, AddressOf HandleToDateChanged
@@ -95,14 +95,14 @@ Partial Public Class InvoiceListForm
                 RemoveHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
                 FilterComboBox2.SelectedIndex = 3
                 FromDatePicker2.Value = AppUtilities.GetFirstTransactionDate("INVOICE")
-                AppContext.AppContext.SessionState.DocumentType = String.Empty
+                My.Forms.DashboardForm.DocumentType = String.Empty
                 AddHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
 
             Case "UNPAID INVOICE"
                 RemoveHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
                 FilterComboBox2.SelectedIndex = 2
                 FromDatePicker2.Value = AppUtilities.GetFirstTransactionDate("INVOICE")
-                AppContext.AppContext.SessionState.DocumentType = String.Empty
+                My.Forms.DashboardForm.DocumentType = String.Empty
                 AddHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
 
             Case Else
@@ -364,18 +364,18 @@ Partial Public Class InvoiceListForm
 
         ' An empty DocumentNumber makes the builder start a new invoice rather than load one.
         _selectedInvoiceId = String.Empty
-        AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
-        Select Case AppContext.AppContext.SessionState.BillingMode
+        My.Forms.DashboardForm.DocumentNumber = _selectedInvoiceId
+        Select Case My.Forms.DashboardForm.BusinessType
             Case "General"
                 ' If the builder is already open, nothing happens, so an invoice being edited is
                 ' not replaced.
                 If Not My.Forms.InvoiceForm2.Visible Then
-                    AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
+                    My.Forms.DashboardForm.CallerForm = "Invoice Search"
                     My.Forms.InvoiceForm2.Show(Me)
                 End If
             Case "Professional"
                 If Not My.Forms.InvoiceForm.Visible Then
-                    AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
+                    My.Forms.DashboardForm.CallerForm = "Invoice Search"
                     My.Forms.InvoiceForm.Show(Me)
                 End If
         End Select
@@ -414,20 +414,20 @@ Partial Public Class InvoiceListForm
     Private Sub OnSelectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailsMenuItem.Click
         ' In point-of-sale mode the chosen invoice is always loaded into GridContext and this list
         ' closes. GridContext is shown first only when it is not already visible.
-        If AppContext.AppContext.SessionState.BillingMode = "Point of Sale" Then
+        If My.Forms.DashboardForm.BusinessType = "Point of Sale" Then
             If _callerMode = "PoS" Then
                 If My.Forms.BillingForm2.Visible Then
                     My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
                     My.Forms.BillingForm2.Focus()
                     Me.Close()
                 Else
-                    My.Forms.BillingForm2.Show(AppContext.AppContext.SessionState)
+                    My.Forms.BillingForm2.Show(My.Forms.DashboardForm)
                     My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
                     My.Forms.BillingForm2.Focus()
                     Me.Close()
                 End If
             Else
-                My.Forms.BillingForm2.Show(AppContext.AppContext.SessionState)
+                My.Forms.BillingForm2.Show(My.Forms.DashboardForm)
                 My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
                 My.Forms.BillingForm2.Focus()
                 Me.Close()
@@ -435,18 +435,18 @@ Partial Public Class InvoiceListForm
         Else
             ' In other modes the builder opens on the selected invoice only when it is not already
             ' open.
-            Select Case AppContext.AppContext.SessionState.BillingMode
+            Select Case My.Forms.DashboardForm.BusinessType
                 Case "General"
                     If Not My.Forms.InvoiceForm2.Visible Then
-                        AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
-                        AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
+                        My.Forms.DashboardForm.DocumentNumber = _selectedInvoiceId
+                        My.Forms.DashboardForm.CallerForm = "Invoice Search"
                         My.Forms.InvoiceForm2.Show(Me)
                     End If
 
                 Case "Professional"
                     If Not My.Forms.InvoiceForm.Visible Then
-                        AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
-                        AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
+                        My.Forms.DashboardForm.DocumentNumber = _selectedInvoiceId
+                        My.Forms.DashboardForm.CallerForm = "Invoice Search"
                         My.Forms.InvoiceForm.Show(Me)
                     End If
             End Select
@@ -458,7 +458,7 @@ Partial Public Class InvoiceListForm
         ' of the last clicked one.
         If e.KeyCode = Keys.Return Then
             If ResultsGrid.CurrentCell.RowIndex >= 0 Then
-                If AppContext.AppContext.SessionState.BillingMode = "Point of Sale" Then
+                If My.Forms.DashboardForm.BusinessType = "Point of Sale" Then
                     _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                     If _callerMode = "PoS" Then
                         If My.Forms.BillingForm2.Visible Then
@@ -466,32 +466,32 @@ Partial Public Class InvoiceListForm
                             My.Forms.BillingForm2.Focus()
                             Me.Close()
                         Else
-                            My.Forms.BillingForm2.Show(AppContext.AppContext.SessionState)
+                            My.Forms.BillingForm2.Show(My.Forms.DashboardForm)
                             My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
                             My.Forms.BillingForm2.Focus()
                             Me.Close()
                         End If
                     Else
-                        My.Forms.BillingForm2.Show(AppContext.AppContext.SessionState)
+                        My.Forms.BillingForm2.Show(My.Forms.DashboardForm)
                         My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
                         My.Forms.BillingForm2.Focus()
                         Me.Close()
                     End If
                 Else
-                    Select Case AppContext.AppContext.SessionState.BillingMode
+                    Select Case My.Forms.DashboardForm.BusinessType
                         Case "General"
                             If Not My.Forms.InvoiceForm2.Visible Then
                                 _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
-                                AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
-                                AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
+                                My.Forms.DashboardForm.CallerForm = "Invoice Search"
+                                My.Forms.DashboardForm.DocumentNumber = _selectedInvoiceId
                                 My.Forms.InvoiceForm2.Show(Me)
                             End If
 
                         Case "Professional"
                             If Not My.Forms.InvoiceForm.Visible Then
                                 _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
-                                AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
-                                AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
+                                My.Forms.DashboardForm.CallerForm = "Invoice Search"
+                                My.Forms.DashboardForm.DocumentNumber = _selectedInvoiceId
                                 My.Forms.InvoiceForm.Show(Me)
                             End If
                     End Select

@@ -26,7 +26,7 @@ Partial Public Class InvoiceListForm
 
             ' The passcode is asked only when the session has an approval code set. It is also
             ' asked only on the interactive path, since it sits inside the showag check.
-            If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+            If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
                 Dim glf As New PasscodeForm
                 ' Any result other than OK cancels the delete, including closing the passcode
                 ' form.
@@ -482,7 +482,7 @@ Partial Public Class InvoiceListForm
         If showag = True Then
             MessageBox.Show(String.Format("Invoice Issued To '{0}' Deleted Successfully!!", saleto), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             RefreshInvoices()
-            AppContext.AppContext.SessionState.RefreshSummary()
+            My.Forms.DashboardForm.RefreshSummary()
         End If
     End Sub
 
@@ -494,7 +494,7 @@ Partial Public Class InvoiceListForm
         If ResultsGrid.CurrentCell.RowIndex >= 0 Then
             ' Point of Sale mode always uses GridContext. The other modes use their own builder
             ' forms.
-            If AppContext.AppContext.SessionState.BillingMode = "Point of Sale" Then
+            If My.Forms.DashboardForm.BusinessType = "Point of Sale" Then
                 _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                 ' Opened from PoS, an already visible GridContext is reused without calling Show
                 ' again. In every other case Show is called first. Either way the invoice is
@@ -505,13 +505,13 @@ Partial Public Class InvoiceListForm
                         My.Forms.BillingForm2.Focus()
                         Me.Close()
                     Else
-                        My.Forms.BillingForm2.Show(AppContext.AppContext.SessionState)
+                        My.Forms.BillingForm2.Show(My.Forms.DashboardForm)
                         My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
                         My.Forms.BillingForm2.Focus()
                         Me.Close()
                     End If
                 Else
-                    My.Forms.BillingForm2.Show(AppContext.AppContext.SessionState)
+                    My.Forms.BillingForm2.Show(My.Forms.DashboardForm)
                     My.Forms.BillingForm2.LoadInvoice(_selectedInvoiceId)
                     My.Forms.BillingForm2.Focus()
                     Me.Close()
@@ -519,7 +519,7 @@ Partial Public Class InvoiceListForm
             Else
                 ' Any billing mode other than Point of Sale, General or Professional does nothing
                 ' on double-click.
-                Select Case AppContext.AppContext.SessionState.BillingMode
+                Select Case My.Forms.DashboardForm.BusinessType
                     Case "General"
                         ' While the builder is already open the double-click is ignored, so a
                         ' document being edited is not replaced. This list also stays open.
@@ -527,15 +527,15 @@ Partial Public Class InvoiceListForm
                         _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
                         ' CallerForm and DocumentNumber are set before Show, so they are already
                         ' in place when the builder opens.
-                        AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
-                        AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
+                        My.Forms.DashboardForm.CallerForm = "Invoice Search"
+                        My.Forms.DashboardForm.DocumentNumber = _selectedInvoiceId
                         My.Forms.InvoiceForm2.Show(Me)
 
                     Case "Professional"
                         If My.Forms.InvoiceForm.Visible Then Exit Sub
                         _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
-                        AppContext.AppContext.SessionState.CallerForm = "Invoice Search"
-                        AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
+                        My.Forms.DashboardForm.CallerForm = "Invoice Search"
+                        My.Forms.DashboardForm.DocumentNumber = _selectedInvoiceId
                         My.Forms.InvoiceForm.Show(Me)
 
                 End Select

@@ -31,7 +31,7 @@ Partial Public Class InvoiceListForm
     ' the menu offers only printing.
     If BillingData.GetPrintInvoiceType("").Contains("mm") = True Then
       PrintExportEmailMenuItem.Text = "Print"
-    ElseIf _callerMode = "PoS" OrElse AppContext.AppContext.SessionState.Edition = "Point of Sale" Then
+    ElseIf _callerMode = "PoS" OrElse My.Forms.DashboardForm.BusinessType = "Point of Sale" Then
       PrintExportEmailMenuItem.Text = "Print"
     Else
       PrintExportEmailMenuItem.Text = "Print / Export / Email"
@@ -83,27 +83,27 @@ Partial Public Class InvoiceListForm
   Private Sub HandlePrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintExportEmailMenuItem.Click
     ' Column 2 holds the document kind. Anything other than "Bill of Supply" prints as an invoice.
     If ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(2).Value.ToString = "Bill of Supply" Then
-      AppContext.AppContext.SessionState.DocumentType = "BILL OF SUPPLY"
+      My.Forms.DashboardForm.DocumentType = "BILL OF SUPPLY"
     Else
-      AppContext.AppContext.SessionState.DocumentType = "INVOICE"
+      My.Forms.DashboardForm.DocumentType = "INVOICE"
     End If
-    AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
-    If _callerMode = "PoS" OrElse AppContext.AppContext.SessionState.Edition = "Point of Sale" Then
+    My.Forms.DashboardForm.DocumentNumber = _selectedInvoiceId
+    If _callerMode = "PoS" OrElse My.Forms.DashboardForm.BusinessType = "Point of Sale" Then
       If My.Forms.InvoicePrintPreview.Visible = False Then
         My.Forms.InvoicePrintPreview._saleInvoiceId = _selectedInvoiceId
         My.Forms.InvoicePrintPreview.Show(Me)
         ' On the thermal path the id goes through InvoiceId and the session document fields are
         ' cleared once the form is shown. The preview path leaves them set.
-        AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-        AppContext.AppContext.SessionState.DocumentType = String.Empty
+        My.Forms.DashboardForm.DocumentNumber = String.Empty
+        My.Forms.DashboardForm.DocumentType = String.Empty
       End If
     Else
       If BillingData.GetPrintInvoiceType("").Contains("mm") = True Then
         If My.Forms.InvoicePrintPreview.Visible = False Then
           My.Forms.InvoicePrintPreview._saleInvoiceId = _selectedInvoiceId
           My.Forms.InvoicePrintPreview.Show(Me)
-          AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-          AppContext.AppContext.SessionState.DocumentType = String.Empty
+          My.Forms.DashboardForm.DocumentNumber = String.Empty
+          My.Forms.DashboardForm.DocumentType = String.Empty
         End If
       Else
         Me.Cursor = Cursors.WaitCursor
@@ -224,17 +224,17 @@ Partial Public Class InvoiceListForm
   ''' Editions other than General and Professional open no builder.
   ''' </summary>
   Private Sub HandleCloneClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles CreateInvoiceCloneMenuItem2.Click
-    Select Case AppContext.AppContext.SessionState.Edition
+    Select Case My.Forms.DashboardForm.BusinessType
       Case "General"
         If My.Forms.InvoiceForm2.Visible = False Then
-          AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
-          AppContext.AppContext.SessionState.FormMode = "Invoice Clone"
+          My.Forms.DashboardForm.DocumentNumber = _selectedInvoiceId
+          My.Forms.DashboardForm.CallerForm = "Invoice Clone"
           My.Forms.InvoiceForm2.Show(Me)
         End If
       Case "Professional"
         If My.Forms.InvoiceForm.Visible = False Then
-          AppContext.AppContext.SessionState.DocumentNumber = _selectedInvoiceId
-          AppContext.AppContext.SessionState.FormMode = "Invoice Clone"
+          My.Forms.DashboardForm.DocumentNumber = _selectedInvoiceId
+          My.Forms.DashboardForm.CallerForm = "Invoice Clone"
           My.Forms.InvoiceForm.Show(Me)
         End If
     End Select
@@ -353,7 +353,7 @@ Partial Public Class InvoiceListForm
       Else
         ' A passcode is asked for only when an approval code is set. Cancelling it aborts the
         ' whole deletion.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
           If New PasscodeForm().ShowDialog() = DialogResult.OK Then
 
           Else
@@ -384,7 +384,7 @@ Partial Public Class InvoiceListForm
         If count > 0 Then
           MessageBox.Show(count & " invoice(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
           RefreshInvoices()
-          AppContext.AppContext.SessionState.RefreshSummary()
+          My.Forms.DashboardForm.RefreshSummary()
         Else
           MessageBox.Show("Oops!! Please select records first before executing this command.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
@@ -419,7 +419,7 @@ Partial Public Class InvoiceListForm
         If count > 0 Then
           MessageBox.Show(count & " invoice(s) marked 'PAID' successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
           RefreshInvoices()
-          AppContext.AppContext.SessionState.RefreshSummary()
+          My.Forms.DashboardForm.RefreshSummary()
         Else
           MessageBox.Show("Oops!! Please select records first before executing this command.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If

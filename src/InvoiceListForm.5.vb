@@ -126,9 +126,9 @@ Partial Public Class InvoiceListForm
     Private Sub OpenInvoiceGenerator(sender As Object, e As EventArgs) Handles ConvertToDeliveryNoteMenuItem2.Click
         ' The builder opens only if it is not already showing, and this form then closes.
         If DeliveryNoteForm.Visible = False Then
-            SessionState.DocumentNumber = _selectedInvoiceId
-            SessionState.PaneTitle = "Generate From Invoice"
-            DeliveryNoteForm.Show(SessionState)
+            DashboardForm.DocumentNumber = _selectedInvoiceId
+            DashboardForm.CallerForm = "Generate From Invoice"
+            DeliveryNoteForm.Show(DashboardForm)
             Me.Close()
         End If
     End Sub

@@ -517,7 +517,7 @@ Partial Public Class InvoiceListForm
                 ' BillingMode must be set to this template's amount label before
                 ' FormatDiscountTotal is called. When discounts are hidden, the parameter is an
                 ' empty string.
-                If AppContext.AppContext.SessionState.ShowDiscounts = True Then
+                If My.Forms.DashboardForm.ShowMrpSavings = True Then
                     AppUtilities.BillingMode = O
                     am1 = AppUtilities.FormatDiscountTotal("", K)
                 End If

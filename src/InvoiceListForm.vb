@@ -141,7 +141,7 @@ Partial Public Class InvoiceListForm
     ''' These four values are read from session state once, when the form instance is built. Later
     ''' changes to the session are not seen by an open form.
     ''' </summary>
-    Private _paidText As String = AppContext.AppContext.SessionState.CName, _addressText As String = AppContext.AppContext.SessionState.CAddress, _overdueText As String = AppContext.AppContext.SessionState.CMobile, _totalText As String = AppContext.AppContext.SessionState.CEmail
+    Private _paidText As String = My.Forms.DashboardForm.InvoicePrinterName, _addressText As String = My.Forms.DashboardForm.PosPrinterName, _overdueText As String = My.Forms.DashboardForm.PrintScale, _totalText As String = My.Forms.DashboardForm.PrintScaleMode
     Dim _isSearchRunning As Boolean = False
     Dim _isLoadRunning As Boolean = False
     Private _gridData As New DataTable

@@ -99,14 +99,14 @@ Public Class InvoiceParticularsEditForm
         End If
 
         If InvoiceForm2.GstMode = "GST" Then
-            If SessionState.blnIsReverseChargeApplicable = True Then
+            If DashboardForm.ItemTaxEditable = True Then
                 ItemTaxComboBox.Enabled = True
                 ItemTaxComboBox.TabStop = True
             Else
                 ItemTaxComboBox.Enabled = False
                 ItemTaxComboBox.TabStop = False
             End If
-            If SessionState.GstCessEnabled = True Then
+            If DashboardForm.GstCessEnabled = True Then
                 CessComboBox.Enabled = True
             Else
                 CessComboBox.Enabled = False
@@ -244,7 +244,7 @@ Public Class InvoiceParticularsEditForm
             End If
             ' The error icons are always updated. The message box appears only when ConfirmActions
             ' is on.
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             Exit Sub
@@ -283,7 +283,7 @@ Public Class InvoiceParticularsEditForm
 
         If decEditedItemCurrentquantity < Val(QtyTextBox.Text) Then
             ' Services and the allow-negative-stock setting both skip the stock check.
-            If SessionState.blnallownegativestock = False AndAlso stockByProduct <> "Service" Then
+            If DashboardForm.NegativeStockSaleAllowed = False AndAlso stockByProduct <> "Service" Then
                 If (CDbl(BillingData.GetItemStockBalance(strProductIdVar)) - Val(strmsrQty)) < 0 Then
                     MessageBox.Show("Negative stock sale not allowed!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     QtyTextBox.Focus()
@@ -356,7 +356,7 @@ Public Class InvoiceParticularsEditForm
 
         ' With reverse charge and a rate entered, IGST is the entered rate and CGST and SGST each
         ' get half of it, rounded to 2 places, e.g. 18 gives 9 and 9, and 5 gives 2.5 and 2.5.
-        If SessionState.blnIsReverseChargeApplicable = True AndAlso ItemTaxComboBox.Text <> "" Then
+        If DashboardForm.ItemTaxEditable = True AndAlso ItemTaxComboBox.Text <> "" Then
             strEditItemIGSTTaxRate = Trim(ItemTaxComboBox.Text)
             strEditItemTaxRate = Math.Round(Val(strEditItemIGSTTaxRate) / 2, 2)
             strEditItemSGSTTaxRate = strEditItemTaxRate
@@ -368,17 +368,17 @@ Public Class InvoiceParticularsEditForm
         ' the tax box. A discount can bring an item under the threshold.
         If stockByProduct = "Product" Then
             If prodType = "Apparel" Then
-                If SessionState.ApparelZeroTaxTaxExceptionPrice <> String.Empty AndAlso _
-                   Val(strmsrFinalUnitPrice) <= Val(SessionState.ApparelZeroTaxTaxExceptionPrice) Then
-                    strEditItemIGSTTaxRate = SessionState.ApparelZeroTaxRate
-                    strEditItemTaxRate = Math.Round(Val(SessionState.ApparelZeroTaxRate) / 2, 2)
+                If DashboardForm.ApparelPriceLimit <> String.Empty AndAlso _
+                   Val(strmsrFinalUnitPrice) <= Val(DashboardForm.ApparelPriceLimit) Then
+                    strEditItemIGSTTaxRate = DashboardForm.ApparelTaxRate
+                    strEditItemTaxRate = Math.Round(Val(DashboardForm.ApparelTaxRate) / 2, 2)
                     strEditItemSGSTTaxRate = strEditItemTaxRate
                 End If
             ElseIf prodType = "Footwear" Then
-                If SessionState.FootwearZeroTaxExceptionPrice <> String.Empty AndAlso _
-                   Val(strmsrFinalUnitPrice) <= Val(SessionState.FootwearZeroTaxExceptionPrice) Then
-                    strEditItemIGSTTaxRate = SessionState.FootwearZeroTaxRate
-                    strEditItemTaxRate = Math.Round(Val(SessionState.FootwearZeroTaxRate) / 2, 2)
+                If DashboardForm.FootwearPriceLimit <> String.Empty AndAlso _
+                   Val(strmsrFinalUnitPrice) <= Val(DashboardForm.FootwearPriceLimit) Then
+                    strEditItemIGSTTaxRate = DashboardForm.FootwearTaxRate
+                    strEditItemTaxRate = Math.Round(Val(DashboardForm.FootwearTaxRate) / 2, 2)
                     strEditItemSGSTTaxRate = strEditItemTaxRate
                 End If
             End If
@@ -528,7 +528,7 @@ Public Class InvoiceParticularsEditForm
     ''' is. Otherwise only whole numbers can be typed.
     ''' </summary>
     Private Sub QtyTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles QtyTextBox.KeyPress
-        If SessionState.DecimalQuantityEnabled = True Then
+        If DashboardForm.DecimalQuantityEnabled = True Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> CChar(".") Then
                 e.Handled = True
                 Exit Sub
@@ -668,12 +668,12 @@ Public Class InvoiceParticularsEditForm
 
     Private Sub SalePriceCalcButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SalePriceCalcButton.Click
         ' The calculator opens only when the invoice form's price entry mode is at index 1. The
-        ' two SessionState fields are set before the dialog is shown.
+        ' two DashboardForm fields are set before the dialog is shown.
         If ProductNameLabel.Text <> "" And InvoiceForm2.TypeComboBox.SelectedIndex = 1 Then
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0 Then
-                SessionState.DocumentType = ProductNameLabel.Text
-                SessionState.DocumentNumber = "Invoice Particular Edit"
+                DashboardForm.DocumentType = ProductNameLabel.Text
+                DashboardForm.DocumentNumber = "Invoice Particular Edit"
                 Dim salepricecalc As New SalePriceForm
                 salepricecalc.ShowDialog(Me)
             End If
@@ -705,7 +705,7 @@ Public Class InvoiceParticularsEditForm
         If ProductNameLabel.Text <> "" And Trim(SalePriceTextBox.Text) <> "" Then
             DiscountTextBox.Focus()
             If Val(SalePriceTextBox.Text) > 0 Then
-                SessionState.DocumentNumber = "Invoice Particular Edit"
+                DashboardForm.DocumentNumber = "Invoice Particular Edit"
                 Dim discountcalc As New DiscountCalculatorForm
                 discountcalc.ShowDialog(Me)
             End If
@@ -814,8 +814,8 @@ Public Class InvoiceParticularsEditForm
     End Sub
 
     Private Sub AreaCalculatorLink_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
-        SessionState.DocumentType = ProductNameLabel.Text
-        SessionState.DocumentNumber = "Invoice Particular Edit"
+        DashboardForm.DocumentType = ProductNameLabel.Text
+        DashboardForm.DocumentNumber = "Invoice Particular Edit"
 
         Dim unitselector As New AreaCalculatorForm
         unitselector.ShowDialog(Me)

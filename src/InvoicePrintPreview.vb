@@ -748,7 +748,7 @@ Partial Public Class InvoicePrintPreview
                 Dim discountparameter As New ReportParameter("Discount", String.Empty)
                 ' Without settings access the Discount parameter stays an empty string. With it,
                 ' BillingMode is assigned grosstotal before FormatDiscountTotal is called.
-                If AppContext.AppContext.SessionState.flaghassettingaccess = True Then
+                If My.Forms.DashboardForm.ShowMrpSavings = True Then
                     AppUtilities.BillingMode = grosstotal
                     discountparameter = New ReportParameter("Discount", AppUtilities.FormatDiscountTotal("", docdiscountamt))
                 End If
@@ -782,8 +782,8 @@ Partial Public Class InvoicePrintPreview
     ''' </summary>
     Private Sub btnprint_Click(sender As Object, e As EventArgs) Handles PrintButton.Click
         Dim printerSettings As New PrinterSettings()
-        If AppContext.AppContext.SessionState.GSTBILLPRINTER <> String.Empty Then
-            printerSettings.PrinterName = AppContext.AppContext.SessionState.GSTBILLPRINTER
+        If My.Forms.DashboardForm.InvoicePrinterName <> String.Empty Then
+            printerSettings.PrinterName = My.Forms.DashboardForm.InvoicePrinterName
         Else
             Dim message As String = "Oops!! It seems that you are yet to configure printer for bill."
             MessageBox.Show(message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -795,20 +795,20 @@ Partial Public Class InvoicePrintPreview
         pdfPrinterSettings.PageOrientation = PdfPrintPageOrientation.Portrait
         ' A non-empty zoom overrides the Fit setting. Val reads the leading number, so "90%" gives
         ' a scale of 90. Any scaling value other than exactly "Fit" prints at actual size.
-        If AppContext.AppContext.SessionState.GSTBILLZOOM = String.Empty Then
-            If AppContext.AppContext.SessionState.GSTBILLPRINTSCALING = "Fit" Then
+        If My.Forms.DashboardForm.PrintScale = String.Empty Then
+            If My.Forms.DashboardForm.PrintScaleMode = "Fit" Then
                 pdfPrinterSettings.ScaleMode = PdfPrintScaleMode.Fit
             Else
                 pdfPrinterSettings.ScaleMode = PdfPrintScaleMode.ActualSize
             End If
         Else
             pdfPrinterSettings.ScaleMode = PdfPrintScaleMode.CustomScale
-            pdfPrinterSettings.Scale = Val(AppContext.AppContext.SessionState.GSTBILLZOOM)
+            pdfPrinterSettings.Scale = Val(My.Forms.DashboardForm.PrintScale)
         End If
         If accountid = String.Empty Then
-            pdfPrinterSettings.Settings.Copies = Val(AppContext.AppContext.SessionState.GSTBILLCOPIES)
+            pdfPrinterSettings.Settings.Copies = Val(My.Forms.DashboardForm.InvoiceCopies)
         Else
-            pdfPrinterSettings.Settings.Copies = Val(AppContext.AppContext.SessionState.GSTCREDITBILLCOPIES)
+            pdfPrinterSettings.Settings.Copies = Val(My.Forms.DashboardForm.ClientCopies)
         End If
         PdfViewer.Print(pdfPrinterSettings)
     End Sub

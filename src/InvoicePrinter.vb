@@ -665,8 +665,8 @@ Module InvoicePrinter
                 Dim pclinfo1 = New ReportParameter("ShowClientInfo", ishidebox)
                 Dim dscstr As String = String.Empty
                 ' BillingMode must be set before FormatDiscountTotal is called. Without
-                ' SessionState.ShowDiscount, the Discount parameter is an empty string.
-                If SessionState.ShowDiscount Then
+                ' DashboardForm.ShowMrpSavings, the Discount parameter is an empty string.
+                If DashboardForm.ShowMrpSavings Then
                     AppUtilities.BillingMode = itmfnt
                     dscstr = AppUtilities.FormatDiscountTotal("", docdiscount)
                 End If

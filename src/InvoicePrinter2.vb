@@ -122,19 +122,19 @@ Module InvoicePrinter2
                 PrintViewer.LoadDocument(PrintStream)
                 Dim ps As PrinterSettings = New PrinterSettings
                 ' Left unset, PrinterSettings targets the Windows default printer.
-                If SessionState.PrinterName <> String.Empty Then
-                    ps.PrinterName = SessionState.PrinterName
+                If DashboardForm.InvoicePrinterName <> String.Empty Then
+                    ps.PrinterName = DashboardForm.InvoicePrinterName
                 End If
 
                 Dim Settings As New PdfPrinterSettings(ps)
                 Settings.PageOrientation = PdfPrintPageOrientation.Portrait
                 ' An empty PrintScale prints at actual size. Otherwise Val reads the leading
                 ' number and skips spaces: "75" gives 75, and text with no leading digits gives 0.
-                If SessionState.PrintScale = String.Empty Then
+                If DashboardForm.PrintScale = String.Empty Then
                     Settings.ScaleMode = PdfPrintScaleMode.ActualSize
                 Else
                     Settings.ScaleMode = PdfPrintScaleMode.CustomScale
-                    Settings.Scale = Val(SessionState.PrintScale)
+                    Settings.Scale = Val(DashboardForm.PrintScale)
                 End If
                 ' Printing runs without a progress dialog, so the call returns with no visible
                 ' feedback.

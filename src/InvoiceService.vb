@@ -660,7 +660,7 @@ Module InvoiceService
         Dim PointsEarned As Decimal = 0.00
 
         ' Points go only to account clients while loyalty is on. A result of zero inserts no row.
-        If DashboardForm.LoyaltyEnabled AndAlso ClientAccountId <> String.Empty Then
+        If DashboardForm.RewardPointsEnabled AndAlso ClientAccountId <> String.Empty Then
             PointsEarned = CDec(CalculatePointsEarned(InvoiceAmount))
             If PointsEarned > 0.00 Then
                 sqlStr = String.Empty
@@ -1161,7 +1161,7 @@ Module InvoiceService
                     th.Start()
                 End If
             End If
-            If DashboardForm.LoyaltyEnabled AndAlso ClientAccountId <> String.Empty AndAlso ClientId <> String.Empty AndAlso PointsEarned > 0.00 Then
+            If DashboardForm.RewardPointsEnabled AndAlso ClientAccountId <> String.Empty AndAlso ClientId <> String.Empty AndAlso PointsEarned > 0.00 Then
                 ' This runs after the commit and close above. The order matters, because
                 ' GetRewardPointBalance opens the same module connection.
                 Dim RewardBalance As Decimal = GetRewardPointBalance(ClientId)

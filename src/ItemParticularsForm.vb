@@ -78,14 +78,14 @@ Public Class ItemParticularsForm
             TaxComboBox.TabStop = False
         Else
             If My.Forms.InvoiceForm.CurrentVoucherId = "GST" Then
-                If AppContext.AppContext.SessionState.TaxEditEnabled = True Then
+                If My.Forms.DashboardForm.ItemTaxEditable = True Then
                     TaxComboBox.Enabled = True
                     TaxComboBox.TabStop = True
                 Else
                     TaxComboBox.Enabled = False
                     TaxComboBox.TabStop = False
                 End If
-                If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                If My.Forms.DashboardForm.GstCessEnabled = True Then
                     CessComboBox.Enabled = True
                 Else
                     CessComboBox.Enabled = False
@@ -255,7 +255,7 @@ Public Class ItemParticularsForm
         ' When validation fails, nothing is written back. The message is shown only when
         ' ConfirmActions is set.
         If Not validate Then
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -293,7 +293,7 @@ Public Class ItemParticularsForm
 
             '----------- Negative Stock validation -----------
             If CDec(stockuom) < Val(QtyTextBox.Text) Then
-                If AppContext.AppContext.SessionState.NegativeStockAllowed = False Then
+                If My.Forms.DashboardForm.NegativeStockSaleAllowed = False Then
                     If stockmode <> "Service" Then
                         If CDec(BillingData.GetItemStockBalance(productid)) - Val(qty) < 0 Then
                             MessageBox.Show("Negative stock sale not allowed!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -362,7 +362,7 @@ Public Class ItemParticularsForm
             igstval = itemgst(2)
             ' An edited tax rate is treated as IGST and split evenly. Example: 18 gives CGST 9 and
             ' SGST 9.
-            If AppContext.AppContext.SessionState.TaxEditEnabled = True AndAlso TaxComboBox.Text <> "" Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True AndAlso TaxComboBox.Text <> "" Then
                 igstval = Trim(TaxComboBox.Text)
                 cgstval = Math.Round(Val(igstval) / 2, 2)
                 sgstval = cgstval
@@ -374,19 +374,19 @@ Public Class ItemParticularsForm
             If stockmode = "Product" Then
                 If producttype <> "Apparel" Then
                     If producttype = "Footwear" Then
-                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                            If Val(finalsaleprice) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                igstval = AppContext.AppContext.SessionState.FootwearTaxRate
-                                cgstval = Math.Round(Val(AppContext.AppContext.SessionState.FootwearTaxRate) / 2, 2)
+                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                            If Val(finalsaleprice) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                igstval = My.Forms.DashboardForm.FootwearTaxRate
+                                cgstval = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                                 sgstval = cgstval
                             End If
                         End If
                     End If
                 Else
-                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                        If Val(finalsaleprice) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                            igstval = AppContext.AppContext.SessionState.ApparelTaxRate
-                            cgstval = Math.Round(Val(AppContext.AppContext.SessionState.ApparelTaxRate) / 2, 2)
+                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                        If Val(finalsaleprice) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                            igstval = My.Forms.DashboardForm.ApparelTaxRate
+                            cgstval = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                             sgstval = cgstval
                         End If
                     End If
@@ -573,7 +573,7 @@ Public Class ItemParticularsForm
     End Sub
 
     Private Sub QtyTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles QtyTextBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = "." Then
                 e.Handled = True
             End If
@@ -624,14 +624,14 @@ Public Class ItemParticularsForm
 
     ''' <summary>
     ''' Opens only when the builder's price type is at index 1. The product name and this context
-    ''' string are passed to the dialog through SessionState.
+    ''' string are passed to the dialog through DashboardForm.
     ''' </summary>
     Private Sub SalePriceCalcButton_Click(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
         If ProductNameLabel.Text <> "" And My.Forms.InvoiceForm.TypeComboBox.SelectedIndex = 1 Then
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0 Then
-                AppContext.AppContext.SessionState.DocumentType = ProductNameLabel.Text
-                AppContext.AppContext.SessionState.DocumentNumber = "Invoice Pro Particular Edit"
+                My.Forms.DashboardForm.DocumentType = ProductNameLabel.Text
+                My.Forms.DashboardForm.DocumentNumber = "Invoice Pro Particular Edit"
                 Dim c As New SalePriceForm()
                 c.ShowDialog(Me)
             End If
@@ -739,8 +739,8 @@ Public Class ItemParticularsForm
     End Sub
 
     Private Sub AreaCalculatorLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
-        AppContext.AppContext.SessionState.DocumentType = ProductNameLabel.Text
-        AppContext.AppContext.SessionState.DocumentNumber = "Invoice Pro Particular Edit"
+        My.Forms.DashboardForm.DocumentType = ProductNameLabel.Text
+        My.Forms.DashboardForm.DocumentNumber = "Invoice Pro Particular Edit"
         Dim c As New AreaCalculatorForm()
         c.ShowDialog(Me)
     End Sub

@@ -68,7 +68,7 @@ Public Class ItemSearchForm
         'Default
         MessagePanel.Visible = False
 
-        If My.Forms.SessionState.UseZplBarcode = True Then
+        If My.Forms.DashboardForm.UseZplBarcode = True Then
             BarcodeButton.Text = "Barcode (ZPL)"
         End If
 
@@ -331,7 +331,7 @@ Public Class ItemSearchForm
 
         ' My.Forms keeps one default instance; if it is already open, nothing happens.
         If My.Forms.ProductEntryForm.Visible = False Then
-            My.Forms.SessionState.CallerForm = "Item Search"
+            My.Forms.DashboardForm.CallerForm = "Item Search"
             ' Clearing the public id keeps a value from an earlier row click from remaining when
             ' the blank entry form opens.
             _selectedItemId = String.Empty
@@ -347,15 +347,15 @@ Public Class ItemSearchForm
         End If
 
         If My.Forms.ServiceMasterForm.Visible = False Then
-            My.Forms.SessionState.CallerForm = "Item Search"
+            My.Forms.DashboardForm.CallerForm = "Item Search"
             _selectedItemId = String.Empty
             My.Forms.ServiceMasterForm.Show(Me)
         End If
     End Sub
 
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
-        My.Forms.SessionState.CallerForm = "Item Search"
-        My.Forms.SessionState.SelectedItemId = _selectedItemId
+        My.Forms.DashboardForm.CallerForm = "Item Search"
+        My.Forms.DashboardForm.SelectedId = _selectedItemId
         ' Types other than Service and Product open no form.
         If SelectedItemType = "Service" Then
             If My.Forms.ServiceMasterForm.Visible = False Then
@@ -393,7 +393,7 @@ Public Class ItemSearchForm
             End If
 
             'Check Edition
-            If My.Forms.SessionState.ApprovalCode <> String.Empty Then
+            If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
                 ' This runs on both paths, so a bulk delete asks for the passcode in
                 ' DeleteLink_LinkClicked and again here for each item.
                 Dim frmpass As New PasscodeForm
@@ -498,8 +498,8 @@ Public Class ItemSearchForm
             If ItemGrid.CurrentCell.RowIndex >= 0 Then
                 _selectedItemId = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(17).Value.ToString()
                 SelectedItemType = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(18).Value.ToString()
-                My.Forms.SessionState.CallerForm = "Item Search"
-                My.Forms.SessionState.SelectedItemId = _selectedItemId
+                My.Forms.DashboardForm.CallerForm = "Item Search"
+                My.Forms.DashboardForm.SelectedId = _selectedItemId
                 If SelectedItemType = "Service" Then
                     If My.Forms.ServiceMasterForm.Visible = False Then
                         My.Forms.ServiceMasterForm.Show(Me)
@@ -529,8 +529,8 @@ Public Class ItemSearchForm
             'Open Add form
             _selectedItemId = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(17).Value.ToString()
             SelectedItemType = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(18).Value.ToString()
-            My.Forms.SessionState.CallerForm = "Item Search"
-            My.Forms.SessionState.SelectedItemId = _selectedItemId
+            My.Forms.DashboardForm.CallerForm = "Item Search"
+            My.Forms.DashboardForm.SelectedId = _selectedItemId
             If SelectedItemType = "Service" Then
                 If My.Forms.ServiceMasterForm.Visible = False Then
                     My.Forms.ServiceMasterForm.Show(Me)
@@ -1130,7 +1130,7 @@ Public Class ItemSearchForm
         If MessageBox.Show(String.Format("Are you sure to delete selected item(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
 
             'Check Edition
-            If My.Forms.SessionState.ApprovalCode <> String.Empty Then
+            If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
                 Dim frmpass As New PasscodeForm
                 If frmpass.ShowDialog() <> DialogResult.OK Then
                     'Execution cancel
@@ -1531,7 +1531,7 @@ Public Class ItemSearchForm
     End Sub
 
     Private Sub ItemGrid_CellMouseEnter(sender As Object, e As DataGridViewCellEventArgs) Handles ItemGrid.CellMouseEnter
-        If My.Forms.SessionState.ShowStockPopup = True Then
+        If My.Forms.DashboardForm.ShowRecordInfoMouseHover = True Then
             If e.RowIndex >= 0 Then
                 Dim xPos As Integer = MousePosition.X - Me.Location.X - 5
                 Dim yPos As Integer = MousePosition.Y - Me.Location.Y - 23

@@ -467,7 +467,7 @@ Public Class ItemVariantForm
         End If
         Dim itemName As String = Trim(Me.ItemNameTextBox.Text)
         Dim purchasePrice As String = Trim(Me.PurchasePriceTextBox.Text)
-        Dim uom As String = AppContext.AppContext.SessionState.DefaultUom
+        Dim uom As String = My.Forms.DashboardForm.DefaultUnit
         Dim salePrice As String = Trim(Me.SalePriceTextBox.Text)
         Dim mrp As String = String.Empty
         Dim minSalePrice As String = String.Empty
@@ -1209,21 +1209,21 @@ Public Class ItemVariantForm
                     Exit Sub
                 End If
 
-                ' The new name is handed to GroupMasterForm through SessionState. That form
+                ' The new name is handed to GroupMasterForm through DashboardForm. That form
                 ' reports success by setting DocumentType to "Group Added", and it may change the
                 ' name in DocumentNumber.
-                AppContext.AppContext.SessionState.DocumentType = "Group"
-                AppContext.AppContext.SessionState.DocumentNumber = Trim(Me.GroupComboBox.Text)
+                My.Forms.DashboardForm.DocumentType = "Group"
+                My.Forms.DashboardForm.DocumentNumber = Trim(Me.GroupComboBox.Text)
 
                 Dim groupForm As GroupMasterForm = New GroupMasterForm
                 groupForm.ShowDialog()
 
                 ' Both values are cleared after use so a later dialog does not read a stale
                 ' result.
-                If AppContext.AppContext.SessionState.DocumentType = "Group Added" Then
-                    Me.GroupComboBox.Text = AppContext.AppContext.SessionState.DocumentNumber
-                    AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-                    AppContext.AppContext.SessionState.DocumentType = String.Empty
+                If My.Forms.DashboardForm.DocumentType = "Group Added" Then
+                    Me.GroupComboBox.Text = My.Forms.DashboardForm.DocumentNumber
+                    My.Forms.DashboardForm.DocumentNumber = String.Empty
+                    My.Forms.DashboardForm.DocumentType = String.Empty
                 End If
 
                 ' The dialog may have been cancelled, so existence is checked again. LoadGroups
@@ -1260,7 +1260,7 @@ Public Class ItemVariantForm
     Private Sub DeleteMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
 
         ' A prompt appears only when ConfirmActions is on, and it defaults to No.
-        If AppContext.AppContext.SessionState.ConfirmActions = True AndAlso MessageBox.Show("Are you sure to remove selected variant?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+        If My.Forms.DashboardForm.ConfirmActions = True AndAlso MessageBox.Show("Are you sure to remove selected variant?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         ' A row that has not been accepted is taken out of the table outright by Delete. Remaining
         ' serial numbers keep their values.
         Me._variantTable.Rows(Me._selectedRowIndex).Delete()

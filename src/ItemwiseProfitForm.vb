@@ -107,7 +107,7 @@ Partial Public Class ItemwiseProfitForm
     ''' This value is read once when the form is constructed, so later session changes are not seen
     ''' by this instance.
     ''' </summary>
-    Dim _sessionValue As String = AppContext.AppContext.SessionState.jfy
+    Dim _sessionValue As String = My.Forms.DashboardForm.CostingType
 
     Dim _parameterName As String = String.Empty
 

@@ -114,7 +114,7 @@ Public Class KitchenEditForm
                 NameErrorIcon.Visible = False
             End If
 
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -144,7 +144,7 @@ Public Class KitchenEditForm
 
             ' The confirmation comes before the duplicate check, so a confirmed save can still be
             ' refused as a duplicate.
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 Dim qus = MessageBox.Show(String.Format("Are you sure to save kitchen '{0}' ?", kitchen_name), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If qus = Windows.Forms.DialogResult.No Then Exit Sub
             End If

@@ -198,7 +198,7 @@ Public Class KitchenMasterForm
 
             ' The summary message appears only when ConfirmActions is on; the error icons show
             ' either way.
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             Exit Sub
@@ -225,7 +225,7 @@ Public Class KitchenMasterForm
             Dim printsize As String = CType(KotPrintSizeComboBox.SelectedItem, String)
             Dim printparam As String = CType(PrintParamComboBox.SelectedItem, String)
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 If MessageBox.Show(String.Format("Are you sure to save kitchen '{0}' ?", kitchenName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
             End If
             ' The duplicate check runs after title-casing and after the confirmation prompt, and
@@ -352,7 +352,7 @@ Public Class KitchenMasterForm
 
         ' A passcode is asked for only when the session has a non-empty approval code. Cancelling
         ' the passcode dialog aborts the delete.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcodeDialog As New PasscodeForm()
             If passcodeDialog.ShowDialog() <> DialogResult.OK Then
                 Exit Sub

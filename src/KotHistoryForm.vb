@@ -346,7 +346,7 @@ Public Class KotHistoryForm
 
         ' An empty approval code skips the passcode. This check does not depend on ConfirmDialog,
         ' so it also runs for each row of a bulk delete.
-        If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
         Else
             Dim pp As New PasscodeForm()
 
@@ -506,7 +506,7 @@ Public Class KotHistoryForm
             Exit Sub
         End If
 
-        If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
         Else
             Dim pp As New PasscodeForm()
 

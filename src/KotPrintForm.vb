@@ -489,11 +489,11 @@ Public Class KotPrintForm
                 ' The kitchen's own printer wins, then the session's KoT printer. With neither
                 ' set, printing stops here and any remaining tickets stay saved but unprinted.
                 If sPrnName = String.Empty Then
-                    If AppContext.AppContext.SessionState.prnKoT = String.Empty Then
+                    If My.Forms.DashboardForm.KotPrinter = String.Empty Then
                         MessageBox.Show("Oops!! It seems that you are yet to configure printer for KoT.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     Else
-                        setting.PrinterName = AppContext.AppContext.SessionState.prnKoT
+                        setting.PrinterName = My.Forms.DashboardForm.KotPrinter
                     End If
                 Else
                     setting.PrinterName = sPrnName

@@ -13,7 +13,7 @@ Public Class LedgerSelectForm
 
         ' Set before Show so the search form has its ledger type when it opens.
         SearchLedgerForm.Category = "CLIENT"
-        SearchLedgerForm.Show(SessionState)
+        SearchLedgerForm.Show(DashboardForm)
         Me.Close()
     End Sub
     Private Sub btnsupplierledger_Click(sender As Object, e As EventArgs) Handles SupplierButton.Click
@@ -23,7 +23,7 @@ Public Class LedgerSelectForm
         End If
 
         SearchLedgerForm.Category = "SUPPLIER"
-        SearchLedgerForm.Show(SessionState)
+        SearchLedgerForm.Show(DashboardForm)
         Me.Close()
     End Sub
     Private Sub btnstaffLedger_Click(sender As Object, e As EventArgs) Handles StaffButton.Click
@@ -33,7 +33,7 @@ Public Class LedgerSelectForm
         End If
 
         SearchLedgerForm.Category = "STAFF"
-        SearchLedgerForm.Show(SessionState)
+        SearchLedgerForm.Show(DashboardForm)
         Me.Close()
     End Sub
     Private Sub btncashledger_Click(sender As Object, e As EventArgs) Handles CashButton.Click
@@ -43,7 +43,7 @@ Public Class LedgerSelectForm
         End If
 
         ' The cash book has its own form and takes no ledger type.
-        CashBookReportForm.Show(SessionState)
+        CashBookReportForm.Show(DashboardForm)
         CashBookReportForm.Focus()
         Me.Close()
     End Sub

@@ -10,7 +10,7 @@ Public Class LicenseDetailsForm
     Dim licenseData As Byte()
     Dim responseBuilder As New StringBuilder
     Dim closeRequested As Boolean = False
-    Dim licenseKey As String = AppContext.AppContext.SessionState.jew
+    Dim licenseKey As String = My.Forms.DashboardForm.LicenseUserId
     Dim requestType As String = "3"
     Dim requestData As String = String.Empty
     Dim statusText As String = String.Empty
@@ -62,14 +62,14 @@ Public Class LicenseDetailsForm
     Private Sub LicenseDetailsForm_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview lets the form see Escape even when a child control has focus.
         If e.KeyCode = Keys.Escape Then
-            AppContext.AppContext.SessionState.Focus()
+            My.Forms.DashboardForm.Focus()
             Me.Close()
             e.Handled = True
         End If
     End Sub
 
     Private Sub StatusLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StatusLink.Click
-        System.Diagnostics.Process.Start("https://www.vendor-portal.example/app/licstatus/" + AppContext.AppContext.SessionState.jew)
+        System.Diagnostics.Process.Start("https://www.vendor-portal.example/app/licstatus/" + My.Forms.DashboardForm.LicenseUserId)
     End Sub
 
     Private Sub TermsLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TermsLink.Click

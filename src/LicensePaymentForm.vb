@@ -134,7 +134,7 @@ b:      NameError.Visible = False
     ''' </summary>
     Private Sub frmlicensepayment_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
-            AppContext.AppContext.SessionState.Focus()
+            My.Forms.DashboardForm.Focus()
             Me.Close()
             e.Handled = True
         End If

@@ -376,7 +376,7 @@ Public Class LoanAccountForm
 
         ' The passcode is asked for only when the session has no approval code. Cancelling it
         ' aborts the delete.
-        If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
             Dim ff As New PasscodeForm
             If ff.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
@@ -438,7 +438,7 @@ Public Class LoanAccountForm
             Exit Sub
         End If
 
-        If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
             Dim ff As New PasscodeForm
             If ff.ShowDialog() = Windows.Forms.DialogResult.OK Then
 

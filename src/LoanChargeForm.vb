@@ -87,7 +87,7 @@ Public Class LoanChargeForm
             Else
                 ErrorAmountPicture.Visible = False
             End If
-            If (AppContext.AppContext.SessionState.ConfirmActions) Then
+            If (My.Forms.DashboardForm.ConfirmActions) Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Else
@@ -98,7 +98,7 @@ Public Class LoanChargeForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
-                If (AppContext.AppContext.SessionState.ConfirmActions) Then
+                If (My.Forms.DashboardForm.ConfirmActions) Then
                     Dim answer As DialogResult = MessageBox.Show(String.Format("Are you sure to add loan charge for loan account '{0}' ?", LoanAccountNo), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If answer = System.Windows.Forms.DialogResult.No Then Exit Sub
                 End If
@@ -108,7 +108,7 @@ Public Class LoanChargeForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
-                If (AppContext.AppContext.SessionState.ConfirmActions) Then
+                If (My.Forms.DashboardForm.ConfirmActions) Then
                     Dim answer As DialogResult = MessageBox.Show(String.Format("Are you sure to update loan charge for loan account '{0}' ?", LoanAccountNo), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If answer = System.Windows.Forms.DialogResult.No Then Exit Sub
                 End If

@@ -99,7 +99,7 @@ Public Class LoanPaymentForm
                 PrincipalErrorIcon.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -114,7 +114,7 @@ Public Class LoanPaymentForm
                     Exit Sub
                 End If
 
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show(String.Format("Are you sure to add payment for loan account '{0}' ?", _loanAccountCode), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
@@ -125,7 +125,7 @@ Public Class LoanPaymentForm
                     Exit Sub
                 End If
 
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show(String.Format("Are you sure to update payment for loan account '{0}' ?", _loanAccountCode), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If

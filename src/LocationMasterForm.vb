@@ -151,7 +151,7 @@ Public Class LocationMasterForm
         End If
 
         ' The confirmation prompt is shown only when the session has ConfirmActions switched on.
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             Select Case MessageBox.Show(String.Format("Are you sure to save location name '{0}'?", LocationName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 Case DialogResult.No
                     Exit Sub
@@ -324,7 +324,7 @@ Public Class LocationMasterForm
 
                 ' The passcode dialog is shown only when the session has no approval code. Every
                 ' result except Cancel goes ahead with the delete.
-                If SessionState.ApprovalCode = String.Empty Then
+                If DashboardForm.ApprovalCode = String.Empty Then
 
                     'Ask Supervisor password
                     Dim LogonForm As New PasscodeForm

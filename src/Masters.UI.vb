@@ -264,7 +264,7 @@ Partial Public Class BillingForm3
         DineInButton.Width = 250
         TakeAwayButton.Location = New System.Drawing.Point(248, 0)
         TakeAwayButton.Width = 251
-        If AppContext.AppContext.SessionState.DefaultOrderType = "Dine-in" Then
+        If My.Forms.DashboardForm.DefaultOrderType = "Dine-in" Then
             TakeAwayButton.ForeColor = Color.Black
             TakeAwayButton.BackColor = Color.Gainsboro
             TakeAwayButton.Image = ImageResources.IconTakeawayBlack18
@@ -283,8 +283,8 @@ Partial Public Class BillingForm3
         End If
         ' When only one order type is allowed, the remaining button takes the full 499 width. In
         ' take-away-only mode the KOT button is hidden and Generate takes the full width.
-        If AppContext.AppContext.SessionState.AllowBothOrderTypes = False Then
-            If AppContext.AppContext.SessionState.DefaultOrderType = "Dine-in" Then
+        If My.Forms.DashboardForm.AllowBothOrderTypes = False Then
+            If My.Forms.DashboardForm.DefaultOrderType = "Dine-in" Then
                 TakeAwayButton.Visible = False
                 DineInButton.Width = 499
             Else
@@ -297,7 +297,7 @@ Partial Public Class BillingForm3
 
             End If
         End If
-        Dim mayhw As String = AppContext.AppContext.SessionState.DefaultTaxType
+        Dim mayhw As String = My.Forms.DashboardForm.DefaultInvoiceType
         ' TypeComboBox indices are 0 = Non GST, 1 = GST and 2 = Bill of Supply. Any DefaultTaxType
         ' other than the two named ones falls back to Non GST. The handler stays attached here, so
         ' a changed index also runs OnTaxTypeChanged.
@@ -339,7 +339,7 @@ Partial Public Class BillingForm3
                 TypeComboBox.SelectedIndex = 0
         End Select
         ' The combo box is only disabled here and never enabled again in this code.
-        If AppContext.AppContext.SessionState.AllowTaxTypeChange = False Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange = False Then
             TypeComboBox.Enabled = False
         End If
     End Sub
@@ -367,7 +367,7 @@ Partial Public Class BillingForm3
         If _orderType = "Dine-in" Then
             Exit Sub
         End If
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             If MessageBox.Show("Are you sure to switch to dine-in billing?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
@@ -403,7 +403,7 @@ Partial Public Class BillingForm3
         ' would run UpdateTableEmployee and RecalculateTotals in the middle of the reset. Totals
         ' are recalculated once at the end instead.
         RemoveHandler TypeComboBox.SelectedIndexChanged, AddressOf Me.OnTaxTypeChanged
-        Dim mayhw As String = AppContext.AppContext.SessionState.DefaultTaxType
+        Dim mayhw As String = My.Forms.DashboardForm.DefaultInvoiceType
         Select Case mayhw
             Case "GST"
                 ServedBy = "GST"
@@ -451,7 +451,7 @@ Partial Public Class BillingForm3
         If _orderType = "Take Away" Then
             Exit Sub
         End If
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             If MessageBox.Show("Are you sure to switch to take away billing?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
@@ -480,7 +480,7 @@ Partial Public Class BillingForm3
         _orderItems.Rows.Clear()
         _orderItems.AcceptChanges()
         RemoveHandler TypeComboBox.SelectedIndexChanged, AddressOf Me.OnTaxTypeChanged
-        Dim mayhw As String = AppContext.AppContext.SessionState.DefaultTaxType
+        Dim mayhw As String = My.Forms.DashboardForm.DefaultInvoiceType
         Select Case mayhw
             Case "GST"
                 ServedBy = "GST"

@@ -814,7 +814,7 @@ Public Class MiscConfigurationForm
         MessageBox.Show("Printing Configuration Saved Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         ' Reloads the settings in the running session so that new prints use the saved values
         ' without a restart.
-        AppContext.AppContext.SessionState.RefreshSettings()
+        My.Forms.DashboardForm.LoadSettings()
         My.Forms.PrintSettingsForm.Focus()
         Me.Close()
 
@@ -1011,7 +1011,7 @@ Public Class MiscConfigurationForm
         If ReadSCon.State = ConnectionState.Open Then ReadSCon.Close()
         MessageBox.Show("Field Mapping Configuration Saved Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
-        AppContext.AppContext.SessionState.RefreshSettings()
+        My.Forms.DashboardForm.LoadSettings()
         My.Forms.PrintSettingsForm.Focus()
         Me.Close()
 
@@ -1144,7 +1144,7 @@ Public Class MiscConfigurationForm
 
         If ReadSCon.State = ConnectionState.Open Then ReadSCon.Close()
         MessageBox.Show("Restro Configuration Saved Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-        AppContext.AppContext.SessionState.RefreshSettings()
+        My.Forms.DashboardForm.LoadSettings()
         My.Forms.PrintSettingsForm.Focus()
         Me.Close()
     End Sub
@@ -1187,7 +1187,7 @@ Public Class MiscConfigurationForm
             writer.WriteValue("5TS113@0b#0S360802")
             writer.WritePropertyName("LicUserId")
             ' Taken from the current session, so the reply is for the signed-in licence.
-            writer.WriteValue(AppContext.AppContext.SessionState.LicenseUserId)
+            writer.WriteValue(My.Forms.DashboardForm.LicenseUserId)
             writer.WritePropertyName("ApiType")
             writer.WriteValue("Label Weight Machine Sync")
             writer.WriteEndObject()
@@ -1613,7 +1613,7 @@ Public Class MiscConfigurationForm
 
         If ReadSCon.State = ConnectionState.Open Then ReadSCon.Close()
         MessageBox.Show("Weight Machine (Label Based) Configuration Saved Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-        AppContext.AppContext.SessionState.RefreshSettings()
+        My.Forms.DashboardForm.LoadSettings()
         My.Forms.PrintSettingsForm.Focus()
         Me.Close()
     End Sub
@@ -1949,7 +1949,7 @@ Public Class MiscConfigurationForm
         If ReadSCon.State = ConnectionState.Open Then ReadSCon.Close()
         MessageBox.Show("Terms Tag Configuration Saved Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
-        AppContext.AppContext.SessionState.RefreshSettings()
+        My.Forms.DashboardForm.LoadSettings()
         My.Forms.PrintSettingsForm.Focus()
         Me.Close()
 

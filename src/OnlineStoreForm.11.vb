@@ -85,7 +85,7 @@ Partial Public Class OnlineStoreForm
         If (result = Windows.Forms.DialogResult.No) Then Return
 
         ' The passcode is asked for only when the session has an approval code set.
-        If (AppContext.AppContext.SessionState.ApprovalCode <> String.Empty) Then
+        If (My.Forms.DashboardForm.ApprovalCode <> String.Empty) Then
             Dim passcode As New PasscodeForm
             If (passcode.ShowDialog() <> Windows.Forms.DialogResult.OK) Then Return
         End If
@@ -137,7 +137,7 @@ Partial Public Class OnlineStoreForm
                                        MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             If (answer = Windows.Forms.DialogResult.No) Then Return
 
-            If (AppContext.AppContext.SessionState.ApprovalCode <> String.Empty) Then
+            If (My.Forms.DashboardForm.ApprovalCode <> String.Empty) Then
                 Dim passcode As New PasscodeForm
                 If (passcode.ShowDialog() <> Windows.Forms.DialogResult.OK) Then Return
             End If

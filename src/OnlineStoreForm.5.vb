@@ -211,7 +211,7 @@ Partial Public Class OnlineStoreForm
         End If
         ' The passcode is asked only when the session has a non-empty approval code; cancelling it
         ' ends the delete before any database work.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim pf As New PasscodeForm
             If pf.ShowDialog <> DialogResult.OK Then
                 Exit Sub
@@ -432,7 +432,7 @@ Partial Public Class OnlineStoreForm
         If result = DialogResult.No Then
             Exit Sub
         End If
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim pf As New PasscodeForm
             If pf.ShowDialog <> DialogResult.OK Then
                 Exit Sub

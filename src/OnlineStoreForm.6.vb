@@ -158,21 +158,21 @@ Partial Public Class OnlineStoreForm
         End If
         ' Only "General" and "Professional" are handled; any other billing type does nothing. If
         ' the builder is already visible, nothing happens and this form stays open.
-        Select Case SessionState.BillingType
+        Select Case DashboardForm.BusinessType
             Case "General"
                 If InvoiceBuilder.Visible = False Then
-                    SessionState.DocumentNumber = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(3).Value.ToString
-                    SessionState.OpeningForm = "Convert Online Order"
-                    InvoiceBuilder.Show(SessionState)
+                    DashboardForm.DocumentNumber = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(3).Value.ToString
+                    DashboardForm.CallerForm = "Convert Online Order"
+                    InvoiceBuilder.Show(DashboardForm)
                     ' The builder is shown before this form closes, and it reads the document
-                    ' number from SessionState.
+                    ' number from DashboardForm.
                     Me.Close()
                 End If
             Case "Professional"
                 If InvoiceProBuilder.Visible = False Then
-                    SessionState.DocumentNumber = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(3).Value.ToString
-                    SessionState.OpeningForm = "Convert Online Order"
-                    InvoiceProBuilder.Show(SessionState)
+                    DashboardForm.DocumentNumber = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(3).Value.ToString
+                    DashboardForm.CallerForm = "Convert Online Order"
+                    InvoiceProBuilder.Show(DashboardForm)
                     Me.Close()
                 End If
         End Select
@@ -208,7 +208,7 @@ Partial Public Class OnlineStoreForm
         End If
         ' OrElse short-circuits, so the passcode dialog appears only when an approval code is set.
         ' With no code, the action runs directly.
-        If SessionState.ApprovalCode = String.Empty OrElse (Not SessionState.ApprovalCode = String.Empty AndAlso New PasscodeForm().ShowDialog() = Windows.Forms.DialogResult.OK) Then
+        If DashboardForm.ApprovalCode = String.Empty OrElse (Not DashboardForm.ApprovalCode = String.Empty AndAlso New PasscodeForm().ShowDialog() = Windows.Forms.DialogResult.OK) Then
             If OrdersGrid.CurrentCell.RowIndex >= 0 Then
                 SelectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
                 DeleteOrder(SelectedOrderId, OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(5).Value.ToString, True, OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(3).Value.ToString)

@@ -455,7 +455,7 @@ Partial Public Class OnlineStoreForm
             Dim canDelete As Boolean = True
             ' A passcode is requested only when the session has an approval code. Cancelling the
             ' passcode prompt aborts the whole delete.
-            If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+            If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
                 Dim passcodeDialog As New PasscodeForm
                 Dim passcodeResult As DialogResult = passcodeDialog.ShowDialog
                 If Not passcodeResult = Windows.Forms.DialogResult.OK Then

@@ -24,7 +24,7 @@ Partial Public Class OnlineStoreForm
 
         ' If the session has an approval code, a passcode dialog must return OK before any
         ' database work starts. Any other result cancels the delete.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             With New PasscodeForm
                 If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
             End With

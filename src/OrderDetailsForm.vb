@@ -321,7 +321,7 @@ Public Class OrderDetailsForm
         Else
             ' The passcode is asked for only when an approval code exists; with an empty code the
             ' reset goes ahead after the Yes answer alone.
-            If SessionState.ApprovalCode <> String.Empty Then
+            If DashboardForm.ApprovalCode <> String.Empty Then
                 Dim passfrm As New PasscodeForm
                 Dim result As DialogResult = passfrm.ShowDialog()
                 If result <> Windows.Forms.DialogResult.OK Then
@@ -514,7 +514,7 @@ Public Class OrderDetailsForm
             Exit Sub
         End If
 
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             Dim resultans As DialogResult = MessageBox.Show("Are you sure to update order status?", _
                                                             "User Confirmation", _
                                                             MessageBoxButtons.YesNo, _
@@ -900,7 +900,7 @@ Public Class OrderDetailsForm
 
         ' Thermal templates (any name containing "mm", case-sensitive) and reprinter mode print
         ' straight away. All other templates go to the shared preview form.
-        If SessionState.prjreprinter = True OrElse Defaults.InvoiceTemplate.Contains("mm") = True Then
+        If DashboardForm.ShowPrintPreview = True OrElse Defaults.InvoiceTemplate.Contains("mm") = True Then
             Me.Cursor = Cursors.WaitCursor
             PrintOrder(Defaults.InvoiceTemplate, "Non GST")
             Me.Cursor = Cursors.Default
@@ -909,9 +909,9 @@ Public Class OrderDetailsForm
 
         Me.Cursor = Cursors.WaitCursor
         ' DocumentType and DocumentNumber must be set before the preview form is shown, because it
-        ' reads them from SessionState. If that form is already visible it is not shown again.
-        SessionState.DocumentType = "ONLINE SALE ORDER"
-        SessionState.DocumentNumber = OrderIdValue.Text
+        ' reads them from DashboardForm. If that form is already visible it is not shown again.
+        DashboardForm.DocumentType = "ONLINE SALE ORDER"
+        DashboardForm.DocumentNumber = OrderIdValue.Text
         If PrintPreviewForm2.Visible = False Then
             PrintPreviewForm2.Show(Me)
         End If
@@ -1183,7 +1183,7 @@ Public Class OrderDetailsForm
                     Dim rpar13 As New ReportParameter("ShowClientInfo", showclientinfo)
 
                     Dim HeadDisc As String = String.Empty
-                    If SessionState.ShowDiscount = True Then
+                    If DashboardForm.ShowMrpSavings = True Then
                         ' BillingMode must be set before FormatDiscountTotal, since the template's
                         ' final-amount or net-amount label is passed through it. When ShowDiscount
                         ' is off, the Discount parameter is an empty string.
@@ -1209,12 +1209,12 @@ Public Class OrderDetailsForm
                 ' A4/A5 layouts go to the computer printer and receipts to the POS printer. An
                 ' empty setting leaves the system default printer in place.
                 If isshowrowzero = False Then
-                    If SessionState.prjcomputerprinter <> String.Empty Then
-                        prnset.PrinterName = SessionState.prjcomputerprinter
+                    If DashboardForm.InvoicePrinterName <> String.Empty Then
+                        prnset.PrinterName = DashboardForm.InvoicePrinterName
                     End If
                 Else
-                    If SessionState.prjcomputerprinterpos <> String.Empty Then
-                        prnset.PrinterName = SessionState.prjcomputerprinterpos
+                    If DashboardForm.PosPrinterName <> String.Empty Then
+                        prnset.PrinterName = DashboardForm.PosPrinterName
                     End If
                 End If
                 Dim devPrnSetting As New PdfPrinterSettings(prnset)
@@ -1222,15 +1222,15 @@ Public Class OrderDetailsForm
 
                 ' A zoom value overrides the fit or actual-size choice. Val reads the leading
                 ' number, so "90" gives a custom scale of 90.
-                If SessionState.prjzoomprint = String.Empty Then
-                    If SessionState.prjscaleprint = "Fit" Then
+                If DashboardForm.PrintScale = String.Empty Then
+                    If DashboardForm.PrintScaleMode = "Fit" Then
                         devPrnSetting.ScaleMode = PdfPrintScaleMode.Fit
                     Else
                         devPrnSetting.ScaleMode = PdfPrintScaleMode.ActualSize
                     End If
                 Else
                     devPrnSetting.ScaleMode = PdfPrintScaleMode.CustomScale
-                    devPrnSetting.Scale = Val(SessionState.prjzoomprint)
+                    devPrnSetting.Scale = Val(DashboardForm.PrintScale)
                 End If
 
                 mViewer.ShowPrintStatusDialog = False

@@ -73,7 +73,7 @@ Public Class OtherIncomeAccountForm
             End If
 
             ' DISPLAY ERROR MESSAGE
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            If My.Forms.DashboardForm.ConfirmActions = True Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             ' When ConfirmActions is off, the error icon is the only sign of the empty name.
             Exit Sub
@@ -89,7 +89,7 @@ Public Class OtherIncomeAccountForm
         Dim accName As String = Trim(AccountNameTextBox.Text)
 
         ' ASK FOR CONFIRMATION
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             ' Confirmation comes before the duplicate and reserved-name checks, so a confirmed
             ' name can still be rejected afterwards.
             If MessageBox.Show(String.Format("Are you sure to save other income account '{0}' ?", accName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then

@@ -266,7 +266,7 @@ Public Class OtherIncomeForm
 
         ' The order is rights, then confirmation, then passcode. The passcode prompt appears only
         ' when an approval code is set.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim obj As New PasscodeForm
             If obj.ShowDialog <> DialogResult.OK Then
                 Return
@@ -328,7 +328,7 @@ Public Class OtherIncomeForm
             Return
         End If
 
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim obj As New PasscodeForm
             If obj.ShowDialog <> DialogResult.OK Then
                 Return

@@ -54,7 +54,7 @@ Public Class ParticularEditForm
 
         ' Confirmation is asked before validation, so a confirmed edit can still be rejected
         ' below.
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
 
             If MessageBox.Show($"Are you sure to update particular?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
 
@@ -79,7 +79,7 @@ Public Class ParticularEditForm
 
             ' The warning box only appears when confirmations are on; otherwise the error icon is
             ' the only feedback.
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             End If

@@ -19,7 +19,7 @@ Public Class PasscodeForm
         End If
 
 
-        If Str = AppContext.AppContext.SessionState.ApprovalCode Then
+        If Str = My.Forms.DashboardForm.ApprovalCode Then
             DialogResult = DialogResult.OK
         Else
             PasscodeBox.Text = ""

@@ -1,7 +1,7 @@
 Imports System.Data.SqlServerCe
 
 ''' <summary>
-''' Edits one PaymentRegister row chosen by SessionState.DocumentNumber. It also relies on
+''' Edits one PaymentRegister row chosen by DashboardForm.DocumentNumber. It also relies on
 ''' CurrentStaffAccount and StaffAccountsForm being set by the caller.
 ''' </summary>
 Public Class PaymentEditForm
@@ -39,13 +39,13 @@ Public Class PaymentEditForm
         CurrencyLabel.Text = Defaults.CurrencySymbol
 
         '/// Check if a transaction id was passed ///
-        If AppContext.AppContext.SessionState.DocumentNumber <> String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber <> String.Empty Then
 
             '/// Get transaction id ///
-            strtranid = AppContext.AppContext.SessionState.DocumentNumber
+            strtranid = My.Forms.DashboardForm.DocumentNumber
 
             '/// Reset the passed transaction id ///
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
 
             '/// Call function to load data ///
             loadupdate()
@@ -207,7 +207,7 @@ Public Class PaymentEditForm
             AmountErrorIcon.Visible = True
 
             '/// Check if user confirmation is true ///
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
 
                 '/// Display msg for user alert ///
                 MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -228,7 +228,7 @@ Public Class PaymentEditForm
         End If
 
         '/// Check if user confirmation is true ///
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
 
             '/// Get user confirmation before updating ///
             Dim msg As DialogResult = MessageBox.Show("Are you sure to update payment for staff '" + My.Forms.CurrentStaffAccount.StaffName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)

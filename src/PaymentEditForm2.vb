@@ -32,11 +32,11 @@ Public Class PaymentEditForm2
         CurrencyLabel.Text = Defaults.CurrencySymbol
 
         'Fetch Payment Details
-        If SessionState.DocumentNumber <> String.Empty Then
+        If DashboardForm.DocumentNumber <> String.Empty Then
             ' The document number is read once and then cleared, so the next time this form opens
             ' it cannot reuse a stale Id.
-            accid = SessionState.DocumentNumber
-            SessionState.DocumentNumber = String.Empty
+            accid = DashboardForm.DocumentNumber
+            DashboardForm.DocumentNumber = String.Empty
             fetchdetails()
         Else
             ' With no payment Id there is nothing to edit, so focus goes back to the payment list
@@ -126,7 +126,7 @@ Public Class PaymentEditForm2
             AmountErrorIcon.Visible = True
             ' ConfirmActions only controls the message. The error icon and the focus move still
             ' happen without it.
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             AmountTextBox.Focus()
@@ -137,7 +137,7 @@ Public Class PaymentEditForm2
         AmountErrorIcon.Visible = False
 
         'Asks Confirmation Permission to Proceed
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to update payment for supplier '" & AccountsForm._supplierName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If

@@ -138,7 +138,7 @@ Public Class PaymentForm
                 AmountErrorPicture.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
@@ -155,7 +155,7 @@ Public Class PaymentForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show(String.Format("Are you sure to add payment for GST?", _taxAccountName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
@@ -165,7 +165,7 @@ Public Class PaymentForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show(String.Format("Are you sure to update payment for GST?", _taxAccountName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If

@@ -47,7 +47,7 @@ Public Class PaymentForm2
     Private activeElement As String = String.Empty
 
     Private Sub frmpayment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If AppContext.AppContext.SessionState.RewardPointsEnabled Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             ' Settings must be loaded before ShowRewardPoints, which reads the minimum balance,
             ' limits and point value.
             getRewardSettings()
@@ -56,7 +56,7 @@ Public Class PaymentForm2
         ' non-Cash saved mode is not found.
         PaymentMode()
         If _savedInvoiceId <> String.Empty Then
-            If AppContext.AppContext.SessionState.RewardPointsEnabled AndAlso _savedClientId <> String.Empty Then
+            If My.Forms.DashboardForm.RewardPointsEnabled AndAlso _savedClientId <> String.Empty Then
                 ShowRewardPoints(_savedClientId)
                 ' Set after ShowRewardPoints because that method clears this box. The assignment
                 ' fires TextChanged, which recomputes the redeemed value.
@@ -80,7 +80,7 @@ Public Class PaymentForm2
             totalPaidAmount1()
         Else
             CustomInit()
-            If AppContext.AppContext.SessionState.RewardPointsEnabled AndAlso _clientId <> String.Empty Then
+            If My.Forms.DashboardForm.RewardPointsEnabled AndAlso _clientId <> String.Empty Then
                 ShowRewardPoints(_clientId)
             End If
         End If
@@ -123,7 +123,7 @@ Public Class PaymentForm2
     Private Sub CustomInit()
         ' Remove then Add keeps the reward tab last, and leaves it out when reward points are off.
         PaymentTabs.TabPages.Remove(RewardTab)
-        If AppContext.AppContext.SessionState.RewardPointsEnabled Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             PaymentTabs.TabPages.Add(RewardTab)
             getRewardSettings()
         End If
@@ -408,7 +408,7 @@ Public Class PaymentForm2
         ' Recomputed first so that _totalPaid and extraAmount match the boxes as they are now
         ' before validating.
         totalPaidAmount1()
-        If AppContext.AppContext.SessionState.RewardPointsEnabled AndAlso Val(RedeemPointsBox.Text) > 0 Then
+        If My.Forms.DashboardForm.RewardPointsEnabled AndAlso Val(RedeemPointsBox.Text) > 0 Then
             If _billAmount < Val(rewardMinInvValue) Then
                 MessageBox.Show("Minimum invoice value for reward points redemption is " & Defaults.CurrencySymbol & " " & Val(rewardMinInvValue).ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return

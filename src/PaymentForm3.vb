@@ -216,14 +216,14 @@ Public Class PaymentForm3
             ErrorAmountIcon.Visible = True
             ' With confirmations off, the message is skipped, but the error icon still shows and
             ' the save stops.
-            If SessionState.ConfirmActions = True Then MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            If DashboardForm.ConfirmActions = True Then MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             AmountTextBox.Focus()
             Exit Sub
         Else
             ErrorAmountIcon.Visible = False
         End If
 
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to save payment for supplier?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
             End If
@@ -570,13 +570,13 @@ Public Class PaymentForm3
 
     ''' <summary>
     ''' The Visible check keeps the edit form's default instance from opening twice. The payment id
-    ''' reaches it through SessionState.DocumentNumber.
+    ''' reaches it through DashboardForm.DocumentNumber.
     ''' </summary>
     Private Sub PaymentGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles PaymentGrid.CellDoubleClick
 
         If e.RowIndex >= 0 Then
             If PaymentEditForm.Visible = False Then
-                SessionState.DocumentNumber = PaymentGrid.Rows(e.RowIndex).Cells(4).Value.ToString()
+                DashboardForm.DocumentNumber = PaymentGrid.Rows(e.RowIndex).Cells(4).Value.ToString()
                 PaymentEditForm.Show(Me)
             End If
         End If
@@ -586,7 +586,7 @@ Public Class PaymentForm3
     Private Sub EditMenuItem_Click(sender As Object, e As EventArgs) Handles EditMenuItem.Click
 
         If PaymentEditForm.Visible = False Then
-            SessionState.DocumentNumber = selectedPaymentId
+            DashboardForm.DocumentNumber = selectedPaymentId
             PaymentEditForm.Show(Me)
         End If
     End Sub
@@ -609,14 +609,14 @@ Public Class PaymentForm3
             Exit Sub
         End If
 
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to delete selected payment entry?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Exit Sub
             End If
         End If
 
         'UNLOCK Password
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcodeDialog As New PasscodeForm
             If passcodeDialog.ShowDialog() <> DialogResult.OK Then
                 Exit Sub

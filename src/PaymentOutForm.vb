@@ -222,7 +222,7 @@ Public Class PaymentOutForm
 
             ' The same ConfirmActions flag gates both this warning and the Yes/No confirmation
             ' below.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return
             End If
@@ -258,7 +258,7 @@ Public Class PaymentOutForm
                 msgging = msgging & suppcity & " (" & suppstat & ")" & Environment.NewLine
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 Dim dialResult As Global.System.Windows.Forms.DialogResult = MessageBox.Show(msgging, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If dialResult = Global.System.Windows.Forms.DialogResult.No Then
                     Return
@@ -967,7 +967,7 @@ Public Class PaymentOutForm
                 Me.ErrorStaffAmountPicture.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return
             End If
@@ -998,7 +998,7 @@ Public Class PaymentOutForm
             msgging = msgging & "Designation : " & staffdesig & Environment.NewLine
             msgging = msgging & "Department : " & staffdept
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 Dim dialResult As Global.System.Windows.Forms.DialogResult = MessageBox.Show(msgging, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If dialResult = Global.System.Windows.Forms.DialogResult.No Then
                     Return

@@ -34,12 +34,12 @@ Public Class PaymentReceiptForm
 
         ' The handoff values are read once and then cleared, so reopening this form without
         ' setting them again gives an empty id and the title query is skipped.
-        ReceiptId = AppContext.AppContext.SessionState.DocumentNumber
-        SellerId = AppContext.AppContext.SessionState.DocumentType
+        ReceiptId = My.Forms.DashboardForm.DocumentNumber
+        SellerId = My.Forms.DashboardForm.DocumentType
 
         ''/// Reset it ///''
-        AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-        AppContext.AppContext.SessionState.DocumentType = String.Empty
+        My.Forms.DashboardForm.DocumentNumber = String.Empty
+        My.Forms.DashboardForm.DocumentType = String.Empty
 
         ' This must run before pdfname is built, because the file name comes from PrReceiptNo, and
         ' pdfname must be set before DisplayPaymentReceipt, which uses it for the temp file path.
@@ -86,7 +86,7 @@ Public Class PaymentReceiptForm
     End Sub
 
     Private Sub PrintButtonControl_Click(sender As Object, e As EventArgs) Handles PrintButtonControl.Click
-        If AppContext.AppContext.SessionState.IsFrontDeskPrinter = False Then
+        If My.Forms.DashboardForm.IsFrontDeskPrinter = False Then
             ''/// Direct Printer ///''
             Using pd As New PrintDialog()
                 pd.AllowSomePages = True
@@ -101,11 +101,11 @@ Public Class PaymentReceiptForm
                         Dim setting As PdfPrinterSettings = New PdfPrinterSettings(pd.PrinterSettings)
                         setting.PageOrientation = PdfPrintPageOrientation.Portrait
                         ''/// Scale for 3 inch Printer ///''
-                        If AppContext.AppContext.SessionState.PaperScaleReceiptTwo = String.Empty Then
+                        If My.Forms.DashboardForm.PrintScale = String.Empty Then
                             setting.ScaleMode = PdfPrintScaleMode.ActualSize
                         Else
                             setting.ScaleMode = PdfPrintScaleMode.CustomScale
-                            setting.Scale = CSng(Val(AppContext.AppContext.SessionState.PaperScaleReceiptTwo))
+                            setting.Scale = CSng(Val(My.Forms.DashboardForm.PrintScale))
                         End If
                         PdfViewerControl.Print(setting)
                     Catch
@@ -113,10 +113,10 @@ Public Class PaymentReceiptForm
                 End If
             End Using
         Else
-            If AppContext.AppContext.SessionState.FrontDeskPrinter = String.Empty Then
+            If My.Forms.DashboardForm.InvoicePrinterName = String.Empty Then
                 ReportPrinter.RenderWithPaperKind(report, "A4", False, Nothing, "A4")
             Else
-                ReportPrinter.RenderWithPaperKind(report, "A4", False, AppContext.AppContext.SessionState.FrontDeskPrinter, "A4")
+                ReportPrinter.RenderWithPaperKind(report, "A4", False, My.Forms.DashboardForm.InvoicePrinterName, "A4")
             End If
         End If
     End Sub

@@ -718,7 +718,7 @@ Public Class PaymentReceivedReportForm
     End Sub
 
     Private Sub DataGridView1_CellMouseMove(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ResultsGrid.CellMouseMove
-        If AppContext.AppContext.SessionState.ShowRecordInfoMouseHover Then
+        If My.Forms.DashboardForm.ShowRecordInfoMouseHover Then
             If e.RowIndex >= 0 Then
                 ' MousePosition is in screen coordinates. Subtracting the form location places the
                 ' label near the pointer in form coordinates.

@@ -68,10 +68,10 @@ Public Class PdfPrintExportForm
             CmbPrinter.DataSource = BillingData.PrinterTable
             ' With no saved default the first printer row is picked, which needs PrinterTable to
             ' have at least one row.
-            If SessionState.DefaultPrinter = String.Empty Then
+            If DashboardForm.InvoicePrinterName = String.Empty Then
                 CmbPrinter.SelectedIndex = 0
             Else
-                CmbPrinter.SelectedValue = SessionState.DefaultPrinter
+                CmbPrinter.SelectedValue = DashboardForm.InvoicePrinterName
             End If
 
         Else
@@ -81,10 +81,10 @@ Public Class PdfPrintExportForm
             CmbPrinter.ValueMember = "Printers"
             CmbPrinter.DisplayMember = "Printers"
             CmbPrinter.DataSource = BillingData.PrinterTable
-            If SessionState.DefaultPrinter = String.Empty Then
+            If DashboardForm.InvoicePrinterName = String.Empty Then
                 CmbPrinter.SelectedIndex = 0
             Else
-                CmbPrinter.SelectedValue = SessionState.DefaultPrinter
+                CmbPrinter.SelectedValue = DashboardForm.InvoicePrinterName
             End If
 
         End If
@@ -161,11 +161,11 @@ Public Class PdfPrintExportForm
         pdfSettings.PageOrientation = PdfPrintPageOrientation.Portrait
         ' An empty PrintScale prints at actual size. Otherwise Val reads the leading number, e.g.
         ' "90" gives 90 and "abc" gives 0.
-        If SessionState.PrintScale = String.Empty Then
+        If DashboardForm.PrintScale = String.Empty Then
             pdfSettings.ScaleMode = DevExpress.Pdf.PdfPrintScaleMode.ActualSize
         Else
             pdfSettings.ScaleMode = DevExpress.Pdf.PdfPrintScaleMode.CustomScale
-            pdfSettings.Scale = CSng(Val(SessionState.PrintScale))
+            pdfSettings.Scale = CSng(Val(DashboardForm.PrintScale))
         End If
 
         PdfViewer1.Print(pdfSettings)
@@ -201,11 +201,11 @@ Public Class PdfPrintExportForm
     Private Sub EmailClickBtn()
         ' Availability is checked before activation, so the purchase message wins when both are
         ' off.
-        If Not SessionState.EmailFeatureAvailable Then
+        If Not DashboardForm.EmailFeatureAvailable Then
             MessageBox.Show("Email Feature Not Available!!" & Environment.NewLine & Environment.NewLine & "You need to contact vendor to purchase this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        If Not SessionState.EmailFeatureActive Then
+        If Not DashboardForm.EmailFeatureActive Then
             MessageBox.Show("Email Feature Not Active!!" & Environment.NewLine & Environment.NewLine & "You need to activate this feature in Email Management.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If

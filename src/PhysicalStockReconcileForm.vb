@@ -289,7 +289,7 @@ Public Class PhysicalStockReconcileForm
         ' The checks run in order: the name exists, the item is active, then the count is valid.
         ' ConfirmActions only controls whether the message appears, and focus returns either way.
         If DatabaseChecks.ProductNameExists(Trim(ItemNameTextBox.Text)) = False Then
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show(String.Format("Invalid item name '{0}'!!", Trim(ItemNameTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
             End If
@@ -714,7 +714,7 @@ Public Class PhysicalStockReconcileForm
         ' In decimal mode, digits, control keys and one "." are allowed. The check measures from
         ' the "." to the end of the whole text, not from the caret. For example, "12.34" still
         ' accepts a digit, but "12.345" does not.
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = "." Then
                 e.Handled = True
             End If
@@ -753,7 +753,7 @@ Public Class PhysicalStockReconcileForm
     End Sub
 
     Private Sub DeleteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RemoveMenuItem.Click
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
 
             If MessageBox.Show("Are you sure to remove selected particular?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
 

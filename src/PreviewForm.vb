@@ -23,12 +23,12 @@ Public Class PreviewForm
         ' This agrees with the slider's initial value of 5.
         DocumentViewer.ZoomFactor = 80
 
-        If AppContext.AppContext.SessionState.DocumentType <> String.Empty Then
+        If My.Forms.DashboardForm.DocumentType <> String.Empty Then
             ' DocumentType carries the page count as text. CInt throws if it is not numeric.
             ' Clearing it after reading means a later open without a fresh value shows the error
             ' instead.
-            PageNumber = CInt(AppContext.AppContext.SessionState.DocumentType)
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+            PageNumber = CInt(My.Forms.DashboardForm.DocumentType)
+            My.Forms.DashboardForm.DocumentType = String.Empty
         Else
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -151,8 +151,8 @@ Public Class PreviewForm
 
                 Dim printerserver As New PrinterSettings
                 ' With an empty name, the new PrinterSettings keeps the system default printer.
-                If AppContext.AppContext.SessionState.SelectedprinterName <> String.Empty Then
-                    printerserver.PrinterName = AppContext.AppContext.SessionState.SelectedprinterName
+                If My.Forms.DashboardForm.BarcodePrinterName <> String.Empty Then
+                    printerserver.PrinterName = My.Forms.DashboardForm.BarcodePrinterName
                 End If
                 Dim printerSource As DevExpress.Pdf.PdfPrinterSettings = New DevExpress.Pdf.PdfPrinterSettings(printerserver)
                 printerSource.PageOrientation = DevExpress.Pdf.PdfPrintPageOrientation.Portrait

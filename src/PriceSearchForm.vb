@@ -13,11 +13,11 @@ Public Class PriceSearchForm
         Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         ' The form only opens from a dashboard search. The session fields are cleared so a later
         ' open does not reuse them. With no keyword, the form closes.
-        If AppContext.AppContext.SessionState.DocumentType = "Dashboard Search" Then
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
-            If Not AppContext.AppContext.SessionState.DocumentNumber = "" Then
-                StrPriceSearch = AppContext.AppContext.SessionState.DocumentNumber
-                AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+        If My.Forms.DashboardForm.DocumentType = "Dashboard Search" Then
+            My.Forms.DashboardForm.DocumentType = String.Empty
+            If Not My.Forms.DashboardForm.DocumentNumber = "" Then
+                StrPriceSearch = My.Forms.DashboardForm.DocumentNumber
+                My.Forms.DashboardForm.DocumentNumber = String.Empty
                 PriceSearchBind()
             Else
                 Me.Close()
@@ -52,7 +52,7 @@ Public Class PriceSearchForm
             ' GetCount must advance once per row so that Rows(GetCount) is always the same row as
             ' dr.
             dtPriceSearchItem.Rows(GetCount)("Balance") = AppUtilities.FormatAmount(GetTotalStock)
-            If AppContext.AppContext.SessionState.UsePriceList Then
+            If My.Forms.DashboardForm.UseProductPriceList Then
                 Dim GetArrayName As String() = BillingData.GetProductPrices(dr("Id").ToString)
                 ' Price-list values replace the master prices only when index 2 (the sale price)
                 ' is non-empty; an empty MRP or minimum price at index 0 or 1 keeps the master
@@ -117,7 +117,7 @@ Public Class PriceSearchForm
 
     Private Sub frmpricesearch_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            AppContext.AppContext.SessionState.Focus()
+            My.Forms.DashboardForm.Focus()
             Me.Close()
             e.Handled = True
         End If
@@ -128,7 +128,7 @@ Public Class PriceSearchForm
     End Sub
 
     Private Sub ResultsGrid_CellMouseMove(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ResultsGrid.CellMouseMove
-        If AppContext.AppContext.SessionState.ShowItemImages Then
+        If My.Forms.DashboardForm.ShowItemImage Then
             If e.RowIndex >= 0 Then
                 Dim i As Integer = MousePosition.X - Me.Location.X - 5
                 Dim j As Integer = MousePosition.Y - Me.Location.Y - 23
@@ -142,7 +142,7 @@ Public Class PriceSearchForm
                 CmdGetImg.Parameters.AddWithValue("Id", ResultsGrid.Rows(e.RowIndex).Cells(4).Value.ToString())
                 Dim drgetimg As SqlCeDataReader = CmdGetImg.ExecuteReader
                 If drgetimg.Read() Then
-                    If AppContext.AppContext.SessionState.ShowItemImages Then
+                    If My.Forms.DashboardForm.ShowItemImage Then
                         If Not drgetimg("ItemImageAvail") Is DBNull.Value Then
                             If CBool(drgetimg("ItemImageAvail")) Then
                                 If Not drgetimg("ItemImage") Is DBNull.Value Then

@@ -89,14 +89,14 @@ Public Class PrintPreviewForm
                 .DataSource = BillingData.PrinterTable
             End With
 
-            If SessionState.DefaultPrinterName = String.Empty Then
+            If DashboardForm.InvoicePrinterName = String.Empty Then
                 ' With no default printer, the first entry is chosen. This needs at least one row,
                 ' because SelectedIndex = 0 on an empty list throws.
                 PrinterComboBox.SelectedIndex = 0
             Else
                 ' The saved name must match a value in the Printers column to become the
                 ' selection.
-                PrinterComboBox.SelectedValue = SessionState.DefaultPrinterName
+                PrinterComboBox.SelectedValue = DashboardForm.InvoicePrinterName
             End If
         Else
             BillingData.LoadPrinters()
@@ -107,10 +107,10 @@ Public Class PrintPreviewForm
                 .DataSource = BillingData.PrinterTable
             End With
 
-            If SessionState.DefaultPrinterName = String.Empty Then
+            If DashboardForm.InvoicePrinterName = String.Empty Then
                 PrinterComboBox.SelectedIndex = 0
             Else
-                PrinterComboBox.SelectedValue = SessionState.DefaultPrinterName
+                PrinterComboBox.SelectedValue = DashboardForm.InvoicePrinterName
             End If
         End If
     End Sub
@@ -180,11 +180,11 @@ Public Class PrintPreviewForm
         printer.PageOrientation = DevExpress.Pdf.PdfPrintPageOrientation.Portrait
         ' An empty PrintScale prints at actual size. Otherwise Val reads its leading number: "90%"
         ' gives 90, and text with no leading digits gives 0.
-        If SessionState.PrintScale = String.Empty Then
+        If DashboardForm.PrintScale = String.Empty Then
             printer.ScaleMode = DevExpress.Pdf.PdfPrintScaleMode.ActualSize
         Else
             printer.ScaleMode = DevExpress.Pdf.PdfPrintScaleMode.CustomScale
-            printer.Scale = Val(SessionState.PrintScale)
+            printer.Scale = Val(DashboardForm.PrintScale)
         End If
 
         PdfViewer.Print(printer)
@@ -225,10 +225,10 @@ Public Class PrintPreviewForm
     Private Sub EmailReport()
         ' Whether the feature is available is checked before whether it is active, so only one
         ' message appears.
-        If SessionState.EmailFeatureAvailable = False Then
+        If DashboardForm.EmailFeatureAvailable = False Then
             MessageBox.Show("Email Feature Not Available!!" & Environment.NewLine & Environment.NewLine & "You need to contact vendor to purchase this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
-        ElseIf SessionState.EmailFeatureActive = False Then
+        ElseIf DashboardForm.EmailFeatureActive = False Then
             MessageBox.Show("Email Feature Not Active!!" & Environment.NewLine & Environment.NewLine & "You need to activate this feature in Email Management.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If

@@ -58,13 +58,13 @@ Public Class PrintPreviewForm2
         Me.SuspendLayout()
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
-        ' _printMode receives the document id from SessionState.DocumentNumber. It is used as the
+        ' _printMode receives the document id from DashboardForm.DocumentNumber. It is used as the
         ' Id in FetchDocumentData and in the prepare calls. Both session values are cleared so a
         ' later opening of the form cannot reuse them.
-        _printMode = AppContext.AppContext.SessionState.DocumentNumber
-        _documentType = AppContext.AppContext.SessionState.DocumentType
-        AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-        AppContext.AppContext.SessionState.DocumentType = String.Empty
+        _printMode = My.Forms.DashboardForm.DocumentNumber
+        _documentType = My.Forms.DashboardForm.DocumentType
+        My.Forms.DashboardForm.DocumentNumber = String.Empty
+        My.Forms.DashboardForm.DocumentType = String.Empty
 
         ' BILL OF SUPPLY shares the "Invoice" label and ONLINE SALE ORDER shares "Sale Order". An
         ' unknown type is labelled "Invoice".
@@ -434,7 +434,7 @@ Public Class PrintPreviewForm2
                 Else
                     _fileName = "Invoice"
                 End If
-                If AppContext.AppContext.SessionState.ShowPrintType Then
+                If My.Forms.DashboardForm.ShowPrintType Then
                     Me.PrintTypeLabel.Visible = True
                     Me.PrintTypeCombo.Visible = True
                     Me.PrintTypeCombo.SelectedIndex = 0
@@ -449,7 +449,7 @@ Public Class PrintPreviewForm2
                 Else
                     _fileName = "Bill"
                 End If
-                If AppContext.AppContext.SessionState.ShowPrintType Then
+                If My.Forms.DashboardForm.ShowPrintType Then
                     Me.PrintTypeLabel.Visible = True
                     Me.PrintTypeCombo.Visible = True
                     Me.PrintTypeCombo.SelectedIndex = 0
@@ -778,10 +778,10 @@ Public Class PrintPreviewForm2
 
             ' An empty default picks the first printer. Otherwise the entry is matched by its
             ' "Printers" column value.
-            If AppContext.AppContext.SessionState.DefaultPrinter = String.Empty Then
+            If My.Forms.DashboardForm.InvoicePrinterName = String.Empty Then
                 Me.PrinterCombo.SelectedIndex = 0
             Else
-                Me.PrinterCombo.SelectedValue = AppContext.AppContext.SessionState.DefaultPrinter
+                Me.PrinterCombo.SelectedValue = My.Forms.DashboardForm.InvoicePrinterName
             End If
         Else
             BillingData.LoadPrinters()
@@ -790,10 +790,10 @@ Public Class PrintPreviewForm2
             Me.PrinterCombo.DisplayMember = "Printers"
             Me.PrinterCombo.DataSource = BillingData.PrinterTable
 
-            If AppContext.AppContext.SessionState.DefaultPrinter = String.Empty Then
+            If My.Forms.DashboardForm.InvoicePrinterName = String.Empty Then
                 Me.PrinterCombo.SelectedIndex = 0
             Else
-                Me.PrinterCombo.SelectedValue = AppContext.AppContext.SessionState.DefaultPrinter
+                Me.PrinterCombo.SelectedValue = My.Forms.DashboardForm.InvoicePrinterName
             End If
         End If
     End Sub
@@ -902,7 +902,7 @@ Public Class PrintPreviewForm2
             ' Outside GST registration, a Delivery Note ignores the chosen template. The
             ' delivery-note report replaces it and the template picker is hidden. The
             ' acknowledgement box moves to the template label's spot at (43, 185).
-            If Not AppContext.AppContext.SessionState.GstRegistered And _documentLabel = "Delivery Note" Then
+            If Not My.Forms.DashboardForm.ShowDeliveryPrice And _documentLabel = "Delivery Note" Then
                 rep = InvoicePrinter2.DeliveryNoteReport
                 _AttachTaxGrid = True
                 Me.TemplateCombo.Visible = False
@@ -952,7 +952,7 @@ Public Class PrintPreviewForm2
             If _documentLabel = "Delivery Note" Then
                 Select Case _taxMode
                     Case "Non GST"
-                        If AppContext.AppContext.SessionState.GstRegistered Then
+                        If My.Forms.DashboardForm.ShowDeliveryPrice Then
                             If Defaults.SendEmails Then
                                 GridType = "MRP"
                             Else
@@ -965,7 +965,7 @@ Public Class PrintPreviewForm2
                         ' CDbl runs inside the Try. A _taxRate that is not numeric therefore ends
                         ' in the preview error box, not an unhandled exception.
                         If CDbl(_taxRate) = 1 OrElse CDbl(_taxRate) = 0 Then
-                            If AppContext.AppContext.SessionState.GstRegistered Then
+                            If My.Forms.DashboardForm.ShowDeliveryPrice Then
                                 If Defaults.SendEmails Then
                                     GridType = "TAXMRP"
                                 Else
@@ -975,7 +975,7 @@ Public Class PrintPreviewForm2
                                 GridType = "TAX"
                             End If
                         Else
-                            If AppContext.AppContext.SessionState.GstRegistered Then
+                            If My.Forms.DashboardForm.ShowDeliveryPrice Then
                                 If Defaults.SendEmails Then
                                     GridType = "MRP"
                                 Else
@@ -986,7 +986,7 @@ Public Class PrintPreviewForm2
                             End If
                         End If
                     Case "Bill of Supply"
-                        If AppContext.AppContext.SessionState.GstRegistered Then
+                        If My.Forms.DashboardForm.ShowDeliveryPrice Then
                             If Defaults.SendEmails Then
                                 GridType = "MRP"
                             Else
@@ -1104,7 +1104,7 @@ Public Class PrintPreviewForm2
                     Me.AcknowledgementCheck.Visible = False
             End Select
 
-            If AppContext.AppContext.SessionState.ShowPrintType Then
+            If My.Forms.DashboardForm.ShowPrintType Then
                 If _documentType = "INVOICE" OrElse _documentType = "BILL OF SUPPLY" Then
                     Me.PrintTypeLabel.Visible = True
                     Me.PrintTypeCombo.Visible = True
@@ -1161,8 +1161,8 @@ Public Class PrintPreviewForm2
     ''' </summary>
     Private Sub EmailIcon_Click(sender As Object, e As EventArgs) Handles EmailIcon.Click
         ' Two gates: the feature must be supported and then active, each with its own message.
-        If AppContext.AppContext.SessionState.EmailSupported = False Then MessageBox.Show("Email Feature Not Available!!" & Environment.NewLine & Environment.NewLine & "You need to contact vendor to purchase this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information) : Return
-        If Not AppContext.AppContext.SessionState.EmailActive Then MessageBox.Show("Email Feature Not Active!!" & Environment.NewLine & Environment.NewLine & "You need to activate this feature in Email Management.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information) : Return
+        If My.Forms.DashboardForm.EmailFeatureAvailable = False Then MessageBox.Show("Email Feature Not Available!!" & Environment.NewLine & Environment.NewLine & "You need to contact vendor to purchase this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information) : Return
+        If Not My.Forms.DashboardForm.EmailFeatureActive Then MessageBox.Show("Email Feature Not Active!!" & Environment.NewLine & Environment.NewLine & "You need to activate this feature in Email Management.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information) : Return
         ' A new email is prepared only when the composer is not already open.
         If My.Forms.SendEmailForm.Visible = False Then
             Dim mypath As String = String.Empty
@@ -1339,7 +1339,7 @@ Public Class PrintPreviewForm2
         ' _reopenPreview is Friend and is read only here. When it is True after the dialog closes,
         ' the setup is saved and the preview re-rendered. The flag is then cleared so the next
         ' visit starts from False.
-        AppContext.AppContext.SessionState.DocumentType = "PRINT PREVIEW"
+        My.Forms.DashboardForm.DocumentType = "PRINT PREVIEW"
         My.Forms.HeaderPrintSetupForm.ShowDialog()
         If _reopenPreview Then
             InvoicePrinter2.SaveDocumentSetup(_taxMode, _documentLabel, "Classic")
@@ -1426,11 +1426,11 @@ Public Class PrintPreviewForm2
         m_printSettings.PageOrientation = PdfPrintPageOrientation.Portrait
         ' An empty PrintScale prints at actual size. Otherwise Val reads the leading number: "90"
         ' and "90%" both give 90, and text with no leading digits gives 0.
-        If AppContext.AppContext.SessionState.PrintScale = String.Empty Then
+        If My.Forms.DashboardForm.PrintScale = String.Empty Then
             m_printSettings.ScaleMode = PdfPrintScaleMode.ActualSize
         Else
             m_printSettings.ScaleMode = PdfPrintScaleMode.CustomScale
-            m_printSettings.Scale = Val(AppContext.AppContext.SessionState.PrintScale)
+            m_printSettings.Scale = Val(My.Forms.DashboardForm.PrintScale)
         End If
         Me.PdfViewer.Print(m_printSettings)
     End Sub

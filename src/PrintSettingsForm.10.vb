@@ -477,7 +477,7 @@ Partial Public Class PrintSettingsForm
 
             ' This is reached only after a successful commit, so the session never reloads
             ' half-saved settings.
-            AppContext.AppContext.SessionState.ReloadSettings()
+            My.Forms.DashboardForm.LoadSettings()
         End If
     End Sub
     ''' <summary>

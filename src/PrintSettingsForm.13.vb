@@ -60,7 +60,7 @@ Partial Public Class PrintSettingsForm
                 .AddWithValue("@YearSeq", YearSeq)
                 ' The match uses the year number held by the session, not the value just read from
                 ' AppSettings.
-                .AddWithValue("@YSeq", AppContext.AppContext.SessionState.YearSeq)
+                .AddWithValue("@YSeq", My.Forms.DashboardForm.FinancialYearSeq)
             End With
             Try
                 Cmd.ExecuteNonQuery()
@@ -85,7 +85,7 @@ Partial Public Class PrintSettingsForm
             Cmd.CommandText = "Update SaleInvoices SET YearSeq = @YearSeq WHERE YearSeq = @YSeq OR YearSeq IS NULL"
             With Cmd.Parameters
                 .AddWithValue("@YearSeq", YearSeq)
-                .AddWithValue("@YSeq", AppContext.AppContext.SessionState.YearSeq)
+                .AddWithValue("@YSeq", My.Forms.DashboardForm.FinancialYearSeq)
             End With
             Try
                 Cmd.ExecuteNonQuery()
@@ -110,7 +110,7 @@ Partial Public Class PrintSettingsForm
             Cmd.CommandText = "Update QuotationRegister SET YearSeq = @YearSeq WHERE YearSeq = @YSeq OR YearSeq IS NULL"
             With Cmd.Parameters
                 .AddWithValue("@YearSeq", YearSeq)
-                .AddWithValue("@YSeq", AppContext.AppContext.SessionState.YearSeq)
+                .AddWithValue("@YSeq", My.Forms.DashboardForm.FinancialYearSeq)
             End With
             Try
                 Cmd.ExecuteNonQuery()
@@ -135,7 +135,7 @@ Partial Public Class PrintSettingsForm
             Cmd.CommandText = "Update PerformaInvoiceRegister SET YearSeq = @YearSeq WHERE YearSeq = @YSeq OR YearSeq IS NULL"
             With Cmd.Parameters
                 .AddWithValue("@YearSeq", YearSeq)
-                .AddWithValue("@YSeq", AppContext.AppContext.SessionState.YearSeq)
+                .AddWithValue("@YSeq", My.Forms.DashboardForm.FinancialYearSeq)
             End With
             Try
                 Cmd.ExecuteNonQuery()
@@ -160,7 +160,7 @@ Partial Public Class PrintSettingsForm
             Cmd.CommandText = "Update DeliveryNoteRegister SET YearSeq = @YearSeq WHERE YearSeq = @YSeq OR YearSeq IS NULL"
             With Cmd.Parameters
                 .AddWithValue("@YearSeq", YearSeq)
-                .AddWithValue("@YSeq", AppContext.AppContext.SessionState.YearSeq)
+                .AddWithValue("@YSeq", My.Forms.DashboardForm.FinancialYearSeq)
             End With
             Try
                 Cmd.ExecuteNonQuery()
@@ -185,7 +185,7 @@ Partial Public Class PrintSettingsForm
             Cmd.CommandText = "Update SaleReturns SET YearSeq = @YearSeq WHERE YearSeq = @YSeq OR YearSeq IS NULL"
             With Cmd.Parameters
                 .AddWithValue("@YearSeq", YearSeq)
-                .AddWithValue("@YSeq", AppContext.AppContext.SessionState.YearSeq)
+                .AddWithValue("@YSeq", My.Forms.DashboardForm.FinancialYearSeq)
             End With
             Try
                 Cmd.ExecuteNonQuery()
@@ -210,7 +210,7 @@ Partial Public Class PrintSettingsForm
             Cmd.CommandText = "Update CreditNotes SET YearSeq = @YearSeq WHERE YearSeq = @YSeq OR YearSeq IS NULL"
             With Cmd.Parameters
                 .AddWithValue("@YearSeq", YearSeq)
-                .AddWithValue("@YSeq", AppContext.AppContext.SessionState.YearSeq)
+                .AddWithValue("@YSeq", My.Forms.DashboardForm.FinancialYearSeq)
             End With
             Try
                 Cmd.ExecuteNonQuery()
@@ -235,7 +235,7 @@ Partial Public Class PrintSettingsForm
             Cmd.CommandText = "Update DebitNotes SET YearSeq = @YearSeq WHERE YearSeq = @YSeq OR YearSeq IS NULL"
             With Cmd.Parameters
                 .AddWithValue("@YearSeq", YearSeq)
-                .AddWithValue("@YSeq", AppContext.AppContext.SessionState.YearSeq)
+                .AddWithValue("@YSeq", My.Forms.DashboardForm.FinancialYearSeq)
             End With
             Try
                 Cmd.ExecuteNonQuery()

@@ -246,7 +246,7 @@ Partial Class PrintSettingsForm
 
         ' This call is reached only after a successful commit. Every failure path returns before
         ' it.
-        AppContext.AppContext.SessionState.jzg()
+        My.Forms.DashboardForm.LoadSettings()
         Return True
 
     End Function

@@ -450,7 +450,7 @@ Partial Public Class PrintSettingsForm
             _dueDateRowExists = True
             ' Reloads the session settings only after the commit, so the rest of the application
             ' picks up the saved options and never sees values from a rolled-back save.
-            AppContext.AppContext.SessionState.LoadDefaultSettings()
+            My.Forms.DashboardForm.LoadSettings()
         End If
     End Sub
 End Class

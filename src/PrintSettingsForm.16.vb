@@ -17,7 +17,7 @@ Partial Public Class PrintSettingsForm
     Private Sub LoadSettings4()
         ' The two restaurant-only panels are shown only when the business type is exactly
         ' "Restaurant".
-        If AppContext.AppContext.SessionState.BusinessType = "Restaurant" Then
+        If My.Forms.DashboardForm.BusinessType = "Restaurant" Then
             Panel70.Visible = True
             Panel71.Visible = True
         Else

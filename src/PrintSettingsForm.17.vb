@@ -466,7 +466,7 @@ Partial Public Class PrintSettingsForm
             _hasRestroTokenConfig = True
             ' This is reached only after a successful commit, so the settings are never re-fetched
             ' after a rolled-back save.
-            SessionState.FetchPrintSettings()
+            DashboardForm.LoadSettings()
         End If
     End Sub
     ''' <summary>
@@ -516,7 +516,7 @@ Partial Public Class PrintSettingsForm
     End Sub
     ''' <summary>
     ''' Modifiers must be exactly Control, so Ctrl+Shift+F10 does not open the advanced settings.
-    ''' Escape gives focus back to SessionState before this form closes.
+    ''' Escape gives focus back to DashboardForm before this form closes.
     ''' </summary>
     Private Sub OnFormKeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.Modifiers = Keys.Control AndAlso e.KeyCode = Keys.F10 Then
@@ -526,7 +526,7 @@ Partial Public Class PrintSettingsForm
             e.Handled = True
         Else
             If e.KeyCode = Keys.Escape Then
-                SessionState.Focus()
+                DashboardForm.Focus()
                 Me.Close()
                 e.Handled = True
             End If

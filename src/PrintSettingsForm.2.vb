@@ -25,8 +25,8 @@ Partial Public Class PrintSettingsForm
     ''' Read once when the form is constructed. Later changes to the session state are not seen by
     ''' an instance that already exists.
     ''' </summary>
-    Private _defaultCaption As String = AppContext.AppContext.SessionState.Clnt_Logo_Str
-    Private _defaultFooter As String = AppContext.AppContext.SessionState.Clnt_Nm_Str
+    Private _defaultCaption As String = My.Forms.DashboardForm.Clnt_Logo_Str
+    Private _defaultFooter As String = My.Forms.DashboardForm.Clnt_Nm_Str
     Private _defaultUomSet As Boolean = False
     Private _optionText As String = String.Empty
     Private _isOption11 As Boolean = False

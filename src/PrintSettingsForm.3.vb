@@ -62,10 +62,10 @@ Partial Public Class PrintSettingsForm
             ShowDefaultView()
             Me.ResumeLayout()
 
-            If AppContext.AppContext.SessionState.DocumentType = "BACKUP LOCATION" Then
+            If My.Forms.DashboardForm.DocumentType = "BACKUP LOCATION" Then
                 ' The request is cleared before the click, so it is used once and later openings
                 ' start on the general page.
-                AppContext.AppContext.SessionState.DocumentType = String.Empty
+                My.Forms.DashboardForm.DocumentType = String.Empty
                 ' PerformClick runs the same handler as a user click. The backup page replaces the
                 ' general view that was just shown.
                 BackupToolStripMenuItem.PerformClick()

@@ -565,7 +565,7 @@ Partial Public Class PrintSettingsForm
 
         ' The multi-company panel stays enabled only for the session prefix "COMP001". This check
         ' runs before any database read and does not depend on the stored setting.
-        If AppContext.AppContext.SessionState.Prefix <> "COMP001" Then
+        If My.Forms.DashboardForm.CompanyCode <> "COMP001" Then
             MultiCompanyPanel.Enabled = False
         End If
 

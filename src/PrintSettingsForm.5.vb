@@ -670,8 +670,8 @@ Partial Class PrintSettingsForm
             ' The shared settings cache is reloaded only after the commit and close. Without this,
             ' the rest of the application would keep using the values that were cached before this
             ' save.
-            AppContext.AppContext.SessionState.LoadSettings()
-            AppContext.AppContext.SessionState.LoadConfig()
+            My.Forms.DashboardForm.LoadSettings()
+            My.Forms.DashboardForm.InitializeDashboard()
         End If
 
     End Sub

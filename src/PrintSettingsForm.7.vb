@@ -631,7 +631,7 @@ Partial Public Class PrintSettingsForm
 
             ' This runs only after the commit succeeded. A save that failed or was rolled back has
             ' already left the method before reaching it.
-            AppContext.AppContext.SessionState.jzg()
+            My.Forms.DashboardForm.LoadSettings()
 
         End If
 

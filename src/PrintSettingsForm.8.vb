@@ -650,14 +650,14 @@ Partial Public Class PrintSettingsForm
     Private Sub LoadBackupSettings()
         ' The backup restore link and the cloud group are hidden for any company code other than
         ' "COMP001" or an empty code.
-        If AppContext.AppContext.SessionState.CompanyCode <> "COMP001" AndAlso AppContext.AppContext.SessionState.CompanyCode <> String.Empty Then
+        If My.Forms.DashboardForm.CompanyCode <> "COMP001" AndAlso My.Forms.DashboardForm.CompanyCode <> String.Empty Then
             BackupRestoreLink.Visible = False
             GroupCloud2.Visible = False
         End If
         ' With the dark theme, the cloud group is forced visible for "COMP001". For other codes,
         ' its visibility stays as set above.
         If Defaults.UseDarkTheme = True Then
-            If AppContext.AppContext.SessionState.CompanyCode = "COMP001" Then
+            If My.Forms.DashboardForm.CompanyCode = "COMP001" Then
                 GroupCloud2.Visible = True
             End If
         End If

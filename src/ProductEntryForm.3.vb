@@ -22,7 +22,7 @@ Partial Public Class ProductEntryForm
 
         SetControlLabels()
 
-        If AppContext.AppContext.SessionState.AppPlatform = "Restaurant" Then
+        If My.Forms.DashboardForm.BusinessType = "Restaurant" Then
 
             LblBarcode.Visible = False
             TxtBarcode.Visible = False
@@ -92,7 +92,7 @@ Partial Public Class ProductEntryForm
 
             End Select
 
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
 
                 SalePriceBox.Width = 186
 
@@ -115,7 +115,7 @@ Partial Public Class ProductEntryForm
 
         End If
 
-        If AppContext.AppContext.SessionState.IsRateInclusiveTax = True Then
+        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
             TaxModeLabel.Text = "Exlcuding Tax"
         Else
             TaxModeLabel.Text = "Including Tax"
@@ -123,7 +123,7 @@ Partial Public Class ProductEntryForm
 
         ' Cess can be edited and tabbed to only when GstCessEnabled is on. ShowData still fills
         ' TxtCess either way, so a stored rate remains visible.
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+        If My.Forms.DashboardForm.GstCessEnabled = True Then
             TxtCess.Enabled = True
             TxtCess.TabStop = True
         Else
@@ -138,8 +138,8 @@ Partial Public Class ProductEntryForm
         ' FillUnit ends by blanking Cmbuom.Text, so the default unit can only be applied after it.
         ' For an edit, ShowData later replaces it with the stored UoM when that column is not
         ' null.
-        If AppContext.AppContext.SessionState.DefaultUnit <> String.Empty Then
-            Cmbuom.Text = AppContext.AppContext.SessionState.DefaultUnit
+        If My.Forms.DashboardForm.DefaultUnit <> String.Empty Then
+            Cmbuom.Text = My.Forms.DashboardForm.DefaultUnit
         End If
 
         If Defaults.ShowLogo = True Then
@@ -169,15 +169,15 @@ Partial Public Class ProductEntryForm
         ' A non-empty ItemSearch means an existing product is being edited. ItemSearch and
         ' SourceScreen are cleared right after reading. Without that, the next opening of this
         ' form would load the same product again.
-        If AppContext.AppContext.SessionState.ItemSearch <> String.Empty Then
+        If My.Forms.DashboardForm.SelectedId <> String.Empty Then
 
-            ProductId = AppContext.AppContext.SessionState.ItemSearch
+            ProductId = My.Forms.DashboardForm.SelectedId
 
-            CurrentScreen = AppContext.AppContext.SessionState.SourceScreen
+            CurrentScreen = My.Forms.DashboardForm.CallerForm
 
-            AppContext.AppContext.SessionState.ItemSearch = String.Empty
+            My.Forms.DashboardForm.SelectedId = String.Empty
 
-            AppContext.AppContext.SessionState.SourceScreen = String.Empty
+            My.Forms.DashboardForm.CallerForm = String.Empty
 
             ShowData(ProductId)
 
@@ -186,7 +186,7 @@ Partial Public Class ProductEntryForm
             SaveButton.Text = "Update"
 
             ' Only reached in edit mode. In add mode ImageCapture keeps its designer setting.
-            If AppContext.AppContext.SessionState.AddItemFromMenu = True Then
+            If My.Forms.DashboardForm.ShowItemImage = True Then
 
                 PrintNameBox.Width = 216
 
@@ -203,21 +203,21 @@ Partial Public Class ProductEntryForm
             ' A DocumentType of "Product" carries a name entered on another screen into the new
             ' product. Both values are cleared so the name is used once, and IsClosing is set for
             ' this case only.
-            If AppContext.AppContext.SessionState.DocumentType = "Product" Then
-                ProductNameBox.Text = AppContext.AppContext.SessionState.DocumentNumber
-                _pendingProductName = AppContext.AppContext.SessionState.DocumentNumber
+            If My.Forms.DashboardForm.DocumentType = "Product" Then
+                ProductNameBox.Text = My.Forms.DashboardForm.DocumentNumber
+                _pendingProductName = My.Forms.DashboardForm.DocumentNumber
 
-                AppContext.AppContext.SessionState.DocumentType = ""
-                AppContext.AppContext.SessionState.DocumentNumber = ""
+                My.Forms.DashboardForm.DocumentType = ""
+                My.Forms.DashboardForm.DocumentNumber = ""
 
                 IsClosing = True
 
             End If
 
-            If AppContext.AppContext.SessionState.SourceScreen = "Item Search" Then
-                CurrentScreen = AppContext.AppContext.SessionState.SourceScreen
+            If My.Forms.DashboardForm.CallerForm = "Item Search" Then
+                CurrentScreen = My.Forms.DashboardForm.CallerForm
 
-                AppContext.AppContext.SessionState.SourceScreen = String.Empty
+                My.Forms.DashboardForm.CallerForm = String.Empty
 
             End If
 
@@ -228,7 +228,7 @@ Partial Public Class ProductEntryForm
         ' make every loaded product compare as changed.
         FillExistingItems()
 
-        If AppContext.AppContext.SessionState.UseRfidReader = True Then
+        If My.Forms.DashboardForm.UseZplBarcode = True Then
 
             BtnGenerateBarcode.Text = "Barcode (ZPL)"
 
@@ -400,7 +400,7 @@ Partial Public Class ProductEntryForm
 
             ' In restaurant mode the combo is bound with ValueMember "Id", so the stored KitchenId
             ' selects by value. In retail mode it is bound to location names and matched by text.
-            If AppContext.AppContext.SessionState.AppPlatform = "Restaurant" Then
+            If My.Forms.DashboardForm.BusinessType = "Restaurant" Then
                 If reader("KitchenId") IsNot DBNull.Value Then
                     CmbLocation.SelectedValue = reader("KitchenId").ToString
                 End If

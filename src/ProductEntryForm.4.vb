@@ -84,7 +84,7 @@ Partial Public Class ProductEntryForm
 
             ' The error labels above are always updated. The summary message is shown only when
             ' ConfirmActions is on.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Else
@@ -177,7 +177,7 @@ Partial Public Class ProductEntryForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 Else
-                    If AppContext.AppContext.SessionState.ConfirmActions Then
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         ' The prompt names the product as it was loaded, not the name as edited.
                         If MessageBox.Show($"Are you sure to update product '{_loadedProductName}'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = vbNo Then
                             Exit Sub
@@ -189,7 +189,7 @@ Partial Public Class ProductEntryForm
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 Else
-                    If AppContext.AppContext.SessionState.ConfirmActions Then
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         If MessageBox.Show($"Are you sure to add product '{Trim(ProductNameBox.Text)}'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = vbNo Then
                             Exit Sub
                         End If
@@ -273,7 +273,7 @@ Partial Public Class ProductEntryForm
             ' Restaurant mode writes a smaller column set with KitchenId and KoTPrint. Every other
             ' business type writes the second-unit, serial, expiry, rack and warranty columns
             ' instead. All parameters are added below whichever query is chosen.
-            If AppContext.AppContext.SessionState.BusinessType = "Restaurant" Then
+            If My.Forms.DashboardForm.BusinessType = "Restaurant" Then
                 If ProductId <> String.Empty Then
                     Query += "Update ProductMaster set KitchenId = @KitchenId, KoTPrint = @KoTPrint, GroupName = @Group, Brand = @Brand, ProductCode = @ProductCode, ProductName = @ProductName, PrintName = @PrintName, UoM = @UoM, OpeningStock = @OpeningStock, OpStockValue = @OpStockValue, PurchasePrice = @PurchasePrice, SalePrice = @SalePrice, SalePrice2 = @SalePrice2, SalePrice3 = @SalePrice3, MinSalePrice = @MinSalePrice, MRP = @MRP, HSN = @HSN, CGSTRate = @CGSTRate, "
                     Query += "SGSTRate = @SGSTRate, IGSTRate = @IGSTRate, CessRate = @CessRate, SaleDiscount = @SaleDiscount, ReorderingLevel = @ReorderingLevel, Description = @Description, InternalProduct = @InternalProduct, ProductType = @ProductType, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn where Id = @Id"
@@ -597,8 +597,8 @@ Partial Public Class ProductEntryForm
                 ' When IsClosing is set, the new product's name is put in session state before the
                 ' form closes.
                 If IsClosing Then
-                    AppContext.AppContext.SessionState.DocumentType = "Product Added"
-                    AppContext.AppContext.SessionState.DocumentNumber = pProductName
+                    My.Forms.DashboardForm.DocumentType = "Product Added"
+                    My.Forms.DashboardForm.DocumentNumber = pProductName
                     Close()
                 End If
                 ' Otherwise the form is cleared and kept open for the next entry, with focus on

@@ -136,17 +136,17 @@ Partial Public Class ProductEntryForm
                 GroupComboBox.Focus()
                 Exit Sub
             End If
-            ' The group dialog reads the new name from SessionState. It reports success by setting
+            ' The group dialog reads the new name from DashboardForm. It reports success by setting
             ' DocumentType to "Group Added" with the saved name in DocumentNumber.
-            AppContext.AppContext.SessionState.DocumentType = "Group"
-            AppContext.AppContext.SessionState.DocumentNumber = Trim(GroupComboBox.Text)
+            My.Forms.DashboardForm.DocumentType = "Group"
+            My.Forms.DashboardForm.DocumentNumber = Trim(GroupComboBox.Text)
             Dim tForm As New GroupMasterForm
             tForm.ShowDialog()
-            If AppContext.AppContext.SessionState.DocumentType = "Group Added" Then
-                GroupComboBox.Text = AppContext.AppContext.SessionState.DocumentNumber
+            If My.Forms.DashboardForm.DocumentType = "Group Added" Then
+                GroupComboBox.Text = My.Forms.DashboardForm.DocumentNumber
                 ' Both values are cleared so a later form does not pick up this exchange.
-                AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-                AppContext.AppContext.SessionState.DocumentType = String.Empty
+                My.Forms.DashboardForm.DocumentNumber = String.Empty
+                My.Forms.DashboardForm.DocumentType = String.Empty
             End If
             ' The database is checked again because the dialog may have closed without saving.
             ' Then the box is cleared instead of keeping a group that does not exist.
@@ -630,7 +630,7 @@ Partial Public Class ProductEntryForm
         Try
             Dim selectedImage As New Bitmap(imageDialog.FileName)
             ' Restaurant businesses get a 600 x 300 box and others 200 x 200.
-            If AppContext.AppContext.SessionState.BusinessType = "Restaurant" Then
+            If My.Forms.DashboardForm.BusinessType = "Restaurant" Then
                 selectedImage = AppUtilities.ScaleImageProportionally(selectedImage, 600, 300)
             Else
                 selectedImage = AppUtilities.ScaleImageProportionally(selectedImage, 200, 200)

@@ -180,7 +180,7 @@ Public Class ProductSearchForm
             vBalance = GetBalance(drr("Id").ToString)
             ' ItmIndx moves in step with the For Each, so dt.Rows(ItmIndx) is always drr.
             dt.Rows(ItmIndx)("Balance") = FormatQuantity(vBalance)
-            If SessionState.vIsOptionalPriceAvailableForBill Then
+            If DashboardForm.UseProductPriceList Then
                 ' PriceInfo is ordered {MRP, MinSalePrice, SalePrice, SalePrice2, SalePrice3}.
                 ' Master prices are overridden only when the latest purchase has a sale price, and
                 ' MRP and minimum price only when those are non-empty too.
@@ -281,7 +281,7 @@ Public Class ProductSearchForm
 
     Private Sub ProductSearchForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            SessionState.Focus()
+            DashboardForm.Focus()
             Me.Close()
             e.Handled = True
         End If

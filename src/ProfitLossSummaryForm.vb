@@ -83,7 +83,7 @@ Partial Public Class ProfitLossSummaryForm
     ''' The session value is read once, when the form is constructed, so later changes to the
     ''' session state are not seen by this instance.
     ''' </summary>
-    Private _filterText As String = String.Empty, _sessionValue As String = AppContext.AppContext.SessionState.jfy, _queryText As String = String.Empty
+    Private _filterText As String = String.Empty, _sessionValue As String = My.Forms.DashboardForm.CostingType, _queryText As String = String.Empty
     Private _columnMap As New Dictionary(Of String, String)
     Private _reportTitle As String = String.Empty
     Private _exportTable As New DataTable

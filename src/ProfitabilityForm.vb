@@ -27,7 +27,7 @@ Public Class ProfitabilityForm
     Dim tdate As Date 'use to filter data
     Dim sfilter As String = String.Empty 'use to filter data
     Dim sfilterx As String = String.Empty ' use to filter data
-    Dim InventoryType As String = AppContext.AppContext.SessionState.InventoryAt 'use to filter data
+    Dim InventoryType As String = My.Forms.DashboardForm.CostingType 'use to filter data
     Dim sworkerstep As String = String.Empty
 
     Dim GroupKeys As Dictionary(Of String, String) = New Dictionary(Of String, String)

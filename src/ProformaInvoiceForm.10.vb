@@ -30,7 +30,7 @@ Partial Public Class ProformaInvoiceForm
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     End If
-                    If AppContext.AppContext.SessionState.ConfirmActions Then
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         Dim reply = MessageBox.Show("Are you sure to save new proforma invoice?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If reply = Windows.Forms.DialogResult.No Then
                             Exit Sub
@@ -41,7 +41,7 @@ Partial Public Class ProformaInvoiceForm
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     End If
-                    If AppContext.AppContext.SessionState.ConfirmActions Then
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         Dim reply = MessageBox.Show("Are you sure to update proforma invoice?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If reply = Windows.Forms.DialogResult.No Then
                             Exit Sub
@@ -101,7 +101,7 @@ Partial Public Class ProformaInvoiceForm
                 ' because all saving sits in the Else branch below, and the method ends with only
                 ' the error icons visible.
                 If hasErrors Then
-                    If AppContext.AppContext.SessionState.ConfirmActions Then
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     End If
@@ -972,7 +972,7 @@ Partial Public Class ProformaInvoiceForm
                             ' The first branch needs the default channel to match and SMS to be
                             ' on. The agent branch also needs a license and auto-send enabled for
                             ' "Proforma Invoice Generated".
-                            If Defaults.VendorCode = "WELTAZO" And AppContext.AppContext.SessionState.SmsEnabled Then
+                            If Defaults.VendorCode = "WELTAZO" And My.Forms.DashboardForm.SmsEnabled Then
                                 Dim notice As New DocumentSmsJob("Proforma Invoice Generated")
                                 notice.Customer = details
                                 ' AmountText carries the amount: "Rs ", the total formatted by
@@ -992,7 +992,7 @@ Partial Public Class ProformaInvoiceForm
                                     Dim sendThread As Threading.Thread = New Threading.Thread(AddressOf notice.SendWithoutClient)
                                     sendThread.Start()
                                 End If
-                            ElseIf AppContext.AppContext.SessionState.SmsEnabled And DashboardForm.IsLicensed AndAlso BillingData.IsSmsAutoSend("Proforma Invoice Generated") Then
+                            ElseIf My.Forms.DashboardForm.SmsEnabled And DashboardForm.IsLicensed AndAlso BillingData.IsSmsAutoSend("Proforma Invoice Generated") Then
                                 Dim agentNotice As New DocumentSmsJob("Proforma Invoice Generated")
                                 agentNotice.Customer = details
                                 agentNotice.AmountText = "Rs " & AppUtilities.FormatAmount(_billAmount) & "/-"
@@ -1018,14 +1018,14 @@ Partial Public Class ProformaInvoiceForm
                     If mode = "Save" Then
                         Me.Close()
                     Else
-                        AppContext.AppContext.SessionState.DocumentType = "PROFORMA INVOICE" : AppContext.AppContext.SessionState.DocumentNumber = tranId.ToString
+                        My.Forms.DashboardForm.DocumentType = "PROFORMA INVOICE" : My.Forms.DashboardForm.DocumentNumber = tranId.ToString
                         Me.Cursor = Cursors.WaitCursor
                         If Me.Owner IsNot Nothing AndAlso Not My.Forms.PrintPreviewForm2.Visible Then
                             Select Case Me.Owner.Name
                                 Case "frmsearchperformainvoice"
                                     My.Forms.PrintPreviewForm2.Show(My.Forms.ProformaInvoiceSearchForm)
                                 Case "frmdashboard"
-                                    My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
+                                    My.Forms.PrintPreviewForm2.Show(My.Forms.DashboardForm)
                             End Select
                         End If
                         Me.Cursor = Cursors.Default

@@ -44,7 +44,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
     Private Sub OnQuantityKeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityTextBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             ' The point is accepted only when decimal quantities are enabled. Otherwise only
             ' digits and control keys pass.
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = "." Then
@@ -140,8 +140,8 @@ Partial Public Class ProformaInvoiceForm
     Private Sub OnOpenProformaClick(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' ReminderForm gets the document kind and id through session state, set just before it
         ' opens.
-        AppContext.AppContext.SessionState.DocumentType = "PROFORMA INVOICE"
-        AppContext.AppContext.SessionState.DocumentNumber = docid
+        My.Forms.DashboardForm.DocumentType = "PROFORMA INVOICE"
+        My.Forms.DashboardForm.DocumentNumber = docid
         Dim zomato As New ReminderForm
         zomato.ShowDialog()
     End Sub
@@ -297,7 +297,7 @@ Partial Public Class ProformaInvoiceForm
     End Sub
 
     Private Sub OnRemoveParticularClick(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             Dim promptValue As DialogResult = MessageBox.Show("Are you sure to remove selected particular?" + Environment.NewLine + Environment.NewLine + "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             If promptValue = DialogResult.No Then
                 Exit Sub
@@ -444,8 +444,8 @@ Partial Public Class ProformaInvoiceForm
             If Val(SalePriceTextBox.Text) >= 0 Then
                 ' Values for the dialog go through session state. Here DocumentType carries the
                 ' item name and DocumentNumber the document kind.
-                AppContext.AppContext.SessionState.DocumentType = Trim(ItemTextBox.Text)
-                AppContext.AppContext.SessionState.DocumentNumber = "Proforma Invoice"
+                My.Forms.DashboardForm.DocumentType = Trim(ItemTextBox.Text)
+                My.Forms.DashboardForm.DocumentNumber = "Proforma Invoice"
                 Dim kfc As New SalePriceForm
                 kfc.ShowDialog(Me)
             End If
@@ -480,7 +480,7 @@ Partial Public Class ProformaInvoiceForm
         If Trim(ItemTextBox.Text) <> "" And Trim(SalePriceTextBox.Text) <> "" Then
             ProductDiscountTextBox.Focus()
             If Val(SalePriceTextBox.Text) > 0 Then
-                AppContext.AppContext.SessionState.DocumentNumber = "Proforma Invoice"
+                My.Forms.DashboardForm.DocumentNumber = "Proforma Invoice"
                 Dim discform As New DiscountCalculatorForm
                 discform.ShowDialog(Me)
             End If
@@ -729,28 +729,28 @@ Partial Public Class ProformaInvoiceForm
         ' built-in label, and any other value is shown as level 1.
         Select Case clientaccount
             Case 0
-                If AppContext.AppContext.SessionState.PriceLevel1Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     PriceSelectLink.Text = "General"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.PriceLevel1Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel1Name
                 End If
             Case 1
-                If AppContext.AppContext.SessionState.PriceLevel2Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel2Name = String.Empty Then
                     PriceSelectLink.Text = "Sale Price 2"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.PriceLevel2Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel2Name
                 End If
             Case 2
-                If AppContext.AppContext.SessionState.PriceLevel3Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel3Name = String.Empty Then
                     PriceSelectLink.Text = "Sale Price 3"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.PriceLevel3Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel3Name
                 End If
             Case Else
-                If AppContext.AppContext.SessionState.PriceLevel1Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     PriceSelectLink.Text = "General"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.PriceLevel1Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel1Name
                 End If
         End Select
     End Sub

@@ -332,17 +332,17 @@ Partial Public Class ProformaInvoiceForm
     End Sub
 
     Private Sub OpenNewProductDialog()
-        ' SessionState carries the handshake with ProductEntryForm. "Product" goes in, and
+        ' DashboardForm carries the handshake with ProductEntryForm. "Product" goes in, and
         ' "Product Added" comes back with the new name in DocumentNumber. Both are cleared once
         ' read.
-        AppContext.AppContext.SessionState.DocumentType = "Product"
-        AppContext.AppContext.SessionState.DocumentNumber = ""
+        My.Forms.DashboardForm.DocumentType = "Product"
+        My.Forms.DashboardForm.DocumentNumber = ""
         Dim productForm As New ProductEntryForm
         productForm.ShowDialog()
-        If AppContext.AppContext.SessionState.DocumentType = "Product Added" Then
-            ItemTextBox.Text = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+        If My.Forms.DashboardForm.DocumentType = "Product Added" Then
+            ItemTextBox.Text = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
         If DatabaseChecks.ProductNameExists(ItemTextBox.Text) Then
             Dim tmpstr = ItemTextBox.Text
@@ -413,7 +413,7 @@ Partial Public Class ProformaInvoiceForm
     ''' pixels per row plus 21, so 3 rows give 78. It sits 24 pixels below SignatureLabelOne.
     ''' </summary>
     Private Sub LoadSuggestionGrid(ByVal source As String, ByVal clientId As String, ByVal productId As String)
-        If AppContext.AppContext.SessionState.ShowItemHistory AndAlso DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text)) Then
+        If My.Forms.DashboardForm.ShowItemHistory AndAlso DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text)) Then
             Dim datatblClient As DataTable = BillingData.GetItemHistory(source, productId, clientId)
             If datatblClient.Rows.Count > 0 Then
                 TransactionsGrid.RowTemplate.Height = 19

@@ -13,8 +13,8 @@ Partial Public Class ProformaInvoiceForm
     End Sub
 
     Private Sub OpenProformaInvoice(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
-        AppContext.AppContext.SessionState.DocumentType = Trim(ItemTextBox.Text)
-        AppContext.AppContext.SessionState.DocumentNumber = "Proforma Invoice"
+        My.Forms.DashboardForm.DocumentType = Trim(ItemTextBox.Text)
+        My.Forms.DashboardForm.DocumentNumber = "Proforma Invoice"
         Dim calculator As New AreaCalculatorForm
         calculator.ShowDialog(Me)
     End Sub

@@ -26,7 +26,7 @@ Partial Public Class ProformaInvoiceForm
         ' the end.
         Me.SuspendLayout()
 
-        If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+        If My.Forms.DashboardForm.UsePriceCategory = True Then
             PriceSelectLink.Visible = True
             UpdatePriceLevelLabel()
         End If
@@ -63,14 +63,14 @@ Partial Public Class ProformaInvoiceForm
         ClientComboBox.Visible = False
         ClientTextBox.Text = ""
         ClientTextBox.Visible = True
-        _docTaxMethod = AppContext.AppContext.SessionState.DefaultTaxMethod
+        _docTaxMethod = My.Forms.DashboardForm.DefaultTaxMethod
 
         ' Both dates are capped at one year from today, e.g. opened on day 1 of a year, the last
         ' allowed date is 365 days later.
         ValidTillPicker.MaxDate = AppUtilities.AddDaysTo(Now(), 365)
         DocumentDatePicker.MaxDate = AppUtilities.AddDaysTo(Now(), 365)
 
-        Select Case AppContext.AppContext.SessionState.TaxType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case Is = "GST"
                 ' Setting SelectedIndex raises SelectedIndexChanged, so GstTypeChanged is detached
                 ' here. That keeps it from clearing the GSTIN box or calling ApplyGstColumns
@@ -93,7 +93,7 @@ Partial Public Class ProformaInvoiceForm
 
         End Select
 
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+        If My.Forms.DashboardForm.GstCessEnabled = True Then
             CessComboBox.Enabled = True
             CessComboBox.TabStop = True
         Else
@@ -101,7 +101,7 @@ Partial Public Class ProformaInvoiceForm
             CessComboBox.TabStop = False
         End If
 
-        If AppContext.AppContext.SessionState.ItemTaxRateEnabled = True Then
+        If My.Forms.DashboardForm.ItemTaxEditable = True Then
             ItemTaxComboBox.Enabled = True
             ItemTaxComboBox.TabStop = True
         Else
@@ -110,7 +110,7 @@ Partial Public Class ProformaInvoiceForm
         End If
 
         ' With the tax type locked, focus starts on the date instead of the type box.
-        If AppContext.AppContext.SessionState.AllowTaxTypeChange = False Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange = False Then
             TypeComboBox.Enabled = False
             DocumentDatePicker.Focus()
         Else
@@ -119,13 +119,13 @@ Partial Public Class ProformaInvoiceForm
         End If
 
         ' Only 1 selects a registered client. Any other value defaults to a guest.
-        If AppContext.AppContext.SessionState.DefaultPartyType = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             ClientRadioButton.Checked = True
         Else
             GuestRadioButton.Checked = True
         End If
 
-        If AppContext.AppContext.SessionState.AllowPartyTypeChange = True Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange = True Then
             ClientRadioButton.Enabled = True
             GuestRadioButton.Enabled = True
         Else
@@ -160,21 +160,21 @@ Partial Public Class ProformaInvoiceForm
 
         ' The session values are read once and then blanked, so the next form opened starts empty
         ' instead of reloading the same client or document.
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
             ApplyGstColumns()
-            _pendingClientId = AppContext.AppContext.SessionState.PendingClientId
-            AppContext.AppContext.SessionState.PendingClientId = String.Empty
+            _pendingClientId = My.Forms.DashboardForm.SelectedId
+            My.Forms.DashboardForm.SelectedId = String.Empty
             If _pendingClientId <> String.Empty Then
                 LoadClientDetails(_pendingClientId)
             End If
         Else
-            _documentNo = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            _documentNo = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             ' DocumentAction is cleared only on this branch. Any other value is left in the
             ' session.
-            If AppContext.AppContext.SessionState.DocumentAction = "Convert Quotation" Then
+            If My.Forms.DashboardForm.CallerForm = "Convert Quotation" Then
                 LoadQuotation(_documentNo)
-                AppContext.AppContext.SessionState.DocumentAction = String.Empty
+                My.Forms.DashboardForm.CallerForm = String.Empty
                 ' After a quotation is loaded, _documentNo is blanked, so the form holds the
                 ' quotation's contents under no existing document number.
                 _documentNo = String.Empty
@@ -185,7 +185,7 @@ Partial Public Class ProformaInvoiceForm
 
         End If
 
-        If AppContext.AppContext.SessionState.ItemSearchMode = "Item Code" Then
+        If My.Forms.DashboardForm.DefaultItemSearchBy = "Item Code" Then
             CodeRadioButton.Checked = True
 
         Else
@@ -293,7 +293,7 @@ Partial Public Class ProformaInvoiceForm
                 ClientGstinTextBox.Text = dr("GSTIN").ToString()
             End If
 
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
                 If dr("PriceCategory") IsNot DBNull.Value Then
                     ' Val reads leading digits and yields 0 when there are none, e.g. "3" gives 3,
                     ' "12x" gives 12 and "abc" gives 0. A null category also falls back to 0.
@@ -504,7 +504,7 @@ Partial Public Class ProformaInvoiceForm
                 ClientGstinTextBox.Text = dr("GSTIN").ToString()
             End If
 
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
                 If dr("PriceCategory") IsNot DBNull.Value Then
                     _pricecategoryid = CInt(Val(dr("PriceCategory")))
                 Else

@@ -149,7 +149,7 @@ Partial Public Class ProformaInvoiceForm
 
                 Dim GroupData() As String
 
-                If AppContext.AppContext.SessionState.VariablePricing Then
+                If My.Forms.DashboardForm.UseProductPriceList Then
                     GroupData = BillingData.GetProductPrices(barcode)
 
                     ' Variable pricing only takes effect when the group has a price in slot 2.
@@ -207,7 +207,7 @@ Partial Public Class ProformaInvoiceForm
                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Val(SalePrice)))
                     Else
 
-                        If AppContext.AppContext.SessionState.PriceIsInclusiveOfTax Then
+                        If My.Forms.DashboardForm.SalePriceExcludesTax Then
 
                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(Val(SalePrice)))
 
@@ -228,17 +228,17 @@ Partial Public Class ProformaInvoiceForm
                                     ' sale price. At or below the limit, ApparelGstRate replaces
                                     ' the product rate. If the limit is empty, the product rate is
                                     ' kept.
-                                    If Not AppContext.AppContext.SessionState.ApparelGstLimit = String.Empty AndAlso CDbl(CDec(Val(SalePrice))) <= Val(AppContext.AppContext.SessionState.ApparelGstLimit) Then
-                                        gstrate = AppContext.AppContext.SessionState.ApparelGstRate
+                                    If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty AndAlso CDbl(CDec(Val(SalePrice))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        gstrate = My.Forms.DashboardForm.ApparelTaxRate
 
                                     End If
 
                                 ElseIf UoM = "Footwear" Then
 
-                                    If Not AppContext.AppContext.SessionState.FootwearGstLimit = String.Empty Then
+                                    If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
 
-                                        If CDbl(CDec(Val(SalePrice))) <= Val(AppContext.AppContext.SessionState.FootwearGstLimit) Then
-                                            gstrate = AppContext.AppContext.SessionState.FootwearGstRate
+                                        If CDbl(CDec(Val(SalePrice))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                            gstrate = My.Forms.DashboardForm.FootwearTaxRate
 
                                         End If
                                     End If
@@ -281,7 +281,7 @@ Partial Public Class ProformaInvoiceForm
 
                     Else
 
-                        If AppContext.AppContext.SessionState.PriceIsInclusiveOfTax Then
+                        If My.Forms.DashboardForm.SalePriceExcludesTax Then
 
                             MinSalePrice = AppUtilities.FormatAmount(CDec(Val(MinSalePrice)))
 
@@ -297,17 +297,17 @@ Partial Public Class ProformaInvoiceForm
 
                                 If UoM = "Apparel" Then
 
-                                    If Not AppContext.AppContext.SessionState.ApparelGstLimit = String.Empty AndAlso CDbl(CDec(Val(MinSalePrice))) <= Val(AppContext.AppContext.SessionState.ApparelGstLimit) Then
-                                        gstrate = AppContext.AppContext.SessionState.ApparelGstRate
+                                    If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty AndAlso CDbl(CDec(Val(MinSalePrice))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        gstrate = My.Forms.DashboardForm.ApparelTaxRate
 
                                     End If
 
                                 ElseIf UoM = "Footwear" Then
 
-                                    If Not AppContext.AppContext.SessionState.FootwearGstLimit = String.Empty Then
+                                    If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
 
-                                        If CDbl(CDec(Val(MinSalePrice))) <= Val(AppContext.AppContext.SessionState.FootwearGstLimit) Then
-                                            gstrate = AppContext.AppContext.SessionState.FootwearGstRate
+                                        If CDbl(CDec(Val(MinSalePrice))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                            gstrate = My.Forms.DashboardForm.FootwearTaxRate
 
                                         End If
                                     End If
@@ -381,7 +381,7 @@ Partial Public Class ProformaInvoiceForm
 
                 End If
 
-                If AppContext.AppContext.SessionState.GstCessEnabled Then
+                If My.Forms.DashboardForm.GstCessEnabled Then
 
                     ' Cess is filled in only when cess is enabled, the bill type is GST, and the
                     ' product has a rate.

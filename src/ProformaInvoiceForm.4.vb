@@ -81,7 +81,7 @@ Partial Public Class ProformaInvoiceForm
         ' and the minimum price even with empty values. For roundOffMethod 1 or 2, index 3 or 4
         ' can still be empty, which leaves the sale price to the ProductMaster row.
         If selrateprice = String.Empty Then
-            If AppContext.AppContext.SessionState.UseProductPriceFallback = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim spl() As String = BillingData.GetProductPrices(prevproid)
                 If spl(2) <> String.Empty Then
                     If spl(0) <> String.Empty Then
@@ -172,7 +172,7 @@ Partial Public Class ProformaInvoiceForm
                                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                     minrateprice = AppUtilities.FormatAmount(reader("MinSalePrice"))
                                 Else
-                                    If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         minrateprice = AppUtilities.FormatAmount(reader("MinSalePrice"))
                                     Else
                                         Dim minratetaxper As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
@@ -188,12 +188,12 @@ Partial Public Class ProformaInvoiceForm
                                                     ' price of 1000 takes the apparel rate and 1000.01
                                                     ' keeps the product rate. AndAlso keeps CDec from
                                                     ' running when no limit is set.
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                        minratetaxper = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        minratetaxper = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 Case "Footwear"
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                        minratetaxper = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        minratetaxper = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                             End Select
                                         End If
@@ -226,7 +226,7 @@ Partial Public Class ProformaInvoiceForm
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(reader("SalePrice"))
                                         Else
-                                            If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(reader("SalePrice"))
                                                 ' With tax-exclusive prices the rate sent to the tax
                                                 ' combo is the product's own rate. No apparel or
@@ -238,12 +238,12 @@ Partial Public Class ProformaInvoiceForm
                                                 If prdlistmet = "Product" Then
                                                     Select Case prdop
                                                         Case "Apparel"
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                istaxper = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                istaxper = My.Forms.DashboardForm.ApparelTaxRate
                                                             End If
                                                         Case "Footwear"
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                istaxper = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                istaxper = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                     End Select
                                                 End If
@@ -270,7 +270,7 @@ Partial Public Class ProformaInvoiceForm
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(reader("SalePrice2"))
                                         Else
-                                            If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(reader("SalePrice2"))
                                                 proadutype = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             Else
@@ -278,12 +278,12 @@ Partial Public Class ProformaInvoiceForm
                                                 If prdlistmet = "Product" Then
                                                     Select Case prdop
                                                         Case "Apparel"
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                istaxper = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                istaxper = My.Forms.DashboardForm.ApparelTaxRate
                                                             End If
                                                         Case "Footwear"
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                istaxper = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                istaxper = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                     End Select
                                                 End If
@@ -307,7 +307,7 @@ Partial Public Class ProformaInvoiceForm
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(reader("SalePrice3"))
                                         Else
-                                            If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(reader("SalePrice3"))
                                                 proadutype = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             Else
@@ -315,12 +315,12 @@ Partial Public Class ProformaInvoiceForm
                                                 If prdlistmet = "Product" Then
                                                     Select Case prdop
                                                         Case "Apparel"
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                istaxper = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                istaxper = My.Forms.DashboardForm.ApparelTaxRate
                                                             End If
                                                         Case "Footwear"
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                istaxper = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                istaxper = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                     End Select
                                                 End If
@@ -344,7 +344,7 @@ Partial Public Class ProformaInvoiceForm
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(reader("SalePrice"))
                                         Else
-                                            If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(reader("SalePrice"))
                                                 proadutype = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             Else
@@ -352,12 +352,12 @@ Partial Public Class ProformaInvoiceForm
                                                 If prdlistmet = "Product" Then
                                                     Select Case prdop
                                                         Case "Apparel"
-                                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                istaxper = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                istaxper = My.Forms.DashboardForm.ApparelTaxRate
                                                             End If
                                                         Case "Footwear"
-                                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                istaxper = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                istaxper = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                     End Select
                                                 End If
@@ -385,19 +385,19 @@ Partial Public Class ProformaInvoiceForm
                                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                     minrateprice = AppUtilities.FormatAmount(minrateprice)
                                 Else
-                                    If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         minrateprice = AppUtilities.FormatAmount(minrateprice)
                                     Else
                                         Dim minratetaxper As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         If prdlistmet = "Product" Then
                                             Select Case prdop
                                                 Case "Apparel"
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(minrateprice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                        minratetaxper = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(minrateprice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        minratetaxper = My.Forms.DashboardForm.ApparelTaxRate
                                                     End If
                                                 Case "Footwear"
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(minrateprice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                        minratetaxper = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(minrateprice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        minratetaxper = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                             End Select
                                         End If
@@ -421,7 +421,7 @@ Partial Public Class ProformaInvoiceForm
                             If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(selrateprice)
                             Else
-                                If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(selrateprice)
                                     proadutype = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                 Else
@@ -429,12 +429,12 @@ Partial Public Class ProformaInvoiceForm
                                     If prdlistmet = "Product" Then
                                         Select Case prdop
                                             Case "Apparel"
-                                                If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(selrateprice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                    istaxper = AppContext.AppContext.SessionState.ApparelTaxRate
+                                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(selrateprice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                    istaxper = My.Forms.DashboardForm.ApparelTaxRate
                                                 End If
                                             Case "Footwear"
-                                                If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(selrateprice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                    istaxper = AppContext.AppContext.SessionState.FootwearTaxRate
+                                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(selrateprice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                    istaxper = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                         End Select
                                     End If
@@ -491,7 +491,7 @@ Partial Public Class ProformaInvoiceForm
                         End If
                         ' Cess is filled only when cess is enabled and the bill type is "GST". A
                         ' null rate leaves the combo's current text in place.
-                        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                        If My.Forms.DashboardForm.GstCessEnabled = True Then
                             If TypeComboBox.SelectedItem.ToString = "GST" Then
                                 If reader("CessRate") IsNot DBNull.Value Then
                                     CessComboBox.Text = Val(reader("CessRate"))
@@ -525,7 +525,7 @@ Partial Public Class ProformaInvoiceForm
         ' Keeps the minimum price as finally worked out, with tax removed where that applied.
         oldselpurrate = minrateprice
         AddHandler ItemTextBox.TextChanged, AddressOf FilterProductList
-        If AppContext.AppContext.SessionState.NoPurchaseInProductList = True Then
+        If My.Forms.DashboardForm.AutoAddItem = True Then
         Else
             ' Stock info is shown only when a product row was loaded. The shared connection is
             ' opened just for this call and closed afterwards.

@@ -109,7 +109,7 @@ Partial Public Class ProformaInvoiceForm
                 ' index 3 or 4 is empty for the chosen level, the sale price stays empty and
                 ' ProductMaster prices are used further on.
                 If BarcodeSalePrice = String.Empty Then
-                    If AppContext.AppContext.SessionState.UseProductPricesForSerials Then
+                    If My.Forms.DashboardForm.UseProductPriceList Then
                         Dim hms() As String = BillingData.GetProductPrices(CStr(Rea("ProductId")))
                         If hms(2) <> String.Empty Then
                             If hms(0) <> String.Empty Then
@@ -207,7 +207,7 @@ Partial Public Class ProformaInvoiceForm
                                     ' With PricesExcludeTax the stored price is already net. No
                                     ' reduced apparel or footwear rate is checked, and the minimum
                                     ' price is only formatted.
-                                    If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         BarcodeMinSalePrice = AppUtilities.FormatAmount(Rea("MinSalePrice"))
                                     Else
                                         ' Here stored prices include tax. Index 2 of
@@ -222,12 +222,12 @@ Partial Public Class ProformaInvoiceForm
                                         Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                         If ProductTypeName = "Product" Then
                                             If ProductCategory1 = "Apparel" Then
-                                                If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
+                                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                     ' The comparison is <=, so a price equal to the
                                                     ' limit still gets the reduced rate. Val reads only
                                                     ' the leading number of the limit text.
-                                                    If Convert.ToDouble(CDec(Rea("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                        fourDoubleted = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                    If Convert.ToDouble(CDec(Rea("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
                                                     Else
                                                         GoTo PdLine
                                                     End If
@@ -238,9 +238,9 @@ Partial Public Class ProformaInvoiceForm
                                                 ' For footwear, a price above the limit keeps the
                                                 ' default rate without a jump. The result is the
                                                 ' same as the apparel GoTo.
-                                                If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                    If Convert.ToDouble(CDec(Rea("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                        fourDoubleted = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                    If Convert.ToDouble(CDec(Rea("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 Else
                                                     GoTo PdLine
@@ -272,7 +272,7 @@ PdLine:
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice"))
                                         Else
-                                            If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice"))
                                                 ' Prices are already net, so only the product's
                                                 ' default rate is recorded for the tax box. The
@@ -283,13 +283,13 @@ PdLine:
                                                 Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                                 If ProductTypeName.ToString = "Product" Then
                                                     If ProductCategory1 = "Apparel" Then
-                                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                             ' The limit is tested against the stored,
                                                             ' tax-inclusive price before any conversion. With a
                                                             ' limit of 1000, a SalePrice of exactly 1000 takes
                                                             ' the reduced rate.
-                                                            If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                fourDoubleted = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                            If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
                                                             Else
                                                                 GoTo PdLine_1
                                                             End If
@@ -297,9 +297,9 @@ PdLine:
                                                             GoTo PdLine_1
                                                         End If
                                                     ElseIf ProductCategory1 = "Footwear" Then
-                                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                fourDoubleted = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         Else
                                                             GoTo PdLine_1
@@ -329,16 +329,16 @@ PdLine_1:
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice2"))
                                         Else
-                                            If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice2"))
                                                 ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             Else
                                                 Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                                 If ProductTypeName.ToString = "Product" Then
                                                     If ProductCategory1 = "Apparel" Then
-                                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(Rea("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                fourDoubleted = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(Rea("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
                                                             Else
                                                                 GoTo PdLine_2
                                                             End If
@@ -346,9 +346,9 @@ PdLine_1:
                                                             GoTo PdLine_2
                                                         End If
                                                     ElseIf ProductCategory1 = "Footwear" Then
-                                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(Rea("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                fourDoubleted = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(Rea("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         Else
                                                             GoTo PdLine_2
@@ -381,16 +381,16 @@ PdLine_2:
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice3"))
                                         Else
-                                            If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice3"))
                                                 ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             Else
                                                 Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                                 If ProductTypeName.ToString = "Product" Then
                                                     If ProductCategory1 = "Apparel" Then
-                                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(Rea("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                fourDoubleted = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(Rea("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
                                                             Else
                                                                 GoTo PdLine_3
                                                             End If
@@ -398,9 +398,9 @@ PdLine_2:
                                                             GoTo PdLine_3
                                                         End If
                                                     ElseIf ProductCategory1 = "Footwear" Then
-                                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(Rea("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                fourDoubleted = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(Rea("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         Else
                                                             GoTo PdLine_3
@@ -433,16 +433,16 @@ PdLine_3:
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice"))
                                         Else
-                                            If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                            If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice"))
                                                 ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             Else
                                                 Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                                 If ProductTypeName.ToString = "Product" Then
                                                     If ProductCategory1 = "Apparel" Then
-                                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                                fourDoubleted = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                                fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
                                                             Else
                                                                 GoTo PdLine_4
                                                             End If
@@ -450,9 +450,9 @@ PdLine_3:
                                                             GoTo PdLine_4
                                                         End If
                                                     ElseIf ProductCategory1 = "Footwear" Then
-                                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                            If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                                fourDoubleted = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                            If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                                fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         Else
                                                             GoTo PdLine_4
@@ -482,15 +482,15 @@ PdLine_4:
                                 If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                     BarcodeMinSalePrice = AppUtilities.FormatAmount(BarcodeMinSalePrice)
                                 Else
-                                    If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         BarcodeMinSalePrice = AppUtilities.FormatAmount(BarcodeMinSalePrice)
                                     Else
                                         Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                         If ProductTypeName = "Product" Then
                                             If ProductCategory1 = "Apparel" Then
-                                                If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                    If Convert.ToDouble(CDec(BarcodeMinSalePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                        fourDoubleted = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                    If Convert.ToDouble(CDec(BarcodeMinSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                        fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
                                                     Else
                                                         GoTo PdLine_5
                                                     End If
@@ -498,9 +498,9 @@ PdLine_4:
                                                     GoTo PdLine_5
                                                 End If
                                             ElseIf ProductCategory1 = "Footwear" Then
-                                                If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                    If Convert.ToDouble(CDec(BarcodeMinSalePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                        fourDoubleted = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                    If Convert.ToDouble(CDec(BarcodeMinSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                        fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 Else
                                                     GoTo PdLine_5
@@ -525,19 +525,19 @@ PdLine_5:
                             If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(BarcodeSalePrice)
                             Else
-                                If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     BarcodeSalePrice = AppUtilities.FormatAmount(BarcodeSalePrice)
                                     ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                 Else
                                     Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                     If ProductTypeName.ToString = "Product" Then
                                         If ProductCategory1 = "Apparel" Then
-                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
+                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                 ' The reduced-rate test uses the serial's
                                                 ' tax-inclusive sale price, not the ProductMaster
                                                 ' price.
-                                                If Convert.ToDouble(CDec(BarcodeSalePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                    fourDoubleted = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                If Convert.ToDouble(CDec(BarcodeSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                    fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
                                                 Else
                                                     GoTo PdLine_6
                                                 End If
@@ -545,9 +545,9 @@ PdLine_5:
                                                 GoTo PdLine_6
                                             End If
                                         ElseIf ProductCategory1 = "Footwear" Then
-                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                If Convert.ToDouble(CDec(BarcodeSalePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                    fourDoubleted = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                If Convert.ToDouble(CDec(BarcodeSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                    fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             Else
                                                 GoTo PdLine_6
@@ -609,7 +609,7 @@ PdLine_6:
                         End If
                         ' Cess is filled only when cess is enabled and the invoice type is GST. A
                         ' null CessRate leaves the box as it was.
-                        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                        If My.Forms.DashboardForm.GstCessEnabled = True Then
                             If TypeComboBox.SelectedItem.ToString = "GST" Then
                                 If Not Rea("CessRate") Is DBNull.Value Then
                                     CessComboBox.Text = Val(Rea("CessRate"))
@@ -710,15 +710,15 @@ PdLine_6:
                             If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                 BarcodeMinSalePrice = AppUtilities.FormatAmount(Rea("MinSalePrice"))
                             Else
-                                If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     BarcodeMinSalePrice = AppUtilities.FormatAmount(Rea("MinSalePrice"))
                                 Else
                                     Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                     If ProductTypeName = "Product" Then
                                         If ProductCategory1 = "Apparel" Then
-                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                If Convert.ToDouble(CDec(Rea("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                    fourDoubleted = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                If Convert.ToDouble(CDec(Rea("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                    fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
                                                 Else
                                                     GoTo PdLine_7
                                                 End If
@@ -726,9 +726,9 @@ PdLine_6:
                                                 GoTo PdLine_7
                                             End If
                                         ElseIf ProductCategory1 = "Footwear" Then
-                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                If Convert.ToDouble(CDec(Rea("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                    fourDoubleted = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                If Convert.ToDouble(CDec(Rea("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                    fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             Else
                                                 GoTo PdLine_7
@@ -753,16 +753,16 @@ PdLine_7:
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice"))
                                     Else
-                                        If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice"))
                                             ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                         Else
                                             Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             If ProductTypeName.ToString = "Product" Then
                                                 If ProductCategory1 = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            fourDoubleted = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
                                                         Else
                                                             GoTo PdLine_8
                                                         End If
@@ -770,9 +770,9 @@ PdLine_7:
                                                         GoTo PdLine_8
                                                     End If
                                                 ElseIf ProductCategory1 = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            fourDoubleted = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     Else
                                                         GoTo PdLine_8
@@ -798,16 +798,16 @@ PdLine_8:
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice2"))
                                     Else
-                                        If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice2"))
                                             ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                         Else
                                             Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             If ProductTypeName.ToString = "Product" Then
                                                 If ProductCategory1 = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(Rea("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            fourDoubleted = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(Rea("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
                                                         Else
                                                             GoTo PdLine_9
                                                         End If
@@ -815,9 +815,9 @@ PdLine_8:
                                                         GoTo PdLine_9
                                                     End If
                                                 ElseIf ProductCategory1 = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(Rea("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            fourDoubleted = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(Rea("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     Else
                                                         GoTo PdLine_9
@@ -847,16 +847,16 @@ PdLine_9:
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice3"))
                                     Else
-                                        If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice3"))
                                             ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                         Else
                                             Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             If ProductTypeName.ToString = "Product" Then
                                                 If ProductCategory1 = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(Rea("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            fourDoubleted = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(Rea("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
                                                         Else
                                                             GoTo PdLine_10
                                                         End If
@@ -864,9 +864,9 @@ PdLine_9:
                                                         GoTo PdLine_10
                                                     End If
                                                 ElseIf ProductCategory1 = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(Rea("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            fourDoubleted = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(Rea("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     Else
                                                         GoTo PdLine_10
@@ -896,16 +896,16 @@ PdLine_10:
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice"))
                                     Else
-                                        If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                                        If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice"))
                                             ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                         Else
                                             Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             If ProductTypeName.ToString = "Product" Then
                                                 If ProductCategory1 = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            fourDoubleted = AppContext.AppContext.SessionState.ApparelReducedTaxRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
                                                         Else
                                                             GoTo PdLine_11
                                                         End If
@@ -913,9 +913,9 @@ PdLine_10:
                                                         GoTo PdLine_11
                                                     End If
                                                 ElseIf ProductCategory1 = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            fourDoubleted = AppContext.AppContext.SessionState.FootwearReducedTaxRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     Else
                                                         GoTo PdLine_11
@@ -967,7 +967,7 @@ PdLine_11:
                             TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(GcAmount, 2))
                             TotalPriceTextBox.Text = AppUtilities.FormatAmount(GcAmount)
                         End If
-                        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                        If My.Forms.DashboardForm.GstCessEnabled = True Then
                             If TypeComboBox.SelectedItem.ToString = "GST" Then
                                 If Not Rea("CessRate") Is DBNull.Value Then
                                     CessComboBox.Text = Val(Rea("CessRate"))

@@ -89,7 +89,7 @@ Partial Public Class ProformaInvoiceForm
                     End If
             End Select
 
-            If AppContext.AppContext.SessionState.IsMultiMRP = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim resultSet As String() = BillingData.GetProductPrices(ProductName)
 
                 ' The price list overrides the master row only when its element 2 is non-empty.
@@ -130,7 +130,7 @@ Partial Public Class ProformaInvoiceForm
                 ' display.
                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(SalePriceSale))
-                ElseIf AppContext.AppContext.SessionState.IsMRPExclusive = True Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(SalePriceSale))
                     ProductTaxRate = BillingData.GetProductTaxRatesByName(apDReader.Item("ProductName").ToString)(2)
                 Else
@@ -140,15 +140,15 @@ Partial Public Class ProformaInvoiceForm
                     ' threshold leaves the product's own rate in place.
                     If AccountGroup = "Product" Then
                         If ProductCategoryType = "Apparel" Then
-                            If Not AppContext.AppContext.SessionState.LowerTaxPriceApp = String.Empty Then
-                                If CDec(Val(SalePriceSale)) <= Val(AppContext.AppContext.SessionState.LowerTaxPriceApp) Then
-                                    TaxRateIs = AppContext.AppContext.SessionState.LowerTaxRateApp
+                            If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                If CDec(Val(SalePriceSale)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                    TaxRateIs = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             End If
                         ElseIf ProductCategoryType = "Footwear" Then
-                            If Not AppContext.AppContext.SessionState.LowerTaxPriceSFoot = String.Empty Then
-                                If CDec(Val(SalePriceSale)) <= Val(AppContext.AppContext.SessionState.LowerTaxPriceSFoot) Then
-                                    TaxRateIs = AppContext.AppContext.SessionState.LowerTaxRateSFoot
+                            If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                If CDec(Val(SalePriceSale)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                    TaxRateIs = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If
@@ -177,7 +177,7 @@ Partial Public Class ProformaInvoiceForm
             If Not minSalePrice = String.Empty Then
                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                     minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
-                ElseIf AppContext.AppContext.SessionState.IsMRPExclusive = True Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
                 Else
                     ' The minimum price picks its own rate from its own value. It can therefore
@@ -186,15 +186,15 @@ Partial Public Class ProformaInvoiceForm
                     Dim TaxRateIs As String = BillingData.GetProductTaxRatesByName(apDReader.Item("ProductName").ToString)(2)
                     If AccountGroup = "Product" Then
                         If ProductCategoryType = "Apparel" Then
-                            If Not AppContext.AppContext.SessionState.LowerTaxPriceApp = String.Empty Then
-                                If CDec(Val(minSalePrice)) <= Val(AppContext.AppContext.SessionState.LowerTaxPriceApp) Then
-                                    TaxRateIs = AppContext.AppContext.SessionState.LowerTaxRateApp
+                            If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                If CDec(Val(minSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                    TaxRateIs = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             End If
                         ElseIf ProductCategoryType = "Footwear" Then
-                            If Not AppContext.AppContext.SessionState.LowerTaxPriceSFoot = String.Empty Then
-                                If CDec(Val(minSalePrice)) <= Val(AppContext.AppContext.SessionState.LowerTaxPriceSFoot) Then
-                                    TaxRateIs = AppContext.AppContext.SessionState.LowerTaxRateSFoot
+                            If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                If CDec(Val(minSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                    TaxRateIs = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If
@@ -247,7 +247,7 @@ Partial Public Class ProformaInvoiceForm
 
             ' The cess rate is set only for GST lines with cess enabled and a non-null CessRate.
             ' Otherwise CessComboBox keeps its earlier value.
-            If AppContext.AppContext.SessionState.GstCessEnabled = True AndAlso TypeComboBox.SelectedItem.ToString = "GST" Then
+            If My.Forms.DashboardForm.GstCessEnabled = True AndAlso TypeComboBox.SelectedItem.ToString = "GST" Then
                 If Not apDReader.Item("CessRate") Is DBNull.Value Then
                     CessComboBox.Text = Val(apDReader.Item("CessRate"))
                 End If
@@ -384,7 +384,7 @@ Partial Public Class ProformaInvoiceForm
 
             ' Element 2 must be non-empty for the price list to replace the master values. An
             ' empty element 0 or 1 then clears MRP or the minimum price.
-            If AppContext.AppContext.SessionState.IsMultiMRP = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim resultSet As String() = BillingData.GetProductPrices(apDReader.Item("Id").ToString)
 
                 If Not resultSet(2) = String.Empty Then
@@ -417,7 +417,7 @@ Partial Public Class ProformaInvoiceForm
             If Not SalePriceSale = String.Empty Then
                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(SalePriceSale))
-                ElseIf AppContext.AppContext.SessionState.IsMRPExclusive = True Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(SalePriceSale))
                     ProductTaxRate = BillingData.GetProductTaxRatesByName(ProductName)(2)
                 Else
@@ -426,15 +426,15 @@ Partial Public Class ProformaInvoiceForm
                     ' is at or under the threshold, and never when the threshold is empty.
                     If AccountGroup = "Product" Then
                         If ProductCategoryType = "Apparel" Then
-                            If Not AppContext.AppContext.SessionState.LowerTaxPriceApp = String.Empty Then
-                                If CDec(Val(SalePriceSale)) <= Val(AppContext.AppContext.SessionState.LowerTaxPriceApp) Then
-                                    TaxRateIs = AppContext.AppContext.SessionState.LowerTaxRateApp
+                            If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                If CDec(Val(SalePriceSale)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                    TaxRateIs = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             End If
                         ElseIf ProductCategoryType = "Footwear" Then
-                            If Not AppContext.AppContext.SessionState.LowerTaxPriceSFoot = String.Empty Then
-                                If CDec(Val(SalePriceSale)) <= Val(AppContext.AppContext.SessionState.LowerTaxPriceSFoot) Then
-                                    TaxRateIs = AppContext.AppContext.SessionState.LowerTaxRateSFoot
+                            If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                If CDec(Val(SalePriceSale)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                    TaxRateIs = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If
@@ -460,7 +460,7 @@ Partial Public Class ProformaInvoiceForm
             If Not minSalePrice = String.Empty Then
                 If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                     minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
-                ElseIf AppContext.AppContext.SessionState.IsMRPExclusive = True Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
                 Else
                     ' Rate chosen on the minimum price's own value, so it can differ from the
@@ -468,15 +468,15 @@ Partial Public Class ProformaInvoiceForm
                     Dim TaxRateIs As String = BillingData.GetProductTaxRatesByName(ProductName)(2)
                     If AccountGroup = "Product" Then
                         If ProductCategoryType = "Apparel" Then
-                            If Not AppContext.AppContext.SessionState.LowerTaxPriceApp = String.Empty Then
-                                If CDec(Val(minSalePrice)) <= Val(AppContext.AppContext.SessionState.LowerTaxPriceApp) Then
-                                    TaxRateIs = AppContext.AppContext.SessionState.LowerTaxRateApp
+                            If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                If CDec(Val(minSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                    TaxRateIs = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             End If
                         ElseIf ProductCategoryType = "Footwear" Then
-                            If Not AppContext.AppContext.SessionState.LowerTaxPriceSFoot = String.Empty Then
-                                If CDec(Val(minSalePrice)) <= Val(AppContext.AppContext.SessionState.LowerTaxPriceSFoot) Then
-                                    TaxRateIs = AppContext.AppContext.SessionState.LowerTaxRateSFoot
+                            If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                If CDec(Val(minSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                    TaxRateIs = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If
@@ -522,7 +522,7 @@ Partial Public Class ProformaInvoiceForm
                 TotalPriceTextBox.Text = AppUtilities.FormatAmount(apAmdTot)
             End If
 
-            If AppContext.AppContext.SessionState.GstCessEnabled = True AndAlso TypeComboBox.SelectedItem.ToString = "GST" Then
+            If My.Forms.DashboardForm.GstCessEnabled = True AndAlso TypeComboBox.SelectedItem.ToString = "GST" Then
                 If Not apDReader.Item("CessRate") Is DBNull.Value Then
                     CessComboBox.Text = Val(apDReader.Item("CessRate"))
                 End If

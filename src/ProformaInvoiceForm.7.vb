@@ -26,16 +26,16 @@ Partial Public Class ProformaInvoiceForm
         'Check invalid name
         If DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text)) = False Then
             ' Whatever ProductCreationEnabled holds, an unknown name stops the add here.
-            If AppContext.AppContext.SessionState.ProductCreationEnabled Then
+            If My.Forms.DashboardForm.AllowQuickProductAdd Then
                 ErrorProductIcon.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
                 ItemTextBox.Focus()
                 Exit Sub
             Else
                 ErrorProductIcon.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
                 ItemTextBox.Focus()
@@ -94,7 +94,7 @@ Partial Public Class ProformaInvoiceForm
             End If
 
             ' The icons mark the fields even when the message is suppressed.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             Exit Sub
@@ -167,7 +167,7 @@ Partial Public Class ProformaInvoiceForm
             ' A rate typed in ItemTaxComboBox replaces the product rate and is split evenly, so 18
             ' gives 9 CGST and 9 SGST. This runs before the apparel and footwear checks, so a
             ' reduced rate there overrides the typed one.
-            If AppContext.AppContext.SessionState.ItemTaxEditEnabled Then
+            If My.Forms.DashboardForm.ItemTaxEditable Then
                 If ItemTaxComboBox.Text <> "" Then
                     igst = Trim(ItemTaxComboBox.Text)
                     cGst = Math.Round(Val(igst) / 2, 2)
@@ -178,23 +178,23 @@ Partial Public Class ProformaInvoiceForm
             '-- Grabbing Offer Value
             If itTp = "Product" Then
                 If itmCat = "Apparel" Then
-                    If AppContext.AppContext.SessionState.ApparelTaxThreshold <> String.Empty Then
+                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                         ' The threshold is compared with the discounted unit price and is
                         ' inclusive. With threshold 1000, a price of 1100 at 10% discount gives
                         ' 990, so the reduced rate applies. An empty threshold turns the check
                         ' off.
-                        If Val(uIPrice) <= Val(AppContext.AppContext.SessionState.ApparelTaxThreshold) Then
-                            igst = AppContext.AppContext.SessionState.ApparelReducedTaxRate
-                            cGst = Math.Round(Val(AppContext.AppContext.SessionState.ApparelReducedTaxRate) / 2, 2)
+                        If Val(uIPrice) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                            igst = My.Forms.DashboardForm.ApparelTaxRate
+                            cGst = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                             sgst = cGst
                         End If
                     End If
                 Else
                     If itmCat = "Footwear" Then
-                        If AppContext.AppContext.SessionState.FootwearTaxThreshold <> String.Empty Then
-                            If Val(uIPrice) <= Val(AppContext.AppContext.SessionState.FootwearTaxThreshold) Then
-                                igst = AppContext.AppContext.SessionState.FootwearReducedTaxRate
-                                cGst = Math.Round(Val(AppContext.AppContext.SessionState.FootwearReducedTaxRate) / 2, 2)
+                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                            If Val(uIPrice) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                igst = My.Forms.DashboardForm.FootwearTaxRate
+                                cGst = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                                 sgst = cGst
                             End If
                         End If
@@ -226,7 +226,7 @@ Partial Public Class ProformaInvoiceForm
                 ' Qty and UIQty are summed separately because Qty may be converted while UIQty
                 ' holds entered quantities. Without decimal quantities, both values pass through
                 ' CInt before adding.
-                If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+                If My.Forms.DashboardForm.DecimalQuantityEnabled Then
                     GridTable.Rows(nRow).Item("Qty") = Decimal.Add(CDec(qty), GridTable.Rows(nRow).Item("Qty"))
                     GridTable.Rows(nRow).Item("UIQty") = Decimal.Add(CDec(gQty), GridTable.Rows(nRow).Item("UIQty"))
                 Else
@@ -313,11 +313,11 @@ Partial Public Class ProformaInvoiceForm
             ' Only tax methods 0 and 1 show the tax columns and enable tax entry. Any other method
             ' gets plain totals even on a GST invoice.
             If _docTaxMethod = 1 OrElse _docTaxMethod = 0 Then
-                If AppContext.AppContext.SessionState.GstCessEnabled Then
+                If My.Forms.DashboardForm.GstCessEnabled Then
                     CessComboBox.Enabled = True
                 End If
 
-                If AppContext.AppContext.SessionState.ItemTaxEditEnabled Then
+                If My.Forms.DashboardForm.ItemTaxEditable Then
                     ItemTaxComboBox.Enabled = True
                 End If
 

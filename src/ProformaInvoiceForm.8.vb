@@ -328,7 +328,7 @@ Partial Public Class ProformaInvoiceForm
 
         actTotal = Math.Round(actTotal, 2)
 
-        If AppContext.AppContext.SessionState.RoundOffEnabled = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             ' Math.Round on a Decimal rounds halves to the even integer. 1112.50 becomes 1112 with
             ' a Round Off (-) of 0.50, and 1113.50 becomes 1114 with a Round Off (+) of 0.50.
             Dim actBillAmount As Int64 = Math.Round(actTotal, 0)
@@ -417,7 +417,7 @@ Partial Public Class ProformaInvoiceForm
 
         bests = Math.Round(bests, 2)
 
-        If AppContext.AppContext.SessionState.RoundOffEnabled = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             Dim roundedAmount As Int64 = Math.Round(bests, 0)
             If roundedAmount = bests Then
                 _billAmount = bests

@@ -63,7 +63,7 @@ Partial Public Class ProformaInvoiceForm
 
                 ' PriceCategory is only touched when price categories are in use. A null value
                 ' resets it to 0, and Val gives 0 for text that is not numeric.
-                If SessionState.UsePriceCategory = True Then
+                If DashboardForm.UsePriceCategory = True Then
                     If IsDBNull(Dr.Item("PriceCategory")) = False Then
                         PriceCategory = Val(Dr.Item("PriceCategory"))
                     Else
@@ -219,7 +219,7 @@ Partial Public Class ProformaInvoiceForm
                     StateComboBox.Text = Dr.Item("State").ToString
                 End If
 
-                If SessionState.UsePriceCategory = True Then
+                If DashboardForm.UsePriceCategory = True Then
                     If IsDBNull(Dr.Item("PriceCategory")) = False Then
                         PriceCategory = Val(Dr.Item("PriceCategory"))
                     Else
@@ -265,7 +265,7 @@ Partial Public Class ProformaInvoiceForm
                     StateComboBox.Text = Dr.Item("State").ToString
                 End If
 
-                If SessionState.UsePriceCategory = True Then
+                If DashboardForm.UsePriceCategory = True Then
                     If IsDBNull(Dr.Item("PriceCategory")) = False Then
                         PriceCategory = Val(Dr.Item("PriceCategory"))
                     Else
@@ -729,7 +729,7 @@ Proceed:
 
         ' The price category comes from the client's current register entry, not from the invoice.
         ' A guest invoice with no AccountId keeps the category already held in PriceCategory.
-        If AccountId <> String.Empty And SessionState.UsePriceCategory = True Then
+        If AccountId <> String.Empty And DashboardForm.UsePriceCategory = True Then
             SqlStr = "Select PriceCategory from ClientRegister where ClientId = @ClientId"
             Cmd = New SqlCeCommand(SqlStr, Conn)
             Cmd.Parameters.AddWithValue("ClientId", AccountId)

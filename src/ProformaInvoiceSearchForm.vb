@@ -46,7 +46,7 @@ Public Class ProformaInvoiceSearchForm
         PeriodComboBox.SelectedIndex = 3
         AddHandler StatusFilterComboBox.SelectedIndexChanged, AddressOf StatusFilterComboBox_SelectedIndexChanged
 
-        If SessionState.BusinessType = "Point of Sale" Then
+        If DashboardForm.BusinessType = "Point of Sale" Then
             ConvertMenuItem.Visible = False
         End If
 
@@ -327,7 +327,7 @@ Public Class ProformaInvoiceSearchForm
         ' If the builder is already open nothing happens, so an edit in progress is not replaced.
         ' The Id is cleared first for a new invoice.
         If Not ProformaInvoiceForm.Visible Then
-            SessionState.CallerSource = "Proforma Invoice Search"
+            DashboardForm.CallerForm = "Proforma Invoice Search"
             _selectedInvoiceId = String.Empty
             ProformaInvoiceForm.Show(Me)
         End If
@@ -358,9 +358,9 @@ Public Class ProformaInvoiceSearchForm
 
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
         If Not ProformaInvoiceForm.Visible Then
-            ' The Id and caller travel through SessionState and must be set before Show.
-            SessionState.DocumentNumber = _selectedInvoiceId
-            SessionState.CallerSource = "Proforma Invoice Search"
+            ' The Id and caller travel through DashboardForm and must be set before Show.
+            DashboardForm.DocumentNumber = _selectedInvoiceId
+            DashboardForm.CallerForm = "Proforma Invoice Search"
 
             ProformaInvoiceForm.Show(Me)
         End If
@@ -370,7 +370,7 @@ Public Class ProformaInvoiceSearchForm
 
         ' Only General and Professional convert. Any other business type does nothing, and Point
         ' of Sale hides this item in Load. The search form closes once the builder is shown.
-        Select Case SessionState.BusinessType
+        Select Case DashboardForm.BusinessType
             Case "General"
 
                 ' CHECK IF CONVERSION FORM IS ALREADY VISIBLE
@@ -378,17 +378,17 @@ Public Class ProformaInvoiceSearchForm
                     Exit Sub
                 End If
 
-                SessionState.DocumentNumber = _selectedInvoiceId
-                SessionState.CallerSource = "Convert Proforma Invoice"
-                InvoiceBuilder.Show(SessionState)
+                DashboardForm.DocumentNumber = _selectedInvoiceId
+                DashboardForm.CallerForm = "Convert Proforma Invoice"
+                InvoiceBuilder.Show(DashboardForm)
                 Me.Close()
                 Exit Sub
 
             Case "Professional"
                 If Not InvoiceProBuilder.Visible Then
-                    SessionState.DocumentNumber = _selectedInvoiceId
-                    SessionState.CallerSource = "Convert Proforma Invoice"
-                    InvoiceProBuilder.Show(SessionState)
+                    DashboardForm.DocumentNumber = _selectedInvoiceId
+                    DashboardForm.CallerForm = "Convert Proforma Invoice"
+                    InvoiceProBuilder.Show(DashboardForm)
                     Me.Close()
                 End If
         End Select
@@ -400,8 +400,8 @@ Public Class ProformaInvoiceSearchForm
             If InvoiceGrid.CurrentCell.RowIndex >= 0 Then
                 If Not ProformaInvoiceForm.Visible Then
                     _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    SessionState.CallerSource = "Proforma Invoice Search"
-                    SessionState.DocumentNumber = _selectedInvoiceId
+                    DashboardForm.CallerForm = "Proforma Invoice Search"
+                    DashboardForm.DocumentNumber = _selectedInvoiceId
                     ProformaInvoiceForm.Show(Me)
                 End If
                 e.Handled = True
@@ -434,7 +434,7 @@ Public Class ProformaInvoiceSearchForm
         End If
 
         ' ASK FOR PASSWORD FOR DELETE
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             If New PasscodeForm().ShowDialog <> DialogResult.OK Then
                 Exit Sub
             End If
@@ -545,8 +545,8 @@ Public Class ProformaInvoiceSearchForm
             If InvoiceGrid.CurrentCell.RowIndex >= 0 Then
                 If Not ProformaInvoiceForm.Visible Then
                     _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    SessionState.CallerSource = "Proforma Invoice Search"
-                    SessionState.DocumentNumber = _selectedInvoiceId
+                    DashboardForm.CallerForm = "Proforma Invoice Search"
+                    DashboardForm.DocumentNumber = _selectedInvoiceId
                     ProformaInvoiceForm.Show(Me)
                 End If
             End If
@@ -705,8 +705,8 @@ Public Class ProformaInvoiceSearchForm
 
     Private Sub PrintExportMenuItem_Click(sender As Object, e As EventArgs) Handles PrintExportMenuItem.Click
 
-        SessionState.DocumentType = "PROFORMA INVOICE"
-        SessionState.DocumentNumber = _selectedInvoiceId
+        DashboardForm.DocumentType = "PROFORMA INVOICE"
+        DashboardForm.DocumentNumber = _selectedInvoiceId
 
         Me.Cursor = Cursors.WaitCursor
         If Not PrintPreviewForm2.Visible Then
@@ -861,7 +861,7 @@ Public Class ProformaInvoiceSearchForm
         End If
 
         ' ASK FOR PASSWORD FOR DELETE
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             If New PasscodeForm().ShowDialog <> DialogResult.OK Then
                 Exit Sub
             End If

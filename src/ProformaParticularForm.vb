@@ -58,14 +58,14 @@ Public Class ProformaParticularForm
         If My.Forms.ProformaInvoiceForm._ratetaxinclusive = "GST" Then
 
 
-            If AppContext.AppContext.SessionState.ItemTaxRateEnabled = True Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True Then
                 ItemTaxComboBox.Enabled = True
                 ItemTaxComboBox.TabStop = True
             Else
                 ItemTaxComboBox.Enabled = False
                 ItemTaxComboBox.TabStop = False
             End If
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 CessComboBox.Enabled = True
             Else
                 CessComboBox.Enabled = False
@@ -182,7 +182,7 @@ Public Class ProformaParticularForm
 
             ' The warning box appears only when confirmations are on. The icons are the only
             ' signal otherwise.
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             Return
@@ -252,7 +252,7 @@ Public Class ProformaParticularForm
             ' A rate typed or picked here overrides the item's stored rates, and IGST is split
             ' evenly into CGST and SGST rounded to 2 places: 18 gives 9 and 9, and 5 gives 2.5 and
             ' 2.5. An empty box keeps the stored rates.
-            If AppContext.AppContext.SessionState.ItemTaxRateEnabled = True Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True Then
                 If ItemTaxComboBox.Text <> "" Then
                     igst = Trim(ItemTaxComboBox.Text)
                     cgst = Math.Round((Val(igst) / 2), 2)
@@ -267,10 +267,10 @@ Public Class ProformaParticularForm
             ' not. A matching slab replaces any rate chosen in ItemTaxComboBox.
             If item_kind = "Product" Then
                 If item_tax_type = "Apparel" Then
-                    If AppContext.AppContext.SessionState.FirstSlabLimit <> String.Empty Then
-                        If Val(stotal) <= Val(AppContext.AppContext.SessionState.FirstSlabLimit) Then
-                            igst = AppContext.AppContext.SessionState.FirstSlabRate
-                            cgst = Math.Round((Val(AppContext.AppContext.SessionState.FirstSlabRate) / 2), 2)
+                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                        If Val(stotal) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                            igst = My.Forms.DashboardForm.ApparelTaxRate
+                            cgst = Math.Round((Val(My.Forms.DashboardForm.ApparelTaxRate) / 2), 2)
                             sgst = cgst
                         End If
                     End If
@@ -278,10 +278,10 @@ Public Class ProformaParticularForm
 
                 ElseIf item_tax_type = "Footwear" Then
 
-                    If AppContext.AppContext.SessionState.SecondSlabLimit <> String.Empty Then
-                        If Val(stotal) <= Val(AppContext.AppContext.SessionState.SecondSlabLimit) Then
-                            igst = AppContext.AppContext.SessionState.SecondSlabRate
-                            cgst = Math.Round((Val(AppContext.AppContext.SessionState.SecondSlabRate) / 2), 2)
+                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                        If Val(stotal) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                            igst = My.Forms.DashboardForm.FootwearTaxRate
+                            cgst = Math.Round((Val(My.Forms.DashboardForm.FootwearTaxRate) / 2), 2)
                             sgst = cgst
                         End If
                     End If
@@ -434,7 +434,7 @@ Public Class ProformaParticularForm
 
     End Sub
     Private Sub txtqty_KeyPress(sender As Object, e As KeyPressEventArgs) Handles QtyTextBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
 
 
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso
@@ -496,8 +496,8 @@ Public Class ProformaParticularForm
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0.0 Then
 
-                AppContext.AppContext.SessionState.DocumentType = ProductNameLabel.Text
-                AppContext.AppContext.SessionState.DocumentNumber = "Proforma Invoice Particular Edit"
+                My.Forms.DashboardForm.DocumentType = ProductNameLabel.Text
+                My.Forms.DashboardForm.DocumentNumber = "Proforma Invoice Particular Edit"
                 Dim frmcalc As New SalePriceForm
                 frmcalc.ShowDialog(Me)
             End If
@@ -535,7 +535,7 @@ Public Class ProformaParticularForm
         If ProductNameLabel.Text <> "" And Trim(SalePriceTextBox.Text) <> "" Then
             DiscountTextBox.Focus()
             If Val(SalePriceTextBox.Text) > 0.0 Then
-                AppContext.AppContext.SessionState.DocumentNumber = "Proforma Invoice Particular Edit"
+                My.Forms.DashboardForm.DocumentNumber = "Proforma Invoice Particular Edit"
                 Dim frmcalc As New DiscountCalculatorForm
                 frmcalc.ShowDialog(Me)
 
@@ -667,8 +667,8 @@ Public Class ProformaParticularForm
 
 
     Private Sub LinkAreaCalculator_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
-        AppContext.AppContext.SessionState.DocumentType = ProductNameLabel.Text
-        AppContext.AppContext.SessionState.DocumentNumber = "Proforma Invoice Particular Edit"
+        My.Forms.DashboardForm.DocumentType = ProductNameLabel.Text
+        My.Forms.DashboardForm.DocumentNumber = "Proforma Invoice Particular Edit"
         Dim frmcalc As New AreaCalculatorForm
         frmcalc.ShowDialog(Me)
     End Sub

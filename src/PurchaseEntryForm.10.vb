@@ -308,7 +308,7 @@ Partial Public Class PurchaseEntryForm
                     TotalPriceBox.Text = AppUtilities.FormatAmount(Qty)
                 End If
 
-                If SessionState.GstCessEnabled = True Then
+                If DashboardForm.GstCessEnabled = True Then
                     If PurchaseTypeComboBox.SelectedItem.ToString = "GST" Then
                         If dr.Item("CessRate") IsNot DBNull.Value Then
                             ' Val returns a Double that is converted to text, so a cess of 5 shows
@@ -377,7 +377,7 @@ Partial Public Class PurchaseEntryForm
                     TotalPriceBox.Text = AppUtilities.FormatAmount(Qty)
                 End If
 
-                If SessionState.GstCessEnabled = True Then
+                If DashboardForm.GstCessEnabled = True Then
                     If PurchaseTypeComboBox.SelectedItem.ToString = "GST" Then
                         If dr.Item("CessRate") IsNot DBNull.Value Then
                             CessComboBox.Text = Val(dr.Item("CessRate"))
@@ -483,7 +483,7 @@ Partial Public Class PurchaseEntryForm
                             TotalPriceBox.Text = AppUtilities.FormatAmount(Qty)
                         End If
 
-                        If SessionState.GstCessEnabled = True Then
+                        If DashboardForm.GstCessEnabled = True Then
                             If PurchaseTypeComboBox.SelectedItem.ToString = "GST" Then
                                 If dr.Item("CessRate") IsNot DBNull.Value Then
                                     CessComboBox.Text = Val(dr.Item("CessRate"))
@@ -547,7 +547,7 @@ Partial Public Class PurchaseEntryForm
                             TotalPriceBox.Text = AppUtilities.FormatAmount(Qty)
                         End If
 
-                        If SessionState.GstCessEnabled = True Then
+                        If DashboardForm.GstCessEnabled = True Then
                             If PurchaseTypeComboBox.SelectedItem.ToString = "GST" Then
                                 If rdr.Item("CessRate") IsNot DBNull.Value Then
                                     CessComboBox.Text = Val(rdr.Item("CessRate"))

@@ -26,16 +26,16 @@ Partial Public Class PurchaseEntryForm
     Private Sub OnAddProductLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AddItemLink.LinkClicked
         ' These are set before the dialog opens. Afterwards DocumentNumber is read as the new
         ' product name only when DocumentType reads "Product Added".
-        AppContext.AppContext.SessionState.DocumentType = "Product"
-        AppContext.AppContext.SessionState.DocumentNumber = ""
+        My.Forms.DashboardForm.DocumentType = "Product"
+        My.Forms.DashboardForm.DocumentNumber = ""
         Dim frmx As New ProductEntryForm
         frmx.ShowDialog()
 
-        If AppContext.AppContext.SessionState.DocumentType = "Product Added" Then
-            ItemNameBox.Text = AppContext.AppContext.SessionState.DocumentNumber
+        If My.Forms.DashboardForm.DocumentType = "Product Added" Then
+            ItemNameBox.Text = My.Forms.DashboardForm.DocumentNumber
             ' Reset so later dialogs sharing this session state do not see the added product.
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
 
 
@@ -123,12 +123,12 @@ Partial Public Class PurchaseEntryForm
 
 
     Private Sub OpenPurchaseView(sender As Object, e As EventArgs) Handles BarcodeButton.Click
-        AppContext.AppContext.SessionState.DocumentType = "PURCHASE"
-        AppContext.AppContext.SessionState.DocumentNumber = ItemCode
+        My.Forms.DashboardForm.DocumentType = "PURCHASE"
+        My.Forms.DashboardForm.DocumentNumber = ItemCode
 
         ' With the scanner option on, the template dialog is skipped and SelectedTemplate is left
         ' as it was.
-        If AppContext.AppContext.SessionState.PurchaseScanner = True Then
+        If My.Forms.DashboardForm.UseZplBarcode = True Then
             If (Not My.Forms.BarcodeForm.Visible) Then
                 My.Forms.BarcodeForm.Show(Me)
             End If
@@ -177,7 +177,7 @@ Partial Public Class PurchaseEntryForm
 
     Private Sub ShowSuggestions(UsrActiontoSQL As String, frmYrCntrlName As String, strFilter As String)
         ' Both early exits leave the grid's current visibility unchanged.
-        If AppContext.AppContext.SessionState.AllowItemPopup = False Then Exit Sub
+        If My.Forms.DashboardForm.ShowPurchaseHistory = False Then Exit Sub
 
         If Not DatabaseChecks.ProductNameExists(Trim(ItemNameBox.Text)) Then Exit Sub
         Dim ItemDS As Data.DataTable

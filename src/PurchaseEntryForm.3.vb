@@ -51,7 +51,7 @@ Partial Public Class PurchaseEntryForm
         End Select
         ArrangeSerialControls()
 
-        Select Case AppContext.AppContext.SessionState.BizType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 ' The handler is detached so that setting the type during load does not run
                 ' PurchaseTypeComboBox_SelectedIndexChanged. Index 0 is Non GST, 1 is GST and 2 is
@@ -114,7 +114,7 @@ Partial Public Class PurchaseEntryForm
         End If
 
         'SHOW CESS FIELDS
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+        If My.Forms.DashboardForm.GstCessEnabled = True Then
             CessComboBox.Enabled = True
             CessComboBox.TabStop = True
         Else
@@ -122,7 +122,7 @@ Partial Public Class PurchaseEntryForm
             CessComboBox.TabStop = False
         End If
 
-        If AppContext.AppContext.SessionState.ItemTaxEnabled = True Then
+        If My.Forms.DashboardForm.ItemTaxEditable = True Then
             ItemTaxComboBox.Enabled = True
             ItemTaxComboBox.TabStop = True
         Else
@@ -143,22 +143,22 @@ Partial Public Class PurchaseEntryForm
 
         HideOptionalControls()
 
-        If String.IsNullOrEmpty(AppContext.AppContext.SessionState.EditInvoiceNo) Then
+        If String.IsNullOrEmpty(My.Forms.DashboardForm.SelectedId) Then
             DisableItemSelector()
             UpdateTaxColumns()
-            If AppContext.AppContext.SessionState.FormName = "Convert Purchase Order" Then
+            If My.Forms.DashboardForm.CallerForm = "Convert Purchase Order" Then
                 Dim localInvId As String = String.Empty
                 ' The session number is copied and cleared before opening, so it is used once and
                 ' later loads of the form start empty.
-                localInvId = AppContext.AppContext.SessionState.DocumentNumber
-                AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+                localInvId = My.Forms.DashboardForm.DocumentNumber
+                My.Forms.DashboardForm.DocumentNumber = String.Empty
                 loadorderdetails(localInvId)
-                AppContext.AppContext.SessionState.FormName = String.Empty
+                My.Forms.DashboardForm.CallerForm = String.Empty
             End If
         Else
             ' The edit number is cleared the same way, so the form opens the invoice only once.
-            ItemCode = AppContext.AppContext.SessionState.EditInvoiceNo
-            AppContext.AppContext.SessionState.EditInvoiceNo = String.Empty
+            ItemCode = My.Forms.DashboardForm.SelectedId
+            My.Forms.DashboardForm.SelectedId = String.Empty
             LoadPurchase(ItemCode)
             UpdateTaxColumns()
         End If
@@ -167,8 +167,8 @@ Partial Public Class PurchaseEntryForm
 
     Private Sub ArrangeSerialControls()
 
-        If Defaults.SerialLabel = "Serial No" AndAlso AppContext.AppContext.SessionState.SerialForPaymentDetail = True Then
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+        If Defaults.SerialLabel = "Serial No" AndAlso My.Forms.DashboardForm.ImeiTrackingEnabled = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
                 SalePriceTextBox.Width = 65
                 CatalogPicture.Visible = True
             End If
@@ -215,7 +215,7 @@ Partial Public Class PurchaseEntryForm
             MinSalePriceTextBox.Width = 100
             SerialNoBox.Width = 125
 
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
                 SalePriceTextBox.Width = 75
                 CatalogPicture.Visible = True
             Else
@@ -486,7 +486,7 @@ Partial Public Class PurchaseEntryForm
 
             ' The cess rate is copied only for GST purchases with cess enabled, matching the text
             ' of the selected purchase type.
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 If PurchaseTypeComboBox.SelectedItem.ToString() = "GST" Then
                     If Not sdr("CessRate") Is DBNull.Value Then
                         CessComboBox.Text = CStr(Val(sdr("CessRate")))
@@ -543,7 +543,7 @@ Partial Public Class PurchaseEntryForm
                 End If
             End If
 
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 If PurchaseTypeComboBox.SelectedItem.ToString() = "GST" Then
                     If Not sdr("CessRate") Is DBNull.Value Then
                         CessComboBox.Text = CStr(Val(sdr("CessRate")))
@@ -602,16 +602,16 @@ Partial Public Class PurchaseEntryForm
         Else
             'FUNCTION CALLED TO VALIDATE ITEM NAME
             If DatabaseChecks.ProductNameExists(Trim(ItemNameBox.Text)) = False Then
-                If AppContext.AppContext.SessionState.MandatoryItemName = True Then
+                If My.Forms.DashboardForm.AllowQuickProductAdd = True Then
                     ProductErrorIcon.Visible = True
-                    If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                    If My.Forms.DashboardForm.ConfirmActions = True Then
                         MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemNameBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                     ItemNameBox.Focus()
                     Exit Sub
                 Else
                     ProductErrorIcon.Visible = True
-                    If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                    If My.Forms.DashboardForm.ConfirmActions = True Then
                         MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemNameBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                     ItemNameBox.Focus()
@@ -684,7 +684,7 @@ Partial Public Class PurchaseEntryForm
 
                 ' The message appears only when confirmations are on. Either way no row is added,
                 ' because the add sits in the Else branch.
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
@@ -736,7 +736,7 @@ Partial Public Class PurchaseEntryForm
                 ' The rate picked on the line replaces the product master rates only when item tax
                 ' is enabled and a rate is chosen. CGST and SGST are each half of IGST, rounded to
                 ' 2 places. Example: 18 gives 9 and 9, and 5 gives 2.5 and 2.5.
-                If AppContext.AppContext.SessionState.ItemTaxEnabled = True AndAlso ItemTaxComboBox.Text <> "" Then
+                If My.Forms.DashboardForm.ItemTaxEditable = True AndAlso ItemTaxComboBox.Text <> "" Then
                     igst = Trim(ItemTaxComboBox.Text)
                     cgst = CStr(Math.Round(Val(igst) / 2, 2))
                     sgst = cgst
@@ -751,15 +751,15 @@ Partial Public Class PurchaseEntryForm
                             ' price. Example: with a limit of 1000, a price of 1000 takes the
                             ' apparel rate and 1000.01 keeps the earlier rate. An empty limit
                             ' turns the override off.
-                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Val(Trim(PurchasePriceBox.Text)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                igst = AppContext.AppContext.SessionState.ApparelGstRate
-                                cgst = CStr(Math.Round(Val(AppContext.AppContext.SessionState.ApparelGstRate) / 2, 2))
+                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(Trim(PurchasePriceBox.Text)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                igst = My.Forms.DashboardForm.ApparelTaxRate
+                                cgst = CStr(Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2))
                                 sgst = cgst
                             End If
                         Case "Footwear"
-                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Val(Trim(PurchasePriceBox.Text)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                igst = AppContext.AppContext.SessionState.FootwearGstRate
-                                cgst = CStr(Math.Round(Val(AppContext.AppContext.SessionState.FootwearGstRate) / 2, 2))
+                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(Trim(PurchasePriceBox.Text)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                igst = My.Forms.DashboardForm.FootwearTaxRate
+                                cgst = CStr(Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2))
                                 sgst = cgst
                             End If
                     End Select
@@ -793,7 +793,7 @@ Partial Public Class PurchaseEntryForm
                                             itemNameDescription})
                 Else
                     'Add qty and total price
-                    If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+                    If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
                         ' On a merge only Qty and TotalPrice are summed. Unit, tax rates, cess,
                         ' discount and description keep the values of the row first added. Qty is
                         ' a String column, so the sum is stored back as text.

@@ -39,10 +39,10 @@ Partial Public Class PurchaseEntryForm
         If PurchaseTypeComboBox.SelectedItem.ToString = "GST" Then
             ' Cess and item tax are only ever enabled here. When a session flag is off, the box
             ' keeps the state left by an earlier purchase type.
-            If AppContext.AppContext.SessionState.GstCessEnabled Then
+            If My.Forms.DashboardForm.GstCessEnabled Then
                 CessComboBox.Enabled = True
             End If
-            If AppContext.AppContext.SessionState.ItemTaxEnabled Then
+            If My.Forms.DashboardForm.ItemTaxEditable Then
                 ItemTaxComboBox.Enabled = True
             End If
             If Trim(ItemNameBox.Text) <> "" Then
@@ -350,7 +350,7 @@ Partial Public Class PurchaseEntryForm
         ' is already in the tax totals.
         grandtot += _shippingAmount
         grandtot = Decimal.Round(grandtot, 2)
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             ' Decimal.Round uses banker's rounding, so 1062.50 becomes 1062 and 1063.50 becomes
             ' 1064. The difference is added as a Round Off row with its sign.
             Dim roundedTotal As Int64 = Decimal.Round(grandtot, 0)

@@ -47,7 +47,7 @@ Partial Public Class PurchaseEntryForm
         If Val(DiscountAllAmountBox.Text) > 0 Then _discountAmount = Val(DiscountAllAmountBox.Text)
         total -= _discountAmount
         total += _shippingAmount
-        If AppContext.SessionState.RoundOffTotals Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             ' Decimal.Round with zero digits rounds a midpoint to the even neighbour, so 10.5
             ' becomes 10 and 11.5 becomes 12.
             Dim rounded As Long = Decimal.Round(total, 0)
@@ -97,7 +97,7 @@ Partial Public Class PurchaseEntryForm
     Private Sub RemoveParticularButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteMenuItem.Click
         Dim rowNumber As Integer
         Dim rowIndex As Integer
-        If Not AppContext.SessionState.ConfirmActions OrElse MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
+        If Not My.Forms.DashboardForm.ConfirmActions OrElse MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
             ' The confirmation defaults to No. With ConfirmActions off, the row is removed without
             ' asking. The removal reaches the database only when the document is saved.
             ItemsTable.Rows(SelectedRowIndex).Delete()
@@ -118,7 +118,7 @@ Partial Public Class PurchaseEntryForm
         End If
     End Sub
     Private Sub QuantityBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles QuantityBox.KeyPress
-        If AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
                 e.Handled = True
             Else

@@ -17,12 +17,12 @@ Partial Public Class PurchaseEntryForm
         'confirmation message box to confirm saving
         If billId = String.Empty Then
             ' Adding and updating are checked against separate rights. The confirmation prompt
-            ' appears only when SessionState.ConfirmActions is on.
+            ' appears only when DashboardForm.ConfirmActions is on.
             If UserRights.IsAllowed("purchase_bill", "Add") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             Else
-                If SessionState.ConfirmActions Then
+                If DashboardForm.ConfirmActions Then
                     Dim confirmResult As DialogResult = MessageBox.Show("Are you sure to save purchase bill?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If confirmResult = DialogResult.No Then
                         Exit Sub
@@ -34,7 +34,7 @@ Partial Public Class PurchaseEntryForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             Else
-                If SessionState.ConfirmActions Then
+                If DashboardForm.ConfirmActions Then
                     Dim confirmResult As DialogResult = MessageBox.Show("Are you sure to update purchase bill?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If confirmResult = DialogResult.No Then
                         Exit Sub
@@ -391,7 +391,7 @@ Partial Public Class PurchaseEntryForm
                 End If
 
                 .Parameters.AddWithValue("@PurchaseType", purchaseType)
-                .Parameters.AddWithValue("@TaxMethod", SessionState.TaxMethod)
+                .Parameters.AddWithValue("@TaxMethod", DashboardForm.DefaultTaxMethod)
                 .Parameters.AddWithValue("@StockTrackerId", stockTrackerId)
                 .Parameters.AddWithValue("@CreditPeriod", creditPeriod)
                 .Parameters.AddWithValue("@EWayBill", eWayBill)
@@ -1394,7 +1394,7 @@ Partial Public Class PurchaseEntryForm
 
         ' The dashboard and payment status are refreshed only after the commit succeeds, since
         ' every failure exits earlier.
-        SessionState.RefreshDashboard()
+        DashboardForm.RefreshSummary()
 
         ProcessStatus(paymentStatus)
 
@@ -1417,10 +1417,10 @@ Partial Public Class PurchaseEntryForm
                 MessageBox.Show(String.Format("Purchase Bill '{0}' Saved Successfully", purchaseId), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 Me.Cursor = Cursors.WaitCursor
-                ' The document type and number are set on SessionState before preview is shown,
+                ' The document type and number are set on DashboardForm before preview is shown,
                 ' and preview reads this bill by its numeric Id.
-                SessionState.DocumentType = "PURCHASE"
-                SessionState.DocumentNumber = tranId.ToString()
+                DashboardForm.DocumentType = "PURCHASE"
+                DashboardForm.DocumentNumber = tranId.ToString()
                 Me.Cursor = Cursors.WaitCursor
                 ' Preview opens only when the form has an owner and preview is not already
                 ' showing. Owner names are matched in lower case; any other owner gets no preview,
@@ -1430,7 +1430,7 @@ Partial Public Class PurchaseEntryForm
                         Case "frmsearchpurchases"
                             PrintPreviewForm2.Show(SearchPurchasesForm)
                         Case "frmdashboard"
-                            PrintPreviewForm2.Show(SessionState)
+                            PrintPreviewForm2.Show(DashboardForm)
                     End Select
                 End If
                 Me.Cursor = Cursors.Default
@@ -1445,15 +1445,15 @@ Partial Public Class PurchaseEntryForm
                 MessageBox.Show(String.Format("Purchase Bill '{0}' Updated Successfully", purchaseId), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 Me.Cursor = Cursors.WaitCursor
-                SessionState.DocumentType = "PURCHASE"
-                SessionState.DocumentNumber = tranId.ToString()
+                DashboardForm.DocumentType = "PURCHASE"
+                DashboardForm.DocumentNumber = tranId.ToString()
                 Me.Cursor = Cursors.WaitCursor
                 If Me.Owner IsNot Nothing AndAlso (PrintPreviewForm2.Visible = False) Then
                     Select Case Me.Owner.Name
                         Case "frmsearchpurchases"
                             PrintPreviewForm2.Show(SearchPurchasesForm)
                         Case "frmdashboard"
-                            PrintPreviewForm2.Show(SessionState)
+                            PrintPreviewForm2.Show(DashboardForm)
                     End Select
                 End If
                 Me.Cursor = Cursors.Default

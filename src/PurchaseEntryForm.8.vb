@@ -79,8 +79,8 @@ Partial Public Class PurchaseEntryForm
                     End If
                     ' These session values pass the typed name to AccountsForm as a supplier to
                     ' create.
-                    AppContext.AppContext.SessionState.DocumentType = "Supplier"
-                    AppContext.AppContext.SessionState.DocumentNumber = Trim(VendorComboBox.Text)
+                    My.Forms.DashboardForm.DocumentType = "Supplier"
+                    My.Forms.DashboardForm.DocumentNumber = Trim(VendorComboBox.Text)
                     Dim ledger_supplier As New AccountsForm
                     ledger_supplier.ShowDialog()
                     ' Checked again after the dialog closes, because it can close without a save.
@@ -195,7 +195,7 @@ Partial Public Class PurchaseEntryForm
             Else
                 SerialNoErrorIcon.Visible = False
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -257,7 +257,7 @@ Partial Public Class PurchaseEntryForm
             End Select
 
             ' With ConfirmActions off, the entry is saved without asking.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show(msgResult, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     SerialProductComboBox.Focus()
                     Exit Sub

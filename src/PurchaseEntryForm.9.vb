@@ -19,19 +19,19 @@ Partial Public Class PurchaseEntryForm
         ' Rows are matched by AccountId = ItemCode and AccountType 'PURCHASE', and soft-deleted
         ' rows (Deleted = 1) are left out. The newest entries come first.
         Dim Sql As String = "SELECT SS.Id, PM.ProductName, SS.SerialNo, SS.SalePrice, SS.MinSalePrice, SS.MRP from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
-        If Defaults.ShowUnitColumn = True And AppContext.AppContext.SessionState.UsePriceCategory = False And AppContext.AppContext.SessionState.SerialAverageWise = False Then
+        If Defaults.ShowUnitColumn = True And My.Forms.DashboardForm.UsePriceCategory = False And My.Forms.DashboardForm.ImeiTrackingEnabled = False Then
             Sql = "SELECT SS.Id, PM.ProductName, SS.SerialNo, SS.SalePrice, SS.MinSalePrice, SS.MRP, SS.ExpiryDate, SS.Qty from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
         End If
-        If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.SerialAverageWise = False Then
+        If Defaults.ShowUnitColumn = False And My.Forms.DashboardForm.UsePriceCategory = True And My.Forms.DashboardForm.ImeiTrackingEnabled = False Then
             Sql = "SELECT SS.Id, PM.ProductName, SS.SerialNo, SS.SalePrice, SS.SalePrice2, SS.SalePrice3, SS.MinSalePrice, SS.MRP from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
         End If
-        If Defaults.ShowUnitColumn = True And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.SerialAverageWise = False Then
+        If Defaults.ShowUnitColumn = True And My.Forms.DashboardForm.UsePriceCategory = True And My.Forms.DashboardForm.ImeiTrackingEnabled = False Then
             Sql = "SELECT SS.Id, PM.ProductName, SS.SerialNo, SS.SalePrice, SS.SalePrice2, SS.SalePrice3, SS.MinSalePrice, SS.MRP, SS.ExpiryDate, SS.Qty from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
         End If
-        If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = False And AppContext.AppContext.SessionState.SerialAverageWise = True Then
+        If Defaults.ShowUnitColumn = False And My.Forms.DashboardForm.UsePriceCategory = False And My.Forms.DashboardForm.ImeiTrackingEnabled = True Then
             Sql = "SELECT SS.Id, PM.ProductName, SS.SerialNo, SS.IMEI1, SS.IMEI2, SS.SalePrice, SS.MinSalePrice, SS.MRP from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
         End If
-        If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.SerialAverageWise = True Then
+        If Defaults.ShowUnitColumn = False And My.Forms.DashboardForm.UsePriceCategory = True And My.Forms.DashboardForm.ImeiTrackingEnabled = True Then
             Sql = "SELECT SS.Id, PM.ProductName, SS.SerialNo, SS.IMEI1, SS.IMEI2, SS.SalePrice, SS.SalePrice2, SS.SalePrice3, SS.MinSalePrice, SS.MRP from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
         End If
         Using mainCon As New SqlCeConnection(_connectionString)
@@ -49,9 +49,9 @@ Partial Public Class PurchaseEntryForm
         ' The unbound columns are added only on the first load. IsGridLoad keeps later reloads,
         ' such as the one after a delete, from adding them again.
         If IsGridLoad = False Then
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
                 SerialsGrid.ScrollBars = ScrollBars.Both
-                If AppContext.AppContext.SessionState.NameSalePrice2 = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel2Name = String.Empty Then
                     If Not SerialsGrid.Columns.Contains("Sale Price 2") Then
                         Dim SalePrice2 As New DataGridViewTextBoxColumn
                         ' This binds to SalePrice2, which only the price-category queries return.
@@ -63,12 +63,12 @@ Partial Public Class PurchaseEntryForm
                         SerialsGrid.Columns.Add(SalePrice2)
                     End If
                 Else
-                    If Not SerialsGrid.Columns.Contains(AppContext.AppContext.SessionState.NameSalePrice2) Then
+                    If Not SerialsGrid.Columns.Contains(My.Forms.DashboardForm.PriceLevel2Name) Then
                         Dim SalePrice2 As New DataGridViewTextBoxColumn
                         SalePrice2.DataPropertyName = "SalePrice2"
                         ' With a custom name, the header becomes that name plus " Price", so
                         ' "Wholesale" shows as "Wholesale Price".
-                        SalePrice2.HeaderText = AppContext.AppContext.SessionState.NameSalePrice2 + " Price"
+                        SalePrice2.HeaderText = My.Forms.DashboardForm.PriceLevel2Name + " Price"
                         SalePrice2.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
                         SalePrice2.Width = 125
                         SalePrice2.Name = "colsaleprice2"
@@ -76,7 +76,7 @@ Partial Public Class PurchaseEntryForm
                     End If
                 End If
 
-                If AppContext.AppContext.SessionState.NameSalePrice3 = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel3Name = String.Empty Then
                     If Not SerialsGrid.Columns.Contains("Sale Price 3") Then
                         Dim SalePrice3 As New DataGridViewTextBoxColumn
                         SalePrice3.DataPropertyName = "SalePrice3"
@@ -87,10 +87,10 @@ Partial Public Class PurchaseEntryForm
                         SerialsGrid.Columns.Add(SalePrice3)
                     End If
                 Else
-                    If Not SerialsGrid.Columns.Contains(AppContext.AppContext.SessionState.NameSalePrice3) Then
+                    If Not SerialsGrid.Columns.Contains(My.Forms.DashboardForm.PriceLevel3Name) Then
                         Dim SalePrice3 As New DataGridViewTextBoxColumn
                         SalePrice3.DataPropertyName = "SalePrice3"
-                        SalePrice3.HeaderText = AppContext.AppContext.SessionState.NameSalePrice3 + " Price"
+                        SalePrice3.HeaderText = My.Forms.DashboardForm.PriceLevel3Name + " Price"
                         SalePrice3.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
                         SalePrice3.Width = 125
                         SalePrice3.Name = "colsaleprice3"
@@ -125,7 +125,7 @@ Partial Public Class PurchaseEntryForm
             End If
 
             If Defaults.SerialLabel = "Serial No" Then
-                If AppContext.AppContext.SessionState.SerialAverageWise = True Then
+                If My.Forms.DashboardForm.ImeiTrackingEnabled = True Then
                     If Not SerialsGrid.Columns.Contains("IMEI1") Then
                         Dim IMEI1 As New DataGridViewTextBoxColumn
                         IMEI1.DataPropertyName = "IMEI1"
@@ -161,7 +161,7 @@ Partial Public Class PurchaseEntryForm
         ' Each layout block matches one query combination above and names only the columns that
         ' combination adds. Referring to colexpirydate or colsaleprice2 in another block would
         ' fail when that column is absent.
-        If Defaults.ShowUnitColumn = True And AppContext.AppContext.SessionState.UsePriceCategory = False And AppContext.AppContext.SessionState.SerialAverageWise = False Then
+        If Defaults.ShowUnitColumn = True And My.Forms.DashboardForm.UsePriceCategory = False And My.Forms.DashboardForm.ImeiTrackingEnabled = False Then
             SerialsGrid.Columns("ProductName").DisplayIndex = 1
             SerialsGrid.Columns("SerialNumber").DisplayIndex = 2
             SerialsGrid.Columns("SalePrice").DisplayIndex = 4
@@ -179,7 +179,7 @@ Partial Public Class PurchaseEntryForm
             SerialsGrid.Columns("colexpiryqty").Width = 125
             SerialsGrid.Columns("colexpiryqty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         End If
-        If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.SerialAverageWise = False Then
+        If Defaults.ShowUnitColumn = False And My.Forms.DashboardForm.UsePriceCategory = True And My.Forms.DashboardForm.ImeiTrackingEnabled = False Then
             SerialsGrid.Columns("ProductName").DisplayIndex = 1
             SerialsGrid.Columns("SerialNumber").DisplayIndex = 2
             SerialsGrid.Columns("SalePrice").DisplayIndex = 4
@@ -196,7 +196,7 @@ Partial Public Class PurchaseEntryForm
             SerialsGrid.Columns("colsaleprice2").Width = 125
             SerialsGrid.Columns("colsaleprice3").Width = 125
         End If
-        If Defaults.ShowUnitColumn = True And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.SerialAverageWise = False Then
+        If Defaults.ShowUnitColumn = True And My.Forms.DashboardForm.UsePriceCategory = True And My.Forms.DashboardForm.ImeiTrackingEnabled = False Then
             SerialsGrid.Columns("ProductName").DisplayIndex = 1
             SerialsGrid.Columns("SerialNumber").DisplayIndex = 2
             SerialsGrid.Columns("SalePrice").DisplayIndex = 4
@@ -218,7 +218,7 @@ Partial Public Class PurchaseEntryForm
             SerialsGrid.Columns("colsaleprice3").Width = 125
             SerialsGrid.Columns("colexpiryqty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         End If
-        If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = False And AppContext.AppContext.SessionState.SerialAverageWise = True Then
+        If Defaults.ShowUnitColumn = False And My.Forms.DashboardForm.UsePriceCategory = False And My.Forms.DashboardForm.ImeiTrackingEnabled = True Then
             SerialsGrid.Columns("ProductName").DisplayIndex = 1
             SerialsGrid.Columns("SerialNumber").DisplayIndex = 2
             SerialsGrid.Columns("colimei1").DisplayIndex = 4
@@ -235,7 +235,7 @@ Partial Public Class PurchaseEntryForm
             SerialsGrid.Columns("colimei1").Width = 125
             SerialsGrid.Columns("colimei2").Width = 125
         End If
-        If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.SerialAverageWise = True Then
+        If Defaults.ShowUnitColumn = False And My.Forms.DashboardForm.UsePriceCategory = True And My.Forms.DashboardForm.ImeiTrackingEnabled = True Then
             SerialsGrid.Columns("ProductName").DisplayIndex = 1
             SerialsGrid.Columns("SerialNumber").DisplayIndex = 2
             SerialsGrid.Columns("colimei1").DisplayIndex = 4
@@ -374,8 +374,8 @@ Partial Public Class PurchaseEntryForm
     Private Sub OpenPurchaseEntry(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' Session state is set before the modal dialog opens, so it holds this purchase's document
         ' for as long as the dialog runs.
-        AppContext.AppContext.SessionState.DocumentType = "PURCHASE"
-        AppContext.AppContext.SessionState.DocumentNumber = ItemCode
+        My.Forms.DashboardForm.DocumentType = "PURCHASE"
+        My.Forms.DashboardForm.DocumentNumber = ItemCode
         Dim frm As New ReminderForm
         frm.ShowDialog()
     End Sub
@@ -411,8 +411,8 @@ Partial Public Class PurchaseEntryForm
 
         ' Session state is set before the modal editor opens, so it holds this purchase's document
         ' for as long as the editor runs.
-        AppContext.AppContext.SessionState.DocumentType = "PURCHASE"
-        AppContext.AppContext.SessionState.DocumentNumber = ItemCode
+        My.Forms.DashboardForm.DocumentType = "PURCHASE"
+        My.Forms.DashboardForm.DocumentNumber = ItemCode
         If e.RowIndex >= 0 Then
             EdiId = SerialsGrid.Rows(e.RowIndex).Cells(1).Value.ToString
             Dim fm As New SerialEditForm
@@ -427,8 +427,8 @@ Partial Public Class PurchaseEntryForm
                 Exit Sub
             End If
 
-            AppContext.AppContext.SessionState.DocumentType = "PURCHASE"
-            AppContext.AppContext.SessionState.DocumentNumber = ItemCode
+            My.Forms.DashboardForm.DocumentType = "PURCHASE"
+            My.Forms.DashboardForm.DocumentNumber = ItemCode
             EdiId = SerialsGrid.Rows(SerialsGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
             Dim fm As New SerialEditForm
             fm.ShowDialog()
@@ -460,8 +460,8 @@ Partial Public Class PurchaseEntryForm
             Exit Sub
         End If
 
-        AppContext.AppContext.SessionState.DocumentType = "PURCHASE"
-        AppContext.AppContext.SessionState.DocumentNumber = ItemCode
+        My.Forms.DashboardForm.DocumentType = "PURCHASE"
+        My.Forms.DashboardForm.DocumentNumber = ItemCode
         Dim fm As New SerialEditForm
         fm.ShowDialog()
     End Sub
@@ -490,10 +490,10 @@ Partial Public Class PurchaseEntryForm
                 Confirm = String.Format("Are you sure to delete Serial No. '{0}' of '{1}'?", EditModelNo, InvoiceNumber)
         End Select
         ' If Ask Before Delete is true then show confirmation message
-        If Not AppContext.AppContext.SessionState.ConfirmActions OrElse MessageBox.Show(Confirm, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
+        If Not My.Forms.DashboardForm.ConfirmActions OrElse MessageBox.Show(Confirm, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
             ' With no approval code set, the delete goes ahead without a passcode. Otherwise the
             ' passcode dialog must return OK.
-            If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+            If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
             ElseIf Not New PasscodeForm().ShowDialog() = DialogResult.OK Then
                 Exit Sub
             End If

@@ -41,12 +41,12 @@ Partial Public Class PurchaseOrderForm
         Me.Text = "Unsaved Purchase Order"
 
         ' Create Table And Columns
-        global_continuity = AppContext.AppContext.SessionState.BillContinuity
+        global_continuity = My.Forms.DashboardForm.DefaultTaxMethod
         ConfigureItemsTable()
         ConfigureTaxSummaryTable()
 
         ' To check the business type
-        Select Case AppContext.AppContext.SessionState.BusinessType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 ' The handler is detached while the index is set, so OnGstTypeChanged does not run
                 ' during load. Index 0 is Non GST, 1 is GST and 2 is Bill of Supply, matching the
@@ -67,7 +67,7 @@ Partial Public Class PurchaseOrderForm
                 AddHandler TypeCombo.SelectedIndexChanged, AddressOf OnGstTypeChanged
         End Select
 
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+        If My.Forms.DashboardForm.GstCessEnabled = True Then
             CessCombo.Enabled = True
             CessCombo.TabStop = True
         Else
@@ -75,7 +75,7 @@ Partial Public Class PurchaseOrderForm
             CessCombo.TabStop = False
         End If
 
-        If AppContext.AppContext.SessionState.GstRateEnabled = True Then
+        If My.Forms.DashboardForm.ItemTaxEditable = True Then
             ItemTaxCombo.Enabled = True
             ItemTaxCombo.TabStop = True
         Else
@@ -121,19 +121,19 @@ Partial Public Class PurchaseOrderForm
 
 
         ' To fill the data grid view with the selection of the unsaved transactions
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
             ApplyTaxTypeLayout()
         Else
             ' The document number is copied and then cleared, so it is used once and a later new
             ' order starts empty.
-            _orderId = AppContext.AppContext.SessionState.DocumentNumber
+            _orderId = My.Forms.DashboardForm.DocumentNumber
             ' To set the data to empty string
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             LoadPurchaseOrder(_orderId)
         End If
 
 
-        If AppContext.AppContext.SessionState.PurchaseOrderCriteriaType = "Item Code" Then
+        If My.Forms.DashboardForm.DefaultItemSearchBy = "Item Code" Then
             CodeRadio.Checked = True
         Else
             TaggingRadio.Checked = True
@@ -428,7 +428,7 @@ Partial Public Class PurchaseOrderForm
 
             ' Cess from the item master is applied only in GST mode with cess enabled. An existing
             ' cess is left alone when the database value is null.
-            If AppContext.AppContext.SessionState.GstCessEnabled AndAlso TypeCombo.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
+            If My.Forms.DashboardForm.GstCessEnabled AndAlso TypeCombo.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
                 CessCombo.Text = CStr(Val(reader("CessRate")))
             End If
         Else
@@ -489,7 +489,7 @@ Partial Public Class PurchaseOrderForm
                 TotalPriceTextBox2.Text = AppUtilities.FormatAmount(total_price)
             End If
 
-            If AppContext.AppContext.SessionState.GstCessEnabled AndAlso TypeCombo.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
+            If My.Forms.DashboardForm.GstCessEnabled AndAlso TypeCombo.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
                 CessCombo.Text = CStr(Val(reader("CessRate")))
             End If
 
@@ -548,15 +548,15 @@ Partial Public Class PurchaseOrderForm
         ' To error tracking
         If DatabaseChecks.ProductNameExists(Trim(ItemBox.Text)) = False Then
 
-            If AppContext.AppContext.SessionState.BlockUnknownItems Then
+            If My.Forms.DashboardForm.AllowQuickProductAdd Then
                 ProductErrorIcon2.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     Call MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
                 ItemBox.Focus()
             Else
                 ProductErrorIcon2.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     Call MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
                 ItemBox.Focus()
@@ -620,7 +620,7 @@ Partial Public Class PurchaseOrderForm
                 AmountErrorIcon2.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 Call MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Else
@@ -672,7 +672,7 @@ Partial Public Class PurchaseOrderForm
 
             ' A rate picked in the combo overrides the master rates. CGST and SGST are each half
             ' of IGST, rounded to 2 places, so 18 gives 9 and 9 and 12 gives 6 and 6.
-            If AppContext.AppContext.SessionState.GstRateEnabled = True AndAlso ItemTaxCombo.Text <> "" Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True AndAlso ItemTaxCombo.Text <> "" Then
 
                 igst_rate = Trim(ItemTaxCombo.Text)
                 cgst_rate = Math.Round((Val(igst_rate) / 2), 2)
@@ -689,15 +689,15 @@ Partial Public Class PurchaseOrderForm
                 Case "Product"
                     Select Case part_type_check
                         Case "Apparel"
-                            If AppContext.AppContext.SessionState.ApparelRateLimit <> String.Empty AndAlso Val(Trim(PurchasePriceTextBox2.Text)) <= Val(AppContext.AppContext.SessionState.ApparelRateLimit) Then
-                                igst_rate = AppContext.AppContext.SessionState.ApparelGstRate
-                                cgst_rate = Math.Round(Val(AppContext.AppContext.SessionState.ApparelGstRate) / 2, 2)
+                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(Trim(PurchasePriceTextBox2.Text)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                igst_rate = My.Forms.DashboardForm.ApparelTaxRate
+                                cgst_rate = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                                 sgst_rate = cgst_rate
                             End If
                         Case "Footwear"
-                            If AppContext.AppContext.SessionState.FootwearRateLimit <> String.Empty AndAlso Val(Trim(PurchasePriceTextBox2.Text)) <= Val(AppContext.AppContext.SessionState.FootwearRateLimit) Then
-                                igst_rate = AppContext.AppContext.SessionState.FootwearGstRate
-                                cgst_rate = Math.Round(Val(AppContext.AppContext.SessionState.FootwearGstRate) / 2, 2)
+                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(Trim(PurchasePriceTextBox2.Text)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                igst_rate = My.Forms.DashboardForm.FootwearTaxRate
+                                cgst_rate = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                                 sgst_rate = cgst_rate
                             End If
 
@@ -716,7 +716,7 @@ Partial Public Class PurchaseOrderForm
                 ItemsTable.Rows.Add(s_no_continuity, product_id, product_name, purchase_unit, purchase_quantity, purchase_rate, purchase_amount, cgst_rate, sgst_rate, igst_rate, cess_rate, discount_percent, part_description, part_name_description)
             Else
                 ' For editing the existing row
-                If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+                If My.Forms.DashboardForm.DecimalQuantityEnabled Then
                     ' On a merge only Qty and TotalPrice change. The first row's unit, discount,
                     ' cess and tax rates stay as they were. For example, Qty "3" plus 2 gives 5,
                     ' and 150.00 plus 100.00 gives 250.00.
@@ -761,11 +761,11 @@ Partial Public Class PurchaseOrderForm
         End If
 
         If TypeCombo.SelectedItem.ToString() = "GST" Then
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 CessCombo.Enabled = True
             End If
 
-            If AppContext.AppContext.SessionState.GstRateEnabled = True Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True Then
                 ItemTaxCombo.Enabled = True
             End If
 

@@ -276,7 +276,7 @@ Partial Public Class PurchaseOrderForm
         ' Rounding to two decimals first keeps the round-off amount a two-decimal value of at most
         ' 0.50.
         netTotal = Math.Round(netTotal, 2)
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             ' Math.Round on a Decimal rounds halves to the even whole number, so 100.50 becomes
             ' 100 and 101.50 becomes 102. When the total is already whole, neither branch below
             ' runs and no round-off row is added.
@@ -333,7 +333,7 @@ Partial Public Class PurchaseOrderForm
         netTotal = SubTotalAmount + CgstTotal + SgstTotal + IgstTotal
         netTotal = netTotal - DiscountAmount
         netTotal = netTotal + ShippingCharge
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             Dim roundedTotal As Int64 = Math.Round(netTotal, 0)
             If CDec(roundedTotal) < netTotal Then
                 TaxSummaryTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(netTotal - roundedTotal, "0.00"))
@@ -372,7 +372,7 @@ Partial Public Class PurchaseOrderForm
     End Sub
 
     Private Sub RemoveSelectedParticular(sender As Object, e As EventArgs) Handles DeleteMenuItem2.Click
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             ' No is the default button, so pressing Enter keeps the row.
             If MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Exit Sub
@@ -396,7 +396,7 @@ Partial Public Class PurchaseOrderForm
     End Sub
 
     Private Sub ValidateAmountKeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityTextBox2.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
                 e.Handled = True
                 Exit Sub

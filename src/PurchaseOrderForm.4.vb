@@ -92,8 +92,8 @@ Partial Public Class PurchaseOrderForm
                 VendorCombo.Focus()
                 Return
             End If
-            AppContext.AppContext.SessionState.DocumentType = "Supplier"
-            AppContext.AppContext.SessionState.DocumentNumber = Trim(VendorCombo.Text)
+            My.Forms.DashboardForm.DocumentType = "Supplier"
+            My.Forms.DashboardForm.DocumentNumber = Trim(VendorCombo.Text)
             Dim accountsDialog As New AccountsForm
             accountsDialog.ShowDialog()
             ' Checked again after the dialog because the user may close it without saving the

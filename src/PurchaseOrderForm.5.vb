@@ -29,7 +29,7 @@ Partial Public Class PurchaseOrderForm
                 Exit Sub
             Else
                 ' The confirmation prompt appears only when ConfirmActions is on in the session.
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to save new purchase order?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
@@ -40,7 +40,7 @@ Partial Public Class PurchaseOrderForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             Else
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to update purchase order?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
@@ -1269,9 +1269,9 @@ Partial Public Class PurchaseOrderForm
         Else
             Me.Cursor = Cursors.WaitCursor
 
-            AppContext.AppContext.SessionState.DocumentType = "PURCHASE ORDER"
+            My.Forms.DashboardForm.DocumentType = "PURCHASE ORDER"
             ' The preview receives the internal order Id, not the printed order number.
-            AppContext.AppContext.SessionState.DocumentNumber = orderId.ToString
+            My.Forms.DashboardForm.DocumentNumber = orderId.ToString
 
             Me.Cursor = Cursors.WaitCursor
             ' The preview is shown only when this form has an owner named
@@ -1283,7 +1283,7 @@ Partial Public Class PurchaseOrderForm
                         Case "frmsearchpurchaseorders"
                             My.Forms.PrintPreviewForm2.Show(My.Forms.PurchaseOrderSearchForm)
                         Case "frmdashboard"
-                            My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.DashboardForm)
                     End Select
                 End If
             End If

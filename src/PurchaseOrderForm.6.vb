@@ -152,7 +152,7 @@ Partial Public Class PurchaseOrderForm
                 End If
 
                 ' Cess is filled only when the session enables cess and the order is GST.
-                If AppContext.AppContext.SessionState.GstCessEnabled Then
+                If My.Forms.DashboardForm.GstCessEnabled Then
                     If TypeCombo.SelectedItem.ToString = "GST" Then
                         If Not DRD.Item("CessRate") Is System.DBNull.Value Then
                             CessCombo.Text = Val(DRD.Item("CessRate"))
@@ -239,7 +239,7 @@ Partial Public Class PurchaseOrderForm
                     TotalPriceTextBox2.Text = AppUtilities.FormatAmount(decTotalAmount)
                 End If
 
-                If AppContext.AppContext.SessionState.GstCessEnabled Then
+                If My.Forms.DashboardForm.GstCessEnabled Then
                     If TypeCombo.SelectedItem.ToString = "GST" Then
                         If Not DRD.Item("CessRate") Is System.DBNull.Value Then
                             CessCombo.Text = Val(DRD.Item("CessRate"))
@@ -373,7 +373,7 @@ Partial Public Class PurchaseOrderForm
                         TotalPriceTextBox2.Text = AppUtilities.FormatAmount(decTotalAmount)
                     End If
 
-                    If AppContext.AppContext.SessionState.GstCessEnabled Then
+                    If My.Forms.DashboardForm.GstCessEnabled Then
                         If TypeCombo.SelectedItem.ToString = "GST" Then
                             If Not DRD.Item("CessRate") Is System.DBNull.Value Then
                                 CessCombo.Text = Val(DRD.Item("CessRate"))
@@ -441,7 +441,7 @@ Partial Public Class PurchaseOrderForm
                         decTotalAmount = Val(QuantityTextBox2.Text) * Val(PurchasePriceTextBox2.Text)
                         TotalPriceTextBox2.Text = AppUtilities.FormatAmount(decTotalAmount)
                     End If
-                    If AppContext.AppContext.SessionState.GstCessEnabled Then
+                    If My.Forms.DashboardForm.GstCessEnabled Then
                         If TypeCombo.SelectedItem.ToString = "GST" Then
                             If Not DRD.Item("CessRate") Is System.DBNull.Value Then
                                 CessCombo.Text = Val(DRD.Item("CessRate"))
@@ -488,8 +488,8 @@ Partial Public Class PurchaseOrderForm
     Private Sub OpenPurchaseOrderDialog(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' The reminder dialog receives the document type and number through shared session state,
         ' so both are set before ShowDialog.
-        AppContext.AppContext.SessionState.DocumentType = "PURCHASE ORDER"
-        AppContext.AppContext.SessionState.DocumentNumber = _orderId
+        My.Forms.DashboardForm.DocumentType = "PURCHASE ORDER"
+        My.Forms.DashboardForm.DocumentNumber = _orderId
 
         Dim reminder As New ReminderForm
         reminder.ShowDialog()
@@ -801,18 +801,18 @@ Partial Public Class PurchaseOrderForm
                         ProductCombo.Focus()
                         Exit Sub
                     End If
-                    AppContext.AppContext.SessionState.DocumentType = "Product"
-                    AppContext.AppContext.SessionState.DocumentNumber = Trim(ProductCombo.Text)
+                    My.Forms.DashboardForm.DocumentType = "Product"
+                    My.Forms.DashboardForm.DocumentNumber = Trim(ProductCombo.Text)
                     Dim productEntry As New ProductEntryForm
                     productEntry.ShowDialog()
 
                     ' The product form reports success by setting the type to "Product Added" and
                     ' the number to the saved name. Both are cleared once read.
-                    If AppContext.AppContext.SessionState.DocumentType = "Product Added" Then
-                        ProductCombo.Text = AppContext.AppContext.SessionState.DocumentNumber
+                    If My.Forms.DashboardForm.DocumentType = "Product Added" Then
+                        ProductCombo.Text = My.Forms.DashboardForm.DocumentNumber
                         'Product Added
-                        AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-                        AppContext.AppContext.SessionState.DocumentType = String.Empty
+                        My.Forms.DashboardForm.DocumentNumber = String.Empty
+                        My.Forms.DashboardForm.DocumentType = String.Empty
                     End If
 
                     ' Checked again, because the product form may close without saving.

@@ -410,15 +410,15 @@ Partial Public Class PurchaseOrderForm
     ''' "Product Added" means DocumentNumber holds the new product's name. Both are reset once read.
     ''' </summary>
     Private Sub AddProductLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles AddItemLink.LinkClicked
-        AppContext.AppContext.SessionState.DocumentType = "Product"
-        AppContext.AppContext.SessionState.DocumentNumber = ""
+        My.Forms.DashboardForm.DocumentType = "Product"
+        My.Forms.DashboardForm.DocumentNumber = ""
 
         Dim fnaddproduct As New ProductEntryForm
         fnaddproduct.ShowDialog()
-        If AppContext.AppContext.SessionState.DocumentType = "Product Added" Then
-            ItemBox.Text = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+        If My.Forms.DashboardForm.DocumentType = "Product Added" Then
+            ItemBox.Text = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
 
         If DatabaseChecks.ProductNameExists(ItemBox.Text) Then
@@ -512,7 +512,7 @@ Partial Public Class PurchaseOrderForm
     ''' case the grid keeps its current state.
     ''' </summary>
     Private Sub ShowSupplierSuggestions(typ As String, supplierid As String, itemid As String)
-        If AppContext.AppContext.SessionState.ShowPurchaseHistory = True AndAlso DatabaseChecks.ProductNameExists(Trim(ItemBox.Text)) Then
+        If My.Forms.DashboardForm.ShowPurchaseHistory = True AndAlso DatabaseChecks.ProductNameExists(Trim(ItemBox.Text)) Then
             Dim dt As DataTable = BillingData.GetItemHistory(typ, itemid, supplierid)
             If dt.Rows.Count > 0 Then
                 TransactionsGrid.RowTemplate.Height = 19

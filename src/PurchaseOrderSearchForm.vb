@@ -319,7 +319,7 @@ Public Class PurchaseOrderSearchForm
 
         ' Only one order form at a time: nothing happens while it is visible.
         If PurchaseOrderForm.Visible = False Then
-            SessionState.FormState = "Purchase Order Search"
+            DashboardForm.CallerForm = "Purchase Order Search"
             _selectedOrderId = String.Empty
             PurchaseOrderForm.Show(Me)
         Else
@@ -381,8 +381,8 @@ Public Class PurchaseOrderSearchForm
     Private Sub DetailsMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles DetailsMenuItem.Click
 
         If PurchaseOrderForm.Visible = False Then
-            SessionState.DocumentNumber = _selectedOrderId
-            SessionState.FormState = "Purchase Order Search"
+            DashboardForm.DocumentNumber = _selectedOrderId
+            DashboardForm.CallerForm = "Purchase Order Search"
             PurchaseOrderForm.Show(Me)
         End If
 
@@ -419,8 +419,8 @@ Public Class PurchaseOrderSearchForm
             If OrdersGrid.CurrentCell.RowIndex >= 0 Then
                 If PurchaseOrderForm.Visible = False Then
                     _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    SessionState.FormState = "Purchase Order Search"
-                    SessionState.DocumentNumber = _selectedOrderId
+                    DashboardForm.CallerForm = "Purchase Order Search"
+                    DashboardForm.DocumentNumber = _selectedOrderId
                     PurchaseOrderForm.Show(Me)
                 End If
                 e.Handled = True
@@ -457,7 +457,7 @@ Public Class PurchaseOrderSearchForm
         End If
 
         'Execute code after user confirmation
-        If SessionState.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode = String.Empty Then
             If Not PurchaseOrderForm.Visible = True Then
                 Dim frmnew As New PasscodeForm
                 Dim dlgresult As DialogResult
@@ -645,8 +645,8 @@ execute:
             If OrdersGrid.CurrentCell.RowIndex >= 0 Then
                 If PurchaseOrderForm.Visible = False Then
                     _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    SessionState.FormState = "Purchase Order Search"
-                    SessionState.DocumentNumber = _selectedOrderId
+                    DashboardForm.CallerForm = "Purchase Order Search"
+                    DashboardForm.DocumentNumber = _selectedOrderId
                     PurchaseOrderForm.Show(Me)
                 End If
             End If
@@ -654,8 +654,8 @@ execute:
     End Sub
 
     Private Sub PrintExportEmailMenuItem_Click(sender As Object, e As EventArgs) Handles PrintExportEmailMenuItem.Click
-        SessionState.DocumentType = "PURCHASE ORDER"
-        SessionState.DocumentNumber = _selectedOrderId
+        DashboardForm.DocumentType = "PURCHASE ORDER"
+        DashboardForm.DocumentNumber = _selectedOrderId
         Me.Cursor = Cursors.WaitCursor
         If PrintPreviewForm2.Visible = False Then
             PrintPreviewForm2.Show(Me)
@@ -665,9 +665,9 @@ execute:
 
     Private Sub ConvertToBillMenuItem_Click(sender As Object, e As EventArgs) Handles ConvertToBillMenuItem.Click
         If Not PurchaseEntryForm.Visible Then
-            SessionState.DocumentNumber = _selectedOrderId
-            SessionState.FormState = "Convert Purchase Order"
-            PurchaseEntryForm.Show(SessionState)
+            DashboardForm.DocumentNumber = _selectedOrderId
+            DashboardForm.CallerForm = "Convert Purchase Order"
+            PurchaseEntryForm.Show(DashboardForm)
             ' This form closes once the purchase entry form is shown for conversion.
             Me.Close()
         End If
@@ -876,7 +876,7 @@ execute:
         End If
 
         'Ask for the passcode when required
-        If SessionState.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode = String.Empty Then
             If Not PurchaseOrderForm.Visible = True Then
                 Dim frmnew As New PasscodeForm
                 Dim dlgresult As DialogResult

@@ -38,7 +38,7 @@ Public Class PurchaseParticularEditForm
         ' allow. Any other party type falls to the Else branch below.
         If PurchaseOrderForm.sOType = "GST" Then
 
-            If SessionState.TaxWillBeApplied Then
+            If DashboardForm.ItemTaxEditable Then
                 ItemTaxComboBox.Enabled = True
                 ItemTaxComboBox.TabStop = True
             Else
@@ -46,7 +46,7 @@ Public Class PurchaseParticularEditForm
                 ItemTaxComboBox.TabStop = False
             End If
 
-            If SessionState.GstCessEnabled Then
+            If DashboardForm.GstCessEnabled Then
                 CessComboBox.Enabled = True
             Else
                 CessComboBox.Enabled = False
@@ -145,7 +145,7 @@ Public Class PurchaseParticularEditForm
 
         ' The confirmation comes before validation, so the user may confirm and still get the
         ' required-fields alert.
-        If SessionState.ConfirmActions Then
+        If DashboardForm.ConfirmActions Then
             If MessageBox.Show(String.Format("Are you sure to update particular?", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Return
             End If
@@ -215,7 +215,7 @@ Public Class PurchaseParticularEditForm
 
             ' A tax picked in the box overrides the stored rates. CGST and SGST are each half of
             ' IGST, rounded to 2 places: 18 gives 9 and 9, and 5 gives 2.5 and 2.5.
-            If SessionState.TaxWillBeApplied AndAlso ItemTaxComboBox.Text <> "" Then
+            If DashboardForm.ItemTaxEditable AndAlso ItemTaxComboBox.Text <> "" Then
                 igstrate = Trim(ItemTaxComboBox.Text)
                 cgstrate = Math.Round(Val(igstrate) / 2, 2)
                 sgstrate = cgstrate
@@ -227,16 +227,16 @@ Public Class PurchaseParticularEditForm
             ' price of 1000 or less takes the BelowValue rate.
             If itemsubtype = "Product" Then
 
-                If itemfolder = "Apparel" AndAlso SessionState.TaxOnProductinApparelFolder <> String.Empty AndAlso Val(Trim(PurchasePriceTextBox.Text)) <= Val(SessionState.TaxOnProductinApparelFolder) Then       'For Apparel Folder
+                If itemfolder = "Apparel" AndAlso DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(Trim(PurchasePriceTextBox.Text)) <= Val(DashboardForm.ApparelPriceLimit) Then       'For Apparel Folder
 
-                    igstrate = SessionState.TaxOnProductinApparelFolderBelowValue
-                    cgstrate = Math.Round(Val(SessionState.TaxOnProductinApparelFolderBelowValue) / 2, 2)
+                    igstrate = DashboardForm.ApparelTaxRate
+                    cgstrate = Math.Round(Val(DashboardForm.ApparelTaxRate) / 2, 2)
                     sgstrate = cgstrate
 
-                ElseIf itemfolder = "Footwear" AndAlso SessionState.TaxOnProductinFootwearFolder <> String.Empty AndAlso Val(Trim(PurchasePriceTextBox.Text)) <= Val(SessionState.TaxOnProductinFootwearFolder) Then       'For Footwear Folder
+                ElseIf itemfolder = "Footwear" AndAlso DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(Trim(PurchasePriceTextBox.Text)) <= Val(DashboardForm.FootwearPriceLimit) Then       'For Footwear Folder
 
-                    igstrate = SessionState.TaxOnProductinFootwearFolderBelowValue
-                    cgstrate = Math.Round(Val(SessionState.TaxOnProductinFootwearFolderBelowValue) / 2, 2)
+                    igstrate = DashboardForm.FootwearTaxRate
+                    cgstrate = Math.Round(Val(DashboardForm.FootwearTaxRate) / 2, 2)
                     sgstrate = cgstrate
 
                 End If
@@ -400,7 +400,7 @@ Public Class PurchaseParticularEditForm
 
         ' With decimal quantity on, one dot and at most three decimals are allowed: "2.125" takes
         ' no further digit. Otherwise digits only.
-        If SessionState.DecimalQuantityEnabled Then
+        If DashboardForm.DecimalQuantityEnabled Then
             If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso e.KeyChar <> "." Then
                 e.Handled = True
             End If

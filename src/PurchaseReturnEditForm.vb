@@ -28,7 +28,7 @@ Public Class PurchaseReturnEditForm
         End If
 
         If PurchaseReturnForm.ReturnTypeName = "GST" Then
-            If SessionState.TaxEnabled Then
+            If DashboardForm.ItemTaxEditable Then
                 TaxComboBox.Enabled = True
                 TaxComboBox.TabStop = True
             Else
@@ -36,7 +36,7 @@ Public Class PurchaseReturnEditForm
                 TaxComboBox.TabStop = False
             End If
 
-            If SessionState.GstCessEnabled Then
+            If DashboardForm.GstCessEnabled Then
                 CessComboBox.Enabled() = True
             Else
                 CessComboBox.Enabled = False
@@ -170,7 +170,7 @@ Public Class PurchaseReturnEditForm
 
                 ' A typed rate overrides the product's stored rates. CGST and SGST are each half
                 ' of it, rounded to 2 places: 12 gives 6 and 6, and 5 gives 2.5 and 2.5.
-                If SessionState.TaxEnabled Then
+                If DashboardForm.ItemTaxEditable Then
                     If Not TaxComboBox.Text = "" Then
                         igst = Trim(TaxComboBox.Text)
                         cgst = CStr(Math.Round(Val(igst) / 2, 2))
@@ -203,15 +203,15 @@ Public Class PurchaseReturnEditForm
                 ' turns the slab off.
                 If model = "Product" Then
                     If category = "Apparel" Then
-                        If SessionState.ApparelPriceCap <> String.Empty AndAlso Val(Trim(PurchasePriceBox.Text)) <= Val(SessionState.ApparelPriceCap) Then
-                            igst = SessionState.ApparelHigherRate
-                            cgst = CStr(Math.Round(Val(SessionState.ApparelHigherRate) / 2, 2))
+                        If DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(Trim(PurchasePriceBox.Text)) <= Val(DashboardForm.ApparelPriceLimit) Then
+                            igst = DashboardForm.ApparelTaxRate
+                            cgst = CStr(Math.Round(Val(DashboardForm.ApparelTaxRate) / 2, 2))
                             sgst = cgst
                         End If
                     ElseIf category = "Footwear" Then
-                        If SessionState.FootwearPriceCap <> String.Empty AndAlso Val(Trim(PurchasePriceBox.Text)) <= Val(SessionState.FootwearPriceCap) Then
-                            igst = SessionState.FootwearHigherRate
-                            cgst = CStr(Math.Round(Val(SessionState.FootwearHigherRate) / 2, 2))
+                        If DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(Trim(PurchasePriceBox.Text)) <= Val(DashboardForm.FootwearPriceLimit) Then
+                            igst = DashboardForm.FootwearTaxRate
+                            cgst = CStr(Math.Round(Val(DashboardForm.FootwearTaxRate) / 2, 2))
                             sgst = cgst
                         End If
                     End If
@@ -364,7 +364,7 @@ Public Class PurchaseReturnEditForm
         ' Decimal mode allows up to 3 places, and pos 4 means three digits already follow the dot.
         ' There is no caret check here, so once three decimals exist no further digit can be typed
         ' anywhere in the box. Without decimal mode only digits and control keys pass.
-        If (SessionState.DecimalQuantityEnabled = True) Then 'If company is dealing with fraction qty like kg,ltr etc
+        If (DashboardForm.DecimalQuantityEnabled = True) Then 'If company is dealing with fraction qty like kg,ltr etc
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = "." Then
                 e.Handled = True
             Else

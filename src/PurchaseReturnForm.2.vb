@@ -71,7 +71,7 @@ Partial Public Class PurchaseReturnForm
         ' ReturnTypeChanged is detached while the index is set so it does not fire during load.
         ' Index 0 is Non GST, 1 is GST and 2 is Bill of Supply; ToggleQuantityOptions relies on
         ' the same order.
-        Select Case AppContext.AppContext.SessionState.CompanyTaxType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
 
             Case "GST"
                 RemoveHandler PurchaseTypeComboBox.SelectedIndexChanged, AddressOf ReturnTypeChanged
@@ -94,7 +94,7 @@ Partial Public Class PurchaseReturnForm
         End Select
 
         ' With cess off the combo is also taken out of the tab order, so keyboard entry skips it.
-        If (AppContext.AppContext.SessionState.GstCessEnabled) Then
+        If (My.Forms.DashboardForm.GstCessEnabled) Then
             Me.CessCombo.Enabled = True
             Me.CessCombo.TabStop = True
         Else
@@ -103,7 +103,7 @@ Partial Public Class PurchaseReturnForm
         End If
 
         ' With GST rate entry off the item rate combo is also taken out of the tab order.
-        If (AppContext.AppContext.SessionState.GstRateEnabled) Then
+        If (My.Forms.DashboardForm.ItemTaxEditable) Then
             Me.ItemTaxCombo.Enabled = True
             Me.ItemTaxCombo.TabStop = True
         Else
@@ -165,14 +165,14 @@ Partial Public Class PurchaseReturnForm
         ' A pending return number is consumed and cleared before loading, so the next form opened
         ' starts as a new bill; ApplyTaxMode runs in both branches only after the form's data is
         ' in place.
-        If AppContext.AppContext.SessionState.PendingReturnNo = String.Empty Then
+        If My.Forms.DashboardForm.SelectedId = String.Empty Then
 
             DisablePartNumberPanel()
             ApplyTaxMode()
 
         Else
-            _returnId = AppContext.AppContext.SessionState.PendingReturnNo
-            AppContext.AppContext.SessionState.PendingReturnNo = String.Empty
+            _returnId = My.Forms.DashboardForm.SelectedId
+            My.Forms.DashboardForm.SelectedId = String.Empty
             LoadReturn(_returnId)
             ApplyTaxMode()
         End If
@@ -531,7 +531,7 @@ Partial Public Class PurchaseReturnForm
 
             End If
 
-            If (AppContext.AppContext.SessionState.GstCessEnabled = True) Then
+            If (My.Forms.DashboardForm.GstCessEnabled = True) Then
                 If (Me.PurchaseTypeComboBox.SelectedItem.ToString = "GST") Then
 
                     If (Not sql_datareader("CessRate") Is DBNull.Value) Then
@@ -603,7 +603,7 @@ Partial Public Class PurchaseReturnForm
 
             End If
 
-            If (AppContext.AppContext.SessionState.GstCessEnabled = True) Then
+            If (My.Forms.DashboardForm.GstCessEnabled = True) Then
                 If (Me.PurchaseTypeComboBox.SelectedItem.ToString = "GST") Then
 
                     If (Not sql_datareader("CessRate") Is DBNull.Value) Then

@@ -10,16 +10,16 @@ Partial Public Class PurchaseReturnForm
         End If
 
         If DatabaseChecks.ProductNameExists(Trim(ItemBox.Text)) = False Then
-            If AppContext.AppContext.SessionState.ProductCustomSearch = True Then
+            If My.Forms.DashboardForm.AllowQuickProductAdd = True Then
                 ProductErrorIcon.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
                 ItemBox.Focus()
                 Exit Sub
             Else
                 ProductErrorIcon.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
                 ItemBox.Focus()
@@ -75,7 +75,7 @@ Partial Public Class PurchaseReturnForm
             Else
                 AmountErrorIcon.Visible = False
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             Exit Sub
@@ -123,7 +123,7 @@ Partial Public Class PurchaseReturnForm
         Dim GPerc2 As String() = BillingData.GetProductTaxRatesByName(Trim(ItemBox.Text))
         ' The rate array holds the state rate, then the central rate, then the total rate.
         StateTaxPerc = GPerc2(0) : CentralTaxPerc = GPerc2(1) : TotalTaxPerc = GPerc2(2)
-        If AppContext.AppContext.SessionState.TwinTaxApplicableUpToBSOnly = True Then
+        If My.Forms.DashboardForm.ItemTaxEditable = True Then
             If Not ItemTaxCombo.Text = "" Then
                 TotalTaxPerc = Trim(ItemTaxCombo.Text)
                 ' The total rate is split evenly between state and central tax. For example, 5
@@ -138,21 +138,21 @@ Partial Public Class PurchaseReturnForm
             ' This check runs after the typed tax rate, so a low-price clothing or footwear rate
             ' replaces any rate entered by hand.
             If ProdTypeText = "Apparel" Then
-                If AppContext.AppContext.SessionState.ClothingFCT <> String.Empty Then
+                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                     ' The lower rate applies only when a threshold is set and the unit purchase
                     ' price is at or below it. With a threshold of 1000, a price of exactly 1000
                     ' gets the lower rate.
-                    If Val(Trim(PurchasePriceBox.Text)) <= Val(AppContext.AppContext.SessionState.ClothingFCT) Then
-                        TotalTaxPerc = AppContext.AppContext.SessionState.ClothingTR1
-                        StateTaxPerc = Math.Round(Val(AppContext.AppContext.SessionState.ClothingTR1) / 2, 2)
+                    If Val(Trim(PurchasePriceBox.Text)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                        TotalTaxPerc = My.Forms.DashboardForm.ApparelTaxRate
+                        StateTaxPerc = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                         CentralTaxPerc = StateTaxPerc
                     End If
                 End If
             ElseIf ProdTypeText = "Footwear" Then
-                If AppContext.AppContext.SessionState.FootwearFCT <> String.Empty Then
-                    If Val(Trim(PurchasePriceBox.Text)) <= Val(AppContext.AppContext.SessionState.FootwearFCT) Then
-                        TotalTaxPerc = AppContext.AppContext.SessionState.FootwearTR1
-                        StateTaxPerc = Math.Round(Val(AppContext.AppContext.SessionState.FootwearTR1) / 2, 2)
+                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                    If Val(Trim(PurchasePriceBox.Text)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                        TotalTaxPerc = My.Forms.DashboardForm.FootwearTaxRate
+                        StateTaxPerc = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                         CentralTaxPerc = StateTaxPerc
                     End If
                 End If
@@ -167,7 +167,7 @@ Partial Public Class PurchaseReturnForm
         If rowIndex < 0 Then
             GridItemsTable.Rows.Add(LineNo, ProductCode, ProductName, HSNCode, Qty, PurPrice, TotalPrice, StateTaxPerc, CentralTaxPerc, TotalTaxPerc, GPriceExcl, GPerc, Desc, ProdName)
         Else
-            If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+            If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
                 GridItemsTable.Rows(rowIndex)("Qty") = CDec(Qty) + CDec(GridItemsTable.Rows(rowIndex)("Qty"))
             Else
                 ' In whole-number mode CInt rounds a fractional quantity before adding it.
@@ -205,10 +205,10 @@ Partial Public Class PurchaseReturnForm
             BuildTotalsOnly()
         End If
         If PurchaseTypeComboBox.SelectedItem.ToString = "GST" Then
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 CessCombo.Enabled = True
             End If
-            If AppContext.AppContext.SessionState.TwinTaxApplicableUpToBSOnly = True Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True Then
                 ItemTaxCombo.Enabled = True
             End If
             If Trim(ItemBox.Text) <> "" Then

@@ -297,7 +297,7 @@ Partial Public Class PurchaseReturnForm
         netTotal = netTotal + _shippingAmount
         netTotal = Math.Round(netTotal, 2)
 
-        If AppContext.AppContext.SessionState.RoundOffTotal = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             ' Math.Round on a Decimal rounds halves to the even number, so 100.50 becomes 100 and
             ' 101.50 becomes 102.
             Dim roundoff As Int64 = Convert.ToInt64(Math.Round(netTotal, 0))
@@ -371,7 +371,7 @@ Partial Public Class PurchaseReturnForm
         netTotal = netTotal - _discountAmount
         netTotal = netTotal + _shippingAmount
 
-        If AppContext.AppContext.SessionState.RoundOffTotal = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             Dim roundoff As Int64 = Convert.ToInt64(Math.Round(netTotal, 0))
 
             If roundoff < netTotal Then
@@ -424,7 +424,7 @@ Partial Public Class PurchaseReturnForm
     ''' untouched.
     ''' </summary>
     Private Sub RemoveParticular(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteMenuItem.Click
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If

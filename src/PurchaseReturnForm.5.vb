@@ -10,7 +10,7 @@ Partial Public Class PurchaseReturnForm
     Friend SelectedRowIndex As Integer
 
     Private Sub FilterRateKeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
             If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso CStr(e.KeyChar) <> "." Then
                 e.Handled = True
             Else

@@ -16,7 +16,7 @@ Partial Public Class PurchaseReturnForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             Else
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to save purchase return bill?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
@@ -27,7 +27,7 @@ Partial Public Class PurchaseReturnForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             Else
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to update purchase return bill?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         Exit Sub
                     End If
@@ -72,7 +72,7 @@ Partial Public Class PurchaseReturnForm
         ' The warning appears only when ConfirmActions is set, but the error icons already mark
         ' the fields either way.
         If hasErrors = True Then
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             ' Validation exits happen before the connection is opened, so they leave no open
@@ -370,7 +370,7 @@ Partial Public Class PurchaseReturnForm
 
                 .Parameters.AddWithValue("@ShippingCessRate", ShippingCessRate)
                 .Parameters.AddWithValue("@ReturnType", returnType)
-                .Parameters.AddWithValue("@TaxMethod", AppContext.AppContext.SessionState.TaxMethod)
+                .Parameters.AddWithValue("@TaxMethod", My.Forms.DashboardForm.DefaultTaxMethod)
                 .Parameters.AddWithValue("@StockTrackerId", stockTrackerId)
                 .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now()
@@ -1045,8 +1045,8 @@ Partial Public Class PurchaseReturnForm
             MessageBox.Show(String.Format("Purchase Return Bill '{0}' Saved Successfully", returnId), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Me.Cursor = Cursors.WaitCursor
-            AppContext.AppContext.SessionState.DocumentType = "PURCHASE RETURN"
-            AppContext.AppContext.SessionState.DocumentNumber = returnTranId.ToString
+            My.Forms.DashboardForm.DocumentType = "PURCHASE RETURN"
+            My.Forms.DashboardForm.DocumentNumber = returnTranId.ToString
             Me.Cursor = Cursors.WaitCursor
             ' The preview opens only when the owning form is one of the two named here and the
             ' preview is not already showing. The form closes in every case.
@@ -1057,7 +1057,7 @@ Partial Public Class PurchaseReturnForm
                             My.Forms.PrintPreviewForm2.Show(My.Forms.SearchPurchaseReturnsForm)
 
                         Case "frmdashboard"
-                            My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.DashboardForm)
                     End Select
                 End If
             End If

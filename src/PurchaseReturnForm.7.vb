@@ -214,7 +214,7 @@ Partial Public Class PurchaseReturnForm
 
                 ' Error icons are always updated. The warning box appears only when ConfirmActions
                 ' is on.
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
                 Exit Sub
@@ -247,7 +247,7 @@ Partial Public Class PurchaseReturnForm
                     ErrorSerialQtyIcon.Visible = False
                 End If
 
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
                 Exit Sub
@@ -292,7 +292,7 @@ Partial Public Class PurchaseReturnForm
                 msgRB = String.Format("Are you sure to save Serial No. '{0}' of '{1}'?", serialRB, nameRB)
 
         End Select
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             If MessageBox.Show(msgRB, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 SerialProductComboBox.Focus()
                 Exit Sub
@@ -486,8 +486,8 @@ Partial Public Class PurchaseReturnForm
     End Sub
 
     Private Sub ShowRelatedForm(sender As System.Object, e As System.EventArgs) Handles ReminderButton.Click
-        AppContext.AppContext.SessionState.DocumentType = "PURCHASE RETURN"
-        AppContext.AppContext.SessionState.DocumentNumber = _returnId
+        My.Forms.DashboardForm.DocumentType = "PURCHASE RETURN"
+        My.Forms.DashboardForm.DocumentNumber = _returnId
         Dim vn As New ReminderForm
         vn.ShowDialog()
     End Sub
@@ -518,8 +518,8 @@ Partial Public Class PurchaseReturnForm
 
         ' The document type and number go into shared session state before the serial edit dialog
         ' opens.
-        AppContext.AppContext.SessionState.DocumentType = "PURCHASE RETURN"
-        AppContext.AppContext.SessionState.DocumentNumber = _returnId
+        My.Forms.DashboardForm.DocumentType = "PURCHASE RETURN"
+        My.Forms.DashboardForm.DocumentNumber = _returnId
         If e.RowIndex >= 0 Then
             SelectedSerialId = Me.SerialsGrid.Rows(e.RowIndex).Cells(3).Value.ToString
             Dim vn As New PurchaseReturnSerialEditForm
@@ -537,8 +537,8 @@ Partial Public Class PurchaseReturnForm
                 Return
             End If
 
-            AppContext.AppContext.SessionState.DocumentType = "PURCHASE RETURN"
-            AppContext.AppContext.SessionState.DocumentNumber = _returnId
+            My.Forms.DashboardForm.DocumentType = "PURCHASE RETURN"
+            My.Forms.DashboardForm.DocumentNumber = _returnId
 
             SelectedSerialId = Me.SerialsGrid.Rows(Me.SerialsGrid.CurrentCell.RowIndex).Cells(3).Value.ToString
 
@@ -571,8 +571,8 @@ Partial Public Class PurchaseReturnForm
             Return
         End If
 
-        AppContext.AppContext.SessionState.DocumentType = "PURCHASE RETURN"
-        AppContext.AppContext.SessionState.DocumentNumber = _returnId
+        My.Forms.DashboardForm.DocumentType = "PURCHASE RETURN"
+        My.Forms.DashboardForm.DocumentNumber = _returnId
 
         Dim vn As New PurchaseReturnSerialEditForm
         vn.ShowDialog()
@@ -603,7 +603,7 @@ Partial Public Class PurchaseReturnForm
                 msgRB = String.Format("Are you sure to delete Serial No. '{1}' of '{0}'?", _selectedProductName, _selectedSerialNo)
 
         End Select
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             ' No is the default button here, so pressing Enter does not confirm a delete.
             If MessageBox.Show(msgRB, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                 Exit Sub
@@ -612,7 +612,7 @@ Partial Public Class PurchaseReturnForm
 
         ' A passcode is asked for only when an approval code is set. Cancelling the passcode form
         ' aborts the delete.
-        If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
 
         Else
 

@@ -277,7 +277,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
 
             ' Cess is filled only when the session enables GST cess and the purchase type is GST.
             ' Val keeps the leading number of the stored rate.
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 If PurchaseTypeComboBox.SelectedItem.ToString = "GST" Then
                     If reader("CessRate") IsNot DBNull.Value Then
                         CessCombo.Text = Val(reader("CessRate"))
@@ -351,7 +351,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
                 TotalPriceBox.Text = AppUtilities.FormatAmount(mult)
             End If
 
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 If PurchaseTypeComboBox.SelectedItem.ToString = "GST" Then
                     If reader("CessRate") IsNot DBNull.Value Then
                         CessCombo.Text = Val(reader("CessRate"))
@@ -462,7 +462,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
                         TotalPriceBox.Text = AppUtilities.FormatAmount(mult)
                     End If
 
-                    If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                    If My.Forms.DashboardForm.GstCessEnabled = True Then
                         If PurchaseTypeComboBox.SelectedItem.ToString = "GST" Then
                             If reader("CessRate") IsNot DBNull.Value Then
                                 CessCombo.Text = Val(reader("CessRate"))
@@ -527,7 +527,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
                         TotalPriceBox.Text = AppUtilities.FormatAmount(mult)
                     End If
 
-                    If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                    If My.Forms.DashboardForm.GstCessEnabled = True Then
                         If PurchaseTypeComboBox.SelectedItem.ToString = "GST" Then
                             If reader("CessRate") IsNot DBNull.Value Then
                                 CessCombo.Text = Val(reader("CessRate"))
@@ -580,7 +580,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
     ''' wherever the caret is. Otherwise digits only.
     ''' </summary>
     Private Sub FilterQuantityKey(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles SerialQtyBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
             If (Not Char.IsNumber(e.KeyChar)) AndAlso (Not Char.IsControl(e.KeyChar)) AndAlso e.KeyChar <> "." Then
                 e.Handled = True
                 Exit Sub

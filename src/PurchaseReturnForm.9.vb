@@ -253,16 +253,16 @@ Partial Public Class PurchaseReturnForm
     Private Sub OpenAddProductDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AddItemLink.LinkClicked
         ' Session state passes values to ProductEntryForm. "Product Added" after the dialog means
         ' DocumentNumber holds the new product name.
-        AppContext.AppContext.SessionState.DocumentType = "Product"
-        AppContext.AppContext.SessionState.DocumentNumber = ""
+        My.Forms.DashboardForm.DocumentType = "Product"
+        My.Forms.DashboardForm.DocumentNumber = ""
         Dim addedProductForm As New ProductEntryForm
         addedProductForm.ShowDialog()
 
-        If AppContext.AppContext.SessionState.DocumentType = "Product Added" Then
-            ItemBox.Text = AppContext.AppContext.SessionState.DocumentNumber
+        If My.Forms.DashboardForm.DocumentType = "Product Added" Then
+            ItemBox.Text = My.Forms.DashboardForm.DocumentNumber
             ' Both values are cleared so a later dialog cannot read them as stale.
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
 
         ' Whatever name is in the box, new or typed earlier, is loaded if it exists. Otherwise the

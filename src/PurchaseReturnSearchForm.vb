@@ -271,11 +271,11 @@ Public Class PurchaseReturnSearchForm
 
     ''' <summary>
     ''' The Visible check keeps a single PurchaseSerialPicker open; the row's Id travels through
-    ''' SessionState.strParameter.
+    ''' DashboardForm.SelectedId.
     ''' </summary>
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
         If Not PurchaseReturnForm.Visible Then
-            SessionState.strParameter = _selectedId
+            DashboardForm.SelectedId = _selectedId
             PurchaseReturnForm.Show(Me)
         End If
     End Sub
@@ -321,7 +321,7 @@ Public Class PurchaseReturnSearchForm
             If DataGridView.CurrentCell.RowIndex >= 0 Then
                 If Not PurchaseReturnForm.Visible Then
                     _selectedId = DataGridView.Rows(DataGridView.CurrentCell.RowIndex).Cells(10).Value.ToString
-                    SessionState.strParameter = _selectedId
+                    DashboardForm.SelectedId = _selectedId
                     If Not PurchaseReturnForm.Visible Then
                         PurchaseReturnForm.Show(Me)
                     End If
@@ -358,7 +358,7 @@ Public Class PurchaseReturnSearchForm
         End If
 
         'Ask for the passcode when one is set.
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcodeDialog As New PasscodeForm
             If passcodeDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
         End If
@@ -694,7 +694,7 @@ Public Class PurchaseReturnSearchForm
             If DataGridView.CurrentCell.RowIndex >= 0 Then
                 If Not PurchaseReturnForm.Visible Then
                     _selectedId = DataGridView.Rows(DataGridView.CurrentCell.RowIndex).Cells(10).Value.ToString
-                    SessionState.strParameter = _selectedId
+                    DashboardForm.SelectedId = _selectedId
                     PurchaseReturnForm.Show(Me)
                 End If
             End If
@@ -777,11 +777,11 @@ Public Class PurchaseReturnSearchForm
     End Sub
 
     ''' <summary>
-    ''' The print preview reads the document type and Id from SessionState.
+    ''' The print preview reads the document type and Id from DashboardForm.
     ''' </summary>
     Private Sub PrintExportMenuItem_Click(sender As Object, e As EventArgs) Handles PrintExportMenuItem.Click
-        SessionState.DocumentType = "PURCHASE RETURN"
-        SessionState.DocumentNumber = _selectedId
+        DashboardForm.DocumentType = "PURCHASE RETURN"
+        DashboardForm.DocumentNumber = _selectedId
 
         Cursor = Cursors.WaitCursor
 
@@ -907,7 +907,7 @@ Public Class PurchaseReturnSearchForm
         If msg = Windows.Forms.DialogResult.No Then Return
 
         'Ask for the passcode when one is set.
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcodeDialog As New PasscodeForm
             If passcodeDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
         End If

@@ -19,21 +19,21 @@ Public Class PurchaseReturnSerialEditForm
 
         ' Session document values are cleared on both paths so a later open starts clean; any
         ' other document type closes the dialog without loading data.
-        If ((AppContext.AppContext.SessionState.DocumentType = "PURCHASE RETURN")) Then
+        If ((My.Forms.DashboardForm.DocumentType = "PURCHASE RETURN")) Then
 
             ' The combo must be filled before the stock serial is loaded, so its ProductId has a
             ' list item to select.
-            fill_combo_purchasereturn(AppContext.AppContext.SessionState.DocumentNumber)
+            fill_combo_purchasereturn(My.Forms.DashboardForm.DocumentNumber)
 
             'Items Serial 
             Get_Stock_Serial_Details_data(My.Forms.PurchaseReturnForm.SelectedSerialId)
 
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
 
         Else
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
 
             Me.Close()
 
@@ -189,7 +189,7 @@ Public Class PurchaseReturnSerialEditForm
                     ErrorSerialNoPicture.Visible = False
                 End If
 
-                If (AppContext.AppContext.SessionState.ConfirmActions = True) Then
+                If (My.Forms.DashboardForm.ConfirmActions = True) Then
                     MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
                 Exit Sub
@@ -219,7 +219,7 @@ Public Class PurchaseReturnSerialEditForm
                     ErrorQtyPicture.Visible = False
                 End If
 
-                If (AppContext.AppContext.SessionState.ConfirmActions = True) Then
+                If (My.Forms.DashboardForm.ConfirmActions = True) Then
                     MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
                 Exit Sub
@@ -245,7 +245,7 @@ Public Class PurchaseReturnSerialEditForm
         End If
 
         'Update Confirmation
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             If (MessageBox.Show(String.Format("Are you sure to update " & SerialNoLabel.Text.ToLower & "?", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No) Then
                 Exit Sub
             End If
@@ -414,7 +414,7 @@ Public Class PurchaseReturnSerialEditForm
     ''' </summary>
     Private Sub txtrate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles QuantityTextBox.KeyPress
 
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
                 e.Handled = True
                 Exit Sub

@@ -615,7 +615,7 @@ Public Class QrCodeSetupForm
         DatabaseLogging.LogEvent(String.Format("QR code saved successfully", String.Empty), "User", "QR Save")
         ' This runs only after a successful commit, so it always sees the rows just saved and
         ' never a rolled-back state.
-        AppContext.AppContext.SessionState.ReloadSettings()
+        My.Forms.DashboardForm.LoadSettings()
         ' The two shared fields are written before the worker thread starts, so the new layout
         ' flag and the initialized flag are already in place when PrepareReports begins running.
         If ShowQrCodeCheckBox.Checked = True Then InvoicePrinter2._useQrLayout = True Else InvoicePrinter2._useQrLayout = False

@@ -69,7 +69,7 @@ Public Class QuantityDialog2
         End If
     End Sub
     Private Sub txtqty1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
                 e.Handled = True
                 Exit Sub
@@ -140,6 +140,6 @@ Public Class QuantityDialog2
         End If
 
         ' BtnOk has DialogResult OK, so the dialog closes after this value is stored.
-        AppContext.AppContext.SessionState.DocumentType = number
+        My.Forms.DashboardForm.DocumentType = number
     End Sub
 End Class

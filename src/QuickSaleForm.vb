@@ -103,10 +103,10 @@ Public Class QuickSaleForm
         ' Does nothing while the quick-sale dialog is already open, so one item is handled at a
         ' time.
         If ProductGrid.CurrentCell.RowIndex >= 0 AndAlso My.Forms.SaleInvoiceForm.Visible = False Then
-            AppContext.AppContext.SessionState.SearchText = "Quick Sale"
+            My.Forms.DashboardForm.CallerForm = "Quick Sale"
             ' Column 1 is the hidden Id, passed to the dialog as the document number.
-            AppContext.AppContext.SessionState.DocumentNumber = ProductGrid.Rows(ProductGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
-            My.Forms.SaleInvoiceForm.Show(AppContext.AppContext.SessionState)
+            My.Forms.DashboardForm.DocumentNumber = ProductGrid.Rows(ProductGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
+            My.Forms.SaleInvoiceForm.Show(My.Forms.DashboardForm)
         End If
     End Sub
     Private Sub DataGridViewProduct_CellMouseEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ProductGrid.CellMouseEnter
@@ -165,9 +165,9 @@ Public Class QuickSaleForm
     End Sub
     Private Sub DataGridViewService_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ServiceGrid.CellDoubleClick
         If ServiceGrid.CurrentCell.RowIndex >= 0 AndAlso My.Forms.SaleInvoiceForm.Visible = False Then
-            AppContext.AppContext.SessionState.SearchText = "Quick Sale"
-            AppContext.AppContext.SessionState.DocumentNumber = ServiceGrid.Rows(ServiceGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
-            My.Forms.SaleInvoiceForm.Show(AppContext.AppContext.SessionState)
+            My.Forms.DashboardForm.CallerForm = "Quick Sale"
+            My.Forms.DashboardForm.DocumentNumber = ServiceGrid.Rows(ServiceGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
+            My.Forms.SaleInvoiceForm.Show(My.Forms.DashboardForm)
         End If
     End Sub
     Private Sub DataGridViewService_CellMouseEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ServiceGrid.CellMouseEnter

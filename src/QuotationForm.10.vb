@@ -31,7 +31,7 @@ Partial Public Class QuotationForm
             TxtAddress.Text = nmo(3)
 
             'Price Category Modification
-            If (AppContext.AppContext.SessionState.UsePriceCategory = True) Then
+            If (My.Forms.DashboardForm.UsePriceCategory = True) Then
                 If nmo(3) <> String.Empty Then
                     ' Val gives 0 for text that does not start with a number. When
                     ' UsePriceCategory is off, priceCat keeps whatever value it had before.
@@ -167,7 +167,7 @@ Partial Public Class QuotationForm
             End If
 
             'Price Category Modification
-            If (AppContext.AppContext.SessionState.UsePriceCategory = True) Then
+            If (My.Forms.DashboardForm.UsePriceCategory = True) Then
                 If reader("PriceCategory") IsNot DBNull.Value Then
                     priceCat = Val(reader("PriceCategory"))
                 Else
@@ -210,7 +210,7 @@ Partial Public Class QuotationForm
             End If
 
             'Price Category Modification
-            If (AppContext.AppContext.SessionState.UsePriceCategory = True) Then
+            If (My.Forms.DashboardForm.UsePriceCategory = True) Then
                 If reader("PriceCategory") IsNot DBNull.Value Then
                     priceCat = Val(reader("PriceCategory"))
                 Else
@@ -553,7 +553,7 @@ Partial Public Class QuotationForm
         reader.Close()
 
         'Price Category Modification
-        If customerAccountId <> String.Empty And AppContext.AppContext.SessionState.UsePriceCategory = True Then
+        If customerAccountId <> String.Empty And My.Forms.DashboardForm.UsePriceCategory = True Then
             query = "Select PriceCategory from ClientRegister where ClientId = @ClientId"
             commandString = New SqlCeCommand(query, connection)
             commandString.Parameters.AddWithValue("ClientId", customerAccountId)

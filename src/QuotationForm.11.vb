@@ -46,7 +46,7 @@ Partial Public Class QuotationForm
 
     Private Sub FilterPriceKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles QuantityBox.KeyPress
 
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
 
             If Not Char.IsNumber(e.KeyChar) And Not Char.IsControl(e.KeyChar) And e.KeyChar <> "." Then
                 e.Handled = True
@@ -198,8 +198,8 @@ Partial Public Class QuotationForm
     Private Sub OpenQuotationDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReminderButton.Click
 
         ' The reminder dialog reads the document type and number from session state.
-        AppContext.AppContext.SessionState.DocumentType = "QUOTATION"
-        AppContext.AppContext.SessionState.DocumentNumber = _quotationId
+        My.Forms.DashboardForm.DocumentType = "QUOTATION"
+        My.Forms.DashboardForm.DocumentNumber = _quotationId
         Dim reminderDialog As New ReminderForm
         reminderDialog.ShowDialog()
 
@@ -380,7 +380,7 @@ Partial Public Class QuotationForm
 
         ' With confirmations turned off, the line is removed without asking. When asked, No is the
         ' default button.
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
 
             Dim answer As DialogResult = MessageBox.Show("Are you sure to remove selected particular?" & System.Environment.NewLine & System.Environment.NewLine _
                        & "Note : You need to save this quotation to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
@@ -589,8 +589,8 @@ Partial Public Class QuotationForm
             ' DocumentType holds the item name and DocumentNumber holds "Quotation".
             ' OpenQuotationDialog puts them the other way round, so each dialog must read the
             ' fields the way its caller fills them.
-            AppContext.AppContext.SessionState.DocumentType = Trim(ItemBox.Text)
-            AppContext.AppContext.SessionState.DocumentNumber = "Quotation"
+            My.Forms.DashboardForm.DocumentType = Trim(ItemBox.Text)
+            My.Forms.DashboardForm.DocumentNumber = "Quotation"
 
             Dim salePriceDialog As New SalePriceForm
             salePriceDialog.ShowDialog(Me)
@@ -642,7 +642,7 @@ Partial Public Class QuotationForm
                 Exit Sub
             End If
 
-            AppContext.AppContext.SessionState.DocumentNumber = "Quotation"
+            My.Forms.DashboardForm.DocumentNumber = "Quotation"
 
             Dim discountDialog As New DiscountCalculatorForm
             discountDialog.ShowDialog(Me)
@@ -719,40 +719,40 @@ Partial Public Class QuotationForm
 
             Case 0
 
-                If AppContext.AppContext.SessionState.PriceLevel1Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     PriceSelectLink.Text = "General"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.PriceLevel1Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel1Name
                 End If
 
                 Exit Select
 
             Case 1
 
-                If AppContext.AppContext.SessionState.PriceLevel2Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel2Name = String.Empty Then
                     PriceSelectLink.Text = "Sale Price 2"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.PriceLevel2Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel2Name
                 End If
 
                 Exit Select
 
             Case 2
 
-                If AppContext.AppContext.SessionState.PriceLevel3Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel3Name = String.Empty Then
                     PriceSelectLink.Text = "Sale Price 3"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.PriceLevel3Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel3Name
                 End If
 
                 Exit Select
 
             Case Else
 
-                If AppContext.AppContext.SessionState.PriceLevel1Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     PriceSelectLink.Text = "General"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.PriceLevel1Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel1Name
                 End If
 
                 Exit Select

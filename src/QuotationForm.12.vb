@@ -177,14 +177,14 @@ Partial Public Class QuotationForm
     ''' "Product Added" with the new name in DocumentNumber. Both are cleared after reading.
     ''' </summary>
     Private Sub ShowAddProductDialog()
-        AppContext.AppContext.SessionState.DocumentType = "Product"
-        AppContext.AppContext.SessionState.DocumentNumber = ""
+        My.Forms.DashboardForm.DocumentType = "Product"
+        My.Forms.DashboardForm.DocumentNumber = ""
         Dim frmcat As New ProductEntryForm
         frmcat.ShowDialog()
-        If AppContext.AppContext.SessionState.DocumentType = "Product Added" Then
-            ItemBox.Text = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+        If My.Forms.DashboardForm.DocumentType = "Product Added" Then
+            ItemBox.Text = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
         If DatabaseChecks.ProductNameExists(ItemBox.Text) = True Then
             Dim getText As String = ItemBox.Text
@@ -250,7 +250,7 @@ Partial Public Class QuotationForm
     ''' </summary>
     Private Sub LoadSuggestions(ByVal strtable As String, ByVal strname As String, ByVal strCon As String)
 
-        If AppContext.AppContext.SessionState.IsEnableClientProductItemNames = True AndAlso DatabaseChecks.ProductNameExists(Trim(ItemBox.Text)) Then
+        If My.Forms.DashboardForm.ShowItemHistory = True AndAlso DatabaseChecks.ProductNameExists(Trim(ItemBox.Text)) Then
             Dim dtbAutocomplete As DataTable = BillingData.GetItemHistory(strtable, strCon, strname)
             If dtbAutocomplete.Rows.Count > 0 Then
                 TransactionsGrid.RowTemplate.Height = 19
@@ -649,8 +649,8 @@ Partial Public Class QuotationForm
     Private Sub OnLinkQuotationClick(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
         ' DocumentType carries the item name and DocumentNumber carries "Quotation", for
         ' AreaCalculatorForm to read.
-        AppContext.AppContext.SessionState.DocumentType = Trim(ItemBox.Text)
-        AppContext.AppContext.SessionState.DocumentNumber = "Quotation"
+        My.Forms.DashboardForm.DocumentType = Trim(ItemBox.Text)
+        My.Forms.DashboardForm.DocumentNumber = "Quotation"
         Dim productphoto As New AreaCalculatorForm
         productphoto.ShowDialog(Me)
     End Sub

@@ -49,7 +49,7 @@ Partial Public Class QuotationForm
         ' once.
         Me.SuspendLayout()
 
-        If AppContext.AppContext.SessionState.UsePriceCategory Then
+        If My.Forms.DashboardForm.UsePriceCategory Then
             PriceSelectLink.Visible = True
             RefreshPriceLevelLabel()
         End If
@@ -83,12 +83,12 @@ Partial Public Class QuotationForm
         CmbClient.Visible = False
         TxtClient.Text = ""
         TxtClient.Visible = True
-        _defaultOption = AppContext.AppContext.SessionState.DefaultOption
+        _defaultOption = My.Forms.DashboardForm.DefaultTaxMethod
         ' Neither date can be set more than 365 days past today.
         ValidTillPicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
         DtpDate.MaxDate = AppUtilities.AddDaysTo(Now, 365)
 
-        Select Case AppContext.AppContext.SessionState.DefaultBillType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 ' The handler is detached while the default type is set, so the clearing and
                 ' ApplyTaxModeColumns in CmbType_SelectedIndexChanged do not run before the
@@ -110,14 +110,14 @@ Partial Public Class QuotationForm
                 AddHandler CmbType.SelectedIndexChanged, AddressOf CmbType_SelectedIndexChanged
         End Select
 
-        If AppContext.AppContext.SessionState.GstCessEnabled Then
+        If My.Forms.DashboardForm.GstCessEnabled Then
             CessCombo.Enabled = True
             CessCombo.TabStop = True
         Else
             CessCombo.Enabled = False
             CessCombo.TabStop = False
         End If
-        If AppContext.AppContext.SessionState.ItemTaxEditable Then
+        If My.Forms.DashboardForm.ItemTaxEditable Then
             ItemTaxCombo.Enabled = True
             ItemTaxCombo.TabStop = True
         Else
@@ -125,7 +125,7 @@ Partial Public Class QuotationForm
             ItemTaxCombo.TabStop = False
         End If
         ' When the bill type is locked, focus starts on the date instead.
-        If Not AppContext.AppContext.SessionState.BillTypeEditable Then
+        If Not My.Forms.DashboardForm.AllowInvoiceTypeChange Then
             CmbType.Enabled = False
             DtpDate.Focus()
         Else
@@ -134,12 +134,12 @@ Partial Public Class QuotationForm
         End If
         ' Only 1 selects a registered client; any other value falls back to guest. Checking a
         ' radio button runs its CheckedChanged handler.
-        If AppContext.AppContext.SessionState.DefaultClientType = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             RbClient.Checked = True
         Else
             RbGuest.Checked = True
         End If
-        If AppContext.AppContext.SessionState.ClientTypeEditable Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange Then
             RbClient.Enabled = True
             RbGuest.Enabled = True
         Else
@@ -175,26 +175,26 @@ Partial Public Class QuotationForm
 
         ' An empty DocumentNumber means a new quotation; otherwise the named quotation is opened.
         ' Each session value is read once and then cleared, so the next form opens without it.
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
             ProfitButton.Enabled = True
             ApplyTaxModeColumns()
             ' The preselected client id is consumed here and cleared from the session, so later
             ' forms start with no client.
-            _defaultClientId = AppContext.AppContext.SessionState.SelectedClientId
-            AppContext.AppContext.SessionState.SelectedClientId = String.Empty
+            _defaultClientId = My.Forms.DashboardForm.SelectedId
+            My.Forms.DashboardForm.SelectedId = String.Empty
             If _defaultClientId <> String.Empty Then
                 LoadClientById(_defaultClientId)
             End If
         Else
             ProfitButton.Enabled = False
-            _quotationNumber = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            _quotationNumber = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             TvcEditPopulateGridWithParticulars(_quotationNumber)
         End If
 
         ' Checking a radio button runs its handler, which sets the caption. If RbTagging is
         ' already checked, the caption stays as set by the Select Case near the top.
-        If AppContext.AppContext.SessionState.DefaultSearchBy = "Item Code" Then
+        If My.Forms.DashboardForm.DefaultItemSearchBy = "Item Code" Then
             RbCode.Checked = True
         Else
             RbTagging.Checked = True
@@ -286,7 +286,7 @@ Partial Public Class QuotationForm
             If reader("GSTIN") IsNot DBNull.Value Then
                 TxtClientGstin.Text = reader("GSTIN").ToString
             End If
-            If AppContext.AppContext.SessionState.UsePriceCategory Then
+            If My.Forms.DashboardForm.UsePriceCategory Then
                 If reader("PriceCategory") IsNot DBNull.Value Then
                     ' Val reads leading digits and CInt rounds, so "2.6" gives 3. When
                     ' UsePriceCategory is off, _clientPriceCategory keeps whatever value it
@@ -467,7 +467,7 @@ Partial Public Class QuotationForm
             If reader("GSTIN") IsNot DBNull.Value Then
                 TxtClientGstin.Text = reader("GSTIN").ToString
             End If
-            If AppContext.AppContext.SessionState.UsePriceCategory Then
+            If My.Forms.DashboardForm.UsePriceCategory Then
                 If reader("PriceCategory") IsNot DBNull.Value Then
                     _clientPriceCategory = CInt(Val(reader("PriceCategory")))
                 Else

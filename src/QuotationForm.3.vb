@@ -83,7 +83,7 @@ Partial Public Class QuotationForm
                 sGrossTotal = sGrossTotal - sTotalDiscount  'AFTER DISCOUNT
                 TxtTotalPrice.Text = AppUtilities.FormatAmount(Decimal.Round(sGrossTotal, 2))
             End If
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 If CmbType.SelectedItem.ToString = "GST" Then
                     If sGstPercentage <> String.Empty Then
                         CessCombo.Text = CStr(Val(sGstPercentage))

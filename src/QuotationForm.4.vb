@@ -99,7 +99,7 @@ Partial Public Class QuotationForm
         End Using
 
         '----- If sale price is empty then check Gcode of the product and take saleprice if applicable
-        If salePrice = String.Empty AndAlso AppContext.AppContext.SessionState.GroupPricingEnabled = True Then
+        If salePrice = String.Empty AndAlso My.Forms.DashboardForm.UseProductPriceList = True Then
             ' Index 0 is the MRP, 1 is the minimum price, and 2 to 4 are the sale prices for
             ' levels 0 to 2. These are the same positions the level switch below uses.
             Dim prices As String() = BillingData.GetProductPrices(productId)
@@ -206,7 +206,7 @@ Partial Public Class QuotationForm
                                 ' is and no tax is taken out.
                                 If CmbType.SelectedItem.ToString() = "Non GST" OrElse CmbType.SelectedItem.ToString() = "Bill of Supply" Then
                                     minPrice = AppUtilities.FormatAmount(reader("MinSalePrice"))
-                                ElseIf AppContext.AppContext.SessionState.PriceWithoutTax = True Then
+                                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     minPrice = AppUtilities.FormatAmount(reader("MinSalePrice"))
                                 Else
                                     '----- Check the applicable GST rate based on Gcode
@@ -219,15 +219,15 @@ Partial Public Class QuotationForm
                                     ' into 0.
                                     If prdtyp = "Product" Then
                                         If gcode = "Apparel" Then
-                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                If Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                    gst = AppContext.AppContext.SessionState.ApparelGstRate
+                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                If Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                    gst = My.Forms.DashboardForm.ApparelTaxRate
                                                 End If
                                             End If
                                         ElseIf gcode = "Footwear" Then
-                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                If Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                    gst = AppContext.AppContext.SessionState.FootwearGstRate
+                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                If Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                    gst = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -261,7 +261,7 @@ Partial Public Class QuotationForm
                                             ' taxRate stays empty for these bill types, so no tax
                                             ' rate is carried for the line.
                                             SalePriceBox.Text = AppUtilities.FormatAmount(reader("SalePrice"))
-                                        ElseIf AppContext.AppContext.SessionState.PriceWithoutTax = True Then
+                                        ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceBox.Text = AppUtilities.FormatAmount(reader("SalePrice"))
                                             ' The price is shown unchanged, but the product's GST
                                             ' rate is still recorded for the tax combo.
@@ -271,15 +271,15 @@ Partial Public Class QuotationForm
 
                                             If prdtyp = "Product" Then
                                                 If gcode = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            gst = AppContext.AppContext.SessionState.ApparelGstRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            gst = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf gcode = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            gst = AppContext.AppContext.SessionState.FootwearGstRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            gst = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -309,7 +309,7 @@ Partial Public Class QuotationForm
                                         '----- Check the applicable GST rate based on Gcode and Saleprice
                                         If CmbType.SelectedItem.ToString() = "Non GST" OrElse CmbType.SelectedItem.ToString() = "Bill of Supply" Then
                                             SalePriceBox.Text = AppUtilities.FormatAmount(reader("SalePrice2"))
-                                        ElseIf AppContext.AppContext.SessionState.PriceWithoutTax = True Then
+                                        ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceBox.Text = AppUtilities.FormatAmount(reader("SalePrice2"))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                         Else
@@ -317,15 +317,15 @@ Partial Public Class QuotationForm
 
                                             If prdtyp = "Product" Then
                                                 If gcode = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            gst = AppContext.AppContext.SessionState.ApparelGstRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            gst = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf gcode = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            gst = AppContext.AppContext.SessionState.FootwearGstRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            gst = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -360,7 +360,7 @@ Partial Public Class QuotationForm
                                         '----- Check the applicable GST rate based on Gcode and Saleprice
                                         If CmbType.SelectedItem.ToString() = "Non GST" OrElse CmbType.SelectedItem.ToString() = "Bill of Supply" Then
                                             SalePriceBox.Text = AppUtilities.FormatAmount(reader("SalePrice3"))
-                                        ElseIf AppContext.AppContext.SessionState.PriceWithoutTax = True Then
+                                        ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceBox.Text = AppUtilities.FormatAmount(reader("SalePrice3"))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                         Else
@@ -368,15 +368,15 @@ Partial Public Class QuotationForm
 
                                             If prdtyp = "Product" Then
                                                 If gcode = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            gst = AppContext.AppContext.SessionState.ApparelGstRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            gst = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf gcode = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            gst = AppContext.AppContext.SessionState.FootwearGstRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            gst = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -407,7 +407,7 @@ Partial Public Class QuotationForm
                                         '----- Check the applicable GST rate based on Gcode and Saleprice
                                         If CmbType.SelectedItem.ToString() = "Non GST" OrElse CmbType.SelectedItem.ToString() = "Bill of Supply" Then
                                             SalePriceBox.Text = AppUtilities.FormatAmount(reader("SalePrice"))
-                                        ElseIf AppContext.AppContext.SessionState.PriceWithoutTax = True Then
+                                        ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceBox.Text = AppUtilities.FormatAmount(reader("SalePrice"))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                                         Else
@@ -415,15 +415,15 @@ Partial Public Class QuotationForm
 
                                             If prdtyp = "Product" Then
                                                 If gcode = "Apparel" Then
-                                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                            gst = AppContext.AppContext.SessionState.ApparelGstRate
+                                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            gst = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf gcode = "Footwear" Then
-                                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                            gst = AppContext.AppContext.SessionState.FootwearGstRate
+                                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            gst = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -451,7 +451,7 @@ Partial Public Class QuotationForm
                             If minPrice <> String.Empty Then
                                 If CmbType.SelectedItem.ToString() = "Non GST" OrElse CmbType.SelectedItem.ToString() = "Bill of Supply" Then
                                     minPrice = AppUtilities.FormatAmount(minPrice)
-                                ElseIf AppContext.AppContext.SessionState.PriceWithoutTax = True Then
+                                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     minPrice = AppUtilities.FormatAmount(minPrice)
                                 Else
                                     '----- Check the applicable GST rate based on Gcode
@@ -459,17 +459,17 @@ Partial Public Class QuotationForm
 
                                     If prdtyp = "Product" Then
                                         If gcode = "Apparel" Then
-                                            If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
+                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                 ' CDec parses minPrice as text, so the value must be
                                                 ' numeric for this comparison.
-                                                If Convert.ToDouble(CDec(minPrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                    gst = AppContext.AppContext.SessionState.ApparelGstRate
+                                                If Convert.ToDouble(CDec(minPrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                    gst = My.Forms.DashboardForm.ApparelTaxRate
                                                 End If
                                             End If
                                         ElseIf gcode = "Footwear" Then
-                                            If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                                If Convert.ToDouble(CDec(minPrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                    gst = AppContext.AppContext.SessionState.FootwearGstRate
+                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                                If Convert.ToDouble(CDec(minPrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                    gst = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -494,7 +494,7 @@ Partial Public Class QuotationForm
                             ' per-level branches above.
                             If CmbType.SelectedItem.ToString() = "Non GST" OrElse CmbType.SelectedItem.ToString() = "Bill of Supply" Then
                                 SalePriceBox.Text = AppUtilities.FormatAmount(salePrice)
-                            ElseIf AppContext.AppContext.SessionState.PriceWithoutTax = True Then
+                            ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                 SalePriceBox.Text = AppUtilities.FormatAmount(salePrice)
                                 taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString())(2)
                             Else
@@ -502,15 +502,15 @@ Partial Public Class QuotationForm
 
                                 If prdtyp = "Product" Then
                                     If gcode = "Apparel" Then
-                                        If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                                            If Convert.ToDouble(CDec(salePrice)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                                gst = AppContext.AppContext.SessionState.ApparelGstRate
+                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                            If Convert.ToDouble(CDec(salePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                gst = My.Forms.DashboardForm.ApparelTaxRate
                                             End If
                                         End If
                                     ElseIf gcode = "Footwear" Then
-                                        If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                                            If Convert.ToDouble(CDec(salePrice)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                                gst = AppContext.AppContext.SessionState.FootwearGstRate
+                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                            If Convert.ToDouble(CDec(salePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                gst = My.Forms.DashboardForm.FootwearTaxRate
                                             End If
                                         End If
                                     End If
@@ -565,7 +565,7 @@ Partial Public Class QuotationForm
                         ' Cess is filled only when cess is enabled, the bill is "GST" and the
                         ' product has a rate. CStr(Val(...)) drops trailing zeros, so 12.00 is
                         ' shown as "12".
-                        If (AppContext.AppContext.SessionState.GstCessEnabled = True) Then
+                        If (My.Forms.DashboardForm.GstCessEnabled = True) Then
                             If CmbType.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then CessCombo.Text = CStr(Val(reader("CessRate")))
                         End If
 
@@ -592,7 +592,7 @@ Partial Public Class QuotationForm
 
         ' The stock preview is skipped when SkipStockPreview is set or when no active product row
         ' was read.
-        If Not AppContext.AppContext.SessionState.SkipStockPreview Then
+        If Not My.Forms.DashboardForm.AutoAddItem Then
             If ready Then
                 ' The shared connection is opened only for the preview call. Opening an
                 ' already-open ADO.NET connection throws, so it must be closed when this runs.

@@ -131,7 +131,7 @@ Partial Public Class QuotationForm
                 ' prices, but only when UseMasterPricesForSerials is on. As used here, element 0
                 ' is the MRP, 1 the minimum price, and 2 to 4 the level 0 to 2 prices.
                 If salePrice = String.Empty Then
-                    If SessionState.UseMasterPricesForSerials = True Then
+                    If DashboardForm.UseProductPriceList = True Then
                         Dim prices As String() = BillingData.GetProductPrices(reader.Item("ProductId"))
                         ' The fallback is gated on element 2, the level-0 price, even when
                         ' PriceLevel is 1 or 2. If the element for the chosen level is empty,
@@ -265,7 +265,7 @@ Partial Public Class QuotationForm
                                     minSalePrice = AppUtilities.FormatAmount(reader.Item("MinSalePrice"))
                                 Else
                                     ' Prices stored without tax need no stripping.
-                                    If SessionState.PricesExcludeTax = True Then
+                                    If DashboardForm.SalePriceExcludesTax = True Then
                                         minSalePrice = AppUtilities.FormatAmount(reader.Item("MinSalePrice"))
                                     Else
                                         ' Element 2 of the returned rates is the one used both for
@@ -276,19 +276,19 @@ Partial Public Class QuotationForm
 
                                         If itemKind = "Product" Then
                                             If productCategory = "Apparel" Then
-                                                If SessionState.ApparelPriceLimit = String.Empty = False Then
+                                                If DashboardForm.ApparelPriceLimit = String.Empty = False Then
                                                     ' The minimum price is tested against the limit on
                                                     ' its own. The minimum and the sale price of one
                                                     ' item can therefore be stripped at different rates
                                                     ' when they lie on either side of the limit.
-                                                    If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                        minRateText = SessionState.ApparelLowerTaxRate
+                                                    If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                        minRateText = DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             ElseIf productCategory = "Footwear" Then
-                                                If SessionState.FootwearPriceLimit = String.Empty = False Then
-                                                    If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                        minRateText = SessionState.FootwearLowerTaxRate
+                                                If DashboardForm.FootwearPriceLimit = String.Empty = False Then
+                                                    If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                        minRateText = DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -327,7 +327,7 @@ Partial Public Class QuotationForm
                                             Dim divisor As Decimal
 
                                             'GST ITEMS
-                                            If SessionState.PricesExcludeTax = True Then
+                                            If DashboardForm.SalePriceExcludesTax = True Then
 
                                                 SalePriceBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
 
@@ -344,21 +344,21 @@ Partial Public Class QuotationForm
                                                 'PRICE WITHOUT TAX : Calculate sale price by removing GST amount
                                                 If itemKind = "Product" Then
                                                     If productCategory = "Apparel" Then
-                                                        If SessionState.ApparelPriceLimit = String.Empty = False Then
+                                                        If DashboardForm.ApparelPriceLimit = String.Empty = False Then
                                                             ' The lower rate is chosen by comparing the
                                                             ' tax-inclusive stored price, not the net price,
                                                             ' with the limit, and a price equal to the limit
                                                             ' also qualifies. With a limit of 1000 and a lower
                                                             ' rate of 5, a price of 840 becomes 840 / 1.05 =
                                                             ' 800.00.
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                                rateText = SessionState.ApparelLowerTaxRate
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                                rateText = DashboardForm.ApparelTaxRate
                                                             End If
                                                         End If
                                                     ElseIf productCategory = "Footwear" Then
-                                                        If SessionState.FootwearPriceLimit = String.Empty = False Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                                rateText = SessionState.FootwearLowerTaxRate
+                                                        If DashboardForm.FootwearPriceLimit = String.Empty = False Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                                rateText = DashboardForm.FootwearTaxRate
                                                             End If
                                                         End If
                                                     End If
@@ -403,7 +403,7 @@ Partial Public Class QuotationForm
                                             Dim divisor As Decimal
 
                                             'GST ITEMS
-                                            If SessionState.PricesExcludeTax = True Then
+                                            If DashboardForm.SalePriceExcludesTax = True Then
 
                                                 SalePriceBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice2"))
 
@@ -416,15 +416,15 @@ Partial Public Class QuotationForm
                                                 'PRICE WITHOUT TAX : Recalculate sale price by removing GST amount
                                                 If itemKind = "Product" Then
                                                     If productCategory = "Apparel" Then
-                                                        If SessionState.ApparelPriceLimit = String.Empty = False Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                                rateText = SessionState.ApparelLowerTaxRate
+                                                        If DashboardForm.ApparelPriceLimit = String.Empty = False Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                                rateText = DashboardForm.ApparelTaxRate
                                                             End If
                                                         End If
                                                     ElseIf productCategory = "Footwear" Then
-                                                        If SessionState.FootwearPriceLimit = String.Empty = False Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                                rateText = SessionState.FootwearLowerTaxRate
+                                                        If DashboardForm.FootwearPriceLimit = String.Empty = False Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                                rateText = DashboardForm.FootwearTaxRate
                                                             End If
                                                         End If
                                                     End If
@@ -467,7 +467,7 @@ Partial Public Class QuotationForm
                                             Dim divisor As Decimal
 
                                             'GST ITEMS
-                                            If SessionState.PricesExcludeTax = True Then
+                                            If DashboardForm.SalePriceExcludesTax = True Then
 
                                                 SalePriceBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice3"))
 
@@ -480,15 +480,15 @@ Partial Public Class QuotationForm
                                                 'PRICE WITHOUT TAX : Recalculate sale price by removing GST amount
                                                 If itemKind = "Product" Then
                                                     If productCategory = "Apparel" Then
-                                                        If SessionState.ApparelPriceLimit = String.Empty = False Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                                rateText = SessionState.ApparelLowerTaxRate
+                                                        If DashboardForm.ApparelPriceLimit = String.Empty = False Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                                rateText = DashboardForm.ApparelTaxRate
                                                             End If
                                                         End If
                                                     ElseIf productCategory = "Footwear" Then
-                                                        If SessionState.FootwearPriceLimit = String.Empty = False Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                                rateText = SessionState.FootwearLowerTaxRate
+                                                        If DashboardForm.FootwearPriceLimit = String.Empty = False Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                                rateText = DashboardForm.FootwearTaxRate
                                                             End If
                                                         End If
                                                     End If
@@ -531,7 +531,7 @@ Partial Public Class QuotationForm
                                             Dim divisor As Decimal
 
                                             'GST ITEMS
-                                            If SessionState.PricesExcludeTax = True Then
+                                            If DashboardForm.SalePriceExcludesTax = True Then
 
                                                 SalePriceBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
 
@@ -544,15 +544,15 @@ Partial Public Class QuotationForm
                                                 'PRICE WITHOUT TAX : Recalculate sale price by removing GST amount
                                                 If itemKind = "Product" Then
                                                     If productCategory = "Apparel" Then
-                                                        If SessionState.ApparelPriceLimit = String.Empty = False Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                                rateText = SessionState.ApparelLowerTaxRate
+                                                        If DashboardForm.ApparelPriceLimit = String.Empty = False Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                                rateText = DashboardForm.ApparelTaxRate
                                                             End If
                                                         End If
                                                     ElseIf productCategory = "Footwear" Then
-                                                        If SessionState.FootwearPriceLimit = String.Empty = False Then
-                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                                rateText = SessionState.FootwearLowerTaxRate
+                                                        If DashboardForm.FootwearPriceLimit = String.Empty = False Then
+                                                            If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                                rateText = DashboardForm.FootwearTaxRate
                                                             End If
                                                         End If
                                                     End If
@@ -586,7 +586,7 @@ Partial Public Class QuotationForm
                                 If CmbType.SelectedItem.ToString = "Non GST" OrElse CmbType.SelectedItem.ToString = "Bill of Supply" Then
                                     minSalePrice = AppUtilities.FormatAmount(minSalePrice)
                                 Else
-                                    If SessionState.PricesExcludeTax = True Then
+                                    If DashboardForm.SalePriceExcludesTax = True Then
                                         minSalePrice = AppUtilities.FormatAmount(minSalePrice)
                                     Else
                                         Dim minRate As String = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString)(2)
@@ -594,15 +594,15 @@ Partial Public Class QuotationForm
                                         'PRICE WITHOUT TAX : Recalculate sale price by removing GST amount
                                         If itemKind = "Product" Then
                                             If productCategory = "Apparel" Then
-                                                If SessionState.ApparelPriceLimit = String.Empty = False Then
-                                                    If Convert.ToDouble(CDec(minSalePrice)) <= Val(SessionState.ApparelPriceLimit) Then
-                                                        minRate = SessionState.ApparelLowerTaxRate
+                                                If DashboardForm.ApparelPriceLimit = String.Empty = False Then
+                                                    If Convert.ToDouble(CDec(minSalePrice)) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                        minRate = DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             ElseIf productCategory = "Footwear" Then
-                                                If SessionState.FootwearPriceLimit = String.Empty = False Then
-                                                    If Convert.ToDouble(CDec(minSalePrice)) <= Val(SessionState.FootwearPriceLimit) Then
-                                                        minRate = SessionState.FootwearLowerTaxRate
+                                                If DashboardForm.FootwearPriceLimit = String.Empty = False Then
+                                                    If Convert.ToDouble(CDec(minSalePrice)) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                        minRate = DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -624,7 +624,7 @@ Partial Public Class QuotationForm
                                 SalePriceBox.Text = AppUtilities.FormatAmount(salePrice)
                             Else
 
-                                If SessionState.PricesExcludeTax = True Then
+                                If DashboardForm.SalePriceExcludesTax = True Then
                                     ' Only normalised by FormatAmount; no tax is removed.
                                     salePrice = AppUtilities.FormatAmount(salePrice)
                                     taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString)(2)
@@ -634,17 +634,17 @@ Partial Public Class QuotationForm
                                     'PRICE WITHOUT TAX : Recalculate sale price by removing GST amount
                                     If itemKind = "Product" Then
                                         If productCategory = "Apparel" Then
-                                            If SessionState.ApparelPriceLimit = String.Empty = False Then
+                                            If DashboardForm.ApparelPriceLimit = String.Empty = False Then
                                                 ' Tested against the serial or master sale price
                                                 ' before tax is removed.
-                                                If Convert.ToDouble(CDec(salePrice)) <= Val(SessionState.ApparelPriceLimit) Then
-                                                    saleRate = SessionState.ApparelLowerTaxRate
+                                                If Convert.ToDouble(CDec(salePrice)) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                    saleRate = DashboardForm.ApparelTaxRate
                                                 End If
                                             End If
                                         ElseIf productCategory = "Footwear" Then
-                                            If SessionState.FootwearPriceLimit = String.Empty = False Then
-                                                If Convert.ToDouble(CDec(salePrice)) <= Val(SessionState.FootwearPriceLimit) Then
-                                                    saleRate = SessionState.FootwearLowerTaxRate
+                                            If DashboardForm.FootwearPriceLimit = String.Empty = False Then
+                                                If Convert.ToDouble(CDec(salePrice)) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                    saleRate = DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -711,7 +711,7 @@ Partial Public Class QuotationForm
 
                         ' Cess is filled only when cess is enabled for the session and the bill
                         ' type is exactly "GST".
-                        If SessionState.GstCessEnabled = True Then
+                        If DashboardForm.GstCessEnabled = True Then
                             If CmbType.SelectedItem.ToString = "GST" Then
                                 If reader.Item("CessRate") Is DBNull.Value = False Then
                                     CessCombo.Text = Val(reader.Item("CessRate"))
@@ -837,7 +837,7 @@ Partial Public Class QuotationForm
                             If CmbType.SelectedItem.ToString = "Non GST" OrElse CmbType.SelectedItem.ToString = "Bill of Supply" Then
                                 minSalePrice = AppUtilities.FormatAmount(reader.Item("MinSalePrice"))
                             Else
-                                If SessionState.PricesExcludeTax = True Then
+                                If DashboardForm.SalePriceExcludesTax = True Then
                                     minSalePrice = AppUtilities.FormatAmount(reader.Item("MinSalePrice"))
                                 Else
                                     Dim minRateText As String = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString)(2)
@@ -846,15 +846,15 @@ Partial Public Class QuotationForm
 
                                     If itemKind = "Product" Then
                                         If productCategory = "Apparel" Then
-                                            If SessionState.ApparelPriceLimit = String.Empty = False Then
-                                                If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                    minRateText = SessionState.ApparelLowerTaxRate
+                                            If DashboardForm.ApparelPriceLimit = String.Empty = False Then
+                                                If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                    minRateText = DashboardForm.ApparelTaxRate
                                                 End If
                                             End If
                                         ElseIf productCategory = "Footwear" Then
-                                            If SessionState.FootwearPriceLimit = String.Empty = False Then
-                                                If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                    minRateText = SessionState.FootwearLowerTaxRate
+                                            If DashboardForm.FootwearPriceLimit = String.Empty = False Then
+                                                If Convert.ToDouble(CDec(reader.Item("MinSalePrice"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                    minRateText = DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -882,7 +882,7 @@ Partial Public Class QuotationForm
                                         SalePriceBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
                                     Else
 
-                                        If SessionState.PricesExcludeTax = True Then
+                                        If DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString)(2)
                                         Else
@@ -892,15 +892,15 @@ Partial Public Class QuotationForm
 
                                             If itemKind = "Product" Then
                                                 If productCategory = "Apparel" Then
-                                                    If SessionState.ApparelPriceLimit = String.Empty = False Then
-                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                            rateText = SessionState.ApparelLowerTaxRate
+                                                    If DashboardForm.ApparelPriceLimit = String.Empty = False Then
+                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                            rateText = DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf productCategory = "Footwear" Then
-                                                    If SessionState.FootwearPriceLimit = String.Empty = False Then
-                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                            rateText = SessionState.FootwearLowerTaxRate
+                                                    If DashboardForm.FootwearPriceLimit = String.Empty = False Then
+                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                            rateText = DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -925,7 +925,7 @@ Partial Public Class QuotationForm
                                     If CmbType.SelectedItem.ToString = "Non GST" OrElse CmbType.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice2"))
                                     Else
-                                        If SessionState.PricesExcludeTax = True Then
+                                        If DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice2"))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString)(2)
                                         Else
@@ -935,15 +935,15 @@ Partial Public Class QuotationForm
 
                                             If itemKind = "Product" Then
                                                 If productCategory = "Apparel" Then
-                                                    If SessionState.ApparelPriceLimit = String.Empty = False Then
-                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                            rateText = SessionState.ApparelLowerTaxRate
+                                                    If DashboardForm.ApparelPriceLimit = String.Empty = False Then
+                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                            rateText = DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf productCategory = "Footwear" Then
-                                                    If SessionState.FootwearPriceLimit = String.Empty = False Then
-                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                            rateText = SessionState.FootwearLowerTaxRate
+                                                    If DashboardForm.FootwearPriceLimit = String.Empty = False Then
+                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice2"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                            rateText = DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -971,7 +971,7 @@ Partial Public Class QuotationForm
                                     If CmbType.SelectedItem.ToString = "Non GST" OrElse CmbType.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice3"))
                                     Else
-                                        If SessionState.PricesExcludeTax = True Then
+                                        If DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice3"))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString)(2)
                                         Else
@@ -981,15 +981,15 @@ Partial Public Class QuotationForm
 
                                             If itemKind = "Product" Then
                                                 If productCategory = "Apparel" Then
-                                                    If SessionState.ApparelPriceLimit = String.Empty = False Then
-                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                            rateText = SessionState.ApparelLowerTaxRate
+                                                    If DashboardForm.ApparelPriceLimit = String.Empty = False Then
+                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                            rateText = DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf productCategory = "Footwear" Then
-                                                    If SessionState.FootwearPriceLimit = String.Empty = False Then
-                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                            rateText = SessionState.FootwearLowerTaxRate
+                                                    If DashboardForm.FootwearPriceLimit = String.Empty = False Then
+                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice3"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                            rateText = DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -1018,7 +1018,7 @@ Partial Public Class QuotationForm
                                     If CmbType.SelectedItem.ToString = "Non GST" OrElse CmbType.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
                                     Else
-                                        If SessionState.PricesExcludeTax = True Then
+                                        If DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceBox.Text = AppUtilities.FormatAmount(reader.Item("SalePrice"))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader.Item("ProductName").ToString)(2)
                                         Else
@@ -1028,15 +1028,15 @@ Partial Public Class QuotationForm
 
                                             If itemKind = "Product" Then
                                                 If productCategory = "Apparel" Then
-                                                    If SessionState.ApparelPriceLimit = String.Empty = False Then
-                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                            rateText = SessionState.ApparelLowerTaxRate
+                                                    If DashboardForm.ApparelPriceLimit = String.Empty = False Then
+                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                            rateText = DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf productCategory = "Footwear" Then
-                                                    If SessionState.FootwearPriceLimit = String.Empty = False Then
-                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                            rateText = SessionState.FootwearLowerTaxRate
+                                                    If DashboardForm.FootwearPriceLimit = String.Empty = False Then
+                                                        If Convert.ToDouble(CDec(reader.Item("SalePrice"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                            rateText = DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -1093,7 +1093,7 @@ Partial Public Class QuotationForm
                             TxtTotalPrice.Text = AppUtilities.FormatAmount(amount)
                         End If
 
-                        If SessionState.GstCessEnabled = True Then
+                        If DashboardForm.GstCessEnabled = True Then
                             If CmbType.SelectedItem.ToString = "GST" Then
                                 If reader.Item("CessRate") Is DBNull.Value = False Then
                                     CessCombo.Text = Val(reader.Item("CessRate"))

@@ -68,7 +68,7 @@ Partial Public Class QuotationForm
             End If
 
             ' Cess is filled only for GST quotations with cess enabled in the session.
-            If AppContext.AppContext.SessionState.GstCessEnabled AndAlso CmbType.SelectedItem.ToString() = "GST" AndAlso cessRate <> String.Empty Then CessCombo.Text = CStr(Val(cessRate)) ' set cess rate
+            If My.Forms.DashboardForm.GstCessEnabled AndAlso CmbType.SelectedItem.ToString() = "GST" AndAlso cessRate <> String.Empty Then CessCombo.Text = CStr(Val(cessRate)) ' set cess rate
             If CmbType.SelectedItem.ToString() = "GST" Then ItemTaxCombo.Text = AppUtilities.FormatAmount(CDec(Val(itemTax)))
             QuantityBox.Focus() : TxtCode.Text = ""
 
@@ -143,7 +143,7 @@ Partial Public Class QuotationForm
                 total = total - discval : TxtTotalPrice.Text = AppUtilities.FormatAmount(Decimal.Round(total, 2))
             End If
 
-            If AppContext.AppContext.SessionState.GstCessEnabled AndAlso CmbType.SelectedItem.ToString() = "GST" AndAlso cessRate <> String.Empty Then CessCombo.Text = CStr(Val(cessRate)) ' set cess rate
+            If My.Forms.DashboardForm.GstCessEnabled AndAlso CmbType.SelectedItem.ToString() = "GST" AndAlso cessRate <> String.Empty Then CessCombo.Text = CStr(Val(cessRate)) ' set cess rate
             If CmbType.SelectedItem.ToString() = "GST" Then ItemTaxCombo.Text = AppUtilities.FormatAmount(CDec(Val(itemTax)))
 
             conn.Open() ' open connection
@@ -252,13 +252,13 @@ Partial Public Class QuotationForm
             If qty = "" Or CDec(Val(qty)) <= 0D Then ErrorQty.Visible = True Else ErrorQty.Visible = False
             If salePrice = "" Or CDec(Val(salePrice)) <= 0D Then ErrorSalePrice.Visible = True Else ErrorSalePrice.Visible = False
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Return
+            If My.Forms.DashboardForm.ConfirmActions = True Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Return
         Else ' no empty entries
             ' validations begin - item must be available in master and enabled
             ErrorUoMIcon.Visible = False : ErrorProduct.Visible = False : ErrorQty.Visible = False : ErrorSalePrice.Visible = False ' hide all alerts
             If DatabaseChecks.ProductNameExists(Trim(ItemBox.Text)) = False Then
-                If AppContext.AppContext.SessionState.WarnOnInvalidProduct = True Then ErrorProduct.Visible = True Else ErrorProduct.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                If My.Forms.DashboardForm.AllowQuickProductAdd = True Then ErrorProduct.Visible = True Else ErrorProduct.Visible = True
+                If My.Forms.DashboardForm.ConfirmActions = True Then MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 ItemBox.Focus() : Exit Sub
             Else : ErrorProduct.Visible = False
             End If
@@ -312,7 +312,7 @@ Partial Public Class QuotationForm
             ' break down basic amount, gst and net amount
             Dim taxes() As String = BillingData.GetProductTaxRatesByName(itemName) : basic = taxes(0) : gst = taxes(1) : netAmt = taxes(2)
 
-            If AppContext.AppContext.SessionState.ItemTaxEnabled AndAlso ItemTaxCombo.Text <> "" Then  ' if this is enabled then take entered tax as final amount
+            If My.Forms.DashboardForm.ItemTaxEditable AndAlso ItemTaxCombo.Text <> "" Then  ' if this is enabled then take entered tax as final amount
                 netAmt = Trim(ItemTaxCombo.Text)
                 ' An entered item tax replaces the master rates and is split evenly, e.g. 18 gives
                 ' basic 9 and gst 9.
@@ -325,14 +325,14 @@ Partial Public Class QuotationForm
                     ' Apparel at or below the configured price limit takes the fixed tax amount,
                     ' split in half. An empty limit skips the override. The check uses the price
                     ' after discount.
-                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Val(discountedPrice) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                        netAmt = AppContext.AppContext.SessionState.ApparelTaxAmount
-                        basic = CStr(Math.Round((Val(AppContext.AppContext.SessionState.ApparelTaxAmount) / 2), 2)) : gst = basic
+                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(discountedPrice) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                        netAmt = My.Forms.DashboardForm.ApparelTaxRate
+                        basic = CStr(Math.Round((Val(My.Forms.DashboardForm.ApparelTaxRate) / 2), 2)) : gst = basic
                     End If
                 ElseIf productCategory = "Footwear" Then
-                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Val(discountedPrice) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                        netAmt = AppContext.AppContext.SessionState.FootwearTaxAmount
-                        basic = CStr(Math.Round((Val(AppContext.AppContext.SessionState.FootwearTaxAmount) / 2), 2)) : gst = basic
+                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(discountedPrice) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                        netAmt = My.Forms.DashboardForm.FootwearTaxRate
+                        basic = CStr(Math.Round((Val(My.Forms.DashboardForm.FootwearTaxRate) / 2), 2)) : gst = basic
                     End If
                 End If
             End If
@@ -355,7 +355,7 @@ Partial Public Class QuotationForm
             Else
                 ' A merged line adds the new quantity to both stored quantities. Decimal or
                 ' integer addition follows the decimal-quantity setting.
-                If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then ' decimal
+                If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then ' decimal
                     quotationItems.Rows(rowIndex)("Qty") = CDec(qty) + CDec(quotationItems.Rows(rowIndex)("Qty")) : quotationItems.Rows(rowIndex)("UIQty") = CDec(uiQty) + CDec(quotationItems.Rows(rowIndex)("UIQty")) ' update qty
                 Else ' integer
                     quotationItems.Rows(rowIndex)("Qty") = CInt(qty) + CInt(quotationItems.Rows(rowIndex)("Qty")) : quotationItems.Rows(rowIndex)("UIQty") = CInt(uiQty) + CInt(quotationItems.Rows(rowIndex)("UIQty")) ' update qty
@@ -417,8 +417,8 @@ Partial Public Class QuotationForm
             ' Only gstStatus 0 or 1 turns on tax entry and the tax summary. Any other value uses
             ' the summary without tax.
             If gstStatus = 1 OrElse gstStatus = 0 Then
-                If AppContext.AppContext.SessionState.GstCessEnabled Then CessCombo.Enabled = True ' enable cess if settings permit
-                If AppContext.AppContext.SessionState.ItemTaxEnabled Then ItemTaxCombo.Enabled = True
+                If My.Forms.DashboardForm.GstCessEnabled Then CessCombo.Enabled = True ' enable cess if settings permit
+                If My.Forms.DashboardForm.ItemTaxEditable Then ItemTaxCombo.Enabled = True
 
                 ' set value of item tax
                 If Trim(ItemBox.Text) <> "" Then

@@ -299,7 +299,7 @@ Partial Public Class QuotationForm
         rtn = rtn + ShippingAmount
         rtn = CDec(Math.Round(rtn, 2))
 
-        If AppContext.AppContext.SessionState.RoundOffEnabled = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             ' Math.Round on a Decimal rounds halves to the even number, so 100.50 becomes 100 and
             ' 101.50 becomes 102.
             Dim roundedTotal As Int64 = Math.Round(rtn, 0)
@@ -390,7 +390,7 @@ Partial Public Class QuotationForm
         rtn = rtn + ShippingAmount
         rtn = CDec(Math.Round(rtn, 2))
 
-        If AppContext.AppContext.SessionState.RoundOffEnabled = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             ' Halves round to the even number here, the same as in BuildTaxSummary.
             Dim roundedTotal As Int64 = Math.Round(rtn, 0)
             If CDec(roundedTotal) = rtn Then

@@ -12,12 +12,12 @@ Partial Public Class QuotationForm
         ' deleted.
         If _quotationId = String.Empty Then
             If UserRights.IsAllowed("quotation", "Add") = False Then MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show("Are you sure to save new quotation?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
             End If
         Else
             If UserRights.IsAllowed("quotation", "Update") = False Then MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show("Are you sure to update quotation?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
             End If
         End If
@@ -59,7 +59,7 @@ Partial Public Class QuotationForm
             DocReferenceErrorIcon.Visible = False
         End If
         If hasError = True Then
-            If AppContext.AppContext.SessionState.ConfirmActions Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
+            If My.Forms.DashboardForm.ConfirmActions Then MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
         Else
             If DataGridView1.RowCount <= 0 Then
                 TxtCode.Focus() : MessageBox.Show("Please add atleast one item in quotation!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
@@ -801,7 +801,7 @@ Partial Public Class QuotationForm
                 ' Text-message notices go only to new quotations and use the same 6000000000
                 ' threshold as the format check above.
                 If Trim(TxtMobile.Text) <> "" And Val(Trim(TxtMobile.Text)) >= 6000000000 Then
-                    If Defaults.VendorCode = "HITECH" And AppContext.AppContext.SessionState.SmsEnabled Then
+                    If Defaults.VendorCode = "HITECH" And My.Forms.DashboardForm.SmsEnabled Then
                         Dim sender As New DocumentSmsJob("Quotation Generated")
                         sender.Customer = quoteData
                         sender.AmountText = "Rs " & AppUtilities.FormatAmount(GrandTotal) & "/-"
@@ -817,7 +817,7 @@ Partial Public Class QuotationForm
                             Dim smsThread As New Thread(AddressOf sender.SendWithoutClient)
                             smsThread.Start()
                         End If
-                    ElseIf AppContext.AppContext.SessionState.SmsEnabled And DashboardForm.IsLicensed Then
+                    ElseIf My.Forms.DashboardForm.SmsEnabled And DashboardForm.IsLicensed Then
                         If BillingData.IsSmsAutoSend("Quotation Generated") = True Then
                             Dim sender As New DocumentSmsJob("Quotation Generated")
                             sender.Customer = quoteData
@@ -846,9 +846,9 @@ Partial Public Class QuotationForm
             'Show print preview
 
             Me.Cursor = Cursors.WaitCursor
-            AppContext.AppContext.SessionState.DocumentType = "QUOTATION"
+            My.Forms.DashboardForm.DocumentType = "QUOTATION"
             ' The preview is keyed by the register row Id, not by the quotation number.
-            AppContext.AppContext.SessionState.DocumentNumber = tranId.ToString
+            My.Forms.DashboardForm.DocumentNumber = tranId.ToString
             Me.Cursor = Cursors.WaitCursor
 
             ' The preview opens only when it is not already visible and the owner is one of the
@@ -856,7 +856,7 @@ Partial Public Class QuotationForm
             If Owner IsNot Nothing AndAlso My.Forms.PrintPreviewForm2.Visible = False Then
                 Select Case Owner.Name
                     Case "frmsearchquotation" : My.Forms.PrintPreviewForm2.Show(My.Forms.SearchQuotationForm)
-                    Case "frmdashboard" : My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
+                    Case "frmdashboard" : My.Forms.PrintPreviewForm2.Show(My.Forms.DashboardForm)
                     Case "frmclientdashboard" : My.Forms.PrintPreviewForm2.Show(My.Forms.CustomerAccountForm)
                 End Select
             End If

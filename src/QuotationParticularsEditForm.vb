@@ -57,14 +57,14 @@ Public Class QuotationParticularsEditForm
             Me.TaxComboBox.TabStop = False
         End If
         If QuotationForm._selectedBillType = "GST" Then
-            If SessionState.ItemTaxEditable Then
+            If DashboardForm.ItemTaxEditable Then
                 Me.TaxComboBox.Enabled = True
                 Me.TaxComboBox.TabStop = True
             Else
                 Me.TaxComboBox.Enabled = False
                 Me.TaxComboBox.TabStop = False
             End If
-            If SessionState.GstCessEnabled Then
+            If DashboardForm.GstCessEnabled Then
                 Me.CessComboBox.Enabled = True
             Else
                 Me.CessComboBox.Enabled = False
@@ -188,7 +188,7 @@ Public Class QuotationParticularsEditForm
             Else
                 Me.SalePriceErrorIcon.Visible = False
             End If
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
@@ -248,7 +248,7 @@ Public Class QuotationParticularsEditForm
             ' A typed rate is treated as IGST and split evenly into CGST and SGST, rounded to 2
             ' places. For example, 18 gives 9 and 9, and 5 gives 2.5 and 2.5. An empty box keeps
             ' the product rates.
-            If SessionState.ItemTaxEditable = True Then
+            If DashboardForm.ItemTaxEditable = True Then
                 If Me.TaxComboBox.Text <> "" Then
                     igstrate = Trim(Me.TaxComboBox.Text)
                     cgstrate = CStr(Math.Round(Val(igstrate) / 2, 2))
@@ -258,13 +258,13 @@ Public Class QuotationParticularsEditForm
             '''''''''''''END CALCULATING ITEM TAX
 
             If briefdetailtype = "Product" Then
-                If itemcategory = "Apparel" AndAlso Not SessionState.ApparelPriceLimit = String.Empty AndAlso Val(itemtayx) <= Val(SessionState.ApparelPriceLimit) Then
-                    igstrate = SessionState.ApparelTaxRate
-                    cgstrate = CStr(Math.Round(Val(SessionState.ApparelTaxRate) / 2, 2))
+                If itemcategory = "Apparel" AndAlso Not DashboardForm.ApparelPriceLimit = String.Empty AndAlso Val(itemtayx) <= Val(DashboardForm.ApparelPriceLimit) Then
+                    igstrate = DashboardForm.ApparelTaxRate
+                    cgstrate = CStr(Math.Round(Val(DashboardForm.ApparelTaxRate) / 2, 2))
                     sgstrate = cgstrate
-                ElseIf itemcategory = "Footwear" AndAlso Not SessionState.FootwearPriceLimit = String.Empty AndAlso Val(itemtayx) <= Val(SessionState.FootwearPriceLimit) Then
-                    igstrate = SessionState.FootwearTaxRate
-                    cgstrate = CStr(Math.Round(Val(SessionState.FootwearTaxRate) / 2, 2))
+                ElseIf itemcategory = "Footwear" AndAlso Not DashboardForm.FootwearPriceLimit = String.Empty AndAlso Val(itemtayx) <= Val(DashboardForm.FootwearPriceLimit) Then
+                    igstrate = DashboardForm.FootwearTaxRate
+                    cgstrate = CStr(Math.Round(Val(DashboardForm.FootwearTaxRate) / 2, 2))
                     sgstrate = cgstrate
                 End If
             End If
@@ -419,7 +419,7 @@ Public Class QuotationParticularsEditForm
     ''' control keys pass.
     ''' </summary>
     Private Sub txtqty_KeyPress(sender As Object, e As KeyPressEventArgs) Handles QtyTextBox.KeyPress
-        If SessionState.DecimalQuantityEnabled = True Then 'allow to enter decimal value in quantity field
+        If DashboardForm.DecimalQuantityEnabled = True Then 'allow to enter decimal value in quantity field
             If Not Char.IsNumber(e.KeyChar) AndAlso
             Not Char.IsControl(e.KeyChar) AndAlso
             e.KeyChar <> "." Then
@@ -476,8 +476,8 @@ Public Class QuotationParticularsEditForm
             If Val(Me.SalePriceTextBox.Text) >= 0 Then
                 ' These shared session fields are written before the modal dialog opens.
                 ' ShowDialog blocks until the dialog closes.
-                SessionState.DocumentType = Me.ProductNameLabel.Text
-                SessionState.DocumentNumber = "Quotation Particular Edit"
+                DashboardForm.DocumentType = Me.ProductNameLabel.Text
+                DashboardForm.DocumentNumber = "Quotation Particular Edit"
                 Dim salepricecalform As New SalePriceForm
                 salepricecalform.ShowDialog(Me)
             End If
@@ -513,7 +513,7 @@ Public Class QuotationParticularsEditForm
         If Me.ProductNameLabel.Text <> "" And Trim(Me.SalePriceTextBox.Text) <> "" Then
             Me.DiscountTextBox.Focus()
             If Val(Me.SalePriceTextBox.Text) > 0 Then
-                SessionState.DocumentNumber = "Quotation Particular Edit"
+                DashboardForm.DocumentNumber = "Quotation Particular Edit"
                 Dim othermoredisccalcform As New DiscountCalculatorForm
                 othermoredisccalcform.ShowDialog(Me)
             End If
@@ -620,8 +620,8 @@ Public Class QuotationParticularsEditForm
     End Sub
 
     Private Sub LinkAreaCalculator_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
-        SessionState.DocumentType = Me.ProductNameLabel.Text
-        SessionState.DocumentNumber = "Quotation Particular Edit"
+        DashboardForm.DocumentType = Me.ProductNameLabel.Text
+        DashboardForm.DocumentNumber = "Quotation Particular Edit"
         Dim areaquantitylin As New AreaCalculatorForm
         areaquantitylin.ShowDialog(Me)
     End Sub

@@ -2,7 +2,7 @@ Imports System.Data.SqlServerCe
 
 ''' <summary>
 ''' Dialog that saves one row to ReminderRegister. It is tied to a document or party when
-''' SessionState carries both a document type and a number, and is a standalone reminder otherwise.
+''' DashboardForm carries both a document type and a number, and is a standalone reminder otherwise.
 ''' </summary>
 Public Class ReminderForm
     Dim _connstring As String = BillingData.GetConnectionString()
@@ -21,13 +21,13 @@ Public Class ReminderForm
         RepeatComboBox.SelectedIndex = 0
         ' If either session value is empty, the reminder stays standalone: the reference, id and
         ' name all stay empty.
-        If AppContext.AppContext.SessionState.DocumentType = String.Empty Or AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then Exit Sub
-        _reference = AppContext.AppContext.SessionState.DocumentType
+        If My.Forms.DashboardForm.DocumentType = String.Empty Or My.Forms.DashboardForm.DocumentNumber = String.Empty Then Exit Sub
+        _reference = My.Forms.DashboardForm.DocumentType
         ' The session values are consumed once and cleared, so a later form does not inherit this
         ' document.
-        AppContext.AppContext.SessionState.DocumentType = String.Empty
-        _referenceId = AppContext.AppContext.SessionState.DocumentNumber
-        AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+        My.Forms.DashboardForm.DocumentType = String.Empty
+        _referenceId = My.Forms.DashboardForm.DocumentNumber
+        My.Forms.DashboardForm.DocumentNumber = String.Empty
         getNameAndReferenceId(_reference, _referenceId)
         ' When no matching row was found, both parts are empty and the title reads " () - Set
         ' Reminder".
@@ -172,9 +172,9 @@ Public Class ReminderForm
         tran.Commit(CommitMode.Immediate)
         If con.State = ConnectionState.Open Then con.Close()
         ' Runs only after the commit, so the reload can see the new row.
-        AppContext.AppContext.SessionState.LoadRemindersGriddata()
+        My.Forms.DashboardForm.RefreshInvoiceSummary()
         If _ClientSupplierName <> String.Empty Then MessageBox.Show(String.Format("Reminder Set Successfully For '{0}'", _ClientSupplierName), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information) : _
-            DatabaseLogging.LogEvent(String.Format("'{0}''{1}' reminder set successfully", _ClientSupplierName, AppContext.AppContext.SessionState.DocumentNumber), "User", "Reminder Save") _
+            DatabaseLogging.LogEvent(String.Format("'{0}''{1}' reminder set successfully", _ClientSupplierName, My.Forms.DashboardForm.DocumentNumber), "User", "Reminder Save") _
             Else MessageBox.Show("Reminder Set Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information) : DatabaseLogging.LogEvent("Reminder set successfully", "User", "Reminder Save")
         Me.Close()
     End Sub

@@ -292,7 +292,7 @@ Public Class ReminderListForm
 
         ' This check runs on every call, including bulk calls with askConfirmation False. A bulk
         ' delete that already asked for the passcode therefore asks again for each row.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcodeDialog As New PasscodeForm
             If passcodeDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
         End If
@@ -582,7 +582,7 @@ ByVal e As LinkLabelLinkClickedEventArgs) Handles DeleteLink.LinkClicked
         End If
 
         ' Bulk delete asks for the passcode once here, after the confirmation.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcodeDialog As New PasscodeForm
             If passcodeDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
         End If

@@ -224,7 +224,7 @@ Public Class ReminderViewForm
                     ' Reload after the commit so the grid and the alert count read the dismissed
                     ' state.
                     fillgrid()
-                    AppContext.AppContext.SessionState.RefreshAlert()
+                    My.Forms.DashboardForm.RefreshInvoiceSummary()
                 Catch ex As Exception
                     Try
                         SqlTran.Rollback()

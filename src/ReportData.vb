@@ -160,7 +160,7 @@ label2:
 		Dim purchases As New DataTable
 		Dim assembled As New DataTable
 		Dim adjustments As New DataTable
-		Dim co As String = AppContext.AppContext.SessionState.CostOption
+		Dim co As String = My.Forms.DashboardForm.CostingType
 		inwardStock = New DataTable
 		assembled = New DataTable
 		outwardStock = New DataTable

@@ -201,9 +201,9 @@ Module ReportPrinter
 
             ' A non-empty jhc overrides the resolution presets. It must contain a colon, as in
             ' "width:height", or Substring throws; non-numeric parts become 0 through Val.
-            If SessionState.jhc <> String.Empty Then
+            If DashboardForm.InvoiceParam <> String.Empty Then
 
-                Dim strc As String = SessionState.jhc
+                Dim strc As String = DashboardForm.InvoiceParam
                 intw = Val(strc.Substring(0, strc.IndexOf(":")))
                 strc = strc.Remove(0, strc.IndexOf(":") + 1)
                 inth = Val(strc)
@@ -278,9 +278,9 @@ Module ReportPrinter
                     intb = 5
             End Select
 
-            If SessionState.jhc <> String.Empty Then
+            If DashboardForm.InvoiceParam <> String.Empty Then
 
-                Dim strc As String = SessionState.jhc
+                Dim strc As String = DashboardForm.InvoiceParam
                 intw = Val(strc.Substring(0, strc.IndexOf(":")))
                 strc = strc.Remove(0, strc.IndexOf(":") + 1)
                 inth = Val(strc)
@@ -290,9 +290,9 @@ Module ReportPrinter
 
             ' A non-empty jhb, also in "width:height" form, replaces the scaled default receipt
             ' size.
-            If SessionState.jhb <> String.Empty Then
+            If DashboardForm.PosInvoiceParam <> String.Empty Then
 
-                Dim strc As String = SessionState.jhb
+                Dim strc As String = DashboardForm.PosInvoiceParam
                 intw = Val(strc.Substring(0, strc.IndexOf(":")))
                 strc = strc.Remove(0, strc.IndexOf(":") + 1)
                 inth = Val(strc)

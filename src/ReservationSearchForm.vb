@@ -160,7 +160,7 @@ Public Class ReservationSearchForm
 
         If Not frmtablereservation.Visible Then
             frmtablereservation._isDarkMode = _darkTheme
-            SessionState.CallerFormName = "Reservation Search"
+            DashboardForm.CallerForm = "Reservation Search"
             ' SelectedId is public and stays set after clicks. It is cleared here so adding does
             ' not carry the last clicked id.
             SelectedId = String.Empty
@@ -202,7 +202,7 @@ Public Class ReservationSearchForm
         ' This uses the SelectedId stored by the last cell click.
         If Not frmtablereservation.Visible Then
             frmtablereservation._isDarkMode = _darkTheme
-            SessionState.CallerFormName = "Reservation Search"
+            DashboardForm.CallerForm = "Reservation Search"
             frmtablereservation.Show(Me)
             Exit Sub
         End If
@@ -213,7 +213,7 @@ Public Class ReservationSearchForm
             If Not frmtablereservation.Visible Then
                 frmtablereservation._isDarkMode = _darkTheme
                 SelectedId = ReservationGrid.Rows(ReservationGrid.CurrentCell.RowIndex).Cells(9).Value.ToString()
-                SessionState.CallerFormName = "Reservation Search"
+                DashboardForm.CallerForm = "Reservation Search"
                 frmtablereservation.Show(Me)
             End If
             e.Handled = True
@@ -367,7 +367,7 @@ Public Class ReservationSearchForm
             Exit Sub
         End If
 
-        If (SessionState.ApprovalCode <> String.Empty) Then
+        If (DashboardForm.ApprovalCode <> String.Empty) Then
             If New PasscodeForm().ShowDialog() <> Windows.Forms.DialogResult.OK Then
                 Exit Sub
             End If
@@ -450,7 +450,7 @@ Public Class ReservationSearchForm
         End If
 
 startdelete:
-        If (SessionState.ApprovalCode <> String.Empty) Then
+        If (DashboardForm.ApprovalCode <> String.Empty) Then
             If New PasscodeForm().ShowDialog() <> Windows.Forms.DialogResult.OK Then
                 Exit Sub
             End If
@@ -528,7 +528,7 @@ startdelete:
                 If Not frmtablereservation.Visible Then
                     frmtablereservation._isDarkMode = _darkTheme
                     SelectedId = ReservationGrid.Rows(ReservationGrid.CurrentCell.RowIndex).Cells(9).Value.ToString()
-                    SessionState.CallerFormName = "Reservation Search"
+                    DashboardForm.CallerForm = "Reservation Search"
                     frmtablereservation.Show(Me)
                     Exit Sub
                 End If

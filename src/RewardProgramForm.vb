@@ -320,7 +320,7 @@ Public Class RewardProgramForm
         DatabaseLogging.LogEvent(String.Format("Program saved successfully", String.Empty), "User", "Program Save")
         ' The settings are reloaded only after the commit, so the reload sees the values just
         ' saved.
-        AppContext.AppContext.SessionState.ReloadSettings()
+        My.Forms.DashboardForm.LoadSettings()
         Me.Close()
     End Sub
     ''' <summary>

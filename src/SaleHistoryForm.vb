@@ -24,14 +24,14 @@ Public Class SaleHistoryForm
 
         ' PendingAction and the Dashboard Search values are one-shot: copied, then cleared in the
         ' session so a later open of this form starts fresh.
-        If AppContext.AppContext.SessionState.PendingAction <> String.Empty Then
-            _pendingAction = AppContext.AppContext.SessionState.PendingAction
-            AppContext.AppContext.SessionState.PendingAction = String.Empty
+        If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+            _pendingAction = My.Forms.DashboardForm.CallerForm
+            My.Forms.DashboardForm.CallerForm = String.Empty
         End If
 
         ' _recordAction keeps the document type until the first search completes; the worker uses
         ' UNPAID INVOICE to override the filter combo.
-        If AppContext.AppContext.SessionState.DocumentType <> String.Empty Then _recordAction = AppContext.AppContext.SessionState.DocumentType
+        If My.Forms.DashboardForm.DocumentType <> String.Empty Then _recordAction = My.Forms.DashboardForm.DocumentType
 
         If _darkTheme Then
             '' ADJUST DARK THEME
@@ -42,7 +42,7 @@ Public Class SaleHistoryForm
             InvoiceGrid.ColumnHeadersDefaultCellStyle.BackColor = Color.FromArgb(CType(CType(8, Byte), Integer), CType(CType(53, Byte), Integer), CType(CType(81, Byte), Integer))
         End If
 
-        Select Case AppContext.AppContext.SessionState.DocumentType
+        Select Case My.Forms.DashboardForm.DocumentType
             Case "Dashboard Search"
                 ' Handlers are detached so setting the filter, period and from date doesn't start
                 ' a search for each; a start while one is running would show the busy message. One
@@ -56,11 +56,11 @@ Public Class SaleHistoryForm
                 ' The from date goes back to the first transaction so the keyword is searched
                 ' across all history; the to date keeps its current value.
                 FromDatePicker.Value = AppUtilities.GetFirstTransactionDate("INVOICE DASHBOARD SEARCH")
-                SearchTextBox.Text = AppContext.AppContext.SessionState.DocumentNumber '' SET SEARCH KEYWORD
+                SearchTextBox.Text = My.Forms.DashboardForm.DocumentNumber '' SET SEARCH KEYWORD
 
                 '' RESET
-                AppContext.AppContext.SessionState.DocumentType = String.Empty
-                AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+                My.Forms.DashboardForm.DocumentType = String.Empty
+                My.Forms.DashboardForm.DocumentNumber = String.Empty
 
                 AddHandler FilterComboBox.SelectedIndexChanged, AddressOf Filter_Changed
                 AddHandler PeriodComboBox.SelectedIndexChanged, AddressOf PeriodSelect_Changed
@@ -74,7 +74,7 @@ Public Class SaleHistoryForm
 
                 FilterComboBox.SelectedIndex = 2 '' UNPAID INVOICE ONLY
                 FromDatePicker.Value = AppUtilities.GetFirstTransactionDate("INVOICE") '' SET INVOICE PERIOD ONLY
-                AppContext.AppContext.SessionState.DocumentType = String.Empty
+                My.Forms.DashboardForm.DocumentType = String.Empty
 
                 AddHandler FilterComboBox.SelectedIndexChanged, AddressOf Filter_Changed
             Case Else
@@ -581,7 +581,7 @@ Public Class SaleHistoryForm
                 Exit Sub
             Else
                 ' Admin login Check if user is not admin
-                If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+                If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
                     '' ASK ADMINISTRATOR PASSWORD
                     Dim xDLog As New PasscodeForm()
                     ' The passcode is asked only when the session holds no approval code.
@@ -1050,7 +1050,7 @@ Public Class SaleHistoryForm
             MessageBox.Show(String.Format("Invoice Deleted Successfully!!", note), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             RefreshSearch()
             ' RELOAD INVOICES
-            AppContext.AppContext.SessionState.ReloadInvoices()
+            My.Forms.DashboardForm.RefreshSummary()
         End If
     End Sub
 
@@ -1217,7 +1217,7 @@ Public Class SaleHistoryForm
         If MessageBox.Show(String.Format("Are you sure to delete selected invoice(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
             Exit Sub
         Else
-            If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+            If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
                 '' ASK ADMINISTRATOR PASSWORD
                 Dim xDLog As New PasscodeForm()
                 If xDLog.ShowDialog() <> DialogResult.OK Then
@@ -1249,7 +1249,7 @@ Public Class SaleHistoryForm
             MessageBox.Show(xc & " invoice(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             RefreshSearch()
             ' RELOAD INVOICES
-            AppContext.AppContext.SessionState.ReloadInvoices()
+            My.Forms.DashboardForm.RefreshSummary()
         Else
             MessageBox.Show("Oops!! Please select records first before executing this command.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
@@ -1290,7 +1290,7 @@ Public Class SaleHistoryForm
             MessageBox.Show(xc & " invoice(s) marked 'PAID' successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             RefreshSearch()
             ' RELOAD INVOICES
-            AppContext.AppContext.SessionState.ReloadInvoices()
+            My.Forms.DashboardForm.RefreshSummary()
         Else
             MessageBox.Show("Oops!! Please select records first before executing this command.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If

@@ -105,8 +105,8 @@ Partial Public Class SaleInvoiceForm
         End If
         SetSerialLabels()
         Me.Text = "One Click Sale - Unsaved Invoice"
-        GstBillId = AppContext.AppContext.SessionState.NextInvoiceId
-        Select Case AppContext.AppContext.SessionState.Printing_Format
+        GstBillId = My.Forms.DashboardForm.DefaultTaxMethod
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 ' Detach OnTypeChanged while setting the starting index so that ApplyTaxMode does
                 ' not run during load. The handler is re-attached right after. The mapping is GST
@@ -124,7 +124,7 @@ Partial Public Class SaleInvoiceForm
                 AddHandler Me.TypeCombo.SelectedIndexChanged, AddressOf Me.OnTypeChanged
         End Select
 
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+        If My.Forms.DashboardForm.GstCessEnabled = True Then
             CessCombo.Enabled = True
             CessCombo.TabStop = True
         Else
@@ -133,7 +133,7 @@ Partial Public Class SaleInvoiceForm
         End If
 
         ' When type change is off, the type stays as set from Printing_Format above.
-        If AppContext.AppContext.SessionState.EnableInvoiceTypeChange = False Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange = False Then
             TypeCombo.Enabled = False
         Else
             TypeCombo.Enabled = True
@@ -150,13 +150,13 @@ Partial Public Class SaleInvoiceForm
         CreateTaxTable()
         ' The form only works on a pending product code. With no code it closes before anything is
         ' loaded.
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
             Me.Close()
         Else
-            _pendingCode = AppContext.AppContext.SessionState.DocumentNumber
+            _pendingCode = My.Forms.DashboardForm.DocumentNumber
             ' Clear the shared code once it is taken, so the next form opened does not load the
             ' same product again.
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             LoadProduct(_pendingCode)
         End If
     End Sub
@@ -164,7 +164,7 @@ Partial Public Class SaleInvoiceForm
     Private Sub ResetInvoice(sender As Object, e As EventArgs) Handles Me.Shown
         ' This runs on Shown, after Load has prepared the tables and the product.
         UnformatedSerialNo = BillingData.GetPrintInvoiceType("N.B")
-        AppContext.AppContext.SessionState.ResetLatestPreviewBillId()
+        My.Forms.DashboardForm.LoadSettings()
         LoadPrintSettings()
     End Sub
 

@@ -76,7 +76,7 @@ Partial Public Class SaleInvoiceForm
                 unitPrice = reader("SalePrice").ToString
             End If
 
-            If AppContext.AppContext.SessionState.UsePriceList = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim prices() As String = BillingData.GetProductPrices(id)
                 ' The price list overrides only when it has a sale price. MRP and minimum price
                 ' are then both taken from the list, and a blank entry clears them.
@@ -105,7 +105,7 @@ Partial Public Class SaleInvoiceForm
                 If TypeCombo.SelectedItem.ToString() = "Non GST" OrElse TypeCombo.SelectedItem.ToString() = "Bill of Supply" Then
                     SalePriceBox.Text = AppUtilities.FormatAmount(Val(unitPrice))
                 Else
-                    If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                         SalePriceBox.Text = AppUtilities.FormatAmount(Val(unitPrice))
                     Else
                         Dim taxRate As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
@@ -113,15 +113,15 @@ Partial Public Class SaleInvoiceForm
                             ' The threshold is tested against the tax-inclusive price. At or below
                             ' it, the category rate replaces the product's own rate.
                             If category = "Apparel" Then
-                                If Not AppContext.AppContext.SessionState.ApparelThreshold = String.Empty Then
-                                    If Convert.ToDouble(CDec(Val(unitPrice))) <= Val(AppContext.AppContext.SessionState.ApparelThreshold) Then
-                                        taxRate = AppContext.AppContext.SessionState.ApparelGstRate
+                                If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
+                                    If Convert.ToDouble(CDec(Val(unitPrice))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        taxRate = My.Forms.DashboardForm.ApparelTaxRate
                                     End If
                                 End If
                             ElseIf category = "Footwear" Then
-                                If Not AppContext.AppContext.SessionState.FootwearThreshold = String.Empty Then
-                                    If Convert.ToDouble(CDec(Val(unitPrice))) <= Val(AppContext.AppContext.SessionState.FootwearThreshold) Then
-                                        taxRate = AppContext.AppContext.SessionState.FootwearGstRate
+                                If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                    If Convert.ToDouble(CDec(Val(unitPrice))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        taxRate = My.Forms.DashboardForm.FootwearTaxRate
                                     End If
                                 End If
                             End If
@@ -144,24 +144,24 @@ Partial Public Class SaleInvoiceForm
                 If TypeCombo.SelectedItem.ToString() = "Non GST" OrElse TypeCombo.SelectedItem.ToString() = "Bill of Supply" Then
                     minPrice = AppUtilities.FormatAmount(Val(minPrice))
                 Else
-                    If AppContext.AppContext.SessionState.PricesExcludeTax = True Then
+                    If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                         minPrice = AppUtilities.FormatAmount(Val(minPrice))
                     Else
                         Dim taxRate As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                         If productType = "Product" Then
                             If category = "Apparel" Then
-                                If Not AppContext.AppContext.SessionState.ApparelThreshold = String.Empty Then
+                                If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
                                     ' The threshold is tested against the minimum price itself.
                                     ' The minimum price can therefore be netted at a different
                                     ' rate from the sale price.
-                                    If Convert.ToDouble(CDec(Val(minPrice))) <= Val(AppContext.AppContext.SessionState.ApparelThreshold) Then
-                                        taxRate = AppContext.AppContext.SessionState.ApparelGstRate
+                                    If Convert.ToDouble(CDec(Val(minPrice))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        taxRate = My.Forms.DashboardForm.ApparelTaxRate
                                     End If
                                 End If
                             ElseIf category = "Footwear" Then
-                                If Not AppContext.AppContext.SessionState.FootwearThreshold = String.Empty Then
-                                    If Convert.ToDouble(CDec(Val(minPrice))) <= Val(AppContext.AppContext.SessionState.FootwearThreshold) Then
-                                        taxRate = AppContext.AppContext.SessionState.FootwearGstRate
+                                If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                                    If Convert.ToDouble(CDec(Val(minPrice))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        taxRate = My.Forms.DashboardForm.FootwearTaxRate
                                     End If
                                 End If
                             End If
@@ -210,7 +210,7 @@ Partial Public Class SaleInvoiceForm
             End If
 
             'Cess Rate
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 If TypeCombo.SelectedItem.ToString() = "GST" Then
                     If Not (reader("CessRate") Is DBNull.Value) Then
                         CessCombo.Text = Val(reader("CessRate"))
@@ -386,23 +386,23 @@ Partial Public Class SaleInvoiceForm
 
         If BillingData.GetProductTypeByName(ItemLabel.Text) = "Product" Then
             If category = "Apparel" Then
-                If Not AppContext.AppContext.SessionState.ApparelThreshold = String.Empty Then
+                If Not My.Forms.DashboardForm.ApparelPriceLimit = String.Empty Then
                     ' Here the threshold is tested against the discounted net price. LoadProduct
                     ' tests the tax-inclusive list price, so the two can pick different rates for
                     ' the same item.
-                    If Val(netPrice) <= Val(AppContext.AppContext.SessionState.ApparelThreshold) Then
-                        CESS = AppContext.AppContext.SessionState.ApparelGstRate
+                    If Val(netPrice) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                        CESS = My.Forms.DashboardForm.ApparelTaxRate
                         ' At or below the threshold, CESS takes the full category rate and GST and
                         ' IGST each take half of it. For example, 5 gives 2.5 in each.
-                        GST = System.Math.Round((Val(AppContext.AppContext.SessionState.ApparelGstRate) / 2), 2)
+                        GST = System.Math.Round((Val(My.Forms.DashboardForm.ApparelTaxRate) / 2), 2)
                         IGST = GST
                     End If
                 End If
             ElseIf category = "Footwear" Then
-                If Not AppContext.AppContext.SessionState.FootwearThreshold = String.Empty Then
-                    If Val(netPrice) <= Val(AppContext.AppContext.SessionState.FootwearThreshold) Then
-                        CESS = AppContext.AppContext.SessionState.FootwearGstRate
-                        GST = System.Math.Round((Val(AppContext.AppContext.SessionState.FootwearGstRate) / 2), 2)
+                If Not My.Forms.DashboardForm.FootwearPriceLimit = String.Empty Then
+                    If Val(netPrice) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                        CESS = My.Forms.DashboardForm.FootwearTaxRate
+                        GST = System.Math.Round((Val(My.Forms.DashboardForm.FootwearTaxRate) / 2), 2)
                         IGST = GST
                     End If
                 End If
@@ -426,7 +426,7 @@ Partial Public Class SaleInvoiceForm
             ' Only supply modes 0 and 1 rebuild the tax summary. Any other mode just recalculates
             ' totals. A type other than these three values changes nothing.
             If supplyMode = 1 OrElse supplyMode = 0 Then
-                If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+                If My.Forms.DashboardForm.GstCessEnabled = True Then
                     CessCombo.Enabled = True
                 End If
                 RebuildTaxSummary()

@@ -221,7 +221,7 @@ Partial Public Class SaleInvoiceForm
         extcalcamount += _adjustmentAmount
         extcalcamount = Decimal.Round(extcalcamount, 2)
 
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
 
             Dim longVal As Long
             ' Decimal.Round to 0 places uses banker's rounding, so a .50 fraction goes to the even
@@ -301,7 +301,7 @@ Partial Public Class SaleInvoiceForm
         extcalcamount += _adjustmentAmount
         extcalcamount = Decimal.Round(extcalcamount, 2)
 
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
 
             Dim longVal As Long = Convert.ToInt64(Decimal.Round(extcalcamount, 0))
 
@@ -403,17 +403,17 @@ Partial Public Class SaleInvoiceForm
                     ' A price-band rate applies only when a band value is set and the discounted
                     ' price is at or below it. The band rate becomes IGST, and CGST and SGST each
                     ' get half of it, rounded to 2 places: 5 gives 2.5 each.
-                    If AppContext.AppContext.SessionState.FirstRangeValue <> String.Empty AndAlso Val(totalDiscount) <= Val(AppContext.AppContext.SessionState.FirstRangeValue) Then
-                        IgstRate = AppContext.AppContext.SessionState.FirstRateValue
-                        CgstRate = Math.Round(Val(AppContext.AppContext.SessionState.FirstRateValue) / 2, 2)
+                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(totalDiscount) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                        IgstRate = My.Forms.DashboardForm.ApparelTaxRate
+                        CgstRate = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                         SgstRate = CgstRate
                     End If
 
                 ElseIf strFindProduct = "Footwear" Then
 
-                    If AppContext.AppContext.SessionState.SecondRangeValue <> String.Empty AndAlso Val(totalDiscount) <= Val(AppContext.AppContext.SessionState.SecondRangeValue) Then
-                        IgstRate = AppContext.AppContext.SessionState.SecondRateValue
-                        CgstRate = Math.Round(Val(AppContext.AppContext.SessionState.SecondRateValue) / 2, 2)
+                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(totalDiscount) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                        IgstRate = My.Forms.DashboardForm.FootwearTaxRate
+                        CgstRate = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                         SgstRate = CgstRate
                     End If
 
@@ -469,7 +469,7 @@ Partial Public Class SaleInvoiceForm
     Private Sub FilterRateKeyPress(sender As Object, e As KeyPressEventArgs) Handles QtyBox.KeyPress
         ' The setting decides between decimal quantities with up to 2 places and whole numbers
         ' only.
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
 
             If Not [Char].IsNumber(e.KeyChar) AndAlso Not [Char].IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
                 e.Handled = True

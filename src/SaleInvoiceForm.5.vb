@@ -29,7 +29,7 @@ Partial Public Class SaleInvoiceForm
 
         ' The prompt appears only when ConfirmActions is on. Answering No leaves nothing opened or
         ' written.
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             Dim dr1 As DialogResult = MessageBox.Show("Are you sure to save new invoice?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If dr1 = Windows.Forms.DialogResult.No Then
                 Exit Sub
@@ -64,7 +64,7 @@ Partial Public Class SaleInvoiceForm
 
 
         'Check whether stock is negative
-        If AppContext.AppContext.SessionState._isSmsEnabled = False Then
+        If My.Forms.DashboardForm.NegativeStockSaleAllowed = False Then
 
             ' The stock check runs only while _isSmsEnabled is False, and never for Service items.
             ' A sale that leaves stock at exactly zero is allowed, because only a result below
@@ -121,27 +121,27 @@ Partial Public Class SaleInvoiceForm
 
         If itemIdType = "Product" Then
             If itemCategory = "Apparel" Then
-                If AppContext.AppContext.SessionState._currencySymbol2 <> String.Empty Then
+                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                     ' The threshold is inclusive, and it applies only to Apparel products when
                     ' _currencySymbol2 is not empty. Example: with a threshold of 1000 and
                     ' _anydeskId of 5, a price of 1000 gets IGST 5, CGST 2.5 and SGST 2.5. A price
                     ' of 1000.01 keeps the product's own rates.
-                    If (Val(particularPrice) <= Val(AppContext.AppContext.SessionState._currencySymbol2)) Then          'Less than or equal
-                        igstRate = AppContext.AppContext.SessionState._anydeskId
+                    If (Val(particularPrice) <= Val(My.Forms.DashboardForm.ApparelPriceLimit)) Then          'Less than or equal
+                        igstRate = My.Forms.DashboardForm.ApparelTaxRate
                         ' Math.Round(Double, 2) rounds midpoints to even. A rate of 0.25 halves to
                         ' 0.125 and becomes 0.12, while 12 becomes 6.
-                        cgstRate = Math.Round(Val(AppContext.AppContext.SessionState._anydeskId) / 2, 2)
+                        cgstRate = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                         sgstRate = cgstRate
                     End If
                 End If
             ElseIf itemCategory = "Footwear" Then
-                If AppContext.AppContext.SessionState._headerText <> String.Empty Then
+                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                     ' Footwear works the same way as Apparel, with _headerText as the inclusive
                     ' price threshold and _receiptPrinterName as the IGST rate, split in half for
                     ' CGST and SGST.
-                    If (Val(particularPrice) <= Val(AppContext.AppContext.SessionState._headerText)) Then          'Less than or equal
-                        igstRate = AppContext.AppContext.SessionState._receiptPrinterName
-                        cgstRate = Math.Round(Val(AppContext.AppContext.SessionState._receiptPrinterName) / 2, 2)
+                    If (Val(particularPrice) <= Val(My.Forms.DashboardForm.FootwearPriceLimit)) Then          'Less than or equal
+                        igstRate = My.Forms.DashboardForm.FootwearTaxRate
+                        cgstRate = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                         sgstRate = cgstRate
                     End If
                 End If
@@ -1090,7 +1090,7 @@ Partial Public Class SaleInvoiceForm
         ' Messaging runs only after the commit, so a send failure cannot undo the sale. It runs on
         ' a new thread so the form is not held up while the message goes out.
         If Trim(MobileBox.Text) <> "" And Val(Trim(MobileBox.Text)) >= 6000000000 Then
-            If Defaults.VendorCode = "HITECH" And AppContext.AppContext.SessionState.SmsEnabled = True Then
+            If Defaults.VendorCode = "HITECH" And My.Forms.DashboardForm.SmsEnabled = True Then
                 Dim sendInvoiceMessage9 As New DocumentSmsJob("Invoice Generated")
                 sendInvoiceMessage9.Customer = invoiceInfo
                 ' The amount text has the form "Rs 1,250.00/-", using whatever
@@ -1104,7 +1104,7 @@ Partial Public Class SaleInvoiceForm
                 Dim tr9 = New Threading.Thread(AddressOf sendInvoiceMessage9.SendWithoutClient)
                 tr9.Start()
             Else
-                If AppContext.AppContext.SessionState.SmsEnabled = True Then
+                If My.Forms.DashboardForm.SmsEnabled = True Then
                     If DashboardForm.IsLicensed = True Then
                         If BillingData.IsSmsAutoSend("Invoice Generated") Then
                             Dim sendInvoiceMessage9 As New DocumentSmsJob("Invoice Generated")
@@ -1123,7 +1123,7 @@ Partial Public Class SaleInvoiceForm
 
         Call DatabaseLogging.LogEvent(String.Format("Invoice No.'{0}' saved successfully", invoiceInfo.DocumentNo), "User", "Invoice Save")
 
-        AppContext.AppContext.SessionState.RefreshInvoiceSummary()
+        My.Forms.DashboardForm.RefreshInvoiceSummary()
 
         ' "Save" closes the form without printing. Any other action prints or previews.
         If action = "Save" Then
@@ -1134,7 +1134,7 @@ Partial Public Class SaleInvoiceForm
 
         ' Printing goes straight to the printer when _isAutoBackupEnabled is on or when the
         ' template name contains "mm". Otherwise a preview is opened.
-        If AppContext.AppContext.SessionState._isAutoBackupEnabled = True OrElse Defaults.InvoiceTemplate.Contains("mm") = True Then
+        If My.Forms.DashboardForm.ShowPrintPreview = True OrElse Defaults.InvoiceTemplate.Contains("mm") = True Then
 
             Me.Cursor = Cursors.WaitCursor
             Call PrintInvoice(Defaults.InvoiceTemplate, invType, "COUNTER", String.Empty, CStr(invTranId))
@@ -1147,13 +1147,13 @@ Partial Public Class SaleInvoiceForm
             ' GST and plain invoices both preview as "INVOICE". Only Bill of Supply gets its own
             ' document type.
             If invType = "Bill of Supply" Then
-                AppContext.AppContext.SessionState.DocumentType = "BILL OF SUPPLY"
+                My.Forms.DashboardForm.DocumentType = "BILL OF SUPPLY"
             Else
-                AppContext.AppContext.SessionState.DocumentType = "INVOICE"
+                My.Forms.DashboardForm.DocumentType = "INVOICE"
             End If
 
             ' The preview is keyed by the database Id, not by the invoice number text.
-            AppContext.AppContext.SessionState.DocumentNumber = invTranId.ToString
+            My.Forms.DashboardForm.DocumentNumber = invTranId.ToString
             Me.Cursor = Cursors.WaitCursor
             ' The preview opens only when this form has an owner and the preview is not already
             ' showing. The form closes either way.
@@ -1161,7 +1161,7 @@ Partial Public Class SaleInvoiceForm
 
                 If My.Forms.PrintPreviewForm2.Visible = False Then
 
-                    My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
+                    My.Forms.PrintPreviewForm2.Show(My.Forms.DashboardForm)
 
 
                 End If

@@ -515,7 +515,7 @@ Partial Public Class SaleInvoiceForm
                 Dim discountVal As String = String.Empty
                 ' BillingMode is set to this template's ledgerformat immediately before the call.
                 ' When POS discount is not allowed, Discount is an empty string.
-                If AppContext.AppContext.SessionState.allowposdiscount Then
+                If My.Forms.DashboardForm.ShowMrpSavings Then
                     AppUtilities.BillingMode = ledgerformat
                     discountVal = AppUtilities.FormatDiscountTotal("", 0)
                 End If
@@ -539,12 +539,12 @@ Partial Public Class SaleInvoiceForm
             ' Thermal prints go to printer_Name1 and all others to printer_Name. An empty name
             ' leaves PrinterSettings on the system default printer.
             If Not checkledger Then
-                If AppContext.AppContext.SessionState.printer_Name <> String.Empty Then
-                    printset.PrinterName = AppContext.AppContext.SessionState.printer_Name
+                If My.Forms.DashboardForm.InvoicePrinterName <> String.Empty Then
+                    printset.PrinterName = My.Forms.DashboardForm.InvoicePrinterName
                 End If
             Else
-                If AppContext.AppContext.SessionState.printer_Name1 <> String.Empty Then
-                    printset.PrinterName = AppContext.AppContext.SessionState.printer_Name1
+                If My.Forms.DashboardForm.PosPrinterName <> String.Empty Then
+                    printset.PrinterName = My.Forms.DashboardForm.PosPrinterName
                 End If
             End If
             Dim ps As New PdfPrinterSettings(printset)
@@ -553,24 +553,24 @@ Partial Public Class SaleInvoiceForm
             ' With no custom scale, "Fit" (exact text) fits the page and any other value prints at
             ' actual size. With a custom scale, Val reads only the leading number: "85%" gives 85,
             ' and text with no leading digits gives 0.
-            If AppContext.AppContext.SessionState.printerscale = String.Empty Then
-                If AppContext.AppContext.SessionState.printerwith = "Fit" Then
+            If My.Forms.DashboardForm.PrintScale = String.Empty Then
+                If My.Forms.DashboardForm.PrintScaleMode = "Fit" Then
                     ps.ScaleMode = PdfPrintScaleMode.Fit
                 Else
                     ps.ScaleMode = PdfPrintScaleMode.ActualSize
                 End If
             Else
                 ps.ScaleMode = PdfPrintScaleMode.CustomScale
-                ps.Scale = CSng(Val(AppContext.AppContext.SessionState.printerscale))
+                ps.Scale = CSng(Val(My.Forms.DashboardForm.PrintScale))
             End If
             ' Only printtype "CLIENT" uses customercopies; every other value uses billcopies. Val
             ' reads the leading number, so "2 copies" gives 2. A value above 32767 overflows
             ' CShort and lands in the error box.
             Select Case printtype
                 Case "CLIENT"
-                    ps.Settings.Copies = CShort(Val(AppContext.AppContext.SessionState.customercopies))
+                    ps.Settings.Copies = CShort(Val(My.Forms.DashboardForm.ClientCopies))
                 Case Else
-                    ps.Settings.Copies = CShort(Val(AppContext.AppContext.SessionState.billcopies))
+                    ps.Settings.Copies = CShort(Val(My.Forms.DashboardForm.InvoiceCopies))
             End Select
             ' With the status dialog off, printing runs with no progress window.
             temppreview.ShowPrintStatusDialog = False

@@ -8,7 +8,7 @@ Partial Public Class SaleInvoiceForm
     Private Sub HandleFormKeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             ' Focus returns to the session window before this form closes.
-            AppContext.AppContext.SessionState.Focus()
+            My.Forms.DashboardForm.Focus()
             e.Handled = True
             Me.Close()
             Exit Sub
@@ -37,8 +37,8 @@ Partial Public Class SaleInvoiceForm
             If Val(SalePriceBox.Text) > 0 Then
                 ' The dialog reads the item and the "One Click Sale" marker from session state, so
                 ' both are set before it opens.
-                AppContext.AppContext.SessionState.DocumentType = Trim(ItemLabel.Text)
-                AppContext.AppContext.SessionState.DocumentNumber = "One Click Sale"
+                My.Forms.DashboardForm.DocumentType = Trim(ItemLabel.Text)
+                My.Forms.DashboardForm.DocumentNumber = "One Click Sale"
                 Dim salePriceDialog As New SalePriceForm : salePriceDialog.ShowDialog(Me)
             End If
         End If
@@ -67,7 +67,7 @@ Partial Public Class SaleInvoiceForm
         If Trim(ItemLabel.Text) <> String.Empty And Trim(SalePriceBox.Text) <> String.Empty Then
             DiscountBox.Focus()
             If Val(SalePriceBox.Text) > 0 Then
-                AppContext.AppContext.SessionState.DocumentNumber = "One Click Sale"
+                My.Forms.DashboardForm.DocumentNumber = "One Click Sale"
                 Dim discountDialog As New DiscountCalculatorForm : discountDialog.ShowDialog(Me)
             End If
         End If
@@ -195,7 +195,7 @@ Partial Public Class SaleInvoiceForm
     End Sub
 
     Private Sub OpenOneClickSaleLink(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalcLink.LinkClicked
-        AppContext.AppContext.SessionState.DocumentType = ItemLabel.Text : AppContext.AppContext.SessionState.DocumentNumber = "One Click Sale"
+        My.Forms.DashboardForm.DocumentType = ItemLabel.Text : My.Forms.DashboardForm.DocumentNumber = "One Click Sale"
         Dim areaDialog As New AreaCalculatorForm : areaDialog.ShowDialog(Me)
     End Sub
 

@@ -33,7 +33,7 @@ Partial Public Class SaleOrderForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show("Are you sure to save new sale order?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub
                 End If
@@ -43,7 +43,7 @@ Partial Public Class SaleOrderForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show("Are you sure to update sale order?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     Exit Sub
                 End If
@@ -101,7 +101,7 @@ Partial Public Class SaleOrderForm
         ' The summary message is shown only when ConfirmActions is on. Otherwise the save stops
         ' silently with just the icons.
         If hasErrors Then
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             Else
@@ -1047,7 +1047,7 @@ Partial Public Class SaleOrderForm
                 If Val(Trim(MobileTextBox.Text)) >= 6000000000 Then
                     ' The vendor-code branch needs only SMS to be on. Otherwise SMS needs a
                     ' licence and the "Sale Order Generated" auto-send setting.
-                    If Defaults.VendorCode = "HITECH" And AppContext.AppContext.SessionState.SmsEnabled Then
+                    If Defaults.VendorCode = "HITECH" And My.Forms.DashboardForm.SmsEnabled Then
                         Dim notifier As New DocumentSmsJob("Sale Order Generated")
                         notifier.Customer = header
                         ' AmountText carries the amount text for the message, built as "Rs " plus
@@ -1066,7 +1066,7 @@ Partial Public Class SaleOrderForm
                             Dim notifyThread As New Threading.Thread(AddressOf notifier.SendWithoutClient)
                             notifyThread.Start()
                         End If
-                    ElseIf AppContext.AppContext.SessionState.SmsEnabled And DashboardForm.IsLicensed Then
+                    ElseIf My.Forms.DashboardForm.SmsEnabled And DashboardForm.IsLicensed Then
                         If BillingData.IsSmsAutoSend("Sale Order Generated") Then
                             Dim receipt As New DocumentSmsJob("Sale Order Generated")
                             receipt.Customer = header
@@ -1097,8 +1097,8 @@ Partial Public Class SaleOrderForm
         If mode = "Save" Then
             Me.Close()
         Else
-            AppContext.AppContext.SessionState.DocumentType = "SALE ORDER"
-            AppContext.AppContext.SessionState.DocumentNumber = orderId.ToString
+            My.Forms.DashboardForm.DocumentType = "SALE ORDER"
+            My.Forms.DashboardForm.DocumentNumber = orderId.ToString
             Cursor = Cursors.WaitCursor
             ' The preview opens only when the owner form has one of the two names below and the
             ' preview is not already visible. Otherwise the form just closes.
@@ -1109,7 +1109,7 @@ Partial Public Class SaleOrderForm
                         Case "frmsearchsaleorder"
                             My.Forms.PrintPreviewForm2.Show(My.Forms.SaleOrderSearchForm)
                         Case "frmdashboard"
-                            My.Forms.PrintPreviewForm2.Show(AppContext.AppContext.SessionState)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.DashboardForm)
                     End Select
                 End If
             End If

@@ -47,7 +47,7 @@ Partial Public Class SaleOrderForm
 
                 ' The price category is read only when price categories are in use. A null becomes
                 ' 0, and when categories are off _priceCategory keeps its previous value.
-                If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+                If My.Forms.DashboardForm.UsePriceCategory = True Then
                     If Not Sdr("PriceCategory") Is DBNull.Value Then
                         _priceCategory = Val(Sdr("PriceCategory"))
                     Else
@@ -201,7 +201,7 @@ Partial Public Class SaleOrderForm
                     StateBox.Text = Sdr("State").ToString
                 End If
 
-                If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+                If My.Forms.DashboardForm.UsePriceCategory = True Then
                     If Not Sdr("PriceCategory") Is DBNull.Value Then
                         _priceCategory = Val(Sdr("PriceCategory"))
                     Else
@@ -249,7 +249,7 @@ Partial Public Class SaleOrderForm
                     StateBox.Text = Sdr("State").ToString
                 End If
 
-                If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+                If My.Forms.DashboardForm.UsePriceCategory = True Then
                     If Not Sdr("PriceCategory") Is DBNull.Value Then
                         _priceCategory = Val(Sdr("PriceCategory"))
                     Else
@@ -630,7 +630,7 @@ Partial Public Class SaleOrderForm
         ' The price category comes from the client's current record, not from the order, and only
         ' for account clients when price categories are on. It runs before the connection is
         ' closed.
-        If ClientAccountId <> String.Empty And AppContext.AppContext.SessionState.UsePriceCategory = True Then
+        If ClientAccountId <> String.Empty And My.Forms.DashboardForm.UsePriceCategory = True Then
             Squery = "Select PriceCategory from ClientRegister where ClientId = @ClientId"
             Dim Scmd4 As New SqlCeCommand(Squery, _connection)
             Scmd4.Parameters.AddWithValue("ClientId", ClientAccountId)

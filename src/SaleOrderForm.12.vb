@@ -85,7 +85,7 @@ Partial Public Class SaleOrderForm
     Private Sub HandleDecimalKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles QuantityTextBox.KeyPress
 
         ' With decimal quantities on, digits and one point are allowed. Otherwise only digits are.
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
             ''''''''''''''''''''''''''''''''Quantity control
             If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso e.KeyChar <> "." Then
                 e.Handled = True
@@ -207,8 +207,8 @@ Partial Public Class SaleOrderForm
 
         ' The reminder dialog takes the document type and number from session state, so these must
         ' be set before it opens.
-        AppContext.AppContext.SessionState.DocumentType = "SALE ORDER"
-        AppContext.AppContext.SessionState.DocumentNumber = _docNumber
+        My.Forms.DashboardForm.DocumentType = "SALE ORDER"
+        My.Forms.DashboardForm.DocumentNumber = _docNumber
 
         Dim reminder As ReminderForm
         reminder = New ReminderForm
@@ -390,7 +390,7 @@ Partial Public Class SaleOrderForm
 
     Private Sub RemoveSelectedParticular(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteMenuItem.Click
 
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
 
             If MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                 Exit Sub
@@ -596,8 +596,8 @@ Partial Public Class SaleOrderForm
 
                 ' Values reach SalePriceForm through session state; here DocumentType carries the
                 ' item name and DocumentNumber the screen name.
-                AppContext.AppContext.SessionState.DocumentType = Trim(ItemTextBox.Text)
-                AppContext.AppContext.SessionState.DocumentNumber = "Sale Order"
+                My.Forms.DashboardForm.DocumentType = Trim(ItemTextBox.Text)
+                My.Forms.DashboardForm.DocumentNumber = "Sale Order"
 
                 Dim salePriceDialog As SalePriceForm
                 salePriceDialog = New SalePriceForm
@@ -647,7 +647,7 @@ Partial Public Class SaleOrderForm
             ' Opens only for a positive sale price.
             If Val(SalePriceTextBox.Text) > 0 Then
 
-                AppContext.AppContext.SessionState.DocumentNumber = "Sale Order"
+                My.Forms.DashboardForm.DocumentNumber = "Sale Order"
 
                 Dim discountDialog As DiscountCalculatorForm
                 discountDialog = New DiscountCalculatorForm
@@ -700,32 +700,32 @@ Partial Public Class SaleOrderForm
 
             Case 0
                 'General
-                If AppContext.AppContext.SessionState.PriceLevel1Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     PriceSelectLink.Text = "General"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.PriceLevel1Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel1Name
                 End If
             Case 1
                 'Sale Price 2
-                If AppContext.AppContext.SessionState.PriceLevel2Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel2Name = String.Empty Then
                     PriceSelectLink.Text = "Sale Price 2"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.PriceLevel2Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel2Name
                 End If
             Case 2
                 'Sale Price 3
-                If AppContext.AppContext.SessionState.PriceLevel3Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel3Name = String.Empty Then
                     PriceSelectLink.Text = "Sale Price 3"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.PriceLevel3Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel3Name
                 End If
             ' Unknown categories are labelled the same as 0.
             Case Else
                 'General
-                If AppContext.AppContext.SessionState.PriceLevel1Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     PriceSelectLink.Text = "General"
                 Else
-                    PriceSelectLink.Text = AppContext.AppContext.SessionState.PriceLevel1Name
+                    PriceSelectLink.Text = My.Forms.DashboardForm.PriceLevel1Name
                 End If
         End Select
 

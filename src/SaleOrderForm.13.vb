@@ -212,22 +212,22 @@ Partial Public Class SaleOrderForm
     End Sub
 
     ''' <summary>
-    ''' The product dialog hands its result back through SessionState. DocumentType is "Product"
+    ''' The product dialog hands its result back through DashboardForm. DocumentType is "Product"
     ''' going in and "Product Added" on success, with DocumentNumber holding the new name. Both are
     ''' cleared once read.
     ''' </summary>
     Private Sub AddProduct()
 
-        AppContext.AppContext.SessionState.DocumentType = "Product"
-        AppContext.AppContext.SessionState.DocumentNumber = ""
+        My.Forms.DashboardForm.DocumentType = "Product"
+        My.Forms.DashboardForm.DocumentNumber = ""
 
         Dim productForm As New ProductEntryForm
         productForm.ShowDialog()
 
-        If (AppContext.AppContext.SessionState.DocumentType = "Product Added") Then
-            ItemTextBox.Text = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+        If (My.Forms.DashboardForm.DocumentType = "Product Added") Then
+            ItemTextBox.Text = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
 
         If (DatabaseChecks.ProductNameExists(ItemTextBox.Text)) Then
@@ -317,7 +317,7 @@ Partial Public Class SaleOrderForm
     ''' </summary>
     Private Sub ShowProductSuggestions(ByVal historyType As String, ByVal clientId As String, ByVal productId As String)
 
-        If Not AppContext.AppContext.SessionState.ShowItemHistory Then
+        If Not My.Forms.DashboardForm.ShowItemHistory Then
             Exit Sub
         End If
 
@@ -829,8 +829,8 @@ Partial Public Class SaleOrderForm
     ''' area calculator.
     ''' </summary>
     Private Sub OnSaleOrderLinkClick(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
-        AppContext.AppContext.SessionState.DocumentType = Trim(ItemTextBox.Text)
-        AppContext.AppContext.SessionState.DocumentNumber = "Sale Order"
+        My.Forms.DashboardForm.DocumentType = Trim(ItemTextBox.Text)
+        My.Forms.DashboardForm.DocumentNumber = "Sale Order"
         Dim hlink As New AreaCalculatorForm
         hlink.ShowDialog(Me)
     End Sub

@@ -39,7 +39,7 @@ Partial Public Class SaleOrderForm
         ' layout suspended.
         Me.SuspendLayout()
 
-        If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+        If My.Forms.DashboardForm.UsePriceCategory = True Then
             PriceSelectLink.Visible = True
             RefreshPriceLevelLabel()
 
@@ -79,13 +79,13 @@ Partial Public Class SaleOrderForm
 
         ' The tax method is copied from the session when the form loads, so later session changes
         ' do not affect this order.
-        _docTaxMethod = AppContext.AppContext.SessionState.TaxMethod
+        _docTaxMethod = My.Forms.DashboardForm.DefaultTaxMethod
 
         ' Both pickers accept dates up to 365 days after the moment the form loads.
         ValidTillPicker.MaxDate = AppUtilities.AddDaysTo(DateAndTime.Now, 365)
         DatePicker.MaxDate = AppUtilities.AddDaysTo(DateAndTime.Now, 365)
 
-        Select Case AppContext.AppContext.SessionState.DefaultBillType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
 
             Case Is = "GST"
                 ' The handler is detached while the default bill type is applied, so
@@ -115,7 +115,7 @@ Partial Public Class SaleOrderForm
 
         End Select
 
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+        If My.Forms.DashboardForm.GstCessEnabled = True Then
             CessBox.Enabled = True
             CessBox.TabStop = True
         Else
@@ -123,7 +123,7 @@ Partial Public Class SaleOrderForm
             CessBox.TabStop = False
         End If
 
-        If AppContext.AppContext.SessionState.ItemTaxEnabled = True Then
+        If My.Forms.DashboardForm.ItemTaxEditable = True Then
             ItemTaxBox.Enabled = True
             ItemTaxBox.TabStop = True
         Else
@@ -132,7 +132,7 @@ Partial Public Class SaleOrderForm
         End If
 
         ' When the bill type is locked, focus starts on the date instead of the disabled type box.
-        If AppContext.AppContext.SessionState.AllowBillTypeChange = False Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange = False Then
             ClientTypeBox.Enabled = False
 
             DatePicker.Focus()
@@ -145,13 +145,13 @@ Partial Public Class SaleOrderForm
         ' Setting Checked raises WalkInModeChanged or RegisteredModeChanged, which switch between
         ' ClientTextBox and ClientBox. Mode 1 selects registered clients; any other value selects
         ' walk-in.
-        If AppContext.AppContext.SessionState.DefaultCustomerMode = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             ClientRadioButton.Checked = True
         Else
             GuestRadioButton.Checked = True
         End If
 
-        If AppContext.AppContext.SessionState.AllowCustomerModeChange = True Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange = True Then
             ClientRadioButton.Enabled = True
             GuestRadioButton.Enabled = True
         Else
@@ -195,12 +195,12 @@ Partial Public Class SaleOrderForm
 
         ' An empty DocumentNumber means a new order; otherwise the existing order is loaded. Both
         ' branches clear the session value they read, so each hand-over is used only once.
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
             ApplyTaxColumnLayout()
             ' A pending client id from the session is consumed once and cleared, so it is not
             ' applied again on the next new order.
-            _clientId = AppContext.AppContext.SessionState.PendingClientId
-            AppContext.AppContext.SessionState.PendingClientId = String.Empty
+            _clientId = My.Forms.DashboardForm.SelectedId
+            My.Forms.DashboardForm.SelectedId = String.Empty
 
 
             If _clientId <> String.Empty Then
@@ -208,16 +208,16 @@ Partial Public Class SaleOrderForm
 
             End If
         Else
-            _docNumber = AppContext.AppContext.SessionState.DocumentNumber
+            _docNumber = My.Forms.DashboardForm.DocumentNumber
 
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
 
             LoadSaleOrder(_docNumber)
 
         End If
 
         ' The item search mode is applied last, after any order or client data has been loaded.
-        If AppContext.AppContext.SessionState.ItemSearchMode = "Item Code" Then
+        If My.Forms.DashboardForm.DefaultItemSearchBy = "Item Code" Then
             CodeRadioButton.Checked = True
         Else
             TaggingRadioButton.Checked = True
@@ -334,7 +334,7 @@ Partial Public Class SaleOrderForm
 
             End If
 
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
                 If Not rdr("PriceCategory") Is DBNull.Value Then
 
                     ' Val turns a non-numeric value into 0, so a bad category falls back to 0, the
@@ -587,7 +587,7 @@ Partial Public Class SaleOrderForm
 
             End If
 
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
                 If Not rdr("PriceCategory") Is DBNull.Value Then
 
                     _priceCategory = CInt(Val(rdr("PriceCategory")))

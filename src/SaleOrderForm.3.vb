@@ -111,7 +111,7 @@ Partial Public Class SaleOrderForm
                 ' The price list applies only when its first tier (index 2) is filled. It then
                 ' replaces MRP and minimum price, even with empty values. Indices are 0 MRP, 1
                 ' minimum, 2 to 4 the tiers.
-                If AppContext.AppContext.SessionState.ProductPriceListEnabled Then
+                If My.Forms.DashboardForm.UseProductPriceList Then
                     Dim prices As String() = BillingData.GetProductPrices(productCode)
                     If prices(2) <> String.Empty Then
                         If prices(0) <> String.Empty Then
@@ -161,7 +161,7 @@ Partial Public Class SaleOrderForm
                         SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(salePrice))
                     Else
                         'Most Of the Cases GST Tax Will Be Inclusive In This Case
-                        If AppContext.AppContext.SessionState.ShowTaxInclusivePrice Then
+                        If My.Forms.DashboardForm.SalePriceExcludesTax Then
                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(salePrice))
                             ' Inclusive mode keeps the price as stored but still records the base
                             ' rate for the tax box. Apparel and footwear thresholds are not
@@ -172,18 +172,18 @@ Partial Public Class SaleOrderForm
                             If productKind = "Product" Then
                                 Select Case productType
                                     Case "Apparel"
-                                        If AppContext.AppContext.SessionState.ApparelPriceThreshold <> String.Empty Then
+                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                             ' The threshold is compared with the stored,
                                             ' tax-inclusive price. A price equal to the threshold
                                             ' gets the lower rate.
-                                            If Convert.ToDouble(CDec(Val(salePrice))) <= Val(AppContext.AppContext.SessionState.ApparelPriceThreshold) Then
-                                                productTaxRate = AppContext.AppContext.SessionState.ApparelLowerTaxRate
+                                            If Convert.ToDouble(CDec(Val(salePrice))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                productTaxRate = My.Forms.DashboardForm.ApparelTaxRate
                                             End If
                                         End If
                                     Case "Footwear"
-                                        If AppContext.AppContext.SessionState.FootwearPriceThreshold <> String.Empty Then
-                                            If Convert.ToDouble(CDec(Val(salePrice))) <= Val(AppContext.AppContext.SessionState.FootwearPriceThreshold) Then
-                                                productTaxRate = AppContext.AppContext.SessionState.FootwearLowerTaxRate
+                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                            If Convert.ToDouble(CDec(Val(salePrice))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                productTaxRate = My.Forms.DashboardForm.FootwearTaxRate
                                             End If
                                         End If
                                 End Select
@@ -211,7 +211,7 @@ Partial Public Class SaleOrderForm
                         minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
                     Else
                         'Most of Cases GST Will be Inclusive Tax in this case.
-                        If AppContext.AppContext.SessionState.ShowTaxInclusivePrice Then
+                        If My.Forms.DashboardForm.SalePriceExcludesTax Then
                             minSalePrice = AppUtilities.FormatAmount(Val(minSalePrice))
                         Else
                             ' The minimum price gets its own threshold check, so it can fall under
@@ -221,15 +221,15 @@ Partial Public Class SaleOrderForm
                             If productKind = "Product" Then
                                 Select Case productType
                                     Case "Apparel"
-                                        If AppContext.AppContext.SessionState.ApparelPriceThreshold <> String.Empty Then
-                                            If Convert.ToDouble(CDec(Val(minSalePrice))) <= Val(AppContext.AppContext.SessionState.ApparelPriceThreshold) Then
-                                                minPriceTaxRate = AppContext.AppContext.SessionState.ApparelLowerTaxRate
+                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                            If Convert.ToDouble(CDec(Val(minSalePrice))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                minPriceTaxRate = My.Forms.DashboardForm.ApparelTaxRate
                                             End If
                                         End If
                                     Case "Footwear"
-                                        If AppContext.AppContext.SessionState.FootwearPriceThreshold <> String.Empty Then
-                                            If Convert.ToDouble(CDec(Val(minSalePrice))) <= Val(AppContext.AppContext.SessionState.FootwearPriceThreshold) Then
-                                                minPriceTaxRate = AppContext.AppContext.SessionState.FootwearLowerTaxRate
+                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                            If Convert.ToDouble(CDec(Val(minSalePrice))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                minPriceTaxRate = My.Forms.DashboardForm.FootwearTaxRate
                                             End If
                                         End If
                                 End Select
@@ -279,7 +279,7 @@ Partial Public Class SaleOrderForm
                     TotalPriceTextBox.Text = AppUtilities.FormatAmount(totalAmount)
                 End If
 
-                If AppContext.AppContext.SessionState.GstCessEnabled Then
+                If My.Forms.DashboardForm.GstCessEnabled Then
                     If ClientTypeBox.SelectedItem.ToString = "GST" Then
                         If Not reader("CessRate") Is DBNull.Value Then
                             ' Cess is filled only for GST clients and only when cess is enabled.

@@ -75,7 +75,7 @@ Partial Public Class SaleOrderForm
             ' entry is present, and then MRP and minimum price are replaced too, even with empty
             ' values.
             If saleprice = String.Empty Then
-                If AppContext.AppContext.SessionState.ProductUnit Then
+                If My.Forms.DashboardForm.UseProductPriceList Then
                     ' Indexes 0 to 4 are read: MRP, minimum price, then the three tier prices.
                     Dim productPricing() As String = BillingData.GetProductPrices(ProductId)
                     If productPricing(2) <> String.Empty Then
@@ -169,7 +169,7 @@ Partial Public Class SaleOrderForm
                                     ' SelectedItem.ToString throws.
                                     If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                         Minsaleprice = AppUtilities.FormatAmount(dr.Item("MinSalePrice"))
-                                    ElseIf AppContext.AppContext.SessionState.PriceIncludeTax Then
+                                    ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                                         Minsaleprice = AppUtilities.FormatAmount(dr.Item("MinSalePrice"))
                                     Else
                                         ' Index 2 of the product tax rates is the rate used for
@@ -183,15 +183,15 @@ Partial Public Class SaleOrderForm
                                                 ' 999 takes ApprlRate1Rate instead of the product's
                                                 ' own rate. An empty threshold keeps the product
                                                 ' rate.
-                                                If AppContext.AppContext.SessionState.ApprlRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.ApprlRate1Price) Then
-                                                    GstPrice = AppContext.AppContext.SessionState.ApprlRate1Rate
+                                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                    GstPrice = My.Forms.DashboardForm.ApparelTaxRate
                                                 End If
                                             ElseIf lineItemIdentifier = "Footwear" Then
                                                 ' Footwear works the same way with its own threshold
                                                 ' and rate. At most one of the two branches applies,
                                                 ' chosen by the product type.
-                                                If AppContext.AppContext.SessionState.FtwearRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("MinSalePrice"))) <= Val(AppContext.AppContext.SessionState.FtwearRate1Price) Then
-                                                    GstPrice = AppContext.AppContext.SessionState.FtwearRate1Rate
+                                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                    GstPrice = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -222,7 +222,7 @@ Partial Public Class SaleOrderForm
                                         If dr.Item("SalePrice") IsNot DBNull.Value Then
                                             If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(dr.Item("SalePrice"))
-                                            ElseIf AppContext.AppContext.SessionState.PriceIncludeTax Then
+                                            ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(dr.Item("SalePrice"))
                                                 ' When prices include tax, no division happens, but
                                                 ' the product rate is still recorded so the tax box
@@ -232,12 +232,12 @@ Partial Public Class SaleOrderForm
                                                 Dim salepricebpre As String = BillingData.GetProductTaxRatesByName(dr.Item("ProductName").ToString)(2)
                                                 If billType = "Product" Then
                                                     If lineItemIdentifier = "Apparel" Then
-                                                        If AppContext.AppContext.SessionState.ApprlRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApprlRate1Price) Then
-                                                            salepricebpre = AppContext.AppContext.SessionState.ApprlRate1Rate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            salepricebpre = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     ElseIf lineItemIdentifier = "Footwear" Then
-                                                        If AppContext.AppContext.SessionState.FtwearRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FtwearRate1Price) Then
-                                                            salepricebpre = AppContext.AppContext.SessionState.FtwearRate1Rate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            salepricebpre = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -259,19 +259,19 @@ Partial Public Class SaleOrderForm
                                         If dr.Item("SalePrice2") IsNot DBNull.Value Then
                                             If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(dr.Item("SalePrice2"))
-                                            ElseIf AppContext.AppContext.SessionState.PriceIncludeTax Then
+                                            ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(dr.Item("SalePrice2"))
                                                 globalDefaultGstRate = BillingData.GetProductTaxRatesByName(dr.Item("ProductName").ToString)(2)
                                             Else
                                                 Dim salepricebpre = BillingData.GetProductTaxRatesByName(dr.Item("ProductName").ToString)(2)
                                                 If billType = "Product" Then
                                                     If lineItemIdentifier = "Apparel" Then
-                                                        If AppContext.AppContext.SessionState.ApprlRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.ApprlRate1Price) Then
-                                                            salepricebpre = AppContext.AppContext.SessionState.ApprlRate1Rate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            salepricebpre = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     ElseIf lineItemIdentifier = "Footwear" Then
-                                                        If AppContext.AppContext.SessionState.FtwearRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice2"))) <= Val(AppContext.AppContext.SessionState.FtwearRate1Price) Then
-                                                            salepricebpre = AppContext.AppContext.SessionState.FtwearRate1Rate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            salepricebpre = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -290,19 +290,19 @@ Partial Public Class SaleOrderForm
                                         If dr.Item("SalePrice3") IsNot DBNull.Value Then
                                             If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(dr.Item("SalePrice3"))
-                                            ElseIf AppContext.AppContext.SessionState.PriceIncludeTax Then
+                                            ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(dr.Item("SalePrice3"))
                                                 globalDefaultGstRate = BillingData.GetProductTaxRatesByName(dr.Item("ProductName").ToString)(2)
                                             Else
                                                 Dim salepricebpre = BillingData.GetProductTaxRatesByName(dr.Item("ProductName").ToString)(2)
                                                 If billType = "Product" Then
                                                     If lineItemIdentifier = "Apparel" Then
-                                                        If AppContext.AppContext.SessionState.ApprlRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.ApprlRate1Price) Then
-                                                            salepricebpre = AppContext.AppContext.SessionState.ApprlRate1Rate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            salepricebpre = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     ElseIf lineItemIdentifier = "Footwear" Then
-                                                        If AppContext.AppContext.SessionState.FtwearRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice3"))) <= Val(AppContext.AppContext.SessionState.FtwearRate1Price) Then
-                                                            salepricebpre = AppContext.AppContext.SessionState.FtwearRate1Rate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            salepricebpre = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -321,19 +321,19 @@ Partial Public Class SaleOrderForm
                                         If dr.Item("SalePrice") IsNot DBNull.Value Then
                                             If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(dr.Item("SalePrice"))
-                                            ElseIf AppContext.AppContext.SessionState.PriceIncludeTax Then
+                                            ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(dr.Item("SalePrice"))
                                                 globalDefaultGstRate = BillingData.GetProductTaxRatesByName(dr.Item("ProductName").ToString)(2)
                                             Else
                                                 Dim salepricebpre = BillingData.GetProductTaxRatesByName(dr.Item("ProductName").ToString)(2)
                                                 If billType = "Product" Then
                                                     If lineItemIdentifier = "Apparel" Then
-                                                        If AppContext.AppContext.SessionState.ApprlRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.ApprlRate1Price) Then
-                                                            salepricebpre = AppContext.AppContext.SessionState.ApprlRate1Rate
+                                                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                            salepricebpre = My.Forms.DashboardForm.ApparelTaxRate
                                                         End If
                                                     ElseIf lineItemIdentifier = "Footwear" Then
-                                                        If AppContext.AppContext.SessionState.FtwearRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice"))) <= Val(AppContext.AppContext.SessionState.FtwearRate1Price) Then
-                                                            salepricebpre = AppContext.AppContext.SessionState.FtwearRate1Rate
+                                                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(dr.Item("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                            salepricebpre = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -356,18 +356,18 @@ Partial Public Class SaleOrderForm
                                 If Minsaleprice <> String.Empty Then
                                     If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                         Minsaleprice = AppUtilities.FormatAmount(Minsaleprice)
-                                    ElseIf AppContext.AppContext.SessionState.PriceIncludeTax Then
+                                    ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                                         Minsaleprice = AppUtilities.FormatAmount(Minsaleprice)
                                     Else
                                         Dim GstPrice As String = BillingData.GetProductTaxRatesByName(dr.Item("ProductName").ToString)(2)
                                         If billType = "Product" Then
                                             If lineItemIdentifier = "Apparel" Then
-                                                If AppContext.AppContext.SessionState.ApprlRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(Minsaleprice)) <= Val(AppContext.AppContext.SessionState.ApprlRate1Price) Then
-                                                    GstPrice = AppContext.AppContext.SessionState.ApprlRate1Rate
+                                                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(Minsaleprice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                    GstPrice = My.Forms.DashboardForm.ApparelTaxRate
                                                 End If
                                             ElseIf lineItemIdentifier = "Footwear" Then
-                                                If AppContext.AppContext.SessionState.FtwearRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(Minsaleprice)) <= Val(AppContext.AppContext.SessionState.FtwearRate1Price) Then
-                                                    GstPrice = AppContext.AppContext.SessionState.FtwearRate1Rate
+                                                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(Minsaleprice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                    GstPrice = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -386,19 +386,19 @@ Partial Public Class SaleOrderForm
                                 ' throws.
                                 If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(saleprice)
-                                ElseIf AppContext.AppContext.SessionState.PriceIncludeTax Then
+                                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(saleprice)
                                     globalDefaultGstRate = BillingData.GetProductTaxRatesByName(dr.Item("ProductName").ToString)(2)
                                 Else
                                     Dim salepricebpre As String = BillingData.GetProductTaxRatesByName(dr.Item("ProductName").ToString)(2)
                                     If billType = "Product" Then
                                         If lineItemIdentifier = "Apparel" Then
-                                            If AppContext.AppContext.SessionState.ApprlRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(saleprice)) <= Val(AppContext.AppContext.SessionState.ApprlRate1Price) Then
-                                                salepricebpre = AppContext.AppContext.SessionState.ApprlRate1Rate
+                                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(saleprice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                                salepricebpre = My.Forms.DashboardForm.ApparelTaxRate
                                             End If
                                         ElseIf lineItemIdentifier = "Footwear" Then
-                                            If AppContext.AppContext.SessionState.FtwearRate1Price <> String.Empty AndAlso Convert.ToDouble(CDec(saleprice)) <= Val(AppContext.AppContext.SessionState.FtwearRate1Price) Then
-                                                salepricebpre = AppContext.AppContext.SessionState.FtwearRate1Rate
+                                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(saleprice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                                salepricebpre = My.Forms.DashboardForm.FootwearTaxRate
                                             End If
                                         End If
                                     End If
@@ -450,7 +450,7 @@ Partial Public Class SaleOrderForm
                             ' Cess is filled only when the cess setting is on, the client type is
                             ' exactly "GST" and the product has a cess rate. Otherwise CessBox
                             ' keeps its value.
-                            If AppContext.AppContext.SessionState.GstCessEnabled AndAlso ClientTypeBox.SelectedItem.ToString = "GST" AndAlso dr.Item("CessRate") IsNot DBNull.Value Then
+                            If My.Forms.DashboardForm.GstCessEnabled AndAlso ClientTypeBox.SelectedItem.ToString = "GST" AndAlso dr.Item("CessRate") IsNot DBNull.Value Then
                                 CessBox.Text = Val(dr.Item("CessRate"))
                             End If
                             ' The tax rate box is filled only for GST clients. An empty rate shows
@@ -486,7 +486,7 @@ Partial Public Class SaleOrderForm
             AddHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
             'If system create new stockserialkey enable then stop insert new StockSerial
 
-            If Not AppContext.AppContext.SessionState.AutoStockSerialKey Then
+            If Not My.Forms.DashboardForm.AutoAddItem Then
 
                 ' LoadItemDetails runs only for a valid line and only when AutoStockSerialKey is
                 ' off. The shared connection is opened just around this call and closed after it.

@@ -97,7 +97,7 @@ Partial Public Class SaleOrderForm
             If salePrice = String.Empty Then
                 ' The product price list is consulted only when the serial row has no price for
                 ' the customer's tier.
-                If SessionState.UseProductPriceList = True Then
+                If DashboardForm.UseProductPriceList = True Then
                     Dim priceList() As String = BillingData.GetProductPrices(reader("ProductId"))
                     ' The price list is used only when its first tier price (element 2) is set. In
                     ' that case it replaces the serial row's MRP and minimum price even where its
@@ -191,7 +191,7 @@ Partial Public Class SaleOrderForm
                             If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                 minPrice = AppUtilities.FormatAmount(reader("MinSalePrice"))
                             Else
-                                If SessionState.PricesExcludeTax = True Then
+                                If DashboardForm.SalePriceExcludesTax = True Then
                                     minPrice = AppUtilities.FormatAmount(reader("MinSalePrice"))
                                 Else
                                     ' Element 2 of the name-based rate lookup is the rate used
@@ -199,21 +199,21 @@ Partial Public Class SaleOrderForm
                                     Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                     If productKind = "Product" Then
                                         If productCategory = "Apparel" Then
-                                            If Not SessionState.ApparelPriceLimit = String.Empty Then
+                                            If Not DashboardForm.ApparelPriceLimit = String.Empty Then
                                                 ' The limit is compared with the tax-inclusive
                                                 ' amount before conversion. An amount equal to the
                                                 ' limit also takes the lower rate. An empty limit
                                                 ' skips the test. Val reads only the leading number
                                                 ' of the setting, so a non-numeric limit counts as
                                                 ' 0.
-                                                If Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                    rateText = SessionState.ApparelLowerTaxRate
+                                                If Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                    rateText = DashboardForm.ApparelTaxRate
                                                 End If
                                             End If
                                         ElseIf productCategory = "Footwear" Then
-                                            If Not SessionState.FootwearPriceLimit = String.Empty Then
-                                                If Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                    rateText = SessionState.FootwearLowerTaxRate
+                                            If Not DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                If Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                    rateText = DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -244,22 +244,22 @@ Partial Public Class SaleOrderForm
                                     If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                     Else
-                                        If SessionState.PricesExcludeTax = True Then
+                                        If DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         Else
                                             Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             If productKind = "Product" Then
                                                 If productCategory = "Apparel" Then
-                                                    If Not SessionState.ApparelPriceLimit = String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                            rateText = SessionState.ApparelLowerTaxRate
+                                                    If Not DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                            rateText = DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf productCategory = "Footwear" Then
-                                                    If Not SessionState.FootwearPriceLimit = String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                            rateText = SessionState.FootwearLowerTaxRate
+                                                    If Not DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                            rateText = DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -287,22 +287,22 @@ Partial Public Class SaleOrderForm
                                     If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                     Else
-                                        If SessionState.PricesExcludeTax = True Then
+                                        If DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         Else
                                             Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             If productKind = "Product" Then
                                                 If productCategory = "Apparel" Then
-                                                    If Not SessionState.ApparelPriceLimit = String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                            rateText = SessionState.ApparelLowerTaxRate
+                                                    If Not DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                            rateText = DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf productCategory = "Footwear" Then
-                                                    If Not SessionState.FootwearPriceLimit = String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                            rateText = SessionState.FootwearLowerTaxRate
+                                                    If Not DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                            rateText = DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -330,22 +330,22 @@ Partial Public Class SaleOrderForm
                                     If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                     Else
-                                        If SessionState.PricesExcludeTax = True Then
+                                        If DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         Else
                                             Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             If productKind = "Product" Then
                                                 If productCategory = "Apparel" Then
-                                                    If Not SessionState.ApparelPriceLimit = String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                            rateText = SessionState.ApparelLowerTaxRate
+                                                    If Not DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                            rateText = DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf productCategory = "Footwear" Then
-                                                    If Not SessionState.FootwearPriceLimit = String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                            rateText = SessionState.FootwearLowerTaxRate
+                                                    If Not DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                            rateText = DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -374,22 +374,22 @@ Partial Public Class SaleOrderForm
                                     If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                     Else
-                                        If SessionState.PricesExcludeTax = True Then
+                                        If DashboardForm.SalePriceExcludesTax = True Then
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                             taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         Else
                                             Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                             If productKind = "Product" Then
                                                 If productCategory = "Apparel" Then
-                                                    If Not SessionState.ApparelPriceLimit = String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                            rateText = SessionState.ApparelLowerTaxRate
+                                                    If Not DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                            rateText = DashboardForm.ApparelTaxRate
                                                         End If
                                                     End If
                                                 ElseIf productCategory = "Footwear" Then
-                                                    If Not SessionState.FootwearPriceLimit = String.Empty Then
-                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                            rateText = SessionState.FootwearLowerTaxRate
+                                                    If Not DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                        If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                            rateText = DashboardForm.FootwearTaxRate
                                                         End If
                                                     End If
                                                 End If
@@ -415,26 +415,26 @@ Partial Public Class SaleOrderForm
                             If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                 minPrice = AppUtilities.FormatAmount(minPrice)
                             Else
-                                If SessionState.PricesExcludeTax = True Then
+                                If DashboardForm.SalePriceExcludesTax = True Then
                                     minPrice = AppUtilities.FormatAmount(minPrice)
                                 Else
                                     Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                     If productKind = "Product" Then
                                         If productCategory = "Apparel" Then
-                                            If Not SessionState.ApparelPriceLimit = String.Empty Then
+                                            If Not DashboardForm.ApparelPriceLimit = String.Empty Then
                                                 ' Each amount picks its own slab. So the minimum
                                                 ' price and the sale price of one item can be
                                                 ' divided by different rates when only one of them
                                                 ' is at or below the limit. ItemTaxBox shows only
                                                 ' the sale price's rate.
-                                                If Convert.ToDouble(CDec(minPrice)) <= Val(SessionState.ApparelPriceLimit) Then
-                                                    rateText = SessionState.ApparelLowerTaxRate
+                                                If Convert.ToDouble(CDec(minPrice)) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                    rateText = DashboardForm.ApparelTaxRate
                                                 End If
                                             End If
                                         ElseIf productCategory = "Footwear" Then
-                                            If Not SessionState.FootwearPriceLimit = String.Empty Then
-                                                If Convert.ToDouble(CDec(minPrice)) <= Val(SessionState.FootwearPriceLimit) Then
-                                                    rateText = SessionState.FootwearLowerTaxRate
+                                            If Not DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                If Convert.ToDouble(CDec(minPrice)) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                    rateText = DashboardForm.FootwearTaxRate
                                                 End If
                                             End If
                                         End If
@@ -459,22 +459,22 @@ Partial Public Class SaleOrderForm
                             ' When prices are stored without tax, the stored value is already net
                             ' and only the rate is looked up. Otherwise the stored value includes
                             ' tax and is divided down below.
-                            If SessionState.PricesExcludeTax = True Then
+                            If DashboardForm.SalePriceExcludesTax = True Then
                                 salePrice = AppUtilities.FormatAmount(CDec(salePrice))
                                 taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                             Else
                                 Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                 If productKind = "Product" Then
                                     If productCategory = "Apparel" Then
-                                        If Not SessionState.ApparelPriceLimit = String.Empty Then
-                                            If Convert.ToDouble(CDec(salePrice)) <= Val(SessionState.ApparelPriceLimit) Then
-                                                rateText = SessionState.ApparelLowerTaxRate
+                                        If Not DashboardForm.ApparelPriceLimit = String.Empty Then
+                                            If Convert.ToDouble(CDec(salePrice)) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                rateText = DashboardForm.ApparelTaxRate
                                             End If
                                         End If
                                     ElseIf productCategory = "Footwear" Then
-                                        If Not SessionState.FootwearPriceLimit = String.Empty Then
-                                            If Convert.ToDouble(CDec(salePrice)) <= Val(SessionState.FootwearPriceLimit) Then
-                                                rateText = SessionState.FootwearLowerTaxRate
+                                        If Not DashboardForm.FootwearPriceLimit = String.Empty Then
+                                            If Convert.ToDouble(CDec(salePrice)) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                rateText = DashboardForm.FootwearTaxRate
                                             End If
                                         End If
                                     End If
@@ -527,7 +527,7 @@ Partial Public Class SaleOrderForm
                     End If
                     ' Cess is filled only when cess is enabled for the session, the client is GST,
                     ' and the product has a cess rate.
-                    If SessionState.GstCessEnabled = True Then
+                    If DashboardForm.GstCessEnabled = True Then
                         If ClientTypeBox.SelectedItem.ToString = "GST" Then
                             If Not reader("CessRate") Is DBNull.Value Then
                                 CessBox.Text = Val(reader("CessRate"))
@@ -623,21 +623,21 @@ Partial Public Class SaleOrderForm
                         If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                             minPrice = AppUtilities.FormatAmount(reader("MinSalePrice"))
                         Else
-                            If SessionState.PricesExcludeTax = True Then
+                            If DashboardForm.SalePriceExcludesTax = True Then
                                 minPrice = AppUtilities.FormatAmount(reader("MinSalePrice"))
                             Else
                                 Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                 If productKind = "Product" Then
                                     If productCategory = "Apparel" Then
-                                        If Not SessionState.ApparelPriceLimit = String.Empty Then
-                                            If Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                rateText = SessionState.ApparelLowerTaxRate
+                                        If Not DashboardForm.ApparelPriceLimit = String.Empty Then
+                                            If Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                rateText = DashboardForm.ApparelTaxRate
                                             End If
                                         End If
                                     ElseIf productCategory = "Footwear" Then
-                                        If Not SessionState.FootwearPriceLimit = String.Empty Then
-                                            If Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                rateText = SessionState.FootwearLowerTaxRate
+                                        If Not DashboardForm.FootwearPriceLimit = String.Empty Then
+                                            If Convert.ToDouble(CDec(reader("MinSalePrice"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                rateText = DashboardForm.FootwearTaxRate
                                             End If
                                         End If
                                     End If
@@ -661,22 +661,22 @@ Partial Public Class SaleOrderForm
                                 If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                 Else
-                                    If SessionState.PricesExcludeTax = True Then
+                                    If DashboardForm.SalePriceExcludesTax = True Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                         taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                     Else
                                         Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         If productKind = "Product" Then
                                             If productCategory = "Apparel" Then
-                                                If Not SessionState.ApparelPriceLimit = String.Empty Then
-                                                    If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                        rateText = SessionState.ApparelLowerTaxRate
+                                                If Not DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                    If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                        rateText = DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             ElseIf productCategory = "Footwear" Then
-                                                If Not SessionState.FootwearPriceLimit = String.Empty Then
-                                                    If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                        rateText = SessionState.FootwearLowerTaxRate
+                                                If Not DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                    If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                        rateText = DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -698,22 +698,22 @@ Partial Public Class SaleOrderForm
                                 If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                 Else
-                                    If SessionState.PricesExcludeTax = True Then
+                                    If DashboardForm.SalePriceExcludesTax = True Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice2")))
                                         taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                     Else
                                         Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         If productKind = "Product" Then
                                             If productCategory = "Apparel" Then
-                                                If Not SessionState.ApparelPriceLimit = String.Empty Then
-                                                    If Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                        rateText = SessionState.ApparelLowerTaxRate
+                                                If Not DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                    If Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                        rateText = DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             ElseIf productCategory = "Footwear" Then
-                                                If Not SessionState.FootwearPriceLimit = String.Empty Then
-                                                    If Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                        rateText = SessionState.FootwearLowerTaxRate
+                                                If Not DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                    If Convert.ToDouble(CDec(reader("SalePrice2"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                        rateText = DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -739,22 +739,22 @@ Partial Public Class SaleOrderForm
                                 If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                 Else
-                                    If SessionState.PricesExcludeTax = True Then
+                                    If DashboardForm.SalePriceExcludesTax = True Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice3")))
                                         taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                     Else
                                         Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         If productKind = "Product" Then
                                             If productCategory = "Apparel" Then
-                                                If Not SessionState.ApparelPriceLimit = String.Empty Then
-                                                    If Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                        rateText = SessionState.ApparelLowerTaxRate
+                                                If Not DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                    If Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                        rateText = DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             ElseIf productCategory = "Footwear" Then
-                                                If Not SessionState.FootwearPriceLimit = String.Empty Then
-                                                    If Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                        rateText = SessionState.FootwearLowerTaxRate
+                                                If Not DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                    If Convert.ToDouble(CDec(reader("SalePrice3"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                        rateText = DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -780,22 +780,22 @@ Partial Public Class SaleOrderForm
                                 If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                 Else
-                                    If SessionState.PricesExcludeTax = True Then
+                                    If DashboardForm.SalePriceExcludesTax = True Then
                                         SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SalePrice")))
                                         taxRate = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                     Else
                                         Dim rateText As String = BillingData.GetProductTaxRatesByName(reader("ProductName").ToString)(2)
                                         If productKind = "Product" Then
                                             If productCategory = "Apparel" Then
-                                                If Not SessionState.ApparelPriceLimit = String.Empty Then
-                                                    If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(SessionState.ApparelPriceLimit) Then
-                                                        rateText = SessionState.ApparelLowerTaxRate
+                                                If Not DashboardForm.ApparelPriceLimit = String.Empty Then
+                                                    If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(DashboardForm.ApparelPriceLimit) Then
+                                                        rateText = DashboardForm.ApparelTaxRate
                                                     End If
                                                 End If
                                             ElseIf productCategory = "Footwear" Then
-                                                If Not SessionState.FootwearPriceLimit = String.Empty Then
-                                                    If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(SessionState.FootwearPriceLimit) Then
-                                                        rateText = SessionState.FootwearLowerTaxRate
+                                                If Not DashboardForm.FootwearPriceLimit = String.Empty Then
+                                                    If Convert.ToDouble(CDec(reader("SalePrice"))) <= Val(DashboardForm.FootwearPriceLimit) Then
+                                                        rateText = DashboardForm.FootwearTaxRate
                                                     End If
                                                 End If
                                             End If
@@ -839,7 +839,7 @@ Partial Public Class SaleOrderForm
                         TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(total, 2))
                         TotalPriceTextBox.Text = AppUtilities.FormatAmount(total)
                     End If
-                    If SessionState.GstCessEnabled = True Then
+                    If DashboardForm.GstCessEnabled = True Then
                         If ClientTypeBox.SelectedItem.ToString = "GST" Then
                             If Not reader("CessRate") Is DBNull.Value Then
                                 CessBox.Text = Val(reader("CessRate"))

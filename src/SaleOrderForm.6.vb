@@ -74,7 +74,7 @@ Partial Public Class SaleOrderForm
             ' Batch prices replace the master prices only when batchData(2) is non-empty. Index 0
             ' is MRP, 1 is the minimum price, and 2 to 4 are the three price levels. An empty
             ' batch MRP or minimum price clears the master value rather than keeping it.
-            If AppContext.AppContext.SessionState.productBatchEnable = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim batchData() As String = BillingData.GetProductPrices(ProductID)
                 If batchData(2) <> String.Empty Then
                     If batchData(0) <> String.Empty Then
@@ -108,7 +108,7 @@ Partial Public Class SaleOrderForm
                 ' tax rate is captured.
                 If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(PPrice))
-                ElseIf AppContext.AppContext.SessionState.billCustEnable = True Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(PPrice))
                     hsnCode = BillingData.GetProductTaxRatesByName(prodSelDtR.Item("ProductName").ToString)(2)
                 Else
@@ -120,15 +120,15 @@ Partial Public Class SaleOrderForm
                         ' configured threshold. For example, with a threshold of 1000, a price of
                         ' 1000 gets the reduced rate and 1000.01 does not.
                         If gstClass = "Apparel" Then
-                            If AppContext.AppContext.SessionState.aDiscountValue <> String.Empty Then
-                                If CDec(Val(PPrice)) <= Val(AppContext.AppContext.SessionState.aDiscountValue) Then
-                                    prodGSTPerc = AppContext.AppContext.SessionState.aDiscountGSTPerc
+                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                If CDec(Val(PPrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                    prodGSTPerc = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             End If
                         ElseIf gstClass = "Footwear" Then
-                            If AppContext.AppContext.SessionState.fDiscountValue <> String.Empty Then
-                                If CDec(Val(PPrice)) <= Val(AppContext.AppContext.SessionState.fDiscountValue) Then
-                                    prodGSTPerc = AppContext.AppContext.SessionState.fDiscountGSTPerc
+                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                If CDec(Val(PPrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                    prodGSTPerc = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If
@@ -161,21 +161,21 @@ Partial Public Class SaleOrderForm
             If PMinSalePrice <> String.Empty Then
                 If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                     PMinSalePrice = AppUtilities.FormatAmount(Val(PMinSalePrice))
-                ElseIf AppContext.AppContext.SessionState.billCustEnable = True Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     PMinSalePrice = AppUtilities.FormatAmount(Val(PMinSalePrice))
                 Else
                     Dim prodGSTPerc As String = BillingData.GetProductTaxRatesByName(prodSelDtR.Item("ProductName").ToString)(2)
                     If prodType = "Product" Then
                         If gstClass = "Apparel" Then
-                            If AppContext.AppContext.SessionState.aDiscountValue <> String.Empty Then
-                                If CDec(Val(PMinSalePrice)) <= Val(AppContext.AppContext.SessionState.aDiscountValue) Then
-                                    prodGSTPerc = AppContext.AppContext.SessionState.aDiscountGSTPerc
+                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                If CDec(Val(PMinSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                    prodGSTPerc = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             End If
                         ElseIf gstClass = "Footwear" Then
-                            If AppContext.AppContext.SessionState.fDiscountValue <> String.Empty Then
-                                If CDec(Val(PMinSalePrice)) <= Val(AppContext.AppContext.SessionState.fDiscountValue) Then
-                                    prodGSTPerc = AppContext.AppContext.SessionState.fDiscountGSTPerc
+                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                If CDec(Val(PMinSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                    prodGSTPerc = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If
@@ -223,7 +223,7 @@ Partial Public Class SaleOrderForm
             End If
             ' The cess rate is filled only on GST bills with cess enabled. Otherwise CessBox keeps
             ' whatever it held before.
-            If AppContext.AppContext.SessionState.GstCessEnabled = True AndAlso ClientTypeBox.SelectedItem.ToString = "GST" Then
+            If My.Forms.DashboardForm.GstCessEnabled = True AndAlso ClientTypeBox.SelectedItem.ToString = "GST" Then
                 If prodSelDtR.Item("CessRate") IsNot DBNull.Value Then
                     CessBox.Text = Val(prodSelDtR.Item("CessRate"))
                 End If
@@ -339,7 +339,7 @@ Partial Public Class SaleOrderForm
             End Select
             ' Batch prices win only when batchData(2) is non-empty. An empty batch MRP or minimum
             ' price clears the master value.
-            If AppContext.AppContext.SessionState.productBatchEnable = True Then
+            If My.Forms.DashboardForm.UseProductPriceList = True Then
                 Dim batchData() As String = BillingData.GetProductPrices(prodSelDtR.Item("Id").ToString)
                 If batchData(2) <> String.Empty Then
                     If batchData(0) <> String.Empty Then
@@ -369,7 +369,7 @@ Partial Public Class SaleOrderForm
             If PPrice <> String.Empty Then
                 If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(PPrice))
-                ElseIf AppContext.AppContext.SessionState.billCustEnable = True Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Val(PPrice))
                     hsnCode = BillingData.GetProductTaxRatesByName(ProductName)(2)
                 Else
@@ -379,15 +379,15 @@ Partial Public Class SaleOrderForm
                     Dim prodGSTPerc As String = BillingData.GetProductTaxRatesByName(ProductName)(2)
                     If prodType = "Product" Then
                         If gstClass = "Apparel" Then
-                            If AppContext.AppContext.SessionState.aDiscountValue <> String.Empty Then
-                                If CDec(Val(PPrice)) <= Val(AppContext.AppContext.SessionState.aDiscountValue) Then
-                                    prodGSTPerc = AppContext.AppContext.SessionState.aDiscountGSTPerc
+                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                If CDec(Val(PPrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                    prodGSTPerc = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             End If
                         ElseIf gstClass = "Footwear" Then
-                            If AppContext.AppContext.SessionState.fDiscountValue <> String.Empty Then
-                                If CDec(Val(PPrice)) <= Val(AppContext.AppContext.SessionState.fDiscountValue) Then
-                                    prodGSTPerc = AppContext.AppContext.SessionState.fDiscountGSTPerc
+                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                If CDec(Val(PPrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                    prodGSTPerc = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If
@@ -412,21 +412,21 @@ Partial Public Class SaleOrderForm
             If PMinSalePrice <> String.Empty Then
                 If ClientTypeBox.SelectedItem.ToString = "Non GST" OrElse ClientTypeBox.SelectedItem.ToString = "Bill of Supply" Then
                     PMinSalePrice = AppUtilities.FormatAmount(Val(PMinSalePrice))
-                ElseIf AppContext.AppContext.SessionState.billCustEnable = True Then
+                ElseIf My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                     PMinSalePrice = AppUtilities.FormatAmount(Val(PMinSalePrice))
                 Else
                     Dim prodGSTPerc As String = BillingData.GetProductTaxRatesByName(ProductName)(2)
                     If prodType = "Product" Then
                         If gstClass = "Apparel" Then
-                            If AppContext.AppContext.SessionState.aDiscountValue <> String.Empty Then
-                                If CDec(Val(PMinSalePrice)) <= Val(AppContext.AppContext.SessionState.aDiscountValue) Then
-                                    prodGSTPerc = AppContext.AppContext.SessionState.aDiscountGSTPerc
+                            If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                                If CDec(Val(PMinSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                    prodGSTPerc = My.Forms.DashboardForm.ApparelTaxRate
                                 End If
                             End If
                         ElseIf gstClass = "Footwear" Then
-                            If AppContext.AppContext.SessionState.fDiscountValue <> String.Empty Then
-                                If CDec(Val(PMinSalePrice)) <= Val(AppContext.AppContext.SessionState.fDiscountValue) Then
-                                    prodGSTPerc = AppContext.AppContext.SessionState.fDiscountGSTPerc
+                            If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                                If CDec(Val(PMinSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                    prodGSTPerc = My.Forms.DashboardForm.FootwearTaxRate
                                 End If
                             End If
                         End If
@@ -469,7 +469,7 @@ Partial Public Class SaleOrderForm
                 TotalPriceTextBox.Text = AppUtilities.FormatAmount(Decimal.Round(PTotalPrice, 2))
                 TotalPriceTextBox.Text = AppUtilities.FormatAmount(PTotalPrice)
             End If
-            If AppContext.AppContext.SessionState.GstCessEnabled = True AndAlso ClientTypeBox.SelectedItem.ToString = "GST" Then
+            If My.Forms.DashboardForm.GstCessEnabled = True AndAlso ClientTypeBox.SelectedItem.ToString = "GST" Then
                 If prodSelDtR.Item("CessRate") IsNot DBNull.Value Then
                     CessBox.Text = Val(prodSelDtR.Item("CessRate"))
                 End If

@@ -12,15 +12,15 @@ Partial Class SaleOrderForm
 
         If DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text)) = True Then ' Choose Item name from list 
             ProductErrorIcon.Visible = False
-        ElseIf AppContext.AppContext.SessionState.ShowItemSearch = True Then
+        ElseIf My.Forms.DashboardForm.AllowQuickProductAdd = True Then
             ProductErrorIcon.Visible = True
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             ItemTextBox.Focus() : Exit Sub
         Else
             ProductErrorIcon.Visible = True
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             ItemTextBox.Focus() : Exit Sub
@@ -72,7 +72,7 @@ Partial Class SaleOrderForm
                 SalePriceErrorIcon.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Else
@@ -133,7 +133,7 @@ Partial Class SaleOrderForm
             pCGSTPer = item(0) : pSGSTPer = item(1) : pIGSTPer = item(2)
 
             ' The typed rate is taken as IGST and split evenly, so 18 gives CGST 9 and SGST 9.
-            If AppContext.AppContext.SessionState.UsePerItemGst = True AndAlso ItemTaxBox.Text <> "" Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True AndAlso ItemTaxBox.Text <> "" Then
                 pIGSTPer = Trim(ItemTaxBox.Text)
                 pCGSTPer = Math.Round(Val(pIGSTPer) / 2, 2)
                 pSGSTPer = pCGSTPer
@@ -144,15 +144,15 @@ Partial Class SaleOrderForm
             If iUR = "Product" Then
                 Select Case strItemType
                     Case "Apparel"
-                        If AppContext.AppContext.SessionState.ApparelGstThreshold <> String.Empty AndAlso Val(strPrice) <= Val(AppContext.AppContext.SessionState.ApparelGstThreshold) Then
-                            pIGSTPer = AppContext.AppContext.SessionState.ApparelGstRate
-                            pCGSTPer = Math.Round(Val(AppContext.AppContext.SessionState.ApparelGstRate) / 2, 2)
+                        If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(strPrice) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                            pIGSTPer = My.Forms.DashboardForm.ApparelTaxRate
+                            pCGSTPer = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                             pSGSTPer = pCGSTPer
                         End If
                     Case "Footwear"
-                        If AppContext.AppContext.SessionState.FootwearGstThreshold <> String.Empty AndAlso Val(strPrice) <= Val(AppContext.AppContext.SessionState.FootwearGstThreshold) Then
-                            pIGSTPer = AppContext.AppContext.SessionState.FootwearGstRate
-                            pCGSTPer = Math.Round(Val(AppContext.AppContext.SessionState.FootwearGstRate) / 2, 2)
+                        If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(strPrice) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                            pIGSTPer = My.Forms.DashboardForm.FootwearTaxRate
+                            pCGSTPer = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                             pSGSTPer = pCGSTPer
                         End If
                 End Select
@@ -171,7 +171,7 @@ Partial Class SaleOrderForm
                 ItemsTable.Rows.Add(SrNo, CInt(strItemID), pName, pUOM, pQty, CDec(pRate), pTotal, pCGSTPer, pSGSTPer, pIGSTPer, pDisc,
                                pDesc, itemName, CDec(Val(pMRP)), pCess, pUnitUOM, pUnitQty)
             Else
-                If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+                If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
                     ItemsTable.Rows(rx)("Qty") = CDec(pQty) + CDec(ItemsTable.Rows(rx)("Qty"))
                     ItemsTable.Rows(rx)("UIQty") = CDec(pUnitQty) + CDec(ItemsTable.Rows(rx)("UIQty"))
                 Else
@@ -241,8 +241,8 @@ Partial Class SaleOrderForm
 
         If ClientTypeBox.SelectedItem.ToString = "GST" Then
             If _docTaxMethod = 1 OrElse _docTaxMethod = 0 Then
-                If AppContext.AppContext.SessionState.GstCessEnabled = True Then CessBox.Enabled = True
-                If AppContext.AppContext.SessionState.UsePerItemGst = True Then ItemTaxBox.Enabled = True
+                If My.Forms.DashboardForm.GstCessEnabled = True Then CessBox.Enabled = True
+                If My.Forms.DashboardForm.ItemTaxEditable = True Then ItemTaxBox.Enabled = True
 
                 If Trim(ItemTextBox.Text) = "" Then
                 Else

@@ -273,7 +273,7 @@ Partial Public Class SaleOrderForm
         total = Decimal.Round(total, 2)
         ' When the session flag jfj is set, the total is rounded to whole rupees and the
         ' difference is shown as a Round Off row.
-        If AppContext.AppContext.SessionState.jfj Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             ' Decimal.Round rounds a midpoint to the even number. So 100.50 becomes 100 with Round
             ' Off (-) 0.50, and 101.50 becomes 102 with Round Off (+) 0.50.
             Dim roundedTotal As Int64 = CLng(Decimal.Round(total, 0))
@@ -346,7 +346,7 @@ Partial Public Class SaleOrderForm
         total = total - _discountAmount
         total = total + _amount
         total = Decimal.Round(total, 2)
-        If AppContext.AppContext.SessionState.jfj Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             Dim roundedTotal As Int64 = CLng(Decimal.Round(total, 0))
             If CDec(roundedTotal) = total Then
                 _grandTotal = total

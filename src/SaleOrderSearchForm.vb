@@ -44,7 +44,7 @@ Public Class SaleOrderSearchForm
         AddHandler StatusFilterCombo.SelectedIndexChanged, AddressOf StatusFilterCombo_SelectedIndexChanged
 
         ' Point of Sale mode hides conversion to invoice.
-        If SessionState.ComputingMode = "Point of Sale" Then
+        If DashboardForm.BusinessType = "Point of Sale" Then
             Me.ConvertMenuItem.Visible = False
         End If
 
@@ -351,7 +351,7 @@ Public Class SaleOrderSearchForm
 
         ' The builder is shown only when not already visible, so at most one is open from here.
         If SaleOrderForm.Visible = False Then
-            SessionState.ChangeRecord = "Sale Order Search"
+            DashboardForm.CallerForm = "Sale Order Search"
             _selectedOrderId = String.Empty
             SaleOrderForm.Show(Me)
         End If
@@ -382,8 +382,8 @@ Public Class SaleOrderSearchForm
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
 
         If SaleOrderForm.Visible = False Then
-            SessionState.DocumentNumber = _selectedOrderId
-            SessionState.ChangeRecord = "Sale Order Search"
+            DashboardForm.DocumentNumber = _selectedOrderId
+            DashboardForm.CallerForm = "Sale Order Search"
             SaleOrderForm.Show(Me)
         End If
 
@@ -394,20 +394,20 @@ Public Class SaleOrderSearchForm
     ''' search form closes once the invoice builder is shown.
     ''' </summary>
     Private Sub ConvertMenuItem_Click(sender As Object, e As EventArgs) Handles ConvertMenuItem.Click
-        Select Case SessionState.ComputingMode
+        Select Case DashboardForm.BusinessType
             Case "General"
                 If InvoiceForm2.Visible = False Then
-                    SessionState.DocumentNumber = _selectedOrderId
-                    SessionState.ChangeRecord = "Convert Sale Order"
-                    InvoiceForm2.Show(SessionState)
+                    DashboardForm.DocumentNumber = _selectedOrderId
+                    DashboardForm.CallerForm = "Convert Sale Order"
+                    InvoiceForm2.Show(DashboardForm)
                     Me.Close()
                     Exit Sub
                 End If
             Case "Professional"
                 If InvoiceForm.Visible = False Then
-                    SessionState.DocumentNumber = _selectedOrderId
-                    SessionState.ChangeRecord = "Convert Sale Order"
-                    InvoiceForm.Show(SessionState)
+                    DashboardForm.DocumentNumber = _selectedOrderId
+                    DashboardForm.CallerForm = "Convert Sale Order"
+                    InvoiceForm.Show(DashboardForm)
                     Me.Close()
                 End If
         End Select
@@ -421,8 +421,8 @@ Public Class SaleOrderSearchForm
             If OrdersGrid.CurrentCell.RowIndex >= 0 Then
                 If SaleOrderForm.Visible = False Then
                     _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    SessionState.ChangeRecord = "Sale Order Search"
-                    SessionState.DocumentNumber = _selectedOrderId
+                    DashboardForm.CallerForm = "Sale Order Search"
+                    DashboardForm.DocumentNumber = _selectedOrderId
                     SaleOrderForm.Show(Me)
                 End If
                 e.Handled = True
@@ -452,7 +452,7 @@ Public Class SaleOrderSearchForm
 
         ' The passcode is asked on every call, so a bulk delete asks again for each checked row
         ' after the list-level prompt.
-        If Not SessionState.ApprovalCode = String.Empty Then
+        If Not DashboardForm.ApprovalCode = String.Empty Then
             Dim SecWin As New PasscodeForm
             If Not SecWin.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Exit Sub
@@ -571,8 +571,8 @@ Public Class SaleOrderSearchForm
             If OrdersGrid.CurrentCell.RowIndex >= 0 Then
                 If SaleOrderForm.Visible = False Then
                     _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    SessionState.ChangeRecord = "Sale Order Search"
-                    SessionState.DocumentNumber = _selectedOrderId
+                    DashboardForm.CallerForm = "Sale Order Search"
+                    DashboardForm.DocumentNumber = _selectedOrderId
                     SaleOrderForm.Show(Me)
                 End If
             End If
@@ -645,8 +645,8 @@ Public Class SaleOrderSearchForm
     ''' Prints the order taken from the last row click.
     ''' </summary>
     Private Sub PrintMenuItem_Click(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
-        SessionState.DocumentType = "SALE ORDER"
-        SessionState.DocumentNumber = _selectedOrderId
+        DashboardForm.DocumentType = "SALE ORDER"
+        DashboardForm.DocumentNumber = _selectedOrderId
         Me.Cursor = Cursors.WaitCursor
         If PrintPreviewForm2.Visible = False Then
             PrintPreviewForm2.Show(Me)
@@ -794,7 +794,7 @@ Public Class SaleOrderSearchForm
                                      "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If result = DialogResult.No Then Exit Sub
 
-        If Not SessionState.ApprovalCode = String.Empty Then
+        If Not DashboardForm.ApprovalCode = String.Empty Then
             Dim SecWin As New PasscodeForm
             If Not SecWin.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Exit Sub

@@ -13,10 +13,10 @@ Public Class SalePriceForm
         ' The product name arrives in the DocumentType slot and the document kind in
         ' DocumentNumber; each is read before its slot is cleared, so the next opening starts
         ' empty.
-        productName = AppContext.AppContext.SessionState.DocumentType
-        AppContext.AppContext.SessionState.DocumentType = String.Empty
-        documentType = AppContext.AppContext.SessionState.DocumentNumber
-        AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+        productName = My.Forms.DashboardForm.DocumentType
+        My.Forms.DashboardForm.DocumentType = String.Empty
+        documentType = My.Forms.DashboardForm.DocumentNumber
+        My.Forms.DashboardForm.DocumentNumber = String.Empty
         ' Must run after productName is set, because the query filters on it.
         LoadGstRate()
         SignLabel.Text = Defaults.CurrencySymbol

@@ -44,7 +44,7 @@ Partial Public Class SaleReturnForm
             ' The description box takes the width of the hidden serial box.
             ProductDescriptionTextBox.Width = 1047
         End If
-        If AppContext.AppContext.SessionState.RewardsEnabled Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             LoadRewardSettings()
         End If
         ResetLabelCaptions()
@@ -54,11 +54,11 @@ Partial Public Class SaleReturnForm
         ClientNameTextBox.Text = ""
         ClientNameTextBox.Visible = True
         ' This is read before RefreshTaxDisplay, which branches on it.
-        invoiceDateAllow = AppContext.AppContext.SessionState.InvoiceDateAllow
+        invoiceDateAllow = My.Forms.DashboardForm.DefaultTaxMethod
         ' Dates up to 365 days ahead are allowed.
         DatePicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
 
-        Select Case AppContext.AppContext.SessionState.InventoryTaxType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 ' The handler is detached so setting the index doesn't run OnGstTypeChanged, and
                 ' with it RefreshTaxDisplay, before the lists and tables below are bound.
@@ -77,21 +77,21 @@ Partial Public Class SaleReturnForm
                 InvoiceSaleType = "Non GST"
                 AddHandler TypeComboBox.SelectedIndexChanged, AddressOf OnGstTypeChanged
         End Select
-        If AppContext.AppContext.SessionState.GstCessEnabled Then
+        If My.Forms.DashboardForm.GstCessEnabled Then
             CessComboBox.Enabled = True
             CessComboBox.TabStop = True
         Else
             CessComboBox.Enabled = False
             CessComboBox.TabStop = False
         End If
-        If AppContext.AppContext.SessionState.ItemTaxEditable Then
+        If My.Forms.DashboardForm.ItemTaxEditable Then
             ItemTaxComboBox.Enabled = True
             ItemTaxComboBox.TabStop = True
         Else
             ItemTaxComboBox.Enabled = False
             ItemTaxComboBox.TabStop = False
         End If
-        If AppContext.AppContext.SessionState.TypeSelectionEnabled Then
+        If My.Forms.DashboardForm.AllowInvoiceTypeChange Then
             TypeComboBox.Enabled = True
             TypeComboBox.Focus()
         Else
@@ -100,13 +100,13 @@ Partial Public Class SaleReturnForm
         End If
         ' DefaultSaleType 1 selects a client sale; any other value selects a cash sale named
         ' "CASH".
-        If AppContext.AppContext.SessionState.DefaultSaleType = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             ClientRadio.Checked = True
         Else
             GuestRadio.Checked = True
             ClientNameTextBox.Text = "CASH"
         End If
-        If AppContext.AppContext.SessionState.SaleTypeSelectable Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange Then
             ClientRadio.Enabled = True
             GuestRadio.Enabled = True
         Else
@@ -141,27 +141,27 @@ Partial Public Class SaleReturnForm
         ' An empty DocumentNumber means a new return; otherwise the saved one is loaded. Session
         ' values are cleared once they are copied, so the next time this form opens it doesn't
         ' pick them up again.
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
-            If AppContext.AppContext.SessionState.PendingClientId <> String.Empty Then
-                _pendingClientId = AppContext.AppContext.SessionState.PendingClientId
-                AppContext.AppContext.SessionState.PendingClientId = String.Empty
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
+            If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+                _pendingClientId = My.Forms.DashboardForm.CallerForm
+                My.Forms.DashboardForm.CallerForm = String.Empty
             End If
-            If AppContext.AppContext.SessionState.AutoSaveDelTerms Then
+            If My.Forms.DashboardForm.AutoFillDeliveryTerms Then
                 DeliveryTermsTextBox.Text = BillingData.GetAutoSavedDelTerms("")
             End If
             ' RefreshTaxDisplay calls TypeComboBox.SelectedItem.ToString, so it depends on the
             ' type index set above. It also reads invoiceDateAllow and the paid amount, which must
             ' already be loaded.
             RefreshTaxDisplay()
-            _pendingReference = AppContext.AppContext.SessionState.PendingReference
-            AppContext.AppContext.SessionState.PendingReference = String.Empty
+            _pendingReference = My.Forms.DashboardForm.SelectedId
+            My.Forms.DashboardForm.SelectedId = String.Empty
         Else
-            If AppContext.AppContext.SessionState.PendingClientId <> String.Empty Then
-                _pendingClientId = AppContext.AppContext.SessionState.PendingClientId
-                AppContext.AppContext.SessionState.PendingClientId = String.Empty
+            If My.Forms.DashboardForm.CallerForm <> String.Empty Then
+                _pendingClientId = My.Forms.DashboardForm.CallerForm
+                My.Forms.DashboardForm.CallerForm = String.Empty
             End If
-            _moduleName = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            _moduleName = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             LoadSaleReturn(_moduleName)
         End If
         Me.ResumeLayout()
@@ -585,10 +585,10 @@ Partial Public Class SaleReturnForm
             ' For GST, only invoiceDateAllow values 1 and 0 build the tax summary. Any other value
             ' falls back to the summary without tax.
             If invoiceDateAllow = 1 OrElse invoiceDateAllow = 0 Then
-                If AppContext.AppContext.SessionState.GstCessEnabled Then
+                If My.Forms.DashboardForm.GstCessEnabled Then
                     CessComboBox.Enabled = True
                 End If
-                If AppContext.AppContext.SessionState.ItemTaxEditable Then
+                If My.Forms.DashboardForm.ItemTaxEditable Then
                     ItemTaxComboBox.Enabled = True
                 End If
                 ' Index 0 of ProductNameComboBox is the "Select" row that LoadParticulars inserts,

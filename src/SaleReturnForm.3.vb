@@ -309,7 +309,7 @@ Partial Public Class SaleReturnForm
         total = Decimal.Round(total, 2)
 
         ' Decimal.Round uses banker's rounding: 1234.50 becomes 1234 and 1235.50 becomes 1236.
-        If AppContext.AppContext.SessionState.RoundOffEnabled = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             Dim roundedTotal As Long
             roundedTotal = Convert.ToInt64(Decimal.Round(total, 0))
             If CDec(roundedTotal) = total Then
@@ -388,7 +388,7 @@ Partial Public Class SaleReturnForm
         total += _discountAmount
 
         total = Decimal.Round(total, 2)
-        If AppContext.AppContext.SessionState.RoundOffEnabled = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             Dim roundedTotal As Long
             roundedTotal = Convert.ToInt64(Decimal.Round(total, 0))
             If CDec(roundedTotal) = total Then

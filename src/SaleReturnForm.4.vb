@@ -609,7 +609,7 @@ aftersequence:
 
     Private Sub FilterNumericKeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityTextBox.KeyPress
 
-        If AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
 
             ' Char.IsControl lets Backspace and similar keys through. A second point is refused by
             ' the check below.
@@ -724,8 +724,8 @@ aftersequence:
 
     Private Sub OpenSaleReturnTypeDialog(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' Session document type and number are set before the modal dialog opens.
-        AppContext.SessionState.DocumentType = "SALE RETURN"
-        AppContext.SessionState.DocumentNumber = _moduleName
+        My.Forms.DashboardForm.DocumentType = "SALE RETURN"
+        My.Forms.DashboardForm.DocumentNumber = _moduleName
         Dim svr As New ReminderForm
         svr.ShowDialog()
     End Sub

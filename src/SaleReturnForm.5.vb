@@ -81,9 +81,9 @@ Partial Public Class SaleReturnForm
         If Trim(ProductNameComboBox.Text) <> "" And Trim(SalePriceTextBox.Text) <> "" Then
             ProductDiscountTextBox.Focus()
             If Val(SalePriceTextBox.Text) > 0 Then
-                ' ShowDialog is modal, so SessionState is set before the dialog runs and this
+                ' ShowDialog is modal, so DashboardForm is set before the dialog runs and this
                 ' method waits until the dialog closes.
-                AppContext.AppContext.SessionState.DocumentNumber = "Sale Return"
+                My.Forms.DashboardForm.DocumentNumber = "Sale Return"
                 Dim SRFrmObj As New DiscountCalculatorForm
                 SRFrmObj.ShowDialog(Me)
             End If
@@ -113,8 +113,8 @@ Partial Public Class SaleReturnForm
             SalePriceTextBox.Focus()
             ' A blank price gives Val 0, so this also passes when no price is entered.
             If Val(SalePriceTextBox.Text) >= 0 Then
-                AppContext.AppContext.SessionState.DocumentType = Trim(ProductNameComboBox.Text)
-                AppContext.AppContext.SessionState.DocumentNumber = "Sale Return"
+                My.Forms.DashboardForm.DocumentType = Trim(ProductNameComboBox.Text)
+                My.Forms.DashboardForm.DocumentNumber = "Sale Return"
                 Dim SRFrmObj As New SalePriceForm
                 SRFrmObj.ShowDialog(Me)
             End If
@@ -284,7 +284,7 @@ Partial Public Class SaleReturnForm
                 End If
                 MyReader.Close()
             End If
-            If AppContext.AppContext.SessionState.LoyaltyPointsEnabled Then
+            If My.Forms.DashboardForm.RewardPointsEnabled Then
                 LoadPointsEarned(_invoiceId)
             End If
             ' Close before the later steps, because LoadInvoiceParticulars opens this same shared
@@ -428,7 +428,7 @@ Partial Public Class SaleReturnForm
                     SerialNumberTextBox.Text = ""
                 End If
             End If
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 If TypeComboBox.SelectedItem.ToString() = "GST" Then
                     If MyReader("CessRate") IsNot DBNull.Value Then
                         CessComboBox.Text = Val(MyReader("CessRate"))
@@ -479,7 +479,7 @@ Partial Public Class SaleReturnForm
         PaymentModeComboBox.SelectedIndex = 0
         InvoiceAmountPaidTextBox.Text = ""
 
-        Dim lcTaxType As String = AppContext.AppContext.SessionState.DefaultTaxType
+        Dim lcTaxType As String = My.Forms.DashboardForm.DefaultInvoiceType
         Select Case lcTaxType
             Case "GST"
                 ' Each branch detaches OnGstTypeChanged while setting the index and keeps
@@ -500,13 +500,13 @@ Partial Public Class SaleReturnForm
                 AddHandler TypeComboBox.SelectedIndexChanged, AddressOf OnGstTypeChanged
         End Select
         ' Mode 1 starts on a client account. Any other mode starts as a guest named "CASH".
-        If AppContext.AppContext.SessionState.LastSaleAccessMode = 1 Then
+        If My.Forms.DashboardForm.DefaultCustomerType = 1 Then
             ClientRadio.Checked = True
         Else
             GuestRadio.Checked = True
             ClientNameTextBox.Text = "CASH"
         End If
-        If AppContext.AppContext.SessionState.ClientSelectionEnabled = True Then
+        If My.Forms.DashboardForm.AllowCustomerTypeChange = True Then
             ClientRadio.Enabled = True
             GuestRadio.Enabled = True
         Else

@@ -70,7 +70,7 @@ Partial Public Class SaleReturnForm
                 End If
                 ' The error icons are always set; the message box appears only when ConfirmActions
                 ' is on.
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
                 Exit Sub
@@ -214,7 +214,7 @@ Partial Public Class SaleReturnForm
             Dim igst As String = taxRates(2)
             ' A rate picked per item replaces the product rates and is split evenly, for example 5
             ' gives CGST 2.5 and SGST 2.5.
-            If AppContext.AppContext.SessionState.ItemWiseTaxEnabled = True Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True Then
                 If ItemTaxComboBox.Text <> "" Then
                     igst = Trim(ItemTaxComboBox.Text)
                     cgst = Round(Val(igst) / 2, 2)
@@ -225,16 +225,16 @@ Partial Public Class SaleReturnForm
             ' discounted price is at or below the threshold. An empty threshold turns this off.
             If productKind = "Product" Then
                 If productType = "Apparel" Then
-                    If AppContext.AppContext.SessionState.ApparelTaxThreshold <> String.Empty AndAlso Val(soldPrice) <= Val(AppContext.AppContext.SessionState.ApparelTaxThreshold) Then
-                        igst = AppContext.AppContext.SessionState.ApparelLowTaxRate
-                        cgst = Round(Val(AppContext.AppContext.SessionState.ApparelLowTaxRate) / 2, 2)
+                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(soldPrice) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                        igst = My.Forms.DashboardForm.ApparelTaxRate
+                        cgst = Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                         sgst = cgst
                     End If
                 ElseIf productType = "Footwear" Then
-                    If AppContext.AppContext.SessionState.FootwearTaxThreshold <> String.Empty Then
-                        If Val(soldPrice) <= Val(AppContext.AppContext.SessionState.FootwearTaxThreshold) Then
-                            igst = AppContext.AppContext.SessionState.FootwearLowTaxRate
-                            cgst = Round(Val(AppContext.AppContext.SessionState.FootwearLowTaxRate) / 2, 2)
+                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                        If Val(soldPrice) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                            igst = My.Forms.DashboardForm.FootwearTaxRate
+                            cgst = Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                             sgst = cgst
                         End If
                     End If
@@ -257,7 +257,7 @@ Partial Public Class SaleReturnForm
                     Else
                         ' When decimal quantities are off, CInt rounds any fraction before adding,
                         ' including a fraction left by unit conversion.
-                        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+                        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
                             ItemsTable.Rows(rowIndex)("Qty") = CDec(qty) + CDec(ItemsTable.Rows(rowIndex)("Qty"))
                             ItemsTable.Rows(rowIndex)("UIQty") = CDec(uiQty) + CDec(ItemsTable.Rows(rowIndex)("UIQty"))
                         Else

@@ -28,13 +28,13 @@ Partial Public Class SaleReturnForm
 
             If _moduleName = String.Empty Then
 
-                If AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to save new sale return?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
                 End If
             Else
-                If AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to update sale return?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
@@ -580,7 +580,7 @@ Partial Public Class SaleReturnForm
 
             ' On an edit, the earlier SALE RETURN points for this Id are removed first. Re-saving
             ' therefore replaces the points row instead of adding a second one.
-            If AppContext.SessionState.LoyaltyPointsEnabled Then
+            If My.Forms.DashboardForm.RewardPointsEnabled Then
                 If _moduleName <> String.Empty Then
                     strsq = String.Empty
                     strsq += "Delete from PointsEarned where DocTranId = @Id and TranType = 'SALE RETURN'"
@@ -2326,9 +2326,9 @@ Partial Public Class SaleReturnForm
 
             Me.Cursor = Cursors.WaitCursor
 
-            AppContext.SessionState.DocumentType = "SALE RETURN"
+            My.Forms.DashboardForm.DocumentType = "SALE RETURN"
             ' The preview is given the record Id (docid), not the return number.
-            AppContext.SessionState.DocumentNumber = docid.ToString
+            My.Forms.DashboardForm.DocumentNumber = docid.ToString
 
             Me.Cursor = Cursors.WaitCursor
 
@@ -2342,7 +2342,7 @@ Partial Public Class SaleReturnForm
                         Case "frmsearchsalereturns"
                             My.Forms.PrintPreviewForm2.Show(My.Forms.SearchSaleReturnsForm)
                         Case "frmdashboard"
-                            My.Forms.PrintPreviewForm2.Show(AppContext.SessionState)
+                            My.Forms.PrintPreviewForm2.Show(My.Forms.DashboardForm)
                     End Select
                 End If
             End If

@@ -72,7 +72,7 @@ Partial Public Class SaleReturnForm
 
         ' Asks for confirmation only when confirmations are on. No is the default button, so
         ' pressing Enter does not remove the row.
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
 
             If MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this sale return to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                 Exit Sub
@@ -274,7 +274,7 @@ Partial Public Class SaleReturnForm
 
         ' Must run before SecondCon is closed further down, because LoadPointsEarned reads through
         ' SecondCon without opening it.
-        If AppContext.AppContext.SessionState.RewardPointsEnabled Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             LoadPointsEarned(_invoiceId)
         End If
 

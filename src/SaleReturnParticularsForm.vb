@@ -79,14 +79,14 @@ Public Class SaleReturnParticularsForm
             TaxComboBox.TabStop = False
         End If
         If My.Forms.SaleReturnForm.InvoiceSaleType = "GST" Then
-            If AppContext.AppContext.SessionState.ItemTaxEditable = True Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True Then
                 TaxComboBox.Enabled = True
                 TaxComboBox.TabStop = True
             Else
                 TaxComboBox.Enabled = False
                 TaxComboBox.TabStop = False
             End If
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 CessComboBox.Enabled = True
             Else
                 CessComboBox.Enabled = False
@@ -279,7 +279,7 @@ Public Class SaleReturnParticularsForm
     Private Sub QtyTextBox_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles QtyTextBox.KeyPress
         ' In decimal mode the quantity allows one dot and at most three digits after it. Length −
         ' IndexOf(".") = 4 means three decimals are already there, as in "1.250".
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
             'qty enabled for decimal entry
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = "." Then
                 e.Handled = True
@@ -334,7 +334,7 @@ Public Class SaleReturnParticularsForm
             DiscountTextBox.Focus()
             If Val(SalePriceTextBox.Text) > 0 Then
                 ' The session value is set before the calculator dialog opens.
-                AppContext.AppContext.SessionState.DocumentNumber = "Sale Return Particular Edit"
+                My.Forms.DashboardForm.DocumentNumber = "Sale Return Particular Edit"
                 Dim frm As New DiscountCalculatorForm
                 frm.ShowDialog(Me)
             End If
@@ -360,8 +360,8 @@ Public Class SaleReturnParticularsForm
         If Trim(ProductComboBox.Text) <> "" And My.Forms.SaleReturnForm.TypeComboBox.SelectedIndex = 1 Then
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0 Then
-                AppContext.AppContext.SessionState.DocumentType = Trim(ProductComboBox.Text)
-                AppContext.AppContext.SessionState.DocumentNumber = "Sale Return Particular Edit"
+                My.Forms.DashboardForm.DocumentType = Trim(ProductComboBox.Text)
+                My.Forms.DashboardForm.DocumentNumber = "Sale Return Particular Edit"
                 Dim frm As New SalePriceForm
                 frm.ShowDialog(Me)
             End If
@@ -491,7 +491,7 @@ Public Class SaleReturnParticularsForm
             End If
             ' Cess is only filled in for GST invoices with cess enabled. Otherwise the box keeps
             ' the blank the product change set.
-            If AppContext.AppContext.SessionState.GstCessEnabled AndAlso My.Forms.SaleReturnForm.InvoiceSaleType = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
+            If My.Forms.DashboardForm.GstCessEnabled AndAlso My.Forms.SaleReturnForm.InvoiceSaleType = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
                 CessComboBox.Text = CStr(Val(reader("CessRate")))
             End If
             If reader("IGSTRate") IsNot DBNull.Value Then
@@ -558,7 +558,7 @@ Public Class SaleReturnParticularsForm
             Else
                 SalePriceErrorIcon.Visible = False
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Else
@@ -665,7 +665,7 @@ Public Class SaleReturnParticularsForm
                         ' An edited tax rate replaces the item's rates. IGST is the rate typed in,
                         ' and CGST and SGST are each half of it: 18 gives 9 and 9, 5 gives 2.5 and
                         ' 2.5.
-                        If AppContext.AppContext.SessionState.ItemTaxEditable AndAlso TaxComboBox.Text <> "" Then
+                        If My.Forms.DashboardForm.ItemTaxEditable AndAlso TaxComboBox.Text <> "" Then
                             igstRate = Trim(TaxComboBox.Text)
                             cgstRate = CStr(Math.Round(Val(igstRate) / 2, 2))
                             sgstRate = cgstRate
@@ -676,15 +676,15 @@ Public Class SaleReturnParticularsForm
                         If itemType = "Product" Then
                             Select Case productType
                                 Case "Apparel"
-                                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty AndAlso Val(finalSalePrice) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                                        igstRate = AppContext.AppContext.SessionState.ApparelTaxRate
-                                        cgstRate = CStr(Math.Round(Val(AppContext.AppContext.SessionState.ApparelTaxRate) / 2, 2))
+                                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Val(finalSalePrice) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                                        igstRate = My.Forms.DashboardForm.ApparelTaxRate
+                                        cgstRate = CStr(Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2))
                                         sgstRate = cgstRate
                                     End If
                                 Case "Footwear"
-                                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty AndAlso Val(finalSalePrice) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                                        igstRate = AppContext.AppContext.SessionState.FootwearTaxRate
-                                        cgstRate = CStr(Math.Round(Val(AppContext.AppContext.SessionState.FootwearTaxRate) / 2, 2))
+                                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty AndAlso Val(finalSalePrice) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                                        igstRate = My.Forms.DashboardForm.FootwearTaxRate
+                                        cgstRate = CStr(Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2))
                                         sgstRate = cgstRate
                                     End If
                             End Select

@@ -263,7 +263,7 @@ Public Class SearchCustomerLoansForm
 
         Else
             'pass info to form
-            AppContext.AppContext.SessionState.DocumentNumber = SelectedLoanId
+            My.Forms.DashboardForm.DocumentNumber = SelectedLoanId
 
             'show form
             My.Forms.CustomerLoanForm.Show(Me)
@@ -314,7 +314,7 @@ Public Class SearchCustomerLoansForm
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
                 If Not My.Forms.CustomerLoanForm.Visible Then
                     SelectedLoanId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(9).Value.ToString()
-                    AppContext.AppContext.SessionState.DocumentNumber = SelectedLoanId
+                    My.Forms.DashboardForm.DocumentNumber = SelectedLoanId
                     My.Forms.CustomerLoanForm.Show(Me)
                 End If
 
@@ -352,7 +352,7 @@ Public Class SearchCustomerLoansForm
 
         ' With OrElse, the passcode dialog appears only when an approval code is set. When it is
         ' empty, the delete goes ahead without one.
-        If AppContext.AppContext.SessionState.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
+        If My.Forms.DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
             sqlconnect.Open()
             Dim sqltransaction As SqlCeTransaction
             ' All three deletes run in this one transaction on sqlconnect. The first failure rolls
@@ -499,7 +499,7 @@ Public Class SearchCustomerLoansForm
             'pass info to form
 
             SelectedLoanId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(9).Value.ToString()
-            AppContext.AppContext.SessionState.DocumentNumber = SelectedLoanId
+            My.Forms.DashboardForm.DocumentNumber = SelectedLoanId
 
             'show form
             My.Forms.CustomerLoanForm.Show(Me)
@@ -686,7 +686,7 @@ Public Class SearchCustomerLoansForm
             Exit Sub
         End If
 
-        If AppContext.AppContext.SessionState.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
+        If My.Forms.DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
             ' Moving the current cell away from the checkbox column commits any pending checkbox
             ' edit, so the loop below reads the box the user ticked last.
             DataGridView1.CurrentCell = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(1)

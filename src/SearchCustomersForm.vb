@@ -47,9 +47,9 @@ Public Class SearchCustomersForm
         MessagePanel.Visible = False
         ' The source is read once and cleared, so a later opening of this form does not inherit
         ' it.
-        If (SessionState.SearchSource <> String.Empty) Then
-            searchtype = SessionState.SearchSource
-            SessionState.SearchSource = String.Empty
+        If (DashboardForm.CallerForm <> String.Empty) Then
+            searchtype = DashboardForm.CallerForm
+            DashboardForm.CallerForm = String.Empty
 
         End If
 
@@ -66,11 +66,11 @@ Public Class SearchCustomersForm
         ' A dashboard search fills the keyword and searches at once. The status filter then stays
         ' unselected, so status is Nothing and every status is searched. An empty DocumentNumber
         ' runs no load.
-        If SessionState.DocumentType = "Dashboard Search" Then
-            If SessionState.DocumentNumber <> String.Empty Then
-                KeywordTextBox.Text = SessionState.DocumentNumber
-                SessionState.DocumentType = String.Empty
-                SessionState.DocumentNumber = String.Empty
+        If DashboardForm.DocumentType = "Dashboard Search" Then
+            If DashboardForm.DocumentNumber <> String.Empty Then
+                KeywordTextBox.Text = DashboardForm.DocumentNumber
+                DashboardForm.DocumentType = String.Empty
+                DashboardForm.DocumentNumber = String.Empty
                 searchmethod = "Search"
                 SearchButton.PerformClick()
             End If
@@ -294,10 +294,10 @@ Public Class SearchCustomersForm
                 ' Opens only when the dashboard is not already showing. SearchValue must be set
                 ' before Show so the dashboard can read it.
                 If CustomerAccountForm.Visible = False Then
-                    SessionState.SearchValue = ClientsGrid.Rows(e.RowIndex).Cells(1).Value.ToString
+                    DashboardForm.SelectedId = ClientsGrid.Rows(e.RowIndex).Cells(1).Value.ToString
                     ' PoS mode is passed on so the dashboard opens in the same mode.
                     If searchtype = "PoS" Then
-                        SessionState.SearchSource = "PoS"
+                        DashboardForm.CallerForm = "PoS"
                     End If
                     CustomerAccountForm.Show(Me)
                 End If
@@ -309,7 +309,7 @@ Public Class SearchCustomersForm
 
     Private Sub ViewDetailsMenuItem_Click(sender As Object, e As EventArgs) Handles ViewDetailsMenuItem.Click
         If CustomerAccountForm.Visible = False Then
-            SessionState.SearchValue = classid
+            DashboardForm.SelectedId = classid
             CustomerAccountForm.Show(Me)
         End If
     End Sub
@@ -319,7 +319,7 @@ Public Class SearchCustomersForm
         If e.KeyCode = Keys.Enter Then
             If ClientsGrid.CurrentCell.RowIndex >= 0 Then
                 If CustomerAccountForm.Visible = False Then
-                    SessionState.SearchValue = ClientsGrid.Rows(ClientsGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
+                    DashboardForm.SelectedId = ClientsGrid.Rows(ClientsGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
                     CustomerAccountForm.Show(Me)
                 End If
             End If
@@ -349,7 +349,7 @@ Public Class SearchCustomersForm
     Private Sub SearchCustomersForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             ' KeyPreview is on, so Escape closes the form from any control.
-            SessionState.Focus()
+            DashboardForm.Focus()
             Me.Close()
             e.Handled = True
         End If
@@ -409,7 +409,7 @@ Public Class SearchCustomersForm
         If CustomerAccountForm.Visible = False Then
             ' SearchSource is set and classid cleared before Show so the dashboard opens without a
             ' selected customer.
-            SessionState.SearchSource = "Customer Search"
+            DashboardForm.CallerForm = "Customer Search"
             classid = String.Empty
             CustomerAccountForm.Show(Me)
         End If
@@ -487,7 +487,7 @@ Public Class SearchCustomersForm
         End If
 
 
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             If (New PasscodeForm).ShowDialog = DialogResult.Cancel Then
                 Exit Sub
             End If
@@ -734,7 +734,7 @@ Public Class SearchCustomersForm
             End If
         End If
 
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             If (New PasscodeForm).ShowDialog = DialogResult.Cancel Then
                 Exit Sub
             End If

@@ -44,13 +44,13 @@ Public Class SearchDebitNoteForm
         MessagePanel.Visible = False
         NotesGrid.RowTemplate.Height = 35
 
-        If (SessionState.Search_DebitCaption <> String.Empty) Then
+        If (DashboardForm.CallerForm <> String.Empty) Then
             ' The caption is taken once, then reset so it does not leak into the next opening.
-            Search_DebitNoteCaption = SessionState.Search_DebitCaption
-            SessionState.Search_DebitCaption = String.Empty
+            Search_DebitNoteCaption = DashboardForm.CallerForm
+            DashboardForm.CallerForm = String.Empty
         End If
 
-        If (SessionState.DocumentType <> "Dashboard Search") Then
+        If (DashboardForm.DocumentType <> "Dashboard Search") Then
             ' Setting PeriodComboBox to index 3 ("Last 7 days") already runs a search through its
             ' own handler. If the type filter handler also fired, the second StartSearch would
             ' find the worker busy and show the busy message.
@@ -62,10 +62,10 @@ Public Class SearchDebitNoteForm
             ' Clear the session values so the next opening takes the default path.
             ' TypeFilterComboBox keeps no selection here, so Search_NoteType falls to the
             ' all-types query. The date range is whatever the pickers hold at load.
-            If (SessionState.DocumentNumber <> String.Empty) Then
-                KeywordTextBox.Text = SessionState.DocumentNumber
-                SessionState.DocumentType = String.Empty
-                SessionState.DocumentNumber = String.Empty
+            If (DashboardForm.DocumentNumber <> String.Empty) Then
+                KeywordTextBox.Text = DashboardForm.DocumentNumber
+                DashboardForm.DocumentType = String.Empty
+                DashboardForm.DocumentNumber = String.Empty
                 SearchButton.PerformClick()
             End If
         End If
@@ -245,7 +245,7 @@ Public Class SearchDebitNoteForm
         End If
         ' Only one invoice form at a time; if one is already visible, the click does nothing.
         If (DebitNoteForm.Visible = False) Then
-            SessionState.Search_DebitCaption = "Debit Note Search"
+            DashboardForm.CallerForm = "Debit Note Search"
             _selectedId = String.Empty
             DebitNoteForm.Show(Me)
         End If
@@ -278,8 +278,8 @@ Public Class SearchDebitNoteForm
 
     Private Sub ViewModifyMenuItem_Click(sender As Object, e As EventArgs) Handles ViewModifyMenuItem.Click
         If (DebitNoteForm.Visible = False) Then
-            SessionState.DocumentNumber = _selectedId
-            SessionState.Search_DebitCaption = "Debit Note Search"
+            DashboardForm.DocumentNumber = _selectedId
+            DashboardForm.CallerForm = "Debit Note Search"
             DebitNoteForm.Show(Me)
         End If
     End Sub
@@ -290,8 +290,8 @@ Public Class SearchDebitNoteForm
         If e.KeyCode = Keys.Enter AndAlso NotesGrid.CurrentCell.RowIndex >= 0 Then
             If DebitNoteForm.Visible = False Then
                 _selectedId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
-                SessionState.Search_DebitCaption = "Debit Note Search"
-                SessionState.DocumentNumber = _selectedId
+                DashboardForm.CallerForm = "Debit Note Search"
+                DashboardForm.DocumentNumber = _selectedId
                 DebitNoteForm.Show(Me)
             End If
             e.Handled = True
@@ -310,8 +310,8 @@ Public Class SearchDebitNoteForm
         If e.ColumnIndex <> 0 AndAlso NotesGrid.CurrentCell.RowIndex >= 0 Then
             If DebitNoteForm.Visible = False Then
                 _selectedId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
-                SessionState.Search_DebitCaption = "Debit Note Search"
-                SessionState.DocumentNumber = _selectedId
+                DashboardForm.CallerForm = "Debit Note Search"
+                DashboardForm.DocumentNumber = _selectedId
                 DebitNoteForm.Show(Me)
             End If
         End If
@@ -379,9 +379,9 @@ Public Class SearchDebitNoteForm
     End Sub
 
     Private Sub PrintExportMenuItem_Click(sender As Object, e As EventArgs) Handles PrintExportMenuItem.Click
-        SessionState.DocumentType = "DEBIT NOTE"
+        DashboardForm.DocumentType = "DEBIT NOTE"
         ' The note printed is the one from the last grid click.
-        SessionState.DocumentNumber = _selectedId
+        DashboardForm.DocumentNumber = _selectedId
         Cursor = Cursors.WaitCursor
         If (PrintPreviewForm2.Visible = False) Then
             PrintPreviewForm2.Show(Me)
@@ -406,7 +406,7 @@ Public Class SearchDebitNoteForm
             End If
         End If
         ' An empty ApprovalCode skips the passcode prompt entirely.
-        If (SessionState.ApprovalCode = String.Empty) OrElse (New PasscodeForm().ShowDialog() = DialogResult.OK) Then
+        If (DashboardForm.ApprovalCode = String.Empty) OrElse (New PasscodeForm().ShowDialog() = DialogResult.OK) Then
             Dim DeleteQuery As String = "Delete from DebitNotes WHERE Id = @Id"
             Dim DeleteParticularsQuery As String = "Delete from DebitNoteParticulars WHERE NoteTranId = @Id"
             Dim DeleteSubTotalsQuery As String = "Delete from DebitNoteSubTotals WHERE NoteTranId = @Id"
@@ -747,7 +747,7 @@ Public Class SearchDebitNoteForm
         End If
         If MessageBox.Show(String.Format("Are you sure to delete selected debit note(s)?" & _
         Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
-            If (SessionState.ApprovalCode = String.Empty) OrElse (New PasscodeForm().ShowDialog() = DialogResult.OK) Then
+            If (DashboardForm.ApprovalCode = String.Empty) OrElse (New PasscodeForm().ShowDialog() = DialogResult.OK) Then
                 ' Moving CurrentCell off column 0 ends any pending checkbox edit. This commits the
                 ' last tick to the cell value before the rows are read. It needs a current cell to
                 ' exist.

@@ -259,7 +259,7 @@ Public Class SearchDebitNotesForm
         ' Only one debit-note editor is shown at a time. If it is already visible, the request is
         ' ignored.
         If My.Forms.SupplierDebitNoteForm.Visible = False Then
-            AppContext.AppContext.SessionState.SourceScreen = "Supplier Debit Note Search"
+            My.Forms.DashboardForm.CallerForm = "Supplier Debit Note Search"
             _selectedNoteId = String.Empty
             My.Forms.SupplierDebitNoteForm.Show(Me)
         End If
@@ -291,8 +291,8 @@ Public Class SearchDebitNotesForm
 
     Private Sub ViewDetailsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewDetailsMenuItem.Click
         If My.Forms.SupplierDebitNoteForm.Visible = False Then
-            AppContext.AppContext.SessionState.SourceScreen = "Supplier Debit Note Search"
-            AppContext.AppContext.SessionState.DocumentNumber = _selectedNoteId
+            My.Forms.DashboardForm.CallerForm = "Supplier Debit Note Search"
+            My.Forms.DashboardForm.DocumentNumber = _selectedNoteId
             My.Forms.SupplierDebitNoteForm.Show(Me)
         End If
     End Sub
@@ -302,8 +302,8 @@ Public Class SearchDebitNotesForm
             If NotesGrid.CurrentCell.RowIndex >= 0 Then
                 If My.Forms.SupplierDebitNoteForm.Visible = False Then
                     _selectedNoteId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    AppContext.AppContext.SessionState.SourceScreen = "Supplier Debit Note Search"
-                    AppContext.AppContext.SessionState.DocumentNumber = _selectedNoteId
+                    My.Forms.DashboardForm.CallerForm = "Supplier Debit Note Search"
+                    My.Forms.DashboardForm.DocumentNumber = _selectedNoteId
                     My.Forms.SupplierDebitNoteForm.Show(Me)
                 End If
                 e.Handled = True
@@ -338,7 +338,7 @@ Public Class SearchDebitNotesForm
 
         ' The passcode dialog appears only when an approval code is set. Cancelling it abandons
         ' the delete before the connection is opened.
-        If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
         Else
             Dim passcodeForm As New PasscodeForm()
             If passcodeForm.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
@@ -516,8 +516,8 @@ Public Class SearchDebitNotesForm
             If NotesGrid.CurrentCell.RowIndex >= 0 Then
                 If My.Forms.SupplierDebitNoteForm.Visible = False Then
                     _selectedNoteId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    AppContext.AppContext.SessionState.SourceScreen = "Supplier Debit Note Search"
-                    AppContext.AppContext.SessionState.DocumentNumber = _selectedNoteId
+                    My.Forms.DashboardForm.CallerForm = "Supplier Debit Note Search"
+                    My.Forms.DashboardForm.DocumentNumber = _selectedNoteId
                     My.Forms.SupplierDebitNoteForm.Show(Me)
                 End If
             End If
@@ -685,7 +685,7 @@ Public Class SearchDebitNotesForm
             Exit Sub
         End If
         If MessageBox.Show(String.Format("Are you sure to delete selected supplier debit note(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", ""), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
-        If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
         Else
             Dim passcodeForm As New PasscodeForm()
             If passcodeForm.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub

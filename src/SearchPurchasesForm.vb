@@ -49,10 +49,10 @@ Public Class SearchPurchasesForm
         MessagePanel.Visible = False
 
         'check for unpaid flag
-        If AppContext.AppContext.SessionState.DocumentType = "UNPAID PURCHASE" Then
+        If My.Forms.DashboardForm.DocumentType = "UNPAID PURCHASE" Then
             ' Cleared at once so the flag applies only to this opening of the form.
             PurchaseType = "UNPAID PURCHASE"
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
 
         If PurchaseType = String.Empty Then
@@ -386,9 +386,9 @@ Public Class SearchPurchasesForm
     Private Sub DetailsToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles DetailsMenuItem.Click
         'the selected id is set on cell click
         If My.Forms.PurchaseEntryForm.Visible = False Then
-            ' The key is handed over through SessionState.KeyValue, set before Show. Nothing
+            ' The key is handed over through DashboardForm.SelectedId, set before Show. Nothing
             ' happens if the entry form is already open.
-            AppContext.AppContext.SessionState.KeyValue = _selectedPurchaseId
+            My.Forms.DashboardForm.SelectedId = _selectedPurchaseId
             My.Forms.PurchaseEntryForm.Show(Me)
             Exit Sub
         End If
@@ -430,7 +430,7 @@ Public Class SearchPurchasesForm
             If DataGrid.CurrentCell.RowIndex >= 0 Then
                 If My.Forms.PurchaseEntryForm.Visible = False Then
                     _selectedPurchaseId = DataGrid.Rows(DataGrid.CurrentCell.RowIndex).Cells(10).Value.ToString
-                    AppContext.AppContext.SessionState.KeyValue = _selectedPurchaseId
+                    My.Forms.DashboardForm.SelectedId = _selectedPurchaseId
                     My.Forms.PurchaseEntryForm.Show(Me)
                 End If
                 e.Handled = True
@@ -469,7 +469,7 @@ Public Class SearchPurchasesForm
         End If
 
         'ask for the passcode when one is set
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             'check for admin passcode 
             Dim frmp As New PasscodeForm
             ' This prompt runs on every call, so a bulk delete asks once in LinkDelete and again
@@ -870,7 +870,7 @@ Public Class SearchPurchasesForm
             If DataGrid.CurrentCell.RowIndex >= 0 Then
                 If My.Forms.PurchaseEntryForm.Visible = False Then
                     _selectedPurchaseId = DataGrid.Rows(DataGrid.CurrentCell.RowIndex).Cells(10).Value.ToString
-                    AppContext.AppContext.SessionState.KeyValue = _selectedPurchaseId
+                    My.Forms.DashboardForm.SelectedId = _selectedPurchaseId
                     My.Forms.PurchaseEntryForm.Show(Me)
                 End If
             End If
@@ -1182,12 +1182,12 @@ Public Class SearchPurchasesForm
     End Sub
 
     ''' <summary>
-    ''' Prints the purchase from the last cell click, handed over through SessionState. Nothing
+    ''' Prints the purchase from the last cell click, handed over through DashboardForm. Nothing
     ''' opens if the preview is already showing.
     ''' </summary>
     Private Sub PrintExportEmailToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
-        AppContext.AppContext.SessionState.DocumentType = "PURCHASE"
-        AppContext.AppContext.SessionState.DocumentNumber = _selectedPurchaseId
+        My.Forms.DashboardForm.DocumentType = "PURCHASE"
+        My.Forms.DashboardForm.DocumentNumber = _selectedPurchaseId
         Me.Cursor = Cursors.WaitCursor
         If My.Forms.PrintPreviewForm2.Visible = False Then My.Forms.PrintPreviewForm2.Show(Me)
         Me.Cursor = Cursors.Default
@@ -1204,7 +1204,7 @@ Public Class SearchPurchasesForm
         End If
 
         If MessageBox.Show(String.Format("Are you sure to delete selected purchase(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
-            If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+            If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
                 'proceed without enter passcode
             Else
                 'check for password
@@ -1285,7 +1285,7 @@ Public Class SearchPurchasesForm
             If totaldeleted > 0 Then
                 MessageBox.Show(totaldeleted & " purchase(s) marked 'PAID' successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 loadrecords()
-                AppContext.AppContext.SessionState.RefreshPaymentAlerts()
+                My.Forms.DashboardForm.RefreshSummary()
             Else
                 MessageBox.Show("Oops!! Please select records first before executing this command.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If

@@ -54,10 +54,10 @@ Public Class SearchQuotationForm
         PeriodComboBox.SelectedIndex = 3
         AddHandler FilterComboBox.SelectedIndexChanged, AddressOf FilterComboBox_SelectedIndexChanged
 
-        If SessionState.SelectedTemplate = "Point of Sale" Then
+        If DashboardForm.BusinessType = "Point of Sale" Then
             ConvertInvoiceMenuItem.Visible = False
         End If
-        If SessionState.SelectedTemplate = "Restaurant" Then
+        If DashboardForm.BusinessType = "Restaurant" Then
             ConvertInvoiceMenuItem.Visible = False
             ConvertProformaMenuItem.Visible = False
         End If
@@ -338,7 +338,7 @@ Public Class SearchQuotationForm
                 ConvertProformaMenuItem.Visible = True
                 MarkClosedMenuItem.Visible = True
             End If
-            If SessionState.SelectedTemplate = "Restaurant" Then
+            If DashboardForm.BusinessType = "Restaurant" Then
                 ConvertInvoiceMenuItem.Visible = False
                 ConvertProformaMenuItem.Visible = False
             End If
@@ -357,7 +357,7 @@ Public Class SearchQuotationForm
             Exit Sub
         End If
         If QuotationForm.Visible = False Then
-            SessionState.CurrentForm = "Quotation Search"
+            DashboardForm.CallerForm = "Quotation Search"
             Quotid = String.Empty
             QuotationForm.Show(CType(Me, IWin32Window))
         End If
@@ -392,8 +392,8 @@ Public Class SearchQuotationForm
 
     Private Sub DetailsMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
         If QuotationForm.Visible = False Then
-            SessionState.DocumentNumber = Quotid
-            SessionState.CurrentForm = "Quotation Search"
+            DashboardForm.DocumentNumber = Quotid
+            DashboardForm.CallerForm = "Quotation Search"
             QuotationForm.Show(CType(Me, IWin32Window))
         End If
     End Sub
@@ -403,19 +403,19 @@ Public Class SearchQuotationForm
     ''' nothing. This form closes once the builder is shown.
     ''' </summary>
     Private Sub ConvertInvoiceMenuItem_Click(sender As Object, e As EventArgs) Handles ConvertInvoiceMenuItem.Click
-        Select Case SessionState.SelectedTemplate
+        Select Case DashboardForm.BusinessType
             Case "General"
                 If InvoiceBuilder.Visible = False Then
-                    SessionState.DocumentNumber = Quotid
-                    SessionState.CurrentForm = "Convert Quotation"
-                    InvoiceBuilder.Show(CType(SessionState, IWin32Window))
+                    DashboardForm.DocumentNumber = Quotid
+                    DashboardForm.CallerForm = "Convert Quotation"
+                    InvoiceBuilder.Show(CType(DashboardForm, IWin32Window))
                     Me.Close()
                 End If
             Case "Professional"
                 If InvoiceProBuilder.Visible = False Then
-                    SessionState.DocumentNumber = Quotid
-                    SessionState.CurrentForm = "Convert Quotation"
-                    InvoiceProBuilder.Show(CType(SessionState, IWin32Window))
+                    DashboardForm.DocumentNumber = Quotid
+                    DashboardForm.CallerForm = "Convert Quotation"
+                    InvoiceProBuilder.Show(CType(DashboardForm, IWin32Window))
                     Me.Close()
                 End If
         End Select
@@ -423,9 +423,9 @@ Public Class SearchQuotationForm
 
     Private Sub ConvertProformaMenuItem_Click(sender As Object, e As EventArgs) Handles ConvertProformaMenuItem.Click
         If ProformaInvoiceForm.Visible = False Then
-            SessionState.DocumentNumber = Quotid
-            SessionState.CurrentForm = "Convert Quotation"
-            ProformaInvoiceForm.Show(CType(SessionState, IWin32Window))
+            DashboardForm.DocumentNumber = Quotid
+            DashboardForm.CallerForm = "Convert Quotation"
+            ProformaInvoiceForm.Show(CType(DashboardForm, IWin32Window))
             Me.Close()
         End If
     End Sub
@@ -435,8 +435,8 @@ Public Class SearchQuotationForm
             If QuotationGrid.CurrentCell.RowIndex >= 0 Then
                 If QuotationForm.Visible = False Then
                     Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells(12).Value.ToString()
-                    SessionState.CurrentForm = "Quotation Search"
-                    SessionState.DocumentNumber = Quotid
+                    DashboardForm.CallerForm = "Quotation Search"
+                    DashboardForm.DocumentNumber = Quotid
                     QuotationForm.Show(CType(Me, IWin32Window))
                 End If
                 e.Handled = True
@@ -472,8 +472,8 @@ Public Class SearchQuotationForm
         End If
 
         ' Runs on every call, including each row of a bulk delete, unless
-        ' SessionState.ApprovalCode is non-empty.
-        If SessionState.ApprovalCode = String.Empty Then
+        ' DashboardForm.ApprovalCode is non-empty.
+        If DashboardForm.ApprovalCode = String.Empty Then
             'if no password then we need to take the confirmation from user that he/she is authorized to delete the bill(s)
             Dim objchkpwdopen As New PasscodeForm()
             Dim result As DialogResult = objchkpwdopen.ShowDialog()
@@ -579,8 +579,8 @@ Public Class SearchQuotationForm
             If QuotationGrid.CurrentCell.RowIndex >= 0 Then
                 If QuotationForm.Visible = False Then
                     Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells(12).Value.ToString()
-                    SessionState.CurrentForm = "Quotation Search"
-                    SessionState.DocumentNumber = Quotid
+                    DashboardForm.CallerForm = "Quotation Search"
+                    DashboardForm.DocumentNumber = Quotid
                     QuotationForm.Show(CType(Me, IWin32Window))
                 End If
             End If
@@ -725,8 +725,8 @@ Public Class SearchQuotationForm
     End Sub
 
     Private Sub PrintMenuItem_Click(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
-        SessionState.DocumentType = "QUOTATION"
-        SessionState.DocumentNumber = Quotid
+        DashboardForm.DocumentType = "QUOTATION"
+        DashboardForm.DocumentNumber = Quotid
         Me.Cursor = Cursors.WaitCursor
         If PrintPreviewForm2.Visible = False Then
             PrintPreviewForm2.Show(CType(Me, IWin32Window))
@@ -872,7 +872,7 @@ Public Class SearchQuotationForm
             Exit Sub
         End If
 
-        If SessionState.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode = String.Empty Then
             'if no password then we need to take the confirmation from user that he/she is authorized to delete the bill(s)
             Dim objchkpwdopen As New PasscodeForm()
             Dim result As DialogResult = objchkpwdopen.ShowDialog()

@@ -164,7 +164,7 @@ Public Class SearchRecipesForm
         ' The default form instance allows one details window at a time. DocumentNumber must be
         ' set before Show.
         If AddRecipeForm.Visible = False Then
-            SessionState.DocumentNumber = _selectedRecipeId
+            DashboardForm.DocumentNumber = _selectedRecipeId
             AddRecipeForm.Show(Me)
         End If
     End Sub
@@ -198,7 +198,7 @@ Public Class SearchRecipesForm
             If RecipeGrid.CurrentCell.RowIndex >= 0 Then
                 If AddRecipeForm.Visible = False Then
                     _selectedRecipeId = RecipeGrid.Rows(RecipeGrid.CurrentCell.RowIndex).Cells(5).Value.ToString
-                    SessionState.DocumentNumber = _selectedRecipeId
+                    DashboardForm.DocumentNumber = _selectedRecipeId
                     AddRecipeForm.Show(Me)
                 End If
                 e.Handled = True
@@ -225,7 +225,7 @@ Public Class SearchRecipesForm
         If Resp = Windows.Forms.DialogResult.No Then Exit Sub
         ' The passcode is asked only when no approval code is held in the session. Anything but OK
         ' cancels.
-        If SessionState.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode = String.Empty Then
             Dim ObjfrmAuth As New PasscodeForm
             Dim result = ObjfrmAuth.ShowDialog()
             If result = Windows.Forms.DialogResult.OK Then
@@ -323,7 +323,7 @@ Public Class SearchRecipesForm
             If RecipeGrid.CurrentCell.RowIndex >= 0 Then
                 If AddRecipeForm.Visible = False Then
                     _selectedRecipeId = RecipeGrid.Rows(RecipeGrid.CurrentCell.RowIndex).Cells(5).Value.ToString
-                    SessionState.DocumentNumber = _selectedRecipeId
+                    DashboardForm.DocumentNumber = _selectedRecipeId
                     AddRecipeForm.Show(Me)
                 End If
             End If
@@ -413,7 +413,7 @@ Public Class SearchRecipesForm
         Dim Resp As DialogResult
         Resp = MessageBox.Show(String.Format("Are you sure to delete selected recipe(s)?{0}{0}Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", Environment.NewLine, Environment.NewLine, String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If Resp = Windows.Forms.DialogResult.No Then Exit Sub
-        If SessionState.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode = String.Empty Then
             Dim ObjfrmAuth As New PasscodeForm
             Dim result = ObjfrmAuth.ShowDialog()
             If result = Windows.Forms.DialogResult.OK Then

@@ -68,19 +68,19 @@ Public Class SearchSaleReturnsForm
         End Select
 
         'Code to set view for this form
-        If SessionState.CurrentActionName <> String.Empty Then
+        If DashboardForm.CallerForm <> String.Empty Then
             ' The caller's action name is consumed and cleared so it applies to this opening only.
-            CallerActionName = SessionState.CurrentActionName
-            SessionState.CurrentActionName = String.Empty
+            CallerActionName = DashboardForm.CallerForm
+            DashboardForm.CallerForm = String.Empty
         End If
-        If SessionState.DocumentType = "Dashboard Search" Then
+        If DashboardForm.DocumentType = "Dashboard Search" Then
             ' In this path the filter and period are not set. Search_Type becomes Nothing and
             ' falls to Case Else (all types), and the dates are whatever the pickers hold.
             ' Clearing the session values keeps the next opening from repeating this search.
-            If SessionState.DocumentNumber <> String.Empty Then
-                KeywordTextBox.Text = SessionState.DocumentNumber
-                SessionState.DocumentType = String.Empty
-                SessionState.DocumentNumber = String.Empty
+            If DashboardForm.DocumentNumber <> String.Empty Then
+                KeywordTextBox.Text = DashboardForm.DocumentNumber
+                DashboardForm.DocumentType = String.Empty
+                DashboardForm.DocumentNumber = String.Empty
                 SearchButton.PerformClick()
             End If
         Else
@@ -295,7 +295,7 @@ Public Class SearchSaleReturnsForm
 
         'Code to open sale invoice search form to select invoice for its return
         If SaleReturnForm.Visible = False Then
-            SessionState.CurrentActionName = "Sale Return Search"
+            DashboardForm.CallerForm = "Sale Return Search"
             _selectedId = String.Empty
             SaleReturnForm.Show(Me)
         End If
@@ -339,8 +339,8 @@ Public Class SearchSaleReturnsForm
         If SaleReturnForm.Visible = False Then
             ' DocumentNumber and CurrentActionName must be set before Show, because the opened
             ' form reads them.
-            SessionState.DocumentNumber = _selectedId
-            SessionState.CurrentActionName = "Sale Return Search"
+            DashboardForm.DocumentNumber = _selectedId
+            DashboardForm.CallerForm = "Sale Return Search"
             SaleReturnForm.Show(Me)
         End If
     End Sub
@@ -352,8 +352,8 @@ Public Class SearchSaleReturnsForm
                 'Code to open return
                 If SaleReturnForm.Visible = False Then
                     _selectedId = ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
-                    SessionState.CurrentActionName = "Sale Return Search"
-                    SessionState.DocumentNumber = _selectedId
+                    DashboardForm.CallerForm = "Sale Return Search"
+                    DashboardForm.DocumentNumber = _selectedId
                     SaleReturnForm.Show(Me)
                 End If
                 e.Handled = True
@@ -374,8 +374,8 @@ Public Class SearchSaleReturnsForm
                 'Check return form is showing already or not
                 If SaleReturnForm.Visible = False Then
                     _selectedId = ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
-                    SessionState.CurrentActionName = "Sale Return Search"
-                    SessionState.DocumentNumber = _selectedId
+                    DashboardForm.CallerForm = "Sale Return Search"
+                    DashboardForm.DocumentNumber = _selectedId
                     SaleReturnForm.Show(Me)
                 End If
             End If
@@ -457,8 +457,8 @@ Public Class SearchSaleReturnsForm
     Private Sub PrintExportMenuItem_Click(sender As Object, e As EventArgs) Handles PrintExportMenuItem.Click
         ' The preview reads the document type and number from the session, so both are set before
         ' it opens.
-        SessionState.DocumentType = "SALE RETURN"
-        SessionState.DocumentNumber = _selectedId
+        DashboardForm.DocumentType = "SALE RETURN"
+        DashboardForm.DocumentNumber = _selectedId
         Me.Cursor = Cursors.WaitCursor
         If PrintPreviewForm2.Visible = False Then
             PrintPreviewForm2.Show(Me)
@@ -486,7 +486,7 @@ Public Class SearchSaleReturnsForm
             ' OrElse shows the passcode prompt only when an approval code is set. In a batch
             ' delete this prompt appears again for each selected return, after the one in
             ' DeleteLink_LinkClicked.
-            If SessionState.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog = Windows.Forms.DialogResult.OK Then
+            If DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 'Get Details
                 Dim TranNumber As String = String.Empty
@@ -971,7 +971,7 @@ Public Class SearchSaleReturnsForm
         Dim Message As DialogResult = MessageBox.Show(String.Format("Are you sure to delete selected sale return(s)?" & Environment.NewLine & Environment.NewLine &
                                                                     "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If Message <> Windows.Forms.DialogResult.No Then
-            If SessionState.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog = Windows.Forms.DialogResult.OK Then
+            If DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim Ac As DataGridViewCell
                 ' Moving the current cell off the checkbox column ends any pending edit, so a
                 ' checkbox the user just ticked is committed before row values are read.

@@ -124,7 +124,7 @@ Public Class SelectItemForm
             ' PriceList holds MRP at 0, minimum sale price at 1 and sale price at 2. It is used
             ' only when it has a sale price.
             If SalePrice = String.Empty Then
-                If SessionState.Item_Independent_Price_List_Active Then
+                If DashboardForm.UseProductPriceList Then
                     Dim PriceList() As String = BillingData.GetProductPrices(ProductId)
                     If PriceList(2) <> String.Empty Then
                         If PriceList(0) <> String.Empty Then MRP = PriceList(0) Else MRP = String.Empty

@@ -46,7 +46,7 @@ Public Class SerialEditForm
 
         ' The sale box shrinks so that 519 + 145 = 664 ends before the catalog button at 666. At
         ' its full width it would end at 689.
-        If AppContext.AppContext.SessionState.UsePriceCategory Then
+        If My.Forms.DashboardForm.UsePriceCategory Then
             SalePriceBox.Width = 145
             CatalogButton.Visible = True
         End If
@@ -60,14 +60,14 @@ Public Class SerialEditForm
 
         ' Only a purchase document opens this form. The session values are cleared on both paths,
         ' so the next form opened starts without them.
-        If AppContext.AppContext.SessionState.DocumentType = "PURCHASE" Then
-            FillProducts(AppContext.AppContext.SessionState.DocumentNumber)
+        If My.Forms.DashboardForm.DocumentType = "PURCHASE" Then
+            FillProducts(My.Forms.DashboardForm.DocumentNumber)
             FillDetails(My.Forms.PurchaseEntryForm.EdiId)
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
         Else
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             Me.Close()
         End If
 
@@ -88,7 +88,7 @@ Public Class SerialEditForm
 
         ' IMEI boxes need the exact label "Serial No", even though other labels also fall to the
         ' serial-number titles above.
-        If Defaults.SerialLabel = "Serial No" AndAlso AppContext.AppContext.SessionState.ImeiEnabled Then
+        If Defaults.SerialLabel = "Serial No" AndAlso My.Forms.DashboardForm.ImeiTrackingEnabled Then
             Imei1Label.Visible = True
             Imei2Label.Visible = True
             Imei1Box.Visible = True
@@ -197,7 +197,7 @@ Public Class SerialEditForm
         If ProductCombo.SelectedIndex = 0 OrElse Trim(SerialNoBox.Text) = "" Then
             If ProductCombo.SelectedIndex = 0 Then ProductError.Visible = True Else ProductError.Visible = False
             If Trim(SerialNoBox.Text) = "" Then SerialNoError.Visible = True Else SerialNoError.Visible = False
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             Exit Sub
@@ -249,7 +249,7 @@ Public Class SerialEditForm
         End Select
 
         ' With confirmations off there is no prompt. Otherwise any answer but No proceeds.
-        If Not AppContext.AppContext.SessionState.ConfirmActions OrElse MessageBox.Show(message, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.No Then
+        If Not My.Forms.DashboardForm.ConfirmActions OrElse MessageBox.Show(message, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.No Then
             cn.Open()
             Dim tr As SqlServerCe.SqlCeTransaction = cn.BeginTransaction()
 

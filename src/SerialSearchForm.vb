@@ -42,14 +42,14 @@ Public Class SerialSearchForm
         ' The form only fills itself when opened from the dashboard search. Clearing DocumentType
         ' and DocumentNumber consumes the request, so a later open without a fresh search closes
         ' the form straight away.
-        If AppContext.AppContext.SessionState.DocumentType = "Dashboard Search" Then
+        If My.Forms.DashboardForm.DocumentType = "Dashboard Search" Then
 
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
 
-            If AppContext.AppContext.SessionState.DocumentNumber <> "" Then
+            If My.Forms.DashboardForm.DocumentNumber <> "" Then
                 'assigning selected serial no to string..
-                strSerialNo = AppContext.AppContext.SessionState.DocumentNumber
-                AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+                strSerialNo = My.Forms.DashboardForm.DocumentNumber
+                My.Forms.DashboardForm.DocumentNumber = String.Empty
                 'creating the datatable..
                 DataTableStructure()
                 'populating serial no. info..

@@ -26,40 +26,40 @@ Public Class ServiceMasterForm
         LoadCurrencySymbol()
         LoadGroup()
         Me.Text = "Add New Service"
-        If AppContext.AppContext.SessionState.UsePriceCategory Then
+        If My.Forms.DashboardForm.UsePriceCategory Then
             ' The box normally spans x 182 to 396; at width 186 it ends at 368, leaving room for
             ' the 23 pixel catalog icon at 373.
             SalePriceTextBox.Width = 186
             ImageCatalogButton.Visible = True
             SalePriceTypeLabel.Location = New Point(292, 29)
         End If
-        If AppContext.AppContext.SessionState.PriceExcludingTax Then
+        If My.Forms.DashboardForm.SalePriceExcludesTax Then
             SalePriceTypeLabel.Text = "Exlcuding Tax"
         Else
             SalePriceTypeLabel.Text = "Including Tax"
         End If
-        If AppContext.AppContext.SessionState.GstCessEnabled Then
+        If My.Forms.DashboardForm.GstCessEnabled Then
             CessTextBox.Enabled = True
             CessTextBox.TabStop = True
         Else
             CessTextBox.Enabled = False
             CessTextBox.TabStop = False
         End If
-        If AppContext.AppContext.SessionState.SelectedItemId <> String.Empty Then
-            ServiceId = AppContext.AppContext.SessionState.SelectedItemId
-            _frmname = AppContext.AppContext.SessionState.CallerFormName
+        If My.Forms.DashboardForm.SelectedId <> String.Empty Then
+            ServiceId = My.Forms.DashboardForm.SelectedId
+            _frmname = My.Forms.DashboardForm.CallerForm
             ' The selected id and caller name are cleared once read, so the next form opened does
             ' not pick them up.
-            AppContext.AppContext.SessionState.SelectedItemId = String.Empty
-            AppContext.AppContext.SessionState.CallerFormName = String.Empty
+            My.Forms.DashboardForm.SelectedId = String.Empty
+            My.Forms.DashboardForm.CallerForm = String.Empty
             Try
                 EditLoad(ServiceId)
             Catch ex As Exception
             End Try
             SaveButton.Text = "Update"
-        ElseIf AppContext.AppContext.SessionState.CallerFormName = "Item Search" Then
-            _frmname = AppContext.AppContext.SessionState.CallerFormName
-            AppContext.AppContext.SessionState.CallerFormName = String.Empty
+        ElseIf My.Forms.DashboardForm.CallerForm = "Item Search" Then
+            _frmname = My.Forms.DashboardForm.CallerForm
+            My.Forms.DashboardForm.CallerForm = String.Empty
         End If
         ' Taken after EditLoad so an item opened for editing and closed unchanged does not prompt.
         Totaldata()
@@ -308,7 +308,7 @@ Public Class ServiceMasterForm
             Else
                 GstErrorIcon.Visible = False
             End If
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -356,7 +356,7 @@ Public Class ServiceMasterForm
                 End If
             End If
             If ServiceId <> String.Empty Then
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     If UserRights.IsAllowed("item_master", "Update") = False Then
                         MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) ' Show permission message if not permitted
                         Exit Sub
@@ -373,7 +373,7 @@ Public Class ServiceMasterForm
                     Exit Sub
                 Else
                     'Ask confirmation from user for save
-                    If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                    If My.Forms.DashboardForm.ConfirmActions = True Then
                         If MessageBox.Show(String.Format("Are you sure to add service '{0}'?", Trim(ServiceNameTextBox.Text)), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub ' Save Confirm
                     End If
                 End If
@@ -855,7 +855,7 @@ Public Class ServiceMasterForm
                 End If
             Else
                 ' A new group name asks first, then needs the Add right, and then opens the group
-                ' form with the name passed through SessionState.
+                ' form with the name passed through DashboardForm.
                 If MessageBox.Show(String.Format("You entered a new group name '{0}' which does not exist in database. Do you like to add new group?", Trim(GroupComboBox.Text)), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                     GroupComboBox.Text = ""
                     GroupComboBox.Focus()
@@ -867,16 +867,16 @@ Public Class ServiceMasterForm
                         GroupComboBox.Focus()
                         Exit Sub
                     End If
-                    AppContext.AppContext.SessionState.DocumentType = "Group"
-                    AppContext.AppContext.SessionState.DocumentNumber = Trim(GroupComboBox.Text)
+                    My.Forms.DashboardForm.DocumentType = "Group"
+                    My.Forms.DashboardForm.DocumentNumber = Trim(GroupComboBox.Text)
                     Dim newgroupwindow As New GroupMasterForm
                     newgroupwindow.ShowDialog()
                     ' The group form reports success by setting DocumentType to "Group Added" with
                     ' the saved name in DocumentNumber; both are cleared once read.
-                    If AppContext.AppContext.SessionState.DocumentType = "Group Added" Then
-                        GroupComboBox.Text = AppContext.AppContext.SessionState.DocumentNumber
-                        AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-                        AppContext.AppContext.SessionState.DocumentType = String.Empty
+                    If My.Forms.DashboardForm.DocumentType = "Group Added" Then
+                        GroupComboBox.Text = My.Forms.DashboardForm.DocumentNumber
+                        My.Forms.DashboardForm.DocumentNumber = String.Empty
+                        My.Forms.DashboardForm.DocumentType = String.Empty
                     End If
                     If DatabaseChecks.GroupNameExists(Trim(GroupComboBox.Text)) Then
                         Dim GroupName As String = Trim(GroupComboBox.Text)

@@ -51,7 +51,7 @@ Public Class SetExpiryDateForm
     End Sub
 
     Private Sub txtreqqty_KeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
                 e.Handled = True
             Else

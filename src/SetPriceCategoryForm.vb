@@ -8,22 +8,22 @@ Public Class SetPriceCategoryForm
     Private Sub frmsetpropertyname_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' In VB, a string that is Nothing also equals String.Empty here, so an unset name gets the
         ' default text too.
-        If AppContext.SessionState.jhr = String.Empty Then
+        If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
             GeneralLabel.Text = "General"
         Else
-            GeneralLabel.Text = AppContext.SessionState.jhr
+            GeneralLabel.Text = My.Forms.DashboardForm.PriceLevel1Name
         End If
 
-        If AppContext.SessionState.jhs = String.Empty Then
+        If My.Forms.DashboardForm.PriceLevel2Name = String.Empty Then
             SalePrice2Label.Text = "Sale Price 2"
         Else
-            SalePrice2Label.Text = AppContext.SessionState.jhs
+            SalePrice2Label.Text = My.Forms.DashboardForm.PriceLevel2Name
         End If
 
-        If AppContext.SessionState.jht = String.Empty Then
+        If My.Forms.DashboardForm.PriceLevel3Name = String.Empty Then
             SalePrice3Label.Text = "Sale Price 3"
         Else
-            SalePrice3Label.Text = AppContext.SessionState.jht
+            SalePrice3Label.Text = My.Forms.DashboardForm.PriceLevel3Name
         End If
     End Sub
 

@@ -150,7 +150,7 @@ Public Class ShippingAddressForm
 
             ' Without ConfirmActions no message is shown, but the dialog still stays open and
             ' nothing is saved.
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If

@@ -66,7 +66,7 @@ Public Class SmsApiConfigForm
     Private Sub SMSAPIClickEventSubroutine()
         ' When ConfirmActions is False the prompt is skipped and creation proceeds. Otherwise it
         ' proceeds unless the user answers No.
-        If AppContext.AppContext.SessionState.ConfirmActions = False OrElse MessageBox.Show(String.Format("Are you sure to create {0} SMS API?", ProviderComboBox.SelectedItem), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.No Then
+        If My.Forms.DashboardForm.ConfirmActions = False OrElse MessageBox.Show(String.Format("Are you sure to create {0} SMS API?", ProviderComboBox.SelectedItem), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.No Then
 
             If ProviderComboBox.SelectedIndex = 0 Then
                 ' Trim makes whitespace-only input count as missing. Each field's error icon is
@@ -100,7 +100,7 @@ Public Class SmsApiConfigForm
                     End If
                     ' The warning box follows ConfirmActions, but the error icons are shown either
                     ' way.
-                    If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                    If My.Forms.DashboardForm.ConfirmActions = True Then
                         MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
                     Exit Sub
@@ -126,7 +126,7 @@ Public Class SmsApiConfigForm
                     Else
                         TextLocalSenderIdError.Visible = False
                     End If
-                    If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                    If My.Forms.DashboardForm.ConfirmActions = True Then
                         MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
                     Exit Sub
@@ -152,7 +152,7 @@ Public Class SmsApiConfigForm
                     Else
                         BulkSmsSenderIdError.Visible = False
                     End If
-                    If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                    If My.Forms.DashboardForm.ConfirmActions = True Then
                         MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
                     Exit Sub

@@ -303,7 +303,7 @@ Public Class SmsManagerForm
                         ' The field changes only after a successful commit, so a failed save
                         ' leaves the balance check on the old URL.
                         Me.BalanceApi = BalanceApi
-                        My.Forms.SessionState.InitializeWorker()
+                        My.Forms.DashboardForm.LoadSmsSetup()
                         DatabaseLogging.LogEvent("SMS gateway setup successfully", "User", "SMS Gateway Save")
                         MessageBox.Show("SMS Gateway Setup Saved Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
 

@@ -228,7 +228,7 @@ Public Class SmsSenderForm
     ''' message. Only then is the number list built.
     ''' </summary>
     Private Sub Btnsend_Click(sender As Object, e As EventArgs) Handles SendButton.Click
-        If AppContext.AppContext.SessionState.SmsEnabled = False Then
+        If My.Forms.DashboardForm.SmsEnabled = False Then
             MessageBox.Show("SMS Feature Not Available!!" & Environment.NewLine & Environment.NewLine & "You need to contact vendor to purchase this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         End If

@@ -17,11 +17,11 @@ Public Class StaffAdjustmentEditForm
 
         DebitNoteRadioButton.Focus()
         CurrencySignLabel.Text = Defaults.CurrencySymbol
-        If AppContext.AppContext.SessionState.DocumentNumber <> String.Empty Then
-            AdjId = AppContext.AppContext.SessionState.DocumentNumber
+        If My.Forms.DashboardForm.DocumentNumber <> String.Empty Then
+            AdjId = My.Forms.DashboardForm.DocumentNumber
             ' The id is handed over through shared session state and cleared once read, so it is
             ' used only once.
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             LoadAdjEntry()
         Else
             ' Without a handed-over id there is nothing to edit, so the form closes and focus
@@ -74,13 +74,13 @@ Public Class StaffAdjustmentEditForm
         ' format depends on the key filter in txtamt_KeyPress.
         If Trim(AmountTextBox.Text) = "" Then
             AmountErrorPictureBox.Visible = True
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            If My.Forms.DashboardForm.ConfirmActions = True Then MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             AmountTextBox.Focus()
             Exit Sub
         Else
             AmountErrorPictureBox.Visible = False
         End If
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to update adjustment for staff '" & My.Forms.CurrentStaffAccount.StaffName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
         End If
 

@@ -158,7 +158,7 @@ Public Class StaffAdjustmentForm
             ErrorAmtIcon.Visible = True
             ' The error icon is always shown, but the message box appears only when confirmations
             ' are turned on.
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Adjustment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             AmountBox.Focus()
@@ -167,7 +167,7 @@ Public Class StaffAdjustmentForm
             ErrorAmtIcon.Visible = False
         End If
 
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to save account adjustment entry for staff?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
             End If
@@ -446,17 +446,17 @@ Public Class StaffAdjustmentForm
     End Sub
 
     Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles AdjustmentGrid.CellDoubleClick
-        ' The detail form finds its row through SessionState.DocumentNumber. A second open is
+        ' The detail form finds its row through DashboardForm.DocumentNumber. A second open is
         ' skipped while it is visible.
         If e.RowIndex >= 0 AndAlso StaffAdjustmentEditForm.Visible = False Then
-            SessionState.DocumentNumber = AdjustmentGrid.Rows(e.RowIndex).Cells(4).Value.ToString
+            DashboardForm.DocumentNumber = AdjustmentGrid.Rows(e.RowIndex).Cells(4).Value.ToString
             StaffAdjustmentEditForm.Show(Me)
         End If
     End Sub
 
     Private Sub ToolStripMenuEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditMenuItem.Click
         If StaffAdjustmentEditForm.Visible = False Then
-            SessionState.DocumentNumber = tempSelId
+            DashboardForm.DocumentNumber = tempSelId
             StaffAdjustmentEditForm.Show(Me)
         End If
     End Sub
@@ -480,7 +480,7 @@ Public Class StaffAdjustmentForm
 
         ' A passcode is asked for only when an approval code is configured. Cancelling the dialog
         ' stops the delete.
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             If New PasscodeForm().ShowDialog() = DialogResult.OK Then
             Else
                 Exit Sub

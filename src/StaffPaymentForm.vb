@@ -213,7 +213,7 @@ Public Class StaffPaymentForm
 
         If Trim(AmountBox.Text) = "" Then
             AmountErrorPicture.Visible = True
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             AmountBox.Focus()
@@ -222,7 +222,7 @@ Public Class StaffPaymentForm
 
         AmountErrorPicture.Visible = False
 
-        If SessionState.ConfirmActions Then
+        If DashboardForm.ConfirmActions Then
             If MessageBox.Show("Are you sure to save payment for staff?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
             End If
@@ -534,17 +534,17 @@ Public Class StaffPaymentForm
     End Sub
 
     Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles PaymentsGrid.CellDoubleClick
-        ' The Id reaches the edit form through SessionState.DocumentNumber, set before Show. Only
+        ' The Id reaches the edit form through DashboardForm.DocumentNumber, set before Show. Only
         ' one edit form is opened at a time.
         If e.RowIndex >= 0 AndAlso Not PaymentEditForm.Visible Then
-            SessionState.DocumentNumber = PaymentsGrid.Rows(e.RowIndex).Cells(4).Value.ToString()
+            DashboardForm.DocumentNumber = PaymentsGrid.Rows(e.RowIndex).Cells(4).Value.ToString()
             PaymentEditForm.Show(Me)
         End If
     End Sub
 
     Private Sub ToolStripMenuEdit_Click(sender As Object, e As EventArgs) Handles EditMenuItem.Click
         If Not PaymentEditForm.Visible Then
-            SessionState.DocumentNumber = syncUniqueId
+            DashboardForm.DocumentNumber = syncUniqueId
             PaymentEditForm.Show(Me)
         End If
     End Sub
@@ -560,7 +560,7 @@ Public Class StaffPaymentForm
             Exit Sub
         End If
 
-        If SessionState.ConfirmActions Then
+        If DashboardForm.ConfirmActions Then
             If MessageBox.Show("Are you sure to delete selected payment entry?" & Environment.NewLine & Environment.NewLine &
                                "Warning : You won't be able to undo this change.", "User Confirmation", MessageBoxButtons.YesNo,
                                 MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
@@ -570,7 +570,7 @@ Public Class StaffPaymentForm
 
         ' An approval code in the session skips the passcode dialog. Otherwise, any result other
         ' than OK cancels the delete.
-        If SessionState.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode = String.Empty Then
             Dim fpd As New PasscodeForm
             Dim i As DialogResult
             i = fpd.ShowDialog

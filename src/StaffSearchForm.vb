@@ -252,9 +252,9 @@ Public Class StaffSearchForm
 
     Private Sub DetailsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
         ' The staff editor is a single shared instance. It is only shown when not already open,
-        ' and it takes the id from SessionState.EditStaffId.
+        ' and it takes the id from DashboardForm.SelectedId.
         If My.Forms.CurrentStaffAccount.Visible = False Then
-            AppContext.AppContext.SessionState.EditStaffId = selectedstaff
+            My.Forms.DashboardForm.SelectedId = selectedstaff
             My.Forms.CurrentStaffAccount.Show(Me)
         End If
     End Sub
@@ -274,7 +274,7 @@ Public Class StaffSearchForm
     ''' </summary>
     Private Sub StaffSearchForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            AppContext.AppContext.SessionState.Focus()
+            My.Forms.DashboardForm.Focus()
             Me.Close()
             e.Handled = True
         End If
@@ -285,7 +285,7 @@ Public Class StaffSearchForm
             If StaffGrid.CurrentCell.RowIndex >= 0 Then
                 If My.Forms.CurrentStaffAccount.Visible = False Then
                     selectedstaff = StaffGrid.Rows(StaffGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
-                    AppContext.AppContext.SessionState.EditStaffId = selectedstaff
+                    My.Forms.DashboardForm.SelectedId = selectedstaff
                     My.Forms.CurrentStaffAccount.Show(Me)
                 End If
                 e.Handled = True
@@ -298,7 +298,7 @@ Public Class StaffSearchForm
             If StaffGrid.CurrentCell.RowIndex >= 0 Then
                 If My.Forms.CurrentStaffAccount.Visible = False Then
                     selectedstaff = StaffGrid.Rows(StaffGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
-                    AppContext.AppContext.SessionState.EditStaffId = selectedstaff
+                    My.Forms.DashboardForm.SelectedId = selectedstaff
                     My.Forms.CurrentStaffAccount.Show(Me)
                 End If
             End If
@@ -384,7 +384,7 @@ Public Class StaffSearchForm
 
         If My.Forms.CurrentStaffAccount.Visible = False Then
             ' selectedstaff is cleared so no earlier row carries over into the add.
-            AppContext.AppContext.SessionState.OpenedFrom = "Staff Search"
+            My.Forms.DashboardForm.CallerForm = "Staff Search"
             selectedstaff = String.Empty
             My.Forms.CurrentStaffAccount.Show(Me)
         End If
@@ -561,7 +561,7 @@ Public Class StaffSearchForm
         If MessageBox.Show(String.Format("Are you sure to delete selected staff(s)?" & System.Environment.NewLine & System.Environment.NewLine &
                                         "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.",
                                         String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
-            If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+            If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
                 Dim ifrece As Integer = 0
                 Dim isvehicle As String = String.Empty
                 StaffGrid.CurrentCell = StaffGrid.Rows(StaffGrid.CurrentCell.RowIndex).Cells(1)
@@ -677,7 +677,7 @@ Public Class StaffSearchForm
                 Exit Sub
             End If
 
-            If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+            If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
                 Dim create As New PasscodeForm
                 If create.ShowDialog() <> Windows.Forms.DialogResult.OK Then
                     Exit Sub

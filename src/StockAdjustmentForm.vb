@@ -43,7 +43,7 @@ Public Class StockAdjustmentForm
 
         get_Items()
 
-        If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+        If My.Forms.DashboardForm.UsePriceCategory = True Then
             SalePriceTextBox.Width = 72
             CatalogImage.Visible = True
         End If
@@ -53,15 +53,15 @@ Public Class StockAdjustmentForm
             ExpiryButton.Text = "Set Expiry Date"
         End If
 
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
 
             StockAdjustmentTakeoff()
 
             AdjustmentReasonComboBox.Text = "Stock Takeoff"
 
         Else
-            accountid = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            accountid = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             Editlodinformation(accountid)
         End If
         DebitRadioButton.Focus()
@@ -94,7 +94,7 @@ Public Class StockAdjustmentForm
                 SerialNumberColumn.HeaderText = "Serial Number"
         End Select
 
-        If Defaults.SerialLabel = "Serial No" AndAlso AppContext.AppContext.SessionState.AllowImei Then
+        If Defaults.SerialLabel = "Serial No" AndAlso My.Forms.DashboardForm.ImeiTrackingEnabled Then
             Imei1Label.Visible = True
             Imei2Label.Visible = True
             Imei1TextBox.Visible = True
@@ -236,22 +236,22 @@ Public Class StockAdjustmentForm
                     ProductNameComboBox.Focus()
                 Else
                     If UserRights.IsAllowed("stock_adjustment", "Add") = True Then
-                        AppContext.AppContext.SessionState.DocumentType = "Product"
-                        AppContext.AppContext.SessionState.DocumentNumber = Trim(ProductNameComboBox.Text)
+                        My.Forms.DashboardForm.DocumentType = "Product"
+                        My.Forms.DashboardForm.DocumentNumber = Trim(ProductNameComboBox.Text)
                         Dim productForm As New ProductEntryForm
                         productForm.ShowDialog()
 
 
-                        If AppContext.AppContext.SessionState.DocumentType = "Product Added" Then
-                            ProductNameComboBox.Text = AppContext.AppContext.SessionState.DocumentNumber
-                            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-                            AppContext.AppContext.SessionState.DocumentType = String.Empty
+                        If My.Forms.DashboardForm.DocumentType = "Product Added" Then
+                            ProductNameComboBox.Text = My.Forms.DashboardForm.DocumentNumber
+                            My.Forms.DashboardForm.DocumentNumber = String.Empty
+                            My.Forms.DashboardForm.DocumentType = String.Empty
                         End If
 
-                        If AppContext.AppContext.SessionState.DocumentType = "Product Added" Then
-                            ProductNameComboBox.Text = AppContext.AppContext.SessionState.DocumentNumber
-                            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-                            AppContext.AppContext.SessionState.DocumentType = String.Empty
+                        If My.Forms.DashboardForm.DocumentType = "Product Added" Then
+                            ProductNameComboBox.Text = My.Forms.DashboardForm.DocumentNumber
+                            My.Forms.DashboardForm.DocumentNumber = String.Empty
+                            My.Forms.DashboardForm.DocumentType = String.Empty
                         End If
 
                         If DatabaseChecks.ProductNameExists(Trim(ProductNameComboBox.Text)) = True Then
@@ -403,7 +403,7 @@ Public Class StockAdjustmentForm
                 AmountErrorIcon.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
@@ -416,14 +416,14 @@ Public Class StockAdjustmentForm
 
             If accountid = String.Empty Then
 
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show(String.Format("Are you sure to save stock adjustment for '{0}'?", Trim(ItemNameTextBox.Text)), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = vbNo Then
                         Exit Sub
                     End If
                 End If
             Else
 
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show(String.Format("Are you sure to update stock adjustment for '{0}'?", Trim(ItemNameTextBox.Text)), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = vbNo Then
                         Exit Sub
                     End If
@@ -782,7 +782,7 @@ Public Class StockAdjustmentForm
                 SerialNoErrorIcon.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
@@ -837,7 +837,7 @@ Public Class StockAdjustmentForm
                 SerialSaveMessage = String.Format("Are you sure to save Serial No. '{0}' of '{1}'?", accseriaNumber, accountProductName)
         End Select
 
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             If MessageBox.Show(SerialSaveMessage, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = vbNo Then
                 SerialNoTextBox.Focus()
                 Exit Sub
@@ -984,34 +984,34 @@ Public Class StockAdjustmentForm
         Dim quer As String = "SELECT SS.Id, SS.SerialNo, SS.SalePrice, SS.MinSalePrice, SS.MRP" &
                             " from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
 
-        If Defaults.ShowUnitColumn = True And AppContext.AppContext.SessionState.UsePriceCategory = False And AppContext.AppContext.SessionState.AllowImei = False Then
+        If Defaults.ShowUnitColumn = True And My.Forms.DashboardForm.UsePriceCategory = False And My.Forms.DashboardForm.ImeiTrackingEnabled = False Then
 
             quer = "SELECT SS.Id, SS.SerialNo, SS.SalePrice, SS.MinSalePrice, SS.MRP, SS.ExpiryDate, SS.Qty" &
                             " from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
         End If
 
-        If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.AllowImei = False Then
+        If Defaults.ShowUnitColumn = False And My.Forms.DashboardForm.UsePriceCategory = True And My.Forms.DashboardForm.ImeiTrackingEnabled = False Then
 
             quer = "SELECT SS.Id, SS.SerialNo, SS.SalePrice, SS.SalePrice2, SS.SalePrice3, SS.MinSalePrice, SS.MRP" &
                         " from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
 
         End If
 
-        If Defaults.ShowUnitColumn = True And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.AllowImei = False Then
+        If Defaults.ShowUnitColumn = True And My.Forms.DashboardForm.UsePriceCategory = True And My.Forms.DashboardForm.ImeiTrackingEnabled = False Then
 
             quer = "SELECT SS.Id, SS.SerialNo, SS.SalePrice, SS.SalePrice2, SS.SalePrice3, SS.MinSalePrice, SS.MRP, SS.ExpiryDate, SS.Qty" &
                             " from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
 
         End If
 
-        If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = False And AppContext.AppContext.SessionState.AllowImei = True Then
+        If Defaults.ShowUnitColumn = False And My.Forms.DashboardForm.UsePriceCategory = False And My.Forms.DashboardForm.ImeiTrackingEnabled = True Then
 
             quer = "SELECT SS.Id, PM.ProductName, SS.SerialNo, SS.IMEI1, SS.IMEI2, SS.SalePrice, SS.MinSalePrice, SS.MRP" &
                         " from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
 
         End If
 
-        If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.AllowImei = True Then
+        If Defaults.ShowUnitColumn = False And My.Forms.DashboardForm.UsePriceCategory = True And My.Forms.DashboardForm.ImeiTrackingEnabled = True Then
 
             quer = "SELECT SS.Id, PM.ProductName, SS.SerialNo, SS.IMEI1, SS.IMEI2, SS.SalePrice, SS.SalePrice2, SS.SalePrice3, SS.MinSalePrice, SS.MRP" &
                         " from StockSerials SS, ProductMaster PM WHERE SS.ProductId = PM.Id and SS.AccountId = @AccountId and SS.AccountType = @AccountType and SS.Deleted = 0 ORDER BY SS.Id DESC"
@@ -1034,11 +1034,11 @@ Public Class StockAdjustmentForm
         If hasdgvproductItems = False Then
 
 
-            If AppContext.AppContext.SessionState.UsePriceCategory = True Then
+            If My.Forms.DashboardForm.UsePriceCategory = True Then
 
                 SerialsGrid.ScrollBars = ScrollBars.Both
 
-                If AppContext.AppContext.SessionState.SaleRate2Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel2Name = String.Empty Then
                     If SerialsGrid.Columns.Contains("Sale Price 2") = False Then
                         Dim column49 As New DataGridViewTextBoxColumn()
                         column49.DataPropertyName = "SalePrice2"
@@ -1049,10 +1049,10 @@ Public Class StockAdjustmentForm
                         SerialsGrid.Columns.Add(column49)
                     End If
                 Else
-                    If SerialsGrid.Columns.Contains(AppContext.AppContext.SessionState.SaleRate2Name) = False Then
+                    If SerialsGrid.Columns.Contains(My.Forms.DashboardForm.PriceLevel2Name) = False Then
                         Dim column49 As New DataGridViewTextBoxColumn()
                         column49.DataPropertyName = "SalePrice2"
-                        column49.HeaderText = AppContext.AppContext.SessionState.SaleRate2Name
+                        column49.HeaderText = My.Forms.DashboardForm.PriceLevel2Name
                         column49.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
                         column49.Width = 125
                         column49.Name = "colsaleprice2"
@@ -1061,7 +1061,7 @@ Public Class StockAdjustmentForm
                 End If
 
 
-                If AppContext.AppContext.SessionState.SaleRate3Name = String.Empty Then
+                If My.Forms.DashboardForm.PriceLevel3Name = String.Empty Then
                     If SerialsGrid.Columns.Contains("Sale Price 3") = False Then
                         Dim column50 As New DataGridViewTextBoxColumn()
                         column50.DataPropertyName = "SalePrice3"
@@ -1072,10 +1072,10 @@ Public Class StockAdjustmentForm
                         SerialsGrid.Columns.Add(column50)
                     End If
                 Else
-                    If SerialsGrid.Columns.Contains(AppContext.AppContext.SessionState.SaleRate3Name) = False Then
+                    If SerialsGrid.Columns.Contains(My.Forms.DashboardForm.PriceLevel3Name) = False Then
                         Dim column50 As New DataGridViewTextBoxColumn()
                         column50.DataPropertyName = "SalePrice3"
-                        column50.HeaderText = AppContext.AppContext.SessionState.SaleRate3Name
+                        column50.HeaderText = My.Forms.DashboardForm.PriceLevel3Name
                         column50.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
                         column50.Width = 125
                         column50.Name = "colsaleprice3"
@@ -1113,7 +1113,7 @@ Public Class StockAdjustmentForm
 
             End If
 
-            If Defaults.SerialLabel = "Serial No" AndAlso AppContext.AppContext.SessionState.AllowImei Then
+            If Defaults.SerialLabel = "Serial No" AndAlso My.Forms.DashboardForm.ImeiTrackingEnabled Then
 
                 If SerialsGrid.Columns.Contains("IMEI1") = False Then
                     Dim column120 As New DataGridViewTextBoxColumn()
@@ -1148,7 +1148,7 @@ Public Class StockAdjustmentForm
 
         SerialsGrid.Columns(1).Visible = False
 
-        If Defaults.ShowUnitColumn = True And AppContext.AppContext.SessionState.UsePriceCategory = False And AppContext.AppContext.SessionState.AllowImei = False Then
+        If Defaults.ShowUnitColumn = True And My.Forms.DashboardForm.UsePriceCategory = False And My.Forms.DashboardForm.ImeiTrackingEnabled = False Then
 
             SerialsGrid.Columns("SerialNumber").DisplayIndex = 1
             SerialsGrid.Columns("SalePrice").DisplayIndex = 3
@@ -1169,7 +1169,7 @@ Public Class StockAdjustmentForm
 
         End If
 
-        If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.AllowImei = False Then
+        If Defaults.ShowUnitColumn = False And My.Forms.DashboardForm.UsePriceCategory = True And My.Forms.DashboardForm.ImeiTrackingEnabled = False Then
 
             SerialsGrid.Columns("SerialNumber").DisplayIndex = 1
             SerialsGrid.Columns("SalePrice").DisplayIndex = 3
@@ -1188,7 +1188,7 @@ Public Class StockAdjustmentForm
 
         End If
 
-        If Defaults.ShowUnitColumn = True And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.AllowImei = False Then
+        If Defaults.ShowUnitColumn = True And My.Forms.DashboardForm.UsePriceCategory = True And My.Forms.DashboardForm.ImeiTrackingEnabled = False Then
 
             SerialsGrid.Columns("SerialNumber").DisplayIndex = 1
             SerialsGrid.Columns("SalePrice").DisplayIndex = 3
@@ -1213,7 +1213,7 @@ Public Class StockAdjustmentForm
 
         End If
 
-        If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = False And AppContext.AppContext.SessionState.AllowImei = True Then
+        If Defaults.ShowUnitColumn = False And My.Forms.DashboardForm.UsePriceCategory = False And My.Forms.DashboardForm.ImeiTrackingEnabled = True Then
 
             SerialsGrid.Columns("SerialNumber").DisplayIndex = 1
             SerialsGrid.Columns("colimei1").DisplayIndex = 3
@@ -1233,7 +1233,7 @@ Public Class StockAdjustmentForm
         End If
 
 
-        If Defaults.ShowUnitColumn = False And AppContext.AppContext.SessionState.UsePriceCategory = True And AppContext.AppContext.SessionState.AllowImei = True Then
+        If Defaults.ShowUnitColumn = False And My.Forms.DashboardForm.UsePriceCategory = True And My.Forms.DashboardForm.ImeiTrackingEnabled = True Then
 
             SerialsGrid.Columns("SerialNumber").DisplayIndex = 1
             SerialsGrid.Columns("colimei1").DisplayIndex = 3
@@ -1311,7 +1311,7 @@ Public Class StockAdjustmentForm
                 cmm = String.Format("Are you sure to delete Serial No. '{0}' of '{1}'?", editSerialNo, accountProductName)
         End Select
 
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
 
             If MessageBox.Show(cmm, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
@@ -1319,7 +1319,7 @@ Public Class StockAdjustmentForm
 
         End If
 
-        If AppContext.AppContext.SessionState.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
+        If My.Forms.DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
             conn.Open()
 
             Dim trns As SqlCeTransaction = conn.BeginTransaction
@@ -1429,7 +1429,7 @@ Public Class StockAdjustmentForm
     End Sub
 
     Private Sub onlyDigits3(sender As Object, e As KeyPressEventArgs) Handles QuantityTextBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
 
             If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso e.KeyChar <> "." Then
                 e.Handled = True
@@ -2024,16 +2024,16 @@ Public Class StockAdjustmentForm
     End Sub
 
     Private Sub AddItem_Click(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AddItemLink.LinkClicked
-        AppContext.AppContext.SessionState.DocumentType = "Product"
-        AppContext.AppContext.SessionState.DocumentNumber = ""
+        My.Forms.DashboardForm.DocumentType = "Product"
+        My.Forms.DashboardForm.DocumentNumber = ""
         Dim productForm As New ProductEntryForm
         productForm.ShowDialog()
 
 
-        If AppContext.AppContext.SessionState.DocumentType = "Product Added" Then
-            ItemNameTextBox.Text = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
+        If My.Forms.DashboardForm.DocumentType = "Product Added" Then
+            ItemNameTextBox.Text = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
         End If
 
         If DatabaseChecks.ProductNameExists(ItemNameTextBox.Text) = True Then

@@ -196,9 +196,9 @@ Public Class StockAdjustmentSearchForm
 
     Private Sub DetailsToolStripMenu_Click(sender As Object, e As EventArgs) Handles ViewDetailsItem.Click
         ' The Visible check keeps a single default instance of the detail form. The row id reaches
-        ' it through SessionState.DocumentNumber.
+        ' it through DashboardForm.DocumentNumber.
         If StockAdjustmentForm.Visible = False Then
-            SessionState.DocumentNumber = _selectedId
+            DashboardForm.DocumentNumber = _selectedId
             StockAdjustmentForm.Show(Me)
         End If
     End Sub
@@ -251,7 +251,7 @@ Public Class StockAdjustmentSearchForm
         If e.KeyCode = Keys.Enter AndAlso AdjustmentsGrid.CurrentCell.RowIndex >= 0 Then
             If StockAdjustmentForm.Visible = False Then
                 _selectedId = AdjustmentsGrid.Rows(AdjustmentsGrid.CurrentCell.RowIndex).Cells(9).Value.ToString
-                SessionState.DocumentNumber = _selectedId
+                DashboardForm.DocumentNumber = _selectedId
                 StockAdjustmentForm.Show(Me)
             End If
             e.Handled = True
@@ -271,7 +271,7 @@ Public Class StockAdjustmentSearchForm
         ' before its loop and passes False here.
         If showmessage = True Then
             If MessageBox.Show(String.Format("Are you sure to delete selected stock adjustment of '{0}'?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", xname), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
-            If SessionState.ApprovalCode <> String.Empty Then
+            If DashboardForm.ApprovalCode <> String.Empty Then
                 Dim obj As New PasscodeForm
                 If obj.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
             End If
@@ -433,7 +433,7 @@ Public Class StockAdjustmentSearchForm
         If AdjustmentsGrid.CurrentCell.RowIndex >= 0 Then
             If StockAdjustmentForm.Visible = False Then
                 _selectedId = AdjustmentsGrid.Rows(AdjustmentsGrid.CurrentCell.RowIndex).Cells(9).Value.ToString
-                SessionState.DocumentNumber = _selectedId
+                DashboardForm.DocumentNumber = _selectedId
                 StockAdjustmentForm.Show(Me)
             End If
         End If
@@ -598,7 +598,7 @@ Public Class StockAdjustmentSearchForm
 
         If MessageBox.Show(String.Format("Are you sure to delete selected stock adjustment(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
 
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             Dim obj As New PasscodeForm
             If obj.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         End If

@@ -30,7 +30,7 @@ Public Class StockAvailabilityForm
     Dim searchitem As String = String.Empty
     Dim searchlocationcode As String = String.Empty
     Dim searchitemcode As String = String.Empty
-    Dim searchval As String = (AppContext.AppContext.SessionState.CompareSymbol)
+    Dim searchval As String = (My.Forms.DashboardForm.CompareSymbol)
     Dim searchqty As String = String.Empty
     Dim dstax As New DataTable
     Dim suggestions As New Dictionary(Of String, String)

@@ -142,7 +142,7 @@ Public Class StockValuationReport
         Next
 
         Dim compare As String = String.Empty
-        Dim costingtype As String = AppContext.AppContext.SessionState.CostingType
+        Dim costingtype As String = My.Forms.DashboardForm.CostingType
         For Each r As DataRow In dtProducts.Rows
             closingbalance = GetItemBalance(r("Id").ToString())
             stockvalue = 0

@@ -693,7 +693,7 @@ Public Class StoreItemForm
 
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
 
@@ -718,7 +718,7 @@ Public Class StoreItemForm
 
                 ItemNameErrorIcon.Visible = True
 
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     MessageBox.Show("Invalid Product Name '" + Trim(ItemNameBox.Text) + "'!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
 
@@ -732,7 +732,7 @@ Public Class StoreItemForm
                     Return
                 End If
 
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to update store item '" + Trim(ItemNameBox.Text) + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
@@ -749,7 +749,7 @@ Public Class StoreItemForm
                     Return
                 End If
 
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to add store item '" + Trim(ItemNameBox.Text) + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If

@@ -23,12 +23,12 @@ Public Class SupplierAdjustmentEditForm
 
         CurrencyLabel.Text = Defaults.CurrencySymbol
 
-        ' The id is taken once from SessionState and cleared, so a later open does not reload the
+        ' The id is taken once from DashboardForm and cleared, so a later open does not reload the
         ' same entry. With no id, the form closes without loading anything.
-        If SessionState.DocumentNumber <> String.Empty Then
+        If DashboardForm.DocumentNumber <> String.Empty Then
 
-            currentid = SessionState.DocumentNumber
-            SessionState.DocumentNumber = String.Empty
+            currentid = DashboardForm.DocumentNumber
+            DashboardForm.DocumentNumber = String.Empty
 
             LoadCurrentInfo()
 
@@ -106,7 +106,7 @@ Public Class SupplierAdjustmentEditForm
             AmountErrorIcon.Visible = True
 
             ' The error icon always shows; the message box appears only when ConfirmActions is on.
-            If SessionState.ConfirmActions Then
+            If DashboardForm.ConfirmActions Then
                 MessageBox.Show("Payment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
 
@@ -117,7 +117,7 @@ Public Class SupplierAdjustmentEditForm
 
         AmountErrorIcon.Visible = False
 
-        If SessionState.ConfirmActions Then
+        If DashboardForm.ConfirmActions Then
             ' With ConfirmActions off, the save runs without asking.
             If MessageBox.Show("Are you sure to update adjustment for supplier '" & AccountsForm._supplierName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub

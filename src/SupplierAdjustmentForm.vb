@@ -184,7 +184,7 @@ Public Class SupplierAdjustmentForm
             ' ConfirmActions is on.
             ErrorAmountIcon.Visible = True
 
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Adjustment amount is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
@@ -195,7 +195,7 @@ Public Class SupplierAdjustmentForm
         End If
 
         'CONFIRM SAVE AND CONTINUE ONLY IF THE USER DOES NOT ANSWER NO
-        If SessionState.ConfirmActions = True AndAlso MessageBox.Show("Are you sure to save account adjustment entry for supplier?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+        If DashboardForm.ConfirmActions = True AndAlso MessageBox.Show("Are you sure to save account adjustment entry for supplier?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
 
@@ -512,9 +512,9 @@ Public Class SupplierAdjustmentForm
     Private Sub RecentGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles RecentGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
             ' Opens the edit form only when it is not already showing. The row Id is handed over
-            ' through SessionState.DocumentNumber.
+            ' through DashboardForm.DocumentNumber.
             If SupplierAdjustmentEditForm.Visible = False Then
-                SessionState.DocumentNumber = RecentGrid.Rows.Item(e.RowIndex).Cells(4).Value.ToString
+                DashboardForm.DocumentNumber = RecentGrid.Rows.Item(e.RowIndex).Cells(4).Value.ToString
                 SupplierAdjustmentEditForm.Show(Me)
             End If
         End If
@@ -522,7 +522,7 @@ Public Class SupplierAdjustmentForm
 
     Private Sub EditMenuItem_Click(sender As Object, e As EventArgs) Handles EditMenuItem.Click
         If SupplierAdjustmentEditForm.Visible = False Then
-            SessionState.DocumentNumber = rowIdAlertS
+            DashboardForm.DocumentNumber = rowIdAlertS
             SupplierAdjustmentEditForm.Show(Me)
         End If
     End Sub
@@ -541,12 +541,12 @@ Public Class SupplierAdjustmentForm
             Exit Sub
         End If
 
-        If SessionState.ConfirmActions = True AndAlso MessageBox.Show("Are you sure to delete selected adjustment entry?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
+        If DashboardForm.ConfirmActions = True AndAlso MessageBox.Show("Are you sure to delete selected adjustment entry?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
 
         'SHOW PASSCODE FORM AND ALLOW DELETION ONLY IF IT IS CONFIRMED BY THE USER
-        If SessionState.ApprovalCode <> String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
 
             'DONT EXECUTE DELETE UNLESS THE PASSCODE FORM RETURNS OK
             Dim adminPasswordForm As New PasscodeForm()

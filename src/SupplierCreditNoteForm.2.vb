@@ -56,12 +56,12 @@ Partial Public Class SupplierCreditNoteForm
         End Select
         SetCompanyLabels()
         Me.Text = "Unsaved Supplier Credit Note"
-        DocTaxMethod = AppContext.AppContext.SessionState.DefaultTaxMethod
+        DocTaxMethod = My.Forms.DashboardForm.DefaultTaxMethod
         CreateItemsTable()
 
         CreateTaxTable()
 
-        Select Case AppContext.AppContext.SessionState.InvoiceTaxType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 ' The handler is detached while the index is set, so OnNoteTypeChanged does not
                 ' run during load. NoteType is assigned here by hand instead.
@@ -83,14 +83,14 @@ Partial Public Class SupplierCreditNoteForm
 
 
         ' A disabled box is also taken out of the tab order so keyboard entry skips it.
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+        If My.Forms.DashboardForm.GstCessEnabled = True Then
             CessComboBox.Enabled = True
             CessComboBox.TabStop = True
         Else
             CessComboBox.Enabled = False
             CessComboBox.TabStop = False
         End If
-        If AppContext.AppContext.SessionState.ItemTaxEnabled = True Then
+        If My.Forms.DashboardForm.ItemTaxEditable = True Then
             ItemTaxComboBox.Enabled = True
             ItemTaxComboBox.TabStop = True
         Else
@@ -135,15 +135,15 @@ Partial Public Class SupplierCreditNoteForm
         ItemsGridView.RowTemplate.Height = 30
         ' A non-empty DocumentNumber means an existing note is being opened. It is cleared right
         ' after being read so the next form opened starts as a new note.
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
             UpdateGstColumns()
         Else
-            CreditNoteRef = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            CreditNoteRef = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             LoadCreditNote(CreditNoteRef)
         End If
 
-        If AppContext.AppContext.SessionState.SearchBy = "Item Code" Then
+        If My.Forms.DashboardForm.DefaultItemSearchBy = "Item Code" Then
             CodeRadioButton.Checked = True
         Else
             TaggingRadioButton.Checked = True
@@ -343,7 +343,7 @@ Partial Public Class SupplierCreditNoteForm
             End If
             ' Cess is filled only when cess is enabled and the note type is GST. Otherwise the
             ' current cess text is kept.
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 If TypeComboBox.SelectedItem.ToString = "GST" Then
                     If Not reader("CessRate") Is DBNull.Value Then
                         CessComboBox.Text = Val(reader("CessRate"))
@@ -411,7 +411,7 @@ Partial Public Class SupplierCreditNoteForm
                 TotalPriceTextBox.Text = AppUtilities.FormatAmount(totalamount)
             End If
 
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 If TypeComboBox.SelectedItem.ToString = "GST" Then
                     If Not reader("CessRate") Is DBNull.Value Then
                         CessComboBox.Text = Val(reader("CessRate"))

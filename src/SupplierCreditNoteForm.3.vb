@@ -11,10 +11,10 @@ Partial Public Class SupplierCreditNoteForm
         ' An unknown product name stops the add and returns focus to the entry box. The message
         ' appears only when confirmations are switched on.
         If DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text)) = False Then
-            If AppContext.AppContext.SessionState.AllowQuickProductAdd Then
+            If My.Forms.DashboardForm.AllowQuickProductAdd Then
                 ErrorProductPicture.Visible = True
 
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
 
@@ -22,7 +22,7 @@ Partial Public Class SupplierCreditNoteForm
 
             Else
                 ErrorProductPicture.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
                     MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
 
@@ -91,7 +91,7 @@ Partial Public Class SupplierCreditNoteForm
                 ErrorAmountPicture.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
             Exit Sub
@@ -136,7 +136,7 @@ Partial Public Class SupplierCreditNoteForm
         sgstRate = taxRates(1)
         igstRate = taxRates(2)
 
-        If AppContext.AppContext.SessionState.EditableItemTax Then
+        If My.Forms.DashboardForm.ItemTaxEditable Then
             If ItemTaxComboBox.Text <> "" Then
                 igstRate = Trim(ItemTaxComboBox.Text)
                 ' CGST and SGST are each half of the entered IGST, so 18 gives 9 and 9, and 5
@@ -151,19 +151,19 @@ Partial Public Class SupplierCreditNoteForm
         ' override.
         If itemType = "Product" Then
             If productType = "Apparel" Then
-                If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                    If Val(Trim(PurchasePriceTextBox.Text)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                        igstRate = AppContext.AppContext.SessionState.ApparelReducedTax
-                        cgstRate = Math.Round(Val(AppContext.AppContext.SessionState.ApparelReducedTax) / 2, 2)
+                If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                    If Val(Trim(PurchasePriceTextBox.Text)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                        igstRate = My.Forms.DashboardForm.ApparelTaxRate
+                        cgstRate = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                         sgstRate = cgstRate
 
                     End If
                 End If
             ElseIf productType = "Footwear" Then
-                If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                    If Val(Trim(PurchasePriceTextBox.Text)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                        igstRate = AppContext.AppContext.SessionState.FootwearReducedTax
-                        cgstRate = Math.Round(Val(AppContext.AppContext.SessionState.FootwearReducedTax) / 2, 2)
+                If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                    If Val(Trim(PurchasePriceTextBox.Text)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                        igstRate = My.Forms.DashboardForm.FootwearTaxRate
+                        cgstRate = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                         sgstRate = cgstRate
                     End If
                 End If
@@ -192,7 +192,7 @@ Partial Public Class SupplierCreditNoteForm
         Else
             ' On a merge only Qty and TotalPrice grow. The rates, cess and discount of the line
             ' already in the grid stay as they were.
-            If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+            If My.Forms.DashboardForm.DecimalQuantityEnabled Then
                 _itemsTable.Rows(existingIndex)("Qty") = CDec(quantity) + CDec(_itemsTable.Rows(existingIndex)("Qty"))
 
             Else
@@ -239,10 +239,10 @@ Partial Public Class SupplierCreditNoteForm
         End If
 
         If TypeComboBox.SelectedItem.ToString = "GST" Then
-            If AppContext.AppContext.SessionState.GstCessEnabled Then
+            If My.Forms.DashboardForm.GstCessEnabled Then
                 CessComboBox.Enabled = True
             End If
-            If AppContext.AppContext.SessionState.EditableItemTax Then
+            If My.Forms.DashboardForm.ItemTaxEditable Then
                 ItemTaxComboBox.Enabled = True
             End If
             If Trim(ItemTextBox.Text) <> "" Then
@@ -471,7 +471,7 @@ Partial Public Class SupplierCreditNoteForm
         total = total - _discountAmount
         total = total + _extraCharge
         total = Math.Round(total, 2)
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             ' Math.Round on a Decimal rounds halves to even: 10.50 gives 10 and 11.50 gives 12.
             ' For a total of 1234.56 this gives 1235 and a Round Off (+) of 0.44.
             Dim roundedTotal As Long = Math.Round(total, 0)
@@ -538,7 +538,7 @@ Partial Public Class SupplierCreditNoteForm
         total = total - _discountAmount
         total = total + _extraCharge
 
-        If AppContext.AppContext.SessionState.RoundOffEnabled Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             Dim roundedTotal As Long = Math.Round(total, 0)
             If roundedTotal < total Then
                 _itemsView.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(total - roundedTotal, "0.00"))
@@ -578,7 +578,7 @@ Partial Public Class SupplierCreditNoteForm
         Dim rowIndex As Integer
         ' With confirmations off, the line is removed without asking. When asking, No is the
         ' default button, so pressing Enter keeps the line.
-        If Not AppContext.AppContext.SessionState.ConfirmActions OrElse MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
+        If Not My.Forms.DashboardForm.ConfirmActions OrElse MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
             ' SelectedRowIndex must point at a row in _itemsTable. The removal only changes the
             ' grid data until the note is saved.
             _itemsTable.Rows(SelectedRowIndex).Delete()

@@ -5,7 +5,7 @@ Partial Public Class SupplierCreditNoteForm
     Inherits Form
 
     Private Sub QuantityKeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityTextBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
             ' A second point is refused below, so the text never holds more than one decimal
             ' separator.
             If Char.IsNumber(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> "." Then
@@ -116,8 +116,8 @@ Partial Public Class SupplierCreditNoteForm
             End If
             ' The new name reaches AccountsForm through session state, not through a constructor
             ' argument.
-            AppContext.AppContext.SessionState.DocumentType = "Supplier"
-            AppContext.AppContext.SessionState.DocumentNumber = Trim(VendorComboBox.Text)
+            My.Forms.DashboardForm.DocumentType = "Supplier"
+            My.Forms.DashboardForm.DocumentNumber = Trim(VendorComboBox.Text)
             Dim pzs As New AccountsForm
             pzs.ShowDialog()
 

@@ -19,14 +19,14 @@ Partial Public Class SupplierCreditNoteForm
             If UserRights.IsAllowed("purchase_credit_note", "Add") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
-            ElseIf AppContext.SessionState.ConfirmActions Then
+            ElseIf My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show("Are you sure to save new supplier credit note?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
             End If
         Else
             If UserRights.IsAllowed("purchase_credit_note", "Update") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
-            ElseIf AppContext.SessionState.ConfirmActions Then
+            ElseIf My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show("Are you sure to update supplier credit note?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
             End If
         End If

@@ -34,8 +34,8 @@ Partial Public Class SupplierCreditNoteForm
     Private Sub OpenCreditNoteDialog(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' The session document type and number are set before the dialog opens, so they refer to
         ' this credit note.
-        AppContext.AppContext.SessionState.DocumentType = "SUPP CREDIT NOTE"
-        AppContext.AppContext.SessionState.DocumentNumber = CreditNoteRef
+        My.Forms.DashboardForm.DocumentType = "SUPP CREDIT NOTE"
+        My.Forms.DashboardForm.DocumentNumber = CreditNoteRef
         Dim reminder As ReminderForm = New ReminderForm
         reminder.ShowDialog()
     End Sub
@@ -106,7 +106,7 @@ Partial Public Class SupplierCreditNoteForm
                     TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(lAmount, 2))
                     TotalPriceTextBox.Text = AppUtilities.FormatAmount(lAmount)
                 End If
-                If AppContext.AppContext.SessionState.GstCessEnabled AndAlso TypeComboBox.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
+                If My.Forms.DashboardForm.GstCessEnabled AndAlso TypeComboBox.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
                     CessComboBox.Text = CStr(Val(reader("CessRate")))
                 End If
                 QuantityTextBox.Focus()
@@ -164,7 +164,7 @@ Partial Public Class SupplierCreditNoteForm
                     TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(lAmount, 2))
                     TotalPriceTextBox.Text = AppUtilities.FormatAmount(lAmount)
                 End If
-                If AppContext.AppContext.SessionState.GstCessEnabled AndAlso TypeComboBox.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
+                If My.Forms.DashboardForm.GstCessEnabled AndAlso TypeComboBox.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
                     CessComboBox.Text = CStr(Val(reader("CessRate")))
                 End If
                 QuantityTextBox.Focus()
@@ -249,7 +249,7 @@ Partial Public Class SupplierCreditNoteForm
                             ' Example: price 85.50 at quantity 1 gives 85.50.
                             TotalPriceTextBox.Text = AppUtilities.FormatAmount(lAmount)
                         End If
-                        If AppContext.AppContext.SessionState.GstCessEnabled AndAlso TypeComboBox.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
+                        If My.Forms.DashboardForm.GstCessEnabled AndAlso TypeComboBox.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
                             CessComboBox.Text = CStr(Val(reader("CessRate")))
                         End If
                         QuantityTextBox.Focus()
@@ -297,7 +297,7 @@ Partial Public Class SupplierCreditNoteForm
                             lAmount = Val(QuantityTextBox.Text) * Val(PurchasePriceTextBox.Text)
                             TotalPriceTextBox.Text = AppUtilities.FormatAmount(lAmount)
                         End If
-                        If AppContext.AppContext.SessionState.GstCessEnabled AndAlso TypeComboBox.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
+                        If My.Forms.DashboardForm.GstCessEnabled AndAlso TypeComboBox.SelectedItem.ToString() = "GST" AndAlso reader("CessRate") IsNot DBNull.Value Then
                             CessComboBox.Text = CStr(Val(reader("CessRate")))
                         End If
                         QuantityTextBox.Focus()

@@ -52,12 +52,12 @@ Partial Public Class SupplierDebitNoteForm
         ' MAIN TABLE FOR GRID
         Me.Text = "Unsaved Supplier Debit Note"
 
-        _savedSequence = AppContext.AppContext.SessionState.NoteSequence
+        _savedSequence = My.Forms.DashboardForm.DefaultTaxMethod
 
         CreateItemsTableColumns()
         CreateTaxTableColumns()
 
-        Select Case AppContext.AppContext.SessionState.DefaultGstType
+        Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
 
                 ' The handler is detached while the type is set from the session default, so
@@ -81,7 +81,7 @@ Partial Public Class SupplierDebitNoteForm
         End Select
 
         'GST / IGST
-        If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+        If My.Forms.DashboardForm.GstCessEnabled = True Then
 
             CessComboBox.Enabled = True
             CessComboBox.TabStop = True
@@ -90,7 +90,7 @@ Partial Public Class SupplierDebitNoteForm
             CessComboBox.TabStop = False
         End If
 
-        If AppContext.AppContext.SessionState.ItemTaxEnabled = True Then
+        If My.Forms.DashboardForm.ItemTaxEditable = True Then
 
             ItemTaxComboBox.Enabled = True
             ItemTaxComboBox.TabStop = True
@@ -145,19 +145,19 @@ Partial Public Class SupplierDebitNoteForm
         ItemsGrid2.RowTemplate.MinimumHeight = 30
         ItemsGrid2.RowTemplate.Height = 30
 
-        If AppContext.AppContext.SessionState.DocumentNumber = String.Empty Then
+        If My.Forms.DashboardForm.DocumentNumber = String.Empty Then
             ' With no note to open, the tax mode is applied once to the empty grid. Loading a note
             ' is left to set up the grid itself.
             ApplyTaxModeToGrid()
         Else
             ' DocumentNumber hands over a note to open and is cleared before loading, so the next
             ' time the form opens it starts a new note unless it is set again.
-            _pendingItemCode = AppContext.AppContext.SessionState.DocumentNumber
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            _pendingItemCode = My.Forms.DashboardForm.DocumentNumber
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             LoadDebitNote(_pendingItemCode)
         End If
 
-        If AppContext.AppContext.SessionState.ItemSearchMode = "Item Code" Then
+        If My.Forms.DashboardForm.DefaultItemSearchBy = "Item Code" Then
             CodeRadioButton.Checked = True
         Else
             TaggingRadioButton.Checked = True
@@ -338,7 +338,7 @@ Partial Public Class SupplierDebitNoteForm
             End If
             'GST (CESS)
 
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 ' Cess is filled only when cess is enabled and the note type is GST.
                 If TransactionTypeBox.SelectedItem.ToString = "GST" Then
 
@@ -413,7 +413,7 @@ Partial Public Class SupplierDebitNoteForm
             End If
 
             'GST (CESS)
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 If TransactionTypeBox.SelectedItem.ToString = "GST" Then
 
                     If reader("CessRate") IsNot DBNull.Value Then

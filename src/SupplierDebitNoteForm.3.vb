@@ -13,14 +13,14 @@ Partial Public Class SupplierDebitNoteForm
         ' appears only when ConfirmActions is on.
         If DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text)) = False Then
             'show message here that item is not available
-            If AppContext.AppContext.SessionState.AllowNewItems = True Then
+            If My.Forms.DashboardForm.AllowQuickProductAdd = True Then
                 ProductErrorIcon.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Else
                 ProductErrorIcon.Visible = True
-                If AppContext.AppContext.SessionState.ConfirmActions = True Then
+                If My.Forms.DashboardForm.ConfirmActions = True Then
                     MessageBox.Show(String.Format("Invalid Product Name '{0}'!!", Trim(ItemTextBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             End If
@@ -86,7 +86,7 @@ Partial Public Class SupplierDebitNoteForm
                 AmountErrorIcon.Visible = False
             End If
 
-            If AppContext.AppContext.SessionState.ConfirmActions = True Then
+            If My.Forms.DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
@@ -134,7 +134,7 @@ Partial Public Class SupplierDebitNoteForm
             sGSTPercent = gstRatesList(1) 'GSTPercent2
             IGSTPercent = gstRatesList(2) 'IGST Percent
 
-            If AppContext.AppContext.SessionState.EditableGstRate = True Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True Then
                 If ItemTaxComboBox.Text <> "" Then
                     IGSTPercent = Trim(ItemTaxComboBox.Text)
 
@@ -151,19 +151,19 @@ Partial Public Class SupplierDebitNoteForm
             ' the limit always gets the reduced rate. An empty limit turns the rule off.
             If productNameOrService = "Product" Then
                 If ucode = "Apparel" Then
-                    If AppContext.AppContext.SessionState.ApparelPriceLimit <> String.Empty Then
-                        If Val(Trim(PurchasePriceBox.Text)) <= Val(AppContext.AppContext.SessionState.ApparelPriceLimit) Then
-                            IGSTPercent = AppContext.AppContext.SessionState.ApparelReducedGstRate
-                            cGSTPercent = Math.Round(Val(AppContext.AppContext.SessionState.ApparelReducedGstRate) / 2, 2)
+                    If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
+                        If Val(Trim(PurchasePriceBox.Text)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
+                            IGSTPercent = My.Forms.DashboardForm.ApparelTaxRate
+                            cGSTPercent = Math.Round(Val(My.Forms.DashboardForm.ApparelTaxRate) / 2, 2)
                             sGSTPercent = cGSTPercent
                         End If
                     End If
 
                 ElseIf ucode = "Footwear" Then
-                    If AppContext.AppContext.SessionState.FootwearPriceLimit <> String.Empty Then
-                        If Val(Trim(PurchasePriceBox.Text)) <= Val(AppContext.AppContext.SessionState.FootwearPriceLimit) Then
-                            IGSTPercent = AppContext.AppContext.SessionState.FootwearReducedGstRate
-                            cGSTPercent = Math.Round(Val(AppContext.AppContext.SessionState.FootwearReducedGstRate) / 2, 2)
+                    If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
+                        If Val(Trim(PurchasePriceBox.Text)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
+                            IGSTPercent = My.Forms.DashboardForm.FootwearTaxRate
+                            cGSTPercent = Math.Round(Val(My.Forms.DashboardForm.FootwearTaxRate) / 2, 2)
                             sGSTPercent = cGSTPercent
                         End If
                     End If
@@ -189,7 +189,7 @@ Partial Public Class SupplierDebitNoteForm
                         New Object() {newId, itemId, name, itemVariation, qty, price, totPrice, cGSTPercent, sGSTPercent, IGSTPercent, brand, hsn, descript, note}
                         )
             Else
-                If AppContext.AppContext.SessionState.DecimalQuantityEnabled = True Then
+                If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
                     ' A merge adds the new quantity and amount to the existing row and keeps that
                     ' row's rates and price. Without decimal quantities, both values go through
                     ' CInt.
@@ -234,11 +234,11 @@ Partial Public Class SupplierDebitNoteForm
         End If
 
         If TransactionTypeBox.SelectedItem.ToString = "GST" Then
-            If AppContext.AppContext.SessionState.GstCessEnabled = True Then
+            If My.Forms.DashboardForm.GstCessEnabled = True Then
                 CessComboBox.Enabled = True
             End If
 
-            If AppContext.AppContext.SessionState.EditableGstRate = True Then
+            If My.Forms.DashboardForm.ItemTaxEditable = True Then
                 ItemTaxComboBox.Enabled = True
             End If
 
@@ -494,7 +494,7 @@ Partial Public Class SupplierDebitNoteForm
         gtotal = Decimal.Add(gtotal, _additionalCharges)
         gtotal = Math.Round(gtotal, 2)
 
-        If AppContext.AppContext.SessionState.RoundOffEnabled = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             ' Math.Round on a Decimal rounds half to even, so 1191.40 becomes 1191 with "Round Off
             ' (-)" 0.40, 1191.60 becomes 1192 with "Round Off (+)" 0.40, and 1190.50 becomes 1190
             ' while 1191.50 becomes 1192. When the total is already whole, no round-off row is
@@ -563,7 +563,7 @@ Partial Public Class SupplierDebitNoteForm
         gtotal = Decimal.Subtract(gtotal, _discount)
         gtotal = Decimal.Add(gtotal, _additionalCharges)
 
-        If AppContext.AppContext.SessionState.RoundOffEnabled = True Then
+        If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             Dim nearest As Long = Math.Round(gtotal, 0)
             If nearest < gtotal Then
                 _taxTable.Rows.Add(New Object() {
@@ -602,7 +602,7 @@ Partial Public Class SupplierDebitNoteForm
     End Sub
 
     Private Sub RemoveItemClick(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to remove selected particular?" & Environment.NewLine & Environment.NewLine & "Note : You need to save this document to finalize this action.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If

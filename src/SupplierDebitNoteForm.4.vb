@@ -4,7 +4,7 @@ Partial Public Class SupplierDebitNoteForm
     Inherits Form
 
     Private Sub HandleRateKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles QuantityBox.KeyPress
-        If AppContext.AppContext.SessionState.DecimalQuantityEnabled Then
+        If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             ' When decimal quantities are on, only digits, control keys and a single point pass.
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then e.Handled = True : Exit Sub
             If QuantityBox.Text.Contains(".") And e.KeyChar = "." Then e.Handled = True
@@ -81,8 +81,8 @@ Partial Public Class SupplierDebitNoteForm
                     Exit Sub
                 End If
                 ' The session state passes the type and the typed name to the accounts form.
-                AppContext.AppContext.SessionState.DocumentType = "Supplier"
-                AppContext.AppContext.SessionState.DocumentNumber = Trim(VendorComboBox.Text)
+                My.Forms.DashboardForm.DocumentType = "Supplier"
+                My.Forms.DashboardForm.DocumentNumber = Trim(VendorComboBox.Text)
                 Dim addForm As New AccountsForm
                 addForm.ShowDialog()
                 ' Check again after the dialog, because the user may have closed it without

@@ -101,7 +101,7 @@ Partial Public Class SupplierDebitNoteForm
                 End If
 
                 ' Cess is filled only when cess is enabled for the session and the note is GST.
-                If SessionState.GstCessEnabled AndAlso TransactionTypeBox.SelectedItem.ToString = "GST" AndAlso Not reader("CessRate") Is DBNull.Value Then
+                If DashboardForm.GstCessEnabled AndAlso TransactionTypeBox.SelectedItem.ToString = "GST" AndAlso Not reader("CessRate") Is DBNull.Value Then
                     CessComboBox.Text = Val(reader("CessRate"))
                 End If
 
@@ -170,7 +170,7 @@ Partial Public Class SupplierDebitNoteForm
                     TotalPriceBox.Text = AppUtilities.FormatAmount(Price)
                 End If
 
-                If SessionState.GstCessEnabled AndAlso TransactionTypeBox.SelectedItem.ToString = "GST" AndAlso Not reader("CessRate") Is DBNull.Value Then
+                If DashboardForm.GstCessEnabled AndAlso TransactionTypeBox.SelectedItem.ToString = "GST" AndAlso Not reader("CessRate") Is DBNull.Value Then
                     CessComboBox.Text = Val(reader("CessRate"))
                 End If
 
@@ -272,7 +272,7 @@ Partial Public Class SupplierDebitNoteForm
                             TotalPriceBox.Text = AppUtilities.FormatAmount(Price)
                         End If
 
-                        If SessionState.GstCessEnabled AndAlso TransactionTypeBox.SelectedItem.ToString = "GST" AndAlso Not reader("CessRate") Is DBNull.Value Then
+                        If DashboardForm.GstCessEnabled AndAlso TransactionTypeBox.SelectedItem.ToString = "GST" AndAlso Not reader("CessRate") Is DBNull.Value Then
                             CessComboBox.Text = Val(reader("CessRate"))
                         End If
 
@@ -327,7 +327,7 @@ Partial Public Class SupplierDebitNoteForm
                             TotalPriceBox.Text = AppUtilities.FormatAmount(Price)
                         End If
 
-                        If SessionState.GstCessEnabled AndAlso TransactionTypeBox.SelectedItem.ToString = "GST" AndAlso Not reader("CessRate") Is DBNull.Value Then
+                        If DashboardForm.GstCessEnabled AndAlso TransactionTypeBox.SelectedItem.ToString = "GST" AndAlso Not reader("CessRate") Is DBNull.Value Then
                             CessComboBox.Text = Val(reader("CessRate"))
                         End If
 
@@ -346,10 +346,10 @@ Partial Public Class SupplierDebitNoteForm
     End Sub
 
     Private Sub OpenSupplierDebitNoteDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReminderButton.Click
-        ' The reminder form reads the document type and number from SessionState, so both are set
+        ' The reminder form reads the document type and number from DashboardForm, so both are set
         ' before it opens. ShowDialog blocks until it closes.
-        SessionState.DocumentType = "SUPP DEBIT NOTE"
-        SessionState.DocumentNumber = _pendingItemCode
+        DashboardForm.DocumentType = "SUPP DEBIT NOTE"
+        DashboardForm.DocumentNumber = _pendingItemCode
         Dim bj As New ReminderForm
         bj.ShowDialog()
     End Sub

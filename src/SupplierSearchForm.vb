@@ -25,7 +25,7 @@ Public Class SupplierSearchForm
             Exit Sub
         End If
         PanelMessage.Visible = False
-        If (AppContext.AppContext.SessionState.DocumentType <> "Dashboard Search") Then
+        If (My.Forms.DashboardForm.DocumentType <> "Dashboard Search") Then
             ' Setting the index raises SelectedIndexChanged, which runs BindGrid. On a normal open
             ' this is what first fills the grid.
             _cmbfilter.SelectedIndex = 0
@@ -33,12 +33,12 @@ Public Class SupplierSearchForm
         End If
         ' On the dashboard path the filter combo is never given an index. _searchFilter then
         ' becomes Nothing, and the Case Else queries return every status.
-        If AppContext.AppContext.SessionState.DocumentNumber <> String.Empty Then
-            _txtkeyword.Text = AppContext.AppContext.SessionState.DocumentNumber
+        If My.Forms.DashboardForm.DocumentNumber <> String.Empty Then
+            _txtkeyword.Text = My.Forms.DashboardForm.DocumentNumber
             ' The hand-off values are cleared once consumed, so the next open of this screen does
             ' not repeat the dashboard search.
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
             _btnsearch.PerformClick()
         End If
     End Sub
@@ -208,7 +208,7 @@ Public Class SupplierSearchForm
         ' SupplierSession is one shared form. It opens only when it is not already showing;
         ' otherwise the click does nothing.
         If My.Forms.AccountsForm.Visible = False Then
-            AppContext.AppContext.SessionState.SourceScreen = "Supplier Search"
+            My.Forms.DashboardForm.CallerForm = "Supplier Search"
             _selectedSupplierId = String.Empty
             My.Forms.AccountsForm.Show(Me)
         End If
@@ -246,8 +246,8 @@ Public Class SupplierSearchForm
 
     Private Sub DetailsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DetailsToolStripMenuItem.Click
         If (My.Forms.AccountsForm.Visible = False) Then
-            AppContext.AppContext.SessionState.SourceScreen = "Supplier Search"
-            AppContext.AppContext.SessionState.SelectedId = _selectedSupplierId
+            My.Forms.DashboardForm.CallerForm = "Supplier Search"
+            My.Forms.DashboardForm.SelectedId = _selectedSupplierId
             My.Forms.AccountsForm.Show(Me)
         End If
     End Sub
@@ -258,8 +258,8 @@ Public Class SupplierSearchForm
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
                 If My.Forms.AccountsForm.Visible = False Then
                     _selectedSupplierId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(8).Value.ToString
-                    AppContext.AppContext.SessionState.SourceScreen = "Supplier Search"
-                    AppContext.AppContext.SessionState.SelectedId = _selectedSupplierId
+                    My.Forms.DashboardForm.CallerForm = "Supplier Search"
+                    My.Forms.DashboardForm.SelectedId = _selectedSupplierId
                     My.Forms.AccountsForm.Show(Me)
                 End If
                 e.Handled = True
@@ -282,7 +282,7 @@ Public Class SupplierSearchForm
         End If
         ' This check runs even when ask is False. A bulk delete therefore asks for the passcode
         ' once in LinkDelete and again for each supplier.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             If New PasscodeForm().ShowDialog() <> Windows.Forms.DialogResult.OK Then
                 Exit Sub
             End If
@@ -442,8 +442,8 @@ Public Class SupplierSearchForm
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
                 If My.Forms.AccountsForm.Visible = False Then
                     _selectedSupplierId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(8).Value.ToString
-                    AppContext.AppContext.SessionState.SourceScreen = "Supplier Search"
-                    AppContext.AppContext.SessionState.SelectedId = _selectedSupplierId
+                    My.Forms.DashboardForm.CallerForm = "Supplier Search"
+                    My.Forms.DashboardForm.SelectedId = _selectedSupplierId
                     My.Forms.AccountsForm.Show(Me)
                 End If
             End If
@@ -552,7 +552,7 @@ Public Class SupplierSearchForm
             Exit Sub
         End If
         If MessageBox.Show(String.Format("Are you sure to delete selected supplier(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             If New PasscodeForm().ShowDialog() <> Windows.Forms.DialogResult.OK Then
                 Exit Sub
             End If

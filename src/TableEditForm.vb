@@ -96,7 +96,7 @@ Public Class TableEditForm
             Exit Sub
         End If
 
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             ' The message shows the name as loaded, not the new one. The same holds for the
             ' success message and log entry.
             If MessageBox.Show($"Are you sure to update table name '{TableNameFromDb}'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then

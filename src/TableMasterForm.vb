@@ -115,7 +115,7 @@ Public Class TableMasterForm
             TableNameTextBox.Focus()
             Exit Sub
         End If
-        If AppContext.AppContext.SessionState.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             If MessageBox.Show($"Are you sure to save table name '{TableName}'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
             End If
@@ -257,7 +257,7 @@ Public Class TableMasterForm
         If MessageBox.Show($"Are you sure to delete table name '{Name}'?{Environment.NewLine}{Environment.NewLine}Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         ' The passcode is asked only when an approval code is configured. Any result other than OK
         ' abandons the delete.
-        If AppContext.AppContext.SessionState.ApprovalCode <> String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim auth As New PasscodeForm()
             If auth.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
         End If

@@ -232,7 +232,7 @@ Public Class TableStatusForm
     Private Sub ClearAllLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ClearAllLink.LinkClicked
         ' The prompt only appears when ConfirmActions is on; otherwise the tables are cleared at
         ' once.
-        If AppContext.AppContext.SessionState.ConfirmActions = True Then
+        If My.Forms.DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to clear all tables?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
         End If
         _connection.Open()

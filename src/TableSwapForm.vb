@@ -87,7 +87,7 @@ Public Class TableSwapForm
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles SwapButton.Click
         _toTableName = DirectCast((TableComboBox.SelectedItem), DataRowView).Item("TableName")
         _toTableId = TableComboBox.SelectedValue
-        If Not AppContext.AppContext.SessionState.ConfirmActions Then GoTo Skip
+        If Not My.Forms.DashboardForm.ConfirmActions Then GoTo Skip
         ' Answering No keeps the dialog open, but the target fields already hold the selection.
         If MessageBox.Show("Are you sure to swap table '" & _fromTableName & "' to '" & _toTableName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Exit Sub

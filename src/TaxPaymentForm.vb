@@ -273,7 +273,7 @@ Public Class TaxPaymentForm
         End If
         Dim validate As New PasscodeForm
         ' The passcode is asked only when the session holds no approval code.
-        If AppContext.AppContext.SessionState.ApprovalCode = String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
             Dim valid As DialogResult = validate.ShowDialog()
             If valid <> Windows.Forms.DialogResult.OK Then
                 Exit Sub

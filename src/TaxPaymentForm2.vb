@@ -79,7 +79,7 @@ Public Class TaxPaymentForm2
             Else
                 AmountErrorIcon.Visible = False
             End If
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Else
             End If
@@ -93,7 +93,7 @@ Public Class TaxPaymentForm2
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             Else
-                If SessionState.ConfirmActions = True Then
+                If DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show(String.Format("Are you sure to add payment for {0}?", _taxAccountName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     Else
@@ -106,7 +106,7 @@ Public Class TaxPaymentForm2
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             Else
-                If SessionState.ConfirmActions = True Then
+                If DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show(String.Format("Are you sure to update payment for {0}?", _taxAccountName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     Else

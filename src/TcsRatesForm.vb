@@ -121,7 +121,7 @@ Public Class TcsRatesForm
 
             ' Without ConfirmActions, the error icons are the only feedback. Nothing is saved in
             ' either case.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -129,7 +129,7 @@ Public Class TcsRatesForm
             NameErrorIcon.Visible = False
             RateErrorIcon.Visible = False
             Dim tn As String = Trim(NameBox.Text)
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 If MessageBox.Show(String.Format("Are you sure to save TCS '{0}' ?", tn), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
@@ -302,7 +302,7 @@ Public Class TcsRatesForm
         Else
             ' OrElse means the passcode dialog appears only when an approval code is set. Any
             ' result other than OK leaves the row untouched.
-            If AppContext.AppContext.SessionState.ApprovalCode = String.Empty OrElse (New PasscodeForm).ShowDialog() = Windows.Forms.DialogResult.OK Then
+            If My.Forms.DashboardForm.ApprovalCode = String.Empty OrElse (New PasscodeForm).ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim DelQuery As String = String.Empty
                 DelQuery += "Delete From TCSRates WHERE Id = @Id"
                 Using connTrans As New SqlCeConnection(conString)

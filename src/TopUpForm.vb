@@ -100,7 +100,7 @@ Public Class TopUpForm
 
             '########################  Validation ############################
 
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -119,7 +119,7 @@ Public Class TopUpForm
                 End If
 
 
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
 
                     If MessageBox.Show($"Are you sure to add loan top-up for loan account '{_loanAccountId}' ?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
@@ -134,7 +134,7 @@ Public Class TopUpForm
                     Exit Sub
                 End If
 
-                If AppContext.AppContext.SessionState.ConfirmActions Then
+                If My.Forms.DashboardForm.ConfirmActions Then
 
                     If MessageBox.Show($"Are you sure to update loan top-up for loan account '{_loanAccountId}' ?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub

@@ -178,7 +178,7 @@ Public Class UnitMasterForm
             Exit Sub
         End If
 
-        If SessionState.ConfirmActions Then
+        If DashboardForm.ConfirmActions Then
             If MessageBox.Show(String.Format("Are you sure to save unit name '{0}'?", Name), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If

@@ -38,15 +38,15 @@ Public Class UserBiometricForm
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
         ' CHECK FOR USER BIOMETRIC DETAILS
-        If AppContext.AppContext.SessionState.DocumentType <> String.Empty And AppContext.AppContext.SessionState.DocumentNumber <> String.Empty Then
+        If My.Forms.DashboardForm.DocumentType <> String.Empty And My.Forms.DashboardForm.DocumentNumber <> String.Empty Then
             ' myeid takes the record kind and myename takes the record key. They map to the dtype
             ' and id parameters of LoadBiometricDetails.
-            myeid = AppContext.AppContext.SessionState.DocumentType
-            myename = AppContext.AppContext.SessionState.DocumentNumber
+            myeid = My.Forms.DashboardForm.DocumentType
+            myename = My.Forms.DashboardForm.DocumentNumber
             ' Cleared at once, so the form can only be opened again after the caller hands over
             ' fresh values.
-            AppContext.AppContext.SessionState.DocumentType = String.Empty
-            AppContext.AppContext.SessionState.DocumentNumber = String.Empty
+            My.Forms.DashboardForm.DocumentType = String.Empty
+            My.Forms.DashboardForm.DocumentNumber = String.Empty
 
             ' LOAD BIOMETRIC SETUP
             LoadBiometricSetup()

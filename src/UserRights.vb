@@ -84,7 +84,7 @@ Module UserRights
 
         ' Feature-dependent actions are added only if the setting is on when this runs. An action
         ' that was never added makes IsAllowed return False.
-        If AppContext.AppContext.SessionState.IsManufacturingEnabled Then
+        If My.Forms.DashboardForm.ManufacturingEnabled Then
             RightsTable.Rows.Add("Manufacturing", "Bill of material", "bill_of_material", False, False, False, False)
             RightsTable.Rows.Add("Manufacturing", "Assembled good", "assembled_good", False, False, False, False)
         End If
@@ -124,7 +124,7 @@ Module UserRights
         RightsTable.Rows.Add("Master", "Discount schemes master", "discount_schemes_master", False, False, False, False)
         ' Restaurant actions exist only when the business type is exactly "Restaurant". Any other
         ' value, including a different letter case, leaves them out.
-        If AppContext.AppContext.SessionState.BusinessType = "Restaurant" Then
+        If My.Forms.DashboardForm.BusinessType = "Restaurant" Then
             RightsTable.Rows.Add("Master", "Kitchen master", "kitchen_master", False, False, False, False)
             RightsTable.Rows.Add("Master", "Recipe master", "recipe_master", False, False, False, False)
             RightsTable.Rows.Add("Master", "Table master", "table_master", False, False, False, False)
@@ -209,7 +209,7 @@ Module UserRights
         RightsTable.Rows.Add("Report", "Staff commission report", "staff_commission_report", False, False, False, False)
         RightsTable.Rows.Add("Report", "Staff attendance report", "staff_attendance_report", False, False, False, False)
         RightsTable.Rows.Add("Report", "Staff payment history report", "staff_payment_history_report", False, False, False, False)
-        If AppContext.AppContext.SessionState.IsLoyaltyEnabled Then
+        If My.Forms.DashboardForm.RewardPointsEnabled Then
             RightsTable.Rows.Add("Report", "Earned point report", "earned_point_report", False, False, False, False)
             RightsTable.Rows.Add("Report", "Used point report", "used_point_report", False, False, False, False)
         End If

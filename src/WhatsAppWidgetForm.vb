@@ -155,7 +155,7 @@ Public Class WhatsAppWidgetForm
         If widget_phone = String.Empty Then
             ErrorPhoneImage.Visible = True
             ' ConfirmActions only decides whether a message is shown. Both branches stop the save.
-            If AppContext.AppContext.SessionState.ConfirmActions Then
+            If My.Forms.DashboardForm.ConfirmActions Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             Else

@@ -70,7 +70,7 @@ Partial Public Class DashboardForm
         Select Case Defaults.MaxRetries
             Case 6
                 ' Professional (6) and Diamond (3) do not assign _hasBusinessFeatures,
-                ' LoyaltyEnabled, ShowTax, PrintHeader or ManufacturingEnabled. They keep their
+                ' RewardPointsEnabled, ShowTax, PrintHeader or ManufacturingEnabled. They keep their
                 ' earlier values.
                 _lblversion.Text = String.Format("Version {0}", My.Application.Info.Version) & " Professional"
                 Defaults.ShowCustomerPo = True
@@ -93,7 +93,7 @@ Partial Public Class DashboardForm
                 Defaults.ShowMrp = True
                 Defaults.ShowWarranty = True
                 _hasBusinessFeatures = False
-                LoyaltyEnabled = False
+                RewardPointsEnabled = False
                 Defaults.ShowIrn = True
             ' Lite (4) and Silver (1) are the only editions that also turn off tax, the print
             ' header and manufacturing.
@@ -108,7 +108,7 @@ Partial Public Class DashboardForm
                 Defaults.ShowMrp = False
                 Defaults.ShowWarranty = False
                 _hasBusinessFeatures = False
-                LoyaltyEnabled = False
+                RewardPointsEnabled = False
                 Defaults.ShowTax = False
                 Defaults.PrintHeader = False
                 ManufacturingEnabled = False
@@ -136,7 +136,7 @@ Partial Public Class DashboardForm
                 Defaults.ShowMrp = True
                 Defaults.ShowWarranty = True
                 _hasBusinessFeatures = False
-                LoyaltyEnabled = False
+                RewardPointsEnabled = False
                 Defaults.ShowIrn = True
             Case 1
                 _lblversion.Text = String.Format("Version {0}", My.Application.Info.Version) & " Silver"
@@ -149,7 +149,7 @@ Partial Public Class DashboardForm
                 Defaults.ShowMrp = False
                 Defaults.ShowWarranty = False
                 _hasBusinessFeatures = False
-                LoyaltyEnabled = False
+                RewardPointsEnabled = False
                 Defaults.ShowTax = False
                 Defaults.PrintHeader = False
                 ManufacturingEnabled = False

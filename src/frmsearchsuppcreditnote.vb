@@ -247,7 +247,7 @@ Public Class frmsearchsuppcreditnote
         End If
         If SupplierCreditNoteForm.Visible = False Then
             ''New Entry
-            SessionState.wno = "Supplier Credit Note Search"
+            DashboardForm.CallerForm = "Supplier Credit Note Search"
             eid = String.Empty
             SupplierCreditNoteForm.Show(Me)
 
@@ -283,8 +283,8 @@ Public Class frmsearchsuppcreditnote
 
     Private Sub DetailsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsToolStripMenuItem.Click
         If SupplierCreditNoteForm.Visible = False Then
-            SessionState.wno = "Supplier Credit Note Search"
-            SessionState.DocumentNumber = eid
+            DashboardForm.CallerForm = "Supplier Credit Note Search"
+            DashboardForm.DocumentNumber = eid
             SupplierCreditNoteForm.Show(Me)
         End If
     End Sub
@@ -294,8 +294,8 @@ Public Class frmsearchsuppcreditnote
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
                 If SupplierCreditNoteForm.Visible = False Then
                     eid = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    SessionState.wno = "Supplier Credit Note Search"
-                    SessionState.DocumentNumber = eid
+                    DashboardForm.CallerForm = "Supplier Credit Note Search"
+                    DashboardForm.DocumentNumber = eid
                     SupplierCreditNoteForm.Show(Me)
                 End If
                 e.Handled = True
@@ -322,7 +322,7 @@ Public Class frmsearchsuppcreditnote
         ' passcode. The permission check above still runs for every note. For a single delete, the
         ' passcode is asked only when an ApprovalCode is set, and only after the user confirms
         ' (the default button is No).
-        If Not wshowmsg OrElse (MessageBox.Show(String.Format("Are you sure to delete supplier credit note issued by '{0}'?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", wkey), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No AndAlso (SessionState.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK)) Then
+        If Not wshowmsg OrElse (MessageBox.Show(String.Format("Are you sure to delete supplier credit note issued by '{0}'?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", wkey), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No AndAlso (DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK)) Then
 
             Dim sql As String
             Dim NoteNo As String = String.Empty
@@ -518,8 +518,8 @@ Public Class frmsearchsuppcreditnote
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
                 If SupplierCreditNoteForm.Visible = False Then
                     eid = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(12).Value.ToString
-                    SessionState.wno = "Supplier Credit Note Search"
-                    SessionState.DocumentNumber = eid
+                    DashboardForm.CallerForm = "Supplier Credit Note Search"
+                    DashboardForm.DocumentNumber = eid
                     SupplierCreditNoteForm.Show(Me)
                 End If
             End If
@@ -676,7 +676,7 @@ Public Class frmsearchsuppcreditnote
 
         If MessageBox.Show(String.Format("Are you sure to delete selected supplier credit note(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
 
-            If SessionState.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
+            If DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
 
                 ' Moving the current cell off the checkbox column commits any pending checkbox
                 ' edit. Without this, the last box the user ticked would not yet be in

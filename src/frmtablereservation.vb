@@ -63,14 +63,14 @@ Public Class frmtablereservation
             reservationId = ReservationSearchForm.SelectedId
             ReservationSearchForm.SelectedId = String.Empty
             'old page query 
-            sourcePage = SessionState.CallerPage
-            SessionState.CallerPage = String.Empty
+            sourcePage = DashboardForm.CallerForm
+            DashboardForm.CallerForm = String.Empty
 
             BtnSave.Text = "Update"
             LoadReservation(reservationId)
-        ElseIf SessionState.CallerPage <> String.Empty Then
-            sourcePage = SessionState.CallerPage
-            SessionState.CallerPage = String.Empty
+        ElseIf DashboardForm.CallerForm <> String.Empty Then
+            sourcePage = DashboardForm.CallerForm
+            DashboardForm.CallerForm = String.Empty
         End If
         If _isDarkMode = True Then
             'color
@@ -216,7 +216,7 @@ Public Class frmtablereservation
 
             ' The message and early exit happen only when ConfirmActions is set. Either way
             ' nothing is saved, because the save path sits in the Else branch.
-            If SessionState.ConfirmActions = True Then
+            If DashboardForm.ConfirmActions = True Then
                 MessageBox.Show("Please enter all required fields!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -241,13 +241,13 @@ Public Class frmtablereservation
             ' The confirmation text depends on whether the booking is new or existing. Answering
             ' No leaves the form open with the input kept.
             If reservationId <> String.Empty Then
-                If SessionState.ConfirmActions = True Then
+                If DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to update table reservation?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = vbNo Then
                         Exit Sub
                     End If
                 End If
             Else
-                If SessionState.ConfirmActions = True Then
+                If DashboardForm.ConfirmActions = True Then
                     If MessageBox.Show("Are you sure to save table reservation?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = vbNo Then
                         Exit Sub
                     End If
@@ -447,7 +447,7 @@ Public Class frmtablereservation
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to cancel table reservation?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = vbNo Then
                 Exit Sub
             End If
@@ -543,7 +543,7 @@ Public Class frmtablereservation
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        If SessionState.ConfirmActions = True Then
+        If DashboardForm.ConfirmActions = True Then
             If MessageBox.Show("Are you sure to update table reservation status?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = vbNo Then
                 Exit Sub
             End If

@@ -34,15 +34,15 @@ Partial Class MyApplication
     End Sub
 
     Private Sub MyApplication_StartupNextInstance(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupNextInstanceEventArgs) Handles Me.StartupNextInstance
-        ' Only the first visible window in the order SessionState, HomeForm, DashboardForm is
+        ' Only the first visible window in the order DashboardForm, HomeForm is
         ' handled, so a second launch never brings up more than one window.
-        If My.Forms.SessionState.Visible Then
-            If My.Forms.SessionState.WindowState = FormWindowState.Minimized Then
+        If My.Forms.DashboardForm.Visible Then
+            If My.Forms.DashboardForm.WindowState = FormWindowState.Minimized Then
                 ' A minimized window comes back maximized, not at its earlier size, and is not
                 ' activated in this branch.
-                My.Forms.SessionState.WindowState = FormWindowState.Maximized
+                My.Forms.DashboardForm.WindowState = FormWindowState.Maximized
             Else
-                My.Forms.SessionState.Activate()
+                My.Forms.DashboardForm.Activate()
             End If
         ElseIf My.Forms.DatabaseUpgradeForm.Visible Then
             If My.Forms.DatabaseUpgradeForm.WindowState = FormWindowState.Minimized Then
