@@ -199,9 +199,9 @@ Public Class CouponForm
 
     Private Sub frmcreatediscount_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
-            ' The home button gets focus only when the form was shown with an owner.
+            ' The owner gets focus back only when the form was shown with one.
             If Not Me.Owner Is Nothing Then
-                My.Forms.HomeButton.Focus()
+                Owner.Focus()
             End If
             Me.Close()
             e.Handled = True

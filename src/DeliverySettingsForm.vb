@@ -423,7 +423,7 @@ Public Class DeliverySettingsForm
     Private Sub DeliverySettingsForm_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             If Not Owner Is Nothing Then
-                My.Forms.btnsettings.Focus()
+                Owner.Focus()
             End If
             Me.Close()
             e.Handled = True

@@ -115,7 +115,7 @@ Public Class DeviceManagementForm
         End If
 
         If UserRights.IsRestrictedMode = False Then
-            MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -655,6 +655,124 @@ Public Class DeviceManagementForm
         End If
 
         Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Reads every punch from the device, clears the device log, then stores each punch of a known
+    ''' employee in AttendanceRegister and AttendanceTimings as the saved RecordTimings mode says,
+    ''' the way the main window's automatic sync does. Each punch commits in its own transaction,
+    ''' so a failure stops the download and leaves earlier punches stored. connKey is not read; the
+    ''' form's own connection string is used.
+    ''' </summary>
+    Private Sub DownloadAttendanceData(ByVal connKey As String)
+        Dim punches As New List(Of Tuple(Of String, Date, String))
+        Dim enrollNumber As String = String.Empty
+        Dim verifyMode, inOutMode, year, month, day, hour, minute, second, workCode As Integer
+
+        objzkeeper.ReadAllGLogData(1)
+        While objzkeeper.SSR_GetGeneralLogData(1, enrollNumber, verifyMode, inOutMode, year, month, day, hour, minute, second, workCode)
+            punches.Add(Tuple.Create(enrollNumber, New Date(year, month, day),
+                AppUtilities.PadTwoDigits(hour) + " : " + AppUtilities.PadTwoDigits(minute) + " : " + AppUtilities.PadTwoDigits(second)))
+        End While
+        ' As in the automatic sync, the device log is cleared before the punches are stored.
+        If objzkeeper.ClearGLog(1) Then objzkeeper.RefreshData(1)
+
+        con.Open()
+        For Each punch As Tuple(Of String, Date, String) In punches
+            ' A punch whose device user is no employee is not stored.
+            If GetEmployeeStatus(punch.Item1) <> "2" Then Continue For
+            Dim reference As String = "EMPLOYEE"
+            Dim referenceId As String = GetEmployeeId(punch.Item1, reference)
+            Dim attDate As Date = punch.Item2
+            Dim queries As New List(Of String)
+
+            Select Case srecordtimings
+                Case "ENTRY"
+                    If HasAttendanceRecord(referenceId, attDate, reference, "REGISTER", "ENTRY") OrElse
+                        HasAttendanceRecord(referenceId, attDate, reference, "REGISTER", "RECORDPRESENT") Then
+                        queries.Add("UPDATE AttendanceRegister SET EntryTime = @EntryTime, EntryType = @Type, EntryMachineId = @MachineId, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn " &
+                            "WHERE ID IN (Select TOP 1 ID from AttendanceRegister WHERE Reference = @Reference and ReferenceId = @ReferenceId and EntryTime IS NULL and DATEDIFF(day, AttDate, @AttDate)= 0 ORDER BY ID DESC)")
+                    Else
+                        queries.Add("INSERT INTO AttendanceRegister (Reference, ReferenceId, AttDate, EntryTime, EntryType, EntryMachineId, Present, CreatedBy, CreatedOn) " &
+                            "VALUES (@Reference, @ReferenceId, @AttDate, @EntryTime, @Type, @MachineId, @Present, @CreatedBy, @CreatedOn)")
+                    End If
+                    queries.Add("INSERT INTO AttendanceTimings (Reference, ReferenceId, AttDate, EntryTime, EntryType, EntryMachineId, CreatedBy, CreatedOn) " &
+                        "VALUES (@Reference, @ReferenceId, @AttDate, @EntryTime, @Type, @MachineId, @CreatedBy, @CreatedOn)")
+                Case "EXIT"
+                    If HasAttendanceRecord(referenceId, attDate, reference, "REGISTER", "EXIT") Then
+                        queries.Add("UPDATE AttendanceRegister SET ExitTime = @ExitTime, ExitType = @Type, ExitMachineId = @MachineId, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn " &
+                            "WHERE ID IN (Select TOP 1 ID from AttendanceRegister WHERE Reference = @Reference and ReferenceId = @ReferenceId and ExitTime IS NULL and DATEDIFF(day, AttDate, @AttDate)= 0 ORDER BY ID DESC)")
+                    ElseIf HasAttendanceRecord(referenceId, attDate, reference, "REGISTER", "RECORDPRESENT") Then
+                        queries.Add("UPDATE AttendanceRegister SET ExitTime = @ExitTime, ExitType = @Type, ExitMachineId = @MachineId, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn " &
+                            "WHERE ID IN (Select TOP 1 ID from AttendanceRegister WHERE Reference = @Reference and ReferenceId = @ReferenceId and DATEDIFF(day, AttDate, @AttDate)= 0 ORDER BY ID DESC)")
+                    Else
+                        queries.Add("INSERT INTO AttendanceRegister (Reference, ReferenceId, AttDate, ExitTime, ExitType, ExitMachineId, Present, CreatedBy, CreatedOn) " &
+                            "VALUES (@Reference, @ReferenceId, @AttDate, @ExitTime, @Type, @MachineId, @Present, @CreatedBy, @CreatedOn)")
+                    End If
+                    If HasAttendanceRecord(referenceId, attDate, reference, "TIMINGS", "EXIT") Then
+                        queries.Add("UPDATE AttendanceTimings SET ExitTime = @ExitTime, ExitType = @Type, ExitMachineId = @MachineId " &
+                            "WHERE Reference = @Reference and ReferenceId = @ReferenceId and DATEDIFF(day, AttDate, @AttDate) = 0 and ExitTime IS NULL")
+                    Else
+                        queries.Add("INSERT INTO AttendanceTimings (Reference, ReferenceId, AttDate, ExitTime, ExitType, ExitMachineId, CreatedBy, CreatedOn) " &
+                            "VALUES (@Reference, @ReferenceId, @AttDate, @ExitTime, @Type, @MachineId, @CreatedBy, @CreatedOn)")
+                    End If
+                Case "ENTRY-EXIT"
+                    ' The day's first punch is its entry; later punches close the open interval or
+                    ' open a new one, and the register keeps the latest exit.
+                    If Not HasAttendanceRecord(referenceId, attDate, reference, "REGISTER", "ENTRY-EXIT") Then
+                        queries.Add("INSERT INTO AttendanceRegister (Reference, ReferenceId, AttDate, EntryTime, EntryType, EntryMachineId, Present, CreatedBy, CreatedOn) " &
+                            "VALUES (@Reference, @ReferenceId, @AttDate, @EntryTime, @Type, @MachineId, @Present, @CreatedBy, @CreatedOn)")
+                        queries.Add("INSERT INTO AttendanceTimings (Reference, ReferenceId, AttDate, EntryTime, EntryType, EntryMachineId, CreatedBy, CreatedOn) " &
+                            "VALUES (@Reference, @ReferenceId, @AttDate, @EntryTime, @Type, @MachineId, @CreatedBy, @CreatedOn)")
+                    ElseIf HasAttendanceRecord(referenceId, attDate, reference, "TIMINGS", "ENTRY-EXIT") Then
+                        queries.Add("UPDATE AttendanceTimings SET ExitTime = @ExitTime, ExitType = @Type, ExitMachineId = @MachineId " &
+                            "WHERE Reference = @Reference and ReferenceId = @ReferenceId and DATEDIFF(day, AttDate, @AttDate) = 0 and ExitTime IS NULL")
+                        queries.Add("UPDATE AttendanceRegister SET ExitTime = @ExitTime, ExitType = @Type, ExitMachineId = @MachineId, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn " &
+                            "WHERE Reference = @Reference and ReferenceId = @ReferenceId and DateDiff(day, AttDate, @AttDate) = 0")
+                    Else
+                        queries.Add("INSERT INTO AttendanceTimings (Reference, ReferenceId, AttDate, EntryTime, EntryType, EntryMachineId, CreatedBy, CreatedOn) " &
+                            "VALUES (@Reference, @ReferenceId, @AttDate, @EntryTime, @Type, @MachineId, @CreatedBy, @CreatedOn)")
+                        queries.Add("UPDATE AttendanceRegister SET ExitTime = @ExitTime, ExitType = @Type, ExitMachineId = @MachineId, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn " &
+                            "WHERE Reference = @Reference and ReferenceId = @ReferenceId and DateDiff(day, AttDate, @AttDate) = 0 and ExitTime IS NULL")
+                    End If
+            End Select
+
+            Using conn As New SqlCeConnection(sCon)
+                conn.Open()
+                Dim transaction As SqlCeTransaction = conn.BeginTransaction()
+                Try
+                    For Each query As String In queries
+                        Using cmd As New SqlCeCommand(query, conn)
+                            cmd.Transaction = transaction
+                            With cmd.Parameters
+                                .AddWithValue("@Reference", reference)
+                                .AddWithValue("@ReferenceId", referenceId)
+                                .AddWithValue("@AttDate", attDate)
+                                .AddWithValue("@Present", True)
+                                .AddWithValue("@EntryTime", punch.Item3)
+                                .AddWithValue("@ExitTime", punch.Item3)
+                                .AddWithValue("@MachineId", "1")
+                                .AddWithValue("@Type", "Automated Device")
+                                .AddWithValue("@CreatedBy", Defaults.CompanyName)
+                                .Add("@CreatedOn", SqlDbType.DateTime).Value = Now
+                            End With
+                            cmd.ExecuteNonQuery()
+                        End Using
+                    Next
+                    transaction.Commit(CommitMode.Immediate)
+                Catch ex As Exception
+                    transaction.Rollback()
+                    con.Close()
+                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, Math.Min(250, ex.ToString.Length)), "Error", "Biometric Attendance Download")
+                    MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
+                End Try
+            End Using
+        Next
+        con.Close()
+
+        DatabaseLogging.LogEvent(String.Format("Attendance downloaded successfully, DeviceId {0}", "1"), "User", "Biometric Attendance Download")
+        MessageBox.Show(String.Format("{0} attendance record(s) downloaded successfully!!", punches.Count), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     ''' <summary>

@@ -468,6 +468,7 @@ Partial Public Class OnlineStoreForm
 
 
     Private Sub ShowOrderReportDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles OrderReportLink.LinkClicked
+#If False Then
         Dim fyilt As New OrderReportDialog()
         fyilt.StoreId = StoreId
         fyilt.ApiCredentials = ApiCredentials
@@ -476,15 +477,18 @@ Partial Public Class OnlineStoreForm
         ' initial value until SyncSubscriptionPlan has parsed a row.
         fyilt.SubscriptionLevel = _storeId
         fyilt.ShowDialog()
+#End If
     End Sub
 
 
     Private Sub ShowCustomerReportDialog(sender As Object, e As LinkLabelLinkClickedEventArgs)
+#If False Then
         Dim fyilt As New StoreBannersForm()
         fyilt.StoreId = StoreId
         fyilt.ApiCredentials = ApiCredentials
         fyilt.SubscriptionLevel = _storeId
         fyilt.ShowDialog()
+#End If
     End Sub
 
     Private Sub ShowInventoryDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LivePaymentGatewayLink.LinkClicked
@@ -513,11 +517,13 @@ Partial Public Class OnlineStoreForm
 
 
     Private Sub ShowCustomerListDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveBannerLink.LinkClicked
+#If False Then
         Dim fyilt As New StoreBannersForm()
         fyilt.StoreId = StoreId
         fyilt.ApiCredentials = ApiCredentials
         fyilt.SubscriptionLevel = _storeId
         fyilt.ShowDialog()
+#End If
     End Sub
 
     Private Sub ShowSalesDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveDeliveryLink.LinkClicked
@@ -546,11 +552,13 @@ Partial Public Class OnlineStoreForm
     End Sub
 
     Private Sub ShowReturnsDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveMiscLink.LinkClicked
+#If False Then
         Dim fyilt As New StoreMiscSettingsForm()
         fyilt._storeId = StoreId
         fyilt._apiCredentials = ApiCredentials
         fyilt._accountMode = _storeId
         fyilt.ShowDialog()
+#End If
     End Sub
 
     Private Sub ShowSyncProgress(sender As Object, e As ProgressChangedEventArgs) Handles SyncWorker.ProgressChanged

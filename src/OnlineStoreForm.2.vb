@@ -5,7 +5,7 @@ Partial Public Class OnlineStoreForm
 
     'Required by the Windows Form Designer
 
-    Dim _connectionString As String = BillingData.GetConnectionString2()
+    Dim _connectionString As String = BillingData.GetConnectionString()
     ''' <summary>
     ''' Field initializers run in declaration order, so the connection string must stay declared
     ''' above the connection that uses it; both run before InitializeComponent.

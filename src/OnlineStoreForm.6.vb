@@ -260,7 +260,7 @@ Partial Public Class OnlineStoreForm
             ' True writes the DataTable column names into row 1, and those names are replaced
             ' below.
             worksheet.Cells("A1").LoadFromDataTable(resultTable, True)
-            worksheet.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+            worksheet.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
             worksheet.Column(4).Style.Numberformat.Format = "dd-MMM-yy"
             worksheet.Column(7).Style.Numberformat.Format = "0.00"
             worksheet.Column(1).Width = 15
@@ -286,7 +286,7 @@ Partial Public Class OnlineStoreForm
             heading.Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
             heading.Style.VerticalAlignment = OfficeOpenXml.Style.ExcelVerticalAlignment.Center
             heading.Style.Fill.PatternType = OfficeOpenXml.Style.ExcelFillStyle.Solid
-            heading.Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+            heading.Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
             Dim savedialog = New SaveFileDialog()
             ' The file name takes the form Online_Orders_dd_MM_yyyy_to_dd_MM_yyyy, built from the
             ' loaded date range.

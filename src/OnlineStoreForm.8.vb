@@ -535,6 +535,7 @@ Partial Public Class OnlineStoreForm
         ' closed before the dialog opens. Other handlers open it again later.
         reader.Close() : _connection.Close()
 
+#If False Then
         With New ItemImageForm
             ._itemId = storeAppItemId
             ._storeId = StoreId
@@ -544,6 +545,7 @@ Partial Public Class OnlineStoreForm
                 ReloadItems()
             End If
         End With
+#End If
 
     End Sub
 

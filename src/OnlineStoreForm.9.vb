@@ -11,8 +11,8 @@ Partial Public Class OnlineStoreForm
     ''' without rights is never asked.
     ''' </summary>
     Private Sub MarkHotDeal(ByVal ID As String, ByVal itemname As String, ByVal showMessages As Boolean)
-        If Not UserRights.HasPermission("online_store_item", "Update") Then
-            MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        If Not UserRights.IsAllowed("online_store_item", "Update") Then
+            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -56,7 +56,7 @@ Partial Public Class OnlineStoreForm
                     Try
                         transaction.Rollback()
                     Catch ex1 As Exception
-                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "O Item Hot Deal RB")
+                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "O Item Hot Deal RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -65,7 +65,7 @@ Partial Public Class OnlineStoreForm
                         _connection.Close()
                     End If
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "O Item Hot Deal")
+                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "O Item Hot Deal")
                     Exit Sub
                 End Try
 
@@ -80,7 +80,7 @@ Partial Public Class OnlineStoreForm
             _connection.Close()
         End If
 
-        DatabaseLogging.LogMessage(String.Format("Store item '{0}' marked Hot Deal successfully, ID : {1}", itemname, ID), "User", "O Item Hot Deal")
+        DatabaseLogging.LogEvent(String.Format("Store item '{0}' marked Hot Deal successfully, ID : {1}", itemname, ID), "User", "O Item Hot Deal")
 
         DataChanged = True
         SyncPendingLabel.Visible = True
@@ -114,8 +114,8 @@ Partial Public Class OnlineStoreForm
     ''' MarkHotDeal.
     ''' </summary>
     Private Sub MarkOutOfStock(ByVal ID As String, ByVal itemname As String, ByVal showMessages As Boolean)
-        If Not UserRights.HasPermission("online_store_item", "Update") Then
-            MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        If Not UserRights.IsAllowed("online_store_item", "Update") Then
+            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -155,7 +155,7 @@ Partial Public Class OnlineStoreForm
                     Try
                         transaction.Rollback()
                     Catch ex1 As Exception
-                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "O Item Out Stock RB")
+                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "O Item Out Stock RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -164,7 +164,7 @@ Partial Public Class OnlineStoreForm
                         _connection.Close()
                     End If
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "O Item Out Stock")
+                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "O Item Out Stock")
                     Exit Sub
                 End Try
             End Using
@@ -176,7 +176,7 @@ Partial Public Class OnlineStoreForm
             _connection.Close()
         End If
 
-        DatabaseLogging.LogMessage(String.Format("Store item '{0}' marked Out of Stock successfully, ID : {1}", itemname, ID), "User", "O Item Out Stock")
+        DatabaseLogging.LogEvent(String.Format("Store item '{0}' marked Out of Stock successfully, ID : {1}", itemname, ID), "User", "O Item Out Stock")
 
         DataChanged = True
         SyncPendingLabel.Visible = True
@@ -434,7 +434,7 @@ Partial Public Class OnlineStoreForm
             package.Dispose()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            MessageBox.Show(InvoicePrinter2.ExportFailedMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Me.Cursor = Cursors.Default
@@ -567,8 +567,8 @@ Partial Public Class OnlineStoreForm
 
         ItemsGrid.CurrentCell.Tag = Nothing
 
-        If Not UserRights.HasPermission("online_store_item", "Update") Then
-            MessageBox.Show(UserRights.PermissionDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        If Not UserRights.IsAllowed("online_store_item", "Update") Then
+            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -611,7 +611,7 @@ Partial Public Class OnlineStoreForm
                     Try
                         sqlTransaction.Rollback()
                     Catch ex1 As Exception
-                        DatabaseLogging.LogMessage(ex1.ToString.Substring(0, 250), "Error", "O Item Price RB")
+                        DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "O Item Price RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -620,7 +620,7 @@ Partial Public Class OnlineStoreForm
                         _connection.Close()
                     End If
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    DatabaseLogging.LogMessage(ex.ToString.Substring(0, 250), "Error", "O Item Price")
+                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "O Item Price")
                     Exit Sub
                 End Try
 

@@ -89,7 +89,7 @@ Module OrderDocumentBuilder
                     End If
                     If dr.Item("ContactNo") IsNot DBNull.Value Then
                         ContactNo = dr.Item("ContactNo").ToString
-                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2.ContactNo = ContactNo
+                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2._companyName = ContactNo
                     End If
                     If dr.Item("Address") IsNot DBNull.Value Then
                         Address = dr.Item("Address").ToString
@@ -116,7 +116,7 @@ Module OrderDocumentBuilder
                         DeliveryTerms = dr.Item("CouponCode").ToString
                     End If
                     TaxType = 0
-                    If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2.TaxType = TaxType
+                    If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2._taxRate = TaxType
                 Else
                     ' When the order is missing, the method leaves before any temporary table is
                     ' cleared, so the previously built document stays in place.
@@ -318,18 +318,18 @@ Module OrderDocumentBuilder
                     TmpCGSTAmt = TmpCGSTAmt / 100
                     TmpCGSTAmt = Math.Round(TmpCGSTAmt, 4)
                     If IsIGST Then
-                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2.TaxLabel = "IGST"
+                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2._gstSummary = "IGST"
                         Dim TmpIGSTAmt As Decimal = TmpCGSTAmt + TmpCGSTAmt
                     Else
-                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2.TaxLabel = "CGST"
+                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2._gstSummary = "CGST"
                     End If
                     TmpCGSTAmt = Val(SalesRate) + TmpCGSTAmt + TmpCGSTAmt
                     NetRate = Decimal.Round(TmpCGSTAmt, 4)
                 Else
                     If IsIGST Then
-                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2.TaxLabel = "IGST"
+                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2._gstSummary = "IGST"
                     Else
-                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2.TaxLabel = "CGST"
+                        If printMode = "PREVIEW" Then My.Forms.PrintPreviewForm2._gstSummary = "CGST"
                     End If
                     NetRate = SalesRate
                 End If

@@ -15,7 +15,7 @@ Public Class PaymentGatewayForm
         If e.KeyCode = Keys.Escape Then
             'escape functionality
             If Me.Owner IsNot Nothing Then
-                My.Forms.OnlineStoreForm.txtname.Focus()
+                My.Forms.OnlineStoreForm.StoreNameTextBox.Focus()
             End If
             Me.Close()
             e.Handled = True

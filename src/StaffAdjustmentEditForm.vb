@@ -62,7 +62,7 @@ Public Class StaffAdjustmentEditForm
         conn.Close()
     End Sub
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
-        If My.Forms.CurrentStaffAccount.IsAccountDisabled = True Then
+        If My.Forms.StaffAccountForm.AccountDisabled = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -81,7 +81,7 @@ Public Class StaffAdjustmentEditForm
             AmountErrorPictureBox.Visible = False
         End If
         If AppContext.AppContext.SessionState.ConfirmActions = True Then
-            If MessageBox.Show("Are you sure to update adjustment for staff '" & My.Forms.CurrentStaffAccount.StaffName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
+            If MessageBox.Show("Are you sure to update adjustment for staff '" & My.Forms.StaffAccountForm.StaffName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
         End If
 
         Dim adjtype As String = String.Empty
@@ -186,11 +186,11 @@ Public Class StaffAdjustmentEditForm
 
         ' The account is flagged as changed and reloaded, and the staff list is refreshed, so the
         ' views show the new balance.
-        My.Forms.CurrentStaffAccount.HasChanges = True
+        My.Forms.StaffAccountForm.HasChanges = True
         MessageBox.Show(String.Format("Adjustment Updated Successfully", adjtype), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogEvent(String.Format("Adjustment updated successfully in '{1}' staff account", adjtype, My.Forms.CurrentStaffAccount.StaffName), "User", "Staff Adj Update")
-        My.Forms.CurrentStaffAccount.ClearEntries()
-        My.Forms.CurrentStaffAccount.LoadAccount(My.Forms.CurrentStaffAccount.StaffId)
+        DatabaseLogging.LogEvent(String.Format("Adjustment updated successfully in '{1}' staff account", adjtype, My.Forms.StaffAccountForm.StaffName), "User", "Staff Adj Update")
+        My.Forms.StaffAccountForm.LoadGrid()
+        My.Forms.StaffAccountForm.ReloadAccountDetails()
         My.Forms.StaffAdjustmentForm.RefreshGrid()
         My.Forms.StaffAdjustmentForm.Focus()
 

@@ -2,7 +2,7 @@ Imports System.Text
 Imports System.Data.SqlServerCe
 
 ''' <summary>
-''' Adds debit or credit adjustments to the staff account loaded in CurrentStaffAccount. Each
+''' Adds debit or credit adjustments to the staff account open in StaffAccountForm. Each
 ''' adjustment is written as a row in AccountAdjustments plus a matching AccountRegister row, and
 ''' past adjustments can be edited or deleted.
 ''' </summary>
@@ -43,16 +43,16 @@ Public Class StaffAdjustmentForm
             Me.Close()
             Exit Sub
         End If
-        ' The form needs a staff account already loaded in CurrentStaffAccount. Without one it
+        ' The form needs a staff account already open in StaffAccountForm. Without one it
         ' closes without a message.
-        If CurrentStaffAccount.StaffId = String.Empty Then
+        If StaffAccountForm.StaffId = String.Empty Then
             Me.Close()
             Exit Sub
         End If
         CurrencyLabel.Text = Defaults.CurrencySymbol
 
-        empid = CurrentStaffAccount.StaffId
-        Me.Text = CurrentStaffAccount.StaffName & " (ID : " & CurrentStaffAccount.StaffId & ") - Staff Account Adjustment"
+        empid = StaffAccountForm.StaffId
+        Me.Text = StaffAccountForm.StaffName & " (ID : " & StaffAccountForm.StaffId & ") - Staff Account Adjustment"
 
         RefreshGrid()
 
@@ -143,7 +143,7 @@ Public Class StaffAdjustmentForm
     End Sub
 
     Private Sub btnsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
-        If CurrentStaffAccount.Blocked = True Then
+        If StaffAccountForm.AccountDisabled = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -309,9 +309,9 @@ Public Class StaffAdjustmentForm
         RefreshGrid()
 
         ' The parent account form is refreshed so its balance and list include the new entry.
-        CurrentStaffAccount.ReloadAccountDetails()
-        CurrentStaffAccount.LoadListGrid(docid)
-        CurrentStaffAccount.ReloadStaffDetails = True
+        StaffAccountForm.ReloadAccountDetails()
+        StaffAccountForm.LoadGrid()
+        StaffAccountForm.HasChanges = True
         MessageBox.Show(String.Format("'{0}' Added Successfully", entry_type), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
         DatabaseLogging.LogEvent(String.Format("'{0}' added successfully", entry_type), "User", "Staff Adjustment Save")
     End Sub
@@ -358,7 +358,7 @@ Public Class StaffAdjustmentForm
     Private Sub frmstaffacadjust_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is on, so these shortcuts work whatever control has focus.
         If e.KeyCode = Keys.Escape Then
-            CurrentStaffAccount.Focus()
+            StaffAccountForm.Focus()
             Me.Close()
             e.Handled = True
             Exit Sub
@@ -462,7 +462,7 @@ Public Class StaffAdjustmentForm
     End Sub
 
     Private Sub ToolStripMenuDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteMenuItem.Click
-        If CurrentStaffAccount.Blocked = True Then
+        If StaffAccountForm.AccountDisabled = True Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -567,12 +567,12 @@ Public Class StaffAdjustmentForm
         End If
 
         ' Flags the parent to reload staff details and refreshes its account view, as save does.
-        CurrentStaffAccount.ReloadStaffDetails = True
+        StaffAccountForm.HasChanges = True
         MessageBox.Show(String.Format("Selected Adjustment Deleted Successfully", ""), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogEvent(String.Format("ID : '{0}' adjustment deleted successfully in '{1}' staff account", tempSelId, CurrentStaffAccount.StaffName), "User", "Staff Adj Delete")
+        DatabaseLogging.LogEvent(String.Format("ID : '{0}' adjustment deleted successfully in '{1}' staff account", tempSelId, StaffAccountForm.StaffName), "User", "Staff Adj Delete")
 
-        CurrentStaffAccount.ReloadAccountDetails()
-        CurrentStaffAccount.LoadListGrid(CurrentStaffAccount.StaffId)
+        StaffAccountForm.ReloadAccountDetails()
+        StaffAccountForm.LoadGrid()
 
 
         RefreshGrid()

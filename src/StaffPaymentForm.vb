@@ -39,13 +39,13 @@ Public Class StaffPaymentForm
         End If
 
         ' Return is needed after Close inside Load so the rest of the setup does not run.
-        If CurrentStaffAccount.StaffAccountId = String.Empty Then
+        If StaffAccountForm.StaffId = String.Empty Then
             Me.Close()
             Return
         End If
         CurrencyLabel.Text = Defaults.CurrencySymbol
-        accountID = CurrentStaffAccount.StaffAccountId
-        Me.Text = CurrentStaffAccount.StaffName & " (ID : " & CurrentStaffAccount.StaffAccountId & ")" & " - Staff Payment"
+        accountID = StaffAccountForm.StaffId
+        Me.Text = StaffAccountForm.StaffName & " (ID : " & StaffAccountForm.StaffId & ")" & " - Staff Payment"
         RefreshPayments()
         ' Captured once, after load and before any typing, so the baseline is the empty boxes.
         ' Closing compares the current text against it. Reset_Form returns the boxes to this
@@ -201,7 +201,7 @@ Public Class StaffPaymentForm
     End Sub
 
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
-        If CurrentStaffAccount.AccountDisabledNotification Then
+        If StaffAccountForm.AccountDisabled Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -399,9 +399,9 @@ Public Class StaffPaymentForm
         ' flagged for reload.
         Reset_Form()
         RefreshPayments()
-        CurrentStaffAccount.ReloadAccountDetails()
-        CurrentStaffAccount.populategridstatement(staffId)
-        CurrentStaffAccount.IsAccountLedgerReloadNeeded = True
+        StaffAccountForm.ReloadAccountDetails()
+        StaffAccountForm.LoadGrid()
+        StaffAccountForm.HasChanges = True
         DatabaseLogging.LogEvent(String.Format("'{0}' payment added successfully", description), "User", "Staff Payment Save")
         MessageBox.Show(String.Format("'{0}' Payment Added Successfully", description), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
@@ -466,7 +466,7 @@ Public Class StaffPaymentForm
     ''' </summary>
     Private Sub frmstaffacpayment_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            CurrentStaffAccount.Focus()
+            StaffAccountForm.Focus()
             Me.Close()
             e.Handled = True
         ElseIf e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
@@ -550,7 +550,7 @@ Public Class StaffPaymentForm
     End Sub
 
     Private Sub ToolStripMenuDelete_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
-        If CurrentStaffAccount.AccountDisabledNotification Then
+        If StaffAccountForm.AccountDisabled Then
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -649,13 +649,13 @@ Public Class StaffPaymentForm
         cmdtrans.Commit()
         If cn.State = ConnectionState.Open Then cn.Close()
 
-        CurrentStaffAccount.IsAccountLedgerReloadNeeded = True
+        StaffAccountForm.HasChanges = True
 
         MessageBox.Show(String.Format("Selected Payment Deleted Successfully", ""), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        DatabaseLogging.LogEvent(String.Format("ID : '{0}' payment deleted successfully in '{1}' staff account", syncUniqueId, CurrentStaffAccount.StaffName), "User", "Staff Payment Delete")
+        DatabaseLogging.LogEvent(String.Format("ID : '{0}' payment deleted successfully in '{1}' staff account", syncUniqueId, StaffAccountForm.StaffName), "User", "Staff Payment Delete")
 
-        CurrentStaffAccount.ReloadAccountDetails()
-        CurrentStaffAccount.populategridstatement(CurrentStaffAccount.StaffAccountId)
+        StaffAccountForm.ReloadAccountDetails()
+        StaffAccountForm.LoadGrid()
         RefreshPayments()
     End Sub
 

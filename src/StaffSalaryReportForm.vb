@@ -579,7 +579,7 @@ Public Class StaffSalaryReportForm
                     .Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
                     .Style.VerticalAlignment = ExcelVerticalAlignment.Center
                     .Style.Fill.PatternType = ExcelFillStyle.Solid
-                    .Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+                    .Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.WhiteSmoke)
                 End With
 
                 Dim save As New SaveFileDialog

@@ -253,9 +253,9 @@ Public Class StaffSearchForm
     Private Sub DetailsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
         ' The staff editor is a single shared instance. It is only shown when not already open,
         ' and it takes the id from SessionState.EditStaffId.
-        If My.Forms.CurrentStaffAccount.Visible = False Then
+        If My.Forms.StaffAccountForm.Visible = False Then
             AppContext.AppContext.SessionState.EditStaffId = selectedstaff
-            My.Forms.CurrentStaffAccount.Show(Me)
+            My.Forms.StaffAccountForm.Show(Me)
         End If
     End Sub
 
@@ -283,10 +283,10 @@ Public Class StaffSearchForm
     Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles StaffGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If StaffGrid.CurrentCell.RowIndex >= 0 Then
-                If My.Forms.CurrentStaffAccount.Visible = False Then
+                If My.Forms.StaffAccountForm.Visible = False Then
                     selectedstaff = StaffGrid.Rows(StaffGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
                     AppContext.AppContext.SessionState.EditStaffId = selectedstaff
-                    My.Forms.CurrentStaffAccount.Show(Me)
+                    My.Forms.StaffAccountForm.Show(Me)
                 End If
                 e.Handled = True
             End If
@@ -296,10 +296,10 @@ Public Class StaffSearchForm
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles StaffGrid.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If StaffGrid.CurrentCell.RowIndex >= 0 Then
-                If My.Forms.CurrentStaffAccount.Visible = False Then
+                If My.Forms.StaffAccountForm.Visible = False Then
                     selectedstaff = StaffGrid.Rows(StaffGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
                     AppContext.AppContext.SessionState.EditStaffId = selectedstaff
-                    My.Forms.CurrentStaffAccount.Show(Me)
+                    My.Forms.StaffAccountForm.Show(Me)
                 End If
             End If
         End If
@@ -382,11 +382,11 @@ Public Class StaffSearchForm
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
         End If
 
-        If My.Forms.CurrentStaffAccount.Visible = False Then
+        If My.Forms.StaffAccountForm.Visible = False Then
             ' selectedstaff is cleared so no earlier row carries over into the add.
             AppContext.AppContext.SessionState.OpenedFrom = "Staff Search"
             selectedstaff = String.Empty
-            My.Forms.CurrentStaffAccount.Show(Me)
+            My.Forms.StaffAccountForm.Show(Me)
         End If
     End Sub
 

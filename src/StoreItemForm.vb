@@ -1154,7 +1154,7 @@ Public Class StoreItemForm
     ''' the add.
     ''' </summary>
     Public Function HasReachedItemLimit() As Boolean
-        If AppUtilities.GetOnlineStoreItemCount(0) >= My.Forms.OnlineStoreForm.MaxOnlineStoreItems Then
+        If AppUtilities.GetOnlineStoreItemCount(0) >= My.Forms.OnlineStoreForm.PageSize Then
             Return True
         End If
         Return False
@@ -1164,10 +1164,12 @@ Public Class StoreItemForm
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
+#If False Then
         Dim imgpopup As New ItemImageForm
         imgpopup._itemId = _itemId
         imgpopup._storeId = _itemReference
         imgpopup.ShowDialog()
+#End If
     End Sub
     ''' <summary>
     ''' The image form opens if the user may either add or update store items. The mode and
@@ -1178,12 +1180,14 @@ Public Class StoreItemForm
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
+#If False Then
         Dim imgpopup As New ItemImageForm
         imgpopup._itemId = _itemId
         imgpopup._storeId = _itemReference
         imgpopup._subscriptionLevel = _itemMode
         imgpopup._authToken = _referenceCode
         imgpopup.ShowDialog()
+#End If
     End Sub
     Private Sub StockQuantityBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles StockQuantityBox.KeyPress
 

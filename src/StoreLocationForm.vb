@@ -271,7 +271,7 @@ Public Class StoreLocationForm
     Private Sub StoreLocationForm_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = System.Windows.Forms.Keys.Escape Then
             If Not Me.Owner Is Nothing Then
-                My.Forms.frmvendor.txtvendorname.Focus()
+                Owner.Focus()
             End If
             Me.Close()
             e.Handled = True

@@ -421,6 +421,32 @@ Public Class UserBiometricForm
         cn.Close()
     End Sub
 
+    ''' <summary>
+    ''' Connects device 1 at the saved address and port, then reads this user's account and the
+    ''' door function from it so the buttons show what the device allows. The buttons check
+    ''' bDvc1Connected, so a failed connect leaves them asking for a connection.
+    ''' </summary>
+    Private Sub ConnectBiometricDevice()
+        If deviceTcpActive = False Then
+            MessageBox.Show("First Make Device Active Through Device Setup!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        If IsDeviceReachable(Dvc1IP) = False Then
+            MessageBox.Show(String.Format("Device not responding at {0}, {1}!!", Dvc1IP, Dvc1Port), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
+        If Device.Connect_Net(Dvc1IP, CInt(Val(Dvc1Port))) = True Then
+            bDvc1Connected = True
+            CheckUserBiometricStatus()
+            CheckACFunStatus()
+        Else
+            Dim idwErrorCode As Integer
+            Device.GetLastError(idwErrorCode)
+            MessageBox.Show(String.Format("Unable to connect the device, ErrorCode = {0}!!", idwErrorCode.ToString), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+    End Sub
+
     Private Sub UserBiometricForm_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         ' Processes pending window messages so the form paints before the connect timer fires.
         My.Application.DoEvents()

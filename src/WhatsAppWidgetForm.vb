@@ -250,9 +250,9 @@ Public Class WhatsAppWidgetForm
 
     Private Sub frmstoresetup_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
-            ' Focus goes back to the main control only when this form has an owner.
+            ' Focus goes back to the owner only when this form has one.
             If Me.Owner IsNot Nothing Then
-                My.Forms.MainFocusControl.Focus()
+                Owner.Focus()
             End If
             Me.Close()
             e.Handled = True
