@@ -500,8 +500,8 @@ Partial Public Class DashboardForm
 
     Private Sub OnBxbkMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles StaffAccountMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If CurrentStaffAccount.Visible = False Then
-                CurrentStaffAccount.Show(Me)
+            If StaffAccountForm.Visible = False Then
+                StaffAccountForm.Show(Me)
             End If
         End If
     End Sub

@@ -2,7 +2,7 @@ Imports System.Data.SqlServerCe
 
 ''' <summary>
 ''' Edits one PaymentRegister row chosen by DashboardForm.DocumentNumber. It also relies on
-''' CurrentStaffAccount and StaffAccountsForm being set by the caller.
+''' StaffAccountForm and StaffPaymentForm being set by the caller.
 ''' </summary>
 Public Class PaymentEditForm
     '/// Declare form level connection string object ///
@@ -179,7 +179,7 @@ Public Class PaymentEditForm
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles UpdateButton.Click
 
         '/// Check if account is disabled ///
-        If My.Forms.CurrentStaffAccount.AccountDisabled = True Then
+        If My.Forms.StaffAccountForm.AccountDisabled = True Then
 
             '/// Display msg for user alert ///
             MessageBox.Show("Oops!! Account needs to be enabled first to execute this command!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -231,7 +231,7 @@ Public Class PaymentEditForm
         If My.Forms.DashboardForm.ConfirmActions Then
 
             '/// Get user confirmation before updating ///
-            Dim msg As DialogResult = MessageBox.Show("Are you sure to update payment for staff '" + My.Forms.CurrentStaffAccount.StaffName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Dim msg As DialogResult = MessageBox.Show("Are you sure to update payment for staff '" + My.Forms.StaffAccountForm.StaffName + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             ' Leaving here happens before the connection is opened, so nothing needs closing.
             If (msg = DialogResult.No) Then
                 Exit Sub
@@ -444,20 +444,20 @@ Public Class PaymentEditForm
         End If
 
         '/// Set flag value ///
-        My.Forms.CurrentStaffAccount.UpdateFlag = True
+        My.Forms.StaffAccountForm.HasChanges = True
 
         '/// Display success msg ///
         MessageBox.Show(String.Format("'{0}' Payment Updated Successfully", txtdescription), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         '/// Log messgae for monitoring and bug fixing purpose ///
-        DatabaseLogging.LogEvent(String.Format("'{0}' payment updated successfully in '{1}' staff account", txtdescription, My.Forms.CurrentStaffAccount.StaffName), "User", "Staff Payment Update")
+        DatabaseLogging.LogEvent(String.Format("'{0}' payment updated successfully in '{1}' staff account", txtdescription, My.Forms.StaffAccountForm.StaffName), "User", "Staff Payment Update")
 
 
         '/// Display data in grid ///
-        My.Forms.CurrentStaffAccount.LoadGrid()
+        My.Forms.StaffAccountForm.LoadGrid()
 
         '/// Display form level summary ///
-        My.Forms.CurrentStaffAccount.FillInfo(My.Forms.CurrentStaffAccount.StaffId)
+        My.Forms.StaffAccountForm.ReloadAccountDetails()
 
         '/// Refresh parent form ///
         My.Forms.StaffPaymentForm.RefreshPayments()

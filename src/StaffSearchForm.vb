@@ -283,7 +283,7 @@ Public Class StaffSearchForm
     Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles StaffGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If StaffGrid.CurrentCell.RowIndex >= 0 Then
-                If My.Forms.CurrentStaffAccount.Visible = False Then
+                If My.Forms.StaffAccountForm.Visible = False Then
                     selectedstaff = StaffGrid.Rows(StaffGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
                     My.Forms.DashboardForm.SelectedId = selectedstaff
                     My.Forms.CurrentStaffAccount.Show(Me)
@@ -296,7 +296,7 @@ Public Class StaffSearchForm
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles StaffGrid.CellDoubleClick
         If e.ColumnIndex <> 0 Then
             If StaffGrid.CurrentCell.RowIndex >= 0 Then
-                If My.Forms.CurrentStaffAccount.Visible = False Then
+                If My.Forms.StaffAccountForm.Visible = False Then
                     selectedstaff = StaffGrid.Rows(StaffGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
                     My.Forms.DashboardForm.SelectedId = selectedstaff
                     My.Forms.CurrentStaffAccount.Show(Me)
@@ -382,11 +382,11 @@ Public Class StaffSearchForm
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
         End If
 
-        If My.Forms.CurrentStaffAccount.Visible = False Then
+        If My.Forms.StaffAccountForm.Visible = False Then
             ' selectedstaff is cleared so no earlier row carries over into the add.
             My.Forms.DashboardForm.CallerForm = "Staff Search"
             selectedstaff = String.Empty
-            My.Forms.CurrentStaffAccount.Show(Me)
+            My.Forms.StaffAccountForm.Show(Me)
         End If
     End Sub
 
