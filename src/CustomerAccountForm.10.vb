@@ -272,14 +272,14 @@ Partial Public Class CustomerAccountForm
         ' For a business type other than General or Professional, no invoice screen opens.
         Select Case DashboardForm.BusinessType
             Case "General"
-                If Not InvoiceBuilder.Visible Then
-                    InvoiceBuilder.Show(Me)
+                If Not InvoiceForm2.Visible Then
+                    InvoiceForm2.Show(Me)
                 End If
                 Exit Sub
 
             Case "Professional"
-                If Not InvoiceProBuilder.Visible Then
-                    InvoiceProBuilder.Show(Me)
+                If Not InvoiceForm.Visible Then
+                    InvoiceForm.Show(Me)
                 End If
                 Exit Sub
 

@@ -309,16 +309,16 @@ Partial Public Class CustomerAccountForm
             Case "General"
                 ' Only the General and Professional plans open a preview. Other plans do nothing,
                 ' and an already visible builder is not reopened.
-                If Not InvoiceBuilder.Visible Then
+                If Not InvoiceForm2.Visible Then
                     DashboardForm.DocumentNumber = _addressText 'Invoice ID
                     DashboardForm.CallerForm = "Client Invoice"
-                    InvoiceBuilder.Show(Me)
+                    InvoiceForm2.Show(Me)
                 End If
             Case "Professional"
-                If Not InvoiceProBuilder.Visible Then
+                If Not InvoiceForm.Visible Then
                     DashboardForm.DocumentNumber = _addressText 'Invoice ID
                     DashboardForm.CallerForm = "Client Invoice"
-                    InvoiceProBuilder.Show(Me)
+                    InvoiceForm.Show(Me)
                 End If
         End Select
     End Sub

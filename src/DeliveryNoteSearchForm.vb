@@ -491,17 +491,17 @@ Public Class DeliveryNoteSearchForm
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ConvertMenuItem.Click
         Select Case DashboardForm.BusinessType
             Case "General"
-                If InvoiceBuilder.Visible = False Then
+                If InvoiceForm2.Visible = False Then
                     DashboardForm.DocumentNumber = stringExportID
                     DashboardForm.CallerForm = "Convert Delivery Note"
-                    InvoiceBuilder.Show(DashboardForm)
+                    InvoiceForm2.Show(DashboardForm)
                     Me.Close()
                 End If
             Case "Professional"
-                If InvoiceProBuilder.Visible = False Then
+                If InvoiceForm.Visible = False Then
                     DashboardForm.DocumentNumber = stringExportID
                     DashboardForm.CallerForm = "Convert Delivery Note"
-                    InvoiceProBuilder.Show(DashboardForm)
+                    InvoiceForm.Show(DashboardForm)
                     Me.Close()
                 End If
         End Select
@@ -674,17 +674,17 @@ Public Class DeliveryNoteSearchForm
         Next
         Select Case DashboardForm.BusinessType
             Case "General"
-                If InvoiceBuilder.Visible = False Then
+                If InvoiceForm2.Visible = False Then
                     DashboardForm.DocumentNumber = testselect
                     DashboardForm.CallerForm = "Delivery Note Merged Invoice"
-                    InvoiceBuilder.Show(DashboardForm)
+                    InvoiceForm2.Show(DashboardForm)
                     Me.Close()
                 End If
             Case "Professional"
-                If InvoiceProBuilder.Visible = False Then
+                If InvoiceForm.Visible = False Then
                     DashboardForm.DocumentNumber = testselect
                     DashboardForm.CallerForm = "Delivery Note Merged Invoice"
-                    InvoiceProBuilder.Show(DashboardForm)
+                    InvoiceForm.Show(DashboardForm)
                     Me.Close()
                 End If
         End Select

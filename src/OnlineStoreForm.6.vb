@@ -160,19 +160,19 @@ Partial Public Class OnlineStoreForm
         ' the builder is already visible, nothing happens and this form stays open.
         Select Case DashboardForm.BusinessType
             Case "General"
-                If InvoiceBuilder.Visible = False Then
+                If InvoiceForm2.Visible = False Then
                     DashboardForm.DocumentNumber = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(3).Value.ToString
                     DashboardForm.CallerForm = "Convert Online Order"
-                    InvoiceBuilder.Show(DashboardForm)
+                    InvoiceForm2.Show(DashboardForm)
                     ' The builder is shown before this form closes, and it reads the document
                     ' number from DashboardForm.
                     Me.Close()
                 End If
             Case "Professional"
-                If InvoiceProBuilder.Visible = False Then
+                If InvoiceForm.Visible = False Then
                     DashboardForm.DocumentNumber = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(3).Value.ToString
                     DashboardForm.CallerForm = "Convert Online Order"
-                    InvoiceProBuilder.Show(DashboardForm)
+                    InvoiceForm.Show(DashboardForm)
                     Me.Close()
                 End If
         End Select

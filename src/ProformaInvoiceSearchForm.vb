@@ -374,21 +374,21 @@ Public Class ProformaInvoiceSearchForm
             Case "General"
 
                 ' CHECK IF CONVERSION FORM IS ALREADY VISIBLE
-                If InvoiceBuilder.Visible Then
+                If InvoiceForm2.Visible Then
                     Exit Sub
                 End If
 
                 DashboardForm.DocumentNumber = _selectedInvoiceId
                 DashboardForm.CallerForm = "Convert Proforma Invoice"
-                InvoiceBuilder.Show(DashboardForm)
+                InvoiceForm2.Show(DashboardForm)
                 Me.Close()
                 Exit Sub
 
             Case "Professional"
-                If Not InvoiceProBuilder.Visible Then
+                If Not InvoiceForm.Visible Then
                     DashboardForm.DocumentNumber = _selectedInvoiceId
                     DashboardForm.CallerForm = "Convert Proforma Invoice"
-                    InvoiceProBuilder.Show(DashboardForm)
+                    InvoiceForm.Show(DashboardForm)
                     Me.Close()
                 End If
         End Select

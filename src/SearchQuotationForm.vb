@@ -405,17 +405,17 @@ Public Class SearchQuotationForm
     Private Sub ConvertInvoiceMenuItem_Click(sender As Object, e As EventArgs) Handles ConvertInvoiceMenuItem.Click
         Select Case DashboardForm.BusinessType
             Case "General"
-                If InvoiceBuilder.Visible = False Then
+                If InvoiceForm2.Visible = False Then
                     DashboardForm.DocumentNumber = Quotid
                     DashboardForm.CallerForm = "Convert Quotation"
-                    InvoiceBuilder.Show(CType(DashboardForm, IWin32Window))
+                    InvoiceForm2.Show(CType(DashboardForm, IWin32Window))
                     Me.Close()
                 End If
             Case "Professional"
-                If InvoiceProBuilder.Visible = False Then
+                If InvoiceForm.Visible = False Then
                     DashboardForm.DocumentNumber = Quotid
                     DashboardForm.CallerForm = "Convert Quotation"
-                    InvoiceProBuilder.Show(CType(DashboardForm, IWin32Window))
+                    InvoiceForm.Show(CType(DashboardForm, IWin32Window))
                     Me.Close()
                 End If
         End Select

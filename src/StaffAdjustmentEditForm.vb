@@ -81,7 +81,7 @@ Public Class StaffAdjustmentEditForm
             AmountErrorPictureBox.Visible = False
         End If
         If My.Forms.DashboardForm.ConfirmActions = True Then
-            If MessageBox.Show("Are you sure to update adjustment for staff '" & My.Forms.CurrentStaffAccount.StaffName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
+            If MessageBox.Show("Are you sure to update adjustment for staff '" & My.Forms.StaffAccountForm.StaffName & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
         End If
 
         Dim adjtype As String = String.Empty

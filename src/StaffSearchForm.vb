@@ -253,9 +253,9 @@ Public Class StaffSearchForm
     Private Sub DetailsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DetailsMenuItem.Click
         ' The staff editor is a single shared instance. It is only shown when not already open,
         ' and it takes the id from DashboardForm.SelectedId.
-        If My.Forms.CurrentStaffAccount.Visible = False Then
+        If My.Forms.StaffAccountForm.Visible = False Then
             My.Forms.DashboardForm.SelectedId = selectedstaff
-            My.Forms.CurrentStaffAccount.Show(Me)
+            My.Forms.StaffAccountForm.Show(Me)
         End If
     End Sub
 
@@ -286,7 +286,7 @@ Public Class StaffSearchForm
                 If My.Forms.StaffAccountForm.Visible = False Then
                     selectedstaff = StaffGrid.Rows(StaffGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
                     My.Forms.DashboardForm.SelectedId = selectedstaff
-                    My.Forms.CurrentStaffAccount.Show(Me)
+                    My.Forms.StaffAccountForm.Show(Me)
                 End If
                 e.Handled = True
             End If
@@ -299,7 +299,7 @@ Public Class StaffSearchForm
                 If My.Forms.StaffAccountForm.Visible = False Then
                     selectedstaff = StaffGrid.Rows(StaffGrid.CurrentCell.RowIndex).Cells(1).Value.ToString
                     My.Forms.DashboardForm.SelectedId = selectedstaff
-                    My.Forms.CurrentStaffAccount.Show(Me)
+                    My.Forms.StaffAccountForm.Show(Me)
                 End If
             End If
         End If
