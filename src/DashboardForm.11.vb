@@ -45,10 +45,12 @@ Partial Public Class DashboardForm
                 If QuotationForm.Visible = True Then Exit Select
                 QuotationForm.Show(Me)
                 e.Handled = True
+#If False Then
             Case Keys.F3
                 If fBooking.Visible = True Then Exit Select
                 fBooking.Show(Me)
                 e.Handled = True
+#End If
             Case Keys.F4
                 If PurchaseEntryForm.Visible = True Then Exit Select
                 PurchaseEntryForm.Show(Me)
@@ -57,10 +59,12 @@ Partial Public Class DashboardForm
                 If CustomerAccountForm.Visible = True Then Exit Select
                 CustomerAccountForm.Show(Me)
                 e.Handled = True
+#If False Then
             Case Keys.F6
                 If fCashWithdrawal.Visible = True Then Exit Select
                 fCashWithdrawal.Show(Me)
                 e.Handled = True
+#End If
         End Select
     End Sub
 
@@ -104,7 +108,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub StartInternetCheck(ByVal sender As Object, ByVal e As EventArgs) Handles BackgroundTimer.Tick
+    Private Sub StartInternetCheck(ByVal sender As Object, ByVal e As EventArgs) Handles StatusTimer.Tick
         ' A tick is skipped while a check is still running. The indicator is updated in
         ' RunWorkerCompleted, which runs on the UI thread.
         If Not IndicatorsWorker.IsBusy Then
@@ -208,7 +212,7 @@ Partial Public Class DashboardForm
         End Using
     End Sub
 
-    Private Sub StartDataUpload(sender As Object, e As EventArgs) Handles AppStatsTimer.Tick
+    Private Sub StartDataUpload(sender As Object, e As EventArgs) Handles AppUpdateTimer.Tick
         ' A tick is skipped while an upload is still running, so uploads never overlap.
         If Not AppUpdateWorker.IsBusy = True Then
             AppUpdateWorker.RunWorkerAsync()
@@ -290,7 +294,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub StartSmsSend(sender As Object, e As EventArgs) Handles SMSQueueTool.Tick
+    Private Sub StartSmsSend(sender As Object, e As EventArgs) Handles SmsQueueTimer.Tick
         ' All three flags must be true. Skipping a busy worker keeps two queue passes from sending
         ' the same rows.
         If SmsEnabled And IsLicensed And SmsQueueEnabled Then
@@ -402,7 +406,7 @@ Partial Public Class DashboardForm
         End If
     End Function
 
-    Private Sub StartErrorReport(sender As Object, e As EventArgs) Handles ErrorReportTimer.Tick
+    Private Sub StartErrorReport(sender As Object, e As EventArgs) Handles ErrorReportingTimer.Tick
         ErrorPayload.Clear()
         If Not ErrorReportWorker.IsBusy = True Then
             ErrorReportWorker.RunWorkerAsync()

@@ -50,7 +50,7 @@ Partial Public Class DashboardForm
 
             ' Create a buffer of 32 bytes of data to be transmitted.
             Dim data As String = "aaaaaaaaaaaaaaaaaaaaaaaaaaaaaaaa"
-            Dim buffer As Byte() = Text.Encoding.ASCII.GetBytes(data)
+            Dim buffer As Byte() = System.Text.Encoding.ASCII.GetBytes(data)
             ' The timeout is in milliseconds, so a host that answers more slowly than 120 ms
             ' counts as unreachable.
             Dim timeout As Integer = 120

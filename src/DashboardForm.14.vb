@@ -111,12 +111,13 @@ Partial Public Class DashboardForm
         End Try
     End Sub
 
-    Private Sub OpenMainMenu(sender As Object, e As EventArgs) Handles MainMenuButton.Click
+    Private Sub OpenMainMenu(sender As Object, e As EventArgs)
         ' The main, tools and reports buttons all make this same call with the same number,
         ' passing this form and the click arguments.
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
+#If False Then
     Private Sub ShowFirstPanel(sender As Object, e As EventArgs) Handles ItemsMenuButton.Click
         ' Every window handler does nothing while HasOtherOpenForms() returns True. The Visible
         ' check keeps the single My.Forms instance from being shown twice.
@@ -162,6 +163,7 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
     ''' <summary>
     ''' The point is in this form's client coordinates, but Location is relative to the button's
     ''' parent. The offset is right only when that parent is this form.
@@ -170,6 +172,7 @@ Partial Public Class DashboardForm
         Dim p As New Point(Button03.Location.X - 90, Button03.Location.Y + 40)
         CellContextMenu.Show(Me, p)
     End Sub
+#If False Then
     Private Sub ShowSeventhPanel(sender As Object, e As EventArgs) Handles QuickMenuButton.Click
         If HasOtherOpenForms() = False Then
             If My.Forms.QuickEntryForm.Visible = False Then
@@ -191,7 +194,8 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
-    Private Sub ShowTenthPanel(sender As Object, e As EventArgs) Handles InvoiceMenuButton.Click
+#End If
+    Private Sub ShowTenthPanel(sender As Object, e As EventArgs)
         If HasOtherOpenForms() = False Then
             If My.Forms.InvoiceForm.Visible = False Then
                 My.Forms.InvoiceForm.Show(Me)
@@ -199,6 +203,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     ''' <summary>
     ''' OpenedFromMenu is set before Show so OrderForm already sees it during its Load event.
     ''' </summary>
@@ -210,11 +215,13 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
-    Private Sub RefreshDashboard(sender As Object, e As EventArgs) Handles RefreshMenuButton.Click
+#End If
+    Private Sub RefreshDashboard(sender As Object, e As EventArgs)
         If HasOtherOpenForms() = False Then
-            InitializeDashboard2()
+            InitializeDashboard()
         End If
     End Sub
+#If False Then
     Private Sub ShowEleventhPanel(sender As Object, e As EventArgs) Handles IhmMenuButton.Click
         If HasOtherOpenForms() = False Then
             If My.Forms.IhmForm.Visible = False Then
@@ -222,19 +229,21 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
-    Private Sub OpenYoutubeChannel(sender As Object, e As EventArgs) Handles VideosMenuButton.Click
+#End If
+    Private Sub OpenYoutubeChannel(sender As Object, e As EventArgs) Handles TwentyEighthMenuItem.Click
         System.Diagnostics.Process.Start("https://www.youtube.com/examplechannel")
     End Sub
-    Private Sub ShowTwelfthPanel(sender As Object, e As EventArgs) Handles ExpensesMenuButton.Click
+    Private Sub ShowTwelfthPanel(sender As Object, e As EventArgs)
         If HasOtherOpenForms() = False Then
             If My.Forms.ExpenseMasterForm.Visible = False Then
                 My.Forms.ExpenseMasterForm.Show(Me)
             End If
         End If
     End Sub
-    Private Sub OpenToolsMenu(sender As Object, e As EventArgs) Handles ToolsMenuButton.Click
+    Private Sub OpenToolsMenu(sender As Object, e As EventArgs)
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
+#If False Then
     Private Sub ShowThirteenthPanel(sender As Object, e As EventArgs) Handles DocumentMenuButton.Click
         If HasOtherOpenForms() = False Then
             If My.Forms.DocumentForm.Visible = False Then
@@ -249,7 +258,8 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
-    Private Sub ShowBackupSettings(sender As Object, e As EventArgs) Handles SecurityLockMenuItem.Click
+#End If
+    Private Sub ShowBackupSettings(sender As Object, e As EventArgs) Handles Button08.Click
         If HasOtherOpenForms() = False Then
             Dim ar As New LedgerSelectForm
             ar.ShowDialog()
@@ -259,7 +269,7 @@ Partial Public Class DashboardForm
     ''' Permission is checked before visibility, so a denied user cannot bring an open report
     ''' forward. An allowed user gets an open report brought to the front instead of shown again.
     ''' </summary>
-    Private Sub OpenDailySummaryReport(sender As Object, e As EventArgs) Handles DailySummaryMenuItem.Click
+    Private Sub OpenDailySummaryReport(sender As Object, e As EventArgs) Handles DailySummaryMenuItem.Click, Button05.Click
         If HasOtherOpenForms() = False Then
             If UserRights.IsAllowed("daily_summary_report", "View") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -273,7 +283,7 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
-    Private Sub OpenCashBookReport(sender As Object, e As EventArgs) Handles CashBookMenuItem.Click
+    Private Sub OpenCashBookReport(sender As Object, e As EventArgs) Handles Button07.Click
         If HasOtherOpenForms() = False Then
             If UserRights.IsAllowed("cash_book", "View") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -287,6 +297,7 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#If False Then
     Private Sub ShowFifteenthPanel(sender As Object, e As EventArgs) Handles DayClosureMenuItem.Click
         If HasOtherOpenForms() = False Then
             If My.Forms.DayClosureForm.Visible = False Then
@@ -301,34 +312,36 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
-    Private Sub OpenStockSummaryReport(sender As Object, e As EventArgs) Handles StockSummaryMenuItem.Click
+#End If
+    Private Sub OpenStockSummaryReport(sender As Object, e As EventArgs) Handles Button04.Click
         If HasOtherOpenForms() = False Then
             If UserRights.IsAllowed("stock_summary_report", "View") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
 
-            If My.Forms.StockSummaryReportForm.Visible = False Then
-                My.Forms.StockSummaryReportForm.Show(Me)
+            If My.Forms.StockSummaryForm.Visible = False Then
+                My.Forms.StockSummaryForm.Show(Me)
             Else
-                My.Forms.StockSummaryReportForm.BringToFront()
+                My.Forms.StockSummaryForm.BringToFront()
             End If
         End If
     End Sub
-    Private Sub OpenBusinessAnalysisReport(sender As Object, e As EventArgs) Handles BusinessAnalysisMenuItem.Click
+    Private Sub OpenBusinessAnalysisReport(sender As Object, e As EventArgs) Handles Button06.Click
         If HasOtherOpenForms() = False Then
             If UserRights.IsAllowed("business_analysis_report", "View") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
 
-            If My.Forms.BusinessAnalysisReportForm.Visible = False Then
-                My.Forms.BusinessAnalysisReportForm.Show(Me)
+            If My.Forms.BusinessAnalysisForm.Visible = False Then
+                My.Forms.BusinessAnalysisForm.Show(Me)
             Else
-                My.Forms.BusinessAnalysisReportForm.BringToFront()
+                My.Forms.BusinessAnalysisForm.BringToFront()
             End If
         End If
     End Sub
+#If False Then
     ''' <summary>
     ''' This one checks HasAdminRights rather than UserRights.IsAllowed.
     ''' </summary>
@@ -346,7 +359,8 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
-    Private Sub LogoutUser(sender As Object, e As EventArgs) Handles LogoutMenuItem.Click
+#End If
+    Private Sub LogoutUser(sender As Object, e As EventArgs) Handles FirstPictureBox.Click
         If HasOtherOpenForms() = False Then
             ' No is the default button, so pressing Enter cancels the logout.
             If MessageBox.Show("Are you sure to logout?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
@@ -354,13 +368,14 @@ Partial Public Class DashboardForm
             End If
             Dim pp As New ToastMessageForm(2000, "Logged out successfully!!", "")
             pp.Height = 70
-            pp.ShowPopup()
+            pp.ShowToast()
             ' This is set before Close() so it is already True when FormClosing and FormClosed
             ' run.
             _isReportPreviewOpen = True
             Close()
         End If
     End Sub
+#If False Then
     ''' <summary>
     ''' The window opens only in restricted mode. DocumentType is set before Show so
     ''' BackupLocationForm can read it while loading.
@@ -375,6 +390,7 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
     ''' <summary>
     ''' Each panel's visibility is flipped rather than set from _forceEmpty. The panels stay in step
     ''' with the eye icon only if they start in matching states.
@@ -410,20 +426,22 @@ Partial Public Class DashboardForm
     End Sub
     ''' <summary>
     ''' The menu item's current text decides the action: text containing "Partner" opens the partner
-    ''' page, anything else opens PcModeForm.
+    ''' page. The window that other text opened is not part of the program.
     ''' </summary>
     Private Sub OpenPartnerPage(sender As Object, e As EventArgs) Handles HelpMenuItem.Click
         If HasOtherOpenForms() = False Then
             If HelpMenuItem.Text.Contains("Partner") Then
                 System.Diagnostics.Process.Start("https://partner.example/partner/")
             Else
+#If False Then
                 If My.Forms.PcModeForm.Visible = False Then
                     My.Forms.PcModeForm.Show(Me)
                 End If
+#End If
             End If
         End If
     End Sub
-    Private Sub ShowSettingsDialog(sender As Object, e As EventArgs) Handles LockScreenMenuItem.Click
+    Private Sub ShowSettingsDialog(sender As Object, e As EventArgs) Handles SecondPictureBox.Click
         If HasOtherOpenForms() = False Then
             ' _userName must be set before ShowDialog, which blocks until the lock form closes.
             Dim k As New ScreenLockForm
@@ -440,7 +458,7 @@ Partial Public Class DashboardForm
     ''' </summary>
     Friend Sub ShowExpenseWindow(frmname As String)
         If frmname = "expense" Then
-            My.Forms.ExpenseForm.Show(Me)
+            My.Forms.ExpenseDetailsForm.Show(Me)
         End If
     End Sub
 
@@ -573,15 +591,15 @@ Partial Public Class DashboardForm
         FirstContextMenu.Show(Me, p)
     End Sub
 
-    Private Sub ShowRestoreForm(sender As Object, e As EventArgs) Handles RestoreMenuItem.Click
+    Private Sub ShowRestoreForm(sender As Object, e As EventArgs)
         Dim nc As New RestoreDatabaseForm
         nc.ShowDialog()
     End Sub
     ''' <summary>
-    ''' The checks run in this order: service active (Defaults.UseDarkTheme), permission,
-    ''' confirmation, then CloudRestoreForm already visible. Any one of them stops the restart.
+    ''' The checks run in this order: service active (Defaults.UseDarkTheme), permission, then
+    ''' confirmation. Any one of them stops the restart.
     ''' </summary>
-    Private Sub RestoreFromCloud(sender As Object, e As EventArgs) Handles CloudRestoreMenuItem.Click
+    Private Sub RestoreFromCloud(sender As Object, e As EventArgs) Handles TwentyFifthMenuItem2.Click
         If Defaults.UseDarkTheme = False Then
             MessageBox.Show("It seems that your cloud backup service is not active!!", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -596,9 +614,11 @@ Partial Public Class DashboardForm
             Exit Sub
         End If
 
+#If False Then
         If My.Forms.CloudRestoreForm.Visible = True Then
             Exit Sub
         End If
+#End If
 
         ' The file is overwritten, not added to. AppId follows "Restore=2" with no separator.
         ' Application.Restart then closes this process and starts a new one.
@@ -700,16 +720,16 @@ Partial Public Class DashboardForm
         If Defaults.ShowReverseCharge Then
             Dim pp As New ToastMessageForm(1000, "New Order Received", "")
             pp.Height = 70
-            pp.ShowPopup()
+            pp.ShowToast()
             My.Computer.Audio.PlaySystemSound(System.Media.SystemSounds.Asterisk)
             Defaults.ShowReverseCharge = False
         End If
     End Sub
 
-    Private Sub CopyKeyToClipboard(sender As Object, e As EventArgs) Handles KeyLabel.Click
+    Private Sub CopyKeyToClipboard(sender As Object, e As EventArgs) Handles _lblappid.Click
         Clipboard.SetText(AppId)
     End Sub
-    Private Sub OpenReportsMenu(sender As Object, e As EventArgs) Handles ReportsMenuButton.Click
+    Private Sub OpenReportsMenu(sender As Object, e As EventArgs)
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 

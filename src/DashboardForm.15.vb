@@ -447,11 +447,11 @@ Partial Public Class DashboardForm
         Next
     End Sub
 
-    Private Sub VisitYoutubeClick(sender As Object, e As EventArgs) Handles YoutubeButton.Click
+    Private Sub VisitYoutubeClick(sender As Object, e As EventArgs) Handles FirstButton.Click
         System.Diagnostics.Process.Start("https://www.youtube.com/examplevendor")
     End Sub
 
-    Private Sub OpenPricingClick(sender As Object, e As EventArgs) Handles PricingButton.Click
+    Private Sub OpenPricingClick(sender As Object, e As EventArgs) Handles ThirdButton.Click
         System.Diagnostics.Process.Start("https://vendor.example/pricing/")
     End Sub
 
@@ -461,14 +461,14 @@ Partial Public Class DashboardForm
         objSFrm.ShowDialog()
     End Sub
 
-    Private Sub OnPaymentLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles PaymentLinkLabel.LinkClicked
+    Private Sub OnPaymentLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles FirstLinkLabel.LinkClicked
         System.Diagnostics.Process.Start("https://www.vendor.example/directpay/processpayrequest.aspx?atoken=" + AppId + "&type=" + "CL")
     End Sub
 
-    Private Sub OnFormPaint(sender As Object, e As PaintEventArgs) Handles SummaryGrid.Paint
+    Private Sub OnFormPaint(sender As Object, e As PaintEventArgs)
     End Sub
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles ChartGrid.Click
+    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
     End Sub
 
     ''' <summary>
@@ -478,72 +478,72 @@ Partial Public Class DashboardForm
     ''' </summary>
     Private Sub ApplyMenuIcons()
         If AccessControl.IsAdminMode = True Then
-            MenuItem092.Image = ImageResources.LockImage
-            MenuItem082.Image = ImageResources.LockImage
-            MenuItem072.Image = ImageResources.LockImage
-            MenuItem242.Image = ImageResources.LockImage
-            NineteenthMenuItem2.Image = ImageResources.LockImage
-            MenuItem342.Image = ImageResources.LockImage
-            MenuItem352.Image = ImageResources.LockImage
+            MenuItem092.Image = ImageResources.IconLockGray16
+            MenuItem082.Image = ImageResources.IconLockGray16
+            MenuItem072.Image = ImageResources.IconLockGray16
+            MenuItem242.Image = ImageResources.IconLockGray16
+            NineteenthMenuItem2.Image = ImageResources.IconLockGray16
+            MenuItem342.Image = ImageResources.IconLockGray16
+            MenuItem352.Image = ImageResources.IconLockGray16
 
             If Not AccessControl.IsRoleValid("sale.order") Then
-                MenuItem312.Image = ImageResources.LockImage
+                MenuItem312.Image = ImageResources.IconLockGray16
             End If
 
             If Not AccessControl.IsRoleValid("delivery.note") Then
-                MenuItem292.Image = ImageResources.LockImage
+                MenuItem292.Image = ImageResources.IconLockGray16
             End If
 
             If Not AccessControl.IsRoleValid("proforma.invoice") Then
-                MenuItem302.Image = ImageResources.LockImage
+                MenuItem302.Image = ImageResources.IconLockGray16
             End If
 
-            MenuItem56.Image = ImageResources.LockImage
-            MenuItem55.Image = ImageResources.LockImage
+            MenuItem56.Image = ImageResources.IconLockGray16
+            MenuItem55.Image = ImageResources.IconLockGray16
 
             If Not AccessControl.IsRoleValid("purchase.order") Then
-                MenuItem53.Image = ImageResources.LockImage
+                MenuItem53.Image = ImageResources.IconLockGray16
             End If
 
-            MenuItem232.Image = ImageResources.LockImage
-            SeventhMenuItem2.Image = ImageResources.LockImage
-            EighthMenuItem2.Image = ImageResources.LockImage
+            MenuItem232.Image = ImageResources.IconLockGray16
+            SeventhMenuItem2.Image = ImageResources.IconLockGray16
+            EighthMenuItem2.Image = ImageResources.IconLockGray16
 
-            MenuItem172.Image = ImageResources.LockImage
-            MenuItem182.Image = ImageResources.LockImage
+            MenuItem172.Image = ImageResources.IconLockGray16
+            MenuItem182.Image = ImageResources.IconLockGray16
 
-            ProfitLossSummaryMenuItem.Image = ImageResources.LockImage
+            ProfitLossSummaryMenuItem.Image = ImageResources.IconLockGray16
 
-            TwentyNinthMenuItem.Image = ImageResources.LockImage
-            ThirtiethMenuItem.Image = ImageResources.LockImage
+            TwentyNinthMenuItem.Image = ImageResources.IconLockGray16
+            ThirtiethMenuItem.Image = ImageResources.IconLockGray16
 
-            FastMovingMenuItem.Image = ImageResources.LockImage
-            NotMovingMenuItem.Image = ImageResources.LockImage
+            FastMovingMenuItem.Image = ImageResources.IconLockGray16
+            NotMovingMenuItem.Image = ImageResources.IconLockGray16
 
-            FirstMenuItem.Image = ImageResources.LockImage
-            FourteenthMenuItem.Image = ImageResources.LockImage
-            StockSaleProfitMenuItem.Image = ImageResources.LockImage
-            FifteenthMenuItem.Image = ImageResources.LockImage
-            SixthMenuItem.Image = ImageResources.LockImage
-            FourthMenuItem.Image = ImageResources.LockImage
-            FifthMenuItem.Image = ImageResources.LockImage
-            TenthMenuItem.Image = ImageResources.LockImage
-            SeventhMenuItem.Image = ImageResources.LockImage
-            EighthMenuItem.Image = ImageResources.LockImage
-            NinthMenuItem.Image = ImageResources.LockImage
+            FirstMenuItem.Image = ImageResources.IconLockGray16
+            FourteenthMenuItem.Image = ImageResources.IconLockGray16
+            StockSaleProfitMenuItem.Image = ImageResources.IconLockGray16
+            FifteenthMenuItem.Image = ImageResources.IconLockGray16
+            SixthMenuItem.Image = ImageResources.IconLockGray16
+            FourthMenuItem.Image = ImageResources.IconLockGray16
+            FifthMenuItem.Image = ImageResources.IconLockGray16
+            TenthMenuItem.Image = ImageResources.IconLockGray16
+            SeventhMenuItem.Image = ImageResources.IconLockGray16
+            EighthMenuItem.Image = ImageResources.IconLockGray16
+            NinthMenuItem.Image = ImageResources.IconLockGray16
 
             If Not AccessControl.IsRoleValid("recurring.invoice") Then
-                TwentyFifthMenuItem.Image = ImageResources.LockImage
+                TwentyFifthMenuItem.Image = ImageResources.IconLockGray16
             End If
 
-            MenuItem112.Image = ImageResources.LockImage
-            MenuItem122.Image = ImageResources.LockImage
+            MenuItem112.Image = ImageResources.IconLockGray16
+            MenuItem122.Image = ImageResources.IconLockGray16
 
-            MenuItem07.Image = ImageResources.LockImage
-            MenuItem03.Image = ImageResources.LockImage
+            MenuItem07.Image = ImageResources.IconLockGray16
+            MenuItem03.Image = ImageResources.IconLockGray16
 
-            TwentyFourthMenuItem.Image = ImageResources.LockImage
-            TwentySeventhMenuItem.Image = ImageResources.LockImage
+            TwentyFourthMenuItem.Image = ImageResources.IconLockGray16
+            TwentySeventhMenuItem.Image = ImageResources.IconLockGray16
         End If
     End Sub
 
@@ -587,7 +587,7 @@ Partial Public Class DashboardForm
         RefreshInvoiceSummary()
     End Sub
 
-    Private Sub FocusSearchBox(sender As Object, e As EventArgs) Handles QuickInfoPeriodComboBox.SelectedIndexChanged
+    Private Sub FocusSearchBox(sender As Object, e As EventArgs) Handles QuickInfoSearchTypeComboBox.SelectedIndexChanged
         RefreshQuickInfoButton.Focus()
     End Sub
 
@@ -643,7 +643,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenReportClick(sender As Object, e As EventArgs) Handles UpgradeButton.Click
+    Private Sub OpenReportClick(sender As Object, e As EventArgs)
         Dim objSFrm As UpgradeOptionsForm
         objSFrm = New UpgradeOptionsForm()
         objSFrm.ShowDialog()
@@ -653,7 +653,7 @@ Partial Public Class DashboardForm
         ShowWelcomePackIfNeeded()
     End Sub
 
-    Private Sub OpenReportAltClick(sender As Object, e As EventArgs) Handles UpgradeButton2.Click
+    Private Sub OpenReportAltClick(sender As Object, e As EventArgs)
         Dim objSFrm As UpgradeOptionsForm
         objSFrm = New UpgradeOptionsForm()
         objSFrm.ShowDialog()

@@ -360,6 +360,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     Private Sub OnBxapMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsMenuItem.Click
         If HasOtherOpenForms() = False Then
             If ToolsForm.Visible = False Then
@@ -391,8 +392,9 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
-    Private Sub OnBwzxThirdMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ItemListMenuItem.Click
+    Private Sub OnBwzxThirdMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If ItemSearchForm.Visible = False Then
                 ItemSearchForm.Show(Me)
@@ -474,6 +476,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     Private Sub OnBwtrMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ReceiptMenuItem.Click
         If HasOtherOpenForms() = False Then
             If ReceiptForm.Visible = False Then
@@ -481,8 +484,9 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
-    Private Sub OnBwtpMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PaymentMenuItem.Click
+    Private Sub OnBwtpMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If PaymentForm.Visible = False Then
                 PaymentForm.Show(Me)
@@ -490,6 +494,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     Private Sub OnBwpaMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles AccountMenuItem.Click
         If HasOtherOpenForms() = False Then
             If AccountForm.Visible = False Then
@@ -497,8 +502,9 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
-    Private Sub OnBxbkMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles StaffAccountMenuItem.Click
+    Private Sub OnBxbkMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles AddStaffMenuItem.Click
         If HasOtherOpenForms() = False Then
             If StaffAccountForm.Visible = False Then
                 StaffAccountForm.Show(Me)
@@ -506,7 +512,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzqMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles StaffAccountListMenuItem.Click
+    Private Sub OnBwzqMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SearchStaffMenuItem.Click
         If HasOtherOpenForms() = False Then
             If StaffSearchForm.Visible = False Then
                 StaffSearchForm.Show(Me)
@@ -514,6 +520,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     Private Sub OnBwqlMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ContraMenuItem.Click
         If HasOtherOpenForms() = False Then
             If ContraForm.Visible = False Then
@@ -545,8 +552,9 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
-    Private Sub OnBwtjMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExpenseEntryMenuItem.Click
+    Private Sub OnBwtjMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles FourteenthMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If IndirectExpenseForm.Visible = False Then
                 IndirectExpenseForm.Show(Me)
@@ -554,7 +562,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzsMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExpenseEntryListMenuItem.Click
+    Private Sub OnBwzsMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles FifteenthMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If GstExpenseSearchForm.Visible = False Then
                 GstExpenseSearchForm.Show(Me)
@@ -578,7 +586,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxclAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SupplierMenuItem.Click
+    Private Sub OnBxclAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles FifthMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If AccountsForm.Visible = False Then
                 AccountsForm.Show(Me)
@@ -586,7 +594,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxaiAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SupplierListMenuItem.Click
+    Private Sub OnBxaiAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SixthMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If SupplierSearchForm.Visible = False Then
                 SupplierSearchForm.Show(Me)
@@ -594,7 +602,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxagMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerMenuItem.Click
+    Private Sub OnBxagMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentyFirstMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If frmsearchsuppcreditnote.Visible = False Then
                 frmsearchsuppcreditnote.Show(Me)
@@ -602,7 +610,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxcjMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerListMenuItem.Click
+    Private Sub OnBxcjMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If SearchCustomersForm.Visible = False Then
                 SearchCustomersForm.Show(Me)
@@ -610,7 +618,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxahMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerPaymentMenuItem.Click
+    Private Sub OnBxahMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If CustomerPaymentForm.Visible = False Then
                 CustomerPaymentForm.Show(Me)
@@ -618,6 +626,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     Private Sub OnBxckMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerPaymentListMenuItem.Click
         If HasOtherOpenForms() = False Then
             If CustomerPaymentList.Visible = False Then
@@ -625,8 +634,9 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
-    Private Sub OnBwvzMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseEntryMenuItem.Click
+    Private Sub OnBwvzMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem50.Click
         If HasOtherOpenForms() = False Then
             If PurchaseEntryForm.Visible = False Then
                 PurchaseEntryForm.Show(Me)
@@ -634,7 +644,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxaaMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseBillListMenuItem.Click
+    Private Sub OnBxaaMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem51.Click
         If HasOtherOpenForms() = False Then
             If SearchPurchasesForm.Visible = False Then
                 SearchPurchasesForm.Show(Me)
@@ -642,7 +652,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwwbMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseOrderMenuItem.Click
+    Private Sub OnBwwbMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ThirdMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If PurchaseOrderForm.Visible = False Then
                 PurchaseOrderForm.Show(Me)
@@ -650,7 +660,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzyMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseOrderListMenuItem.Click
+    Private Sub OnBwzyMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles FourthMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If PurchaseOrderSearchForm.Visible = False Then
                 PurchaseOrderSearchForm.Show(Me)
@@ -674,7 +684,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwwdMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseSerialMenuItem.Click
+    Private Sub OnBwwdMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If PurchaseReturnForm.Visible = False Then
                 PurchaseReturnForm.Show(Me)
@@ -682,6 +692,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     Private Sub OnBwzzMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseSerialListMenuItem.Click
         If HasOtherOpenForms() = False Then
             If PurchaseSerialList.Visible = False Then
@@ -689,6 +700,7 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
     Private Sub OnBxbmMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
@@ -706,7 +718,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxbmAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseReturnMenuItem.Click
+    Private Sub OnBxbmAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles FirstMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If PurchaseReturnForm.Visible = False Then
                 PurchaseReturnForm.Show(Me)
@@ -714,7 +726,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxafAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseReturnListMenuItem.Click
+    Private Sub OnBxafAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SecondMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If PurchaseReturnSearchForm.Visible = False Then
                 PurchaseReturnSearchForm.Show(Me)
@@ -722,6 +734,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     Private Sub OnBwvjMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles StockTransferMenuItem.Click
         If HasOtherOpenForms() = False Then
             If StockTransferForm.Visible = False Then
@@ -729,6 +742,7 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
     Private Sub OnBxbmThirdMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
@@ -746,7 +760,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwqpMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MemberDashboardMenuItem.Click
+    Private Sub OnBwqpMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles NewClientMenuItem.Click
         If HasOtherOpenForms() = False Then
             If CustomerAccountForm.Visible = False Then
                 CustomerAccountForm.Show(Me)
@@ -754,7 +768,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MemberListMenuItem.Click
+    Private Sub OnBwzvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SearchClientsMenuItem.Click
         If HasOtherOpenForms() = False Then
             If SearchCustomersForm.Visible = False Then
                 SearchCustomersForm.Show(Me)
@@ -762,7 +776,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwraMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CreditNoteMenuItem.Click
+    Private Sub OnBwraMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem43.Click
         If HasOtherOpenForms() = False Then
             If CreditNoteForm.Visible = False Then
                 CreditNoteForm.Show(Me)
@@ -770,7 +784,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzmMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CreditNoteListMenuItem.Click
+    Private Sub OnBwzmMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem44.Click
         If HasOtherOpenForms() = False Then
             If CreditNoteSearchForm.Visible = False Then
                 CreditNoteSearchForm.Show(Me)
@@ -778,7 +792,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwwhMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles QuotationMenuItem.Click
+    Private Sub OnBwwhMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem322.Click
         If HasOtherOpenForms() = False Then
             If QuotationForm.Visible = False Then
                 QuotationForm.Show(Me)
@@ -786,7 +800,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxabMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles QuotationListMenuItem.Click
+    Private Sub OnBxabMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem332.Click
         If HasOtherOpenForms() = False Then
             If SearchQuotationForm.Visible = False Then
                 SearchQuotationForm.Show(Me)
@@ -794,7 +808,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwquMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CashBookMenuItem.Click
+    Private Sub OnBwquMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If CashBookReportForm.Visible = False Then
                 CashBookReportForm.Show(Me)
@@ -802,15 +816,15 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwqvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles BankBookMenuItem.Click
+    Private Sub OnBwqvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem062.Click
         If HasOtherOpenForms() = False Then
-            If BankBookForm.Visible = False Then
-                BankBookForm.Show(Me)
+            If BankAccountForm.Visible = False Then
+                BankAccountForm.Show(Me)
             End If
         End If
     End Sub
 
-    Private Sub OnBxbeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles StockReportMenuItem.Click
+    Private Sub OnBxbeMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If StockReportForm.Visible = False Then
                 StockReportForm.Show(Me)
@@ -818,6 +832,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     Private Sub OnBxdcMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CacheRefresherMenuItem.Click
         If HasOtherOpenForms() = False Then
             If CacheRefresher.Visible = False Then
@@ -825,8 +840,9 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
-    Private Sub OnBwsrMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles LedgerReportMenuItem.Click
+    Private Sub OnBwsrMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If LedgerReportForm.Visible = False Then
                 LedgerReportForm.Show(Me)
@@ -834,6 +850,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     Private Sub OnBwqaMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DayBookMenuItem.Click
         If HasOtherOpenForms() = False Then
             If DayBookForm.Visible = False Then
@@ -841,8 +858,9 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
-    Private Sub OnBwvmMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ProfitLossMenuItem.Click
+    Private Sub OnBwvmMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If ProfitLossSummaryForm.Visible = False Then
                 ProfitLossSummaryForm.Show(Me)
@@ -850,7 +868,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwxtMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SalesReportMenuItem.Click
+    Private Sub OnBwxtMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If SalesReportForm.Visible = False Then
                 SalesReportForm.Show(Me)
@@ -861,7 +879,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwrkMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseReportMenuItem.Click
+    Private Sub OnBwrkMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If PurchaseReportForm.Visible = False Then
                 PurchaseReportForm.Show(Me)
@@ -869,7 +887,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwviMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ProformaInvoiceMenuItem.Click
+    Private Sub OnBwviMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem39.Click
         If HasOtherOpenForms() = False Then
             If ProformaInvoiceForm.Visible = False Then
                 ProformaInvoiceForm.Show(Me)
@@ -877,7 +895,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzwMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ProformaListMenuItem.Click
+    Private Sub OnBwzwMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem40.Click
         If HasOtherOpenForms() = False Then
             If ProformaInvoiceSearchForm.Visible = False Then
                 ProformaInvoiceSearchForm.Show(Me)
@@ -885,7 +903,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaleOrderMenuItem.Click
+    Private Sub OnBwzeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem41.Click
         If HasOtherOpenForms() = False Then
             If SaleOrderForm.Visible = False Then
                 SaleOrderForm.Show(Me)
@@ -893,7 +911,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxadMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaleOrderListMenuItem.Click
+    Private Sub OnBxadMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem42.Click
         If HasOtherOpenForms() = False Then
             If SaleOrderSearchForm.Visible = False Then
                 SaleOrderSearchForm.Show(Me)
@@ -901,7 +919,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwrdMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DebitNoteMenuItem.Click
+    Private Sub OnBwrdMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem45.Click
         If HasOtherOpenForms() = False Then
             If DebitNoteForm.Visible = False Then
                 DebitNoteForm.Show(Me)
@@ -909,7 +927,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwznMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DebitNoteListMenuItem.Click
+    Private Sub OnBwznMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem46.Click
         If HasOtherOpenForms() = False Then
             If SearchDebitNoteForm.Visible = False Then
                 SearchDebitNoteForm.Show(Me)
@@ -917,6 +935,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     Private Sub OnBwqyMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles JobCardMenuItem.Click
         If HasOtherOpenForms() = False Then
             If JobCardBuilder.Visible = False Then
@@ -932,8 +951,9 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
-    Private Sub OnBwrfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DeliveryNoteMenuItem.Click
+    Private Sub OnBwrfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem37.Click
         If HasOtherOpenForms() = False Then
             If DeliveryNoteForm.Visible = False Then
                 DeliveryNoteForm.Show(Me)
@@ -941,7 +961,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzoMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DeliveryNoteListMenuItem.Click
+    Private Sub OnBwzoMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem38.Click
         If HasOtherOpenForms() = False Then
             If DeliveryNoteSearchForm.Visible = False Then
                 DeliveryNoteSearchForm.Show(Me)
@@ -967,7 +987,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaleReturnMenuItem.Click
+    Private Sub OnBwzfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem47.Click
         If HasOtherOpenForms() = False Then
             If SaleReturnForm.Visible = False Then
                 SaleReturnForm.Show(Me)
@@ -975,7 +995,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxaeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaleReturnListMenuItem.Click
+    Private Sub OnBxaeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem48.Click
         If HasOtherOpenForms() = False Then
             If SearchSaleReturnsForm.Visible = False Then
                 SearchSaleReturnsForm.Show(Me)
@@ -983,6 +1003,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     ''' <summary>
     ''' One report window serves every GST return, and ReportType picks which return it shows.
     ''' ReportType is assigned only after Show returns, so code that runs inside Show, such as a
@@ -1000,8 +1021,9 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
-    Private Sub OnGstr3bMenuClickAlt(ByVal sender As Object, ByVal e As EventArgs) Handles Gstr3bMenuItem.Click
+    Private Sub OnGstr3bMenuClickAlt(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem122.Click
         If HasOtherOpenForms() = False Then
             If GstrReportForm.Visible = False Then
                 GstSearchForm.Show(Me)
@@ -1015,7 +1037,7 @@ Partial Public Class DashboardForm
     ''' These three handlers, the GSTR1 one and the two GSTR3B ones share MainWindow. The strings
     ''' set in ReportType must match what MainWindow expects, character for character.
     ''' </summary>
-    Private Sub OnGstSaleCompatibleClick(ByVal sender As Object, ByVal e As EventArgs) Handles GstSaleCompatibleMenuItem.Click
+    Private Sub OnGstSaleCompatibleClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem142.Click
         If HasOtherOpenForms() = False Then
             If GstSalesReportForm.Visible = False Then
                 GstSearchForm.Show(Me)
@@ -1025,7 +1047,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnGstPurchaseCompatibleClick(ByVal sender As Object, ByVal e As EventArgs) Handles GstPurchaseCompatibleMenuItem.Click
+    Private Sub OnGstPurchaseCompatibleClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem152.Click
         If HasOtherOpenForms() = False Then
             If GstPurchaseReportForm.Visible = False Then
                 GstSearchForm.Show(Me)
@@ -1035,7 +1057,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnGstExpenseCompatibleClick(ByVal sender As Object, ByVal e As EventArgs) Handles GstExpenseCompatibleMenuItem.Click
+    Private Sub OnGstExpenseCompatibleClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentySeventhMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If IndirectExpenseReport.Visible = False Then
                 GstSearchForm.Show(Me)
@@ -1053,6 +1075,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
+#If False Then
     Private Sub OnBwsxMenuClick(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If TrialBalanceForm.Visible = False Then
@@ -1076,13 +1099,14 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
     ''' <summary>
-    ''' The online store entry takes one of three routes. Admin mode opens the lite form. Otherwise
-    ''' an existing OnlineStore row opens the store dashboard, and no row opens the setup form, each
-    ''' behind the same plan check.
+    ''' The online store entry takes one of three routes. Admin mode opens the sample store page.
+    ''' Otherwise an existing OnlineStore row opens the store dashboard, and no row opens the sample
+    ''' store page, each behind the same plan check.
     ''' </summary>
-    Private Sub OnOnlineStoreClick(ByVal sender As Object, ByVal e As EventArgs) Handles OnlineStoreMenuItem.Click
+    Private Sub OnOnlineStoreClick(ByVal sender As Object, ByVal e As EventArgs) Handles ThirteenthMenuItem.Click
         If HasOtherOpenForms() = False Then
             ' In admin mode the database query and the plan check below are skipped entirely.
             If AccessControl.IsAdminMode = False Then
@@ -1120,19 +1144,19 @@ Partial Public Class DashboardForm
                                 End If
                             Else
                                 ' This is the same plan check as on the row-found branch, placed
-                                ' in front of the setup form. Both copies have to change together.
+                                ' in front of the sample store page. Both copies have to change together.
                                 If Defaults.ShowIrn = True Then
                                     If Defaults.ShowBatchNo = False Then
                                         MessageBox.Show("This feature is not included in your current subscription plan. Please upgrade to access this feature.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                         Exit Sub
                                     Else
-                                        If OnlineStoreSetupForm.Visible = False Then
-                                            OnlineStoreSetupForm.Show(Me)
+                                        If SampleOnlineStoreForm.Visible = False Then
+                                            SampleOnlineStoreForm.Show(Me)
                                         End If
                                     End If
                                 Else
-                                    If OnlineStoreSetupForm.Visible = False Then
-                                        OnlineStoreSetupForm.Show(Me)
+                                    If SampleOnlineStoreForm.Visible = False Then
+                                        SampleOnlineStoreForm.Show(Me)
                                     End If
                                 End If
                             End If
@@ -1140,8 +1164,8 @@ Partial Public Class DashboardForm
                     End Using
                 End Using
             Else
-                If OnlineStoreLiteForm.Visible = False Then
-                    OnlineStoreLiteForm.Show(Me)
+                If SampleOnlineStoreForm.Visible = False Then
+                    SampleOnlineStoreForm.Show(Me)
                 End If
             End If
         End If

@@ -11,307 +11,307 @@ Partial Public Class DashboardForm
     ''' another form open, and it opens the target only if it is not already visible. Show(Me) makes
     ''' the dashboard the owner, so the window stays above it and is minimized and closed with it.
     ''' </summary>
-    Private Sub OpenMenuWindow01(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bezo.Click
+    Private Sub OpenMenuWindow01(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchExpensesToolStripMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingSale.Visible = False Then
+            If ExpenseReportForm.Visible = False Then
                 ' The Visible check also stops a second LogMenuClick when the menu is clicked
                 ' while the window is already open.
-                FrmTradingSale.Show(Me)
+                ExpenseReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow02(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bflx.Click
+    Private Sub OpenMenuWindow02(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TwentySixthMenuItem2.Click
         If HasOtherOpenForms() = False Then
-            If LcSale1.Visible = False Then
-                LcSale1.Show(Me)
+            If IndirectExpensesReportForm.Visible = False Then
+                IndirectExpensesReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow03(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bezt.Click
+    Private Sub OpenMenuWindow03(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CriticalLevelToolStripMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingPurchase.Visible = False Then
-                FrmTradingPurchase.Show(Me)
+            If LowLevelStockForm.Visible = False Then
+                LowLevelStockForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow04(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bezu.Click
+    Private Sub OpenMenuWindow04(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StockAvailabilityToolStripMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingSaleReturn.Visible = False Then
-                FrmTradingSaleReturn.Show(Me)
+            If StockAvailabilityForm.Visible = False Then
+                StockAvailabilityForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow05(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bezv.Click
+    Private Sub OpenMenuWindow05(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StockRegisterToolStripMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingPurcReturn.Visible = False Then
-                FrmTradingPurcReturn.Show(Me)
+            If ItemRegisterReportForm.Visible = False Then
+                ItemRegisterReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow06(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bezw.Click
+    Private Sub OpenMenuWindow06(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StockAdjustmentsToolStripMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingEstimate.Visible = False Then
-                FrmTradingEstimate.Show(Me)
+            If StockAdjustmentReportForm.Visible = False Then
+                StockAdjustmentReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow07(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bezx.Click
+    Private Sub OpenMenuWindow07(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemListToolStripMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingOrder.Visible = False Then
-                FrmTradingOrder.Show(Me)
+            If ItemListReportForm.Visible = False Then
+                ItemListReportForm.Show(Me)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow08(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bezy.Click
+    Private Sub OpenMenuWindow08(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaterialStockToolStripMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingStockJournal.Visible = False Then
-                FrmTradingStockJournal.Show(Me)
+            If StockReportForm.Visible = False Then
+                StockReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow09(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfaa.Click
+    Private Sub OpenMenuWindow09(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchPurchasesToolStripMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingDelivery.Visible = False Then
-                FrmTradingDelivery.Show(Me)
+            If PurchaseReportForm.Visible = False Then
+                PurchaseReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow10(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfab.Click
+    Private Sub OpenMenuWindow10(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductwisePurchasesToolStripMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingDeliveryReturn.Visible = False Then
-                FrmTradingDeliveryReturn.Show(Me)
+            If ProductwisePurchasesReport.Visible = False Then
+                ProductwisePurchasesReport.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow11(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfac.Click
+    Private Sub OpenMenuWindow11(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VendorwisePurchasesToolStripMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingReceipt.Visible = False Then
-                FrmTradingReceipt.Show(Me)
+            If SupplierwisePurchasesReport.Visible = False Then
+                SupplierwisePurchasesReport.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow12(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgp.Click
+    Private Sub OpenMenuWindow12(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SeventhMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmUserInterfaceSetupSetup.Visible = False Then
-                FrmUserInterfaceSetupSetup.Show(Me)
+            If BillwisePurchaseSummaryForm.Visible = False Then
+                BillwisePurchaseSummaryForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow13(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgq.Click
+    Private Sub OpenMenuWindow13(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EighthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingCurrency.Visible = False Then
-                FrmTradingCurrency.Show(Me)
+            If ItemwisePurchaseSummaryForm.Visible = False Then
+                ItemwisePurchaseSummaryForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow14(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgr.Click
+    Private Sub OpenMenuWindow14(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NinthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingTaxLedger.Visible = False Then
-                FrmTradingTaxLedger.Show(Me)
+            If SupplierPurchaseSummaryForm.Visible = False Then
+                SupplierPurchaseSummaryForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow15(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfdq.Click
+    Private Sub OpenMenuWindow15(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BusinessTrendMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingItem.Visible = False Then
-                FrmTradingItem.Show(Me)
+            If BusinessAnalysisForm.Visible = False Then
+                BusinessAnalysisForm.Show(Me)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow16(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfdk.Click
+    Private Sub OpenMenuWindow16(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FastMovingMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingGersFrm.Visible = False Then
-                FrmTradingGersFrm.Show(Me)
+            If FastMovingItemsReport.Visible = False Then
+                FastMovingItemsReport.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow17(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfdl.Click
+    Private Sub OpenMenuWindow17(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NotMovingMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingLedger.Visible = False Then
-                FrmTradingLedger.Show(Me)
+            If StockNotMovingReport.Visible = False Then
+                StockNotMovingReport.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow18(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfet.Click
+    Private Sub OpenMenuWindow18(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem08.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingStockBarCode.Visible = False Then
-                FrmTradingStockBarCode.Show(Me)
+            If NearExpiryReportForm.Visible = False Then
+                NearExpiryReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow19(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfeu.Click
+    Private Sub OpenMenuWindow19(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem09.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingLedgerBarCode.Visible = False Then
-                FrmTradingLedgerBarCode.Show(Me)
+            If ExpiredItemsReportForm.Visible = False Then
+                ExpiredItemsReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow20(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgt.Click
+    Private Sub OpenMenuWindow20(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EleventhMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingUnit.Visible = False Then
-                FrmTradingUnit.Show(Me)
+            If ItemwiseBatchReportForm.Visible = False Then
+                ItemwiseBatchReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow21(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgu.Click
+    Private Sub OpenMenuWindow21(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TwelfthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingUnitTwo.Visible = False Then
-                FrmTradingUnitTwo.Show(Me)
+            If ItemwiseSerialsForm.Visible = False Then
+                ItemwiseSerialsForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow22(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfad.Click
+    Private Sub OpenMenuWindow22(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurchaseReturnsToolStripMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingDebitNote.Visible = False Then
-                FrmTradingDebitNote.Show(Me)
+            If SearchPurchaseReturnsForm.Visible = False Then
+                SearchPurchaseReturnsForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow23(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfei.Click
+    Private Sub OpenMenuWindow23(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemwisePurchasesMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingCreditNote.Visible = False Then
-                FrmTradingCreditNote.Show(Me)
+            If ItemwisePurchasesReport.Visible = False Then
+                ItemwisePurchasesReport.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow24(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfaf.Click
+    Private Sub OpenMenuWindow24(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchSalesMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingTermsPayment.Visible = False Then
-                FrmTradingTermsPayment.Show(Me)
+            If SalesReportForm.Visible = False Then
+                SalesReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow25(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfic.Click
+    Private Sub OpenMenuWindow25(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SeventeenthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingPayrollSetting.Visible = False Then
-                FrmTradingPayrollSetting.Show(Me)
+            If EarnedPointsReportForm.Visible = False Then
+                EarnedPointsReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow26(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfid.Click
+    Private Sub OpenMenuWindow26(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EighteenthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingPayments.Visible = False Then
-                FrmTradingPayments.Show(Me)
+            If UsedPointsReportForm.Visible = False Then
+                UsedPointsReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow27(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfir.Click
+    Private Sub OpenMenuWindow27(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem042.Click
         If HasOtherOpenForms() = False Then
-            If LcReceiptsVoucherSetup.Visible = False Then
-                LcReceiptsVoucherSetup.Show(Me)
+            If TcsPayableReportForm.Visible = False Then
+                TcsPayableReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow28(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfis.Click
+    Private Sub OpenMenuWindow28(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem052.Click
         If HasOtherOpenForms() = False Then
-            If LcReceipts.Visible = False Then
-                LcReceipts.Show(Me)
+            If TcsReceivableReportForm.Visible = False Then
+                TcsReceivableReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow29(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgj.Click
+    Private Sub OpenMenuWindow29(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingAccountSetupLedger.Visible = False Then
-                FrmTradingAccountSetupLedger.Show(Me)
+            If SaleAgingReportForm.Visible = False Then
+                SaleAgingReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow30(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgs.Click
+    Private Sub OpenMenuWindow30(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TenthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingCurrencyList.Visible = False Then
-                FrmTradingCurrencyList.Show(Me)
+            If PurchaseAgingReportForm.Visible = False Then
+                PurchaseAgingReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow31(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfds.Click
+    Private Sub OpenMenuWindow31(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemwiseSalesMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingItemDetails.Visible = False Then
-                FrmTradingItemDetails.Show(Me)
+            If ItemwiseSalesReportForm.Visible = False Then
+                ItemwiseSalesReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow32(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgm.Click
+    Private Sub OpenMenuWindow32(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FourthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingAccountSetupGroup.Visible = False Then
-                FrmTradingAccountSetupGroup.Show(Me)
+            If ClientwiseSaleSummaryForm.Visible = False Then
+                ClientwiseSaleSummaryForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow33(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgn.Click
+    Private Sub OpenMenuWindow33(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FifthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingUnitList.Visible = False Then
-                FrmTradingUnitList.Show(Me)
+            If ItemSaleSummaryForm.Visible = False Then
+                ItemSaleSummaryForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow34(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgo.Click
+    Private Sub OpenMenuWindow34(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SixthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingUnitTwoList.Visible = False Then
-                FrmTradingUnitTwoList.Show(Me)
+            If InvoicewiseSaleSummaryForm.Visible = False Then
+                InvoicewiseSaleSummaryForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
@@ -321,108 +321,109 @@ Partial Public Class DashboardForm
     ''' Passes this form, the sender and the event args as one array to NumericTypes.Execute. Any
     ''' gating for this menu item happens there, not here.
     ''' </summary>
-    Private Sub ForwardMenuEvent35(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfea.Click
+    Private Sub ForwardMenuEvent35(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TodaySalesItemwiseMenuItem.Click
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
-    Private Sub OpenMenuWindow36(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfeb.Click
+    Private Sub OpenMenuWindow36(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StockSaleProfitMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingCreditNoteList.Visible = False Then
-                FrmTradingCreditNoteList.Show(Me)
+            If ItemwiseProfitForm.Visible = False Then
+                ItemwiseProfitForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow37(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfia.Click
+    Private Sub OpenMenuWindow37(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FifteenthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingTermsPaymentList.Visible = False Then
-                FrmTradingTermsPaymentList.Show(Me)
+            If CustomerProfitForm.Visible = False Then
+                CustomerProfitForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow38(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgz.Click
+    Private Sub OpenMenuWindow38(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FourteenthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingLedgerList.Visible = False Then
-                FrmTradingLedgerList.Show(Me)
+            If InventoryForm.Visible = False Then
+                InventoryForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow39(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bffr.Click
+    Private Sub OpenMenuWindow39(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem27.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingBrandList.Visible = False Then
-                FrmTradingBrandList.Show(Me)
+            If SaleReturnReportForm.Visible = False Then
+                SaleReturnReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow40(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfah.Click
+    Private Sub OpenMenuWindow40(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SupplierAccountMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If LcReceiptsVoucherList.Visible = False Then
-                LcReceiptsVoucherList.Show(Me)
+            If SupplierBalanceReport.Visible = False Then
+                SupplierBalanceReport.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenReportByBusinessType(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfai.Click
+    Private Sub OpenReportByBusinessType(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaymentHistoryMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingPaymentList.Visible = False Then
-                FrmTradingPaymentList.Show(Me)
+            If SupplierPaymentHistoryForm.Visible = False Then
+                SupplierPaymentHistoryForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow42(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfak.Click
+    Private Sub OpenMenuWindow42(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MonthlySalaryMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingPayrollSettingList.Visible = False Then
-                FrmTradingPayrollSettingList.Show(Me)
+            If StaffSalaryReportForm.Visible = False Then
+                StaffSalaryReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow43(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfal.Click
+    Private Sub OpenMenuWindow43(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommissionsMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If LcReceiptsList.Visible = False Then
-                LcReceiptsList.Show(Me)
+            If StaffCommissionReportForm.Visible = False Then
+                StaffCommissionReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow44(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgi.Click
+    Private Sub OpenMenuWindow44(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem36.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingAccountSetupLedgerList.Visible = False Then
-                FrmTradingAccountSetupLedgerList.Show(Me)
+            If StaffPaymentHistoryForm.Visible = False Then
+                StaffPaymentHistoryForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub ForwardMenuEvent45(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfam.Click
+    Private Sub ForwardMenuEvent45(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TodayAttendanceMenuItem.Click
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
-    Private Sub OpenMenuWindow46(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfan.Click
+    Private Sub OpenMenuWindow46(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchAttendanceMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingSalesReport.Visible = False Then
-                FrmTradingSalesReport.Show(Me)
+            If StaffAttendanceReportForm.Visible = False Then
+                StaffAttendanceReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub ForwardMenuEvent47(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfao.Click
+    Private Sub ForwardMenuEvent47(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MonthlyAttendanceMenuItem.Click
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
+#If False Then
     Private Sub OpenMenuWindow48(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If HasOtherOpenForms() = False Then
             If FrmApplicationSetup.Visible = False Then
@@ -430,18 +431,19 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+#End If
 
     Private Sub RunDefaultAction(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If HasOtherOpenForms() = False Then
-            InitializeDashboard2()
+            InitializeDashboard()
         End If
     End Sub
 
-    Private Sub ForwardMenuEvent50(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfee.Click
+    Private Sub ForwardMenuEvent50(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DayBookMenuItem.Click
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
-    Private Sub OpenMenuWindow51(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfef.Click
+    Private Sub OpenMenuWindow51(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CashBookMenuItem.Click
         If HasOtherOpenForms() = False Then
             If CashBookReportForm.Visible = False Then
                 CashBookReportForm.Show(Me)
@@ -450,109 +452,109 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenMenuWindow52(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfga.Click
+    Private Sub OpenMenuWindow52(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem31.Click
         If HasOtherOpenForms() = False Then
-            If lcReceiptReport.Visible = False Then
-                lcReceiptReport.Show(Me)
+            If BusinessBookReport.Visible = False Then
+                BusinessBookReport.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow53(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfaq.Click
+    Private Sub OpenMenuWindow53(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CashReceivedMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If SaleReturnReportForm.Visible = False Then
-                SaleReturnReportForm.Show(Me)
+            If PaymentReceivedReportForm.Visible = False Then
+                PaymentReceivedReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow54(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfas.Click
+    Private Sub OpenMenuWindow54(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaymentRegisterMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If SaleReturnReportForm.Visible = False Then
-                SaleReturnReportForm.Show(Me)
+            If PaymentReceivedReportForm.Visible = False Then
+                PaymentReceivedReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow55(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfim.Click
+    Private Sub OpenMenuWindow55(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TwentySixthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingStockVsReceiptAndPayment.Visible = False Then
-                FrmTradingStockVsReceiptAndPayment.Show(Me)
+            If PaymentOutReportForm.Visible = False Then
+                PaymentOutReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow56(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfer.Click
+    Private Sub OpenMenuWindow56(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem06.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingSaleReportNew.Visible = False Then
-                FrmTradingSaleReportNew.Show(Me)
+            If InputOutputTaxReportForm.Visible = False Then
+                InputOutputTaxReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow57(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfed.Click
+    Private Sub OpenMenuWindow57(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProfitLossSummaryMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingPurchaseReportNew.Visible = False Then
-                FrmTradingPurchaseReportNew.Show(Me)
+            If ProfitLossSummaryForm.Visible = False Then
+                ProfitLossSummaryForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow58(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfmg.Click
+    Private Sub OpenMenuWindow58(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TwentyNinthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmStockAvailableReport.Visible = False Then
-                FrmStockAvailableReport.Show(Me)
+            If ChartOfAccountsReport.Visible = False Then
+                ChartOfAccountsReport.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow59(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfml.Click
+    Private Sub OpenMenuWindow59(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThirtiethMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmStockAvailableReportNew.Visible = False Then
-                FrmStockAvailableReportNew.Show(Me)
+            If BalanceSheetForm.Visible = False Then
+                BalanceSheetForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow60(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfdh.Click
+    Private Sub OpenMenuWindow60(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AmountDueMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingLedgerStatement.Visible = False Then
-                FrmTradingLedgerStatement.Show(Me)
+            If CustomerAmountDueReport.Visible = False Then
+                CustomerAmountDueReport.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow61(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfdz.Click
+    Private Sub OpenMenuWindow61(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaymentHistoryMenuItem2.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingCreditLimits.Visible = False Then
-                FrmTradingCreditLimits.Show(Me)
+            If ClientPaymentHistoryForm.Visible = False Then
+                ClientPaymentHistoryForm.Show(Me)
                 LogMenuClick(sender)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow62(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgd.Click
+    Private Sub OpenMenuWindow62(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem34.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingBalanceSheet.Visible = False Then
-                FrmTradingBalanceSheet.Show(Me)
+            If ClientBalanceReportForm.Visible = False Then
+                ClientBalanceReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenGstSaleReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgk.Click
+    Private Sub OpenGstSaleReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingGSTSale.Visible = False Then
+            If GstSalesReportForm.Visible = False Then
                 GstSearchForm.Show(Me)
                 GstSearchForm._reportType = "GSTSALECOMPATIBLE"
                 LogMenuClick(sender)
@@ -560,27 +562,27 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenMenuWindow64(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfij.Click
+    Private Sub OpenMenuWindow64(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TwentyThirdMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingProfitAndLoseAccountReport.Visible = False Then
-                FrmTradingProfitAndLoseAccountReport.Show(Me)
+            If NearExpiryWarrantyForm.Visible = False Then
+                NearExpiryWarrantyForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow65(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfil.Click
+    Private Sub OpenMenuWindow65(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TwentyFifthMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingClosingStock.Visible = False Then
-                FrmTradingClosingStock.Show(Me)
+            If ActiveRecurringReportForm.Visible = False Then
+                ActiveRecurringReportForm.Show(Me)
                 LogMenuClick(sender)
             End If
         End If
     End Sub
 
-    Private Sub OpenGstPurchaseReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfgl.Click
+    Private Sub OpenGstPurchaseReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThirdMenuItem.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingGstPurchase.Visible = False Then
+            If GstPurchaseReportForm.Visible = False Then
                 GstSearchForm.Show(Me)
                 GstSearchForm._reportType = "GSTPURCHASECOMPATIBLE"
                 LogMenuClick(sender)
@@ -588,7 +590,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenReportByBusinessType2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfjn.Click
+    Private Sub OpenReportByBusinessType2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem262.Click
         If HasOtherOpenForms() = False Then
             ' The comparison is exact and case-sensitive. A value such as "general" or an empty
             ' string goes to Case Else, which opens the same InvoiceBuilder as "General".
@@ -612,13 +614,13 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenRestaurantOrSalesReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfjo.Click
+    Private Sub OpenRestaurantOrSalesReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem272.Click
         If HasOtherOpenForms() = False Then
             ' Only the exact text "Restaurant" opens the restaurant report. Every other business
             ' type, including an unset one, gets InvoiceList.
             If BusinessType = "Restaurant" Then
-                If FrmRestaurantSalesReport.Visible = False Then
-                    FrmRestaurantSalesReport.Show(Me)
+                If SaleHistoryForm.Visible = False Then
+                    SaleHistoryForm.Show(Me)
                 End If
             Else
                 If InvoiceListForm.Visible = False Then
@@ -628,7 +630,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub CheckPaymentReceivedPermission(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bezb.Click
+    Private Sub CheckPaymentReceivedPermission(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImagePaymentSummary.Click
         If HasOtherOpenForms() = False Then
             ' The rights check comes before the visibility check. A denied user sees the alert and
             ' nothing is shown, even if the form is already open.
@@ -636,13 +638,13 @@ Partial Public Class DashboardForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return
             End If
-            If SaleReturnReportForm.Visible = False Then
-                SaleReturnReportForm.Show(Me)
+            If PaymentReceivedReportForm.Visible = False Then
+                PaymentReceivedReportForm.Show(Me)
             End If
         End If
     End Sub
 
-    Private Sub OpenReportByBusinessTypeReverse(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfco.Click
+    Private Sub OpenReportByBusinessTypeReverse(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InvoiceButton.Click
         If HasOtherOpenForms() = False Then
             Select Case BusinessType
                 Case "General"
@@ -664,7 +666,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenMenuWindow71(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfcr.Click
+    Private Sub OpenMenuWindow71(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuotationButton.Click
         If HasOtherOpenForms() = False Then
             If QuotationForm.Visible = False Then
                 QuotationForm.Show(Me)
@@ -672,7 +674,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenMenuWindow72(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfcp.Click
+    Private Sub OpenMenuWindow72(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddPurchaseButton.Click
         If HasOtherOpenForms() = False Then
             If PurchaseEntryForm.Visible = False Then
                 PurchaseEntryForm.Show(Me)
@@ -680,15 +682,15 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenMenuWindow73(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfct.Click
+    Private Sub OpenMenuWindow73(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddExpenseButton.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingRegularSaleSetting.Visible = False Then
-                FrmTradingRegularSaleSetting.Show(Me)
+            If ExpenseTypeForm.Visible = False Then
+                ExpenseTypeForm.Show(Me)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow74(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfcq.Click
+    Private Sub OpenMenuWindow74(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddClientButton.Click
         If HasOtherOpenForms() = False Then
             If CustomerAccountForm.Visible = False Then
                 CustomerAccountForm.Show(Me)
@@ -696,38 +698,38 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenMenuWindow75(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfew.Click
+    Private Sub OpenMenuWindow75(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button02.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingOtherStock.Visible = False Then
-                FrmTradingOtherStock.Show(Me)
+            If ClientPaymentForm.Visible = False Then
+                ClientPaymentForm.Show(Me)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow76(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bfev.Click
+    Private Sub OpenMenuWindow76(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button01.Click
         If HasOtherOpenForms() = False Then
-            If FrmTradingOtherStockList.Visible = False Then
-                FrmTradingOtherStockList.Show(Me)
+            If PaymentOutForm.Visible = False Then
+                PaymentOutForm.Show(Me)
             End If
         End If
     End Sub
 
-    Private Sub CheckPermissionBeforeOpen(sender As Object, e As EventArgs) Handles bezd.Click
+    Private Sub CheckPermissionBeforeOpen(sender As Object, e As EventArgs) Handles ImageSettings.Click
         If HasOtherOpenForms() = False Then
             If Not UserRights.IsRestrictedMode Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return
             End If
-            If Not (FrmTransactionEdit.Visible) Then
-                FrmTransactionEdit.Show(Me)
+            If Not (PrintSettingsForm.Visible) Then
+                PrintSettingsForm.Show(Me)
             End If
         End If
     End Sub
 
-    Private Sub OpenMenuWindow78(sender As Object, e As EventArgs) Handles bfdy.Click
+    Private Sub OpenMenuWindow78(sender As Object, e As EventArgs) Handles GstCalculatorImage.Click
         If HasOtherOpenForms() = False Then
-            If NumberProperties1.Visible = False Then
-                NumberProperties1.Show(Me)
+            If GstCalculatorForm.Visible = False Then
+                GstCalculatorForm.Show(Me)
             End If
         End If
     End Sub
@@ -743,7 +745,7 @@ Partial Public Class DashboardForm
     ''' <summary>
     ''' Runs each time the supplier panel gains focus, so the list is reloaded on every entry.
     ''' </summary>
-    Private Sub RefreshSuppliers(sender As Object, e As EventArgs) Handles bfhn.Enter
+    Private Sub RefreshSuppliers(sender As Object, e As EventArgs) Handles FirstTabPage.Enter
         LoadSuppliers()
     End Sub
 
@@ -860,7 +862,7 @@ Partial Public Class DashboardForm
     ''' Runs each time the customer panel gains focus, reloading the customer summary on every
     ''' entry.
     ''' </summary>
-    Private Sub RefreshCustomers(sender As Object, e As EventArgs) Handles bfho.Enter
+    Private Sub RefreshCustomers(sender As Object, e As EventArgs) Handles SecondTabPage.Enter
         LoadCustomers()
     End Sub
 

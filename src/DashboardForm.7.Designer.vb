@@ -184,6 +184,12 @@ Partial Public Class DashboardForm
         Me.MenuItem142 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem152 = New System.Windows.Forms.ToolStripMenuItem()
         Me.TwentySeventhMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem27 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ProductwisePurchasesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.VendorwisePurchasesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PurchaseReturnsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem02 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TwentyFifthMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem03 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem04 = New System.Windows.Forms.ToolStripMenuItem()
@@ -205,6 +211,11 @@ Partial Public Class DashboardForm
         Me.DeviceStarterTimer = New System.Windows.Forms.Timer(Me._components)
         Me.OneClickTimer = New System.Windows.Forms.Timer(Me._components)
         Me.ReminderViewTimer = New System.Windows.Forms.Timer(Me._components)
+        Me.StatusTimer = New System.Windows.Forms.Timer(Me._components)
+        Me.AppUpdateTimer = New System.Windows.Forms.Timer(Me._components)
+        Me.SmsQueueTimer = New System.Windows.Forms.Timer(Me._components)
+        Me.ErrorReportingTimer = New System.Windows.Forms.Timer(Me._components)
+        Me.TimeTimer = New System.Windows.Forms.Timer(Me._components)
         Me.AppUpdateWorker = New System.ComponentModel.BackgroundWorker()
         Me.BackgroundSMSQueue = New System.ComponentModel.BackgroundWorker()
         Me.BackgroundWorkerHost = New System.ComponentModel.BackgroundWorker()
@@ -224,11 +235,20 @@ Partial Public Class DashboardForm
         Me.Button02 = New System.Windows.Forms.Button()
         Me.Button03 = New System.Windows.Forms.Button()
         Me.SecondButton = New System.Windows.Forms.Button()
+        Me.AddReminderButton = New System.Windows.Forms.Button()
+        Me.Button04 = New System.Windows.Forms.Button()
+        Me.Button05 = New System.Windows.Forms.Button()
+        Me.Button06 = New System.Windows.Forms.Button()
+        Me.Button07 = New System.Windows.Forms.Button()
+        Me.Button08 = New System.Windows.Forms.Button()
         Me.OneClickImage = New System.Windows.Forms.PictureBox()
         Me.ImageViewReminders = New System.Windows.Forms.PictureBox()
         Me.ReminderCountLabel = New System.Windows.Forms.Label()
         Me.ImagePaymentSummary = New System.Windows.Forms.PictureBox()
         Me.ImageSettings = New System.Windows.Forms.PictureBox()
+        Me.GstCalculatorImage = New System.Windows.Forms.PictureBox()
+        Me.SecondPictureBox = New System.Windows.Forms.PictureBox()
+        Me.FirstPictureBox = New System.Windows.Forms.PictureBox()
         Me.FirstPictureBox2 = New System.Windows.Forms.PictureBox()
         Me.PreviewPictureBox = New System.Windows.Forms.PictureBox()
         Me.SharingButton = New System.Windows.Forms.PictureBox()
@@ -626,7 +646,7 @@ Partial Public Class DashboardForm
         Me.SAlesToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SearchSalesMenuItem,
             Me.ItemwiseSalesMenuItem, Me.FirstMenuItem, Me.SixthMenuItem, Me.FourthMenuItem, Me.FifthMenuItem,
             Me.FourteenthMenuItem, Me.StockSaleProfitMenuItem, Me.FifteenthMenuItem, Me.TwentyFifthMenuItem,
-            Me.TwentyThirdMenuItem, Me.SecondMenuItem})
+            Me.TwentyThirdMenuItem, Me.SecondMenuItem, Me.MenuItem27})
         Me.SAlesToolStripMenuItem.Name = "SAlesToolStripMenuItem"
         Me.SAlesToolStripMenuItem.Text = "Sales"
         Me.SearchSalesMenuItem.Name = "SearchSalesToolStripMenuItem"
@@ -653,9 +673,12 @@ Partial Public Class DashboardForm
         Me.TwentyThirdMenuItem.Text = "Near Expiry Warranty"
         Me.SecondMenuItem.Name = "GSTSalesToolStripMenuItem"
         Me.SecondMenuItem.Text = "GST Sales"
+        Me.MenuItem27.Name = "SearchSaleReturnsToolStripMenuItem"
+        Me.MenuItem27.Text = "Search Sale Returns"
         Me.PurchasesToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SearchPurchasesToolStripMenuItem,
             Me.ItemwisePurchasesMenuItem, Me.TenthMenuItem, Me.SeventhMenuItem, Me.EighthMenuItem, Me.NinthMenuItem,
-            Me.ThirdMenuItem})
+            Me.ThirdMenuItem, Me.ProductwisePurchasesToolStripMenuItem, Me.VendorwisePurchasesToolStripMenuItem,
+            Me.PurchaseReturnsToolStripMenuItem})
         Me.PurchasesToolStripMenuItem.Name = "PurchasesToolStripMenuItem"
         Me.PurchasesToolStripMenuItem.Text = "Purchases"
         Me.SearchPurchasesToolStripMenuItem.Name = "SearchPurchasesToolStripMenuItem"
@@ -672,6 +695,12 @@ Partial Public Class DashboardForm
         Me.NinthMenuItem.Text = "Supplierwise Purchase Summary"
         Me.ThirdMenuItem.Name = "GSTPurchasesToolStripMenuItem"
         Me.ThirdMenuItem.Text = "GST Purchases"
+        Me.ProductwisePurchasesToolStripMenuItem.Name = "ProductwisePurchasesToolStripMenuItem"
+        Me.ProductwisePurchasesToolStripMenuItem.Text = "Productwise Purchases"
+        Me.VendorwisePurchasesToolStripMenuItem.Name = "VendorwisePurchasesToolStripMenuItem"
+        Me.VendorwisePurchasesToolStripMenuItem.Text = "Vendorwise Purchases"
+        Me.PurchaseReturnsToolStripMenuItem.Name = "PurchaseReturnsToolStripMenuItem"
+        Me.PurchaseReturnsToolStripMenuItem.Text = "Purchase Returns"
         Me.InventoryToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.StockRegisterToolStripMenuItem,
             Me.StockAvailabilityToolStripMenuItem, Me.CriticalLevelToolStripMenuItem,
             Me.StockAdjustmentsToolStripMenuItem, Me.MaterialStockToolStripMenuItem, Me.FastMovingMenuItem,
@@ -816,8 +845,14 @@ Partial Public Class DashboardForm
         'CellContextMenu, FirstContextMenu, RowContextMenu, SecondContextMenu
         '
         Me.CellContextMenu.Name = "ContextMenuStripHelp"
+        Me.FirstContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TwentyFifthMenuItem2})
         Me.FirstContextMenu.Name = "ContextMenuStripCloud"
+        Me.TwentyFifthMenuItem2.Name = "RestoreDataToolStripMenuItem"
+        Me.TwentyFifthMenuItem2.Text = "Restore Data"
+        Me.RowContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem02})
         Me.RowContextMenu.Name = "ContextMenuStripAmtDue"
+        Me.MenuItem02.Name = "DetailsToolStripMenuItem"
+        Me.MenuItem02.Text = "Details"
         Me.SecondContextMenu.Name = "ContextMenuFavourite"
         '
         'quickPanel: search box and quick buttons
@@ -826,9 +861,10 @@ Partial Public Class DashboardForm
         quickPanel.Dock = System.Windows.Forms.DockStyle.Top
         quickPanel.Controls.AddRange(New System.Windows.Forms.Control() {Me.SearchTypeComboBox, searchPanel, Me._btnsearch,
             Me.InvoiceButton, Me.QuotationButton, Me.AddPurchaseButton, Me.AddClientButton, Me.AddExpenseButton,
-            Me.Button01, Me.Button02, Me.OneClickImage, Me.ImageViewReminders, Me.ReminderCountLabel, Me.ImagePaymentSummary,
-            Me.ImageSettings, Me.FirstPictureBox2, Me.PreviewPictureBox, Me.SharingButton, Me.SecondButton, Me.Button03,
-            Me.IndicatorInternet, Me.IndicatorBiometric})
+            Me.AddReminderButton, Me.Button01, Me.Button02, Me.OneClickImage, Me.ImageViewReminders, Me.ReminderCountLabel,
+            Me.ImagePaymentSummary, Me.GstCalculatorImage, Me.ImageSettings, Me.FirstPictureBox2, Me.PreviewPictureBox,
+            Me.SharingButton, Me.SecondButton, Me.Button03, Me.SecondPictureBox, Me.FirstPictureBox, Me.IndicatorInternet,
+            Me.IndicatorBiometric, Me.Button04, Me.Button05, Me.Button06, Me.Button07, Me.Button08})
         '
         'SearchTypeComboBox
         '
@@ -870,6 +906,9 @@ Partial Public Class DashboardForm
         Me.AddExpenseButton.AutoSize = True
         Me.AddExpenseButton.Name = "btnaddexpense"
         Me.AddExpenseButton.Text = "Add Expense"
+        Me.AddReminderButton.AutoSize = True
+        Me.AddReminderButton.Name = "btnaddreminder"
+        Me.AddReminderButton.Text = "Add Reminder"
         Me.Button01.AutoSize = True
         Me.Button01.Name = "btnsupplierpaymentout"
         Me.Button01.Text = "Supplier Payment Out"
@@ -882,6 +921,21 @@ Partial Public Class DashboardForm
         Me.Button03.AutoSize = True
         Me.Button03.Name = "btnhelp"
         Me.Button03.Text = "Help"
+        Me.Button04.AutoSize = True
+        Me.Button04.Name = "btnNavPanelStockSummary"
+        Me.Button04.Text = "Stock Summary"
+        Me.Button05.AutoSize = True
+        Me.Button05.Name = "btnNavPanelDailySummary"
+        Me.Button05.Text = "Daily Summary"
+        Me.Button06.AutoSize = True
+        Me.Button06.Name = "btnNavPanelBusinesAnalysis"
+        Me.Button06.Text = "Business Analysis"
+        Me.Button07.AutoSize = True
+        Me.Button07.Name = "btnNavPanelCashBook"
+        Me.Button07.Text = "Cash Book"
+        Me.Button08.AutoSize = True
+        Me.Button08.Name = "btnnavpanelledger"
+        Me.Button08.Text = "Ledger"
         '
         'quick images (blank until the code sets their images; the tool tip names them)
         '
@@ -901,6 +955,18 @@ Partial Public Class DashboardForm
         Me.ImagePaymentSummary.Name = "ImagePaymentSummary"
         Me.ImagePaymentSummary.Size = New System.Drawing.Size(28, 28)
         Me.ToolTip1.SetToolTip(Me.ImagePaymentSummary, "Payment Summary")
+        Me.GstCalculatorImage.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.GstCalculatorImage.Name = "ImageGstCalculator"
+        Me.GstCalculatorImage.Size = New System.Drawing.Size(28, 28)
+        Me.ToolTip1.SetToolTip(Me.GstCalculatorImage, "GST Calculator")
+        Me.SecondPictureBox.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.SecondPictureBox.Name = "ImageLock"
+        Me.SecondPictureBox.Size = New System.Drawing.Size(28, 28)
+        Me.ToolTip1.SetToolTip(Me.SecondPictureBox, "Lock")
+        Me.FirstPictureBox.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.FirstPictureBox.Name = "ImageLogout"
+        Me.FirstPictureBox.Size = New System.Drawing.Size(28, 28)
+        Me.ToolTip1.SetToolTip(Me.FirstPictureBox, "Logout")
         Me.ImageSettings.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.ImageSettings.Name = "ImageSettings"
         Me.ImageSettings.Size = New System.Drawing.Size(28, 28)

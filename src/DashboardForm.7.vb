@@ -117,7 +117,7 @@ Partial Public Class DashboardForm
 	''' Entering the tab reloads client balances, not daily transactions. Re-entering while a load
 	''' is running does nothing.
 	''' </summary>
-	Private Sub OnRefreshDailyTransactionsClick(ByVal sender As Object, ByVal e As EventArgs) Handles AmtDueTabPage.Enter
+	Private Sub OnRefreshDailyTransactionsClick(ByVal sender As Object, ByVal e As EventArgs) Handles AmountDueTab.Enter
 		RefreshClientBalances()
 	End Sub
 
@@ -205,7 +205,7 @@ Partial Public Class DashboardForm
 		If e.RowIndex >= 0 Then
 			Dim intX As Integer = System.Windows.Forms.Control.MousePosition.X - Me.Location.X - 5
 			Dim intY As Integer = System.Windows.Forms.Control.MousePosition.Y - Me.Location.Y - 23
-			Dim menuLocation As Point = New Point(intX, intY)
+			Dim menuLocation As System.Drawing.Point = New System.Drawing.Point(intX, intY)
 			Me.RowContextMenu.Show(Me, menuLocation)
 			' ContextMenuStrip.Show does not block, so the key is stored before any menu item
 			' click reads it.
@@ -213,7 +213,7 @@ Partial Public Class DashboardForm
 		End If
 	End Sub
 
-	Private Sub ShowSelectedActions(ByVal sender As Object, ByVal e As EventArgs) Handles ViewLedgerMenuItem.Click
+	Private Sub ShowSelectedActions(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem02.Click
 		If Not My.Forms.CustomerAccountForm.Visible Then
 			' Hands the clicked ClientId over through SelectedId. If the member form is already
 			' visible, the click does nothing.
@@ -222,7 +222,7 @@ Partial Public Class DashboardForm
 		End If
 	End Sub
 
-	Private Sub OnRefreshTransactionsClick(ByVal sender As Object, ByVal e As EventArgs) Handles AmtRecTabPage.Enter
+	Private Sub OnRefreshTransactionsClick(ByVal sender As Object, ByVal e As EventArgs) Handles TabPageAmtRec.Enter
 		RefreshTransactions()
 	End Sub
 
@@ -279,7 +279,7 @@ Partial Public Class DashboardForm
 		Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
 	End Sub
 
-	Private Sub OnRefreshAlertsClick(ByVal sender As Object, ByVal e As EventArgs) Handles AlertsTabPage.Enter
+	Private Sub OnRefreshAlertsClick(ByVal sender As Object, ByVal e As EventArgs) Handles AlertsTab.Enter
 		RefreshAlerts()
 	End Sub
 

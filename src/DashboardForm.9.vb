@@ -99,12 +99,12 @@ Partial Public Class DashboardForm
             ' slide halfway.
             ImageViewReminders.Enabled = False
             Dim startLocation As New Point(_firstPanelBaseX, 93)
-            RemindersSlideForm.Show(Me)
+            ReminderViewForm.Show(Me)
             _firstPanelX = _firstPanelBaseX
-            RemindersSlideForm.Location = startLocation
+            ReminderViewForm.Location = startLocation
             ' The panel is placed at a fixed Y of 93 and sized 64 pixels shorter than the
             ' dashboard.
-            RemindersSlideForm.Height = Me.Height - 64
+            ReminderViewForm.Height = Me.Height - 64
             ReminderViewTimer.Enabled = True
         Else
             ImageViewReminders.Enabled = False
@@ -120,7 +120,7 @@ Partial Public Class DashboardForm
         If _firstPanelOpen = False Then
             _firstPanelX -= 30
             Dim openingLocation As New Point(_firstPanelX, 93)
-            RemindersSlideForm.Location = openingLocation
+            ReminderViewForm.Location = openingLocation
             _firstPanelSlide += 30
             ' The slide offset moves 0 to 360 in 30-pixel steps, 12 ticks, and the test needs an
             ' exact 360. The step must divide 360, and the offset must start at 0, as it does
@@ -133,12 +133,12 @@ Partial Public Class DashboardForm
         Else
             _firstPanelX += 30
             Dim closingLocation As New Point(_firstPanelX, 93)
-            RemindersSlideForm.Location = closingLocation
+            ReminderViewForm.Location = closingLocation
             _firstPanelSlide -= 30
             If _firstPanelSlide <= 0 Then
                 ReminderViewTimer.Enabled = False
                 _firstPanelOpen = False
-                RemindersSlideForm.Close()
+                ReminderViewForm.Close()
                 ImageViewReminders.Enabled = True
             End If
         End If
@@ -152,12 +152,12 @@ Partial Public Class DashboardForm
         If _isMaximized = False Then
             OneClickImage.Enabled = False
             Dim startLocation As New Point(_primaryScreenWidth, 93)
-            OneClickSlideForm.Show(Me)
+            QuickSaleForm.Show(Me)
             ' Same slide as the reminders panel. _rowsDeleted holds the panel's X, starting at
             ' _primaryScreenWidth. _rowsUpdated holds the slide offset, 0 to 360.
             _rowsDeleted = _primaryScreenWidth
-            OneClickSlideForm.Location = startLocation
-            OneClickSlideForm.Height = Me.Height - 64
+            QuickSaleForm.Location = startLocation
+            QuickSaleForm.Height = Me.Height - 64
             OneClickTimer.Enabled = True
         Else
             OneClickImage.Enabled = False
@@ -171,7 +171,7 @@ Partial Public Class DashboardForm
         If _isMaximized = False Then
             _rowsDeleted -= 30
             Dim openingLocation As New Point(_rowsDeleted, 93)
-            OneClickSlideForm.Location = openingLocation
+            QuickSaleForm.Location = openingLocation
             _rowsUpdated += 30
             ' Needs the same exact multiple of 30 as the first panel.
             If _rowsUpdated = 360 Then
@@ -182,12 +182,12 @@ Partial Public Class DashboardForm
         Else
             _rowsDeleted += 30
             Dim closingLocation As New Point(_rowsDeleted, 93)
-            OneClickSlideForm.Location = closingLocation
+            QuickSaleForm.Location = closingLocation
             _rowsUpdated -= 30
             If _rowsUpdated <= 0 Then
                 OneClickTimer.Enabled = False
                 _isMaximized = False
-                OneClickSlideForm.Close()
+                QuickSaleForm.Close()
                 OneClickImage.Enabled = True
             End If
         End If
@@ -242,11 +242,11 @@ Partial Public Class DashboardForm
                 _txtkeyword.Text = ""
                 SerialSearchForm.Show(Me)
             Case "Search in Stock"
-                If StockList.Visible = True Then Exit Sub
+                If PriceSearchForm.Visible = True Then Exit Sub
                 DocumentType = "Dashboard Search"
                 DocumentNumber = Trim(_txtkeyword.Text)
                 _txtkeyword.Text = ""
-                StockList.Show(Me)
+                PriceSearchForm.Show(Me)
             Case Else
                 MessageBox.Show("Invalid selection.")
         End Select
@@ -302,7 +302,7 @@ Partial Public Class DashboardForm
         _lblmask.Visible = False
     End Sub
 
-    Private Sub OpenSettingsDialog(sender As Object, e As EventArgs) Handles SettingsButton.Click
+    Private Sub OpenSettingsDialog(sender As Object, e As EventArgs) Handles AddReminderButton.Click
         ' Clears the search fields, so the last search's title and keyword are not left set while
         ' the modal dialog is open.
         DocumentType = String.Empty

@@ -238,6 +238,22 @@ Partial Module DashboardQueries
         End If
         Return AppUtilities.FormatAmount(ts * -1)
     End Function
+    ''' <summary>
+    ''' Credit minus debit for one account, summed over AccountRegister rows already read into
+    ''' accounts: the straight sum that BillingData.GetAccountBalance runs for accounts other than
+    ''' suppliers.
+    ''' </summary>
+    Private Function GetAccountBalance(ByVal accounts As DataTable, ByVal accountId As String, ByVal accountType As String) As Decimal
+        Dim balance As Decimal = 0
+        For Each row As DataRow In accounts.Rows
+            If String.Equals(row("AccountType").ToString, accountType, StringComparison.OrdinalIgnoreCase) AndAlso
+                    String.Equals(row("AccountId").ToString, accountId, StringComparison.OrdinalIgnoreCase) Then
+                If Not row("CrAmt") Is DBNull.Value Then balance += CDec(row("CrAmt"))
+                If Not row("DrAmt") Is DBNull.Value Then balance -= CDec(row("DrAmt"))
+            End If
+        Next
+        Return balance
+    End Function
     Public Function CountOpenQuotations() As Integer
         Dim val As Integer = 0
         Using cn As New SqlCeConnection(connectionString)

@@ -203,10 +203,10 @@ Partial Public Class DashboardForm
         ' 1 with both paths empty falls through to exit.
         If smartBackup = True Then
             If primaryPath <> String.Empty OrElse secondaryPath <> String.Empty Then
-                ' bxbl is shown before qkh is set to "Manual". Exit Sub skips Application.Exit and
-                ' Restart, so the process keeps running while bxbl is open.
-                bxbl.Show()
-                bxbl.qkh = "Manual"
+                ' The backup form is shown before its mode is set to "Manual". Exit Sub skips
+                ' Application.Exit and Restart, so the process keeps running while that form is open.
+                My.Forms.BackupProgressForm.Show()
+                My.Forms.BackupProgressForm._backupMode = "Manual"
                 Exit Sub
             End If
         End If
@@ -237,10 +237,10 @@ Partial Public Class DashboardForm
     ''' when it is visible and its image control is enabled.
     ''' </summary>
     Private Sub OnRefreshTick(sender As Object, e As EventArgs) Handles Me.Activated
-        If bxdf.Visible And ImageViewReminders.Enabled = True Then
+        If ReminderViewForm.Visible And ImageViewReminders.Enabled = True Then
             TogglePanel()
         End If
-        If bxde.Visible And OneClickImage.Enabled = True Then
+        If QuickSaleForm.Visible And OneClickImage.Enabled = True Then
             ToggleSecondPanel()
         End If
     End Sub
@@ -249,11 +249,11 @@ Partial Public Class DashboardForm
     ''' can refresh only the insights panel.
     ''' </summary>
     Friend Sub RefreshInsightsIfVisible()
-        If bxde.Visible And OneClickImage.Enabled = True Then
+        If QuickSaleForm.Visible And OneClickImage.Enabled = True Then
             ToggleSecondPanel()
         End If
     End Sub
-    Private Sub OnFormActivated(sender As Object, e As EventArgs) Handles bfbx.Tick
+    Private Sub OnFormActivated(sender As Object, e As EventArgs) Handles TimeTimer.Tick
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 7476153)
     End Sub
 
