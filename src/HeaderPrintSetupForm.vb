@@ -12,6 +12,11 @@ Public Class HeaderPrintSetupForm
     ''' closed again before the next Open, which throws if the connection is already open.
     ''' </summary>
     Dim con As New SqlCeConnection(connstr)
+    ''' <summary>
+    ''' The document type that the print preview sets before ShowDialog, one of the terms page's
+    ''' types. Empty when the form is opened from the settings.
+    ''' </summary>
+    Friend HeaderText As String = String.Empty
 
     Private Sub HeaderPrintSetupForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Replaces the icon set in the designer with the one associated with the running
@@ -20,6 +25,11 @@ Public Class HeaderPrintSetupForm
         Me.MainMenu.Renderer = New ToolStripProfessionalRenderer(New CustomColorTable)
 
         loadheader()
+        ' Opened from a print preview: the terms page of that document's type.
+        If TemplateTypeCombo.Items.Contains(HeaderText) Then
+            TermsMenuItem.PerformClick()
+            TemplateTypeCombo.SelectedItem = HeaderText
+        End If
     End Sub
 
     ''' <summary>
@@ -191,6 +201,8 @@ Public Class HeaderPrintSetupForm
             con.Close()
         End If
 
+        ' The print preview that opened this form re-renders its document after the dialog closes.
+        If My.Forms.DashboardForm.DocumentType = "PRINT PREVIEW" Then My.Forms.PrintPreviewForm2._reopenPreview = True
         MessageBox.Show("Header Print Setup Saved Successfully", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
         DatabaseLogging.LogEvent("Header print setup saved successfully", "User", "Header Setup Print Save")
     End Sub
@@ -312,6 +324,7 @@ Public Class HeaderPrintSetupForm
                         transaction.Commit(CommitMode.Immediate)
                         con2.Close()
 
+                        If My.Forms.DashboardForm.DocumentType = "PRINT PREVIEW" Then My.Forms.PrintPreviewForm2._reopenPreview = True
                         MessageBox.Show($"{doctype} Term Templates Saved Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         DatabaseLogging.LogEvent($"{doctype} Term Template Saved Successfully!!", "User", "Terms Template Save")
                         Exit Sub

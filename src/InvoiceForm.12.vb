@@ -679,9 +679,11 @@ Partial Public Class InvoiceForm
     Private Sub ShowSideReport(sender As Object, e As EventArgs)
         ' An already visible account form is left as it is rather than shown again.
         If CustomerAccountForm.Visible = False Then
+#If False Then
             If BillToComboBox.SelectedItem = "Customer A/c" Then
                 CustomerAccountForm.IsCustomerAccount = True
             End If
+#End If
             CustomerAccountForm.Show(Me)
         End If
     End Sub

@@ -21,11 +21,27 @@ Public Class SmsSenderForm
     Private InvoiceOrSalesNumbers As New DataTable()
     Private SendSmsTable As New DataTable()
     Dim DLT_Template_ID As String = String.Empty
+    ''' <summary>
+    ''' Set by the print preview before ShowDialog for one document's SMS: the message template
+    ''' type, the customer's name and number, the document total, narration and number, and the
+    ''' customer's account balance. SMSDocType and SMSDocModuleId name the document. All stay empty
+    ''' for a custom SMS.
+    ''' </summary>
+    Friend SMSTitle, SMSName, SMSContact, SMSDocTotal, SMSNarration, SMSDocType, SMSDocModuleId, SMSDocNo, SMSDocModuleDueAmount As String
     Private Sub frmsendsms_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         ' The MobileNo columns must exist before the load worker starts from Shown, since all
         ' three loaders add rows to them.
         ManageColumns()
+        ' A document's SMS goes to its customer's number as a custom list, with the template's
+        ' message filled in the same way as the print preview's WhatsApp message.
+        If SMSContact <> String.Empty Then
+            CustomListCheckBox.Checked = True
+            CustomListTextBox.Text = SMSContact
+            MessageTextBox.Text = SmsService.ReplaceTemplateTokens(SmsService.GetMessageFormat(SMSTitle), SMSName, SMSDocTotal, SMSNarration, SMSDocNo, SMSDocModuleDueAmount, String.Empty, String.Empty)
+            TemplateIdTextBox.Text = SmsService.GetDltTemplateId(SMSTitle)
+            CustomNumberListCount()
+        End If
     End Sub
     Private Sub ManageColumns()
         ClientNumbers.Columns.Add("MobileNo", GetType(String))
