@@ -27,7 +27,7 @@ Public Class HeaderPrintSetupForm
         loadheader()
         ' Opened from a print preview: the terms page of that document's type.
         If TemplateTypeCombo.Items.Contains(HeaderText) Then
-            TermsMenuItem.PerformClick()
+            TermsMenuItem_Click(TermsMenuItem, EventArgs.Empty)
             TemplateTypeCombo.SelectedItem = HeaderText
         End If
     End Sub
