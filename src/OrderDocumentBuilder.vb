@@ -620,6 +620,11 @@ Module OrderDocumentBuilder
         Dim header As DataTable
         Dim particulars As DataTable
         Dim storedTotals As DataTable = Nothing
+        ' The print tables take their columns from PrepareReports, once.
+        If InvoicePrinter2._tablesInitialized = False Then
+            InvoicePrinter2.PrepareReports()
+            InvoicePrinter2._tablesInitialized = True
+        End If
         _connection.Open()
         Dim transaction As Data.SqlServerCe.SqlCeTransaction = _connection.BeginTransaction()
         Try

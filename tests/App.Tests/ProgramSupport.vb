@@ -1,0 +1,74 @@
+Imports System.IO
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program as its user starts it, once for the test run: a fresh copy of the shipped data file, brought to the
+''' current version by the login form's own load and signed in as ADMIN through its own Login button, so that the
+''' main window is open. Tests that use it belong to the "Program" collection.
+''' </summary>
+Public Class ProgramFixture
+    Public ReadOnly Dashboard As DashboardForm
+    ''' <summary>Errors that reached the program's window loop, which the program's own handler takes in silence.</summary>
+    Public Shared ReadOnly Errors As New List(Of Exception)
+
+    Public Sub New()
+        AddHandler Application.ThreadException, Sub(sender, e) Errors.Add(e.Exception)
+        Dim dir = AppDomain.CurrentDomain.BaseDirectory
+        File.Copy(Path.Combine(dir, "SampleDB", "COMP.db"), Path.Combine(dir, "DATA", "COMP001.db"), True)
+        Using New Dialogs()
+            Dim login = My.Forms.DatabaseUpgradeForm
+            login.Show()
+            login.UserNameTextBox.Text = "ADMIN"
+            login.PasswordTextBox.Text = "admin"
+            login.LoginButton.PerformClick()
+        End Using
+        Dashboard = My.Forms.DashboardForm
+    End Sub
+End Class
+
+<CollectionDefinition("Program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of ProgramFixture)
+End Class
+
+''' <summary>
+''' Answers the message boxes that the program shows while it is alive: the button whose text is the answer (Yes, OK,
+''' No, ...) where the box has one, else the first. Keeps each box's title and text in Shown.
+''' </summary>
+Public Class Dialogs
+    Implements IDisposable
+    Public ReadOnly Shown As New List(Of String)
+    Public Answer As String
+    Private ReadOnly ticker As New Timer With {.Interval = 50}
+
+    Public Sub New(Optional answer As String = "Yes")
+        Me.Answer = answer
+        AddHandler ticker.Tick, AddressOf AnswerOpenBoxes
+        ticker.Start()
+    End Sub
+
+    Private Sub AnswerOpenBoxes(sender As Object, e As EventArgs)
+        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+            Dim text = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(box)
+            Shown.Add(box.Text & ": " & CStr(text))
+            Dim buttons = box.Controls.OfType(Of Button)().ToList()
+            Dim chosen = If(buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = Answer), buttons.FirstOrDefault())
+            If chosen IsNot Nothing Then chosen.PerformClick() Else box.Close()
+        Next
+    End Sub
+
+    ''' <summary>Runs the program's pending window messages, so that timers and shown forms get their turn.</summary>
+    Public Shared Sub Pump(Optional milliseconds As Integer = 200)
+        Dim until = DateTime.Now.AddMilliseconds(milliseconds)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While DateTime.Now < until
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ticker.Stop()
+        ticker.Dispose()
+    End Sub
+End Class
