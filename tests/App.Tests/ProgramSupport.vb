@@ -40,6 +40,8 @@ Public Class Dialogs
     Implements IDisposable
     Public ReadOnly Shown As New List(Of String)
     Public Answer As String
+    ''' <summary>Acts on a program window shown modally while the test waits (a payment dialog, a picker).</summary>
+    Public OnDialog As Action(Of Form)
     Private ReadOnly ticker As New Timer With {.Interval = 50}
 
     Public Sub New(Optional answer As String = "Yes")
@@ -56,6 +58,11 @@ Public Class Dialogs
             Dim chosen = If(buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = Answer), buttons.FirstOrDefault())
             If chosen IsNot Nothing Then chosen.PerformClick() Else box.Close()
         Next
+        If OnDialog IsNot Nothing Then
+            For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.GetType().Name <> "MessageBoxForm").ToList()
+                OnDialog(dialog)
+            Next
+        End If
     End Sub
 
     ''' <summary>Runs the program's pending window messages, so that timers and shown forms get their turn.</summary>
