@@ -413,7 +413,8 @@ Public Class AddDiscountSchemeForm
         If e.RowIndex >= 0 Then
             ' The S.No. column has no DataPropertyName, so it is filled during painting from the
             ' row index. The first row shows 1, and the numbers follow the order on screen.
-            MappedItemsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            ' Set only when it differs: each set repaints the row, which paints it again.
+            If Not Object.Equals(MappedItemsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then MappedItemsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -169,8 +169,8 @@ Public Class CreditNoteSearchForm
 
         ResultGrid.ClearSelection()
 
-        ResultGrid.Columns(10).DefaultCellStyle.FormatProvider = Globalization.CultureInfo.GetCultureInfo("en-IN")
-        ResultGrid.Columns(11).Visible = False
+        ResultGrid.Columns(11).DefaultCellStyle.FormatProvider = Globalization.CultureInfo.GetCultureInfo("en-IN")
+        ResultGrid.Columns(12).Visible = False
 
         ' With no rows the grid and the select and delete controls are hidden and the empty-result
         ' image is shown.
@@ -230,7 +230,8 @@ Public Class CreditNoteSearchForm
         If e.RowIndex >= 0 Then
             ' The serial number is taken from the row index at paint time, so it stays 1-based and
             ' in order after sorting.
-            ResultGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            ' Set only when it differs: each set repaints the row, which paints it again.
+            If Not Object.Equals(ResultGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then ResultGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 
@@ -253,7 +254,7 @@ Public Class CreditNoteSearchForm
                 RowContextMenu.Show(Me, displaypoint)
             End If
 
-            _selectedNoteId = ResultGrid.Rows(e.RowIndex).Cells(11).Value.ToString
+            _selectedNoteId = ResultGrid.Rows(e.RowIndex).Cells(12).Value.ToString
         End If
     End Sub
 
@@ -306,7 +307,7 @@ Public Class CreditNoteSearchForm
             '' Check whether at least any cell is selected or not
             If ResultGrid.CurrentCell.RowIndex >= 0 Then
                 If CreditNoteForm.Visible = False Then
-                    _selectedNoteId = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
+                    _selectedNoteId = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     DashboardForm.CallerForm = "Credit Note Search"
                     DashboardForm.DocumentNumber = _selectedNoteId
                     CreditNoteForm.Show(Me)
@@ -319,7 +320,7 @@ Public Class CreditNoteSearchForm
         If e.KeyCode = Keys.Delete Then
             '' Check whether at least any cell is selected or not
             If ResultGrid.CurrentCell.RowIndex >= 0 Then
-                _selectedNoteId = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
+                _selectedNoteId = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                 DeleteCreditNote(_selectedNoteId, ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
             End If
         End If
@@ -330,7 +331,7 @@ Public Class CreditNoteSearchForm
         If e.ColumnIndex <> 0 Then
             If ResultGrid.CurrentCell.RowIndex >= 0 Then
                 If CreditNoteForm.Visible = False Then
-                    _selectedNoteId = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
+                    _selectedNoteId = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     DashboardForm.CallerForm = "Credit Note Search"
                     DashboardForm.DocumentNumber = _selectedNoteId
                     CreditNoteForm.Show(Me)
@@ -342,7 +343,7 @@ Public Class CreditNoteSearchForm
     Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteMenuItem.Click
 
         If ResultGrid.CurrentCell.RowIndex >= 0 Then
-            _selectedNoteId = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
+            _selectedNoteId = ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
             DeleteCreditNote(_selectedNoteId, ResultGrid.Rows(ResultGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
         End If
     End Sub
@@ -823,7 +824,7 @@ Public Class CreditNoteSearchForm
         For Each row As DataGridViewRow In ResultGrid.Rows
             ' An unticked checkbox cell can hold Nothing, which converts to False.
             If Convert.ToBoolean(row.Cells(0).Value) = True Then
-                creditnoteid = row.Cells(11).Value.ToString
+                creditnoteid = row.Cells(12).Value.ToString
                 DeleteCreditNote(creditnoteid, row.Cells(6).Value.ToString, False)
                 nrecord += 1
             End If

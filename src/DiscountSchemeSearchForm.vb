@@ -247,7 +247,8 @@ Public Class DiscountSchemeSearchForm
         If e.RowIndex >= 0 Then
             ' Serial numbers are not part of the data. They are written at paint time from the
             ' display position, so they stay 1, 2, 3... after the grid is sorted.
-            DataGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            ' Set only when it differs: each set repaints the row, which paints it again.
+            If Not Object.Equals(DataGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then DataGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

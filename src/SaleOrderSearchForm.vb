@@ -241,7 +241,7 @@ Public Class SaleOrderSearchForm
         ' at.
         OrdersGrid.Columns(13).Visible = False
         OrdersGrid.Columns(14).Visible = False
-        OrdersGrid.Columns(12).Visible = False
+        OrdersGrid.Columns(15).Visible = False
 
         If dt.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
@@ -311,7 +311,8 @@ Public Class SaleOrderSearchForm
         If e.RowIndex < 0 Then Exit Sub
         ' Serial numbers are written while painting, from the display position, so they stay 1, 2,
         ' 3 ... after the grid is sorted.
-        OrdersGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+        ' Set only when it differs: each set repaints the row, which paints it again.
+        If Not Object.Equals(OrdersGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then OrdersGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
     End Sub
 
 
@@ -324,7 +325,7 @@ Public Class SaleOrderSearchForm
             Dim myMenuPosition As Point = New Point(x, y)
 
             ' Conversion to invoice is offered only for orders not closed.
-            If (OrdersGrid.Rows(e.RowIndex).Cells(15).Value.ToString = "CLOSED") Then
+            If (OrdersGrid.Rows(e.RowIndex).Cells(2).Value.ToString = "CLOSED") Then
                 ConvertMenuItem.Visible = False
             Else
                 ConvertMenuItem.Visible = True
@@ -338,7 +339,7 @@ Public Class SaleOrderSearchForm
 
             ' ContextMenuStrip.Show returns at once, so this id is set before any menu item can be
             ' clicked. The Details, Print and Convert handlers read it.
-            _selectedOrderId = OrdersGrid.Rows(e.RowIndex).Cells(12).Value.ToString
+            _selectedOrderId = OrdersGrid.Rows(e.RowIndex).Cells(13).Value.ToString
 
         End If
     End Sub
@@ -420,7 +421,7 @@ Public Class SaleOrderSearchForm
         If e.KeyCode = Keys.Enter Then
             If OrdersGrid.CurrentCell.RowIndex >= 0 Then
                 If SaleOrderForm.Visible = False Then
-                    _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
+                    _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(13).Value.ToString
                     DashboardForm.CallerForm = "Sale Order Search"
                     DashboardForm.DocumentNumber = _selectedOrderId
                     SaleOrderForm.Show(Me)
@@ -429,7 +430,7 @@ Public Class SaleOrderSearchForm
             End If
         ElseIf e.KeyCode = Keys.Delete Then
             If OrdersGrid.CurrentCell.RowIndex >= 0 Then
-                _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
+                _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(13).Value.ToString
                 deletedata(_selectedOrderId, OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
             End If
         End If
@@ -570,7 +571,7 @@ Public Class SaleOrderSearchForm
         If e.ColumnIndex <> 0 Then
             If OrdersGrid.CurrentCell.RowIndex >= 0 Then
                 If SaleOrderForm.Visible = False Then
-                    _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
+                    _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(13).Value.ToString
                     DashboardForm.CallerForm = "Sale Order Search"
                     DashboardForm.DocumentNumber = _selectedOrderId
                     SaleOrderForm.Show(Me)
@@ -581,7 +582,7 @@ Public Class SaleOrderSearchForm
 
     Private Sub DeleteMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         If OrdersGrid.CurrentCell.RowIndex >= 0 Then
-            _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
+            _selectedOrderId = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(13).Value.ToString
             deletedata(_selectedOrderId, OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
         End If
     End Sub
@@ -663,14 +664,14 @@ Public Class SaleOrderSearchForm
 
             Select Case rowvalue
                 Case "OPEN"
-                    OrdersGrid.Rows(e.RowIndex).Cells(15).Style.ForeColor = Color.Green
+                    OrdersGrid.Rows(e.RowIndex).Cells(2).Style.ForeColor = Color.Green
                 Case "CLOSED"
-                    OrdersGrid.Rows(e.RowIndex).Cells(15).Style.ForeColor = Color.Red
+                    OrdersGrid.Rows(e.RowIndex).Cells(2).Style.ForeColor = Color.Red
             End Select
 
             ' Checked apart from the Select Case because the overdue text carries a day count.
             If rowview.Item("Status").ToString.Contains("OVERDUE") Then
-                OrdersGrid.Rows(e.RowIndex).Cells(15).Style.ForeColor = Color.DarkOrange
+                OrdersGrid.Rows(e.RowIndex).Cells(2).Style.ForeColor = Color.DarkOrange
             End If
 
         End If
@@ -813,7 +814,7 @@ Public Class SaleOrderSearchForm
         ' undo rows already deleted.
         For Each dgRow As DataGridViewRow In OrdersGrid.Rows
             If Convert.ToBoolean(dgRow.Cells(0).Value) Then
-                campid = dgRow.Cells(12).Value.ToString
+                campid = dgRow.Cells(13).Value.ToString
                 deletedata(campid, dgRow.Cells(6).Value.ToString, False)
                 tocount = tocount + 1
             End If

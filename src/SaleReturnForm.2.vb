@@ -3,7 +3,6 @@ Imports System.Data.SqlServerCe
 Partial Public Class SaleReturnForm
     Inherits System.Windows.Forms.Form
 
-    Dim selectedInvCon As SqlCeConnection
     Private invoiceDateAllow As Integer
     Friend InvoiceSaleType As String
     Private isLocalState As Boolean
@@ -292,16 +291,16 @@ Partial Public Class SaleReturnForm
             Dim selectedInvDs As New DataSet()
             Dim selectedInvSelectQuery As String = Nothing
             selectedInvSelectQuery = "Select Id, ItemName from SaleInvoiceParticulars where InvTranId = @InvTranId and Deleted = 0 order by Id ASC"
-            ' selectedInvCon is shared by every loader in this form. It must be closed on entry,
+            ' kbact is shared by every loader in this form. It must be closed on entry,
             ' because each method opens it and closes it again itself.
-            selectedInvCon.Open()
-            selectedInvSelectCommand = New SqlCeCommand(selectedInvSelectQuery, selectedInvCon)
+            kbact.Open()
+            selectedInvSelectCommand = New SqlCeCommand(selectedInvSelectQuery, kbact)
             selectedInvSelectCommand.Parameters.AddWithValue("InvTranId", ClientId)
             selectedInvDa.SelectCommand = selectedInvSelectCommand
             selectedInvDa.Fill(selectedInvDs)
             selectedInvDa.Dispose()
             selectedInvSelectCommand.Dispose()
-            selectedInvCon.Close()
+            kbact.Close()
             ' The placeholder row has Id 0 and is inserted at index 0, so real particulars start
             ' at index 1.
             Dim newClientRowBlank As DataRow = selectedInvDs.Tables(0).NewRow()
@@ -326,15 +325,15 @@ Partial Public Class SaleReturnForm
         ' appear once and are told apart only by name.
         clientSelectQuery = "SELECT Distinct FullName FROM ClientRegister where Deleted = 0 order by FullName ASC"
 
-        selectedInvCon.Open()
+        kbact.Open()
 
-        clientSelectCommand = New SqlCeCommand(clientSelectQuery, selectedInvCon)
+        clientSelectCommand = New SqlCeCommand(clientSelectQuery, kbact)
         clientDa.SelectCommand = clientSelectCommand
         clientDa.Fill(clientDs)
 
         clientDa.Dispose()
         clientSelectCommand.Dispose()
-        selectedInvCon.Close()
+        kbact.Close()
         RemoveHandler ClientComboBox.SelectedIndexChanged, AddressOf OnClientSelected
         ClientComboBox.DataSource = clientDs.Tables(0)
         ClientComboBox.ValueMember = "FullName"
@@ -351,15 +350,15 @@ Partial Public Class SaleReturnForm
         ' Only the 100 newest invoices by Id are listed, newest first.
         selectedInvSelectQuery = "SELECT TOP 100 Id, InvoiceNo FROM SaleInvoices where Deleted = 0 ORDER BY ID DESC"
 
-        selectedInvCon.Open()
+        kbact.Open()
 
-        selectedInvSelectComment = New SqlCeCommand(selectedInvSelectQuery, selectedInvCon)
+        selectedInvSelectComment = New SqlCeCommand(selectedInvSelectQuery, kbact)
         selectedInvDa.SelectCommand = selectedInvSelectComment
         selectedInvDa.Fill(selectedInvDs)
 
         selectedInvDa.Dispose()
         selectedInvSelectComment.Dispose()
-        selectedInvCon.Close()
+        kbact.Close()
         RemoveHandler InvoiceNoComboBox.SelectedIndexChanged, AddressOf OnInvoiceSelected
         InvoiceNoComboBox.DataSource = selectedInvDs.Tables(0)
         InvoiceNoComboBox.ValueMember = "Id"
@@ -458,9 +457,9 @@ Partial Public Class SaleReturnForm
         End If
     End Sub
     Private Sub LoadClientDetails(ClientId As String)
-        selectedInvCon.Open()
+        kbact.Open()
         Dim qry As String = "Select MobileNo, Address, State, GSTIN from ClientRegister where ClientId = @ClientId"
-        Dim ClientAddCmd As SqlCeCommand = New SqlCeCommand(qry, selectedInvCon)
+        Dim ClientAddCmd As SqlCeCommand = New SqlCeCommand(qry, kbact)
         ClientAddCmd.Parameters.AddWithValue("ClientId", ClientId)
         Dim ClientAddDR As SqlCeDataReader = ClientAddCmd.ExecuteReader
         ' A NULL column leaves that box's previous text in place. Only a client that isn't found
@@ -488,7 +487,7 @@ Partial Public Class SaleReturnForm
             ClientInfoLabel.Visible = False
         End If
         ClientAddDR.Close()
-        selectedInvCon.Close()
+        kbact.Close()
     End Sub
     Private Sub ClearFormFields()
         ProductNameComboBox.Text = ""

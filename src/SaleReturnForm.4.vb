@@ -5,7 +5,6 @@ Partial Public Class SaleReturnForm
 
 #Region "Variables"
 
-    Dim saleconnection As SqlCeConnection
 
     Friend customersearch As Boolean
 
@@ -97,10 +96,10 @@ Partial Public Class SaleReturnForm
 
         If ClientRadio.Checked = True Then
 
-            Me.saleconnection.Open()
+            Me.kbact.Open()
 
             Dim squery As String = "Select ClientId, FullName, State, GSTIN, Address from ClientRegister where MobileNo = @MobileNo and Deleted = 0"
-            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me.saleconnection)
+            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
             scommand.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
             Dim sdatareader As SqlCeDataReader = scommand.ExecuteReader()
 
@@ -131,7 +130,7 @@ Partial Public Class SaleReturnForm
             End If
 
             sdatareader.Close()
-            Me.saleconnection.Close()
+            Me.kbact.Close()
 
         End If
 
@@ -149,10 +148,10 @@ Partial Public Class SaleReturnForm
             ' box.
             ClientComboBox.Text = AppUtilities.ToTitleCase(Trim(ClientComboBox.Text))
 
-            Me.saleconnection.Open()
+            Me.kbact.Open()
 
             Dim squery As String = "Select FullName from ClientRegister where MobileNo = @MobileNo and FullName = @FullName and Deleted = 0"
-            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me.saleconnection)
+            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
             scommand.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
             scommand.Parameters.AddWithValue("FullName", Trim(ClientComboBox.Text))
             Dim sdatareader As SqlCeDataReader = scommand.ExecuteReader()
@@ -162,7 +161,7 @@ Partial Public Class SaleReturnForm
                 sdatareader.Close()
 
                 squery = "Select MobileNo from ClientRegister where MobileNo = @MobileNo and Deleted = 0"
-                Dim scommand1 As SqlCeCommand = New SqlCeCommand(squery, Me.saleconnection)
+                Dim scommand1 As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
                 scommand1.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
                 sdatareader = scommand1.ExecuteReader()
 
@@ -171,18 +170,18 @@ Partial Public Class SaleReturnForm
                     ' The connection is closed before the message box and before
                     ' CreateClientAccount, because that method opens it again and Open on an
                     ' already open connection throws.
-                    Me.saleconnection.Close()
+                    Me.kbact.Close()
                     ClientComboBox.Focus()
                     MessageBox.Show("Contact number already associated with other account!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Else
                     sdatareader.Close()
-                    Me.saleconnection.Close()
+                    Me.kbact.Close()
                     CreateClientAccount("NAME")
                 End If
 
             Else
                 sdatareader.Close()
-                Me.saleconnection.Close()
+                Me.kbact.Close()
             End If
 
         End If
@@ -201,10 +200,10 @@ Partial Public Class SaleReturnForm
             ' fields empty.
             ClearFormFields()
 
-            Me.saleconnection.Open()
+            Me.kbact.Open()
 
             Dim squery As String = "Select Count(ClientId) as Expr1 from ClientRegister where FullName like @SearchWord and Deleted = 0"
-            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me.saleconnection)
+            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
             scommand.Parameters.AddWithValue("@SearchWord", Trim(ClientComboBox.Text) & "%")
             Dim sdatareader As SqlCeDataReader = scommand.ExecuteReader()
 
@@ -219,7 +218,7 @@ Partial Public Class SaleReturnForm
                         customersearch = True
                         My.Forms.SelectCustomerForm.Show(Me)
                         sdatareader.Close()
-                        Me.saleconnection.Close()
+                        Me.kbact.Close()
                         Exit Sub
 
                     ElseIf CInt(sdatareader("Expr1").ToString) = 1 Then
@@ -235,13 +234,13 @@ Partial Public Class SaleReturnForm
             Else
 
                 sdatareader.Close()
-                Me.saleconnection.Close()
+                Me.kbact.Close()
                 Exit Sub
 
             End If
 
             sdatareader.Close()
-            Me.saleconnection.Close()
+            Me.kbact.Close()
 
         End If
 
@@ -251,12 +250,12 @@ Partial Public Class SaleReturnForm
 
         If customerid <> "" Then
 
-            Me.saleconnection.Open()
+            Me.kbact.Open()
 
             ' Unlike the other lookups, this query has no Deleted filter, so a deleted ClientId
             ' still loads.
             Dim squery As String = "select FullName, Address, GSTIN, MobileNo, State from ClientRegister where ClientId = @Id"
-            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me.saleconnection)
+            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
             scommand.Parameters.AddWithValue("Id", customerid)
             Dim sdatareader As SqlCeDataReader = scommand.ExecuteReader()
 
@@ -289,14 +288,14 @@ Partial Public Class SaleReturnForm
             End If
 
             sdatareader.Close()
-            Me.saleconnection.Close()
+            Me.kbact.Close()
 
         End If
 
     End Sub
 
     ''' <summary>
-    ''' Does not open or close saleconnection, so the caller must have it open. Its reader is closed
+    ''' Does not open or close kbact, so the caller must have it open. Its reader is closed
     ''' here, but closing the connection is left to the caller.
     ''' </summary>
     Friend Sub LoadClientByName(ByVal customer As String)
@@ -304,7 +303,7 @@ Partial Public Class SaleReturnForm
         If customer <> "" Then
 
             Dim squery As String = "Select ClientId, FullName, Address, GSTIN, MobileNo, State from ClientRegister where FullName = @Name and Deleted = 0"
-            Dim schecker As SqlCeCommand = New SqlCeCommand(squery, Me.saleconnection)
+            Dim schecker As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
             schecker.Parameters.AddWithValue("Name", customer)
             Dim checkerreader As SqlCeDataReader = schecker.ExecuteReader()
 
@@ -372,16 +371,16 @@ Partial Public Class SaleReturnForm
         newsequence = String.Empty
         newid = String.Empty
 
-        Me.saleconnection.Open()
+        Me.kbact.Open()
 
         Dim transaction As SqlCeTransaction
         ' Reading the counter, bumping it and inserting the client share one transaction, so
         ' either both the counter change and the new row are kept or neither is.
-        transaction = saleconnection.BeginTransaction()
+        transaction = kbact.BeginTransaction()
 
         Using qcom As New SqlCeCommand
             qcom.Transaction = transaction
-            qcom.Connection = saleconnection
+            qcom.Connection = kbact
             qcom.CommandType = CommandType.Text
             qcom.CommandText = "Select ClientSeq, ClientIDFormat from AppSettings"
 
@@ -417,8 +416,8 @@ Partial Public Class SaleReturnForm
                             Exit Sub
                         End Try
 
-                        If saleconnection.State = ConnectionState.Open Then
-                            saleconnection.Close()
+                        If kbact.State = ConnectionState.Open Then
+                            kbact.Close()
                         End If
 
                         MessageBox.Show("Incorrect Customer Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -443,8 +442,8 @@ Partial Public Class SaleReturnForm
                         Exit Sub
                     End Try
 
-                    If saleconnection.State = ConnectionState.Open Then
-                        saleconnection.Close()
+                    If kbact.State = ConnectionState.Open Then
+                        kbact.Close()
                     End If
 
                     MessageBox.Show("Incorrect Customer Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -464,7 +463,7 @@ aftersequence:
         newid = "UPDATE AppSettings SET ClientSeq = @ClientSeq"
         Using qcom As New SqlCeCommand
             qcom.Transaction = transaction
-            qcom.Connection = saleconnection
+            qcom.Connection = kbact
             qcom.CommandType = CommandType.Text
             qcom.CommandText = newid
             qcom.Parameters.AddWithValue("@ClientSeq", newsequence)
@@ -482,8 +481,8 @@ aftersequence:
                     Exit Sub
                 End Try
 
-                If saleconnection.State = ConnectionState.Open Then
-                    saleconnection.Close()
+                If kbact.State = ConnectionState.Open Then
+                    kbact.Close()
                 End If
 
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -500,7 +499,7 @@ aftersequence:
         newid += "@Status, @CreatedBy, @CreatedOn)"
         Using qcom1 As New SqlCeCommand
             qcom1.Transaction = transaction
-            qcom1.Connection = saleconnection
+            qcom1.Connection = kbact
             qcom1.CommandType = CommandType.Text
             qcom1.CommandText = newid
 
@@ -520,7 +519,7 @@ aftersequence:
 
                 'Job Done!!
                 transaction.Commit(CommitMode.Immediate)
-                saleconnection.Close()
+                kbact.Close()
 
             Catch ex As Exception
 
@@ -532,8 +531,8 @@ aftersequence:
                     Exit Sub
                 End Try
 
-                If saleconnection.State = ConnectionState.Open Then
-                    saleconnection.Close()
+                If kbact.State = ConnectionState.Open Then
+                    kbact.Close()
                 End If
 
                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Client Profile Save 4")
@@ -546,17 +545,17 @@ aftersequence:
     End Sub
 
     ''' <summary>
-    ''' Opens and closes saleconnection itself, so it must not be called while the connection is
+    ''' Opens and closes kbact itself, so it must not be called while the connection is
     ''' open. Returns an empty string when there is no match or ClientId is null.
     ''' </summary>
     Public Function FindClientId(ByVal createstring As String, ByVal ustring As String) As Object
 
-        Me.saleconnection.Open()
+        Me.kbact.Open()
 
         Dim id As String = String.Empty
 
         Dim squery As String = "Select ClientId from ClientRegister where MobileNo = @MobileNo and FullName = @FullName and Deleted = 0"
-        Dim checkerinsert As SqlCeCommand = New SqlCeCommand(squery, Me.saleconnection)
+        Dim checkerinsert As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
         checkerinsert.Parameters.AddWithValue("@MobileNo", ustring)
         checkerinsert.Parameters.AddWithValue("@FullName", createstring)
         Dim checkerinsertreader As SqlCeDataReader = checkerinsert.ExecuteReader()
@@ -572,7 +571,7 @@ aftersequence:
         End If
 
         checkerinsertreader.Close()
-        Me.saleconnection.Close()
+        Me.kbact.Close()
 
         Return id
 

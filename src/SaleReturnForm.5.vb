@@ -3,7 +3,6 @@ Imports System.Data.SqlServerCe
 Partial Public Class SaleReturnForm
     Inherits Form
 
-    Dim cnSaveSearch As SqlCeConnection
     Friend gcLastSelTaxType As String
     Dim gbAccBalLabelVisible As Boolean
     Friend _invoiceNo As String
@@ -157,7 +156,7 @@ Partial Public Class SaleReturnForm
             ' The connection is opened here and closed on both exits: the not-found branch and
             ' after the TCS and points steps. Any new exit path must close the reader and the
             ' connection too.
-            cnSaveSearch.Open()
+            kbact.Open()
             Dim lcSrchInNoSt As String
 
             If lcSearchBy = "INVOICE ID" Then
@@ -167,7 +166,7 @@ Partial Public Class SaleReturnForm
             Else
                 lcSrchInNoSt = "Select * from SaleInvoices where InvoiceNo = @Id ORDER BY ID DESC"
             End If
-            Dim cmSaleSearch As New SqlCeCommand(lcSrchInNoSt, cnSaveSearch)
+            Dim cmSaleSearch As New SqlCeCommand(lcSrchInNoSt, kbact)
 
             ' Both queries bind the search value to the single @Id parameter.
             cmSaleSearch.Parameters.AddWithValue("Id", lcSearchValue)
@@ -253,7 +252,7 @@ Partial Public Class SaleReturnForm
                 End If
             Else
                 MyReader.Close()
-                cnSaveSearch.Close()
+                kbact.Close()
                 MessageBox.Show("Enter/Select Valid Invoice Number!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ResetForm()
                 InvoiceNoComboBox.Text = ""
@@ -269,7 +268,7 @@ Partial Public Class SaleReturnForm
             ' _tcs is only refreshed when tax display is on.
             If Defaults.ShowTax = True Then
                 lcSrchInNoSt = "Select TCS from SaleInvoices where Id = @Id"
-                Dim lcInvDetCm As New SqlCeCommand(lcSrchInNoSt, cnSaveSearch)
+                Dim lcInvDetCm As New SqlCeCommand(lcSrchInNoSt, kbact)
 
                 lcInvDetCm.Parameters.AddWithValue("Id", _invoiceId)
                 MyReader = lcInvDetCm.ExecuteReader
@@ -289,7 +288,7 @@ Partial Public Class SaleReturnForm
             End If
             ' Close before the later steps, because LoadInvoiceParticulars opens this same shared
             ' connection itself.
-            cnSaveSearch.Close()
+            kbact.Close()
             ' Particulars are only loaded once an invoice Id has been found.
             If _invoiceId <> String.Empty Then
                 LoadParticulars(_invoiceId)
@@ -347,12 +346,12 @@ Partial Public Class SaleReturnForm
         Dim lcUnit As String = String.Empty
         Dim lcUIUoM As String = String.Empty
 
-        cnSaveSearch.Open()
+        kbact.Open()
         Dim lcInvParStr As String
         ' Matches on both the item Id and the loaded invoice, and skips rows flagged Deleted. Only
         ' the first match is read.
         lcInvParStr = "Select Qty, Unit, SalePrice, Discount, Description, SerialNo, CessRate, IGSTRate, UIUoM, MRP, UIQty from SaleInvoiceParticulars where Id = @Id and InvTranId = @InvoiceId and Deleted = 0"
-        Dim lcInvParCmd As New SqlCeCommand(lcInvParStr, cnSaveSearch)
+        Dim lcInvParCmd As New SqlCeCommand(lcInvParStr, kbact)
 
         lcInvParCmd.Parameters.AddWithValue("Id", lcId)
         lcInvParCmd.Parameters.AddWithValue("InvoiceId", _invoiceId)
@@ -463,7 +462,7 @@ Partial Public Class SaleReturnForm
         End If
 
         MyReader.Close()
-        cnSaveSearch.Close()
+        kbact.Close()
     End Sub
 
     Private Sub ResetForm()

@@ -4,9 +4,6 @@ Imports System.Math
 Partial Public Class SaleReturnForm
     Inherits System.Windows.Forms.Form
 
-    Dim _connection As SqlCeConnection
-    Dim _serialNoLabel As String
-    Friend _validInvoiceNo As String
     Dim _uomChanged As Boolean
 
 
@@ -26,7 +23,7 @@ Partial Public Class SaleReturnForm
 
             ' The invoice text must still equal the number last accepted as valid, so editing the
             ' combo text after selecting an invoice blocks the return.
-            If InvoiceNoComboBox.Text <> _validInvoiceNo Then
+            If InvoiceNoComboBox.Text <> _invoiceNo Then
                 MessageBox.Show("Enter/Select Valid Invoice Number!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -108,9 +105,9 @@ Partial Public Class SaleReturnForm
             ' positive return quantity is then rejected.
             Dim soldQty As Decimal
             soldQty = 0
-            _connection.Open()
+            kbact.Open()
             Dim qtyQuery As String = "Select Qty from SaleInvoiceParticulars where Id = @Id and InvTranId = @InvTranId and Deleted = 0"
-            Dim qtyCommand As New SqlCeCommand(qtyQuery, _connection)
+            Dim qtyCommand As New SqlCeCommand(qtyQuery, kbact)
             qtyCommand.Parameters.AddWithValue("Id", particularId)
             qtyCommand.Parameters.AddWithValue("InvTranId", _invoiceId)
             Dim qtyReader As SqlCeDataReader = qtyCommand.ExecuteReader()
@@ -120,7 +117,7 @@ Partial Public Class SaleReturnForm
                 End If
             End If
             qtyReader.Close()
-            _connection.Close()
+            kbact.Close()
 
             If Val(qty) > soldQty Then
                 MessageBox.Show("Return quantity must be equal to or less than sold quantity!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -130,9 +127,9 @@ Partial Public Class SaleReturnForm
             ' A typed serial must belong to this same invoice line, not just to the product.
             If Trim(SerialNumberTextBox.Text) <> "" Then
                 Dim serialFound As Boolean = False
-                _connection.Open()
+                kbact.Open()
                 Dim serialQuery As String = "Select Id from SaleInvoiceParticulars where Id = @Id and InvTranId = @InvTranId and SerialNo = @SerialNo and Deleted = 0"
-                Dim serialCommand As New SqlCeCommand(serialQuery, _connection)
+                Dim serialCommand As New SqlCeCommand(serialQuery, kbact)
                 serialCommand.Parameters.AddWithValue("Id", particularId)
                 serialCommand.Parameters.AddWithValue("InvTranId", _invoiceId)
                 serialCommand.Parameters.AddWithValue("SerialNo", serialNo)
@@ -141,7 +138,7 @@ Partial Public Class SaleReturnForm
                     serialFound = True
                 End If
                 serialReader.Close()
-                _connection.Close()
+                kbact.Close()
                 If serialFound = False Then
                     MessageBox.Show("Serial number not matching sold serial number!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     SerialNumberTextBox.Focus()
@@ -178,7 +175,7 @@ Partial Public Class SaleReturnForm
             If Trim(SerialNumberTextBox.Text) <> "" Then
                 If AppUtilities.IsPrintSerialEnabled(productId) = True Then
                     serialShown = True
-                    displayText = displayText & Environment.NewLine & _serialNoLabel & serialNo
+                    displayText = displayText & Environment.NewLine & serialCaption & serialNo
                 End If
             End If
             If Defaults.ShowUnitColumn Then

@@ -3,12 +3,9 @@ Imports System.Data.SqlServerCe
 Partial Public Class SaleReturnForm
     Inherits Form
 
-    Private SQLiteConStr As String
-    Private SecondCon As SqlCeConnection
     Private RetNoWithoutPrefix As String
     Private DocTaxMethod As Integer
     Private SerialNoLabel As String
-    Friend InvoiceNoWithoutPrefix As String
     Private RewardMaxPoints As String
     Private RoundOff As Boolean
     Private RewardClientId As String
@@ -113,7 +110,7 @@ Partial Public Class SaleReturnForm
             Exit Sub
         End If
 
-        SecondCon.Open()
+        kbact.Open()
 
         Dim Sql As String
         Dim dr As SqlCeDataReader
@@ -125,7 +122,7 @@ Partial Public Class SaleReturnForm
 
         Sql = "Select * from SaleReturns where Id = @Id"
 
-        cmd = New SqlCeCommand(Sql, SecondCon)
+        cmd = New SqlCeCommand(Sql, kbact)
         cmd.Parameters.AddWithValue("Id", ReturnId)
         dr = cmd.ExecuteReader
 
@@ -141,7 +138,7 @@ Partial Public Class SaleReturnForm
 
             If Not dr("InvoiceNo") Is DBNull.Value Then
                 InvoiceNoComboBox.Text = dr("InvoiceNo").ToString
-                Me.InvoiceNoWithoutPrefix = dr("InvoiceNo").ToString
+                Me._invoiceNo = dr("InvoiceNo").ToString
                 Me._invoiceId = dr("InvoiceId").ToString
                 InvoiceNoComboBox.Enabled = False
             End If
@@ -253,7 +250,7 @@ Partial Public Class SaleReturnForm
 
             Sql = "Select TCS from SaleInvoices where Id = @Id"
 
-            cmd = New SqlCeCommand(Sql, SecondCon)
+            cmd = New SqlCeCommand(Sql, kbact)
             cmd.Parameters.AddWithValue("Id", _invoiceId)
             dr = cmd.ExecuteReader
 
@@ -272,15 +269,15 @@ Partial Public Class SaleReturnForm
         End If
 
 
-        ' Must run before SecondCon is closed further down, because LoadPointsEarned reads through
-        ' SecondCon without opening it.
+        ' Must run before kbact is closed further down, because LoadPointsEarned reads through
+        ' kbact without opening it.
         If My.Forms.DashboardForm.RewardPointsEnabled Then
             LoadPointsEarned(_invoiceId)
         End If
 
         Sql = "Select * from PaymentRegister where ReturnTranId = @Id"
 
-        cmd = New SqlCeCommand(Sql, SecondCon)
+        cmd = New SqlCeCommand(Sql, kbact)
         cmd.Parameters.AddWithValue("Id", ReturnId)
         dr = cmd.ExecuteReader
 
@@ -309,9 +306,9 @@ Partial Public Class SaleReturnForm
 
         Dim NewDT As New DataTable
 
-        ' The lines are filled through their own connection, so SecondCon is not needed for this
+        ' The lines are filled through their own connection, so kbact is not needed for this
         ' read.
-        Using SqlConnection As New System.Data.SqlServerCe.SqlCeConnection(SQLiteConStr)
+        Using SqlConnection As New System.Data.SqlServerCe.SqlCeConnection(kbcon)
             Using cmd2 As New System.Data.SqlServerCe.SqlCeCommand(Sql, SqlConnection)
                 cmd2.Parameters.AddWithValue("@Id", ReturnId)
                 Using da As New System.Data.SqlServerCe.SqlCeDataAdapter(cmd2)
@@ -320,7 +317,7 @@ Partial Public Class SaleReturnForm
             End Using
         End Using
 
-        SecondCon.Close()
+        kbact.Close()
 
         Dim tblCount As Integer = 1
         Dim Id As Integer = 1
@@ -632,14 +629,14 @@ Partial Public Class SaleReturnForm
 
     Private Sub LoadRewardSettings()
 
-        SecondCon.Open()
+        kbact.Open()
 
         Dim Sql As String = "Select RewardGeneratePoint, RewardGenerateAmount, " _
             & "RewardMinInvValue, RewardMaxPointsPerInvoice, RewardPointRoundOff, " _
             & "RewardExpirePeriod, RedeemPointValue, RedeemMaxPointPerInvoice, RedeemMinPointPerInvoice, " _
             & "RewardMinPointBalance from AppSettings"
 
-        Dim cmd As New SqlCeCommand(Sql, SecondCon)
+        Dim cmd As New SqlCeCommand(Sql, kbact)
         Dim dr As SqlCeDataReader = cmd.ExecuteReader
 
         If dr.Read Then
@@ -683,19 +680,19 @@ Partial Public Class SaleReturnForm
         End If
 
         dr.Close()
-        SecondCon.Close()
+        kbact.Close()
 
     End Sub
 
     ''' <summary>
-    ''' Expects SecondCon to be open already. Only the first matching row is read; if no row is
+    ''' Expects kbact to be open already. Only the first matching row is read; if no row is
     ''' found, the earlier values of the earned points and client id stay unchanged.
     ''' </summary>
     Private Sub LoadPointsEarned(ByVal InvoiceId As String)
 
         Dim Sql As String = "Select PointsEarned, ClientId from PointsEarned where DocTranId= @Id"
 
-        Dim cmd As New SqlCeCommand(Sql, SecondCon)
+        Dim cmd As New SqlCeCommand(Sql, kbact)
         cmd.Parameters.AddWithValue("Id", InvoiceId)
         Dim dr As SqlCeDataReader = cmd.ExecuteReader
 

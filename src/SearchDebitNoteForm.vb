@@ -156,8 +156,8 @@ Public Class SearchDebitNoteForm
         NotesGrid.ClearSelection()
 
         'format the current order grid 
-        NotesGrid.Columns(10).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
-        NotesGrid.Columns(11).Visible = False
+        NotesGrid.Columns(11).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
+        NotesGrid.Columns(12).Visible = False
 
         If (RetSaleReturn.Rows.Count <= 0) Then
             NoRecordsImage.Visible = True
@@ -217,7 +217,8 @@ Public Class SearchDebitNoteForm
         If e.RowIndex >= 0 Then
             ' The serial number is recomputed on every paint from the row's display position. It
             ' is never stored in RetSaleReturn, so the export numbers its rows itself.
-            NotesGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            ' Set only when it differs: each set repaints the row, which paints it again.
+            If Not Object.Equals(NotesGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then NotesGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 
@@ -234,7 +235,7 @@ Public Class SearchDebitNoteForm
             End If
             ' ContextMenuStrip.Show returns at once, so this id is stored before any menu item can
             ' be clicked. View, Print and Delete from the menu act on it.
-            _selectedId = NotesGrid.Rows(e.RowIndex).Cells(11).Value.ToString
+            _selectedId = NotesGrid.Rows(e.RowIndex).Cells(12).Value.ToString
         End If
     End Sub
 
@@ -289,7 +290,7 @@ Public Class SearchDebitNoteForm
         ' showing.
         If e.KeyCode = Keys.Enter AndAlso NotesGrid.CurrentCell.RowIndex >= 0 Then
             If DebitNoteForm.Visible = False Then
-                _selectedId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
+                _selectedId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                 DashboardForm.CallerForm = "Debit Note Search"
                 DashboardForm.DocumentNumber = _selectedId
                 DebitNoteForm.Show(Me)
@@ -300,7 +301,7 @@ Public Class SearchDebitNoteForm
         ' The Delete key follows the same path as the menu Delete: confirmation, delete, then a
         ' refresh.
         If e.KeyCode = Keys.Delete AndAlso NotesGrid.CurrentCell.RowIndex >= 0 Then
-            _selectedId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
+            _selectedId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
             RemoveData(_selectedId, NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
         End If
     End Sub
@@ -309,7 +310,7 @@ Public Class SearchDebitNoteForm
         ' Double-clicking the tick column does not open the note.
         If e.ColumnIndex <> 0 AndAlso NotesGrid.CurrentCell.RowIndex >= 0 Then
             If DebitNoteForm.Visible = False Then
-                _selectedId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
+                _selectedId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                 DashboardForm.CallerForm = "Debit Note Search"
                 DashboardForm.DocumentNumber = _selectedId
                 DebitNoteForm.Show(Me)
@@ -319,7 +320,7 @@ Public Class SearchDebitNoteForm
 
     Private Sub DeleteMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         If NotesGrid.CurrentCell.RowIndex >= 0 Then
-            _selectedId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
+            _selectedId = NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
             RemoveData(_selectedId, NotesGrid.Rows(NotesGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
         End If
     End Sub
@@ -759,7 +760,7 @@ Public Class SearchDebitNoteForm
                 ' reloads them, so the loop is not disturbed.
                 For Each row As DataGridViewRow In NotesGrid.Rows
                     If Convert.ToBoolean(row.Cells(0).Value) = True Then
-                        DrId = row.Cells(11).Value.ToString
+                        DrId = row.Cells(12).Value.ToString
                         ' Passing False skips the per-note confirmation and success message.
                         ' RemoveData still checks rights, and when ApprovalCode is set it asks for
                         ' the passcode again for each note.

@@ -190,8 +190,8 @@ Public Class SearchSaleReturnsForm
             'Load data in grid
             ReturnsGrid.DataSource = dt_Searched_SalesReturns
             ReturnsGrid.ClearSelection()
-            ReturnsGrid.Columns(10).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
-            ReturnsGrid.Columns(11).Visible = False
+            ReturnsGrid.Columns(11).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
+            ReturnsGrid.Columns(12).Visible = False
 
             ' Visiblity adjustments according to result
             If dt_Searched_SalesReturns.Rows.Count <= 0 Then
@@ -263,7 +263,8 @@ Public Class SearchSaleReturnsForm
         ' The serial number is written at paint time from the display index, so it follows the
         ' current sort and is never stored in the data table.
         If e.RowIndex >= 0 Then
-            ReturnsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            ' Set only when it differs: each set repaints the row, which paints it again.
+            If Not Object.Equals(ReturnsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then ReturnsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 
@@ -282,7 +283,7 @@ Public Class SearchSaleReturnsForm
             End If
             ' ContextMenuStrip.Show returns at once, so the Id is stored before the user can pick
             ' a menu item that reads it.
-            _selectedId = ReturnsGrid.Rows(e.RowIndex).Cells(11).Value.ToString
+            _selectedId = ReturnsGrid.Rows(e.RowIndex).Cells(12).Value.ToString
         End If
     End Sub
 
@@ -351,7 +352,7 @@ Public Class SearchSaleReturnsForm
             If ReturnsGrid.CurrentCell.RowIndex >= 0 Then
                 'Code to open return
                 If SaleReturnForm.Visible = False Then
-                    _selectedId = ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
+                    _selectedId = ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     DashboardForm.CallerForm = "Sale Return Search"
                     DashboardForm.DocumentNumber = _selectedId
                     SaleReturnForm.Show(Me)
@@ -360,7 +361,7 @@ Public Class SearchSaleReturnsForm
             End If
         ElseIf e.KeyCode = Keys.Delete Then
             If ReturnsGrid.CurrentCell.RowIndex >= 0 Then
-                _selectedId = ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
+                _selectedId = ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                 'Send return id and customer name to delete function 
                 DeleteFunction(_selectedId, ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
             End If
@@ -373,7 +374,7 @@ Public Class SearchSaleReturnsForm
             If ReturnsGrid.CurrentCell.RowIndex >= 0 Then
                 'Check return form is showing already or not
                 If SaleReturnForm.Visible = False Then
-                    _selectedId = ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
+                    _selectedId = ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
                     DashboardForm.CallerForm = "Sale Return Search"
                     DashboardForm.DocumentNumber = _selectedId
                     SaleReturnForm.Show(Me)
@@ -385,7 +386,7 @@ Public Class SearchSaleReturnsForm
     'Delete from context menu
     Private Sub DeleteMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         If ReturnsGrid.CurrentCell.RowIndex >= 0 Then
-            _selectedId = ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
+            _selectedId = ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
             DeleteFunction(_selectedId, ReturnsGrid.Rows(ReturnsGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
         End If
     End Sub
@@ -984,7 +985,7 @@ Public Class SearchSaleReturnsForm
                 ' one row does not undo rows already deleted.
                 For Each row As DataGridViewRow In ReturnsGrid.Rows
                     If Convert.ToBoolean(row.Cells(0).Value) = True Then
-                        ReturnId = row.Cells(11).Value.ToString
+                        ReturnId = row.Cells(12).Value.ToString
                         DeleteFunction(ReturnId, row.Cells(6).Value.ToString, False)
                         selectedCount = selectedCount + 1
                     End If
