@@ -243,9 +243,9 @@ Public Class AddItemsToSchemeForm
         ItemsGridView.RowTemplate.Height = 30
         ItemsGridView.DataSource = dtable3
         ItemsGridView.ClearSelection()
-        ' Hides the column that LinkAdd_LinkClicked reads as the item id, Cells(1). Reordering the
-        ' designer columns or dtable3's columns shifts the indexes 0, 1 and 3 used there.
-        ItemsGridView.Columns(1).Visible = False
+        ' Hides the column that LinkAdd_LinkClicked reads as the item id, Cells(3). Reordering the
+        ' designer columns or dtable3's columns shifts the indexes 0, 2 and 3 used there.
+        ItemsGridView.Columns(3).Visible = False
         ' Pairs with the RemoveHandler in fetch_data so the handler count stays at one.
         AddHandler SelectAllCheckBox.CheckedChanged, AddressOf chkselect_CheckedChanged
         ItemsGridView.Focus()
@@ -380,11 +380,11 @@ Public Class AddItemsToSchemeForm
 
         For Each irow As DataGridViewRow In ItemsGridView.Rows
             If Convert.ToBoolean(irow.Cells(0).Value) = True Then
-                SelectItemId = irow.Cells(1).Value.ToString
+                SelectItemId = irow.Cells(3).Value.ToString
 
                 ' This is a substring test on the displayed scheme listing. Any row whose listing
                 ' contains _existingSchemeText is skipped and not counted.
-                If Not irow.Cells(3).Value.ToString.Contains(_existingSchemeText) Then
+                If Not irow.Cells(2).Value.ToString.Contains(_existingSchemeText) Then
                     Query = "INSERT INTO SchemeMappedItems (SchemeId, ItemId) VALUES (@SchemeId, @ItemId)"
                     Using Cmd As New SqlCeCommand
                         With Cmd

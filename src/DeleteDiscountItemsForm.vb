@@ -154,7 +154,7 @@ Partial Class DeleteDiscountItemsForm
         ItemsGridView.RowTemplate.Height = 30
         ItemsGridView.DataSource = _resultTable
         ItemsGridView.ClearSelection()
-        ItemsGridView.Columns(1).Visible = False
+        ItemsGridView.Columns(3).Visible = False
 
         AddHandler SelectCheckBox.CheckedChanged, AddressOf SelectCheckBox_CheckedChanged
         ItemsGridView.Focus()
@@ -229,7 +229,7 @@ Partial Class DeleteDiscountItemsForm
         For Each row As DataGridViewRow In ItemsGridView.Rows
             ' An unchecked cell that was never set holds Nothing, which converts to False.
             If Convert.ToBoolean(row.Cells(0).Value) = True Then
-                itemId = row.Cells(1).Value.ToString
+                itemId = row.Cells(3).Value.ToString
 
                 query = "Delete From SchemeMappedItems WHERE SchemeId = @SchemeId and ItemId = @ItemId"
 

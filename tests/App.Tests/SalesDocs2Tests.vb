@@ -1,0 +1,391 @@
+Imports System.Data.SqlServerCe
+Imports System.Reflection
+
+<Collection("Program")>
+Public Class SalesDocs2Tests
+    Private ReadOnly program As ProgramFixture
+
+    Public Sub New(program As ProgramFixture)
+        Me.program = program
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderIsSavedWithItsLine()
+        Dim item = NewProduct("SO Item", 100)
+        Dim form = Open(Of SaleOrderForm)(program.Dashboard.MenuItem41)
+        Try
+            form.GuestRadioButton.Checked = True
+            form.ClientTextBox.Text = "Walk In " & item
+            form.StateBox.SelectedIndex = 1
+            AddLine(form, form.ItemTextBox, item, "CommitSearchText", form.QuantityTextBox, "2", form.AddButton)
+            Using New Dialogs("Yes")
+                form.PrintButton.PerformClick()
+            End Using
+            AssertPreviewed()
+            Assert.Equal(200D, CDec(Scalar("Select TotalAmount from SaleOrderRegister where ClientName = @p0", "Walk In " & item)))
+            Assert.Equal("2", Scalar("Select p.Qty from SaleOrderParticulars p join SaleOrderRegister r on p.OrderTranId = r.Id where r.ClientName = @p0", "Walk In " & item).ToString())
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrdersAreFoundPrintedExportedAndConverted()
+        Dim item = NewProduct("SOS Item", 50)
+        Dim client = SaveSaleOrder(item)
+        Dim search = Open(Of SaleOrderSearchForm)(program.Dashboard.MenuItem42)
+        Try
+            search.KeywordTextBox.Text = client
+            search.SearchButton.PerformClick()
+            WaitFor(Function() Not search.LoadWorker.IsBusy)
+            Assert.Equal(1, search.OrdersGrid.Rows.Count)
+            search.OrdersGrid.CurrentCell = search.OrdersGrid.Rows(0).Cells(2)
+            Run(search, "OrdersGrid_CellClick", search.OrdersGrid, New DataGridViewCellEventArgs(2, 0))
+            search.GridContextMenu.Close()
+            Using New Dialogs("OK")
+                search.PrintMenuItem.PerformClick()
+            End Using
+            AssertPreviewed()
+            Application.OpenForms.OfType(Of PrintPreviewForm2)().Single().Close()
+            Dim file = IO.Path.Combine(IO.Path.GetTempPath(), client & ".xlsx")
+            Using dlg As New Dialogs("Yes")
+                dlg.OnDialog = SaveAs(file)
+                search.ExcelButton.PerformClick()
+            End Using
+            Assert.True(IO.File.Exists(file))
+            Using New Dialogs("OK")
+                search.ConvertMenuItem.PerformClick()
+                Dialogs.Pump(200)
+            End Using
+            Dim invoice = Application.OpenForms.OfType(Of InvoiceForm2)().Single()
+            Assert.Equal(item, invoice.ItemsTable.Rows.Cast(Of DataRow)().Single()("ItemName"))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CreditNoteIsSavedAgainstAnInvoice()
+        Dim invoiceNo = NewInvoice(NewProduct("CN Item", 40), 3, 40)
+        Dim form = Open(Of CreditNoteForm)(program.Dashboard.MenuItem43)
+        Try
+            Using New Dialogs("Yes")
+                AddReturnLine(form.InvoiceNoComboBox, invoiceNo, form.ProductNameCombo, form.QuantityBox, form.AddButton)
+                form.PrintButton.PerformClick()
+            End Using
+            AssertPreviewed()
+            Assert.Equal(40D, CDec(Scalar("Select TotalAmount from CreditNotes where InvoiceNo = @p0", invoiceNo)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CreditNotesAreFoundPrintedExportedAndDeleted()
+        Dim invoiceNo = NewInvoice(NewProduct("CNS Item", 40), 3, 40)
+        Dim note = Open(Of CreditNoteForm)(program.Dashboard.MenuItem43)
+        Using New Dialogs("Yes")
+            AddReturnLine(note.InvoiceNoComboBox, invoiceNo, note.ProductNameCombo, note.QuantityBox, note.AddButton)
+            note.SaveButton.PerformClick()
+        End Using
+        Dim search = Open(Of CreditNoteSearchForm)(program.Dashboard.MenuItem44)
+        Try
+            Find(search, search.KeywordTextBox, invoiceNo, search.SearchButton, search.LoadGridWorker, search.ResultGrid, search.RowContextMenu, "ResultGrid_CellClick")
+            search.PrintExportEmailMenuItem.PerformClick()
+            AssertPreviewed()
+            Application.OpenForms.OfType(Of PrintPreviewForm2)().Single().Close()
+            AssertExported(search.ExportExcelButton)
+            Using New Dialogs("Yes")
+                search.DeleteMenuItem.PerformClick()
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select count(*) from CreditNotes where InvoiceNo = @p0 and Deleted = 0", invoiceNo)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DebitNoteIsSavedAgainstAnInvoice()
+        Dim invoiceNo = NewInvoice(NewProduct("DN Item", 30), 3, 30)
+        Dim form = Open(Of DebitNoteForm)(program.Dashboard.MenuItem45)
+        Try
+            Using New Dialogs("Yes")
+                AddReturnLine(form.InvoiceNoCombo, invoiceNo, form.ProductComboBox, form.QuantityTextBox, form.AddButton, "2")
+                form.PrintButton.PerformClick()
+            End Using
+            AssertPreviewed()
+            Assert.Equal(60D, CDec(Scalar("Select TotalAmount from DebitNotes where InvoiceNo = @p0", invoiceNo)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DebitNotesAreFoundPrintedExportedAndDeleted()
+        Dim invoiceNo = NewInvoice(NewProduct("DNS Item", 30), 3, 30)
+        Dim note = Open(Of DebitNoteForm)(program.Dashboard.MenuItem45)
+        Using New Dialogs("Yes")
+            AddReturnLine(note.InvoiceNoCombo, invoiceNo, note.ProductComboBox, note.QuantityTextBox, note.AddButton)
+            note.SaveButton.PerformClick()
+        End Using
+        Dim search = Open(Of SearchDebitNoteForm)(program.Dashboard.MenuItem46)
+        Try
+            Find(search, search.KeywordTextBox, invoiceNo, search.SearchButton, search.LoadGridWorker, search.NotesGrid, search.RowContextMenu, "NotesGrid_CellClick")
+            search.PrintExportMenuItem.PerformClick()
+            AssertPreviewed()
+            Application.OpenForms.OfType(Of PrintPreviewForm2)().Single().Close()
+            AssertExported(search.ExportExcelButton)
+            Using New Dialogs("Yes")
+                search.DeleteMenuItem.PerformClick()
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select count(*) from DebitNotes where InvoiceNo = @p0 and Deleted = 0", invoiceNo)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaleReturnIsSavedAgainstAnInvoice()
+        Dim invoiceNo = NewInvoice(NewProduct("SR Item", 25), 3, 25)
+        Dim form = Open(Of SaleReturnForm)(program.Dashboard.MenuItem47)
+        Try
+            Using New Dialogs("Yes")
+                AddReturnLine(form.InvoiceNoComboBox, invoiceNo, form.ProductNameComboBox, form.QuantityTextBox, form.AddButton, "2")
+                form.PrintButton.PerformClick()
+            End Using
+            AssertPreviewed()
+            Assert.Equal(50D, CDec(Scalar("Select TotalAmount from SaleReturns where InvoiceNo = @p0", invoiceNo)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaleReturnsAreFoundPrintedExportedAndDeleted()
+        Dim invoiceNo = NewInvoice(NewProduct("SRS Item", 25), 3, 25)
+        Dim note = Open(Of SaleReturnForm)(program.Dashboard.MenuItem47)
+        Using New Dialogs("Yes")
+            AddReturnLine(note.InvoiceNoComboBox, invoiceNo, note.ProductNameComboBox, note.QuantityTextBox, note.AddButton)
+            note.SaveButton.PerformClick()
+        End Using
+        Dim search = Open(Of SearchSaleReturnsForm)(program.Dashboard.MenuItem48)
+        Try
+            Find(search, search.KeywordTextBox, invoiceNo, search.SearchButton, search.LoadWorker, search.ReturnsGrid, search.GridContextMenu, "ReturnsGrid_CellClick")
+            search.PrintExportMenuItem.PerformClick()
+            AssertPreviewed()
+            Application.OpenForms.OfType(Of PrintPreviewForm2)().Single().Close()
+            AssertExported(search.ExportButton)
+            Using New Dialogs("Yes")
+                search.DeleteMenuItem.PerformClick()
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select count(*) from SaleReturns where InvoiceNo = @p0 and Deleted = 0", invoiceNo)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DiscountSchemeIsSavedAndItemsPutInAndTakenOut()
+        Dim item = NewProduct("DS Item", 80)
+        Dim scheme = "Scheme " & item
+        Dim form = Open(Of AddDiscountSchemeForm)(program.Dashboard.MenuItem012)
+        Try
+            form.NameTextBox.Text = scheme
+            form.QtyTextBox.Text = "2"
+            form.ValueTextBox.Text = "10"
+            Using New Dialogs("OK")
+                form.SaveButton.PerformClick()
+            End Using
+            form.MainTabControl.SelectedTab = form.MappedItemsTab
+            Dim id = Scalar("Select Id from DiscountSchemes where SchemeName = @p0 and SchemeType = 'Percent' and DiscountValue = '10'", scheme)
+            Using dlg As New Dialogs("Yes")
+                dlg.OnDialog = InTurn(Function(f)
+                                          CType(f, AddItemsToSchemeForm).KeywordTextBox.Text = item
+                                          CType(f, AddItemsToSchemeForm).SearchButton.PerformClick()
+                                          Return True
+                                      End Function,
+                                      Function(f) TickAndRun(f, CType(f, AddItemsToSchemeForm).BackgroundSearch, CType(f, AddItemsToSchemeForm).ItemsGridView, "LinkAdd_LinkClicked"),
+                                      Function(f) CloseWhen(f, CType(f, AddItemsToSchemeForm).BackgroundSearch, Function() Mapped(id) = 1))
+                form.AddItemsButton.PerformClick()
+            End Using
+            Assert.Equal(item, Scalar("Select p.ProductName from SchemeMappedItems m join ProductMaster p on p.Id = m.ItemId where m.SchemeId = @p0", id))
+            Using dlg As New Dialogs("Yes")
+                dlg.OnDialog = InTurn(Function(f) TickAndRun(f, CType(f, DeleteDiscountItemsForm).SearchWorker, CType(f, DeleteDiscountItemsForm).ItemsGridView, "RemoveLinkLabel_LinkClicked"),
+                                      Function(f) CloseWhen(f, CType(f, DeleteDiscountItemsForm).SearchWorker, Function() Mapped(id) = 0))
+                form.DeleteItemsButton.PerformClick()
+            End Using
+            Assert.Equal(0, Mapped(id))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    Private Shared Function Mapped(schemeId As Object) As Integer
+        Return CInt(Scalar("Select count(*) from SchemeMappedItems where SchemeId = @p0", schemeId))
+    End Function
+
+    ''' <summary>Acts on the program's modal window in steps: each step runs on a later tick, and again until it returns True (the window is closed after ten seconds of trying).</summary>
+    Private Shared Function InTurn(ParamArray steps As Func(Of Form, Boolean)()) As Action(Of Form)
+        Dim i = 0, running = False, since = DateTime.Now
+        Return Sub(f)
+                   If running OrElse i >= steps.Length Then Return
+                   running = True
+                   Try
+                       If steps(i)(f) Then
+                           i += 1
+                           since = DateTime.Now
+                       ElseIf DateTime.Now > since.AddSeconds(10) Then
+                           i = steps.Length
+                           f.Close()
+                       End If
+                   Finally
+                       running = False
+                   End Try
+               End Sub
+    End Function
+
+    ''' <summary>Once the list's worker is idle, ticks its first row and runs the link's handler on it.</summary>
+    Private Shared Function TickAndRun(f As Form, worker As ComponentModel.BackgroundWorker, grid As DataGridView, handler As String) As Boolean
+        If worker.IsBusy OrElse grid.Rows.Count = 0 Then Return False
+        grid.Rows(0).Cells(0).Value = True
+        grid.CurrentCell = grid.Rows(0).Cells(0)
+        f.BeginInvoke(Sub() Run(f, handler, Nothing, Nothing))
+        Return True
+    End Function
+
+    Private Shared Function CloseWhen(f As Form, worker As ComponentModel.BackgroundWorker, done As Func(Of Boolean)) As Boolean
+        If worker.IsBusy OrElse Not done() Then Return False
+        f.Close()
+        Return True
+    End Function
+
+    ''' <summary>Picks the invoice by typing its number and moving on, then its first item, and adds it with the quantity.</summary>
+    Private Shared Sub AddReturnLine(invoiceBox As ComboBox, invoiceNo As String, itemBox As ComboBox, qtyBox As Control, add As Button, Optional qty As String = "1")
+        invoiceBox.Focus()
+        invoiceBox.Text = invoiceNo
+        itemBox.Focus()
+        itemBox.SelectedIndex = 1
+        qtyBox.Text = qty
+        add.PerformClick()
+    End Sub
+
+    ''' <summary>Searches a list form for the keyword, waits for its worker and clicks the single row found.</summary>
+    Private Shared Sub Find(list As Form, keywordBox As TextBox, keyword As String, search As Button, worker As ComponentModel.BackgroundWorker, grid As DataGridView, menu As ContextMenuStrip, cellClick As String)
+        WaitFor(Function() Not worker.IsBusy)
+        keywordBox.Text = keyword
+        search.PerformClick()
+        WaitFor(Function() Not worker.IsBusy)
+        Assert.Equal(1, grid.Rows.Count)
+        grid.CurrentCell = grid.Rows(0).Cells(2)
+        Run(list, cellClick, grid, New DataGridViewCellEventArgs(2, 0))
+        menu.Close()
+    End Sub
+
+    ''' <summary>Exports the list to an Excel file through its button and the Save As dialog.</summary>
+    Private Shared Sub AssertExported(excel As Button)
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = SaveAs(file)
+            excel.PerformClick()
+        End Using
+        Assert.True(New IO.FileInfo(file).Length > 0)
+    End Sub
+
+    ''' <summary>A saved walk-in invoice of the item, as the invoice form stores one; gives its number.</summary>
+    Private Shared Function NewInvoice(item As String, qty As Integer, price As Decimal) As String
+        Dim no = "INV-" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Scalar("Insert into SaleInvoices (TranDate, InvoiceNo, InvoiceType, ClientName, SubTotalAmount, TotalAmount, AccountType, Deleted, DocTaxMethod, ClientState) values (@p0, @p1, 'Non GST', @p2, @p3, @p3, 'CASH', 0, '0', 'Andhra Pradesh')", Now.Date, no, "Buyer " & item, qty * price)
+        Dim id = CInt(Scalar("Select Id from SaleInvoices where InvoiceNo = @p0", no))
+        Scalar("Insert into SaleInvoiceParticulars (InvTranId, InvoiceNo, ItemSerialNo, ItemId, ItemName, Qty, Unit, SalePrice, Amount, CGSTRate, SGSTRate, IGSTRate, Discount, Deleted, UIUoM, UIQty) " &
+               "select @p0, @p1, '1', Id, ProductName, @p2, 'Nos', @p3, @p4, '0', '0', '0', '0', 0, 'Nos', @p2 from ProductMaster where ProductName = @p5", id, no, qty.ToString(), price, qty * price, item)
+        Return no
+    End Function
+
+    ''' <summary>Answers a Save As dialog with the given file.</summary>
+    Private Shared Function SaveAs(file As String) As Action(Of Form)
+        Return Sub(f)
+                   If f.Text <> "Save As" Then Return
+                   AllControls(f).OfType(Of ComboBox)().First(Function(c) Not c.Text.Contains("(*.")).Text = file
+                   AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+               End Sub
+    End Function
+
+
+    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+        Dim until = DateTime.Now.AddSeconds(10)
+        Do While Not condition() AndAlso DateTime.Now < until
+            Dialogs.Pump(50)
+        Loop
+        Dialogs.Pump(50)
+    End Sub
+
+    ''' <summary>Saves a walk-in sale order of two of the item through the sale order form, and gives its customer's name.</summary>
+    Private Function SaveSaleOrder(item As String) As String
+        Dim form = Open(Of SaleOrderForm)(program.Dashboard.MenuItem41)
+        form.GuestRadioButton.Checked = True
+        form.ClientTextBox.Text = "Walk In " & item
+        form.StateBox.SelectedIndex = 1
+        AddLine(form, form.ItemTextBox, item, "CommitSearchText", form.QuantityTextBox, "2", form.AddButton)
+        Using New Dialogs("Yes")
+            form.SaveButton.PerformClick()
+        End Using
+        Return form.ClientTextBox.Text
+    End Function
+
+    ''' <summary>The print preview that the document's Print opened shows the rendered document.</summary>
+    Private Shared Sub AssertPreviewed()
+        Dialogs.Pump(200)
+        Dim preview = Application.OpenForms.OfType(Of PrintPreviewForm2)().Single()
+        Assert.True(preview.PdfViewer.PageCount > 0)
+    End Sub
+
+    Private Shared ReadOnly Unique As New Random()
+
+    Private Function NewProduct(prefix As String, price As Decimal) As String
+        Dim name = prefix & " " & Unique.Next(10000000, 99999999)
+        Scalar("Insert into ProductMaster (ProductName, PrintName, UoM, SalePrice, PurchasePrice, IgstRate, CGSTRate, SGSTRate, CessRate, Type, ProductType, Deleted, Status) values (@p0, @p0, 'Nos', @p1, @p1, '0', '0', '0', '0', 'General', 'Product', 0, 1)", name, price)
+        Return name
+    End Function
+
+    Private Function Open(Of T As Form)(item As ToolStripMenuItem) As T
+        item.PerformClick()
+        Dialogs.Pump(100)
+        Return Application.OpenForms.OfType(Of T)().Single()
+    End Function
+
+    ''' <summary>Fills an item line as the user does: the name, its details loaded by the form's own lookup, the quantity, then Add.</summary>
+    Private Shared Sub AddLine(form As Form, nameBox As Control, name As String, lookup As String, qtyBox As Control, qty As String, add As Button)
+        nameBox.Text = name
+        Run(form, lookup)
+        qtyBox.Text = qty
+        add.PerformClick()
+    End Sub
+
+    Private Shared Function Run(target As Object, name As String, ParamArray args As Object()) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
+    End Function
+
+    Private Shared Function Scalar(sql As String, ParamArray values As Object()) As Object
+        Using con As New SqlCeConnection(BillingData.GetConnectionString())
+            con.Open()
+            Dim cmd As New SqlCeCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Sub CloseAll()
+        Using New Dialogs("Yes")
+            For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard AndAlso x.Visible AndAlso x.Name <> "HomeForm").ToList()
+                f.Close()
+            Next
+            Dialogs.Pump(100)
+        End Using
+    End Sub
+End Class
