@@ -209,6 +209,7 @@ Partial Public Class InvoiceForm2
         ' ItemsTable, and ItemsTable must already exist. It runs before the document-loading
         ' branch below.
         Call CreateItemColumns()
+        Call CreateTaxColumns()
         Call RunStartupChecks()
 
         'items grid
@@ -374,6 +375,13 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
+
+    Private Sub CreateTaxColumns()
+        _detailTable.Columns.Add("Type", GetType(String))
+        _detailTable.Columns.Add("GstPercent", GetType(String))
+        _detailTable.Columns.Add("Text", GetType(String))
+        _detailTable.Columns.Add("Amount", GetType(Decimal))
+    End Sub
 
     Private Sub RunStartupChecks()
         Call New NumericTypes().Execute(New Object() {Me}, 1112612)
