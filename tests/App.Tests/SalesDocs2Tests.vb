@@ -220,6 +220,27 @@ Public Class SalesDocs2Tests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub DiscountSchemesAreFoundExportedAndDeletedWithTheirItems()
+        Dim scheme = "Scheme " & NewProduct("DSS Item", 10)
+        Scalar("Insert into DiscountSchemes (TranDate, StartDate, EndDate, SchemeType, SchemeName, QtySymbol, Qty, FreeQty, DiscountValue, ApplyTo, Remarks) values (@p0, @p0, @p1, 'Percent', @p2, '>=', '1', '0', '5', 'Selected Items', '')", Now.Date, Now.Date.AddDays(10), scheme)
+        Dim id = Scalar("Select Id from DiscountSchemes where SchemeName = @p0", scheme)
+        Scalar("Insert into SchemeMappedItems (SchemeId, ItemId) select @p0, Id from ProductMaster where ProductName = @p1", id, scheme.Substring(7))
+        Dim search = Open(Of DiscountSchemeSearchForm)(program.Dashboard.MenuItem022)
+        Try
+            Find(search, search.KeywordTextBox, scheme, search.SearchButton, search.LoadWorker, search.DataGrid, search.ContextMenu, "DataGrid_CellClick")
+            Assert.Equal("ACTIVE", search.DataGrid.Rows(0).Cells(2).Value)
+            AssertExported(search.ExcelButton)
+            Using New Dialogs("Yes")
+                search.DeleteMenuItem.PerformClick()
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select count(*) from DiscountSchemes where Id = @p0", id)))
+            Assert.Equal(0, Mapped(id))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     Private Shared Function Mapped(schemeId As Object) As Integer
         Return CInt(Scalar("Select count(*) from SchemeMappedItems where SchemeId = @p0", schemeId))
     End Function
