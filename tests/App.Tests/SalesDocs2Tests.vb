@@ -30,6 +30,43 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub SaleOrderRefusesNoLinesAndSavesItsEditedAndRemainingLines()
+        Dim item = NewProduct("SOE Item", 100)
+        Dim form = Open(Of SaleOrderForm)(program.Dashboard.MenuItem41)
+        Try
+            form.GuestRadioButton.Checked = True
+            form.ClientTextBox.Text = "Walk In " & item
+            form.StateBox.SelectedIndex = 1
+            Using dlg As New Dialogs("Yes")
+                form.SaveButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(s) s.Contains("atleast one item"))
+            End Using
+            AddLine(form, form.ItemTextBox, NewProduct("SOE Other", 30), "CommitSearchText", form.QuantityTextBox, "1", form.AddButton)
+            AddLine(form, form.ItemTextBox, item, "CommitSearchText", form.QuantityTextBox, "2", form.AddButton)
+            PickRow(form.ItemsGrid, 1)
+            Run(form, "SelectRowForItemPanel", form.ItemsGrid, New DataGridViewCellEventArgs(form.ItemsGrid.CurrentCell.ColumnIndex, 1))
+            Dim editor = Application.OpenForms.OfType(Of EditSaleOrderParticularsForm)().Single()
+            editor.QtyBox.Text = "5"
+            editor.SaveButton.PerformClick()
+            PickRow(form.ItemsGrid, 0)
+            Using New Dialogs("Yes")
+                Run(form, "ShowRowContextMenu", form.ItemsGrid, New DataGridViewCellEventArgs(form.ItemsGrid.CurrentCell.ColumnIndex, 0))
+                form.ItemContextMenu.Close()
+                form.DeleteMenuItem.PerformClick()
+                form.SaveButton.PerformClick()
+            End Using
+            Assert.Equal(500D, CDec(Scalar("Select TotalAmount from SaleOrderRegister where ClientName = @p0", "Walk In " & item)))
+            Assert.Equal(item, Scalar("Select p.ItemName from SaleOrderParticulars p join SaleOrderRegister r on p.OrderTranId = r.Id where r.ClientName = @p0", "Walk In " & item))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    Private Shared Sub PickRow(grid As DataGridView, index As Integer)
+        grid.CurrentCell = grid.Rows(index).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+    End Sub
+
+    <Fact>
     Public Sub SaleOrdersAreFoundPrintedExportedAndConverted()
         Dim item = NewProduct("SOS Item", 50)
         Dim client = SaveSaleOrder(item)
@@ -155,6 +192,24 @@ Public Class SalesDocs2Tests
             End Using
             AssertPreviewed()
             Assert.Equal(50D, CDec(Scalar("Select TotalAmount from SaleReturns where InvoiceNo = @p0", invoiceNo)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaleReturnRefusesMoreThanSoldAndNoLines()
+        Dim invoiceNo = NewInvoice(NewProduct("SRR Item", 25), 3, 25)
+        Dim form = Open(Of SaleReturnForm)(program.Dashboard.MenuItem47)
+        Try
+            Using dlg As New Dialogs("Yes")
+                AddReturnLine(form.InvoiceNoComboBox, invoiceNo, form.ProductNameComboBox, form.QuantityTextBox, form.AddButton, "4")
+                Assert.Equal(0, form.ItemsTable.Rows.Count)
+                form.SaveButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(s) s.Contains("less than sold quantity"))
+                Assert.Contains(dlg.Shown, Function(s) s.Contains("atleast one item"))
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select count(*) from SaleReturns where InvoiceNo = @p0", invoiceNo)))
         Finally
             CloseAll()
         End Try
