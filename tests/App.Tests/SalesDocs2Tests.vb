@@ -276,6 +276,25 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub DiscountSchemeOfATakenNameIsRefused()
+        Dim scheme = "Scheme " & NewProduct("DSD Item", 10)
+        Scalar("Insert into DiscountSchemes (TranDate, StartDate, EndDate, SchemeType, SchemeName) values (@p0, @p0, @p0, 'Percent', @p1)", Now.Date, scheme)
+        Dim form = Open(Of AddDiscountSchemeForm)(program.Dashboard.MenuItem012)
+        Try
+            form.NameTextBox.Text = scheme
+            form.QtyTextBox.Text = "1"
+            form.ValueTextBox.Text = "5"
+            Using dlg As New Dialogs("Yes")
+                form.SaveButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(s) s.Contains("already exist"))
+            End Using
+            Assert.Equal(1, CInt(Scalar("Select count(*) from DiscountSchemes where SchemeName = @p0", scheme)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DiscountSchemesAreFoundExportedAndDeletedWithTheirItems()
         Dim scheme = "Scheme " & NewProduct("DSS Item", 10)
         Scalar("Insert into DiscountSchemes (TranDate, StartDate, EndDate, SchemeType, SchemeName, QtySymbol, Qty, FreeQty, DiscountValue, ApplyTo, Remarks) values (@p0, @p0, @p1, 'Percent', @p2, '>=', '1', '0', '5', 'Selected Items', '')", Now.Date, Now.Date.AddDays(10), scheme)
