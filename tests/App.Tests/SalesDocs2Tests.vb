@@ -324,6 +324,7 @@ Public Class SalesDocs2Tests
         Dim i = 0, running = False, since = DateTime.Now
         Return Sub(f)
                    If running OrElse i >= steps.Length Then Return
+                   If Not Modals.Contains(f) Then Modals.Add(f)
                    running = True
                    Try
                        If steps(i)(f) Then
@@ -475,7 +476,12 @@ Public Class SalesDocs2Tests
         End Using
     End Function
 
+    ''' <summary>The program's modal windows that the tests acted on: the program leaves them undisposed, with their owner set.</summary>
+    Private Shared ReadOnly Modals As New List(Of Form)
+
     Private Sub CloseAll()
+        Modals.ForEach(Sub(f) f.Dispose())
+        Modals.Clear()
         Using New Dialogs("Yes")
             For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard AndAlso x.Visible AndAlso x.Name <> "HomeForm").ToList()
                 f.Close()
