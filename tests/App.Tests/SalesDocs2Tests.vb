@@ -62,6 +62,34 @@ Public Class SalesDocs2Tests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SaleOrderIsReopenedFromTheListUpdatedAndDeleted()
+        Dim item = NewProduct("SOD Item", 20)
+        Dim client = SaveSaleOrder(item)
+        CloseAll()
+        Dim search = Open(Of SaleOrderSearchForm)(program.Dashboard.MenuItem42)
+        Try
+            Find(search, search.KeywordTextBox, client, search.SearchButton, search.LoadWorker, search.OrdersGrid, search.GridContextMenu, "OrdersGrid_CellClick")
+            search.DetailsMenuItem.PerformClick()
+            Dialogs.Pump(200)
+            Dim order = Application.OpenForms.OfType(Of SaleOrderForm)().Single()
+            Assert.Equal(item, order.ItemsTable.Rows.Cast(Of DataRow)().Single()("ItemName"))
+            AddLine(order, order.ItemTextBox, item, "CommitSearchText", order.QuantityTextBox, "1", order.AddButton)
+            Using New Dialogs("Yes")
+                order.SaveButton.PerformClick()
+            End Using
+            Assert.Equal(60D, CDec(Scalar("Select TotalAmount from SaleOrderRegister where ClientName = @p0", client)))
+            order.Close()
+            Dialogs.Pump(100)
+            Using New Dialogs("Yes")
+                search.DeleteMenuItem.PerformClick()
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select count(*) from SaleOrderRegister where ClientName = @p0", client)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     Private Shared Sub PickRow(grid As DataGridView, index As Integer)
         grid.CurrentCell = grid.Rows(index).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
     End Sub
