@@ -5,7 +5,6 @@ Partial Public Class DeliveryNoteForm
 
 #Region "Global Variables Declaration"
 
-    Dim DbConnection As SqlCeConnection
     Friend SearchAddClient As Boolean
 #End Region
 
@@ -20,11 +19,11 @@ Partial Public Class DeliveryNoteForm
         ' The mobile lookup applies only to registered clients; guest entries are not searched.
         If ClientRadio.Checked = True Then
 
-            DbConnection.Open()
+            _connection.Open()
 
             sqlStr = "Select FullName, State, GSTIN, Address, PriceCategory from ClientRegister where MobileNo = @MobileNo and Deleted = 0"
 
-            cmd = New SqlCeCommand(sqlStr, DbConnection)
+            cmd = New SqlCeCommand(sqlStr, _connection)
             cmd.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
 
             rslt = cmd.ExecuteReader
@@ -82,7 +81,7 @@ Partial Public Class DeliveryNoteForm
 
             rslt.Close()
 
-            DbConnection.Close()
+            _connection.Close()
 
         End If
 
@@ -99,11 +98,11 @@ Partial Public Class DeliveryNoteForm
             ' account use the normalised form.
             ClientComboBox.Text = AppUtilities.ToTitleCase(Trim(ClientComboBox.Text))
 
-            DbConnection.Open()
+            _connection.Open()
 
             sqlStr = "Select FullName from ClientRegister where MobileNo = @MobileNo and FullName = @FullName and Deleted = 0"
 
-            cmd = New SqlCeCommand(sqlStr, DbConnection)
+            cmd = New SqlCeCommand(sqlStr, _connection)
             cmd.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
             cmd.Parameters.AddWithValue("FullName", Trim(ClientComboBox.Text))
             rslt = cmd.ExecuteReader
@@ -112,7 +111,7 @@ Partial Public Class DeliveryNoteForm
             If rslt.Read Then
                 'matched
                 rslt.Close()
-                DbConnection.Close()
+                _connection.Close()
             Else
                 rslt.Close()
 
@@ -120,7 +119,7 @@ Partial Public Class DeliveryNoteForm
 
                 sqlStr = "Select MobileNo from ClientRegister where MobileNo = @MobileNo and Deleted = 0"
 
-                cmd = New SqlCeCommand(sqlStr, DbConnection)
+                cmd = New SqlCeCommand(sqlStr, _connection)
                 cmd.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
 
                 rslt = cmd.ExecuteReader
@@ -130,14 +129,14 @@ Partial Public Class DeliveryNoteForm
                 If rslt.Read Then
                     'number matched
                     rslt.Close()
-                    DbConnection.Close()
+                    _connection.Close()
                     ClientComboBox.Focus()
                     MessageBox.Show("Contact number already associated with other account!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 Else
 
                     rslt.Close()
-                    DbConnection.Close()
+                    _connection.Close()
 
                     ' Neither the pair nor the mobile exists, so a new account is offered.
                     CreateClientAccount("NAME")
@@ -160,12 +159,12 @@ Partial Public Class DeliveryNoteForm
 
             ClearItemInputs()
 
-            DbConnection.Open()
+            _connection.Open()
 
             ' Counts prefix matches; for example, "Ra" matches "Ravi" and "Rajesh".
             sqlStr = "Select Count(ClientId) as Expr1 from ClientRegister where FullName like @SearchWord and Deleted = 0"
 
-            cmd = New SqlCeCommand(sqlStr, DbConnection)
+            cmd = New SqlCeCommand(sqlStr, _connection)
             cmd.Parameters.AddWithValue("@SearchWord", Trim(ClientComboBox.Text) + "%")
             rslt = cmd.ExecuteReader
 
@@ -185,7 +184,7 @@ Partial Public Class DeliveryNoteForm
                         My.Forms.SelectCustomerForm.Show(Me)
 
                         rslt.Close()
-                        DbConnection.Close()
+                        _connection.Close()
 
                         Exit Sub
 
@@ -202,14 +201,14 @@ Partial Public Class DeliveryNoteForm
             Else
 
                 rslt.Close()
-                DbConnection.Close()
+                _connection.Close()
 
                 Exit Sub
 
             End If
 
             rslt.Close()
-            DbConnection.Close()
+            _connection.Close()
 
         End If
 
@@ -222,13 +221,13 @@ Partial Public Class DeliveryNoteForm
 
         If Id = "" Then Exit Sub
 
-        DbConnection.Open()
+        _connection.Open()
 
         ' This query has no Deleted filter, unlike the name and mobile lookups, so an account
         ' loads by its ID even after removal.
         sqlStr = "select FullName, Address, GSTIN, MobileNo, State, PriceCategory from ClientRegister where ClientId = @Id"
 
-        cmd = New SqlCeCommand(sqlStr, DbConnection)
+        cmd = New SqlCeCommand(sqlStr, _connection)
         cmd.Parameters.AddWithValue("Id", Id)
 
         rslt = cmd.ExecuteReader
@@ -282,7 +281,7 @@ Partial Public Class DeliveryNoteForm
         End If
 
         rslt.Close()
-        DbConnection.Close()
+        _connection.Close()
 
     End Sub
     ''' <summary>
@@ -299,7 +298,7 @@ Partial Public Class DeliveryNoteForm
 
         sqlStr = "Select ClientId, FullName, Address, GSTIN, MobileNo, State, PriceCategory from ClientRegister where FullName = @Name and Deleted = 0"
 
-        cmd = New SqlCeCommand(sqlStr, DbConnection)
+        cmd = New SqlCeCommand(sqlStr, _connection)
         cmd.Parameters.AddWithValue("Name", FullName)
 
         rslt = cmd.ExecuteReader
@@ -394,17 +393,17 @@ Partial Public Class DeliveryNoteForm
         Dim sqlStr As String = String.Empty
 
         ' *** Start Transaction ***
-        DbConnection.Open()
+        _connection.Open()
 
         ' The sequence read, the sequence increment and the insert share one transaction. Any
         ' failure rolls back all of them, so ClientSeq only advances when the account row is
         ' committed.
-        Dim cmdTrans As SqlCeTransaction = DbConnection.BeginTransaction
+        Dim cmdTrans As SqlCeTransaction = _connection.BeginTransaction
 
         Using ClientCmd As New SqlCeCommand
 
             ClientCmd.Transaction = cmdTrans
-            ClientCmd.Connection = DbConnection
+            ClientCmd.Connection = _connection
             ClientCmd.CommandType = CommandType.Text
             ClientCmd.CommandText = "Select ClientSeq, ClientIDFormat from AppSettings"
 
@@ -434,8 +433,8 @@ Partial Public Class DeliveryNoteForm
 
                         ' Closed only if still open, because a failed rollback exits earlier with
                         ' the connection left as is.
-                        If DbConnection.State = ConnectionState.Open Then
-                            DbConnection.Close()
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
                         End If
 
                         MessageBox.Show("Incorrect Customer Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -456,8 +455,8 @@ Partial Public Class DeliveryNoteForm
                         Exit Sub
                     End Try
 
-                    If DbConnection.State = ConnectionState.Open Then
-                        DbConnection.Close()
+                    If _connection.State = ConnectionState.Open Then
+                        _connection.Close()
                     End If
 
                     MessageBox.Show("Incorrect Customer Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -477,7 +476,7 @@ Partial Public Class DeliveryNoteForm
         Using ClntUpdateCmd As New SqlCeCommand
 
             ClntUpdateCmd.Transaction = cmdTrans
-            ClntUpdateCmd.Connection = DbConnection
+            ClntUpdateCmd.Connection = _connection
             ClntUpdateCmd.CommandType = CommandType.Text
             ClntUpdateCmd.CommandText = sqlStr
             ClntUpdateCmd.Parameters.AddWithValue("@ClientSeq", NewSeq)
@@ -496,8 +495,8 @@ Partial Public Class DeliveryNoteForm
                     Exit Sub
                 End Try
 
-                If DbConnection.State = ConnectionState.Open Then
-                    DbConnection.Close()
+                If _connection.State = ConnectionState.Open Then
+                    _connection.Close()
                 End If
 
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -516,7 +515,7 @@ Partial Public Class DeliveryNoteForm
         Using InsCmd As New SqlCeCommand
 
             InsCmd.Transaction = cmdTrans
-            InsCmd.Connection = DbConnection
+            InsCmd.Connection = _connection
             InsCmd.CommandType = CommandType.Text
             InsCmd.CommandText = sqlStr
 
@@ -539,7 +538,7 @@ Partial Public Class DeliveryNoteForm
                 ' *** Finalize Transaction *** 
                 cmdTrans.Commit(CommitMode.Immediate)
 
-                DbConnection.Close()
+                _connection.Close()
 
             Catch ex As Exception
 
@@ -551,8 +550,8 @@ Partial Public Class DeliveryNoteForm
                     Exit Sub
                 End Try
 
-                If DbConnection.State = ConnectionState.Open Then
-                    DbConnection.Close()
+                If _connection.State = ConnectionState.Open Then
+                    _connection.Close()
                 End If
 
                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Client Profile Save 4")
@@ -567,7 +566,7 @@ Partial Public Class DeliveryNoteForm
     Public Function FindClientId(ByVal Name As String, ByVal Mobile As String)
 
         ' This opens DbConnection itself, so the connection must be closed on entry.
-        DbConnection.Open()
+        _connection.Open()
 
         Dim ClientId As String = String.Empty
 
@@ -577,7 +576,7 @@ Partial Public Class DeliveryNoteForm
 
         sqlStr = "Select ClientId from ClientRegister where MobileNo = @MobileNo and FullName = @FullName and Deleted = 0"
 
-        ClientCmd = New SqlCeCommand(sqlStr, DbConnection)
+        ClientCmd = New SqlCeCommand(sqlStr, _connection)
         ClientCmd.Parameters.AddWithValue("@MobileNo", Mobile)
         ClientCmd.Parameters.AddWithValue("@FullName", Name)
 
@@ -604,7 +603,7 @@ Partial Public Class DeliveryNoteForm
 
         clntrslt.Close()
 
-        DbConnection.Close()
+        _connection.Close()
 
         Return ClientId
 
@@ -625,7 +624,7 @@ Partial Public Class DeliveryNoteForm
         Dim ClientName As String = String.Empty
         Dim ClientId As String = String.Empty
 
-        DbConnection.Open()
+        _connection.Open()
 
         Dim sqlStr As String
         Dim cmd As SqlCeCommand
@@ -633,7 +632,7 @@ Partial Public Class DeliveryNoteForm
 
         sqlStr = "Select * from DeliveryNoteRegister where Id = @Id"
 
-        cmd = New SqlCeCommand(sqlStr, DbConnection)
+        cmd = New SqlCeCommand(sqlStr, _connection)
         cmd.Parameters.AddWithValue("Id", NoteHeadId)
 
         rslt = cmd.ExecuteReader
@@ -797,7 +796,7 @@ Partial Public Class DeliveryNoteForm
 
             sqlStr = "Select PriceCategory from ClientRegister where ClientId = @ClientId"
 
-            cmd = New SqlCeCommand(sqlStr, DbConnection)
+            cmd = New SqlCeCommand(sqlStr, _connection)
             cmd.Parameters.AddWithValue("ClientId", ClientId)
 
             rslt = cmd.ExecuteReader
@@ -843,7 +842,7 @@ Partial Public Class DeliveryNoteForm
 
         End Using
 
-        DbConnection.Close()
+        _connection.Close()
 
         ' Serial numbers in the grid start at 1 and follow the Id order of the query.
         Dim cnt As Integer = 1

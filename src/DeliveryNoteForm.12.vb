@@ -5,7 +5,6 @@ Imports System.Globalization
 Partial Public Class DeliveryNoteForm
     Inherits Form
 
-    Dim sconn As SqlCeConnection
     Dim sdocid As String
     Dim bnew_v As Boolean
     Dim bmod_v As Boolean
@@ -250,7 +249,7 @@ Partial Public Class DeliveryNoteForm
         Dim minPrice As String = minimumPrice
         Dim productType As String = String.Empty
         query = "Select Type from ProductMaster where Id = @Id"
-        Dim cmd As New SqlCeCommand(query, sconn)
+        Dim cmd As New SqlCeCommand(query, _connection)
         cmd.Parameters.AddWithValue("Id", productId)
         reader = cmd.ExecuteReader()
         ' A missing or null Type leaves productType empty, and the label then stays hidden.

@@ -24,8 +24,6 @@ Partial Public Class DeliveryNoteForm
     Friend WithEvents ItemAddButton2 As System.Windows.Forms.PictureBox
     Friend WithEvents ItemSearchButton As System.Windows.Forms.PictureBox
 
-    Dim oConnection3 As SqlCeConnection
-    Dim _lastPurchaseBillId As Integer
 
     Private Sub FormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
@@ -72,7 +70,7 @@ Partial Public Class DeliveryNoteForm
         ClientComboBox.Visible = False
         ClientTextBox.Text = ""
         ClientTextBox.Visible = True
-        _lastPurchaseBillId = My.Forms.DashboardForm.DefaultTaxMethod
+        _taxMethod = My.Forms.DashboardForm.DefaultTaxMethod
         ' Both pickers accept dates up to 365 days after the current time.
         ValidTillPicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
         DatePicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
@@ -266,14 +264,14 @@ Partial Public Class DeliveryNoteForm
         ' Deleted rows are excluded. DISTINCT merges clients that share a FullName into one list
         ' entry.
         SQLSelect = "SELECT Distinct FullName FROM ClientRegister where Deleted = 0 order by FullName ASC"
-        oConnection3.Open()
+        _connection.Open()
 
-        Dim oCommand As New SqlCeCommand(SQLSelect, oConnection3)
+        Dim oCommand As New SqlCeCommand(SQLSelect, _connection)
         oDataAdapter3.SelectCommand = oCommand
         oDataAdapter3.Fill(oDataSet3)
         oDataAdapter3.Dispose()
         oCommand.Dispose()
-        oConnection3.Close()
+        _connection.Close()
         ' ClientChanged is detached while rebinding and clearing, so no client lookup runs on an
         ' empty selection.
         RemoveHandler ClientComboBox.SelectedIndexChanged, AddressOf ClientChanged
@@ -380,10 +378,10 @@ Partial Public Class DeliveryNoteForm
     ''' The lookup is parameterised on ClientId.
     ''' </summary>
     Private Sub LoadClientDetails(cid As String)
-        oConnection3.Open()
+        _connection.Open()
 
         Dim SQLSelectQuery As String = "Select MobileNo, Address, State, GSTIN, PriceCategory from ClientRegister where ClientId = @ClientId"
-        Dim oCommand As New SqlCeCommand(SQLSelectQuery, oConnection3)
+        Dim oCommand As New SqlCeCommand(SQLSelectQuery, _connection)
         oCommand.Parameters.AddWithValue("ClientId", cid)
         Dim drtVal As SqlCeDataReader = oCommand.ExecuteReader()
         ' A field that is NULL leaves its control's previous text unchanged. A missing client
@@ -408,7 +406,7 @@ Partial Public Class DeliveryNoteForm
             ClientGstinTextBox.Text = ""
         End If
         drtVal.Close()
-        oConnection3.Close()
+        _connection.Close()
         ' The price-level label refreshes even when UsePriceCategory is off or no client row was
         ' found.
         UpdatePriceLevelLabel()

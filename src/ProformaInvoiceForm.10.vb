@@ -233,8 +233,8 @@ Partial Public Class ProformaInvoiceForm
                     ' From here on, every write shares this one transaction. On a failed statement
                     ' the code rolls back, closes the connection, shows a message, logs the first
                     ' 250 characters of the exception under a numbered source tag, and leaves.
-                    _connection.Open()
-                    Dim transaction As SqlCeTransaction = _connection.BeginTransaction
+                    sqlcon.Open()
+                    Dim transaction As SqlCeTransaction = sqlcon.BeginTransaction
                     ' Only new documents take a number from AppSettings. Edits keep PerformaSeq.
                     If _documentNo = String.Empty Then
                         Dim resetMonthly As Boolean = False
@@ -242,7 +242,7 @@ Partial Public Class ProformaInvoiceForm
                         Using settingsCmd As New SqlCeCommand()
                             With settingsCmd
                                 .Transaction = transaction
-                                .Connection = _connection
+                                .Connection = sqlcon
                                 .CommandType = CommandType.Text
                                 ' The settings are read inside the same transaction as the counter
                                 ' update below. A failure anywhere before Commit therefore rolls
@@ -278,7 +278,7 @@ Partial Public Class ProformaInvoiceForm
                                                 MessageBox.Show("Incorrect Quotation Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                                 Exit Sub
                                             End Try
-                                            If _connection.State = ConnectionState.Open Then _connection.Close()
+                                            If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                             MessageBox.Show("Incorrect Performa Invoice Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                             DatabaseLogging.LogEvent("Incorrect performa invoice settings found!!", "Error", "Performa Inv Save 1")
                                             Exit Sub
@@ -292,7 +292,7 @@ Partial Public Class ProformaInvoiceForm
                                             MessageBox.Show("Incorrect Performa Invoice Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                             Exit Sub
                                         End Try
-                                        If _connection.State = ConnectionState.Open Then _connection.Close()
+                                        If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                         MessageBox.Show("Incorrect Performa Invoice Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         DatabaseLogging.LogEvent("Incorrect Performa Invoice Settings Found!!", "Error", "Performa Inv Save 2")
                                         Exit Sub
@@ -313,7 +313,7 @@ Partial Public Class ProformaInvoiceForm
                         Using cmd As New SqlCeCommand()
                             With cmd
                                 .Transaction = transaction
-                                .Connection = _connection
+                                .Connection = sqlcon
                                 .CommandType = CommandType.Text
                                 .CommandText = strQuery
                                 ' Both UPDATE forms get the same two parameters. With
@@ -331,7 +331,7 @@ Partial Public Class ProformaInvoiceForm
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
-                                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                                    If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 3")
                                     Exit Sub
@@ -356,7 +356,7 @@ Partial Public Class ProformaInvoiceForm
                     Using cmd As New SqlCeCommand()
                         With cmd
                             .Transaction = transaction
-                            .Connection = _connection
+                            .Connection = sqlcon
                             .CommandType = CommandType.Text
                             .CommandText = strQuery
                             .Parameters.AddWithValue("@InvoiceType", invoiceType)
@@ -484,7 +484,7 @@ Partial Public Class ProformaInvoiceForm
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If _connection.State = ConnectionState.Open Then _connection.Close()
+                                If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 4")
                                 Exit Sub
@@ -500,7 +500,7 @@ Partial Public Class ProformaInvoiceForm
                     Using cmd As New SqlCeCommand()
                         With cmd
                             .Transaction = transaction
-                            .Connection = _connection
+                            .Connection = sqlcon
                             .CommandType = CommandType.Text
                             .CommandText = strQuery
                             Try
@@ -514,7 +514,7 @@ Partial Public Class ProformaInvoiceForm
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If _connection.State = ConnectionState.Open Then _connection.Close()
+                                If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 5")
                                 Exit Sub
@@ -528,7 +528,7 @@ Partial Public Class ProformaInvoiceForm
                     Using cmd As New SqlCeCommand()
                         With cmd
                             .Transaction = transaction
-                            .Connection = _connection
+                            .Connection = sqlcon
                             .CommandType = CommandType.Text
                             .CommandText = strQuery
 
@@ -588,7 +588,7 @@ Partial Public Class ProformaInvoiceForm
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If _connection.State = ConnectionState.Open Then _connection.Close()
+                                If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 6")
                                 Exit Sub
@@ -601,7 +601,7 @@ Partial Public Class ProformaInvoiceForm
                     Using cmd As New SqlCeCommand()
                         With cmd
                             .Transaction = transaction
-                            .Connection = _connection
+                            .Connection = sqlcon
                             .CommandType = CommandType.Text
                             .CommandText = strQuery
                             Try
@@ -615,7 +615,7 @@ Partial Public Class ProformaInvoiceForm
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If _connection.State = ConnectionState.Open Then _connection.Close()
+                                If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 7")
                                 Exit Sub
@@ -631,7 +631,7 @@ Partial Public Class ProformaInvoiceForm
                         Using cmd As New SqlCeCommand()
                             With cmd
                                 .Transaction = transaction
-                                .Connection = _connection
+                                .Connection = sqlcon
                                 .CommandType = CommandType.Text
                                 .CommandText = strQuery
                                 .Parameters.AddWithValue("@Id", _documentNo)
@@ -646,7 +646,7 @@ Partial Public Class ProformaInvoiceForm
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
-                                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                                    If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 8")
                                     Exit Sub
@@ -666,7 +666,7 @@ Partial Public Class ProformaInvoiceForm
                     strQuery = strQuery & "VALUES (@PInvTranId, @PerformaInvNo, @ItemSerialNo, @ItemId, @ItemName, @Qty, @Unit, @SalePrice, @Discount, @Amount, @CGSTRate, @SGSTRate, @IGSTRate, @Description, @MRP, @CessRate, @UIUoM, @UIQty)"
                     ' Items are read from ItemsTable, not from ItemsGrid. The row's Id column
                     ' becomes the item serial number in both the register and the print table.
-                    For Each row As DataRow In ItemsTable.Rows
+                    For Each row As DataRow In dtCloneTable.Rows
                         serialNo = row("Id").ToString
                         itemId = row("ItemId").ToString
                         itemName = row("ItemName").ToString
@@ -711,7 +711,7 @@ Partial Public Class ProformaInvoiceForm
                         Using cmd As New SqlCeCommand()
                             With cmd
                                 .Transaction = transaction
-                                .Connection = _connection
+                                .Connection = sqlcon
                                 .CommandType = CommandType.Text
                                 .CommandText = strQuery
 
@@ -750,7 +750,7 @@ Partial Public Class ProformaInvoiceForm
                                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 9 RB")
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     End Try
-                                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                                    If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 9")
                                     Exit Sub
@@ -767,7 +767,7 @@ Partial Public Class ProformaInvoiceForm
                         Using cmd As New SqlCeCommand()
                             With cmd
                                 .Transaction = transaction
-                                .Connection = _connection
+                                .Connection = sqlcon
                                 .CommandType = CommandType.Text
                                 .CommandText = "INSERT INTO TmpDocumentParticulars (ItemSerialNo, ItemName, Qty, Unit, SalePrice, Discount, Amount, CGSTRate, SGSTRate, IGSTRate, Description, HSN, MRP) VALUES (@ItemSerialNo, @ItemName, @Qty, @Unit, @SalePrice, @Discount, @Amount, @CGSTRate, @SGSTRate, @IGSTRate, @Description, @HSN, @MRP)"
                                 .Parameters.AddWithValue("@ItemSerialNo", serialNo)
@@ -799,7 +799,7 @@ Partial Public Class ProformaInvoiceForm
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
-                                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                                    If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 10")
                                     Exit Sub
@@ -812,7 +812,7 @@ Partial Public Class ProformaInvoiceForm
                     Using cmd As New SqlCeCommand()
                         With cmd
                             .Transaction = transaction
-                            .Connection = _connection
+                            .Connection = sqlcon
                             .CommandType = CommandType.Text
                             .CommandText = strQuery
                             Try
@@ -826,7 +826,7 @@ Partial Public Class ProformaInvoiceForm
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If _connection.State = ConnectionState.Open Then _connection.Close()
+                                If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 11")
                                 Exit Sub
@@ -841,7 +841,7 @@ Partial Public Class ProformaInvoiceForm
                         Using cmd As New SqlCeCommand()
                             With cmd
                                 .Transaction = transaction
-                                .Connection = _connection
+                                .Connection = sqlcon
                                 .CommandType = CommandType.Text
                                 .CommandText = strQuery
                                 .Parameters.AddWithValue("@Id", _documentNo)
@@ -856,7 +856,7 @@ Partial Public Class ProformaInvoiceForm
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
-                                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                                    If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 12")
                                     Exit Sub
@@ -871,7 +871,7 @@ Partial Public Class ProformaInvoiceForm
                         Using cmd As New SqlCeCommand()
                             With cmd
                                 .Transaction = transaction
-                                .Connection = _connection
+                                .Connection = sqlcon
                                 .CommandType = CommandType.Text
                                 .CommandText = strQuery
                                 .Parameters.AddWithValue("@PerInvTranId", tranId)
@@ -886,7 +886,7 @@ Partial Public Class ProformaInvoiceForm
                                     Catch ex2 As Exception
                                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Performa Inv Save 13 RB")
                                     End Try
-                                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                                    If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 13")
                                     Exit Sub
@@ -900,7 +900,7 @@ Partial Public Class ProformaInvoiceForm
                             Using cmd As New SqlCeCommand()
                                 With cmd
                                     .Transaction = transaction
-                                    .Connection = _connection
+                                    .Connection = sqlcon
                                     .CommandType = CommandType.Text
                                     .CommandText = "INSERT INTO TmpDocumentSubTotals (TotalName, TotalAmount) VALUES (@TotalName, @TotalAmount)"
                                     .Parameters.AddWithValue("@TotalName", row("Text").ToString)
@@ -915,7 +915,7 @@ Partial Public Class ProformaInvoiceForm
                                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                             Exit Sub
                                         End Try
-                                        If _connection.State = ConnectionState.Open Then _connection.Close()
+                                        If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 14")
                                         Exit Sub
@@ -932,7 +932,7 @@ Partial Public Class ProformaInvoiceForm
                         Using cmd As New SqlCeCommand()
                             With cmd
                                 .Transaction = transaction
-                                .Connection = _connection
+                                .Connection = sqlcon
                                 .CommandType = CommandType.Text
                                 .CommandText = strQuery
                                 .Parameters.AddWithValue("@Address", address)
@@ -950,7 +950,7 @@ Partial Public Class ProformaInvoiceForm
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
-                                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                                    If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Performa Inv Save 15")
                                     Exit Sub
@@ -962,7 +962,7 @@ Partial Public Class ProformaInvoiceForm
                     ' before returning. Every write above, including the counter update and the
                     ' print tables, becomes permanent together.
                     transaction.Commit(CommitMode.Immediate)
-                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                    If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
                     ' Text messages are considered only for new documents. They use the same
                     ' mobile threshold as the format check above.
                     If _documentNo = String.Empty Then

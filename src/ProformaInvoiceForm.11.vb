@@ -4,18 +4,12 @@ Imports System.Globalization
 Partial Public Class ProformaInvoiceForm
     Inherits System.Windows.Forms.Form
 
-    Dim maindbstr As String
-    Dim maincon As SqlCeConnection
 #Region "User Defined Variables"
-    Dim docid As String
     Dim docno As String
     Dim createclicked As Boolean
     Dim break As Boolean
-    Friend doctable As DataTable
     Dim resetform As Boolean
     Dim stockmessage As String
-    Dim clientaccount As Integer
-    Dim docrowsdeleted As DataTable
     Dim suppressTaxerror As Boolean
     Dim suppresslisterror As Boolean
 
@@ -141,7 +135,7 @@ Partial Public Class ProformaInvoiceForm
         ' ReminderForm gets the document kind and id through session state, set just before it
         ' opens.
         My.Forms.DashboardForm.DocumentType = "PROFORMA INVOICE"
-        My.Forms.DashboardForm.DocumentNumber = docid
+        My.Forms.DashboardForm.DocumentNumber = _documentNo
         Dim zomato As New ReminderForm
         zomato.ShowDialog()
     End Sub
@@ -172,8 +166,8 @@ Partial Public Class ProformaInvoiceForm
     ''' </summary>
     Private Sub ReleaseResources()
         ClientComboBox.Dispose()
-        docrowsdeleted.Clear()
-        doctable.Dispose()
+        dtcurrencyradiotext.Clear()
+        dtCloneTable.Dispose()
         TaxTable.Dispose()
     End Sub
 #Region "Clicks"
@@ -307,20 +301,20 @@ Partial Public Class ProformaInvoiceForm
 
         ' Removes the row at TransactionCount, which the grid handlers set. This assumes the
         ' grid's row order matches doctable's row order.
-        doctable.Rows(TransactionCount).Delete()
+        dtCloneTable.Rows(TransactionCount).Delete()
         ' Ids are renumbered 1..n in current row order so line numbers stay contiguous after a
         ' removal. Writing to each row by index works only while the deleted row has left Rows,
         ' which DataTable does for rows still in the Added state. A row kept but marked Deleted
         ' throws when its Id is set.
         Dim initialincrementTR = 1, incrementVariableTR = 0
-        For Each row As DataRow In doctable.Rows
-            doctable.Rows(incrementVariableTR)("Id") = initialincrementTR
+        For Each row As DataRow In dtCloneTable.Rows
+            dtCloneTable.Rows(incrementVariableTR)("Id") = initialincrementTR
             initialincrementTR += 1
             incrementVariableTR += 1
         Next
         incrementVariableTR = 0
         ' The grid is rebound to the renumbered table and the GST columns are applied again.
-        ItemsGrid.DataSource = doctable
+        ItemsGrid.DataSource = dtCloneTable
         ItemsGrid.ClearSelection()
         ApplyGstColumns()
         MessageBox.Show("Selected Particular Removed!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -360,7 +354,7 @@ Partial Public Class ProformaInvoiceForm
 
         ' Runs on maincon as it is. The caller must have it open, and this method neither opens
         ' nor closes it.
-        Dim itemtype As New SqlCeCommand(itemtypestring, maincon)
+        Dim itemtype As New SqlCeCommand(itemtypestring, sqlcon)
         itemtype.Parameters.AddWithValue("Id", aid)
         Dim itemtyperead As SqlCeDataReader = itemtype.ExecuteReader()
         If itemtyperead.Read Then
@@ -529,9 +523,9 @@ Partial Public Class ProformaInvoiceForm
 
         ' maincon must be closed on entry, since opening an already open SqlCeConnection throws
         ' InvalidOperationException.
-        maincon.Open()
+        sqlcon.Open()
         Dim clientdetailsstring As String = "Select * from QuotationRegister where Id = @Id"
-        Dim clientdetailcommand As New SqlCeCommand(clientdetailsstring, maincon)
+        Dim clientdetailcommand As New SqlCeCommand(clientdetailsstring, sqlcon)
         clientdetailcommand.Parameters.AddWithValue("Id", searchstring)
         Dim clientdetailreader = clientdetailcommand.ExecuteReader()
         If clientdetailreader.Read Then
@@ -614,7 +608,7 @@ Partial Public Class ProformaInvoiceForm
         Dim quotationdatatable As New DataTable
         ' The particulars are read on their own connection from maindbstr while maincon stays
         ' open. maincon is closed only after both reads.
-        Using dbConnection As SqlCeConnection = New SqlCeConnection(maindbstr)
+        Using dbConnection As SqlCeConnection = New SqlCeConnection(consString)
             Using dbCommand As SqlCeCommand = New SqlCeCommand(quotationstring, dbConnection)
                 dbCommand.Parameters.AddWithValue("@Id", searchstring)
                 Using sdAdapter As SqlCeDataAdapter = New SqlCeDataAdapter(dbCommand)
@@ -622,7 +616,7 @@ Partial Public Class ProformaInvoiceForm
                 End Using
             End Using
         End Using
-        maincon.Close()
+        sqlcon.Close()
         ' Line Ids start at 1 and follow the Id order of the query.
         Dim incrementvariable As Integer = 1
         Dim itemid As String = String.Empty
@@ -704,12 +698,12 @@ Partial Public Class ProformaInvoiceForm
 
             ' The argument order must match doctable's column order. CInt and CDec throw on an
             ' empty ItemId or SalePrice, while MRP goes through Val and becomes 0 when empty.
-            doctable.Rows.Add(incrementvariable, CInt(itemid), itemname, itemunit, itemqty, CDec(itemsaleprice), itemamt, itemcgstrate, itemsgstrate, itemigstrate, itemdiscount, itemdesc, itemdisplayname, CDec(Val(itemmrp)), itemcessrate, itemuiuom, itemuiqty)
+            dtCloneTable.Rows.Add(incrementvariable, CInt(itemid), itemname, itemunit, itemqty, CDec(itemsaleprice), itemamt, itemcgstrate, itemsgstrate, itemigstrate, itemdiscount, itemdesc, itemdisplayname, CDec(Val(itemmrp)), itemcessrate, itemuiuom, itemuiqty)
             incrementvariable += 1
         Next
 
 
-        Me.ItemsGrid.DataSource = doctable
+        Me.ItemsGrid.DataSource = dtCloneTable
         Me.ItemsGrid.ClearSelection()
         ApplyGstColumns()
     End Sub
@@ -719,7 +713,7 @@ Partial Public Class ProformaInvoiceForm
 
         Dim formc As New SetPriceCategoryForm
         If formc.ShowDialog() = DialogResult.OK Then
-            clientaccount = formc._selectedCategory
+            PriceCategory = formc._selectedCategory
             UpdatePriceLevelLabel()
         End If
 
@@ -727,7 +721,7 @@ Partial Public Class ProformaInvoiceForm
     Private Sub UpdatePriceLevelLabel()
         ' Values 0, 1 and 2 select price levels 1 to 3. A name set in the session replaces the
         ' built-in label, and any other value is shown as level 1.
-        Select Case clientaccount
+        Select Case PriceCategory
             Case 0
                 If My.Forms.DashboardForm.PriceLevel1Name = String.Empty Then
                     PriceSelectLink.Text = "General"

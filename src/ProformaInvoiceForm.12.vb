@@ -3,15 +3,10 @@ Imports System.Data.SqlServerCe
 Partial Public Class ProformaInvoiceForm
     Inherits System.Windows.Forms.Form
 
-    Private _connection As SqlCeConnection
-    Friend ItemsTable As DataTable
-    Friend FormMode As String
     Private _netAmount As Decimal
     Private _suppressProductLookup As Boolean
     Private _productCommitted As Boolean
     Private _productValidated As Boolean
-    Private _productTable As DataTable
-    Private _productNames As Dictionary(Of String, String)
     ''' <summary>
     ''' One-shot flag that lets ItemTextBox lose focus to the list without hiding it.
     ''' </summary>
@@ -149,10 +144,10 @@ Partial Public Class ProformaInvoiceForm
     ''' this runs again. Each value is the lowercased name, used for case-insensitive matching.
     ''' </summary>
     Private Sub LoadProductNames()
-        _productTable = BillingData.LoadLookupTable("activeitem")
-        If _productTable.Rows.Count > 0 Then _hasProducts = True
-        For Each row As DataRow In _productTable.Rows
-            _productNames.Add(row.Item("ProductName").ToString, row.Item("ProductName").ToString.ToLower)
+        dtcurrencyradiotext = BillingData.LoadLookupTable("activeitem")
+        If dtcurrencyradiotext.Rows.Count > 0 Then _hasProducts = True
+        For Each row As DataRow In dtcurrencyradiotext.Rows
+            diccurrencytext.Add(row.Item("ProductName").ToString, row.Item("ProductName").ToString.ToLower)
         Next
     End Sub
 
@@ -165,7 +160,7 @@ Partial Public Class ProformaInvoiceForm
             If _hasProducts Then
                 Dim searchText = Trim(ItemTextBox.Text).ToLower
                 ItemsListBox.BeginUpdate()
-                For Each entry In _productNames
+                For Each entry In diccurrencytext
                     If entry.Value.Contains(searchText) Then
                         ItemsListBox.Items.Add(entry.Key)
                     End If
@@ -208,9 +203,9 @@ Partial Public Class ProformaInvoiceForm
                 ItemsListBox.Focus()
                 e.Handled = True
             Else
-                If _productNames.Count > 0 Then ItemsListBox.Visible = True
+                If diccurrencytext.Count > 0 Then ItemsListBox.Visible = True
                 ItemsListBox.BeginUpdate()
-                For Each entry In _productNames
+                For Each entry In diccurrencytext
                     ItemsListBox.Items.Add(entry.Key)
                 Next
                 ItemsListBox.EndUpdate()
@@ -233,9 +228,9 @@ Partial Public Class ProformaInvoiceForm
                 ItemsListBox.Focus()
                 e.Handled = True
             Else
-                If _productNames.Count > 0 Then ItemsListBox.Visible = True
+                If diccurrencytext.Count > 0 Then ItemsListBox.Visible = True
                 ItemsListBox.BeginUpdate()
-                For Each entry In _productNames
+                For Each entry In diccurrencytext
                     ItemsListBox.Items.Add(entry.Key)
                 Next
                 ItemsListBox.EndUpdate()
@@ -348,7 +343,7 @@ Partial Public Class ProformaInvoiceForm
             Dim tmpstr = ItemTextBox.Text
             ' Cleared first because LoadProductNames fills the dictionary with Add, which throws
             ' on duplicates.
-            _productNames.Clear()
+            diccurrencytext.Clear()
             LoadProductNames()
             ItemTextBox.Text = tmpstr
             LoadProductByName(ItemTextBox.Text)
@@ -564,9 +559,9 @@ Partial Public Class ProformaInvoiceForm
                     If _originalValuesSaved Then
                         SalePriceTextBox.Text = _originalSalePrice
                         MrpTextBox.Text = _originalMrp
-                        _connection.Open()
+                        sqlcon.Open()
                         ShowStockInfo(BillingData.GetProductIdByName(Trim(ItemTextBox.Text)), "PRODUCT MASTER", String.Empty, MrpTextBox.Text, _originalBarcode, Trim(UomComboBox.Text), Val("1"))
-                        _connection.Close()
+                        sqlcon.Close()
                     End If
                 Case 1
                     ' The base price and MRP are saved only on the first switch to the second
@@ -578,7 +573,7 @@ Partial Public Class ProformaInvoiceForm
                     End If
                     ' Positions 0 to 2 hold sale price, MRP and prior barcode; position 3 is
                     ' passed on to ShowStockInfo.
-                    Dim labelInfo = AppUtilities.CalculateSecondUnitPrice(FormMode, Trim(ItemTextBox.Text), 1, Trim(SalePriceTextBox.Text))
+                    Dim labelInfo = AppUtilities.CalculateSecondUnitPrice(_ratetaxinclusive, Trim(ItemTextBox.Text), 1, Trim(SalePriceTextBox.Text))
                     SalePriceTextBox.Text = labelInfo(0)
                     MrpTextBox.Text = labelInfo(1)
                     If MrpTextBox.Text <> String.Empty Then
@@ -592,9 +587,9 @@ Partial Public Class ProformaInvoiceForm
                     Dim PriorBarCode As String = labelInfo(2)
                     ' ShowStockInfo runs with _connection open, and the connection is closed
                     ' straight after.
-                    _connection.Open()
+                    sqlcon.Open()
                     ShowStockInfo(BillingData.GetProductIdByName(Trim(ItemTextBox.Text)), "PRODUCT MASTER", String.Empty, MrpTextBox.Text, PriorBarCode, Trim(UomComboBox.Text), Val(col))
-                    _connection.Close()
+                    sqlcon.Close()
             End Select
         End If
     End Sub
@@ -615,7 +610,7 @@ Partial Public Class ProformaInvoiceForm
 
     Private Sub ShowItemContextMenu(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ItemsGrid.MouseDown
         Dim mouseButton = e.Button
-        If mouseButton = Windows.Forms.MouseButtons.Right AndAlso ItemsTable.Rows.Count >= 0 Then
+        If mouseButton = Windows.Forms.MouseButtons.Right AndAlso dtCloneTable.Rows.Count >= 0 Then
             Dim screenX = MousePosition.X - Me.Location.X - 5
             Dim screenY = MousePosition.Y - Me.Location.Y - 23
             Dim p As New Point(screenX, screenY)
@@ -628,7 +623,7 @@ Partial Public Class ProformaInvoiceForm
     ''' Amount result carrying a value is applied.
     ''' </summary>
     Private Sub OpenDiscountDialog(ByVal sender As Object, ByVal e As EventArgs) Handles ItemwiseDiscountMenuItem.Click
-        If ItemsTable.Rows.Count > 0 Then
+        If dtCloneTable.Rows.Count > 0 Then
             Dim discountDialog As New DiscountDialog
             discountDialog.mamt = _billAmount
             Dim result As DialogResult = discountDialog.ShowDialog(Me)
@@ -657,7 +652,7 @@ Partial Public Class ProformaInvoiceForm
                 Dim QTY As String
                 Dim S_Price As String
                 Dim total As String
-                For Each row As DataRow In ItemsTable.Rows
+                For Each row As DataRow In dtCloneTable.Rows
                     QTY = Val(row("UIQty").ToString)
                     S_Price = Val(row("SalePrice").ToString)
                     Dim d_TotalPrice As Decimal
@@ -676,8 +671,8 @@ Partial Public Class ProformaInvoiceForm
                         d_TotalPrice = d_TotalPrice - d_DiscoutmPercentAmount
                         total = AppUtilities.FormatAmount(Decimal.Round(d_TotalPrice, 2))
                     End If
-                    ItemsTable.Rows(cnt)("DiscountPercent") = percentValue
-                    ItemsTable.Rows(cnt)("TotalPrice") = total
+                    dtCloneTable.Rows(cnt)("DiscountPercent") = percentValue
+                    dtCloneTable.Rows(cnt)("TotalPrice") = total
                     cnt = cnt + 1
                 Next
                 cnt = 0
@@ -692,7 +687,7 @@ Partial Public Class ProformaInvoiceForm
             Dim QTY As String = String.Empty
             Dim S_Price As String = String.Empty
             Dim total As String = String.Empty
-            For Each row As DataRow In ItemsTable.Rows
+            For Each row As DataRow In dtCloneTable.Rows
                 QTY = Val(row("UIQty").ToString)
                 S_Price = Val(row("SalePrice").ToString)
                 Dim d_TotalPrice As Decimal
@@ -706,8 +701,8 @@ Partial Public Class ProformaInvoiceForm
                     d_TotalPrice = d_TotalPrice - d_DiscoutmPercentAmount
                     total = AppUtilities.FormatAmount(Decimal.Round(d_TotalPrice, 2))
                 End If
-                ItemsTable.Rows(cnt)("DiscountPercent") = 0
-                ItemsTable.Rows(cnt)("TotalPrice") = total
+                dtCloneTable.Rows(cnt)("DiscountPercent") = 0
+                dtCloneTable.Rows(cnt)("TotalPrice") = total
                 cnt = cnt + 1
             Next
             cnt = 0
@@ -723,7 +718,7 @@ Partial Public Class ProformaInvoiceForm
             ' then stay undiscounted from the reset pass.
             If perc >= 0 AndAlso perc <= 100 Then
                 cnt = 0
-                For Each row As DataRow In ItemsTable.Rows
+                For Each row As DataRow In dtCloneTable.Rows
                     QTY = Val(row("UIQty").ToString)
                     S_Price = Val(row("SalePrice").ToString)
                     Dim d_TotalPrice As Decimal
@@ -740,8 +735,8 @@ Partial Public Class ProformaInvoiceForm
                         d_TotalPrice = d_TotalPrice - d_DiscoutmPercentAmount
                         total = AppUtilities.FormatAmount(Decimal.Round(d_TotalPrice, 2))
                     End If
-                    ItemsTable.Rows(cnt)("DiscountPercent") = perc
-                    ItemsTable.Rows(cnt)("TotalPrice") = total
+                    dtCloneTable.Rows(cnt)("DiscountPercent") = perc
+                    dtCloneTable.Rows(cnt)("TotalPrice") = total
                     cnt = cnt + 1
                 Next
                 cnt = 0

@@ -3,15 +3,12 @@ Imports System.Data.SqlServerCe
 Partial Public Class ProformaInvoiceForm
     Inherits System.Windows.Forms.Form
 
-    Dim sqlConnection As SqlCeConnection
     Dim _documentNo As String
     Dim _pendingClientId As String
-    Friend dtMain As DataTable
     Friend _ratetaxinclusive As String
     Dim _partheader As String
     Dim cmb_itemnameischanged As Boolean
     Dim cmb_cessischanged As Boolean
-    Dim _pricecategoryid As Integer
     Dim cmb_unitChanged As Boolean
 
     Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -215,27 +212,27 @@ Partial Public Class ProformaInvoiceForm
     ''' </summary>
     Private Sub CreateItemsTable()
 
-        dtMain.Columns.Add("Id", GetType(System.Int32))
+        dtCloneTable.Columns.Add("Id", GetType(System.Int32))
 
-        dtMain.Columns.Add("ItemId", GetType(System.Int32))
+        dtCloneTable.Columns.Add("ItemId", GetType(System.Int32))
 
-        dtMain.Columns.Add("ItemName", GetType(System.String))
-        dtMain.Columns.Add("UoM", GetType(System.String))
+        dtCloneTable.Columns.Add("ItemName", GetType(System.String))
+        dtCloneTable.Columns.Add("UoM", GetType(System.String))
         ' Qty, TotalPrice and the rate columns hold strings. Only SalePrice and MRP are typed
         ' Decimal.
-        dtMain.Columns.Add("Qty", GetType(System.String))
-        dtMain.Columns.Add("SalePrice", GetType(System.Decimal))
-        dtMain.Columns.Add("TotalPrice", GetType(System.String))
-        dtMain.Columns.Add("CgstRate", GetType(System.String))
-        dtMain.Columns.Add("SgstRate", GetType(System.String))
-        dtMain.Columns.Add("IgstRate", GetType(System.String))
-        dtMain.Columns.Add("DiscountPercent", GetType(System.String))
-        dtMain.Columns.Add("Description", GetType(System.String))
-        dtMain.Columns.Add("ItemNameDescription", GetType(System.String))
-        dtMain.Columns.Add("MRP", GetType(System.Decimal))
-        dtMain.Columns.Add("CessRate", GetType(System.String))
-        dtMain.Columns.Add("UIUoM", GetType(System.String))
-        dtMain.Columns.Add("UIQty", GetType(System.String))
+        dtCloneTable.Columns.Add("Qty", GetType(System.String))
+        dtCloneTable.Columns.Add("SalePrice", GetType(System.Decimal))
+        dtCloneTable.Columns.Add("TotalPrice", GetType(System.String))
+        dtCloneTable.Columns.Add("CgstRate", GetType(System.String))
+        dtCloneTable.Columns.Add("SgstRate", GetType(System.String))
+        dtCloneTable.Columns.Add("IgstRate", GetType(System.String))
+        dtCloneTable.Columns.Add("DiscountPercent", GetType(System.String))
+        dtCloneTable.Columns.Add("Description", GetType(System.String))
+        dtCloneTable.Columns.Add("ItemNameDescription", GetType(System.String))
+        dtCloneTable.Columns.Add("MRP", GetType(System.Decimal))
+        dtCloneTable.Columns.Add("CessRate", GetType(System.String))
+        dtCloneTable.Columns.Add("UIUoM", GetType(System.String))
+        dtCloneTable.Columns.Add("UIQty", GetType(System.String))
 
     End Sub
 
@@ -264,9 +261,9 @@ Partial Public Class ProformaInvoiceForm
         ' This must come before the name is filled. Checking the radio button runs
         ' ShowClientSearch, which empties ClientComboBox.Text.
         ClientRadioButton.Checked = True
-        sqlConnection.Open()
+        sqlcon.Open()
         Dim sqlQuery As String = "Select FullName, MobileNo, Address, State, GSTIN, PriceCategory from ClientRegister where ClientId = @ClientId"
-        Dim cmd As New SqlCeCommand(sqlQuery, sqlConnection)
+        Dim cmd As New SqlCeCommand(sqlQuery, sqlcon)
         ' The argument is matched against ClientId. If no row is found, every field is left as it
         ' was.
         cmd.Parameters.AddWithValue("ClientId", clientid_name)
@@ -297,16 +294,16 @@ Partial Public Class ProformaInvoiceForm
                 If dr("PriceCategory") IsNot DBNull.Value Then
                     ' Val reads leading digits and yields 0 when there are none, e.g. "3" gives 3,
                     ' "12x" gives 12 and "abc" gives 0. A null category also falls back to 0.
-                    _pricecategoryid = CInt(Val(dr("PriceCategory")))
+                    PriceCategory = CInt(Val(dr("PriceCategory")))
                 Else
-                    _pricecategoryid = 0
+                    PriceCategory = 0
                 End If
 
             End If
 
         End If
         dr.Close()
-        sqlConnection.Close()
+        sqlcon.Close()
 
         ' This is called even when price categories are off, unlike the call at form load.
         UpdatePriceLevelLabel()
@@ -357,13 +354,13 @@ Partial Public Class ProformaInvoiceForm
         ' DISTINCT collapses clients that share a name, and deleted clients are excluded. The
         ' selected value is the name, not a ClientId.
         str = "SELECT Distinct FullName FROM ClientRegister where Deleted = 0 order by FullName ASC"
-        sqlConnection.Open()
-        sqlCommand = New SqlCeCommand(str, sqlConnection)
+        sqlcon.Open()
+        sqlCommand = New SqlCeCommand(str, sqlcon)
         da.SelectCommand = sqlCommand
         da.Fill(ds)
         da.Dispose()
         sqlCommand.Dispose()
-        sqlConnection.Close()
+        sqlcon.Close()
 
         ' Binding and clearing the text would otherwise raise ClientSelectionChanged with no real
         ' choice made.
@@ -481,9 +478,9 @@ Partial Public Class ProformaInvoiceForm
 
     Private Sub LoadClientContact(mobile_no As String)
 
-        sqlConnection.Open()
+        sqlcon.Open()
         Dim sqlQuery As String = "Select MobileNo, Address, State, GSTIN, PriceCategory from ClientRegister where ClientId = @ClientId"
-        Dim cmd As New SqlCeCommand(sqlQuery, sqlConnection)
+        Dim cmd As New SqlCeCommand(sqlQuery, sqlcon)
         ' The argument is matched against ClientId. The client name itself is not touched here.
         cmd.Parameters.AddWithValue("ClientId", mobile_no)
         Dim dr As SqlCeDataReader
@@ -506,9 +503,9 @@ Partial Public Class ProformaInvoiceForm
 
             If My.Forms.DashboardForm.UsePriceCategory = True Then
                 If dr("PriceCategory") IsNot DBNull.Value Then
-                    _pricecategoryid = CInt(Val(dr("PriceCategory")))
+                    PriceCategory = CInt(Val(dr("PriceCategory")))
                 Else
-                    _pricecategoryid = 0
+                    PriceCategory = 0
                 End If
 
             End If
@@ -520,7 +517,7 @@ Partial Public Class ProformaInvoiceForm
             ClientGstinTextBox.Text = ""
         End If
         dr.Close()
-        sqlConnection.Close()
+        sqlcon.Close()
         UpdatePriceLevelLabel()
 
     End Sub

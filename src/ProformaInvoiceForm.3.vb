@@ -9,10 +9,8 @@ Imports CefSharp
 Partial Public Class ProformaInvoiceForm
     Inherits System.Windows.Forms.Form
 
-    Private sqlCeConnection1x As SqlCeConnection
 
     Private ListeningPageNumber As Boolean
-    Private PriceListNumber As Integer
 
     Private RepostOnKeyChange As Boolean
 
@@ -42,13 +40,13 @@ Partial Public Class ProformaInvoiceForm
             Dim discount As String = String.Empty
             Dim secunit As String = String.Empty
 
-            sqlCeConnection1x.Open()
+            sqlcon.Open()
             Dim strSQL As String = "Select Id, ProductName, SalePrice, SalePrice2, " &
                 "SalePrice3, MinSalePrice, MRP, UoM, SaleDiscount, Description, CessRate, IGSTRate, " &
                 "SecondUnit, DefSalesUnit from ProductMaster where InternalProduct = 0 and " &
                 "ProductCode = @ProductCode and Deleted = 0 and Status = 1"
 
-            Dim command As New SqlCeCommand(strSQL, sqlCeConnection1x)
+            Dim command As New SqlCeCommand(strSQL, sqlcon)
             command.Parameters.AddWithValue("ProductCode", barcode)
 
             Dim reader As SqlCeDataReader = command.ExecuteReader()
@@ -127,7 +125,7 @@ Partial Public Class ProformaInvoiceForm
 
                 ' Price lists 0 to 2 map to SalePrice, SalePrice2 and SalePrice3. Any other value
                 ' falls back to SalePrice.
-                Select Case PriceListNumber
+                Select Case PriceCategory
 
                     Case 0
                         If Not reader("SalePrice") Is DBNull.Value Then
@@ -169,7 +167,7 @@ Partial Public Class ProformaInvoiceForm
                             MinSalePrice = String.Empty
                         End If
 
-                        Select Case PriceListNumber
+                        Select Case PriceCategory
                             Case 0
                                 SalePrice = GroupData(2)
                             Case 1
@@ -412,7 +410,7 @@ Partial Public Class ProformaInvoiceForm
 
             reader.Close()
 
-            sqlCeConnection1x.Close()
+            sqlcon.Close()
 
             ' By this point ProcessQuantityChange is attached again, so if this changes the
             ' selected unit, the change goes through that handler.

@@ -14,9 +14,6 @@ Imports DevExpress.XtraEditors.Repository
 Partial Public Class ProformaInvoiceForm
     Inherits Form
 
-    Dim ConnectionString As String
-    Dim con As SqlCeConnection
-    Dim roundOffMethod As Integer
     Dim uomMrpEditCycle As Boolean
     Dim oldselpurrate As String
 
@@ -32,7 +29,7 @@ Partial Public Class ProformaInvoiceForm
         Dim minrateprice As String = String.Empty
         Dim mrp As String = String.Empty
         Dim selectQuery As String = "Select SerialNo, ProductId, MinSalePrice, SalePrice, MRP, SalePrice2, SalePrice3 FROM StockSerials WHERE Id = @Id"
-        Using connection As New SqlCeConnection(ConnectionString)
+        Using connection As New SqlCeConnection(consString)
             Using command As New SqlCeCommand(selectQuery, connection)
                 command.Parameters.AddWithValue("Id", id)
                 connection.Open()
@@ -48,7 +45,7 @@ Partial Public Class ProformaInvoiceForm
                         ' SalePrice2, 2 uses SalePrice3, and any other value uses SalePrice. The
                         ' same mapping is repeated for the fallback array and the ProductMaster
                         ' row, and all three must stay in step.
-                        Select Case roundOffMethod
+                        Select Case PriceCategory
                             Case 0
                                 If reader("SalePrice") IsNot DBNull.Value Then
                                     selrateprice = reader("SalePrice").ToString()
@@ -94,7 +91,7 @@ Partial Public Class ProformaInvoiceForm
                     Else
                         minrateprice = String.Empty
                     End If
-                    Select Case roundOffMethod
+                    Select Case PriceCategory
                         Case 0
                             selrateprice = spl(2)
                         Case 1
@@ -113,7 +110,7 @@ Partial Public Class ProformaInvoiceForm
         ' shouldByTsn stays False and stock info is skipped. The MRP below is still filled from
         ' the serial or fallback values.
         Dim selectQuery1 As String = "Select ProductName, SalePrice, UoM, SaleDiscount, Description, SerialTracking, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IgstRate, SecondUnit from ProductMaster where Id = @Id and Status = 1"
-        Using connection As New SqlCeConnection(ConnectionString)
+        Using connection As New SqlCeConnection(consString)
             Using command As New SqlCeCommand(selectQuery1, connection)
                 command.Parameters.AddWithValue("Id", prevproid)
                 connection.Open()
@@ -220,7 +217,7 @@ Partial Public Class ProformaInvoiceForm
                                 End If
                             End If
                             'Sale Price by Round of
-                            Select Case roundOffMethod
+                            Select Case PriceCategory
                                 Case 0
                                     If reader("SalePrice") IsNot DBNull.Value Then
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
@@ -530,9 +527,9 @@ Partial Public Class ProformaInvoiceForm
             ' Stock info is shown only when a product row was loaded. The shared connection is
             ' opened just for this call and closed afterwards.
             If shouldByTsn = True Then
-                con.Open()
+                sqlcon.Open()
                 ShowStockInfo(prevproid, "PRODUCTMASTR", prevproid, mrp, minrateprice, Trim(UomComboBox.Text), "1")
-                con.Close()
+                sqlcon.Close()
             End If
         End If
     End Sub

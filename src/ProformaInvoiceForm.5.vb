@@ -78,7 +78,7 @@ Partial Public Class ProformaInvoiceForm
                 ' PriceListNumber picks the price column: 0 takes SalePrice, 1 takes SalePrice2, 2
                 ' takes SalePrice3, and any other value falls back to SalePrice. The same mapping
                 ' is used for the product-price array and the ProductMaster row below.
-                Select Case PriceListNumber
+                Select Case PriceCategory
                     Case 0
                         If Not Rea("SalePrice") Is DBNull.Value Then
                             BarcodeSalePrice = AppUtilities.FormatAmount(Rea("SalePrice"))
@@ -122,7 +122,7 @@ Partial Public Class ProformaInvoiceForm
                             Else
                                 BarcodeMinSalePrice = String.Empty
                             End If
-                            Select Case PriceListNumber
+                            Select Case PriceCategory
                                 Case 0
                                     BarcodeSalePrice = hms(2)
                                 Case 1
@@ -266,7 +266,7 @@ PdLine:
                             ' this time to the chosen level's sale price. ItemTaxRate keeps the
                             ' rate actually used, so a reduced apparel or footwear rate reaches
                             ' ItemTaxComboBox.
-                            Select Case PriceListNumber
+                            Select Case PriceCategory
                                 Case 0
                                     If Not Rea("SalePrice") Is DBNull.Value Then
                                         If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
@@ -747,7 +747,7 @@ PdLine_7:
                                 End If
                             End If
                         End If
-                        Select Case PriceListNumber
+                        Select Case PriceCategory
                             Case 0
                                 If Not Rea("SalePrice") Is DBNull.Value Then
                                     If TypeComboBox.SelectedItem.ToString = "Non GST" Or TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then

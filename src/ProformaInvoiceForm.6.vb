@@ -7,8 +7,6 @@ Imports Newtonsoft.Json
 Partial Public Class ProformaInvoiceForm
     Inherits Form
 
-    Dim apConCs As SqlCeConnection
-    Dim productSalePriceSelected As Integer
     Dim IsHandleExtra As Boolean
     Dim ProductAmount As String
 #Region "Sales product item fetch with id"
@@ -24,10 +22,10 @@ Partial Public Class ProformaInvoiceForm
         Dim ProductTaxRate As String = String.Empty
         Dim defSalesUnit As String = String.Empty
 
-        apConCs.Open()
+        sqlcon.Open()
 
         Dim apSql As String = "Select ProductName, UoM, SalePrice, SaleDiscount, Description, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IgstRate, SecondUnit, DefSalesUnit from ProductMaster where Id = @Id and Deleted = 0 and Status = 1"
-        Dim apCmd As New SqlCeCommand(apSql, apConCs)
+        Dim apCmd As New SqlCeCommand(apSql, sqlcon)
         apCmd.Parameters.AddWithValue("Id", ProductName)
         Dim apDReader As SqlCeDataReader
         apDReader = apCmd.ExecuteReader()
@@ -70,7 +68,7 @@ Partial Public Class ProformaInvoiceForm
 
             ' productSalePriceSelected 0, 1 and 2 pick SalePrice, SalePrice2 and SalePrice3. Any
             ' other value falls back to SalePrice. A null column leaves the sale price empty.
-            Select Case productSalePriceSelected
+            Select Case PriceCategory
                 Case 0
                     If Not apDReader.Item("SalePrice") Is DBNull.Value Then
                         SalePriceSale = AppUtilities.FormatAmount(apDReader.Item("SalePrice"))
@@ -109,7 +107,7 @@ Partial Public Class ProformaInvoiceForm
                         minSalePrice = String.Empty
                     End If
 
-                    Select Case productSalePriceSelected
+                    Select Case PriceCategory
                         Case 0
                             SalePriceSale = resultSet(2)
                         Case 1
@@ -297,7 +295,7 @@ Partial Public Class ProformaInvoiceForm
         apDReader.Close()
 
 
-        apConCs.Close()
+        sqlcon.Close()
 
         ' Runs after the handler is attached again. Selecting the default sales unit here can
         ' therefore run ProcessQuantityChange, unlike the unit loading above.
@@ -320,10 +318,10 @@ Partial Public Class ProformaInvoiceForm
         Dim ProductTaxRate As String = String.Empty
         Dim defSalesUnit As String = String.Empty
 
-        apConCs.Open()
+        sqlcon.Open()
 
         Dim apSql As String = "Select Id, UoM, SalePrice, SaleDiscount, Description, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IgstRate, SecondUnit, DefSalesUnit from ProductMaster where ProductName = @ProductName and Deleted = 0 and Status = 1"
-        Dim apCmd As New SqlCeCommand(apSql, apConCs)
+        Dim apCmd As New SqlCeCommand(apSql, sqlcon)
         apCmd.Parameters.AddWithValue("ProductName", ProductName)
         Dim apDReader As SqlCeDataReader
         apDReader = apCmd.ExecuteReader()
@@ -363,7 +361,7 @@ Partial Public Class ProformaInvoiceForm
                 minSalePrice = apDReader.Item("MinSalePrice").ToString
             End If
 
-            Select Case productSalePriceSelected
+            Select Case PriceCategory
                 Case 0
                     If Not apDReader.Item("SalePrice") Is DBNull.Value Then
                         SalePriceSale = AppUtilities.FormatAmount(apDReader.Item("SalePrice"))
@@ -399,7 +397,7 @@ Partial Public Class ProformaInvoiceForm
                     Else
                         minSalePrice = String.Empty
                     End If
-                    Select Case productSalePriceSelected
+                    Select Case PriceCategory
                         Case 0
                             SalePriceSale = resultSet(2)
                         Case 1
@@ -564,7 +562,7 @@ Partial Public Class ProformaInvoiceForm
         End If
         apDReader.Close()
 
-        apConCs.Close()
+        sqlcon.Close()
 
         ' The handler is attached by now, so selecting the default unit can run
         ' ProcessQuantityChange.

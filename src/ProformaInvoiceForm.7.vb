@@ -3,7 +3,6 @@ Partial Public Class ProformaInvoiceForm
 
 #Region " Grid Store Data Table "
     '-- Create Data Table to Store Grid Values --
-    Friend GridTable As DataTable
 #End Region
 
 #Region " Global Variables Declaration "
@@ -152,10 +151,10 @@ Partial Public Class ProformaInvoiceForm
             '-- Add New Row Id
             Dim rCount As Integer
             ' Serial number for a new row; merged rows keep theirs.
-            If GridTable.Rows.Count <= 0 Then
+            If dtCloneTable.Rows.Count <= 0 Then
                 rCount = 1
             Else
-                rCount = GridTable.Rows.Count + 1
+                rCount = dtCloneTable.Rows.Count + 1
             End If
 
             Dim cGst, sgst, igst As String
@@ -214,12 +213,12 @@ Partial Public Class ProformaInvoiceForm
             ' A line merges only with a row that has the same ItemId, entered SalePrice and
             ' Description. FirstOrDefault yields Nothing when no row matches, and IndexOf then
             ' returns -1.
-            nRow = GridTable.Rows.IndexOf(GridTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'", itmId, billPrice, desc)).FirstOrDefault)
+            nRow = dtCloneTable.Rows.IndexOf(dtCloneTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'", itmId, billPrice, desc)).FirstOrDefault)
             If nRow < 0 Then
                 ' The doubling is undone before the row is stored, so the grid keeps the text as
                 ' typed. Later filters with doubled quotes still match it.
                 desc = desc.Replace("''", "'")
-                GridTable.Rows.Add(rCount, CInt(itmId), itName, itMrp, qty, CDec(billPrice), totPrice, cGst, sgst, igst, disc, desc, desc1, CDec(Val(purcPrice)), indentNo, gMrp, gQty)
+                dtCloneTable.Rows.Add(rCount, CInt(itmId), itName, itMrp, qty, CDec(billPrice), totPrice, cGst, sgst, igst, disc, desc, desc1, CDec(Val(purcPrice)), indentNo, gMrp, gQty)
 
             Else
 
@@ -227,22 +226,22 @@ Partial Public Class ProformaInvoiceForm
                 ' holds entered quantities. Without decimal quantities, both values pass through
                 ' CInt before adding.
                 If My.Forms.DashboardForm.DecimalQuantityEnabled Then
-                    GridTable.Rows(nRow).Item("Qty") = Decimal.Add(CDec(qty), GridTable.Rows(nRow).Item("Qty"))
-                    GridTable.Rows(nRow).Item("UIQty") = Decimal.Add(CDec(gQty), GridTable.Rows(nRow).Item("UIQty"))
+                    dtCloneTable.Rows(nRow).Item("Qty") = Decimal.Add(CDec(qty), dtCloneTable.Rows(nRow).Item("Qty"))
+                    dtCloneTable.Rows(nRow).Item("UIQty") = Decimal.Add(CDec(gQty), dtCloneTable.Rows(nRow).Item("UIQty"))
                 Else
-                    GridTable.Rows(nRow).Item("Qty") = CInt(qty) + CInt(GridTable.Rows(nRow).Item("Qty"))
-                    GridTable.Rows(nRow).Item("UIQty") = CInt(gQty) + CInt(GridTable.Rows(nRow).Item("UIQty"))
+                    dtCloneTable.Rows(nRow).Item("Qty") = CInt(qty) + CInt(dtCloneTable.Rows(nRow).Item("Qty"))
+                    dtCloneTable.Rows(nRow).Item("UIQty") = CInt(gQty) + CInt(dtCloneTable.Rows(nRow).Item("UIQty"))
                 End If
 
                 ' Only the total grows, since the match condition already requires an equal sale
                 ' price.
-                GridTable.Rows(nRow).Item("TotalPrice") = Decimal.Add(CDec(totPrice), GridTable.Rows(nRow).Item("TotalPrice"))
+                dtCloneTable.Rows(nRow).Item("TotalPrice") = Decimal.Add(CDec(totPrice), dtCloneTable.Rows(nRow).Item("TotalPrice"))
 
             End If
 
 
             '-- Assign Grid Data Source --
-            ItemsGrid.DataSource = GridTable
+            ItemsGrid.DataSource = dtCloneTable
             ItemsGrid.ClearSelection()
             ' Scrolls to the last row, while a merged row may lie elsewhere.
             ItemsGrid.FirstDisplayedScrollingRowIndex = ItemsGrid.RowCount - 1
@@ -267,7 +266,7 @@ Partial Public Class ProformaInvoiceForm
     Friend Sub RefreshItemsGrid()
 
         '-- Assign Grid Data Source --
-        ItemsGrid.DataSource = GridTable
+        ItemsGrid.DataSource = dtCloneTable
         ItemsGrid.ClearSelection()
         ApplyGstColumns()
 

@@ -3,7 +3,6 @@ Imports System.Globalization
 Partial Public Class ProformaInvoiceForm
     Inherits System.Windows.Forms.Form
 
-    Friend InvoiceItems As DataTable
     ''' <summary>
     ''' _salePriceValue holds the running SGST sum. _cgstTotal and _igstTotal hold the CGST and IGST
     ''' sums at full precision.
@@ -37,7 +36,7 @@ Partial Public Class ProformaInvoiceForm
 
         _totalAmount = 0
 
-        For Each row As DataRow In Me.InvoiceItems.Rows
+        For Each row As DataRow In Me.dtCloneTable.Rows
             ' CDec throws on empty or non-numeric text, so each item needs a numeric TotalPrice
             ' and numeric rates for its state type. Cess is parsed with CDec only after Val finds
             ' it above zero.
@@ -397,7 +396,7 @@ Partial Public Class ProformaInvoiceForm
 
         _totalAmount = 0
 
-        For Each row As DataRow In Me.InvoiceItems.Rows
+        For Each row As DataRow In Me.dtCloneTable.Rows
             _totalAmount += CDec(row("TotalPrice").ToString)
         Next
 

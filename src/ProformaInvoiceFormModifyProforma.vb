@@ -5,13 +5,10 @@ Imports DevExpress.XtraEditors
 Partial Public Class ProformaInvoiceForm
     Inherits Form
 
-    Dim ConString As String
-    Dim Conn As SqlCeConnection
     ''' <summary>
     ''' This holds the PerformaInvNo of the loaded invoice.
     ''' </summary>
     Dim PerformaSeq As String
-    Friend DtParticulars As DataTable
     ''' <summary>
     ''' These are set before ClientSearchForm is shown, for a name prefix that matches more than one
     ''' client.
@@ -34,10 +31,10 @@ Partial Public Class ProformaInvoiceForm
 
             ' The shared Conn must be closed on entry, because opening a connection that is
             ' already open throws.
-            Conn.Open()
+            sqlcon.Open()
 
             Dim SqlStr As String = "Select FullName, State, GSTIN, Address, PriceCategory from ClientRegister where MobileNo = @MobileNo and Deleted = 0"
-            Dim Cmd As New SqlCeCommand(SqlStr, Conn)
+            Dim Cmd As New SqlCeCommand(SqlStr, sqlcon)
             Cmd.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
             Dim Dr As SqlCeDataReader
             Dr = Cmd.ExecuteReader()
@@ -73,7 +70,7 @@ Partial Public Class ProformaInvoiceForm
 
             End If
             Dr.Close()
-            Conn.Close()
+            sqlcon.Close()
 
         End If
 
@@ -84,10 +81,10 @@ Partial Public Class ProformaInvoiceForm
 
             ClientComboBox.Text = AppUtilities.ToTitleCase(Trim(ClientComboBox.Text))
 
-            Conn.Open()
+            sqlcon.Open()
 
             Dim SqlStr As String = "Select FullName from ClientRegister where MobileNo = @MobileNo and FullName = @FullName and Deleted = 0"
-            Dim Cmd As New SqlCeCommand(SqlStr, Conn)
+            Dim Cmd As New SqlCeCommand(SqlStr, sqlcon)
             Cmd.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
             Cmd.Parameters.AddWithValue("FullName", Trim(ClientComboBox.Text))
             Dim Dr As SqlCeDataReader
@@ -101,13 +98,13 @@ Partial Public Class ProformaInvoiceForm
                 Dr.Close()
 
                 SqlStr = "Select MobileNo from ClientRegister where MobileNo = @MobileNo and Deleted = 0"
-                Dim Cmd2 As New SqlCeCommand(SqlStr, Conn)
+                Dim Cmd2 As New SqlCeCommand(SqlStr, sqlcon)
                 Cmd2.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
                 Dr = Cmd2.ExecuteReader
 
                 If Dr.Read Then
                     Dr.Close()
-                    Conn.Close()
+                    sqlcon.Close()
                     ' Focus goes back to the name box before the warning so the user can correct
                     ' the name.
                     ClientComboBox.Focus()
@@ -116,7 +113,7 @@ Partial Public Class ProformaInvoiceForm
                 End If
 
                 Dr.Close()
-                Conn.Close()
+                sqlcon.Close()
 
                 'Create New Customer
                 CreateClientAccount("NAME")
@@ -124,7 +121,7 @@ Partial Public Class ProformaInvoiceForm
             Else
 
                 Dr.Close()
-                Conn.Close()
+                sqlcon.Close()
 
             End If
 
@@ -140,12 +137,12 @@ Partial Public Class ProformaInvoiceForm
 
         ClearItemFields()
 
-        Conn.Open()
+        sqlcon.Open()
 
         ' A prefix LIKE match on FullName. For example, "Ab" plus "%" counts "Abc Traders" and
         ' "Abel Stores", so two or more matches open the search form instead of loading a client.
         Dim SqlStr As String = "Select Count(ClientId) as Expr1 from ClientRegister where FullName like @SearchWord and Deleted = 0"
-        Dim Cmd As New SqlCeCommand(SqlStr, Conn)
+        Dim Cmd As New SqlCeCommand(SqlStr, sqlcon)
         Cmd.Parameters.AddWithValue("@SearchWord", Trim(ClientComboBox.Text) & "%")
         Dim Dr As SqlCeDataReader
         Dr = Cmd.ExecuteReader()
@@ -162,7 +159,7 @@ Partial Public Class ProformaInvoiceForm
                     SelectCustomerForm.Show(Me)
 
                     Dr.Close()
-                    Conn.Close()
+                    sqlcon.Close()
                     Exit Sub
 
                 ElseIf CInt(Dr.Item("Expr1").ToString) = 1 Then
@@ -174,13 +171,13 @@ Partial Public Class ProformaInvoiceForm
         Else
 
             Dr.Close()
-            Conn.Close()
+            sqlcon.Close()
 
             Exit Sub
 
         End If
         Dr.Close()
-        Conn.Close()
+        sqlcon.Close()
 
 
     End Sub
@@ -192,10 +189,10 @@ Partial Public Class ProformaInvoiceForm
 
         If ItemId <> "" Then
 
-            Conn.Open()
+            sqlcon.Open()
 
             Dim SqlStr As String = "select FullName, Address, GSTIN, MobileNo, State, PriceCategory from ClientRegister where ClientId = @Id"
-            Dim Cmd As New SqlCeCommand(SqlStr, Conn)
+            Dim Cmd As New SqlCeCommand(SqlStr, sqlcon)
             Cmd.Parameters.AddWithValue("Id", ItemId)
             Dim Dr As SqlCeDataReader
             Dr = Cmd.ExecuteReader()
@@ -229,7 +226,7 @@ Partial Public Class ProformaInvoiceForm
 
             End If
             Dr.Close()
-            Conn.Close()
+            sqlcon.Close()
 
         End If
 
@@ -243,7 +240,7 @@ Partial Public Class ProformaInvoiceForm
         If Name <> "" Then
 
             Dim SqlStr As String = "Select ClientId, FullName, Address, GSTIN, MobileNo, State, PriceCategory from ClientRegister where FullName = @Name"
-            Dim Cmd As New SqlCeCommand(SqlStr, Conn)
+            Dim Cmd As New SqlCeCommand(SqlStr, sqlcon)
             Cmd.Parameters.AddWithValue("Name", Name)
             Dim Dr As SqlCeDataReader
             Dr = Cmd.ExecuteReader()
@@ -306,14 +303,14 @@ Partial Public Class ProformaInvoiceForm
             Dim NewClientSeq As String = String.Empty
             Dim StringQuery As String = String.Empty
 
-            Conn.Open()
+            sqlcon.Open()
 
             Dim Trn As SqlCeTransaction
-            Trn = Conn.BeginTransaction()
+            Trn = sqlcon.BeginTransaction()
 
             Using Cmd As New SqlCeCommand()
                 Cmd.Transaction = Trn
-                Cmd.Connection = Conn
+                Cmd.Connection = sqlcon
 
                 Cmd.CommandType = CommandType.Text
 
@@ -350,8 +347,8 @@ Partial Public Class ProformaInvoiceForm
 
                             End Try
 
-                            If Conn.State = ConnectionState.Open Then
-                                Conn.Close()
+                            If sqlcon.State = ConnectionState.Open Then
+                                sqlcon.Close()
                             End If
 
                             MessageBox.Show("Incorrect Customer Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -378,8 +375,8 @@ Partial Public Class ProformaInvoiceForm
 
                         End Try
 
-                        If Conn.State = ConnectionState.Open Then
-                            Conn.Close()
+                        If sqlcon.State = ConnectionState.Open Then
+                            sqlcon.Close()
                         End If
 
                         MessageBox.Show("Incorrect Customer Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -405,7 +402,7 @@ Proceed:
             Using Cmd As New SqlCeCommand()
 
                 Cmd.Transaction = Trn
-                Cmd.Connection = Conn
+                Cmd.Connection = sqlcon
 
                 Cmd.CommandType = CommandType.Text
                 Cmd.CommandText = StringQuery
@@ -431,8 +428,8 @@ Proceed:
 
                     End Try
 
-                    If Conn.State = ConnectionState.Open Then
-                        Conn.Close()
+                    If sqlcon.State = ConnectionState.Open Then
+                        sqlcon.Close()
                     End If
 
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -452,7 +449,7 @@ Proceed:
             Using Cmd As New SqlCeCommand()
 
                 Cmd.Transaction = Trn
-                Cmd.Connection = Conn
+                Cmd.Connection = sqlcon
 
                 Cmd.CommandType = CommandType.Text
                 Cmd.CommandText = StringQuery
@@ -474,7 +471,7 @@ Proceed:
                     ' Immediate mode flushes the commit to the database file at once instead of
                     ' deferring it.
                     Trn.Commit(CommitMode.Immediate)
-                    Conn.Close()
+                    sqlcon.Close()
 
                 Catch ex As Exception
 
@@ -491,8 +488,8 @@ Proceed:
 
                     End Try
 
-                    If Conn.State = ConnectionState.Open Then
-                        Conn.Close()
+                    If sqlcon.State = ConnectionState.Open Then
+                        sqlcon.Close()
                     End If
 
                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Client Profile Save 4")
@@ -515,14 +512,14 @@ Proceed:
     ''' </summary>
     Function GetClientId(ClientName As String, ClientMobileNo As String)
 
-        Conn.Open()
+        sqlcon.Open()
 
         Dim TempClientId As String
         TempClientId = String.Empty
 
         Dim SqlStr As String = "Select ClientId from ClientRegister where MobileNo = @MobileNo and FullName = @FullName and Deleted = 0"
 
-        Dim Cmd As New SqlCeCommand(SqlStr, Conn)
+        Dim Cmd As New SqlCeCommand(SqlStr, sqlcon)
         Cmd.Parameters.AddWithValue("@MobileNo", ClientMobileNo)
         Cmd.Parameters.AddWithValue("@FullName", ClientName)
         Dim Dr As SqlCeDataReader
@@ -543,7 +540,7 @@ Proceed:
         End If
 
         Dr.Close()
-        Conn.Close()
+        sqlcon.Close()
 
         Return TempClientId
 
@@ -559,7 +556,7 @@ Proceed:
             Exit Sub
         End If
 
-        Conn.Open()
+        sqlcon.Open()
 
         Dim Cmd As SqlCeCommand
         Dim Dr As SqlCeDataReader
@@ -571,7 +568,7 @@ Proceed:
         Dim AccountId As String = String.Empty
 
         SqlStr = "Select * from PerformaInvoiceRegister where Id = @Id"
-        Cmd = New SqlCeCommand(SqlStr, Conn)
+        Cmd = New SqlCeCommand(SqlStr, sqlcon)
         Cmd.Parameters.AddWithValue("Id", TransactionId)
         Dr = Cmd.ExecuteReader()
 
@@ -731,7 +728,7 @@ Proceed:
         ' A guest invoice with no AccountId keeps the category already held in PriceCategory.
         If AccountId <> String.Empty And DashboardForm.UsePriceCategory = True Then
             SqlStr = "Select PriceCategory from ClientRegister where ClientId = @ClientId"
-            Cmd = New SqlCeCommand(SqlStr, Conn)
+            Cmd = New SqlCeCommand(SqlStr, sqlcon)
             Cmd.Parameters.AddWithValue("ClientId", AccountId)
             Dr = Cmd.ExecuteReader()
 
@@ -754,8 +751,8 @@ Proceed:
         ' This Using declares a local Conn that hides the form's Conn field inside the block, so
         ' the item query runs on its own connection. The data adapter opens and closes that
         ' connection itself.
-        Using Conn As New SqlCeConnection(ConString)
-            Using ItemCmd As New SqlCeCommand(SqlStr, Conn)
+        Using sqlcon As New SqlCeConnection(consString)
+            Using ItemCmd As New SqlCeCommand(SqlStr, sqlcon)
                 ItemCmd.Parameters.AddWithValue("@Id", TransactionId)
                 Using SDA As New SqlCeDataAdapter(ItemCmd)
                     SDA.Fill(DtItems)
@@ -765,7 +762,7 @@ Proceed:
 
         ' Conn here is the form's field again, the one opened at the top of this method. It must
         ' be closed before the method returns.
-        Conn.Close()
+        sqlcon.Close()
 
         ' Serial numbers start at 1 and follow the Id order of the query, which is the order the
         ' lines were saved.
@@ -855,14 +852,14 @@ Proceed:
 
             ' The values must follow the column order of DtParticulars. CInt and CDec fail on an
             ' empty ItemId or SalePrice. A null MRP becomes 0 through Val.
-            DtParticulars.Rows.Add(SrNum, CInt(tItemId), tItemName, tUnit, tQty, CDec(tRate), tAmount, tCGST, tSGST, tIGST, tDiscount, tDescription, tTotalName, CDec(Val(tMRP)), TICess, tUnitUoM, tUnitQty)
+            dtCloneTable.Rows.Add(SrNum, CInt(tItemId), tItemName, tUnit, tQty, CDec(tRate), tAmount, tCGST, tSGST, tIGST, tDiscount, tDescription, tTotalName, CDec(Val(tMRP)), TICess, tUnitUoM, tUnitQty)
             SrNum = SrNum + 1
 
         Next
 
         ' The grid is bound only after all rows are added, and the selection is cleared so no line
         ' starts out selected. ApplyGstColumns runs after binding.
-        ItemsGrid.DataSource = DtParticulars
+        ItemsGrid.DataSource = dtCloneTable
         ItemsGrid.ClearSelection()
 
         ApplyGstColumns()

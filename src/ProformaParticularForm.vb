@@ -116,18 +116,18 @@ Public Class ProformaParticularForm
 
 
         ' rowIndex must point at an existing row of iv_table before this form loads.
-        _itemId = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("ItemId").ToString
-        ProductNameLabel.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("ItemName").ToString
-        QtyTextBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UIQty").ToString
-        SalePriceTextBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("SalePrice").ToString
-        TotalPriceTextBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("Totalprice").ToString
-        DiscountTextBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("DiscountPercent").ToString
-        DescriptionTextBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("Description").ToString
+        _itemId = My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("ItemId").ToString
+        ProductNameLabel.Text = My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("ItemName").ToString
+        QtyTextBox.Text = My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UIQty").ToString
+        SalePriceTextBox.Text = My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("SalePrice").ToString
+        TotalPriceTextBox.Text = My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("Totalprice").ToString
+        DiscountTextBox.Text = My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("DiscountPercent").ToString
+        DescriptionTextBox.Text = My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("Description").ToString
         RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf cmbuom_SelectedIndexChanged
-        UnitComboBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UIUoM").ToString
+        UnitComboBox.Text = My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UIUoM").ToString
         _priceStored = False
         AddHandler UnitComboBox.SelectedIndexChanged, AddressOf cmbuom_SelectedIndexChanged
-        MrpTextBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("MRP").ToString
+        MrpTextBox.Text = My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("MRP").ToString
         If Val(MrpTextBox.Text) = 0.0 Then
             MrpTextBox.Text = ""
         End If
@@ -137,8 +137,8 @@ Public Class ProformaParticularForm
 
             ' Cess and tax are loaded only for GST. For other types they stay blank, and saving
             ' writes an empty CessRate.
-            CessComboBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("CessRate").ToString
-            ItemTaxComboBox.Text = My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("IgstRate").ToString
+            CessComboBox.Text = My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("CessRate").ToString
+            ItemTaxComboBox.Text = My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("IgstRate").ToString
         End If
 
     End Sub
@@ -292,28 +292,28 @@ Public Class ProformaParticularForm
 
 
             ' Every column is written before ivareduce is called, so it sees the finished row.
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UoM") = quom
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("Qty") = iqty
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("SalePrice") = pri
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UoM") = quom
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("Qty") = iqty
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("SalePrice") = pri
             ' TotalPrice is taken from the text box as shown, not recomputed here.
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("TotalPrice") = total
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("CgstRate") = cgst
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("sgstRate") = sgst
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("IgstRate") = igst
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("DiscountPercent") = disc
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("Description") = stitle
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("ItemNameDescription") = sitemd
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("CessRate") = cess
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("TotalPrice") = total
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("CgstRate") = cgst
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("sgstRate") = sgst
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("IgstRate") = igst
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("DiscountPercent") = disc
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("Description") = stitle
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("ItemNameDescription") = sitemd
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("CessRate") = cess
             ' A blank or zero MRP is stored as "0", which fillfields shows as blank again.
             If Val(mrp) > 0.0 Then
-                My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("MRP") = Val(mrp)
+                My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("MRP") = Val(mrp)
             Else
-                My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("MRP") = "0"
+                My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("MRP") = "0"
             End If
             ' UIUoM and UIQty keep the unit and quantity as typed, before any conversion, and
             ' fillfields reads these back. UoM and Qty hold the converted values.
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UIUoM") = uiuom
-            My.Forms.ProformaInvoiceForm.dtMain.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UIQty") = uiqty
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UIUoM") = uiuom
+            My.Forms.ProformaInvoiceForm.dtCloneTable.Rows(My.Forms.ProformaInvoiceForm.TransactionCount)("UIQty") = uiqty
 
             My.Forms.ProformaInvoiceForm.RefreshItemsGrid()
             My.Forms.ProformaInvoiceForm.Focus()

@@ -3,15 +3,12 @@ Imports System.Data.SqlServerCe
 Partial Public Class QuotationForm
     Inherits Form
 
-    Dim conStr As String
 
     Dim vatMethod As Integer
-    Friend dtTvc As DataTable
 
     Friend isItemSearchFromTvc As Boolean
     Private priceCat As Integer
     Private docStatus As String
-    Private shipCessRate As String
 
     ''' <summary>
     ''' Runs only in registered-client mode. A lookup by mobile fills the name, state, GSTIN and
@@ -50,11 +47,11 @@ Partial Public Class QuotationForm
             CmbClient.Text = AppUtilities.ToTitleCase(Trim(CmbClient.Text))
 
             'Check for Mobile Number Duplicates
-            connection.Open()
+            sqlceConn.Open()
             ' First looks for an exact mobile and name pair. If that pair exists, the client is
             ' already known and nothing more is done.
             Dim query As String = "Select FullName from ClientRegister where MobileNo = @MobileNo and FullName = @FullName and Deleted = 0"
-            Dim cmd As New SqlCeCommand(query, connection)
+            Dim cmd As New SqlCeCommand(query, sqlceConn)
             cmd.Parameters.AddWithValue("MobileNo", Trim(TxtMobile.Text))
             cmd.Parameters.AddWithValue("FullName", Trim(CmbClient.Text))
             Dim reader As SqlCeDataReader = cmd.ExecuteReader
@@ -65,12 +62,12 @@ Partial Public Class QuotationForm
                 ' a different name and the user is warned. Otherwise the user is offered a new
                 ' account.
                 query = "Select MobileNo from ClientRegister where MobileNo = @MobileNo and Deleted = 0"
-                cmd = New SqlCeCommand(query, connection)
+                cmd = New SqlCeCommand(query, sqlceConn)
                 cmd.Parameters.AddWithValue("MobileNo", Trim(TxtMobile.Text))
                 reader = cmd.ExecuteReader
                 If reader.Read() = True Then
                     reader.Close()
-                    connection.Close()
+                    sqlceConn.Close()
 
                     ' Focus goes back to the name box before the warning, so the user can correct
                     ' the name after closing the message.
@@ -79,7 +76,7 @@ Partial Public Class QuotationForm
                     Exit Sub
                 End If
                 reader.Close()
-                connection.Close()
+                sqlceConn.Close()
 
                 'Open Client Profile Edit Form
                 TvcCreateNewClient("NAME")
@@ -87,7 +84,7 @@ Partial Public Class QuotationForm
 
             Else
                 reader.Close()
-                connection.Close()
+                sqlceConn.Close()
             End If
             'Check for Mobile Number Duplicates
         End If
@@ -103,9 +100,9 @@ Partial Public Class QuotationForm
         ' Clears the item entry fields before searching.
         ClearItemFields()
 
-        connection.Open()
+        sqlceConn.Open()
         Dim query As String = "Select Count(ClientId) as Expr1 from ClientRegister where FullName like @SearchWord and Deleted = 0"
-        Dim cmd As New SqlCeCommand(query, connection)
+        Dim cmd As New SqlCeCommand(query, sqlceConn)
         cmd.Parameters.AddWithValue("@SearchWord", Trim(CmbClient.Text) & "%")
         Dim reader As SqlCeDataReader = cmd.ExecuteReader
         If reader.Read = True Then
@@ -117,7 +114,7 @@ Partial Public Class QuotationForm
                     isItemSearchFromTvc = True
                     My.Forms.SelectCustomerForm.Show(Me)
                     reader.Close()
-                    connection.Close()
+                    sqlceConn.Close()
                     Exit Sub
                 ElseIf CInt(reader("Expr1").ToString) = 1 Then
                     ' The connection is still open here. TvcInvoiceSearchItemToParticularsGrid
@@ -127,11 +124,11 @@ Partial Public Class QuotationForm
             End If
         Else
             reader.Close()
-            connection.Close()
+            sqlceConn.Close()
             Exit Sub
         End If
         reader.Close()
-        connection.Close()
+        sqlceConn.Close()
     End Sub
 
     ''' <summary>
@@ -141,9 +138,9 @@ Partial Public Class QuotationForm
     Friend Sub TvcInvoiceSearchItemIdFields(ByVal IdField As String)
         If IdField = "" Then Exit Sub
 
-        connection.Open()
+        sqlceConn.Open()
         Dim query As String = "select FullName, Address, GSTIN, MobileNo, State, PriceCategory from ClientRegister where ClientId = @Id"
-        Dim cmd As New SqlCeCommand(query, connection)
+        Dim cmd As New SqlCeCommand(query, sqlceConn)
         cmd.Parameters.AddWithValue("Id", IdField)
         Dim reader As SqlCeDataReader = cmd.ExecuteReader
         If reader.Read = True Then
@@ -178,7 +175,7 @@ Partial Public Class QuotationForm
 
         End If
         reader.Close()
-        connection.Close()
+        sqlceConn.Close()
     End Sub
     ''' <summary>
     ''' Precondition: connection must already be open. This method only closes its reader, and it
@@ -188,7 +185,7 @@ Partial Public Class QuotationForm
         If itemName = "" Then Exit Sub
 
         Dim query As String = "Select ClientId, FullName, Address, GSTIN, MobileNo, State, PriceCategory from ClientRegister where FullName = @Name and Deleted = 0"
-        Dim cmd As New SqlCeCommand(query, connection)
+        Dim cmd As New SqlCeCommand(query, sqlceConn)
         cmd.Parameters.AddWithValue("Name", itemName)
         Dim reader As SqlCeDataReader = cmd.ExecuteReader
         If reader.Read = True Then
@@ -248,14 +245,14 @@ Partial Public Class QuotationForm
         Dim ClientId As String = String.Empty
         Dim clientSeq As String = String.Empty
         Dim query As String = String.Empty
-        connection.Open()
+        sqlceConn.Open()
         ' Reading the sequence, bumping it and inserting the client share one transaction. A
         ' failure at any step rolls back all of them.
-        Dim sqlTrans As SqlCeTransaction = connection.BeginTransaction
+        Dim sqlTrans As SqlCeTransaction = sqlceConn.BeginTransaction
 
         Using command As New SqlCeCommand
             command.Transaction = sqlTrans
-            command.Connection = connection
+            command.Connection = sqlceConn
             command.CommandType = CommandType.Text
             command.CommandText = "Select ClientSeq, ClientIDFormat from AppSettings"
             Using reader As SqlCeDataReader = command.ExecuteReader
@@ -275,7 +272,7 @@ Partial Public Class QuotationForm
                         End Try
                         ' Closes only if still open, because the rollback path may already have
                         ' left the connection in another state.
-                        If connection.State = ConnectionState.Open Then connection.Close()
+                        If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                         MessageBox.Show("Incorrect Customer Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent("Incorrect client settings found!!", "Error", "Client Profile Save 1")
                         Exit Sub
@@ -289,7 +286,7 @@ Partial Public Class QuotationForm
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
-                    If connection.State = ConnectionState.Open Then connection.Close()
+                    If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                     MessageBox.Show("Incorrect Customer Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     DatabaseLogging.LogEvent("Incorrect client settings found!!", "Error", "Client Profile Save 2")
                     Exit Sub
@@ -301,7 +298,7 @@ Partial Public Class QuotationForm
         query = "UPDATE AppSettings SET ClientSeq = @ClientSeq"
         Using command As New SqlCeCommand
             command.Transaction = sqlTrans
-            command.Connection = connection
+            command.Connection = sqlceConn
             command.CommandType = CommandType.Text
             command.CommandText = query
             command.Parameters.AddWithValue("@ClientSeq", clientSeq)
@@ -315,7 +312,7 @@ Partial Public Class QuotationForm
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
-                If connection.State = ConnectionState.Open Then connection.Close()
+                If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Client Profile Save 3")
                 Exit Sub
@@ -328,7 +325,7 @@ Partial Public Class QuotationForm
         query += "VALUES (@ClientId, @RegDate, @FullName, @MobileNo, @Status, @CreatedBy, @CreatedOn)"
         Using command As New SqlCeCommand
             command.Transaction = sqlTrans
-            command.Connection = connection
+            command.Connection = sqlceConn
             command.CommandType = CommandType.Text
             command.CommandText = query
 
@@ -347,7 +344,7 @@ Partial Public Class QuotationForm
                 ' CommitMode.Immediate flushes the changes to the database file when the commit
                 ' happens, instead of deferring the write.
                 sqlTrans.Commit(CommitMode.Immediate)
-                connection.Close()
+                sqlceConn.Close()
             Catch ex As Exception
                 Try
                     sqlTrans.Rollback()
@@ -356,7 +353,7 @@ Partial Public Class QuotationForm
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
-                If connection.State = ConnectionState.Open Then connection.Close()
+                If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Client Profile Save 4")
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
@@ -369,10 +366,10 @@ Partial Public Class QuotationForm
     ''' no live record matches both name and mobile.
     ''' </summary>
     Public Function TvcGetSelectedClientIdWithFullNameAndMobile(ByVal fullName As String, ByVal mobile As String)
-        connection.Open()
+        sqlceConn.Open()
         Dim AccountId As String = String.Empty
         Dim query As String = "Select ClientId from ClientRegister where MobileNo = @MobileNo and FullName = @FullName and Deleted = 0"
-        Dim cmd As New SqlCeCommand(query, connection)
+        Dim cmd As New SqlCeCommand(query, sqlceConn)
         cmd.Parameters.AddWithValue("@MobileNo", mobile)
         cmd.Parameters.AddWithValue("@FullName", fullName)
         Dim reader As SqlCeDataReader = cmd.ExecuteReader
@@ -386,7 +383,7 @@ Partial Public Class QuotationForm
             AccountId = String.Empty
         End If
         reader.Close()
-        connection.Close()
+        sqlceConn.Close()
         Return AccountId
     End Function
 
@@ -397,7 +394,7 @@ Partial Public Class QuotationForm
             Close()
             Exit Sub
         End If
-        connection.Open()
+        sqlceConn.Open()
         Dim query As String
         Dim reader As SqlCeDataReader
         Dim invoiceType As String = String.Empty
@@ -407,7 +404,7 @@ Partial Public Class QuotationForm
 
 
         query = "Select * from QuotationRegister where Id = @Id"
-        Dim commandString As New SqlCeCommand(query, connection)
+        Dim commandString As New SqlCeCommand(query, sqlceConn)
         commandString.Parameters.AddWithValue("Id", qId)
         reader = commandString.ExecuteReader()
         If reader.Read() = True Then
@@ -512,12 +509,12 @@ Partial Public Class QuotationForm
             End If
 
             If (reader("ShippingCessRate") IsNot DBNull.Value) Then
-                shipCessRate = reader("ShippingCessRate").ToString
+                VariableDefaultDiscount = reader("ShippingCessRate").ToString
             End If
             ' When the column is DBNull the field keeps its earlier value. A field never set is
             ' Nothing, which VB treats as equal to "", so the default is used in that case too.
-            If shipCessRate = String.Empty Or shipCessRate = "" Then
-                shipCessRate = Defaults.DefaultDiscount
+            If VariableDefaultDiscount = String.Empty Or VariableDefaultDiscount = "" Then
+                VariableDefaultDiscount = Defaults.DefaultDiscount
             End If
 
             ' When ShowStatus is false, no status label is shown and the button visibility is left
@@ -555,7 +552,7 @@ Partial Public Class QuotationForm
         'Price Category Modification
         If customerAccountId <> String.Empty And My.Forms.DashboardForm.UsePriceCategory = True Then
             query = "Select PriceCategory from ClientRegister where ClientId = @ClientId"
-            commandString = New SqlCeCommand(query, connection)
+            commandString = New SqlCeCommand(query, sqlceConn)
             commandString.Parameters.AddWithValue("ClientId", customerAccountId)
             reader = commandString.ExecuteReader()
             If reader.Read() Then
@@ -575,7 +572,7 @@ Partial Public Class QuotationForm
         Dim dt As New DataTable
         ' Line items are read through a separate connection built from conStr. The adapter opens
         ' and closes it on its own, while `connection` stays open until the next line.
-        Using connectionString As New SqlCeConnection(conStr)
+        Using connectionString As New SqlCeConnection(oknow)
             Using particularsCommand As New SqlCeCommand(query, connectionString)
                 particularsCommand.Parameters.AddWithValue("@Id", qId)
                 Using adapter As New SqlCeDataAdapter(particularsCommand)
@@ -583,7 +580,7 @@ Partial Public Class QuotationForm
                 End Using
             End Using
         End Using
-        connection.Close()
+        sqlceConn.Close()
 
         ' counter gives 1-based serial numbers following the particulars' Id order.
         Dim counter As Integer = 1
@@ -676,12 +673,12 @@ Partial Public Class QuotationForm
 
             ' The argument order must match the column order of dtTvc. Rows are added to what
             ' dtTvc already holds. A blank MRP becomes 0 through Val.
-            dtTvc.Rows.Add(counter, CInt(itemId), itemName, unit, qty, CDec(salePrice), amount, cgstRate, sgstRate, igstRate, discount, description, uiTvcName, CDec(Val(mrp)), cessRate, uiUoM, uiQty)
+            dtItems.Rows.Add(counter, CInt(itemId), itemName, unit, qty, CDec(salePrice), amount, cgstRate, sgstRate, igstRate, discount, description, uiTvcName, CDec(Val(mrp)), cessRate, uiUoM, uiQty)
 
             counter += 1
         Next
 
-        DataGridView1.DataSource = dtTvc
+        DataGridView1.DataSource = dtItems
         DataGridView1.ClearSelection()
 
         ' Runs after the grid is bound, so the tax columns it adjusts already exist.

@@ -5,14 +5,9 @@ Partial Public Class QuotationForm
 
     Dim _quotationId, _quotationNo As String
     Dim _wasAdded, _wasUpdated As Boolean
-    Friend ParticularsTable As DataTable
     Friend SelectedRowIndex As Integer
-    Dim _detailsTable As DataTable
-    Dim _subTotal, _shippingAmount As Decimal
     Dim _isClosing, _itemSelected, _itemLoaded As Boolean
     Dim _stockInfo As String
-    Dim _priceLevel As Integer
-    Dim _itemNameIndex As Dictionary(Of String, String)
     Dim _hasActiveItems As Boolean
     Dim _skipItemTaxEnter As Boolean
     Dim _skipCessEnter As Boolean
@@ -235,8 +230,8 @@ Partial Public Class QuotationForm
 
         Me.CmbClient.Dispose()
         _activeItems.Clear()
-        ParticularsTable.Dispose()
-        _detailsTable.Dispose()
+        dtItems.Dispose()
+        sudho.Dispose()
 
     End Sub
 
@@ -391,15 +386,15 @@ Partial Public Class QuotationForm
         End If
 
         ' The removal reaches the database only when the quotation is saved, as the prompt says.
-        ParticularsTable.Rows(SelectedRowIndex).Delete()
+        dtItems.Rows(SelectedRowIndex).Delete()
 
         Dim id As Integer = 1
         Dim index As Integer = 0
 
         ' Ids are rewritten as 1, 2, 3... in row order so the grid shows an unbroken sequence
         ' after the removal.
-        For Each row As DataRow In ParticularsTable.Rows
-            ParticularsTable.Rows(index)("Id") = id
+        For Each row As DataRow In dtItems.Rows
+            dtItems.Rows(index)("Id") = id
             id += 1
             index += 1
         Next
@@ -408,7 +403,7 @@ Partial Public Class QuotationForm
 
         ' The grid is rebound and the tax columns and totals are recomputed so they drop the
         ' removed line.
-        DataGridView1.DataSource = ParticularsTable
+        DataGridView1.DataSource = dtItems
         DataGridView1.ClearSelection()
         ApplyTaxModeColumns()
 
@@ -474,7 +469,7 @@ Partial Public Class QuotationForm
 
         query = "Select Type from ProductMaster where Id = @Id"
 
-        Dim command As New SqlCeCommand(query, _connection)
+        Dim command As New SqlCeCommand(query, sqlceConn)
         command.Parameters.AddWithValue("Id", productId)
 
         reader = command.ExecuteReader
@@ -704,7 +699,7 @@ Partial Public Class QuotationForm
 
         If categoryDialog.ShowDialog = DialogResult.OK Then
 
-            _priceLevel = categoryDialog._selectedCategory
+            priceCat = categoryDialog._selectedCategory
             RefreshPriceLevelLabel()
 
         End If
@@ -715,7 +710,7 @@ Partial Public Class QuotationForm
 
         ' Levels 0, 1 and 2 map to the three price names. Any other value shows the first level's
         ' name. An empty configured name falls back to the built-in text.
-        Select Case _priceLevel
+        Select Case priceCat
 
             Case 0
 
@@ -827,7 +822,7 @@ Partial Public Class QuotationForm
         End If
 
         ' With no subtotal, the 100 cap and the leading-zero fix are skipped as well.
-        If _subTotal <= 0 Then
+        If SubTotal <= 0 Then
             Exit Sub
         End If
 
@@ -905,7 +900,7 @@ Partial Public Class QuotationForm
 
         ' The shipping amount is re-read before recomputing, so totals use the box's current
         ' value.
-        _shippingAmount = Val(TxtShippingAmt.Text)
+        ShippingAmount = Val(TxtShippingAmt.Text)
 
         ' Totals are recomputed only while shipping is included.
         If ChkShipping.Checked = True Then
@@ -916,7 +911,7 @@ Partial Public Class QuotationForm
 
     Private Sub UpdateSalePriceAndPercentOnLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingTaxCombo.TextChanged
 
-        _shippingAmount = Val(TxtShippingAmt.Text)
+        ShippingAmount = Val(TxtShippingAmt.Text)
 
         ' The shipping tax rate is capped at 100.
         If Val(ShippingTaxCombo.Text) > 100 Then
@@ -988,7 +983,7 @@ Partial Public Class QuotationForm
             ' Product names are the keys, so a duplicate name makes Dictionary.Add throw
             ' ArgumentException. The lower-cased copy is stored so each keystroke compares without
             ' lowering every name again.
-            _itemNameIndex.Add(itemRow("ProductName").ToString(), itemRow("ProductName").ToString().ToLower())
+            VariableDList.Add(itemRow("ProductName").ToString(), itemRow("ProductName").ToString().ToLower())
         Next
 
     End Sub
@@ -1007,7 +1002,7 @@ Partial Public Class QuotationForm
                 Dim searchText As String = Trim(ItemBox.Text).ToLower
 
                 ItemsList.BeginUpdate()
-                For Each pair As KeyValuePair(Of String, String) In _itemNameIndex
+                For Each pair As KeyValuePair(Of String, String) In VariableDList
 
                     Dim lowerName As String = pair.Value
 

@@ -5,16 +5,11 @@ Imports DevExpress.XtraBars
 Partial Public Class QuotationForm
     Inherits Form
 
-    Dim ConS As SqlCeConnection
-    Dim strMainTemInvCode As String
     Dim transportAddress As String
     Dim IsFirstLoad As Boolean
-    Friend ProductDtb As DataTable
-    Friend tctrcode As String
     Dim getGSTCker As Boolean
     Dim IsItemEd As Boolean
     Dim strTemplateCode As String
-    Dim dictAutoCompleteCategory As Dictionary(Of String, String)
     Dim ProductTypeDropDownClose As Boolean
     Dim brandDropDownClose As Boolean
     Dim LastClientTable As String
@@ -46,11 +41,11 @@ Partial Public Class QuotationForm
                 e.Handled = True
                 Exit Sub
             End If
-            If dictAutoCompleteCategory.Count > 0 Then
+            If VariableDList.Count > 0 Then
                 ItemsList.Visible = True
             End If
             ItemsList.BeginUpdate()
-            For Each KeyValuePair As KeyValuePair(Of String, String) In dictAutoCompleteCategory
+            For Each KeyValuePair As KeyValuePair(Of String, String) In VariableDList
                 ItemsList.Items.Add(KeyValuePair.Key)
             Next
             ItemsList.EndUpdate()
@@ -77,11 +72,11 @@ Partial Public Class QuotationForm
                 e.Handled = True
                 Exit Sub
             End If
-            If dictAutoCompleteCategory.Count > 0 Then
+            If VariableDList.Count > 0 Then
                 ItemsList.Visible = True
             End If
             ItemsList.BeginUpdate()
-            For Each KeyValuePair As KeyValuePair(Of String, String) In dictAutoCompleteCategory
+            For Each KeyValuePair As KeyValuePair(Of String, String) In VariableDList
 
                 ItemsList.Items.Add(KeyValuePair.Key)
             Next
@@ -190,7 +185,7 @@ Partial Public Class QuotationForm
             Dim getText As String = ItemBox.Text
             ' Rebuilds the suggestion index so the new product appears. The typed name is kept
             ' across the rebuild.
-            dictAutoCompleteCategory.Clear()
+            VariableDList.Clear()
             LoadActiveItemsIndex()
             ItemBox.Text = getText
             LoadItemByName(ItemBox.Text)
@@ -399,9 +394,9 @@ Partial Public Class QuotationForm
                         MrpTextBox.Text = _baseDimension
                         ' ShowItemStockAndPrice is called with ConS opened here and closed right
                         ' after.
-                        ConS.Open()
+                        sqlceConn.Open()
                         ShowItemStockAndPrice(BillingData.GetProductIdByName(Trim(ItemBox.Text)), "PRODUCT MASTER", String.Empty, MrpTextBox.Text, quantunit, Trim(UnitOfMeasureCombo.Text), CStr(Val("1")))
-                        ConS.Close()
+                        sqlceConn.Close()
                     End If
                 Case 1
                     ' The first-unit price and value are captured only on the first switch to
@@ -414,7 +409,7 @@ Partial Public Class QuotationForm
                     End If
                     ' The result array holds the price at index 0, the value for MrpTextBox at
                     ' index 1, the unit name at index 2 and the conversion quantity at index 3.
-                    Dim unitPrices As String() = AppUtilities.CalculateSecondUnitPrice(tctrcode, Trim(ItemBox.Text), 1, CDec(Trim(SalePriceBox.Text)))
+                    Dim unitPrices As String() = AppUtilities.CalculateSecondUnitPrice(_selectedBillType, Trim(ItemBox.Text), 1, CDec(Trim(SalePriceBox.Text)))
                     SalePriceBox.Text = unitPrices(0)
                     MrpTextBox.Text = unitPrices(1)
                     ' A whole number is shown without decimals, so "5.00" becomes "5".
@@ -427,9 +422,9 @@ Partial Public Class QuotationForm
                         conversionQty = "1"
                     End If
                     Dim unitName As String = unitPrices(2)
-                    ConS.Open()
+                    sqlceConn.Open()
                     ShowItemStockAndPrice(BillingData.GetProductIdByName(Trim(ItemBox.Text)), "PRODUCT MASTER", String.Empty, MrpTextBox.Text, unitName, Trim(UnitOfMeasureCombo.Text), CStr(Val(conversionQty)))
-                    ConS.Close()
+                    sqlceConn.Close()
             End Select
         End If
     End Sub
@@ -454,7 +449,7 @@ Partial Public Class QuotationForm
         Select Case e.Button
             Case Windows.Forms.MouseButtons.Right
 
-                If (Not (ProductDtb.Rows.Count < 0)) Then
+                If (Not (dtItems.Rows.Count < 0)) Then
                     Dim dynamicX As Integer = MousePosition.X - Me.Location.X - 5
                     Dim dynamicY As Integer = MousePosition.Y - Me.Location.Y - 23
                     Dim cPt As New System.Drawing.Point(dynamicX, dynamicY)
@@ -463,7 +458,7 @@ Partial Public Class QuotationForm
         End Select
     End Sub
     Private Sub OnAdjustDiscountClick(ByVal sender As Object, ByVal e As EventArgs) Handles ItemwiseDiscountMenuItem.Click
-        If ProductDtb.Rows.Count > 0 Then
+        If dtItems.Rows.Count > 0 Then
             Dim formgetdisc As New DiscountDialog()
             formgetdisc.mamt = GrandTotal
             If formgetdisc.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
@@ -497,7 +492,7 @@ Partial Public Class QuotationForm
                 Dim strTotal As String = String.Empty
                 ' i tracks the row index alongside the For Each loop, so each write lands on the
                 ' row just read.
-                For Each rowproduct In ProductDtb.Rows
+                For Each rowproduct In dtItems.Rows
                     strQty = Val(rowproduct.Item("UIQty").ToString())
                     strRate = Val(rowproduct.Item("SalePrice").ToString())
                     Dim dcmAmount As Decimal = Nothing
@@ -516,8 +511,8 @@ Partial Public Class QuotationForm
                         dcmTotal = dcmAmount - dcmDisc
                         strTotal = AppUtilities.FormatAmount(System.Math.Round(dcmTotal, 2))
                     End If
-                    ProductDtb.Rows(i).Item("DiscountPercent") = strPercent
-                    ProductDtb.Rows(i).Item("TotalPrice") = strTotal
+                    dtItems.Rows(i).Item("DiscountPercent") = strPercent
+                    dtItems.Rows(i).Item("TotalPrice") = strTotal
                     i = i + 1
                 Next
                 i = 0
@@ -537,7 +532,7 @@ Partial Public Class QuotationForm
                 Dim strQty As String = String.Empty
                 Dim strRate As String = String.Empty
                 Dim strTotal As String = String.Empty
-                For Each rowproduct In ProductDtb.Rows
+                For Each rowproduct In dtItems.Rows
                     strQty = Val(rowproduct.Item("UIQty").ToString())
                     strRate = Val(rowproduct.Item("SalePrice").ToString())
                     Dim dcmAmount As Decimal = Nothing
@@ -551,8 +546,8 @@ Partial Public Class QuotationForm
                         dcmTotal = dcmAmount - dcmDisc
                         strTotal = AppUtilities.FormatAmount(System.Math.Round(dcmTotal, 2))
                     End If
-                    ProductDtb.Rows(i).Item("DiscountPercent") = 0
-                    ProductDtb.Rows(i).Item("TotalPrice") = strTotal
+                    dtItems.Rows(i).Item("DiscountPercent") = 0
+                    dtItems.Rows(i).Item("TotalPrice") = strTotal
                     i = i + 1
                 Next
                 i = 0
@@ -568,7 +563,7 @@ Partial Public Class QuotationForm
                 If dcmPercentValue >= 0 AndAlso dcmPercentValue <= 100 Then
 
                     i = 0
-                    For Each rowproduct In ProductDtb.Rows
+                    For Each rowproduct In dtItems.Rows
                         strQty = Val(rowproduct.Item("UIQty").ToString())
                         strRate = Val(rowproduct.Item("SalePrice").ToString())
                         Dim dcmAmount As Decimal = Nothing
@@ -584,8 +579,8 @@ Partial Public Class QuotationForm
                             dcmTotal = dcmAmount - dcmDisc
                             strTotal = AppUtilities.FormatAmount(System.Math.Round(dcmTotal, 2))
                         End If
-                        ProductDtb.Rows(i).Item("DiscountPercent") = dcmPercentValue
-                        ProductDtb.Rows(i).Item("TotalPrice") = strTotal
+                        dtItems.Rows(i).Item("DiscountPercent") = dcmPercentValue
+                        dtItems.Rows(i).Item("TotalPrice") = strTotal
                         i = i + 1
                     Next
                     i = 0
@@ -603,7 +598,7 @@ Partial Public Class QuotationForm
         ' On OK, the template code is stored and shown, IsFirstLoad is set, and _pendingQuoteNo is
         ' copied into transportAddress.
         Dim tempSelect As New RecurringSettingForm
-        tempSelect._quotationId = strMainTemInvCode
+        tempSelect._quotationId = _quotationId
         If tempSelect.ShowDialog() = Windows.Forms.DialogResult.OK Then
             strTemplateCode = tempSelect._resultStatus
             TvcEditShowDocumentStatusAction(strTemplateCode)
@@ -709,11 +704,11 @@ Partial Public Class QuotationForm
         End If
         Dim InvoiceMarginReport As New ProfitabilityForm()
         ' The report is handed the same DataTable instance the form edits, not a copy.
-        InvoiceMarginReport._resultTable = ProductDtb
+        InvoiceMarginReport._resultTable = dtItems
         InvoiceMarginReport._itemFilter = "QUOTATION"
         ' The category filter is set only when a quotation code exists.
-        If strMainTemInvCode <> String.Empty Then
-            InvoiceMarginReport._categoryFilter = strMainTemInvCode
+        If _quotationId <> String.Empty Then
+            InvoiceMarginReport._categoryFilter = _quotationId
         End If
         InvoiceMarginReport.ShowDialog()
 

@@ -27,16 +27,10 @@ Partial Public Class QuotationForm
     Friend WithEvents ExtraColumnSix As DataGridViewTextBoxColumn
     Friend WithEvents ProfitButton As Button
 
-    Dim _connection As SqlCeConnection
-    Dim _quotationNumber As String
     Dim _defaultClientId As String ' ClientId that is to be selected by default
-    Dim _defaultOption As Integer
-    Friend _itemsTable As DataTable ' main datatable for listing entries
     Friend _selectedBillType As String ' what type is selected in combobox
-    Dim _taxLines As DataTable ' it stores data of TaxLine table
     Dim _isLocalState As Boolean ' this value is true if client state and GST state are same otherwise False
     Dim _serialCaption As String
-    Dim _clientPriceCategory As Integer 'pricecategory of a client
     Dim _unitSelected As Boolean
 
     Private Sub QuotationForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -83,7 +77,7 @@ Partial Public Class QuotationForm
         CmbClient.Visible = False
         TxtClient.Text = ""
         TxtClient.Visible = True
-        _defaultOption = My.Forms.DashboardForm.DefaultTaxMethod
+        vatMethod = My.Forms.DashboardForm.DefaultTaxMethod
         ' Neither date can be set more than 365 days past today.
         ValidTillPicker.MaxDate = AppUtilities.AddDaysTo(Now, 365)
         DtpDate.MaxDate = AppUtilities.AddDaysTo(Now, 365)
@@ -187,9 +181,9 @@ Partial Public Class QuotationForm
             End If
         Else
             ProfitButton.Enabled = False
-            _quotationNumber = My.Forms.DashboardForm.DocumentNumber
+            _quotationId = My.Forms.DashboardForm.DocumentNumber
             My.Forms.DashboardForm.DocumentNumber = String.Empty
-            TvcEditPopulateGridWithParticulars(_quotationNumber)
+            TvcEditPopulateGridWithParticulars(_quotationId)
         End If
 
         ' Checking a radio button runs its handler, which sets the caption. If RbTagging is
@@ -217,32 +211,32 @@ Partial Public Class QuotationForm
     End Sub
 
     Private Sub BuildItemsTable() 'Main Datatable for Listing Items
-        _itemsTable.Columns.Add("Id", GetType(Integer))
-        _itemsTable.Columns.Add("ItemId", GetType(Integer))
-        _itemsTable.Columns.Add("ItemName", GetType(String))
-        _itemsTable.Columns.Add("UoM", GetType(String))
+        dtItems.Columns.Add("Id", GetType(Integer))
+        dtItems.Columns.Add("ItemId", GetType(Integer))
+        dtItems.Columns.Add("ItemName", GetType(String))
+        dtItems.Columns.Add("UoM", GetType(String))
         ' Qty, TotalPrice and the rate columns are stored as text, so they must be converted
         ' before any arithmetic. SalePrice and MRP are Decimal.
-        _itemsTable.Columns.Add("Qty", GetType(String))
-        _itemsTable.Columns.Add("SalePrice", GetType(Decimal))
-        _itemsTable.Columns.Add("TotalPrice", GetType(String))
-        _itemsTable.Columns.Add("CgstRate", GetType(String))
-        _itemsTable.Columns.Add("SgstRate", GetType(String))
-        _itemsTable.Columns.Add("IgstRate", GetType(String))
-        _itemsTable.Columns.Add("DiscountPercent", GetType(String))
-        _itemsTable.Columns.Add("Description", GetType(String))
-        _itemsTable.Columns.Add("ItemNameDescription", GetType(String))
-        _itemsTable.Columns.Add("MRP", GetType(Decimal))
-        _itemsTable.Columns.Add("CessRate", GetType(String))
-        _itemsTable.Columns.Add("UIUoM", GetType(String))
-        _itemsTable.Columns.Add("UIQty", GetType(String))
+        dtItems.Columns.Add("Qty", GetType(String))
+        dtItems.Columns.Add("SalePrice", GetType(Decimal))
+        dtItems.Columns.Add("TotalPrice", GetType(String))
+        dtItems.Columns.Add("CgstRate", GetType(String))
+        dtItems.Columns.Add("SgstRate", GetType(String))
+        dtItems.Columns.Add("IgstRate", GetType(String))
+        dtItems.Columns.Add("DiscountPercent", GetType(String))
+        dtItems.Columns.Add("Description", GetType(String))
+        dtItems.Columns.Add("ItemNameDescription", GetType(String))
+        dtItems.Columns.Add("MRP", GetType(Decimal))
+        dtItems.Columns.Add("CessRate", GetType(String))
+        dtItems.Columns.Add("UIUoM", GetType(String))
+        dtItems.Columns.Add("UIQty", GetType(String))
     End Sub
 
     Private Sub BuildTaxLinesTable() 'For Printing
-        _taxLines.Columns.Add("Type", GetType(String))
-        _taxLines.Columns.Add("GstPercent", GetType(String))
-        _taxLines.Columns.Add("Text", GetType(String))
-        _taxLines.Columns.Add("Amount", GetType(Decimal))
+        sudho.Columns.Add("Type", GetType(String))
+        sudho.Columns.Add("GstPercent", GetType(String))
+        sudho.Columns.Add("Text", GetType(String))
+        sudho.Columns.Add("Amount", GetType(Decimal))
     End Sub
 
     Private Sub ApplyCurrencySymbols()
@@ -258,9 +252,9 @@ Partial Public Class QuotationForm
         ' CmbClient.Text when the client option becomes checked.
         RbClient.Checked = True
         ' _connection must be closed on entry, because Open on an already open connection throws.
-        _connection.Open()
+        sqlceConn.Open()
         Dim sql As String = "Select FullName, MobileNo, Address, State, GSTIN, PriceCategory from ClientRegister where ClientId = @ClientId"
-        Dim cmd As New SqlCeCommand(sql, _connection)
+        Dim cmd As New SqlCeCommand(sql, sqlceConn)
         cmd.Parameters.AddWithValue("ClientId", clientId)
         Dim reader As SqlCeDataReader = cmd.ExecuteReader
         If reader.Read Then
@@ -291,14 +285,14 @@ Partial Public Class QuotationForm
                     ' Val reads leading digits and CInt rounds, so "2.6" gives 3. When
                     ' UsePriceCategory is off, _clientPriceCategory keeps whatever value it
                     ' already had.
-                    _clientPriceCategory = CInt(Val(reader("PriceCategory")))
+                    priceCat = CInt(Val(reader("PriceCategory")))
                 Else
-                    _clientPriceCategory = 0
+                    priceCat = 0
                 End If
             End If
         End If
         reader.Close()
-        _connection.Close()
+        sqlceConn.Close()
         RefreshPriceLevelLabel()
     End Sub
 
@@ -334,13 +328,13 @@ Partial Public Class QuotationForm
         ' Distinct lists clients that share a full name only once, and deleted clients are left
         ' out.
         sql = "SELECT Distinct FullName FROM ClientRegister where Deleted = 0 order by FullName ASC"
-        _connection.Open()
-        cmd = New SqlCeCommand(sql, _connection)
+        sqlceConn.Open()
+        cmd = New SqlCeCommand(sql, sqlceConn)
         adt.SelectCommand = cmd
         adt.Fill(ds)
         adt.Dispose()
         cmd.Dispose()
-        _connection.Close()
+        sqlceConn.Close()
         RemoveHandler CmbClient.SelectedIndexChanged, AddressOf CmbClient_SelectedIndexChanged
         ' Binding a DataSource selects the first row and raises SelectedIndexChanged, so the
         ' handler is detached to avoid filling the first client's details.
@@ -449,9 +443,9 @@ Partial Public Class QuotationForm
     End Sub
 
     Private Sub LoadClientDetails(ByVal clientId As String)  'sets Values in all fields selected from combobox select 
-        _connection.Open()
+        sqlceConn.Open()
         Dim sql As String = "Select MobileNo, Address, State, GSTIN, PriceCategory from ClientRegister where ClientId = @ClientId"
-        Dim cmd As New SqlCeCommand(sql, _connection)
+        Dim cmd As New SqlCeCommand(sql, sqlceConn)
         cmd.Parameters.AddWithValue("ClientId", clientId)
         Dim reader As SqlCeDataReader = cmd.ExecuteReader
         If reader.Read Then
@@ -469,9 +463,9 @@ Partial Public Class QuotationForm
             End If
             If My.Forms.DashboardForm.UsePriceCategory Then
                 If reader("PriceCategory") IsNot DBNull.Value Then
-                    _clientPriceCategory = CInt(Val(reader("PriceCategory")))
+                    priceCat = CInt(Val(reader("PriceCategory")))
                 Else
-                    _clientPriceCategory = 0
+                    priceCat = 0
                 End If
             End If
         Else
@@ -480,7 +474,7 @@ Partial Public Class QuotationForm
             TxtClientGstin.Text = ""
         End If
         reader.Close()
-        _connection.Close()
+        sqlceConn.Close()
         RefreshPriceLevelLabel()
     End Sub
 

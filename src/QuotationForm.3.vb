@@ -3,9 +3,7 @@ Imports System.Data.SqlServerCe
 Partial Public Class QuotationForm
     Inherits Form
 
-    Private connection As SqlCeConnection
     Private isProductLoading As Boolean
-    Private priceLevel As Integer
     Private allowMfgTrigger As Boolean
     Private currentGst As String
 
@@ -24,7 +22,7 @@ Partial Public Class QuotationForm
         Dim cessText As String = String.Empty
         Dim dealText As String = String.Empty
 
-        Dim prdArray() As String = BillingData.ReadProductRow(productCode, priceLevel, CmbType.SelectedItem.ToString, "CODE")
+        Dim prdArray() As String = BillingData.ReadProductRow(productCode, priceCat, CmbType.SelectedItem.ToString, "CODE")
         ' An empty first field means no product matched; only the reset fields change then.
         If prdArray(0) <> String.Empty Then
             productCode = prdArray(0)  'PRODUCT CODE
@@ -96,9 +94,9 @@ Partial Public Class QuotationForm
             QuantityBox.Focus()
             TxtCode.Text = ""
             ' The connection is open only for the stock and price lookup.
-            connection.Open()
+            sqlceConn.Open()
             ShowItemStockAndPrice(productCode, "PRODUCT MASTER", String.Empty, mrpText, gstText, Trim(UnitOfMeasureCombo.Text), "1")
-            connection.Close()
+            sqlceConn.Close()
             ' Runs after the stock lookup, so that lookup always gets the base unit prdArray(2)
             ' rather than the deal unit.
             If Defaults.ShowLogo = True And dealText <> String.Empty Then

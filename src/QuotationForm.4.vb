@@ -5,7 +5,6 @@ Imports DevExpress.XtraRichEdit.Commands
 Partial Public Class QuotationForm
     Inherits Form
 
-    Dim connectionString As String
 
     Dim secondUnitSelected As Boolean
     Dim minSalePrice As String
@@ -36,7 +35,7 @@ Partial Public Class QuotationForm
 
         ' Uses its own short-lived connection, not the shared connection field that is opened
         ' later for the stock preview.
-        Using con12 As New SqlCeConnection(connectionString)
+        Using con12 As New SqlCeConnection(oknow)
             Using cmds89 As New SqlCeCommand(query, con12)
                 cmds89.Parameters.AddWithValue("Id", serialId)
                 con12.Open()
@@ -55,7 +54,7 @@ Partial Public Class QuotationForm
 
                         ' Price level 0 reads SalePrice, 1 reads SalePrice2 and 2 reads
                         ' SalePrice3. Any other level falls back to SalePrice.
-                        Select Case priceLevel
+                        Select Case priceCat
                             Case 0
                                 If reader("SalePrice") IsNot DBNull.Value Then
                                     salePrice = reader("SalePrice").ToString()
@@ -118,7 +117,7 @@ Partial Public Class QuotationForm
                     minPrice = String.Empty
                 End If
 
-                Select Case priceLevel
+                Select Case priceCat
                     Case 0
                         salePrice = prices(2)
                     Case 1
@@ -144,7 +143,7 @@ Partial Public Class QuotationForm
         ' the item fields as they were after ClearItemFields.
         query = "Select ProductName, SalePrice, UoM, SaleDiscount, Description, SerialTracking, MinSalePrice, MRP, CessRate, SalePrice2, SalePrice3, CessRate, IGSTRate, SecondUnit, DefSalesUnit from ProductMaster where Id = @Id and Status = 1"
         '----- Filling the data fields
-        Using con2 As New SqlCeConnection(connectionString)
+        Using con2 As New SqlCeConnection(oknow)
             Using cmds As New SqlCeCommand(query, con2)
                 cmds.Parameters.AddWithValue("Id", productId)
                 con2.Open()
@@ -253,7 +252,7 @@ Partial Public Class QuotationForm
                                 End If
                             End If
 
-                            Select Case priceLevel
+                            Select Case priceCat
                                 Case 0
                                     If reader("SalePrice") IsNot DBNull.Value Then
                                         '----- Check the applicable GST rate based on Gcode and Saleprice
@@ -596,7 +595,7 @@ Partial Public Class QuotationForm
             If ready Then
                 ' The shared connection is opened only for the preview call. Opening an
                 ' already-open ADO.NET connection throws, so it must be closed when this runs.
-                connection.Open()
+                sqlceConn.Open()
 
                 minSalePrice = minPrice
 
@@ -604,7 +603,7 @@ Partial Public Class QuotationForm
                 ' steps, and minPrice is the tax-adjusted one.
                 ShowItemStockAndPrice(productId, "PRODUCTMASTR", productId, mrp, minPrice, Trim(UnitOfMeasureCombo.Text), "1")
 
-                connection.Close()
+                sqlceConn.Close()
             End If
         End If
     End Sub

@@ -83,7 +83,7 @@ Partial Public Class QuotationForm
                 End If
 
                 'Assign regional sale price
-                Select Case PriceLevel
+                Select Case priceCat
                     ' PriceLevel 0, 1 and 2 select SalePrice, SalePrice2 and SalePrice3; any other
                     ' value is treated as level 0.
                     Case 0
@@ -153,7 +153,7 @@ Partial Public Class QuotationForm
                             End If
 
                             'Assign regional sale price
-                            Select Case PriceLevel
+                            Select Case priceCat
                                 Case 0
                                     salePrice = prices(2)
                                 Case 1
@@ -311,7 +311,7 @@ Partial Public Class QuotationForm
 
                             End If
 
-                            Select Case PriceLevel
+                            Select Case priceCat
 
                                 Case 0
 
@@ -874,7 +874,7 @@ Partial Public Class QuotationForm
 
                         ' Uses the same price-level mapping and tax removal as the serial path's
                         ' product master branch.
-                        Select Case PriceLevel
+                        Select Case priceCat
                             Case 0
                                 If reader.Item("SalePrice") Is DBNull.Value = False Then
 

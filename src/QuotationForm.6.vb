@@ -3,13 +3,9 @@ Imports System.Data.SqlServerCe
 Partial Public Class QuotationForm
     Inherits System.Windows.Forms.Form
 
-    Private conn As SqlCeConnection
-    Private gstStatus As Integer
-    Friend quotationItems As DataTable  ' grid table for quotation
     Private rowEditing As Boolean
     Private itemSelected As Boolean
     Private targetCell As String
-    Private searchMode As Integer
     Private comboChanged As Boolean ' variable for combo
     Private currentItemInfo As String
 
@@ -23,7 +19,7 @@ Partial Public Class QuotationForm
         Dim altUom As String = String.Empty
         ' An empty first element means no product matched. Index 10 holds the alternate unit and
         ' index 11 the unit applied after loading.
-        Dim row() As String = BillingData.ReadProductRow(itemKey, searchMode, CmbType.SelectedItem.ToString(), "ID")
+        Dim row() As String = BillingData.ReadProductRow(itemKey, priceCat, CmbType.SelectedItem.ToString(), "ID")
         If row(0) <> String.Empty Then
             itemKey = row(0)
             ' The handler is detached so filling the unit list in code does not run
@@ -73,11 +69,11 @@ Partial Public Class QuotationForm
             QuantityBox.Focus() : TxtCode.Text = ""
 
             ' The connection is open only while stock and price details are shown.
-            conn.Open() ' open connection
+            sqlceConn.Open() ' open connection
 
             ShowItemStockAndPrice(itemKey, "PRODUCT MASTER", String.Empty, mrp, itemLocation, Trim(UnitOfMeasureCombo.Text), "1")
 
-            conn.Close() ' close connection
+            sqlceConn.Close() ' close connection
 
             ' for changing uom code
             If Defaults.ShowLogo And altUom <> String.Empty Then UnitOfMeasureCombo.Text = altUom
@@ -110,7 +106,7 @@ Partial Public Class QuotationForm
         Dim cessRate As String = String.Empty
         Dim itemTax As String = String.Empty
         Dim altUom As String = String.Empty
-        Dim row() As String = BillingData.ReadProductRow(itemKey, searchMode, CmbType.SelectedItem.ToString(), "NAME")
+        Dim row() As String = BillingData.ReadProductRow(itemKey, priceCat, CmbType.SelectedItem.ToString(), "NAME")
         If row(0) <> String.Empty Then
             itemKey = row(0)
             RemoveHandler UnitOfMeasureCombo.SelectedIndexChanged, AddressOf ProcessLineUpdate
@@ -146,11 +142,11 @@ Partial Public Class QuotationForm
             If My.Forms.DashboardForm.GstCessEnabled AndAlso CmbType.SelectedItem.ToString() = "GST" AndAlso cessRate <> String.Empty Then CessCombo.Text = CStr(Val(cessRate)) ' set cess rate
             If CmbType.SelectedItem.ToString() = "GST" Then ItemTaxCombo.Text = AppUtilities.FormatAmount(CDec(Val(itemTax)))
 
-            conn.Open() ' open connection
+            sqlceConn.Open() ' open connection
 
             ShowItemStockAndPrice(itemKey, "PRODUCT MASTER", String.Empty, mrp, itemLocation, Trim(UnitOfMeasureCombo.Text), "1")
 
-            conn.Close() ' close connection
+            sqlceConn.Close() ' close connection
 
             ' for changing uom code
             If Defaults.ShowLogo And altUom <> String.Empty Then UnitOfMeasureCombo.Text = altUom
@@ -307,7 +303,7 @@ Partial Public Class QuotationForm
 
             ' Serial is row count plus one, so the first line is 1. A merged line does not consume
             ' a serial.
-            If quotationItems.Rows.Count <= 0 Then serialNo = 1 Else serialNo = quotationItems.Rows.Count + 1
+            If dtItems.Rows.Count <= 0 Then serialNo = 1 Else serialNo = dtItems.Rows.Count + 1
 
             ' break down basic amount, gst and net amount
             Dim taxes() As String = BillingData.GetProductTaxRatesByName(itemName) : basic = taxes(0) : gst = taxes(1) : netAmt = taxes(2)
@@ -343,7 +339,7 @@ Partial Public Class QuotationForm
             ' Select returns matching rows and FirstOrDefault yields Nothing when none match, so
             ' IndexOf gives -1 and a new line is added. Only lines with the same item id, sale
             ' price and description are merged.
-            rowIndex = quotationItems.Rows.IndexOf(quotationItems.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'", productId, salePrice, description)).FirstOrDefault)
+            rowIndex = dtItems.Rows.IndexOf(dtItems.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'", productId, salePrice, description)).FirstOrDefault)
             If rowIndex < 0 Then
                 ' The doubling is undone before storing, so the grid keeps the description as
                 ' typed.
@@ -351,22 +347,22 @@ Partial Public Class QuotationForm
                 ' Values are positional and must follow the column order of quotationItems. uom
                 ' and qty may already be converted to the base unit here, while uiUom and uiQty
                 ' keep what was entered.
-                quotationItems.Rows.Add(serialNo, CInt(productId), itemName, uom, qty, CDec(salePrice), totalPrice, basic, gst, netAmt, discPerc, description, longDesc, CDec(Val(mrp)), cess, uiUom, uiQty)  ' add new item if it doesnt match existing desc, sale price and item id
+                dtItems.Rows.Add(serialNo, CInt(productId), itemName, uom, qty, CDec(salePrice), totalPrice, basic, gst, netAmt, discPerc, description, longDesc, CDec(Val(mrp)), cess, uiUom, uiQty)  ' add new item if it doesnt match existing desc, sale price and item id
             Else
                 ' A merged line adds the new quantity to both stored quantities. Decimal or
                 ' integer addition follows the decimal-quantity setting.
                 If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then ' decimal
-                    quotationItems.Rows(rowIndex)("Qty") = CDec(qty) + CDec(quotationItems.Rows(rowIndex)("Qty")) : quotationItems.Rows(rowIndex)("UIQty") = CDec(uiQty) + CDec(quotationItems.Rows(rowIndex)("UIQty")) ' update qty
+                    dtItems.Rows(rowIndex)("Qty") = CDec(qty) + CDec(dtItems.Rows(rowIndex)("Qty")) : dtItems.Rows(rowIndex)("UIQty") = CDec(uiQty) + CDec(dtItems.Rows(rowIndex)("UIQty")) ' update qty
                 Else ' integer
-                    quotationItems.Rows(rowIndex)("Qty") = CInt(qty) + CInt(quotationItems.Rows(rowIndex)("Qty")) : quotationItems.Rows(rowIndex)("UIQty") = CInt(uiQty) + CInt(quotationItems.Rows(rowIndex)("UIQty")) ' update qty
+                    dtItems.Rows(rowIndex)("Qty") = CInt(qty) + CInt(dtItems.Rows(rowIndex)("Qty")) : dtItems.Rows(rowIndex)("UIQty") = CInt(uiQty) + CInt(dtItems.Rows(rowIndex)("UIQty")) ' update qty
                 End If
                 ' The entered line total is added to the stored total. The stored sale price,
                 ' discount and tax values stay as first added.
-                quotationItems.Rows(rowIndex)("TotalPrice") = CDec(totalPrice) + CDec(quotationItems.Rows(rowIndex)("TotalPrice")) ' update total price (qty * sales price)
+                dtItems.Rows(rowIndex)("TotalPrice") = CDec(totalPrice) + CDec(dtItems.Rows(rowIndex)("TotalPrice")) ' update total price (qty * sales price)
             End If
 
             ' now bind datagrid with datasource
-            DataGridView1.DataSource = quotationItems ' bind grid
+            DataGridView1.DataSource = dtItems ' bind grid
             DataGridView1.ClearSelection()
             ' Scrolls to the last row so the added or merged line is visible.
             DataGridView1.FirstDisplayedScrollingRowIndex = DataGridView1.RowCount - 1
@@ -388,7 +384,7 @@ Partial Public Class QuotationForm
 
 #Region "Bind Grid"
     Friend Sub RefreshGrid()
-        DataGridView1.DataSource = quotationItems : DataGridView1.ClearSelection()
+        DataGridView1.DataSource = dtItems : DataGridView1.ClearSelection()
         ApplyTaxModeColumns()
     End Sub ' bind grid to datasource
 #End Region ' Bind Grid
@@ -416,7 +412,7 @@ Partial Public Class QuotationForm
 
             ' Only gstStatus 0 or 1 turns on tax entry and the tax summary. Any other value uses
             ' the summary without tax.
-            If gstStatus = 1 OrElse gstStatus = 0 Then
+            If vatMethod = 1 OrElse vatMethod = 0 Then
                 If My.Forms.DashboardForm.GstCessEnabled Then CessCombo.Enabled = True ' enable cess if settings permit
                 If My.Forms.DashboardForm.ItemTaxEditable Then ItemTaxCombo.Enabled = True
 

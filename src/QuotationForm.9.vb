@@ -127,7 +127,7 @@ Partial Public Class QuotationForm
             If GrandTotal = Convert.ToInt32(GrandTotal) Then amountInWords = AppUtilities.ConvertAmountToWords(Convert.ToInt32(GrandTotal)) Else amountInWords = AppUtilities.ConvertAmountToWords(GrandTotal)
             ' A non-empty shipping box can still read as zero or less, so the amount itself is
             ' checked here as well as the text earlier.
-            If ChkShipping.Checked And _shippingAmount <= 0 Then
+            If ChkShipping.Checked And ShippingAmount <= 0 Then
                 ErrorShipping.Visible = True
                 TxtShippingAmt.Focus()
                 MessageBox.Show("Enter Valid Shipping Amount!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -141,14 +141,14 @@ Partial Public Class QuotationForm
             Dim sql As String = String.Empty
             ' From here every failure path rolls back the transaction and closes the connection
             ' before leaving, so nothing is half-saved.
-            _connection.Open()
-            Dim SqlceTransaction As SqlServerCe.SqlCeTransaction = _connection.BeginTransaction()
+            sqlceConn.Open()
+            Dim SqlceTransaction As SqlServerCe.SqlCeTransaction = sqlceConn.BeginTransaction()
             If _quotationId = String.Empty Then
                 Dim resetMonthly As Boolean = False
                 Dim resetDate As Date = Now
                 Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                     SqlceCommand.Transaction = SqlceTransaction
-                    SqlceCommand.Connection = _connection
+                    SqlceCommand.Connection = sqlceConn
                     SqlceCommand.CommandType = CommandType.Text
                     ' Only the first AppSettings row is read; numbering assumes that row holds the
                     ' quotation settings.
@@ -177,7 +177,7 @@ Partial Public Class QuotationForm
                                     MessageBox.Show("Incorrect Quotation Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If _connection.State = ConnectionState.Open Then _connection.Close()
+                                If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                                 MessageBox.Show("Incorrect Quotation Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent("Incorrect quotation settings found!!", "Error", "Quotation Save 1") : Exit Sub
                             End If
@@ -190,7 +190,7 @@ Partial Public Class QuotationForm
                                 MessageBox.Show("Incorrect Quotation Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
-                            If _connection.State = ConnectionState.Open Then _connection.Close()
+                            If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                             MessageBox.Show("Incorrect Quotation Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent("Incorrect Quotation Settings Found!!", "Error", "Quotation Save 2") : Exit Sub
                         End If
@@ -208,7 +208,7 @@ Partial Public Class QuotationForm
                 ' save that fails later rolls it back, so no number is used up.
                 Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                     SqlceCommand.Transaction = SqlceTransaction
-                    SqlceCommand.Connection = _connection
+                    SqlceCommand.Connection = sqlceConn
                     SqlceCommand.CommandType = CommandType.Text
                     SqlceCommand.CommandText = sql
                     With SqlceCommand
@@ -228,7 +228,7 @@ Partial Public Class QuotationForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
-                        If _connection.State = ConnectionState.Open Then _connection.Close()
+                        If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 3") : Exit Sub
                     End Try
@@ -245,7 +245,7 @@ Partial Public Class QuotationForm
             Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                 With SqlceCommand
                     .Transaction = SqlceTransaction
-                    .Connection = _connection
+                    .Connection = sqlceConn
                     .CommandType = CommandType.Text
                     .CommandText = sql
                     .Parameters.AddWithValue("@QuotationType", quotationType)
@@ -267,11 +267,11 @@ Partial Public Class QuotationForm
                     ' readers must treat NULL as zero. SubTotal and Total become NULL only when
                     ' negative, and RoundOff and Cess whenever they are exactly zero, including
                     ' negative round-offs being kept.
-                    If _subTotal < 0 Then .Parameters.AddWithValue("@SubTotalAmount", DBNull.Value) Else .Parameters.AddWithValue("@SubTotalAmount", _subTotal)
+                    If SubTotal < 0 Then .Parameters.AddWithValue("@SubTotalAmount", DBNull.Value) Else .Parameters.AddWithValue("@SubTotalAmount", SubTotal)
                     If CgstAmount <= 0 Then .Parameters.AddWithValue("@CgstAmt", DBNull.Value) Else .Parameters.AddWithValue("@CgstAmt", CgstAmount)
                     If SgstAmount <= 0 Then .Parameters.AddWithValue("@SgstAmt", DBNull.Value) Else .Parameters.AddWithValue("@SgstAmt", SgstAmount)
                     If IgstAmount <= 0 Then .Parameters.AddWithValue("@IgstAmt", DBNull.Value) Else .Parameters.AddWithValue("@IgstAmt", IgstAmount)
-                    If _shippingAmount <= 0 Then .Parameters.AddWithValue("@ShippingAmt", DBNull.Value) Else .Parameters.AddWithValue("@ShippingAmt", _shippingAmount)
+                    If ShippingAmount <= 0 Then .Parameters.AddWithValue("@ShippingAmt", DBNull.Value) Else .Parameters.AddWithValue("@ShippingAmt", ShippingAmount)
                     If DiscountAmount <= 0 Then .Parameters.AddWithValue("@DiscountAmt", DBNull.Value) Else .Parameters.AddWithValue("@DiscountAmt", DiscountAmount)
                     If GrandTotal < 0 Then .Parameters.AddWithValue("@TotalAmount", DBNull.Value) Else .Parameters.AddWithValue("@TotalAmount", GrandTotal)
                     If RoundOffAmount = 0 Then .Parameters.AddWithValue("@RoundOff", DBNull.Value) Else .Parameters.AddWithValue("@RoundOff", RoundOffAmount)
@@ -329,7 +329,7 @@ Partial Public Class QuotationForm
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
-                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                    If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 4") : Exit Sub
                 End Try
@@ -343,7 +343,7 @@ Partial Public Class QuotationForm
             sql = "DELETE FROM TmpDocuments"
             Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                 SqlceCommand.Transaction = SqlceTransaction
-                SqlceCommand.Connection = _connection
+                SqlceCommand.Connection = sqlceConn
                 SqlceCommand.CommandType = CommandType.Text
                 SqlceCommand.CommandText = sql
                 Try
@@ -357,7 +357,7 @@ Partial Public Class QuotationForm
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
-                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                    If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 5") : Exit Sub
                 End Try
@@ -369,7 +369,7 @@ Partial Public Class QuotationForm
             Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                 With SqlceCommand
                     .Transaction = SqlceTransaction
-                    .Connection = _connection
+                    .Connection = sqlceConn
                     .CommandType = CommandType.Text
                     .CommandText = sql
                     .Parameters.AddWithValue("@DocumentNo", quoteData.DocumentNo)
@@ -385,7 +385,7 @@ Partial Public Class QuotationForm
                     End If
                     ' The print table is stricter than the register: a zero sub-total or total
                     ' prints as NULL here.
-                    If _subTotal <= 0 Then .Parameters.AddWithValue("@SubTotalAmount", DBNull.Value) Else .Parameters.AddWithValue("@SubTotalAmount", _subTotal)
+                    If SubTotal <= 0 Then .Parameters.AddWithValue("@SubTotalAmount", DBNull.Value) Else .Parameters.AddWithValue("@SubTotalAmount", SubTotal)
                     If GrandTotal <= 0 Then .Parameters.AddWithValue("@TotalAmount", DBNull.Value) Else .Parameters.AddWithValue("@TotalAmount", GrandTotal)
                     If docReference = String.Empty Then
                         .Parameters.AddWithValue("@DocLine2Text", DBNull.Value)
@@ -424,7 +424,7 @@ Partial Public Class QuotationForm
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
-                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                    If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 6") : Exit Sub
                 End Try
@@ -435,7 +435,7 @@ Partial Public Class QuotationForm
             sql = "DELETE FROM TmpDocumentParticulars"
             Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                 SqlceCommand.Transaction = SqlceTransaction
-                SqlceCommand.Connection = _connection
+                SqlceCommand.Connection = sqlceConn
                 SqlceCommand.CommandType = CommandType.Text
                 SqlceCommand.CommandText = sql
                 Try
@@ -449,7 +449,7 @@ Partial Public Class QuotationForm
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
-                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                    If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 7") : Exit Sub
                 End Try
@@ -462,7 +462,7 @@ Partial Public Class QuotationForm
                 sql = sql & "Delete from QuotationParticulars where QuotTranId = @Id"
                 Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                     SqlceCommand.Transaction = SqlceTransaction
-                    SqlceCommand.Connection = _connection
+                    SqlceCommand.Connection = sqlceConn
                     SqlceCommand.CommandType = CommandType.Text
                     SqlceCommand.CommandText = sql
                     SqlceCommand.Parameters.AddWithValue("@Id", _quotationId)
@@ -477,7 +477,7 @@ Partial Public Class QuotationForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
-                        If _connection.State = ConnectionState.Open Then _connection.Close()
+                        If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 8") : Exit Sub
                     End Try
@@ -508,7 +508,7 @@ Partial Public Class QuotationForm
             sql = sql & "VALUES (@QuotTranId, @QuotationNo, @ItemSerialNo, @ItemId, @ItemName, @Qty, @Unit, @SalePrice, @Discount, @Amount, @CGSTRate, @SGSTRate, @IGSTRate, @Description, @MRP, @CessRate, @UIUoM, @UIQty)"
             ' Rows come from _itemsTable, not the grid. The grid row count checked earlier is the
             ' only guard that at least one item exists.
-            For Each dr As DataRow In _itemsTable.Rows
+            For Each dr As DataRow In dtItems.Rows
                 itemSerialNo = dr.Item("Id").ToString
                 itemId = dr.Item("ItemId").ToString
                 itemName = dr.Item("ItemName").ToString
@@ -553,7 +553,7 @@ Partial Public Class QuotationForm
                 Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                     With SqlceCommand
                         .Transaction = SqlceTransaction
-                        .Connection = _connection
+                        .Connection = sqlceConn
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         .Parameters.AddWithValue("@QuotTranId", tranId)
@@ -591,7 +591,7 @@ Partial Public Class QuotationForm
                             DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Quotation Save 9 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
-                        If _connection.State = ConnectionState.Open Then _connection.Close()
+                        If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 9") : Exit Sub
                     End Try
@@ -605,7 +605,7 @@ Partial Public Class QuotationForm
                 Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                     With SqlceCommand
                         .Transaction = SqlceTransaction
-                        .Connection = _connection
+                        .Connection = sqlceConn
                         .CommandType = CommandType.Text
                         .CommandText = "INSERT INTO TmpDocumentParticulars (ItemSerialNo, ItemName, Qty, Unit, SalePrice, Discount, Amount, CGSTRate, SGSTRate, IGSTRate, Description, HSN, MRP) VALUES (@ItemSerialNo, @ItemName, @Qty, @Unit, @SalePrice, @Discount, @Amount, @CGSTRate, @SGSTRate, @IGSTRate, @Description, @HSN, @MRP)"
                         .Parameters.AddWithValue("@ItemSerialNo", itemSerialNo)
@@ -639,7 +639,7 @@ Partial Public Class QuotationForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
-                        If _connection.State = ConnectionState.Open Then _connection.Close()
+                        If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 10") : Exit Sub
                     End Try
@@ -651,7 +651,7 @@ Partial Public Class QuotationForm
             sql = "DELETE FROM TmpDocumentSubTotals"
             Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                 SqlceCommand.Transaction = SqlceTransaction
-                SqlceCommand.Connection = _connection
+                SqlceCommand.Connection = sqlceConn
                 SqlceCommand.CommandType = CommandType.Text
                 SqlceCommand.CommandText = sql
                 Try
@@ -665,7 +665,7 @@ Partial Public Class QuotationForm
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
-                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                    If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 11") : Exit Sub
                 End Try
@@ -677,7 +677,7 @@ Partial Public Class QuotationForm
                 sql = sql & "Delete from QuotationSubTotals where QuotationTranId = @Id"
                 Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                     SqlceCommand.Transaction = SqlceTransaction
-                    SqlceCommand.Connection = _connection
+                    SqlceCommand.Connection = sqlceConn
                     SqlceCommand.CommandType = CommandType.Text
                     SqlceCommand.CommandText = sql
                     SqlceCommand.Parameters.AddWithValue("@Id", _quotationId)
@@ -692,7 +692,7 @@ Partial Public Class QuotationForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
-                        If _connection.State = ConnectionState.Open Then _connection.Close()
+                        If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 12") : Exit Sub
                     End Try
@@ -702,10 +702,10 @@ Partial Public Class QuotationForm
             sql = String.Empty
             sql = sql & "INSERT INTO QuotationSubTotals (QuotationTranId, QuotationNo, TotalName, TotalAmount) "
             sql = sql & "VALUES (@QuotationTranId, @QuotationNo, @TotalName, @TotalAmount)"
-            For Each dr As DataRow In _subTotalsTable.Rows
+            For Each dr As DataRow In sudho.Rows
                 Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                     SqlceCommand.Transaction = SqlceTransaction
-                    SqlceCommand.Connection = _connection
+                    SqlceCommand.Connection = sqlceConn
                     SqlceCommand.CommandType = CommandType.Text
                     SqlceCommand.CommandText = sql
                     With SqlceCommand
@@ -722,7 +722,7 @@ Partial Public Class QuotationForm
                         Catch ex2 As Exception
                             DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Quotation Save 13 RB")
                         End Try
-                        If _connection.State = ConnectionState.Open Then _connection.Close()
+                        If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 13") : Exit Sub
                     End Try
@@ -733,7 +733,7 @@ Partial Public Class QuotationForm
                 If dr.Item("Text").ToString <> "Sub Total" And dr.Item("Text").ToString <> "TOTAL AMOUNT" Then
                     Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                         SqlceCommand.Transaction = SqlceTransaction
-                        SqlceCommand.Connection = _connection
+                        SqlceCommand.Connection = sqlceConn
                         SqlceCommand.CommandType = CommandType.Text
                         SqlceCommand.CommandText = "INSERT INTO TmpDocumentSubTotals (TotalName, TotalAmount) VALUES (@TotalName, @TotalAmount)"
                         With SqlceCommand
@@ -750,7 +750,7 @@ Partial Public Class QuotationForm
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
-                            If _connection.State = ConnectionState.Open Then _connection.Close()
+                            If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 14") : Exit Sub
                         End Try
@@ -765,7 +765,7 @@ Partial Public Class QuotationForm
                 sql = sql & "UPDATE ClientRegister SET Address = @Address, State = @State, GSTIN = @GSTIN WHERE ClientId = @ClientId"
                 Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                     SqlceCommand.Transaction = SqlceTransaction
-                    SqlceCommand.Connection = _connection
+                    SqlceCommand.Connection = sqlceConn
                     SqlceCommand.CommandType = CommandType.Text
                     SqlceCommand.CommandText = sql
                     With SqlceCommand
@@ -785,7 +785,7 @@ Partial Public Class QuotationForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
-                        If _connection.State = ConnectionState.Open Then _connection.Close()
+                        If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Quotation Save 15") : Exit Sub
                     End Try
@@ -793,7 +793,7 @@ Partial Public Class QuotationForm
             End If
             ' CommitMode.Immediate flushes the changes to the database file before returning.
             SqlceTransaction.Commit(SqlServerCe.CommitMode.Immediate)
-            If _connection.State = ConnectionState.Open Then _connection.Close()
+            If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
             RecurringButton.Visible = True
             If _quotationId = String.Empty Then
                 _quotationNo = quoteData.DocumentNo

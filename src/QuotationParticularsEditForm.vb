@@ -113,20 +113,20 @@ Public Class QuotationParticularsEditForm
     End Sub
 
     Private Sub show_clicked_item_details()
-        presentitemid = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("ItemId").ToString
-        Me.ProductNameLabel.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("ItemName").ToString
-        Me.SalePriceTextBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("SalePrice").ToString
-        Me.TotalPriceTextBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("Totalprice").ToString
-        Me.DiscountTextBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("DiscountPercent").ToString
-        Me.DescriptionTextBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("Description").ToString
+        presentitemid = QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("ItemId").ToString
+        Me.ProductNameLabel.Text = QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("ItemName").ToString
+        Me.SalePriceTextBox.Text = QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("SalePrice").ToString
+        Me.TotalPriceTextBox.Text = QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("Totalprice").ToString
+        Me.DiscountTextBox.Text = QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("DiscountPercent").ToString
+        Me.DescriptionTextBox.Text = QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("Description").ToString
         ' The handler is detached while the saved unit is restored, so loading does not capture a
         ' price into _olduom.
         RemoveHandler Me.UnitComboBox.SelectedIndexChanged, AddressOf cmbuom_SelectedIndexChanged
-        Me.UnitComboBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("UIUoM").ToString
+        Me.UnitComboBox.Text = QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("UIUoM").ToString
         After_Changing_Uom_Bydefault_SalePrice_Reset = False
         AddHandler Me.UnitComboBox.SelectedIndexChanged, AddressOf cmbuom_SelectedIndexChanged
-        Me.QtyTextBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("UIQty").ToString
-        Me.MrpTextBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("MRP").ToString
+        Me.QtyTextBox.Text = QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("UIQty").ToString
+        Me.MrpTextBox.Text = QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("MRP").ToString
         ' A stored MRP of 0 is shown as an empty box rather than "0".
         If Val(Me.MrpTextBox.Text) = 0 Then
             Me.MrpTextBox.Text = ""
@@ -134,8 +134,8 @@ Public Class QuotationParticularsEditForm
         ' Tax and cess are restored only under GST. Otherwise they stay blank from the fetch_*
         ' calls.
         If QuotationForm._selectedBillType = "GST" Then
-            Me.CessComboBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("CessRate").ToString
-            Me.TaxComboBox.Text = QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("IgstRate").ToString
+            Me.CessComboBox.Text = QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("CessRate").ToString
+            Me.TaxComboBox.Text = QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("IgstRate").ToString
         End If
     End Sub
 
@@ -268,29 +268,29 @@ Public Class QuotationParticularsEditForm
                     sgstrate = cgstrate
                 End If
             End If
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("UoM") = itemuom
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("Qty") = itemqty
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("SalePrice") = itemsaleprice
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("TotalPrice") = itemtotalprice
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("CgstRate") = cgstrate
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("sgstRate") = sgstrate
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("IgstRate") = igstrate
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("DiscountPercent") = itemdisc
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("Description") = itemdesc
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("ItemNameDescription") = itemname_and_description_intext
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("UoM") = itemuom
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("Qty") = itemqty
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("SalePrice") = itemsaleprice
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("TotalPrice") = itemtotalprice
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("CgstRate") = cgstrate
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("sgstRate") = sgstrate
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("IgstRate") = igstrate
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("DiscountPercent") = itemdisc
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("Description") = itemdesc
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("ItemNameDescription") = itemname_and_description_intext
             ' A blank or non-positive MRP is stored as "0". The loader turns 0 back into an empty
             ' box.
             If Val(itemmrp) > 0 Then
-                QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("MRP") = Val(itemmrp)
+                QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("MRP") = Val(itemmrp)
             Else
-                QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("MRP") = "0"
+                QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("MRP") = "0"
             End If
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("CessRate") = itemcess
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("CessRate") = itemcess
             ' UIUoM and UIQty keep the unit and quantity as typed, before any conversion.
             ' show_clicked_item_details reads these back, so reopening the line shows what the
             ' user entered.
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("UIUoM") = itemuom_forinnercalculation
-            QuotationForm._itemsTable.Rows(QuotationForm.SelectedRowIndex)("UIQty") = itemqty_forinnercalculation
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("UIUoM") = itemuom_forinnercalculation
+            QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("UIQty") = itemqty_forinnercalculation
             QuotationForm.RefreshGrid()
             QuotationForm.Focus()
             Me.Close()
