@@ -192,7 +192,7 @@ Public Class DeliveryNoteSearchForm
     End Sub
 
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DeliveryGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(DeliveryGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' The serial number is recomputed from the row's display position on every paint and
             ' is never stored in dt. It therefore follows the current row order.
             DeliveryGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1

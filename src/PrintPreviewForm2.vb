@@ -779,7 +779,7 @@ Public Class PrintPreviewForm2
             ' An empty default picks the first printer. Otherwise the entry is matched by its
             ' "Printers" column value.
             If My.Forms.DashboardForm.InvoicePrinterName = String.Empty Then
-                Me.PrinterCombo.SelectedIndex = 0
+                If Me.PrinterCombo.Items.Count > 0 Then Me.PrinterCombo.SelectedIndex = 0
             Else
                 Me.PrinterCombo.SelectedValue = My.Forms.DashboardForm.InvoicePrinterName
             End If
@@ -791,7 +791,7 @@ Public Class PrintPreviewForm2
             Me.PrinterCombo.DataSource = BillingData.PrinterTable
 
             If My.Forms.DashboardForm.InvoicePrinterName = String.Empty Then
-                Me.PrinterCombo.SelectedIndex = 0
+                If Me.PrinterCombo.Items.Count > 0 Then Me.PrinterCombo.SelectedIndex = 0
             Else
                 Me.PrinterCombo.SelectedValue = My.Forms.DashboardForm.InvoicePrinterName
             End If

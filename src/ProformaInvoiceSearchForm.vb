@@ -198,12 +198,11 @@ Public Class ProformaInvoiceSearchForm
         InvoiceGrid.DataSource = invoiceTable
         InvoiceGrid.ClearSelection()
 
-        ' These columns are hidden by position, like the Cells(12) and Cells(15) reads elsewhere.
-        ' Adding or reordering grid columns or query fields shifts which columns these indexes
-        ' reach.
-        InvoiceGrid.Columns(13).Visible = False
-        InvoiceGrid.Columns(14).Visible = False
-        InvoiceGrid.Columns(12).Visible = False
+        ' These columns, which binding adds after the designer columns, are hidden by name, like
+        ' the Cells("Id") and Cells("Status") reads elsewhere.
+        InvoiceGrid.Columns("isClosed").Visible = False
+        InvoiceGrid.Columns("ShowStatus").Visible = False
+        InvoiceGrid.Columns("Id").Visible = False
 
         If invoiceTable.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
@@ -279,7 +278,7 @@ Public Class ProformaInvoiceSearchForm
     End Sub
 
     Private Sub InvoiceGrid_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles InvoiceGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(InvoiceGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' The serial number is rewritten from the display position on every paint, so it reads
             ' 1 to n in the current order even after sorting.
             InvoiceGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
@@ -296,7 +295,7 @@ Public Class ProformaInvoiceSearchForm
             Dim menuLocation As New System.Drawing.Point(horizontaloffset, verticaloffset)
 
             ' Proforma invoice closed hide convert to invoice / mark closed buttons
-            If InvoiceGrid.Rows(e.RowIndex).Cells(15).Value.ToString = "CLOSED" Then
+            If InvoiceGrid.Rows(e.RowIndex).Cells("Status").Value.ToString = "CLOSED" Then
 
                 ConvertMenuItem.Visible = False
                 MarkClosedMenuItem.Visible = False
@@ -313,7 +312,7 @@ Public Class ProformaInvoiceSearchForm
                 InvoiceContextMenu.Show(Me, menuLocation)
             End If
             ' The menu is non-modal, so this Id is stored before any menu item handler reads it.
-            _selectedInvoiceId = InvoiceGrid.Rows(e.RowIndex).Cells(12).Value.ToString
+            _selectedInvoiceId = InvoiceGrid.Rows(e.RowIndex).Cells("Id").Value.ToString
         End If
     End Sub
 
@@ -399,7 +398,7 @@ Public Class ProformaInvoiceSearchForm
         If e.KeyCode = Keys.Enter Then
             If InvoiceGrid.CurrentCell.RowIndex >= 0 Then
                 If Not ProformaInvoiceForm.Visible Then
-                    _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
+                    _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells("Id").Value.ToString
                     DashboardForm.CallerForm = "Proforma Invoice Search"
                     DashboardForm.DocumentNumber = _selectedInvoiceId
                     ProformaInvoiceForm.Show(Me)
@@ -410,7 +409,7 @@ Public Class ProformaInvoiceSearchForm
 
         If e.KeyCode = Keys.Delete Then
             If InvoiceGrid.CurrentCell.RowIndex >= 0 Then
-                _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
+                _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells("Id").Value.ToString
                 ' The Delete key uses the same single-delete path, with its confirmation and
                 ' refresh.
                 DeleteProformaInvoice(_selectedInvoiceId, InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
@@ -544,7 +543,7 @@ Public Class ProformaInvoiceSearchForm
         If e.ColumnIndex <> 0 Then
             If InvoiceGrid.CurrentCell.RowIndex >= 0 Then
                 If Not ProformaInvoiceForm.Visible Then
-                    _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
+                    _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells("Id").Value.ToString
                     DashboardForm.CallerForm = "Proforma Invoice Search"
                     DashboardForm.DocumentNumber = _selectedInvoiceId
                     ProformaInvoiceForm.Show(Me)
@@ -555,14 +554,14 @@ Public Class ProformaInvoiceSearchForm
 
     Private Sub DeleteMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         If InvoiceGrid.CurrentCell.RowIndex >= 0 Then
-            _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
+            _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells("Id").Value.ToString
             DeleteProformaInvoice(_selectedInvoiceId, InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
         End If
     End Sub
 
     Private Sub MarkClosedMenuItem_Click(sender As Object, e As EventArgs) Handles MarkClosedMenuItem.Click
         If InvoiceGrid.CurrentCell.RowIndex >= 0 Then
-            _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
+            _selectedInvoiceId = InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells("Id").Value.ToString
             MarkProformaInvoiceAsClose(_selectedInvoiceId, InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
         End If
     End Sub
@@ -723,17 +722,17 @@ Public Class ProformaInvoiceSearchForm
                 Dim Row As DataRowView = invoiceTable.DefaultView(e.RowIndex)
                 Select Case Row("Status").ToString
                     Case "OPEN"
-                        InvoiceGrid.Rows(e.RowIndex).Cells(15).Style.ForeColor = Color.Green
+                        InvoiceGrid.Rows(e.RowIndex).Cells("Status").Style.ForeColor = Color.Green
 
                     Case "CLOSED"
-                        InvoiceGrid.Rows(e.RowIndex).Cells(15).Style.ForeColor = Color.Red
+                        InvoiceGrid.Rows(e.RowIndex).Cells("Status").Style.ForeColor = Color.Red
 
                 End Select
 
                 ' Overdue text carries a day count, so it is matched with Contains rather than in
                 ' the Select Case.
                 If Row("Status").ToString.Contains("OVERDUE") Then
-                    InvoiceGrid.Rows(e.RowIndex).Cells(15).Style.ForeColor = Color.DarkOrange
+                    InvoiceGrid.Rows(e.RowIndex).Cells("Status").Style.ForeColor = Color.DarkOrange
                 End If
 
             End If
@@ -881,7 +880,7 @@ Public Class ProformaInvoiceSearchForm
         ' confirmation and refresh. One message and one refresh follow the loop.
         For Each gridRow In InvoiceGrid.Rows
             If Convert.ToBoolean((gridRow.Cells(0).Value)) Then
-                selectedkeyid = gridRow.Cells(12).Value.ToString
+                selectedkeyid = gridRow.Cells("Id").Value.ToString
                 DeleteProformaInvoice(selectedkeyid, gridRow.Cells(6).Value.ToString, False)
                 selectedcount += 1
             End If

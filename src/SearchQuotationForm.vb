@@ -230,12 +230,12 @@ Public Class SearchQuotationForm
         QuotationGrid.DataSource = dt
         QuotationGrid.ClearSelection()
 
-        ' Hides grid positions 12 to 15. Like the Cells(12) and Cells(16) reads, these positions
-        ' depend on the fields dt carries.
-        QuotationGrid.Columns(13).Visible = False
-        QuotationGrid.Columns(14).Visible = False
-        QuotationGrid.Columns(12).Visible = False
-        QuotationGrid.Columns(15).Visible = False
+        ' Hides the key and flag columns that binding dt adds after the designer columns. Like the
+        ' Cells("Id") and Cells("Status") reads, they are found by name.
+        QuotationGrid.Columns("isClosed").Visible = False
+        QuotationGrid.Columns("ShowStatus").Visible = False
+        QuotationGrid.Columns("Id").Visible = False
+        QuotationGrid.Columns("isRecurring").Visible = False
         If dt.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
             QuotationGrid.Visible = False
@@ -309,7 +309,7 @@ Public Class SearchQuotationForm
 
     Private Sub QuotationGrid_RowPrePaint(sender As Object, e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles QuotationGrid.RowPrePaint
         'Assign sno	
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(QuotationGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' The serial number is painted from the row index on every repaint. It follows the
             ' displayed order, including after a sort, and is never stored in dt.
             QuotationGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
@@ -323,10 +323,9 @@ Public Class SearchQuotationForm
             Dim x As Integer = MousePosition.X - Me.Location.X - 5
             Dim y As Integer = MousePosition.Y - Me.Location.Y - 23
             Dim point As New Point(x, y)
-            ' Throughout this form, Cells(16) is read as the status text and Cells(12) as the
-            ' quotation Id. These are fixed positions in the columns the grid holds after binding
-            ' dt, so changing the SELECT list or the designer columns moves them.
-            If QuotationGrid.Rows(e.RowIndex).Cells(16).Value.ToString() = "CLOSED" OrElse QuotationGrid.Rows(e.RowIndex).Cells(16).Value.ToString() = "RECURRING" Then
+            ' Throughout this form, the Status column is read as the status text and the Id column
+            ' that binding dt adds as the quotation Id.
+            If QuotationGrid.Rows(e.RowIndex).Cells("Status").Value.ToString() = "CLOSED" OrElse QuotationGrid.Rows(e.RowIndex).Cells("Status").Value.ToString() = "RECURRING" Then
                 ConvertInvoiceMenuItem.Visible = False
                 ConvertProformaMenuItem.Visible = False
                 MarkClosedMenuItem.Visible = False
@@ -346,7 +345,7 @@ Public Class SearchQuotationForm
             ' is still set before the user can pick an item.
             If e.ColumnIndex <> 0 Then ItemContextMenu.Show(CType(Me, Control), point)
             ' The details, print and convert handlers act on this Id, not on the current cell.
-            Quotid = QuotationGrid.Rows(e.RowIndex).Cells(12).Value.ToString()
+            Quotid = QuotationGrid.Rows(e.RowIndex).Cells("Id").Value.ToString()
         End If
     End Sub
 
@@ -434,7 +433,7 @@ Public Class SearchQuotationForm
         If e.KeyCode = Keys.Enter Then
             If QuotationGrid.CurrentCell.RowIndex >= 0 Then
                 If QuotationForm.Visible = False Then
-                    Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells(12).Value.ToString()
+                    Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells("Id").Value.ToString()
                     DashboardForm.CallerForm = "Quotation Search"
                     DashboardForm.DocumentNumber = Quotid
                     QuotationForm.Show(CType(Me, IWin32Window))
@@ -445,7 +444,7 @@ Public Class SearchQuotationForm
 
         If e.KeyCode = Keys.Delete Then
             If QuotationGrid.CurrentCell.RowIndex >= 0 Then
-                Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells(12).Value.ToString()
+                Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells("Id").Value.ToString()
                 DeleteQuotation(Quotid, QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells(6).Value.ToString(), True)
             End If
         End If
@@ -471,10 +470,10 @@ Public Class SearchQuotationForm
             End If
         End If
 
-        ' Runs on every call, including each row of a bulk delete, unless
-        ' DashboardForm.ApprovalCode is non-empty.
-        If DashboardForm.ApprovalCode = String.Empty Then
-            'if no password then we need to take the confirmation from user that he/she is authorized to delete the bill(s)
+        ' Runs on every call, including each row of a bulk delete, when DashboardForm.ApprovalCode
+        ' is set.
+        If DashboardForm.ApprovalCode <> String.Empty Then
+            'the passcode confirms that the user is authorized to delete the bill(s)
             Dim objchkpwdopen As New PasscodeForm()
             Dim result As DialogResult = objchkpwdopen.ShowDialog()
             If result <> Windows.Forms.DialogResult.OK Then Exit Sub
@@ -578,7 +577,7 @@ Public Class SearchQuotationForm
         If e.ColumnIndex <> 0 Then
             If QuotationGrid.CurrentCell.RowIndex >= 0 Then
                 If QuotationForm.Visible = False Then
-                    Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells(12).Value.ToString()
+                    Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells("Id").Value.ToString()
                     DashboardForm.CallerForm = "Quotation Search"
                     DashboardForm.DocumentNumber = Quotid
                     QuotationForm.Show(CType(Me, IWin32Window))
@@ -589,14 +588,14 @@ Public Class SearchQuotationForm
 
     Private Sub DeleteMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         If QuotationGrid.CurrentCell.RowIndex >= 0 Then
-            Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells(12).Value.ToString()
+            Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells("Id").Value.ToString()
             DeleteQuotation(Quotid, QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells(6).Value.ToString(), True)
         End If
     End Sub
 
     Private Sub MarkClosedMenuItem_Click(sender As Object, e As EventArgs) Handles MarkClosedMenuItem.Click
         If QuotationGrid.CurrentCell.RowIndex >= 0 Then
-            Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells(12).Value.ToString()
+            Quotid = QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells("Id").Value.ToString()
             MarkQuotationClosed(Quotid, QuotationGrid.Rows(QuotationGrid.CurrentCell.RowIndex).Cells(6).Value.ToString(), True)
         End If
     End Sub
@@ -741,16 +740,16 @@ Public Class SearchQuotationForm
             Dim drow As DataRowView = dt.DefaultView(e.RowIndex)
             Select Case drow("Status").ToString()
                 Case "OPEN"
-                    QuotationGrid.Rows(e.RowIndex).Cells(16).Style.ForeColor = Color.Green
+                    QuotationGrid.Rows(e.RowIndex).Cells("Status").Style.ForeColor = Color.Green
                 Case "CLOSED"
-                    QuotationGrid.Rows(e.RowIndex).Cells(16).Style.ForeColor = Color.Red
+                    QuotationGrid.Rows(e.RowIndex).Cells("Status").Style.ForeColor = Color.Red
                 Case "RECURRING"
-                    QuotationGrid.Rows(e.RowIndex).Cells(16).Style.ForeColor = Color.Teal
+                    QuotationGrid.Rows(e.RowIndex).Cells("Status").Style.ForeColor = Color.Teal
             End Select
             ' Overdue text carries a day count, so it is matched with Contains rather than in the
             ' Select.
             If drow("Status").ToString().Contains("OVERDUE") Then
-                QuotationGrid.Rows(e.RowIndex).Cells(16).Style.ForeColor = Color.OrangeRed
+                QuotationGrid.Rows(e.RowIndex).Cells("Status").Style.ForeColor = Color.OrangeRed
             End If
         End If
     End Sub
@@ -872,8 +871,8 @@ Public Class SearchQuotationForm
             Exit Sub
         End If
 
-        If DashboardForm.ApprovalCode = String.Empty Then
-            'if no password then we need to take the confirmation from user that he/she is authorized to delete the bill(s)
+        If DashboardForm.ApprovalCode <> String.Empty Then
+            'the passcode confirms that the user is authorized to delete the bill(s)
             Dim objchkpwdopen As New PasscodeForm()
             Dim result As DialogResult = objchkpwdopen.ShowDialog()
             If result <> Windows.Forms.DialogResult.OK Then Exit Sub
@@ -889,7 +888,7 @@ Public Class SearchQuotationForm
         ' deleted. i counts calls, since DeleteQuotation reports no result.
         For Each row As DataGridViewRow In QuotationGrid.Rows
             If Convert.ToBoolean(row.Cells(0).Value) Then
-                Id = row.Cells(12).Value.ToString()
+                Id = row.Cells("Id").Value.ToString()
                 DeleteQuotation(Id, row.Cells(6).Value.ToString(), False)
                 i += 1
             End If

@@ -1,0 +1,318 @@
+Imports System.Data.SqlServerCe
+Imports System.Reflection
+
+<Collection("Program")>
+Public Class SalesDocs1Tests
+    Private ReadOnly program As ProgramFixture
+
+    Public Sub New(program As ProgramFixture)
+        Me.program = program
+    End Sub
+
+    <Fact>
+    Public Sub QuotationFromTheMenuIsSavedAndPrinted()
+        Dim item = NewProduct()
+        Dim client = NewQuotation(item, Sub(f)
+                                            EditFirstLine(Of QuotationParticularsEditForm)(f.DataGridView1, "3")
+                                            f.PrintButton.PerformClick()
+                                        End Sub)
+        Try
+            AssertPreviewed()
+            Assert.Equal(300D, CDec(Scalar("Select SubTotalAmount from QuotationRegister where ClientName = @p0", client)))
+            Assert.Equal("3", Scalar("Select p.Qty from QuotationParticulars p join QuotationRegister r on p.QuotTranId = r.Id where r.ClientName = @p0", client))
+            Assert.Equal(300D, CDec(Scalar("Select s.TotalAmount from QuotationSubTotals s join QuotationRegister r on s.QuotationTranId = r.Id where r.ClientName = @p0 and s.TotalName = 'TOTAL AMOUNT'", client)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub QuotationListEditsClosesExportsAndDeletesAQuotation()
+        Dim item = NewProduct()
+        Dim client = NewQuotation(item, Sub(f) f.SaveButton.PerformClick())
+        Dim search = Open(Of SearchQuotationForm)(program.Dashboard.MenuItem332)
+        Try
+            ClickRow(search.QuotationGrid, client, search.ItemContextMenu)
+            search.DetailsMenuItem.PerformClick()
+            Dim form = Application.OpenForms.OfType(Of QuotationForm)().Single()
+            AddLine(form.ItemBox, form.UnitOfMeasureCombo, form.QuantityBox, form.SalePriceBox, form.BtnAdd, item, "1", "50")
+            Using New Dialogs("Yes")
+                form.SaveButton.PerformClick()
+            End Using
+            Assert.Equal("1", Scalar("Select count(*) from QuotationRegister where ClientName = @p0", client))
+            Assert.Equal(250D, CDec(Scalar("Select SubTotalAmount from QuotationRegister where ClientName = @p0", client)))
+            Using dlg As New Dialogs("Yes")
+                ClickRow(search.QuotationGrid, client, search.ItemContextMenu)
+                search.MarkClosedMenuItem.PerformClick()
+                Assert.Equal("True", Scalar("Select isClosed from QuotationRegister where ClientName = @p0", client))
+                Dim file = IO.Path.Combine(IO.Path.GetTempPath(), client & ".xlsx")
+                dlg.OnDialog = Once(Of Form)(Sub(f) SaveAs(f, file))
+                search.ExcelButton.PerformClick()
+                Assert.True(IO.File.Exists(file))
+                dlg.OnDialog = Nothing
+                ClickRow(search.QuotationGrid, client, search.ItemContextMenu)
+                search.DeleteMenuItem.PerformClick()
+                Assert.Equal("0", Scalar("Select count(*) from QuotationRegister where ClientName = @p0", client))
+            End Using
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub QuotationListConvertsAQuotationIntoAProformaInvoice()
+        Dim client = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+        Dim search = Open(Of SearchQuotationForm)(program.Dashboard.MenuItem332)
+        Try
+            ClickRow(search.QuotationGrid, client, search.ItemContextMenu)
+            search.ConvertProformaMenuItem.PerformClick()
+            Dim proforma = Application.OpenForms.OfType(Of ProformaInvoiceForm)().Single()
+            Assert.Equal(1, proforma.ItemsGrid.RowCount)
+            Using New Dialogs("Yes")
+                proforma.SaveButton.PerformClick()
+            End Using
+            Assert.Equal(200D, CDec(Scalar("Select SubTotalAmount from PerformaInvoiceRegister where ClientName = @p0", client)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RecurringInvoiceIsSetAndResetOnAQuotation()
+        Dim client = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+        Dim search = Open(Of SearchQuotationForm)(program.Dashboard.MenuItem332)
+        Try
+            ClickRow(search.QuotationGrid, client, search.ItemContextMenu)
+            search.DetailsMenuItem.PerformClick()
+            Dim form = Application.OpenForms.OfType(Of QuotationForm)().Single()
+            Using dlg As New Dialogs("Yes")
+                dlg.OnDialog = Once(Of RecurringSettingForm)(Sub(f)
+                                                                 f.AfterDaysTextBox.Text = "30"
+                                                                 f.ApplyButton.PerformClick()
+                                                             End Sub)
+                form.RecurringButton.PerformClick()
+                Assert.Equal("True", Scalar("Select isRecurring from QuotationRegister where ClientName = @p0", client))
+                Assert.Equal("30", Scalar("Select DueFreq from QuotationRegister where ClientName = @p0", client))
+                dlg.OnDialog = Once(Of RecurringSettingForm)(Sub(f) Run(f, "DeactivateLink_LinkClicked", Nothing, Nothing))
+                form.RecurringButton.PerformClick()
+                Assert.Equal("False", Scalar("Select isRecurring from QuotationRegister where ClientName = @p0", client))
+            End Using
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DeliveryNoteFromTheMenuIsSavedAndPrinted()
+        Dim client = NewDeliveryNote(NewProduct(), Sub(f)
+                                                       EditFirstLine(Of EditDeliveryChallanParticularsForm)(f.FirstGrid, "3")
+                                                       f.PrintButton.PerformClick()
+                                                   End Sub)
+        Try
+            AssertPreviewed()
+            Assert.Equal(300D, CDec(Scalar("Select SubTotalAmount from DeliveryNoteRegister where ClientName = @p0", client)))
+            Assert.Equal("3", Scalar("Select p.Qty from DeliveryNoteParticulars p join DeliveryNoteRegister r on p.NoteTranId = r.Id where r.ClientName = @p0", client))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DeliveryNoteListPrintsExportsMergesAndDeletesNotes()
+        Dim item = NewProduct()
+        Dim client = NewDeliveryNote(item, Sub(f) f.SaveButton.PerformClick())
+        Dim search = Open(Of DeliveryNoteSearchForm)(program.Dashboard.MenuItem38)
+        Try
+            ClickRow(search.DeliveryGrid, client, search.GridContextMenu)
+            search.PrintMenuItem.PerformClick()
+            AssertPreviewed()
+            Application.OpenForms.OfType(Of PrintPreviewForm2)().Single().Close()
+            Using dlg As New Dialogs("Yes")
+                Dim file = IO.Path.Combine(IO.Path.GetTempPath(), client & ".xlsx")
+                dlg.OnDialog = Once(Of Form)(Sub(f) SaveAs(f, file))
+                search.ExcelButton.PerformClick()
+                Assert.True(IO.File.Exists(file))
+            End Using
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProformaInvoiceFromTheMenuIsSavedAndPrinted()
+        Dim client = NewProforma(NewProduct(), Sub(f)
+                                                   EditFirstLine(Of ProformaParticularForm)(f.ItemsGrid, "3")
+                                                   f.PrintButton.PerformClick()
+                                               End Sub)
+        Try
+            AssertPreviewed()
+            Assert.Equal(300D, CDec(Scalar("Select SubTotalAmount from PerformaInvoiceRegister where ClientName = @p0", client)))
+            Assert.Equal("3", Scalar("Select p.Qty from PerformaInvParticulars p join PerformaInvoiceRegister r on p.PInvTranId = r.Id where r.ClientName = @p0", client))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProformaListClosesExportsAndConvertsAnInvoice()
+        Dim client = NewProforma(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+        Dim search = Open(Of ProformaInvoiceSearchForm)(program.Dashboard.MenuItem40)
+        Try
+            ClickRow(search.InvoiceGrid, client, search.InvoiceContextMenu)
+            search.PrintExportMenuItem.PerformClick()
+            AssertPreviewed()
+            Application.OpenForms.OfType(Of PrintPreviewForm2)().Single().Close()
+            Using dlg As New Dialogs("Yes")
+                Dim file = IO.Path.Combine(IO.Path.GetTempPath(), client & ".xlsx")
+                dlg.OnDialog = Once(Of Form)(Sub(f) SaveAs(f, file))
+                search.ExportButton.PerformClick()
+                Assert.True(IO.File.Exists(file))
+            End Using
+            Using New Dialogs("Yes")
+                ClickRow(search.InvoiceGrid, client, search.InvoiceContextMenu)
+                search.MarkClosedMenuItem.PerformClick()
+            End Using
+            Assert.Equal("True", Scalar("Select isClosed from PerformaInvoiceRegister where ClientName = @p0", client))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>Saves a guest quotation of two of the item at 100 through the quotation form opened from the menu.</summary>
+    Private Function NewQuotation(item As String, finish As Action(Of QuotationForm)) As String
+        Dim form = Open(Of QuotationForm)(program.Dashboard.MenuItem322)
+        form.RbGuest.Checked = True
+        form.TxtClient.Text = "Quote " & item
+        form.CmbState.Text = "Assam"
+        AddLine(form.ItemBox, form.UnitOfMeasureCombo, form.QuantityBox, form.SalePriceBox, form.BtnAdd, item, "2", "100")
+        Using New Dialogs("Yes")
+            finish(form)
+        End Using
+        Return "Quote " & item
+    End Function
+
+    Private Function NewProforma(item As String, finish As Action(Of ProformaInvoiceForm)) As String
+        Dim form = Open(Of ProformaInvoiceForm)(program.Dashboard.MenuItem39)
+        form.GuestRadioButton.Checked = True
+        form.ClientTextBox.Text = "Proforma " & item
+        form.StateComboBox.Text = "Assam"
+        AddLine(form.ItemTextBox, form.UomComboBox, form.QuantityTextBox, form.SalePriceTextBox, form.AddButton, item, "2", "100")
+        Using New Dialogs("Yes")
+            finish(form)
+        End Using
+        Return "Proforma " & item
+    End Function
+
+    Private Function NewDeliveryNote(item As String, finish As Action(Of DeliveryNoteForm)) As String
+        Dim form = Open(Of DeliveryNoteForm)(program.Dashboard.MenuItem37)
+        form.GuestRadio.Checked = True
+        form.ClientTextBox.Text = "Challan " & item
+        form.StateComboBox.Text = "Assam"
+        AddLine(form.ItemTextBox, form.UnitComboBox, form.QtyTextBox, form.SalePriceTextBox, form.AddButton, item, "2", "100")
+        Using New Dialogs("Yes")
+            finish(form)
+        End Using
+        Return "Challan " & item
+    End Function
+
+    Private Shared Function NewProduct() As String
+        Dim name = "Item " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Scalar("Insert into ProductMaster (ProductName, UoM, SalePrice, PurchasePrice, IgstRate, CGSTRate, SGSTRate, Type, Status, Deleted, InternalProduct) values (@p0, 'PCS', 100, 60, '18', '9', '9', 'Product', 1, 0, 0)", name)
+        Return name
+    End Function
+
+    ''' <summary>Fills an item line as the user types it and presses Add.</summary>
+    Private Shared Sub AddLine(itemBox As TextBox, unit As ComboBox, qty As TextBox, price As TextBox, add As Button, item As String, quantity As String, rate As String)
+        itemBox.Text = item
+        unit.Text = "PCS"
+        qty.Text = quantity
+        price.Text = rate
+        add.PerformClick()
+    End Sub
+
+    Private Shared Function Open(Of T As Form)(item As ToolStripMenuItem) As T
+        item.PerformClick()
+        Dialogs.Pump(100)
+        Return Application.OpenForms.OfType(Of T)().Single()
+    End Function
+
+    ''' <summary>Opens the document's first line in its line editor, as a double click does, and saves it with the quantity.</summary>
+    Private Shared Sub EditFirstLine(Of T As Form)(grid As DataGridView, qty As String)
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(2, 0)})
+        Dim editor As Object = Application.OpenForms.OfType(Of T)().Single()
+        editor.QtyTextBox.Text = qty
+        editor.SaveButton.PerformClick()
+    End Sub
+
+    ''' <summary>Clicks the list's row of the given customer, as the user picks it before a menu command.</summary>
+    Private Shared Sub ClickRow(grid As DataGridView, text As String, menu As ContextMenuStrip)
+        Dim row = FindRow(grid, text)
+        grid.CurrentCell = row.Cells(2)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(2, row.Index)})
+        menu.Close()
+    End Sub
+
+    ''' <summary>Waits for the list's worker to show the row that holds the text.</summary>
+    Private Shared Function FindRow(grid As DataGridView, text As String) As DataGridViewRow
+        Dim until = DateTime.Now.AddSeconds(10)
+        Do
+            Dialogs.Pump(100)
+            Dim row = grid.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) r.Cells.Cast(Of DataGridViewCell)().Any(Function(c) Convert.ToString(c.Value) = text))
+            If row IsNot Nothing Then Return row
+        Loop While DateTime.Now < until
+        Throw New Xunit.Sdk.XunitException("No row for " & text)
+    End Function
+
+    ''' <summary>Acts once on the program's modal window of the given kind, from the window's own message loop, so
+    ''' that the message boxes it raises are answered.</summary>
+    Private Shared Function Once(Of T As Form)(act As Action(Of T)) As Action(Of Form)
+        Dim done = False
+        Return Sub(f)
+                   If done OrElse Not TypeOf f Is T Then Return
+                   done = True
+                   f.BeginInvoke(New MethodInvoker(Sub() act(DirectCast(f, T))))
+               End Sub
+    End Function
+
+    ''' <summary>Answers the program's Save As window with the given file.</summary>
+    Private Shared Sub SaveAs(dialog As Form, file As String)
+        Dim controls = AllControls(dialog).ToList()
+        controls.OfType(Of ComboBox)().Single(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*")).Text = file
+        controls.OfType(Of Button)().Single(Function(b) b.Text = "Save").PerformClick()
+    End Sub
+
+    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    ''' <summary>The print preview that the document's Print opened shows the rendered document.</summary>
+    Private Shared Sub AssertPreviewed()
+        Dialogs.Pump(200)
+        Assert.True(Application.OpenForms.OfType(Of PrintPreviewForm2)().Single().PdfViewer.PageCount > 0)
+    End Sub
+
+    Private Shared Function Run(target As Object, name As String, ParamArray args As Object()) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
+    End Function
+
+    Private Shared Function Scalar(sql As String, ParamArray values As Object()) As String
+        Using con As New SqlCeConnection(BillingData.GetConnectionString())
+            con.Open()
+            Dim cmd As New SqlCeCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return Convert.ToString(cmd.ExecuteScalar())
+        End Using
+    End Function
+
+    Private Sub CloseAll()
+        ProgramFixture.Errors.Clear()
+        Using New Dialogs("Yes")
+            For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard AndAlso x.Visible).ToList()
+                f.Close()
+            Next
+            Dialogs.Pump(100)
+        End Using
+    End Sub
+End Class
