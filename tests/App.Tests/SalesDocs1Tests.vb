@@ -11,12 +11,12 @@ Public Class SalesDocs1Tests
 
     <Fact>
     Public Sub QuotationFromTheMenuIsSavedAndPrinted()
-        Dim item = NewProduct()
-        Dim client = NewQuotation(item, Sub(f)
-                                            EditFirstLine(Of QuotationParticularsEditForm)(f.DataGridView1, "3")
-                                            f.PrintButton.PerformClick()
-                                        End Sub)
         Try
+            Dim item = NewProduct()
+            Dim client = NewQuotation(item, Sub(f)
+                                                EditFirstLine(Of QuotationParticularsEditForm)(f.DataGridView1, "3")
+                                                f.PrintButton.PerformClick()
+                                            End Sub)
             AssertPreviewed()
             Assert.Equal(300D, CDec(Scalar("Select SubTotalAmount from QuotationRegister where ClientName = @p0", client)))
             Assert.Equal("3", Scalar("Select p.Qty from QuotationParticulars p join QuotationRegister r on p.QuotTranId = r.Id where r.ClientName = @p0", client))
@@ -28,10 +28,10 @@ Public Class SalesDocs1Tests
 
     <Fact>
     Public Sub QuotationListEditsClosesExportsAndDeletesAQuotation()
-        Dim item = NewProduct()
-        Dim client = NewQuotation(item, Sub(f) f.SaveButton.PerformClick())
-        Dim search = Open(Of SearchQuotationForm)(program.Dashboard.MenuItem332)
         Try
+            Dim item = NewProduct()
+            Dim client = NewQuotation(item, Sub(f) f.SaveButton.PerformClick())
+            Dim search = Open(Of SearchQuotationForm)(program.Dashboard.MenuItem332)
             ClickRow(search.QuotationGrid, client, search.ItemContextMenu)
             search.DetailsMenuItem.PerformClick()
             Dim form = Application.OpenForms.OfType(Of QuotationForm)().Single()
@@ -61,9 +61,9 @@ Public Class SalesDocs1Tests
 
     <Fact>
     Public Sub QuotationListConvertsAQuotationIntoAProformaInvoice()
-        Dim client = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
-        Dim search = Open(Of SearchQuotationForm)(program.Dashboard.MenuItem332)
         Try
+            Dim client = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+            Dim search = Open(Of SearchQuotationForm)(program.Dashboard.MenuItem332)
             ClickRow(search.QuotationGrid, client, search.ItemContextMenu)
             search.ConvertProformaMenuItem.PerformClick()
             Dim proforma = Application.OpenForms.OfType(Of ProformaInvoiceForm)().Single()
@@ -79,9 +79,9 @@ Public Class SalesDocs1Tests
 
     <Fact>
     Public Sub RecurringInvoiceIsSetAndResetOnAQuotation()
-        Dim client = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
-        Dim search = Open(Of SearchQuotationForm)(program.Dashboard.MenuItem332)
         Try
+            Dim client = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+            Dim search = Open(Of SearchQuotationForm)(program.Dashboard.MenuItem332)
             ClickRow(search.QuotationGrid, client, search.ItemContextMenu)
             search.DetailsMenuItem.PerformClick()
             Dim form = Application.OpenForms.OfType(Of QuotationForm)().Single()
@@ -104,11 +104,11 @@ Public Class SalesDocs1Tests
 
     <Fact>
     Public Sub DeliveryNoteFromTheMenuIsSavedAndPrinted()
-        Dim client = NewDeliveryNote(NewProduct(), Sub(f)
-                                                       EditFirstLine(Of EditDeliveryChallanParticularsForm)(f.FirstGrid, "3")
-                                                       f.PrintButton.PerformClick()
-                                                   End Sub)
         Try
+            Dim client = NewDeliveryNote(NewProduct(), Sub(f)
+                                                           EditFirstLine(Of EditDeliveryChallanParticularsForm)(f.FirstGrid, "3")
+                                                           f.PrintButton.PerformClick()
+                                                       End Sub)
             AssertPreviewed()
             Assert.Equal(300D, CDec(Scalar("Select SubTotalAmount from DeliveryNoteRegister where ClientName = @p0", client)))
             Assert.Equal("3", Scalar("Select p.Qty from DeliveryNoteParticulars p join DeliveryNoteRegister r on p.NoteTranId = r.Id where r.ClientName = @p0", client))
@@ -119,10 +119,10 @@ Public Class SalesDocs1Tests
 
     <Fact>
     Public Sub DeliveryNoteListPrintsExportsMergesAndDeletesNotes()
-        Dim item = NewProduct()
-        Dim client = NewDeliveryNote(item, Sub(f) f.SaveButton.PerformClick())
-        Dim search = Open(Of DeliveryNoteSearchForm)(program.Dashboard.MenuItem38)
         Try
+            Dim item = NewProduct()
+            Dim client = NewDeliveryNote(item, Sub(f) f.SaveButton.PerformClick())
+            Dim search = Open(Of DeliveryNoteSearchForm)(program.Dashboard.MenuItem38)
             ClickRow(search.DeliveryGrid, client, search.GridContextMenu)
             search.PrintMenuItem.PerformClick()
             AssertPreviewed()
@@ -140,11 +140,11 @@ Public Class SalesDocs1Tests
 
     <Fact>
     Public Sub ProformaInvoiceFromTheMenuIsSavedAndPrinted()
-        Dim client = NewProforma(NewProduct(), Sub(f)
-                                                   EditFirstLine(Of ProformaParticularForm)(f.ItemsGrid, "3")
-                                                   f.PrintButton.PerformClick()
-                                               End Sub)
         Try
+            Dim client = NewProforma(NewProduct(), Sub(f)
+                                                       EditFirstLine(Of ProformaParticularForm)(f.ItemsGrid, "3")
+                                                       f.PrintButton.PerformClick()
+                                                   End Sub)
             AssertPreviewed()
             Assert.Equal(300D, CDec(Scalar("Select SubTotalAmount from PerformaInvoiceRegister where ClientName = @p0", client)))
             Assert.Equal("3", Scalar("Select p.Qty from PerformaInvParticulars p join PerformaInvoiceRegister r on p.PInvTranId = r.Id where r.ClientName = @p0", client))
@@ -155,9 +155,9 @@ Public Class SalesDocs1Tests
 
     <Fact>
     Public Sub ProformaListClosesExportsAndConvertsAnInvoice()
-        Dim client = NewProforma(NewProduct(), Sub(f) f.SaveButton.PerformClick())
-        Dim search = Open(Of ProformaInvoiceSearchForm)(program.Dashboard.MenuItem40)
         Try
+            Dim client = NewProforma(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+            Dim search = Open(Of ProformaInvoiceSearchForm)(program.Dashboard.MenuItem40)
             ClickRow(search.InvoiceGrid, client, search.InvoiceContextMenu)
             search.PrintExportMenuItem.PerformClick()
             AssertPreviewed()
@@ -239,9 +239,9 @@ Public Class SalesDocs1Tests
     ''' <summary>Opens the document's first line in its line editor, as a double click does, and saves it with the quantity.</summary>
     Private Shared Sub EditFirstLine(Of T As Form)(grid As DataGridView, qty As String)
         GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(2, 0)})
-        Dim editor As Object = Application.OpenForms.OfType(Of T)().Single()
-        editor.QtyTextBox.Text = qty
-        editor.SaveButton.PerformClick()
+        Dim editor = Application.OpenForms.OfType(Of T)().Single()
+        DirectCast(Run(editor, "get_QtyTextBox"), TextBox).Text = qty
+        DirectCast(Run(editor, "get_SaveButton"), Button).PerformClick()
     End Sub
 
     ''' <summary>Clicks the list's row of the given customer, as the user picks it before a menu command.</summary>
