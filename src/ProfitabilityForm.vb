@@ -132,6 +132,47 @@ Public Class ProfitabilityForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' Prices each line of the handed document table at its purchase cost, first in, first out,
+    ''' after every quantity already taken out of stock, and fills dt_Result with its amount, COGS
+    ''' and margin.
+    ''' </summary>
+    Private Sub SearchWorker_DoWork(sender As Object, e As DoWorkEventArgs) Handles SearchWorker.DoWork
+        sworkerstep = "STEP 1"
+        dt_ProductPurchaseData.Clear()
+        Dim purchases As New DataTable
+        Using adapter As New SqlCeDataAdapter(New SqlCeCommand("Select P.ProductId, P.PurchasePrice, P.Qty, P.IGSTRate, P.PriceBeforeDiscount, P.Discount, PP.StockTrackerId from PurchaseParticulars P, ProductPurchases PP WHERE P.PurchaseId = PP.PurchaseId and PP.Deleted = 0 and P.Deleted = 0", conn))
+            adapter.Fill(purchases)
+        End Using
+        For Each rw As DataRow In purchases.Rows
+            ' A discount is a percentage of the price before discount: 200 less 10 % costs 180.
+            Dim price As Decimal = Val(rw("PurchasePrice").ToString())
+            If rw("PriceBeforeDiscount") IsNot DBNull.Value Then
+                price = Math.Round(Val(rw("PriceBeforeDiscount")) - Val(rw("PriceBeforeDiscount")) * Val(rw("Discount").ToString()) / 100, 2)
+            End If
+            dt_ProductPurchaseData.Rows.Add(rw("ProductId").ToString(), price, Val(rw("Qty").ToString()), rw("IGSTRate").ToString(), Val(rw("StockTrackerId").ToString()))
+        Next
+        SearchWorker.ReportProgress(50)
+        sworkerstep = "STEP 2"
+        dt_DeletedData = New DataTable
+        Using adapter As New SqlCeDataAdapter(New SqlCeCommand("Select ItemId, DrQty, CONVERT(INT, StockTrackerId) as StockTrackerId from ItemRegister WHERE Not DrQty IS NULL and Deleted = 0", conn))
+            adapter.Fill(dt_DeletedData)
+        End Using
+        dt_StockTrackerData = New DataTable
+        Using adapter As New SqlCeDataAdapter(New SqlCeCommand("Select Id, PurchasePrice, Deleted from ProductMaster", conn))
+            adapter.Fill(dt_StockTrackerData)
+        End Using
+        sworkerstep = "FINAL"
+        dt_Result.Clear()
+        For Each rw As DataRow In _resultTable.Rows
+            ' The document is not in stock yet, so every quantity taken out so far comes before it.
+            Dim amount As Decimal = Val(rw("TotalPrice").ToString())
+            Dim cogs As Decimal = Math.Round(ComputePurchaseCost(rw("ItemId").ToString(), Val(rw("Qty").ToString()), Integer.MaxValue), 2)
+            dt_Result.Rows.Add(rw("Id").ToString(), rw("ItemId").ToString(), rw("ItemName").ToString(), rw("Qty").ToString(), amount, cogs, amount - cogs)
+        Next
+        SearchWorker.ReportProgress(100)
+    End Sub
+
     Private Sub SearchWorker_ProgressChanged(sender As Object, e As ProgressChangedEventArgs) Handles SearchWorker.ProgressChanged
         ' The text depends on sworkerstep set by the worker before it reports, so the step names
         ' must match exactly. STEP 2 ignores the percentage.
