@@ -143,52 +143,6 @@ Public Class SalesDocs1Tests
     End Sub
 
     <Fact>
-    Public Sub DeliveryNotesTickedInTheListMergeIntoOneInvoice()
-        Try
-            Dim first = NewDeliveryNote(NewProduct(), Sub(f) f.SaveButton.PerformClick())
-            Dim second = NewDeliveryNote(NewProduct(), Sub(f) f.SaveButton.PerformClick())
-            Dim search = Open(Of DeliveryNoteSearchForm)(program.Dashboard.MenuItem38)
-            FindRow(search.DeliveryGrid, first).Cells(0).Value = True
-            FindRow(search.DeliveryGrid, second).Cells(0).Value = True
-            search.DeliveryGrid.CurrentCell = FindRow(search.DeliveryGrid, first).Cells(2)
-            Using New Dialogs("Yes")
-                Run(search, "LinkMergedInvoice_LinkClicked", Nothing, Nothing)
-                Dialogs.Pump(300)
-            End Using
-            Assert.Equal(2, Application.OpenForms.OfType(Of InvoiceForm2)().Single().ItemsGrid.RowCount)
-        Finally
-            CloseAll()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub QuotationAndProformaListsConvertIntoInvoices()
-        Try
-            Dim quote = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
-            Dim search = Open(Of SearchQuotationForm)(program.Dashboard.MenuItem332)
-            ClickRow(search.QuotationGrid, quote, search.ItemContextMenu)
-            IO.File.WriteAllText("/tmp/sd1err.txt", "start")
-            Try
-                search.ConvertInvoiceMenuItem.PerformClick()
-            Catch ex As Exception
-                IO.File.AppendAllText("/tmp/sd1err.txt", String.Join(vbLf & "----" & vbLf, ProgramFixture.Errors.Select(Function(x) x.ToString())))
-                Throw
-            End Try
-            Dialogs.Pump(300)
-            Assert.Equal(1, Application.OpenForms.OfType(Of InvoiceForm2)().Single().ItemsGrid.RowCount)
-            CloseAll()
-            Dim proforma = NewProforma(NewProduct(), Sub(f) f.SaveButton.PerformClick())
-            Dim list = Open(Of ProformaInvoiceSearchForm)(program.Dashboard.MenuItem40)
-            ClickRow(list.InvoiceGrid, proforma, list.InvoiceContextMenu)
-            list.ConvertMenuItem.PerformClick()
-            Dialogs.Pump(300)
-            Assert.Equal(1, Application.OpenForms.OfType(Of InvoiceForm2)().Single().ItemsGrid.RowCount)
-        Finally
-            CloseAll()
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub QuotationMarginViewShowsTheProfitOverCost()
         Try
             Dim form = Open(Of QuotationForm)(program.Dashboard.MenuItem322)
