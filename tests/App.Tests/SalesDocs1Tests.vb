@@ -27,6 +27,30 @@ Public Class SalesDocs1Tests
     End Sub
 
     <Fact>
+    Public Sub QuotationSaveIsRefusedWithoutAClientItemsOrAKnownState()
+        Try
+            Dim client = "Refused " & Guid.NewGuid().ToString("N").Substring(0, 8)
+            Dim form = Open(Of QuotationForm)(program.Dashboard.MenuItem322)
+            form.RbGuest.Checked = True
+            form.CmbState.Text = "Assam"
+            Using dlg As New Dialogs("Yes")
+                form.SaveButton.PerformClick()
+                Assert.True(form.ErrorClient.Visible)
+                form.TxtClient.Text = client
+                form.SaveButton.PerformClick()
+                AddLine(form.ItemBox, form.UnitOfMeasureCombo, form.QuantityBox, form.SalePriceBox, form.BtnAdd, NewProduct(), "1", "100")
+                form.CmbState.Text = "Nowhere"
+                form.SaveButton.PerformClick()
+                Dialogs.Pump(100)
+                Assert.Equal({"User Alert: Please add atleast one item in quotation!!", "User Alert: Invalid Place of Supply (State)!!"}, dlg.Shown.Where(Function(m) m.StartsWith("User Alert")))
+            End Using
+            Assert.Equal("0", Scalar("Select count(*) from QuotationRegister where ClientName = @p0", client))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub QuotationListEditsClosesExportsAndDeletesAQuotation()
         Try
             Dim item = NewProduct()
