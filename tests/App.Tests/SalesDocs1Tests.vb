@@ -51,7 +51,7 @@ Public Class SalesDocs1Tests
     End Sub
 
     <Fact>
-    Public Sub QuotationListEditsClosesExportsAndDeletesAQuotation()
+    Public Sub QuotationListEditsPrintsClosesExportsAndDeletesAQuotation()
         Try
             Dim item = NewProduct()
             Dim client = NewQuotation(item, Sub(f) f.SaveButton.PerformClick())
@@ -65,6 +65,10 @@ Public Class SalesDocs1Tests
             End Using
             Assert.Equal("1", Scalar("Select count(*) from QuotationRegister where ClientName = @p0", client))
             Assert.Equal(250D, CDec(Scalar("Select SubTotalAmount from QuotationRegister where ClientName = @p0", client)))
+            ClickRow(search.QuotationGrid, client, search.ItemContextMenu)
+            search.PrintMenuItem.PerformClick()
+            AssertPreviewed()
+            Application.OpenForms.OfType(Of PrintPreviewForm2)().Single().Close()
             Using dlg As New Dialogs("Yes")
                 ClickRow(search.QuotationGrid, client, search.ItemContextMenu)
                 search.MarkClosedMenuItem.PerformClick()
