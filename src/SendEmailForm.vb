@@ -306,10 +306,8 @@ Public Class SendEmailForm
                                  }
                     Dim basicAut As New NetworkCredential(Access_MailLogin, Access_MailPassword)
 
-                    ' Setting UseDefaultCredentials to True replaces Credentials with the Windows
-                    ' login, so the stored login must be assigned after it; swapping these two
-                    ' lines would send with the Windows account instead.
-                    smptObj.UseDefaultCredentials = True
+                    ' The stored login is sent, not the Windows account.
+                    smptObj.UseDefaultCredentials = False
                     smptObj.Credentials = basicAut
                     ' The port is stored as text; an empty or non-numeric value throws here and is
                     ' handled by the catch below as a failed, logged send.
