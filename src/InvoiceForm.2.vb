@@ -320,6 +320,7 @@ Partial Public Class InvoiceForm
         ' Columns are added on every call. A second call on the same table would throw because the
         ' column names repeat.
         DefineItemsTableColumns()
+        DefineTaxRowsColumns()
         RunStartupCheck2()
 
         ' Auto-generation is off so the grid keeps its designed columns instead of adding one per
@@ -377,5 +378,12 @@ Partial Public Class InvoiceForm
         _itemsTable.Columns.Add("DiscountinAmt", GetType(String))
         _itemsTable.Columns.Add("TaxAmt", GetType(String))
         _itemsTable.Columns.Add("AmtAfterTax", GetType(String))
+    End Sub
+
+    Private Sub DefineTaxRowsColumns()
+        TaxRows.Columns.Add("Type", GetType(String))
+        TaxRows.Columns.Add("GstPercent", GetType(String))
+        TaxRows.Columns.Add("Text", GetType(String))
+        TaxRows.Columns.Add("Amount", GetType(Decimal))
     End Sub
 End Class
