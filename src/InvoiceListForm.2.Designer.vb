@@ -63,4 +63,6 @@ Partial Class InvoiceListForm
     Friend WithEvents TotalAmountColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DueDateColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents CreatedOnColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents IdColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ShowStatusColumn As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class

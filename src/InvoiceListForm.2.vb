@@ -326,7 +326,7 @@ Partial Public Class InvoiceListForm
         End If
     End Sub
     Private Sub OnRowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles ResultsGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Numbering is rewritten on every paint, so column 1 follows the displayed row order
             ' after sorting or deleting.
             ResultsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1

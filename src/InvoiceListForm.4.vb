@@ -3,8 +3,6 @@ Imports System.Data.SqlServerCe
 Partial Public Class InvoiceListForm
   Inherits System.Windows.Forms.Form
 
-  Dim _invoiceTable As DataTable
-
   Dim _exportRestricted As Boolean
   Dim _allSelected As Boolean
 
@@ -118,8 +116,8 @@ Partial Public Class InvoiceListForm
   Private Sub FormatStatusCell(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles ResultsGrid.CellFormatting
     ' The grid row index is read against DefaultView order, so grid rows must stay in that view's
     ' order. Column 13 shows the status.
-    If e.RowIndex >= 0 AndAlso e.RowIndex <= _invoiceTable.Rows.Count - 1 Then
-      Dim rowView As DataRowView = _invoiceTable.DefaultView(e.RowIndex)
+    If e.RowIndex >= 0 AndAlso e.RowIndex <= dt.Rows.Count - 1 Then
+      Dim rowView As DataRowView = dt.DefaultView(e.RowIndex)
       Select Case rowView("Status").ToString
         Case "UNPAID"
           ResultsGrid.Rows(e.RowIndex).Cells(13).Style.ForeColor = Color.Red

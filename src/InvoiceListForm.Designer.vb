@@ -38,6 +38,8 @@ Partial Class InvoiceListForm
         Me.TotalAmountColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DueDateColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.CreatedOnColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.IdColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ShowStatusColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.MessagePanel = New System.Windows.Forms.Panel()
         Me.MessageLabel = New System.Windows.Forms.Label()
         Me.ItemNameCheckBox = New System.Windows.Forms.CheckBox()
@@ -129,7 +131,7 @@ Partial Class InvoiceListForm
         DataGridViewCellStyle20.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.ResultsGrid.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle20
         Me.ResultsGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ResultsGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectAllColumn, Me.SerialNoColumn, Me.StatusColumn, Me.TypeColumn, Me.QuotationNoColumn, Me.QDateColumn, Me.ClientNameColumn, Me.MobileNoColumn2, Me.AddressColumn, Me.ClientGstinColumn, Me.ClientStateColumn, Me.TotalAmountColumn, Me.DueDateColumn, Me.CreatedOnColumn})
+        Me.ResultsGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectAllColumn, Me.SerialNoColumn, Me.TypeColumn, Me.QuotationNoColumn, Me.QDateColumn, Me.ClientNameColumn, Me.MobileNoColumn2, Me.AddressColumn, Me.ClientStateColumn, Me.ClientGstinColumn, Me.TotalAmountColumn, Me.IdColumn, Me.ShowStatusColumn, Me.StatusColumn, Me.CreatedOnColumn, Me.DueDateColumn})
         DataGridViewCellStyle21.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle21.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle21.Font = New System.Drawing.Font("Segoe UI", 9.0!)
@@ -304,6 +306,10 @@ Partial Class InvoiceListForm
         Me.CreatedOnColumn.Name = "CreatedOn"
         Me.CreatedOnColumn.ReadOnly = True
         Me.CreatedOnColumn.Width = 140
+        Me.IdColumn.DataPropertyName = "Id"
+        Me.IdColumn.Name = "Id"
+        Me.ShowStatusColumn.DataPropertyName = "ShowStatus"
+        Me.ShowStatusColumn.Name = "ShowStatus"
         '
         'PanelMessage
         '
