@@ -1,0 +1,302 @@
+Imports System.Data.SqlServerCe
+
+<Collection("Program")>
+Public Class SalesInvoiceTests
+    Private ReadOnly program As ProgramFixture
+    Private Shared ReadOnly Printed As String = FakeLp()
+
+    Public Sub New(program As ProgramFixture)
+        Me.program = program
+    End Sub
+
+    <Fact>
+    Public Sub NewInvoiceSavesTheSale()
+        Dim item = NewItem()
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim inv = OpenInvoice(item, "2")
+                Dim no = inv.InvoiceNoTextBox.Text
+                inv.SaveButton.PerformClick()
+                Assert.Equal(300D, CDec(Scalar("Select TotalAmount from SaleInvoices where InvoiceNo = @p", no)))
+                Assert.Equal("2", Scalar("Select Qty from SaleInvoiceParticulars where InvoiceNo = @p", no))
+                Assert.Equal(300D, CDec(Scalar("Select Sum(Amount) from PaymentRegister where Remarks like @p", "%" & no & ")")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PrintedInvoiceIsPrintedExportedAndMailed()
+        Dim item = NewItem()
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".pdf")
+        Dim port As Integer
+        Dim mail = CatchMail(port)
+        Using con As New SqlCeConnection(BillingData.GetConnectionString())
+            con.Open()
+            Dim cmd As New SqlCeCommand("Delete from EmailSetup; Insert into EmailSetup (Active, EmailAddress, SMTPOut, Port, UserName, Password, SSL) values (1, 'shop@example.com', 'localhost', @p, 'shop', 'secret', 0)", con)
+            cmd.Parameters.AddWithValue("p", port.ToString())
+            cmd.ExecuteNonQuery()
+        End Using
+        program.Dashboard.LoadEmailSetup()
+        Dim answered As New HashSet(Of Form)
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = Sub(f)
+                               If SaveAs(f, pdf) Then
+                               ElseIf TypeOf f Is SendEmailForm AndAlso answered.Add(f) Then
+                                   CType(f, SendEmailForm).SendToTextBox.Text = "buyer@example.com"
+                                   CType(f, SendEmailForm).MessageTextBox.Text = "Your invoice is attached."
+                                   f.BeginInvoke(New Action(AddressOf CType(f, SendEmailForm).SendButton.PerformClick))
+                               End If
+                           End Sub
+            Try
+                Dim inv = OpenInvoice(item, "2")
+                Dim no = inv.InvoiceNoTextBox.Text
+                inv.PrintButton.PerformClick()
+                Dim pv = My.Forms.PrintPreviewForm2
+                Assert.Contains(no, pv.Text)
+                Raise(pv.PrintIcon, "OnClick", EventArgs.Empty)
+                Assert.Contains("-n 1", IO.File.ReadAllText(Printed))
+                Raise(pv.ExportIcon, "OnClick", EventArgs.Empty)
+                Dim text = PdfText(pdf)
+                Assert.Contains(no, text)
+                Assert.Contains(item, text, StringComparison.OrdinalIgnoreCase)
+                Raise(pv.EmailIcon, "OnClick", EventArgs.Empty)
+                Assert.True(mail.Wait(10000))
+                Assert.Contains("RCPT TO:<buyer@example.com>", mail.Result)
+                Assert.Contains(no.Replace("-", "") & ".pdf", mail.Result)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HeldInvoiceIsRecalledFromTheHoldList()
+        Dim item = NewItem()
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim inv = OpenInvoice(item, "3")
+                inv.ClientNameTextBox.Text = "Walk-in " & item
+                inv.HoldButton.PerformClick()
+                Assert.Equal(0, inv.ItemsTable.Rows.Count)
+                inv.SearchHoldButton.PerformClick()
+                Dim list = My.Forms.HoldInvoicesForm
+                Dim row = list.ItemsGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = "Walk-in " & item)
+                Raise(list.ItemsGrid, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, row.Index))
+                Assert.False(list.Visible)
+                Assert.Equal(item, CStr(inv.ItemsTable.Rows(0)("ItemName")), ignoreCase:=True)
+                Assert.Equal("3", CStr(inv.ItemsTable.Rows(0)("Qty")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProfessionalInvoiceSavesTheSale()
+        Dim item = NewItem()
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.BusinessType = "Professional"
+                program.Dashboard.MenuItem262.PerformClick()
+                Dim inv = My.Forms.InvoiceForm
+                Assert.True(inv.Visible)
+                inv.ItemTextBox.Text = item
+                inv.ItemsListBox.SelectedIndex = 0
+                Raise(inv.ItemsListBox, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+                inv.QtyTextBox.Text = "4"
+                inv.AddButton.PerformClick()
+                inv.StateComboBox.SelectedIndex = inv.StateComboBox.FindStringExact("Delhi")
+                Dim no = inv.InvoiceNumberTextBox.Text
+                inv.SaveButton.PerformClick()
+                Assert.Equal(600D, CDec(Scalar("Select TotalAmount from SaleInvoices where InvoiceNo = @p", no)))
+            Finally
+                program.Dashboard.BusinessType = "General"
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceListMarksPaidPrintsClonesAndDeletesAnInvoice()
+        Dim item = NewItem()
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim inv = OpenInvoice(item, "1")
+                inv.InvoiceAmountPaidTextBox.Text = "0"
+                Dim no = inv.InvoiceNoTextBox.Text
+                inv.SaveButton.PerformClick()
+                Dim id = Scalar("Select Id from SaleInvoices where InvoiceNo = @p", no)
+                Assert.Equal("UNPAID", Scalar("Select Status from SaleInvoices where Id = @p", id))
+                program.Dashboard.MenuItem272.PerformClick()
+                Dim list = My.Forms.InvoiceListForm
+                list.KeywordTextBox.Text = no
+                Search(list)
+                Assert.Equal(1, list.ResultsGrid.RowCount)
+                list.ResultsGrid.CurrentCell = list.ResultsGrid.Rows(0).Cells(2)
+                Raise(list.ResultsGrid, "OnCellClick", New DataGridViewCellEventArgs(2, 0))
+                list.MarkAsPaidMenuItem.PerformClick()
+                Search(list)
+                Assert.Equal("PAID", Scalar("Select Status from SaleInvoices where Id = @p", id))
+                list.ResultsGrid.CurrentCell = list.ResultsGrid.Rows(0).Cells(2)
+                list.PrintExportEmailMenuItem.PerformClick()
+                Assert.Contains(no, My.Forms.PrintPreviewForm2.Text)
+                My.Forms.PrintPreviewForm2.Close()
+                list.CreateInvoiceCloneMenuItem2.PerformClick()
+                Assert.Equal(item, CStr(My.Forms.InvoiceForm2.ItemsTable.Rows(0)("ItemName")), ignoreCase:=True)
+                Assert.NotEqual(no, My.Forms.InvoiceForm2.InvoiceNoTextBox.Text)
+                My.Forms.InvoiceForm2.Close()
+                list.ResultsGrid.CurrentCell = list.ResultsGrid.Rows(0).Cells(2)
+                list.DeleteMenuItem.PerformClick()
+                Assert.Equal("0", Scalar("Select Count(*) from SaleInvoices where Id = @p", id))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Runs the invoice list's search and waits for its worker.</summary>
+    Private Shared Sub Search(list As InvoiceListForm)
+        Do While list.LoadGridWorker.IsBusy
+            Dialogs.Pump(50)
+        Loop
+        list.SearchButton.PerformClick()
+        Do While list.LoadGridWorker.IsBusy
+            Dialogs.Pump(50)
+        Loop
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceListExportsAndPrintsTheSelectedInvoices()
+        Dim item = NewItem()
+        Dim xlsx = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = Sub(f) SaveAs(f, xlsx)
+            Try
+                Dim inv = OpenInvoice(item, "1")
+                Dim no = inv.InvoiceNoTextBox.Text
+                inv.SaveButton.PerformClick()
+                program.Dashboard.MenuItem272.PerformClick()
+                Dim list = My.Forms.InvoiceListForm
+                list.KeywordTextBox.Text = no
+                Search(list)
+                list.ExcelButton.PerformClick()
+                Assert.True(New IO.FileInfo(xlsx).Length > 0)
+                Dim before = IO.File.ReadAllText(Printed).Length
+                list.ResultsGrid.CurrentCell = list.ResultsGrid.Rows(0).Cells(2)
+                list.ResultsGrid.Rows(0).Cells(0).Value = True
+                Raise(list.LinkPrint, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Do While list.PrintWorker.IsBusy
+                    Dialogs.Pump(50)
+                Loop
+                Assert.True(IO.File.ReadAllText(Printed).Length > before)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Answers the program's Save As dialog with the given file, once its folder view has loaded.</summary>
+    Private Shared Function SaveAs(dialog As Form, file As String) As Boolean
+        If dialog.Text <> "Save As" OrElse dialog.Controls.OfType(Of ListView)().Any(Function(v) v.Items.Count = 0) Then Return False
+        dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+        Return True
+    End Function
+
+    ''' <summary>Opens a new invoice from the main window's menu and adds the item through the item box's suggestion list.</summary>
+    Private Function OpenInvoice(item As String, qty As String) As InvoiceForm2
+        program.Dashboard.MenuItem262.PerformClick()
+        Dim inv = My.Forms.InvoiceForm2
+        Assert.True(inv.Visible)
+        inv.ItemTextBox.Text = item
+        inv.ItemList.SelectedIndex = 0
+        Raise(inv.ItemList, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        inv.QuantityTextBox.Text = qty
+        inv.AddButton.PerformClick()
+        inv.StateComboBox.SelectedIndex = inv.StateComboBox.FindStringExact("Delhi")
+        Return inv
+    End Function
+
+    Private Shared Function NewItem(Optional price As Decimal = 150) As String
+        Dim name = "Item " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Using con As New SqlCeConnection(BillingData.GetConnectionString())
+            con.Open()
+            Dim cmd As New SqlCeCommand("Insert into ProductMaster (ProductName, PrintName, UoM, SalePrice, Type, IgstRate, CGSTRate, SGSTRate, OpeningStock, Deleted) values (@n, @n, 'Nos', @p, 'Service', '18', '9', '9', 100, 0)", con)
+            cmd.Parameters.AddWithValue("n", name)
+            cmd.Parameters.AddWithValue("p", price)
+            cmd.ExecuteNonQuery()
+        End Using
+        Return name
+    End Function
+
+    ''' <summary>Raises a control's event as the user's click or key does.</summary>
+    Private Shared Sub Raise(control As Control, method As String, e As EventArgs)
+        control.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {e})
+    End Sub
+
+    Private Shared Function Scalar(sql As String, ParamArray values As Object()) As String
+        Using con As New SqlCeConnection(BillingData.GetConnectionString())
+            con.Open()
+            Dim cmd As New SqlCeCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("p" & If(i = 0, "", CStr(i)), values(i))
+            Next
+            Return Convert.ToString(cmd.ExecuteScalar())
+        End Using
+    End Function
+
+    Private Shared Function PdfText(file As String) As String
+        Using p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return p.StandardOutput.ReadToEnd()
+        End Using
+    End Function
+
+    ''' <summary>An lp ahead of CUPS' on the path, which keeps its arguments in the file it returns.</summary>
+    Private Shared Function FakeLp() As String
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        IO.File.WriteAllText(IO.Path.Combine(dir, "lp"), "#!/bin/sh" & vbLf & "printf '%s ' ""$@"" >> """ & dir & "/args""" & vbLf)
+        IO.File.WriteAllText(IO.Path.Combine(dir, "args"), "")
+        Diagnostics.Process.Start("chmod", "+x " & IO.Path.Combine(dir, "lp")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", dir & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Return IO.Path.Combine(dir, "args")
+    End Function
+
+    ''' <summary>An SMTP server on this machine for one message; gives back what the client sent.</summary>
+    Private Shared Function CatchMail(ByRef port As Integer) As Task(Of String)
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        port = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        Return Task.Run(Function()
+                            Dim sent As New Text.StringBuilder
+                            Using client = listener.AcceptTcpClient(), reader As New IO.StreamReader(client.GetStream()), writer As New IO.StreamWriter(client.GetStream()) With {.AutoFlush = True, .NewLine = vbCrLf}
+                                writer.WriteLine("220 ready")
+                                Dim inData = False
+                                Do
+                                    Dim line = reader.ReadLine()
+                                    If line Is Nothing Then Exit Do
+                                    sent.AppendLine(line)
+                                    If inData Then
+                                        If line = "." Then inData = False : writer.WriteLine("250 OK")
+                                    ElseIf line = "DATA" Then
+                                        inData = True : writer.WriteLine("354 go on")
+                                    ElseIf line = "QUIT" Then
+                                        writer.WriteLine("221 bye") : Exit Do
+                                    Else
+                                        writer.WriteLine("250 OK")
+                                    End If
+                                Loop
+                            End Using
+                            listener.Stop()
+                            Return sent.ToString()
+                        End Function)
+    End Function
+
+    Private Sub CloseForms()
+        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard AndAlso x.Visible).ToList()
+            f.Close()
+        Next
+    End Sub
+End Class
