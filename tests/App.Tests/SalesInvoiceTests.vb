@@ -156,6 +156,38 @@ Public Class SalesInvoiceTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub OpenedInvoiceShowsItsPaymentHistory()
+        Dim item = NewItem()
+        Dim paid As String = Nothing
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = Sub(f)
+                               If TypeOf f Is InvoicePaymentHistoryForm AndAlso paid Is Nothing Then
+                                   Dim h = CType(f, InvoicePaymentHistoryForm)
+                                   paid = h.PaymentGridView.RowCount & " " & h.PaidLabel.Text
+                                   h.Close()
+                               End If
+                           End Sub
+            Try
+                Dim inv = OpenInvoice(item, "2")
+                Dim no = inv.InvoiceNoTextBox.Text
+                inv.SaveButton.PerformClick()
+                program.Dashboard.MenuItem272.PerformClick()
+                Dim list = My.Forms.InvoiceListForm
+                list.KeywordTextBox.Text = no
+                Search(list)
+                list.ResultsGrid.CurrentCell = list.ResultsGrid.Rows(0).Cells(2)
+                Raise(list.ResultsGrid, "OnCellClick", New DataGridViewCellEventArgs(2, 0))
+                list.DetailsMenuItem.PerformClick()
+                Assert.Equal(no, My.Forms.InvoiceForm2.InvoiceNoTextBox.Text)
+                My.Forms.InvoiceForm2.PaymentHistoryButton.PerformClick()
+                Assert.Equal("1 Total : " & Defaults.CurrencySymbol & " 300.00", paid)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Runs the invoice list's search and waits for its worker.</summary>
     Private Shared Sub Search(list As InvoiceListForm)
         Do While list.LoadGridWorker.IsBusy
