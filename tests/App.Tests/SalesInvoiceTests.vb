@@ -188,6 +188,34 @@ Public Class SalesInvoiceTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ThermalBillIsShownAndItsPrintWantsAPrinter()
+        Dim item = NewItem()
+        Dim kind = Scalar("Select PrintInvType from AppSettings")
+        Using dlg As New Dialogs("OK")
+            Try
+                Dim inv = OpenInvoice(item, "2")
+                Dim no = inv.InvoiceNoTextBox.Text
+                inv.SaveButton.PerformClick()
+                Scalar("Update AppSettings set PrintInvType = @p", "80mm")
+                program.Dashboard.MenuItem272.PerformClick()
+                Dim list = My.Forms.InvoiceListForm
+                list.KeywordTextBox.Text = no
+                Search(list)
+                list.ResultsGrid.CurrentCell = list.ResultsGrid.Rows(0).Cells(2)
+                Raise(list.ResultsGrid, "OnCellClick", New DataGridViewCellEventArgs(2, 0))
+                list.PrintExportEmailMenuItem.PerformClick()
+                Assert.True(My.Forms.InvoicePrintPreview.PdfViewer.PageCount > 0)
+                My.Forms.InvoicePrintPreview.PrintButton.PerformClick()
+                Dialogs.Pump()
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("configure printer for bill"))
+            Finally
+                Scalar("Update AppSettings set PrintInvType = @p", kind)
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Runs the invoice list's search and waits for its worker.</summary>
     Private Shared Sub Search(list As InvoiceListForm)
         Do While list.LoadGridWorker.IsBusy
