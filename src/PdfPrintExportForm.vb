@@ -69,7 +69,7 @@ Public Class PdfPrintExportForm
             ' With no saved default the first printer row is picked, which needs PrinterTable to
             ' have at least one row.
             If DashboardForm.InvoicePrinterName = String.Empty Then
-                CmbPrinter.SelectedIndex = 0
+                If CmbPrinter.Items.Count > 0 Then CmbPrinter.SelectedIndex = 0
             Else
                 CmbPrinter.SelectedValue = DashboardForm.InvoicePrinterName
             End If
@@ -82,7 +82,7 @@ Public Class PdfPrintExportForm
             CmbPrinter.DisplayMember = "Printers"
             CmbPrinter.DataSource = BillingData.PrinterTable
             If DashboardForm.InvoicePrinterName = String.Empty Then
-                CmbPrinter.SelectedIndex = 0
+                If CmbPrinter.Items.Count > 0 Then CmbPrinter.SelectedIndex = 0
             Else
                 CmbPrinter.SelectedValue = DashboardForm.InvoicePrinterName
             End If
@@ -210,7 +210,7 @@ Public Class PdfPrintExportForm
             Exit Sub
         End If
         If Not SendEmailForm.Visible Then
-            If pdfname <> String.Empty Then
+            If pdfRegname <> String.Empty Then
                 Dim temploc As String = String.Empty
                 ' The folder is wiped and recreated each time, so it holds only this PDF when its
                 ' path goes to EmailComposer.
@@ -293,7 +293,7 @@ Public Class PdfPrintExportForm
 
                 If reader.Read = True Then
                     If reader("EWayBillNo") IsNot DBNull.Value Then
-                        printername = reader("EWayBillNo").ToString
+                        pdfRegname = reader("EWayBillNo").ToString
                     End If
 
                     If reader("EWayBillURL") IsNot DBNull.Value Then
@@ -363,7 +363,7 @@ Public Class PdfPrintExportForm
                 reader = command.ExecuteReader
                 If reader.Read = True Then
                     If reader("EInvAckNo") IsNot DBNull.Value Then
-                        maxinternetalloted = reader("EInvAckNo").ToString
+                        pdfRegname = reader("EInvAckNo").ToString
                     End If
 
                     If reader("EInvURL") IsNot DBNull.Value Then

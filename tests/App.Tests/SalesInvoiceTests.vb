@@ -216,6 +216,59 @@ Public Class SalesInvoiceTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EWayBillPdfIsFetchedAndExportedFromTheProfessionalInvoice()
+        Dim item = NewItem()
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".pdf")
+        Dim ewb = "EWB" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim port = New Random().Next(20000, 60000)
+        Dim server As New Net.HttpListener
+        server.Prefixes.Add("http://localhost:" & port & "/")
+        server.Start()
+        Dim served = Task.Run(Sub()
+                                  Dim ctx = server.GetContext()
+                                  Dim body = Text.Encoding.ASCII.GetBytes("%PDF-1.4 " & ewb)
+                                  ctx.Response.OutputStream.Write(body, 0, body.Length)
+                                  ctx.Response.Close()
+                              End Sub)
+        Dim named As String = Nothing
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = Sub(f)
+                               If f.Text = "Save As" AndAlso named Is Nothing Then named = f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text
+                               If SaveAs(f, pdf) Then
+                               ElseIf TypeOf f Is PdfPrintExportForm AndAlso CType(f, PdfPrintExportForm).BtnExport.Enabled AndAlso named Is Nothing Then
+                                   f.BeginInvoke(New Action(Sub() Raise(CType(f, PdfPrintExportForm).BtnExport, "OnClick", EventArgs.Empty)))
+                               ElseIf TypeOf f Is PdfPrintExportForm AndAlso IO.File.Exists(pdf) Then
+                                   f.Close()
+                               End If
+                           End Sub
+            Try
+                Dim inv = OpenInvoice(item, "1")
+                Dim no = inv.InvoiceNoTextBox.Text
+                inv.SaveButton.PerformClick()
+                Dim id = Scalar("Select Id from SaleInvoices where InvoiceNo = @p", no)
+                Scalar("Update SaleInvoices set EWayBillGenerated = 1, EWayBillNo = @p1 where Id = @p", id, ewb)
+                Scalar("Insert into GSPDocRegister (LinkType, LinkID, EDocType, EWayBillNo, EWayBillURL, Status) values ('INVOICE', @p, 'EWAY BILL', @p1, @p2, 'Generated')", id, ewb, "http://localhost:" & port & "/" & ewb)
+                program.Dashboard.BusinessType = "Professional"
+                program.Dashboard.MenuItem272.PerformClick()
+                Dim list = My.Forms.InvoiceListForm
+                list.KeywordTextBox.Text = no
+                Search(list)
+                list.ResultsGrid.CurrentCell = list.ResultsGrid.Rows(0).Cells(2)
+                Raise(list.ResultsGrid, "OnCellClick", New DataGridViewCellEventArgs(2, 0))
+                list.DetailsMenuItem.PerformClick()
+                My.Forms.InvoiceForm.PrintEWayBillMenuItem.PerformClick()
+                Assert.True(served.Wait(5000))
+                Assert.Equal(ewb, named)
+                Assert.Equal("%PDF-1.4 " & ewb, IO.File.ReadAllText(pdf))
+            Finally
+                program.Dashboard.BusinessType = "General"
+                server.Close()
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Runs the invoice list's search and waits for its worker.</summary>
     Private Shared Sub Search(list As InvoiceListForm)
         Do While list.LoadGridWorker.IsBusy
