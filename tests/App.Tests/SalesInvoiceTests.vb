@@ -269,6 +269,31 @@ Public Class SalesInvoiceTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub InvoiceWithABlankOrTakenNumberIsRefused()
+        Dim item = NewItem()
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim inv = OpenInvoice(item, "1")
+                Dim no = inv.InvoiceNoTextBox.Text
+                inv.SaveButton.PerformClick()
+                inv.Close()
+                inv = OpenInvoice(item, "5")
+                inv.InvoiceNoTextBox.Text = " "
+                inv.SaveButton.PerformClick()
+                inv.InvoiceNoTextBox.Text = no
+                inv.SaveButton.PerformClick()
+                Dialogs.Pump()
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Enter Valid Invoice Number"))
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Invoice Number Already Exist"))
+                Assert.Equal("1", Scalar("Select Count(*) from SaleInvoices where InvoiceNo = @p", no))
+                Assert.Equal("1", Scalar("Select Qty from SaleInvoiceParticulars where InvoiceNo = @p", no))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Runs the invoice list's search and waits for its worker.</summary>
     Private Shared Sub Search(list As InvoiceListForm)
         Do While list.LoadGridWorker.IsBusy
