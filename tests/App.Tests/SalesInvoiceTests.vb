@@ -72,7 +72,7 @@ Public Class SalesInvoiceTests
     End Sub
 
     <Fact>
-    Public Sub HeldInvoiceIsRecalledFromTheHoldList()
+    Public Sub HeldInvoiceIsRecalledAndTheHoldListCleared()
         Dim item = NewItem()
         Using dlg As New Dialogs("Yes")
             Try
@@ -87,6 +87,12 @@ Public Class SalesInvoiceTests
                 Assert.False(list.Visible)
                 Assert.Equal(item, CStr(inv.ItemsTable.Rows(0)("ItemName")), ignoreCase:=True)
                 Assert.Equal("3", CStr(inv.ItemsTable.Rows(0)("Qty")))
+                inv.HoldButton.PerformClick()
+                Assert.NotEqual("0", Scalar("Select Count(*) from HoldParticulars"))
+                inv.SearchHoldButton.PerformClick()
+                Raise(My.Forms.HoldInvoicesForm.ClearAllLink, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.Equal("0", Scalar("Select Count(*) from HoldDocuments"))
+                Assert.Equal("0", Scalar("Select Count(*) from HoldParticulars"))
             Finally
                 CloseForms()
             End Try
