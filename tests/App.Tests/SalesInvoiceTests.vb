@@ -100,7 +100,7 @@ Public Class SalesInvoiceTests
     End Sub
 
     <Fact>
-    Public Sub ProfessionalInvoiceSavesTheSale()
+    Public Sub ProfessionalInvoiceIsSavedForANewOneAndPrinted()
         Dim item = NewItem()
         Using dlg As New Dialogs("Yes")
             Try
@@ -108,15 +108,19 @@ Public Class SalesInvoiceTests
                 program.Dashboard.MenuItem262.PerformClick()
                 Dim inv = My.Forms.InvoiceForm
                 Assert.True(inv.Visible)
-                inv.ItemTextBox.Text = item
-                inv.ItemsListBox.SelectedIndex = 0
-                Raise(inv.ItemsListBox, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
-                inv.QtyTextBox.Text = "4"
-                inv.AddButton.PerformClick()
-                inv.StateComboBox.SelectedIndex = inv.StateComboBox.FindStringExact("Delhi")
-                Dim no = inv.InvoiceNumberTextBox.Text
-                inv.SaveButton.PerformClick()
-                Assert.Equal(600D, CDec(Scalar("Select TotalAmount from SaleInvoices where InvoiceNo = @p", no)))
+                Dim no As String = Nothing
+                For Each qty In {"4", "1"}
+                    inv.ItemTextBox.Text = item
+                    inv.ItemsListBox.SelectedIndex = 0
+                    Raise(inv.ItemsListBox, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+                    inv.QtyTextBox.Text = qty
+                    inv.AddButton.PerformClick()
+                    inv.StateComboBox.SelectedIndex = inv.StateComboBox.FindStringExact("Delhi")
+                    no = inv.InvoiceNumberTextBox.Text
+                    If qty = "4" Then inv.SaveNewButton.PerformClick() Else inv.PrintButton.PerformClick()
+                    Assert.Equal(150D * CDec(qty), CDec(Scalar("Select TotalAmount from SaleInvoices where InvoiceNo = @p", no)))
+                Next
+                Assert.Contains(no, My.Forms.PrintPreviewForm2.Text)
             Finally
                 program.Dashboard.BusinessType = "General"
                 CloseForms()
