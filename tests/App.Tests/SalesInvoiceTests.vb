@@ -316,7 +316,7 @@ Public Class SalesInvoiceTests
     End Sub
 
     <Fact>
-    Public Sub InvoiceListExportsAndPrintsTheSelectedInvoices()
+    Public Sub InvoiceListExportsPrintsSelectedAndMakesAChallan()
         Dim item = NewItem()
         Dim xlsx = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
         Using dlg As New Dialogs("Yes")
@@ -339,6 +339,11 @@ Public Class SalesInvoiceTests
                     Dialogs.Pump(50)
                 Loop
                 Assert.True(IO.File.ReadAllText(Printed).Length > before)
+                list.ResultsGrid.CurrentCell = list.ResultsGrid.Rows(0).Cells(2)
+                Raise(list.ResultsGrid, "OnCellClick", New DataGridViewCellEventArgs(2, 0))
+                list.ConvertToDeliveryNoteMenuItem2.PerformClick()
+                Assert.False(list.Visible)
+                Assert.Equal(item, CStr(My.Forms.DeliveryNoteForm._itemsTable.Rows(0)("ItemName")), ignoreCase:=True)
             Finally
                 CloseForms()
             End Try
