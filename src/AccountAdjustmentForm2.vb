@@ -141,6 +141,8 @@ Public Class AccountAdjustmentForm2
 
         If closeRequested = True Then
 
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             closeRequested = False
             Exit Sub

@@ -221,6 +221,8 @@ Public Class AssetAccountForm
         ' finished here, once the worker is done. That second Close passes because IsBusy is then
         ' false.
         If Exiting = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             Exiting = False
             Return

@@ -201,6 +201,8 @@ Public Class CapitalAccountForm
         ' FormClosing cancelled the close while the worker was busy. Closing now succeeds because
         ' IsBusy is already False.
         If terminatethread = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             terminatethread = False
             Exit Sub

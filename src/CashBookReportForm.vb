@@ -1267,6 +1267,8 @@ Public Class CashBookReportForm
     ''' </summary>
     Private Sub BackgroundSearch_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundSearch.RunWorkerCompleted
         If cancelflag Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             cancelflag = False
             Exit Sub

@@ -37,6 +37,8 @@ Public Class CashTransferSearchForm
         ' By the time this handler runs the worker no longer reports IsBusy, so this Close passes
         ' through FormClosing.
         If CancelandExit Then
+            ' A disabled form does not close under Mono.
+            Enabled = True
             Close()
             CancelandExit = False
             Exit Sub
@@ -153,6 +155,8 @@ Public Class CashTransferSearchForm
 
     Private Sub BackgroundSearch_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles SearchWorker.RunWorkerCompleted
         If CancelandExit Then
+            ' A disabled form does not close under Mono.
+            Enabled = True
             Close()
             CancelandExit = False
             Exit Sub

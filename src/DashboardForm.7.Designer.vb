@@ -1019,6 +1019,7 @@ Partial Public Class DashboardForm
         quickInfoBar.Dock = System.Windows.Forms.DockStyle.Top
         Me.QuickInfoSearchTypeComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.QuickInfoSearchTypeComboBox.Items.AddRange(New Object() {"Today", "This week", "This month", "Last 30 days", "Last 90 days"})
+        Me.QuickInfoSearchTypeComboBox.SelectedIndex = 0
         Me.QuickInfoSearchTypeComboBox.Name = "cmbQuickInfoSearchType"
         Me.RefreshQuickInfoButton.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.RefreshQuickInfoButton.Name = "btnRefreshQuickInfo"

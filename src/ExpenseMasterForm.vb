@@ -47,6 +47,8 @@ Public Class ExpenseMasterForm
         ' FormClosing cancels a close while the load is running. The close is retried here once
         ' the worker finishes, when IsBusy is False and FormClosing lets it through.
         If IsBackgroundLoadGridWasCalledBeforeFormClosing Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             IsBackgroundLoadGridWasCalledBeforeFormClosing = False
             Exit Sub

@@ -182,6 +182,8 @@ Public Class GstExpenseSearchForm
         ' FormClosing sets this when a close was held back behind a running load. The form now
         ' closes instead of filling the grid.
         If CloseAll Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             CloseAll = False
             Exit Sub

@@ -208,6 +208,8 @@ Public Class ImportCustomersForm
     ''' </summary>
     Private Sub LoadGridWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles LoadGridWorker.RunWorkerCompleted
         If p_bClosing Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             p_bClosing = False
         Else
@@ -1105,6 +1107,8 @@ Public Class ImportCustomersForm
     ''' </summary>
     Private Sub ImportWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ImportWorker.RunWorkerCompleted
         If p_bClosing Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             p_bClosing = False
         Else

@@ -237,6 +237,8 @@ Public Class LoanAccountForm
         LoanTblBg = False
         ' When the form is closing, the grid and labels are not updated.
         If FormClosingBG = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             FormClosingBG = False
             Exit Sub

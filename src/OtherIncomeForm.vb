@@ -193,6 +193,8 @@ Public Class OtherIncomeForm
         ' This is the second Close, requested by FormClosing. The worker is idle by now, so
         ' FormClosing lets it through.
         If isthreadclosed = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             isthreadclosed = False
             Return

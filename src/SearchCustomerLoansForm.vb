@@ -140,6 +140,8 @@ Public Class SearchCustomerLoansForm
     ''' </summary>
     Private Sub loadgridoptimise(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundLoadGrid.RunWorkerCompleted
         If closingRequested Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             closingRequested = False
             Exit Sub

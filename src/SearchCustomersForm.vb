@@ -211,6 +211,8 @@ Public Class SearchCustomersForm
         ' FormClosing cancelled the close because a worker was busy. Closing now completes it.
         ' DoWork never checks CancellationPending, so this runs only after the full load.
         If closeRequested = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             closeRequested = False
             Exit Sub

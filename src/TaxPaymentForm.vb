@@ -168,6 +168,8 @@ Public Class TaxPaymentForm
         backgroundWorkerBusy = False
         ' This must come before any control is touched, because the form is about to close.
         If closeflag Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             closeflag = False
             Exit Sub

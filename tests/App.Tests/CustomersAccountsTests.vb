@@ -1,0 +1,215 @@
+Imports System.Data.SqlServerCe
+
+<Collection("Program")>
+Public Class CustomersAccountsTests
+    Private ReadOnly program As ProgramFixture
+
+    Public Sub New(program As ProgramFixture)
+        Me.program = program
+    End Sub
+
+    ''' <summary>One value from the program's data file.</summary>
+    Private Shared Function Scalar(sql As String, ParamArray values() As Object) As Object
+        Using con As New SqlCeConnection(BillingData.GetConnectionString()), cmd As New SqlCeCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            con.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Runs a statement on the program's data file.</summary>
+    Private Shared Sub Exec(sql As String, ParamArray values() As Object)
+        Using con As New SqlCeConnection(BillingData.GetConnectionString()), cmd As New SqlCeCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            con.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>A customer as the customer form saves one; its ClientId is its name.</summary>
+    Private Shared Function NewCustomer(name As String, mobile As String) As String
+        Exec("INSERT INTO ClientRegister (ClientId, RegDate, FullName, Address, MobileNo, State, Status, CreditAllowed, Deleted) VALUES (@p0, @p1, @p0, 'Road 1', @p2, 'Delhi', 'ACTIVE', 1, 0)", name, Now.Date, mobile)
+        Return name
+    End Function
+
+    ''' <summary>Runs a form's own event handler, as its control would.</summary>
+    Private Shared Sub Run(target As Object, handler As String, Optional e As EventArgs = Nothing)
+        Dim m = target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
+        m.Invoke(target, If(m.GetParameters().Length = 0, Nothing, {target, If(e, EventArgs.Empty)}))
+    End Sub
+
+    Private Shared Sub WaitUntil(done As Func(Of Boolean))
+        Dim until = Now.AddSeconds(15)
+        Do Until done() OrElse Now > until
+            Dialogs.Pump(50)
+        Loop
+    End Sub
+
+    ''' <summary>The customer's own form, opened as the customer search opens it.</summary>
+    Private Function OpenCustomer(id As String) As CustomerAccountForm
+        My.Forms.DashboardForm.SelectedId = id
+        My.Forms.CustomerAccountForm.Show(program.Dashboard)
+        Return My.Forms.CustomerAccountForm
+    End Function
+
+    ''' <summary>Closes every window the test opened, leaving the main window alone.</summary>
+    Private Shared Sub CloseForms()
+        Dim others = Function() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name <> "frmdashboard").ToList()
+        WaitUntil(Function()
+                      others().ForEach(Sub(f) f.Close())
+                      Dialogs.Pump(50)
+                      Return others().Count = 0
+                  End Function)
+    End Sub
+
+    <Fact>
+    Public Sub NewClientSavesTheCustomerAndItsOpeningBalance()
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.NewClientMenuItem.PerformClick()
+                Dim f = My.Forms.CustomerAccountForm
+                Assert.True(f.Visible, String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & x.Visible)))
+                f.NameTextBox.Text = "Cust SAL32"
+                f.AddressTextBox.Text = "1 Main Road"
+                f.ContactTextBox.Text = "9876500032"
+                f.StateComboBox.Text = f.StateComboBox.Items(0).ToString()
+                f.OpeningBalanceBox.Text = "150"
+                f.DebitRadio.Checked = True
+                f.ProfileSaveButton.PerformClick()
+                Dim id = Scalar("Select ClientId from ClientRegister where FullName = @p0", "Cust SAL32")
+                Assert.NotNull(id)
+                Assert.Equal(150D, CDec(Scalar("Select DrAmt from AccountRegister where AccountId = @p0 and TranType = 'OPENING BALANCE'", id)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub SearchAndManageClientsFindsAndDeletesTheCustomer()
+        Dim id = NewCustomer("Cust SAL33", "9876500033")
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.SearchClientsMenuItem.PerformClick()
+                Dim f = My.Forms.SearchCustomersForm
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy)
+                f.KeywordTextBox.Text = "Cust SAL33"
+                f.SearchButton.PerformClick()
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy AndAlso f.ClientsGrid.Rows.Count = 1)
+                Assert.Equal(id, f.ClientsGrid.Rows(0).Cells(1).Value)
+                f.ClientsGrid.Rows(0).Cells(0).Value = True
+                f.DeleteLink.Links(0).Enabled = True
+                Run(f, "DeleteLink_LinkClicked", New LinkLabelLinkClickedEventArgs(f.DeleteLink.Links(0)))
+                Assert.Equal(True, Scalar("Select Deleted from ClientRegister where ClientId = @p0", id))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CustomerLedgerRunsTheBalanceFromTheOpeningEntries()
+        Dim id = NewCustomer("Cust SAL34", "9876500034")
+        Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, DrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Sale', 400, 'Sale', '1')", id, Now.Date.AddDays(-60))
+        Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Cash Payment', 100, 'Payments', '1')", id, Now.Date)
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim f = OpenCustomer(id)
+                f.MainTabControl.SelectedTab = f.AccountsTab
+                WaitUntil(Function() Not f.AccountLoadWorker.IsBusy AndAlso f.AccountsGrid.Rows.Count > 0)
+                Dim rows = f.AccountsGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CDec(r.Cells(4).Value)).ToList()
+                Assert.Equal({-400D, -300D, -300D}, rows)
+                Assert.Contains("-300.00", f.AccountBalanceLabel.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReceivePaymentCreditsTheCustomerAndAdvancesTheReceiptNumber()
+        Dim id = NewCustomer("Cust SAL35", "9876500035")
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.Button02.PerformClick()
+                Dim f = My.Forms.ClientPaymentForm
+                f.ClientComboBox.SelectedIndex = f.ClientComboBox.FindStringExact("Cust SAL35")
+                Assert.Equal("9876500035", f.MobileTextBox.Text)
+                f.AmountTextBox.Text = "500"
+                f.SaveButton.PerformClick()
+                Assert.Equal(500D, CDec(Scalar("Select Amount from PaymentRegister where AccountId = @p0", id)))
+                Assert.Equal(500D, CDec(Scalar("Select CrAmt from AccountRegister where AccountId = @p0 and TranType = 'Payments'", id)))
+                Assert.False(String.IsNullOrEmpty(CStr(Scalar("Select ReceiptNo from PaymentRegister where AccountId = @p0", id))))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OnAccountPaymentFromTheCustomerAccountIsSaved()
+        Dim id = NewCustomer("Cust SAL36", "9876500036")
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim account = OpenCustomer(id)
+                account.MainTabControl.SelectedTab = account.AccountsTab
+                account.PaymentButton.PerformClick()
+                Dim f = My.Forms.CustomerPaymentForm
+                f.AmountTextBox.Text = "250"
+                f.SaveButton.PerformClick()
+                Assert.Equal(250D, CDec(Scalar("Select Amount from PaymentRegister where AccountId = @p0", id)))
+                Assert.Equal(250D, CDec(Scalar("Select CrAmt from AccountRegister where AccountId = @p0", id)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AccountAdjustmentFromTheCustomerAccountIsSaved()
+        Dim id = NewCustomer("Cust SAL37", "9876500037")
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim account = OpenCustomer(id)
+                account.MainTabControl.SelectedTab = account.AccountsTab
+                account.AdjustmentsButton.PerformClick()
+                Dim f = My.Forms.AccountAdjustmentForm
+                f.CreditNoteRadio.Checked = True
+                f.AmountTextBox.Text = "75"
+                f.SaveButton.PerformClick()
+                Assert.Equal("Credit Note", Scalar("Select AdjType from AccountAdjustments where AccountId = @p0", id))
+                Assert.Equal(75D, CDec(Scalar("Select CrAmt from AccountRegister where AccountId = @p0", id)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PaymentDueAlertIsSavedAndEdited()
+        Dim id = NewCustomer("Cust SAL38", "9876500038")
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim account = OpenCustomer(id)
+                account.MainTabControl.SelectedTab = account.AlertsTab
+                account.AlertPayTypeCombo.SelectedIndex = 0
+                account.AlertAmountBox.Text = "300"
+                account.AlertSaveButton.PerformClick()
+                Dim alertId = Scalar("Select Id from AlertRegister where AccountId = @p0", id)
+                Assert.Equal(300D, CDec(Scalar("Select Amount from AlertRegister where Id = @p0", alertId)))
+                Run(account, "ShowAlertMenu", New DataGridViewCellEventArgs(1, 0))
+                account.AlertMenuItem.PerformClick()
+                Dim editor = My.Forms.AlertEditForm
+                Assert.Equal("300", editor.AmountTextBox.Text.Split("."c)(0))
+                editor.AmountTextBox.Text = "350"
+                editor.SaveButton.PerformClick()
+                Assert.Equal(350D, CDec(Scalar("Select Amount from AlertRegister where Id = @p0", alertId)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+End Class
