@@ -79,7 +79,8 @@ Public Class CashTransferSearchForm
         If e.RowIndex >= 0 Then
             ' Serial numbers are written at paint time, so they follow display order and start at
             ' 1: row index 0 shows 1.
-            TransfersGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            ' Set only when it changes: setting a cell repaints its row.
+            If Not Equals(TransfersGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then TransfersGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
 
     End Sub

@@ -484,7 +484,8 @@ Partial Public Class CustomerAccountForm
         If e.RowIndex >= 0 Then
             ' Numbers are rewritten on every repaint, so they follow the displayed order after a
             ' sort.
-            QuotationsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            ' Set only when it changes: setting a cell repaints its row.
+            If Not Equals(QuotationsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then QuotationsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

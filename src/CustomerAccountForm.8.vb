@@ -224,7 +224,8 @@ Partial Public Class CustomerAccountForm
     ''' </summary>
     Private Sub NumberInvoiceRows(ByVal sender As Object, ByVal e As DataGridViewRowPrePaintEventArgs) Handles PerformaGrid.RowPrePaint
         If e.RowIndex >= 0 Then
-            PerformaGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            ' Set only when it changes: setting a cell repaints its row.
+            If Not Equals(PerformaGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then PerformaGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 
@@ -557,7 +558,8 @@ Partial Public Class CustomerAccountForm
 
     Private Sub NumberAlertRows(ByVal sender As Object, ByVal e As DataGridViewRowPrePaintEventArgs) Handles AlertGrid.RowPrePaint
         If e.RowIndex >= 0 Then
-            AlertGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            ' Set only when it changes: setting a cell repaints its row.
+            If Not Equals(AlertGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then AlertGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -275,7 +275,8 @@ Partial Public Class CustomerAccountForm
     ''' </summary>
     Private Sub AddRowNumbers(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles InvoiceGrid.RowPrePaint
         If e.RowIndex >= 0 Then
-            InvoiceGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            ' Set only when it changes: setting a cell repaints its row.
+            If Not Equals(InvoiceGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then InvoiceGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

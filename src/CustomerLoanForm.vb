@@ -786,7 +786,8 @@ proceed1:
     ''' </summary>
     Private Sub EmiScheduleGrid_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles EmiScheduleGrid.RowPrePaint
         If e.RowIndex >= 0 Then
-            EmiScheduleGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            ' Set only when it changes: setting a cell repaints its row.
+            If Not Equals(EmiScheduleGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then EmiScheduleGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 
@@ -878,7 +879,8 @@ proceed1:
 
     Private Sub PaymentsGrid_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles PaymentsGrid.RowPrePaint
         If e.RowIndex >= 0 Then
-            PaymentsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            ' Set only when it changes: setting a cell repaints its row.
+            If Not Equals(PaymentsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then PaymentsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

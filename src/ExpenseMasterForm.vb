@@ -88,7 +88,8 @@ Public Class ExpenseMasterForm
         If e.RowIndex >= 0 Then
             ' Serial numbers are written at paint time and are not stored. Row index 0 shows 1,
             ' index 4 shows 5, whatever the Id.
-            ExpenseGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            ' Set only when it changes: setting a cell repaints its row.
+            If Not Equals(ExpenseGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ExpenseGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

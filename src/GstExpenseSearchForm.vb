@@ -267,7 +267,8 @@ Public Class GstExpenseSearchForm
         If e.RowIndex >= 0 Then
             ' Serial numbers are written from the row index each time a row paints. They follow
             ' the displayed order and are never stored in LoadDt.
-            ExpenseGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            ' Set only when it changes: setting a cell repaints its row.
+            If Not Equals(ExpenseGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then ExpenseGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

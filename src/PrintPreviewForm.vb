@@ -90,9 +90,8 @@ Public Class PrintPreviewForm
             End With
 
             If DashboardForm.InvoicePrinterName = String.Empty Then
-                ' With no default printer, the first entry is chosen. This needs at least one row,
-                ' because SelectedIndex = 0 on an empty list throws.
-                PrinterComboBox.SelectedIndex = 0
+                ' With no default printer, the first entry is chosen, when there is one.
+                If PrinterComboBox.Items.Count > 0 Then PrinterComboBox.SelectedIndex = 0
             Else
                 ' The saved name must match a value in the Printers column to become the
                 ' selection.
@@ -108,7 +107,7 @@ Public Class PrintPreviewForm
             End With
 
             If DashboardForm.InvoicePrinterName = String.Empty Then
-                PrinterComboBox.SelectedIndex = 0
+                If PrinterComboBox.Items.Count > 0 Then PrinterComboBox.SelectedIndex = 0
             Else
                 PrinterComboBox.SelectedValue = DashboardForm.InvoicePrinterName
             End If

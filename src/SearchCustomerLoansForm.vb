@@ -159,9 +159,9 @@ Public Class SearchCustomerLoansForm
         DataGridView1.RowTemplate.Height = 35
         DataGridView1.DataSource = datatableloanac
         DataGridView1.ClearSelection()
-        ' Grid columns are addressed by position throughout this form, including cells 3 and 9
+        ' Grid columns are addressed by position throughout this form, including cells 3 and 10
         ' elsewhere. Reordering the designer columns changes what each index refers to.
-        DataGridView1.Columns(9).Visible = False
+        DataGridView1.Columns(10).Visible = False
 
         If datatableloanac.Rows.Count <= 0 Then
 
@@ -233,7 +233,8 @@ Public Class SearchCustomerLoansForm
         If e.RowIndex >= 0 Then
             ' The serial number is written at paint time from the row's position, so it always
             ' runs 1, 2, 3 in display order, even after a sort.
-            DataGridView1.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            ' Set only when it changes: setting a cell repaints its row.
+            If Not Equals(DataGridView1.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then DataGridView1.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
     Private Sub SecondDataGridview2Click(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
@@ -252,7 +253,7 @@ Public Class SearchCustomerLoansForm
             End If
 
 
-            SelectedLoanId = DataGridView1.Rows(e.RowIndex).Cells(9).Value.ToString()
+            SelectedLoanId = DataGridView1.Rows(e.RowIndex).Cells(10).Value.ToString()
         End If
     End Sub
     ''' <summary>
@@ -315,7 +316,7 @@ Public Class SearchCustomerLoansForm
 
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
                 If Not My.Forms.CustomerLoanForm.Visible Then
-                    SelectedLoanId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(9).Value.ToString()
+                    SelectedLoanId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(10).Value.ToString()
                     My.Forms.DashboardForm.DocumentNumber = SelectedLoanId
                     My.Forms.CustomerLoanForm.Show(Me)
                 End If
@@ -325,7 +326,7 @@ Public Class SearchCustomerLoansForm
         End If
         If e.KeyCode = Keys.Delete Then
             If DataGridView1.CurrentCell.RowIndex >= 0 Then
-                SelectedLoanId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(9).Value.ToString()
+                SelectedLoanId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(10).Value.ToString()
                 DeleteSingleRecord(SelectedLoanId, DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(3).Value.ToString, True)
             End If
 
@@ -500,7 +501,7 @@ Public Class SearchCustomerLoansForm
         Else
             'pass info to form
 
-            SelectedLoanId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(9).Value.ToString()
+            SelectedLoanId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(10).Value.ToString()
             My.Forms.DashboardForm.DocumentNumber = SelectedLoanId
 
             'show form
@@ -512,7 +513,7 @@ Public Class SearchCustomerLoansForm
         If DataGridView1.CurrentCell.RowIndex < 0 Then
             Exit Sub
         End If
-        SelectedLoanId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(9).Value.ToString()
+        SelectedLoanId = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(10).Value.ToString()
         DeleteSingleRecord(SelectedLoanId, DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(3).Value.ToString, True)
     End Sub
 #End Region
@@ -700,7 +701,7 @@ Public Class SearchCustomerLoansForm
                 ' A checkbox cell that was never touched holds Nothing, which Convert.ToBoolean
                 ' reads as False, so that row is skipped.
                 If Convert.ToBoolean(dgvrow.Cells(0).Value) Then
-                    loanAccountId = dgvrow.Cells(9).Value.ToString
+                    loanAccountId = dgvrow.Cells(10).Value.ToString
                     DeleteSingleRecord(loanAccountId, dgvrow.Cells(3).Value.ToString, False)
                     deletecount += 1
                 End If
@@ -884,9 +885,9 @@ Public Class SearchCustomerLoansForm
         If e.RowIndex >= 0 AndAlso e.RowIndex <= datatableloanac.Rows.Count - 1 Then
             Select Case datatableloanac.DefaultView.Item(e.RowIndex)("Status").ToString()
                 Case "OPEN"
-                    DataGridView1.Rows(e.RowIndex).Cells(8).Style.ForeColor = Color.Green
+                    DataGridView1.Rows(e.RowIndex).Cells(9).Style.ForeColor = Color.Green
                 Case "CLOSED"
-                    DataGridView1.Rows(e.RowIndex).Cells(8).Style.ForeColor = Color.Red
+                    DataGridView1.Rows(e.RowIndex).Cells(9).Style.ForeColor = Color.Red
             End Select
         End If
     End Sub

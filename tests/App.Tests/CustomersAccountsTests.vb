@@ -136,6 +136,7 @@ Public Class CustomersAccountsTests
             Try
                 program.Dashboard.Button02.PerformClick()
                 Dim f = My.Forms.ClientPaymentForm
+                f.ClientComboBox.SelectedIndex = -1
                 f.ClientComboBox.SelectedIndex = f.ClientComboBox.FindStringExact("Cust SAL35")
                 Assert.Equal("9876500035", f.MobileTextBox.Text)
                 f.AmountTextBox.Text = "500"
@@ -207,6 +208,67 @@ Public Class CustomersAccountsTests
                 editor.AmountTextBox.Text = "350"
                 editor.SaveButton.PerformClick()
                 Assert.Equal(350D, CDec(Scalar("Select Amount from AlertRegister where Id = @p0", alertId)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub CustomerLoanSplitsTheAmountIntoMonthlyInstalmentsAndPrintsTheSchedule()
+        Dim id = NewCustomer("Cust SAL39", "9876500039")
+        Using dlg As New Dialogs("Yes")
+            Try
+                My.Forms.SearchCustomerLoansForm.Show(program.Dashboard)
+                Dim search = My.Forms.SearchCustomerLoansForm
+                WaitUntil(Function() Not search.BackgroundLoadGrid.IsBusy)
+                search.btnadd.PerformClick()
+                Dim f = My.Forms.CustomerLoanForm
+                f.CustomerComboBox.SelectedIndex = -1
+                f.CustomerComboBox.SelectedIndex = f.CustomerComboBox.FindStringExact("Cust SAL39")
+                Assert.Equal("9876500039", f.ContactNoBox.Text)
+                f.LoanAccountNameBox.Text = "Gold Loan"
+                f.LoanAmountBox.Text = "1000"
+                f.EmiCountBox.Text = "3"
+                f.SaveButton.PerformClick()
+                Dim loanId = Scalar("Select Id from LoanRegister where ClientId = @p0", id)
+                Dim emis As New List(Of Decimal)
+                Using con As New SqlCeConnection(BillingData.GetConnectionString()), cmd As New SqlCeCommand("Select EMIAmt from LoanSchedule where LoanTranId = @p0 Order By Id", con)
+                    cmd.Parameters.AddWithValue("@p0", loanId.ToString())
+                    con.Open()
+                    Using r = cmd.ExecuteReader()
+                        While r.Read()
+                            emis.Add(CDec(r(0)))
+                        End While
+                    End Using
+                End Using
+                Assert.Equal({333.33D, 333.33D, 333.34D}, emis)
+                Assert.Equal(1000D, CDec(Scalar("Select DrAmt from AccountRegister where AccountId = @p0 and TranType = 'Loan Account'", id)))
+                Run(f, "PrintScheduleLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.True(My.Forms.PrintPreviewForm.PrintButton.Enabled, String.Join("|", dlg.Shown) & String.Join("|", ProgramFixture.Errors))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SearchAndManageCustomerLoansDeletesTheLoanAndItsSchedule()
+        Dim id = NewCustomer("Cust SAL40", "9876500040")
+        Exec("INSERT INTO LoanRegister (TranDate, ContactNo, ClientName, ClientId, LoanId, LoanAcName, LoanAmount, NoofEMI, MonthlyEMI, Status, Deleted) VALUES (@p0, '9876500040', @p1, @p1, '940', 'Car Loan 40', 500, 1, 500, 'PENDING', 0)", Now.Date, id)
+        Dim loanId = Scalar("Select Id from LoanRegister where ClientId = @p0", id)
+        Exec("INSERT INTO LoanSchedule (LoanTranId, EMIDate, EMIType, EMIAmt, PaidAmt, Status) VALUES (@p0, @p1, 'Installment', 500, 0, 'UNPAID')", loanId.ToString(), Now.Date)
+        Using dlg As New Dialogs("Yes")
+            Try
+                My.Forms.SearchCustomerLoansForm.Show(program.Dashboard)
+                Dim f = My.Forms.SearchCustomerLoansForm
+                WaitUntil(Function() Not f.BackgroundLoadGrid.IsBusy)
+                f.txtkeyword.Text = "Car Loan 40"
+                f.btnsearch.PerformClick()
+                WaitUntil(Function() Not f.BackgroundLoadGrid.IsBusy AndAlso f.DataGridView1.Rows.Count = 1)
+                f.DataGridView1.Rows(0).Cells(0).Value = True
+                Run(f, "LinkDelete_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.Null(Scalar("Select Id from LoanRegister where Id = @p0", loanId))
+                Assert.Null(Scalar("Select Id from LoanSchedule where LoanTranId = @p0", loanId.ToString()))
             Finally
                 CloseForms()
             End Try
