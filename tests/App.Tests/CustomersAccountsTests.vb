@@ -56,6 +56,22 @@ Public Class CustomersAccountsTests
         Return My.Forms.CustomerAccountForm
     End Function
 
+    ''' <summary>A customer template as the import form reads it: a header row, then one row a customer.</summary>
+    Private Shared Function CustomerSheet(ParamArray rows()() As String) As String
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
+        Using pkg As New OfficeOpenXml.ExcelPackage()
+            Dim sheet = pkg.Workbook.Worksheets.Add("Customers")
+            sheet.Cells(1, 1).Value = "FULL NAME"
+            For r = 0 To rows.Length - 1
+                For c = 0 To rows(r).Length - 1
+                    sheet.Cells(r + 2, c + 1).Value = rows(r)(c)
+                Next
+            Next
+            pkg.SaveAs(New IO.FileInfo(file))
+        End Using
+        Return file
+    End Function
+
     ''' <summary>Closes every window the test opened, leaving the main window alone.</summary>
     Private Shared Sub CloseForms()
         Dim others = Function() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name <> "frmdashboard").ToList()
@@ -271,6 +287,51 @@ Public Class CustomersAccountsTests
                 Assert.Null(Scalar("Select Id from LoanSchedule where LoanTranId = @p0", loanId.ToString()))
             Finally
                 CloseForms()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub ImportCustomersAddsEachRowWithItsOpeningBalance()
+        Dim file = CustomerSheet({"cust sal41", "Road 41", "Pune", "Maharashtra", "India", "411001", "", "", "9876500041", "", "", "", "", "", "", "-120.5", "Y", "900"})
+        Using dlg As New Dialogs("OK")
+            Try
+                My.Forms.ImportCustomersForm.Show(program.Dashboard)
+                Dim f = My.Forms.ImportCustomersForm
+                f.FilePathTextBox.Text = file
+                f.ShowPreviewButton.PerformClick()
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy AndAlso f.PreviewGrid.Visible)
+                Assert.True(f.ImportOptionsGroupBox.Visible, String.Join("|", dlg.Shown))
+                f.IgnoreExistingRadio.Checked = True
+                f.ImportButton.PerformClick()
+                WaitUntil(Function() f.IsDisposed)
+                Dim id = Scalar("Select ClientId from ClientRegister where MobileNo = '9876500041'")
+                Assert.Equal("Cust Sal41", Scalar("Select FullName from ClientRegister where ClientId = @p0", id))
+                Assert.Equal(120.5D, CDec(Scalar("Select DrAmt from AccountRegister where AccountId = @p0 and TranType = 'OPENING BALANCE'", id)))
+            Finally
+                CloseForms()
+                IO.File.Delete(file)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportCustomersRefusesRowsWithoutRequiredFieldsOrWithARepeatedMobile()
+        Dim file = CustomerSheet({"Cust SAL41 C", "", "", "Delhi", "", "", "", "", "9876500142"},
+                                 {"Cust SAL41 D", "Road", "", "Delhi", "", "", "", "", "9876500143"},
+                                 {"Cust SAL41 E", "Road", "", "Delhi", "", "", "", "", "9876500143"})
+        Using dlg As New Dialogs("OK")
+            Try
+                My.Forms.ImportCustomersForm.Show(program.Dashboard)
+                Dim f = My.Forms.ImportCustomersForm
+                f.FilePathTextBox.Text = file
+                f.ShowPreviewButton.PerformClick()
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy AndAlso f.PreviewGrid.Visible)
+                Assert.Equal("Invalid : 3", f.InvalidRecordsLabel.Text)
+                Assert.False(f.ImportOptionsGroupBox.Visible)
+                Assert.True(f.ErrorsLabel.Visible)
+            Finally
+                CloseForms()
+                IO.File.Delete(file)
             End Try
         End Using
     End Sub
