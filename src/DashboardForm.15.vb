@@ -363,6 +363,7 @@ Partial Public Class DashboardForm
 
         ' A click at an hour that falls in no slab is not logged.
         If lCurrentSlide <> String.Empty Then
+            If _connection.State = ConnectionState.Closed Then _connection.Open()
             Dim lTran = _connection.BeginTransaction
             Dim lUpdateQuery As String = String.Empty
 

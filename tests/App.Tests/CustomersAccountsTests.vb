@@ -72,6 +72,28 @@ Public Class CustomersAccountsTests
         Return file
     End Function
 
+    ''' <summary>A bank account as the add-bank form saves one.</summary>
+    Private Shared Sub NewBank(name As String, opening As Decimal)
+        Exec("INSERT INTO BankMaster (AccountName, BankName, AccountNo, OpeningBalance, BalanceType, Deleted) VALUES (@p0, 'First Bank', '101', @p1, 'Cr', 0)", name, opening)
+    End Sub
+
+    ''' <summary>The amount of a balance label such as "Rs 1,200.00 Cr", negative when it reads Dr.</summary>
+    Private Shared Function Amount(label As String) As Decimal
+        Dim parts = label.Split(" "c)
+        Return Decimal.Parse(parts(1), Globalization.NumberStyles.Any, Globalization.CultureInfo.GetCultureInfo("en-IN")) * If(parts(2) = "Dr" AndAlso Not parts(1).StartsWith("-"), -1, 1)
+    End Function
+
+    ''' <summary>Acts once on each modal window of the given type that the program shows, from the window's own message loop.</summary>
+    Private Shared Sub OnModal(Of T As Form)(dlg As Dialogs, act As Action(Of T))
+        Dim seen As New List(Of Form)
+        dlg.OnDialog = Sub(d)
+                           If TypeOf d Is T AndAlso Not seen.Contains(d) Then
+                               seen.Add(d)
+                               d.BeginInvoke(Sub() act(DirectCast(d, T)))
+                           End If
+                       End Sub
+    End Sub
+
     ''' <summary>Closes every window the test opened, leaving the main window alone.</summary>
     Private Shared Sub CloseForms()
         Dim others = Function() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name <> "frmdashboard").ToList()
@@ -332,6 +354,97 @@ Public Class CustomersAccountsTests
             Finally
                 CloseForms()
                 IO.File.Delete(file)
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub CashBookTransfersCashToABankAndTakesAdjustments()
+        NewBank("Bank Cashbook", 0)
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.CashBookMenuItem.PerformClick()
+                Dim f = My.Forms.CashBookReportForm
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                Dim before = Amount(f.lbltotal.Text)
+                OnModal(Of CashBankTransferForm)(dlg, Sub(t)
+                                                          t.AccountComboBox.SelectedItem = "Bank Cashbook"
+                                                          t.AmountTextBox.Text = "100"
+                                                          t.SaveButton.PerformClick()
+                                                      End Sub)
+                Run(f, "btntransfer_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                Assert.Equal(before - 100D, Amount(f.lbltotal.Text))
+                Assert.Equal(100D, CDec(Scalar("Select AdjAmt from AccountAdjustments where AccountType = 'BANK' and AccountId = 'Bank Cashbook' and AdjType = 'Credit Amount'")))
+                OnModal(Of AccountAdjustmentForm2)(dlg, Sub(a)
+                                                            a.CreditRadioButton.Checked = True
+                                                            a.AmountTextBox.Text = "40"
+                                                            a.SaveButton.PerformClick()
+                                                            a.Close()
+                                                        End Sub)
+                Run(f, "btnacadjustments_Click")
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                Assert.Equal(before - 60D, Amount(f.lbltotal.Text))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BankBookTransfersToAnotherBankAndToCash()
+        NewBank("Bank Alpha", 1000)
+        NewBank("Bank Beta", 0)
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.MenuItem062.PerformClick()
+                Dim f = My.Forms.BankAccountForm
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Dim row = f.CategoryGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "Bank Alpha").Index
+                Run(f, "CategoryGrid_CellClick", New DataGridViewCellEventArgs(0, row))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.Equal(1000D, Amount(f.BalanceLabel.Text))
+                OnModal(Of BankTransferForm)(dlg, Sub(t)
+                                                      t.AccountCombo.SelectedItem = "Bank Beta"
+                                                      t.AmountBox.Text = "300"
+                                                      t.SaveButton.PerformClick()
+                                                  End Sub)
+                Run(f, "BankToBankLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.Equal(700D, Amount(f.BalanceLabel.Text))
+                OnModal(Of CashBankTransferForm)(dlg, Sub(t)
+                                                          t.AmountTextBox.Text = "200"
+                                                          t.SaveButton.PerformClick()
+                                                      End Sub)
+                Run(f, "TransferLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.Equal(500D, Amount(f.BalanceLabel.Text))
+                Assert.Equal(300D, CDec(Scalar("Select AdjAmt from AccountAdjustments where AccountId = 'Bank Beta' and AdjType = 'Credit Amount'")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BankMasterAddsABankAccountAndRefusesATakenName()
+        Using dlg As New Dialogs("OK")
+            Try
+                program.Dashboard.MenuItem20.PerformClick()
+                Dim f = My.Forms.BankAccountForm
+                For Each name In {"Bank Gamma", "Bank Gamma"}
+                    OnModal(Of AddBankAccountForm)(dlg, Sub(a)
+                                                            a.AccountNameTextBox.Text = name
+                                                            a.OpeningBalanceTextBox.Text = "250"
+                                                            a.SaveButton.PerformClick()
+                                                            If a.Visible Then a.Close()
+                                                        End Sub)
+                    Run(f, "AddBankAccountLabel_Click")
+                Next
+                Assert.Equal(1, CInt(Scalar("Select Count(*) from BankMaster where AccountName = 'Bank Gamma'")))
+                Assert.Contains(f.CategoryGrid.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells(0).Value) = "Bank Gamma")
+                Assert.Single(dlg.Shown.Where(Function(m) m.Contains("already exist")))
+            Finally
+                CloseForms()
             End Try
         End Using
     End Sub
