@@ -448,4 +448,76 @@ Public Class CustomersAccountsTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ExpenseMasterAddsAnExpenseHeadAndRefusesATakenName()
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.MenuItem12.PerformClick()
+                Dim f = My.Forms.ExpenseMasterForm
+                For Each name In {"Head Rent", "Head Rent", ""}
+                    f.NameTextBox.Text = name
+                    f.SaveButtonControl.PerformClick()
+                Next
+                Assert.Equal(1, CInt(Scalar("Select Count(*) from ExpenseMaster where ExpenseName = 'Head Rent'")))
+                Assert.Single(dlg.Shown.Where(Function(m) m.Contains("already exist")))
+                Assert.Single(dlg.Shown.Where(Function(m) m.Contains("mandatory")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OtherExpenseIsSavedUnderAKnownHeadOnly()
+        Exec("INSERT INTO ExpenseMaster (ExpenseName, CreatedBy, CreatedOn, Deleted) VALUES ('Head Power', 'ADMIN', @p0, 0)", Now)
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.AddExpenseButton.PerformClick()
+                My.Forms.ExpenseTypeForm.OtherExpenseButton.PerformClick()
+                Dim f = My.Forms.ExpenseDetailsForm
+                For Each head In {"Head Unknown", "Head Power"}
+                    f.ExpenseTypeComboBox.Text = head
+                    f.AmountTextBox.Text = "75"
+                    f.PaidToTextBox.Text = "Power Board"
+                    f.PayModeComboBox.SelectedIndex = 1
+                    f.PaidByComboBox.Text = "Admin"
+                    f.SaveButton.PerformClick()
+                Next
+                Assert.Contains(dlg.Shown, Function(m) m.Contains("Invalid Expense Type"))
+                Assert.Equal(75D, CDec(Scalar("Select r.Amount from ExpenseRegister r inner join ExpenseMaster m on r.Type = m.Id where m.ExpenseName = 'Head Power' and r.PaidTo = 'Power Board'")))
+                Assert.Equal(1, CInt(Scalar("Select Count(*) from ExpenseRegister where PaidTo = 'Power Board'")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GstExpenseBillIsSavedWithItsLineAndTax()
+        Exec("INSERT INTO ExpenseMaster (ExpenseName, CreatedBy, CreatedOn, Deleted) VALUES ('Head Stationery', 'ADMIN', @p0, 0)", Now)
+        Exec("INSERT INTO SupplierRegister (CompanyName, Address, TaxState, Status, Deleted) VALUES ('Paper House', 'Road 2', 'Delhi', 'ACTIVE', 0)")
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.FourteenthMenuItem2.PerformClick()
+                Dim f = My.Forms.IndirectExpenseForm
+                f.TypeCombo.SelectedIndex = 1
+                f.VendorCombo.Text = "Paper House"
+                Run(f, "OnSupplierLeave")
+                f.StateCombo.SelectedIndex = f.StateCombo.FindStringExact("Delhi")
+                f.ExpenseCategoryComboBox.Text = "Head Stationery"
+                f.ItemBox.Text = "Copier Paper"
+                f.UnitOfMeasureCombo.Text = "PCS"
+                f.QuantityTextBox.Text = "2"
+                f.PurchasePriceBox.Text = "50"
+                f.TotalPriceTextBox.Text = "100.00"
+                f.ItemTaxCombo.Text = "18"
+                f.AddButton.PerformClick()
+                f.SaveButton.PerformClick()
+                Assert.Equal(118D, CDec(Scalar("Select TotalAmount from IndirectExpenses where SupplierName = 'Paper House'")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
 End Class
