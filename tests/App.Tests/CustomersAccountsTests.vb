@@ -520,4 +520,31 @@ Public Class CustomersAccountsTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub GstPaymentNeedsEachTaxPartAndAddsToTheTaxTotal()
+        Using dlg As New Dialogs("Yes")
+            Try
+                My.Forms.TaxPaymentForm.Show(program.Dashboard)
+                Dim f = My.Forms.TaxPaymentForm
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                OnModal(Of PaymentForm)(dlg, Sub(p)
+                                                 p.AmountTextBox.Text = "500"
+                                                 p.RemarksTextBox.Text = "GST return paid"
+                                                 p.SaveButton.PerformClick()
+                                                 p.CgstTextBox.Text = "250"
+                                                 p.SgstTextBox.Text = "250"
+                                                 p.IgstTextBox.Text = "0"
+                                                 p.SaveButton.PerformClick()
+                                             End Sub)
+                f.btnadd.PerformClick()
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                Assert.Single(dlg.Shown.Where(Function(m) m.Contains("CGST, SGST and IGST")))
+                Assert.Equal(250D, CDec(Scalar("Select CGSTAmt from TaxPayRegister where TaxAcId = 'GST' and Remarks = 'GST return paid'")))
+                Assert.Contains("500.00", f.lblbalance.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
 End Class
