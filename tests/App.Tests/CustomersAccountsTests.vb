@@ -547,4 +547,43 @@ Public Class CustomersAccountsTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CapitalAccountTakesCapitalLessDrawingsAndRefusesATakenName()
+        Using dlg As New Dialogs("Yes")
+            Try
+                My.Forms.CapitalAccountForm.Show(program.Dashboard)
+                Dim f = My.Forms.CapitalAccountForm
+                For i = 1 To 2
+                    OnModal(Of AddCapitalAccountForm)(dlg, Sub(a)
+                                                               a.AcNameTextBox.Text = "Partner Ajay"
+                                                               a.SaveButton.PerformClick()
+                                                               If a.Visible Then a.Close()
+                                                           End Sub)
+                    Run(f, "lbladdcapitalac_Click")
+                Next
+                Assert.Single(dlg.Shown.Where(Function(m) m.Contains("already exist")))
+                Dim row = f.CategoryGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "Partner Ajay").Index
+                Run(f, "DataGridViewCategory_CellClick", New DataGridViewCellEventArgs(0, row))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                OnModal(Of CapitalEntryForm)(dlg, Sub(c)
+                                                      c.AmountTextBox.Text = "1000"
+                                                      c.PayModeComboBox.SelectedIndex = 1
+                                                      c.SaveButton.PerformClick()
+                                                  End Sub)
+                f.AddCapitalButton.PerformClick()
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                OnModal(Of DrawingForm)(dlg, Sub(d)
+                                                 d.AmountBox.Text = "200"
+                                                 d.SaveButton.PerformClick()
+                                             End Sub)
+                Run(f, "btndrawing_Click", New LinkLabelLinkClickedEventArgs(Nothing))
+                Run(f, "DataGridViewCategory_CellClick", New DataGridViewCellEventArgs(0, row))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.EndsWith(" 800.00", f.BalanceLabel.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
 End Class
