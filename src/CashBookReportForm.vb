@@ -1176,7 +1176,7 @@ Public Class CashBookReportForm
                     today_cashadjustments_credit = IIf(IsDBNull(dtAccountAdjustments.Compute("SUM(AdjAmt)", "AdjType = 'Credit Amount' and Convert(AdjDate, 'System.String') LIKE '" & Counters & "/*'")) = True, "0", dtAccountAdjustments.Compute("SUM(AdjAmt)", "AdjType = 'Credit Amount' and Convert(AdjDate, 'System.String') LIKE '" & Counters & "/*'"))
                     today_cashadjustments_debit = IIf(IsDBNull(dtAccountAdjustments.Compute("SUM(AdjAmt)", "AdjType = 'Debit Amount' and Convert(AdjDate, 'System.String') LIKE '" & Counters & "/*'")) = True, "0", dtAccountAdjustments.Compute("SUM(AdjAmt)", "AdjType = 'Debit Amount' and Convert(AdjDate, 'System.String') LIKE '" & Counters & "/*'"))
                     today_cashindrop = IIf(IsDBNull(dtCapitalAcRegister.Compute("SUM(Amount)", "TranType = 'Capital Introduced' and PayMode = 'Cash' and Convert(TranDate, 'System.String') LIKE '" & Counters & "/*'")) = True, "0", dtCapitalAcRegister.Compute("SUM(Amount)", "TranType = 'Capital Introduced' and PayMode = 'Cash' and Convert(TranDate, 'System.String') LIKE '" & Counters & "/*'"))
-                    today_cashoutdrop = IIf(IsDBNull(dtCapitalAcRegister.Compute("SUM(Amount)", "TranType = 'Drawing' and PayMode = 'Cash' and Convert(TranDate, 'System.String') LIKE '" & Counters & "/*'")) = True, "0", dtCapitalAcRegister.Compute("SUM(Amount)", "TranType = 'Drawing' and PayMode = 'Cash' and Convert(TranDate, 'System.String') LIKE '" & Counters & "/*'"))
+                    today_cashoutdrop = IIf(IsDBNull(dtCapitalAcRegister.Compute("SUM(Amount)", "TranType = 'Drawings' and PayMode = 'Cash' and Convert(TranDate, 'System.String') LIKE '" & Counters & "/*'")) = True, "0", dtCapitalAcRegister.Compute("SUM(Amount)", "TranType = 'Drawings' and PayMode = 'Cash' and Convert(TranDate, 'System.String') LIKE '" & Counters & "/*'"))
                     today_otherincome = IIf(IsDBNull(dtOtherIncomeAcRegister.Compute("SUM(Amount)", "PayMode = 'Cash' and Convert(TranDate, 'System.String') LIKE '" & Counters & "/*'")) = True, "0", dtOtherIncomeAcRegister.Compute("SUM(Amount)", "PayMode = 'Cash' and Convert(TranDate, 'System.String') LIKE '" & Counters & "/*'"))
                     today_assetsale = IIf(IsDBNull(dtAssetRegister.Compute("SUM(Amount)", "TranType = 'Sale' and PayMode = 'Cash' and Convert(TranDate, 'System.String') LIKE '" & Counters & "/*'")) = True, "0", dtAssetRegister.Compute("SUM(Amount)", "TranType = 'Sale' and PayMode = 'Cash' and Convert(TranDate, 'System.String') LIKE '" & Counters & "/*'"))
                     today_loanpayments = IIf(IsDBNull(dtLoanAcRegister.Compute("SUM(TotalAmt)", "(TranType = 'Opening Balance' OR TranType = 'Loan Top Up') and PayMode = 'Cash' and Convert(TranDate, 'System.String') LIKE '" & Counters & "/*'")) = True, "0", dtLoanAcRegister.Compute("SUM(TotalAmt)", "(TranType = 'Opening Balance' OR TranType = 'Loan Top Up') and PayMode = 'Cash' and Convert(TranDate, 'System.String') LIKE '" & Counters & "/*'"))
@@ -1267,6 +1267,8 @@ Public Class CashBookReportForm
     ''' </summary>
     Private Sub BackgroundSearch_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundSearch.RunWorkerCompleted
         If cancelflag Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             cancelflag = False
             Exit Sub

@@ -37,6 +37,8 @@ Public Class CashTransferSearchForm
         ' By the time this handler runs the worker no longer reports IsBusy, so this Close passes
         ' through FormClosing.
         If CancelandExit Then
+            ' A disabled form does not close under Mono.
+            Enabled = True
             Close()
             CancelandExit = False
             Exit Sub
@@ -77,7 +79,8 @@ Public Class CashTransferSearchForm
         If e.RowIndex >= 0 Then
             ' Serial numbers are written at paint time, so they follow display order and start at
             ' 1: row index 0 shows 1.
-            TransfersGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            ' Set only when it changes: setting a cell repaints its row.
+            If Not Equals(TransfersGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then TransfersGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
 
     End Sub
@@ -153,6 +156,8 @@ Public Class CashTransferSearchForm
 
     Private Sub BackgroundSearch_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles SearchWorker.RunWorkerCompleted
         If CancelandExit Then
+            ' A disabled form does not close under Mono.
+            Enabled = True
             Close()
             CancelandExit = False
             Exit Sub

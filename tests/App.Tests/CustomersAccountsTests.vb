@@ -1,0 +1,589 @@
+Imports System.Data.SqlServerCe
+
+<Collection("Program")>
+Public Class CustomersAccountsTests
+    Private ReadOnly program As ProgramFixture
+
+    Public Sub New(program As ProgramFixture)
+        Me.program = program
+    End Sub
+
+    ''' <summary>One value from the program's data file.</summary>
+    Private Shared Function Scalar(sql As String, ParamArray values() As Object) As Object
+        Using con As New SqlCeConnection(BillingData.GetConnectionString()), cmd As New SqlCeCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            con.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Runs a statement on the program's data file.</summary>
+    Private Shared Sub Exec(sql As String, ParamArray values() As Object)
+        Using con As New SqlCeConnection(BillingData.GetConnectionString()), cmd As New SqlCeCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            con.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>A customer as the customer form saves one; its ClientId is its name.</summary>
+    Private Shared Function NewCustomer(name As String, mobile As String) As String
+        Exec("INSERT INTO ClientRegister (ClientId, RegDate, FullName, Address, MobileNo, State, Status, CreditAllowed, Deleted) VALUES (@p0, @p1, @p0, 'Road 1', @p2, 'Delhi', 'ACTIVE', 1, 0)", name, Now.Date, mobile)
+        Return name
+    End Function
+
+    ''' <summary>Runs a form's own event handler, as its control would.</summary>
+    Private Shared Sub Run(target As Object, handler As String, Optional e As EventArgs = Nothing)
+        Dim m = target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
+        m.Invoke(target, If(m.GetParameters().Length = 0, Nothing, {target, If(e, EventArgs.Empty)}))
+    End Sub
+
+    Private Shared Sub WaitUntil(done As Func(Of Boolean))
+        Dim until = Now.AddSeconds(15)
+        Do Until done() OrElse Now > until
+            Dialogs.Pump(50)
+        Loop
+    End Sub
+
+    ''' <summary>The customer's own form, opened as the customer search opens it.</summary>
+    Private Function OpenCustomer(id As String) As CustomerAccountForm
+        My.Forms.DashboardForm.SelectedId = id
+        My.Forms.CustomerAccountForm.Show(program.Dashboard)
+        Return My.Forms.CustomerAccountForm
+    End Function
+
+    ''' <summary>A customer template as the import form reads it: a header row, then one row a customer.</summary>
+    Private Shared Function CustomerSheet(ParamArray rows()() As String) As String
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
+        Using pkg As New OfficeOpenXml.ExcelPackage()
+            Dim sheet = pkg.Workbook.Worksheets.Add("Customers")
+            sheet.Cells(1, 1).Value = "FULL NAME"
+            For r = 0 To rows.Length - 1
+                For c = 0 To rows(r).Length - 1
+                    sheet.Cells(r + 2, c + 1).Value = rows(r)(c)
+                Next
+            Next
+            pkg.SaveAs(New IO.FileInfo(file))
+        End Using
+        Return file
+    End Function
+
+    ''' <summary>A bank account as the add-bank form saves one.</summary>
+    Private Shared Sub NewBank(name As String, opening As Decimal)
+        Exec("INSERT INTO BankMaster (AccountName, BankName, AccountNo, OpeningBalance, BalanceType, Deleted) VALUES (@p0, 'First Bank', '101', @p1, 'Cr', 0)", name, opening)
+    End Sub
+
+    ''' <summary>The amount of a balance label such as "Rs 1,200.00 Cr", negative when it reads Dr.</summary>
+    Private Shared Function Amount(label As String) As Decimal
+        Dim parts = label.Split(" "c)
+        Return Decimal.Parse(parts(1), Globalization.NumberStyles.Any, Globalization.CultureInfo.GetCultureInfo("en-IN")) * If(parts(2) = "Dr" AndAlso Not parts(1).StartsWith("-"), -1, 1)
+    End Function
+
+    ''' <summary>Acts once on each modal window of the given type that the program shows, from the window's own message loop.</summary>
+    Private Shared Sub OnModal(Of T As Form)(dlg As Dialogs, act As Action(Of T))
+        Dim seen As New List(Of Form)
+        dlg.OnDialog = Sub(d)
+                           If TypeOf d Is T AndAlso Not seen.Contains(d) Then
+                               seen.Add(d)
+                               d.BeginInvoke(Sub() act(DirectCast(d, T)))
+                           End If
+                       End Sub
+    End Sub
+
+    ''' <summary>Closes every window the test opened, leaving the main window alone.</summary>
+    Private Shared Sub CloseForms()
+        Dim others = Function() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name <> "frmdashboard").ToList()
+        WaitUntil(Function()
+                      others().ForEach(Sub(f) f.Close())
+                      Dialogs.Pump(50)
+                      Return others().Count = 0
+                  End Function)
+    End Sub
+
+    <Fact>
+    Public Sub NewClientSavesTheCustomerAndItsOpeningBalance()
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.NewClientMenuItem.PerformClick()
+                Dim f = My.Forms.CustomerAccountForm
+                Assert.True(f.Visible, String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & x.Visible)))
+                f.NameTextBox.Text = "Cust SAL32"
+                f.AddressTextBox.Text = "1 Main Road"
+                f.ContactTextBox.Text = "9876500032"
+                f.StateComboBox.Text = f.StateComboBox.Items(0).ToString()
+                f.OpeningBalanceBox.Text = "150"
+                f.DebitRadio.Checked = True
+                f.ProfileSaveButton.PerformClick()
+                Dim id = Scalar("Select ClientId from ClientRegister where FullName = @p0", "Cust SAL32")
+                Assert.NotNull(id)
+                Assert.Equal(150D, CDec(Scalar("Select DrAmt from AccountRegister where AccountId = @p0 and TranType = 'OPENING BALANCE'", id)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub SearchAndManageClientsFindsAndDeletesTheCustomer()
+        Dim id = NewCustomer("Cust SAL33", "9876500033")
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.SearchClientsMenuItem.PerformClick()
+                Dim f = My.Forms.SearchCustomersForm
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy)
+                f.KeywordTextBox.Text = "Cust SAL33"
+                f.SearchButton.PerformClick()
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy AndAlso f.ClientsGrid.Rows.Count = 1)
+                Assert.Equal(id, f.ClientsGrid.Rows(0).Cells(1).Value)
+                f.ClientsGrid.Rows(0).Cells(0).Value = True
+                f.DeleteLink.Links(0).Enabled = True
+                Run(f, "DeleteLink_LinkClicked", New LinkLabelLinkClickedEventArgs(f.DeleteLink.Links(0)))
+                Assert.Equal(True, Scalar("Select Deleted from ClientRegister where ClientId = @p0", id))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CustomerLedgerRunsTheBalanceFromTheOpeningEntries()
+        Dim id = NewCustomer("Cust SAL34", "9876500034")
+        Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, DrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Sale', 400, 'Sale', '1')", id, Now.Date.AddDays(-60))
+        Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Cash Payment', 100, 'Payments', '1')", id, Now.Date)
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim f = OpenCustomer(id)
+                f.MainTabControl.SelectedTab = f.AccountsTab
+                WaitUntil(Function() Not f.AccountLoadWorker.IsBusy AndAlso f.AccountsGrid.Rows.Count > 0)
+                Dim rows = f.AccountsGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CDec(r.Cells(4).Value)).ToList()
+                Assert.Equal({-400D, -300D, -300D}, rows)
+                Assert.Contains("-300.00", f.AccountBalanceLabel.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReceivePaymentCreditsTheCustomerAndAdvancesTheReceiptNumber()
+        Dim id = NewCustomer("Cust SAL35", "9876500035")
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.Button02.PerformClick()
+                Dim f = My.Forms.ClientPaymentForm
+                f.ClientComboBox.SelectedIndex = -1
+                f.ClientComboBox.SelectedIndex = f.ClientComboBox.FindStringExact("Cust SAL35")
+                Assert.Equal("9876500035", f.MobileTextBox.Text)
+                f.AmountTextBox.Text = "500"
+                f.SaveButton.PerformClick()
+                Assert.Equal(500D, CDec(Scalar("Select Amount from PaymentRegister where AccountId = @p0", id)))
+                Assert.Equal(500D, CDec(Scalar("Select CrAmt from AccountRegister where AccountId = @p0 and TranType = 'Payments'", id)))
+                Assert.False(String.IsNullOrEmpty(CStr(Scalar("Select ReceiptNo from PaymentRegister where AccountId = @p0", id))))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OnAccountPaymentFromTheCustomerAccountIsSaved()
+        Dim id = NewCustomer("Cust SAL36", "9876500036")
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim account = OpenCustomer(id)
+                account.MainTabControl.SelectedTab = account.AccountsTab
+                account.PaymentButton.PerformClick()
+                Dim f = My.Forms.CustomerPaymentForm
+                f.AmountTextBox.Text = "250"
+                f.SaveButton.PerformClick()
+                Assert.Equal(250D, CDec(Scalar("Select Amount from PaymentRegister where AccountId = @p0", id)))
+                Assert.Equal(250D, CDec(Scalar("Select CrAmt from AccountRegister where AccountId = @p0", id)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AccountAdjustmentFromTheCustomerAccountIsSaved()
+        Dim id = NewCustomer("Cust SAL37", "9876500037")
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim account = OpenCustomer(id)
+                account.MainTabControl.SelectedTab = account.AccountsTab
+                account.AdjustmentsButton.PerformClick()
+                Dim f = My.Forms.AccountAdjustmentForm
+                f.CreditNoteRadio.Checked = True
+                f.AmountTextBox.Text = "75"
+                f.SaveButton.PerformClick()
+                Assert.Equal("Credit Note", Scalar("Select AdjType from AccountAdjustments where AccountId = @p0", id))
+                Assert.Equal(75D, CDec(Scalar("Select CrAmt from AccountRegister where AccountId = @p0", id)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PaymentDueAlertIsSavedAndEdited()
+        Dim id = NewCustomer("Cust SAL38", "9876500038")
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim account = OpenCustomer(id)
+                account.MainTabControl.SelectedTab = account.AlertsTab
+                account.AlertPayTypeCombo.SelectedIndex = 0
+                account.AlertAmountBox.Text = "300"
+                account.AlertSaveButton.PerformClick()
+                Dim alertId = Scalar("Select Id from AlertRegister where AccountId = @p0", id)
+                Assert.Equal(300D, CDec(Scalar("Select Amount from AlertRegister where Id = @p0", alertId)))
+                Run(account, "ShowAlertMenu", New DataGridViewCellEventArgs(1, 0))
+                account.AlertMenuItem.PerformClick()
+                Dim editor = My.Forms.AlertEditForm
+                Assert.Equal("300", editor.AmountTextBox.Text.Split("."c)(0))
+                editor.AmountTextBox.Text = "350"
+                editor.SaveButton.PerformClick()
+                Assert.Equal(350D, CDec(Scalar("Select Amount from AlertRegister where Id = @p0", alertId)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub CustomerLoanSplitsTheAmountIntoMonthlyInstalmentsAndPrintsTheSchedule()
+        Dim id = NewCustomer("Cust SAL39", "9876500039")
+        Using dlg As New Dialogs("Yes")
+            Try
+                My.Forms.SearchCustomerLoansForm.Show(program.Dashboard)
+                Dim search = My.Forms.SearchCustomerLoansForm
+                WaitUntil(Function() Not search.BackgroundLoadGrid.IsBusy)
+                search.btnadd.PerformClick()
+                Dim f = My.Forms.CustomerLoanForm
+                f.CustomerComboBox.SelectedIndex = -1
+                f.CustomerComboBox.SelectedIndex = f.CustomerComboBox.FindStringExact("Cust SAL39")
+                Assert.Equal("9876500039", f.ContactNoBox.Text)
+                f.LoanAccountNameBox.Text = "Gold Loan"
+                f.LoanAmountBox.Text = "1000"
+                f.EmiCountBox.Text = "3"
+                f.SaveButton.PerformClick()
+                Dim loanId = Scalar("Select Id from LoanRegister where ClientId = @p0", id)
+                Dim emis As New List(Of Decimal)
+                Using con As New SqlCeConnection(BillingData.GetConnectionString()), cmd As New SqlCeCommand("Select EMIAmt from LoanSchedule where LoanTranId = @p0 Order By Id", con)
+                    cmd.Parameters.AddWithValue("@p0", loanId.ToString())
+                    con.Open()
+                    Using r = cmd.ExecuteReader()
+                        While r.Read()
+                            emis.Add(CDec(r(0)))
+                        End While
+                    End Using
+                End Using
+                Assert.Equal({333.33D, 333.33D, 333.34D}, emis)
+                Assert.Equal(1000D, CDec(Scalar("Select DrAmt from AccountRegister where AccountId = @p0 and TranType = 'Loan Account'", id)))
+                Run(f, "PrintScheduleLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.True(My.Forms.PrintPreviewForm.PrintButton.Enabled, String.Join("|", dlg.Shown) & String.Join("|", ProgramFixture.Errors))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SearchAndManageCustomerLoansDeletesTheLoanAndItsSchedule()
+        Dim id = NewCustomer("Cust SAL40", "9876500040")
+        Exec("INSERT INTO LoanRegister (TranDate, ContactNo, ClientName, ClientId, LoanId, LoanAcName, LoanAmount, NoofEMI, MonthlyEMI, Status, Deleted) VALUES (@p0, '9876500040', @p1, @p1, '940', 'Car Loan 40', 500, 1, 500, 'PENDING', 0)", Now.Date, id)
+        Dim loanId = Scalar("Select Id from LoanRegister where ClientId = @p0", id)
+        Exec("INSERT INTO LoanSchedule (LoanTranId, EMIDate, EMIType, EMIAmt, PaidAmt, Status) VALUES (@p0, @p1, 'Installment', 500, 0, 'UNPAID')", loanId.ToString(), Now.Date)
+        Using dlg As New Dialogs("Yes")
+            Try
+                My.Forms.SearchCustomerLoansForm.Show(program.Dashboard)
+                Dim f = My.Forms.SearchCustomerLoansForm
+                WaitUntil(Function() Not f.BackgroundLoadGrid.IsBusy)
+                f.txtkeyword.Text = "Car Loan 40"
+                f.btnsearch.PerformClick()
+                WaitUntil(Function() Not f.BackgroundLoadGrid.IsBusy AndAlso f.DataGridView1.Rows.Count = 1)
+                f.DataGridView1.Rows(0).Cells(0).Value = True
+                Run(f, "LinkDelete_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.Null(Scalar("Select Id from LoanRegister where Id = @p0", loanId))
+                Assert.Null(Scalar("Select Id from LoanSchedule where LoanTranId = @p0", loanId.ToString()))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub ImportCustomersAddsEachRowWithItsOpeningBalance()
+        Dim file = CustomerSheet({"cust sal41", "Road 41", "Pune", "Maharashtra", "India", "411001", "", "", "9876500041", "", "", "", "", "", "", "-120.5", "Y", "900"})
+        Using dlg As New Dialogs("OK")
+            Try
+                My.Forms.ImportCustomersForm.Show(program.Dashboard)
+                Dim f = My.Forms.ImportCustomersForm
+                f.FilePathTextBox.Text = file
+                f.ShowPreviewButton.PerformClick()
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy AndAlso f.PreviewGrid.Visible)
+                Assert.True(f.ImportOptionsGroupBox.Visible, String.Join("|", dlg.Shown))
+                f.IgnoreExistingRadio.Checked = True
+                f.ImportButton.PerformClick()
+                WaitUntil(Function() f.IsDisposed)
+                Dim id = Scalar("Select ClientId from ClientRegister where MobileNo = '9876500041'")
+                Assert.Equal("Cust Sal41", Scalar("Select FullName from ClientRegister where ClientId = @p0", id))
+                Assert.Equal(120.5D, CDec(Scalar("Select DrAmt from AccountRegister where AccountId = @p0 and TranType = 'OPENING BALANCE'", id)))
+            Finally
+                CloseForms()
+                IO.File.Delete(file)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportCustomersRefusesRowsWithoutRequiredFieldsOrWithARepeatedMobile()
+        Dim file = CustomerSheet({"Cust SAL41 C", "", "", "Delhi", "", "", "", "", "9876500142"},
+                                 {"Cust SAL41 D", "Road", "", "Delhi", "", "", "", "", "9876500143"},
+                                 {"Cust SAL41 E", "Road", "", "Delhi", "", "", "", "", "9876500143"})
+        Using dlg As New Dialogs("OK")
+            Try
+                My.Forms.ImportCustomersForm.Show(program.Dashboard)
+                Dim f = My.Forms.ImportCustomersForm
+                f.FilePathTextBox.Text = file
+                f.ShowPreviewButton.PerformClick()
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy AndAlso f.PreviewGrid.Visible)
+                Assert.Equal("Invalid : 3", f.InvalidRecordsLabel.Text)
+                Assert.False(f.ImportOptionsGroupBox.Visible)
+                Assert.True(f.ErrorsLabel.Visible)
+            Finally
+                CloseForms()
+                IO.File.Delete(file)
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub CashBookTransfersCashToABankAndTakesAdjustments()
+        NewBank("Bank Cashbook", 0)
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.CashBookMenuItem.PerformClick()
+                Dim f = My.Forms.CashBookReportForm
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                Dim before = Amount(f.lbltotal.Text)
+                OnModal(Of CashBankTransferForm)(dlg, Sub(t)
+                                                          t.AccountComboBox.SelectedItem = "Bank Cashbook"
+                                                          t.AmountTextBox.Text = "100"
+                                                          t.SaveButton.PerformClick()
+                                                      End Sub)
+                Run(f, "btntransfer_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                Assert.Equal(before - 100D, Amount(f.lbltotal.Text))
+                Assert.Equal(100D, CDec(Scalar("Select AdjAmt from AccountAdjustments where AccountType = 'BANK' and AccountId = 'Bank Cashbook' and AdjType = 'Credit Amount'")))
+                OnModal(Of AccountAdjustmentForm2)(dlg, Sub(a)
+                                                            a.CreditRadioButton.Checked = True
+                                                            a.AmountTextBox.Text = "40"
+                                                            a.SaveButton.PerformClick()
+                                                            a.Close()
+                                                        End Sub)
+                Run(f, "btnacadjustments_Click")
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                Assert.Equal(before - 60D, Amount(f.lbltotal.Text))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BankBookTransfersToAnotherBankAndToCash()
+        NewBank("Bank Alpha", 1000)
+        NewBank("Bank Beta", 0)
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.MenuItem062.PerformClick()
+                Dim f = My.Forms.BankAccountForm
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Dim row = f.CategoryGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "Bank Alpha").Index
+                Run(f, "CategoryGrid_CellClick", New DataGridViewCellEventArgs(0, row))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.Equal(1000D, Amount(f.BalanceLabel.Text))
+                OnModal(Of BankTransferForm)(dlg, Sub(t)
+                                                      t.AccountCombo.SelectedItem = "Bank Beta"
+                                                      t.AmountBox.Text = "300"
+                                                      t.SaveButton.PerformClick()
+                                                  End Sub)
+                Run(f, "BankToBankLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.Equal(700D, Amount(f.BalanceLabel.Text))
+                OnModal(Of CashBankTransferForm)(dlg, Sub(t)
+                                                          t.AmountTextBox.Text = "200"
+                                                          t.SaveButton.PerformClick()
+                                                      End Sub)
+                Run(f, "TransferLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.Equal(500D, Amount(f.BalanceLabel.Text))
+                Assert.Equal(300D, CDec(Scalar("Select AdjAmt from AccountAdjustments where AccountId = 'Bank Beta' and AdjType = 'Credit Amount'")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BankMasterAddsABankAccountAndRefusesATakenName()
+        Using dlg As New Dialogs("OK")
+            Try
+                program.Dashboard.MenuItem20.PerformClick()
+                Dim f = My.Forms.BankAccountForm
+                For Each name In {"Bank Gamma", "Bank Gamma"}
+                    OnModal(Of AddBankAccountForm)(dlg, Sub(a)
+                                                            a.AccountNameTextBox.Text = name
+                                                            a.OpeningBalanceTextBox.Text = "250"
+                                                            a.SaveButton.PerformClick()
+                                                            If a.Visible Then a.Close()
+                                                        End Sub)
+                    Run(f, "AddBankAccountLabel_Click")
+                Next
+                Assert.Equal(1, CInt(Scalar("Select Count(*) from BankMaster where AccountName = 'Bank Gamma'")))
+                Assert.Contains(f.CategoryGrid.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells(0).Value) = "Bank Gamma")
+                Assert.Single(dlg.Shown.Where(Function(m) m.Contains("already exist")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExpenseMasterAddsAnExpenseHeadAndRefusesATakenName()
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.MenuItem12.PerformClick()
+                Dim f = My.Forms.ExpenseMasterForm
+                For Each name In {"Head Rent", "Head Rent", ""}
+                    f.NameTextBox.Text = name
+                    f.SaveButtonControl.PerformClick()
+                Next
+                Assert.Equal(1, CInt(Scalar("Select Count(*) from ExpenseMaster where ExpenseName = 'Head Rent'")))
+                Assert.Single(dlg.Shown.Where(Function(m) m.Contains("already exist")))
+                Assert.Single(dlg.Shown.Where(Function(m) m.Contains("mandatory")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OtherExpenseIsSavedUnderAKnownHeadOnly()
+        Exec("INSERT INTO ExpenseMaster (ExpenseName, CreatedBy, CreatedOn, Deleted) VALUES ('Head Power', 'ADMIN', @p0, 0)", Now)
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.AddExpenseButton.PerformClick()
+                My.Forms.ExpenseTypeForm.OtherExpenseButton.PerformClick()
+                Dim f = My.Forms.ExpenseDetailsForm
+                For Each head In {"Head Unknown", "Head Power"}
+                    f.ExpenseTypeComboBox.Text = head
+                    f.AmountTextBox.Text = "75"
+                    f.PaidToTextBox.Text = "Power Board"
+                    f.PayModeComboBox.SelectedIndex = 1
+                    f.PaidByComboBox.Text = "Admin"
+                    f.SaveButton.PerformClick()
+                Next
+                Assert.Contains(dlg.Shown, Function(m) m.Contains("Invalid Expense Type"))
+                Assert.Equal(75D, CDec(Scalar("Select r.Amount from ExpenseRegister r inner join ExpenseMaster m on r.Type = m.Id where m.ExpenseName = 'Head Power' and r.PaidTo = 'Power Board'")))
+                Assert.Equal(1, CInt(Scalar("Select Count(*) from ExpenseRegister where PaidTo = 'Power Board'")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GstExpenseBillIsSavedWithItsLineAndTax()
+        Exec("INSERT INTO ExpenseMaster (ExpenseName, CreatedBy, CreatedOn, Deleted) VALUES ('Head Stationery', 'ADMIN', @p0, 0)", Now)
+        Exec("INSERT INTO SupplierRegister (CompanyName, Address, TaxState, Status, Deleted) VALUES ('Paper House', 'Road 2', 'Delhi', 'ACTIVE', 0)")
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.FourteenthMenuItem2.PerformClick()
+                Dim f = My.Forms.IndirectExpenseForm
+                f.TypeCombo.SelectedIndex = 1
+                f.VendorCombo.Text = "Paper House"
+                Run(f, "OnSupplierLeave")
+                f.StateCombo.SelectedIndex = f.StateCombo.FindStringExact("Delhi")
+                f.ExpenseCategoryComboBox.Text = "Head Stationery"
+                f.ItemBox.Text = "Copier Paper"
+                f.UnitOfMeasureCombo.Text = "PCS"
+                f.QuantityTextBox.Text = "2"
+                f.PurchasePriceBox.Text = "50"
+                f.TotalPriceTextBox.Text = "100.00"
+                f.ItemTaxCombo.Text = "18"
+                f.AddButton.PerformClick()
+                f.SaveButton.PerformClick()
+                Assert.Equal(118D, CDec(Scalar("Select TotalAmount from IndirectExpenses where SupplierName = 'Paper House'")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GstPaymentNeedsEachTaxPartAndAddsToTheTaxTotal()
+        Using dlg As New Dialogs("Yes")
+            Try
+                My.Forms.TaxPaymentForm.Show(program.Dashboard)
+                Dim f = My.Forms.TaxPaymentForm
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                OnModal(Of PaymentForm)(dlg, Sub(p)
+                                                 p.AmountTextBox.Text = "500"
+                                                 p.RemarksTextBox.Text = "GST return paid"
+                                                 p.SaveButton.PerformClick()
+                                                 p.CgstTextBox.Text = "250"
+                                                 p.SgstTextBox.Text = "250"
+                                                 p.IgstTextBox.Text = "0"
+                                                 p.SaveButton.PerformClick()
+                                             End Sub)
+                f.btnadd.PerformClick()
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                Assert.Single(dlg.Shown.Where(Function(m) m.Contains("CGST, SGST and IGST")))
+                Assert.Equal(250D, CDec(Scalar("Select CGSTAmt from TaxPayRegister where TaxAcId = 'GST' and Remarks = 'GST return paid'")))
+                Assert.Contains("500.00", f.lblbalance.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CapitalAccountTakesCapitalLessDrawingsAndRefusesATakenName()
+        Using dlg As New Dialogs("Yes")
+            Try
+                My.Forms.CapitalAccountForm.Show(program.Dashboard)
+                Dim f = My.Forms.CapitalAccountForm
+                For i = 1 To 2
+                    OnModal(Of AddCapitalAccountForm)(dlg, Sub(a)
+                                                               a.AcNameTextBox.Text = "Partner Ajay"
+                                                               a.SaveButton.PerformClick()
+                                                               If a.Visible Then a.Close()
+                                                           End Sub)
+                    Run(f, "lbladdcapitalac_Click")
+                Next
+                Assert.Single(dlg.Shown.Where(Function(m) m.Contains("already exist")))
+                Dim row = f.CategoryGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "Partner Ajay").Index
+                Run(f, "DataGridViewCategory_CellClick", New DataGridViewCellEventArgs(0, row))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                OnModal(Of CapitalEntryForm)(dlg, Sub(c)
+                                                      c.AmountTextBox.Text = "1000"
+                                                      c.PayModeComboBox.SelectedIndex = 1
+                                                      c.SaveButton.PerformClick()
+                                                  End Sub)
+                f.AddCapitalButton.PerformClick()
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                OnModal(Of DrawingForm)(dlg, Sub(d)
+                                                 d.AmountBox.Text = "200"
+                                                 d.SaveButton.PerformClick()
+                                             End Sub)
+                Run(f, "btndrawing_Click", New LinkLabelLinkClickedEventArgs(Nothing))
+                Run(f, "DataGridViewCategory_CellClick", New DataGridViewCellEventArgs(0, row))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.EndsWith(" 800.00", f.BalanceLabel.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+End Class
