@@ -51,6 +51,7 @@ Public Class Dialogs
     End Sub
 
     Private Sub AnswerOpenBoxes(sender As Object, e As EventArgs)
+        KeepFromFinalizer()
         For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
             Dim text = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(box)
             Shown.Add(box.Text & ": " & CStr(text))
@@ -69,9 +70,20 @@ Public Class Dialogs
     Public Shared Sub Pump(Optional milliseconds As Integer = 200)
         Dim until = DateTime.Now.AddMilliseconds(milliseconds)
         Do
+            KeepFromFinalizer()
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop While DateTime.Now < until
+    End Sub
+
+    ''' <summary>
+    ''' Under Mono the finalizer of a window that the program shows and never disposes detaches it from its owner on the
+    ''' finalizer thread, which fails there and ends the test run; the windows seen open are left to the collector alone.
+    ''' </summary>
+    Private Shared Sub KeepFromFinalizer()
+        For Each f As Form In Application.OpenForms
+            GC.SuppressFinalize(f)
+        Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
