@@ -55,7 +55,7 @@ Partial Public Class AccountsForm
     End Sub
 
     Private Sub NumberRows(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles DataGridViewPurchases.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(DataGridViewPurchases.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Numbers are written at paint time, so they follow the displayed order after sorting.
             ' The header row (-1) is skipped.
             DataGridViewPurchases.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1

@@ -97,7 +97,7 @@ Public Class LowLevelStocksForm
     End Sub
 
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles ProductGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(Me.ProductGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Serial numbers are not stored. Each painted row shows its index plus one, so the
             ' first row shows 1.
             Me.ProductGrid.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)

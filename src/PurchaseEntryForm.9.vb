@@ -290,8 +290,8 @@ Partial Public Class PurchaseEntryForm
         SerialsGrid.ClearSelection()
     End Sub
     Private Sub OnRowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles SerialsGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
-            ' Row numbers are rewritten on every paint, so they stay 1..n after a reload or a
+        If e.RowIndex >= 0 AndAlso Not Equals(SerialsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
+            ' Row numbers are rewritten at paint time when they differ, so they stay 1..n after a reload or a
             ' reorder instead of coming from the data.
             SerialsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If

@@ -265,11 +265,11 @@ Public Class PurchaseOrderSearchForm
 #Region " OrdersGrid "
 
     ''' <summary>
-    ''' The serial number is rewritten on every paint, so it follows the displayed order and
+    ''' The serial number is rewritten at paint time when it differs, so it follows the displayed order and
     ''' survives sorting.
     ''' </summary>
     Private Sub OrdersGrid_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles OrdersGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(OrdersGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             OrdersGrid.Rows(e.RowIndex).Cells(1).Value = CInt(e.RowIndex + 1)
         End If
     End Sub

@@ -473,8 +473,8 @@ Partial Public Class PurchaseReturnForm
         SerialsGrid.ClearSelection()
     End Sub
     Private Sub NumberRows(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles SerialsGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
-            ' Cell 0 is rewritten on every paint with a 1-based row number, so row index 0 shows
+        If e.RowIndex >= 0 AndAlso Not Equals(SerialsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
+            ' Cell 0 is rewritten at paint time with a 1-based row number when it differs, so row index 0 shows
             ' 1. This stays correct after reloads and sorting.
             SerialsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If

@@ -241,11 +241,11 @@ Public Class PurchaseReturnSearchForm
     End Sub
 
     ''' <summary>
-    ''' Column 1 is unbound. The serial number is rewritten on every paint, so it follows display
+    ''' Column 1 is unbound. The serial number is rewritten at paint time when it differs, so it follows display
     ''' order after sorting and never sticks to a record.
     ''' </summary>
     Private Sub DataGridView_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DataGridView.RowPrePaint
-        If (e.RowIndex >= 0) Then
+        If (e.RowIndex >= 0) AndAlso Not Equals(DataGridView.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             DataGridView.Rows(e.RowIndex).Cells(1).Value = (e.RowIndex + 1)
         End If
     End Sub

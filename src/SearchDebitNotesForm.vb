@@ -227,7 +227,7 @@ Public Class SearchDebitNotesForm
     End Sub
 
     Private Sub NotesGrid_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles NotesGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(NotesGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Serial numbers are written at paint time from the displayed row position, so they
             ' stay 1, 2, 3… after the user sorts a column.
             NotesGrid.Rows(e.RowIndex).Cells(1).Value = (e.RowIndex + 1)

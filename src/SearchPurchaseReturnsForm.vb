@@ -133,11 +133,11 @@ Public Class SearchPurchaseReturnsForm
     End Sub
 
     ''' <summary>
-    ''' The serial column is unbound and rewritten on every paint, so numbers follow display order
+    ''' The serial column is unbound and rewritten at paint time when it differs, so numbers follow display order
     ''' after sorting.
     ''' </summary>
     Private Sub DataGridView1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DataGridView1.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(DataGridView1.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             DataGridView1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub

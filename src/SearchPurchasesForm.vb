@@ -344,11 +344,11 @@ Public Class SearchPurchasesForm
     End Sub
 
     ''' <summary>
-    ''' S. No. is unbound and rewritten on every paint from the display position, so it stays 1..n
+    ''' S. No. is unbound and rewritten at paint time from the display position when it differs, so it stays 1..n
     ''' after the user sorts a column.
     ''' </summary>
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DataGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(DataGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             DataGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub

@@ -177,7 +177,7 @@ Public Class SupplierSearchForm
         End If
     End Sub
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles DataGridView1.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(DataGridView1.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Serial numbers are written at paint time from the row index. They always run from 1
             ' to n in display order and are never stored in dt.
             DataGridView1.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1

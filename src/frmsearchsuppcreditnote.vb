@@ -216,7 +216,7 @@ Public Class frmsearchsuppcreditnote
 
     Private Sub DataGridView1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DataGridView1.RowPrePaint
         'Change Rowheader value
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(DataGridView1.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' The serial number is rewritten from the row index on every paint, so it follows the
             ' displayed order rather than the data.
             DataGridView1.Rows(e.RowIndex).Cells(1).Value = (e.RowIndex + 1)
