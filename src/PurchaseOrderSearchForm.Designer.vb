@@ -320,7 +320,7 @@ Partial Class PurchaseOrderSearchForm
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.OrdersGrid.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.OrdersGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.OrdersGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectColumn, Me.SerialColumn, Me.StatusColumn, Me.TypeColumn, Me.OrderNoColumn, Me.DateColumn, Me.SupplierColumn, Me.ContactColumn, Me.AddressColumn, Me.GstinColumn, Me.StateColumn, Me.TotalColumn, Me.ValidTillColumn})
+        Me.OrdersGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectColumn, Me.SerialColumn, Me.TypeColumn, Me.OrderNoColumn, Me.DateColumn, Me.SupplierColumn, Me.ContactColumn, Me.AddressColumn, Me.GstinColumn, Me.StateColumn, Me.TotalColumn, Me.ValidTillColumn})
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle3.Font = New System.Drawing.Font("Segoe UI", 9.0!)

@@ -168,7 +168,7 @@ Partial Class SearchPurchasesForm
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DataGrid.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.DataGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectColumn, Me.SerialColumn, Me.StatusColumn, Me.TypeColumn, Me.PurchaseIdColumn, Me.PurchaseDateColumn, Me.SupplierColumn, Me.ContactColumn, Me.StateColumn, Me.BillNoColumn, Me.TotalColumn})
+        Me.DataGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectColumn, Me.SerialColumn, Me.TypeColumn, Me.PurchaseIdColumn, Me.PurchaseDateColumn, Me.SupplierColumn, Me.ContactColumn, Me.StateColumn, Me.BillNoColumn, Me.TotalColumn})
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle3.Font = New System.Drawing.Font("Segoe UI", 9.0!)
