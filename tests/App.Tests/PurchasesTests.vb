@@ -123,6 +123,80 @@ Public Class PurchasesTests
     End Sub
 
 
+    ' PUR-04
+    <Fact>
+    Public Sub ManageOrdersExportsConvertsToABillAndCloses()
+        Dim supplier = Unique("Supplier"), item = Unique("Item")
+        Try
+            NewSupplier(supplier)
+            NewProduct(item, 30D)
+            Dim converted = SavedOrder(supplier, item, "5", "30"), closed = SavedOrder(supplier, item, "1", "30")
+            Dim list = DirectCast(Open(program.Dashboard.FourthMenuItem2), PurchaseOrderSearchForm)
+            Dialogs.Pump(1000)
+            Assert.True(IO.File.Exists(ExportTo(Sub() list.ExportButton.PerformClick())))
+            Using New Dialogs("Yes")
+                Pick(list.OrdersGrid, 12, closed)
+                list.MarkClosedMenuItem.PerformClick()
+            End Using
+            Assert.Equal(True, CBool(Scalar("Select isClosed from PurchaseOrders where Id = @p0", closed)))
+            Invoke(list, "OrdersGrid_CellClick", New DataGridViewCellEventArgs(2, Pick(list.OrdersGrid, 12, converted)))
+            list.ConvertToBillMenuItem.PerformClick()
+            Dim bill = DirectCast(LastForm(), PurchaseEntryForm)
+            bill.BillNoBox.Text = Unique("B")
+            Using New Dialogs("Yes")
+                bill.SaveButton.PerformClick()
+            End Using
+            Assert.Equal(150D, CDec(Scalar("Select TotalAmount from ProductPurchases where POId = @p0", converted)))
+            Assert.Equal(True, CBool(Scalar("Select isClosed from PurchaseOrders where Id = @p0", converted)))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    ' PUR-05
+    <Fact>
+    Public Sub PurchaseReturnSavesItsItemsAndPrints()
+        Dim supplier = Unique("Supplier"), item = Unique("Item")
+        Try
+            NewSupplier(supplier)
+            NewProduct(item, 25D)
+            Dim id = SavedReturn(supplier, item, "2", "25")
+            Assert.Equal(50D, CDec(Scalar("Select TotalAmount from ProductPurchaseReturns where Id = @p0", id)))
+            Assert.Equal("2", Scalar("Select Qty from PurchaseReturnParticulars where ReturnTranId = @p0", id))
+            Dim form = DirectCast(Open(program.Dashboard.SecondMenuItem2), PurchaseReturnSearchForm)
+            Dialogs.Pump(1000)
+            Invoke(form, "DataGridView_CellClick", New DataGridViewCellEventArgs(2, Pick(form.DataGridView, 10, id)))
+            Using New Dialogs("OK")
+                form.PrintExportMenuItem.PerformClick()
+                Dialogs.Pump(1500)
+            End Using
+            Assert.True(PreviewPages() > 0)
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    ' PUR-06
+    <Fact>
+    Public Sub ManageReturnsExportsAndDeletesAReturn()
+        Dim supplier = Unique("Supplier"), item = Unique("Item")
+        Try
+            NewSupplier(supplier)
+            NewProduct(item, 10D)
+            Dim id = SavedReturn(supplier, item, "1", "10")
+            Dim list = DirectCast(Open(program.Dashboard.SecondMenuItem2), PurchaseReturnSearchForm)
+            Dialogs.Pump(1000)
+            Assert.True(IO.File.Exists(ExportTo(Sub() list.ExportButton.PerformClick())))
+            Using New Dialogs("Yes")
+                Pick(list.DataGridView, 10, id)
+                list.DeleteMenuItem.PerformClick()
+            End Using
+            Assert.Equal(True, CBool(Scalar("Select Deleted from ProductPurchaseReturns where Id = @p0", id)))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
     ' ---- helpers ----
     Private Shared Sub Log(s As String)
         IO.File.AppendAllText("/tmp/pur/open.txt", s & vbLf)
@@ -201,11 +275,51 @@ Public Class PurchasesTests
         Return CStr(Scalar("Select Id from ProductPurchases where PBillNo = @p0", billNo))
     End Function
 
+    ''' <summary>A purchase order saved through the order form's own Save; returns its Id.</summary>
+    Private Function SavedOrder(supplier As String, item As String, qty As String, price As String) As String
+        Dim order = DirectCast(Open(program.Dashboard.ThirdMenuItem2), PurchaseOrderForm)
+        order.VendorCombo.Text = supplier
+        order.StateCombo.Text = "Maharashtra"
+        order.ItemBox.Text = item
+        order.UnitCombo.Text = "Nos"
+        order.QuantityTextBox2.Text = qty
+        order.PurchasePriceTextBox2.Text = price
+        order.TotalPriceTextBox2.Text = CStr(Val(qty) * Val(price))
+        order.AddButton2.PerformClick()
+        Using New Dialogs("Yes")
+            order.SaveButton2.PerformClick()
+        End Using
+        order.Close()
+        Dialogs.Pump()
+        Return CStr(Scalar("Select Max(Id) from PurchaseOrders where SupplierName = @p0", supplier))
+    End Function
+
+    ''' <summary>A purchase return saved through the return form's own Save; returns its Id.</summary>
+    Private Function SavedReturn(supplier As String, item As String, qty As String, price As String) As String
+        Dim form = DirectCast(Open(program.Dashboard.FirstMenuItem2), PurchaseReturnForm)
+        form.VendorComboBox.Text = supplier
+        form.StateCombo.Text = "Maharashtra"
+        form.BillNoBox.Text = Unique("R")
+        form.ItemBox.Text = item
+        form.UnitCombo.Text = "Nos"
+        form.QuantityBox.Text = qty
+        form.PurchasePriceBox.Text = price
+        form.TotalPriceBox.Text = CStr(Val(qty) * Val(price))
+        form.AddButton.PerformClick()
+        Using New Dialogs("Yes")
+            form.SaveButton.PerformClick()
+        End Using
+        Dim billNo = form.BillNoBox.Text
+        form.Close()
+        Dialogs.Pump()
+        Return CStr(Scalar("Select Id from ProductPurchaseReturns where RBillNo = @p0", billNo))
+    End Function
+
     ''' <summary>Makes the grid row whose cell in the column holds the value the current one, as a click does; returns its index.</summary>
     Private Shared Function Pick(grid As DataGridView, column As Integer, value As String) As Integer
         Dim row = grid.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) CStr(r.Cells(column).Value) = value)
         If row Is Nothing Then Throw New Exception(value & " not in: " & String.Join("|", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(",", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value))))))
-        grid.CurrentCell = row.Cells(column)
+        grid.CurrentCell = row.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
         Return row.Index
     End Function
 
