@@ -126,13 +126,15 @@ Partial Public Class AccountsForm
     Private Sub OnLedgerLoaded(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _
         AccountsLoader.RunWorkerCompleted
 
-        ' When IsAppClosed is set, the finished load closes the form instead of showing the grid,
-        ' and the flag is cleared.
-        If IsAppClosed = True Then
+        ' When a close was deferred while this load ran (issaved), the finished load closes the
+        ' form instead of showing the grid, and the flag is cleared.
+        If issaved = True Then
 
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
 
-            IsAppClosed = False
+            issaved = False
 
             Return
         End If

@@ -10,6 +10,8 @@ Partial Public Class AccountsForm
         ' Close again gets past the busy check in HandleFormClosing unless AccountsLoader still
         ' runs.
         If issaved Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             issaved = False
             Exit Sub

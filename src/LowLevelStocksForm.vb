@@ -73,6 +73,8 @@ Public Class LowLevelStocksForm
         ' Set when a close was refused while loading. The close is only retried here, after the
         ' load has finished.
         If Is_Closing = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             Is_Closing = False
         Else

@@ -386,6 +386,10 @@ Partial Class PaymentForm3
         Me.DeleteMenuItem.Size = New System.Drawing.Size(144, 22)
         Me.DeleteMenuItem.Text = "Delete"
         '
+        'LoadWorker
+        '
+        Me.LoadWorker.WorkerSupportsCancellation = True
+        '
         'PaymentForm3
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)

@@ -152,8 +152,8 @@ Public Class PaymentForm3
     Private Sub LoadWorker_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles LoadWorker.RunWorkerCompleted
 
         ' A close requested during loading is completed here. The worker is no longer busy at this
-        ' point, so FormClosing lets the close through.
-        If closePending = True Then Close() : closePending = False : Exit Sub
+        ' point, so FormClosing lets the close through. A disabled form does not close under Mono.
+        If closePending = True Then Enabled = True : Close() : closePending = False : Exit Sub
 
         LoadingImage.Visible = False
 
@@ -575,9 +575,9 @@ Public Class PaymentForm3
     Private Sub PaymentGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles PaymentGrid.CellDoubleClick
 
         If e.RowIndex >= 0 Then
-            If PaymentEditForm.Visible = False Then
+            If PaymentEditForm2.Visible = False Then
                 DashboardForm.DocumentNumber = PaymentGrid.Rows(e.RowIndex).Cells(4).Value.ToString()
-                PaymentEditForm.Show(Me)
+                PaymentEditForm2.Show(Me)
             End If
         End If
 
@@ -585,9 +585,9 @@ Public Class PaymentForm3
 
     Private Sub EditMenuItem_Click(sender As Object, e As EventArgs) Handles EditMenuItem.Click
 
-        If PaymentEditForm.Visible = False Then
+        If PaymentEditForm2.Visible = False Then
             DashboardForm.DocumentNumber = selectedPaymentId
-            PaymentEditForm.Show(Me)
+            PaymentEditForm2.Show(Me)
         End If
     End Sub
 

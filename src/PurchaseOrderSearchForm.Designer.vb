@@ -710,6 +710,14 @@ Partial Class PurchaseOrderSearchForm
         Me.FooterPanel.Size = New System.Drawing.Size(1201, 5)
         Me.FooterPanel.TabIndex = 282
         '
+        'LoadGridWorker
+        '
+        Me.LoadGridWorker.WorkerSupportsCancellation = True
+        '
+        'SearchWorker
+        '
+        Me.SearchWorker.WorkerSupportsCancellation = True
+        '
         'PurchaseOrderSearchForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)

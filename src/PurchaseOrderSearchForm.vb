@@ -169,6 +169,8 @@ Public Class PurchaseOrderSearchForm
         ' A close requested during a load is deferred to here. DoWork does not check
         ' CancellationPending, so the close happens only once the load has finished.
         If DoClose Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             DoClose = False
             Exit Sub

@@ -612,6 +612,14 @@ Partial Class PurchaseReturnSearchForm
         Me.TotalAmtColumn.ReadOnly = True
         Me.TotalAmtColumn.Width = 125
         '
+        'LoadGridWorker
+        '
+        Me.LoadGridWorker.WorkerSupportsCancellation = True
+        '
+        'SearchWorker
+        '
+        Me.SearchWorker.WorkerSupportsCancellation = True
+        '
         'PurchaseReturnSearchForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)

@@ -157,6 +157,8 @@ Public Class PurchaseReturnSearchForm
     Private Sub SearchRecordCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles LoadGridWorker.RunWorkerCompleted
 
         If wasCancelled = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             wasCancelled = False
             Return

@@ -150,6 +150,8 @@ Public Class SearchDebitNotesForm
         ' only raises a request, and DoWork never checks it, so the query finishes normally and
         ' the deferred close happens here.
         If CancelWaiting = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             CancelWaiting = False
         Else

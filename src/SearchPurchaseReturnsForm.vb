@@ -98,6 +98,8 @@ Public Class SearchPurchaseReturnsForm
         ' A close requested during a search was cancelled in FormClosing. Closing now raises
         ' FormClosing again with the worker idle, so it goes through.
         If ThreadMustClose Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             ThreadMustClose = False
         Else

@@ -675,6 +675,14 @@ Partial Class SearchPurchasesForm
         Me.TotalColumn.Name = "TotalAmt"
         Me.TotalColumn.ReadOnly = True
         '
+        'LoadGridWorker
+        '
+        Me.LoadGridWorker.WorkerSupportsCancellation = True
+        '
+        'SearchWorker
+        '
+        Me.SearchWorker.WorkerSupportsCancellation = True
+        '
         'frmsearchpurchases
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)

@@ -247,6 +247,8 @@ Public Class SearchPurchasesForm
     Private Sub BackgroundLoadGrid_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles LoadGridWorker.RunWorkerCompleted
         'grid has been loaded
         If CloseTask = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             CloseTask = False
             Exit Sub

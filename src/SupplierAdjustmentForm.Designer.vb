@@ -383,6 +383,10 @@ Partial Class SupplierAdjustmentForm
         Me.DeleteMenuItem.Size = New System.Drawing.Size(159, 22)
         Me.DeleteMenuItem.Text = "Delete"
         '
+        'BackgroundLoader
+        '
+        Me.BackgroundLoader.WorkerSupportsCancellation = True
+        '
         'SupplierAdjustmentForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)

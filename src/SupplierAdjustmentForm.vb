@@ -121,6 +121,8 @@ Public Class SupplierAdjustmentForm
 
         'Once user closes the form this block will execute
         If IsFormClosing Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             IsFormClosing = False
             Return

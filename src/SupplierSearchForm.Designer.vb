@@ -299,7 +299,7 @@ Partial Class SupplierSearchForm
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DataGridView1.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectAll, Me.SerialNo, Me.SupplierName, Me.ContactNo, Me.Address, Me.City, Me.State, Me.Balance, Me.Status})
+        Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectAll, Me.SerialNo, Me.SupplierName, Me.ContactNo, Me.Address, Me.City, Me.State, Me.Status})
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle3.Font = New System.Drawing.Font("Segoe UI", 9.0!)
@@ -532,6 +532,14 @@ Partial Class SupplierSearchForm
         Me._lblcount.TabIndex = 277
         Me._lblcount.Text = "Count : 0"
         Me._lblcount.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'BackgroundLoadGrid
+        '
+        Me.BackgroundLoadGrid.WorkerSupportsCancellation = True
+        '
+        'BackgroundSearch
+        '
+        Me.BackgroundSearch.WorkerSupportsCancellation = True
         '
         'frmsearchsupplier
         '

@@ -116,6 +116,8 @@ Public Class SupplierSearchForm
         ' FormClosing cancels a close while a worker runs and sets this flag. DoWork never checks
         ' CancellationPending, so the query runs to the end and the deferred close happens here.
         If _closePending Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             _closePending = False
             Exit Sub

@@ -135,6 +135,8 @@ Public Class frmsearchsuppcreditnote
         ' already reports IsBusy as False at this point, so the second close is not cancelled
         ' again.
         If cancelDataFetching = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             cancelDataFetching = False
             Exit Sub

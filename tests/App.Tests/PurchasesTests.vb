@@ -140,8 +140,7 @@ Public Class PurchasesTests
             End Using
             Assert.Equal(True, CBool(Scalar("Select isClosed from PurchaseOrders where Id = @p0", closed)))
             Invoke(list, "OrdersGrid_CellClick", New DataGridViewCellEventArgs(2, Pick(list.OrdersGrid, 12, converted)))
-            list.ConvertToBillMenuItem.PerformClick()
-            Dim bill = DirectCast(LastForm(), PurchaseEntryForm)
+            Dim bill = DirectCast(Opened(Sub() list.ConvertToBillMenuItem.PerformClick()), PurchaseEntryForm)
             bill.BillNoBox.Text = Unique("B")
             Using New Dialogs("Yes")
                 bill.SaveButton.PerformClick()
@@ -197,31 +196,223 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' ---- helpers ----
-    Private Shared Sub Log(s As String)
-        IO.File.AppendAllText("/tmp/pur/open.txt", s & vbLf)
+    ' PUR-07, PUR-08
+    <Fact>
+    Public Sub SupplierDebitNoteSavesAndItsListExportsAndDeletesIt()
+        Dim supplier = Unique("Supplier"), item = Unique("Item")
+        Try
+            NewSupplier(supplier)
+            NewProduct(item, 15D)
+            Dim list = DirectCast(Opened(Sub() My.Forms.SearchDebitNotesForm.Show(program.Dashboard)), SearchDebitNotesForm)
+            Dim note = DirectCast(Opened(Sub() list.AddNewButton.PerformClick()), SupplierDebitNoteForm)
+            note.VendorComboBox.Text = supplier
+            note.StateComboBox.Text = "Maharashtra"
+            note.ItemTextBox.Text = item
+            note.UomComboBox.Text = "Nos"
+            note.QuantityBox.Text = "3"
+            note.PurchasePriceBox.Text = "15"
+            note.TotalPriceBox.Text = "45"
+            note.AddItemButton.PerformClick()
+            Using New Dialogs("Yes")
+                note.SaveButton.PerformClick()
+            End Using
+            Dim id = CStr(Scalar("Select Id from SuppCrDrNotes where TranType = 'DEBIT NOTE' and SupplierName = @p0", supplier))
+            Assert.Equal(45D, CDec(Scalar("Select TotalAmount from SuppCrDrNotes where Id = @p0", id)))
+            note.Close()
+            Dialogs.Pump(1000)
+            Assert.True(IO.File.Exists(ExportTo(Sub() list.ExportExcelButton.PerformClick())))
+            Using New Dialogs("Yes")
+                Pick(list.NotesGrid, 12, id)
+                list.DeleteMenuItem.PerformClick()
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select Count(*) from SuppCrDrNotes where Id = @p0", id)))
+        Finally
+            CloseForms()
+        End Try
     End Sub
 
+    ' PUR-09, PUR-10
+    <Fact>
+    Public Sub SupplierCreditNoteSavesAndItsListExportsAndDeletesIt()
+        Dim supplier = Unique("Supplier"), item = Unique("Item")
+        Try
+            NewSupplier(supplier)
+            NewProduct(item, 20D)
+            Dim list = DirectCast(Open(program.Dashboard.TwentyFirstMenuItem2), frmsearchsuppcreditnote)
+            Dim note = DirectCast(Opened(Sub() list.btnadd.PerformClick()), SupplierCreditNoteForm)
+            note.VendorComboBox.Text = supplier
+            note.StateComboBox.Text = "Maharashtra"
+            note.ItemTextBox.Text = item
+            note.UomComboBox.Text = "Nos"
+            note.QuantityTextBox.Text = "2"
+            note.PurchasePriceTextBox.Text = "20"
+            note.TotalPriceTextBox.Text = "40"
+            note.AddButton.PerformClick()
+            Using New Dialogs("Yes")
+                note.SaveButton.PerformClick()
+            End Using
+            Dim id = CStr(Scalar("Select Id from SuppCrDrNotes where TranType = 'CREDIT NOTE' and SupplierName = @p0", supplier))
+            Assert.Equal(40D, CDec(Scalar("Select TotalAmount from SuppCrDrNotes where Id = @p0", id)))
+            note.Close()
+            Dialogs.Pump(1000)
+            Assert.True(IO.File.Exists(ExportTo(Sub() list.btnexcel.PerformClick())))
+            Using New Dialogs("Yes")
+                Pick(list.DataGridView1, 12, id)
+                list.DeleteToolStripMenuItem.PerformClick()
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select Count(*) from SuppCrDrNotes where Id = @p0", id)))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    ' PUR-12
+    <Fact>
+    Public Sub ManageSuppliersExportsAndDeletesASupplier()
+        Try
+            Dim id = NewSupplier(Unique("Supplier"))
+            Dim list = DirectCast(Open(program.Dashboard.SixthMenuItem2), SupplierSearchForm)
+            Dialogs.Pump(1000)
+            Assert.True(IO.File.Exists(ExportTo(Sub() list._btnexcel.PerformClick())))
+            Using New Dialogs("Yes")
+                Pick(list.DataGridView1, 8, id)
+                list.DeleteToolStripMenuItem.PerformClick()
+            End Using
+            Assert.Equal(True, CBool(Scalar("Select Deleted from SupplierRegister where Id = @p0", id)))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    ' PUR-13
+    <Fact>
+    Public Sub PaymentOutPaysASupplierWithItsVoucherAndAStaffMember()
+        Dim supplier = Unique("Supplier"), staff = Unique("EMP").Replace(" ", "")
+        Try
+            Dim id = NewSupplier(supplier)
+            Scalar("Insert into EmployeeRegister (EmpId, EmpName, Status, Deleted) values (@p0, @p0, 'ACTIVE', 0)", staff)
+            Dim pay = DirectCast(Open(program.Dashboard.Button01), PaymentOutForm)
+            pay.SupplierComboBox.SelectedValue = CInt(id)
+            pay.SupplierComboBox.Text = supplier
+            pay.AmountTextBox.Text = "700"
+            Using New Dialogs("Yes")
+                pay.PrintButton.PerformClick()
+                Dialogs.Pump(1500)
+            End Using
+            Assert.Equal(700D, CDec(Scalar("Select Amount from PaymentRegister where AccountType = 'SUPPLIER' and AccountId = @p0", id)))
+            Assert.True(My.Forms.PrintPreviewForm.PdfViewer.PageCount > 0)
+            My.Forms.PrintPreviewForm.Close()
+            pay.MainTabControl.SelectedTab = pay.StaffTabPage
+            pay.StaffComboBox.SelectedValue = staff
+            pay.StaffAmountTextBox.Text = "300"
+            Using New Dialogs("Yes")
+                pay.StaffSaveButton.PerformClick()
+            End Using
+            Assert.Equal(300D, CDec(Scalar("Select Amount from PaymentRegister where AccountType = 'EMPLOYEE' and AccountId = @p0", staff)))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    ' PUR-14
+    <Fact>
+    Public Sub SupplierAccountPaymentSavesEditsAndDeletes()
+        Try
+            Dim account = SupplierForm(Unique("Supplier"))
+            Dim id = account._supplierId
+            account.MainTabControl.SelectedTab = account.AccountsTab
+            Dim pay = DirectCast(Opened(Sub() account.PaymentButton.PerformClick()), PaymentForm3)
+            pay.AmountTextBox.Text = "250"
+            Using New Dialogs("Yes")
+                pay.SaveButton.PerformClick()
+            End Using
+            Dialogs.Pump(1000)
+            Dim paymentId = CStr(Scalar("Select Id from PaymentRegister where AccountType = 'SUPPLIER' and AccountId = @p0", id))
+            Invoke(pay, "PaymentGrid_CellClick", New DataGridViewCellEventArgs(1, Pick(pay.PaymentGrid, 4, paymentId)))
+            Dim edit = DirectCast(Opened(Sub() pay.EditMenuItem.PerformClick()), PaymentEditForm2)
+            edit.AmountTextBox.Text = "275"
+            Using New Dialogs("Yes")
+                edit.SaveButton.PerformClick()
+            End Using
+            Assert.Equal(275D, CDec(Scalar("Select Amount from PaymentRegister where Id = @p0", paymentId)))
+            Dialogs.Pump(1000)
+            Using New Dialogs("Yes")
+                Invoke(pay, "PaymentGrid_CellClick", New DataGridViewCellEventArgs(1, Pick(pay.PaymentGrid, 4, paymentId)))
+                pay.DeleteMenuItem.PerformClick()
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select Count(*) from PaymentRegister where Id = @p0", paymentId)))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    ' PUR-15
+    <Fact>
+    Public Sub SupplierAdjustmentSavesAndEdits()
+        Try
+            Dim account = SupplierForm(Unique("Supplier"))
+            Dim id = account._supplierId
+            account.MainTabControl.SelectedTab = account.AccountsTab
+            Dim adjust = DirectCast(Opened(Sub() account.AdjustmentsButton.PerformClick()), SupplierAdjustmentForm)
+            adjust.DebitRadio.Checked = True
+            adjust.AmountTextBox.Text = "90"
+            Using New Dialogs("Yes")
+                adjust.SaveButton.PerformClick()
+            End Using
+            Dialogs.Pump(1000)
+            Dim adjustmentId = CStr(Scalar("Select Id from AccountAdjustments where AccountType = 'SUPPLIER' and AccountId = @p0", id))
+            Assert.Equal(90D, CDec(Scalar("Select AdjAmt from AccountAdjustments where Id = @p0", adjustmentId)))
+            Invoke(adjust, "RecentGrid_CellClick", New DataGridViewCellEventArgs(1, Pick(adjust.RecentGrid, 4, adjustmentId)))
+            Dim edit = DirectCast(Opened(Sub() adjust.EditMenuItem.PerformClick()), SupplierAdjustmentEditForm)
+            edit.AmountBox.Text = "95"
+            Using New Dialogs("Yes")
+                edit.SaveButton.PerformClick()
+            End Using
+            Assert.Equal(95D, CDec(Scalar("Select AdjAmt from AccountAdjustments where Id = @p0", adjustmentId)))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    ' ---- helpers ----
     Private Shared Function Unique(prefix As String) As String
         Return prefix & " " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
     End Function
 
-    Private Function Open(item As ToolStripItem) As Form
-        item.PerformClick()
-        Return LastForm()
+    Private Function Open(item As Object) As Form
+        Return Opened(Sub() item.PerformClick())
     End Function
 
-    Private Function LastForm() As Form
-        Dialogs.Pump(500)
-        Return Application.OpenForms.Cast(Of Form)().Last(Function(f) f IsNot program.Dashboard)
+    ''' <summary>Runs the action and returns the window it opens.</summary>
+    Private Shared Function Opened(action As Action) As Form
+        Dim before = Application.OpenForms.Cast(Of Form)().ToList()
+        action()
+        For i = 1 To 30
+            Dialogs.Pump(100)
+            Dim shown = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) Not before.Contains(f))
+            If shown IsNot Nothing Then Return shown
+        Next
+        Throw New InvalidOperationException("No window opened")
     End Function
+
+    ''' <summary>Closes a window and waits until it is gone (a window closes later while its worker runs).</summary>
+    Private Shared Sub Shut(form As Form)
+        form.Close()
+        For i = 1 To 30
+            Dialogs.Pump(100)
+            If Not form.Visible Then Exit For
+        Next
+    End Sub
 
     Private Sub CloseForms()
         Using New Dialogs("Yes")
-            For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard).Reverse().ToList()
-                f.Close()
+            For i = 1 To 30
+                Dim others = Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard).Reverse().ToList()
+                If others.Count = 0 Then Exit For
+                If i = 30 Then Throw New InvalidOperationException("Still open: " & String.Join(", ", others.Select(Function(f) f.Name)))
+                others.ForEach(Sub(f) f.Close())
+                Dialogs.Pump(100)
             Next
-            Dialogs.Pump()
         End Using
     End Sub
 
@@ -242,6 +433,13 @@ Public Class PurchasesTests
 
     ''' <summary>A supplier through the Add Supplier form's own Save; returns its Id.</summary>
     Private Function NewSupplier(name As String, Optional openingBalance As String = "") As String
+        Dim form = SupplierForm(name, openingBalance)
+        Shut(form)
+        Return CStr(Scalar("Select Id from SupplierRegister where CompanyName = @p0", name))
+    End Function
+
+    ''' <summary>The Add Supplier form after its own Save, open on the new supplier.</summary>
+    Private Function SupplierForm(name As String, Optional openingBalance As String = "") As AccountsForm
         Dim form = DirectCast(Open(program.Dashboard.FifthMenuItem2), AccountsForm)
         form.CompanyNameTextBox.Text = name
         form.CityTextBox.Text = "Pune"
@@ -253,9 +451,7 @@ Public Class PurchasesTests
         Using New Dialogs("Yes")
             form.SaveButton.PerformClick()
         End Using
-        form.Close()
-        Dialogs.Pump()
-        Return CStr(Scalar("Select Id from SupplierRegister where CompanyName = @p0", name))
+        Return form
     End Function
 
     ''' <summary>An item of the product master (the inventory forms keep it).</summary>
@@ -270,8 +466,7 @@ Public Class PurchasesTests
         Using New Dialogs("Yes")
             bill.SaveButton.PerformClick()
         End Using
-        bill.Close()
-        Dialogs.Pump()
+        Shut(bill)
         Return CStr(Scalar("Select Id from ProductPurchases where PBillNo = @p0", billNo))
     End Function
 
@@ -289,8 +484,7 @@ Public Class PurchasesTests
         Using New Dialogs("Yes")
             order.SaveButton2.PerformClick()
         End Using
-        order.Close()
-        Dialogs.Pump()
+        Shut(order)
         Return CStr(Scalar("Select Max(Id) from PurchaseOrders where SupplierName = @p0", supplier))
     End Function
 
@@ -310,8 +504,7 @@ Public Class PurchasesTests
             form.SaveButton.PerformClick()
         End Using
         Dim billNo = form.BillNoBox.Text
-        form.Close()
-        Dialogs.Pump()
+        Shut(form)
         Return CStr(Scalar("Select Id from ProductPurchaseReturns where RBillNo = @p0", billNo))
     End Function
 
