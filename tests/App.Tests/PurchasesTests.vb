@@ -374,6 +374,26 @@ Public Class PurchasesTests
         End Try
     End Sub
 
+    ' RPT-27
+    <Fact>
+    Public Sub PurchaseReturnsReportFindsAReturnBySupplierAndExportsIt()
+        Dim supplier = Unique("Supplier"), item = Unique("Item")
+        Try
+            NewSupplier(supplier)
+            NewProduct(item, 12D)
+            SavedReturn(supplier, item, "1", "12")
+            Dim report = DirectCast(Open(program.Dashboard.PurchaseReturnsToolStripMenuItem), SearchPurchaseReturnsForm)
+            report.TxtKeyword.Text = supplier
+            report.BtnSearch.PerformClick()
+            Dialogs.Pump(1000)
+            Assert.Equal(1, report.DataGridView1.Rows.Count)
+            Assert.Equal(supplier, CStr(report.DataGridView1.Rows(0).Cells(2).Value))
+            Assert.True(IO.File.Exists(ExportTo(Sub() Invoke(report, "BtnExport_LinkClicked", New LinkLabelLinkClickedEventArgs(report.BtnExport.Links(0))))))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
     ' ---- helpers ----
     Private Shared Function Unique(prefix As String) As String
         Return prefix & " " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
