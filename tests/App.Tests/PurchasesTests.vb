@@ -61,6 +61,26 @@ Public Class PurchasesTests
     End Sub
 
 
+    ' PUR-01: a bill without a supplier is not saved
+    <Fact>
+    Public Sub PurchaseBillIsNotSavedWithoutASupplier()
+        Dim supplier = Unique("Supplier"), item = Unique("Item")
+        Try
+            NewSupplier(supplier)
+            NewProduct(item, 5D)
+            Dim bill = DirectCast(Open(program.Dashboard.MenuItem50), PurchaseEntryForm)
+            Dim billNo = FillBill(bill, supplier, item, "1", "5")
+            bill.VendorComboBox.Text = ""
+            Using New Dialogs("Yes")
+                bill.SaveButton.PerformClick()
+            End Using
+            Assert.True(bill.VendorErrorIcon.Visible)
+            Assert.Equal(0, CInt(Scalar("Select Count(*) from ProductPurchases where PBillNo = @p0", billNo)))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
     ' PUR-02
     <Fact>
     Public Sub ManagePurchasesExportsPrintsAndDeletesABill()
