@@ -98,6 +98,8 @@ Public Class SearchPurchaseReturnsForm
         ' A close requested during a search was cancelled in FormClosing. Closing now raises
         ' FormClosing again with the worker idle, so it goes through.
         If ThreadMustClose Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             ThreadMustClose = False
         Else
@@ -133,11 +135,11 @@ Public Class SearchPurchaseReturnsForm
     End Sub
 
     ''' <summary>
-    ''' The serial column is unbound and rewritten on every paint, so numbers follow display order
+    ''' The serial column is unbound and rewritten at paint time when it differs, so numbers follow display order
     ''' after sorting.
     ''' </summary>
     Private Sub DataGridView1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DataGridView1.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(DataGridView1.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             DataGridView1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub

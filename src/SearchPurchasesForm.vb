@@ -247,6 +247,8 @@ Public Class SearchPurchasesForm
     Private Sub BackgroundLoadGrid_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles LoadGridWorker.RunWorkerCompleted
         'grid has been loaded
         If CloseTask = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             CloseTask = False
             Exit Sub
@@ -344,11 +346,11 @@ Public Class SearchPurchasesForm
     End Sub
 
     ''' <summary>
-    ''' S. No. is unbound and rewritten on every paint from the display position, so it stays 1..n
+    ''' S. No. is unbound and rewritten at paint time from the display position when it differs, so it stays 1..n
     ''' after the user sorts a column.
     ''' </summary>
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DataGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(DataGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             DataGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub

@@ -135,6 +135,8 @@ Public Class frmsearchsuppcreditnote
         ' already reports IsBusy as False at this point, so the second close is not cancelled
         ' again.
         If cancelDataFetching = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             cancelDataFetching = False
             Exit Sub
@@ -216,7 +218,7 @@ Public Class frmsearchsuppcreditnote
 
     Private Sub DataGridView1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DataGridView1.RowPrePaint
         'Change Rowheader value
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(DataGridView1.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' The serial number is rewritten from the row index on every paint, so it follows the
             ' displayed order rather than the data.
             DataGridView1.Rows(e.RowIndex).Cells(1).Value = (e.RowIndex + 1)
