@@ -1170,4 +1170,190 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
+
+
+    ' The menu items below have no other handler; each opens its own screen.
+    Private Sub OnSupplierDebitNoteMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentySecondMenuItem2.Click
+        If HasOtherOpenForms() = False Then
+            If SupplierDebitNoteForm.Visible = False Then
+                SupplierDebitNoteForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnSupplierDebitNoteListMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentyThirdMenuItem2.Click
+        If HasOtherOpenForms() = False Then
+            If SearchDebitNotesForm.Visible = False Then
+                SearchDebitNotesForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnSupplierCreditNoteMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentiethMenuItem2.Click
+        If HasOtherOpenForms() = False Then
+            If SupplierCreditNoteForm.Visible = False Then
+                SupplierCreditNoteForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnCustomerLoanMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem172.Click
+        If HasOtherOpenForms() = False Then
+            If CustomerLoanForm.Visible = False Then
+                CustomerLoanForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnCustomerLoanListMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem182.Click
+        If HasOtherOpenForms() = False Then
+            If SearchCustomerLoansForm.Visible = False Then
+                SearchCustomerLoansForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnStockAdjustmentMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem202.Click
+        If HasOtherOpenForms() = False Then
+            If StockAdjustmentForm.Visible = False Then
+                StockAdjustmentForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnStockAdjustmentListMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem212.Click
+        If HasOtherOpenForms() = False Then
+            If StockAdjustmentSearchForm.Visible = False Then
+                StockAdjustmentSearchForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnStockReconcileMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem232.Click
+        If HasOtherOpenForms() = False Then
+            If PhysicalStockReconcileForm.Visible = False Then
+                PhysicalStockReconcileForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnAssembledItemMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles NinthMenuItem2.Click
+        If HasOtherOpenForms() = False Then
+            If AssembledItemForm.Visible = False Then
+                AssembledItemForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnAssembledItemListMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TenthMenuItem2.Click
+        If HasOtherOpenForms() = False Then
+            If AssembledSearchForm.Visible = False Then
+                AssembledSearchForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBillOfMaterialMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles EleventhMenuItem2.Click
+        If HasOtherOpenForms() = False Then
+            If BillOfMaterialForm.Visible = False Then
+                BillOfMaterialForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBillOfMaterialListMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwelfthMenuItem2.Click
+        If HasOtherOpenForms() = False Then
+            If BomSearchForm.Visible = False Then
+                BomSearchForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnCapitalAccountMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem072.Click
+        If HasOtherOpenForms() = False Then
+            If CapitalAccountForm.Visible = False Then
+                CapitalAccountForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnAssetAccountMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem082.Click
+        If HasOtherOpenForms() = False Then
+            If AssetAccountForm.Visible = False Then
+                AssetAccountForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnLoanAccountMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem092.Click
+        If HasOtherOpenForms() = False Then
+            If LoanAccountForm.Visible = False Then
+                LoanAccountForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnOtherIncomeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem242.Click
+        If HasOtherOpenForms() = False Then
+            If OtherIncomeForm.Visible = False Then
+                OtherIncomeForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnTaxPaymentMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles NineteenthMenuItem2.Click
+        If HasOtherOpenForms() = False Then
+            If TaxPaymentForm.Visible = False Then
+                TaxPaymentForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnImportProductsMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem04.Click
+        If HasOtherOpenForms() = False Then
+            If ImportProductForm.Visible = False Then
+                ImportProductForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnImportCustomersMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem05.Click
+        If HasOtherOpenForms() = False Then
+            If ImportCustomersForm.Visible = False Then
+                ImportCustomersForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnRemindersMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles RemindersMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If ReminderListForm.Visible = False Then
+                ReminderListForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnSendSmsMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SendSmsMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If SmsSenderForm.Visible = False Then
+                SmsSenderForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnBarcodeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem07.Click
+        If HasOtherOpenForms() = False Then
+            If BarcodeForm.Visible = False Then
+                BarcodeForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnItemVariantMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentyFourthMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If ItemVariantForm.Visible = False Then
+                ItemVariantForm.Show(Me)
+            End If
+        End If
+    End Sub
 End Class

@@ -682,7 +682,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenMenuWindow73(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddExpenseButton.Click
+    Private Sub OpenMenuWindow73(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddExpenseButton.Click, SeventeenthMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If ExpenseTypeForm.Visible = False Then
                 ExpenseTypeForm.Show(Me)

@@ -211,7 +211,9 @@ Partial Public Class DashboardForm
             End If
         End If
         ' While a report preview is flagged open, the flag is cleared and the application restarts
-        ' instead of exiting.
+        ' instead of exiting. Mono's Application.Exit raises Closing on every open form again,
+        ' this one included, so the handler is detached first.
+        RemoveHandler Me.Closing, AddressOf OnFormClosing
         If _isReportPreviewOpen = False Then
             Application.Exit()
         Else
