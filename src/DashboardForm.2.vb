@@ -136,10 +136,10 @@ Partial Public Class DashboardForm
     ''' Each BackgroundWorker runs one job at a time. Calling RunWorkerAsync while that worker is
     ''' still busy throws, so each kind of load has its own worker.
     ''' </summary>
-    Private _invoiceWorker As New BackgroundWorker()
-    Private _backgroundWorkerBackup As New BackgroundWorker()
-    Private _backgroundWorkerCloud As New BackgroundWorker()
-    Private _backgroundWorkerReminder As New BackgroundWorker()
+    Private WithEvents _invoiceWorker As New BackgroundWorker()
+    Private WithEvents _backgroundWorkerBackup As New BackgroundWorker()
+    Private WithEvents _backgroundWorkerCloud As New BackgroundWorker()
+    Private WithEvents _backgroundWorkerReminder As New BackgroundWorker()
     Private _backgroundWorkerInvoice As New BackgroundWorker()
     Private _backgroundWorkerPurchase As New BackgroundWorker()
     Private _backgroundWorkerStock As New BackgroundWorker()

@@ -450,7 +450,7 @@ Partial Public Class DashboardForm
 	''' </summary>
 	''' <param name="sender"></param>
 	''' <param name="e"></param>
-	Private Sub LoadChartData(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+	Private Sub LoadChartData(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _backgroundWorkerReminder.DoWork
 		' The offset is negative days back from today, for example -90 for the last 90 days. It is
 		' a shared field on InvoiceChartReport, so it must be set before the Get*Totals call.
 		Select Case Me._chartSubtitle
@@ -477,7 +477,7 @@ Partial Public Class DashboardForm
 	''' </summary>
 	''' <param name="sender"></param>
 	''' <param name="e"></param>
-	Private Sub OnChartDataCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+	Private Sub OnChartDataCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _backgroundWorkerReminder.RunWorkerCompleted
 		Try
 			' The series is detached while its points are replaced and then re-added before
 			' Animate().

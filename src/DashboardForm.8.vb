@@ -121,7 +121,7 @@ Partial Public Class DashboardForm
     ''' Reads only _chartYAxisTitle and _chartXAxisTitle, which RefreshChart2 copied from the combo
     ''' boxes before starting the worker. No control is touched here.
     ''' </summary>
-    Private Sub LoadChartData2(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub LoadChartData2(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _backgroundWorkerCloud.DoWork
 
         Select Case _chartYAxisTitle
             Case "30"
@@ -157,7 +157,7 @@ Partial Public Class DashboardForm
         End Select
     End Sub
 
-    Private Sub BindChartSeries(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BindChartSeries(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _backgroundWorkerCloud.RunWorkerCompleted
 
         Try
             ' All four series are cleared on every refresh, so switching from "All" to a single
@@ -265,7 +265,7 @@ Partial Public Class DashboardForm
     ''' Any error is swallowed, so _invoiceLabels keeps its previous contents, or Nothing before the
     ''' first successful load.
     ''' </summary>
-    Private Sub LoadSummaryValues(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub LoadSummaryValues(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _backgroundWorkerBackup.DoWork
 
         Try
             _invoiceLabels = DashboardQueries.GetCounters()
@@ -275,7 +275,7 @@ Partial Public Class DashboardForm
     End Sub
 
     Private Sub ShowSummaryValues(ByVal sender As Object, _
-                    ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+                    ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _backgroundWorkerBackup.RunWorkerCompleted
 
         ' Each key must be present in the dictionary from GetCounters. A missing key throws
         ' KeyNotFoundException when the labels are filled.
@@ -305,7 +305,7 @@ Partial Public Class DashboardForm
     End Sub
 
     Private Sub LoadInvoiceSummary(ByVal sender As Object, _
-                    ByVal e As System.ComponentModel.DoWorkEventArgs)
+                    ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _invoiceWorker.DoWork
         Try
             _invoiceValues = DashboardQueries.GetSummary(_invoicePeriod)
 
@@ -316,7 +316,7 @@ Partial Public Class DashboardForm
         ' by this method.
         LoadReminderCount()
     End Sub
-    Private Sub ShowInvoiceSummary(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub ShowInvoiceSummary(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _invoiceWorker.RunWorkerCompleted
         _lblquicktotalsale.Text = _invoiceValues("invoice.total")
         _lblquickinvcount.Text = _invoiceValues("invoice.count")
         _lblquickamtrec.Text = _invoiceValues("amount.received")

@@ -120,6 +120,8 @@ Public Class StartTests
 
     <Fact>
     Public Sub EachMenuItemOpensItsForm()
+        ' The online store's plan check refuses where the edition turns batch numbers off (forms opened before may set it).
+        MenuForms("OnlineStoreToolStripMenuItem") = If(Defaults.ShowIrn AndAlso Not Defaults.ShowBatchNo, "", "SampleOnlineStoreForm")
         Dim opened = Leaves(program.Dashboard.MenuStrip1.Items).Select(Function(item) item.Name & " " & OpenedBy(Sub() item.PerformClick())).ToList()
         Assert.Equal(MenuForms.Select(Function(p) p.Key & " " & p.Value), opened)
     End Sub
@@ -151,6 +153,19 @@ Public Class StartTests
         Finally
             If My.Forms.ReminderViewForm.Visible Then My.Forms.ReminderViewForm.Close()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheSummaryPanelsFillFromTheDataFileOnRefresh()
+        Dim d = program.Dashboard
+        d.UnpaidInvoiceLabel.Text = ""
+        d.QuickAmountPaidLabel.Text = ""
+        d.QuickInfoSearchTypeComboBox.SelectedIndex = 0
+        Raise(d.RefreshVitalStatsButton, "OnClick", EventArgs.Empty)
+        Raise(d.RefreshQuickInfoButton, "OnClick", EventArgs.Empty)
+        Dialogs.Pump(3000)
+        Assert.Equal(DashboardQueries.GetCounters()("invoice.unpaid.count"), d.UnpaidInvoiceLabel.Text)
+        Assert.Equal(DashboardQueries.GetSummary("Today")("amount.paid"), d.QuickAmountPaidLabel.Text)
     End Sub
 
     Private Shared Iterator Function Leaves(items As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
