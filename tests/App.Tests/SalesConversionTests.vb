@@ -73,15 +73,7 @@ Public Class SalesConversionTests
             Dim first = NewProduct(), second = NewProduct()
             Dim client = NewDeliveryNote(first, "Merge " & first)
             NewDeliveryNote(second, client)
-            Dim search = Open(Of DeliveryNoteSearchForm)(program.Dashboard.MenuItem38)
-            FindRow(search.DeliveryGrid, client)
-            For Each row In search.DeliveryGrid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Cells.Cast(Of DataGridViewCell)().Any(Function(c) Convert.ToString(c.Value) = client))
-                row.Cells(0).Value = True
-            Next
-            Using New Dialogs("Yes")
-                search.GetType().GetMethod("LinkMergedInvoice_LinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(search, {search.MergeInvoiceLink, Nothing})
-                Dialogs.Pump(200)
-            End Using
+            Merge(client)
             Dim invoice = Application.OpenForms.OfType(Of InvoiceForm2)().Single()
             Assert.Equal({first, second}, invoice.ItemsTable.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ItemName"))).OrderBy(Function(n) n = second))
             invoice.ClientNameTextBox.Text = client
@@ -118,6 +110,32 @@ Public Class SalesConversionTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub DeliveryNotesOfDifferentTypesAreNotMerged()
+        Try
+            Dim client = NewDeliveryNote(NewProduct(), "Mixed " & NewProduct(), "GST")
+            NewDeliveryNote(NewProduct(), client, "Non GST")
+            Assert.Contains(Merge(client), Function(m) m.Contains("same type only"))
+            Assert.Empty(Application.OpenForms.OfType(Of InvoiceForm2)().Where(Function(f) f.Visible))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>Ticks the customer's notes in the delivery note list and merges them through its link; gives the messages shown.</summary>
+    Private Function Merge(client As String) As List(Of String)
+        Dim search = Open(Of DeliveryNoteSearchForm)(program.Dashboard.MenuItem38)
+        FindRow(search.DeliveryGrid, client)
+        For Each row In search.DeliveryGrid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Cells.Cast(Of DataGridViewCell)().Any(Function(c) Convert.ToString(c.Value) = client))
+            row.Cells(0).Value = True
+        Next
+        Using dlg As New Dialogs("Yes")
+            search.GetType().GetMethod("LinkMergedInvoice_LinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(search, {search.MergeInvoiceLink, Nothing})
+            Dialogs.Pump(200)
+            Return dlg.Shown
+        End Using
+    End Function
+
     ''' <summary>The invoice form that the conversion opened holds the document's customer and item; saving it stores the invoice with its total.</summary>
     Private Shared Sub SaveInvoice(client As String, item As String, total As Decimal)
         Dialogs.Pump(200)
@@ -136,8 +154,9 @@ Public Class SalesConversionTests
         Assert.Empty(ProgramFixture.Errors)
     End Sub
 
-    Private Function NewDeliveryNote(item As String, client As String) As String
+    Private Function NewDeliveryNote(item As String, client As String, Optional type As String = Nothing) As String
         Dim form = Open(Of DeliveryNoteForm)(program.Dashboard.MenuItem37)
+        If type IsNot Nothing Then form.TypeComboBox.SelectedItem = type
         form.GuestRadio.Checked = True
         form.ClientTextBox.Text = client
         form.StateComboBox.Text = "Assam"
