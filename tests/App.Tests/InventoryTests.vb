@@ -1,0 +1,187 @@
+Imports System.Data.SqlServerCe
+
+<Collection("Program")>
+Public Class InventoryTests
+    Private ReadOnly program As ProgramFixture
+
+    Public Sub New(program As ProgramFixture)
+        Me.program = program
+    End Sub
+
+    Private Shared Function Scalar(sql As String, ParamArray values() As Object) As Object
+        Using con As New SqlCeConnection(BillingData.GetConnectionString())
+            con.Open()
+            Dim cmd As New SqlCeCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>A group and a brand of the given name, as a product needs them.</summary>
+    Private Shared Sub AddGroupAndBrand(name As String)
+        Scalar("INSERT INTO GroupMaster (GroupName, CGSTRate, SGSTRate, IGSTRate, Deleted) VALUES (@p0, '9', '9', '18', 0)", name)
+        Scalar("INSERT INTO BrandMaster (BrandName, Deleted) VALUES (@p0, 0)", name)
+    End Sub
+
+    <Fact>
+    Public Sub AddProductSavesTheProductItsOpeningStockAndBarcode()
+        Dim name = "Prod" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        AddGroupAndBrand(name)
+        Using dlg As New Dialogs("Yes")
+            Dim f = Open(program.Dashboard.MenuItem16, Function() My.Forms.ProductEntryForm)
+            Try
+                Assert.True(f.Visible)
+                f.GroupComboBox.Text = name
+                f.BrandComboBox.Text = name
+                f.ProductNameBox.Text = name
+                f.PrintNameBox.Text = name
+                f.Cmbuom.Text = "Nos"
+                f.PurchasePriceBox.Text = "80"
+                f.SalePriceBox.Text = "100"
+                f.CgstRateBox.Text = "9"
+                f.OpeningStockBox.Text = "10"
+                f.TxtOpStockVal.Text = "800"
+                f.TxtBarcode.Text = name.ToUpper()
+                f.SaveButton.PerformClick()
+                Dim id = Scalar("SELECT Id FROM ProductMaster WHERE ProductName = @p0", name)
+                Assert.True(id IsNot Nothing, String.Join(" | ", dlg.Shown))
+                Assert.Equal(10D, CDec(Scalar("SELECT CrQty FROM ItemRegister WHERE Type = 'OPENING STOCK' AND ItemId = @p0", id)))
+                Assert.Equal(name.ToUpper(), Scalar("SELECT BarcodeId FROM BarcodeAutoSaved WHERE ProductId = @p0", id).ToString())
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Opens a form through the main window's menu item and checks that it is shown.</summary>
+    Private Shared Function Open(Of T As Form)(item As ToolStripItem, form As Func(Of T)) As T
+        item.PerformClick()
+        Dialogs.Pump(100)
+        Dim f = form()
+        Assert.True(f.Visible, "open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(o) o.Name)))
+        Return f
+    End Function
+
+    ''' <summary>Closes a form and waits for its deferred close (a grid load still running) to end.</summary>
+    Private Shared Sub Shut(f As Form)
+        f.Close()
+        Dim until = DateTime.Now.AddSeconds(3)
+        While f.Visible AndAlso DateTime.Now < until
+            Dialogs.Pump(50)
+        End While
+    End Sub
+
+    Private Shared Function NewName(prefix As String) As String
+        Return prefix & " " & Guid.NewGuid().ToString("N").Substring(0, 8)
+    End Function
+
+    <Fact>
+    Public Sub AddServiceSavesAServiceRowInTheProductMaster()
+        Dim name = NewName("Svc")
+        AddGroupAndBrand(name)
+        Using dlg As New Dialogs("Yes")
+            Dim f = Open(program.Dashboard.MenuItem17, Function() My.Forms.ServiceMasterForm)
+            Try
+                f.GroupComboBox.Text = name
+                f.ServiceNameTextBox.Text = name
+                f.PrintNameTextBox.Text = name
+                f.SalePriceTextBox.Text = "250"
+                f.CgstRateTextBox.Text = "9"
+                f.SaveButton.PerformClick()
+                Assert.Equal("Service", Scalar("SELECT Type FROM ProductMaster WHERE ProductName = @p0", name))
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BrandMasterAddsAndRenamesABrandAndRefusesADuplicate()
+        Dim name = NewName("Brand")
+        Using dlg As New Dialogs("Yes")
+            Dim f = Open(program.Dashboard.BrandMasterMenuItem, Function() My.Forms.BrandMasterForm)
+            Try
+                f.BrandNameBox.Text = name
+                f.SaveButton.PerformClick()
+                Dim id = Scalar("SELECT Id FROM BrandMaster WHERE BrandName = @p0", name)
+                Assert.NotNull(id)
+                f.BrandNameBox.Text = name
+                f.SaveButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Brand name already exist"))
+                f._selectedBrandId = id.ToString()
+                f.EditBrandItem.PerformClick()
+                My.Forms.BrandEditForm.BrandNameBox.Text = name & "x"
+                My.Forms.BrandEditForm.SaveButton.PerformClick()
+                Assert.Equal(name & "x", Scalar("SELECT BrandName FROM BrandMaster WHERE Id = @p0", id).ToString(), ignoreCase:=True)
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GroupMasterAddsAGroupWithItsRatesAndEditsIt()
+        Dim name = NewName("Group")
+        Using dlg As New Dialogs("Yes")
+            Dim f = Open(program.Dashboard.GroupMasterMenuItem, Function() My.Forms.GroupMasterForm)
+            Try
+                f._txtgroupname.Text = name
+                f._txtcgstrate.Text = "6"
+                f._btnsave.PerformClick()
+                Dim id = Scalar("SELECT Id FROM GroupMaster WHERE GroupName = @p0", name)
+                Assert.Equal("12", Scalar("SELECT IGSTRate FROM GroupMaster WHERE Id = @p0", id).ToString())
+                f.SelectedGroupId = id.ToString()
+                f.ModifyParticularToolStripMenuItem.PerformClick()
+                My.Forms.GroupEditForm.CgstRateTextBox.Text = "9"
+                My.Forms.GroupEditForm.SaveButton.PerformClick()
+                Assert.Equal("18", Scalar("SELECT IGSTRate FROM GroupMaster WHERE Id = @p0", id).ToString())
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnitMasterAddsAndRenamesAUnit()
+        Dim name = NewName("Unit")
+        Using dlg As New Dialogs("Yes")
+            Dim f = Open(program.Dashboard.MenuItem11, Function() My.Forms.UnitMasterForm)
+            Try
+                f.UnitNameTextBox.Text = name
+                f.SaveButton.PerformClick()
+                Dim id = Scalar("SELECT Id FROM UnitMaster WHERE UnitName = @p0", name)
+                Assert.NotNull(id)
+                f.Unitid = id.ToString()
+                f.EditUnitMenuItem.PerformClick()
+                My.Forms.EditUnitForm.UnitNameBox.Text = name & "x"
+                My.Forms.EditUnitForm.SaveButton.PerformClick()
+                Assert.Equal(name & "x", Scalar("SELECT UnitName FROM UnitMaster WHERE Id = @p0", id).ToString(), ignoreCase:=True)
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LocationMasterAddsAndRenamesALocation()
+        Dim name = NewName("Rack")
+        Using dlg As New Dialogs("Yes")
+            Dim f = Open(program.Dashboard.MenuItem35, Function() My.Forms.LocationMasterForm)
+            Try
+                f.LocationNameBox.Text = name
+                f.SaveButton.PerformClick()
+                Dim id = Scalar("SELECT Id FROM LocationMaster WHERE LocationName = @p0", name)
+                Assert.True(id IsNot Nothing, String.Join(" | ", dlg.Shown))
+                f._selectedLocationId = id.ToString()
+                f.EditMenuItem.PerformClick()
+                My.Forms.EditLocationForm.LocationNameTextBox.Text = name & "x"
+                My.Forms.EditLocationForm.SaveButton.PerformClick()
+                Assert.Equal(name & "x", Scalar("SELECT LocationName FROM LocationMaster WHERE Id = @p0", id).ToString(), ignoreCase:=True)
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+End Class
