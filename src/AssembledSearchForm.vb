@@ -192,7 +192,7 @@ Public Class AssembledSearchForm
     End Sub
 
     Private Sub DataGridView1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles ResultGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(ResultGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' The serial number is rewritten at paint time from the displayed row index, so it
             ' follows the current sort order rather than the data.
             ResultGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1

@@ -167,7 +167,7 @@ Public Class BomSearchForm
     End Sub
 
     Private Sub BomGrid_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles BomGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(BomGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Serial numbers are written at paint time from the display index, so they stay 1..n
             ' after a rebind or a sort.
             BomGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1

@@ -89,7 +89,7 @@ Public Class BrandMasterForm
     Private Sub BrandGrid_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles BrandGrid.RowPrePaint
         ' Serial numbers are not stored. Each painted row shows its 1-based position, and since
         ' rows come newest first, 1 is the newest brand.
-        If e.RowIndex >= 0 Then BrandGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+        If e.RowIndex >= 0 AndAlso Not Equals(BrandGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then BrandGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
     End Sub
 
     'click event to enable right click menu

@@ -164,7 +164,7 @@ Public Class GroupMasterForm
 
     '================================================================START EVENTS OPERATION HERE=======================================================================================
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles DataGridView1.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(DataGridView1.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Column 0 has no data property, so its serial number is written at paint time. It
             ' always follows the displayed order.
             DataGridView1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1

@@ -157,7 +157,7 @@ Partial Public Class InventoryForm
     ''' visible row always shows 3.
     ''' </summary>
     Private Sub OnReportRowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles ReportGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(ReportGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ReportGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub

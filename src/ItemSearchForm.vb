@@ -190,13 +190,13 @@ Public Class ItemSearchForm
         'Set UI after completed
         ItemGrid.DataSource = dt
 
-        ' After binding, column 17 is hidden, and everywhere a row's cell 17 is read as the item
-        ' id and cell 18 as its type. These indices must stay in step with the column set the
-        ' binding produces.
+        ' After binding, column 19 (the Id column that binding adds after the layout's columns) is
+        ' hidden, and everywhere a row's cell 19 is read as the item id and cell 2 as its type.
+        ' These indices must stay in step with the column set the binding produces.
         ItemGrid.ClearSelection()
 
-        'HIDE 17 COLUMN IN GRID
-        ItemGrid.Columns(17).Visible = False
+        'HIDE 19 COLUMN IN GRID
+        ItemGrid.Columns(19).Visible = False
 
         ' An empty result hides the grid and every bulk link. The link handlers read
         ' ItemGrid.CurrentCell, so they only run while the table has rows.
@@ -286,7 +286,7 @@ Public Class ItemSearchForm
 
     Private Sub ItemGrid_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles ItemGrid.RowPrePaint
         'Show serial no for each record in gridview.
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(ItemGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Cell 1 is not bound to data, so the number is written when a row is painted and
             ' always equals its current position plus one. Rows not yet painted hold no number.
             ItemGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
@@ -307,16 +307,16 @@ Public Class ItemSearchForm
             Dim yPos As Integer = MousePosition.Y - Me.Location.Y - 23
             Dim PopupLocation As New Point(xPos, yPos)
 
-            ' Column 0 is the selection check box and column 8 the in-grid price cell, so clicks
+            ' Column 0 is the selection check box and column 9 the in-grid price cell, so clicks
             ' there are left for editing instead of opening the menu.
-            If (e.ColumnIndex <> 0) And (e.ColumnIndex <> 8) Then
+            If (e.ColumnIndex <> 0) And (e.ColumnIndex <> 9) Then
                 ContextMenu.Show(Me, PopupLocation)
             End If
 
             ' ContextMenuStrip.Show returns at once, so the id and type are stored before the user
             ' can pick a menu entry.
-            _selectedItemId = ItemGrid.Rows(e.RowIndex).Cells(17).Value.ToString()
-            SelectedItemType = ItemGrid.Rows(e.RowIndex).Cells(18).Value.ToString()
+            _selectedItemId = ItemGrid.Rows(e.RowIndex).Cells(19).Value.ToString()
+            SelectedItemType = ItemGrid.Rows(e.RowIndex).Cells(2).Value.ToString()
 
         End If
 
@@ -496,8 +496,8 @@ Public Class ItemSearchForm
     Private Sub ItemGrid_KeyDown(sender As Object, e As KeyEventArgs) Handles ItemGrid.KeyDown
         If (e.KeyCode = Keys.Enter) Then
             If ItemGrid.CurrentCell.RowIndex >= 0 Then
-                _selectedItemId = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(17).Value.ToString()
-                SelectedItemType = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(18).Value.ToString()
+                _selectedItemId = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(19).Value.ToString()
+                SelectedItemType = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(2).Value.ToString()
                 My.Forms.DashboardForm.CallerForm = "Item Search"
                 My.Forms.DashboardForm.SelectedId = _selectedItemId
                 If SelectedItemType = "Service" Then
@@ -517,18 +517,18 @@ Public Class ItemSearchForm
         ' The Delete key takes the single-item path with its own confirmation.
         If (e.KeyCode = Keys.Delete) Then
             If ItemGrid.CurrentCell.RowIndex >= 0 Then
-                _selectedItemId = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(17).Value.ToString()
-                DeleteItem(_selectedItemId, ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(4).Value.ToString(), True)
+                _selectedItemId = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(19).Value.ToString()
+                DeleteItem(_selectedItemId, ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(5).Value.ToString(), True)
             End If
         End If
     End Sub
 
     Private Sub ItemGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemGrid.CellDoubleClick
         ' Double-clicks on the check-box and price columns are left for editing.
-        If ItemGrid.CurrentCell.RowIndex >= 0 And (e.ColumnIndex <> 8) And (e.ColumnIndex <> 0) Then
+        If ItemGrid.CurrentCell.RowIndex >= 0 And (e.ColumnIndex <> 9) And (e.ColumnIndex <> 0) Then
             'Open Add form
-            _selectedItemId = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(17).Value.ToString()
-            SelectedItemType = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(18).Value.ToString()
+            _selectedItemId = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(19).Value.ToString()
+            SelectedItemType = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(2).Value.ToString()
             My.Forms.DashboardForm.CallerForm = "Item Search"
             My.Forms.DashboardForm.SelectedId = _selectedItemId
             If SelectedItemType = "Service" Then
@@ -545,8 +545,8 @@ Public Class ItemSearchForm
 
     Private Sub DeleteMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         If ItemGrid.CurrentCell.RowIndex >= 0 Then
-            _selectedItemId = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(17).Value.ToString()
-            DeleteItem(_selectedItemId, ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(4).Value.ToString(), True)
+            _selectedItemId = ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(19).Value.ToString()
+            DeleteItem(_selectedItemId, ItemGrid.Rows(ItemGrid.CurrentCell.RowIndex).Cells(5).Value.ToString(), True)
         End If
     End Sub
 
@@ -1153,8 +1153,8 @@ Public Class ItemSearchForm
 
             For Each row As DataGridViewRow In ItemGrid.Rows
                 If Convert.ToBoolean(row.Cells(0).Value) = True Then
-                    UniqueId1 = row.Cells(17).Value.ToString()
-                    DeleteItem(UniqueId1, row.Cells(4).Value.ToString(), False)
+                    UniqueId1 = row.Cells(19).Value.ToString()
+                    DeleteItem(UniqueId1, row.Cells(5).Value.ToString(), False)
                     TotalCount += 1
                 End If
             Next
@@ -1208,7 +1208,7 @@ Public Class ItemSearchForm
                 ' Each checked row gets its own connection and transaction. A failure part way
                 ' leaves the rows before it changed and exits without the summary or a reload.
                 If Convert.ToBoolean(row.Cells(0).Value) = True Then
-                    UniqueId1 = row.Cells(17).Value.ToString()
+                    UniqueId1 = row.Cells(19).Value.ToString()
 
                     Using Con As New SqlCeConnection(conString)
                         Con.Open()
@@ -1297,7 +1297,7 @@ Public Class ItemSearchForm
                 ' Same per-row commit as EnableLink_LinkClicked; Status False marks the item
                 ' disabled.
                 If Convert.ToBoolean(row.Cells(0).Value) = True Then
-                    UniqueId1 = row.Cells(17).Value.ToString()
+                    UniqueId1 = row.Cells(19).Value.ToString()
 
                     Using Con As New SqlCeConnection(conString)
                         Con.Open()
@@ -1411,11 +1411,11 @@ Public Class ItemSearchForm
     Private Sub ColumnPrice_KeyPress(sender As Object, e As KeyPressEventArgs)
         Dim tb As TextBox = CType(sender, TextBox)
 
-        ' Only column 8 is filtered. It accepts digits, control keys such as Backspace, and a
+        ' Only column 9 is filtered. It accepts digits, control keys such as Backspace, and a
         ' single decimal point. The last test stops a third decimal digit once the caret is after
         ' the point. In "12.50" the point is at index 2 and 5 - 2 = 3, so a further digit after it
         ' is rejected, while digits before the point are still allowed.
-        If IsFilteredColumnIndex = 8 Then
+        If IsFilteredColumnIndex = 9 Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso (e.KeyChar <> ".") Then
                 e.Handled = True
                 Exit Sub
@@ -1469,8 +1469,8 @@ Public Class ItemSearchForm
                             .Connection = con
                             .CommandType = CommandType.Text
                             .CommandText = sqlscript
-                            ' The id comes from cell 17 of the edited row.
-                            .Parameters.AddWithValue("@Id", ItemGrid.Rows(e.RowIndex).Cells(17).Value.ToString)
+                            ' The id comes from cell 19 of the edited row.
+                            .Parameters.AddWithValue("@Id", ItemGrid.Rows(e.RowIndex).Cells(19).Value.ToString)
 
                             ' An empty entry is saved as zero.
                             If price = "" Then
@@ -1537,8 +1537,8 @@ Public Class ItemSearchForm
                 Dim yPos As Integer = MousePosition.Y - Me.Location.Y - 23
                 Dim PopupLocation As New Point(xPos, yPos)
 
-                If (e.ColumnIndex <> 0) And (e.ColumnIndex <> 8) Then
-                    _selectedItemId = ItemGrid.Rows(e.RowIndex).Cells(17).Value.ToString()
+                If (e.ColumnIndex <> 0) And (e.ColumnIndex <> 9) Then
+                    _selectedItemId = ItemGrid.Rows(e.RowIndex).Cells(19).Value.ToString()
                     InfoPanel.Location = New Point(xPos, yPos)
 
                     ' A stock query runs for every cell the mouse enters while ShowStockPopup is
@@ -1626,7 +1626,7 @@ Public Class ItemSearchForm
 
                 If Convert.ToBoolean(row.Cells(0).Value) = True Then
 
-                    UniqueId1 = row.Cells(17).Value.ToString()
+                    UniqueId1 = row.Cells(19).Value.ToString()
 
                     'CHECK ITEM EXIST OR NOT
                     Using CMD2 As New SqlCeCommand()

@@ -102,7 +102,7 @@ Public Class LocationMasterForm
 
     End Sub
     Private Sub LocationGrid_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles LocationGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(LocationGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' The serial number is recomputed from the row position on every paint rather than
             ' stored. Row index 0 shows 1, so the newest location is always numbered 1.
             LocationGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1

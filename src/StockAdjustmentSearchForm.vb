@@ -175,7 +175,7 @@ Public Class StockAdjustmentSearchForm
     ''' sorting or rebinding.
     ''' </summary>
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles AdjustmentsGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(AdjustmentsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             AdjustmentsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub

@@ -19,6 +19,29 @@ Public Class InventoryTests
         End Using
     End Function
 
+    ''' <summary>A product of the given name with its own group and brand and an opening stock, as the product form saves one.</summary>
+    Private Shared Function AddProduct(name As String, Optional stock As Decimal = 10) As String
+        AddGroupAndBrand(name)
+        Scalar("INSERT INTO ProductMaster (Type, ProductName, PrintName, GroupName, Brand, UoM, PurchasePrice, SalePrice, CGSTRate, SGSTRate, IgstRate, OpeningStock, OpStockValue, ProductType) " &
+               "VALUES ('Product', @p0, @p0, (SELECT MAX(Id) FROM GroupMaster), (SELECT MAX(Id) FROM BrandMaster), 'Nos', 80, 100, '9', '9', '18', @p1, @p1 * 80, 'General')", name, stock)
+        Dim id = Scalar("SELECT Id FROM ProductMaster WHERE ProductName = @p0", name).ToString()
+        Scalar("INSERT INTO ItemRegister (Type, TranDate, ItemId, Description, CrQty) VALUES ('OPENING STOCK', @p1, @p0, 'Opening Stock', @p2)", id, Now.Date, stock)
+        Return id
+    End Function
+
+    ''' <summary>Runs a form's own event handler, as the control the layout wires to it does.</summary>
+    Private Shared Sub Raise(target As Object, handler As String, Optional e As EventArgs = Nothing)
+        target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {target, If(e, EventArgs.Empty)})
+    End Sub
+
+    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+        Dim until = DateTime.Now.AddSeconds(5)
+        While Not condition() AndAlso DateTime.Now < until
+            Dialogs.Pump(50)
+        End While
+        Assert.True(condition())
+    End Sub
+
     ''' <summary>A group and a brand of the given name, as a product needs them.</summary>
     Private Shared Sub AddGroupAndBrand(name As String)
         Scalar("INSERT INTO GroupMaster (GroupName, CGSTRate, SGSTRate, IGSTRate, Deleted) VALUES (@p0, '9', '9', '18', 0)", name)
@@ -179,6 +202,39 @@ Public Class InventoryTests
                 My.Forms.EditLocationForm.LocationNameTextBox.Text = name & "x"
                 My.Forms.EditLocationForm.SaveButton.PerformClick()
                 Assert.Equal(name & "x", Scalar("SELECT LocationName FROM LocationMaster WHERE Id = @p0", id).ToString(), ignoreCase:=True)
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManageItemsFindsDisablesEditsAndDeletesAnItem()
+        Dim name = NewName("Item")
+        Dim id = AddProduct(name)
+        Using dlg As New Dialogs("Yes")
+            Dim f = Open(program.Dashboard.MenuItem18, Function() My.Forms.ItemSearchForm)
+            Try
+                f.KeywordTextBox.Text = name
+                WaitFor(Function() Not f.LoadItemsWorker.IsBusy)
+                f.SearchButton.PerformClick()
+                WaitFor(Function() f.ItemGrid.Visible AndAlso f.ItemGrid.Rows.Count = 1)
+                f.ItemGrid.Rows(0).Cells(0).Value = True
+                Raise(f, "DisableLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.False(CBool(Scalar("SELECT Status FROM ProductMaster WHERE Id = @p0", id)), String.Join(" | ", dlg.Shown))
+                WaitFor(Function() f.ItemGrid.Visible AndAlso f.ItemGrid.Rows.Count = 1)
+                f.ItemGrid.CurrentCell = f.ItemGrid.Rows(0).Cells(4)
+                Raise(f, "ItemGrid_KeyDown", New KeyEventArgs(Keys.Enter))
+                Dim edit = My.Forms.ProductEntryForm
+                Assert.Equal(name, edit.ProductNameBox.Text, ignoreCase:=True)
+                edit.SalePriceBox.Text = "120"
+                edit.SaveButton.PerformClick()
+                Assert.False(edit.Visible)
+                Assert.Equal(120D, CDec(Scalar("SELECT SalePrice FROM ProductMaster WHERE Id = @p0", id)))
+                WaitFor(Function() f.ItemGrid.Visible AndAlso f.ItemGrid.Rows.Count = 1)
+                f.ItemGrid.CurrentCell = f.ItemGrid.Rows(0).Cells(4)
+                f.DeleteMenuItem.PerformClick()
+                Assert.True(CBool(Scalar("SELECT Deleted FROM ProductMaster WHERE Id = @p0", id)), String.Join(" | ", dlg.Shown))
             Finally
                 Shut(f)
             End Try
