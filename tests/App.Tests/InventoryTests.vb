@@ -240,4 +240,54 @@ Public Class InventoryTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub StockAdjustmentTakesStockOffAndCreditsItBack()
+        Dim name = NewName("Adj")
+        Dim id = AddProduct(name)
+        Using dlg As New Dialogs("Yes")
+            Dim f = My.Forms.StockAdjustmentForm
+            f.Show(program.Dashboard)
+            Try
+                f.DebitRadioButton.Checked = True
+                f.ItemNameTextBox.Text = name
+                f.QuantityTextBox.Text = "3"
+                f.AmountTextBox.Text = "240"
+                f.SaveNewButton.PerformClick()
+                Assert.Equal(7D, BillingData.GetItemStockBalance(id))
+                f.CreditRadioButton.Checked = True
+                f.ItemNameTextBox.Text = name
+                f.QuantityTextBox.Text = "5"
+                f.AmountTextBox.Text = "400"
+                f.SaveButton.PerformClick()
+                Assert.Equal(12D, BillingData.GetItemStockBalance(id))
+                Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM StockAdjustments WHERE ProductId = @p0", id)))
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StockAdjustmentSearchFindsAndDeletesAnAdjustment()
+        Dim name = NewName("Adjs")
+        Dim id = AddProduct(name)
+        Scalar("INSERT INTO StockAdjustments (TranDate, AdjustType, AdjustReason, ProductId, Qty, Amount, StockTrackerId, Deleted) VALUES (@p1, 'DEBIT', 'Damaged', @p0, 2, 160, '0', 0)", id, Now.Date)
+        Using dlg As New Dialogs("Yes")
+            Dim f = My.Forms.StockAdjustmentSearchForm
+            f.Show(program.Dashboard)
+            Try
+                WaitFor(Function() Not f.LoadGridWorker.IsBusy)
+                f.SearchBox.Text = name
+                f.SearchButton.PerformClick()
+                WaitFor(Function() f.AdjustmentsGrid.Visible AndAlso f.AdjustmentsGrid.Rows.Count = 1)
+                Assert.Equal("Debit Qty. : 2", f.DebitQtyLabel.Text)
+                f.AdjustmentsGrid.CurrentCell = f.AdjustmentsGrid.Rows(0).Cells(4)
+                f.DeleteItem.PerformClick()
+                Assert.True(CBool(Scalar("SELECT Deleted FROM StockAdjustments WHERE ProductId = @p0", id)), String.Join(" | ", dlg.Shown))
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
 End Class
