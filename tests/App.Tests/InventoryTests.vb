@@ -290,4 +290,28 @@ Public Class InventoryTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PhysicalStockReconciliationSetsTheStockToTheCount()
+        Dim name = NewName("Count")
+        Dim id = AddProduct(name)
+        Using dlg As New Dialogs("Yes")
+            Dim f = My.Forms.PhysicalStockReconcileForm
+            f.Show(program.Dashboard)
+            Try
+                f.ItemNameTextBox.Text = name
+                f.ItemSuggestionsListBox.SelectedIndex = 0
+                Raise(f, "listitem_KeyDown", New KeyEventArgs(Keys.Enter))
+                Assert.Equal("10", f.AvailableStockTextBox.Text)
+                f.PhysicalStockTextBox.Text = "4"
+                f.AddButton.PerformClick()
+                Assert.Equal("-6", f._stockTable.Rows(0)("Change"))
+                f.ProcessButton.PerformClick()
+                Assert.Equal(4D, BillingData.GetItemStockBalance(id))
+                Assert.Equal("DEBIT", Scalar("SELECT AdjustType FROM StockAdjustments WHERE ProductId = @p0", id))
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
 End Class
