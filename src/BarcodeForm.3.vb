@@ -42,7 +42,7 @@ Partial Public Class BarcodeForm
         If pageCount = 0 Then
             pageCount = 1
         End If
-        If My.Settings.UseLabelPrinter Then
+        If My.Forms.DashboardForm.UseZplBarcode Then
             TotalLabel.Text = "You need " + totalLabels.ToString + " label(s) for completing this task"
         Else
             TotalLabel.Text = "You need " + pageCount.ToString + " page(s) for printing " + totalLabels.ToString + " label(s)"
@@ -78,11 +78,11 @@ Partial Public Class BarcodeForm
         If Val(FromTextBox.Text) < 1 Then
             FromTextBox.Text = "1"
         End If
-        If Not My.Settings.UseLabelPrinter Then
+        If Not My.Forms.DashboardForm.UseZplBarcode Then
             GenerateBarcodes()
             Exit Sub
         End If
-        Dim printerType As String = My.Settings.LabelPrinterType
+        Dim printerType As String = My.Forms.DashboardForm._printerModel
         Select Case printerType
             Case "Zebra"
                 GenerateBarcodes2()

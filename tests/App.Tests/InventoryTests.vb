@@ -314,4 +314,67 @@ Public Class InventoryTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub BarcodeLabelsOfAnItemArePreviewedOnAnA4Sheet()
+        Dim name = NewName("Label")
+        Dim id = AddProduct(name)
+        Using dlg As New Dialogs("Yes")
+            Dim search = Open(program.Dashboard.MenuItem18, Function() My.Forms.ItemSearchForm)
+            Dim f = My.Forms.BarcodeForm
+            Try
+                search.BarcodeButton.PerformClick()
+                f.TemplateTypeCombo.SelectedIndex = 1
+                f.ProductComboBox.SelectedIndex = -1
+                f.ProductComboBox.SelectedIndex = f.ProductComboBox.FindStringExact(name)
+                Assert.Equal(name, f.HeaderTextBox.Text, ignoreCase:=True)
+                Assert.Equal("SALE PRICE : 100.00", f.Line1TextBox.Text)
+                f.QtyTextBox.Text = "50"
+                f.AddProductButton.PerformClick()
+                Assert.Equal("You need 2 page(s) for printing 50 label(s)", f.TotalLabel.Text)
+                f.GenerateButton.PerformClick()
+                Assert.True(My.Forms.PreviewForm.Visible, String.Join(" | ", dlg.Shown))
+                Assert.Equal(1, My.Forms.PreviewForm.DocumentViewer.PageCount)
+                Assert.Equal(96, CInt(Scalar("SELECT COUNT(*) FROM TempBarcodes")))
+                My.Forms.PreviewForm.PrintButton.PerformClick()
+            Finally
+                Shut(My.Forms.PreviewForm)
+                Shut(f)
+                Shut(search)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LabelPrinterGetsEachLabelFromTheZplTemplateAndSavesTheBarcode()
+        Dim name = NewName("Tsc")
+        Dim id = AddProduct(name)
+        Dim port = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "label-printer.txt")
+        IO.File.Delete(port)
+        program.Dashboard.UseZplBarcode = True
+        program.Dashboard._printerModel = "TSC"
+        Using dlg As New Dialogs("Yes")
+            Dim f = My.Forms.BarcodeForm
+            f.Show(program.Dashboard)
+            Try
+                f.TemplatesButton.PerformClick()
+                My.Forms.ZplTemplateForm.TemplateTextBox.Text = "^XA^FD[header_1]^FS^FD[barcode_seq]^FS^XZ"
+                My.Forms.ZplTemplateForm.SaveButton.PerformClick()
+                Shut(My.Forms.ZplTemplateForm)
+                f.ProductComboBox.SelectedIndex = -1
+                f.ProductComboBox.SelectedIndex = f.ProductComboBox.FindStringExact(name)
+                f.QtyTextBox.Text = "2"
+                f.AddProductButton.PerformClick()
+                f.AutoSaveCheckBox.Checked = True
+                f.GenerateButton.PerformClick()
+                Dim barcode = Scalar("SELECT BarcodeId FROM BarcodeAutoSaved WHERE ProductId = @p0", id).ToString()
+                Dim labels = IO.File.ReadAllLines(port).Where(Function(l) l.StartsWith("^XA")).ToList()
+                Assert.Equal(2, labels.Count)
+                Assert.Equal("^XA^FD" & name & "^FS^FD" & barcode & "^FS^XZ", labels(0), ignoreCase:=True)
+            Finally
+                program.Dashboard.UseZplBarcode = False
+                Shut(f)
+            End Try
+        End Using
+    End Sub
 End Class
