@@ -377,4 +377,36 @@ Public Class InventoryTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ItemVariantsAreSavedAsProductsWithHalfTheGstEachSide()
+        Dim name = NewName("Shirt")
+        AddGroupAndBrand(name)
+        Using dlg As New Dialogs("Yes")
+            Dim f = My.Forms.ItemVariantForm
+            f.Show(program.Dashboard)
+            Try
+                f.GroupComboBox.Text = name
+                f.BrandComboBox.Text = name
+                f.ItemNameTextBox.Text = name
+                For Each color In {"Blue", "Red"}
+                    f.ColorComboBox.Text = color
+                    f.SizeComboBox.Text = "M"
+                    f.PurchasePriceTextBox.Text = "200"
+                    f.SalePriceTextBox.Text = "350"
+                    f.OpeningQtyTextBox.Text = "4"
+                    f.AddButton.PerformClick()
+                Next
+                Assert.Equal(2, f._variantTable.Rows.Count)
+                f.GstRateTextBox.Text = "12"
+                f.ProcessButton.PerformClick()
+                Dim id = Scalar("SELECT Id FROM ProductMaster WHERE ProductName = @p0", name & " Red M")
+                Assert.True(id IsNot Nothing, String.Join(" | ", dlg.Shown))
+                Assert.Equal("6", Scalar("SELECT CGSTRate FROM ProductMaster WHERE Id = @p0", id).ToString())
+                Assert.Equal(4D, BillingData.GetItemStockBalance(id.ToString()))
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
 End Class
