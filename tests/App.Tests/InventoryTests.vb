@@ -409,4 +409,61 @@ Public Class InventoryTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>Picks an item in a form's suggestion list as the Enter key in that list does.</summary>
+    Private Shared Sub Pick(f As Form, box As TextBox, list As ListBox, handler As String, name As String)
+        box.Text = name
+        list.SelectedIndex = list.Items.IndexOf(name)
+        Raise(f, handler, New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    <Fact>
+    Public Sub BillOfMaterialSavesItsComponentsAndCostPerUnit()
+        Dim name = NewName("Kit")
+        Dim part = AddProduct(name & " Part")
+        Dim kit = AddProduct(name, 0)
+        Using dlg As New Dialogs("Yes")
+            Dim f = My.Forms.BillOfMaterialForm
+            f.Show(program.Dashboard)
+            Try
+                Pick(f, f.RawItemTextBox, f.RawItemsList, "listrawitems_KeyDown", name & " Part")
+                Assert.Equal("80.00", f.UnitCostTextBox.Text)
+                f.QuantityTextBox.Text = "3"
+                f.AddComponentButton.PerformClick()
+                Pick(f, f.FinishedItemTextBox, f.FinishedItemsList, "listfinishitems_KeyDown", name)
+                f.ActiveCheckBox.Checked = True
+                f.SaveButton.PerformClick()
+                Dim bom = Scalar("SELECT Id FROM BoMRegister WHERE ItemId = @p0", kit)
+                Assert.True(bom IsNot Nothing, String.Join(" | ", dlg.Shown))
+                Assert.Equal(240D, CDec(Scalar("SELECT Amount FROM BoMRegister WHERE Id = @p0", bom)))
+                Assert.Equal(3D, CDec(Scalar("SELECT Qty FROM BoMParticulars WHERE BoMTranId = @p0 AND ItemId = @p1", bom, part)))
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AssemblingAnItemTakesItsComponentsOutOfStock()
+        Dim name = NewName("Asm")
+        Dim part = AddProduct(name & " Part")
+        Dim kit = AddProduct(name, 0)
+        Scalar("INSERT INTO BoMRegister (TranDate, BoMNo, ItemId, ItemName, Status, Amount, IsReverseBoM, Deleted) VALUES (@p2, @p1, @p0, @p1, 'ACTIVE', 160, 0, 0)", kit, name, Now.Date)
+        Dim bom = Scalar("SELECT Id FROM BoMRegister WHERE ItemId = @p0", kit)
+        Scalar("INSERT INTO BoMParticulars (BoMTranId, BoMNo, ItemSerialNo, ItemId, ItemName, Qty, Unit, SalePrice, Amount, Deleted) VALUES (@p0, 'B', 1, @p1, 'Part', 2, 'Nos', 80, 160, 0)", bom, part)
+        Using dlg As New Dialogs("Yes")
+            Dim f = My.Forms.AssembledItemForm
+            f.Show(program.Dashboard)
+            Try
+                f.BomComboBox.SelectedValue = bom
+                f.QtyTextBox.Text = "3"
+                Assert.Equal("Total Cost : " & Defaults.CurrencySymbol & " 480.00", f.BalanceLabel.Text)
+                f.SaveButton.PerformClick()
+                Assert.Equal(3D, BillingData.GetItemStockBalance(kit))
+                Assert.Equal(4D, BillingData.GetItemStockBalance(part))
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
 End Class
