@@ -268,8 +268,8 @@ Public Class BomSearchForm
 
         If kbv = True AndAlso MessageBox.Show(String.Format("Are you sure to delete Bill of Material of '{0}'?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", jtb), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
 
-        ' The passcode form is shown only while the session holds no approval code.
-        If DashboardForm.ApprovalCode = String.Empty Then
+        ' The passcode form is shown only while the session holds an approval code.
+        If DashboardForm.ApprovalCode <> String.Empty Then
             If New PasscodeForm().ShowDialog() <> DialogResult.OK Then Exit Sub
         End If
 
@@ -571,7 +571,7 @@ Public Class BomSearchForm
 
         If MessageBox.Show(String.Format("Are you sure to delete selected Bill of Material(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
 
-        If DashboardForm.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             If New PasscodeForm().ShowDialog() <> DialogResult.OK Then Exit Sub
         End If
 

@@ -466,4 +466,50 @@ Public Class InventoryTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>Searches a search form for the keyword and waits for its one row.</summary>
+    Private Shared Sub Find(worker As ComponentModel.BackgroundWorker, keyword As TextBox, search As Button, grid As DataGridView, text As String)
+        WaitFor(Function() Not worker.IsBusy)
+        keyword.Text = text
+        search.PerformClick()
+        WaitFor(Function() grid.Visible AndAlso grid.Rows.Count = 1)
+        grid.CurrentCell = grid.Rows(0).Cells(3)
+    End Sub
+
+    <Fact>
+    Public Sub BomSearchFindsAndDeletesABillOfMaterial()
+        Dim name = NewName("Boms")
+        Scalar("INSERT INTO BoMRegister (TranDate, BoMNo, ItemId, ItemName, Status, Amount, IsReverseBoM, CreatedOn, Deleted) VALUES (@p1, @p0, 0, @p0, 'ACTIVE', 10, 0, @p1, 0)", name, Now)
+        Using dlg As New Dialogs("Yes")
+            Dim f = My.Forms.BomSearchForm
+            f.Show(program.Dashboard)
+            Try
+                Find(f.LoadWorker, f.KeywordTextBox, f.SearchButton, f.BomGrid, name)
+                f.DeleteMenuItem.PerformClick()
+                Assert.True(CBool(Scalar("SELECT Deleted FROM BoMRegister WHERE BoMNo = @p0", name)), String.Join(" | ", dlg.Shown))
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AssembledSearchDeletesAnAssemblyAndItsStockEntries()
+        Dim name = NewName("Asms")
+        Dim id = AddProduct(name, 0)
+        Scalar("INSERT INTO AssembledRegister (TranDate, AssembledNo, BoMNo, ItemId, ItemName, Status, Amount, Qty, StockTrackerId, IsReverseBoM, Deleted) VALUES (@p2, @p1, 'B', @p0, @p1, 'COMPLETED', 10, 2, @p1, 0, 0)", id, name, Now.Date)
+        Scalar("INSERT INTO ItemRegister (Type, TranDate, ItemId, CrQty, StockTrackerId, Deleted) VALUES ('PRODUCTION', @p2, @p0, 2, @p1, 0)", id, name, Now.Date)
+        Assert.Equal(2D, BillingData.GetItemStockBalance(id))
+        Using dlg As New Dialogs("Yes")
+            Dim f = My.Forms.AssembledSearchForm
+            f.Show(program.Dashboard)
+            Try
+                Find(f.LoadGridWorker, f.KeywordTextBox, f.SearchButton, f.ResultGrid, name)
+                f.DeleteMenuItem.PerformClick()
+                Assert.Equal(0D, BillingData.GetItemStockBalance(id))
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
 End Class
