@@ -512,4 +512,49 @@ Public Class InventoryTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>An item sheet as the import template lays it out: a header row, then one row of 29 columns an item.</summary>
+    Private Shared Function ItemSheet(ParamArray rows()() As String) As String
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
+        Using package As New OfficeOpenXml.ExcelPackage(New IO.FileInfo(path))
+            Dim sheet = package.Workbook.Worksheets.Add("Items")
+            sheet.Cells(1, 1).Value = "Type"
+            For r = 0 To rows.Length - 1
+                For c = 0 To rows(r).Length - 1
+                    sheet.Cells(r + 2, c + 1).Value = rows(r)(c)
+                Next
+            Next
+            package.Save()
+        End Using
+        Return path
+    End Function
+
+    <Fact>
+    Public Sub ImportProductsAddsTheSheetsItemsAndRefusesAnInvalidSheet()
+        Dim name = NewName("Imp")
+        Dim product = {"Product", name, name, "", name, name, "Nos", "5", "400", "80", "100", "90", "120", "1234", "18", "", "", "", "N", "N", "N", "N", "N", "General", "", "N", "", "", ""}
+        Dim service = CType(product.Clone(), String())
+        service(0) = "Service" : service(4) = name & " Fix" : service(5) = service(4)
+        Using dlg As New Dialogs("Yes")
+            Dim f = My.Forms.ImportProductForm
+            f.Show(program.Dashboard)
+            Try
+                Dim bad = CType(product.Clone(), String()) : bad(0) = "product" : bad(9) = "x"
+                f.FilePathBox.Text = ItemSheet(bad)
+                f.PreviewButton.PerformClick()
+                WaitFor(Function() Not f.LoadGridWorker.IsBusy AndAlso f.ErrorsLabel.Visible)
+                Assert.False(f.ImportGroup.Visible)
+                f.FilePathBox.Text = ItemSheet(product, service)
+                f.PreviewButton.PerformClick()
+                WaitFor(Function() Not f.LoadGridWorker.IsBusy AndAlso f.ImportGroup.Visible)
+                f.ImportButton.PerformClick()
+                WaitFor(Function() Not f.Visible)
+                Assert.Equal(5D, BillingData.GetItemStockBalance(BillingData.GetProductIdByName(name)))
+                Assert.Equal("Service", Scalar("SELECT Type FROM ProductMaster WHERE ProductName = @p0", name & " Fix"))
+                Assert.Equal(name, Scalar("SELECT BrandName FROM BrandMaster WHERE BrandName = @p0", name).ToString(), ignoreCase:=True)
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
 End Class
