@@ -557,4 +557,43 @@ Public Class InventoryTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>Answers the program's Save As dialog with the given file.</summary>
+    Private Shared Function SaveAs(file As String) As Action(Of Form)
+        Return Sub(f)
+                   If f.Text <> "Save As" Then Return
+                   AllControls(f).OfType(Of ComboBox)().First(Function(c) Not c.Text.Contains("(*.")).Text = file
+                   AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+               End Sub
+    End Function
+
+    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    <Fact>
+    Public Sub ItemMasterExportsItsItemsInTheImportSheetLayout()
+        Dim name = NewName("Xls")
+        AddProduct(name)
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), name.Replace(" ", "") & ".xlsx")
+        Using dlg As New Dialogs("Yes")
+            Dim f = Open(program.Dashboard.MenuItem18, Function() My.Forms.ItemSearchForm)
+            Try
+                f.KeywordTextBox.Text = name
+                WaitFor(Function() Not f.LoadItemsWorker.IsBusy)
+                f.SearchButton.PerformClick()
+                WaitFor(Function() f.ItemGrid.Visible AndAlso f.ItemGrid.Rows.Count = 1)
+                dlg.OnDialog = SaveAs(file)
+                f.ExcelButton.PerformClick()
+                Assert.True(IO.File.Exists(file), String.Join(" | ", dlg.Shown))
+                Using package As New OfficeOpenXml.ExcelPackage(New IO.FileInfo(file))
+                    Dim sheet = package.Workbook.Worksheets.First()
+                    Assert.Equal(name, sheet.Cells(2, 5).Text, ignoreCase:=True)
+                    Assert.Equal("18", sheet.Cells(2, 15).Text)
+                End Using
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
 End Class
