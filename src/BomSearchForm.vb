@@ -250,7 +250,7 @@ Public Class BomSearchForm
         If e.KeyCode = Keys.Delete Then
             If BomGrid.CurrentCell.RowIndex >= 0 Then
                 _selectedId = BomGrid.Rows(BomGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
-                DeleteEntry(_selectedId, BomGrid.Rows(BomGrid.CurrentCell.RowIndex).Cells(3).Value.ToString, True)
+                DeleteEntry(_selectedId, BomGrid.Rows(BomGrid.CurrentCell.RowIndex).Cells(4).Value.ToString, True)
             End If
         End If
     End Sub
@@ -377,7 +377,7 @@ Public Class BomSearchForm
     Private Sub DeleteMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         If BomGrid.CurrentCell.RowIndex >= 0 Then
             _selectedId = BomGrid.Rows(BomGrid.CurrentCell.RowIndex).Cells(8).Value.ToString
-            DeleteEntry(_selectedId, BomGrid.Rows(BomGrid.CurrentCell.RowIndex).Cells(3).Value.ToString, True)
+            DeleteEntry(_selectedId, BomGrid.Rows(BomGrid.CurrentCell.RowIndex).Cells(4).Value.ToString, True)
 
         End If
     End Sub
@@ -587,7 +587,7 @@ Public Class BomSearchForm
                 jt = row.Cells(8).Value.ToString
                 ' Rights, confirmation and passcode were handled once above, so each row goes
                 ' through with kbv = False and no per-row dialogs.
-                DeleteEntry(jt, row.Cells(3).Value.ToString, False)
+                DeleteEntry(jt, row.Cells(4).Value.ToString, False)
                 mx += 1
             End If
         Next

@@ -96,7 +96,7 @@ Public Class PriceSearchForm
         ResultsGrid.RowTemplate.Height = 30
         ResultsGrid.DataSource = dtPriceSearchItem
         ResultsGrid.ClearSelection()
-        ResultsGrid.Columns(4).Visible = False
+        ResultsGrid.Columns(5).Visible = False
     End Sub
 
     Private Sub PriceSearchBind()
@@ -139,7 +139,7 @@ Public Class PriceSearchForm
                 ' closed before the next move.
                 cn.Open()
                 Dim CmdGetImg As New SqlCeCommand(StrGetimg, cn)
-                CmdGetImg.Parameters.AddWithValue("Id", ResultsGrid.Rows(e.RowIndex).Cells(4).Value.ToString())
+                CmdGetImg.Parameters.AddWithValue("Id", ResultsGrid.Rows(e.RowIndex).Cells(5).Value.ToString())
                 Dim drgetimg As SqlCeDataReader = CmdGetImg.ExecuteReader
                 If drgetimg.Read() Then
                     If My.Forms.DashboardForm.ShowItemImage Then
@@ -180,9 +180,9 @@ Public Class PriceSearchForm
             If e.RowIndex <= dtPriceSearchItem.Rows.Count - 1 Then
                 GetStockBalance = dtPriceSearchItem.DefaultView.Item(e.RowIndex).Item("Balance").ToString
                 If CDec(GetStockBalance) < 0 Then
-                    ResultsGrid.Rows(e.RowIndex).Cells(5).Style.ForeColor = Color.Red
+                    ResultsGrid.Rows(e.RowIndex).Cells(4).Style.ForeColor = Color.Red
                 Else
-                    ResultsGrid.Rows(e.RowIndex).Cells(5).Style.ForeColor = Color.Green
+                    ResultsGrid.Rows(e.RowIndex).Cells(4).Style.ForeColor = Color.Green
                 End If
             End If
         End If

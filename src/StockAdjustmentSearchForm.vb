@@ -258,7 +258,7 @@ Public Class StockAdjustmentSearchForm
         End If
         If e.KeyCode = Keys.Delete AndAlso AdjustmentsGrid.CurrentCell.RowIndex >= 0 Then
             _selectedId = AdjustmentsGrid.Rows(AdjustmentsGrid.CurrentCell.RowIndex).Cells(9).Value.ToString
-            Call deletestockadjust(_selectedId, AdjustmentsGrid.Rows(AdjustmentsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString, True)
+            Call deletestockadjust(_selectedId, AdjustmentsGrid.Rows(AdjustmentsGrid.CurrentCell.RowIndex).Cells(4).Value.ToString, True)
         End If
     End Sub
 
@@ -442,7 +442,7 @@ Public Class StockAdjustmentSearchForm
     Private Sub DeleteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteItem.Click
         If AdjustmentsGrid.CurrentCell.RowIndex >= 0 Then
             _selectedId = AdjustmentsGrid.Rows(AdjustmentsGrid.CurrentCell.RowIndex).Cells(9).Value.ToString
-            deletestockadjust(_selectedId, AdjustmentsGrid.Rows(AdjustmentsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString, True)
+            deletestockadjust(_selectedId, AdjustmentsGrid.Rows(AdjustmentsGrid.CurrentCell.RowIndex).Cells(4).Value.ToString, True)
         End If
     End Sub
 
@@ -618,7 +618,7 @@ Public Class StockAdjustmentSearchForm
                 ' Rows are deleted one at a time, each in its own transaction. A failure on one
                 ' row does not undo rows already deleted.
                 xid = row.Cells(9).Value.ToString
-                deletestockadjust(xid, row.Cells(5).Value.ToString, False)
+                deletestockadjust(xid, row.Cells(4).Value.ToString, False)
                 recordlooper += 1
             End If
 

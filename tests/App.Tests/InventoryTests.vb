@@ -285,6 +285,7 @@ Public Class InventoryTests
                 f.AdjustmentsGrid.CurrentCell = f.AdjustmentsGrid.Rows(0).Cells(4)
                 f.DeleteItem.PerformClick()
                 Assert.True(CBool(Scalar("SELECT Deleted FROM StockAdjustments WHERE ProductId = @p0", id)), String.Join(" | ", dlg.Shown))
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("stock adjustment of '" & name & "'"))
             Finally
                 Shut(f)
             End Try
@@ -591,6 +592,52 @@ Public Class InventoryTests
                     Assert.Equal(name, sheet.Cells(2, 5).Text, ignoreCase:=True)
                     Assert.Equal("18", sheet.Cells(2, 15).Text)
                 End Using
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Searches from the main window's search box, as its search button does.</summary>
+    Private Function SearchFromMainWindow(Of T As Form)(searchType As String, keyword As String, form As Func(Of T)) As T
+        If program.Dashboard.RecentActivityTypeComboBox.SelectedIndex < 0 Then program.Dashboard.RecentActivityTypeComboBox.SelectedIndex = 0
+        program.Dashboard.SearchTypeComboBox.SelectedItem = searchType
+        program.Dashboard._txtkeyword.Text = keyword
+        program.Dashboard._btnsearch.PerformClick()
+        Assert.True(form().Visible)
+        Return form()
+    End Function
+
+    <Fact>
+    Public Sub TagSearchShowsWhereASerialNumberCameFrom()
+        Dim name = NewName("Ser")
+        Dim id = AddProduct(name)
+        Scalar("UPDATE ProductMaster SET SerialTracking = 1 WHERE Id = @p0", id)
+        Scalar("INSERT INTO StockAdjustments (TranDate, AdjustType, AdjustReason, ProductId, Qty, Amount, Deleted) VALUES (@p1, 'CREDIT', 'Found', @p0, 1, 80, 0)", id, Now.Date)
+        Dim serial = name.Replace(" ", "")
+        Scalar("INSERT INTO StockSerials (SerialNo, ProductId, AccountType, AccountId, Deleted) VALUES (@p0, @p1, 'STOCK ADJUSTMENT CREDIT', (SELECT MAX(Id) FROM StockAdjustments), 0)", serial, id)
+        Using dlg As New Dialogs("Yes")
+            Dim f = SearchFromMainWindow("Search in Tag", serial, Function() My.Forms.SerialSearchForm)
+            Try
+                Dim rows = f.ResultGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(0).Value & ": " & r.Cells(1).Value)
+                Assert.Equal({"Product: " & name, "Stock Adjustment (Cr): Found on " & Format(Now, "dd-MM-yyyy")}, rows.ToArray())
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StockSearchShowsAnItemsPricesAndStock()
+        Dim name = NewName("Stk")
+        AddProduct(name, 7)
+        Using dlg As New Dialogs("Yes")
+            Dim f = SearchFromMainWindow("Search in Stock", name, Function() My.Forms.PriceSearchForm)
+            Try
+                WaitFor(Function() f.ResultsGrid.Visible AndAlso f.ResultsGrid.Rows.Count = 1)
+                Assert.True(f.StockAvailableColumn.Visible)
+                Assert.Equal(7D, CDec(f.ResultsGrid.Rows(0).Cells(f.StockAvailableColumn.Index).Value))
+                Assert.Equal(100D, CDec(f.ResultsGrid.Rows(0).Cells(f.SalePriceColumn.Index).Value))
             Finally
                 Shut(f)
             End Try
