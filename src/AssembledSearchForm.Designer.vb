@@ -90,6 +90,8 @@ Partial Class AssembledSearchForm
         Me.FromLabelPanel.SuspendLayout()
         Me.ToLabelPanel.SuspendLayout()
         Me.SuspendLayout()
+        Me.LoadGridWorker.WorkerSupportsCancellation = True
+        Me.SearchWorker.WorkerSupportsCancellation = True
         '
         'RowContextMenu
         '

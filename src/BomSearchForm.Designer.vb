@@ -107,9 +107,11 @@ Partial Class BomSearchForm
         '
         'SearchWorker
         '
+        Me.SearchWorker.WorkerSupportsCancellation = True
         '
         'LoadWorker
         '
+        Me.LoadWorker.WorkerSupportsCancellation = True
         '
         'MessagePanel
         '

@@ -51,6 +51,7 @@ Partial Class BrandMasterForm
         Me.AddBrandBox.SuspendLayout()
         Me.RowContextMenu.SuspendLayout()
         Me.SuspendLayout()
+        Me.LoadGridWorker.WorkerSupportsCancellation = True
         '
         'ExistingDataBox
         '

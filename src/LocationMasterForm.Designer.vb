@@ -51,6 +51,7 @@ Partial Class LocationMasterForm
         Me.AddLocationGroup.SuspendLayout()
         Me.GridContextMenu.SuspendLayout()
         Me.SuspendLayout()
+        Me.LoadWorker.WorkerSupportsCancellation = True
         '
         'ExistingDataGroup
         '

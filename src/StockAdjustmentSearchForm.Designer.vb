@@ -93,6 +93,8 @@ Partial Class StockAdjustmentSearchForm
         Me.FromLabelPanel.SuspendLayout()
         Me.ToLabelPanel.SuspendLayout()
         Me.SuspendLayout()
+        Me.SearchWorker.WorkerSupportsCancellation = True
+        Me.LoadGridWorker.WorkerSupportsCancellation = True
         '
         'RowContextMenu
         '

@@ -51,6 +51,7 @@ Partial Class UnitMasterForm
         Me.AddUnitGroup.SuspendLayout()
         Me.RowContextMenu.SuspendLayout()
         Me.SuspendLayout()
+        Me.LoadGridWorker.WorkerSupportsCancellation = True
         '
         'GroupBox2
         '

@@ -87,13 +87,15 @@ Public Class InventoryTests
         Return f
     End Function
 
-    ''' <summary>Closes a form and waits for its deferred close (a grid load still running) to end.</summary>
+    ''' <summary>Closes a form once its grid loads are done, as a user does, and checks that it closed without an error.</summary>
     Private Shared Sub Shut(f As Form)
+        Dim errors = ProgramFixture.Errors.Count
+        Dim workers = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(ComponentModel.BackgroundWorker))
+        WaitFor(Function() workers.All(Function(x) x.GetValue(f) Is Nothing OrElse Not CType(x.GetValue(f), ComponentModel.BackgroundWorker).IsBusy))
         f.Close()
-        Dim until = DateTime.Now.AddSeconds(3)
-        While f.Visible AndAlso DateTime.Now < until
-            Dialogs.Pump(50)
-        End While
+        Dialogs.Pump(50)
+        Assert.True(ProgramFixture.Errors.Count = errors, String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
+        Assert.False(f.Visible, f.Name & " stays open")
     End Sub
 
     Private Shared Function NewName(prefix As String) As String
