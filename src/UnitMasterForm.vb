@@ -123,8 +123,8 @@ Public Class UnitMasterForm
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles UnitGrid.RowPrePaint
 
         'Add Serial No
-        If (e.RowIndex >= 0) Then
-            ' Serial numbers are recomputed from the row position on every paint, so they never
+        If e.RowIndex >= 0 AndAlso Not Equals(UnitGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
+            ' Serial numbers are set from the row position when a row is painted, so they never
             ' match Id. With newest-first order, the newest unit shows 1.
             UnitGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
