@@ -78,8 +78,11 @@ Public Class InventoryTests
         End Using
     End Sub
 
-    ''' <summary>Opens a form through the main window's menu item and checks that it is shown.</summary>
+    ''' <summary>Opens a form through the main window's menu item and checks that it is shown. The pointer moves
+    ''' off the form first: one that earlier tests left over a grid row shows and hides the item search's info
+    ''' panel under it without end.</summary>
     Private Shared Function Open(Of T As Form)(item As ToolStripItem, form As Func(Of T)) As T
+        Cursor.Position = New Drawing.Point(0, 0)
         item.PerformClick()
         Dialogs.Pump(100)
         Dim f = form()
