@@ -564,10 +564,14 @@ Public Class InventoryTests
         End Using
     End Sub
 
-    ''' <summary>Answers the program's Save As dialog with the given file.</summary>
+    ''' <summary>Answers the program's Save As dialog with the given file, once the dialog has read its folder: Mono's
+    ''' reader thread throws when the dialog closes before it ends.</summary>
     Private Shared Function SaveAs(file As String) As Action(Of Form)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Return Sub(f)
                    If f.Text <> "Save As" Then Return
+                   Dim readers = AllControls(f).Select(Function(c) c.GetType().GetField("vfs", flags)?.GetValue(c)).Where(Function(v) v IsNot Nothing)
+                   If readers.Any(Function(v) CType(v.GetType().GetField("worker", flags).GetValue(v), Threading.Thread)?.IsAlive) Then Return
                    AllControls(f).OfType(Of ComboBox)().First(Function(c) Not c.Text.Contains("(*.")).Text = file
                    AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
                End Sub

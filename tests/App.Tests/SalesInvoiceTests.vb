@@ -242,8 +242,10 @@ Public Class SalesInvoiceTests
                                   ctx.Response.Close()
                               End Sub)
         Dim named As String = Nothing
+        Dim export As Form = Nothing
         Using dlg As New Dialogs("Yes")
             dlg.OnDialog = Sub(f)
+                               If TypeOf f Is PdfPrintExportForm Then export = f
                                If f.Text = "Save As" AndAlso named Is Nothing Then named = f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text
                                If SaveAs(f, pdf) Then
                                ElseIf TypeOf f Is PdfPrintExportForm AndAlso CType(f, PdfPrintExportForm).BtnExport.Enabled AndAlso named Is Nothing Then
@@ -275,6 +277,7 @@ Public Class SalesInvoiceTests
                 program.Dashboard.BusinessType = "General"
                 server.Close()
                 CloseForms()
+                export?.Dispose()
             End Try
         End Using
     End Sub
