@@ -14,6 +14,13 @@ Public Class ProgramFixture
 
     Public Sub New()
         AddHandler Application.ThreadException, Sub(sender, e) Errors.Add(e.Exception)
+        ' Once the program's application object is made, its unhandled-error handler (a hidden body) takes the window
+        ' loop's errors and ends the program; here they are kept and the program goes on.
+        Dim app = CType(GetType(DashboardForm).Assembly.GetType("My.MyProject").GetProperty("Application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), ApplicationServices.WindowsFormsApplicationBase)
+        AddHandler app.UnhandledException, Sub(sender, e)
+                                               Errors.Add(e.Exception)
+                                               e.ExitApplication = False
+                                           End Sub
         Dim dir = AppDomain.CurrentDomain.BaseDirectory
         File.Copy(Path.Combine(dir, "SampleDB", "COMP.db"), Path.Combine(dir, "DATA", "COMP001.db"), True)
         Using New Dialogs()
