@@ -525,7 +525,7 @@ Public Class CustomersAccountsTests
     Public Sub GstPaymentNeedsEachTaxPartAndAddsToTheTaxTotal()
         Using dlg As New Dialogs("Yes")
             Try
-                My.Forms.TaxPaymentForm.Show(program.Dashboard)
+                program.Dashboard.NineteenthMenuItem2.PerformClick()
                 Dim f = My.Forms.TaxPaymentForm
                 WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
                 OnModal(Of PaymentForm)(dlg, Sub(p)
@@ -552,7 +552,7 @@ Public Class CustomersAccountsTests
     Public Sub CapitalAccountTakesCapitalLessDrawingsAndRefusesATakenName()
         Using dlg As New Dialogs("Yes")
             Try
-                My.Forms.CapitalAccountForm.Show(program.Dashboard)
+                program.Dashboard.MenuItem072.PerformClick()
                 Dim f = My.Forms.CapitalAccountForm
                 For i = 1 To 2
                     OnModal(Of AddCapitalAccountForm)(dlg, Sub(a)
@@ -581,6 +581,99 @@ Public Class CustomersAccountsTests
                 Run(f, "DataGridViewCategory_CellClick", New DataGridViewCellEventArgs(0, row))
                 WaitUntil(Function() Not f.SearchWorker.IsBusy)
                 Assert.EndsWith(" 800.00", f.BalanceLabel.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub AssetAccountTakesDepreciationAndShowsTheProfitOnSale()
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.MenuItem082.PerformClick()
+                Dim f = My.Forms.AssetAccountForm
+                OnModal(Of AddAssetForm)(dlg, Sub(a)
+                                                  a.AssetNameBox.Text = "Asset Van"
+                                                  a.OpeningBalanceBox.Text = "10000"
+                                                  a.SaveButton.PerformClick()
+                                              End Sub)
+                Run(f, "lbllinkaddass_Click")
+                Dim row = f.CategoryGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "Asset Van").Index
+                Run(f, "DataGridViewCategory_CellClick", New DataGridViewCellEventArgs(0, row))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                OnModal(Of AssetDepreciateForm)(dlg, Sub(d)
+                                                         d.AmountTextBox.Text = "3000"
+                                                         d.SaveButton.PerformClick()
+                                                     End Sub)
+                Run(f, "btndep_Click")
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.EndsWith(" 7,000.00", f.BalanceLabel.Text)
+                OnModal(Of AssetSaleForm)(dlg, Sub(s)
+                                                   s.AmountTextBox.Text = "8000"
+                                                   s.CustomerNameTextBox.Text = "Van Buyer"
+                                                   s.SaveButton.PerformClick()
+                                               End Sub)
+                Run(f, "btnsell_Click")
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.Equal("Profit on Sale : " & Defaults.CurrencySymbol & " 1,000.00", f.BalanceLabel.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LoanAccountBalanceIsTheOpeningLessThePayments()
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.MenuItem092.PerformClick()
+                Dim f = My.Forms.LoanAccountForm
+                OnModal(Of AddLoanAccountForm)(dlg, Sub(a)
+                                                        a.AccountNameTextBox.Text = "Loan Truck"
+                                                        a.BankNameTextBox.Text = "First Bank"
+                                                        a.OpeningBalanceTextBox.Text = "5000"
+                                                        a.SaveButton.PerformClick()
+                                                    End Sub)
+                Run(f, "AddLoanAccountLabel_Click")
+                Dim row = f.CategoryGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "Loan Truck").Index
+                Run(f, "CategoryGrid_CellClick", New DataGridViewCellEventArgs(0, row))
+                WaitUntil(Function() Not f.BackgroundSearchWorker.IsBusy)
+                OnModal(Of LoanPaymentForm)(dlg, Sub(p)
+                                                     p.PrincipalTextBox.Text = "1200"
+                                                     p.SaveButton.PerformClick()
+                                                 End Sub)
+                f.AddPaymentButton.PerformClick()
+                WaitUntil(Function() Not f.BackgroundSearchWorker.IsBusy)
+                Assert.EndsWith(" 3,800.00", f.BalanceLabel.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OtherIncomeIsAddedToItsAccountTotal()
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.MenuItem242.PerformClick()
+                Dim f = My.Forms.OtherIncomeForm
+                OnModal(Of OtherIncomeAccountForm)(dlg, Sub(a)
+                                                            a.AccountNameTextBox.Text = "Income Rent"
+                                                            a.SaveButton.PerformClick()
+                                                        End Sub)
+                Run(f, "lblencddetails_Click")
+                Dim row = f.CategoryGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "Income Rent").Index
+                Run(f, "DataGridViewCategory_CellClick", New DataGridViewCellEventArgs(0, row))
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                OnModal(Of AddOtherIncomeForm)(dlg, Sub(a)
+                                                        a.AmountTextBox.Text = "650"
+                                                        a.CustomerNameTextBox.Text = "Tenant One"
+                                                        a.SaveButton.PerformClick()
+                                                    End Sub)
+                f.AddIncomeButton.PerformClick()
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                Assert.EndsWith(" 650.00", f.BalanceLabel.Text)
+                Assert.Equal(650D, CDec(Scalar("Select Amount from OtherIncomeAcRegister where CustomerName = 'Tenant One'")))
             Finally
                 CloseForms()
             End Try
