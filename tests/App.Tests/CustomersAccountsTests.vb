@@ -623,7 +623,7 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
-    Public Sub LoanAccountBalanceIsTheOpeningLessThePayments()
+    Public Sub LoanAccountBalanceIsTheOpeningAndTopUpsLessThePayments()
         Using dlg As New Dialogs("Yes")
             Try
                 program.Dashboard.MenuItem092.PerformClick()
@@ -645,6 +645,13 @@ Public Class CustomersAccountsTests
                 f.AddPaymentButton.PerformClick()
                 WaitUntil(Function() Not f.BackgroundSearchWorker.IsBusy)
                 Assert.EndsWith(" 3,800.00", f.BalanceLabel.Text)
+                OnModal(Of TopUpForm)(dlg, Sub(t)
+                                               t.AmountTextBox.Text = "500"
+                                               t.SaveButton.PerformClick()
+                                           End Sub)
+                Run(f, "LoanTopUpLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                WaitUntil(Function() Not f.BackgroundSearchWorker.IsBusy)
+                Assert.EndsWith(" 4,300.00", f.BalanceLabel.Text)
             Finally
                 CloseForms()
             End Try
@@ -674,6 +681,51 @@ Public Class CustomersAccountsTests
                 WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
                 Assert.EndsWith(" 650.00", f.BalanceLabel.Text)
                 Assert.Equal(650D, CDec(Scalar("Select Amount from OtherIncomeAcRegister where CustomerName = 'Tenant One'")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub CashTransferSearchFindsTransfersByNameAndAsksForAName()
+        Exec("INSERT INTO PaymentRegister (TranDate, Amount, AccountType, FullName, Deleted) VALUES (@p0, 90, 'CASH TRANSFER', 'Transfer Ravi Ten', 0)", Now.Date)
+        Exec("INSERT INTO PaymentRegister (TranDate, Amount, AccountType, FullName, Deleted) VALUES (@p0, 90, 'CLIENT', 'Client Ravi Ten', 0)", Now.Date)
+        Using dlg As New Dialogs("OK")
+            Try
+                My.Forms.CashTransferSearchForm.Show(program.Dashboard)
+                Dim f = My.Forms.CashTransferSearchForm
+                WaitUntil(Function() Not f.LoadWorker.IsBusy)
+                f.SearchButton.PerformClick()
+                Assert.Single(dlg.Shown.Where(Function(m) m.Contains("Enter either full or partial name")))
+                f.KeywordTextBox.Text = "Ravi Ten"
+                f.SearchButton.PerformClick()
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.Equal({"Transfer Ravi Ten"}, f.TransfersGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GstExpenseSearchFindsTheBillByItsItemAndDeletesItWithItsLines()
+        Exec("INSERT INTO IndirectExpenses (ExpenseType, TranDate, SupplierName, TotalAmount, Deleted) VALUES ('GST', @p0, 'Ink Mart', 236, 0)", Now)
+        Dim id = Scalar("Select Max(Id) from IndirectExpenses where SupplierName = 'Ink Mart'").ToString()
+        Exec("INSERT INTO IndirectExpParticulars (IndirectTranId, ItemName, Amount, Deleted) VALUES (@p0, 'Toner Cartridge', 200, 0)", id)
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.FifteenthMenuItem2.PerformClick()
+                Dim f = My.Forms.GstExpenseSearchForm
+                WaitUntil(Function() Not f.LoadWorker.IsBusy)
+                f.KeywordTextBox.Text = "Toner Cartridge"
+                f.SearchButton.PerformClick()
+                WaitUntil(Function() Not f.LoadWorker.IsBusy)
+                Assert.Equal({id}, f.ExpenseGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(12).Value.ToString()))
+                f.ExpenseGrid.Rows(0).Cells(0).Value = True
+                f.ExpenseGrid.CurrentCell = f.ExpenseGrid.Rows(0).Cells(0)
+                Run(f, "DeleteLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.Null(Scalar("Select Id from IndirectExpenses where Id = @p0", CInt(id)))
+                Assert.Null(Scalar("Select Id from IndirectExpParticulars where IndirectTranId = @p0", id))
             Finally
                 CloseForms()
             End Try
