@@ -17,7 +17,7 @@ Partial Public Class BillingForm2
 
     Private Sub RefreshItemSummary()
         Dim IvQty As Decimal = 0
-        For Each r As DataRow In dtItms.Rows
+        For Each r As DataRow In ParticularsTable.Rows
             ' Val reads only the leading number of the text, so a quantity that is not numeric
             ' adds 0.
             IvQty = IvQty + Val(r("Qty"))
@@ -25,9 +25,9 @@ Partial Public Class BillingForm2
         ' A whole quantity is shown without decimals and a fractional one with two. The en-IN
         ' culture groups in lakhs, so 100000 shows as "1,00,000" and 2.5 shows as "2.50".
         If IvQty = CInt(IvQty) Then
-            TotalQtyLabel.Text = "Items: " & dtItms.Rows.Count & "    " & "Qty.: " + IvQty.ToString("N0", CultureInfo.GetCultureInfo("en-IN"))
+            TotalQtyLabel.Text = "Items: " & ParticularsTable.Rows.Count & "    " & "Qty.: " + IvQty.ToString("N0", CultureInfo.GetCultureInfo("en-IN"))
         Else
-            TotalQtyLabel.Text = "Items: " & dtItms.Rows.Count & "    " & "Qty.: " + IvQty.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
+            TotalQtyLabel.Text = "Items: " & ParticularsTable.Rows.Count & "    " & "Qty.: " + IvQty.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
         End If
     End Sub
     Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles Me.Shown
@@ -80,8 +80,8 @@ Partial Public Class BillingForm2
         _connection.Close()
     End Sub
     Private Sub HandleDiscountLeave(sender As Object, e As EventArgs) Handles DiscountAmountBox.TextChanged
-        ' Totals are recomputed on a discount edit only while DscA is above zero.
-        If DscA > 0 Then
+        ' Totals are recomputed on a discount edit only while mainSubTotal is above zero.
+        If mainSubTotal > 0 Then
             RefreshTaxTotals()
         End If
     End Sub
@@ -115,15 +115,15 @@ Partial Public Class BillingForm2
                 If AccessControl.IsAdminMode = False OrElse AccessControl.IsRoleValid("barcode.scan") Then
                     ' Keys more than 50 ms apart start a new buffer, so only a scanner's fast
                     ' burst builds up a code and normal typing keeps getting reset.
-                    If DateTime.Now.Subtract(SerPrtKyDt).TotalMilliseconds > 50 Then
-                        SerPrtKyPrsAl.Clear()
+                    If DateTime.Now.Subtract(_lastKeyTime).TotalMilliseconds > 50 Then
+                        _barcodeBuffer.Clear()
                     End If
-                    SerPrtKyPrsAl.Add(e.KeyChar)
-                    SerPrtKyDt = DateTime.Now
+                    _barcodeBuffer.Add(e.KeyChar)
+                    _lastKeyTime = DateTime.Now
                     ' The buffer includes the closing Enter, so a count above 4 means a code of at
                     ' least four characters.
-                    If e.KeyChar = ControlChars.Cr And SerPrtKyPrsAl.Count > 4 Then
-                        Dim Scnd As String = New String(SerPrtKyPrsAl.ToArray)
+                    If e.KeyChar = ControlChars.Cr And _barcodeBuffer.Count > 4 Then
+                        Dim Scnd As String = New String(_barcodeBuffer.ToArray)
                         ' The scan's keystrokes are not marked handled, so they may also have
                         ' reached a focused customer or discount box; that box's text is emptied.
                         If MobileBox.Focused = True Then
@@ -141,15 +141,15 @@ Partial Public Class BillingForm2
                         ItemSearchBox.Focus()
                         ItemSearchBox.Text = Scnd.Replace(vbCr, "")
                         SearchButton.PerformClick()
-                        SerPrtKyPrsAl.Clear()
+                        _barcodeBuffer.Clear()
                     Else
                         ' Any key that is not a letter or digit breaks the sequence. Anything past
                         ' 30 characters is dropped as not being one scan.
                         If Char.IsLetterOrDigit(e.KeyChar) = False Then
-                            SerPrtKyPrsAl.Clear()
+                            _barcodeBuffer.Clear()
                         End If
-                        If SerPrtKyPrsAl.Count > 30 Then
-                            SerPrtKyPrsAl.Clear()
+                        If _barcodeBuffer.Count > 30 Then
+                            _barcodeBuffer.Clear()
                         End If
                     End If
                 End If
@@ -157,8 +157,8 @@ Partial Public Class BillingForm2
         End If
     End Sub
     Private Sub ToggleHoldItems(sender As Object, e As EventArgs) Handles HoldButton.Click
-        ' Hold and unhold only act while DbNm is empty.
-        If DbNm = String.Empty Then
+        ' Hold and unhold only act while _invoiceTranId is empty.
+        If _invoiceTranId = String.Empty Then
             If LstHoldCstFlg = False Then
                 If My.Forms.DashboardForm.ConfirmActions = True Then
                     Dim res As DialogResult = MessageBox.Show("Are you sure to hold items?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
@@ -168,13 +168,13 @@ Partial Public Class BillingForm2
                 End If
                 ' An empty bill is never parked, so a restored bill always has at least one row to
                 ' scroll to.
-                If dtItms.Rows.Count <= 0 Then
+                If ParticularsTable.Rows.Count <= 0 Then
                     MessageBox.Show("Oops!! No item list to hold!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
-                    _heldBillType = CurTrnTyp
+                    _heldBillType = InvoiceKind
                     ' A copy is held so that clearing or editing the live item table afterwards
                     ' cannot change the parked rows.
-                    _heldItems = dtItms.Copy
+                    _heldItems = ParticularsTable.Copy
                     _heldNameText = Trim(MobileBox.Text)
                     _heldIdText = Trim(ClientComboBox.Text)
                     LstHoldEmp = Trim(DiscountAmountBox.Text)
@@ -210,7 +210,7 @@ Partial Public Class BillingForm2
                 DiscountAmountBox.Text = LstHoldEmp
                 ' The held copy is copied again and then released, so only one bill is ever parked
                 ' at a time.
-                dtItms = _heldItems.Copy
+                ParticularsTable = _heldItems.Copy
                 _heldItems = Nothing
                 _heldNameText = String.Empty
                 _heldIdText = String.Empty
@@ -223,7 +223,7 @@ Partial Public Class BillingForm2
                 AddHandler ClientComboBox.TextChanged, AddressOf ClientComboBox_TextChanged
                 AddHandler DiscountAmountBox.Leave, AddressOf HandleDiscountLeave
                 HoldButton.Text = "Hold"
-                ParticularsGrid.DataSource = dtItms
+                ParticularsGrid.DataSource = ParticularsTable
                 ParticularsGrid.ClearSelection()
                 ParticularsGrid.FirstDisplayedScrollingRowIndex = ParticularsGrid.RowCount - 1
                 RefreshTaxTotals()
@@ -259,15 +259,15 @@ Partial Public Class BillingForm2
             If _cartTable.Rows.Count > 0 Then
                 ' An empty saved index falls back to the first row, which is then reselected after
                 ' recolouring.
-                If CstSchIdx = String.Empty Then
-                    CstSchIdx = 0
+                If SelectedItemGroup = String.Empty Then
+                    SelectedItemGroup = 0
                 End If
                 Dim qf As Integer = 0
                 For Each r As DataRow In _cartTable.Rows
                     CategoryGrid.Rows(qf).DefaultCellStyle.BackColor = Color.FromArgb(0, 100, 200)
                     qf = qf + 1
                 Next
-                CategoryGrid.Rows(CInt(CstSchIdx)).Selected = True
+                CategoryGrid.Rows(CInt(SelectedItemGroup)).Selected = True
             End If
         Else
             BackColor = Color.DarkGray
@@ -285,20 +285,20 @@ Partial Public Class BillingForm2
             ParticularsGrid.ColumnHeadersDefaultCellStyle.BackColor = Color.FromArgb(8, 53, 81)
             CurrencySignLabel.BackColor = Color.FromArgb(8, 53, 81)
             If _cartTable.Rows.Count > 0 Then
-                If CstSchIdx = String.Empty Then
-                    CstSchIdx = 0
+                If SelectedItemGroup = String.Empty Then
+                    SelectedItemGroup = 0
                 End If
                 Dim qf As Integer = 0
                 For Each r As DataRow In _cartTable.Rows
                     CategoryGrid.Rows(qf).DefaultCellStyle.BackColor = Color.FromArgb(8, 53, 81)
                     qf = qf + 1
                 Next
-                CategoryGrid.Rows(CInt(CstSchIdx)).Selected = True
+                CategoryGrid.Rows(CInt(SelectedItemGroup)).Selected = True
             End If
         End If
         ' The active bill type's button gets white text and the theme colour; the other one goes
         ' grey. Any type other than "Non GST" highlights the GST button.
-        If CurTrnTyp = "Non GST" Then
+        If InvoiceKind = "Non GST" Then
             GstButton.ForeColor = Color.Black
             GstButton.BackColor = Color.Gainsboro
             GstButton.Image = ImageResources.IconPosInvoice18Black
@@ -348,30 +348,30 @@ Partial Public Class BillingForm2
         End If
         Dim idl As New List(Of String)
         Dim nlst As New List(Of Tuple(Of String, String, Double))
-        For Each r As DataRow In dtItms.Rows
+        For Each r As DataRow In ParticularsTable.Rows
             idl.Add(r("ItemId"))
         Next
         ' Exactly one of these four cases applies, depending on whether the bill has items and
         ' whether a mobile number is entered. Each passes its own weights, and when it returns
         ' nothing the fallback weights only the second value at 0.5.
-        If dtItms.Rows.Count = 0 And Trim(MobileBox.Text) = "" Then
+        If ParticularsTable.Rows.Count = 0 And Trim(MobileBox.Text) = "" Then
             nlst = RecommendationEngine.GetSuggestions(idl, _draftNote, 0, 0.3, 0, 0)
         End If
-        If dtItms.Rows.Count = 0 And Trim(MobileBox.Text) <> "" Then
+        If ParticularsTable.Rows.Count = 0 And Trim(MobileBox.Text) <> "" Then
             nlst = RecommendationEngine.GetSuggestions(idl, _draftNote, 0, 0, 0.5, 0)
             If nlst.Count = 0 Then
                 nlst = RecommendationEngine.GetSuggestions(idl, _draftNote, 0, 0.5, 0, 0)
             End If
         End If
 
-        If dtItms.Rows.Count > 0 And Trim(MobileBox.Text) = "" Then
+        If ParticularsTable.Rows.Count > 0 And Trim(MobileBox.Text) = "" Then
             nlst = RecommendationEngine.GetSuggestions(idl, _draftNote, 0, 0, 0, 0.5)
             If nlst.Count = 0 Then
                 nlst = RecommendationEngine.GetSuggestions(idl, _draftNote, 0, 0.5, 0, 0)
             End If
         End If
 
-        If dtItms.Rows.Count > 0 And Trim(MobileBox.Text) <> "" Then
+        If ParticularsTable.Rows.Count > 0 And Trim(MobileBox.Text) <> "" Then
             nlst = RecommendationEngine.GetSuggestions(idl, _draftNote, 0, 0, 0.5, 0.2)
             If nlst.Count = 0 Then
                 nlst = RecommendationEngine.GetSuggestions(idl, _draftNote, 0, 0.5, 0, 0)

@@ -64,7 +64,7 @@ Partial Public Class BillingForm2
         Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         LogoPictureBox.BackgroundImage = CType(ImageResources.ResourceManager.GetObject(AppInfo.LogoImageName), Image)
         LogoPictureBox.Location = New System.Drawing.Point(5, 3)
-        BillType = My.Forms.DashboardForm.DefaultInvoiceType
+        BillType = My.Forms.DashboardForm.DefaultTaxMethod
 
         ApplyInvoiceKindLayout()
         CurrencySignLabel.Text = Defaults.CurrencySymbol
@@ -72,6 +72,7 @@ Partial Public Class BillingForm2
         LoadClientNames()
         AddRecommendationColumns()
         AddCartColumns()
+        AddTaxColumns()
         RunStartupCheck()
         AddSuggestionColumns()
 
@@ -135,23 +136,29 @@ Partial Public Class BillingForm2
     ''' need converting before any arithmetic.
     ''' </summary>
     Private Sub AddCartColumns()
-        dt.Columns.Add("Id", GetType(Integer))
-        dt.Columns.Add("ItemId", GetType(Integer))
-        dt.Columns.Add("ItemName", GetType(String))
-        dt.Columns.Add("UoM", GetType(String))
-        dt.Columns.Add("Qty", GetType(String))
-        dt.Columns.Add("SalePrice", GetType(Decimal))
-        dt.Columns.Add("TotalPrice", GetType(String))
-        dt.Columns.Add("CgstRate", GetType(String))
-        dt.Columns.Add("SgstRate", GetType(String))
-        dt.Columns.Add("IgstRate", GetType(String))
-        dt.Columns.Add("DiscountPercent", GetType(String))
-        dt.Columns.Add("Description", GetType(String))
-        dt.Columns.Add("ItemNameDescription", GetType(String))
-        dt.Columns.Add("SerialNo", GetType(String))
-        dt.Columns.Add("FinalSalePrice", GetType(Decimal))
-        dt.Columns.Add("MRP", GetType(String))
-        dt.Columns.Add("OrgSalePrice", GetType(Decimal))
+        ParticularsTable.Columns.Add("Id", GetType(Integer))
+        ParticularsTable.Columns.Add("ItemId", GetType(Integer))
+        ParticularsTable.Columns.Add("ItemName", GetType(String))
+        ParticularsTable.Columns.Add("UoM", GetType(String))
+        ParticularsTable.Columns.Add("Qty", GetType(String))
+        ParticularsTable.Columns.Add("SalePrice", GetType(Decimal))
+        ParticularsTable.Columns.Add("TotalPrice", GetType(String))
+        ParticularsTable.Columns.Add("CgstRate", GetType(String))
+        ParticularsTable.Columns.Add("SgstRate", GetType(String))
+        ParticularsTable.Columns.Add("IgstRate", GetType(String))
+        ParticularsTable.Columns.Add("DiscountPercent", GetType(String))
+        ParticularsTable.Columns.Add("Description", GetType(String))
+        ParticularsTable.Columns.Add("ItemNameDescription", GetType(String))
+        ParticularsTable.Columns.Add("SerialNo", GetType(String))
+        ParticularsTable.Columns.Add("FinalSalePrice", GetType(Decimal))
+        ParticularsTable.Columns.Add("MRP", GetType(String))
+        ParticularsTable.Columns.Add("OrgSalePrice", GetType(Decimal))
+    End Sub
+    Private Sub AddTaxColumns()
+        taxCalcDT.Columns.Add("Type", GetType(String))
+        taxCalcDT.Columns.Add("GSTPercent", GetType(String))
+        taxCalcDT.Columns.Add("Text", GetType(String))
+        taxCalcDT.Columns.Add("Amount", GetType(Decimal))
     End Sub
     Private Sub RunStartupCheck()
         Dim wc As NumericTypes

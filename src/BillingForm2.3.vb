@@ -26,7 +26,7 @@ Partial Public Class BillingForm2
         ' Restores the row's normal colours on mouse leave, using the same theme accent as the
         ' active mode button.
         CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.White
-        If _darkTheme = True Then
+        If NgtMdF = True Then
             CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.FromArgb(8, 53, 81)
         Else
             CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.FromArgb(0, 100, 200)
@@ -468,13 +468,13 @@ Partial Public Class BillingForm2
         End If
     End Sub
     Private Sub SetNonGstMode(ByVal sender As Object, ByVal e As System.EventArgs) Handles NonGstButton.Click
-        BillMode = "Non GST"
+        InvoiceKind = "Non GST"
         GenerateButton.Text = "Generate Bill"
         GstButton.ForeColor = Color.Black
         GstButton.BackColor = Color.Gainsboro
         GstButton.Image = ImageResources.IconPosInvoice18Black
         NonGstButton.ForeColor = Color.White
-        If _darkTheme = True Then
+        If NgtMdF = True Then
             NonGstButton.BackColor = Color.FromArgb(8, 53, 81)
         Else
             NonGstButton.BackColor = Color.FromArgb(0, 100, 200)
@@ -496,8 +496,8 @@ Partial Public Class BillingForm2
         Dim qty As String = String.Empty
         ' While a saved bill is being edited, the mode and labels still switch here but line
         ' prices are not recalculated. SetGstMode does nothing at all in that case.
-        If _editingBillNo = String.Empty Then
-            For Each row As DataRow In InvoiceItems.Rows
+        If _invoiceTranId = String.Empty Then
+            For Each row As DataRow In ParticularsTable.Rows
                 price = String.Empty
                 qty = row.Item("Qty").ToString
                 ' Prices are rebuilt from OrgSalePrice rather than the current SalePrice, so
@@ -515,8 +515,8 @@ Partial Public Class BillingForm2
                 Else
                     total = total + ".00"
                 End If
-                InvoiceItems.Rows(rowIndex)("SalePrice") = price
-                InvoiceItems.Rows(rowIndex)("TotalPrice") = total
+                ParticularsTable.Rows(rowIndex)("SalePrice") = price
+                ParticularsTable.Rows(rowIndex)("TotalPrice") = total
                 rowIndex = rowIndex + 1
             Next
             rowIndex = 0
@@ -527,17 +527,17 @@ Partial Public Class BillingForm2
 
     End Sub
     Private Sub SetGstMode(ByVal sender As Object, ByVal e As System.EventArgs) Handles GstButton.Click
-        If _editingBillNo = String.Empty Then
+        If _invoiceTranId = String.Empty Then
             If BillType = 2 Then
-                BillMode = "Bill of Supply"
-            Else : BillMode = "GST"
+                InvoiceKind = "Bill of Supply"
+            Else : InvoiceKind = "GST"
             End If
             GenerateButton.Text = "Generate Tax Invoice"
             NonGstButton.ForeColor = Color.Black
             NonGstButton.BackColor = Color.Gainsboro
             NonGstButton.Image = ImageResources.IconPosBill18Black
             GstButton.ForeColor = Color.White
-            If _darkTheme = True Then
+            If NgtMdF = True Then
                 GstButton.BackColor = Color.FromArgb(8, 53, 81)
             Else
                 GstButton.BackColor = Color.FromArgb(0, 100, 200)
@@ -570,7 +570,7 @@ Partial Public Class BillingForm2
             Dim taxRate As String = String.Empty
             Dim itemType As String = String.Empty
             Dim productType As String = String.Empty
-            For Each row As DataRow In InvoiceItems.Rows
+            For Each row As DataRow In ParticularsTable.Rows
                 qty = row.Item("Qty").ToString
                 price = row.Item("OrgSalePrice").ToString
                 taxRate = row.Item("IgstRate").ToString
@@ -600,7 +600,7 @@ Partial Public Class BillingForm2
                     End If
                     ' A Bill of Supply, and any line without a tax rate, keeps the tax-inclusive
                     ' price and is only reformatted.
-                    If BillMode <> "Bill of Supply" Then
+                    If InvoiceKind <> "Bill of Supply" Then
                         If taxRate <> "" Then
                             If BillType = 1 Or BillType = 0 Then
                                 ' A tax-inclusive price becomes a tax-exclusive one as price / (1
@@ -632,8 +632,8 @@ Partial Public Class BillingForm2
                 Else
                     total = total + ".00"
                 End If
-                InvoiceItems.Rows(rowIndex)("SalePrice") = price
-                InvoiceItems.Rows(rowIndex)("TotalPrice") = total
+                ParticularsTable.Rows(rowIndex)("SalePrice") = price
+                ParticularsTable.Rows(rowIndex)("TotalPrice") = total
                 rowIndex = rowIndex + 1
             Next
             rowIndex = 0

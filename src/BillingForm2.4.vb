@@ -6,7 +6,7 @@ Partial Public Class BillingForm2
     Friend billItemDT As DataTable
     Friend rowIndexVal As Integer
     Friend invoiceGstType As String
-    Dim taxCalcDT As DataTable
+    Dim taxCalcDT As New DataTable
     Dim mainSubTotal, discountTotal, AdditionalChargeTotal As Decimal
     Dim roundOff As Decimal
     Dim _igstAmount As Decimal
@@ -14,19 +14,19 @@ Partial Public Class BillingForm2
 
     Private Sub CartCellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ItemsGrid.CellClick
         If e.RowIndex >= 0 Then
-            rowIndexVal = ItemsGrid.CurrentCell.RowIndex
+            SelectedProductIndex = ItemsGrid.CurrentCell.RowIndex
 
             Try
                 ' Rows with a serial number are added one unit at a time without asking for a
                 ' quantity. An exception in this block leads on to the quantity dialog below.
-                If ProductsTable.Rows(rowIndexVal).Item("SerialNo").ToString() <> "" Then
+                If ProductsTable.Rows(SelectedProductIndex).Item("SerialNo").ToString() <> "" Then
                     Dim mrp As String = String.Empty
 
-                    If ProductsTable.Rows(rowIndexVal).Item("MRP") IsNot DBNull.Value Then
-                        mrp = ProductsTable.Rows(rowIndexVal).Item("MRP")
+                    If ProductsTable.Rows(SelectedProductIndex).Item("MRP") IsNot DBNull.Value Then
+                        mrp = ProductsTable.Rows(SelectedProductIndex).Item("MRP")
                     End If
 
-                    AddInvoiceItem(ProductsTable.Rows(rowIndexVal).Item("Id"), ProductsTable.Rows(rowIndexVal).Item("SerialNo").ToString, "1", ProductsTable.Rows(rowIndexVal).Item("SalePrice"), mrp, False)
+                    AddInvoiceItem(ProductsTable.Rows(SelectedProductIndex).Item("Id"), ProductsTable.Rows(SelectedProductIndex).Item("SerialNo").ToString, "1", ProductsTable.Rows(SelectedProductIndex).Item("SalePrice"), mrp, False)
 
                     ItemsGrid.ClearSelection()
 
@@ -54,12 +54,12 @@ Partial Public Class BillingForm2
                     Exit Sub
                 End If
 
-                If ProductsTable.Rows(rowIndexVal).Item("MRP") IsNot DBNull.Value Then
-                    mrp = ProductsTable.Rows(rowIndexVal).Item("MRP")
+                If ProductsTable.Rows(SelectedProductIndex).Item("MRP") IsNot DBNull.Value Then
+                    mrp = ProductsTable.Rows(SelectedProductIndex).Item("MRP")
                 End If
 
                 Try
-                    AddInvoiceItem(ProductsTable.Rows(rowIndexVal).Item("Id"), String.Empty, itemMRP, ProductsTable.Rows(rowIndexVal).Item("SalePrice"), mrp, False)
+                    AddInvoiceItem(ProductsTable.Rows(SelectedProductIndex).Item("Id"), String.Empty, itemMRP, ProductsTable.Rows(SelectedProductIndex).Item("SalePrice"), mrp, False)
                 Catch ex As Exception
 
                 End Try
@@ -148,7 +148,7 @@ Partial Public Class BillingForm2
 
             ' In Non GST and Bill of Supply invoices the exemption below changes only the rates.
             ' The price is never converted.
-            If invoiceGstType = "Non GST" OrElse invoiceGstType = "Bill of Supply" Then 'Non GST calc
+            If InvoiceKind = "Non GST" OrElse InvoiceKind = "Bill of Supply" Then 'Non GST calc
                 If itemType = "Product" Then
                     If itemType2 = "Apparel" Then
                         ' Apparel priced at or below the configured limit takes the exempt IGST
@@ -187,7 +187,7 @@ Partial Public Class BillingForm2
                         End If
                     End If
 
-                    If invoiceGstType <> "Bill of Supply" Then
+                    If InvoiceKind <> "Bill of Supply" Then
                         If itemIGST <> "" Then
 
                             If BillType = 1 OrElse BillType = 0 Then
@@ -236,29 +236,29 @@ Partial Public Class BillingForm2
 
         Dim rowIndex As Integer
 
-        If billItemDT.Rows.Count <= 0 Then
+        If ParticularsTable.Rows.Count <= 0 Then
             rowIndex = 1
         Else
-            rowIndex = billItemDT.Rows.Count + 1
+            rowIndex = ParticularsTable.Rows.Count + 1
         End If
 
         ' Apparel additions and serial-tracked products always get their own line, so each serial
         ' number stays on a separate row. Other products merge with a matching line.
         If apparel Then
 
-            billItemDT.Rows.Add(rowIndex, CInt(itemId), itemName, itemUnit, itemQty, CDec(salePrice), itemRegDisc, itemCGST, itemSGST, itemIGST, itemTaxes, itemLoyPts, itemAddInstruc, serialNo, CDec(itemCess), CDec(Val(itemMRP)), CDec(itemPrice))
+            ParticularsTable.Rows.Add(rowIndex, CInt(itemId), itemName, itemUnit, itemQty, CDec(salePrice), itemRegDisc, itemCGST, itemSGST, itemIGST, itemTaxes, itemLoyPts, itemAddInstruc, serialNo, CDec(itemCess), CDec(Val(itemMRP)), CDec(itemPrice))
         ElseIf productReturnSold = False Then
             Dim foundInd As Integer = 0
 
             ' Lines merge only on the same ItemId and the same converted SalePrice, so one product
             ' sold at two prices keeps two lines. IndexOf of Nothing gives -1 when no row matches.
-            foundInd = billItemDT.Rows.IndexOf(billItemDT.Select(String.Format("ItemId = {0} and SalePrice = {1}", itemId, salePrice)).FirstOrDefault)
+            foundInd = ParticularsTable.Rows.IndexOf(ParticularsTable.Select(String.Format("ItemId = {0} and SalePrice = {1}", itemId, salePrice)).FirstOrDefault)
 
             If foundInd < 0 Then
-                billItemDT.Rows.Add(rowIndex, CInt(itemId), itemName, itemUnit, itemQty, CDec(salePrice), itemRegDisc, itemCGST, itemSGST, itemIGST, itemTaxes, itemLoyPts, itemAddInstruc, serialNo, CDec(itemCess), CDec(Val(itemMRP)), CDec(itemPrice))
+                ParticularsTable.Rows.Add(rowIndex, CInt(itemId), itemName, itemUnit, itemQty, CDec(salePrice), itemRegDisc, itemCGST, itemSGST, itemIGST, itemTaxes, itemLoyPts, itemAddInstruc, serialNo, CDec(itemCess), CDec(Val(itemMRP)), CDec(itemPrice))
             Else
 
-                itemRegDisc = Val(itemRegDisc) + Val(billItemDT.Rows(foundInd).Item("TotalPrice"))
+                itemRegDisc = Val(itemRegDisc) + Val(ParticularsTable.Rows(foundInd).Item("TotalPrice"))
 
                 If itemRegDisc.Contains(".") AndAlso itemRegDisc.Length = itemRegDisc.IndexOf(".") + 2 Then
                     itemRegDisc = itemRegDisc + "0"
@@ -270,7 +270,7 @@ Partial Public Class BillingForm2
 
                 End If
 
-                itemQty = Val(itemQty) + Val(billItemDT.Rows(foundInd).Item("Qty"))
+                itemQty = Val(itemQty) + Val(ParticularsTable.Rows(foundInd).Item("Qty"))
                 ' A fractional quantity is padded to three decimals, so "1.25" becomes "1.250" and
                 ' "1.5" becomes "1.500". Whole quantities such as "3" stay as they are.
                 If itemQty.Contains(".") Then
@@ -283,16 +283,16 @@ Partial Public Class BillingForm2
                     End If
                 End If
 
-                billItemDT.Rows(foundInd).Item("Qty") = itemQty
-                billItemDT.Rows(foundInd).Item("TotalPrice") = itemRegDisc
+                ParticularsTable.Rows(foundInd).Item("Qty") = itemQty
+                ParticularsTable.Rows(foundInd).Item("TotalPrice") = itemRegDisc
             End If
 
         Else
 
-            billItemDT.Rows.Add(rowIndex, CInt(itemId), itemName, itemUnit, itemQty, CDec(salePrice), itemRegDisc, itemCGST, itemSGST, itemIGST, itemTaxes, itemLoyPts, itemAddInstruc, serialNo, CDec(itemCess), CDec(Val(itemMRP)), CDec(itemPrice))
+            ParticularsTable.Rows.Add(rowIndex, CInt(itemId), itemName, itemUnit, itemQty, CDec(salePrice), itemRegDisc, itemCGST, itemSGST, itemIGST, itemTaxes, itemLoyPts, itemAddInstruc, serialNo, CDec(itemCess), CDec(Val(itemMRP)), CDec(itemPrice))
 
         End If
-        ParticularsGrid.DataSource = billItemDT
+        ParticularsGrid.DataSource = ParticularsTable
         ParticularsGrid.ClearSelection()
         ' Scrolls to the last row even when a line was merged rather than added.
         ParticularsGrid.FirstDisplayedScrollingRowIndex = ParticularsGrid.RowCount - 1
@@ -303,14 +303,14 @@ Partial Public Class BillingForm2
     End Sub
 
     Private Sub RefreshTaxTotals()
-        If invoiceGstType = "Non GST" OrElse invoiceGstType = "Bill of Supply" Then
+        If InvoiceKind = "Non GST" OrElse InvoiceKind = "Bill of Supply" Then
             CalculateTotals()
         End If
 
 
-        If invoiceGstType = "GST" Then
+        If InvoiceKind = "GST" Then
             ' Only GST invoices of bill type 0 or 1 get the tax breakdown. Other bill types and
-            ' the Non GST kinds use the plain calculation, and any other invoiceGstType refreshes
+            ' the Non GST kinds use the plain calculation, and any other InvoiceKind refreshes
             ' no totals.
             If BillType = 1 OrElse BillType = 0 Then
 
@@ -344,14 +344,14 @@ Partial Public Class BillingForm2
         mainSubTotal = 0
         Dim itemTotal As Decimal
 
-        For Each row As DataRow In billItemDT.Rows
+        For Each row As DataRow In ParticularsTable.Rows
 
             mainSubTotal += CDec(row.Item("TotalPrice").ToString)
 
 
-            ' When IsGSTType is set, tax is split into CGST and SGST. Otherwise the whole tax is
+            ' When _firstLoad is set, tax is split into CGST and SGST. Otherwise the whole tax is
             ' IGST.
-            If IsGSTType Then
+            If _firstLoad Then
 
                 Dim cgst As String = row.Item("CGSTRate").ToString
 
@@ -540,7 +540,7 @@ Partial Public Class BillingForm2
         Dim itemIGSTRate As Decimal = 0
 
         If My.Forms.DashboardForm.ShowMrpSavings = True Then
-            For Each rRow As DataRow In billItemDT.Rows
+            For Each rRow As DataRow In ParticularsTable.Rows
                 If rRow.Item("MRP") IsNot DBNull.Value Then
                     If rRow.Item("MRP").ToString <> "" Then
                         mprice = rRow.Item("MRP").ToString

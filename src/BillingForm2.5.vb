@@ -5,7 +5,7 @@ Partial Public Class BillingForm2
     Inherits System.Windows.Forms.Form
 
     Private _editInvoiceId As String
-    Friend ParticularsTable As DataTable
+    Friend ParticularsTable As New DataTable
     Friend ClientSearchText As String
     Friend IsClientSearch As Boolean
     Private _darkMode As Boolean
@@ -21,35 +21,35 @@ Partial Public Class BillingForm2
         _cgstAmount = 0
         _igstAmount = 0
         _sgstAmount = 0
-        _roundOffAmount = 0
-        _discountAmount = 0
+        roundOff = 0
+        discountTotal = 0
 
-        _summaryTable.Clear()
+        taxCalcDT.Clear()
 
-        _subTotal = 0
+        mainSubTotal = 0
 
         'Calculate Sub Total
         For Each row As DataRow In ParticularsTable.Rows
-            _subTotal += CDec(row("TotalPrice").ToString())
+            mainSubTotal += CDec(row("TotalPrice").ToString())
         Next
 
         Dim netTotal As Decimal
 
         ' The three tax amounts were just zeroed above, so netTotal equals the subtotal at this
         ' point.
-        netTotal = _subTotal + _cgstAmount + _sgstAmount + _igstAmount
+        netTotal = mainSubTotal + _cgstAmount + _sgstAmount + _igstAmount
 
         ' Val reads the leading number and yields 0 for text that is not numeric. Zero or negative
         ' entries leave the discount at 0.
         If Val(DiscountAmountBox.Text) > 0 Then
-            _discountAmount = CDec(Val(DiscountAmountBox.Text))
+            discountTotal = CDec(Val(DiscountAmountBox.Text))
         End If
 
-        netTotal = netTotal - _discountAmount
+        netTotal = netTotal - discountTotal
 
-        ' _surchargeAmount is not reset in this method, so whatever value it already holds is
+        ' AdditionalChargeTotal is not reset in this method, so whatever value it already holds is
         ' added to every recalculation.
-        netTotal = netTotal + _surchargeAmount
+        netTotal = netTotal + AdditionalChargeTotal
 
         netTotal = Math.Round(netTotal, 2)
 
@@ -65,15 +65,15 @@ Partial Public Class BillingForm2
                     ' Math.Round with no mode rounds a midpoint to the even whole number, so
                     ' 122.50 becomes 122 but 123.50 becomes 124. For 123.45 the rounded value is
                     ' 123, giving a "Round Off (-)" row of 0.45.
-                    _summaryTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(netTotal - CDec(roundedValue), "0.00"))
+                    taxCalcDT.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(netTotal - CDec(roundedValue), "0.00"))
                     ' Stored as negative for a downward rounding, so GrandTotal = netTotal +
-                    ' _roundOffAmount holds in both directions: 123.45 gives -0.45.
-                    _roundOffAmount = (netTotal - CDec(roundedValue)) * (-1)
+                    ' roundOff holds in both directions: 123.45 gives -0.45.
+                    roundOff = (netTotal - CDec(roundedValue)) * (-1)
                 End If
                 If (CDec(roundedValue) > netTotal) Then
-                    _summaryTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(CDec(roundedValue) - netTotal, "0.00"))
+                    taxCalcDT.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(CDec(roundedValue) - netTotal, "0.00"))
                     ' Upward example: 123.60 rounds to 124, giving +0.40.
-                    _roundOffAmount = CDec(roundedValue) - netTotal
+                    roundOff = CDec(roundedValue) - netTotal
                 End If
                 GrandTotal = CDec(roundedValue)
             End If
@@ -83,25 +83,25 @@ Partial Public Class BillingForm2
 
         Dim subTotalRow As DataRow
 
-        subTotalRow = _summaryTable.NewRow()
+        subTotalRow = taxCalcDT.NewRow()
 
         subTotalRow(0) = "SUBTOTAL"
         subTotalRow(1) = ""
         subTotalRow(2) = "Sub Total"
-        subTotalRow(3) = Format(_subTotal, "0.00")
+        subTotalRow(3) = Format(mainSubTotal, "0.00")
 
         ' Round-off rows were added before this insert, so the summary order is Sub Total, Round
         ' Off, Discount, Total.
-        _summaryTable.Rows.InsertAt(subTotalRow, 0)
+        taxCalcDT.Rows.InsertAt(subTotalRow, 0)
 
-        If (_discountAmount > 0) Then
-            _summaryTable.Rows.Add("DISCOUNT", "", "Discount (-)", Format(_discountAmount, "0.00"))
+        If (discountTotal > 0) Then
+            taxCalcDT.Rows.Add("DISCOUNT", "", "Discount (-)", Format(discountTotal, "0.00"))
         End If
 
-        _summaryTable.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(GrandTotal, "0.00"))
+        taxCalcDT.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(GrandTotal, "0.00"))
 
         TotalAmountLabel.Text = GrandTotal.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
-        RoundOffAmountLabel.Text = _roundOffAmount.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
+        RoundOffAmountLabel.Text = roundOff.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
 
 
         Dim qty, mrp, salePrice As String
@@ -137,7 +137,7 @@ Partial Public Class BillingForm2
 
         ' The bill discount is counted as a saving too. A 30 line saving plus a 5 discount shows
         ' 35. The result is floored at 0 below.
-        totalSaving = totalSaving + _discountAmount
+        totalSaving = totalSaving + discountTotal
 
         If totalSaving < 0 Then
             totalSaving = 0
@@ -696,12 +696,12 @@ Partial Public Class BillingForm2
         ' The payment step bills GrandTotal as last computed by CalculateTotals, including any
         ' round-off.
         paymentForm._billAmount = GrandTotal
-        paymentForm._isDarkMode = _darkMode
+        paymentForm._isDarkMode = NgtMdF
 
         ' When editing a saved invoice, the earlier payment split, redeemed value and points are
         ' passed on so the payment step starts from them.
-        If Not _editInvoiceId = String.Empty Then
-            paymentForm._savedInvoiceId = _editInvoiceId
+        If Not _invoiceTranId = String.Empty Then
+            paymentForm._savedInvoiceId = _invoiceTranId
             paymentForm._savedRedeemedValue = BalanceDue
             paymentForm._txnId2 = Payment2Ref
             paymentForm._cashAmount2 = Val(Payment2Amount)

@@ -71,7 +71,7 @@ Partial Public Class BillingForm2
         Dim _IsIGSTInvoice As Boolean = False
 
         ' Intra-state sales store False and others True. The flag is written on every line item.
-        If IsGSTType = True Then
+        If _firstLoad = True Then
             _IsIGSTInvoice = False
         Else
             _IsIGSTInvoice = True
@@ -1185,7 +1185,7 @@ Partial Public Class BillingForm2
         ' Each grid row is written twice. The stored line uses the grid name. The print copy uses
         ' the product print name and HSN, and the description is filtered by the item's print
         ' settings.
-        For Each r As DataRow In billItemDT.Rows
+        For Each r As DataRow In ParticularsTable.Rows
             _ItemSerialNo = r("Id").ToString
             _ItemId = r("ItemId").ToString
             _ItemName = r("ItemName").ToString
@@ -1515,7 +1515,7 @@ Partial Public Class BillingForm2
 
         xSql += "INSERT INTO ItemRegister (Type, TranId, TranType, TranDate, ItemId, Description, DrQty, StockTrackerId, CreatedBy, CreatedOn) "
         xSql += "VALUES (@Type, @TranId, @TranType, @TranDate, @ItemId, @Description, @DrQty, @StockTrackerId, @CreatedBy, @CreatedOn)"
-        For Each r As DataRow In billItemDT.Rows
+        For Each r As DataRow In ParticularsTable.Rows
             _ItemId = r("ItemId").ToString
             _Qty = r("Qty").ToString
             Using cmd = New SqlCeCommand

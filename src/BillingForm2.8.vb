@@ -542,7 +542,7 @@ Partial Public Class BillingForm2
                     ' its earlier value and Discount is sent as an empty string.
                     If My.Forms.DashboardForm.ShowMrpSavings = True Then
                         AppUtilities.BillingMode = ph
-                        DisplayDiscount = AppUtilities.FormatDiscountTotal(String.Empty, _discountAmount)
+                        DisplayDiscount = AppUtilities.FormatDiscountTotal(String.Empty, discountTotal)
                     End If
                     Dim param12 As New ReportParameter("Discount", DisplayDiscount)
                     Dim param13 As New ReportParameter("LedgerBalance", bal)

@@ -172,7 +172,7 @@ Partial Public Class BillingForm2
     Private Sub ConfirmClose(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The user is asked only when there are held items and confirmations are enabled.
         ' Answering No cancels the close.
-        If _hasHeldItems AndAlso My.Forms.DashboardForm.ConfirmActions AndAlso MessageBox.Show("Closing will clear holded items. Are you sure to close billing?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+        If LstHoldCstFlg AndAlso My.Forms.DashboardForm.ConfirmActions AndAlso MessageBox.Show("Closing will clear holded items. Are you sure to close billing?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
             e.Cancel = True
             Exit Sub
         End If

@@ -215,7 +215,7 @@ Public Class EditItemForm
             If strrate <> String.Empty Then
                 ' For these bill types the rate is stored as entered; only the tax rates may
                 ' change.
-                If My.Forms.BillingForm2.BillType = "Non GST" OrElse My.Forms.BillingForm2.BillType = "Bill of Supply" Then
+                If My.Forms.BillingForm2.InvoiceKind = "Non GST" OrElse My.Forms.BillingForm2.InvoiceKind = "Bill of Supply" Then
                     ' Apparel products at or below the tier 1 threshold take the tier 1 IGST. SGST
                     ' is half of it, rounded to 2 places: 5 gives 2.5.
                     If itemcategory1 = "Product" AndAlso FinanceCategoryName = "Apparel" AndAlso My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty AndAlso Convert.ToDouble(CDec(Val(strrate))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
