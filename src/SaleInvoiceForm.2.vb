@@ -105,7 +105,7 @@ Partial Public Class SaleInvoiceForm
         End If
         SetSerialLabels()
         Me.Text = "One Click Sale - Unsaved Invoice"
-        GstBillId = My.Forms.DashboardForm.DefaultTaxMethod
+        supplyMode = My.Forms.DashboardForm.DefaultTaxMethod
         Select Case My.Forms.DashboardForm.DefaultInvoiceType
             Case "GST"
                 ' Detach OnTypeChanged while setting the starting index so that ApplyTaxMode does
@@ -172,32 +172,32 @@ Partial Public Class SaleInvoiceForm
         ' Qty, TotalPrice, the tax rates and the discount are kept as text, while SalePrice,
         ' FinalSalePrice and MRP are Decimal. Readers must convert the text columns before doing
         ' arithmetic.
-        NewBillItemDt.Columns.Add("Id", GetType(Int32))
-        NewBillItemDt.Columns.Add("ItemId", GetType(Int32))
-        NewBillItemDt.Columns.Add("ItemName", GetType(String))
-        NewBillItemDt.Columns.Add("UoM", GetType(String))
-        NewBillItemDt.Columns.Add("Qty", GetType(String))
-        NewBillItemDt.Columns.Add("SalePrice", GetType(Decimal))
-        NewBillItemDt.Columns.Add("TotalPrice", GetType(String))
-        NewBillItemDt.Columns.Add("CgstRate", GetType(String))
-        NewBillItemDt.Columns.Add("SgstRate", GetType(String))
-        NewBillItemDt.Columns.Add("IgstRate", GetType(String))
-        NewBillItemDt.Columns.Add("DiscountPercent", GetType(String))
-        NewBillItemDt.Columns.Add("Description", GetType(String))
-        NewBillItemDt.Columns.Add("ItemNameDescription", GetType(String))
-        NewBillItemDt.Columns.Add("SerialNo", GetType(String))
-        NewBillItemDt.Columns.Add("FinalSalePrice", GetType(Decimal))
-        NewBillItemDt.Columns.Add("MRP", GetType(Decimal))
-        NewBillItemDt.Columns.Add("ExpiryDate", GetType(String))
-        NewBillItemDt.Columns.Add("CessRate", GetType(String))
+        ItemsTable.Columns.Add("Id", GetType(Int32))
+        ItemsTable.Columns.Add("ItemId", GetType(Int32))
+        ItemsTable.Columns.Add("ItemName", GetType(String))
+        ItemsTable.Columns.Add("UoM", GetType(String))
+        ItemsTable.Columns.Add("Qty", GetType(String))
+        ItemsTable.Columns.Add("SalePrice", GetType(Decimal))
+        ItemsTable.Columns.Add("TotalPrice", GetType(String))
+        ItemsTable.Columns.Add("CgstRate", GetType(String))
+        ItemsTable.Columns.Add("SgstRate", GetType(String))
+        ItemsTable.Columns.Add("IgstRate", GetType(String))
+        ItemsTable.Columns.Add("DiscountPercent", GetType(String))
+        ItemsTable.Columns.Add("Description", GetType(String))
+        ItemsTable.Columns.Add("ItemNameDescription", GetType(String))
+        ItemsTable.Columns.Add("SerialNo", GetType(String))
+        ItemsTable.Columns.Add("FinalSalePrice", GetType(Decimal))
+        ItemsTable.Columns.Add("MRP", GetType(Decimal))
+        ItemsTable.Columns.Add("ExpiryDate", GetType(String))
+        ItemsTable.Columns.Add("CessRate", GetType(String))
     End Sub
 
     Private Sub CreateTaxTable()
         'Grid 2 table
-        GstInvoiceTotalDt.Columns.Add("Type", GetType(String))
-        GstInvoiceTotalDt.Columns.Add("GstPercent", GetType(String))
-        GstInvoiceTotalDt.Columns.Add("Text", GetType(String))
-        GstInvoiceTotalDt.Columns.Add("Amount", GetType(Decimal))
+        _detailsTable.Columns.Add("Type", GetType(String))
+        _detailsTable.Columns.Add("GstPercent", GetType(String))
+        _detailsTable.Columns.Add("Text", GetType(String))
+        _detailsTable.Columns.Add("Amount", GetType(Decimal))
     End Sub
 
     Private Sub SetSerialLabels()

@@ -41,9 +41,9 @@ Partial Public Class SaleInvoiceForm
         Dim mrp = String.Empty
         Dim minPrice = String.Empty
         Dim unitPrice = String.Empty
-        connection.Open()
+        _connection.Open()
         Dim csl As String = "Select ProductName, SalePrice, UoM, SaleDiscount, Description, MinSalePrice, MRP, CessRate from ProductMaster where InternalProduct = 0 and Id = @Id"
-        Dim cmd1 As New SqlCeCommand(csl, connection)
+        Dim cmd1 As New SqlCeCommand(csl, _connection)
         cmd1.Parameters.AddWithValue("Id", Val(id))
         Dim reader As SqlCeDataReader = cmd1.ExecuteReader
         ' An unknown id, or one marked as an internal product, only clears the serial number. All
@@ -225,7 +225,7 @@ Partial Public Class SaleInvoiceForm
         Else
             SerialNoBox.Text = ""
         End If
-        reader.Close() : connection.Close()
+        reader.Close() : _connection.Close()
     End Sub
 
     Private Sub ShowPriceHint(ByVal id As String, ByVal sourceName As String, ByVal extra As String, ByVal mrp As String, ByVal minPrice As String)
@@ -240,7 +240,7 @@ Partial Public Class SaleInvoiceForm
         Dim minPriceText As String = minPrice
         Dim productType As String = String.Empty
         query = "Select Type from ProductMaster where Id = @Id"
-        Dim cmd1 As New SqlCeCommand(query, connection)
+        Dim cmd1 As New SqlCeCommand(query, _connection)
         cmd1.Parameters.AddWithValue("Id", id)
         reader = cmd1.ExecuteReader
         If reader.Read Then

@@ -38,7 +38,7 @@ Partial Public Class SaleInvoiceForm
         _totalcessvalue = Nothing
 
         'restructure gst gridview for calc
-        dtAmtGrid.Clear()
+        _detailsTable.Clear()
 
         Dim strCGSTper As String = String.Empty
         Dim strSGSTper As String = String.Empty
@@ -49,11 +49,11 @@ Partial Public Class SaleInvoiceForm
 
         dtNetAmount = 0
 
-        For Each dr As DataRow In dtGSTDetails.Rows
+        For Each dr As DataRow In ItemsTable.Rows
 
             dtNetAmount += CDec(dr("TotalPrice").ToString)
 
-            If (isGSTCalc = True) Then
+            If (_isFirstLoad = True) Then
 
                 strCGSTper = dr("CGSTRate").ToString
                 strSGSTper = dr("SGSTRate").ToString
@@ -68,10 +68,10 @@ Partial Public Class SaleInvoiceForm
 
                 End If
 
-                If dtAmtGrid.Rows.Count > 0 Then
+                If _detailsTable.Rows.Count > 0 Then
 
                     ' Search Added GST Row IF two items selected with same gst % but different type, add further
-                    For Each gstrow As DataRow In dtAmtGrid.Rows
+                    For Each gstrow As DataRow In _detailsTable.Rows
 
                         ' A rate row matches only on both percent text and Type, so the same
                         ' percent under CGST and under IGST stays in separate rows.
@@ -85,31 +85,31 @@ Partial Public Class SaleInvoiceForm
 
                     If IsFirstRow = False Then
 
-                        For Each gstrow As DataRow In dtAmtGrid.Rows
+                        For Each gstrow As DataRow In _detailsTable.Rows
                             If strCGSTper = gstrow("GSTPercent").ToString And gstrow("Type").ToString = "CGST" Then
 
-                                iIndex = dtAmtGrid.Rows.IndexOf(gstrow)
+                                iIndex = _detailsTable.Rows.IndexOf(gstrow)
                                 ' The running Amount is read back from its 2-place formatted text,
                                 ' while the _total fields keep the unrounded sum. The grid rows
                                 ' can therefore differ by 0.01 from the totals used in the bill.
-                                Dim gridvalue As Decimal = CType(dtAmtGrid.Rows(iIndex)("Amount"), Decimal)
+                                Dim gridvalue As Decimal = CType(_detailsTable.Rows(iIndex)("Amount"), Decimal)
 
                                 Dim cgstgridpercent As Decimal = (CDec(dr("TotalPrice").ToString) * CDec(strCGSTper)) / 100
                                 _totalcgstvalue += cgstgridpercent
                                 cgstgridpercent += gridvalue
-                                dtAmtGrid.Rows(iIndex)("Amount") = Format(cgstgridpercent, "0.00")
+                                _detailsTable.Rows(iIndex)("Amount") = Format(cgstgridpercent, "0.00")
 
                             End If
 
                             If strSGSTper = gstrow("GSTPercent").ToString And gstrow("Type").ToString = "SGST" Then
 
-                                iIndex = dtAmtGrid.Rows.IndexOf(gstrow)
-                                Dim gridvalue As Decimal = CType(dtAmtGrid.Rows(iIndex)("Amount"), Decimal)
+                                iIndex = _detailsTable.Rows.IndexOf(gstrow)
+                                Dim gridvalue As Decimal = CType(_detailsTable.Rows(iIndex)("Amount"), Decimal)
 
                                 Dim sgstgridpercent As Decimal = (CDec(dr("TotalPrice").ToString) * CDec(strSGSTper)) / 100
                                 _totalsgstvalue += sgstgridpercent
                                 sgstgridpercent += gridvalue
-                                dtAmtGrid.Rows(iIndex)("Amount") = Format(sgstgridpercent, "0.00")
+                                _detailsTable.Rows(iIndex)("Amount") = Format(sgstgridpercent, "0.00")
 
                             End If
 
@@ -118,11 +118,11 @@ Partial Public Class SaleInvoiceForm
                     Else
 
                         Dim cgstgridpercent As Decimal = (CDec(dr("TotalPrice").ToString) * CDec(strCGSTper)) / 100
-                        dtAmtGrid.Rows.Add("CGST", strCGSTper, "Add CGST (" & strCGSTper & "%)", Format(cgstgridpercent, "0.00"))
+                        _detailsTable.Rows.Add("CGST", strCGSTper, "Add CGST (" & strCGSTper & "%)", Format(cgstgridpercent, "0.00"))
                         _totalcgstvalue += cgstgridpercent
 
                         Dim sgstgridpercent As Decimal = (CDec(dr("TotalPrice").ToString) * CDec(strSGSTper)) / 100
-                        dtAmtGrid.Rows.Add("SGST", strSGSTper, "Add SGST (" & strSGSTper & "%)", Format(sgstgridpercent, "0.00"))
+                        _detailsTable.Rows.Add("SGST", strSGSTper, "Add SGST (" & strSGSTper & "%)", Format(sgstgridpercent, "0.00"))
                         _totalsgstvalue += sgstgridpercent
 
                     End If
@@ -132,11 +132,11 @@ Partial Public Class SaleInvoiceForm
                 Else
 
                     Dim cgstgridpercent As Decimal = (CDec(dr("TotalPrice").ToString) * CDec(strCGSTper)) / 100
-                    dtAmtGrid.Rows.Add("CGST", strCGSTper, "Add CGST (" & strCGSTper & "%)", Format(cgstgridpercent, "0.00"))
+                    _detailsTable.Rows.Add("CGST", strCGSTper, "Add CGST (" & strCGSTper & "%)", Format(cgstgridpercent, "0.00"))
                     _totalcgstvalue += cgstgridpercent
 
                     Dim sgstgridpercent As Decimal = (CDec(dr("TotalPrice").ToString) * CDec(strSGSTper)) / 100
-                    dtAmtGrid.Rows.Add("SGST", strSGSTper, "Add SGST (" & strSGSTper & "%)", Format(sgstgridpercent, "0.00"))
+                    _detailsTable.Rows.Add("SGST", strSGSTper, "Add SGST (" & strSGSTper & "%)", Format(sgstgridpercent, "0.00"))
                     _totalsgstvalue += sgstgridpercent
 
                 End If
@@ -153,9 +153,9 @@ Partial Public Class SaleInvoiceForm
 
                 End If
 
-                If dtAmtGrid.Rows.Count > 0 Then
+                If _detailsTable.Rows.Count > 0 Then
 
-                    For Each gstrow As DataRow In dtAmtGrid.Rows
+                    For Each gstrow As DataRow In _detailsTable.Rows
 
                         If strIGSTper = gstrow("GSTPercent").ToString And gstrow("Type").ToString = "IGST" Then
                             IsFirstRow = False
@@ -164,19 +164,19 @@ Partial Public Class SaleInvoiceForm
                     Next
                     If IsFirstRow = False Then
 
-                        For Each gstrow As DataRow In dtAmtGrid.Rows
+                        For Each gstrow As DataRow In _detailsTable.Rows
 
                             If strIGSTper = gstrow("GSTPercent").ToString And gstrow("Type").ToString = "IGST" Then
 
-                                iIndex = dtAmtGrid.Rows.IndexOf(gstrow)
-                                Dim gridvalue As Decimal = CType(dtAmtGrid.Rows(iIndex)("Amount"), Decimal)
+                                iIndex = _detailsTable.Rows.IndexOf(gstrow)
+                                Dim gridvalue As Decimal = CType(_detailsTable.Rows(iIndex)("Amount"), Decimal)
 
                                 Dim igstgridpercent As Decimal = (CDec(dr("TotalPrice").ToString) * CDec(strIGSTper)) / 100
                                 ' _quantity accumulates the IGST amount and is added to the bill
                                 ' at the total step.
                                 _quantity += igstgridpercent
                                 igstgridpercent += gridvalue
-                                dtAmtGrid.Rows(iIndex)("Amount") = Format(igstgridpercent, "0.00")
+                                _detailsTable.Rows(iIndex)("Amount") = Format(igstgridpercent, "0.00")
 
                             End If
                         Next
@@ -184,7 +184,7 @@ Partial Public Class SaleInvoiceForm
                     Else
 
                         Dim igstgridpercent As Decimal = (CDec(dr("TotalPrice").ToString) * CDec(strIGSTper)) / 100
-                        dtAmtGrid.Rows.Add("IGST", strIGSTper, "Add IGST (" & strIGSTper & "%)", Format(igstgridpercent, "0.00"))
+                        _detailsTable.Rows.Add("IGST", strIGSTper, "Add IGST (" & strIGSTper & "%)", Format(igstgridpercent, "0.00"))
                         _quantity += igstgridpercent
 
                     End If
@@ -193,7 +193,7 @@ Partial Public Class SaleInvoiceForm
                 Else
 
                     Dim igstgridpercent As Decimal = (CDec(dr("TotalPrice").ToString) * CDec(strIGSTper)) / 100
-                    dtAmtGrid.Rows.Add("IGST", strIGSTper, "Add IGST (" & strIGSTper & "%)", Format(igstgridpercent, "0.00"))
+                    _detailsTable.Rows.Add("IGST", strIGSTper, "Add IGST (" & strIGSTper & "%)", Format(igstgridpercent, "0.00"))
                     _quantity += igstgridpercent
 
                 End If
@@ -202,13 +202,13 @@ Partial Public Class SaleInvoiceForm
         Next
 
 
-        dtAmtGrid.DefaultView.Sort = "GSTPercent ASC"
+        _detailsTable.DefaultView.Sort = "GSTPercent ASC"
         ' ToTable returns a new sorted table and the field now points to it. Rows added after this
         ' line are not sorted, so cess, round off and total stay below the tax rows.
-        dtAmtGrid = dtAmtGrid.DefaultView.ToTable()
+        _detailsTable = _detailsTable.DefaultView.ToTable()
 
         If _totalcessvalue > 0 Then
-            dtAmtGrid.Rows.Add("CESS", "", "Add Cess", Format(_totalcessvalue, "0.00"))
+            _detailsTable.Rows.Add("CESS", "", "Add Cess", Format(_totalcessvalue, "0.00"))
         End If
 
         'additional tax calculation
@@ -234,7 +234,7 @@ Partial Public Class SaleInvoiceForm
                 If longVal < extcalcamount Then
                     ' Amount rounded down: 1234.40 becomes 1234, the grid shows Round Off (-) 0.40
                     ' and _roundoffamount is stored as -0.40.
-                    dtAmtGrid.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(extcalcamount - longVal, "0.00"))
+                    _detailsTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(extcalcamount - longVal, "0.00"))
 
                     _roundoffamount = (extcalcamount - longVal) * -1
                 End If
@@ -242,7 +242,7 @@ Partial Public Class SaleInvoiceForm
                 If longVal > extcalcamount Then
                     ' Amount rounded up: 1234.56 becomes 1235, the grid shows Round Off (+) 0.44
                     ' and _roundoffamount is stored as 0.44.
-                    dtAmtGrid.Rows.Add("ROUND OFF", "", "Round Off (+)", Format((longVal - extcalcamount), "0.00"))
+                    _detailsTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format((longVal - extcalcamount), "0.00"))
 
                     _roundoffamount = (longVal - extcalcamount)
                 End If
@@ -255,21 +255,21 @@ Partial Public Class SaleInvoiceForm
 
         'insert into top
         Dim dr1 As DataRow
-        dr1 = dtAmtGrid.NewRow
+        dr1 = _detailsTable.NewRow
         dr1(0) = "SUBTOTAL"
         dr1(1) = ""
         dr1(2) = "Sub Total"
         dr1(3) = Format(dtNetAmount, "0.00")
         ' Subtotal is inserted at index 0 after the sort so it always shows first.
-        dtAmtGrid.Rows.InsertAt(dr1, 0)
+        _detailsTable.Rows.InsertAt(dr1, 0)
 
-        dtAmtGrid.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(_totalbillamount, "0.00"))
+        _detailsTable.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(_totalbillamount, "0.00"))
 
         ItemsGrid.AutoGenerateColumns = False
         ItemsGrid.Columns(1).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         ' The grid grows 22 pixels per row so it can show every summary row.
-        ItemsGrid.Height = dtAmtGrid.Rows.Count * 22
-        ItemsGrid.DataSource = dtAmtGrid
+        ItemsGrid.Height = _detailsTable.Rows.Count * 22
+        ItemsGrid.DataSource = _detailsTable
         ItemsGrid.ClearSelection()
         ItemsGrid.Enabled = False
     End Sub
@@ -285,11 +285,11 @@ Partial Public Class SaleInvoiceForm
         _totalsgstvalue = Nothing
         _totalcessvalue = Nothing
 
-        dtAmtGrid.Clear()
+        _detailsTable.Clear()
 
         dtNetAmount = 0
 
-        For Each dr As DataRow In dtGSTDetails.Rows
+        For Each dr As DataRow In ItemsTable.Rows
 
             dtNetAmount += CDec(dr("TotalPrice").ToString)
 
@@ -309,13 +309,13 @@ Partial Public Class SaleInvoiceForm
                 _totalbillamount = extcalcamount
             Else
                 If longVal < extcalcamount Then
-                    dtAmtGrid.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(extcalcamount - longVal, "0.00"))
+                    _detailsTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(extcalcamount - longVal, "0.00"))
 
                     _roundoffamount = (extcalcamount - longVal) * -1
                 End If
 
                 If longVal > extcalcamount Then
-                    dtAmtGrid.Rows.Add("ROUND OFF", "", "Round Off (+)", Format((longVal - extcalcamount), "0.00"))
+                    _detailsTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format((longVal - extcalcamount), "0.00"))
 
                     _roundoffamount = (longVal - extcalcamount)
                 End If
@@ -328,28 +328,28 @@ Partial Public Class SaleInvoiceForm
 
         'insert into top
         Dim dr1 As DataRow
-        dr1 = dtAmtGrid.NewRow
+        dr1 = _detailsTable.NewRow
         dr1(0) = "SUBTOTAL"
         dr1(1) = ""
         dr1(2) = "Sub Total"
         dr1(3) = Format(dtNetAmount, "0.00")
-        dtAmtGrid.Rows.InsertAt(dr1, 0)
+        _detailsTable.Rows.InsertAt(dr1, 0)
 
-        dtAmtGrid.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(_totalbillamount, "0.00"))
+        _detailsTable.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(_totalbillamount, "0.00"))
 
         ItemsGrid.AutoGenerateColumns = False
         ItemsGrid.Columns(1).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
-        ItemsGrid.Height = dtAmtGrid.Rows.Count * 22
-        ItemsGrid.DataSource = dtAmtGrid
+        ItemsGrid.Height = _detailsTable.Rows.Count * 22
+        ItemsGrid.DataSource = _detailsTable
         ItemsGrid.ClearSelection()
         ItemsGrid.Enabled = False
     End Sub
 
     Private Sub FormatTotalRows(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles ItemsGrid.CellFormatting
-        If e.RowIndex >= 0 AndAlso e.RowIndex <= dtAmtGrid.Rows.Count - 1 Then
+        If e.RowIndex >= 0 AndAlso e.RowIndex <= _detailsTable.Rows.Count - 1 Then
             ' Reads the type through DefaultView, whose order is what the bound grid displays.
             ' Only SUBTOTAL and TOTAL rows are made bold.
-            Dim rowType As String = dtAmtGrid.DefaultView(e.RowIndex)("Type").ToString()
+            Dim rowType As String = _detailsTable.DefaultView(e.RowIndex)("Type").ToString()
             If rowType = "SUBTOTAL" Then
                 ItemsGrid.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
                 ItemsGrid.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
@@ -368,7 +368,7 @@ Partial Public Class SaleInvoiceForm
 
     Private Sub ApplyDiscountAndRates()
 
-        If dtGSTDetails.Rows.Count > 0 Then
+        If ItemsTable.Rows.Count > 0 Then
 
             'based on product
             '1. apparel
@@ -424,13 +424,13 @@ Partial Public Class SaleInvoiceForm
             Dim itemindex = 0
 
             ' Every item row gets the same rates, cess and total price from the form fields.
-            For Each dr As DataRow In dtGSTDetails.Rows
+            For Each dr As DataRow In ItemsTable.Rows
 
-                dtGSTDetails.Rows(itemindex)("Igstrate") = IgstRate
-                dtGSTDetails.Rows(itemindex)("Cgstrate") = CgstRate
-                dtGSTDetails.Rows(itemindex)("Sgstrate") = SgstRate
-                dtGSTDetails.Rows(itemindex)("CessRate") = cess
-                dtGSTDetails.Rows(itemindex)("TotalPrice") = Trim(TotalPriceBox.Text)
+                ItemsTable.Rows(itemindex)("Igstrate") = IgstRate
+                ItemsTable.Rows(itemindex)("Cgstrate") = CgstRate
+                ItemsTable.Rows(itemindex)("Sgstrate") = SgstRate
+                ItemsTable.Rows(itemindex)("CessRate") = cess
+                ItemsTable.Rows(itemindex)("TotalPrice") = Trim(TotalPriceBox.Text)
 
                 itemindex += 1
 

@@ -150,20 +150,20 @@ Partial Public Class SaleInvoiceForm
 
         Dim itemCount As Integer = 0
 
-        ' Every row in dtGSTDetails receives the values and tax rates from the entry boxes. The
+        ' Every row in ItemsTable receives the values and tax rates from the entry boxes. The
         ' amounts saved later come from the row's own TotalPrice column.
-        For Each rw As DataRow In dtGSTDetails.Rows
-            dtGSTDetails.Rows(itemCount).Item("Description") = particularDescription
-            dtGSTDetails.Rows(itemCount).Item("ItemNameDescription") = particularItemName
-            dtGSTDetails.Rows(itemCount).Item("SerialNo") = particularSerialNo
-            dtGSTDetails.Rows(itemCount).Item("DiscountPercent") = discountPercent
-            dtGSTDetails.Rows(itemCount).Item("SalePrice") = particularPrice
-            dtGSTDetails.Rows(itemCount).Item("Qty") = particularQty
-            dtGSTDetails.Rows(itemCount).Item("UoM") = particularUoM
-            dtGSTDetails.Rows(itemCount).Item("Igstrate") = igstRate
-            dtGSTDetails.Rows(itemCount).Item("Cgstrate") = cgstRate
-            dtGSTDetails.Rows(itemCount).Item("Sgstrate") = sgstRate
-            dtGSTDetails.Rows(itemCount).Item("ExpiryDate") = expiryDate
+        For Each rw As DataRow In ItemsTable.Rows
+            ItemsTable.Rows(itemCount).Item("Description") = particularDescription
+            ItemsTable.Rows(itemCount).Item("ItemNameDescription") = particularItemName
+            ItemsTable.Rows(itemCount).Item("SerialNo") = particularSerialNo
+            ItemsTable.Rows(itemCount).Item("DiscountPercent") = discountPercent
+            ItemsTable.Rows(itemCount).Item("SalePrice") = particularPrice
+            ItemsTable.Rows(itemCount).Item("Qty") = particularQty
+            ItemsTable.Rows(itemCount).Item("UoM") = particularUoM
+            ItemsTable.Rows(itemCount).Item("Igstrate") = igstRate
+            ItemsTable.Rows(itemCount).Item("Cgstrate") = cgstRate
+            ItemsTable.Rows(itemCount).Item("Sgstrate") = sgstRate
+            ItemsTable.Rows(itemCount).Item("ExpiryDate") = expiryDate
 
             ' An empty or zero discount keeps the entered price text unchanged, with no rounding.
             If discountPercent = String.Empty OrElse Val(discountPercent) = 0 Then
@@ -178,7 +178,7 @@ Partial Public Class SaleInvoiceForm
                 particularFinalPrice = roundedFinalPrice.ToString
             End If
 
-            dtGSTDetails.Rows(itemCount).Item("FinalSalePrice") = particularFinalPrice
+            ItemsTable.Rows(itemCount).Item("FinalSalePrice") = particularFinalPrice
 
             itemCount = itemCount + 1
         Next
@@ -537,10 +537,10 @@ Partial Public Class SaleInvoiceForm
                     .Parameters.AddWithValue("@IgstAmt", _quantity)
                 End If
                 ' Round-off becomes NULL only when exactly zero. A negative round-off is kept.
-                If _roundOff = 0 Then
+                If _roundoffamount = 0 Then
                     .Parameters.AddWithValue("@RoundOff", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@RoundOff", _roundOff)
+                    .Parameters.AddWithValue("@RoundOff", _roundoffamount)
                 End If
                 If _adjustmentAmount <= 0 Then
                     .Parameters.AddWithValue("@ShippingAmt", DBNull.Value)
@@ -552,10 +552,10 @@ Partial Public Class SaleInvoiceForm
                 Else
                     .Parameters.AddWithValue("@TotalAmount", _totalbillamount)
                 End If
-                If _cessAmount <= 0 Then
+                If _totalcessvalue <= 0 Then
                     .Parameters.AddWithValue("@CessAmt", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@CessAmt", _cessAmount)
+                    .Parameters.AddWithValue("@CessAmt", _totalcessvalue)
                 End If
 
                 .Parameters.AddWithValue("@Remarks", DBNull.Value)
@@ -625,7 +625,7 @@ Partial Public Class SaleInvoiceForm
         sqlQuery2 = sqlQuery2 & "@Discount, @Amount, @CGSTRate, @SGSTRate, @IGSTRate, @Description, @StockTrackerId, "
         sqlQuery2 = sqlQuery2 & "@SerialNo, @IsIGSTInvoice, @MRP, @ExpiryDate, @CessRate)"
 
-        For Each drData As DataRow In dtGSTDetails.Rows
+        For Each drData As DataRow In ItemsTable.Rows
 
             itemSerialNo = drData("Id").ToString
             itemId = drData("ItemId").ToString
@@ -781,9 +781,9 @@ Partial Public Class SaleInvoiceForm
         sqlQuery = "INSERT INTO SaleInvoiceSubTotals (InvoiceTranId, InvoiceNo, TotalName, TotalAmount) "
         sqlQuery = sqlQuery & "VALUES (@InvoiceTranId, @InvoiceNo, @TotalName, @TotalAmount)"
 
-        ' Each subtotal row from dtAmtGrid becomes one line keyed by the new invoice Id and
+        ' Each subtotal row from _detailsTable becomes one line keyed by the new invoice Id and
         ' number text.
-        For Each drData As DataRow In dtAmtGrid.Rows
+        For Each drData As DataRow In _detailsTable.Rows
 
             Using sqlComm5 As New SqlCeCommand
                 With sqlComm5
@@ -829,7 +829,7 @@ Partial Public Class SaleInvoiceForm
         sqlQuery = sqlQuery & "Description, DrQty, StockTrackerId, CreatedBy, CreatedOn) "
         sqlQuery = sqlQuery & "VALUES (@Type, @TranId, @TranType, @TranDate, @ItemId, @Description, @DrQty, @StockTrackerId, @CreatedBy, @CreatedOn)"
 
-        For Each drData As DataRow In dtGSTDetails.Rows
+        For Each drData As DataRow In ItemsTable.Rows
 
             itemId = drData("ItemId").ToString
             particularQty = drData("Qty").ToString

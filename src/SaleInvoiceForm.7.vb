@@ -88,8 +88,8 @@ Partial Public Class SaleInvoiceForm
     End Sub
 
     Private Sub LoadPrintSettings()
-        connection.Open()
-        Dim query As String = "Select PrintDocType, PrintOperatorName, PrintTime from PoSSettings" : Dim reader As SqlCeDataReader : Dim command As New SqlCeCommand(query, connection)
+        _connection.Open()
+        Dim query As String = "Select PrintDocType, PrintOperatorName, PrintTime from PoSSettings" : Dim reader As SqlCeDataReader : Dim command As New SqlCeCommand(query, _connection)
         reader = command.ExecuteReader()
         If reader.Read = True Then
             If reader.Item("PrintDocType") IsNot DBNull.Value Then
@@ -129,7 +129,7 @@ Partial Public Class SaleInvoiceForm
             printDocType = True : printOperatorName = False : printTime = False
         End If
         reader.Close()
-        connection.Close()
+        _connection.Close()
     End Sub
 
 

@@ -48,6 +48,35 @@ Public Class PosRestaurantTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub OneClickSaleSavesAPaidCashInvoiceForTheChosenQuickSaleItem()
+        Dim name = "Quick " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim itemId = NewProduct(name, 50)
+        Exec("Update ProductMaster set QuickSale = 1 where Id = @p0", itemId)
+        Dim dash = program.Dashboard
+        Try
+            Raise(dash.OneClickImage, "OnClick", EventArgs.Empty)
+            Dim quick = My.Forms.QuickSaleForm
+            Dim row = WaitFor(Function() quick.ProductGrid.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) CStr(r.Cells(0).Value) = name))
+            quick.ProductGrid.CurrentCell = row.Cells(0)
+            Raise(quick.ProductGrid, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, row.Index))
+            Dim sale = My.Forms.SaleInvoiceForm
+            Assert.True(sale.Visible)
+            sale.QtyBox.Text = "3"
+            Using dlg As New Dialogs("Yes")
+                sale.SaveButton2.PerformClick()
+            End Using
+            Assert.False(sale.Visible)
+            Dim invoiceId = Scalar("Select InvTranId from SaleInvoiceParticulars where ItemId = @p0", itemId)
+            Assert.Equal(150D, CDec(Scalar("Select TotalAmount from SaleInvoices where Id = @p0", invoiceId)))
+            Assert.Equal("PAID", Scalar("Select Status from SaleInvoices where Id = @p0", invoiceId))
+            Assert.Equal(150D, CDec(Scalar("Select Amount from PaymentRegister where InvoiceTranId = @p0", invoiceId)))
+        Finally
+            If My.Forms.QuickSaleForm.Visible Then Raise(dash.OneClickImage, "OnClick", EventArgs.Empty) : Dialogs.Pump(1000)
+            CloseAll()
+        End Try
+    End Sub
+
     Private ReadOnly handled As New HashSet(Of Form)
 
     ''' <summary>Acts once on each modal window the program shows.</summary>
@@ -55,9 +84,25 @@ Public Class PosRestaurantTests
         If handled.Add(f) Then act()
     End Sub
 
+    ''' <summary>Runs the window loop until the condition gives a value (at most ten seconds).</summary>
+    Private Shared Function WaitFor(Of T)(condition As Func(Of T)) As T
+        Dim until = DateTime.Now.AddSeconds(10)
+        Do
+            Dialogs.Pump(50)
+            Dim value = condition()
+            If value IsNot Nothing AndAlso Not value.Equals(False) Then Return value
+        Loop While DateTime.Now < until
+        Throw New TimeoutException(String.Join("; ", ProgramFixture.Errors.Select(Function(e) e.ToString())))
+    End Function
+
+    ''' <summary>Raises a control's event the way a user's click does.</summary>
+    Private Shared Sub Raise(target As Object, method As String, args As EventArgs)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+    End Sub
+
     Private Shared Sub ClickCell(grid As DataGridView, row As Integer, Optional col As Integer = 0)
         grid.CurrentCell = grid.Rows(row).Cells(col)
-        grid.GetType().GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(col, row)})
+        Raise(grid, "OnCellClick", New DataGridViewCellEventArgs(col, row))
     End Sub
 
     Private Shared Sub CloseAll()
