@@ -289,7 +289,7 @@ Partial Public Class BillingForm3
             ' The handler is detached while the table is set in code, so TableSelectionChanged
             ' does not fire and load the same table a second time.
             RemoveHandler TableComboBox.SelectedIndexChanged, AddressOf TableSelectionChanged
-            TableComboBox.SelectedValue = tableId
+            TableComboBox.SelectedValue = CInt(tableId)
             AddHandler TableComboBox.SelectedIndexChanged, AddressOf TableSelectionChanged
         End If
         _connection.Open()

@@ -135,7 +135,7 @@ Partial Public Class BillingForm3
         End If
         MessageBox.Show(String.Format("Table '{0}' Swapped Successfully!!", ct._fromTableName), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
         ' Selecting the destination table shows the order where it now lives.
-        TableComboBox.SelectedValue = ct._toTableId
+        TableComboBox.SelectedValue = CInt(ct._toTableId)
     End Sub
 
     Private Sub GenerateKot(ByVal sender As Object, ByVal e As System.EventArgs) Handles KotButton.Click

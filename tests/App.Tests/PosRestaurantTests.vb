@@ -77,11 +77,159 @@ Public Class PosRestaurantTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TableMasterSavesANewTableAndRefusesItsNameTwice()
+        Dim name = "Tbl " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        UseBusinessType("Restaurant")
+        Try
+            program.Dashboard.TwentySecondMenuItem.PerformClick()
+            Dim master = My.Forms.TableMasterForm
+            For Each attempt In {1, 2}
+                master.TableNameTextBox.Text = name
+                Using dlg As New Dialogs("Yes")
+                    master.SaveButton.PerformClick()
+                    If attempt = 2 Then Assert.Contains(dlg.Shown, Function(m) m.Contains("already exist"))
+                End Using
+            Next
+            Assert.Equal(1, CInt(Scalar("Select Count(*) from TableMaster where TableName = @p0 and Deleted = 0", name)))
+        Finally
+            CloseAll()
+            UseBusinessType("General")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RestaurantTableHoldsItsOrderMovesItOnSwapAndIsCleared()
+        Dim table1 = NewTable(), table2 = NewTable()
+        Dim name = "Dish " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim itemId = NewProduct(name, 80, type:="Product")
+        UseBusinessType("Restaurant")
+        Try
+            program.Dashboard.InvoiceButton.PerformClick()
+            Dim restro = My.Forms.BillingForm3
+            Assert.True(restro.Visible)
+            AddDish(restro, table1, name, 3)
+            Assert.Equal("3", Scalar("Select Qty from TableHoldRegister where TableId = @p0 and ItemId = @p1", CStr(table1), CStr(itemId)))
+            Assert.Equal(240D, restro.BillAmount)
+            Using dlg As New Dialogs("Yes")
+                dlg.OnDialog = Sub(f) Once(f, Sub()
+                                                  If TypeOf f Is TableSwapForm Then CType(f, TableSwapForm).TableComboBox.SelectedValue = table2 : CType(f, TableSwapForm).SwapButton.PerformClick()
+                                              End Sub)
+                Raise(restro.SwapTableLinkLabel, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select Count(*) from TableHoldRegister where TableId = @p0", CStr(table1))))
+            Assert.Equal(1, CInt(Scalar("Select Count(*) from RestroTableStatus where TableId = @p0", CStr(table2))))
+            Assert.Equal(table2, CInt(restro.TableComboBox.SelectedValue))
+            Using New Dialogs("Yes")
+                Raise(restro.ClearTableLinkLabel, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select Count(*) from TableHoldRegister where TableId = @p0", CStr(table2))))
+            Assert.Equal(0, restro.ParticularsGrid.Rows.Count)
+        Finally
+            CloseAll()
+            UseBusinessType("General")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub KitchenOrderTicketIsSavedForTheDishesKitchenAndPrintedOnItsPrinter()
+        Dim table = NewTable()
+        Dim kitchen = "Kitchen " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Exec("INSERT INTO KitchenMaster (KitchenName, KoTPrinter, KoTPrintSize, PrintParam, Deleted) VALUES (@p0, 'KotDesk', '72mm', 'Fit', 0)", kitchen)
+        Dim kitchenId = Scalar("Select Id from KitchenMaster where KitchenName = @p0", kitchen)
+        Dim name = "Soup " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim itemId = NewProduct(name, 60, type:="Product")
+        Exec("Update ProductMaster set KoTPrint = 1, KitchenId = @p0 where Id = @p1", CStr(kitchenId), itemId)
+        UseBusinessType("Restaurant")
+        Dim since = DateTime.Now
+        Try
+            program.Dashboard.InvoiceButton.PerformClick()
+            Dim restro = My.Forms.BillingForm3
+            AddDish(restro, table, name, 2)
+            Using dlg As New Dialogs("Yes")
+                dlg.OnDialog = Sub(f) Once(f, Sub()
+                                                  If TypeOf f Is KotPrintForm Then CType(f, KotPrintForm).PrintButton.PerformClick()
+                                              End Sub)
+                restro.KotButton.PerformClick()
+                Assert.Empty(dlg.Shown)
+            End Using
+            Dim kotId = Scalar("Select Id from KoTRegister where TableId = @p0 and KitchenId = @p1", CStr(table), CStr(kitchenId))
+            Assert.Equal("2", Scalar("Select Qty from KoTParticulars where KoTId = @p0 and ItemId = @p1", kotId, CStr(itemId)))
+            Assert.Equal("2", Scalar("Select KotPrintQty from HoldTableKoTPrint where TableId = @p0 and ItemId = @p1", CStr(table), CStr(itemId)))
+            Assert.Contains(name, Printed(since, "KotDesk"))
+            Using dlg As New Dialogs("OK")
+                restro.KotButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(m) m.Contains("No items available for KoT"))
+            End Using
+        Finally
+            CloseAll()
+            UseBusinessType("General")
+        End Try
+    End Sub
+
+    Private Sub AddDish(restro As BillingForm3, table As Integer, name As String, qty As Integer)
+        restro.TableComboBox.SelectedValue = table
+        restro.NameRadioButton.Checked = True
+        restro.ItemSearchBox.Text = name
+        restro.SearchButton.PerformClick()
+        Using dlg As New Dialogs("OK")
+            dlg.OnDialog = Sub(f) Once(f, Sub()
+                                              If TypeOf f Is QuantityDialog Then CType(f, QuantityDialog).CustomQuantityTextBox.Text = CStr(qty) : CType(f, QuantityDialog).AddQuantityButton.PerformClick()
+                                          End Sub)
+            ClickCell(restro.ItemsGrid, 0)
+        End Using
+    End Sub
+
+    ''' <summary>The business type as the settings window leaves it, with the main window's menus to match.</summary>
+    Private Sub UseBusinessType(type As String)
+        program.Dashboard.BusinessType = type
+        program.Dashboard.InitializeDashboard()
+    End Sub
+
+    Private Shared Function NewTable() As Integer
+        Dim name = "T" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Exec("INSERT INTO TableMaster (TableName, Deleted) VALUES (@p0, 0)", name)
+        Return CInt(Scalar("Select Id from TableMaster where TableName = @p0", name))
+    End Function
+
+    Private Shared ReadOnly printFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "prints-" & Guid.NewGuid().ToString("N"))
+
+    ''' <summary>
+    ''' The text of what was printed on the named printer since the given time: an lp put first on
+    ''' the program's PATH keeps each printed file with its printer's name.
+    ''' </summary>
+    Private Shared Function Printed(since As DateTime, printer As String) As String
+        Dim until = DateTime.Now.AddSeconds(10)
+        Do
+            Dialogs.Pump(100)
+            Dim files = IO.Directory.GetFiles(printFolder, "*.pdf").Where(Function(p) IO.File.GetLastWriteTime(p) >= since.AddSeconds(-1) AndAlso IO.File.ReadAllText(p & ".printer").Trim() = printer)
+            Dim text = String.Join(vbLf, files.Select(Function(p) Run("pdftotext", p & " -")))
+            If text <> "" OrElse DateTime.Now > until Then Return text
+        Loop
+    End Function
+
+    Private Shared Function Run(program As String, args As String) As String
+        Using p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo(program, args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim output = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return output
+        End Using
+    End Function
+
+    Shared Sub New()
+        IO.Directory.CreateDirectory(printFolder)
+        Dim lp = IO.Path.Combine(printFolder, "lp")
+        IO.File.WriteAllText(lp, "#!/bin/sh" & vbLf & "d=; for a; do f=$a; done; while [ $# -gt 0 ]; do [ ""$1"" = -d ] && d=$2; shift; done" & vbLf &
+                                 "n=" & printFolder & "/$(date +%s%N).pdf; cp ""$f"" ""$n""; echo ""$d"" > ""$n.printer""" & vbLf)
+        Run("chmod", "+x " & lp)
+        Environment.SetEnvironmentVariable("PATH", printFolder & ":" & Environment.GetEnvironmentVariable("PATH"))
+    End Sub
+
     Private ReadOnly handled As New HashSet(Of Form)
 
     ''' <summary>Acts once on each modal window the program shows.</summary>
     Private Sub Once(f As Form, act As Action)
-        If handled.Add(f) Then act()
+        If handled.Add(f) Then f.BeginInvoke(act)
     End Sub
 
     ''' <summary>Runs the window loop until the condition gives a value (at most ten seconds).</summary>
@@ -113,8 +261,8 @@ Public Class PosRestaurantTests
         End Using
     End Sub
 
-    Private Shared Function NewProduct(name As String, price As Decimal, Optional igst As String = "") As Integer
-        Exec("INSERT INTO ProductMaster (ProductName, PrintName, UoM, SalePrice, Type, IgstRate, CGSTRate, SGSTRate, Status, InternalProduct, Deleted) VALUES (@p0, @p0, 'Nos', @p1, 'Service', @p2, @p3, @p3, 1, 0, 0)", name, price, igst, If(igst = "", "", CStr(Val(igst) / 2)))
+    Private Shared Function NewProduct(name As String, price As Decimal, Optional igst As String = "", Optional type As String = "Service") As Integer
+        Exec("INSERT INTO ProductMaster (ProductName, PrintName, UoM, SalePrice, Type, IgstRate, CGSTRate, SGSTRate, Status, InternalProduct, Deleted) VALUES (@p0, @p0, 'Nos', @p1, @p4, @p2, @p3, @p3, 1, 0, 0)", name, price, igst, If(igst = "", "", CStr(Val(igst) / 2)), type)
         Return CInt(Scalar("Select Id from ProductMaster where ProductName = @p0", name))
     End Function
 
