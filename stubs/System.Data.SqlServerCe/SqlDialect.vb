@@ -27,6 +27,8 @@ Namespace System.Data.SqlServerCe
                 text = Regex.Replace(text, "\b(nvarchar\s*\(\s*\d+\s*\)|nvarchar\b|ntext\b)", "$1 COLLATE NOCASE", Options)
             Else
                 text = Regex.Replace(text, "@@IDENTITY", "last_insert_rowid()", Options)
+                ' SQL CE takes INSERT with or without INTO.
+                text = Regex.Replace(text, "^\s*INSERT\s+(?!INTO\b)", "INSERT INTO ", Options)
                 text = Regex.Replace(text, "\bINFORMATION_SCHEMA\.TABLES\b", "(SELECT name AS TABLE_NAME FROM sqlite_master WHERE type = 'table' AND name NOT LIKE 'sqlite_%')", Options)
                 text = RewriteTop(text)
                 text = RewriteCalls(text, "DATEDIFF", Function(args) If(args(0).Trim().ToLowerInvariant() = "day", "CAST(julianday(date(" & args(2) & ")) - julianday(date(" & args(1) & ")) AS INTEGER)", Nothing))
