@@ -178,10 +178,12 @@ Public Class PosRestaurantTests
         End Using
     End Sub
 
-    ''' <summary>The business type as the settings window leaves it, with the main window's menus to match.</summary>
+    ''' <summary>The business type as the settings window leaves it, with the main window's menus to match (other settings as the run left them).</summary>
     Private Sub UseBusinessType(type As String)
+        Dim confirm = program.Dashboard.ConfirmActions
         program.Dashboard.BusinessType = type
         program.Dashboard.InitializeDashboard()
+        program.Dashboard.ConfirmActions = confirm
     End Sub
 
     Private Shared Function NewTable() As Integer
