@@ -54,6 +54,7 @@ Public Class PosRestaurantTests
         Dim itemId = NewProduct(name, 50)
         Exec("Update ProductMaster set QuickSale = 1 where Id = @p0", itemId)
         Dim dash = program.Dashboard
+        Dim confirm = dash.ConfirmActions ' the sale form's load reloads the settings
         Try
             Raise(dash.OneClickImage, "OnClick", EventArgs.Empty)
             Dim quick = My.Forms.QuickSaleForm
@@ -74,6 +75,7 @@ Public Class PosRestaurantTests
         Finally
             If My.Forms.QuickSaleForm.Visible Then Raise(dash.OneClickImage, "OnClick", EventArgs.Empty) : Dialogs.Pump(1000)
             CloseAll()
+            dash.ConfirmActions = confirm
         End Try
     End Sub
 
