@@ -3,9 +3,11 @@ Imports SqlServerCe = System.Data.SqlServerCe
 <Collection("Program")>
 Public Class PosRestaurantTests
     Private ReadOnly program As ProgramFixture
+    Private ReadOnly businessType As String
 
     Public Sub New(program As ProgramFixture)
         Me.program = program
+        businessType = program.Dashboard.BusinessType
     End Sub
 
     <Fact>
@@ -44,7 +46,7 @@ Public Class PosRestaurantTests
             Assert.Equal(2D, CDec(Scalar("Select DrQty from ItemRegister where ItemId = @p0 and Type = 'SALE'", itemId)))
         Finally
             CloseAll()
-            dash.BusinessType = "General"
+            UseBusinessType(businessType)
         End Try
     End Sub
 
@@ -96,7 +98,7 @@ Public Class PosRestaurantTests
             Assert.Equal(1, CInt(Scalar("Select Count(*) from TableMaster where TableName = @p0 and Deleted = 0", name)))
         Finally
             CloseAll()
-            UseBusinessType("General")
+            UseBusinessType(businessType)
         End Try
     End Sub
 
@@ -129,7 +131,7 @@ Public Class PosRestaurantTests
             Assert.Equal(0, restro.ParticularsGrid.Rows.Count)
         Finally
             CloseAll()
-            UseBusinessType("General")
+            UseBusinessType(businessType)
         End Try
     End Sub
 
@@ -163,7 +165,7 @@ Public Class PosRestaurantTests
             End Using
         Finally
             CloseAll()
-            UseBusinessType("General")
+            UseBusinessType(businessType)
         End Try
     End Sub
 
