@@ -505,6 +505,7 @@ Public Class PaymentForm3
     ''' released.
     ''' </summary>
     Private Sub PaymentForm3_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
+        If LoadWorker.IsBusy Then Exit Sub
 
         AppendCurrentData()
 

@@ -514,6 +514,10 @@ Partial Class StaffSearchForm
         Me.CountLabel.Text = "Count : 0"
         Me.CountLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
+        'LoadWorker
+        '
+        Me.LoadWorker.WorkerSupportsCancellation = True
+        '
         'StaffSearchForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)

@@ -175,6 +175,7 @@ Public Class StaffSearchForm
     ''' </summary>
     Private Sub BackgroundLoadGrid_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles LoadWorker.RunWorkerCompleted
         If IsClosing = True Then
+            Me.Enabled = True
             Me.Close()
             IsClosing = False
             Return

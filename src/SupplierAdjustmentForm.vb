@@ -435,6 +435,7 @@ Public Class SupplierAdjustmentForm
     End Sub
 
     Private Sub SupplierAdjustmentForm_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
+        If BackgroundLoader.IsBusy Then Exit Sub
         newvalues()
         ' Only a difference between the load-time and current amount or remarks triggers the
         ' prompt. Answering No cancels the close.

@@ -56,7 +56,7 @@ Public Class PosRestaurantTests
         Dim itemId = NewProduct(name, 50)
         Exec("Update ProductMaster set QuickSale = 1 where Id = @p0", itemId)
         Dim dash = program.Dashboard
-        Dim confirm = dash.ConfirmActions ' the sale form's load reloads the settings
+        Dim confirm = dash.ConfirmActions, preview = dash.ShowPrintPreview ' the sale form reloads the settings
         Try
             Raise(dash.OneClickImage, "OnClick", EventArgs.Empty)
             Dim quick = My.Forms.QuickSaleForm
@@ -75,9 +75,11 @@ Public Class PosRestaurantTests
             Assert.Equal("PAID", Scalar("Select Status from SaleInvoices where Id = @p0", invoiceId))
             Assert.Equal(150D, CDec(Scalar("Select Amount from PaymentRegister where InvoiceTranId = @p0", invoiceId)))
         Finally
-            If My.Forms.QuickSaleForm.Visible Then Raise(dash.OneClickImage, "OnClick", EventArgs.Empty) : Dialogs.Pump(1000)
+            WaitFor(Function() dash.OneClickImage.Enabled) ' the panel's slide has ended
+            If My.Forms.QuickSaleForm.Visible Then Raise(dash.OneClickImage, "OnClick", EventArgs.Empty) : WaitFor(Function() dash.OneClickImage.Enabled)
             CloseAll()
             dash.ConfirmActions = confirm
+            dash.ShowPrintPreview = preview
         End Try
     End Sub
 
