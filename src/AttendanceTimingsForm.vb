@@ -161,7 +161,7 @@ Public Class AttendanceTimingsForm
     End Sub
 
     Private Sub TimingsGrid_RowPrePaint(ByVal sender As Object, ByVal e As DataGridViewRowPrePaintEventArgs) Handles TimingsGrid.RowPrePaint
-        If (e.RowIndex >= 0) Then
+        If (e.RowIndex >= 0) AndAlso Not Equals(TimingsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Serial numbers follow display position, so the first row shows 1.
             TimingsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If

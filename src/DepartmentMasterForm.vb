@@ -94,7 +94,7 @@ Public Class DepartmentMasterForm
 
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DepartmentGrid.RowPrePaint
         '--- Bind Serial No ----'
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(Me.DepartmentGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Serial numbers are not stored in the table. They are rewritten on every row paint,
             ' starting at 1 from the row index.
             Me.DepartmentGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1

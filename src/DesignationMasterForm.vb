@@ -72,7 +72,7 @@ Public Class DesignationMasterForm
         End If
     End Sub
     Private Sub DesignationGrid_RowPrePaint(ByVal sender As Object, ByVal e As DataGridViewRowPrePaintEventArgs) Handles DesignationGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(DesignationGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Serial numbers come from the display position and are never stored. The newest Id
             ' shows as 1 because of the descending sort.
             DesignationGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1

@@ -104,8 +104,8 @@ Public Class HolidayMasterForm
     End Sub
     Private Sub HolidayGrid_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles HolidayGrid.RowPrePaint
         'handle sno. increment
-        If e.RowIndex >= 0 Then
-            ' SerialNo has no DataPropertyName, so it is filled here on each paint from the row
+        If e.RowIndex >= 0 AndAlso Not Equals(HolidayGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
+            ' SerialNo has no DataPropertyName, so it is filled here at paint time from the row
             ' position. The numbers always run 1..n in display order.
             HolidayGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If

@@ -537,9 +537,9 @@ Partial Public Class OnlineStoreForm
 
     Private Sub OnCollectionRowPrePaint(sender As Object, e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles CollectionsGrid.RowPrePaint
 
-        ' The row number is recomputed on every paint from the display position, so it follows
+        ' The row number is set at paint time, when it differs, from the display position, so it follows
         ' sorting. Negative indexes are header rows.
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(CollectionsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             CollectionsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Else
             Exit Sub
@@ -852,7 +852,7 @@ Partial Public Class OnlineStoreForm
 
     Private Sub OnCouponRowPrePaint(sender As Object, e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles CouponsGrid.RowPrePaint
 
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(CouponsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Coupon numbering goes in Cells(1), not Cells(0) as in the collections grid.
             CouponsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         Else

@@ -37,8 +37,8 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
     Private Sub NumberRows(ByVal sender As Object, ByVal e As DataGridViewRowPrePaintEventArgs) Handles OrdersGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
-            ' Column 1 shows a 1-based row number rewritten on every paint, so it follows the
+        If e.RowIndex >= 0 AndAlso Not Equals(OrdersGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
+            ' Column 1 shows a 1-based row number set at paint time when it differs, so it follows the
             ' current sort; row index 0 shows 1.
             OrdersGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If

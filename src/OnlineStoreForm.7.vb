@@ -351,11 +351,11 @@ Partial Public Class OnlineStoreForm
     End Sub
 
     ''' <summary>
-    ''' The serial number is rewritten on every paint from the row's position. It is display only
+    ''' The serial number is set at paint time, when it differs, from the row's position. It is display only
     ''' and follows the current sort.
     ''' </summary>
     Private Sub OnRowPrePaintNumberRows(sender As Object, e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles ItemsGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(ItemsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ItemsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub

@@ -203,7 +203,7 @@ Public Class StaffAttendanceReportForm
     End Sub
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles ResultsGrid.RowPrePaint
         'datasourceview
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' The serial column is unbound and is filled at paint time from the display index, so
             ' it follows the grid's sort order.
             ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1

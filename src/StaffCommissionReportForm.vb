@@ -305,7 +305,7 @@ Public Class StaffCommissionReportForm
     End Sub
 
     Private Sub DataGridView1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles ResultsGrid.RowPrePaint
-        If (e.RowIndex >= 0) Then
+        If (e.RowIndex >= 0) AndAlso Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' The serial number is written at paint time, so it always follows the displayed row
             ' order and is never stored in dt.
             ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1

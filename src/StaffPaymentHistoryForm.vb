@@ -665,7 +665,7 @@ Public Class StaffPaymentHistoryForm
     End Sub
 
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles HistoryGrid.RowPrePaint
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(HistoryGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Serial numbers are written at paint time from the row index, so they follow the
             ' current sort and are never stored in the data table.
             HistoryGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1

@@ -282,7 +282,7 @@ Public Class StaffSalaryReportForm
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles ResultsGrid.RowPrePaint
 
         ' Ensure that the row index is valid
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Set the SNo value automatically
             ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If

@@ -1,0 +1,298 @@
+Imports System.Data.SqlServerCe
+Imports System.Reflection
+
+<Collection("Program")>
+Public Class StaffStoreTests
+    Private ReadOnly program As ProgramFixture
+
+    Public Sub New(program As ProgramFixture)
+        Me.program = program
+    End Sub
+
+    <Fact>
+    Public Sub StaffAddedFromTheMenuIsPaidAndAdjusted()
+        Try
+            Dim id = NewStaff()
+            Dim account = Application.OpenForms.OfType(Of StaffAccountForm)().Single()
+            account.PaymentButton.PerformClick()
+            Dim payment = Application.OpenForms.OfType(Of StaffPaymentForm)().Single()
+            payment.AmountBox.Text = "1500"
+            Using New Dialogs("Yes")
+                payment.SaveButton.PerformClick()
+                Dialogs.Pump(100)
+            End Using
+            payment.Close()
+            account.AdjustmentButton.PerformClick()
+            Dim adjustment = Application.OpenForms.OfType(Of StaffAdjustmentForm)().Single()
+            adjustment.CreditNoteRadio.Checked = True
+            adjustment.AmountBox.Text = "2000"
+            Using New Dialogs("Yes")
+                adjustment.SaveButton.PerformClick()
+                Dialogs.Pump(100)
+            End Using
+            Assert.Equal("1500", Scalar("Select sum(DrAmt) from AccountRegister where AccountType = 'EMPLOYEE' and AccountId = @p0 and Deleted = 0", id))
+            Assert.Equal("2000", Scalar("Select sum(AdjAmt) from AccountAdjustments where AccountId = @p0", id))
+            Assert.Equal(500D, BillingData.GetAccountBalance(id, "EMPLOYEE"))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StaffListDisablesEnablesAndDeletesAStaff()
+        Try
+            Dim id = NewStaff()
+            CloseAll()
+            Dim list = Open(Of StaffSearchForm)(program.Dashboard.SearchStaffMenuItem)
+            Using dlg As New Dialogs("Yes")
+                For Each handler In {"LinkDisable_LinkClicked", "LinkEnable_LinkClicked", "LinkDisable_LinkClicked", "LinkDelete_LinkClicked"}
+                    Dim row = FindRow(list.StaffGrid, id)
+                    list.StaffGrid.CurrentCell = row.Cells(1)
+                    row.Cells(0).Value = True
+                    Run(list, handler, list.DeleteLink, New LinkLabelLinkClickedEventArgs(Nothing))
+                    Dialogs.Pump(300)
+                    If handler = "LinkEnable_LinkClicked" Then Assert.Equal("ACTIVE", Scalar("Select Status from EmployeeRegister where EmpId = @p0", id))
+                Next
+            End Using
+            Assert.Equal("INACTIVE", Scalar("Select Status from EmployeeRegister where EmpId = @p0", id))
+            Assert.Equal("True", Scalar("Select Deleted from EmployeeRegister where EmpId = @p0", id))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HolidayDepartmentAndDesignationAreAddedRenamedAndDeleted()
+        Try
+            Dim name = "H" & Guid.NewGuid().ToString("N").Substring(0, 8)
+            Dim holidays = Open(Of HolidayMasterForm)(program.Dashboard.MenuItem13)
+            holidays.HolidayNameTextBox.Text = name
+            Using New Dialogs("OK")
+                holidays.SaveButton.PerformClick()
+            End Using
+            Assert.Equal("1", Scalar("Select count(*) from HolidayMaster where HolidayName = @p0 and Deleted = 0", name))
+            ClickRow(holidays.HolidayGrid, name, holidays.GridContextMenu)
+            holidays.EditHolidayMenuItem.PerformClick()
+            Dim edit = Application.OpenForms.OfType(Of HolidayEditForm)().Single()
+            edit.HolidayNameBox.Text = name & "X"
+            Using New Dialogs("Yes")
+                edit.SaveButton.PerformClick()
+                Dialogs.Pump(200)
+                ClickRow(holidays.HolidayGrid, name & "X", holidays.GridContextMenu)
+                holidays.DeleteHolidayMenuItem.PerformClick()
+                Dialogs.Pump(200)
+            End Using
+            Assert.Equal("1", Scalar("Select count(*) from HolidayMaster where HolidayName = @p0 and Deleted = 1", name & "X"))
+            CloseAll()
+
+            Dim departments = Open(Of DepartmentMasterForm)(program.Dashboard.MenuItem14)
+            departments.DepartmentNameTextBox.Text = name
+            Using New Dialogs("OK")
+                departments.SaveButton.PerformClick()
+            End Using
+            ClickRow(departments.DepartmentGrid, name, departments.ContextMenu)
+            departments.EditMenuItem.PerformClick()
+            Dim editDept = Application.OpenForms.OfType(Of DepartmentEditForm)().Single()
+            editDept.TxtName.Text = name & "Y"
+            Using New Dialogs("Yes")
+                editDept.BtnSave.PerformClick()
+                Dialogs.Pump(200)
+                ClickRow(departments.DepartmentGrid, name & "Y", departments.ContextMenu)
+                departments.DeleteMenuItem.PerformClick()
+                Dialogs.Pump(200)
+            End Using
+            Assert.Equal("1", Scalar("Select count(*) from DepartmentMaster where DepartmentName = @p0 and Deleted = 1", name & "Y"))
+            CloseAll()
+
+            Dim designations = Open(Of DesignationMasterForm)(program.Dashboard.MenuItem15)
+            designations.DesignationNameTextBox.Text = name
+            Using New Dialogs("OK")
+                designations.SaveButton.PerformClick()
+            End Using
+            ClickRow(designations.DesignationGrid, name, designations.RowContextMenu)
+            designations.EditDesignationMenuItem.PerformClick()
+            Dim editDesig = Application.OpenForms.OfType(Of EditDesignationForm)().Single()
+            editDesig.NameTextBox.Text = name & "Z"
+            Using New Dialogs("Yes")
+                editDesig.SaveButton.PerformClick()
+                Dialogs.Pump(200)
+                ClickRow(designations.DesignationGrid, name & "Z", designations.RowContextMenu)
+                designations.DeleteDesignationMenuItem.PerformClick()
+                Dialogs.Pump(200)
+            End Using
+            Assert.Equal("1", Scalar("Select count(*) from DesignationMaster where DesignationName = @p0 and Deleted = 1", name & "Z"))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StaffSalaryReportFindsAndExportsAStaffsSalary()
+        Try
+            Dim id = NewStaff()
+            CloseAll()
+            Scalar("Insert into StaffSalaryRegister (EmpId, Month, Year, MonthlySalary, NetSalary, Deleted) values (@p0, 'March', '2026', 20000, 19000, 0)", id)
+            Dim report = Open(Of StaffSalaryReportForm)(program.Dashboard.MonthlySalaryMenuItem)
+            report.StaffComboBox.Text = "Staff " & id & " (" & id & ")"
+            report.SearchButton.PerformClick()
+            FindRow(report.ResultsGrid, id)
+            AssertExported(report.ExportPdfButton, id)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StaffCommissionReportFindsAndExportsAStaffsCommission()
+        Try
+            Dim id = NewStaff()
+            CloseAll()
+            Scalar("Insert into SaleInvoices (InvoiceNo, ClientName, Deleted) values (@p0, @p0, 0)", "C" & id)
+            Scalar("Insert into StaffCommissions (EmpId, TranDate, InvoiceNo, InvTranId, Amount, CommissionEarned, FinalAmt, Deleted) values (@p0, @p1, @p2, (Select max(Id) from SaleInvoices), 1000, 50, 50, 0)", id, DateTime.Today, "C" & id)
+            Dim report = Open(Of StaffCommissionReportForm)(program.Dashboard.CommissionsMenuItem)
+            report.StaffComboBox.Text = "Staff " & id & " (" & id & ")"
+            report.SearchButton.PerformClick()
+            FindRow(report.ResultsGrid, "C" & id)
+            AssertExported(report.PdfButton, id)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StaffAttendanceReportFindsAndExportsAStaffsAttendance()
+        Try
+            Dim id = NewStaff()
+            CloseAll()
+            Scalar("Insert into AttendanceRegister (Reference, ReferenceId, AttDate, EntryTime, EntryType, Present) values ('EMPLOYEE', @p0, @p1, '09 : 05 : 00', 'MACHINE', 1)", id, DateTime.Today)
+            Dim report = Open(Of StaffAttendanceReportForm)(program.Dashboard.SearchAttendanceMenuItem)
+            report.StaffComboBox.Text = "Staff " & id & " (" & id & ")"
+            report.SearchButton.PerformClick()
+            FindRow(report.ResultsGrid, "09 : 05 : 00")
+            AssertExported(report.ExportPdfButton, id)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StaffPaymentHistoryFindsAndExportsAPayment()
+        Try
+            Dim id = NewStaff()
+            Dim account = Application.OpenForms.OfType(Of StaffAccountForm)().Single()
+            account.PaymentButton.PerformClick()
+            Dim payment = Application.OpenForms.OfType(Of StaffPaymentForm)().Single()
+            payment.AmountBox.Text = "750"
+            payment.RemarksBox.Text = "R" & id
+            Using New Dialogs("Yes")
+                payment.SaveButton.PerformClick()
+            End Using
+            CloseAll()
+            Dim report = Open(Of StaffPaymentHistoryForm)(program.Dashboard.MenuItem36)
+            report.ClientTextBox.Text = "Staff " & id
+            report.ClientSuggestions.Visible = False
+            report.SearchButton.PerformClick()
+            FindRow(report.HistoryGrid, "R" & id)
+            AssertExported(report.PdfExportIcon, id)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>Adds a staff member through the main window's Add Staff item; the account stays open.</summary>
+    Private Function NewStaff() As String
+        Dim id = "S" & Guid.NewGuid().ToString("N").Substring(0, 7)
+        Dim account = Open(Of StaffAccountForm)(program.Dashboard.AddStaffMenuItem)
+        account.StaffIdTextBox.Text = id
+        account.StaffNameTextBox.Text = "Staff " & id
+        Using New Dialogs("OK")
+            account.SaveButton.PerformClick()
+        End Using
+        Assert.Equal("ACTIVE", Scalar("Select Status from EmployeeRegister where EmpId = @p0", id))
+        Return id
+    End Function
+
+    Private Shared Function Open(Of T As Form)(item As ToolStripMenuItem) As T
+        item.PerformClick()
+        Dialogs.Pump(100)
+        Return Application.OpenForms.OfType(Of T)().Single()
+    End Function
+
+    ''' <summary>Waits for the list's worker to show the row that holds the text.</summary>
+    Private Shared Function FindRow(grid As DataGridView, text As String) As DataGridViewRow
+        Dim until = DateTime.Now.AddSeconds(10)
+        Do
+            Dialogs.Pump(100)
+            Dim row = grid.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) r.Cells.Cast(Of DataGridViewCell)().Any(Function(c) Convert.ToString(c.Value) = text))
+            If row IsNot Nothing Then Return row
+        Loop While DateTime.Now < until
+        Throw New Xunit.Sdk.XunitException("No row for " & text)
+    End Function
+
+    ''' <summary>Clicks the list's row that holds the text, as the user picks it before a menu command.</summary>
+    Private Shared Sub ClickRow(grid As DataGridView, text As String, menu As ContextMenuStrip)
+        Dim row = FindRow(grid, text)
+        grid.CurrentCell = row.Cells(1)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(1, row.Index)})
+        menu.Close()
+    End Sub
+
+    ''' <summary>Presses the report's PDF button and saves the file; the PDF names the staff member.</summary>
+    Private Shared Sub AssertExported(button As PictureBox, id As String)
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), id & ".pdf")
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = Once(Of Form)(Sub(f) SaveAs(f, file))
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+            Dialogs.Pump(300)
+        End Using
+        Dim text = New Diagnostics.Process() With {.StartInfo = New Diagnostics.ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}}
+        text.Start()
+        Assert.Contains(id, text.StandardOutput.ReadToEnd())
+    End Sub
+
+    ''' <summary>Acts once on the program's modal window of the given kind, from the window's own message loop.</summary>
+    Private Shared Function Once(Of T As Form)(act As Action(Of T)) As Action(Of Form)
+        Dim done = False
+        Return Sub(f)
+                   If done OrElse Not TypeOf f Is T Then Return
+                   done = True
+                   f.BeginInvoke(New MethodInvoker(Sub() act(DirectCast(f, T))))
+               End Sub
+    End Function
+
+    ''' <summary>Answers the program's Save As window with the given file.</summary>
+    Private Shared Sub SaveAs(dialog As Form, file As String)
+        Dim controls = AllControls(dialog).ToList()
+        controls.OfType(Of ComboBox)().Single(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*")).Text = file
+        controls.OfType(Of Button)().Single(Function(b) b.Text = "Save").PerformClick()
+    End Sub
+
+    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    Private Shared Function Run(target As Object, name As String, ParamArray args As Object()) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
+    End Function
+
+    Private Shared Function Scalar(sql As String, ParamArray values As Object()) As String
+        Using con As New SqlCeConnection(BillingData.GetConnectionString())
+            con.Open()
+            Dim cmd As New SqlCeCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return Convert.ToString(cmd.ExecuteScalar())
+        End Using
+    End Function
+
+    Private Sub CloseAll()
+        ProgramFixture.Errors.Clear()
+        Using New Dialogs("Yes")
+            For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard AndAlso x.Visible).ToList()
+                f.Close()
+            Next
+            Dialogs.Pump(100)
+        End Using
+    End Sub
+End Class
