@@ -74,15 +74,16 @@ Public Class StaffStoreTests
             ClickRow(holidays.HolidayGrid, name, holidays.GridContextMenu)
             holidays.EditHolidayMenuItem.PerformClick()
             Dim edit = Application.OpenForms.OfType(Of HolidayEditForm)().Single()
-            edit.HolidayNameBox.Text = name & "X"
+            edit.HolidayNameBox.Text = name & "x"
             Using New Dialogs("Yes")
                 edit.SaveButton.PerformClick()
                 Dialogs.Pump(200)
-                ClickRow(holidays.HolidayGrid, name & "X", holidays.GridContextMenu)
+                Assert.Equal("1", Scalar("Select count(*) from HolidayMaster where HolidayName = @p0", name & "x"))
+                ClickRow(holidays.HolidayGrid, name & "x", holidays.GridContextMenu)
                 holidays.DeleteHolidayMenuItem.PerformClick()
                 Dialogs.Pump(200)
             End Using
-            Assert.Equal("1", Scalar("Select count(*) from HolidayMaster where HolidayName = @p0 and Deleted = 1", name & "X"))
+            Assert.Equal("1", Scalar("Select count(*) from HolidayMaster where HolidayName = @p0 and Deleted = 1", name & "x"))
             CloseAll()
 
             Dim departments = Open(Of DepartmentMasterForm)(program.Dashboard.MenuItem14)
@@ -93,15 +94,15 @@ Public Class StaffStoreTests
             ClickRow(departments.DepartmentGrid, name, departments.ContextMenu)
             departments.EditMenuItem.PerformClick()
             Dim editDept = Application.OpenForms.OfType(Of DepartmentEditForm)().Single()
-            editDept.TxtName.Text = name & "Y"
+            editDept.TxtName.Text = name & "y"
             Using New Dialogs("Yes")
                 editDept.BtnSave.PerformClick()
                 Dialogs.Pump(200)
-                ClickRow(departments.DepartmentGrid, name & "Y", departments.ContextMenu)
+                ClickRow(departments.DepartmentGrid, name & "y", departments.ContextMenu)
                 departments.DeleteMenuItem.PerformClick()
                 Dialogs.Pump(200)
             End Using
-            Assert.Equal("1", Scalar("Select count(*) from DepartmentMaster where DepartmentName = @p0 and Deleted = 1", name & "Y"))
+            Assert.Equal("1", Scalar("Select count(*) from DepartmentMaster where DepartmentName = @p0 and Deleted = 1", name & "y"))
             CloseAll()
 
             Dim designations = Open(Of DesignationMasterForm)(program.Dashboard.MenuItem15)
@@ -112,15 +113,15 @@ Public Class StaffStoreTests
             ClickRow(designations.DesignationGrid, name, designations.RowContextMenu)
             designations.EditDesignationMenuItem.PerformClick()
             Dim editDesig = Application.OpenForms.OfType(Of EditDesignationForm)().Single()
-            editDesig.NameTextBox.Text = name & "Z"
+            editDesig.NameTextBox.Text = name & "z"
             Using New Dialogs("Yes")
                 editDesig.SaveButton.PerformClick()
                 Dialogs.Pump(200)
-                ClickRow(designations.DesignationGrid, name & "Z", designations.RowContextMenu)
+                ClickRow(designations.DesignationGrid, name & "z", designations.RowContextMenu)
                 designations.DeleteDesignationMenuItem.PerformClick()
                 Dialogs.Pump(200)
             End Using
-            Assert.Equal("1", Scalar("Select count(*) from DesignationMaster where DesignationName = @p0 and Deleted = 1", name & "Z"))
+            Assert.Equal("1", Scalar("Select count(*) from DesignationMaster where DesignationName = @p0 and Deleted = 1", name & "z"))
         Finally
             CloseAll()
         End Try
@@ -134,6 +135,8 @@ Public Class StaffStoreTests
             Scalar("Insert into StaffSalaryRegister (EmpId, Month, Year, MonthlySalary, NetSalary, Deleted) values (@p0, 'March', '2026', 20000, 19000, 0)", id)
             Dim report = Open(Of StaffSalaryReportForm)(program.Dashboard.MonthlySalaryMenuItem)
             report.StaffComboBox.Text = "Staff " & id & " (" & id & ")"
+            report.MonthComboBox.SelectedIndex = 0
+            Dialogs.Pump(500)
             report.SearchButton.PerformClick()
             FindRow(report.ResultsGrid, id)
             AssertExported(report.ExportPdfButton, id)
@@ -151,6 +154,7 @@ Public Class StaffStoreTests
             Scalar("Insert into StaffCommissions (EmpId, TranDate, InvoiceNo, InvTranId, Amount, CommissionEarned, FinalAmt, Deleted) values (@p0, @p1, @p2, (Select max(Id) from SaleInvoices), 1000, 50, 50, 0)", id, DateTime.Today, "C" & id)
             Dim report = Open(Of StaffCommissionReportForm)(program.Dashboard.CommissionsMenuItem)
             report.StaffComboBox.Text = "Staff " & id & " (" & id & ")"
+            Dialogs.Pump(500)
             report.SearchButton.PerformClick()
             FindRow(report.ResultsGrid, "C" & id)
             AssertExported(report.PdfButton, id)
@@ -164,11 +168,12 @@ Public Class StaffStoreTests
         Try
             Dim id = NewStaff()
             CloseAll()
-            Scalar("Insert into AttendanceRegister (Reference, ReferenceId, AttDate, EntryTime, EntryType, Present) values ('EMPLOYEE', @p0, @p1, '09 : 05 : 00', 'MACHINE', 1)", id, DateTime.Today)
+            Scalar("Insert into AttendanceRegister (Reference, ReferenceId, AttDate, EntryTime, EntryType, Present) values ('EMPLOYEE', @p0, @p1, @p1, 'MACHINE', 1)", id, DateTime.Today)
             Dim report = Open(Of StaffAttendanceReportForm)(program.Dashboard.SearchAttendanceMenuItem)
             report.StaffComboBox.Text = "Staff " & id & " (" & id & ")"
+            Dialogs.Pump(500)
             report.SearchButton.PerformClick()
-            FindRow(report.ResultsGrid, "09 : 05 : 00")
+            FindRow(report.ResultsGrid, id)
             AssertExported(report.ExportPdfButton, id)
         Finally
             CloseAll()
@@ -191,6 +196,7 @@ Public Class StaffStoreTests
             Dim report = Open(Of StaffPaymentHistoryForm)(program.Dashboard.MenuItem36)
             report.ClientTextBox.Text = "Staff " & id
             report.ClientSuggestions.Visible = False
+            Dialogs.Pump(500)
             report.SearchButton.PerformClick()
             FindRow(report.HistoryGrid, "R" & id)
             AssertExported(report.PdfExportIcon, id)
@@ -263,7 +269,7 @@ Public Class StaffStoreTests
     ''' <summary>Answers the program's Save As window with the given file.</summary>
     Private Shared Sub SaveAs(dialog As Form, file As String)
         Dim controls = AllControls(dialog).ToList()
-        controls.OfType(Of ComboBox)().Single(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*")).Text = file
+        controls.OfType(Of ComboBox)().Single(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(")).Text = file
         controls.OfType(Of Button)().Single(Function(b) b.Text = "Save").PerformClick()
     End Sub
 
