@@ -132,7 +132,8 @@ Public Class StaffStoreTests
         Try
             Dim id = NewStaff()
             CloseAll()
-            Scalar("Insert into StaffSalaryRegister (EmpId, Month, Year, MonthlySalary, NetSalary, Deleted) values (@p0, 'March', '2026', 20000, 19000, 0)", id)
+            Scalar("Insert into StaffSalaryRegister (EmpId, Month, Year, WorkingDays, LeaveAllowed, Attendance, MonthlySalary, PoSSalesComm, AllowanceIncome, SalaryAdvances, AbsentDeductions, LateComingDeductions, PFDeductions, ESIDeductions, SalaryPayable, NetSalary, Deleted) " &
+                   "values (@p0, 'March', '2026', '26', '2', '25', 20000, 500, 0, '1000', 0, 0, 0, 0, 19500, 19500, 0)", id)
             Dim report = Open(Of StaffSalaryReportForm)(program.Dashboard.MonthlySalaryMenuItem)
             report.StaffComboBox.Text = "Staff " & id & " (" & id & ")"
             report.MonthComboBox.SelectedIndex = 0
@@ -205,6 +206,75 @@ Public Class StaffStoreTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AttendanceDeviceSetupIsRefusedOutsideAPaidPlan()
+        Try
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(program.Dashboard.ImageSettings, {EventArgs.Empty})
+            Dialogs.Pump(100)
+            Dim settings = Application.OpenForms.OfType(Of PrintSettingsForm)().Single()
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(settings.BiometricToolLinkLabel, {EventArgs.Empty})
+            Dialogs.Pump(100)
+            Dim device = Application.OpenForms.OfType(Of DeviceManagementForm)().Single()
+            device.IpTextBox.Text = "127.0.0.1"
+            device.PortTextBox.Text = "4370"
+            device.ActiveCheckBox.Checked = True
+            Using dlg As New Dialogs("OK")
+                device.SaveButton.PerformClick()
+                Dialogs.Pump(100)
+                Assert.Equal({"User Alert: This feature is not included in your current subscription plan. Please upgrade to access this feature."}, dlg.Shown)
+            End Using
+            Assert.Equal("0", Scalar("Select count(*) from BiometricSetup"))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OnlineStoreOpensItsSamplePageUntilTheStoreIsSetUp()
+        Try
+            Assert.Equal("0", Scalar("Select count(*) from OnlineStore"))
+            program.Dashboard.ThirteenthMenuItem.PerformClick()
+            Dialogs.Pump(100)
+            Assert.Single(Application.OpenForms.OfType(Of SampleOnlineStoreForm)())
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OnlineStoreAddsACategoryAndRefusesCouponsOnTheFreePlan()
+        Dim name = "Cat" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Try
+            Scalar("Insert into OnlineStore (StoreId, StoreName, BusinessName) values ('S1', 'teststore', 'Test Store')")
+            Using dlg As New Dialogs("Yes")
+                program.Dashboard.ThirteenthMenuItem.PerformClick()
+                Dialogs.Pump(300)
+                Dim store = Application.OpenForms.OfType(Of OnlineStoreForm)().Single()
+                dlg.OnDialog = Once(Of CategoryForm)(Sub(f)
+                                                          f.CategoryTextBox.Text = name
+                                                          f.SaveButton.PerformClick()
+                                                      End Sub)
+                Run(store, "OnAddCategoryClick", store.AddCategoryLink, New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.True(Scalar("Select count(*) from OnlineStoreCategories where Category = @p0", name) = "1", String.Join(" | ", dlg.Shown))
+                dlg.OnDialog = Once(Of CouponForm)(Sub(f)
+                                                        f.CouponCodeBox.Text = name
+                                                        f.DiscountValueBox.Text = "10"
+                                                        f.UsageLimitBox.Text = "5"
+                                                        f.MinOrderValueBox.Text = "100"
+                                                        f.SaveButton.PerformClick()
+                                                        f.Close()
+                                                    End Sub)
+                Run(store, "ShowPanelOne", store.DiscountCouponsLink, EventArgs.Empty)
+                store.AddCouponButton.PerformClick()
+                Assert.Contains("User Alert: This feature is not available in your subscription!!", dlg.Shown)
+            End Using
+            Assert.Equal("0", Scalar("Select count(*) from OnlineStoreCoupons where CouponCode = @p0", name))
+        Finally
+            CloseAll()
+            Scalar("Delete from OnlineStore where StoreId = 'S1'")
+        End Try
+    End Sub
+
     ''' <summary>Adds a staff member through the main window's Add Staff item; the account stays open.</summary>
     Private Function NewStaff() As String
         Dim id = "S" & Guid.NewGuid().ToString("N").Substring(0, 7)
@@ -250,6 +320,7 @@ Public Class StaffStoreTests
             dlg.OnDialog = Once(Of Form)(Sub(f) SaveAs(f, file))
             GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
             Dialogs.Pump(300)
+            Assert.True(IO.File.Exists(file), String.Join(" | ", dlg.Shown))
         End Using
         Dim text = New Diagnostics.Process() With {.StartInfo = New Diagnostics.ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}}
         text.Start()
