@@ -275,6 +275,25 @@ Public Class StaffStoreTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub StaffWithATakenIdIsRefused()
+        Try
+            Dim id = NewStaff()
+            CloseAll()
+            Dim account = Open(Of StaffAccountForm)(program.Dashboard.AddStaffMenuItem)
+            account.StaffIdTextBox.Text = id
+            account.StaffNameTextBox.Text = "Other " & id
+            Using dlg As New Dialogs("OK")
+                account.SaveButton.PerformClick()
+                Dialogs.Pump(100)
+                Assert.Contains("User Alert: Staff ID '" & id & "' already exists!!", dlg.Shown)
+            End Using
+            Assert.Equal("1", Scalar("Select count(*) from EmployeeRegister where EmpId = @p0", id))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     ''' <summary>Adds a staff member through the main window's Add Staff item; the account stays open.</summary>
     Private Function NewStaff() As String
         Dim id = "S" & Guid.NewGuid().ToString("N").Substring(0, 7)
