@@ -267,10 +267,12 @@ Public Class StaffStoreTests
                 Run(store, "ShowPanelOne", store.DiscountCouponsLink, EventArgs.Empty)
                 store.AddCouponButton.PerformClick()
                 Assert.Contains("User Alert: This feature is not available in your subscription!!", dlg.Shown)
+                WaitForSync(store)
             End Using
             Assert.Equal("0", Scalar("Select count(*) from OnlineStoreCoupons where CouponCode = @p0", name))
         Finally
             CloseAll()
+            CloseStore()
             Scalar("Delete from OnlineStore where StoreId = 'S1'")
         End Try
     End Sub
@@ -294,6 +296,33 @@ Public Class StaffStoreTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub OnlineOrderIsAcceptedFromTheOrderList()
+        Dim order = "O" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Try
+            Scalar("Insert into OnlineStore (StoreId, StoreName, BusinessName) values ('S2', 'teststore', 'Test Store')")
+            Scalar("Insert into OnlineOrders (OrderId, TranDate, ClientName, ContactNo, OrderAmount, Status, Deleted) values (@p0, @p1, 'Web Client', '9000000001', 500, 'PENDING', 0)", order, DateTime.Now)
+            Using dlg As New Dialogs("Yes")
+                program.Dashboard.ThirteenthMenuItem.PerformClick()
+                Dialogs.Pump(300)
+                Dim store = Application.OpenForms.OfType(Of OnlineStoreForm)().Single()
+                Dim row = FindRow(store.OrdersGrid, order)
+                store.OrdersGrid.CurrentCell = row.Cells(3)
+                dlg.OnDialog = Once(Of OrderDetailsForm)(Sub(f)
+                                                              Run(f, "StatusButton_Click", f.StatusButton, EventArgs.Empty)
+                                                              f.Close()
+                                                          End Sub)
+                Run(store, "OnEditOrderClicked", store.DetailsMenuItem, EventArgs.Empty)
+                WaitForSync(store)
+            End Using
+            Assert.Equal("ACCEPTED", Scalar("Select Status from OnlineOrders where OrderId = @p0", order))
+        Finally
+            CloseAll()
+            CloseStore()
+            Scalar("Delete from OnlineStore where StoreId = 'S2'")
+        End Try
+    End Sub
+
     ''' <summary>Adds a staff member through the main window's Add Staff item; the account stays open.</summary>
     Private Function NewStaff() As String
         Dim id = "S" & Guid.NewGuid().ToString("N").Substring(0, 7)
@@ -307,10 +336,33 @@ Public Class StaffStoreTests
         Return id
     End Function
 
+    ''' <summary>Lets the store's sync end, as its window refuses to close while a sync runs.</summary>
+    Private Shared Sub WaitForSync(store As OnlineStoreForm)
+        Dim until = DateTime.Now.AddSeconds(20)
+        Do While store.SyncWorker.IsBusy AndAlso DateTime.Now < until
+            Dialogs.Pump(100)
+        Loop
+        Dialogs.Pump(300)
+    End Sub
+
+    ''' <summary>Closes the store window, which its failed sync may have hidden.</summary>
+    Private Shared Sub CloseStore()
+        Using dlg As New Dialogs("Yes")
+            For Each store In Application.OpenForms.OfType(Of OnlineStoreForm)().ToList()
+                WaitForSync(store)
+                store.Close()
+            Next
+            Dialogs.Pump(100)
+        End Using
+        Assert.Empty(Application.OpenForms.OfType(Of OnlineStoreForm)())
+    End Sub
+
     Private Shared Function Open(Of T As Form)(item As ToolStripMenuItem) As T
         item.PerformClick()
         Dialogs.Pump(100)
-        Return Application.OpenForms.OfType(Of T)().Single()
+        Dim found = Application.OpenForms.OfType(Of T)().SingleOrDefault()
+        If found Is Nothing Then Throw New Xunit.Sdk.XunitException("Still open: " & String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.Name)))
+        Return found
     End Function
 
     ''' <summary>Waits for the list's worker to show the row that holds the text.</summary>
