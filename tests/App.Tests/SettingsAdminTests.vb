@@ -1,0 +1,60 @@
+Imports System.Data.SqlServerCe
+
+<Collection("Program")>
+Public Class SettingsAdminTests
+    Private ReadOnly program As ProgramFixture
+
+    Public Sub New(program As ProgramFixture)
+        Me.program = program
+    End Sub
+
+    <Fact>
+    Public Sub GeneralSettingsAreSavedOnCloseAndReadByTheMainWindow()
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim before = CBool(Scalar("Select NegativeSale from AppSettings"))
+                Dim settings = OpenSettings()
+                Raise(settings.ImgGeneralNegativeStockSale, "OnClick", EventArgs.Empty)
+                settings.CmbGeneralUom.Text = "box"
+                settings.Close()
+                Assert.Equal(Not before, CBool(Scalar("Select NegativeSale from AppSettings")))
+                Assert.Equal("BOX", Scalar("Select ConfigValue from AppConfig where ConfigType = 'DEFAULT UOM'"))
+                program.Dashboard.LoadSettings()
+                Assert.Equal(Not before, program.Dashboard.NegativeStockSaleAllowed)
+                Assert.Equal("BOX", program.Dashboard.DefaultUnit)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Opens the settings window from the main window's settings image.</summary>
+    Private Function OpenSettings() As PrintSettingsForm
+        Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
+        Dim settings = My.Forms.PrintSettingsForm
+        Assert.True(settings.Visible)
+        Return settings
+    End Function
+
+    ''' <summary>Raises a control's event as the user's click or key does.</summary>
+    Private Shared Sub Raise(control As Object, method As String, e As EventArgs)
+        control.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {e})
+    End Sub
+
+    Private Shared Function Scalar(sql As String, ParamArray values As Object()) As String
+        Using con As New SqlCeConnection(BillingData.GetConnectionString())
+            con.Open()
+            Dim cmd As New SqlCeCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("p" & If(i = 0, "", CStr(i)), values(i))
+            Next
+            Return Convert.ToString(cmd.ExecuteScalar())
+        End Using
+    End Function
+
+    Private Sub CloseForms()
+        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard AndAlso x.Visible).ToList()
+            f.Close()
+        Next
+    End Sub
+End Class
