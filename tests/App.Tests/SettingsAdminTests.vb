@@ -28,6 +28,34 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CompanyInformationIsSavedFromTheSettingsWindow()
+        Dim name = "Shop " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim settings = OpenSettings()
+                Raise(settings.EditLink, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Dim company = My.Forms.CompanyInfoForm
+                Assert.True(company.Visible)
+                Dim state = company.StateComboBox.Text
+                company.CompanyNameBox.Text = ""
+                company.SaveButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Please enter all required fields"))
+                company.CompanyNameBox.Text = name
+                company.PhoneBox.Text = "9876543210"
+                company.CityBox.Text = "Delhi"
+                company.StateComboBox.Text = If(state = "", "Delhi", state)
+                company.SaveButton.PerformClick()
+                Assert.False(company.Visible)
+                Assert.Equal(AppUtilities.ToTitleCase(name), Scalar("Select CompanyName from CompanySetup"))
+                Assert.Equal(company.StateComboBox.Text, Scalar("Select TaxState from AppSettings"))
+                Assert.Equal("For, " & AppUtilities.ToTitleCase(name), Defaults.LicenseKey)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
