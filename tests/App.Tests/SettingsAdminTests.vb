@@ -56,6 +56,34 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DocumentHeaderAndTermsAreSavedFromThePrintingPage()
+        Dim terms = "Goods once sold " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim settings = OpenSettings()
+                Raise(settings.A4A5DocumentPrintToolLink, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Dim header = My.Forms.HeaderPrintSetupForm
+                Assert.True(header.Visible)
+                header.AddressTextBox.Text = ""
+                header.SaveHeaderButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Please enter all required fields"))
+                header.NameTextBox.Text = "Header " & terms
+                header.AddressTextBox.Text = "12 Main Road"
+                header.SaveHeaderButton.PerformClick()
+                Assert.Equal("Header " & terms, Scalar("Select GSTCompanyName from HeaderPrintSetup"))
+                header.TermsMenuItem.PerformClick()
+                header.TemplateTypeCombo.SelectedIndex = header.TemplateTypeCombo.FindStringExact("Quotation")
+                header.TermsTextBox.Text = terms
+                header.FooterTextBox.Text = "Thank you"
+                header.SaveTemplatesButton.PerformClick()
+                Assert.Equal(terms, Scalar("Select Terms from DocTermTemplates where DocumentType = 'Quotation'"))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
