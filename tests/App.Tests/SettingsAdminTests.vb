@@ -84,6 +84,58 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EmailServerAndTemplateAreSavedAndReadByTheMainWindow()
+        Dim text = "Dear {name}, your document {docno} " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim settings = OpenSettings()
+                Raise(settings.EmailToolLink, "OnClick", EventArgs.Empty)
+                Dim mail = My.Forms.EmailManagerForm
+                Assert.True(mail.Visible)
+                mail.EmailTextBox.Text = "Shop@Example.com"
+                mail.UsernameTextBox.Text = "shop"
+                mail.PasswordTextBox.Text = "secret"
+                mail.SmtpTextBox.Text = "localhost"
+                mail.PortTextBox.Text = "2525"
+                mail.ActiveCheckBox.Checked = True
+                mail.SaveGatewayButton.PerformClick()
+                Assert.Equal("shop@example.com", Scalar("Select EmailAddress from EmailSetup"))
+                Assert.True(program.Dashboard.EmailFeatureActive)
+                mail.TemplatesMenuItem.PerformClick()
+                mail.TemplateTypeComboBox.SelectedIndex = 1
+                mail.MessageTemplateTextBox.Text = text
+                mail.SaveTemplatesButton.PerformClick()
+                Assert.Equal(text, Scalar("Select MsgFormat from EmailTemplates where Type = @p", mail.TemplateTypeComboBox.SelectedItem.ToString()))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SmsGatewayIsSavedAndAnApiWithoutItsFieldsIsRefused()
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim settings = OpenSettings()
+                Raise(settings.SmsToolLink, "OnClick", EventArgs.Empty)
+                Dim sms = My.Forms.SmsManagerForm
+                Assert.True(sms.Visible)
+                sms.SmsApiText.Text = "http://localhost/send?to=91"
+                sms.BalanceApiText.Text = "http://localhost/balance"
+                sms.SaveSmsButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Invalid SMS API Detected"))
+                sms.SmsApiText.Text = "http://localhost/send?to={mobile}&text={message}"
+                sms.SmsEnabledCheck.Checked = True
+                sms.SaveSmsButton.PerformClick()
+                Assert.Equal(sms.SmsApiText.Text, Scalar("Select SMSApi from SMSManager"))
+                Assert.Equal(sms.SmsApiText.Text, program.Dashboard.SmsApiUrl)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
