@@ -136,6 +136,35 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TcsRateIsAddedOnceFromTheTaxationPage()
+        Dim name = "TCS " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = Sub(f)
+                               Dim tcs = TryCast(f, TcsRatesForm)
+                               If tcs Is Nothing OrElse tcs.Tag IsNot Nothing Then Return
+                               tcs.Tag = "filled"
+                               tcs.BeginInvoke(Sub()
+                                                   For i = 1 To 2
+                                                       tcs.NameBox.Text = name
+                                                       tcs.RateBox.Text = "1.5"
+                                                       tcs.SaveButton.PerformClick()
+                                                   Next
+                                                   tcs.Close()
+                                               End Sub)
+                           End Sub
+            Try
+                Dim settings = OpenSettings()
+                Raise(settings.LinkManageTCS2, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.Equal("1", Scalar("Select Count(*) from TcsRates where TcsName = @p", name))
+                Assert.Equal(1.5D, CDec(Scalar("Select TcsRate from TcsRates where TcsName = @p", name)))
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("TCS name already exist"))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
