@@ -90,7 +90,7 @@ Public Class CompanyManagementForm
 
     Private Sub CompanyGrid_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles CompanyGrid.RowPrePaint
         ' Serial Numbers
-        If e.RowIndex >= 0 Then CompanyGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+        If e.RowIndex >= 0 AndAlso Not Equals(CompanyGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then CompanyGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
     End Sub
 
     ' Operations 

@@ -167,7 +167,7 @@ Public Class SmsManagerForm
 
     Private Sub DataGridView1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles QueueGrid.RowPrePaint
 
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(QueueGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
 
             ' The serial number is written during painting and is never stored in dt. Row index 0
             ' shows as 1.
@@ -412,7 +412,7 @@ Public Class SmsManagerForm
 
     Private Sub DataGridView2_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles SentGrid.RowPrePaint
 
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso Not Equals(SentGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
 
             Me.SentGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
 

@@ -79,7 +79,7 @@ Public Class TcsRatesForm
     End Sub
 
     Private Sub RatesGrid_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles RatesGrid.RowPrePaint
-        If (e.RowIndex >= 0) Then
+        If e.RowIndex >= 0 AndAlso Not Equals(RatesGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' The serial column is unbound, so it is renumbered on every paint. Rows come newest
             ' first, so the newest rate shows as 1.
             RatesGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1

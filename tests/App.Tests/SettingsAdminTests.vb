@@ -165,6 +165,54 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CompanyIsCreatedBackedUpAndDeletedBehindTheAdminPassword()
+        Dim name = "Branch " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim companies = My.Forms.CompanyManagementForm
+                companies.Show()
+                companies.PasswordBox.Text = "wrong"
+                companies.SecureAccessButton.PerformClick()
+                Assert.True(companies.SecurePanel.Visible)
+                companies.PasswordBox.Text = "admin"
+                companies.SecureAccessButton.PerformClick()
+                Assert.False(companies.SecurePanel.Visible)
+                companies.CompanyNameBox.Text = name
+                companies.CreateCompanyButton.PerformClick()
+                Dim row = WaitForCompany(companies, AppUtilities.ToTitleCase(name))
+                Dim code = CStr(row.Cells(2).Value)
+                Dim dataFile = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DATA", code & ".db")
+                Assert.True(IO.File.Exists(dataFile))
+                companies.CompanyNameBox.Text = name
+                companies.CreateCompanyButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Company name already exist"))
+                companies.CompanyGrid.CurrentCell = row.Cells(1)
+                companies.BackupDataItem.PerformClick()
+                Dim backup = My.Forms.DataBackupForm
+                backup.PathBox.Text = folder
+                backup.StartButton.PerformClick()
+                Assert.Equal(New IO.FileInfo(dataFile).Length, New IO.FileInfo(IO.Directory.GetFiles(folder, code & "-BACKUP*.db").Single()).Length)
+                companies.CompanyGrid.CurrentCell = row.Cells(1)
+                companies.DeleteCompanyItem.PerformClick()
+                Assert.False(IO.File.Exists(dataFile))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Function WaitForCompany(companies As CompanyManagementForm, name As String) As DataGridViewRow
+        For i = 1 To 50
+            Dialogs.Pump(100)
+            Dim row = companies.CompanyGrid.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) CStr(r.Cells(1).Value) = name)
+            If row IsNot Nothing AndAlso Not companies.LoadWorker.IsBusy Then Return row
+        Next
+        Throw New Xunit.Sdk.XunitException("company not listed")
+    End Function
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
