@@ -213,6 +213,46 @@ Public Class SettingsAdminTests
         Throw New Xunit.Sdk.XunitException("company not listed")
     End Function
 
+    <Fact>
+    Public Sub ReminderSetFromTheMainWindowIsListedForTheDay()
+        Dim message = "Call the supplier " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = Sub(f)
+                               Dim reminder = TryCast(f, ReminderForm)
+                               If reminder Is Nothing OrElse reminder.Tag IsNot Nothing Then Return
+                               reminder.Tag = "filled"
+                               reminder.BeginInvoke(Sub()
+                                                        reminder.SaveButton.PerformClick()
+                                                        reminder.MessageTextBox.Text = message
+                                                        reminder.DatePicker.Value = Now
+                                                        reminder.SaveButton.PerformClick()
+                                                    End Sub)
+                           End Sub
+            Try
+                Raise(program.Dashboard.AddReminderButton, "OnClick", EventArgs.Empty)
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Enter valid reminder message"))
+                Assert.Equal("1", Scalar("Select Count(*) from ReminderRegister where Message = @p", message))
+                Raise(program.Dashboard.ImageViewReminders, "OnClick", EventArgs.Empty)
+                Dim view = My.Forms.ReminderViewForm
+                For i = 1 To 30
+                    Dialogs.Pump(100)
+                    If view.GeneralGrid.Rows.Cast(Of DataGridViewRow)().Any(Function(r) CStr(r.Cells(0).Value).EndsWith(message)) Then Exit For
+                Next
+                Assert.Contains(view.GeneralGrid.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells(0).Value).EndsWith(message))
+                Do Until program.Dashboard.ImageViewReminders.Enabled
+                    Dialogs.Pump(50)
+                Loop
+                Raise(program.Dashboard.ImageViewReminders, "OnClick", EventArgs.Empty)
+                Do Until program.Dashboard.ImageViewReminders.Enabled
+                    Dialogs.Pump(50)
+                Loop
+                Assert.False(view.Visible)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
