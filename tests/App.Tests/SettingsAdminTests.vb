@@ -253,6 +253,24 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub BackupFoldersAreSavedOnCloseAndClearTheMainWindowsWarning()
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim settings = OpenSettings()
+                settings.BackupSmartCheck.Checked = False
+                settings.BackupPrimaryPathBox.Text = folder
+                settings.Close()
+                Assert.Equal(folder, Scalar("Select BackupPPath from AppSettings"))
+                program.Dashboard.LoadBackupSettings()
+                Assert.False(program.Dashboard.StatusLabel.Visible)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
