@@ -271,6 +271,29 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LockedScreenOpensOnlyWithTheUsersPassword()
+        Using dlg As New Dialogs("OK")
+            Dim stillLocked = False
+            dlg.OnDialog = Sub(f)
+                               Dim lock = TryCast(f, ScreenLockForm)
+                               If lock Is Nothing OrElse lock.Tag IsNot Nothing Then Return
+                               lock.Tag = "tried"
+                               lock.BeginInvoke(Sub()
+                                                    lock.PasswordTextBox.Text = "wrong"
+                                                    lock.UnlockButton.PerformClick()
+                                                    lock.Close()
+                                                    stillLocked = lock.Visible
+                                                    lock.PasswordTextBox.Text = "admin"
+                                                    lock.UnlockButton.PerformClick()
+                                                End Sub)
+                           End Sub
+            Raise(program.Dashboard.SecondPictureBox, "OnClick", EventArgs.Empty)
+            Assert.True(stillLocked)
+            Assert.Contains(dlg.Shown, Function(t) t.Contains("Enter Valid Password"))
+        End Using
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
