@@ -294,6 +294,22 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DatabaseResetIsRefusedWithoutTheAdminPassword()
+        Dim customers = Scalar("Select Count(*) from ClientRegister")
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim settings = OpenSettings()
+                settings.ResetPasswordBox.Text = "not the password"
+                Raise(settings.ResetStartButton, "OnClick", EventArgs.Empty)
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Enter Valid Admin Password"))
+                Assert.Equal(customers, Scalar("Select Count(*) from ClientRegister"))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
