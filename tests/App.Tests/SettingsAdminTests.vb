@@ -310,6 +310,34 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LoyaltyProgrammeIsSavedFromTheGeneralPage()
+        Dim points = CStr(New Random().Next(2, 999))
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = Sub(f)
+                               Dim reward = TryCast(f, RewardProgramForm)
+                               If reward Is Nothing OrElse reward.Tag IsNot Nothing Then Return
+                               reward.Tag = "filled"
+                               reward.BeginInvoke(Sub()
+                                                      reward._txtrewardgeneratepoint.Text = points
+                                                      reward._txtrewardgenerateamount.Text = "100"
+                                                      reward._txtpointredeemvalue.Text = "1"
+                                                      reward._txtexpireperiod.Text = "365"
+                                                      reward._btnsave.PerformClick()
+                                                      reward.Close()
+                                                  End Sub)
+                           End Sub
+            Try
+                Dim settings = OpenSettings()
+                Raise(settings._btnrewardprogram, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.Equal(points, Scalar("Select RewardGeneratePoint from AppSettings"))
+                Assert.Equal("100", Scalar("Select RewardGenerateAmount from AppSettings"))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
