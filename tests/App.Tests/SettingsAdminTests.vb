@@ -338,6 +338,35 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UpiQrCodeSetupIsSavedFromThePrintingPageAndReadByTheMainWindow()
+        Dim upi = "shop" & Guid.NewGuid().ToString("N").Substring(0, 6) & "@upi"
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = Sub(f)
+                               Dim qr = TryCast(f, QrCodeSetupForm)
+                               If qr Is Nothing OrElse qr.Tag IsNot Nothing Then Return
+                               qr.Tag = "filled"
+                               qr.BeginInvoke(Sub()
+                                                  qr.QrCodeTypeComboBox.SelectedIndex = 0
+                                                  qr.SellerNameTextBox.Text = ""
+                                                  qr.SaveButton.PerformClick()
+                                                  qr.SellerNameTextBox.Text = "Shop"
+                                                  qr.UpiIdTextBox.Text = upi
+                                                  qr.SaveButton.PerformClick()
+                                              End Sub)
+                           End Sub
+            Try
+                Dim settings = OpenSettings()
+                Raise(settings._btnprintingQRCodeSetup, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Please enter all required fields"))
+                Assert.Equal(upi, Scalar("Select ConfigValue from AppConfig where ConfigType = 'QR CODE UPI ID'"))
+                Assert.Equal(upi, Defaults.BankName)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
