@@ -367,6 +367,31 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SmsEventTemplateStyleIsSavedFromTheSmsPage()
+        Using dlg As New Dialogs("Yes")
+            Dim chosen As String = Nothing
+            dlg.OnDialog = Sub(f)
+                               Dim style = TryCast(f, SmsTemplatesForm)
+                               If style Is Nothing OrElse style.Tag IsNot Nothing Then Return
+                               style.Tag = "chosen"
+                               style.BeginInvoke(Sub()
+                                                     style.TemplateTypeComboBox.SelectedIndex = If(style.TemplateStyle = "Long Style", 0, 1)
+                                                     chosen = CStr(style.TemplateTypeComboBox.SelectedItem)
+                                                     style.SaveButton.PerformClick()
+                                                 End Sub)
+                           End Sub
+            Try
+                Dim settings = OpenSettings()
+                Raise(settings.SendInvoiceEventLink, "OnClick", EventArgs.Empty)
+                Assert.Equal(chosen, Scalar("Select TemplateType from CommConfig where ChannelType = 'SMS' and EventType = 'invoice.generated'"))
+                Assert.Equal(chosen, settings.SendInvoiceEventLink.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
