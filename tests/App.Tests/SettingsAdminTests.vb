@@ -392,6 +392,24 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DeveloperOptionsOpenWithCtrlF10AndRefuseAHalfGivenPageSize()
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim settings = OpenSettings()
+                Raise(settings, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.F10))
+                Dim misc = My.Forms.MiscConfigurationForm
+                Assert.True(misc.Visible)
+                misc.PosWidthBox.Text = "80"
+                misc.PosHeightBox.Text = ""
+                misc.PrintSaveButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Please enter valid pos invoice parameters"))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
