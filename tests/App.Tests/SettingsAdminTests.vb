@@ -144,6 +144,7 @@ Public Class SettingsAdminTests
                                Dim tcs = TryCast(f, TcsRatesForm)
                                If tcs Is Nothing OrElse tcs.Tag IsNot Nothing Then Return
                                tcs.Tag = "filled"
+                               Modals.Add(f)
                                tcs.BeginInvoke(Sub()
                                                    For i = 1 To 2
                                                        tcs.NameBox.Text = name
@@ -221,6 +222,7 @@ Public Class SettingsAdminTests
                                Dim reminder = TryCast(f, ReminderForm)
                                If reminder Is Nothing OrElse reminder.Tag IsNot Nothing Then Return
                                reminder.Tag = "filled"
+                               Modals.Add(f)
                                reminder.BeginInvoke(Sub()
                                                         reminder.SaveButton.PerformClick()
                                                         reminder.MessageTextBox.Text = message
@@ -279,6 +281,7 @@ Public Class SettingsAdminTests
                                Dim lock = TryCast(f, ScreenLockForm)
                                If lock Is Nothing OrElse lock.Tag IsNot Nothing Then Return
                                lock.Tag = "tried"
+                               Modals.Add(f)
                                lock.BeginInvoke(Sub()
                                                     lock.PasswordTextBox.Text = "wrong"
                                                     lock.UnlockButton.PerformClick()
@@ -288,9 +291,13 @@ Public Class SettingsAdminTests
                                                     lock.UnlockButton.PerformClick()
                                                 End Sub)
                            End Sub
-            Raise(program.Dashboard.SecondPictureBox, "OnClick", EventArgs.Empty)
-            Assert.True(stillLocked)
-            Assert.Contains(dlg.Shown, Function(t) t.Contains("Enter Valid Password"))
+            Try
+                Raise(program.Dashboard.SecondPictureBox, "OnClick", EventArgs.Empty)
+                Assert.True(stillLocked)
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Enter Valid Password"))
+            Finally
+                CloseForms()
+            End Try
         End Using
     End Sub
 
@@ -318,6 +325,7 @@ Public Class SettingsAdminTests
                                Dim reward = TryCast(f, RewardProgramForm)
                                If reward Is Nothing OrElse reward.Tag IsNot Nothing Then Return
                                reward.Tag = "filled"
+                               Modals.Add(f)
                                reward.BeginInvoke(Sub()
                                                       reward._txtrewardgeneratepoint.Text = points
                                                       reward._txtrewardgenerateamount.Text = "100"
@@ -346,6 +354,7 @@ Public Class SettingsAdminTests
                                Dim qr = TryCast(f, QrCodeSetupForm)
                                If qr Is Nothing OrElse qr.Tag IsNot Nothing Then Return
                                qr.Tag = "filled"
+                               Modals.Add(f)
                                qr.BeginInvoke(Sub()
                                                   qr.QrCodeTypeComboBox.SelectedIndex = 0
                                                   qr.SellerNameTextBox.Text = ""
@@ -375,6 +384,7 @@ Public Class SettingsAdminTests
                                Dim style = TryCast(f, SmsTemplatesForm)
                                If style Is Nothing OrElse style.Tag IsNot Nothing Then Return
                                style.Tag = "chosen"
+                               Modals.Add(f)
                                style.BeginInvoke(Sub()
                                                      style.TemplateTypeComboBox.SelectedIndex = If(style.TemplateStyle = "Long Style", 0, 1)
                                                      chosen = CStr(style.TemplateTypeComboBox.SelectedItem)
@@ -434,7 +444,12 @@ Public Class SettingsAdminTests
         End Using
     End Function
 
+    ''' <summary>The program's modal windows that the tests acted on: the program leaves them undisposed, with their owner set.</summary>
+    Private Shared ReadOnly Modals As New List(Of Form)
+
     Private Sub CloseForms()
+        Modals.ForEach(Sub(f) f.Dispose())
+        Modals.Clear()
         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard AndAlso x.Visible).ToList()
             f.Close()
         Next
