@@ -190,6 +190,12 @@ Public Class StartTests
                 ' A fault after the form is shown (its own load, the click log on the main window's
                 ' shared connection, which only the hidden load opens) leaves the form open; the walk goes on.
             End Try
+            ' The form's own workers finish first: closed under them, they fail and report it from their thread.
+            Dim workers = Application.OpenForms.Cast(Of Form)().Except(before).SelectMany(Function(f) f.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(ComponentModel.BackgroundWorker)).Select(Function(x) CType(x.GetValue(f), ComponentModel.BackgroundWorker))).Where(Function(w) w IsNot Nothing).ToList()
+            Dim until = DateTime.Now.AddSeconds(3)
+            Do While workers.Any(Function(w) w.IsBusy) AndAlso DateTime.Now < until
+                Dialogs.Pump(50)
+            Loop
             For Each f In Application.OpenForms.Cast(Of Form)().Except(before).Where(Function(x) x.GetType().Name <> "MessageBoxForm").ToList()
                 names.Add(f.GetType().Name)
                 f.Close()
