@@ -60,7 +60,7 @@ Partial Public Class AccountsForm
         If e.RowIndex >= 0 AndAlso Not Equals(DataGridViewPurchases.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Numbers are written at paint time, so they follow the displayed order after sorting.
             ' The header row (-1) is skipped.
-            DataGridViewPurchases.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(DataGridViewPurchases.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then DataGridViewPurchases.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

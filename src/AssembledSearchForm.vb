@@ -195,7 +195,7 @@ Public Class AssembledSearchForm
         If e.RowIndex >= 0 AndAlso Not Equals(ResultGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' The serial number is rewritten at paint time from the displayed row index, so it
             ' follows the current sort order rather than the data.
-            ResultGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(ResultGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then ResultGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -163,7 +163,7 @@ Public Class AttendanceTimingsForm
     Private Sub TimingsGrid_RowPrePaint(ByVal sender As Object, ByVal e As DataGridViewRowPrePaintEventArgs) Handles TimingsGrid.RowPrePaint
         If (e.RowIndex >= 0) AndAlso Not Equals(TimingsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Serial numbers follow display position, so the first row shows 1.
-            TimingsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(TimingsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then TimingsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -170,7 +170,7 @@ Public Class BomSearchForm
         If e.RowIndex >= 0 AndAlso Not Equals(BomGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Serial numbers are written at paint time from the display index, so they stay 1..n
             ' after a rebind or a sort.
-            BomGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(BomGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then BomGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

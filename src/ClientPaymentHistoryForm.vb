@@ -676,7 +676,7 @@ Public Class ClientPaymentHistoryForm
         If e.RowIndex >= 0 Then
             ' Serial numbers are written at paint time, so they follow the row order shown after a
             ' sort. The export numbers its rows separately in UpdateReport.
-            ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -153,7 +153,7 @@ Partial Class CustomerProfitForm
     ''' </summary>
     Private Sub ShowRowNumbers(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles ResultsGrid.RowPrePaint
         If e.RowIndex >= 0 Then
-            ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -195,7 +195,7 @@ Public Class DeliveryNoteSearchForm
         If e.RowIndex >= 0 AndAlso Not Equals(DeliveryGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' The serial number is recomputed from the row's display position on every paint and
             ' is never stored in dt. It therefore follows the current row order.
-            DeliveryGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(DeliveryGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then DeliveryGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -97,7 +97,7 @@ Public Class DepartmentMasterForm
         If e.RowIndex >= 0 AndAlso Not Equals(Me.DepartmentGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Serial numbers are not stored in the table. They are rewritten on every row paint,
             ' starting at 1 from the row index.
-            Me.DepartmentGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(Me.DepartmentGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then Me.DepartmentGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

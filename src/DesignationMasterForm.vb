@@ -75,7 +75,7 @@ Public Class DesignationMasterForm
         If e.RowIndex >= 0 AndAlso Not Equals(DesignationGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Serial numbers come from the display position and are never stored. The newest Id
             ' shows as 1 because of the descending sort.
-            DesignationGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(DesignationGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then DesignationGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
     Private Sub DesignationGrid_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DesignationGrid.CellClick

@@ -429,7 +429,7 @@ Public Class EarnedPointsReportForm
         ' SerialNo has no DataPropertyName, so its value is written at paint time from the display
         ' position. After any sort the numbers still run 1, 2, 3 from top to bottom.
         If e.RowIndex >= 0 Then
-            ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1             'Create Serial No column
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1             'Create Serial No column
         End If
     End Sub
 

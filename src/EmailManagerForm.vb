@@ -469,7 +469,7 @@ Public Class EmailManagerForm
 
     Private Sub DataGridViewCommHis_RowPrePaint(sender As Object, e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles CommunicationHistoryGrid.RowPrePaint
         If e.RowIndex >= 0 AndAlso Not Equals(CommunicationHistoryGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
-            CommunicationHistoryGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(CommunicationHistoryGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then CommunicationHistoryGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -519,7 +519,7 @@ Public Class ExpenseReportForm
         If e.RowIndex >= 0 Then
             ' The serial number is painted from the row index, so it follows the displayed order
             ' and is never stored in dt1.
-            ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
     Private Sub ResultsGrid_CellMouseMove(sender As Object, e As DataGridViewCellMouseEventArgs) Handles ResultsGrid.CellMouseMove

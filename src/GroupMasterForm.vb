@@ -167,7 +167,7 @@ Public Class GroupMasterForm
         If e.RowIndex >= 0 AndAlso Not Equals(DataGridView1.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Column 0 has no data property, so its serial number is written at paint time. It
             ' always follows the displayed order.
-            DataGridView1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(DataGridView1.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then DataGridView1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -107,7 +107,7 @@ Public Class HolidayMasterForm
         If e.RowIndex >= 0 AndAlso Not Equals(HolidayGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' SerialNo has no DataPropertyName, so it is filled here at paint time from the row
             ' position. The numbers always run 1..n in display order.
-            HolidayGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(HolidayGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then HolidayGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
     Private Sub HolidayGrid_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles HolidayGrid.CellClick

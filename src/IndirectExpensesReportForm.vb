@@ -507,7 +507,7 @@ Public Class IndirectExpensesReportForm
         If (e.RowIndex >= 0) Then
             ' The serial number is written at paint time from the row's position. After a sort it
             ' still runs 1, 2, 3 from the top rather than moving with the data.
-            ResultsGrid.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
         End If
     End Sub
     ''--- Search

@@ -158,7 +158,7 @@ Partial Public Class InventoryForm
     ''' </summary>
     Private Sub OnReportRowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles ReportGrid.RowPrePaint
         If e.RowIndex >= 0 AndAlso Not Equals(ReportGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
-            ReportGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ReportGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ReportGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

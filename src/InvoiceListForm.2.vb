@@ -329,7 +329,7 @@ Partial Public Class InvoiceListForm
         If e.RowIndex >= 0 AndAlso Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Numbering is rewritten on every paint, so column 1 follows the displayed row order
             ' after sorting or deleting.
-            ResultsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

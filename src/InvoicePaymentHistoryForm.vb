@@ -63,7 +63,7 @@ Public Class InvoicePaymentHistoryForm
     Private Sub PaymentGridView_RowPrePaint(ByVal sender As Object, ByVal e As DataGridViewRowPrePaintEventArgs) Handles PaymentGridView.RowPrePaint
         If e.RowIndex >= 0 AndAlso Not Equals(PaymentGridView.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' S.No. is unbound, so each paint rewrites it from the row's position, starting at 1.
-            PaymentGridView.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(PaymentGridView.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then PaymentGridView.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -386,7 +386,7 @@ Public Class ItemRegisterReportForm
         If e.RowIndex >= 0 Then
             ' The serial column is unbound. Its 1-based number is written as each row paints, so
             ' it follows the current row order.
-            ResultsGrid.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
         End If
     End Sub
 

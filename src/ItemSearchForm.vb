@@ -289,7 +289,7 @@ Public Class ItemSearchForm
         If e.RowIndex >= 0 AndAlso Not Equals(ItemGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Cell 1 is not bound to data, so the number is written when a row is painted and
             ' always equals its current position plus one. Rows not yet painted hold no number.
-            ItemGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(ItemGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then ItemGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -208,7 +208,7 @@ Partial Public Class ItemwiseProfitForm
         If e.RowIndex >= 0 Then
             ' Numbers are rewritten on every paint, so they follow the displayed order after
             ' sorting. Cell 0 must be the serial column.
-            Me.DataGridView1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(Me.DataGridView1.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then Me.DataGridView1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -203,7 +203,7 @@ Public Class ItemwisePurchasesReport
     ByVal e As DataGridViewRowPrePaintEventArgs) _
           Handles ResultGrid.RowPrePaint
         If e.RowIndex >= 0 Then
-            ResultGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ResultGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
     Private Sub frmreportitemwisepurchases_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown

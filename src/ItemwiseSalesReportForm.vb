@@ -167,7 +167,7 @@ Public Class ItemwiseSalesReportForm
         If e.RowIndex >= 0 Then
             ' Column 0 has no DataPropertyName. Its serial number is written at paint time, so it
             ' always counts rows in their current display order, including after a sort.
-            ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -526,7 +526,7 @@ Public Class KitchenMasterForm
         ' The serial number is recomputed from the row's display index on every paint. Row index 0
         ' shows 1, so numbering stays 1..n after each reload.
         If e.RowIndex >= 0 Then
-            KitchenGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(KitchenGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then KitchenGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -163,7 +163,7 @@ Public Class KotHistoryForm
         If e.RowIndex >= 0 Then
             ' The serial number is written at paint time from the row's position, so it is not
             ' stored in the table and the top row is always 1.
-            DataGridView.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(DataGridView.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then DataGridView.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

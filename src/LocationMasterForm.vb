@@ -105,7 +105,7 @@ Public Class LocationMasterForm
         If e.RowIndex >= 0 AndAlso Not Equals(LocationGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' The serial number is recomputed from the row position on every paint rather than
             ' stored. Row index 0 shows 1, so the newest location is always numbered 1.
-            LocationGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(LocationGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then LocationGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -225,7 +225,7 @@ Public Class LowLevelStockForm
         If e.RowIndex >= 0 Then
             ' The serial number is recomputed from the row index on every paint, so it always
             ' follows the displayed order rather than the order rows were added.
-            ProductGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ProductGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ProductGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -102,7 +102,7 @@ Public Class LowLevelStocksForm
         If e.RowIndex >= 0 AndAlso Not Equals(Me.ProductGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Serial numbers are not stored. Each painted row shows its index plus one, so the
             ' first row shows 1.
-            Me.ProductGrid.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
+            If Not Equals(Me.ProductGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then Me.ProductGrid.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
         End If
     End Sub
 

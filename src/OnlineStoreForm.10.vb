@@ -540,7 +540,7 @@ Partial Public Class OnlineStoreForm
         ' The row number is set at paint time, when it differs, from the display position, so it follows
         ' sorting. Negative indexes are header rows.
         If e.RowIndex >= 0 AndAlso Not Equals(CollectionsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
-            CollectionsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(CollectionsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then CollectionsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         Else
             Exit Sub
         End If
@@ -854,7 +854,7 @@ Partial Public Class OnlineStoreForm
 
         If e.RowIndex >= 0 AndAlso Not Equals(CouponsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Coupon numbering goes in Cells(1), not Cells(0) as in the collections grid.
-            CouponsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(CouponsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then CouponsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         Else
             Exit Sub
         End If

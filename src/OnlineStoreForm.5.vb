@@ -40,7 +40,7 @@ Partial Public Class OnlineStoreForm
         If e.RowIndex >= 0 AndAlso Not Equals(OrdersGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Column 1 shows a 1-based row number set at paint time when it differs, so it follows the
             ' current sort; row index 0 shows 1.
-            OrdersGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(OrdersGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then OrdersGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
     Private Sub ShowRowMenu(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles OrdersGrid.CellClick

@@ -356,7 +356,7 @@ Partial Public Class OnlineStoreForm
     ''' </summary>
     Private Sub OnRowPrePaintNumberRows(sender As Object, e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles ItemsGrid.RowPrePaint
         If e.RowIndex >= 0 AndAlso Not Equals(ItemsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
-            ItemsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(ItemsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then ItemsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -279,7 +279,7 @@ Public Class OrderDetailsForm
     ''' </summary>
     Private Sub ItemsGrid_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles ItemsGrid.RowPrePaint
         If e.RowIndex >= 0 AndAlso Not Equals(ItemsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
-            ItemsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ItemsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ItemsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

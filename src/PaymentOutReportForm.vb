@@ -864,7 +864,7 @@ Partial Public Class PaymentOutReportForm
         If e.RowIndex >= 0 Then
             ' Column 0 is not bound to data. The serial number is written again on every paint, so
             ' it follows the order on screen.
-            ResultsGrid.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
         End If
     End Sub
     Private Sub SearchButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SearchButton.Click

@@ -137,7 +137,7 @@ Public Class ProductwisePurchasesReport
         If e.RowIndex >= 0 Then
             ' The serial number is not in the table. It is rewritten on every paint, so it follows
             ' the displayed order after sorting.
-            ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

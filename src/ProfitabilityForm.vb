@@ -86,7 +86,7 @@ Public Class ProfitabilityForm
     ''' </summary>
     Private Sub DataGridView_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles DataGridView.RowPrePaint
         If e.RowIndex >= 0 AndAlso Not Equals(DataGridView.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
-            DataGridView.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
+            If Not Equals(DataGridView.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then DataGridView.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
         End If
     End Sub
 

@@ -281,7 +281,7 @@ Public Class ProformaInvoiceSearchForm
         If e.RowIndex >= 0 AndAlso Not Equals(InvoiceGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' The serial number is rewritten from the display position on every paint, so it reads
             ' 1 to n in the current order even after sorting.
-            InvoiceGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(InvoiceGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then InvoiceGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

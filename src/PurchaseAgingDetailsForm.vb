@@ -203,7 +203,7 @@ Public Class PurchaseAgingDetailsForm
         End If
 
         ' Update the serial number column with an increasing number
-        Me.DataGridView1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+        If Not Equals(Me.DataGridView1.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then Me.DataGridView1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
     End Sub
 
     Private Sub PurchaseAgingDetailsForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing

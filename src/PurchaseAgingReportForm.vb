@@ -400,7 +400,7 @@ Public Class PurchaseAgingReportForm
         If e.RowIndex >= 0 Then
             ' The serial number is written at paint time from the row position. It therefore
             ' follows whatever sort order the user applies.
-            ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

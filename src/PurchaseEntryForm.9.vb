@@ -293,7 +293,7 @@ Partial Public Class PurchaseEntryForm
         If e.RowIndex >= 0 AndAlso Not Equals(SerialsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Row numbers are rewritten at paint time when they differ, so they stay 1..n after a reload or a
             ' reorder instead of coming from the data.
-            SerialsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(SerialsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then SerialsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -272,7 +272,7 @@ Public Class PurchaseOrderSearchForm
     ''' </summary>
     Private Sub OrdersGrid_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles OrdersGrid.RowPrePaint
         If e.RowIndex >= 0 AndAlso Not Equals(OrdersGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
-            OrdersGrid.Rows(e.RowIndex).Cells(1).Value = CInt(e.RowIndex + 1)
+            If Not Equals(OrdersGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then OrdersGrid.Rows(e.RowIndex).Cells(1).Value = CInt(e.RowIndex + 1)
         End If
     End Sub
 

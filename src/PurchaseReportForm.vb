@@ -476,7 +476,7 @@ Public Class PurchaseReportForm
         If e.RowIndex >= 0 Then
             ' Serial numbers are written at paint time from the display index, so they stay 1 to n
             ' after the user sorts.
-            ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -476,7 +476,7 @@ Partial Public Class PurchaseReturnForm
         If e.RowIndex >= 0 AndAlso Not Equals(SerialsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Cell 0 is rewritten at paint time with a 1-based row number when it differs, so row index 0 shows
             ' 1. This stays correct after reloads and sorting.
-            SerialsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(SerialsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then SerialsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -248,7 +248,7 @@ Public Class PurchaseReturnSearchForm
     ''' </summary>
     Private Sub DataGridView_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DataGridView.RowPrePaint
         If (e.RowIndex >= 0) AndAlso Not Equals(DataGridView.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
-            DataGridView.Rows(e.RowIndex).Cells(1).Value = (e.RowIndex + 1)
+            If Not Equals(DataGridView.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then DataGridView.Rows(e.RowIndex).Cells(1).Value = (e.RowIndex + 1)
         End If
     End Sub
 

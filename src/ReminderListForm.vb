@@ -224,7 +224,7 @@ Public Class ReminderListForm
     ''' </summary>
     Private Sub ReminderGrid_RowPrePaint(ByVal sender As Object, ByVal e As DataGridViewRowPrePaintEventArgs) Handles ReminderGrid.RowPrePaint
         If e.RowIndex >= 0 AndAlso Not Equals(ReminderGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
-            ReminderGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(ReminderGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then ReminderGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

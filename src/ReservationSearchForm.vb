@@ -129,7 +129,7 @@ Public Class ReservationSearchForm
         If (e.RowIndex >= 0) Then
             ' Serial numbers are not stored. Each painted row shows its position plus one, so they
             ' follow the display order.
-            ReservationGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(ReservationGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then ReservationGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -193,7 +193,7 @@ Public Class SaleAgingDetailsForm
         If (e.RowIndex >= 0) Then
             ' SerialNo is unbound, so the number is written at paint time from the display
             ' position.
-            Me.DataGridView1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(Me.DataGridView1.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then Me.DataGridView1.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -434,7 +434,7 @@ Public Class SaleAgingReportForm
         If e.RowIndex >= 0 Then
             ' Serial numbers are written at paint time so they follow the current on-screen sort;
             ' they are not stored in daa.
-            ReportGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ReportGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ReportGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -369,7 +369,7 @@ Public Class SaleHistoryForm
         If e.RowIndex >= 0 Then
             ' Serial numbers are written at paint time from the row's display index, so they stay
             ' 1 to n after a sort or a new search.
-            InvoiceGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(InvoiceGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then InvoiceGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -157,7 +157,7 @@ Public Class SaleReturnReportForm
         If e.RowIndex >= 0 Then
             ' The serial number is written at paint time from the row's display position, so it
             ' follows sorting.
-            Me.ResultGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(Me.ResultGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then Me.ResultGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -232,7 +232,7 @@ Public Class SearchDebitNotesForm
         If e.RowIndex >= 0 AndAlso Not Equals(NotesGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Serial numbers are written at paint time from the displayed row position, so they
             ' stay 1, 2, 3… after the user sorts a column.
-            NotesGrid.Rows(e.RowIndex).Cells(1).Value = (e.RowIndex + 1)
+            If Not Equals(NotesGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then NotesGrid.Rows(e.RowIndex).Cells(1).Value = (e.RowIndex + 1)
         End If
     End Sub
 

@@ -351,7 +351,7 @@ Public Class SearchPurchasesForm
     ''' </summary>
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DataGrid.RowPrePaint
         If e.RowIndex >= 0 AndAlso Not Equals(DataGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
-            DataGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(DataGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then DataGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

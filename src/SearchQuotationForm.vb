@@ -312,7 +312,7 @@ Public Class SearchQuotationForm
         If e.RowIndex >= 0 AndAlso Not Equals(QuotationGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' The serial number is painted from the row index on every repaint. It follows the
             ' displayed order, including after a sort, and is never stored in dt.
-            QuotationGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(QuotationGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then QuotationGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

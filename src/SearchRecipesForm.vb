@@ -139,7 +139,7 @@ Public Class SearchRecipesForm
         If e.RowIndex >= 0 Then
             ' Serial numbers are display positions (row 0 shows 1), not record Ids, and renumber
             ' after every reload.
-            RecipeGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(RecipeGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then RecipeGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

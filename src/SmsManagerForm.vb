@@ -171,7 +171,7 @@ Public Class SmsManagerForm
 
             ' The serial number is written during painting and is never stored in dt. Row index 0
             ' shows as 1.
-            Me.QueueGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(Me.QueueGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then Me.QueueGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
 
         End If
 
@@ -414,7 +414,7 @@ Public Class SmsManagerForm
 
         If e.RowIndex >= 0 AndAlso Not Equals(SentGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
 
-            Me.SentGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(Me.SentGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then Me.SentGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
 
         End If
 

@@ -668,7 +668,7 @@ Public Class StaffPaymentHistoryForm
         If e.RowIndex >= 0 AndAlso Not Equals(HistoryGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Serial numbers are written at paint time from the row index, so they follow the
             ' current sort and are never stored in the data table.
-            HistoryGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(HistoryGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then HistoryGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

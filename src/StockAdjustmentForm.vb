@@ -1274,7 +1274,7 @@ Public Class StockAdjustmentForm
 
     Private Sub DataGridViewSerials_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles SerialsGrid.RowPrePaint
         If e.RowIndex >= 0 AndAlso Not Equals(SerialsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
-            SerialsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(SerialsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then SerialsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

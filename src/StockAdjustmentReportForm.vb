@@ -313,7 +313,7 @@ Public Class StockAdjustmentReportForm
         If e.RowIndex >= 0 Then
             ' S.No. is not bound. It is rewritten from the display row index on every paint, so it
             ' always counts 1..n in screen order.
-            Me.DataGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(Me.DataGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then Me.DataGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

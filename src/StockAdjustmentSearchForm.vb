@@ -176,7 +176,7 @@ Public Class StockAdjustmentSearchForm
     ''' </summary>
     Private Sub DataGridView1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles AdjustmentsGrid.RowPrePaint
         If e.RowIndex >= 0 AndAlso Not Equals(AdjustmentsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
-            AdjustmentsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(AdjustmentsGrid.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then AdjustmentsGrid.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -130,7 +130,7 @@ Public Class StockReportForm
             ' Column 0 is unbound. Its number comes from the display position at paint time, so it
             ' always reads 1 to n on screen.
             Dim Des As DataGridViewCell = StockGrid.Rows.Item(e.RowIndex).Cells(0)
-            Des.Value = e.RowIndex + 1
+            If Not Equals(Des.Value, e.RowIndex + 1) Then Des.Value = e.RowIndex + 1
         End If
     End Sub
     Private Sub DataGridView1_CellFormatting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles StockGrid.CellFormatting

@@ -613,7 +613,7 @@ Public Class SupplierPaymentHistoryForm
         ' Serial numbers are written at paint time, so they follow the current display order after
         ' the user sorts the grid.
         If e.RowIndex >= 0 Then
-            HistoryGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(HistoryGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then HistoryGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

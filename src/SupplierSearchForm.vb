@@ -182,7 +182,7 @@ Public Class SupplierSearchForm
         If e.RowIndex >= 0 AndAlso Not Equals(DataGridView1.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' Serial numbers are written at paint time from the row index. They always run from 1
             ' to n in display order and are never stored in dt.
-            DataGridView1.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
+            If Not Equals(DataGridView1.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then DataGridView1.Rows(e.RowIndex).Cells(1).Value = e.RowIndex + 1
         End If
     End Sub
 

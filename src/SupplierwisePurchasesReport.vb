@@ -153,7 +153,7 @@ Public Class SupplierwisePurchasesReport
         If e.RowIndex >= 0 Then
             ' SerialNo is unbound, so it is set on each paint. The numbers follow display order
             ' and renumber after sorting.
-            DataGridView1.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
+            If Not Equals(DataGridView1.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then DataGridView1.Rows(e.RowIndex).Cells(0).Value = (e.RowIndex + 1)
         End If
     End Sub
 

@@ -82,7 +82,7 @@ Public Class TableMasterForm
         If e.RowIndex >= 0 Then
             ' The serial number is rewritten on every repaint from the row's display position,
             ' starting at 1. It is not the Id, so it stays continuous after deletes.
-            RecordsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(RecordsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then RecordsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

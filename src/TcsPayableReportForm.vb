@@ -241,7 +241,7 @@ Partial Public Class TcsPayableReportForm
         If e.RowIndex >= 0 Then
             ' Serial numbers are written at paint time so they follow the displayed order after
             ' sorting, not the order the rows were loaded in.
-            Me.ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(Me.ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then Me.ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

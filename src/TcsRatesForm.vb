@@ -82,7 +82,7 @@ Public Class TcsRatesForm
         If e.RowIndex >= 0 AndAlso Not Equals(RatesGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' The serial column is unbound, so it is renumbered on every paint. Rows come newest
             ' first, so the newest rate shows as 1.
-            RatesGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(RatesGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then RatesGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
     Public _selectedTcsId As String

@@ -254,7 +254,7 @@ Public Class TcsReceivableReportForm
         If e.RowIndex >= 0 Then
             ' The serial column is unbound and is filled at paint time from the display index, so
             ' numbering follows the current sort.
-            ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(ResultsGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ResultsGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
 
     End Sub

@@ -126,7 +126,7 @@ Public Class UnitMasterForm
         If e.RowIndex >= 0 AndAlso Not Equals(UnitGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then
             ' Serial numbers are set from the row position when a row is painted, so they never
             ' match Id. With newest-first order, the newest unit shows 1.
-            UnitGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(UnitGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then UnitGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
 
     End Sub

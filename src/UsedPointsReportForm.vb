@@ -483,7 +483,7 @@ Public Class UsedPointsReportForm
         If e.RowIndex >= 0 Then
             ' The serial number is written from the row index on every paint, so it stays 1..n
             ' after sorting instead of travelling with the data.
-            DataGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
+            If Not Equals(DataGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then DataGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
 

@@ -221,7 +221,7 @@ Public Class frmsearchsuppcreditnote
         If e.RowIndex >= 0 AndAlso Not Equals(DataGridView1.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then
             ' The serial number is rewritten from the row index on every paint, so it follows the
             ' displayed order rather than the data.
-            DataGridView1.Rows(e.RowIndex).Cells(1).Value = (e.RowIndex + 1)
+            If Not Equals(DataGridView1.Rows(e.RowIndex).Cells(1).Value, e.RowIndex + 1) Then DataGridView1.Rows(e.RowIndex).Cells(1).Value = (e.RowIndex + 1)
         End If
     End Sub
 

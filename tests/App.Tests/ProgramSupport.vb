@@ -50,6 +50,7 @@ Public Class Dialogs
     ''' <summary>Acts on a program window shown modally while the test waits (a payment dialog, a picker).</summary>
     Public OnDialog As Action(Of Form)
     Private ReadOnly ticker As New Timer With {.Interval = 50}
+    Private ReadOnly seen As New HashSet(Of Form)
 
     Public Sub New(Optional answer As String = "Yes")
         Me.Answer = answer
@@ -61,10 +62,16 @@ Public Class Dialogs
         KeepFromFinalizer()
         For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
             Dim text = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(box)
-            Shown.Add(box.Text & ": " & CStr(text))
+            If seen.Add(box) Then Shown.Add(box.Text & ": " & CStr(text))
             Dim buttons = box.Controls.OfType(Of Button)().ToList()
             Dim chosen = If(buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = Answer), buttons.FirstOrDefault())
-            If chosen IsNot Nothing Then chosen.PerformClick() Else box.Close()
+            Dim answerBox As Action = Sub()
+                                          If box.IsDisposed Then Return
+                                          If chosen IsNot Nothing Then chosen.PerformClick() Else box.Close()
+                                      End Sub
+            ' A box that a worker shows runs on the worker's thread and is answered there: Mono's window driver stalls
+            ' when one thread acts on another's window.
+            If box.InvokeRequired Then box.BeginInvoke(answerBox) Else answerBox()
         Next
         If OnDialog IsNot Nothing Then
             For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.GetType().Name <> "MessageBoxForm").ToList()
