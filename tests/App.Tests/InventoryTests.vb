@@ -622,7 +622,7 @@ Public Class InventoryTests
         Dim name = NewName("Ser")
         Dim id = AddProduct(name)
         Scalar("UPDATE ProductMaster SET SerialTracking = 1 WHERE Id = @p0", id)
-        Scalar("INSERT INTO StockAdjustments (TranDate, AdjustType, AdjustReason, ProductId, Qty, Amount, Deleted) VALUES (@p1, 'CREDIT', 'Found', @p0, 1, 80, 0)", id, Now.Date)
+        Scalar("INSERT INTO StockAdjustments (TranDate, AdjustType, AdjustReason, ProductId, Qty, Amount, StockTrackerId, Deleted) VALUES (@p1, 'CREDIT', 'Found', @p0, 1, 80, '0', 0)", id, Now.Date)
         Dim serial = name.Replace(" ", "")
         Scalar("INSERT INTO StockSerials (SerialNo, ProductId, AccountType, AccountId, Deleted) VALUES (@p0, @p1, 'STOCK ADJUSTMENT CREDIT', (SELECT MAX(Id) FROM StockAdjustments), 0)", serial, id)
         Using dlg As New Dialogs("Yes")

@@ -1,0 +1,265 @@
+Imports System.ComponentModel
+Imports System.Data.SqlServerCe
+Imports System.Reflection
+
+<Collection("Program")>
+Public Class ReportsTests
+    Private ReadOnly program As ProgramFixture
+
+    Public Sub New(program As ProgramFixture)
+        Me.program = program
+    End Sub
+
+    <Fact>
+    Public Sub SaleInvoicesReportFindsPrintsAndExportsTheInvoice()
+        Dim no = NewInvoice(75)
+        Dim form = Open(Of SalesReportForm)(program.Dashboard.SearchSalesMenuItem)
+        Try
+            Search(form, form.KeywordBox, no, form.SearchButton)
+            Assert.Contains(no, Cells(form.ResultsGrid))
+            Assert.Contains(no, Pdf(form.PdfButton))
+            Assert.True(Excel(form.ExcelButton).Length > 0)
+            Using dlg As New Dialogs("Yes")
+                Click(form.PrintButton)
+                Assert.DoesNotContain(dlg.Shown, Function(t) t.Contains("Wrong"))
+            End Using
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaleInvoicesReportKeepsOnlyTheChosenType()
+        Dim no = NewInvoice(30)
+        Dim form = Open(Of SalesReportForm)(program.Dashboard.SearchSalesMenuItem)
+        Try
+            form.TypeCombo.SelectedIndex = 2
+            Search(form, form.KeywordBox, no, form.SearchButton)
+            Assert.DoesNotContain(no, Cells(form.ResultsGrid))
+            form.TypeCombo.SelectedIndex = 1
+            Search(form, form.KeywordBox, no, form.SearchButton)
+            Assert.Contains(no, Cells(form.ResultsGrid))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EachReportOpensFromItsMenuItemAndRunsItsSearch()
+        Dim d = program.Dashboard
+        Dim reports As New Dictionary(Of Object, Type) From {
+            {d.SearchExpensesToolStripMenuItem, GetType(ExpenseReportForm)},
+            {d.TwentySixthMenuItem2, GetType(IndirectExpensesReportForm)},
+            {d.CriticalLevelToolStripMenuItem, GetType(LowLevelStockForm)},
+            {d.StockAvailabilityToolStripMenuItem, GetType(StockAvailabilityForm)},
+            {d.StockRegisterToolStripMenuItem, GetType(ItemRegisterReportForm)},
+            {d.StockAdjustmentsToolStripMenuItem, GetType(StockAdjustmentReportForm)},
+            {d.ItemListToolStripMenuItem, GetType(ItemListReportForm)},
+            {d.MaterialStockToolStripMenuItem, GetType(StockReportForm)},
+            {d.SearchPurchasesToolStripMenuItem, GetType(PurchaseReportForm)},
+            {d.ProductwisePurchasesToolStripMenuItem, GetType(ProductwisePurchasesReport)},
+            {d.VendorwisePurchasesToolStripMenuItem, GetType(SupplierwisePurchasesReport)},
+            {d.SeventhMenuItem, GetType(BillwisePurchaseSummaryForm)},
+            {d.EighthMenuItem, GetType(ItemwisePurchaseSummaryForm)},
+            {d.NinthMenuItem, GetType(SupplierPurchaseSummaryForm)},
+            {d.Button06, GetType(BusinessAnalysisForm)},
+            {d.FastMovingMenuItem, GetType(FastMovingItemsReport)},
+            {d.NotMovingMenuItem, GetType(StockNotMovingReport)},
+            {d.MenuItem08, GetType(NearExpiryReportForm)},
+            {d.MenuItem09, GetType(ExpiredItemsReportForm)},
+            {d.EleventhMenuItem, GetType(ItemwiseBatchReportForm)},
+            {d.ItemwisePurchasesMenuItem, GetType(ItemwisePurchasesReport)},
+            {d.SeventeenthMenuItem, GetType(EarnedPointsReportForm)},
+            {d.EighteenthMenuItem, GetType(UsedPointsReportForm)},
+            {d.MenuItem042, GetType(TcsPayableReportForm)},
+            {d.MenuItem052, GetType(TcsReceivableReportForm)},
+            {d.FirstMenuItem, GetType(SaleAgingReportForm)},
+            {d.TenthMenuItem, GetType(PurchaseAgingReportForm)},
+            {d.ItemwiseSalesMenuItem, GetType(ItemwiseSalesReportForm)},
+            {d.FourthMenuItem, GetType(ClientwiseSaleSummaryForm)},
+            {d.FifthMenuItem, GetType(ItemSaleSummaryForm)},
+            {d.SixthMenuItem, GetType(InvoicewiseSaleSummaryForm)},
+            {d.StockSaleProfitMenuItem, GetType(ItemwiseProfitForm)},
+            {d.FifteenthMenuItem, GetType(CustomerProfitForm)},
+            {d.MenuItem27, GetType(SaleReturnReportForm)},
+            {d.SupplierAccountMenuItem, GetType(SupplierBalanceReport)},
+            {d.PaymentHistoryMenuItem, GetType(SupplierPaymentHistoryForm)},
+            {d.MenuItem31, GetType(BusinessBookReport)},
+            {d.PaymentRegisterMenuItem, GetType(PaymentReceivedReportForm)},
+            {d.TwentySixthMenuItem, GetType(PaymentOutReportForm)},
+            {d.MenuItem06, GetType(InputOutputTaxReportForm)},
+            {d.TwentyNinthMenuItem, GetType(ChartOfAccountsReport)},
+            {d.ThirtiethMenuItem, GetType(BalanceSheetForm)},
+            {d.AmountDueMenuItem, GetType(CustomerAmountDueReport)},
+            {d.PaymentHistoryMenuItem2, GetType(ClientPaymentHistoryForm)},
+            {d.MenuItem34, GetType(ClientBalanceReportForm)},
+            {d.TwentyThirdMenuItem, GetType(NearExpiryWarrantyForm)},
+            {d.DailySummaryMenuItem, GetType(DailySummaryReportForm)},
+            {d.Button04, GetType(StockSummaryForm)}
+        }
+        Dim faults As New List(Of String)
+        For Each report In reports
+            Dim errors = ProgramFixture.Errors.Count
+            Using dlg As New Dialogs("OK")
+                Try
+                    If TypeOf report.Key Is ToolStripItem Then CType(report.Key, ToolStripItem).PerformClick() Else Click(report.Key)
+                    Dialogs.Pump(100)
+                    Dim form = Application.OpenForms.Cast(Of Form)().SingleOrDefault(Function(f) f.GetType() Is report.Value)
+                    If form Is Nothing Then faults.Add(report.Value.Name & ": not opened " & String.Join("; ", dlg.Shown)) Else Idle(form)
+                    If ProgramFixture.Errors.Count > errors Then faults.Add(report.Value.Name & ": " & ProgramFixture.Errors.Last().ToString())
+                    If dlg.Shown.Any(Function(t) t.Contains("Wrong") OrElse t.Contains("rror")) Then faults.Add(report.Value.Name & ": " & String.Join("; ", dlg.Shown))
+                Catch ex As Exception
+                    faults.Add(report.Value.Name & ": " & ex.ToString())
+                Finally
+                    CloseAll()
+                End Try
+            End Using
+        Next
+        Assert.True(faults.Count = 0, String.Join(vbLf, faults))
+    End Sub
+
+    <Fact>
+    Public Sub GstReportsOpenFromTheirMenuItemsThroughThePeriodSearchAndGstSalesExport()
+        Dim no = NewInvoice(100, "GST")
+        Dim d = program.Dashboard
+        Dim reports As New Dictionary(Of ToolStripItem, Type) From {
+            {d.SecondMenuItem, GetType(GstSalesReportForm)},
+            {d.ThirdMenuItem, GetType(GstPurchaseReportForm)},
+            {d.MenuItem122, GetType(GstrReportForm)},
+            {d.TwentySeventhMenuItem2, GetType(IndirectExpenseReport)}
+        }
+        Try
+            For Each report In reports
+                Dim errors = ProgramFixture.Errors.Count
+                Dim search = Open(Of GstSearchForm)(report.Key)
+                search.SearchButton.PerformClick()
+                Dim form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.GetType() Is report.Value)
+                Idle(form)
+                Assert.Equal(errors, ProgramFixture.Errors.Count)
+                If TypeOf form Is GstSalesReportForm Then
+                    Dim file = IO.Path.Combine(IO.Path.GetTempPath(), no & ".xlsx")
+                    Using dlg As New Dialogs("Yes")
+                        dlg.OnDialog = SaveAs(file)
+                        form.GetType().GetMethod("btnexport_LinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {Nothing, Nothing})
+                    End Using
+                    Assert.True(New IO.FileInfo(file).Length > 0)
+                End If
+                CloseAll()
+            Next
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DailySummaryCountsTodaysInvoices()
+        NewInvoice(40)
+        Dim today = CInt(Scalar("Select count(*) from SaleInvoices where Deleted = 0 and TranDate >= @p0 and TranDate < @p1", Now.Date, Now.Date.AddDays(1)))
+        Dim form = Open(Of DailySummaryReportForm)(program.Dashboard.DailySummaryMenuItem)
+        Try
+            Idle(form)
+            Assert.Equal(today.ToString(), form.InvoicesValueLabel.Text)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>A saved walk-in invoice of today, as the invoice form stores one; gives its number.</summary>
+    Private Shared Function NewInvoice(amount As Decimal, Optional type As String = "Non GST") As String
+        Dim no = "RI-" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Scalar("Insert into SaleInvoices (TranDate, InvoiceNo, InvoiceType, ClientName, SubTotalAmount, TotalAmount, AccountType, Deleted, DocTaxMethod, ClientState) values (@p0, @p1, @p4, @p2, @p3, @p3, 'CASH', 0, '0', 'Andhra Pradesh')", Now, no, "Buyer " & no, amount, type)
+        Scalar("Insert into SaleInvoiceParticulars (InvTranId, InvoiceNo, ItemSerialNo, ItemName, Qty, Unit, SalePrice, Amount, CGSTRate, SGSTRate, IGSTRate, CessRate, Discount, Deleted, IsIGSTInvoice, StockTrackerId) select Id, InvoiceNo, '1', @p1, '1', 'Nos', TotalAmount, TotalAmount, '0', '0', '18', '0', '0', 0, 1, '0' from SaleInvoices where InvoiceNo = @p0", no, "Item " & no)
+        Return no
+    End Function
+
+    ''' <summary>Types the keyword, presses the form's search and waits for its workers.</summary>
+    Private Shared Sub Search(form As Form, keywordBox As Control, keyword As String, button As Control)
+        Idle(form)
+        keywordBox.Text = keyword
+        Click(button)
+        Idle(form)
+    End Sub
+
+    ''' <summary>The texts of the grid's cells, row after row.</summary>
+    Private Shared Function Cells(grid As DataGridView) As List(Of String)
+        Return grid.Rows.Cast(Of DataGridViewRow)().SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)()).Select(Function(c) CStr(If(c.FormattedValue, ""))).ToList()
+    End Function
+
+    ''' <summary>Waits until none of the form's background workers is busy.</summary>
+    Private Shared Sub Idle(form As Form)
+        Dim workers = form.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).
+            Where(Function(f) f.FieldType Is GetType(BackgroundWorker)).Select(Function(f) CType(f.GetValue(form), BackgroundWorker)).ToList()
+        Dim until = DateTime.Now.AddSeconds(10)
+        Do
+            Dialogs.Pump(50)
+        Loop While workers.Any(Function(w) w IsNot Nothing AndAlso w.IsBusy) AndAlso DateTime.Now < until
+        Dialogs.Pump(50)
+    End Sub
+
+    ''' <summary>Exports the report's PDF through its button and the Save As dialog; gives the PDF's text.</summary>
+    Private Shared Function Pdf(button As Control) As String
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".pdf")
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = SaveAs(file)
+            Click(button)
+        End Using
+        Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout " & file & " -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim text = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return text
+    End Function
+
+    ''' <summary>Exports the report to an Excel file through its button and the Save As dialog; gives the file.</summary>
+    Private Shared Function Excel(button As Control) As IO.FileInfo
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = SaveAs(file)
+            Click(button)
+        End Using
+        Return New IO.FileInfo(file)
+    End Function
+
+    ''' <summary>Clicks the button, or the picture that serves as one.</summary>
+    Private Shared Sub Click(button As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function SaveAs(file As String) As Action(Of Form)
+        Return Sub(f)
+                   If f.Text <> "Save As" Then Return
+                   AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = file
+                   AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+               End Sub
+    End Function
+
+    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    Private Function Open(Of T As Form)(item As ToolStripItem) As T
+        item.PerformClick()
+        Dialogs.Pump(100)
+        Return Application.OpenForms.OfType(Of T)().Single()
+    End Function
+
+    Private Shared Function Scalar(sql As String, ParamArray values As Object()) As Object
+        Using con As New SqlCeConnection(BillingData.GetConnectionString())
+            con.Open()
+            Dim cmd As New SqlCeCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Sub CloseAll()
+        Using New Dialogs("Yes")
+            For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard AndAlso x.Visible AndAlso x.Name <> "HomeForm").ToList()
+                Idle(f)
+                f.Close()
+            Next
+            Dialogs.Pump(100)
+        End Using
+    End Sub
+End Class
