@@ -352,6 +352,7 @@ Public Class KotPrintForm
     ''' tables, picks the layout, renders a PDF and sends it to the printer.
     ''' </summary>
     Private Sub btnPrint()
+        If InvoicePrinter2._tablesInitialized = False Then InvoicePrinter2.PrepareReports() : InvoicePrinter2._tablesInitialized = True
         If objKitchener.Rows.Count > 0 Then
             Dim sPrnName As String = String.Empty
             Dim sPrint As String = String.Empty

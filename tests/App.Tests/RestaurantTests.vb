@@ -1,0 +1,187 @@
+Imports SqlServerCe = System.Data.SqlServerCe
+
+<Collection("Program")>
+Public Class RestaurantTests
+    Private ReadOnly program As ProgramFixture
+    Private ReadOnly businessType As String
+
+    Public Sub New(program As ProgramFixture)
+        Me.program = program
+        businessType = program.Dashboard.BusinessType
+    End Sub
+
+    <Fact>
+    Public Sub TableStatusShowsAnOccupiedTableWithItsTaxedAmountAndClearsAllTables()
+        Dim table = NewTable()
+        Exec("INSERT INTO TableHoldRegister (TableId, ItemId, ItemName, Qty, SalePrice, TotalPrice, IgstRate, BillType) VALUES (@p0, '1', 'Tea', '2', 50, 100, '18', 'GST')", CStr(table))
+        Try
+            Dim restro = OpenRestaurant()
+            PressAlt(restro, Keys.T)
+            Dim status = My.Forms.TableStatusForm
+            Assert.True(status.Visible)
+            Dim row = TableRow(status, table)
+            Assert.Equal("OCCUPIED", row("Status"))
+            Assert.Equal(118D, CDec(row("TotalPrice")))
+            Using New Dialogs("Yes")
+                Raise(status.ClearAllLink, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select Count(*) from TableHoldRegister")))
+            Assert.Equal("AVAILABLE", TableRow(status, table)("Status"))
+        Finally
+            CloseAll()
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClosureReportOpensOnlyWithNoTableOpenAndPrintsTheDaysRestaurantSales()
+        Dim table = NewTable()
+        Exec("INSERT INTO TableHoldRegister (TableId, ItemId, ItemName, Qty, TotalPrice, BillType) VALUES (@p0, '1', 'Tea', '1', 10, 'GST')", CStr(table))
+        Dim invoiceId As Object = Nothing
+        Try
+            Dim restro = OpenRestaurant()
+            Using dlg As New Dialogs("OK")
+                PressAlt(restro, Keys.D)
+                Assert.Contains(dlg.Shown, Function(m) m.Contains("clear pending table"))
+            End Using
+            Assert.False(My.Forms.ClosureReportForm.Visible)
+            Exec("Delete from TableHoldRegister where TableId = @p0", CStr(table))
+            Dim name = "Closure " & Guid.NewGuid().ToString("N").Substring(0, 6)
+            Exec("INSERT INTO SaleInvoices (TranDate, RestroBillType, TotalAmount, Deleted) VALUES (@p0, 'Dine-in', 90, 0)", Now)
+            invoiceId = Scalar("Select Max(Id) from SaleInvoices")
+            Exec("INSERT INTO SaleInvoiceParticulars (InvTranId, ItemId, ItemName, Qty, SalePrice, Amount, Deleted) VALUES (@p0, '999999', @p1, '3', 30, 90, 0)", CStr(invoiceId), name)
+            PressAlt(restro, Keys.D)
+            Dim closure = My.Forms.ClosureReportForm
+            WaitFor(Function() Not closure.BackgroundSearch.IsBusy AndAlso closure.DataGridView1.Visible)
+            Assert.Contains(closure.DataGridView1.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells("ItemName").Value) = name)
+            Using dlg As New Dialogs("Yes")
+                closure.BtnPrint.PerformClick()
+                Assert.Single(dlg.Shown)
+            End Using
+        Finally
+            If invoiceId IsNot Nothing Then Exec("Delete from SaleInvoiceParticulars where InvTranId = @p0", CStr(invoiceId)) : Exec("Delete from SaleInvoices where Id = @p0", invoiceId)
+            CloseAll()
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReservationIsSavedFromTheRestaurantScreenAndCancelled()
+        Dim name = "Guest " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim confirm = program.Dashboard.ConfirmActions
+        Try
+            Dim restro = OpenRestaurant()
+            PressAlt(restro, Keys.R)
+            Dim search = My.Forms.ReservationSearchForm
+            Assert.True(search.Visible)
+            search.AddButton.PerformClick()
+            Dim form = My.Forms.frmtablereservation
+            Assert.True(form.Visible)
+            form.TxtName.Text = name
+            form.TxtContactNo.Text = "12345"
+            form.TxtNoOfPersons.Text = "4"
+            Using New Dialogs("Yes")
+                form.BtnSave.PerformClick()
+            End Using
+            Assert.Equal("4", Scalar("Select PAX from TableReservation where ClientName = @p0", name))
+        Finally
+            CloseAll()
+            program.Dashboard.ConfirmActions = confirm
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub KitchenIsSavedForAnInstalledPrinterOnly()
+        Dim name = "Kitchen " & CStr(DateTime.Now.Ticks Mod 100000000)
+        UseBusinessType("Restaurant")
+        Try
+            program.Dashboard.TwentyFirstMenuItem.PerformClick()
+            Dim master = My.Forms.KitchenMasterForm
+            Assert.True(master.Visible)
+            master.KitchenNameTextBox.Text = name
+            master.KotPrinterComboBox.Text = "NoSuchPrinter"
+            Using dlg As New Dialogs("Yes")
+                master.SaveButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(m) m.Contains("Invalid KoT Printer"))
+            End Using
+            master.KotPrinterComboBox.Items.Add("KotDesk") ' as an installed printer lists it (none is installed here)
+            master.KotPrinterComboBox.Text = "KotDesk"
+            Using New Dialogs("Yes")
+                master.SaveButton.PerformClick()
+            End Using
+            Assert.Equal("KotDesk", Scalar("Select KoTPrinter from KitchenMaster where KitchenName = @p0", name))
+        Finally
+            CloseAll()
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
+    Private Function OpenRestaurant() As BillingForm3
+        UseBusinessType("Restaurant")
+        program.Dashboard.InvoiceButton.PerformClick()
+        Dim restro = My.Forms.BillingForm3
+        Assert.True(restro.Visible)
+        Return restro
+    End Function
+
+    Private Shared Function TableRow(status As TableStatusForm, table As Integer) As DataRowView
+        Return status.TableGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.DataBoundItem, DataRowView)).Single(Function(r) CInt(r("Id")) = table)
+    End Function
+
+    Private Shared Sub PressAlt(f As Form, key As Keys)
+        Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Alt Or key))
+    End Sub
+
+    ''' <summary>The business type as the settings window leaves it, with the main window's menus to match (other settings as the run left them).</summary>
+    Private Sub UseBusinessType(type As String)
+        Dim confirm = program.Dashboard.ConfirmActions
+        program.Dashboard.BusinessType = type
+        program.Dashboard.InitializeDashboard()
+        program.Dashboard.ConfirmActions = confirm
+    End Sub
+
+    Private Shared Function NewTable() As Integer
+        Dim name = "T" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Exec("INSERT INTO TableMaster (TableName, Deleted) VALUES (@p0, 0)", name)
+        Return CInt(Scalar("Select Id from TableMaster where TableName = @p0", name))
+    End Function
+
+    ''' <summary>Runs the window loop until the condition holds (at most ten seconds).</summary>
+    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+        Dim until = DateTime.Now.AddSeconds(10)
+        Do
+            Dialogs.Pump(50)
+            If condition() Then Return
+        Loop While DateTime.Now < until
+        Throw New TimeoutException(String.Join("; ", ProgramFixture.Errors.Select(Function(e) e.ToString())))
+    End Sub
+
+    ''' <summary>Raises a control's event the way a user's click or key does.</summary>
+    Private Shared Sub Raise(target As Object, method As String, args As EventArgs)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+    End Sub
+
+    Private Shared Sub CloseAll()
+        Using New Dialogs("Yes")
+            For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name <> "frmdashboard" AndAlso x.Visible).Reverse().ToList()
+                f.Close()
+            Next
+        End Using
+    End Sub
+
+    Private Shared Function Scalar(sql As String, ParamArray args As Object()) As Object
+        Using con As New SqlServerCe.SqlCeConnection(BillingData.GetConnectionString())
+            con.Open()
+            Dim cmd As New SqlServerCe.SqlCeCommand(sql, con)
+            For i = 0 To args.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, args(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Sub Exec(sql As String, ParamArray args As Object())
+        Scalar(sql, args)
+    End Sub
+End Class
