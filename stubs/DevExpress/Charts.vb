@@ -21,7 +21,6 @@ Namespace DevExpress.XtraCharts
         Dash
         Dot
         DashDot
-        DashDotDot
     End Enum
 
     Public Enum MarkerKind
@@ -46,16 +45,11 @@ Namespace DevExpress.XtraCharts
 
     Public Enum DateTimeMeasureUnit
         Day
-        Week
-        Month
-        Year
     End Enum
 
     Public Enum DateTimeGridAlignment
         Day
         Week
-        Month
-        Year
     End Enum
 
     Public Enum SortingMode
@@ -66,12 +60,10 @@ Namespace DevExpress.XtraCharts
 
     Public Enum SeriesPointKey
         Argument
-        Value_1
     End Enum
 
     Public Enum PieSeriesLabelPosition
         Outside
-        Inside
         TwoColumns
     End Enum
 
@@ -83,7 +75,6 @@ Namespace DevExpress.XtraCharts
     Public Enum PieExplodeMode
         None
         All
-        UsePoints
     End Enum
 
     Public Enum PieSweepDirection
@@ -511,7 +502,7 @@ Namespace DevExpress.XtraCharts
             Dim pattern = If(axis.Label.TextPattern = "", "{A}", axis.Label.TextPattern)
             Dim labels As New List(Of Tuple(Of Double, String))
             If dates Then
-                Dim days = {1, 7, 30, 365}(Math.Min(3, CInt(axis.DateTimeScaleOptions.GridAlignment)))
+                Dim days = {1, 7}(CInt(axis.DateTimeScaleOptions.GridAlignment))
                 Dim day = New Date(CLng(xMin)).Date
                 While day.Ticks <= xMax
                     labels.Add(Tuple.Create(CDbl(day.Ticks), Patterns.Fill(pattern, "", New SeriesPoint(day))))

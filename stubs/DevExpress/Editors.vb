@@ -19,8 +19,6 @@ Namespace DevExpress.XtraEditors.Controls
 
     Public Enum TextEditStyles
         Standard
-        DisableTextEditor
-        HideTextEditor
     End Enum
 
     Public Enum ButtonPredefines
@@ -211,7 +209,6 @@ Namespace DevExpress.XtraEditors
     Public Enum PopupFilterMode
         [Default]
         StartsWith
-        Contains
     End Enum
 
     Public Enum TokenEditPopupFilterMode
@@ -525,13 +522,10 @@ Namespace DevExpress.XtraRichEdit
 
     Public Enum RichEditViewType
         Simple
-        Draft
-        PrintLayout
     End Enum
 
     Public Enum DocumentLayoutUnit
         Document
-        Twip
         Pixel
     End Enum
 

@@ -173,8 +173,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
     Public Enum DrawFocusRectStyle
         [Default]
         None
-        CellFocus
-        RowFocus
     End Enum
 
     Public Class GridOptionsView

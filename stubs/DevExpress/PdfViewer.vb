@@ -18,7 +18,6 @@ Namespace DevExpress.Pdf
     Public Enum PdfPrintPageOrientation
         Auto
         Portrait
-        Landscape
     End Enum
 
     ''' <summary>How a PDF is printed: the printer, copies and pages of Settings, then scale and orientation.</summary>

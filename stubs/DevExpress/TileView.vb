@@ -17,13 +17,11 @@ Namespace DevExpress.XtraEditors
     Public Enum TileItemContentAlignment
         [Default]
         TopLeft
-        TopCenter
         TopRight
         MiddleLeft
         MiddleCenter
         MiddleRight
         BottomLeft
-        BottomCenter
         BottomRight
     End Enum
 
@@ -38,7 +36,6 @@ Namespace DevExpress.XtraEditors
 
     Public Enum TileItemBorderVisibility
         Auto
-        Always
         Never
     End Enum
 
@@ -106,8 +103,6 @@ Namespace DevExpress.XtraGrid.Views.Tile
 
     Public Enum HighlightFocusedTileStyle
         [Auto]
-        None
-        Border
     End Enum
 
     Public Enum TileViewLayoutMode

@@ -40,13 +40,11 @@ Namespace DevExpress.XtraTreeList
         [Default]
         Fast
         Smart
-        Full
     End Enum
 
     Public Enum LineStyle
         [Default]
         None
-        Solid
         DotDot
     End Enum
 

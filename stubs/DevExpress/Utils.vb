@@ -15,13 +15,10 @@ Namespace DevExpress.Utils
     Public Enum FormatType
         None
         Numeric
-        DateTime
-        Custom
     End Enum
 
     Public Enum WordWrap
         [Default]
-        Wrap
         NoWrap
     End Enum
 

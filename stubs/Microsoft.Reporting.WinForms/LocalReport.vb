@@ -24,10 +24,6 @@ Namespace Microsoft.Reporting.WinForms
         Public Property EnableExternalImages As Boolean
         Public ReadOnly Property DataSources As New List(Of ReportDataSource)
 
-        Public Sub SetParameters(parameter As ReportParameter)
-            SetParameters({parameter})
-        End Sub
-
         ' A parameter set again keeps its place and takes the new value.
         Public Sub SetParameters(parameters As IEnumerable(Of ReportParameter))
             For Each p In parameters

@@ -101,7 +101,6 @@ Namespace System.Data.SqlServerCe
     End Class
 
     Public Enum CommitMode
-        Deferred
         Immediate
     End Enum
 
@@ -149,8 +148,6 @@ Namespace System.Data.SqlServerCe
 
     ''' <summary>Compact rewrites the file without its free pages (SQLite's VACUUM).</summary>
     Public Class SqlCeEngine
-        Implements IDisposable
-
         Private ReadOnly _connectionString As String
 
         Public Sub New(connectionString As String)
@@ -165,9 +162,6 @@ Namespace System.Data.SqlServerCe
                     command.ExecuteNonQuery()
                 End Using
             End Using
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 
