@@ -72,6 +72,8 @@ Partial Class SaleHistoryForm
         Me.AddressColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.TotalAmountColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.CreatedOnColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.IdColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ShowStatusColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.SearchHintLabel = New System.Windows.Forms.Label()
         Me.InvoiceGroupBox = New System.Windows.Forms.GroupBox()
         Me.LoadingImage = New System.Windows.Forms.PictureBox()
@@ -329,7 +331,7 @@ Partial Class SaleHistoryForm
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.InvoiceGrid.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.InvoiceGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.InvoiceGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectColumn, Me.SerialNoColumn, Me.StatusColumn, Me.TypeColumn, Me.InvoiceNoColumn, Me.DateColumn, Me.OrderTypeColumn, Me.ClientNameColumn, Me.MobileNoColumn, Me.AddressColumn, Me.TotalAmountColumn, Me.CreatedOnColumn})
+        Me.InvoiceGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectColumn, Me.SerialNoColumn, Me.TypeColumn, Me.InvoiceNoColumn, Me.DateColumn, Me.OrderTypeColumn, Me.ClientNameColumn, Me.MobileNoColumn, Me.AddressColumn, Me.TotalAmountColumn, Me.IdColumn, Me.ShowStatusColumn, Me.StatusColumn, Me.CreatedOnColumn})
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle3.Font = New System.Drawing.Font("Segoe UI", 9.0!)
@@ -475,6 +477,10 @@ Partial Class SaleHistoryForm
         Me.CreatedOnColumn.Name = "CreatedOn"
         Me.CreatedOnColumn.ReadOnly = True
         Me.CreatedOnColumn.Width = 140
+        Me.IdColumn.DataPropertyName = "Id"
+        Me.IdColumn.Name = "Id"
+        Me.ShowStatusColumn.DataPropertyName = "ShowStatus"
+        Me.ShowStatusColumn.Name = "ShowStatus"
         '
         'lblmask
         '
@@ -663,4 +669,6 @@ Partial Class SaleHistoryForm
     Friend WithEvents AddressColumn As DataGridViewTextBoxColumn
     Friend WithEvents TotalAmountColumn As DataGridViewTextBoxColumn
     Friend WithEvents CreatedOnColumn As DataGridViewTextBoxColumn
+    Friend WithEvents IdColumn As DataGridViewTextBoxColumn
+    Friend WithEvents ShowStatusColumn As DataGridViewTextBoxColumn
 End Class

@@ -92,6 +92,69 @@ Public Class RestaurantTests
     End Sub
 
     <Fact>
+    Public Sub SaleHistoryFromTheRestaurantScreenMarksABillPaid()
+        Dim client = "Diner " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Exec("INSERT INTO SaleInvoices (InvoiceType, InvoiceNo, TranDate, RestroBillType, ClientName, TotalAmount, Status, ShowStatus, Deleted) VALUES ('GST', 'R1', @p0, 'Dine-in', @p1, 75, 'UNPAID', 1, 0)", Now.Date, client)
+        Dim id = CStr(Scalar("Select Id from SaleInvoices where ClientName = @p0", client))
+        Try
+            Dim restro = OpenRestaurant()
+            PressAlt(restro, Keys.H)
+            Dim history = My.Forms.SaleHistoryForm
+            WaitFor(Function() Not history.GridLoadWorker.IsBusy AndAlso history.InvoiceGrid.Rows.Cast(Of DataGridViewRow)().Any(Function(r) CStr(r.Cells(10).Value) = id))
+            Dim row = history.InvoiceGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(10).Value) = id)
+            history.InvoiceGrid.CurrentCell = row.Cells(1)
+            Using New Dialogs("Yes")
+                history.MarkPaidMenuItem.PerformClick()
+            End Using
+            WaitFor(Function() Not history.GridLoadWorker.IsBusy)
+            Assert.Equal("PAID", Scalar("Select Status from SaleInvoices where Id = @p0", id))
+        Finally
+            CloseAll()
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RecipeIsSavedWithItsIngredientsFoundAndDeleted()
+        Dim stamp = CStr(DateTime.Now.Ticks Mod 100000000)
+        NewProduct("Rice " & stamp)
+        NewProduct("Pulao " & stamp)
+        Dim approval = program.Dashboard.ApprovalCode
+        UseBusinessType("Restaurant")
+        Try
+            program.Dashboard.NineteenthMenuItem.PerformClick()
+            Dim recipe = My.Forms.AddRecipeForm
+            Assert.True(recipe.Visible)
+            recipe.RawItemTextBox.Text = "Rice " & stamp
+            recipe.QuantityTextBox.Text = "2"
+            recipe.AddButton.PerformClick()
+            recipe.FinishItemTextBox.Text = "Pulao " & stamp
+            Using New Dialogs("Yes")
+                recipe.SaveButton.PerformClick()
+            End Using
+            Dim recipeId = Scalar("Select Id from RecipeRegister where ItemName = @p0 and Deleted = 0", "Pulao " & stamp)
+            Assert.Equal("2", Scalar("Select Qty from RecipeParticulars where RecipeTranId = @p0 and ItemName = @p1", CStr(recipeId), "Rice " & stamp))
+            CloseAll()
+            program.Dashboard.TwentiethMenuItem.PerformClick()
+            Dim search = My.Forms.SearchRecipesForm
+            WaitFor(Function() Not search.LoadGridWorker.IsBusy)
+            search.KeywordBox.Text = "Pulao " & stamp
+            search.SearchButton.PerformClick()
+            WaitFor(Function() Not search.LoadGridWorker.IsBusy AndAlso search.RecipeGrid.Rows.Count = 1)
+            search.RecipeGrid.CurrentCell = search.RecipeGrid.Rows(0).Cells(1)
+            program.Dashboard.ApprovalCode = "1"
+            Using New Dialogs("Yes")
+                search.DeleteMenuItem.PerformClick()
+            End Using
+            Assert.True(CBool(Scalar("Select Deleted from RecipeRegister where Id = @p0", recipeId)))
+        Finally
+            program.Dashboard.ApprovalCode = approval
+            CloseAll()
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub KitchenIsSavedForAnInstalledPrinterOnly()
         Dim name = "Kitchen " & CStr(DateTime.Now.Ticks Mod 100000000)
         UseBusinessType("Restaurant")
@@ -183,5 +246,9 @@ Public Class RestaurantTests
 
     Private Shared Sub Exec(sql As String, ParamArray args As Object())
         Scalar(sql, args)
+    End Sub
+
+    Private Shared Sub NewProduct(name As String)
+        Exec("INSERT INTO ProductMaster (ProductName, PrintName, UoM, SalePrice, Type, Status, InternalProduct, Deleted) VALUES (@p0, @p0, 'Nos', 10, 'Product', 1, 0, 0)", name)
     End Sub
 End Class
