@@ -70,8 +70,17 @@ Public Class Dialogs
                                           If chosen IsNot Nothing Then chosen.PerformClick() Else box.Close()
                                       End Sub
             ' A box that a worker shows runs on the worker's thread and is answered there: Mono's window driver stalls
-            ' when one thread acts on another's window.
-            If box.InvokeRequired Then box.BeginInvoke(answerBox) Else answerBox()
+            ' when one thread acts on another's window, and its drawing libraries are not safe on two threads at once,
+            ' so this thread draws nothing until the box has closed.
+            If box.InvokeRequired Then
+                box.BeginInvoke(answerBox)
+                Dim until = DateTime.Now.AddSeconds(2)
+                Do While box.Visible AndAlso Not box.IsDisposed AndAlso DateTime.Now < until
+                    Threading.Thread.Sleep(10)
+                Loop
+            Else
+                answerBox()
+            End If
         Next
         If OnDialog IsNot Nothing Then
             For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.GetType().Name <> "MessageBoxForm").ToList()

@@ -168,7 +168,8 @@ Public Class ReportsTests
     Private Shared Function NewInvoice(amount As Decimal, Optional type As String = "Non GST") As String
         Dim no = "RI-" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
         Scalar("Insert into SaleInvoices (TranDate, InvoiceNo, InvoiceType, ClientName, SubTotalAmount, TotalAmount, AccountType, Deleted, DocTaxMethod, ClientState) values (@p0, @p1, @p4, @p2, @p3, @p3, 'CASH', 0, '0', 'Andhra Pradesh')", Now, no, "Buyer " & no, amount, type)
-        Scalar("Insert into SaleInvoiceParticulars (InvTranId, InvoiceNo, ItemSerialNo, ItemName, Qty, Unit, SalePrice, Amount, CGSTRate, SGSTRate, IGSTRate, CessRate, Discount, Deleted, IsIGSTInvoice, StockTrackerId) select Id, InvoiceNo, '1', @p1, '1', 'Nos', TotalAmount, TotalAmount, '0', '0', '18', '0', '0', 0, 1, '0' from SaleInvoices where InvoiceNo = @p0", no, "Item " & no)
+        Scalar("Insert into ProductMaster (ProductName, PrintName, UoM, SalePrice, PurchasePrice, IgstRate, CGSTRate, SGSTRate, OpeningStock, OpStockValue, Type, Status, Deleted, InternalProduct) values (@p0, @p0, 'Nos', @p1, 0, '18', '9', '9', 0, 0, 'Product', 1, 0, 0)", "Item " & no, amount)
+        Scalar("Insert into SaleInvoiceParticulars (InvTranId, InvoiceNo, ItemSerialNo, ItemId, ItemName, Qty, Unit, SalePrice, Amount, CGSTRate, SGSTRate, IGSTRate, CessRate, Discount, Deleted, IsIGSTInvoice, StockTrackerId) select S.Id, S.InvoiceNo, '1', P.Id, @p1, '1', 'Nos', S.TotalAmount, S.TotalAmount, '0', '0', '18', '0', '0', 0, 1, '0' from SaleInvoices S, ProductMaster P where S.InvoiceNo = @p0 and P.ProductName = @p1", no, "Item " & no)
         Return no
     End Function
 
