@@ -352,7 +352,11 @@ Public Class KotPrintForm
     ''' tables, picks the layout, renders a PDF and sends it to the printer.
     ''' </summary>
     Private Sub btnPrint()
-        If InvoicePrinter2._tablesInitialized = False Then InvoicePrinter2.PrepareReports() : InvoicePrinter2._tablesInitialized = True
+        ' The print tables take their columns from PrepareReports, once.
+        If InvoicePrinter2._tablesInitialized = False Then
+            InvoicePrinter2.PrepareReports()
+            InvoicePrinter2._tablesInitialized = True
+        End If
         If objKitchener.Rows.Count > 0 Then
             Dim sPrnName As String = String.Empty
             Dim sPrint As String = String.Empty

@@ -18,7 +18,6 @@ Namespace DevExpress.XtraTreeList.Columns
 
         Public ReadOnly Property FieldName As String
         Public Property Caption As String
-        Public Property Visible As Boolean = True
         Public ReadOnly Property Format As New FormatInfo
     End Class
 
@@ -209,7 +208,7 @@ Namespace DevExpress.XtraTreeList
             Next
             SetLevels(_roots, 0)
             _table.Columns.Clear()
-            For Each column In Columns.Where(Function(c) c.Visible)
+            For Each column In Columns
                 _table.Columns.Add(New DataGridViewTextBoxColumn With {.HeaderText = column.Caption, .Tag = column, .SortMode = DataGridViewColumnSortMode.NotSortable})
             Next
             ShowNodes()

@@ -9,16 +9,6 @@ Public Class CustomersAccountsTests
     End Sub
 
     ''' <summary>One value from the program's data file.</summary>
-    Private Shared Function Scalar(sql As String, ParamArray values() As Object) As Object
-        Using con As New SqlCeConnection(BillingData.GetConnectionString()), cmd As New SqlCeCommand(sql, con)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            con.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>Runs a statement on the program's data file.</summary>
     Private Shared Sub Exec(sql As String, ParamArray values() As Object)
         Using con As New SqlCeConnection(BillingData.GetConnectionString()), cmd As New SqlCeCommand(sql, con)

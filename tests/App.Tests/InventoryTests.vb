@@ -1,5 +1,3 @@
-Imports System.Data.SqlServerCe
-
 <Collection("Program")>
 Public Class InventoryTests
     Private ReadOnly program As ProgramFixture
@@ -7,17 +5,6 @@ Public Class InventoryTests
     Public Sub New(program As ProgramFixture)
         Me.program = program
     End Sub
-
-    Private Shared Function Scalar(sql As String, ParamArray values() As Object) As Object
-        Using con As New SqlCeConnection(BillingData.GetConnectionString())
-            con.Open()
-            Dim cmd As New SqlCeCommand(sql, con)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     ''' <summary>A product of the given name with its own group and brand and an opening stock, as the product form saves one.</summary>
     Private Shared Function AddProduct(name As String, Optional stock As Decimal = 10) As String
@@ -575,10 +562,6 @@ Public Class InventoryTests
                    AllControls(f).OfType(Of ComboBox)().First(Function(c) Not c.Text.Contains("(*.")).Text = file
                    AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
                End Sub
-    End Function
-
-    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
 
     <Fact>

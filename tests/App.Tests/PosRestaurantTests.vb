@@ -1,5 +1,3 @@
-Imports SqlServerCe = System.Data.SqlServerCe
-
 <Collection("Program")>
 Public Class PosRestaurantTests
     Private ReadOnly program As ProgramFixture
@@ -217,10 +215,6 @@ Public Class PosRestaurantTests
     End Function
 
     ''' <summary>Raises a control's event the way a user's click does.</summary>
-    Private Shared Sub Raise(target As Object, method As String, args As EventArgs)
-        target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
-    End Sub
-
     Private Shared Sub ClickCell(grid As DataGridView, row As Integer, Optional col As Integer = 0)
         grid.CurrentCell = grid.Rows(row).Cells(col)
         Raise(grid, "OnCellClick", New DataGridViewCellEventArgs(col, row))
@@ -237,17 +231,6 @@ Public Class PosRestaurantTests
     Private Shared Function NewProduct(name As String, price As Decimal, Optional igst As String = "", Optional type As String = "Service") As Integer
         Exec("INSERT INTO ProductMaster (ProductName, PrintName, UoM, SalePrice, Type, IgstRate, CGSTRate, SGSTRate, Status, InternalProduct, Deleted) VALUES (@p0, @p0, 'Nos', @p1, @p4, @p2, @p3, @p3, 1, 0, 0)", name, price, igst, If(igst = "", "", CStr(Val(igst) / 2)), type)
         Return CInt(Scalar("Select Id from ProductMaster where ProductName = @p0", name))
-    End Function
-
-    Private Shared Function Scalar(sql As String, ParamArray args As Object()) As Object
-        Using con As New SqlServerCe.SqlCeConnection(BillingData.GetConnectionString())
-            con.Open()
-            Dim cmd As New SqlServerCe.SqlCeCommand(sql, con)
-            For i = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, args(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
     End Function
 
     Private Shared Sub Exec(sql As String, ParamArray args As Object())

@@ -1,3 +1,4 @@
+Imports System.Data.SqlServerCe
 Imports System.IO
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -114,3 +115,30 @@ Public Class Dialogs
         ticker.Dispose()
     End Sub
 End Class
+
+''' <summary>Helpers that the test classes share: the data file read and written with values as @p0, @p1, ...; every control of a window.</summary>
+Public Module TestSupport
+    Public Function Scalar(sql As String, ParamArray values As Object()) As Object
+        Using con As New SqlCeConnection(BillingData.GetConnectionString()), cmd As New SqlCeCommand(sql, con)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            con.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Calls a form's or control's own method by name, as its event or menu would.</summary>
+    Public Function Run(target As Object, name As String, ParamArray args As Object()) As Object
+        Return target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(target, args)
+    End Function
+
+    ''' <summary>Raises a control's event the way a user's click or key does (its On... method for these arguments).</summary>
+    Public Sub Raise(target As Object, method As String, args As EventArgs)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+    End Sub
+
+    Public Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+End Module

@@ -1,4 +1,3 @@
-Imports System.Data.SqlServerCe
 Imports System.Reflection
 
 <Collection("Program")>
@@ -455,16 +454,6 @@ Public Class PurchasesTests
             Next
         End Using
     End Sub
-
-    Private Shared Function Scalar(sql As String, ParamArray values As Object()) As Object
-        Using con As New SqlCeConnection(BillingData.GetConnectionString()), cmd As New SqlCeCommand(sql, con)
-            con.Open()
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     ''' <summary>The pages of the document that the print preview window shows.</summary>
     Private Shared Function PreviewPages() As Integer

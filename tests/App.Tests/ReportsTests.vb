@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports System.Data.SqlServerCe
 Imports System.Reflection
 
 <Collection("Program")>
@@ -233,25 +232,10 @@ Public Class ReportsTests
                End Sub
     End Function
 
-    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
-
     Private Function Open(Of T As Form)(item As ToolStripItem) As T
         item.PerformClick()
         Dialogs.Pump(100)
         Return Application.OpenForms.OfType(Of T)().Single()
-    End Function
-
-    Private Shared Function Scalar(sql As String, ParamArray values As Object()) As Object
-        Using con As New SqlCeConnection(BillingData.GetConnectionString())
-            con.Open()
-            Dim cmd As New SqlCeCommand(sql, con)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
     End Function
 
     Private Sub CloseAll()

@@ -1,5 +1,3 @@
-Imports SqlServerCe = System.Data.SqlServerCe
-
 <Collection("Program")>
 Public Class RestaurantTests
     Private ReadOnly program As ProgramFixture
@@ -221,10 +219,6 @@ Public Class RestaurantTests
     End Sub
 
     ''' <summary>Raises a control's event the way a user's click or key does.</summary>
-    Private Shared Sub Raise(target As Object, method As String, args As EventArgs)
-        target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
-    End Sub
-
     Private Shared Sub CloseAll()
         Using New Dialogs("Yes")
             For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name <> "frmdashboard" AndAlso x.Visible).Reverse().ToList()
@@ -232,17 +226,6 @@ Public Class RestaurantTests
             Next
         End Using
     End Sub
-
-    Private Shared Function Scalar(sql As String, ParamArray args As Object()) As Object
-        Using con As New SqlServerCe.SqlCeConnection(BillingData.GetConnectionString())
-            con.Open()
-            Dim cmd As New SqlServerCe.SqlCeCommand(sql, con)
-            For i = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, args(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     Private Shared Sub Exec(sql As String, ParamArray args As Object())
         Scalar(sql, args)

@@ -1,4 +1,3 @@
-Imports System.Data.SqlServerCe
 Imports System.Reflection
 
 <Collection("Program")>
@@ -209,14 +208,7 @@ Public Class SalesConversionTests
     End Function
 
     Private Shared Function Scalar(sql As String, ParamArray values As Object()) As String
-        Using con As New SqlCeConnection(BillingData.GetConnectionString())
-            con.Open()
-            Dim cmd As New SqlCeCommand(sql, con)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return Convert.ToString(cmd.ExecuteScalar())
-        End Using
+        Return Convert.ToString(TestSupport.Scalar(sql, values))
     End Function
 
     Private Sub CloseAll()

@@ -1,4 +1,3 @@
-Imports System.Data.SqlServerCe
 Imports System.Reflection
 
 <Collection("Program")>
@@ -435,10 +434,6 @@ Public Class SalesDocs2Tests
     End Function
 
 
-    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
-
     Private Shared Sub WaitFor(condition As Func(Of Boolean))
         Dim until = DateTime.Now.AddSeconds(10)
         Do While Not condition() AndAlso DateTime.Now < until
@@ -488,21 +483,6 @@ Public Class SalesDocs2Tests
         qtyBox.Text = qty
         add.PerformClick()
     End Sub
-
-    Private Shared Function Run(target As Object, name As String, ParamArray args As Object()) As Object
-        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
-    End Function
-
-    Private Shared Function Scalar(sql As String, ParamArray values As Object()) As Object
-        Using con As New SqlCeConnection(BillingData.GetConnectionString())
-            con.Open()
-            Dim cmd As New SqlCeCommand(sql, con)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     ''' <summary>The program's modal windows that the tests acted on: the program leaves them undisposed, with their owner set.</summary>
     Private Shared ReadOnly Modals As New List(Of Form)

@@ -17,9 +17,9 @@ Public Class SalesInvoiceTests
                 Dim inv = OpenInvoice(item, "2")
                 Dim no = inv.InvoiceNoTextBox.Text
                 inv.SaveButton.PerformClick()
-                Assert.Equal(300D, CDec(Scalar("Select TotalAmount from SaleInvoices where InvoiceNo = @p", no)))
-                Assert.Equal("2", Scalar("Select Qty from SaleInvoiceParticulars where InvoiceNo = @p", no))
-                Assert.Equal(300D, CDec(Scalar("Select Sum(Amount) from PaymentRegister where Remarks like @p", "%" & no & ")")))
+                Assert.Equal(300D, CDec(Scalar("Select TotalAmount from SaleInvoices where InvoiceNo = @p0", no)))
+                Assert.Equal("2", Scalar("Select Qty from SaleInvoiceParticulars where InvoiceNo = @p0", no))
+                Assert.Equal(300D, CDec(Scalar("Select Sum(Amount) from PaymentRegister where Remarks like @p0", "%" & no & ")")))
             Finally
                 CloseForms()
             End Try
@@ -118,7 +118,7 @@ Public Class SalesInvoiceTests
                     inv.StateComboBox.SelectedIndex = inv.StateComboBox.FindStringExact("Delhi")
                     no = inv.InvoiceNumberTextBox.Text
                     If qty = "4" Then inv.SaveNewButton.PerformClick() Else inv.PrintButton.PerformClick()
-                    Assert.Equal(150D * CDec(qty), CDec(Scalar("Select TotalAmount from SaleInvoices where InvoiceNo = @p", no)))
+                    Assert.Equal(150D * CDec(qty), CDec(Scalar("Select TotalAmount from SaleInvoices where InvoiceNo = @p0", no)))
                 Next
                 Assert.Contains(no, My.Forms.PrintPreviewForm2.Text)
             Finally
@@ -137,8 +137,8 @@ Public Class SalesInvoiceTests
                 inv.InvoiceAmountPaidTextBox.Text = "0"
                 Dim no = inv.InvoiceNoTextBox.Text
                 inv.SaveButton.PerformClick()
-                Dim id = Scalar("Select Id from SaleInvoices where InvoiceNo = @p", no)
-                Assert.Equal("UNPAID", Scalar("Select Status from SaleInvoices where Id = @p", id))
+                Dim id = Scalar("Select Id from SaleInvoices where InvoiceNo = @p0", no)
+                Assert.Equal("UNPAID", Scalar("Select Status from SaleInvoices where Id = @p0", id))
                 program.Dashboard.MenuItem272.PerformClick()
                 Dim list = My.Forms.InvoiceListForm
                 list.KeywordTextBox.Text = no
@@ -148,7 +148,7 @@ Public Class SalesInvoiceTests
                 Raise(list.ResultsGrid, "OnCellClick", New DataGridViewCellEventArgs(2, 0))
                 list.MarkAsPaidMenuItem.PerformClick()
                 Search(list)
-                Assert.Equal("PAID", Scalar("Select Status from SaleInvoices where Id = @p", id))
+                Assert.Equal("PAID", Scalar("Select Status from SaleInvoices where Id = @p0", id))
                 list.ResultsGrid.CurrentCell = list.ResultsGrid.Rows(0).Cells(2)
                 list.PrintExportEmailMenuItem.PerformClick()
                 Assert.Contains(no, My.Forms.PrintPreviewForm2.Text)
@@ -159,7 +159,7 @@ Public Class SalesInvoiceTests
                 My.Forms.InvoiceForm2.Close()
                 list.ResultsGrid.CurrentCell = list.ResultsGrid.Rows(0).Cells(2)
                 list.DeleteMenuItem.PerformClick()
-                Assert.Equal("0", Scalar("Select Count(*) from SaleInvoices where Id = @p", id))
+                Assert.Equal("0", Scalar("Select Count(*) from SaleInvoices where Id = @p0", id))
             Finally
                 CloseForms()
             End Try
@@ -207,7 +207,7 @@ Public Class SalesInvoiceTests
                 Dim inv = OpenInvoice(item, "2")
                 Dim no = inv.InvoiceNoTextBox.Text
                 inv.SaveButton.PerformClick()
-                Scalar("Update AppSettings set PrintInvType = @p", "80mm")
+                Scalar("Update AppSettings set PrintInvType = @p0", "80mm")
                 program.Dashboard.MenuItem272.PerformClick()
                 Dim list = My.Forms.InvoiceListForm
                 list.KeywordTextBox.Text = no
@@ -220,7 +220,7 @@ Public Class SalesInvoiceTests
                 Dialogs.Pump()
                 Assert.Contains(dlg.Shown, Function(t) t.Contains("configure printer for bill"))
             Finally
-                Scalar("Update AppSettings set PrintInvType = @p", kind)
+                Scalar("Update AppSettings set PrintInvType = @p0", kind)
                 CloseForms()
             End Try
         End Using
@@ -258,9 +258,9 @@ Public Class SalesInvoiceTests
                 Dim inv = OpenInvoice(item, "1")
                 Dim no = inv.InvoiceNoTextBox.Text
                 inv.SaveButton.PerformClick()
-                Dim id = Scalar("Select Id from SaleInvoices where InvoiceNo = @p", no)
-                Scalar("Update SaleInvoices set EWayBillGenerated = 1, EWayBillNo = @p1 where Id = @p", id, ewb)
-                Scalar("Insert into GSPDocRegister (LinkType, LinkID, EDocType, EWayBillNo, EWayBillURL, Status) values ('INVOICE', @p, 'EWAY BILL', @p1, @p2, 'Generated')", id, ewb, "http://localhost:" & port & "/" & ewb)
+                Dim id = Scalar("Select Id from SaleInvoices where InvoiceNo = @p0", no)
+                Scalar("Update SaleInvoices set EWayBillGenerated = 1, EWayBillNo = @p1 where Id = @p0", id, ewb)
+                Scalar("Insert into GSPDocRegister (LinkType, LinkID, EDocType, EWayBillNo, EWayBillURL, Status) values ('INVOICE', @p0, 'EWAY BILL', @p1, @p2, 'Generated')", id, ewb, "http://localhost:" & port & "/" & ewb)
                 program.Dashboard.BusinessType = "Professional"
                 program.Dashboard.MenuItem272.PerformClick()
                 Dim list = My.Forms.InvoiceListForm
@@ -299,8 +299,8 @@ Public Class SalesInvoiceTests
                 Dialogs.Pump()
                 Assert.Contains(dlg.Shown, Function(t) t.Contains("Enter Valid Invoice Number"))
                 Assert.Contains(dlg.Shown, Function(t) t.Contains("Invoice Number Already Exist"))
-                Assert.Equal("1", Scalar("Select Count(*) from SaleInvoices where InvoiceNo = @p", no))
-                Assert.Equal("1", Scalar("Select Qty from SaleInvoiceParticulars where InvoiceNo = @p", no))
+                Assert.Equal("1", Scalar("Select Count(*) from SaleInvoices where InvoiceNo = @p0", no))
+                Assert.Equal("1", Scalar("Select Qty from SaleInvoiceParticulars where InvoiceNo = @p0", no))
             Finally
                 CloseForms()
             End Try
@@ -388,19 +388,8 @@ Public Class SalesInvoiceTests
     End Function
 
     ''' <summary>Raises a control's event as the user's click or key does.</summary>
-    Private Shared Sub Raise(control As Control, method As String, e As EventArgs)
-        control.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {e})
-    End Sub
-
     Private Shared Function Scalar(sql As String, ParamArray values As Object()) As String
-        Using con As New SqlCeConnection(BillingData.GetConnectionString())
-            con.Open()
-            Dim cmd As New SqlCeCommand(sql, con)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("p" & If(i = 0, "", CStr(i)), values(i))
-            Next
-            Return Convert.ToString(cmd.ExecuteScalar())
-        End Using
+        Return Convert.ToString(TestSupport.Scalar(sql, values))
     End Function
 
     Private Shared Function PdfText(file As String) As String

@@ -1,5 +1,3 @@
-Imports System.Data.SqlServerCe
-
 <Collection("Program")>
 Public Class SettingsAdminTests
     Private ReadOnly program As ProgramFixture
@@ -106,7 +104,7 @@ Public Class SettingsAdminTests
                 mail.TemplateTypeComboBox.SelectedIndex = 1
                 mail.MessageTemplateTextBox.Text = text
                 mail.SaveTemplatesButton.PerformClick()
-                Assert.Equal(text, Scalar("Select MsgFormat from EmailTemplates where Type = @p", mail.TemplateTypeComboBox.SelectedItem.ToString()))
+                Assert.Equal(text, Scalar("Select MsgFormat from EmailTemplates where Type = @p0", mail.TemplateTypeComboBox.SelectedItem.ToString()))
             Finally
                 CloseForms()
             End Try
@@ -157,8 +155,8 @@ Public Class SettingsAdminTests
             Try
                 Dim settings = OpenSettings()
                 Raise(settings.LinkManageTCS2, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
-                Assert.Equal("1", Scalar("Select Count(*) from TcsRates where TcsName = @p", name))
-                Assert.Equal(1.5D, CDec(Scalar("Select TcsRate from TcsRates where TcsName = @p", name)))
+                Assert.Equal("1", Scalar("Select Count(*) from TcsRates where TcsName = @p0", name))
+                Assert.Equal(1.5D, CDec(Scalar("Select TcsRate from TcsRates where TcsName = @p0", name)))
                 Assert.Contains(dlg.Shown, Function(t) t.Contains("TCS name already exist"))
             Finally
                 CloseForms()
@@ -233,7 +231,7 @@ Public Class SettingsAdminTests
             Try
                 Raise(program.Dashboard.AddReminderButton, "OnClick", EventArgs.Empty)
                 Assert.Contains(dlg.Shown, Function(t) t.Contains("Enter valid reminder message"))
-                Assert.Equal("1", Scalar("Select Count(*) from ReminderRegister where Message = @p", message))
+                Assert.Equal("1", Scalar("Select Count(*) from ReminderRegister where Message = @p0", message))
                 Raise(program.Dashboard.ImageViewReminders, "OnClick", EventArgs.Empty)
                 Dim view = My.Forms.ReminderViewForm
                 For i = 1 To 30
@@ -429,19 +427,8 @@ Public Class SettingsAdminTests
     End Function
 
     ''' <summary>Raises a control's event as the user's click or key does.</summary>
-    Private Shared Sub Raise(control As Object, method As String, e As EventArgs)
-        control.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {e})
-    End Sub
-
     Private Shared Function Scalar(sql As String, ParamArray values As Object()) As String
-        Using con As New SqlCeConnection(BillingData.GetConnectionString())
-            con.Open()
-            Dim cmd As New SqlCeCommand(sql, con)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("p" & If(i = 0, "", CStr(i)), values(i))
-            Next
-            Return Convert.ToString(cmd.ExecuteScalar())
-        End Using
+        Return Convert.ToString(TestSupport.Scalar(sql, values))
     End Function
 
     ''' <summary>The program's modal windows that the tests acted on: the program leaves them undisposed, with their owner set.</summary>

@@ -208,8 +208,4 @@ Public Class StartTests
         End Using
         Return String.Join(",", names.Distinct())
     End Function
-
-    Private Shared Sub Raise(target As Object, method As String, args As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
-    End Sub
 End Class
