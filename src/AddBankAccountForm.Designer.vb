@@ -154,7 +154,7 @@ Partial Class AddBankAccountForm
         '
         Me.BalanceTypeComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.BalanceTypeComboBox.FormattingEnabled = True
-        Me.BalanceTypeComboBox.Items.AddRange(New Object() {"Dr", "Cr"})
+        Me.BalanceTypeComboBox.Items.AddRange(New Object() {"Cr", "Dr"})
         Me.BalanceTypeComboBox.Location = New System.Drawing.Point(162, 186)
         Me.BalanceTypeComboBox.Name = "BalanceTypeComboBox"
         Me.BalanceTypeComboBox.Size = New System.Drawing.Size(64, 23)

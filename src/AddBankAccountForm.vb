@@ -1,16 +1,14 @@
 Imports System.Data.SqlServerCe
 
 ''' <summary>
-''' Adds a bank account to BankMaster with its opening balance. The caller names the ledger kind in
-''' LedgerType, which the title shows, and reloads its list when the dialog returns OK.
+''' Adds a bank account to BankMaster with its opening balance. The caller reloads its list when the
+''' dialog returns OK.
 ''' </summary>
 Public Class AddBankAccountForm
     Dim connstring As String = BillingData.GetConnectionString()
-    Friend LedgerType As String = "Bank Ledger"
 
     Private Sub AddBankAccountForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
-        Me.Text = "Add " & LedgerType
         BalanceTypeComboBox.SelectedIndex = 0
         AccountNameTextBox.Focus()
     End Sub

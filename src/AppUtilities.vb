@@ -517,8 +517,8 @@ Module AppUtilities
     End Function
 
     ''' <summary>
-    ''' The state with this GST state code, or an empty string. StateNo is stored without a leading
-    ''' zero ("7") while GSTINs and the GST service write two digits ("07"); both are matched.
+    ''' The state with this GST state code, or an empty string. StateNo is stored with two digits
+    ''' ("07"), as GSTINs write it; a StateNo stored without the leading zero ("7") is matched too.
     ''' </summary>
     Public Function GetStateName(ByVal stateCode As String) As String
         Using con As SqlCeConnection = NewConnection()

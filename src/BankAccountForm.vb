@@ -65,7 +65,6 @@ Public Class BankAccountForm
 
     Private Sub AddBankAccountLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddBankAccountLabel.Click
         Dim frm As New AddBankAccountForm
-        frm.LedgerType = "Bank Ledger"
         ' The account list is reloaded only when the dialog returns OK.
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             loadfrmbankaccount()

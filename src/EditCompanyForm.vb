@@ -1,8 +1,8 @@
 Imports System.Data.SqlServerCe
 
 ''' <summary>
-''' Renames the company whose Id is in MainForm4.SelectedCompanyId. The shared connection con is
-''' opened and closed inside each call that uses it.
+''' Renames the company whose Id is in CompanyManagementForm._selectedRowKey. The shared connection
+''' con is opened and closed inside each call that uses it.
 ''' </summary>
 Public Class EditCompanyForm
     Dim constr As String = BillingData.GetRemoteSetting()

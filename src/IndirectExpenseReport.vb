@@ -344,7 +344,7 @@ Public Class IndirectExpenseReport
     End Sub
 
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.Closing
-        ' Closing this report also closes AppContext.MainWindow.
+        ' Closing this report also closes GstSearchForm.
         My.Forms.GstSearchForm.Close()
     End Sub
 

@@ -18,8 +18,8 @@ Public Class KitchenEditForm
         ' The printer list is filled before the record loads. The save check compares the chosen
         ' printer against these items.
         LoadPrinter()
-        ' MainForm5 must set EditKitchenId before showing this form. If it is empty, the dialog
-        ' closes without loading anything.
+        ' KitchenMasterForm must set SelectedKitchenId before showing this form. If it is empty, the
+        ' dialog closes without loading anything.
         If KitchenMasterForm.SelectedKitchenId <> String.Empty Then
             LoadCustomerdetail(KitchenMasterForm.SelectedKitchenId)
         Else

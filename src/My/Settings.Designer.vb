@@ -53,30 +53,6 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
-        
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
-        Public Property UseLabelPrinter() As Boolean
-            Get
-                Return CType(Me("UseLabelPrinter"),Boolean)
-            End Get
-            Set
-                Me("UseLabelPrinter") = value
-            End Set
-        End Property
-        
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Zebra")>  _
-        Public Property LabelPrinterType() As String
-            Get
-                Return CType(Me("LabelPrinterType"),String)
-            End Get
-            Set
-                Me("LabelPrinterType") = value
-            End Set
-        End Property
     End Class
 End Namespace
 

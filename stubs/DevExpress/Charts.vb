@@ -24,8 +24,6 @@ Namespace DevExpress.XtraCharts
     End Enum
 
     Public Enum MarkerKind
-        Circle
-        Square
         Diamond
         Triangle
         Pentagon
@@ -48,14 +46,12 @@ Namespace DevExpress.XtraCharts
     End Enum
 
     Public Enum DateTimeGridAlignment
-        Day
         Week
     End Enum
 
     Public Enum SortingMode
         None
         Ascending
-        Descending
     End Enum
 
     Public Enum SeriesPointKey
@@ -63,7 +59,6 @@ Namespace DevExpress.XtraCharts
     End Enum
 
     Public Enum PieSeriesLabelPosition
-        Outside
         TwoColumns
     End Enum
 
@@ -78,7 +73,6 @@ Namespace DevExpress.XtraCharts
     End Enum
 
     Public Enum PieSweepDirection
-        Counterclockwise
         Clockwise
     End Enum
 
@@ -216,8 +210,6 @@ Namespace DevExpress.XtraCharts
             Select Case SeriesPointsSorting
                 Case SortingMode.Ascending
                     Return Points.OrderBy(key, Comparer(Of Object).Default).ToList()
-                Case SortingMode.Descending
-                    Return Points.OrderByDescending(key, Comparer(Of Object).Default).ToList()
             End Select
             Return Points.ToList()
         End Function
@@ -438,10 +430,9 @@ Namespace DevExpress.XtraCharts
             Dim explode = view.ExplodedDistancePercentage / 100
             Dim radius = Math.Max(5, Math.Min((cell.Width - 2 * labelWidth - 32) / 2, cell.Height / 2 - font.Height) / (1 + explode))
             Dim center As New PointF(cell.X + cell.Width / 2.0F, cell.Y + cell.Height / 2.0F)
-            Dim direction = If(view.SweepDirection = PieSweepDirection.Clockwise, 1, -1)
             Dim start As Double = -90
             For i = 0 To points.Count - 1
-                Dim sweep = 360 * points(i).Value / total * direction
+                Dim sweep = 360 * points(i).Value / total
                 Dim middle = (start + sweep / 2) * Math.PI / 180
                 Dim apart = If(view.ExplodeMode = PieExplodeMode.All OrElse view.ExplodedPoints.Contains(points(i)), radius * explode, 0)
                 Dim x = center.X + Math.Cos(middle) * apart, y = center.Y + Math.Sin(middle) * apart
@@ -497,16 +488,15 @@ Namespace DevExpress.XtraCharts
             Next
         End Sub
 
-        ''' <summary>Argument labels under the plot: each category, or dates one grid step apart (no overlaps).</summary>
+        ''' <summary>Argument labels under the plot: each category, or dates a week apart (no overlaps).</summary>
         Private Sub DrawArguments(g As Graphics, axis As AxisX, plot As Rectangle, dates As Boolean, categories As List(Of String), xMin As Double, xMax As Double, toX As Func(Of Double, Single))
             Dim pattern = If(axis.Label.TextPattern = "", "{A}", axis.Label.TextPattern)
             Dim labels As New List(Of Tuple(Of Double, String))
             If dates Then
-                Dim days = {1, 7}(CInt(axis.DateTimeScaleOptions.GridAlignment))
                 Dim day = New Date(CLng(xMin)).Date
                 While day.Ticks <= xMax
                     labels.Add(Tuple.Create(CDbl(day.Ticks), Patterns.Fill(pattern, "", New SeriesPoint(day))))
-                    day = day.AddDays(days)
+                    day = day.AddDays(7)
                 End While
             Else
                 For i = 0 To categories.Count - 1
@@ -549,7 +539,6 @@ Namespace DevExpress.XtraCharts
             Select Case marker.Kind
                 Case MarkerKind.Triangle : corners = 3
                 Case MarkerKind.Diamond : corners = 4
-                Case MarkerKind.Square : corners = 4 : turn = -45
                 Case MarkerKind.Pentagon : corners = 5
                 Case MarkerKind.Plus
                     Using pen As New Pen(color, 2)
@@ -559,11 +548,7 @@ Namespace DevExpress.XtraCharts
                     Return
             End Select
             Using brush As New SolidBrush(color)
-                If corners = 0 Then
-                    g.FillEllipse(brush, at.X - r, at.Y - r, 2 * r, 2 * r)
-                Else
-                    g.FillPolygon(brush, Enumerable.Range(0, corners).Select(Function(i) New PointF(CSng(at.X + r * Math.Cos((turn + 360.0 * i / corners) * Math.PI / 180)), CSng(at.Y + r * Math.Sin((turn + 360.0 * i / corners) * Math.PI / 180)))).ToArray())
-                End If
+                g.FillPolygon(brush, Enumerable.Range(0, corners).Select(Function(i) New PointF(CSng(at.X + r * Math.Cos((turn + 360.0 * i / corners) * Math.PI / 180)), CSng(at.Y + r * Math.Sin((turn + 360.0 * i / corners) * Math.PI / 180)))).ToArray())
             End Using
         End Sub
 

@@ -22,7 +22,6 @@ Namespace DevExpress.XtraEditors.Controls
     End Enum
 
     Public Enum ButtonPredefines
-        Glyph
         Combo
     End Enum
 

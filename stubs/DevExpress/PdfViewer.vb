@@ -38,7 +38,6 @@ Namespace DevExpress.XtraPdfViewer
 
     Public Enum PdfZoomMode
         Custom
-        ActualSize
         PageLevel
         FitToWidth
     End Enum
@@ -191,8 +190,6 @@ Namespace DevExpress.XtraPdfViewer
                     Return Math.Max(0.1, room / first.Width)
                 Case PdfZoomMode.PageLevel
                     Return Math.Max(0.1, Math.Min(room / first.Width, (ClientSize.Height - 2 * Gap) / first.Height))
-                Case PdfZoomMode.ActualSize
-                    Return 1
                 Case Else
                     Return Math.Max(0.1, _zoomFactor / 100)
             End Select

@@ -29,7 +29,6 @@ Namespace DevExpress.XtraEditors
         [Default]
         NoScale
         Squeeze
-        Stretch
         ZoomInside
         ZoomOutside
     End Enum
@@ -377,8 +376,6 @@ Namespace DevExpress.XtraGrid.Views.Tile
             Dim inside = Math.Min(box.Width / width, box.Height / height)
             Dim scale As Double = 1
             Select Case mode
-                Case TileItemImageScaleMode.Stretch
-                    width = box.Width : height = box.Height
                 Case TileItemImageScaleMode.ZoomOutside
                     scale = Math.Max(box.Width / width, box.Height / height)
                 Case TileItemImageScaleMode.Squeeze

@@ -1,3 +1,5 @@
+' Part of the ReportViewer stand-in: writes a report's title, parameters and data tables to PDF pages
+' (PdfSharpCore, DejaVu Sans), and turns those pages into EMF pictures for the "Image" format.
 Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports PdfSharpCore.Drawing
@@ -5,8 +7,6 @@ Imports PdfSharpCore.Pdf
 
 Namespace Microsoft.Reporting.WinForms
 
-    ' Writes a report's title, parameters and data tables to PDF pages (PdfSharpCore, DejaVu Sans), and
-    ' turns those pages into EMF pictures for the "Image" format.
     Friend Module ReportPages
         Friend Const A4Width As Double = 595.28, A4Height As Double = 841.89
         Private Const Margin As Double = 30, LineHeight As Double = 11, MaxChars As Integer = 30, CharWidth As Double = 5.2

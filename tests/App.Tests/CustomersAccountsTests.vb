@@ -440,6 +440,29 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub BankAddedWithAnOpeningBalanceIsNoOverdraftInTheBankBook()
+        Using dlg As New Dialogs("OK")
+            Try
+                program.Dashboard.MenuItem062.PerformClick()
+                Dim f = My.Forms.BankAccountForm
+                OnModal(Of AddBankAccountForm)(dlg, Sub(a)
+                                                        a.AccountNameTextBox.Text = "Bank Delta"
+                                                        a.OpeningBalanceTextBox.Text = "400"
+                                                        a.SaveButton.PerformClick()
+                                                    End Sub)
+                Run(f, "AddBankAccountLabel_Click")
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Dim row = f.CategoryGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "Bank Delta").Index
+                Run(f, "CategoryGrid_CellClick", New DataGridViewCellEventArgs(0, row))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.Equal(400D, Amount(f.BalanceLabel.Text))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExpenseMasterAddsAnExpenseHeadAndRefusesATakenName()
         Using dlg As New Dialogs("Yes")
             Try
