@@ -464,10 +464,7 @@ Public Class PaymentForm2
                     ' redeemedPoints is their currency value.
                     My.Forms.BillingForm2.SaveSaleInvoice(action, My.Forms.BillingForm2.HasCustomer, _cashAmount1, _paymentMode1, _txnId1, _cashAmount2, _paymentMode2, _txnId2, Trim(RedeemPointsBox.Text), rewardExpirePeriod, redeemedPoints, redeemPointValue)
                 Case "frmrestro"
-                    ' The restaurant screen has no bill save to hand the payment to.
-#If False Then
                     My.Forms.BillingForm3.CompletePayment(action, My.Forms.BillingForm3.IsNewCustomer, _cashAmount1, _paymentMode1, _txnId1, _cashAmount2, _paymentMode2, _txnId2, Trim(RedeemPointsBox.Text), rewardExpirePeriod, redeemedPoints, redeemPointValue)
-#End If
             End Select
         End If
         Me.Close()

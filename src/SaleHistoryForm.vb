@@ -581,10 +581,10 @@ Public Class SaleHistoryForm
                 Exit Sub
             Else
                 ' Admin login Check if user is not admin
-                If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
+                If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
                     '' ASK ADMINISTRATOR PASSWORD
                     Dim xDLog As New PasscodeForm()
-                    ' The passcode is asked only when the session holds no approval code.
+                    ' The passcode is asked only when the session holds an approval code.
                     If xDLog.ShowDialog() <> DialogResult.OK Then
                         '' ABANDON PROCESS
                         Exit Sub
@@ -1217,7 +1217,7 @@ Public Class SaleHistoryForm
         If MessageBox.Show(String.Format("Are you sure to delete selected invoice(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
             Exit Sub
         Else
-            If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
+            If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
                 '' ASK ADMINISTRATOR PASSWORD
                 Dim xDLog As New PasscodeForm()
                 If xDLog.ShowDialog() <> DialogResult.OK Then

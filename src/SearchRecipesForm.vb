@@ -223,9 +223,9 @@ Public Class SearchRecipesForm
             Resp = MessageBox.Show(String.Format("Are you sure to delete recipe of '{0}'?{1}{1}Warning : You won't be able to undo this change.", StrRecipe, Environment.NewLine, Environment.NewLine), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         End If
         If Resp = Windows.Forms.DialogResult.No Then Exit Sub
-        ' The passcode is asked only when no approval code is held in the session. Anything but OK
+        ' The passcode is asked only when an approval code is held in the session. Anything but OK
         ' cancels.
-        If DashboardForm.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             Dim ObjfrmAuth As New PasscodeForm
             Dim result = ObjfrmAuth.ShowDialog()
             If result = Windows.Forms.DialogResult.OK Then
@@ -413,7 +413,7 @@ Public Class SearchRecipesForm
         Dim Resp As DialogResult
         Resp = MessageBox.Show(String.Format("Are you sure to delete selected recipe(s)?{0}{0}Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", Environment.NewLine, Environment.NewLine, String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If Resp = Windows.Forms.DialogResult.No Then Exit Sub
-        If DashboardForm.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             Dim ObjfrmAuth As New PasscodeForm
             Dim result = ObjfrmAuth.ShowDialog()
             If result = Windows.Forms.DialogResult.OK Then

@@ -169,6 +169,57 @@ Public Class PosRestaurantTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TableBillOfTwoDishesIsPaidSavedListedAndCountedAndTheTableFreed()
+        Dim table = NewTable()
+        Dim soup = "Soup " & Guid.NewGuid().ToString("N").Substring(0, 6), rice = "Rice " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim soupId = NewProduct(soup, 60, type:="Product"), riceId = NewProduct(rice, 40, type:="Product")
+        Dim dash = program.Dashboard
+        Dim mechanism = Scalar("Select ConfigValue from AppConfig where ConfigType = 'INVOICE MECHANISM'")
+        Dim confirm = dash.ConfirmActions, preview = dash.ShowPrintPreview ' as the run left them, for the other tests
+        ' The business type as the settings window saves it to the data file and has the main window read it.
+        Exec("Delete from AppConfig where ConfigType = 'INVOICE MECHANISM'")
+        Exec("INSERT INTO AppConfig (ConfigType, ConfigValue) VALUES ('INVOICE MECHANISM', 'Restaurant')")
+        dash.LoadSettings()
+        Try
+            Raise(dash, "OnKeyDown", New KeyEventArgs(Keys.F1))
+            Dim restro = My.Forms.BillingForm3
+            AddDish(restro, table, soup, 2)
+            AddDish(restro, table, rice, 1)
+            Assert.Equal(160D, restro.BillAmount)
+            Using dlg As New Dialogs("OK")
+                dlg.OnDialog = Sub(f) Once(f, Sub()
+                                                  If TypeOf f Is PaymentForm2 Then CType(f, PaymentForm2).AmountBox1.Text = "200" : CType(f, PaymentForm2).SaveButton.PerformClick()
+                                              End Sub)
+                restro.GenerateButton.PerformClick()
+                Assert.Empty(dlg.Shown)
+            End Using
+            Dim id = CStr(Scalar("Select InvTranId from SaleInvoiceParticulars where ItemId = @p0", CStr(soupId)))
+            Assert.Equal("Dine-in PAID", Scalar("Select RestroBillType || ' ' || Status from SaleInvoices where Id = @p0 and TableId = @p1", id, CStr(table)))
+            Assert.Equal(160D, CDec(Scalar("Select TotalAmount from SaleInvoices where Id = @p0", id)))
+            Assert.Equal(2, CInt(Scalar("Select Count(*) from SaleInvoiceParticulars where InvTranId = @p0", id)))
+            Assert.Equal(160D, CDec(Scalar("Select Sum(Amount) from PaymentRegister where InvoiceTranId = @p0 and PaymentMode = 'Cash'", id)))
+            Assert.Equal(1D, CDec(Scalar("Select DrQty from ItemRegister where TranId = @p0 and ItemId = @p1 and Type = 'SALE'", id, CStr(riceId))))
+            Assert.Equal(0, CInt(Scalar("Select Count(*) from TableHoldRegister where TableId = @p0", CStr(table))))
+            Assert.Equal(0, restro.TableComboBox.SelectedIndex)
+            Raise(restro, "OnKeyDown", New KeyEventArgs(Keys.Alt Or Keys.H))
+            Dim history = My.Forms.SaleHistoryForm
+            WaitFor(Function() Not history.GridLoadWorker.IsBusy AndAlso history.InvoiceGrid.Rows.Cast(Of DataGridViewRow)().Any(Function(r) CStr(r.Cells(10).Value) = id))
+            history.Close()
+            My.Forms.ClosureReportForm.Show(restro) ' as the screen's Alt+D opens it when no table is held
+            Dim closure = My.Forms.ClosureReportForm
+            WaitFor(Function() Not closure.BackgroundSearch.IsBusy AndAlso closure.DataGridView1.Rows.Cast(Of DataGridViewRow)().Any(Function(r) CStr(r.Cells("ItemName").Value) = soup))
+        Finally
+            CloseAll()
+            Exec("Delete from AppConfig where ConfigType = 'INVOICE MECHANISM'")
+            If mechanism IsNot Nothing Then Exec("INSERT INTO AppConfig (ConfigType, ConfigValue) VALUES ('INVOICE MECHANISM', @p0)", mechanism)
+            dash.LoadSettings()
+            dash.ConfirmActions = confirm
+            dash.ShowPrintPreview = preview
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
     Private Sub AddDish(restro As BillingForm3, table As Integer, name As String, qty As Integer)
         restro.TableComboBox.SelectedValue = table
         restro.NameRadioButton.Checked = True

@@ -113,11 +113,10 @@ Public Class RestaurantTests
     End Sub
 
     <Fact>
-    Public Sub RecipeIsSavedWithItsIngredientsFoundAndDeleted()
+    Public Sub RecipeIsSavedWithItsIngredientsAndFound()
         Dim stamp = CStr(DateTime.Now.Ticks Mod 100000000)
         NewProduct("Rice " & stamp)
         NewProduct("Pulao " & stamp)
-        Dim approval = program.Dashboard.ApprovalCode
         UseBusinessType("Restaurant")
         Try
             program.Dashboard.NineteenthMenuItem.PerformClick()
@@ -133,24 +132,81 @@ Public Class RestaurantTests
             Dim recipeId = Scalar("Select Id from RecipeRegister where ItemName = @p0 and Deleted = 0", "Pulao " & stamp)
             Assert.Equal("2", Scalar("Select Qty from RecipeParticulars where RecipeTranId = @p0 and ItemName = @p1", CStr(recipeId), "Rice " & stamp))
             CloseAll()
-            program.Dashboard.TwentiethMenuItem.PerformClick()
-            Dim search = My.Forms.SearchRecipesForm
-            WaitFor(Function() Not search.LoadGridWorker.IsBusy)
-            search.KeywordBox.Text = "Pulao " & stamp
-            search.SearchButton.PerformClick()
-            WaitFor(Function() Not search.LoadGridWorker.IsBusy AndAlso search.RecipeGrid.Rows.Count = 1)
-            search.RecipeGrid.CurrentCell = search.RecipeGrid.Rows(0).Cells(1)
-            program.Dashboard.ApprovalCode = "1"
-            Using New Dialogs("Yes")
-                search.DeleteMenuItem.PerformClick()
-            End Using
-            Assert.True(CBool(Scalar("Select Deleted from RecipeRegister where Id = @p0", recipeId)))
+            Assert.Equal(1, FindRecipe("Pulao " & stamp).RecipeGrid.Rows.Count)
+        Finally
+            CloseAll()
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RecipeAndBillDeletesAskForThePasscodeOnlyWhenOneIsSet()
+        Dim stamp = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim approval = program.Dashboard.ApprovalCode
+        Try
+            For Each code In {"", "4321"}
+                program.Dashboard.ApprovalCode = code
+                Dim name = "Dish " & stamp & code
+                Exec("INSERT INTO RecipeRegister (ItemId, ItemName, Status, CreatedOn, Deleted) VALUES ('0', @p0, 'ACTIVE', @p1, 0)", name, Now)
+                Exec("INSERT INTO SaleInvoices (InvoiceType, InvoiceNo, TranDate, RestroBillType, ClientName, TotalAmount, Status, ShowStatus, Deleted) VALUES ('Non GST', 'R2', @p0, 'Take Away', @p1, 50, 'PAID', 1, 0)", Now.Date, name)
+                Dim bill = CStr(Scalar("Select Id from SaleInvoices where ClientName = @p0", name))
+                UseBusinessType("Restaurant")
+                Dim search = FindRecipe(name)
+                Assert.Equal(code <> "", DeleteRow(search.RecipeGrid.Rows(0), code, search.DeleteMenuItem, search.DeleteLink))
+                Assert.True(CBool(Scalar("Select Deleted from RecipeRegister where ItemName = @p0", name)))
+                CloseAll()
+                PressAlt(OpenRestaurant(), Keys.H)
+                Dim history = My.Forms.SaleHistoryForm
+                WaitFor(Function() Not history.GridLoadWorker.IsBusy AndAlso history.InvoiceGrid.Rows.Cast(Of DataGridViewRow)().Any(Function(r) CStr(r.Cells(10).Value) = bill))
+                Assert.Equal(code <> "", DeleteRow(history.InvoiceGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(10).Value) = bill), code, history.DeleteMenuItem, history.DeleteLink))
+                Assert.Equal(0, CInt(Scalar("Select Count(*) from SaleInvoices where Id = @p0", bill)))
+                WaitFor(Function() Not history.GridLoadWorker.IsBusy)
+                CloseAll()
+            Next
         Finally
             program.Dashboard.ApprovalCode = approval
             CloseAll()
             UseBusinessType(businessType)
         End Try
     End Sub
+
+    ''' <summary>The recipe list from the main window's menu, searched for the one recipe of this name.</summary>
+    Private Function FindRecipe(name As String) As SearchRecipesForm
+        program.Dashboard.TwentiethMenuItem.PerformClick()
+        Dim search = My.Forms.SearchRecipesForm
+        WaitFor(Function() Not search.LoadGridWorker.IsBusy)
+        search.KeywordBox.Text = name
+        search.SearchButton.PerformClick()
+        WaitFor(Function() Not search.LoadGridWorker.IsBusy AndAlso search.RecipeGrid.Rows.Count = 1)
+        Return search
+    End Function
+
+    ''' <summary>
+    ''' Deletes a list's row as its user does, confirming: by the row's menu when no passcode is set, else ticked and by
+    ''' the list's delete link, with the passcode typed into each passcode window (closed when none is set). Gives
+    ''' whether a passcode was asked.
+    ''' </summary>
+    Private Shared Function DeleteRow(row As DataGridViewRow, code As String, menu As ToolStripMenuItem, link As LinkLabel) As Boolean
+        Dim asked As New HashSet(Of Form)
+        row.DataGridView.CurrentCell = row.Cells(1)
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = Sub(f)
+                               If TypeOf f Is PasscodeForm AndAlso asked.Add(f) Then
+                                   f.BeginInvoke(Sub()
+                                                     CType(f, PasscodeForm).PasscodeBox.Text = code
+                                                     If code = "" Then f.Close() Else CType(f, PasscodeForm).SubmitButton.PerformClick()
+                                                 End Sub)
+                               End If
+                           End Sub
+            If code = "" Then
+                menu.PerformClick()
+            Else
+                row.Cells(0).Value = True
+                Raise(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+            End If
+        End Using
+        Return asked.Count > 0
+    End Function
 
     <Fact>
     Public Sub KitchenIsSavedForAnInstalledPrinterOnly()
