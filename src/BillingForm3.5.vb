@@ -323,11 +323,11 @@ Partial Public Class BillingForm3
                 Select Case row("BillType").ToString
                     Case "GST"
                         ' ServedBy receives the bill type text here, not an employee. Any BillType
-                        ' other than "GST" or "Bill Of Supply" maps to "Non GST" at index 0.
+                        ' other than "GST" or "Bill of Supply" maps to "Non GST" at index 0.
                         ServedBy = "GST"
                         TypeComboBox.SelectedIndex = 1
-                    Case "Bill Of Supply"
-                        ServedBy = "Bill Of Supply"
+                    Case "Bill of Supply"
+                        ServedBy = "Bill of Supply"
                         TypeComboBox.SelectedIndex = 2
                     Case Else
                         ServedBy = "Non GST"
