@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The plain layout of the windows whose designer layout is missing: pages of controls one under
-''' another, rows of controls side by side, and a box or list after a label with its name.
+''' another, rows of controls side by side, and a box or list after a label with its caption.
 ''' </summary>
 Friend Module FormLayout
 
@@ -38,15 +38,38 @@ Friend Module FormLayout
         Return line
     End Function
 
-    ''' <summary>A box or list after a label that shows its name, with the controls that go with it.</summary>
+    ''' <summary>A box or list after a label with the words of its name (NameWords), with the controls that go with it.</summary>
     Friend Function LayoutField(ByVal input As Control, ByVal ParamArray extras() As Control) As FlowLayoutPanel
+        Return LayoutField(NameWords(input.Name), input, extras)
+    End Function
+
+    ''' <summary>A box or list after a label with the caption that the code tells for it.</summary>
+    Friend Function LayoutField(ByVal words As String, ByVal input As Control, ByVal ParamArray extras() As Control) As FlowLayoutPanel
         input.Width = Math.Max(input.Width, 220)
         Dim line As FlowLayoutPanel = LayoutRow(New Control() {input}.Concat(extras).ToArray())
-        Dim caption As New Label With {.Text = input.Name, .Width = 260}
+        Dim caption As New Label With {.Text = words, .Width = 260}
         line.Controls.Add(caption)
         line.Controls.SetChildIndex(caption, 0)
         Return line
     End Function
+
+    ''' <summary>
+    ''' The caption of a control whose code tells nothing better: the words of its name without its kind, the first
+    ''' capitalised ("QuickBillingCheckButton" gives "Quick billing", "CmbGeneralUom" gives "General uom").
+    ''' </summary>
+    Friend Function NameWords(ByVal name As String) As String
+        Dim words = Text.RegularExpressions.Regex.Matches(name, "[A-Z]?[a-z]+|[A-Z0-9]+(?![a-z])").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Value).ToList()
+        If words.Count > 1 AndAlso KindPrefixes.Contains(words(0)) Then words.RemoveAt(0)
+        Do While words.Count > 1 AndAlso (KindWords.Contains(words.Last()) OrElse IsNumeric(words.Last()))
+            words.RemoveAt(words.Count - 1)
+        Loop
+        Dim joined = String.Join(" ", words.Select(Function(w) If(w.Length > 1 AndAlso w = w.ToUpper(), w, w.ToLower())))
+        Return Char.ToUpper(joined(0)) & joined.Substring(1)
+    End Function
+
+    Private ReadOnly KindPrefixes As String() = {"Img", "Cmb", "Chk", "Txt", "Lbl", "Lnk", "Link", "Btn"}
+    Private ReadOnly KindWords As String() = {"Combo", "Box", "Text", "Rich", "Button", "Check", "Label", "Link", "Radio",
+        "Picker", "Look", "Up", "Editor"}
 
     Private Sub PlaceControls(ByVal parent As Control, ByVal items() As Control)
         For Each item As Control In items

@@ -3,11 +3,6 @@ Imports System.Data.SqlServerCe
 Partial Public Class PrintSettingsForm
     Inherits Form
 
-    ''' <summary>
-    ''' True once the user changes any option on this screen. LoadSettings4 clears it, and every
-    ''' toggle, combo box change or accepted template choice sets it.
-    ''' </summary>
-    Dim data_added As Boolean
     Dim print_pos_bill_inv_config_yes As Boolean
 
     ''' <summary>
@@ -262,7 +257,7 @@ Partial Public Class PrintSettingsForm
         RefreshToggleImages2()
         ' Setting the combo box indexes above raises their SelectedIndexChanged handlers, which
         ' set this flag, so it is cleared last so that loading alone never counts as a change.
-        data_added = False
+        _hasPendingTaskFive = False
     End Sub
 
     ''' <summary>
@@ -312,7 +307,7 @@ Partial Public Class PrintSettingsForm
         db.strSelectedDocType = DocPrintSizeLinkLabel.Text
         If db.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             DocPrintSizeLinkLabel.Text = db.strSelectedDocType
-            data_added = True
+            _hasPendingTaskFive = True
         End If
     End Sub
 
@@ -339,7 +334,7 @@ Partial Public Class PrintSettingsForm
                 _printRestroToken = True
                 _chkprintinggenprinttokeno.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
-        data_added = True
+        _hasPendingTaskFive = True
     End Sub
 
     Private Sub OnTaKotToggleClicked(ByVal sender As Object, ByVal e As EventArgs) Handles _chkprintinggenprinttakeawaykot.Click
@@ -351,7 +346,7 @@ Partial Public Class PrintSettingsForm
                 _printTaKot = True
                 _chkprintinggenprinttakeawaykot.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
-        data_added = True
+        _hasPendingTaskFive = True
     End Sub
 
     Private Sub OnDirectPrintToggleClicked(ByVal sender As Object, ByVal e As EventArgs) Handles PrintPreviewButton.Click
@@ -363,7 +358,7 @@ Partial Public Class PrintSettingsForm
                 _directPrint = True
                 PrintPreviewButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
-        data_added = True
+        _hasPendingTaskFive = True
     End Sub
 
     Private Sub OnPaymentReceiptToggleClicked(ByVal sender As Object, ByVal e As EventArgs) Handles PrintReceiptButton.Click
@@ -375,7 +370,7 @@ Partial Public Class PrintSettingsForm
                 _printPaymentReceipt = True
                 PrintReceiptButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
-        data_added = True
+        _hasPendingTaskFive = True
     End Sub
 
     Private Sub OnPosInvoiceToggleClicked(ByVal sender As Object, ByVal e As EventArgs) Handles PrintPosBillButton.Click
@@ -387,15 +382,15 @@ Partial Public Class PrintSettingsForm
                 print_pos_bill_inv_config_yes = True
                 PrintPosBillButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
-        data_added = True
+        _hasPendingTaskFive = True
     End Sub
 
     Private Sub OnSettingChanged(ByVal sender As Object, ByVal e As EventArgs) Handles BarcodeEngineComboBox.SelectedIndexChanged
-        data_added = True
+        _hasPendingTaskFive = True
     End Sub
 
     Private Sub OnOptionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _cmbprintinggenitemgroup.SelectedIndexChanged
-        data_added = True
+        _hasPendingTaskFive = True
     End Sub
 
     Private Sub OnMultilangToggleClicked(ByVal sender As Object, ByVal e As EventArgs) Handles MultiLanguageButton.Click
@@ -407,6 +402,6 @@ Partial Public Class PrintSettingsForm
                 _multilangItemName = True
                 MultiLanguageButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
-        data_added = True
+        _hasPendingTaskFive = True
     End Sub
 End Class

@@ -3,10 +3,6 @@ Imports System.Data.SqlServerCe
 Partial Public Class PrintSettingsForm
     Inherits System.Windows.Forms.Form
 
-#Region "Variables"
-    Dim _printPosInvoice As Boolean
-#End Region
-
 #Region "Functions"
     Private Sub SaveSettings2()
         ' Nothing is written until _isLoaded is set, so a call before the form has loaded its
@@ -154,7 +150,7 @@ Partial Public Class PrintSettingsForm
                     .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = sqlInsert
-                    If _printPosInvoice = True Then
+                    If print_pos_bill_inv_config_yes = True Then
                         .Parameters.AddWithValue("@ConfigValue", "YES")
                     Else
                         .Parameters.AddWithValue("@ConfigValue", "NO")
@@ -474,17 +470,17 @@ Partial Public Class PrintSettingsForm
     ''' boxes they handle.
     ''' </summary>
     Private Sub OnSettingTextChanged(sender As Object, e As EventArgs) Handles WatermarkTextBox.TextChanged
-        _settingsChanged = True
+        _hasPendingTaskFive = True
     End Sub
 
     Private Sub OnSettingCheckedChanged(sender As Object, e As EventArgs) Handles AuthTextBox.TextChanged
-        _settingsChanged = True
+        _hasPendingTaskFive = True
     End Sub
     Private Sub OnSettingSelectionChanged(sender As Object, e As EventArgs) Handles CashPrintCountTextBox.TextChanged
-        _settingsChanged = True
+        _hasPendingTaskFive = True
     End Sub
     Private Sub OnSettingValueChanged(sender As Object, e As EventArgs) Handles ClientPrintCountTextBox.TextChanged
-        _settingsChanged = True
+        _hasPendingTaskFive = True
     End Sub
 
     ''' <summary>

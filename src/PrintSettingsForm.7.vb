@@ -3,8 +3,6 @@ Imports System.Data.SqlServerCe
 Partial Public Class PrintSettingsForm
     Inherits Form
 
-    Dim _settingsChanged As Boolean
-
 
     ''' <summary>
     ''' Writes every choice in one transaction: one AppSettings update, then one AppConfig row per
@@ -643,7 +641,7 @@ Partial Public Class PrintSettingsForm
     Private Sub HandleSettingChanged(sender As Object, e As EventArgs) _
         Handles EngineComboBox.SelectedIndexChanged
 
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
 
     End Sub
 
@@ -664,7 +662,7 @@ Partial Public Class PrintSettingsForm
 
         ' This is set on every click, so clicking twice marks the form as changed even though the
         ' value is back where it started.
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
 
     End Sub
 
@@ -682,7 +680,7 @@ Partial Public Class PrintSettingsForm
                 ItemImageCheckButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
 
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
 
     End Sub
 
@@ -697,7 +695,7 @@ Partial Public Class PrintSettingsForm
                 AllowDecimalCheckButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
 
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
 
     End Sub
 
@@ -715,7 +713,7 @@ Partial Public Class PrintSettingsForm
                 BillingSalePriceChangeButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
 
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
 
     End Sub
 
@@ -733,7 +731,7 @@ Partial Public Class PrintSettingsForm
                 SerialCheckButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
 
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
 
     End Sub
 
@@ -748,7 +746,7 @@ Partial Public Class PrintSettingsForm
                 BillingRoundOffTotalButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
 
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
 
     End Sub
 

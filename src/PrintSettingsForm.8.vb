@@ -16,7 +16,7 @@ Partial Public Class PrintSettingsForm
             _salePriceTaxExclude = True
             BillingExcludeTaxButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     ''' <summary>
@@ -24,15 +24,15 @@ Partial Public Class PrintSettingsForm
     ''' these combos marks the settings as changed too.
     ''' </summary>
     Private Sub OnFirstOptionChanged(sender As Object, e As EventArgs) Handles BillingSameSerialActionComboBox.SelectedIndexChanged
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     Private Sub OnSecondOptionChanged(sender As Object, e As EventArgs) Handles BillingCreditLimitActionComboBox.SelectedIndexChanged
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     Private Sub OnThirdOptionChanged(sender As Object, e As EventArgs) Handles BillingDocTypeComboBox.SelectedIndexChanged
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     ''' <summary>
@@ -47,15 +47,15 @@ Partial Public Class PrintSettingsForm
             _invoiceTypeOptional = CStr(True)
             DocumentTypeCheckButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     Private Sub OnFourthOptionChanged(sender As Object, e As EventArgs) Handles BillingItemSearchComboBox.SelectedIndexChanged
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     Private Sub OnFifthOptionChanged(sender As Object, e As EventArgs) Handles SaleLinkingComboBox.SelectedIndexChanged
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     Private Sub OnSixthToggleClicked(sender As Object, e As EventArgs) Handles BillingChangeSaleLinkingButton.Click
@@ -66,7 +66,7 @@ Partial Public Class PrintSettingsForm
             _canChangeLinking = True
             BillingChangeSaleLinkingButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     Private Sub OnSeventhToggleClicked(sender As Object, e As EventArgs) Handles AutoSaveDelTermsCheckButton.Click
@@ -77,7 +77,7 @@ Partial Public Class PrintSettingsForm
             _autosaveDelTerms = True
             AutoSaveDelTermsCheckButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     Private Sub OnEighthToggleClicked(sender As Object, e As EventArgs) Handles PurchaseSalePriceCheckButton.Click
@@ -88,7 +88,7 @@ Partial Public Class PrintSettingsForm
             _fourthToggleOn = True
             PurchaseSalePriceCheckButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     Private Sub OnNinthToggleClicked(sender As Object, e As EventArgs) Handles BillingPurchaseLastPriceButton.Click
@@ -99,7 +99,7 @@ Partial Public Class PrintSettingsForm
             _fifthToggleOn = True
             BillingPurchaseLastPriceButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     Private Sub OnTenthToggleClicked(sender As Object, e As EventArgs) Handles BillingPurchase5PriceButton.Click
@@ -110,7 +110,7 @@ Partial Public Class PrintSettingsForm
             _isGrouped = True
             BillingPurchase5PriceButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     Private Sub OnEleventhToggleClicked(sender As Object, e As EventArgs) Handles BillingSale5PriceButton.Click
@@ -121,7 +121,7 @@ Partial Public Class PrintSettingsForm
             _isApproved = True
             BillingSale5PriceButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     Private Sub OnTwelfthToggleClicked(sender As Object, e As EventArgs) Handles _chkbillingavailableserials.Click
@@ -132,7 +132,7 @@ Partial Public Class PrintSettingsForm
             _eighthToggleOn = True
             _chkbillingavailableserials.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
-        _settingsChanged = True
+        _hasPendingTaskTwo = True
     End Sub
 
     ''' <summary>
@@ -736,7 +736,7 @@ Partial Public Class PrintSettingsForm
 
     ''' <summary>
     ''' Any edit to a backup field marks the backup config as changed. This flag is separate from
-    ''' _settingsChanged, which the billing options use.
+    ''' _hasPendingTaskTwo, which the billing options use.
     ''' </summary>
     Private Sub OnConfigOptionOneChanged(sender As Object, e As EventArgs) Handles BackupPrimaryPathBox.TextChanged
         _configChanged = True

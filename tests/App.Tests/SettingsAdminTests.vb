@@ -8,6 +8,7 @@ Public Class SettingsAdminTests
 
     <Fact>
     Public Sub GeneralSettingsAreSavedOnCloseAndReadByTheMainWindow()
+        Dim saved = SettingsRows()
         Using dlg As New Dialogs("Yes")
             Try
                 Dim before = CBool(Scalar("Select NegativeSale from AppSettings"))
@@ -22,6 +23,37 @@ Public Class SettingsAdminTests
                 Assert.Equal("BOX", program.Dashboard.DefaultUnit)
             Finally
                 CloseForms()
+                RestoreSettings(saved)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BillingAndPrintingChoicesAreSavedAndTheBusinessTypePicksTheF1Screen()
+        Dim saved = SettingsRows()
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim settings = OpenSettings()
+                settings.BillingToolStripMenuItem.PerformClick()
+                settings.EngineComboBox.SelectedItem = "Point of Sale"
+                settings.PrintingToolStripMenuItem.PerformClick()
+                Assert.Equal("Point of Sale", Scalar("Select ConfigValue from AppConfig where ConfigType = 'INVOICE MECHANISM'"))
+                settings.CashPrintCountTextBox.Text = "2"
+                settings.Close()
+                Assert.Equal("2", Scalar("Select ConfigValue from AppConfig where ConfigType = 'INVOICE COUNT COUNTER'"))
+                Assert.Equal("2", program.Dashboard.InvoiceCopies)
+                Raise(program.Dashboard, "OnKeyDown", New KeyEventArgs(Keys.F1))
+                Assert.True(My.Forms.BillingForm2.Visible)
+                CloseForms()
+                settings = OpenSettings()
+                settings.BillingToolStripMenuItem.PerformClick()
+                settings.EngineComboBox.SelectedItem = "Restaurant"
+                settings.Close()
+                Raise(program.Dashboard, "OnKeyDown", New KeyEventArgs(Keys.F1))
+                Assert.True(My.Forms.BillingForm3.Visible)
+            Finally
+                CloseForms()
+                RestoreSettings(saved)
             End Try
         End Using
     End Sub
@@ -300,7 +332,7 @@ Public Class SettingsAdminTests
     End Sub
 
     <Fact>
-    Public Sub DatabaseResetIsRefusedWithoutTheAdminPassword()
+    Public Sub DatabaseResetIsRefusedWithoutTheAdminPasswordAndAsksAboutTheScopeChosenFirst()
         Dim customers = Scalar("Select Count(*) from ClientRegister")
         Using dlg As New Dialogs("Yes")
             Try
@@ -308,6 +340,10 @@ Public Class SettingsAdminTests
                 settings.ResetPasswordBox.Text = "not the password"
                 Raise(settings.ResetStartButton, "OnClick", EventArgs.Empty)
                 Assert.Contains(dlg.Shown, Function(t) t.Contains("Enter Valid Admin Password"))
+                dlg.Answer = "No"
+                settings.ResetPasswordBox.Text = "admin"
+                Raise(settings.ResetStartButton, "OnClick", EventArgs.Empty)
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("delete everything except user settings from database?"))
                 Assert.Equal(customers, Scalar("Select Count(*) from ClientRegister"))
             Finally
                 CloseForms()
@@ -430,6 +466,28 @@ Public Class SettingsAdminTests
     Private Shared Function Scalar(sql As String, ParamArray values As Object()) As String
         Return Convert.ToString(TestSupport.Scalar(sql, values))
     End Function
+
+    ''' <summary>The data file's settings as they stand: the AppSettings row and the AppConfig rows.</summary>
+    Private Shared Function SettingsRows() As DataTable()
+        Return {"AppSettings", "AppConfig"}.Select(Function(name)
+                                                       Dim table As New DataTable()
+                                                       Using con As New SqlServerCe.SqlCeConnection(BillingData.GetConnectionString()), adapter As New SqlServerCe.SqlCeDataAdapter(New SqlServerCe.SqlCeCommand("Select * from " & name, con))
+                                                           adapter.Fill(table)
+                                                       End Using
+                                                       Return table
+                                                   End Function).ToArray()
+    End Function
+
+    ''' <summary>Puts back the settings that SettingsRows read, for the main window too, so that later tests see them.</summary>
+    Private Sub RestoreSettings(saved As DataTable())
+        Dim names = saved.Select(Function(t) t.Columns.Cast(Of DataColumn)().Select(Function(c) c.ColumnName).ToList()).ToList()
+        TestSupport.Scalar("Update AppSettings set " & String.Join(", ", names(0).Select(Function(c, i) c & " = @p" & i)), saved(0).Rows(0).ItemArray)
+        TestSupport.Scalar("Delete from AppConfig")
+        For Each row As DataRow In saved(1).Rows
+            TestSupport.Scalar("Insert into AppConfig (" & String.Join(", ", names(1)) & ") values (" & String.Join(", ", names(1).Select(Function(c, i) "@p" & i)) & ")", row.ItemArray)
+        Next
+        program.Dashboard.LoadSettings()
+    End Sub
 
     ''' <summary>The program's modal windows that the tests acted on: the program leaves them undisposed, with their owner set.</summary>
     Private Shared ReadOnly Modals As New List(Of Form)
