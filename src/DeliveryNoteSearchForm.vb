@@ -270,9 +270,7 @@ Public Class DeliveryNoteSearchForm
         End If
         If e.KeyCode = Keys.Delete AndAlso DeliveryGrid.CurrentCell.RowIndex >= 0 Then
             stringExportID = DeliveryGrid.Rows(DeliveryGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-            ' Index 6 is the Contact No. column, so the confirmation names the note by its contact
-            ' number.
-            Delete_Invoice(stringExportID, DeliveryGrid.Rows(DeliveryGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
+            Delete_Invoice(stringExportID, DeliveryGrid.Rows(DeliveryGrid.CurrentCell.RowIndex).Cells(5).Value.ToString, True)
         End If
     End Sub
 
@@ -402,7 +400,7 @@ Public Class DeliveryNoteSearchForm
     Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         If DeliveryGrid.CurrentCell.RowIndex >= 0 Then
             stringExportID = DeliveryGrid.Rows(DeliveryGrid.CurrentCell.RowIndex).Cells(12).Value.ToString
-            Delete_Invoice(stringExportID, DeliveryGrid.Rows(DeliveryGrid.CurrentCell.RowIndex).Cells(6).Value.ToString, True)
+            Delete_Invoice(stringExportID, DeliveryGrid.Rows(DeliveryGrid.CurrentCell.RowIndex).Cells(5).Value.ToString, True)
         End If
     End Sub
 
@@ -628,7 +626,7 @@ Public Class DeliveryNoteSearchForm
         For Each row As DataGridViewRow In DeliveryGrid.Rows
             If Convert.ToBoolean(row.Cells(0).Value) Then
                 testselect = row.Cells(12).Value.ToString
-                Delete_Invoice(testselect, row.Cells(6).Value.ToString, False)
+                Delete_Invoice(testselect, row.Cells(5).Value.ToString, False)
                 intcount = intcount + 1
             End If
         Next

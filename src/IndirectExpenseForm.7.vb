@@ -6,7 +6,6 @@ Partial Public Class IndirectExpenseForm
     'Data Table for Grid View
     'Row Index to Delete
     'Summary Table for Grid View
-    Dim DiscDt As DataTable
     'Total Amount
     'Party State
     'Supplier's Address
@@ -487,12 +486,12 @@ Partial Public Class IndirectExpenseForm
     Private Sub FormatSummaryRows(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles ItemsGrid.CellFormatting
         If e.RowIndex >= 0 Then
             ' Grid rows beyond the summary table, such as the new-row line, are left unformatted.
-            If e.RowIndex > DiscDt.Rows.Count - 1 Then
+            If e.RowIndex > _taxSummary.Rows.Count - 1 Then
                 Exit Sub
             End If
             ' Read through DefaultView so that a sorted or filtered view lines up with the grid's
             ' row order.
-            Dim str As String = DiscDt.DefaultView(e.RowIndex)("Type").ToString()
+            Dim str As String = _taxSummary.DefaultView(e.RowIndex)("Type").ToString()
 
             If str = "SUBTOTAL" Then
                 ItemsGrid.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 9.0!, FontStyle.Bold)

@@ -8,7 +8,6 @@ Imports EP = OfficeOpenXml
 Partial Public Class LedgerReportForm
     Inherits System.Windows.Forms.Form
 
-    Dim reporttable As DataTable
     Friend reportname As String
     Dim companyname As String
     Dim rptload As Boolean
@@ -81,9 +80,9 @@ Partial Public Class LedgerReportForm
     End Sub
 
     Private Sub ExportReport(usr As String)
-        ' Only reporttable decides whether anything is output, yet the report itself is fed from
-        ' the header data and SummaryTable.
-        If reporttable.Rows.Count() > 0 Then
+        ' The ledger decides whether anything is output; the report itself is fed from the header
+        ' data and SummaryTable, its string copy.
+        If LedgerTable.Rows.Count() > 0 Then
             cmpinforeporttable = BillingData.GetHeaderPrintData("")
             Dim reportviewer As LocalReport = New LocalReport
             Me.Cursor = Cursors.WaitCursor
@@ -160,7 +159,7 @@ Partial Public Class LedgerReportForm
                     Dim ws As EP.ExcelWorksheet = pxl.Workbook.Worksheets.Add("Ledger")
                     ' With a header row at A1, data rows run from row 2 to Rows.Count + 1. With 10
                     ' rows, data fills rows 2 to 11.
-                    ws.Cells("A1").LoadFromDataTable(reporttable, True)
+                    ws.Cells("A1").LoadFromDataTable(LedgerTable, True)
                     ws.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
                     ' Row 2 is the first data row.
                     ws.Cells("B2").Style.Font.Bold = True
@@ -169,10 +168,10 @@ Partial Public Class LedgerReportForm
                     ws.Cells("E2").Style.Font.Bold = True
                     ' Rows.Count + 1 is the last data row. With one row this is row 2 again. With
                     ' no rows it is the header row.
-                    ws.Cells("B" + (reporttable.Rows.Count + 1).ToString()).Style.Font.Bold = True
-                    ws.Cells("C" + (reporttable.Rows.Count + 1).ToString()).Style.Font.Bold = True
-                    ws.Cells("D" + (reporttable.Rows.Count + 1).ToString()).Style.Font.Bold = True
-                    ws.Cells("E" + (reporttable.Rows.Count + 1).ToString()).Style.Font.Bold = True
+                    ws.Cells("B" + (LedgerTable.Rows.Count + 1).ToString()).Style.Font.Bold = True
+                    ws.Cells("C" + (LedgerTable.Rows.Count + 1).ToString()).Style.Font.Bold = True
+                    ws.Cells("D" + (LedgerTable.Rows.Count + 1).ToString()).Style.Font.Bold = True
+                    ws.Cells("E" + (LedgerTable.Rows.Count + 1).ToString()).Style.Font.Bold = True
                     ws.Column(1).Width = 15
                     ws.Column(2).Width = 50
                     ws.Column(3).Width = 20
@@ -227,7 +226,6 @@ Partial Public Class LedgerReportForm
         End If
     End Sub
     Private Sub OnFormClosed(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        reporttable = Nothing
         SummaryTable = Nothing
     End Sub
 

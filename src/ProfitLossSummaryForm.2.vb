@@ -34,7 +34,7 @@ Partial Public Class ProfitLossSummaryForm
     Friend WithEvents Blank2Column As System.Windows.Forms.DataGridViewTextBoxColumn
 
     Private _cancelRequested As Boolean
-    Private _itemsTable, _expensesTable, _summaryTable, _profitSummaryTable, _costTable As DataTable
+    Private _itemsTable, _expensesTable, _summaryTable, _profitSummaryTable, _costTable As New DataTable
 #If False Then
     Private _fromDate, _toDate As Date
 #End If

@@ -7,8 +7,8 @@ Partial Public Class ProfitLossSummaryForm
 
     Private CurrencySymbol As String
     Private CloseRequested As Boolean
-    Private ResultTable As DataTable
-    Private ReportTable As DataTable
+    Private ResultTable As New DataTable
+    Private ReportTable As New DataTable
 
     Dim NetProfit As Decimal
 

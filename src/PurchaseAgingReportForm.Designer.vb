@@ -72,6 +72,7 @@ Partial Class PurchaseAgingReportForm
         Me.ClientsChart = New System.Windows.Forms.DataVisualization.Charting.Chart()
         Me.ToolTipHelper = New System.Windows.Forms.ToolTip(Me.components)
         Me.SerialColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.SupplierIdColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.SupplierColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.CurrentColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Days30Column = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -363,7 +364,7 @@ Partial Class PurchaseAgingReportForm
         DataGridViewCellStyle10.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.ResultsGrid.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle10
         Me.ResultsGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ResultsGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SerialColumn, Me.SupplierColumn, Me.CurrentColumn, Me.Days30Column, Me.Days60Column, Me.Days90Column, Me.Over90Column, Me.TotalColumn})
+        Me.ResultsGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SerialColumn, Me.SupplierIdColumn, Me.SupplierColumn, Me.CurrentColumn, Me.Days30Column, Me.Days60Column, Me.Days90Column, Me.Over90Column, Me.TotalColumn})
         DataGridViewCellStyle11.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle11.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle11.Font = New System.Drawing.Font("Segoe UI", 9.0!)
@@ -496,6 +497,9 @@ Partial Class PurchaseAgingReportForm
         Me.SerialColumn.Name = "SNo"
         Me.SerialColumn.ReadOnly = True
         Me.SerialColumn.Width = 55
+        Me.SupplierIdColumn.DataPropertyName = "Id"
+        Me.SupplierIdColumn.Name = "SupplierId"
+        Me.SupplierIdColumn.Visible = False
         '
         'SupplierColumn
         '
@@ -667,6 +671,7 @@ Partial Class PurchaseAgingReportForm
     Friend WithEvents ClientsChart As DataVisualization.Charting.Chart
     Friend WithEvents ToolTipHelper As ToolTip
     Friend WithEvents SerialColumn As DataGridViewTextBoxColumn
+    Friend WithEvents SupplierIdColumn As DataGridViewTextBoxColumn
     Friend WithEvents SupplierColumn As DataGridViewTextBoxColumn
     Friend WithEvents CurrentColumn As DataGridViewTextBoxColumn
     Friend WithEvents Days30Column As DataGridViewTextBoxColumn

@@ -352,12 +352,12 @@ Public Class PurchaseAgingReportForm
 
         ' The "c" format on the bucket and total columns follows en-IN, whatever the machine
         ' culture is.
-        Me.ResultsGrid.Columns(2).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         Me.ResultsGrid.Columns(3).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         Me.ResultsGrid.Columns(4).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         Me.ResultsGrid.Columns(5).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         Me.ResultsGrid.Columns(6).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         Me.ResultsGrid.Columns(7).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
+        Me.ResultsGrid.Columns(8).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
 
         ' The row height is set before the DataSource is assigned, so every bound row is created
         ' at 35 pixels.

@@ -69,6 +69,9 @@ Partial Class ReminderListForm
         Me.RepeatColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.RepeatFrequencyColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.StatusColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.RepeatFlagColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.IdColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DismissedColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         CType(Me.ReminderGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ReminderGroupBox.SuspendLayout()
         CType(Me.LoadingImage, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -100,7 +103,7 @@ Partial Class ReminderListForm
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.ReminderGrid.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.ReminderGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ReminderGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectColumn, Me.SerialNoColumn, Me.RemindOnColumn, Me.MessageColumn, Me.RepeatColumn, Me.RepeatFrequencyColumn, Me.StatusColumn})
+        Me.ReminderGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectColumn, Me.SerialNoColumn, Me.RemindOnColumn, Me.MessageColumn, Me.RepeatFrequencyColumn, Me.RepeatFlagColumn, Me.IdColumn, Me.DismissedColumn, Me.StatusColumn, Me.RepeatColumn})
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle3.Font = New System.Drawing.Font("Segoe UI", 9.0!)
@@ -423,6 +426,12 @@ Partial Class ReminderListForm
         Me.StatusColumn.HeaderText = "Status"
         Me.StatusColumn.Name = "Status"
         Me.StatusColumn.ReadOnly = True
+        Me.RepeatFlagColumn.DataPropertyName = "Repeat"
+        Me.RepeatFlagColumn.Name = "RepeatFlag"
+        Me.IdColumn.DataPropertyName = "Id"
+        Me.IdColumn.Name = "Id"
+        Me.DismissedColumn.DataPropertyName = "Dismissed"
+        Me.DismissedColumn.Name = "Dismissed"
         'ReminderListForm
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -498,4 +507,7 @@ Partial Class ReminderListForm
     Friend WithEvents RepeatColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents RepeatFrequencyColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents StatusColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents RepeatFlagColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents IdColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DismissedColumn As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class

@@ -72,6 +72,7 @@ Partial Class SaleAgingReportForm
         Me.SearchButton = New System.Windows.Forms.Button()
         Me.HintToolTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.SerialColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ClientIdColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.CustomerNameColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.CurrentColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Days1To30Column = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -260,7 +261,7 @@ Partial Class SaleAgingReportForm
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.ReportGrid.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
         Me.ReportGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ReportGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SerialColumn, Me.CustomerNameColumn, Me.CurrentColumn, Me.Days1To30Column, Me.Days31To60Column, Me.Days61To90Column, Me.Days90PlusColumn, Me.TotalColumn})
+        Me.ReportGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SerialColumn, Me.ClientIdColumn, Me.CustomerNameColumn, Me.CurrentColumn, Me.Days1To30Column, Me.Days31To60Column, Me.Days61To90Column, Me.Days90PlusColumn, Me.TotalColumn})
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle2.Font = New System.Drawing.Font("Segoe UI", 9.0!)
@@ -496,6 +497,9 @@ Partial Class SaleAgingReportForm
         Me.SerialColumn.Name = "SNo"
         Me.SerialColumn.ReadOnly = True
         Me.SerialColumn.Width = 55
+        Me.ClientIdColumn.DataPropertyName = "ClientId"
+        Me.ClientIdColumn.Name = "ClientId"
+        Me.ClientIdColumn.Visible = False
         '
         'CustomerNameColumn
         '
@@ -667,6 +671,7 @@ Partial Class SaleAgingReportForm
     Friend WithEvents AgingTypeLabel As System.Windows.Forms.Label
     Friend WithEvents HintToolTip As System.Windows.Forms.ToolTip
     Friend WithEvents SerialColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ClientIdColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents CustomerNameColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents CurrentColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Days1To30Column As System.Windows.Forms.DataGridViewTextBoxColumn

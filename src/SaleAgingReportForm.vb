@@ -384,14 +384,14 @@ Public Class SaleAgingReportForm
             ReportGrid.Visible = True
         End If
 
-        ' Columns 2 to 7 use the "c" format; the en-IN provider gives them the Indian currency
+        ' Columns 3 to 8 use the "c" format; the en-IN provider gives them the Indian currency
         ' symbol and digit grouping.
-        ReportGrid.Columns(2).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         ReportGrid.Columns(3).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         ReportGrid.Columns(4).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         ReportGrid.Columns(5).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         ReportGrid.Columns(6).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         ReportGrid.Columns(7).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
+        ReportGrid.Columns(8).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
 
         ' The template height applies only to rows created after it is set, so it must precede
         ' binding.

@@ -158,6 +158,39 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub LedgerFromTheLedgerButtonIsExportedToPdfAndExcel()
+        Dim id = NewCustomer("Cust SAL42", "9876500042")
+        Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, DrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Sale', 400, 'Sale', '1')", id, Now.Date)
+        Using dlg As New Dialogs("Yes")
+            Try
+                OnModal(Of LedgerSelectForm)(dlg, Sub(s) s.ClientButton.PerformClick())
+                Raise(program.Dashboard.Button08, "OnClick", EventArgs.Empty)
+                Dim search = My.Forms.SearchLedgerForm
+                WaitUntil(Function() Not search.SearchWorker.IsBusy)
+                search.SearchTextBox.Text = "Cust SAL42"
+                search.SearchButton.PerformClick()
+                WaitUntil(Function() Not search.SearchWorker.IsBusy AndAlso search.ResultsGrid.Rows.Count = 1)
+                Run(search, "ResultsGrid_CellClick", New DataGridViewCellEventArgs(0, 0))
+                search.RowContextMenu.Close()
+                search.ViewLedgerMenuItem.PerformClick()
+                Dim ledger = My.Forms.LedgerReportForm
+                WaitUntil(Function() Not ledger.SearchWorker.IsBusy AndAlso ledger.ResultsGrid.Visible)
+                For Each export In {(ledger.PdfExportButton, ".pdf"), (ledger.ExcelExportButton, ".xlsx")}
+                    Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & export.Item2)
+                    OnModal(Of Form)(dlg, Sub(f)
+                                              AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = file
+                                              AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                                          End Sub)
+                    Raise(export.Item1, "OnClick", EventArgs.Empty)
+                    Assert.True(New IO.FileInfo(file).Length > 0, String.Join("|", dlg.Shown))
+                Next
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ReceivePaymentCreditsTheCustomerAndAdvancesTheReceiptNumber()
         Dim id = NewCustomer("Cust SAL35", "9876500035")
         Using dlg As New Dialogs("Yes")
@@ -503,6 +536,8 @@ Public Class CustomersAccountsTests
                 f.TotalPriceTextBox.Text = "100.00"
                 f.ItemTaxCombo.Text = "18"
                 f.AddButton.PerformClick()
+                Dim total = f.ItemsGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(0).FormattedValue) = "TOTAL AMOUNT ")
+                Assert.True(total.Cells(0).Style.Font.Bold)
                 f.SaveButton.PerformClick()
                 Assert.Equal(118D, CDec(Scalar("Select TotalAmount from IndirectExpenses where SupplierName = 'Paper House'")))
             Finally
@@ -716,6 +751,34 @@ Public Class CustomersAccountsTests
                 Run(f, "DeleteLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
                 Assert.Null(Scalar("Select Id from IndirectExpenses where Id = @p0", CInt(id)))
                 Assert.Null(Scalar("Select Id from IndirectExpParticulars where IndirectTranId = @p0", id))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RemindersListDismissesAndDeletesTheTickedReminder()
+        Dim tag = Guid.NewGuid().ToString("N").Substring(0, 8)
+        For Each word In {"Dismiss", "Delete"}
+            Exec("INSERT INTO ReminderRegister (Message, ReminderDate, RepeatAfter, Repeat, Dismissed, CreatedBy, CreatedOn) VALUES (@p0, @p1, '0', 0, 0, 'ADMIN', @p1)", word & " " & tag, Now.Date)
+        Next
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.RemindersMenuItem.PerformClick()
+                Dim f = My.Forms.ReminderListForm
+                For Each word In {"Dismiss", "Delete"}
+                    WaitUntil(Function() Not f.BackgroundLoadWorker.IsBusy)
+                    f.KeywordTextBox.Text = word & " " & tag
+                    f.SearchButton.PerformClick()
+                    WaitUntil(Function() Not f.BackgroundLoadWorker.IsBusy AndAlso f.ReminderGrid.Rows.Count = 1)
+                    f.ReminderGrid.Rows(0).Cells(0).Value = True
+                    f.ReminderGrid.CurrentCell = f.ReminderGrid.Rows(0).Cells(1)
+                    Run(f, word & "Link_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Next
+                WaitUntil(Function() Not f.BackgroundLoadWorker.IsBusy)
+                Assert.Equal(True, Scalar("Select Dismissed from ReminderRegister where Message = @p0", "Dismiss " & tag))
+                Assert.Null(Scalar("Select Id from ReminderRegister where Message = @p0", "Delete " & tag))
             Finally
                 CloseForms()
             End Try

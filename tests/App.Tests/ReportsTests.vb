@@ -74,6 +74,7 @@ Public Class ReportsTests
             {d.MenuItem052, GetType(TcsReceivableReportForm)},
             {d.FirstMenuItem, GetType(SaleAgingReportForm)},
             {d.TenthMenuItem, GetType(PurchaseAgingReportForm)},
+            {d.ProfitLossSummaryMenuItem, GetType(ProfitLossSummaryForm)},
             {d.ItemwiseSalesMenuItem, GetType(ItemwiseSalesReportForm)},
             {d.FourthMenuItem, GetType(ClientwiseSaleSummaryForm)},
             {d.FifthMenuItem, GetType(ItemSaleSummaryForm)},
@@ -116,6 +117,41 @@ Public Class ReportsTests
         Next
         Assert.True(faults.Count = 0, String.Join(vbLf, faults))
     End Sub
+
+    <Fact>
+    Public Sub AgingReportsOpenTheAccountsUnpaidBillsFromItsTotal()
+        Dim name = "Aging " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Scalar("Insert into ClientRegister (ClientId, RegDate, FullName, MobileNo, State, Status, Deleted) values (@p0, @p1, @p0, '9000000009', 'Delhi', 'ACTIVE', 0)", name, Now.Date)
+        Scalar("Insert into SaleInvoices (TranDate, InvoiceNo, InvoiceType, ClientName, TotalAmount, AccountType, AccountId, Status, ShowStatus, Deleted) values (@p1, @p0, 'Non GST', @p0, 45, 'CLIENT', @p0, 'UNPAID', 1, 0)", name, Now.Date.AddDays(-45))
+        Scalar("Insert into SupplierRegister (CompanyName, Status, Deleted) values (@p0, 'ACTIVE', 0)", name)
+        Scalar("Insert into ProductPurchases (PurchaseDate, PBillNo, SupplierId, TotalAmount, Status, ShowStatus, Deleted) select @p1, @p0, Id, 45, 'UNPAID', 1, 0 from SupplierRegister where CompanyName = @p0", name, Now.Date.AddDays(-45))
+        Try
+            Dim sale = Open(Of SaleAgingReportForm)(program.Dashboard.FirstMenuItem)
+            Search(sale, sale.SearchTextBox, name, sale.SearchButton)
+            Assert.Equal(1, DetailRows(sale, sale.ReportGrid, "ReportGrid"))
+            CloseAll()
+            Dim purchase = Open(Of PurchaseAgingReportForm)(program.Dashboard.TenthMenuItem)
+            Search(purchase, purchase.SearchBox, name, purchase.SearchButton)
+            Assert.Equal(1, DetailRows(purchase, purchase.ResultsGrid, "ResultsGrid"))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>Points at and clicks the total of the report's single row; gives the rows of the details window it opens.</summary>
+    Private Shared Function DetailRows(form As Form, grid As DataGridView, handlers As String) As Integer
+        Dim rows = -1
+        Using dlg As New Dialogs("OK")
+            dlg.OnDialog = Sub(f)
+                               If rows >= 0 OrElse f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Any(Function(w) w.FieldType Is GetType(BackgroundWorker) AndAlso CType(w.GetValue(f), BackgroundWorker).IsBusy) Then Return
+                               rows = AllControls(f).OfType(Of DataGridView)().Single().Rows.Count
+                               f.Close()
+                           End Sub
+            Run(form, handlers & "_CellMouseEnter", grid, New DataGridViewCellEventArgs(8, 0))
+            Run(form, handlers & "_CellClick", grid, New DataGridViewCellEventArgs(8, 0))
+        End Using
+        Return rows
+    End Function
 
     <Fact>
     Public Sub GstReportsOpenFromTheirMenuItemsThroughThePeriodSearchAndGstSalesExport()

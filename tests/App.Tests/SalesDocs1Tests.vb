@@ -162,6 +162,7 @@ Public Class SalesDocs1Tests
                 dlg.OnDialog = Nothing
                 ClickRow(search.DeliveryGrid, client, search.GridContextMenu)
                 search.DeleteMenuItem.PerformClick()
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("issued to '" & client & "'"))
                 Assert.Equal("0", Scalar("Select count(*) from DeliveryNoteRegister where ClientName = @p0", client))
             End Using
         Finally

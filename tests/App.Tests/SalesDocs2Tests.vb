@@ -138,6 +138,7 @@ Public Class SalesDocs2Tests
                 form.PrintButton.PerformClick()
             End Using
             AssertPreviewed()
+            Assert.Contains(" No. : " & CStr(Scalar("Select NoteNo from CreditNotes where InvoiceNo = @p0", invoiceNo)) & ")", Application.OpenForms.OfType(Of PrintPreviewForm2)().Single().Text)
             Assert.Equal(40D, CDec(Scalar("Select TotalAmount from CreditNotes where InvoiceNo = @p0", invoiceNo)))
         Finally
             CloseAll()
@@ -178,6 +179,7 @@ Public Class SalesDocs2Tests
                 form.PrintButton.PerformClick()
             End Using
             AssertPreviewed()
+            Assert.Contains(" No. : " & CStr(Scalar("Select NoteNo from DebitNotes where InvoiceNo = @p0", invoiceNo)) & ")", Application.OpenForms.OfType(Of PrintPreviewForm2)().Single().Text)
             Assert.Equal(60D, CDec(Scalar("Select TotalAmount from DebitNotes where InvoiceNo = @p0", invoiceNo)))
         Finally
             CloseAll()

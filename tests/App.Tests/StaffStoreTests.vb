@@ -296,7 +296,7 @@ Public Class StaffStoreTests
     End Sub
 
     <Fact>
-    Public Sub OnlineOrderIsAcceptedFromTheOrderList()
+    Public Sub OnlineOrderIsPrintedAndAcceptedFromTheOrderList()
         Dim order = "O" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Try
             Scalar("Insert into OnlineStore (StoreId, StoreName, BusinessName) values ('S2', 'teststore', 'Test Store')")
@@ -308,12 +308,17 @@ Public Class StaffStoreTests
                 Dim row = FindRow(store.OrdersGrid, order)
                 store.OrdersGrid.CurrentCell = row.Cells(3)
                 dlg.OnDialog = Once(Of OrderDetailsForm)(Sub(f)
-                                                              Run(f, "StatusButton_Click", f.StatusButton, EventArgs.Empty)
-                                                              f.Close()
+                                                              Try
+                                                                  Run(f, "PrintOrderButton_Click", f.PrintOrderButton, EventArgs.Empty)
+                                                                  Run(f, "StatusButton_Click", f.StatusButton, EventArgs.Empty)
+                                                              Finally
+                                                                  f.Close()
+                                                              End Try
                                                           End Sub)
                 Run(store, "OnEditOrderClicked", store.DetailsMenuItem, EventArgs.Empty)
                 WaitForSync(store)
             End Using
+            Assert.Equal(order, Scalar("Select DocumentNo from TmpDocuments"))
             Assert.Equal("ACCEPTED", Scalar("Select Status from OnlineOrders where OrderId = @p0", order))
         Finally
             CloseAll()
