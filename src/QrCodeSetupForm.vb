@@ -616,14 +616,16 @@ Public Class QrCodeSetupForm
         ' This runs only after a successful commit, so it always sees the rows just saved and
         ' never a rolled-back state.
         My.Forms.DashboardForm.LoadSettings()
-        ' The two shared fields are written before the worker thread starts, so the new layout
-        ' flag and the initialized flag are already in place when PrepareReports begins running.
+        ' The layout flag is written before the worker thread starts, so it is in place when
+        ' PrepareReports begins running. Print tables not made yet are made, with the new flag,
+        ' by the next print.
         If ShowQrCodeCheckBox.Checked = True Then InvoicePrinter2._useQrLayout = True Else InvoicePrinter2._useQrLayout = False
-        InvoicePrinter2._tablesInitialized = True
-        ' PrepareReports runs on its own thread, so the form closes at once instead of waiting for
-        ' it to finish.
-        Dim t2 As New Threading.Thread(AddressOf InvoicePrinter2.PrepareReports)
-        t2.Start()
+        If InvoicePrinter2._tablesInitialized = True Then
+            ' PrepareReports runs on its own thread, so the form closes at once instead of waiting for
+            ' it to finish.
+            Dim t2 As New Threading.Thread(AddressOf InvoicePrinter2.PrepareReports)
+            t2.Start()
+        End If
         Me.Close()
 
     End Sub
