@@ -259,7 +259,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 #End If
-    Private Sub ShowBackupSettings(sender As Object, e As EventArgs) Handles Button08.Click
+    Private Sub ShowBackupSettings(sender As Object, e As EventArgs) Handles Button08.Click, AccountLedgerMenuItem.Click, AccountLedgerMenuItem1.Click
         If HasOtherOpenForms() = False Then
             Dim ar As New LedgerSelectForm
             ar.ShowDialog()

@@ -210,8 +210,8 @@ Partial Public Class DashboardForm
                 ' count, highest first.
                 lT.DefaultView.Sort = "Freq DESC"
 
-                ' BeginTransaction requires _connection to be open already. Unlike the lookup
-                ' queries above, this connection is not opened here.
+                ' BeginTransaction requires _connection to be open, as in LogMenuClick.
+                If _connection.State = ConnectionState.Closed Then _connection.Open()
                 Dim lTran = _connection.BeginTransaction
                 Dim lUpdateQuery As String = String.Empty
 

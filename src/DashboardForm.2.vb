@@ -342,6 +342,7 @@ Partial Public Class DashboardForm
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        InitializeLinkTable()
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -155,7 +155,8 @@ Partial Public Class DashboardForm
     ''' <summary>
     ''' Every menu handler calls this first, so a screen opens only when no window other than the
     ''' dashboard and toast messages is open. That keeps one working screen at a time. When no other
-    ''' form is open the loop matches nothing and the result is False.
+    ''' form is open the loop matches nothing and the result is False. A window that closed itself
+    ''' in its own Load stays listed, disposed, under Mono; it is not counted.
     ''' </summary>
     Public Function HasOtherOpenForms() As Boolean
         For Each ofrm As Form In Application.OpenForms
@@ -163,7 +164,7 @@ Partial Public Class DashboardForm
             ' is left out only while its Name stays "frmdashboard", and toast pop-ups only while
             ' theirs stays "ToastMessage". If either Name changes, this returns True whenever that
             ' form is open, and every menu handler below then does nothing.
-            If ofrm.Name <> "frmdashboard" And ofrm.Name <> "ToastMessage" Then
+            If ofrm.Name <> "frmdashboard" And ofrm.Name <> "ToastMessage" And Not ofrm.IsDisposed Then
                 Return True
             End If
         Next
@@ -1355,5 +1356,153 @@ Partial Public Class DashboardForm
                 ItemVariantForm.Show(Me)
             End If
         End If
+    End Sub
+
+    ' The Help menu and the Help button's menu share their items (the layout's CellContextMenu).
+    Private Sub OnSendFeedbackMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem23.Click
+        If HasOtherOpenForms() = False Then
+            If FeedbackForm.Visible = False Then
+                FeedbackForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnLicenseDetailsMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem24.Click
+        If HasOtherOpenForms() = False Then
+            If LicenseDetailsForm.Visible = False Then
+                LicenseDetailsForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnSuggestFeatureMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem25.Click
+        If HasOtherOpenForms() = False Then
+            If SuggestFeatureForm.Visible = False Then
+                SuggestFeatureForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnAboutUsMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem26.Click
+        If HasOtherOpenForms() = False Then
+            If AboutForm.Visible = False Then
+                AboutForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnStartAnydeskMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem29.Click
+        If HasOtherOpenForms() = False Then
+            If RemoteSupportForm.Visible = False Then
+                RemoteSupportForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnLicenseActivationMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem33.Click
+        If HasOtherOpenForms() = False Then
+            If LicenseActivationForm.Visible = False Then
+                ' Opened from the running program, closing it must not end the program.
+                LicenseActivationForm._suppressExit = True
+                LicenseActivationForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnAddCashTransferMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles AddCashTransferMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If CashTransferForm.Visible = False Then
+                CashTransferForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnSearchCashTransfersMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem01.Click
+        If HasOtherOpenForms() = False Then
+            If CashTransferSearchForm.Visible = False Then
+                CashTransferSearchForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Each settings item opens what the settings window's own link or page for that setting opens,
+    ''' under the settings image's right.
+    ''' </summary>
+    Private Sub OnCompanyInformationMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CompanyInformationMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If Not UserRights.IsRestrictedMode Then
+                MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            End If
+            If CompanyInfoForm.Visible = False Then
+                CompanyInfoForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnInvoiceSetupMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles InvoiceSetupMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If Not UserRights.IsRestrictedMode Then
+                MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            End If
+            If HeaderPrintSetupForm.Visible = False Then
+                HeaderPrintSetupForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnPosManagementMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PosManagementMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If Not UserRights.IsRestrictedMode Then
+                MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            End If
+            If PosManagerForm.Visible = False Then
+                PosManagerForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnSmsSetupMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SmsMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If Not UserRights.IsRestrictedMode Then
+                MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            End If
+            If SmsManagerForm.Visible = False Then
+                SmsManagerForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnEmailServerMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles EmailServerMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If Not UserRights.IsRestrictedMode Then
+                MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            End If
+            If EmailManagerForm.Visible = False Then
+                EmailManagerForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnAttendanceMachineSetupMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles AttendanceMachineSetupMenuItem.Click
+        If HasOtherOpenForms() = False Then
+            If Not UserRights.IsRestrictedMode Then
+                MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            End If
+            If DeviceManagementForm.Visible = False Then
+                DeviceManagementForm.Show(Me)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnDatabaseManagementMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DatabaseManagementMenuItem.Click
+        CheckPermissionBeforeOpen(sender, e)
+        If PrintSettingsForm.Visible Then PrintSettingsForm.BackupToolStripMenuItem.PerformClick()
     End Sub
 End Class

@@ -714,7 +714,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub CheckPermissionBeforeOpen(sender As Object, e As EventArgs) Handles ImageSettings.Click
+    Private Sub CheckPermissionBeforeOpen(sender As Object, e As EventArgs) Handles ImageSettings.Click, AppSettingsMenuItem.Click
         If HasOtherOpenForms() = False Then
             If Not UserRights.IsRestrictedMode Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -726,7 +726,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenMenuWindow78(sender As Object, e As EventArgs) Handles GstCalculatorImage.Click
+    Private Sub OpenMenuWindow78(sender As Object, e As EventArgs) Handles GstCalculatorImage.Click, GstCalculatorMenuItem.Click
         If HasOtherOpenForms() = False Then
             If GstCalculatorForm.Visible = False Then
                 GstCalculatorForm.Show(Me)
@@ -821,10 +821,6 @@ Partial Public Class DashboardForm
     Private Sub OnSupplierLoadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         ThirdLabel.Visible = False
 
-        ' Formats the column at index 2 with Indian digit grouping. With a grouping format such as
-        ' N2, 1234567.5 shows as 12,34,567.50.
-        FirstDataGrid.Columns(2).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
-
         ' DataViewRowState.CurrentRows leaves out rows in the Deleted state, so rows dropped by
         ' the Balance filter are not counted even if they are only marked deleted.
         If _salesDataTable.Select("", "", DataViewRowState.CurrentRows).Count <= 0 Then
@@ -845,6 +841,9 @@ Partial Public Class DashboardForm
         ' Set before DataSource so the rows created by binding take the 30-pixel height.
         FirstDataGrid.RowTemplate.Height = 30
         FirstDataGrid.DataSource = _salesDataTable
+        ' Formats the column at index 2 with Indian digit grouping. With a grouping format such as
+        ' N2, 1234567.5 shows as 12,34,567.50.
+        FirstDataGrid.Columns(2).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         ' Relies on column 0 being the Id column from the query. Id is kept in the data but hidden
         ' from view.
         FirstDataGrid.Columns(0).Visible = False

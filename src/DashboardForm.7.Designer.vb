@@ -88,6 +88,9 @@ Partial Public Class DashboardForm
         Me.MenuItem092 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem242 = New System.Windows.Forms.ToolStripMenuItem()
         Me.NineteenthMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AccountLedgerMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddCashTransferMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem01 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MasterMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem16 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem17 = New System.Windows.Forms.ToolStripMenuItem()
@@ -114,7 +117,9 @@ Partial Public Class DashboardForm
         Me.AccountsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CashBookMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DayBookMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AccountLedgerMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem31 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CashReceivedMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DailySummaryMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PaymentRegisterMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TwentySixthMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -125,6 +130,7 @@ Partial Public Class DashboardForm
         Me.SAlesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SearchSalesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ItemwiseSalesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TodaySalesItemwiseMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FirstMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SixthMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FourthMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -166,7 +172,9 @@ Partial Public Class DashboardForm
         Me.StaffMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MonthlySalaryMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CommissionsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TodayAttendanceMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SearchAttendanceMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MonthlyAttendanceMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem36 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExpensesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SearchExpensesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -184,6 +192,8 @@ Partial Public Class DashboardForm
         Me.MenuItem142 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem152 = New System.Windows.Forms.ToolStripMenuItem()
         Me.TwentySeventhMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AnalysisMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BusinessTrendMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem27 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ProductwisePurchasesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.VendorwisePurchasesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -196,11 +206,28 @@ Partial Public Class DashboardForm
         Me.MenuItem05 = New System.Windows.Forms.ToolStripMenuItem()
         Me.RemindersMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SendSmsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GstCalculatorMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem07 = New System.Windows.Forms.ToolStripMenuItem()
         Me.TwentyFourthMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ThirteenthMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SettingsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CompanyInformationMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AppSettingsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.InvoiceSetupMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SmsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EmailServerMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DatabaseManagementMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AttendanceMachineSetupMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PosManagementMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem23 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem24 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem25 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem26 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.MenuItem29 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem33 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TwentyEighthMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me._components)
         Me.CellContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.FirstContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
@@ -539,7 +566,8 @@ Partial Public Class DashboardForm
         'MenuItem19 and the items under it
         '
         Me.MenuItem19.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem062,
-            Me.MenuItem072, Me.MenuItem082, Me.MenuItem092, Me.MenuItem242, Me.NineteenthMenuItem2})
+            Me.MenuItem072, Me.MenuItem082, Me.MenuItem092, Me.MenuItem242, Me.NineteenthMenuItem2,
+            Me.AccountLedgerMenuItem1, Me.AddCashTransferMenuItem, Me.MenuItem01})
         Me.MenuItem19.Name = "BankAccountToolStripMenuItem"
         Me.MenuItem19.Text = "Bank Account"
         Me.MenuItem062.Name = "BankAcToolStripMenuItem"
@@ -554,6 +582,12 @@ Partial Public Class DashboardForm
         Me.MenuItem242.Text = "Income Account"
         Me.NineteenthMenuItem2.Name = "TaxPaymentToolStripMenuItem"
         Me.NineteenthMenuItem2.Text = "Tax Payment"
+        Me.AccountLedgerMenuItem1.Name = "AccountLedgerToolStripMenuItem1"
+        Me.AccountLedgerMenuItem1.Text = "Account Ledger"
+        Me.AddCashTransferMenuItem.Name = "AddCashTransferToolStripMenuItem"
+        Me.AddCashTransferMenuItem.Text = "Add Cash Transfer"
+        Me.MenuItem01.Name = "SearchAndManageCashTransfersToolStripMenuItem"
+        Me.MenuItem01.Text = "Search And Manage Cash Transfers"
         '
         'MasterMenuItem and the items under it
         '
@@ -614,12 +648,12 @@ Partial Public Class DashboardForm
         Me.ReportToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AccountsMenuItem,
             Me.SAlesToolStripMenuItem, Me.PurchasesToolStripMenuItem, Me.InventoryToolStripMenuItem,
             Me.ClientsMenuItem, Me.SupplierMenuItem, Me.StaffMenuItem, Me.ExpensesToolStripMenuItem,
-            Me.SixteenthMenuItem, Me.MenuItem032, Me.MenuItem102})
+            Me.SixteenthMenuItem, Me.MenuItem032, Me.MenuItem102, Me.AnalysisMenuItem})
         Me.ReportToolStripMenuItem.Name = "ReportToolStripMenuItem"
         Me.ReportToolStripMenuItem.Text = "Report"
         Me.AccountsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CashBookMenuItem,
-            Me.DayBookMenuItem, Me.MenuItem31, Me.DailySummaryMenuItem, Me.PaymentRegisterMenuItem,
-            Me.TwentySixthMenuItem, Me.MenuItem06, Me.ProfitLossSummaryMenuItem, Me.ThirtiethMenuItem,
+            Me.DayBookMenuItem, Me.AccountLedgerMenuItem, Me.MenuItem31, Me.CashReceivedMenuItem, Me.DailySummaryMenuItem,
+            Me.PaymentRegisterMenuItem, Me.TwentySixthMenuItem, Me.MenuItem06, Me.ProfitLossSummaryMenuItem, Me.ThirtiethMenuItem,
             Me.TwentyNinthMenuItem})
         Me.AccountsMenuItem.Name = "AccountsToolStripMenuItem"
         Me.AccountsMenuItem.Text = "Accounts"
@@ -627,8 +661,12 @@ Partial Public Class DashboardForm
         Me.CashBookMenuItem.Text = "Cash Book"
         Me.DayBookMenuItem.Name = "DayBookToolStripMenuItem"
         Me.DayBookMenuItem.Text = "Day Book"
+        Me.AccountLedgerMenuItem.Name = "AccountLedgerToolStripMenuItem"
+        Me.AccountLedgerMenuItem.Text = "Account Ledger"
         Me.MenuItem31.Name = "BusinessBookToolStripMenuItem"
         Me.MenuItem31.Text = "Business Book"
+        Me.CashReceivedMenuItem.Name = "CashReceivedToolStripMenuItem"
+        Me.CashReceivedMenuItem.Text = "Cash Received"
         Me.DailySummaryMenuItem.Name = "DailySummaryToolStripMenuItem"
         Me.DailySummaryMenuItem.Text = "Daily Summary"
         Me.PaymentRegisterMenuItem.Name = "PaymentRegisterToolStripMenuItem"
@@ -644,8 +682,8 @@ Partial Public Class DashboardForm
         Me.TwentyNinthMenuItem.Name = "ChartOfAccountsToolStripMenuItem"
         Me.TwentyNinthMenuItem.Text = "Chart Of Accounts"
         Me.SAlesToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SearchSalesMenuItem,
-            Me.ItemwiseSalesMenuItem, Me.FirstMenuItem, Me.SixthMenuItem, Me.FourthMenuItem, Me.FifthMenuItem,
-            Me.FourteenthMenuItem, Me.StockSaleProfitMenuItem, Me.FifteenthMenuItem, Me.TwentyFifthMenuItem,
+            Me.ItemwiseSalesMenuItem, Me.TodaySalesItemwiseMenuItem, Me.FirstMenuItem, Me.SixthMenuItem, Me.FourthMenuItem,
+            Me.FifthMenuItem, Me.FourteenthMenuItem, Me.StockSaleProfitMenuItem, Me.FifteenthMenuItem, Me.TwentyFifthMenuItem,
             Me.TwentyThirdMenuItem, Me.SecondMenuItem, Me.MenuItem27})
         Me.SAlesToolStripMenuItem.Name = "SAlesToolStripMenuItem"
         Me.SAlesToolStripMenuItem.Text = "Sales"
@@ -653,6 +691,8 @@ Partial Public Class DashboardForm
         Me.SearchSalesMenuItem.Text = "Search Sales"
         Me.ItemwiseSalesMenuItem.Name = "ItemwiseSalesToolStripMenuItem"
         Me.ItemwiseSalesMenuItem.Text = "Itemwise Sales"
+        Me.TodaySalesItemwiseMenuItem.Name = "TodaySalesItemwiseToolStripMenuItem"
+        Me.TodaySalesItemwiseMenuItem.Text = "Today Sales Itemwise"
         Me.FirstMenuItem.Name = "SaleAgingToolStripMenuItem"
         Me.FirstMenuItem.Text = "Sale Aging"
         Me.SixthMenuItem.Name = "InvoicewiseSaleSummaryToolStripMenuItem"
@@ -751,15 +791,20 @@ Partial Public Class DashboardForm
         Me.PaymentHistoryMenuItem.Name = "PaymentHistoryToolStripMenuItem"
         Me.PaymentHistoryMenuItem.Text = "Payment History"
         Me.StaffMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MonthlySalaryMenuItem,
-            Me.CommissionsMenuItem, Me.SearchAttendanceMenuItem, Me.MenuItem36})
+            Me.CommissionsMenuItem, Me.TodayAttendanceMenuItem, Me.SearchAttendanceMenuItem, Me.MonthlyAttendanceMenuItem,
+            Me.MenuItem36})
         Me.StaffMenuItem.Name = "StaffToolStripMenuItem"
         Me.StaffMenuItem.Text = "Staff"
         Me.MonthlySalaryMenuItem.Name = "MonthlySalaryToolStripMenuItem"
         Me.MonthlySalaryMenuItem.Text = "Monthly Salary"
         Me.CommissionsMenuItem.Name = "CommissionsToolStripMenuItem"
         Me.CommissionsMenuItem.Text = "Commissions"
+        Me.TodayAttendanceMenuItem.Name = "TodayAttendanceToolStripMenuItem1"
+        Me.TodayAttendanceMenuItem.Text = "Today Attendance"
         Me.SearchAttendanceMenuItem.Name = "SearchAttendanceToolStripMenuItem"
         Me.SearchAttendanceMenuItem.Text = "Search Attendance"
+        Me.MonthlyAttendanceMenuItem.Name = "MonthlyAttendanceToolStripMenuItem"
+        Me.MonthlyAttendanceMenuItem.Text = "Monthly Attendance"
         Me.MenuItem36.Name = "PaymentHistoryToolStripMenuItem2"
         Me.MenuItem36.Text = "Payment History"
         Me.ExpensesToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SearchExpensesToolStripMenuItem,
@@ -804,11 +849,16 @@ Partial Public Class DashboardForm
         Me.MenuItem152.Text = "Compatible Purchase"
         Me.TwentySeventhMenuItem2.Name = "CompatibleExpenseToolStripMenuItem1"
         Me.TwentySeventhMenuItem2.Text = "Compatible Expense"
+        Me.AnalysisMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BusinessTrendMenuItem})
+        Me.AnalysisMenuItem.Name = "AnalysisToolStripMenuItem"
+        Me.AnalysisMenuItem.Text = "Analysis"
+        Me.BusinessTrendMenuItem.Name = "BusinessTrendToolStripMenuItem"
+        Me.BusinessTrendMenuItem.Text = "Business Trend"
         '
         'ToolsMenuItem and the items under it
         '
         Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem03,
-            Me.RemindersMenuItem, Me.SendSmsMenuItem, Me.MenuItem07, Me.TwentyFourthMenuItem})
+            Me.RemindersMenuItem, Me.SendSmsMenuItem, Me.GstCalculatorMenuItem, Me.MenuItem07, Me.TwentyFourthMenuItem})
         Me.ToolsMenuItem.Name = "ToolsToolStripMenuItem"
         Me.ToolsMenuItem.Text = "Tools"
         Me.MenuItem03.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem04, Me.MenuItem05})
@@ -822,6 +872,8 @@ Partial Public Class DashboardForm
         Me.RemindersMenuItem.Text = "Reminders"
         Me.SendSmsMenuItem.Name = "SendSMSToolStripMenuItem"
         Me.SendSmsMenuItem.Text = "Send SMS"
+        Me.GstCalculatorMenuItem.Name = "GSTCalculatorToolStripMenuItem"
+        Me.GstCalculatorMenuItem.Text = "GST Calculator"
         Me.MenuItem07.Name = "BarcodeGeneratorToolStripMenuItem"
         Me.MenuItem07.Text = "Barcode Generator"
         Me.TwentyFourthMenuItem.Name = "ItemVariantToolStripMenuItem"
@@ -832,19 +884,56 @@ Partial Public Class DashboardForm
         Me.ThirteenthMenuItem.Name = "OnlineStoreToolStripMenuItem"
         Me.ThirteenthMenuItem.Text = "Online Store"
         '
-        'SettingsMenuItem
+        'SettingsMenuItem and the items under it
         '
+        Me.SettingsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CompanyInformationMenuItem,
+            Me.AppSettingsMenuItem, Me.InvoiceSetupMenuItem, Me.SmsMenuItem, Me.EmailServerMenuItem,
+            Me.DatabaseManagementMenuItem, Me.AttendanceMachineSetupMenuItem, Me.PosManagementMenuItem})
         Me.SettingsMenuItem.Name = "SettingsToolStripMenuItem"
         Me.SettingsMenuItem.Text = "Settings"
+        Me.CompanyInformationMenuItem.Name = "CompanyInformationToolStripMenuItem"
+        Me.CompanyInformationMenuItem.Text = "Company Information"
+        Me.AppSettingsMenuItem.Name = "AppSettingsToolStripMenuItem"
+        Me.AppSettingsMenuItem.Text = "App Settings"
+        Me.InvoiceSetupMenuItem.Name = "InvoiceSetupToolStripMenuItem"
+        Me.InvoiceSetupMenuItem.Text = "Invoice Setup"
+        Me.SmsMenuItem.Name = "SMSToolStripMenuItem1"
+        Me.SmsMenuItem.Text = "SMS"
+        Me.EmailServerMenuItem.Name = "EmailServerToolStripMenuItem"
+        Me.EmailServerMenuItem.Text = "Email Server"
+        Me.DatabaseManagementMenuItem.Name = "DatabaseManagementToolStripMenuItem"
+        Me.DatabaseManagementMenuItem.Text = "Database Management"
+        Me.AttendanceMachineSetupMenuItem.Name = "AttendanceMachineSetupToolStripMenuItem"
+        Me.AttendanceMachineSetupMenuItem.Text = "Attendance Machine Setup"
+        Me.PosManagementMenuItem.Name = "PoSManagementToolStripMenuItem"
+        Me.PosManagementMenuItem.Text = "PoS Management"
         '
-        'HelpMenuItem
+        'HelpMenuItem: its items are the Help button's menu, CellContextMenu
         '
+        Me.HelpMenuItem.DropDown = Me.CellContextMenu
         Me.HelpMenuItem.Name = "HelpToolStripMenuItem"
         Me.HelpMenuItem.Text = "Help"
         '
         'CellContextMenu, FirstContextMenu, RowContextMenu, SecondContextMenu
         '
+        Me.CellContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem23, Me.MenuItem24,
+            Me.MenuItem25, Me.MenuItem26, Me.MenuSeparator, Me.MenuItem29, Me.MenuItem33, Me.TwentyEighthMenuItem})
         Me.CellContextMenu.Name = "ContextMenuStripHelp"
+        Me.MenuItem23.Name = "SendFeedbackToolStripMenuItem1"
+        Me.MenuItem23.Text = "Send Feedback"
+        Me.MenuItem24.Name = "LicenseDetailsToolStripMenuItem1"
+        Me.MenuItem24.Text = "License Details"
+        Me.MenuItem25.Name = "SuggestFeatureToolStripMenuItem1"
+        Me.MenuItem25.Text = "Suggest Feature"
+        Me.MenuItem26.Name = "AboutUsToolStripMenuItem"
+        Me.MenuItem26.Text = "About Us"
+        Me.MenuSeparator.Name = "ToolStripSeparator10"
+        Me.MenuItem29.Name = "StartAnydeskToolStripMenuItem"
+        Me.MenuItem29.Text = "Start Anydesk"
+        Me.MenuItem33.Name = "LicenseActivationToolStripMenuItem"
+        Me.MenuItem33.Text = "License Activation"
+        Me.TwentyEighthMenuItem.Name = "VideoTutorialsToolStripMenuItem"
+        Me.TwentyEighthMenuItem.Text = "Video Tutorials"
         Me.FirstContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TwentyFifthMenuItem2})
         Me.FirstContextMenu.Name = "ContextMenuStripCloud"
         Me.TwentyFifthMenuItem2.Name = "RestoreDataToolStripMenuItem"
@@ -870,6 +959,7 @@ Partial Public Class DashboardForm
         '
         Me.SearchTypeComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.SearchTypeComboBox.Items.AddRange(New Object() {"Search in Invoice", "Search in Customer", "Search in Supplier", "Search in Stock", "Search in Tag"})
+        Me.SearchTypeComboBox.SelectedIndex = 0
         Me.SearchTypeComboBox.Name = "cmbSearchType"
         Me.SearchTypeComboBox.Size = New System.Drawing.Size(150, 21)
         '
@@ -1125,6 +1215,9 @@ Partial Public Class DashboardForm
         Me.RecentInsightsTypeComboBox.Size = New System.Drawing.Size(240, 21)
         Me.InsightsDateFilterComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.InsightsDateFilterComboBox.Items.AddRange(New Object() {"Last 30 days", "Last 90 days"})
+        ' The type list's handler reads the period list, so the period is chosen first.
+        Me.InsightsDateFilterComboBox.SelectedIndex = 0
+        Me.RecentInsightsTypeComboBox.SelectedIndex = 0
         Me.InsightsDateFilterComboBox.Name = "cmbInsightsDateFilter"
         Me.RefreshInsightsButton.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.RefreshInsightsButton.Name = "btnRefreshInsights"
@@ -1149,6 +1242,8 @@ Partial Public Class DashboardForm
         Me.RecentActivityTypeComboBox.Name = "cmbRecentActivityType"
         Me.RecentActivityDateFilterComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.RecentActivityDateFilterComboBox.Items.AddRange(New Object() {"Last 30 days", "Last 90 days"})
+        Me.RecentActivityDateFilterComboBox.SelectedIndex = 0
+        Me.RecentActivityTypeComboBox.SelectedIndex = 0
         Me.RecentActivityDateFilterComboBox.Name = "cmbRecentActivityDateFilter"
         Me.RefreshRecentActivityButton.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.RefreshRecentActivityButton.Name = "btnRefreshRecentActivity"

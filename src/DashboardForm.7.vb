@@ -91,7 +91,6 @@ Partial Public Class DashboardForm
 	Private Sub OnDailyTransactionsCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
 		' en-IN uses Indian digit grouping when the column format has separators. For example,
 		' 1234567 shows as 12,34,567.
-		SecondDataGrid.Columns(2).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
 		If _customerTable.Rows.Count <= 0 Then
 			FifthPictureBox.Visible = True
 			SecondDataGrid.Visible = False
@@ -107,6 +106,7 @@ Partial Public Class DashboardForm
 
 		SecondDataGrid.RowTemplate.Height = 30
 		SecondDataGrid.DataSource = _customerTable
+		SecondDataGrid.Columns(2).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
 	End Sub
 
 	Private Sub ClearDailyTransactionsSelection(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles SecondDataGrid.DataBindingComplete
@@ -168,7 +168,6 @@ Partial Public Class DashboardForm
 
 	Private Sub OnClientBalancesCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
 		SecondLabel.Visible = False
-		ResultsGrid.Columns(2).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
 		' Select over CurrentRows skips rows marked Deleted but not yet accepted. Rows.Count would
 		' still count those.
 		If _clientBalances.Select("", "", DataViewRowState.CurrentRows).Count() <= 0 Then
@@ -188,6 +187,7 @@ Partial Public Class DashboardForm
 
 		ResultsGrid.RowTemplate.Height = 30
 		ResultsGrid.DataSource = _clientBalances
+		ResultsGrid.Columns(2).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
 		' Column 0 is ClientId. It is hidden but must stay first, because ShowRowActionMenu reads
 		' Cells(0).
 		ResultsGrid.Columns(0).Visible = False
@@ -266,9 +266,9 @@ Partial Public Class DashboardForm
 			DataGridViewAmtRec.Visible = False
 		End If
 
-		DataGridViewAmtRec.Columns(2).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
 		DataGridViewAmtRec.RowTemplate.Height = 30
 		DataGridViewAmtRec.DataSource = _expenseDataTable
+		DataGridViewAmtRec.Columns(2).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
 	End Sub
 
 	Private Sub ClearTransactionsSelection(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles DataGridViewAmtRec.DataBindingComplete
@@ -324,10 +324,10 @@ Partial Public Class DashboardForm
 			AlertsGrid.Visible = False
 		End If
 
-		' Column 4 is the fifth selected column, ChequeNo.
-		AlertsGrid.Columns(4).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
 		AlertsGrid.RowTemplate.Height = 30
 		AlertsGrid.DataSource = _alerts
+		' Column 4 is the fifth selected column, ChequeNo.
+		AlertsGrid.Columns(4).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
 	End Sub
 
 	Private Sub ClearAlertsSelection(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles AlertsGrid.DataBindingComplete

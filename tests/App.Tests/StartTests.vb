@@ -36,6 +36,8 @@ Public Class StartTests
         {"BankAcToolStripMenuItem", "BankAccountForm"}, {"CapitalAcToolStripMenuItem", "CapitalAccountForm"},
         {"AssetAcToolStripMenuItem", "AssetAccountForm"}, {"LoanAcToolStripMenuItem", "LoanAccountForm"},
         {"IncomeAccountToolStripMenuItem", "OtherIncomeForm"}, {"TaxPaymentToolStripMenuItem", "TaxPaymentForm"},
+        {"AccountLedgerToolStripMenuItem1", "LedgerSelectForm"}, {"AddCashTransferToolStripMenuItem", "CashTransferForm"},
+        {"SearchAndManageCashTransfersToolStripMenuItem", "CashTransferSearchForm"},
         {"AddProductToolStripMenuItem1", "ProductEntryForm"}, {"AddServiceToolStripMenuItem1", "ServiceMasterForm"},
         {"SearchAndManageItemsToolStripMenuItem", "ItemSearchForm"}, {"AddDiscountSchemeToolStripMenuItem", "AddDiscountSchemeForm"},
         {"SearchAndManageDiscountSchemesToolStripMenuItem", "DiscountSchemeSearchForm"}, {"BrandMasterToolStripMenuItem", "BrandMasterForm"},
@@ -47,11 +49,13 @@ Public Class StartTests
         {"KitchenMasterToolStripMenuItem", "KitchenMasterForm"}, {"TableMasterToolStripMenuItem1", "TableMasterForm"},
         {"CashBookToolStripMenuItem", "CashBookReportForm"},
         {"DayBookToolStripMenuItem", ""}, ' its handler's body is hidden
-        {"BusinessBookToolStripMenuItem", "BusinessBookReport"}, {"DailySummaryToolStripMenuItem", "DailySummaryReportForm"},
+        {"AccountLedgerToolStripMenuItem", "LedgerSelectForm"}, {"BusinessBookToolStripMenuItem", "BusinessBookReport"},
+        {"CashReceivedToolStripMenuItem", "PaymentReceivedReportForm"}, {"DailySummaryToolStripMenuItem", "DailySummaryReportForm"},
         {"PaymentRegisterToolStripMenuItem", "PaymentReceivedReportForm"}, {"PaymentPaidToolStripMenuItem", "PaymentOutReportForm"},
         {"InputOutputTaxToolStripMenuItem", "InputOutputTaxReportForm"}, {"ProfitLossSummaryToolStripMenuItem", "ProfitLossSummaryForm"},
         {"BalanceSheetToolStripMenuItem", "BalanceSheetForm"}, {"ChartOfAccountsToolStripMenuItem", "ChartOfAccountsReport"},
         {"SearchSalesToolStripMenuItem", "SalesReportForm"}, {"ItemwiseSalesToolStripMenuItem", "ItemwiseSalesReportForm"},
+        {"TodaySalesItemwiseToolStripMenuItem", ""}, ' its handler's body is hidden
         {"SaleAgingToolStripMenuItem", "SaleAgingReportForm"}, {"InvoicewiseSaleSummaryToolStripMenuItem", "InvoicewiseSaleSummaryForm"},
         {"ClientwiseSaleSummaryToolStripMenuItem", "ClientwiseSaleSummaryForm"}, {"ItemwiseSaleSummaryToolStripMenuItem", "ItemSaleSummaryForm"},
         {"InvoicewiseProfitMarginToolStripMenuItem", "InventoryForm"}, {"StockSaleProfitToolStripMenuItem", "ItemwiseProfitForm"},
@@ -72,18 +76,27 @@ Public Class StartTests
         {"PaymentHistoryToolStripMenuItem1", "ClientPaymentHistoryForm"}, {"ClientAccountBalancesToolStripMenuItem", "ClientBalanceReportForm"},
         {"SupplierAccountToolStripMenuItem", "SupplierBalanceReport"}, {"PaymentHistoryToolStripMenuItem", "SupplierPaymentHistoryForm"},
         {"MonthlySalaryToolStripMenuItem", "StaffSalaryReportForm"}, {"CommissionsToolStripMenuItem", "StaffCommissionReportForm"},
-        {"SearchAttendanceToolStripMenuItem", "StaffAttendanceReportForm"}, {"PaymentHistoryToolStripMenuItem2", "StaffPaymentHistoryForm"},
+        {"TodayAttendanceToolStripMenuItem1", ""}, {"SearchAttendanceToolStripMenuItem", "StaffAttendanceReportForm"},
+        {"MonthlyAttendanceToolStripMenuItem", ""}, ' these two handlers' bodies are hidden
+        {"PaymentHistoryToolStripMenuItem2", "StaffPaymentHistoryForm"},
         {"SearchExpensesToolStripMenuItem", "ExpenseReportForm"}, {"SearchIndirectExpensesToolStripMenuItem", "IndirectExpensesReportForm"},
         {"EarnedPointsToolStripMenuItem1", "EarnedPointsReportForm"}, {"UsedPointsToolStripMenuItem1", "UsedPointsReportForm"},
         {"TCSPayablesToolStripMenuItem", "TcsPayableReportForm"}, {"TCSReceivablesToolStripMenuItem", "TcsReceivableReportForm"},
         {"GSTR1ToolStripMenuItem1", ""}, ' the GSTR-1 form stays out of the build
         {"GSTR3BToolStripMenuItem1", "GstSearchForm"}, {"CompatibleSaleToolStripMenuItem1", "GstSearchForm"},
         {"CompatiblePurchaseToolStripMenuItem2", "GstSearchForm"}, {"CompatibleExpenseToolStripMenuItem1", "GstSearchForm"},
+        {"BusinessTrendToolStripMenuItem", "BusinessAnalysisForm"},
         {"ProductsToolStripMenuItem", "ImportProductForm"}, {"ClientsToolStripMenuItem1", "ImportCustomersForm"},
         {"RemindersToolStripMenuItem", "ReminderListForm"}, {"SendSMSToolStripMenuItem", "SmsSenderForm"},
+        {"GSTCalculatorToolStripMenuItem", "GstCalculatorForm"},
         {"BarcodeGeneratorToolStripMenuItem", "BarcodeForm"}, {"ItemVariantToolStripMenuItem", "ItemVariantForm"},
-        {"SettingsToolStripMenuItem", ""}, ' no handler; the settings window opens from the settings image
-        {"HelpToolStripMenuItem", ""}} ' the window that its text picks is not in the program
+        {"CompanyInformationToolStripMenuItem", "CompanyInfoForm"}, {"AppSettingsToolStripMenuItem", "PrintSettingsForm"},
+        {"InvoiceSetupToolStripMenuItem", "HeaderPrintSetupForm"}, {"SMSToolStripMenuItem1", "SmsManagerForm"},
+        {"EmailServerToolStripMenuItem", "EmailManagerForm"}, {"DatabaseManagementToolStripMenuItem", "PrintSettingsForm"},
+        {"AttendanceMachineSetupToolStripMenuItem", "DeviceManagementForm"}, {"PoSManagementToolStripMenuItem", "PosManagerForm"},
+        {"SendFeedbackToolStripMenuItem1", "FeedbackForm"}, {"LicenseDetailsToolStripMenuItem1", "LicenseDetailsForm"},
+        {"SuggestFeatureToolStripMenuItem1", "SuggestFeatureForm"}, {"AboutUsToolStripMenuItem", "AboutForm"},
+        {"StartAnydeskToolStripMenuItem", "RemoteSupportForm"}, {"LicenseActivationToolStripMenuItem", "LicenseActivationForm"}}
 
     ''' <summary>The quick buttons and images, by name, with the form each opens.</summary>
     Private Shared ReadOnly QuickForms As New Dictionary(Of String, String) From {
@@ -119,8 +132,9 @@ Public Class StartTests
 
     <Fact>
     Public Sub EachMenuItemOpensItsForm()
-        ' The online store item's route rests on edition flags and store rows that other tests' forms change; it is left out.
-        Dim opened = Leaves(program.Dashboard.MenuStrip1.Items).Where(Function(item) item.Name <> "OnlineStoreToolStripMenuItem").Select(Function(item) item.Name & " " & OpenedBy(Sub() item.PerformClick())).ToList()
+        ' The online store item's route rests on edition flags and store rows that other tests' forms change, and video
+        ' tutorials opens a web page; they are left out.
+        Dim opened = Leaves(program.Dashboard.MenuStrip1.Items).Where(Function(item) item.Name <> "OnlineStoreToolStripMenuItem" AndAlso item.Name <> "VideoTutorialsToolStripMenuItem").Select(Function(item) item.Name & " " & OpenedBy(Sub() item.PerformClick())).ToList()
         Assert.Equal(MenuForms.Select(Function(p) p.Key & " " & p.Value), opened)
     End Sub
 
@@ -164,6 +178,62 @@ Public Class StartTests
         Dialogs.Pump(3000)
         Assert.Equal(DashboardQueries.GetCounters()("invoice.unpaid.count"), d.UnpaidInvoiceLabel.Text)
         Assert.Equal(DashboardQueries.GetSummary("Today")("amount.paid"), d.QuickAmountPaidLabel.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SearchFavouritesAndTheDueTabsShowTheirRowsFromTheStart()
+        Dim d = program.Dashboard
+        Dim name = "Due " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Scalar("Insert into SaleInvoices (TranDate, InvoiceNo, InvoiceType, ClientName, SubTotalAmount, TotalAmount, AccountType, Deleted, DocTaxMethod, ClientState) values (@p0, @p1, 'Non GST', @p1, 500, 500, 'CASH', 0, '0', 'Andhra Pradesh')", Now.Date, name)
+        Scalar("Insert into SaleInvoiceParticulars (InvTranId, InvoiceNo, ItemName, Qty, Amount, Deleted) select Id, InvoiceNo, 'Item', '1', 500, 0 from SaleInvoices where InvoiceNo = @p0", name)
+        Scalar("Insert into ClientRegister (ClientId, FullName, MobileNo, Deleted) values (@p0, @p0, '99', 0)", name)
+        Scalar("Insert into AlertRegister (AccountId, AlertDate, Amount, PayType, ChequeNo, Deleted) values (@p0, @p1, 500, 'Cheque', '1', 0)", name, Now)
+        Scalar("Insert into PaymentRegister (TranDate, Amount, AccountType, AccountId, FullName, Description, Deleted) values (@p1, 200, 'CLIENT', @p0, @p0, 'Payment', 0)", name, Now)
+        Scalar("Insert into SupplierRegister (CompanyName, Deleted) values (@p0, 0)", name)
+        Dim supplier = CStr(Scalar("Select Id from SupplierRegister where CompanyName = @p0", name))
+        Scalar("Insert into PaymentRegister (TranDate, Amount, AccountType, AccountId, Deleted) values (@p1, 300, 'SUPPLIER', @p0, 0)", supplier, Now)
+        For Each account In {"CLIENT " & name, "SUPPLIER " & supplier}
+            Scalar("Insert into AccountRegister (AccountType, AccountId, TranDate, DrAmt, CrAmt, TranType, Deleted) values (@p0, @p1, @p2, 700, 0, 'Purchase', 0)", account.Split({" "c}, 2)(0), account.Split({" "c}, 2)(1), Now)
+        Next
+        For i = 1 To 5
+            Scalar("Insert into FavouriteLogs (LinkName, PageName, TranDate, DaySlab, CreatedBy) values ('CashBookToolStripMenuItem', 'Cash Book', @p0, '1', @p1)", Now, Defaults.CompanyName)
+        Next
+        Using New Dialogs()
+            d._txtkeyword.Text = name
+            Raise(d._btnsearch, "OnClick", EventArgs.Empty)
+            Dim list = My.Forms.InvoiceListForm
+            Dim shows = Function(grid As DataGridView) grid.Rows.Cast(Of DataGridViewRow)().Any(Function(r) r.Cells.Cast(Of DataGridViewCell)().Any(Function(c) name.Equals(c.Value)))
+            Do While list.LoadGridWorker.IsBusy
+                Dialogs.Pump(50)
+            Loop
+            Assert.True(shows(list.ResultsGrid))
+            list.Close()
+            Raise(d.SecondButton, "OnClick", EventArgs.Empty)
+            Dim favourite = d.SecondContextMenu.Items.Cast(Of ToolStripItem)().First(Function(item) item.Text = "Cash Book")
+            Assert.Equal("CashBookReportForm", OpenedBy(Sub() Raise(d.SecondContextMenu, "OnItemClicked", New ToolStripItemClickedEventArgs(favourite))))
+            d.SecondContextMenu.Close()
+            For Each page In {d.AmountDueTab, d.FirstTabPage, d.TabPageAmtRec, d.SecondTabPage, d.AlertsTab}
+                d.TabControl1.SelectedTab = page
+                Raise(page, "OnEnter", EventArgs.Empty)
+                Dim grid = page.Controls.OfType(Of DataGridView)().Single()
+                Dim until = DateTime.Now.AddSeconds(5)
+                Do Until shows(grid) OrElse DateTime.Now > until
+                    Dialogs.Pump(50)
+                Loop
+                Assert.True(shows(grid) AndAlso grid.Visible, page.Text)
+            Next
+            d.TabControl1.SelectedTab = d.AmountDueTab
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AWindowClosedInItsLoadLeavesTheMenusWorking()
+        Dim d = program.Dashboard
+        d.SearchTypeComboBox.SelectedItem = "Search in Tag"
+        d._txtkeyword.Text = "NO-SUCH-TAG"
+        Raise(d._btnsearch, "OnClick", EventArgs.Empty)
+        d.SearchTypeComboBox.SelectedIndex = 0
+        Assert.Equal("CashBookReportForm", OpenedBy(Sub() d.CashBookMenuItem.PerformClick()))
     End Sub
 
     Private Shared Iterator Function Leaves(items As ToolStripItemCollection) As IEnumerable(Of ToolStripMenuItem)
