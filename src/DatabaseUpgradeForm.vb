@@ -170,6 +170,7 @@ Partial Public Class DatabaseUpgradeForm
 
                     DatabaseLogging.LogEvent("User '" + Defaults.CompanyName + "' logged in successfully", "Security", "Login")
                     My.Forms.DashboardForm.CompanyCode = BillingData.ComponentCode
+                    My.Forms.DashboardForm.LoadSettings()
                     My.Forms.DashboardForm.Show()
                     _isLoaded = True
                     Me.Close()

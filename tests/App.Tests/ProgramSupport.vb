@@ -32,6 +32,11 @@ Public Class ProgramFixture
             login.LoginButton.PerformClick()
         End Using
         Dashboard = My.Forms.DashboardForm
+        ' The tests are written for bills printed without a preview and saves without confirmation messages: the data
+        ' file is given these two settings, read again as the settings window reads them after a save.
+        Scalar("Update AppSettings set DirectPrint = 1")
+        Scalar("Insert into AppConfig (ConfigType, ConfigValue) values ('SHOW CONFIRMATION', 'NO')")
+        Dashboard.LoadSettings()
     End Sub
 End Class
 

@@ -59,6 +59,34 @@ Public Class SettingsAdminTests
     End Sub
 
     <Fact>
+    Public Sub SavedSettingsApplyWhenTheUserSignsInAgain()
+        Dim saved = SettingsRows()
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim settings = OpenSettings()
+                If CBool(Scalar("Select NegativeSale from AppSettings")) Then Raise(settings.ImgGeneralNegativeStockSale, "OnClick", EventArgs.Empty)
+                If Scalar("Select ConfigValue from AppConfig where ConfigType = 'SHOW CONFIRMATION'") = "NO" Then Raise(settings.GeneralTaskConfirmationButton, "OnClick", EventArgs.Empty)
+                settings.CmbGeneralUom.Text = "box"
+                settings.Close()
+                ' Signing out restarts the program: its main window starts again with its first values.
+                Dim dash = program.Dashboard
+                dash.NegativeStockSaleAllowed = True : dash.DefaultUnit = "" : dash.ConfirmActions = False
+                Dim login = My.Forms.DatabaseUpgradeForm
+                login.Show()
+                login.UserNameTextBox.Text = "ADMIN"
+                login.PasswordTextBox.Text = "admin"
+                login.LoginButton.PerformClick()
+                Assert.False(dash.NegativeStockSaleAllowed)
+                Assert.Equal("BOX", dash.DefaultUnit)
+                Assert.True(dash.ConfirmActions)
+            Finally
+                CloseForms()
+                RestoreSettings(saved)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CompanyInformationIsSavedFromTheSettingsWindow()
         Dim name = "Shop " & Guid.NewGuid().ToString("N").Substring(0, 8)
         Using dlg As New Dialogs("Yes")
