@@ -109,11 +109,13 @@ Public Class StaffPaymentForm
 
     ''' <summary>
     ''' IsBusy is already false here, so a close requested during the load can now pass FormClosing.
+    ''' The form that FormClosing disabled is enabled first, as a disabled window ignores Close.
     ''' The flag is cleared afterwards so that a close the user cancels does not repeat after a
     ''' later load.
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundLoadGrid.RunWorkerCompleted
         If IsExitConfirmNeeded Then
+            Me.Enabled = True
             Me.Close()
             IsExitConfirmNeeded = False
             Return

@@ -186,6 +186,9 @@ Public Class StaffStoreTests
             Dim id = NewStaff()
             Dim account = Application.OpenForms.OfType(Of StaffAccountForm)().Single()
             account.PaymentButton.PerformClick()
+            ' Closed while its list loads, the payment window closes when the load ends.
+            CloseWindows(Application.OpenForms.OfType(Of StaffPaymentForm)())
+            account.PaymentButton.PerformClick()
             Dim payment = Application.OpenForms.OfType(Of StaffPaymentForm)().Single()
             payment.AmountBox.Text = "750"
             payment.RemarksBox.Text = "R" & id
@@ -270,8 +273,8 @@ Public Class StaffStoreTests
             End Using
             Assert.Equal("0", Scalar("Select count(*) from OnlineStoreCoupons where CouponCode = @p0", name))
         Finally
-            CloseAll()
             CloseStore()
+            CloseAll()
             Scalar("Delete from OnlineStore where StoreId = 'S1'")
         End Try
     End Sub
@@ -321,8 +324,8 @@ Public Class StaffStoreTests
             Assert.Equal(order, Scalar("Select DocumentNo from TmpDocuments"))
             Assert.Equal("ACCEPTED", Scalar("Select Status from OnlineOrders where OrderId = @p0", order))
         Finally
-            CloseAll()
             CloseStore()
+            CloseAll()
             Scalar("Delete from OnlineStore where StoreId = 'S2'")
         End Try
     End Sub
@@ -349,16 +352,19 @@ Public Class StaffStoreTests
         Dialogs.Pump(300)
     End Sub
 
-    ''' <summary>Closes the store window, which its failed sync may have hidden.</summary>
+    ''' <summary>
+    ''' Closes the store window, which its failed sync may have hidden. With a sync pending, its first close fails in
+    ''' its own handler (it cancels a worker that does not allow it) and the second closes it.
+    ''' </summary>
     Private Shared Sub CloseStore()
-        Using dlg As New Dialogs("Yes")
-            For Each store In Application.OpenForms.OfType(Of OnlineStoreForm)().ToList()
-                WaitForSync(store)
-                store.Close()
-            Next
-            Dialogs.Pump(100)
+        Dim stores = Application.OpenForms.OfType(Of OnlineStoreForm)().ToList()
+        Using New Dialogs("Yes")
+            stores.ForEach(Sub(store)
+                               WaitForSync(store)
+                               store.Close()
+                           End Sub)
         End Using
-        Assert.Empty(Application.OpenForms.OfType(Of OnlineStoreForm)())
+        CloseWindows(stores)
     End Sub
 
     Private Shared Function Open(Of T As Form)(item As ToolStripMenuItem) As T
@@ -425,11 +431,20 @@ Public Class StaffStoreTests
 
     Private Sub CloseAll()
         ProgramFixture.Errors.Clear()
-        Using New Dialogs("Yes")
-            For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard AndAlso x.Visible).ToList()
-                f.Close()
-            Next
-            Dialogs.Pump(100)
+        CloseWindows(Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard AndAlso x.Visible))
+    End Sub
+
+    ''' <summary>Closes the windows and waits until each has closed (one closed while its worker runs closes when it ends).</summary>
+    Private Shared Sub CloseWindows(forms As IEnumerable(Of Form))
+        Dim windows = forms.ToList()
+        Using dlg As New Dialogs("Yes")
+            windows.ForEach(Sub(f) f.Close())
+            Dim until = DateTime.Now.AddSeconds(10)
+            Do
+                Dialogs.Pump(100)
+                windows.RemoveAll(Function(f) f.IsDisposed OrElse Not Application.OpenForms.Cast(Of Form)().Contains(f))
+            Loop While windows.Count > 0 AndAlso DateTime.Now < until
+            If windows.Count > 0 Then Throw New Xunit.Sdk.XunitException("Still open: " & String.Join(", ", windows.Select(Function(f) f.Name)) & " " & String.Join(" | ", dlg.Shown))
         End Using
     End Sub
 End Class
