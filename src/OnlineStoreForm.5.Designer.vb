@@ -57,7 +57,7 @@ Partial Class OnlineStoreForm
         PromoDetailLabel = New Label With {.Name = "PromoDetailLabel", .Text = "Revamp the workflow of your online store's order management, covering everything from shipping to returns."}
         UpgradeNowLabel = New Label With {.Name = "UpgradeNowLabel", .Text = "Upgrade now"}
         HelpToolTip = New ToolTip(_components)
-        SyncWorker = New System.ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}
+        SyncWorker = New System.ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True, .WorkerSupportsCancellation = True}
 
         ' Orders, with the store's figures for a period above them
         OnlineOrdersPanel = New Panel With {.Name = "OnlineOrdersPanel", .Dock = DockStyle.Fill}

@@ -353,17 +353,11 @@ Public Class StaffStoreTests
     End Sub
 
     ''' <summary>
-    ''' Closes the store window, which its failed sync may have hidden. With a sync pending, its first close fails in
-    ''' its own handler (it cancels a worker that does not allow it) and the second closes it.
+    ''' Closes the store window, which its failed sync may have hidden, answering Yes to close it with a sync pending.
     ''' </summary>
     Private Shared Sub CloseStore()
         Dim stores = Application.OpenForms.OfType(Of OnlineStoreForm)().ToList()
-        Using New Dialogs("Yes")
-            stores.ForEach(Sub(store)
-                               WaitForSync(store)
-                               store.Close()
-                           End Sub)
-        End Using
+        stores.ForEach(AddressOf WaitForSync)
         CloseWindows(stores)
     End Sub
 
