@@ -1429,74 +1429,23 @@ Partial Public Class DashboardForm
     ''' Each settings item opens what the settings window's own link or page for that setting opens,
     ''' under the settings image's right.
     ''' </summary>
-    Private Sub OnCompanyInformationMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CompanyInformationMenuItem.Click
+    Private Sub OnSettingsMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CompanyInformationMenuItem.Click, InvoiceSetupMenuItem.Click, PosManagementMenuItem.Click, SmsMenuItem.Click, EmailServerMenuItem.Click, AttendanceMachineSetupMenuItem.Click
         If HasOtherOpenForms() = False Then
             If Not UserRights.IsRestrictedMode Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return
             End If
-            If CompanyInfoForm.Visible = False Then
-                CompanyInfoForm.Show(Me)
-            End If
-        End If
-    End Sub
-
-    Private Sub OnInvoiceSetupMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles InvoiceSetupMenuItem.Click
-        If HasOtherOpenForms() = False Then
-            If Not UserRights.IsRestrictedMode Then
-                MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Return
-            End If
-            If HeaderPrintSetupForm.Visible = False Then
-                HeaderPrintSetupForm.Show(Me)
-            End If
-        End If
-    End Sub
-
-    Private Sub OnPosManagementMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PosManagementMenuItem.Click
-        If HasOtherOpenForms() = False Then
-            If Not UserRights.IsRestrictedMode Then
-                MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Return
-            End If
-            If PosManagerForm.Visible = False Then
-                PosManagerForm.Show(Me)
-            End If
-        End If
-    End Sub
-
-    Private Sub OnSmsSetupMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SmsMenuItem.Click
-        If HasOtherOpenForms() = False Then
-            If Not UserRights.IsRestrictedMode Then
-                MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Return
-            End If
-            If SmsManagerForm.Visible = False Then
-                SmsManagerForm.Show(Me)
-            End If
-        End If
-    End Sub
-
-    Private Sub OnEmailServerMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles EmailServerMenuItem.Click
-        If HasOtherOpenForms() = False Then
-            If Not UserRights.IsRestrictedMode Then
-                MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Return
-            End If
-            If EmailManagerForm.Visible = False Then
-                EmailManagerForm.Show(Me)
-            End If
-        End If
-    End Sub
-
-    Private Sub OnAttendanceMachineSetupMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles AttendanceMachineSetupMenuItem.Click
-        If HasOtherOpenForms() = False Then
-            If Not UserRights.IsRestrictedMode Then
-                MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Return
-            End If
-            If DeviceManagementForm.Visible = False Then
-                DeviceManagementForm.Show(Me)
+            Dim settingsForm As Form
+            Select Case True
+                Case sender Is CompanyInformationMenuItem : settingsForm = CompanyInfoForm
+                Case sender Is InvoiceSetupMenuItem : settingsForm = HeaderPrintSetupForm
+                Case sender Is PosManagementMenuItem : settingsForm = PosManagerForm
+                Case sender Is SmsMenuItem : settingsForm = SmsManagerForm
+                Case sender Is EmailServerMenuItem : settingsForm = EmailManagerForm
+                Case Else : settingsForm = DeviceManagementForm
+            End Select
+            If settingsForm.Visible = False Then
+                settingsForm.Show(Me)
             End If
         End If
     End Sub

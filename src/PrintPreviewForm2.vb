@@ -628,29 +628,8 @@ Public Class PrintPreviewForm2
                     qdr.Close()
                     outconn.Close()
                     Exit Sub
-                Case "CREDIT NOTE"
-                    Dim qs As String = "Select NoteNo, ClientName, AccountId from CreditNotes where Id = @Id"
-                    Dim qcmd As SqlCeCommand = New SqlCeCommand(qs, outconn)
-                    qcmd.Parameters.AddWithValue("Id", DocId)
-
-                    Dim qdr As SqlCeDataReader = qcmd.ExecuteReader()
-
-                    If qdr.Read() Then
-                        If Not qdr.Item("NoteNo") Is DBNull.Value Then
-                            _documentNumber = qdr.Item("NoteNo").ToString()
-                        End If
-                        If Not qdr.Item("ClientName") Is DBNull.Value Then
-                            _clientName = qdr.Item("ClientName").ToString()
-                        End If
-                        If Not qdr.Item("AccountId") Is DBNull.Value Then
-                            _accountId = qdr.Item("AccountId").ToString()
-                        End If
-                    End If
-                    qdr.Close()
-                    outconn.Close()
-                    Exit Sub
-                Case "DEBIT NOTE"
-                    Dim qs As String = "Select NoteNo, ClientName, AccountId from DebitNotes where Id = @Id"
+                Case "CREDIT NOTE", "DEBIT NOTE"
+                    Dim qs As String = "Select NoteNo, ClientName, AccountId from " & If(_documentType = "CREDIT NOTE", "CreditNotes", "DebitNotes") & " where Id = @Id"
                     Dim qcmd As SqlCeCommand = New SqlCeCommand(qs, outconn)
                     qcmd.Parameters.AddWithValue("Id", DocId)
 
