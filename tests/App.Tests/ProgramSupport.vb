@@ -25,11 +25,7 @@ Public Class ProgramFixture
         Dim dir = AppDomain.CurrentDomain.BaseDirectory
         File.Copy(Path.Combine(dir, "SampleDB", "COMP.db"), Path.Combine(dir, "DATA", "COMP001.db"), True)
         Using New Dialogs()
-            Dim login = My.Forms.DatabaseUpgradeForm
-            login.Show()
-            login.UserNameTextBox.Text = "ADMIN"
-            login.PasswordTextBox.Text = "admin"
-            login.LoginButton.PerformClick()
+            SignIn()
         End Using
         Dashboard = My.Forms.DashboardForm
         ' The tests are written for bills printed without a preview and saves without confirmation messages: the data
@@ -141,6 +137,15 @@ Public Module TestSupport
     ''' <summary>Raises a control's event the way a user's click or key does (its On... method for these arguments).</summary>
     Public Sub Raise(target As Object, method As String, args As EventArgs)
         target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+    End Sub
+
+    ''' <summary>Signs in as ADMIN through the login form's own Login button.</summary>
+    Public Sub SignIn()
+        Dim login = My.Forms.DatabaseUpgradeForm
+        login.Show()
+        login.UserNameTextBox.Text = "ADMIN"
+        login.PasswordTextBox.Text = "admin"
+        login.LoginButton.PerformClick()
     End Sub
 
     Public Function AllControls(c As Control) As IEnumerable(Of Control)

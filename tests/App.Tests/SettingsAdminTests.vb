@@ -71,11 +71,7 @@ Public Class SettingsAdminTests
                 ' Signing out restarts the program: its main window starts again with its first values.
                 Dim dash = program.Dashboard
                 dash.NegativeStockSaleAllowed = True : dash.DefaultUnit = "" : dash.ConfirmActions = False
-                Dim login = My.Forms.DatabaseUpgradeForm
-                login.Show()
-                login.UserNameTextBox.Text = "ADMIN"
-                login.PasswordTextBox.Text = "admin"
-                login.LoginButton.PerformClick()
+                SignIn()
                 Assert.False(dash.NegativeStockSaleAllowed)
                 Assert.Equal("BOX", dash.DefaultUnit)
                 Assert.True(dash.ConfirmActions)
