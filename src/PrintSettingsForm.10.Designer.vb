@@ -31,14 +31,14 @@ Partial Class PrintSettingsForm
 
         ' Profile
         PanelCompany = New Panel With {.Name = "PanelCompany", .Dock = DockStyle.Fill}
-        CompanyName = New Label With {.Name = "CompanyName", .Text = "Company name"}
-        CompanyAddress = New Label With {.Name = "CompanyAddress", .Text = "Address"}
-        CompanyZip = New Label With {.Name = "CompanyZip", .Text = "PIN code"}
-        CompanyCountry = New Label With {.Name = "CompanyCountry", .Text = "Country"}
-        CompanyPhone = New Label With {.Name = "CompanyPhone", .Text = "Phone"}
-        CompanyEmail = New Label With {.Name = "CompanyEmail", .Text = "Email"}
-        CompanyGstin = New Label With {.Name = "CompanyGstin", .Text = "GSTIN"}
-        CompanyTaxMethod = New Label With {.Name = "CompanyTaxMethod", .Text = "Taxation method"}
+        CompanyName = New Label With {.Name = "CompanyName"}
+        CompanyAddress = New Label With {.Name = "CompanyAddress"}
+        CompanyZip = New Label With {.Name = "CompanyZip"}
+        CompanyCountry = New Label With {.Name = "CompanyCountry"}
+        CompanyPhone = New Label With {.Name = "CompanyPhone"}
+        CompanyEmail = New Label With {.Name = "CompanyEmail"}
+        CompanyGstin = New Label With {.Name = "CompanyGstin"}
+        CompanyTaxMethod = New Label With {.Name = "CompanyTaxMethod"}
         EditLink = New LinkLabel With {.Name = "EditLink", .Text = "Edit company profile"}
         GstinLink = New LinkLabel With {.Name = "GstinLink", .Text = "Edit GSTIN"}
         TaxLink = New LinkLabel With {.Name = "TaxLink", .Text = "Edit taxation method"}
@@ -194,7 +194,7 @@ Partial Class PrintSettingsForm
         BarcodeEngineComboBox = New ComboBox With {.Name = "BarcodeEngineComboBox", .DropDownStyle = ComboBoxStyle.DropDownList}
         _cmbprintinggenitemgroup = New ComboBox With {.Name = "_cmbprintinggenitemgroup", .DropDownStyle = ComboBoxStyle.DropDownList}
         DocPrintSizeLinkLabel = New LinkLabel With {.Name = "DocPrintSizeLinkLabel", .Text = "A4 Trend 1"}
-        PrintPreviewButton = New Button With {.Name = "PrintPreviewButton", .Text = "Print preview"}
+        PrintPreviewButton = New Button With {.Name = "PrintPreviewButton", .Text = "Direct print"}
         PrintReceiptButton = New Button With {.Name = "PrintReceiptButton", .Text = "Print payment receipt"}
         PrintPosBillButton = New Button With {.Name = "PrintPosBillButton", .Text = "Print POS invoice"}
         MultiLanguageButton = New Button With {.Name = "MultiLanguageButton", .Text = "Multi-language item name"}
@@ -225,7 +225,7 @@ Partial Class PrintSettingsForm
 
         ' SMS and its four sub-pages
         SmsPanel = New Panel With {.Name = "SmsPanel", .Dock = DockStyle.Fill}
-        SmsBalanceLabel = New Label With {.Name = "SmsBalanceLabel", .Text = "SMS balance"}
+        SmsBalanceLabel = New Label With {.Name = "SmsBalanceLabel"}
         SmsLoadingImage = New PictureBox With {.Name = "SmsLoadingImage", .Image = ImageResources.IconLoading, .SizeMode = PictureBoxSizeMode.AutoSize, .Visible = False}
         RefreshCreditLink = New LinkLabel With {.Name = "RefreshCreditLink", .Text = "Refresh SMS balance"}
         CreditPurchaseCombo = New ComboBox With {.Name = "CreditPurchaseCombo", .DropDownStyle = ComboBoxStyle.DropDownList}
@@ -341,8 +341,9 @@ Partial Class PrintSettingsForm
 
         LogoGroup.Controls.Add(LogoPicture)
         SignatureGroup.Controls.Add(SignaturePicture)
-        LayoutColumn(PanelCompany, CompanyName, CompanyAddress, CompanyZip, CompanyCountry, CompanyPhone, CompanyEmail, CompanyGstin,
-            CompanyTaxMethod, EditLink, GstinLink, TaxLink, LogoGroup, LogoLink, SignatureGroup, SignatureLink)
+        LayoutColumn(PanelCompany, LayoutField("Company name", CompanyName), LayoutField("Address", CompanyAddress), LayoutField("PIN code", CompanyZip),
+            LayoutField("Country", CompanyCountry), LayoutField("Phone", CompanyPhone), LayoutField("Email", CompanyEmail), LayoutField("GSTIN", CompanyGstin),
+            LayoutField("Taxation method", CompanyTaxMethod), EditLink, GstinLink, TaxLink, LogoGroup, LogoLink, SignatureGroup, SignatureLink)
 
         LayoutColumn(Panel11, ImgGeneralExpiryDate)
         LayoutColumn(BillingSale5DetailPanel, ImgGeneralIMEI)
@@ -368,30 +369,30 @@ Partial Class PrintSettingsForm
             LayoutRow(_chktaxationenabletcs, LinkManageTCS2))
 
         LayoutColumn(SequencesPanel,
-            LayoutField("GST invoice number format", GstInvoiceFormatComboBox, GstInvoiceFormatErrorIcon, GstInvoiceSampleLabel),
+            LayoutField("GST invoice number format", GstInvoiceFormatComboBox, GstInvoiceFormatErrorIcon, LayoutField("Sample number", GstInvoiceSampleLabel)),
             LayoutField("GST invoice sequence", GstInvoiceSequenceTextBox, GstInvoiceSequenceErrorIcon, GstInvoiceResetMonthlyCheckBox),
-            LayoutField("Bill of supply number format", BillFormatComboBox, BillFormatErrorIcon, BillSampleLabel),
+            LayoutField("Bill of supply number format", BillFormatComboBox, BillFormatErrorIcon, LayoutField("Sample number", BillSampleLabel)),
             LayoutField("Bill of supply sequence", BillSequenceTextBox, BillSequenceErrorIcon, BillSeqResetMonthlyCheck),
-            LayoutField("Invoice number format", InvoiceNoFormatCombo, InvoiceNoFormatErrorIcon, InvoiceIdSampleLabel),
+            LayoutField("Invoice number format", InvoiceNoFormatCombo, InvoiceNoFormatErrorIcon, LayoutField("Sample number", InvoiceIdSampleLabel)),
             LayoutField("Invoice sequence", InvoiceSeqTextBox, InvoiceSeqErrorIcon, InvoiceSeqResetMonthlyCheck),
-            LayoutField("Sale return format", SaleReturnNoFormatCombo, SaleReturnNoFormatErrorIcon, SaleReturnIdSampleLabel),
+            LayoutField("Sale return format", SaleReturnNoFormatCombo, SaleReturnNoFormatErrorIcon, LayoutField("Sample number", SaleReturnIdSampleLabel)),
             LayoutField("Sale return sequence", SaleReturnSeqTextBox, SaleReturnSeqErrorIcon, SaleReturnSeqResetMonthlyCheck),
-            LayoutField("Quotation format", QuotationNoFormatCombo, QuotationNoFormatErrorIcon, QuotationIdSampleLabel),
+            LayoutField("Quotation format", QuotationNoFormatCombo, QuotationNoFormatErrorIcon, LayoutField("Sample number", QuotationIdSampleLabel)),
             LayoutField("Quotation sequence", QuotationSeqTextBox, QuotationSeqErrorIcon, QuotationSeqResetMonthlyCheck),
-            LayoutField("Proforma invoice format", PurchaseInvoiceNoFormatCombo, PurchaseInvoiceNoFormatErrorIcon, PurchaseInvoiceIdSampleLabel),
+            LayoutField("Proforma invoice format", PurchaseInvoiceNoFormatCombo, PurchaseInvoiceNoFormatErrorIcon, LayoutField("Sample number", PurchaseInvoiceIdSampleLabel)),
             LayoutField("Proforma invoice sequence", PurchaseInvoiceSeqTextBox, PurchaseInvoiceSeqErrorIcon, PurchaseInvoiceSeqResetMonthlyCheck),
-            LayoutField("Receipt format", ReceiptNoFormatCombo, ReceiptNoFormatErrorIcon, ReceiptIdSampleLabel),
+            LayoutField("Receipt format", ReceiptNoFormatCombo, ReceiptNoFormatErrorIcon, LayoutField("Sample number", ReceiptIdSampleLabel)),
             LayoutField("Receipt sequence", ReceiptSeqTextBox, ReceiptSeqErrorIcon, ReceiptSeqResetMonthlyCheck),
-            LayoutField("Delivery challan format", DeliveryChallanNoFormatCombo, ErrorChallanNoFormatPicture, DeliveryChallanIdSampleLabel),
+            LayoutField("Delivery challan format", DeliveryChallanNoFormatCombo, ErrorChallanNoFormatPicture, LayoutField("Sample number", DeliveryChallanIdSampleLabel)),
             LayoutField("Delivery challan sequence", DeliveryChallanSeqTextBox, ErrorDelChallanSeqPicture, ResetSeqMonthlyCheckBox),
-            LayoutField("Sale order format", SaleOrderFormatComboBox, SaleOrderNoFormatErrorPictureBox, SaleOrderIdSampleLabel),
+            LayoutField("Sale order format", SaleOrderFormatComboBox, SaleOrderNoFormatErrorPictureBox, LayoutField("Sample number", SaleOrderIdSampleLabel)),
             LayoutField("Sale order sequence", SaleOrderSeqTextBox, SaleOrderSeqErrorPictureBox, SaleOrderSeqResetMonthlyCheckBox),
             ResetSequencesLink)
 
         LayoutColumn(Panel70, _chkprintinggenprinttokeno)
         LayoutColumn(Panel71, _chkprintinggenprinttakeawaykot)
         LayoutColumn(PrintingGeneralPanel, LayoutField("Watermark text", WatermarkTextBox), LayoutField("Document signatory", AuthTextBox), LayoutField("Invoice count (counter sale)", CashPrintCountTextBox),
-            LayoutField("Invoice count (client)", ClientPrintCountTextBox), LayoutField("Barcode engine", BarcodeEngineComboBox), LayoutField("Invoice item group", _cmbprintinggenitemgroup), DocPrintSizeLinkLabel,
+            LayoutField("Invoice count (client)", ClientPrintCountTextBox), LayoutField("Barcode engine", BarcodeEngineComboBox), LayoutField("Invoice item group", _cmbprintinggenitemgroup), LayoutField("Invoice print template", DocPrintSizeLinkLabel),
             PrintPreviewButton, PrintReceiptButton, PrintPosBillButton, MultiLanguageButton, Panel70, Panel71, _btnprintingQRCodeSetup)
         LayoutColumn(PrintingDocumentPanel, ClientBalanceButton, PrintingDocAmtPaidButton, MrpDiscountButton, PrintingDocStaffNameButton,
             MrpColumnButton, PrintTypeButton, PrintDescButton, PrintingDocMobileButton, PrintingDocDelSalePriceButton,
@@ -402,14 +403,14 @@ Partial Class PrintSettingsForm
         PrintingPanel.Controls.AddRange(New Control() {PrintingGeneralPanel, PrintingDocumentPanel, PrintingPrintersPanel, PrintingTermsPanel})
         LayoutBar(PrintingPanel, GeneralLinkLabel, DocumentLinkLabel, PrintersLinkLabel, PrintSetupLink)
 
-        LayoutColumn(SmsSalePanel, LayoutRow(SendInvoiceCheck, SendInvoiceEventLink), LayoutRow(SendInvoiceDueCheck, SendInvoiceDueEventLink),
-            LayoutRow(SendCustomerBalanceCheck, SendCustomerBalanceEventLink))
+        LayoutColumn(SmsSalePanel, LayoutRow(SendInvoiceCheck, LayoutField("SMS template", SendInvoiceEventLink)), LayoutRow(SendInvoiceDueCheck, LayoutField("SMS template", SendInvoiceDueEventLink)),
+            LayoutRow(SendCustomerBalanceCheck, LayoutField("SMS template", SendCustomerBalanceEventLink)))
         LayoutColumn(SmsMiscPanel, SendProformaCheck, SendQuotationCheck, SendSaleOrderCheck, SendDeliveryCheck, SendPayrecCheck,
             SendPointsEarnedCheck)
         LayoutColumn(SmsStaffPanel, SendStaffOnboardCheck, SendStaffSalaryCheck, SendStaffBirthdayCheck, SendAnnivCheck)
         LayoutColumn(SmsCustomerPanel, SendCustomerBirthdayCheck, SendCustomerAnnivCheck)
         SmsPanel.Controls.AddRange(New Control() {SmsSalePanel, SmsMiscPanel, SmsStaffPanel, SmsCustomerPanel})
-        LayoutBar(SmsPanel, SmsBalanceLabel, SmsLoadingImage, RefreshCreditLink, LayoutField("SMS credits", CreditPurchaseCombo, SmsBuyButton),
+        LayoutBar(SmsPanel, LayoutField("SMS balance", SmsBalanceLabel, SmsLoadingImage), RefreshCreditLink, LayoutField("SMS credits", CreditPurchaseCombo, SmsBuyButton),
             SmsPreferencesLink, SmsToolLink, SmsSaleLabel, SmsStaffLabel, SmsCrmLabel, SmsMiscLabel)
 
         LayoutColumn(EmailPanel, EmailToolLink)
