@@ -98,6 +98,7 @@ Partial Class OnlineStoreForm
         MobileNoColumn = New DataGridViewTextBoxColumn With {.Name = "MobileNoColumn", .DataPropertyName = "ContactNo", .HeaderText = "Contact no", .ReadOnly = True}
         ClientGstinColumn = New DataGridViewTextBoxColumn With {.Name = "ClientGstinColumn", .DataPropertyName = "OrderAmount", .HeaderText = "Order amount", .ReadOnly = True}
         PaidColumn = New DataGridViewTextBoxColumn With {.Name = "PaidColumn", .DataPropertyName = "Id", .HeaderText = "Id", .ReadOnly = True}
+        Dim paymentColumn As New DataGridViewTextBoxColumn With {.Name = "PaymentGatewayColumn", .DataPropertyName = "PaymentGateway", .HeaderText = "Payment status", .ReadOnly = True}
         OrderContextMenu = New ContextMenuStrip(_components) With {.Name = "OrderContextMenu"}
         DetailsMenuItem = New ToolStripMenuItem With {.Name = "DetailsMenuItem", .Text = "Details"}
         ConvertToInvoiceMenuItem = New ToolStripMenuItem With {.Name = "ConvertToInvoiceMenuItem", .Text = "Convert to invoice"}
@@ -141,6 +142,7 @@ Partial Class OnlineStoreForm
         SalePriceColumn = New DataGridViewTextBoxColumn With {.Name = "SalePriceColumn", .DataPropertyName = "SalePrice", .HeaderText = "Sale price"}
         GridTextColumn7 = New DataGridViewTextBoxColumn With {.Name = "GridTextColumn7", .DataPropertyName = "MRP", .HeaderText = "MRP", .ReadOnly = True}
         EnabledColumn = New DataGridViewTextBoxColumn With {.Name = "EnabledColumn", .DataPropertyName = "Id", .HeaderText = "Id", .ReadOnly = True}
+        Dim itemEnabledColumn As New DataGridViewTextBoxColumn With {.Name = "ItemIsEnabledColumn", .DataPropertyName = "IsEnabled", .HeaderText = "Enabled", .ReadOnly = True}
         ItemMenuStrip = New ContextMenuStrip(_components) With {.Name = "ItemMenuStrip"}
         EditStoreItemToolStripMenuItem = New ToolStripMenuItem With {.Name = "EditStoreItemToolStripMenuItem", .Text = "Edit store item"}
         MarkHotDealMenuItem = New ToolStripMenuItem With {.Name = "MarkHotDealMenuItem", .Text = "Mark as hot deal"}
@@ -164,6 +166,7 @@ Partial Class OnlineStoreForm
         GridTextColumn11 = New DataGridViewTextBoxColumn With {.Name = "GridTextColumn11", .DataPropertyName = "Id", .HeaderText = "Id"}
         ItemCountColumn = New DataGridViewTextBoxColumn With {.Name = "ItemCountColumn", .DataPropertyName = "ItemCount", .HeaderText = "Item count"}
         GridTextColumn13 = New DataGridViewTextBoxColumn With {.Name = "GridTextColumn13", .DataPropertyName = "PageName", .HeaderText = "Page name"}
+        Dim collectionEnabledColumn As New DataGridViewTextBoxColumn With {.Name = "CollectionIsEnabledColumn", .DataPropertyName = "IsEnabled", .HeaderText = "Enabled"}
         CollectionContextMenu = New ContextMenuStrip(_components) With {.Name = "CollectionContextMenu"}
         EditCollectionMenuItem = New ToolStripMenuItem With {.Name = "EditCollectionMenuItem", .Text = "Edit collection"}
         DeleteCollectionMenuItem = New ToolStripMenuItem With {.Name = "DeleteCollectionMenuItem", .Text = "Delete collection"}
@@ -208,6 +211,7 @@ Partial Class OnlineStoreForm
         ConfigSeoLink = New Label With {.Name = "ConfigSeoLink", .Text = "Social media and SEO"}
         ConfigSettingsLink = New Label With {.Name = "ConfigSettingsLink", .Text = "Store settings"}
         PictureBox1 = New PictureBox With {.Name = "PictureBox1", .Image = ImageResources.IconSettings24Blue, .SizeMode = PictureBoxSizeMode.AutoSize}
+        ConfigLiveSettingsLabel = New Label With {.Name = "ConfigLiveSettingsLabel", .Text = "Live settings"}
         StoreInformationPanel = New Panel With {.Name = "StoreInformationPanel", .Dock = DockStyle.Fill}
         StoreNameTextBox = New TextBox With {.Name = "StoreNameTextBox"}
         StoreNameErrorIcon = New PictureBox With {.Name = "StoreNameErrorIcon"}
@@ -287,11 +291,11 @@ Partial Class OnlineStoreForm
             grid.AllowUserToDeleteRows = False
         Next
         OrdersGrid.Columns.AddRange(New DataGridViewColumn() {SelectAllColumn, SerialNoColumn, StatusColumn, QuotationNoColumn,
-            QuotationDateColumn, ClientNameColumn, MobileNoColumn, ClientGstinColumn, PaidColumn})
+            QuotationDateColumn, ClientNameColumn, MobileNoColumn, ClientGstinColumn, PaidColumn, paymentColumn})
         ItemsGrid.Columns.AddRange(New DataGridViewColumn() {SelectAllColumn2, GridTextColumn1, GridTextColumn2, GridTextColumn3,
-            ImageCountColumn, SalePriceColumn, GridTextColumn7, EnabledColumn})
+            ImageCountColumn, SalePriceColumn, GridTextColumn7, EnabledColumn, itemEnabledColumn})
         CollectionsGrid.Columns.AddRange(New DataGridViewColumn() {GridTextColumn5, GridTextColumn10, GridTextColumn11,
-            ItemCountColumn, GridTextColumn13})
+            ItemCountColumn, GridTextColumn13, collectionEnabledColumn})
         CouponsGrid.Columns.AddRange(New DataGridViewColumn() {SelectAllCouponColumn, CouponTextColumnFour, CouponTextColumnEight,
             UsageLimitColumn, TypeColumn, DiscountValueColumn, MinOrderValueColumn, MaxDiscountColumn, CodeStatusColumn})
         OrderContextMenu.Items.AddRange(New ToolStripItem() {DetailsMenuItem, ConvertToInvoiceMenuItem, RejectMenuItem, DeleteMenuItem})
@@ -301,16 +305,19 @@ Partial Class OnlineStoreForm
         CouponContextMenu.Items.AddRange(New ToolStripItem() {EditCouponMenuItem, DeleteCouponMenuItem})
 
         SuspendLayout()
-        LayoutColumn(OnlineOrdersPanel, LayoutField(VitalStatsComboBox),
-            LayoutRow(StoreVisitsLabel, StoreOrdersReceivedLabel, StoreOrderAmountLabel, StorePendingOrdersLabel),
-            LayoutRow(StorePaidAmountLabel, StoreCodAmountLabel, StoreActiveItemsLabel, StoreTotalItemsLabel),
+        Dim statsLeft As New Panel, statsRight As New Panel
+        LayoutColumn(statsLeft, LayoutField("Store visits", StoreVisitsLabel), LayoutField("Order amount", StoreOrderAmountLabel),
+            LayoutField("Paid amount", StorePaidAmountLabel), LayoutField("Active items", StoreActiveItemsLabel))
+        LayoutColumn(statsRight, LayoutField("Orders received", StoreOrdersReceivedLabel), LayoutField("Pending orders", StorePendingOrdersLabel),
+            LayoutField("COD amount", StoreCodAmountLabel), LayoutField("Total items", StoreTotalItemsLabel))
+        LayoutColumn(OnlineOrdersPanel, LayoutField(VitalStatsComboBox), LayoutRow(statsLeft, statsRight),
             LayoutField("Period", PeriodSelectCombo), LayoutField(FromDatePicker), LayoutField(ToDatePicker), LayoutField("Order status", FilterCombo),
             LayoutField(KeywordBox, MaskLabel, SearchButton, ExportOrdersButton, OrderReportLink),
             LayoutRow(SelectCheckBox, SelectLink, DeleteLink, RejectLink, OrderAmountLabel, OrderPendingLabel, OrderRejectedLabel),
             OrderLoadingImage, NoOrderRecordsImage, OrdersGrid)
 
         LayoutColumn(ItemsListPanel,
-            LayoutField(ItemFilterComboBox2), LayoutField("Category", ParentLookUp), LayoutField(ItemFilterComboBox),
+            LayoutField(ItemFilterComboBox2), LayoutField("Category", ParentLookUp),
             LayoutField(ItemKeywordBox, ItemMaskLabel, ItemSearchButton),
             LayoutRow(AddItemButton, EditItemButton, DeleteItemButton, ExportItemsButton),
             LayoutRow(ItemSelectCheckBox, ItemSelectLink, ItemDeleteLink, LinkItemEnabled, ItemDisabledLink, ItemSyncQtyLink, ItemSetQtyLink,
@@ -342,7 +349,8 @@ Partial Class OnlineStoreForm
         LayoutColumn(StoreLiveSettingsPanel, LayoutRow(LivePaymentGatewayLink, ActivateRazorpayLink), LiveEmailGatewayLink, LiveChatWidgetLink,
             LiveBannerLink, LiveDeliveryLink, LiveLocationLink, LiveLogoLink, LiveMiscLink)
         ConfigurationPanel.Controls.AddRange(New Control() {StoreInformationPanel, SeoPanel, StoreSettingsPanel, StoreLiveSettingsPanel})
-        LayoutBar(ConfigurationPanel, ConfigStoreInfoLink, ConfigSeoLink, ConfigSettingsLink, PictureBox1)
+        LayoutBar(ConfigurationPanel, ConfigStoreInfoLink, ConfigSeoLink, ConfigSettingsLink, PictureBox1, ConfigLiveSettingsLabel)
+        AddHandler ConfigLiveSettingsLabel.Click, AddressOf ShowSubPanelFour
 
         Controls.AddRange(New Control() {OnlineOrdersPanel, StoreItemsPanel, DiscountCouponsPanel, ConfigurationPanel})
         LayoutBar(Me, PromoImage, PromoHeadingLabel, PromoDetailLabel, UpgradeNowLabel)
