@@ -1,7 +1,8 @@
 ' A plain stand-in for the DevExpress controls that the forms use, built on Windows Forms: only the
 ' types and members that the program calls. This file holds the tree list: the rows of its DataSource
 ' as a tree (KeyFieldName and ParentFieldName), shown in a read-only DataGridView with expandable
-' nodes, column formats and the NodeCellStyle event.
+' nodes, column formats and the NodeCellStyle event. A column made from a field is captioned with the
+' words of its name ("ItemCount" gives "Item Count").
 
 Imports System.ComponentModel
 Imports DevExpress.Internal
@@ -189,7 +190,7 @@ Namespace DevExpress.XtraTreeList
             Columns.Clear()
             For Each field As PropertyDescriptor In fields
                 If Not String.Equals(field.Name, KeyFieldName, StringComparison.OrdinalIgnoreCase) AndAlso
-                   Not String.Equals(field.Name, ParentFieldName, StringComparison.OrdinalIgnoreCase) Then Columns.Add(New TreeListColumn(field.Name, field.DisplayName))
+                   Not String.Equals(field.Name, ParentFieldName, StringComparison.OrdinalIgnoreCase) Then Columns.Add(New TreeListColumn(field.Name, System.Text.RegularExpressions.Regex.Replace(field.DisplayName, "(?<=[a-z])(?=[A-Z])", " ")))
             Next
             Dim nodes As New Dictionary(Of String, TreeListNode)
             Dim all As New List(Of TreeListNode)
