@@ -96,7 +96,7 @@ Partial Public Class LedgerReportForm
                 reportviewer.ReportEmbeddedResource = "ZalvoVia.rptledgerreportwithbal.rdlc"
                 ' Parameter names must match those declared in the .rdlc; they are matched by
                 ' name, so their order in the array does not matter.
-                Dim paramrptname As New ReportParameter("documentTitle", reportname + " - Ledger Report")
+                Dim paramrptname As New ReportParameter("documentTitle", AccountName + " - Ledger Report")
                 Dim paramdt As New ReportParameter("timePeriod", "From " + Format(FromDate, "dd-MM-yyyy") + " to " + Format(EndDate, "dd-MM-yyyy"))
                 Dim param(1) As ReportParameter
                 param(0) = paramdt
@@ -118,7 +118,7 @@ Partial Public Class LedgerReportForm
                 ' The dashes become underscores so the file name reads as dd_MM_yyyy.
                 Dim fpart As String = Format(FromDate, "dd-MM-yyyy").Replace("-", "_")
                 Dim lpart As String = Format(EndDate, "dd-MM-yyyy").Replace("-", "_")
-                Dim fileName As String = companyname + "_Ledger_" + fpart + "_to_" + lpart + ".pdf"
+                Dim fileName As String = SafeAccountName + "_Ledger_" + fpart + "_to_" + lpart + ".pdf"
                 exporttimerpath = exportpath + "\" + fileName
 
                 Dim actiontype As String = String.Empty
@@ -190,7 +190,7 @@ Partial Public Class LedgerReportForm
                     Dim excelSaver As SaveFileDialog = New SaveFileDialog
                     Dim fpart As String = Format(FromDate, "dd-MM-yyyy").Replace("-", "_")
                     Dim lpart As String = Format(EndDate, "dd-MM-yyyy").Replace("-", "_")
-                    excelSaver.FileName = companyname + "_Ledger_" + fpart + "_to_" + lpart
+                    excelSaver.FileName = SafeAccountName + "_Ledger_" + fpart + "_to_" + lpart
                     excelSaver.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
                     excelSaver.FilterIndex = 1
                     ' Nothing is written if the dialog is cancelled.

@@ -159,7 +159,7 @@ Public Class CustomersAccountsTests
 
     <Fact>
     Public Sub LedgerFromTheLedgerButtonIsExportedToPdfAndExcel()
-        Dim id = NewCustomer("Cust SAL42", "9876500042")
+        Dim id = NewCustomer("Cust SAL42/B", "9876500042")
         Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, DrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Sale', 400, 'Sale', '1')", id, Now.Date)
         Using dlg As New Dialogs("Yes")
             Try
@@ -177,12 +177,18 @@ Public Class CustomersAccountsTests
                 WaitUntil(Function() Not ledger.SearchWorker.IsBusy AndAlso ledger.ResultsGrid.Visible)
                 For Each export In {(ledger.PdfExportButton, ".pdf"), (ledger.ExcelExportButton, ".xlsx")}
                     Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & export.Item2)
+                    Dim proposed As String = Nothing
                     OnModal(Of Form)(dlg, Sub(f)
-                                              AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = file
+                                              Dim name = AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList)
+                                              proposed = name.Text
+                                              name.Text = file
                                               AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
                                           End Sub)
                     Raise(export.Item1, "OnClick", EventArgs.Empty)
                     Assert.True(New IO.FileInfo(file).Length > 0, String.Join("|", dlg.Shown))
+                    Assert.StartsWith("Cust SAL42_B_Ledger_", proposed)
+                    If export.Item2 = ".pdf" Then Assert.Contains("Cust SAL42/B - Ledger Report",
+                        Process.Start(New ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd())
                 Next
             Finally
                 CloseForms()
