@@ -71,6 +71,7 @@ Partial Class KotHistoryForm
         Me.TableNoColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ServedByColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.CreatedByColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.IdColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ContextMenuStrip1.SuspendLayout()
         Me.Panel1.SuspendLayout()
         Me.Panel6.SuspendLayout()
@@ -354,7 +355,7 @@ Partial Class KotHistoryForm
         DataGridViewCellStyle32.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DataGridView.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle32
         Me.DataGridView.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectAllColumn, Me.SerialNoColumn, Me.TranDateColumn, Me.KotTypeColumn, Me.KotNoColumn, Me.TableNoColumn, Me.ServedByColumn, Me.CreatedByColumn})
+        Me.DataGridView.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SelectAllColumn, Me.SerialNoColumn, Me.IdColumn, Me.TranDateColumn, Me.KotTypeColumn, Me.KotNoColumn, Me.TableNoColumn, Me.ServedByColumn, Me.CreatedByColumn})
         DataGridViewCellStyle33.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle33.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle33.Font = New System.Drawing.Font("Segoe UI", 9.0!)
@@ -470,6 +471,8 @@ Partial Class KotHistoryForm
         Me.CreatedByColumn.HeaderText = "Created By"
         Me.CreatedByColumn.Name = "CreatedBy"
         Me.CreatedByColumn.Width = 125
+        Me.IdColumn.DataPropertyName = "Id"
+        Me.IdColumn.Name = "Id"
         '
         'KotHistoryForm
         '
@@ -550,4 +553,5 @@ Partial Class KotHistoryForm
     Friend WithEvents TableNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents ServedByColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents CreatedByColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents IdColumn As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class

@@ -113,6 +113,51 @@ Public Class RestaurantTests
     End Sub
 
     <Fact>
+    Public Sub KotHistoryShowsATicketsLinesReprintsItToItsKitchenAndDeletesIt()
+        Dim stamp = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Exec("INSERT INTO KitchenMaster (KitchenName, KoTPrinter, KoTPrintSize, PrintParam, Deleted) VALUES (@p0, 'KotDesk', '72mm', 'Fit', 0)", "Kitchen " & stamp)
+        Exec("INSERT INTO KoTRegister (KitchenId, Kitchen, KotType, KoTNo, TranDate, TableNo, CreatedOn) VALUES (@p0, @p1, 'Dine-in', '1', @p2, @p3, @p4)", CStr(Scalar("Select Id from KitchenMaster where KitchenName = @p0", "Kitchen " & stamp)), "Kitchen " & stamp, Now.Date, "T" & stamp, Now)
+        Dim kot = CStr(Scalar("Select Id from KoTRegister where TableNo = @p0", "T" & stamp))
+        For Each dish In {"Soup ", "Rice "}
+            Exec("INSERT INTO KoTParticulars (KoTId, ItemId, ItemName, Qty) VALUES (@p0, '1', @p1, '2')", kot, dish & stamp)
+        Next
+        Dim lines As New List(Of String), opened As New HashSet(Of Form)
+        Try
+            PressAlt(OpenRestaurant(), Keys.K)
+            Dim history = My.Forms.KotHistoryForm
+            WaitFor(Function() Not history.LoadGridWorker.IsBusy AndAlso history.DataGridView.Visible)
+            Dim row = history.DataGridView.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("TableNo").Value) = "T" & stamp)
+            history.DataGridView.CurrentCell = row.Cells(1)
+            Using dlg As New Dialogs("OK")
+                ' With no CUPS printer of the kitchen's name installed, the print stops at Mono's printer settings.
+                dlg.OnDialog = Sub(f)
+                                   Dim ticket = TryCast(f, KotPrintForm)
+                                   If ticket Is Nothing OrElse Not opened.Add(f) Then Return
+                                   f.BeginInvoke(Sub()
+                                                     lines.AddRange(ticket.ItemsGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+                                                     Try : ticket.PrintButton.PerformClick() : Finally : f.Close() : End Try
+                                                 End Sub)
+                               End Sub
+                Raise(history.DataGridView, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, row.Index))
+                Assert.Empty(dlg.Shown)
+            End Using
+            Assert.Equal({"Soup " & stamp, "Rice " & stamp}, lines)
+            Assert.Equal("Kitchen " & stamp, InvoicePrinter2._kotMainTable.Rows(0)("KitchenName"))
+            Assert.Equal(lines, InvoicePrinter2._kotParticularTable.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ItemName"))))
+            Dim count = CInt(Scalar("Select Count(*) from KoTRegister"))
+            Using New Dialogs("Yes")
+                history.DeleteMenuItem.PerformClick()
+            End Using
+            Assert.Equal(count - 1, CInt(Scalar("Select Count(*) from KoTRegister")))
+            Assert.Equal(0, CInt(Scalar("Select Count(*) from KoTRegister where Id = @p0", kot)))
+            WaitFor(Function() Not history.LoadGridWorker.IsBusy)
+        Finally
+            CloseAll()
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RecipeIsSavedWithItsIngredientsAndFound()
         Dim stamp = CStr(DateTime.Now.Ticks Mod 100000000)
         NewProduct("Rice " & stamp)
