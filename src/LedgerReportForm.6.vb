@@ -8,8 +8,6 @@ Imports EP = OfficeOpenXml
 Partial Public Class LedgerReportForm
     Inherits System.Windows.Forms.Form
 
-    Friend reportname As String
-    Dim companyname As String
     Dim rptload As Boolean
     Dim cmpinforeporttable As DataTable
     Dim exporttimerpath As String

@@ -187,8 +187,7 @@ Public Class CustomersAccountsTests
                     Raise(export.Item1, "OnClick", EventArgs.Empty)
                     Assert.True(New IO.FileInfo(file).Length > 0, String.Join("|", dlg.Shown))
                     Assert.StartsWith("Cust SAL42_B_Ledger_", proposed)
-                    If export.Item2 = ".pdf" Then Assert.Contains("Cust SAL42/B - Ledger Report",
-                        Process.Start(New ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd())
+                    If export.Item2 = ".pdf" Then Assert.Contains("Cust SAL42/B - Ledger Report", PdfText(file))
                 Next
             Finally
                 CloseForms()

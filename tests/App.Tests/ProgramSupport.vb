@@ -148,6 +148,13 @@ Public Module TestSupport
         login.LoginButton.PerformClick()
     End Sub
 
+    ''' <summary>The text of a PDF file, as pdftotext reads it.</summary>
+    Public Function PdfText(file As String) As String
+        Using p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return p.StandardOutput.ReadToEnd()
+        End Using
+    End Function
+
     Public Function AllControls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function

@@ -392,12 +392,6 @@ Public Class SalesInvoiceTests
         Return Convert.ToString(TestSupport.Scalar(sql, values))
     End Function
 
-    Private Shared Function PdfText(file As String) As String
-        Using p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Return p.StandardOutput.ReadToEnd()
-        End Using
-    End Function
-
     ''' <summary>An lp ahead of CUPS' on the path, which keeps its arguments in the file it returns.</summary>
     Private Shared Function FakeLp() As String
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))

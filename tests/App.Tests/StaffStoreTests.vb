@@ -397,9 +397,7 @@ Public Class StaffStoreTests
             Dialogs.Pump(300)
             Assert.True(IO.File.Exists(file), String.Join(" | ", dlg.Shown))
         End Using
-        Dim text = New Diagnostics.Process() With {.StartInfo = New Diagnostics.ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}}
-        text.Start()
-        Assert.Contains(id, text.StandardOutput.ReadToEnd())
+        Assert.Contains(id, PdfText(file))
     End Sub
 
     ''' <summary>Acts once on the program's modal window of the given kind, from the window's own message loop.</summary>
