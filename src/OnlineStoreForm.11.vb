@@ -622,7 +622,7 @@ Partial Public Class OnlineStoreForm
         ' loaded once below by ReloadItems.
         RemoveHandler Me.ItemFilterComboBox2.SelectedIndexChanged, AddressOf OnRefreshClicked2
         Me.ItemKeywordBox.Text = ""
-        Me.ItemFilterComboBox.SelectedIndex = 0
+        Me.ItemFilterComboBox2.SelectedIndex = 0
         AddHandler Me.ItemFilterComboBox2.SelectedIndexChanged, AddressOf OnRefreshClicked2
 
         ' Categories load before items, as ReloadItems follows the lookup.

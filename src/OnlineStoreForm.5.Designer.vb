@@ -113,7 +113,6 @@ Partial Class OnlineStoreForm
         LinkStoreItemCollection = New Label With {.Name = "LinkStoreItemCollection", .Text = "Collections"}
         ItemsListPanel = New Panel With {.Name = "ItemsListPanel", .Dock = DockStyle.Fill}
         ItemFilterComboBox2 = New DevExpress.XtraEditors.ComboBoxEdit With {.Name = "ItemFilterComboBox2", .DropDownStyle = ComboBoxStyle.DropDownList}
-        ItemFilterComboBox = New ComboBox With {.Name = "ItemFilterComboBox", .DropDownStyle = ComboBoxStyle.DropDownList}
         ParentLookUp = New DevExpress.XtraEditors.LookUpEdit With {.Name = "ParentLookUp"}
         ItemKeywordBox = New TextBox With {.Name = "ItemKeywordBox"}
         ItemMaskLabel = New Label With {.Name = "ItemMaskLabel", .Text = "Search keyword"}
@@ -277,7 +276,6 @@ Partial Class OnlineStoreForm
         PeriodSelectCombo.Items.Add("Custom")
         FilterCombo.Items.AddRange(New Object() {"All", "Open", "Accepted", "Shipped", "Delivered", "Cancelled", "Closed", "Rejected"})
         CouponFilterCombo.Items.AddRange(New Object() {"All", "Enabled", "Disabled"})
-        ItemFilterComboBox.Items.AddRange(New Object() {"All", "Enabled", "Disabled", "Hot Deals", "Featured", "On Sale"})
         ItemFilterComboBox2.Items.AddRange(New Object() {"All", "Enabled", "Disabled", "Hot Deals", "Featured", "On Sale"})
         For Each errorIcon As PictureBox In New PictureBox() {StoreNameErrorIcon, StoreAddressErrorIcon, StoreCityErrorIcon,
                 StoreStateErrorIcon, StorePinErrorIcon, StoreContactErrorIcon, StoreEmailErrorIcon}

@@ -194,7 +194,7 @@ Partial Class PrintSettingsForm
         BarcodeEngineComboBox = New ComboBox With {.Name = "BarcodeEngineComboBox", .DropDownStyle = ComboBoxStyle.DropDownList}
         _cmbprintinggenitemgroup = New ComboBox With {.Name = "_cmbprintinggenitemgroup", .DropDownStyle = ComboBoxStyle.DropDownList}
         DocPrintSizeLinkLabel = New LinkLabel With {.Name = "DocPrintSizeLinkLabel", .Text = "A4 Trend 1"}
-        PrintPreviewButton = New Button With {.Name = "PrintPreviewButton", .Text = "Direct print"}
+        PrintPreviewButton = New Button With {.Name = "PrintPreviewButton", .Text = "Print preview"}
         PrintReceiptButton = New Button With {.Name = "PrintReceiptButton", .Text = "Print payment receipt"}
         PrintPosBillButton = New Button With {.Name = "PrintPosBillButton", .Text = "Print POS invoice"}
         MultiLanguageButton = New Button With {.Name = "MultiLanguageButton", .Text = "Multi-language item name"}

@@ -28,8 +28,9 @@ Public Class ProgramFixture
             SignIn()
         End Using
         Dashboard = My.Forms.DashboardForm
-        ' The tests are written for bills printed without a preview and saves without confirmation messages: the data
-        ' file is given these two settings, read again as the settings window reads them after a save.
+        ' The tests read bills in the print preview window and save without confirmation messages: the data file is
+        ' given these two settings (DirectPrint = 1 is "Print preview" ticked), read again as the settings window reads
+        ' them after a save.
         Scalar("Update AppSettings set DirectPrint = 1")
         Scalar("Insert into AppConfig (ConfigType, ConfigValue) values ('SHOW CONFIRMATION', 'NO')")
         Dashboard.LoadSettings()

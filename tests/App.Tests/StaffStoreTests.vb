@@ -258,6 +258,8 @@ Public Class StaffStoreTests
                                                       End Sub)
                 Run(store, "OnAddCategoryClick", store.AddCategoryLink, New LinkLabelLinkClickedEventArgs(Nothing))
                 Assert.True(Scalar("Select count(*) from OnlineStoreCategories where Category = @p0", name) = "1", String.Join(" | ", dlg.Shown))
+                Run(store, "ShowCouponsPanel", store.StoreItemsLink, EventArgs.Empty)
+                Assert.Equal("All", store.ItemFilterComboBox2.Text)
                 dlg.OnDialog = Once(Of CouponForm)(Sub(f)
                                                         f.CouponCodeBox.Text = name
                                                         f.DiscountValueBox.Text = "10"
