@@ -32,7 +32,9 @@ Public Class AccountBalanceReports
             End If
             ' Each bank account gets its own full set of queries and its own day loop, so the work
             ' grows with both the number of accounts and the number of days.
+            Dim StartDate As DateTime = FromDate
             For Each dr As DataRow In dt.Rows
+                FromDate = StartDate
                 Dim OpenBalance As Decimal = 0
                 Dim OpenSale As Decimal = 0
                 Dim OpenSaleReturn As Decimal = 0
@@ -651,8 +653,8 @@ Public Class AccountBalanceReports
                         AdjDebit += AdjDrAmt
                         TotalAdjDebit += AdjDrAmt
                     Next
-                    ' FromDate itself serves as the day counter and is not restored after the
-                    ' loop, so once the loop ends it is one day past ToDate.
+                    ' FromDate itself serves as the day counter; each account starts it again from
+                    ' StartDate.
                     FromDate = FromDate.AddDays(1)
                 End While
                 ' Closing balance equals the opening figure plus in-period inflows minus in-period
@@ -678,16 +680,18 @@ Public Class AccountBalanceReports
                 End If
             Next
         Catch ex As Exception
+            con.Close()
+            Throw
         End Try
-        ' Reached after a normal finish or after a caught exception, so the shared connection is
-        ' closed on both paths. Rows added before an exception are still returned.
+        ' Reached after a normal finish; the Catch above closes the shared connection itself and
+        ' passes the exception on to the caller.
         con.Close()
         Return tblFinal
     End Function
     ''' <summary>
     ''' Same scheme as the bank method, for the single account named "Cash". It has no master
-    ''' opening balance, and money moved to a bank ("CASH TRANSFER") is subtracted. TotalDebit stays
-    ''' 0 until the final sum, so 0 is returned if anything throws before then.
+    ''' opening balance, and money moved to a bank ("CASH TRANSFER") is subtracted. A failure is
+    ''' passed on to the caller after the shared connection is closed.
     ''' </summary>
     Friend Shared Function ComputeCashBalance(ByVal FromDate As DateTime, ByVal ToDate As DateTime) As Decimal
         con.Open()
@@ -1283,8 +1287,10 @@ Public Class AccountBalanceReports
             TotalDebit -= TotalCustomerR
             TotalDebit -= TotalAdjDebit
         Catch ex As Exception
+            con.Close()
+            Throw
         End Try
-        ' Closed on both the normal and the exception path, since the Catch above does not return.
+        ' Closed here on the normal path; the Catch above closes it before passing the exception on.
         con.Close()
         Return TotalDebit
     End Function
@@ -1303,6 +1309,7 @@ Public Class AccountBalanceReports
         Dim query As String = String.Empty
         Dim dt As New DataTable
         con.Open()
+        Try
         query = "SELECT ClientId, FullName from ClientRegister where Deleted = 0 Order By Id Desc"
         Using cmdFetch As New SqlCeCommand(query, con)
             Using da As New SqlCeDataAdapter(cmdFetch)
@@ -1324,7 +1331,9 @@ Public Class AccountBalanceReports
                 End If
             End If
         Next
-        con.Close()
+        Finally
+            con.Close()
+        End Try
         Return tblFinal
     End Function
     ''' <summary>
@@ -1340,6 +1349,7 @@ Public Class AccountBalanceReports
         Dim query As String = String.Empty
         Dim dt As New DataTable
         con.Open()
+        Try
         query = "SELECT EmpId, EmpName from EmployeeRegister where Deleted = 0 Order By Id Desc"
         Using cmdFetch As New SqlCeCommand(query, con)
             Using da As New SqlCeDataAdapter(cmdFetch)
@@ -1359,7 +1369,9 @@ Public Class AccountBalanceReports
                 End If
             End If
         Next
-        con.Close()
+        Finally
+            con.Close()
+        End Try
         Return tblFinal
     End Function
     ''' <summary>
@@ -1375,6 +1387,7 @@ Public Class AccountBalanceReports
         Dim query As String = String.Empty
         Dim dt As New DataTable
         con.Open()
+        Try
         query = "SELECT CompanyName, Id from SupplierRegister where Deleted = 0 Order By Id Desc"
         Using cmdFetch As New SqlCeCommand(query, con)
             Using da As New SqlCeDataAdapter(cmdFetch)
@@ -1392,7 +1405,9 @@ Public Class AccountBalanceReports
                 tblFinal.Rows.Add(dr("CompanyName").ToString, ClientAmt * -1, "A")
             End If
         Next
-        con.Close()
+        Finally
+            con.Close()
+        End Try
         Return tblFinal
     End Function
     ''' <summary>
@@ -1406,6 +1421,7 @@ Public Class AccountBalanceReports
         tblFinal.Columns.Add("Type", GetType(String))
 
         con.Open()
+        Try
         Dim dt As New DataTable
         Dim query As String = "SELECT AssetName, Id from AssetMaster"
         Using cmdFetch As New SqlCeCommand(query, con)
@@ -1464,7 +1480,9 @@ Public Class AccountBalanceReports
         If TotalOpen > 0 Then
             tblFinal.Rows.Add("OpeningBalance", TotalOpen, "O")
         End If
-        con.Close()
+        Finally
+            con.Close()
+        End Try
         Return tblFinal
     End Function
 End Class
