@@ -141,6 +141,11 @@ Partial Public Class AccountsForm
         'Show Grid
         ImageLoadingAc.Visible = False
 
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
+
         If supplierData.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
             AccountsDataGrid.Visible = False
@@ -465,6 +470,7 @@ Partial Public Class AccountsForm
                     Try
                         transaction.Rollback()
                     Catch exe As [Exception]
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         DatabaseLogging.LogEvent(exe.ToString().Substring(0, 250), "Error", "Supplier Dashboard Delete 1 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -509,6 +515,7 @@ Partial Public Class AccountsForm
                     Try
                         transaction.Rollback()
                     Catch exe As [Exception]
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         DatabaseLogging.LogEvent(exe.ToString().Substring(0, 250), "Error", "Supplier Dashboard Delete 2 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -550,6 +557,7 @@ Partial Public Class AccountsForm
                     Try
                         transaction.Rollback()
                     Catch exe As [Exception]
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         DatabaseLogging.LogEvent(exe.ToString().Substring(0, 250), "Error", "Supplier Dashboard Delete 3 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -593,6 +601,7 @@ Partial Public Class AccountsForm
                     Try
                         transaction.Rollback()
                     Catch exe As [Exception]
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         DatabaseLogging.LogEvent(exe.ToString().Substring(0, 250), "Error", "Supplier Dashboard Delete 4 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
