@@ -278,6 +278,11 @@ Public Class ActiveRecurringReportForm
 
         LoadingImage.Visible = False
 
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         ' An empty filter and sort returns all current rows. This only decides whether the grid or
         ' the no-records image is shown.
         If _reportTable.Select("", "", DataViewRowState.CurrentRows).Count > 0 Then
@@ -419,8 +424,6 @@ Public Class ActiveRecurringReportForm
             'Export PDF from ReportViewer or RDLC file
             result = InvoicePrinter2.HandleReportAction(sPriExpEmail, PDFPath, fileName, PDFFilePath, MyLocalReport, "", "")
 
-            MyLocalReport.Dispose()
-
             Me.Cursor = Cursors.Default
 
             ' Only the export action confirms success here. Print and email results other than
@@ -444,6 +447,10 @@ Public Class ActiveRecurringReportForm
 
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
+        Finally
+
+            MyLocalReport.Dispose()
+
         End Try
 
     End Sub
@@ -466,7 +473,7 @@ Public Class ActiveRecurringReportForm
 
             Try
 
-                Dim Excel As New ExcelPackage
+                Using Excel As New ExcelPackage
 
                 Dim sheet As ExcelWorksheet = Excel.Workbook.Worksheets.Add("Active Recurring Invoices")
 
@@ -537,6 +544,8 @@ Public Class ActiveRecurringReportForm
                 End If
 
                 Me.Cursor = Cursors.Default
+
+                End Using
 
             Catch ex As Exception
 
