@@ -35,7 +35,7 @@ Public Class AddAssetForm
         End If
         If OpeningBalanceBox.Text.Contains(".") Then
             If Char.IsNumber(e.KeyChar) Then
-                If OpeningBalanceBox.Text.Length - OpeningBalanceBox.Text.IndexOf(".") = 3 Then
+                If OpeningBalanceBox.Text.Length - OpeningBalanceBox.Text.IndexOf(".") = 3 AndAlso OpeningBalanceBox.SelectionStart > OpeningBalanceBox.Text.IndexOf(".") AndAlso OpeningBalanceBox.SelectionLength = 0 Then
                     e.Handled = True
                 End If
             End If
@@ -128,6 +128,7 @@ Public Class AddAssetForm
                         Try
                             SqlTran.Rollback()
                         Catch ex1 As Exception
+                            If Conn.State = ConnectionState.Open Then Conn.Close()
                             DatabaseLogging.LogEvent(ex1.ToString().Substring(0, 250), "Error", "Add Asset 1 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -178,6 +179,7 @@ Public Class AddAssetForm
                             Try
                                 SqlTran.Rollback()
                             Catch ex1 As Exception
+                                If Conn.State = ConnectionState.Open Then Conn.Close()
                                 DatabaseLogging.LogEvent(ex1.ToString().Substring(0, 250), "Error", "Add Asset 2 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
