@@ -115,6 +115,9 @@ Public Class AddCapitalAccountForm
                 Try
                     transaction.Rollback()
                 Catch exrb As Exception
+                    If conn.State = ConnectionState.Open Then
+                        conn.Close()
+                    End If
                     DatabaseLogging.LogEvent(exrb.ToString.Substring(0, 250), "Error", "Add Capital 1 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
