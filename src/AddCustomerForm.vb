@@ -128,9 +128,9 @@ Public Class AddCustomerForm
 
             'Fetch Details
             Dim query As String
-            ' The exact-name query has no Deleted filter, and only the first row read is used if
+            ' The exact-name query skips deleted records, and only the first row read is used if
             ' names repeat.
-            query = "Select ClientId, FullName, Address, GSTIN, MobileNo, State from ClientRegister where FullName = @Name"
+            query = "Select ClientId, FullName, Address, GSTIN, MobileNo, State from ClientRegister where FullName = @Name and Deleted = 0"
             Dim cmdd As SqlCeCommand = New SqlCeCommand(query, connection)
             cmdd.Parameters.AddWithValue("Name", name)
             Dim drr As SqlCeDataReader = cmdd.ExecuteReader
@@ -333,6 +333,7 @@ Public Class AddCustomerForm
         Dim trans As SqlCeTransaction = connection.BeginTransaction
 
         'Fetch Client Sequence And Format
+        Try
         Using cx As New SqlCeCommand
 
             cx.Transaction = trans
@@ -343,7 +344,7 @@ Public Class AddCustomerForm
 
                 If dr.Read Then
 
-                    If dr.Item("ClientSeq") IsNot DBNull.Value Or dr.Item("ClientIDFormat") IsNot DBNull.Value Then
+                    If dr.Item("ClientSeq") IsNot DBNull.Value AndAlso dr.Item("ClientIDFormat") IsNot DBNull.Value Then
 
                         'Generate New Client Id
                         clientid = TemplateFormatter.ExpandTemplate(dr.Item("ClientSeq"), dr.Item("ClientIDFormat"), False, Date.Now)
@@ -360,6 +361,7 @@ Public Class AddCustomerForm
                         Try
                             trans.Rollback()
                         Catch ex As Exception
+                            If connection.State = ConnectionState.Open Then connection.Close()
                             'Log Exception
                             DatabaseLogging.LogEvent(ex.ToString().Substring(0, 250), "Error", "Client Profile Save 1 RB")
 
@@ -391,6 +393,7 @@ Public Class AddCustomerForm
                     Try
                         trans.Rollback()
                     Catch ex As Exception
+                        If connection.State = ConnectionState.Open Then connection.Close()
                         'Log Exception
                         DatabaseLogging.LogEvent(ex.ToString().Substring(0, 250), "Error", "Client Profile Save 2 RB")
 
@@ -413,6 +416,20 @@ Public Class AddCustomerForm
                 End If
             End Using
         End Using
+        Catch ex As Exception
+            Try
+                trans.Rollback()
+            Catch
+            End Try
+
+            If connection.State = ConnectionState.Open Then
+                connection.Close()
+            End If
+
+            'Throw Error
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
 
         'Write Query To Update Client Sequence
         clientquery = String.Empty
@@ -433,6 +450,7 @@ Public Class AddCustomerForm
                 Try
                     trans.Rollback()
                 Catch ex1 As Exception
+                    If connection.State = ConnectionState.Open Then connection.Close()
                     'Log Exception
                     DatabaseLogging.LogEvent(ex1.ToString().Substring(0, 250), "Error", "Client Profile Save 3 RB")
 
@@ -501,6 +519,7 @@ Public Class AddCustomerForm
                 Try
                     trans.Rollback()
                 Catch ex1 As Exception
+                    If connection.State = ConnectionState.Open Then connection.Close()
                     'Log Exception
                     DatabaseLogging.LogEvent(ex1.ToString().Substring(0, 250), "Error", "Client Profile Save 4 RB")
 
