@@ -40,6 +40,8 @@ Public Class AddDiscountSchemeForm
 
             LoadDiscountSchemeDetails(DiscountSchemeId)
         End If
+
+        Me.ResumeLayout()
     End Sub
 
     Private Sub HideSchemeItemstab()
@@ -289,6 +291,7 @@ Public Class AddDiscountSchemeForm
                     Try
                         myTrans.Rollback()
                     Catch ex2 As Exception
+                        If myConnection.State = ConnectionState.Open Then myConnection.Close()
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Disc Sch Save 1 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
@@ -464,6 +467,7 @@ Public Class AddDiscountSchemeForm
                 Try
                     myTrans.Rollback()
                 Catch ex2 As Exception
+                    If myConnection.State = ConnectionState.Open Then myConnection.Close()
                     DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Disc Sch Clear 1 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
