@@ -54,7 +54,7 @@ Public Class AddLoanAccountForm
             ' two digits. "12.3" gives 4 - 2 = 2, so one more digit is accepted; "12.34" gives 5 -
             ' 2 = 3, so a further digit is rejected.
             Dim dec As Integer = OpeningBalanceTextBox.Text.Length - OpeningBalanceTextBox.Text.IndexOf(".")
-            If dec = 3 Then
+            If dec = 3 AndAlso OpeningBalanceTextBox.SelectionStart > OpeningBalanceTextBox.Text.IndexOf(".") AndAlso OpeningBalanceTextBox.SelectionLength = 0 Then
                 e.Handled = True
             End If
         End If
@@ -71,7 +71,7 @@ Public Class AddLoanAccountForm
             ' Same two-decimal cap as the opening balance: "250.50" gives 6 - 3 = 3, so another
             ' digit is refused.
             Dim dec As Integer = ProcessingFeeTextBox.Text.Length - ProcessingFeeTextBox.Text.IndexOf(".")
-            If dec = 3 Then
+            If dec = 3 AndAlso ProcessingFeeTextBox.SelectionStart > ProcessingFeeTextBox.Text.IndexOf(".") AndAlso ProcessingFeeTextBox.SelectionLength = 0 Then
                 e.Handled = True
             End If
         End If
@@ -87,7 +87,7 @@ Public Class AddLoanAccountForm
             ' Same two-decimal cap for the rate: "10.75" gives 5 - 2 = 3, so a third decimal digit
             ' is refused.
             Dim dec As Integer = InterestRateTextBox.Text.Length - InterestRateTextBox.Text.IndexOf(".")
-            If dec = 3 Then
+            If dec = 3 AndAlso InterestRateTextBox.SelectionStart > InterestRateTextBox.Text.IndexOf(".") AndAlso InterestRateTextBox.SelectionLength = 0 Then
                 e.Handled = True
             End If
         End If
@@ -226,6 +226,7 @@ Public Class AddLoanAccountForm
                     Try
                         trans.Rollback()
                     Catch ex1 As Exception
+                        If SqlceCon.State = ConnectionState.Open Then SqlceCon.Close()
                         Call DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Add Loan 1 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
@@ -292,6 +293,7 @@ Public Class AddLoanAccountForm
                             ' above.
                             trans.Rollback()
                         Catch ex1 As Exception
+                            If SqlceCon.State = ConnectionState.Open Then SqlceCon.Close()
                             Call DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Add Loan 2 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -356,6 +358,7 @@ Public Class AddLoanAccountForm
                             ' opening-balance row inserted above.
                             trans.Rollback()
                         Catch ex1 As Exception
+                            If SqlceCon.State = ConnectionState.Open Then SqlceCon.Close()
                             Call DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Add Loan 3 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
