@@ -65,9 +65,11 @@ Public Class AddOtherIncomeForm
                 AmountTextBox.Text = AppUtilities.FormatAmount(sdr("Amount"))
             End If
             If sdr("PayMode") IsNot DBNull.Value Then
-                ' FindStringExact returns -1 when the stored value is not in the list, which
-                ' leaves nothing selected.
-                PaymodeComboBox.SelectedIndex = PaymodeComboBox.FindStringExact(sdr("PayMode"))
+                ' A stored value that is not in the list, such as a deleted bank, is added to it so
+                ' the record keeps its pay mode.
+                Dim modeIndex As Integer = PaymodeComboBox.FindStringExact(sdr("PayMode"))
+                If modeIndex < 0 Then modeIndex = PaymodeComboBox.Items.Add(sdr("PayMode").ToString())
+                PaymodeComboBox.SelectedIndex = modeIndex
             End If
         End If
         sdr.Close()
@@ -188,6 +190,7 @@ Public Class AddOtherIncomeForm
                             ' If the rollback itself fails, only that error is logged and shown.
                             sqlTran.Rollback()
                         Catch ex1 As Exception
+                            If con.State = ConnectionState.Open Then con.Close()
                             DatabaseLogging.LogEvent(ex1.ToString().Substring(0, 250), "Error", "OIncome 1 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -247,9 +250,10 @@ Public Class AddOtherIncomeForm
         If AmountTextBox.Text.Contains(".") Then
             ' allow two digits precision
             If (Char.IsNumber(e.KeyChar)) Then
-                ' The check counts digits after the point in the whole text, not at the caret. For
-                ' "12.50", 5 - 2 = 3, so a third decimal is blocked.
-                If AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".") = 3 Then
+                ' The check counts digits after the point in the whole text, and only a caret after
+                ' the point with no selection is blocked. For "12.50", 5 - 2 = 3, so a third decimal
+                ' is blocked.
+                If AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".") = 3 AndAlso AmountTextBox.SelectionStart > AmountTextBox.Text.IndexOf(".") AndAlso AmountTextBox.SelectionLength = 0 Then
                     e.Handled = True
                 End If
             End If
