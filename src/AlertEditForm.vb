@@ -191,6 +191,9 @@ Public Class AlertEditForm
                         Try
                             transaction.Rollback()
                         Catch ex2 As Exception
+                            If connection.State = ConnectionState.Open Then
+                                connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Member Dashboard Workout Save RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
