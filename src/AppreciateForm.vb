@@ -125,6 +125,7 @@ Public Class AppreciateForm
                         Try
                             tr.Rollback()
                         Catch ex2 As Exception
+                            If con.State = ConnectionState.Open Then con.Close()
                             DatabaseLogging.LogEvent(ex2.ToString().Substring(0, 250), "Error", "AssetApp 1 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -178,7 +179,7 @@ Public Class AppreciateForm
         ' Allows at most two digits after the point. For "12.34", the length is 5 and the point is
         ' at 2, so 5 - 2 = 3 and a third digit is refused.
         If AmountTextBox.Text.Contains(".") = True AndAlso Char.IsNumber(e.KeyChar) = True Then
-            If (AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".") = 3) Then e.Handled = True
+            If (AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".") = 3) AndAlso AmountTextBox.SelectionStart > AmountTextBox.Text.IndexOf(".") AndAlso AmountTextBox.SelectionLength = 0 Then e.Handled = True
         End If
     End Sub
 End Class
