@@ -247,7 +247,7 @@ Public Class AssembledItemForm
         ' Empty, non-numeric or non-positive text counts as zero. This clears every quantity and
         ' cost but leaves the rows in place.
         If Val(Qty) <= 0 Then Qty = "0"
-        NewQty = CDec(Qty)
+        NewQty = CDec(Val(Qty))
 
         Dim ComponentQty As Decimal = 0D
         Dim ComponentCost As Decimal = 0D
@@ -283,12 +283,14 @@ Public Class AssembledItemForm
                     ' With a saved quantity of 5, a new quantity of 3 and an OrgQty of 2, 4 units
                     ' come back, so a baseline of 100 becomes 104.
                     Dim ReturnedQty As Decimal = CDec(Val(row("OrgQty")) * Val(OrgQty - NewQty))
+                    If isReverseBoM = True Then ReturnedQty = -ReturnedQty
                     Availability = CDec(Val(row("OrgAvailable")) + ReturnedQty)
                     _componentTable.Rows(x)("OrgAvailable") = AppUtilities.FormatAmount(Availability)
                 End If
 
                 If NewQty > OrgQty Then
                     Dim ExtraQty As Decimal = CDec(Val(row("OrgQty")) * Val(NewQty - OrgQty))
+                    If isReverseBoM = True Then ExtraQty = -ExtraQty
                     Availability = CDec(Val(row("OrgAvailable")) - ExtraQty)
                     _componentTable.Rows(x)("OrgAvailable") = AppUtilities.FormatAmount(Availability)
                 End If
@@ -303,7 +305,7 @@ Public Class AssembledItemForm
         ' OrgQty must follow every recalculation because the edit branch above measures each
         ' change against it. Without this, the same difference would be applied to OrgAvailable
         ' again on the next call.
-        OrgQty = CDec(Qty)
+        OrgQty = CDec(Val(Qty))
         ComponentGrid.DataSource = _componentTable
         ComponentGrid.ClearSelection()
 
@@ -508,7 +510,7 @@ Public Class AssembledItemForm
                     RecComm.CommandText = ("Select AssembledSeq, AssembledIDFormat from AppSettings")
                     Using Reader As SqlCeDataReader = RecComm.ExecuteReader()
                         If Reader.Read() Then
-                            If Not Reader("AssembledSeq") Is DBNull.Value Or Not Reader("AssembledIDFormat") Is DBNull.Value Then
+                            If Not Reader("AssembledSeq") Is DBNull.Value AndAlso Not Reader("AssembledIDFormat") Is DBNull.Value Then
                                 ' ExpandTemplate builds the document number from the current
                                 ' sequence and the format, and IncrementCounter gives the value
                                 ' stored for the next assembly. Both run inside the transaction,
@@ -520,6 +522,7 @@ Public Class AssembledItemForm
                                 Try
                                     STran.Rollback()
                                 Catch ex As Exception
+                                    If SQLConn.State = ConnectionState.Open Then SQLConn.Close()
                                     DatabaseLogging.LogEvent(ex.ToString().Substring(0, 250), "Error", "Ass Save 1 RB")
                                     MessageBox.Show("Incorrect Assembled Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
@@ -534,6 +537,7 @@ Public Class AssembledItemForm
                             Try
                                 STran.Rollback()
                             Catch ex As Exception
+                                If SQLConn.State = ConnectionState.Open Then SQLConn.Close()
                                 DatabaseLogging.LogEvent(ex.ToString().Substring(0, 250), "Error", "Ass Save 2 RB")
                                 MessageBox.Show("Incorrect Assembled Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
@@ -561,6 +565,7 @@ Public Class AssembledItemForm
                         Try
                             STran.Rollback()
                         Catch excr As Exception
+                            If SQLConn.State = ConnectionState.Open Then SQLConn.Close()
                             DatabaseLogging.LogEvent(excr.ToString().Substring(0, 250), "Error", "Ass Save 3 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -628,6 +633,7 @@ Public Class AssembledItemForm
                     Try
                         STran.Rollback()
                     Catch excr As Exception
+                        If SQLConn.State = ConnectionState.Open Then SQLConn.Close()
                         DatabaseLogging.LogEvent(excr.ToString().Substring(0, 250), "Error", "Ass Save 4 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
@@ -657,6 +663,7 @@ Public Class AssembledItemForm
                             Try
                                 STran.Rollback()
                             Catch excr As Exception
+                                If SQLConn.State = ConnectionState.Open Then SQLConn.Close()
                                 SaveButton.Enabled = True
                                 DatabaseLogging.LogEvent(excr.ToString().Substring(0, 250), "Error", "Ass Save 5 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -755,6 +762,7 @@ Public Class AssembledItemForm
                         Try
                             STran.Rollback()
                         Catch excr As Exception
+                            If SQLConn.State = ConnectionState.Open Then SQLConn.Close()
                             DatabaseLogging.LogEvent(excr.ToString().Substring(0, 250), "Error", "Ass Save 7 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -800,6 +808,7 @@ Public Class AssembledItemForm
                         Try
                             STran.Rollback()
                         Catch excr As Exception
+                            If SQLConn.State = ConnectionState.Open Then SQLConn.Close()
                             DatabaseLogging.LogEvent(excr.ToString().Substring(0, 250), "Error", "Ass Save 8 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -840,6 +849,7 @@ Public Class AssembledItemForm
                             Try
                                 STran.Rollback()
                             Catch excr As Exception
+                                If SQLConn.State = ConnectionState.Open Then SQLConn.Close()
                                 DatabaseLogging.LogEvent(excr.ToString().Substring(0, 250), "Error", "Ass Save 9 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
@@ -878,6 +888,7 @@ Public Class AssembledItemForm
                         Try
                             STran.Rollback()
                         Catch excr As Exception
+                            If SQLConn.State = ConnectionState.Open Then SQLConn.Close()
                             DatabaseLogging.LogEvent(excr.ToString().Substring(0, 250), "Error", "Ass Save 8 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -918,6 +929,7 @@ Public Class AssembledItemForm
                             Try
                                 STran.Rollback()
                             Catch excr As Exception
+                                If SQLConn.State = ConnectionState.Open Then SQLConn.Close()
                                 DatabaseLogging.LogEvent(excr.ToString().Substring(0, 250), "Error", "Ass Save 9 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
@@ -946,6 +958,7 @@ Public Class AssembledItemForm
                         Try
                             STran.Rollback()
                         Catch excr As Exception
+                            If SQLConn.State = ConnectionState.Open Then SQLConn.Close()
                             DatabaseLogging.LogEvent(excr.ToString().Substring(0, 250), "Error", "Ass Save 10 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
