@@ -14,6 +14,7 @@ Public Class AssembledSearchForm
     Dim dtsearch As DataTable
     Dim liteEdition As Boolean = False
     Dim allselect As Boolean = False
+    Dim lastDeleteDone As Boolean = False
 
     Private Sub frmsearchpurchase_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
@@ -46,6 +47,7 @@ Public Class AssembledSearchForm
             ' again at the end of RunWorkerCompleted.
             RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf chkselect_CheckedChanged
             SelectAllCheckBox.Checked = False
+            allselect = False
 
             ' DoWork runs off the UI thread and must not read controls. Every input it needs is
             ' copied into fields here, before RunWorkerAsync.
@@ -142,6 +144,13 @@ Public Class AssembledSearchForm
         End If
 
         Me.LoadingImage.Visible = False
+
+        If e.Error IsNot Nothing Then
+            AddHandler SelectAllCheckBox.CheckedChanged, AddressOf chkselect_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again",
+                                "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         ' Column 7 is Total Cost. Its "C2" format uses this culture, so the grid shows amounts
         ' with en-IN grouping.
@@ -255,7 +264,7 @@ Public Class AssembledSearchForm
 
     Private Sub frmsearchpurchase_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
         dtsearch = Nothing
-        MyBase.Dispose()
+        If Not (LoadGridWorker.IsBusy OrElse SearchWorker.IsBusy) Then MyBase.Dispose()
     End Sub
 
     Private Sub DataGridView1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles ResultGrid.KeyDown
@@ -285,6 +294,7 @@ Public Class AssembledSearchForm
     ''' and the reload, because the caller does these once.
     ''' </summary>
     Private Sub DeleteEntry(DelAss As String, DelAssName As String, AskConfirm As Boolean)
+        lastDeleteDone = False
         If Not UserRights.IsAllowed("assembled_good", "Delete") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -304,6 +314,7 @@ Public Class AssembledSearchForm
 
             Dim DeleteCommand As String = String.Empty
 
+            Try
             Using checkcmd As New SqlServerCe.SqlCeCommand
                 With checkcmd
                     .Transaction = Tran
@@ -323,6 +334,13 @@ Public Class AssembledSearchForm
                     End Using
                 End With
             End Using
+            Catch ex As Exception
+                If constr.State = ConnectionState.Open Then constr.Close()
+
+                MessageBox.Show("Something Wrong Happened!! Try Again",
+                                    "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
 
             ' "Deleted = 0" makes a repeat delete match no rows. No error is raised, and the entry
             ' still commits and logs as deleted.
@@ -352,6 +370,7 @@ Public Class AssembledSearchForm
                                 ' stay live.
                                 Tran.Rollback()
                             Catch ex2 As Exception
+                                If constr.State = ConnectionState.Open Then constr.Close()
                                 DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Ass Delete 1 RB")
 
                                 MessageBox.Show("Something Wrong Happened!! Try Again",
@@ -394,6 +413,7 @@ Public Class AssembledSearchForm
                             Try
                                 Tran.Rollback()
                             Catch ex2 As Exception
+                                If constr.State = ConnectionState.Open Then constr.Close()
                                 DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Ass Delete 2 RB")
 
                                 MessageBox.Show("Something Wrong Happened!! Try Again",
@@ -434,6 +454,7 @@ Public Class AssembledSearchForm
                             Try
                                 Tran.Rollback()
                             Catch ex2 As Exception
+                                If constr.State = ConnectionState.Open Then constr.Close()
                                 DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Ass Delete 4 RB")
 
                                 MessageBox.Show("Something Wrong Happened!! Try Again",
@@ -455,6 +476,7 @@ Public Class AssembledSearchForm
             ' Immediate mode flushes the commit to the database file at once rather than deferring
             ' the write.
             Tran.Commit(SqlServerCe.CommitMode.Immediate)
+            lastDeleteDone = True
             If constr.State = ConnectionState.Open Then constr.Close()
 
             DatabaseLogging.LogEvent(String.Format("Assembled item '{0}' deleted successfully, ID : {1}", DelAssName, DelAss), "User", "BoM Entry Delete")
@@ -578,7 +600,7 @@ Public Class AssembledSearchForm
             Case "This week"
                 ' DayOfWeek counts Sunday as 0, so on a Wednesday (3) this steps back 2 days to
                 ' Monday.
-                FromDatePicker.Value = Now.AddDays(1 - DateTime.Now.DayOfWeek)
+                FromDatePicker.Value = Now.AddDays(-((CInt(DateTime.Now.DayOfWeek) + 6) Mod 7))
                 ToDatePicker.Value = Now
 
             Case "Last 7 days"
@@ -681,6 +703,7 @@ Public Class AssembledSearchForm
 
             Dim rowscount As Integer = 0
             Dim CurrentId As String = String.Empty
+            Dim failedcount As Integer = 0
 
             ' Each checked row is voided in its own transaction, so a failure part way leaves the
             ' earlier rows deleted. The grid is not reloaded inside this loop because AskConfirm
@@ -689,12 +712,13 @@ Public Class AssembledSearchForm
                 If Convert.ToBoolean(dgvr.Cells(0).Value) = True Then
                     CurrentId = dgvr.Cells(8).Value.ToString
                     DeleteEntry(CurrentId, dgvr.Cells(5).Value.ToString, False)
+                    If Not lastDeleteDone Then failedcount += 1
                     rowscount += 1
                 End If
             Next
 
             If rowscount > 0 Then
-                MessageBox.Show(rowscount & " assembled item(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show((rowscount - failedcount) & " assembled item(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 LoadGridData()
             Else
                 MessageBox.Show("Oops!! Please select records first before executing this command.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Warning)
