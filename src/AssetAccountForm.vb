@@ -136,7 +136,7 @@ Public Class AssetAccountForm
     End Sub
 
     Private Sub DataGridViewCategory_CellMouseLeave(ByVal sender As Object, e As DataGridViewCellEventArgs) Handles CategoryGrid.CellMouseLeave
-        If Flag = False Then
+        If Flag = False AndAlso e.RowIndex >= 0 Then
             CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.White
             CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.FromArgb(0, 100, 200)
             CategoryGrid.Cursor = Cursors.Default
@@ -152,26 +152,32 @@ Public Class AssetAccountForm
         ' opening an already open connection throws.
         sqlcs.Open()
 
-        Dim selecteditemname As String = "Select * from AssetMaster where AssetName = @Id"
-        Dim selecteditemcmd As New SqlCeCommand(selecteditemname, sqlcs)
-        selecteditemcmd.Parameters.AddWithValue("Id", SelectedAccount)
-        Dim reader As SqlCeDataReader = selecteditemcmd.ExecuteReader()
-        ' If no asset matches the name, the header labels and selected ids keep their previous
-        ' values.
-        If reader.Read Then
-            If reader("AssetName") IsNot DBNull.Value Then
-                AccountIdLabel.Text = "Asset Account : " & reader("AssetName").ToString
-                SelectedAssetAcId = reader("AssetName").ToString
-                SelectedAssetAcName = reader("AssetName").ToString
+        Dim reader As SqlCeDataReader = Nothing
+        Try
+            Dim selecteditemname As String = "Select * from AssetMaster where AssetName = @Id"
+            Dim selecteditemcmd As New SqlCeCommand(selecteditemname, sqlcs)
+            selecteditemcmd.Parameters.AddWithValue("Id", SelectedAccount)
+            reader = selecteditemcmd.ExecuteReader()
+            ' If no asset matches the name, the header labels and selected ids keep their previous
+            ' values.
+            If reader.Read Then
+                If reader("AssetName") IsNot DBNull.Value Then
+                    AccountIdLabel.Text = "Asset Account : " & reader("AssetName").ToString
+                    SelectedAssetAcId = reader("AssetName").ToString
+                    SelectedAssetAcName = reader("AssetName").ToString
+                End If
+                If reader("AssetCode") IsNot DBNull.Value Then
+                    AccountNameLabel.Text = "Asset Code  : " & reader("AssetCode").ToString
+                Else
+                    AccountNameLabel.Text = ""
+                End If
             End If
-            If reader("AssetCode") IsNot DBNull.Value Then
-                AccountNameLabel.Text = "Asset Code  : " & reader("AssetCode").ToString
-            Else
-                AccountNameLabel.Text = ""
+        Finally
+            If reader IsNot Nothing Then
+                reader.Close()
             End If
-        End If
-        reader.Close()
-        sqlcs.Close()
+            sqlcs.Close()
+        End Try
         ' This placeholder stays until RunWorkerCompleted sets the real figure.
         BalanceLabel.Text = "Net Value : " & Defaults.CurrencySymbol & " " & "0.00"
         Me.Text = "Asset Account - " & SelectedAssetAcId
@@ -524,6 +530,7 @@ Public Class AssetAccountForm
                         Try
                             tx.Rollback()
                         Catch ex2 As Exception
+                            If sqlcs.State = ConnectionState.Open Then sqlcs.Close()
                             DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "ADel 1 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -555,6 +562,7 @@ Public Class AssetAccountForm
                         Try
                             tx.Rollback()
                         Catch ex2 As Exception
+                            If sqlcs.State = ConnectionState.Open Then sqlcs.Close()
                             DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "ADel 2 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
