@@ -112,7 +112,7 @@ Public Class AssetDepreciateForm
                     ' @TranDate, @Amount, @CreatedBy and @CreatedOn.
                     .Parameters.AddWithValue("@Id", _assetRegisterId)
                     .Parameters.AddWithValue("@AssetAcId", _assetAccountId)
-                    .Parameters.AddWithValue("@AssetAcName", _assetAccountId)
+                    .Parameters.AddWithValue("@AssetAcName", _assetAccountName)
                     ' .Date drops the time of day, so only the picked calendar day is stored.
                     .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                     .Parameters.AddWithValue("@TranType", "Depreciate")
@@ -131,6 +131,7 @@ Public Class AssetDepreciateForm
                         Try
                             tr.Rollback()
                         Catch ex As Exception
+                            If connection.State = ConnectionState.Open Then connection.Close()
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "AssetDep 1 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -179,9 +180,9 @@ Public Class AssetDepreciateForm
         If (AmountTextBox.Text.Contains(".")) AndAlso (Char.IsNumber(e.KeyChar)) Then
 
             ' Blocks a third decimal digit. For "12.34" the length is 5 and the dot is at index 2,
-            ' so 5 - 2 = 3 and the digit is refused. This checks the text as a whole, not the
-            ' caret position.
-            If AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".") = 3 Then
+            ' so 5 - 2 = 3 and the digit is refused. It is refused only when the caret is after the
+            ' dot and no text is selected.
+            If AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".") = 3 AndAlso AmountTextBox.SelectionStart > AmountTextBox.Text.IndexOf(".") AndAlso AmountTextBox.SelectionLength = 0 Then
                 e.Handled = True
             End If
         End If
