@@ -76,7 +76,13 @@ Public Class AssetSaleForm
 
             If Vidrder("PayMode") IsNot DBNull.Value Then
                 ' FindStringExact matches the whole item text, ignoring case.
-                Me.PayModeComboBox.SelectedIndex = Me.PayModeComboBox.FindStringExact(CStr(Vidrder("PayMode")))
+                ' "Card" is the stored form of "Card Payment". A value missing from the list is added
+                ' so the record keeps its pay mode.
+                Dim storedMode As String = CStr(Vidrder("PayMode"))
+                If storedMode = "Card" Then storedMode = "Card Payment"
+                Dim modeIndex As Integer = Me.PayModeComboBox.FindStringExact(storedMode)
+                If modeIndex < 0 Then modeIndex = Me.PayModeComboBox.Items.Add(storedMode)
+                Me.PayModeComboBox.SelectedIndex = modeIndex
             End If
 
         End If
@@ -190,7 +196,7 @@ Public Class AssetSaleForm
                 ' One parameter set serves both the insert and the update statement.
                 .Parameters.AddWithValue("@Id", _recordId)
                 .Parameters.AddWithValue("@AssetAcId", _assetAccountId)
-                .Parameters.AddWithValue("@AssetAcName", _assetAccountId)
+                .Parameters.AddWithValue("@AssetAcName", _assetAccountName)
                 ' Only the date part is stored, so the time the picker happened to hold is dropped
                 ' and entries compare by day.
                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
@@ -214,6 +220,7 @@ Public Class AssetSaleForm
                     Try
                         cmdTransaction.Rollback()
                     Catch ex2 As Exception
+                        If cn.State = System.Data.ConnectionState.Open Then cn.Close()
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "AssetSale 1 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
@@ -265,7 +272,7 @@ Public Class AssetSaleForm
         If AmountTextBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) Then
             ' This allows at most two digits after the point. For "12.34", the length is 5 and the
             ' point is at index 2, so 5 - 2 = 3 and any further digit is rejected.
-            If AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".") = 3 Then
+            If AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".") = 3 AndAlso AmountTextBox.SelectionLength = 0 AndAlso AmountTextBox.SelectionStart > AmountTextBox.Text.IndexOf(".") Then
                 e.Handled = True
             End If
         End If
