@@ -41,10 +41,12 @@ Public Class AssociatedCollectionForm
                     ' Only a trimmed entry equal to a deleted ItemId is removed. The doubled
                     ' commas it leaves are collapsed below. Example: "4, 7, 9" with 7 deleted
                     ' gives "4,, 9", then "4, 9".
-                    selitemid = selitemid.Replace(datax, "")
+                    arr(Array.IndexOf(arr, datax)) = ""
+                    Exit For
                 End If
             Next
         Next
+        selitemid = String.Join(",", arr)
         selitemid = selitemid.Replace(",,", ",")
         selitemid = selitemid.Replace(", ,", ",")
         Return selitemid
@@ -124,7 +126,7 @@ Public Class AssociatedCollectionForm
             '               Insert In Between
             '--------------------------------------------------------------
 
-        ElseIf targetHit.InToken Then
+        ElseIf targetHit.InToken AndAlso Not targetHit.Token.Value.ToString() = draggedHit.Token.Value.ToString() Then
             Dim tokOffset As Integer = targetHit.HitPoint.X
             Dim startTok As Integer = targetHit.TokenInfo.Bounds.X
             Dim endTok As Integer = targetHit.TokenInfo.Bounds.X + targetHit.TokenInfo.Bounds.Width
@@ -134,8 +136,7 @@ Public Class AssociatedCollectionForm
             Dim storestring As String = CategoryTokenEdit.EditValue
             ' Removing the dragged id before splitting makes the target's index the insert
             ' position. Example: "3,5,8" with 8 dropped on 3 gives "3,5,", then "8,3,5".
-            If storestring.Contains(draggedHit.Token.Value.ToString() + ",") Then storestring = storestring.Replace(draggedHit.Token.Value.ToString() + ",", "")
-            If storestring.Contains(draggedHit.Token.Value.ToString()) Then storestring = storestring.Replace(draggedHit.Token.Value.ToString(), "")
+            storestring = String.Join(",", Array.ConvertAll(Of String, String)(storestring.Split(","c), Function(entry As String) If(Trim(entry) = draggedHit.Token.Value.ToString(), "", entry)))
             Dim splitstring() As String = storestring.Split(","c)
             Dim splitstringarraypos As Integer = 0
             For Each getdata As String In splitstring
@@ -174,7 +175,6 @@ Public Class AssociatedCollectionForm
                 Dim getlastindex As Integer = getstr.LastIndexOf(",")
                 getstr = getstr.Substring(0, getlastindex)
             End If
-            MessageBox.Show(getstr)
             CategoryTokenEdit.EditValue = getstr
         End If
     End Sub
@@ -190,7 +190,7 @@ Public Class AssociatedCollectionForm
     Private Sub CategoryTokenEdit_MouseMove(sender As Object, e As MouseEventArgs) Handles CategoryTokenEdit.MouseMove
         ' A drag starts on any move with the left button held and uses the hit from the last mouse
         ' down.
-        If (e.Button And MouseButtons.Left) = MouseButtons.Left Then
+        If (e.Button And MouseButtons.Left) = MouseButtons.Left AndAlso _hitInfo IsNot Nothing AndAlso _hitInfo.InToken Then
             CategoryTokenEdit.DoDragDrop(_hitInfo, DragDropEffects.Move)
         End If
     End Sub
