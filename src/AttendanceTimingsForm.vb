@@ -28,6 +28,10 @@ Public Class AttendanceTimingsForm
             My.Forms.DashboardForm.DocumentNumber = String.Empty
 
             GetReference()
+            If Reference <> "MEMBER" AndAlso Reference <> "EMPLOYEE" Then
+                Me.Close()
+                Exit Sub
+            End If
             GetReferenceName()
 
             'Set Header
