@@ -246,7 +246,7 @@ Public Class AvailableSerialNumbersForm2
                         Me._minSalePrice = igs(1)
                     End If
                     If Me._salePrice = String.Empty Then
-                        Select Case Me._priceTier
+                        Select Case Val(Me._priceTier)
                             Case 1
                                 Me._salePrice = igs(3)
                             Case 2
@@ -268,7 +268,7 @@ Public Class AvailableSerialNumbersForm2
             Dim rff As SqlCeDataReader = rfg.ExecuteReader
             If rff.Read Then
                 If Me._salePrice = String.Empty Then
-                    Select Case Me._priceTier
+                    Select Case Val(Me._priceTier)
                         Case 1
                             If rff("SalePrice2") IsNot DBNull.Value Then
                                 Me._salePrice = rff("SalePrice2").ToString
