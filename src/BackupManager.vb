@@ -87,6 +87,7 @@ Module BackupManager
         Dim lvAppId = DashboardForm.AppId
 
         _progressTimer.Interval = 1000
+        RemoveHandler _progressTimer.Tick, AddressOf OnProgressTick
         AddHandler _progressTimer.Tick, AddressOf OnProgressTick
         _progressTimer.Enabled = True
         _statusMessage = "Preparing backup ..."
@@ -115,7 +116,7 @@ Module BackupManager
             ' 524288000 is 500 × 1024 × 1024, so a copy over 500 MB ends the backup before
             ' compaction and upload.
             If fiBDFileSize.Length > 524288000 Then
-                _statusMessage = "Backup attempt failed!!" : _backupFailed = False
+                _statusMessage = "Backup attempt failed!!" : _backupFailed = False : _progressTimer.Enabled = False
                 Exit Sub
             End If
             Dim lvSqlCeEngine As New SqlServerCe.SqlCeEngine(GetSettingValue(_backupFolder & lvTempZipName))
@@ -124,7 +125,7 @@ Module BackupManager
             _backupConnection = New SqlServerCe.SqlCeConnection(GetSettingValue(_backupFolder & lvTempZipName))
             ' Opening and closing the compacted copy checks that it is a usable database before a
             ' token is requested.
-            If CanOpenDatabase() = False Then _statusMessage = "Backup attempt failed!!" : _backupFailed = False : Exit Sub
+            If CanOpenDatabase() = False Then _statusMessage = "Backup attempt failed!!" : _backupFailed = False : _progressTimer.Enabled = False : Exit Sub
 
             Dim lvJsonString As New System.Text.StringBuilder()
             Using lvJsw As JsonTextWriter = New JsonTextWriter(New System.IO.StringWriter(lvJsonString))
@@ -165,12 +166,12 @@ Module BackupManager
             If lvResult.Contains("success") = True Then
                 lvToken = lvResult.Replace("success", "")
             Else
-                _statusMessage = "Backup attempt failed!!" : _backupFailed = False
+                _statusMessage = "Backup attempt failed!!" : _backupFailed = False : _progressTimer.Enabled = False
                 Return
             End If
             UploadBackupFile(UploadUrl, lvToken)
         Catch ex As Exception
-            _statusMessage = "Backup attempt failed!!" : _backupFailed = False
+            _statusMessage = "Backup attempt failed!!" : _backupFailed = False : _progressTimer.Enabled = False
         End Try
 
     End Sub
@@ -215,15 +216,18 @@ Module BackupManager
             Dim lvResult As String = System.Text.Encoding.UTF8.GetString(e.Result)
             If lvResult.Contains("Successfully") Then
                 ' The status takes the completion time only when the reply contains
-                ' "Successfully", and this is the only place the progress timer is stopped.
+                ' "Successfully"; otherwise the backup is reported as failed.
                 _statusMessage = "Last : " & Format(Now, "dd.MM.yyyy hh:mm tt") : DashboardForm._reportPrinterName = Now : _progressTimer.Enabled = False : _backupFailed = False
+            Else
+                _statusMessage = "Backup attempt failed!!" : _backupFailed = False : _progressTimer.Enabled = False
             End If
         Catch lvException As Exception
-            _statusMessage = "Backup attempt failed!!" : _backupFailed = False
+            _statusMessage = "Backup attempt failed!!" : _backupFailed = False : _progressTimer.Enabled = False
         End Try
     End Sub
     Public Sub OnProgressTick(ByVal sender As Object, ByVal e As EventArgs)
         _bytesDelta = _bytesSent - _previousBytesSent
+        _previousBytesSent = _bytesSent
         _remainingBytes = _totalBytes - _bytesSent
         ' With bytes sent since the last tick, the remaining bytes are divided by that amount,
         ' giving ticks (seconds at the 1000 ms interval) left: 6,000,000 bytes left at 2,000,000
