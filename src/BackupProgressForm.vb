@@ -19,6 +19,7 @@ Public Class BackupProgressForm
     ''' to any copy.
     ''' </summary>
     Friend _backupMode As String = String.Empty
+    Dim _backupError As String = String.Empty
 
     Private Sub BackupProgressForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(System.Windows.Forms.Application.ExecutablePath)
@@ -42,12 +43,13 @@ Public Class BackupProgressForm
     End Sub
 
     ''' <summary>
-    ''' Runs once, because the timer is disabled at the end and every failure path exits the
+    ''' Runs once, because the timer is disabled at the start and every failure path exits the
     ''' application.
     ''' </summary>
     Private Sub PollTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PollTimer.Tick
-        GetSettings()
+        PollTimer.Enabled = False
         Try
+            GetSettings()
             If _CONN.State = ConnectionState.Closed Then
                 StartBackup()
             Else
@@ -83,7 +85,8 @@ Public Class BackupProgressForm
     Private Sub GetSettings()
         _CONN.Open()
         Dim query As String = "Select BackupPPath, BackupSPath, BackupPrimaryAuto, BackupSecondaryAuto from AppSettings"
-        Dim RDR As SqlCeDataReader
+        Dim RDR As SqlCeDataReader = Nothing
+        Try
         RDR = New SqlCeCommand(query, _CONN).ExecuteReader
         ' Only the first settings row is read. A NULL column leaves its field at the previous
         ' value, which starts as empty or False.
@@ -112,8 +115,10 @@ Public Class BackupProgressForm
                 End If
             End If
         End If
-        RDR.Close()
-        _CONN.Close()
+        Finally
+            If RDR IsNot Nothing Then RDR.Close()
+            _CONN.Close()
+        End Try
     End Sub
 
     Private Sub BackupWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackupWorker.DoWork
@@ -155,16 +160,17 @@ Public Class BackupProgressForm
         Fname = "BACKUP" + Fname.Replace("-", "")
         Dim p1 As String = My.Application.Info.DirectoryPath & "\DATA\" & BillingData.ComponentCode & ".db"
         Dim p2 As String = _primaryFolderPath + "\" + Fname.ToUpper + ".db"
-        ' File.Copy without overwrite throws if the target exists, so the old file is deleted
-        ' first.
-        If IO.File.Exists(p2) Then
-            IO.File.Delete(p2)
-        End If
+        ' The copy goes to a temporary file first, and the old file is replaced only after the
+        ' copy succeeds.
         If IO.File.Exists(p1) Then
             Try
-                IO.File.Copy(p1, p2)
+                IO.File.Copy(p1, p2 + ".tmp", True)
+                If IO.File.Exists(p2) Then
+                    IO.File.Delete(p2)
+                End If
+                IO.File.Move(p2 + ".tmp", p2)
             Catch ex As Exception
-
+                _backupError &= ex.Message & Environment.NewLine
             End Try
         End If
     End Sub
@@ -175,20 +181,26 @@ Public Class BackupProgressForm
         Fname = "BACKUP" + Fname.Replace("-", "")
         Dim p1 As String = My.Application.Info.DirectoryPath & "\DATA\" & BillingData.ComponentCode & ".db"
         Dim p2 As String = _secondaryFolderPath + "\" + Fname.ToUpper + ".db"
-        If IO.File.Exists(p2) Then
-            IO.File.Delete(p2)
-        End If
         If IO.File.Exists(p1) Then
             Try
-                IO.File.Copy(p1, p2)
+                IO.File.Copy(p1, p2 + ".tmp", True)
+                If IO.File.Exists(p2) Then
+                    IO.File.Delete(p2)
+                End If
+                IO.File.Move(p2 + ".tmp", p2)
             Catch ex As Exception
-
+                _backupError &= ex.Message & Environment.NewLine
             End Try
         End If
     End Sub
 
     Private Sub BackupWorker_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackupWorker.RunWorkerCompleted
         ' Exits once the worker ends, whether or not any file was copied.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("System Backup Failure Detected!! " & e.Error.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        ElseIf _backupError <> String.Empty Then
+            MessageBox.Show("System Backup Failure Detected!! " & _backupError, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
         Application.Exit()
     End Sub
 End Class
