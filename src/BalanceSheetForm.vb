@@ -122,9 +122,9 @@ Public Class BalanceSheetForm
     ''' the worker is busy is dropped, not queued.
     ''' </summary>
     Private Sub SearchWorker_Search()
-        fromdate = FromPicker.Value.Date
-        todate = UpToPicker.Value.Date
         If Not SearchWorker.IsBusy = True Then
+            fromdate = FromPicker.Value.Date
+            todate = UpToPicker.Value.Date
             WaitMessageLabel.Visible = True
             LoadingImage.Visible = True
             SearchWorker.RunWorkerAsync()
@@ -1174,7 +1174,7 @@ Public Class BalanceSheetForm
             dtliability.Columns.Remove("Type")
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -1208,6 +1208,12 @@ Public Class BalanceSheetForm
         If breakbackgroundworker = True Then
             Me.Close()
             breakbackgroundworker = False
+            Return
+        End If
+        If e.Error IsNot Nothing Then
+            WaitMessageLabel.Visible = False
+            LoadingImage.Visible = False
+            MessageBox.Show(e.Error.Message, "Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         End If
         DataGroupBox.Text = "Balance sheet as on " + Format(UpToPicker.Value, "dd-MMM-yyyy")
@@ -1260,7 +1266,7 @@ Public Class BalanceSheetForm
         SearchWorker_Search()
     End Sub
     Public Function GetPreviousMonthStart(ByVal SDATE As Date) As Date
-        Return SDATE.AddMonths(-1).AddDays(-SDATE.Day + 1)
+        Return New Date(SDATE.Year, SDATE.Month, 1).AddMonths(-1)
     End Function
     ''' <summary>
     ''' Subtracting the day of the month gives the last day of the previous month. Example: 15 March
@@ -1274,11 +1280,11 @@ Public Class BalanceSheetForm
         Return New Date(year, 4, 1)
     End Function
     ''' <summary>
-    ''' Returns 31 March of the calendar year before SDATE's year.
+    ''' Returns 31 March that ended the financial year before the one containing SDATE.
     ''' </summary>
     Public Function GetPreviousFinancialYearEnd(ByVal SDATE As Date) As Date
-        Dim year As Integer = SDATE.Year
-        Return New Date(year - 1, 3, 31)
+        Dim year As Integer = GetFinancialYearStartFor(SDATE).Year
+        Return New Date(year, 3, 31)
     End Function
     Public Function GetFinancialYearStart(ByVal dt As Date) As Date
         Dim year As Integer = dt.Year
@@ -1300,10 +1306,10 @@ Public Class BalanceSheetForm
     End Function
 
     ''' <summary>
-    ''' Returns 31 March of the year after dt's calendar year, whatever dt's month.
+    ''' Returns 31 March that ends the financial year containing dt.
     ''' </summary>
     Public Function GetFinancialYearEnd(ByVal dt As Date) As Date
-        Dim year As Integer = dt.Year + 1
+        Dim year As Integer = GetFinancialYearStartFor(dt).Year + 1
         Return New Date(year, 3, 31)
     End Function
     Private Sub PreviousMonthLabel_Click(sender As Object, e As EventArgs) Handles PreviousMonthLabel.Click
@@ -1343,7 +1349,7 @@ Public Class BalanceSheetForm
     End Sub
 
     Private Sub BalanceSheetForm_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        MyBase.Dispose()
+        If Not SearchWorker.IsBusy Then MyBase.Dispose()
     End Sub
     ''' <summary>
     ''' This relies on KeyPreview = True in the designer, so Escape reaches the form even when a
