@@ -1079,8 +1079,7 @@ Public Class BankAccountForm
             ' once the work is done.
             Acbalance = retclosbal
         Catch ex As Exception
-            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Exit Sub
+            Throw
         End Try
     End Sub
 
@@ -1094,6 +1093,12 @@ Public Class BankAccountForm
             Exit Sub
         Else
             LoadingImage.Visible = False
+            If e.Error IsNot Nothing Then
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                NoRecordsImage.Visible = True
+                LedgerGrid.Visible = False
+                Exit Sub
+            End If
             If dtAccBankBook.Rows.Count <= 0 Then
                 NoRecordsImage.Visible = True
                 LedgerGrid.Visible = False
