@@ -94,14 +94,14 @@ Partial Public Class BarcodeForm
   Private Sub AddPurchaseRows()
     For Each myrow As DataRow In _purchaseRows.Rows
       ' Setting SelectedValue also runs ProductChanged. The Text assignment keeps the name that
-      ' AddItem looks up through the product button click.
+      ' AddItem looks up.
       ProductComboBox.SelectedValue = myrow("ProductId").ToString
       ProductComboBox.Text = myrow("ProductName").ToString
       LoadProductDetails(ProductComboBox.SelectedValue.ToString)
       FillTemplateText()
       ' AddItem reads the combo and text boxes filled above, so details and template text must be
-      ' loaded before this click.
-      AddProductButton.PerformClick()
+      ' loaded before this call.
+      AddItem(AddProductButton, EventArgs.Empty)
     Next
   End Sub
   Private Sub LoadProducts()
@@ -285,7 +285,7 @@ Partial Public Class BarcodeForm
     If Not DatabaseChecks.ProductNameExists(Trim(ProductComboBox.Text)) Then ProductErrorIcon.Visible = True : MessageBox.Show(String.Format("Invalid Item Name '{0}'!!", Trim(ProductComboBox.Text)), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning) : ProductComboBox.Focus() : Exit Sub
     ProductErrorIcon.Visible = False
     ' Zero or negative entries such as "-3" become 1.
-    If Val(qty) <= 0 Then qty = "1"
+    qty = CInt(Val(qty)).ToString() : If Val(qty) <= 0 Then qty = "1"
     Dim i As Integer = 0
     ' FirstOrDefault gives Nothing when the item is not listed, and IndexOf then returns -1.
     i = BarcodeTable.Rows.IndexOf(BarcodeTable.Select(String.Format("ItemId = {0}", itemid)).FirstOrDefault)
