@@ -312,40 +312,42 @@ Partial Public Class BarcodeForm
                             ' Any header style other than Regular or Italic, including an empty
                             ' one, is drawn in bold. The two text lines below follow the same
                             ' rule.
-                            g.DrawString(headerText, New Font("Segoe UI", CInt(headerFontSize), FontStyle.Bold), Brushes.Black, New RectangleF(0, CInt(headerY), CInt(templateWidth), CInt(headerHeight)), sf)
+                            DrawLabelText(g, headerText, New Font("Segoe UI", CInt(headerFontSize), FontStyle.Bold), New RectangleF(0, CInt(headerY), CInt(templateWidth), CInt(headerHeight)), sf)
                         ElseIf headerFontStyle = "Regular" Then
-                            g.DrawString(headerText, New Font("Segoe UI", CInt(headerFontSize), FontStyle.Regular), Brushes.Black, New RectangleF(0, CInt(headerY), CInt(templateWidth), CInt(headerHeight)), sf)
+                            DrawLabelText(g, headerText, New Font("Segoe UI", CInt(headerFontSize), FontStyle.Regular), New RectangleF(0, CInt(headerY), CInt(templateWidth), CInt(headerHeight)), sf)
                         ElseIf headerFontStyle = "Italic" Then
-                            g.DrawString(headerText, New Font("Segoe UI", CInt(headerFontSize), FontStyle.Italic), Brushes.Black, New RectangleF(0, CInt(headerY), CInt(templateWidth), CInt(headerHeight)), sf)
+                            DrawLabelText(g, headerText, New Font("Segoe UI", CInt(headerFontSize), FontStyle.Italic), New RectangleF(0, CInt(headerY), CInt(templateWidth), CInt(headerHeight)), sf)
                         Else
-                            g.DrawString(headerText, New Font("Segoe UI", CInt(headerFontSize), FontStyle.Bold), Brushes.Black, New RectangleF(0, CInt(headerY), CInt(templateWidth), CInt(headerHeight)), sf)
+                            DrawLabelText(g, headerText, New Font("Segoe UI", CInt(headerFontSize), FontStyle.Bold), New RectangleF(0, CInt(headerY), CInt(templateWidth), CInt(headerHeight)), sf)
                         End If
 
                         'Barcode and its number
                         g.DrawImageUnscaled(barcodeImage, 0, CInt(barcodeY))
-                        g.DrawString(prefix & NextTrackId.ToString, New Font("Segoe UI", CInt(labelFontSize), FontStyle.Regular), Brushes.Black, New RectangleF(0, CInt(labelY), CSng(templateWidth), CInt(labelHeight)), sf)
+                        DrawLabelText(g, prefix & NextTrackId.ToString, New Font("Segoe UI", CInt(labelFontSize), FontStyle.Regular), New RectangleF(0, CInt(labelY), CSng(templateWidth), CInt(labelHeight)), sf)
 
                         'Line 1
                         If line1FontStyle = "Bold" Then
-                            g.DrawString(line1Text, New Font("Segoe UI", CInt(line1FontSize), FontStyle.Bold), Brushes.Black, New RectangleF(0, CInt(line1Y), CSng(templateWidth), CInt(line1Height)), sf)
+                            DrawLabelText(g, line1Text, New Font("Segoe UI", CInt(line1FontSize), FontStyle.Bold), New RectangleF(0, CInt(line1Y), CSng(templateWidth), CInt(line1Height)), sf)
                         ElseIf line1FontStyle = "Regular" Then
-                            g.DrawString(line1Text, New Font("Segoe UI", CInt(line1FontSize), FontStyle.Regular), Brushes.Black, New RectangleF(0, CInt(line1Y), CSng(templateWidth), CInt(line1Height)), sf)
+                            DrawLabelText(g, line1Text, New Font("Segoe UI", CInt(line1FontSize), FontStyle.Regular), New RectangleF(0, CInt(line1Y), CSng(templateWidth), CInt(line1Height)), sf)
                         ElseIf line1FontStyle = "Italic" Then
-                            g.DrawString(line1Text, New Font("Segoe UI", CInt(line1FontSize), FontStyle.Italic), Brushes.Black, New RectangleF(0, CInt(line1Y), CSng(templateWidth), CInt(line1Height)), sf)
+                            DrawLabelText(g, line1Text, New Font("Segoe UI", CInt(line1FontSize), FontStyle.Italic), New RectangleF(0, CInt(line1Y), CSng(templateWidth), CInt(line1Height)), sf)
                         Else
-                            g.DrawString(line1Text, New Font("Segoe UI", CInt(line1FontSize), FontStyle.Bold), Brushes.Black, New RectangleF(0, CInt(line1Y), CSng(templateWidth), CInt(line1Height)), sf)
+                            DrawLabelText(g, line1Text, New Font("Segoe UI", CInt(line1FontSize), FontStyle.Bold), New RectangleF(0, CInt(line1Y), CSng(templateWidth), CInt(line1Height)), sf)
                         End If
 
                         'Line 2
                         If line2FontStyle = "Bold" Then
-                            g.DrawString(line2Text, New Font("Segoe UI", CInt(line2FontSize), FontStyle.Bold), Brushes.Black, New RectangleF(0, CInt(line2Y), CSng(templateWidth), CInt(line2Height)), sf)
+                            DrawLabelText(g, line2Text, New Font("Segoe UI", CInt(line2FontSize), FontStyle.Bold), New RectangleF(0, CInt(line2Y), CSng(templateWidth), CInt(line2Height)), sf)
                         ElseIf line2FontStyle = "Regular" Then
-                            g.DrawString(line2Text, New Font("Segoe UI", CInt(line2FontSize), FontStyle.Regular), Brushes.Black, New RectangleF(0, CInt(line2Y), CSng(templateWidth), CInt(line2Height)), sf)
+                            DrawLabelText(g, line2Text, New Font("Segoe UI", CInt(line2FontSize), FontStyle.Regular), New RectangleF(0, CInt(line2Y), CSng(templateWidth), CInt(line2Height)), sf)
                         ElseIf line2FontStyle = "Italic" Then
-                            g.DrawString(line2Text, New Font("Segoe UI", CInt(line2FontSize), FontStyle.Italic), Brushes.Black, New RectangleF(0, CInt(line2Y), CSng(templateWidth), CInt(line2Height)), sf)
+                            DrawLabelText(g, line2Text, New Font("Segoe UI", CInt(line2FontSize), FontStyle.Italic), New RectangleF(0, CInt(line2Y), CSng(templateWidth), CInt(line2Height)), sf)
                         Else
-                            g.DrawString(line2Text, New Font("Segoe UI", CInt(line2FontSize), FontStyle.Bold), Brushes.Black, New RectangleF(0, CInt(line2Y), CSng(templateWidth), CInt(line2Height)), sf)
+                            DrawLabelText(g, line2Text, New Font("Segoe UI", CInt(line2FontSize), FontStyle.Bold), New RectangleF(0, CInt(line2Y), CSng(templateWidth), CInt(line2Height)), sf)
                         End If
+                        g.Dispose()
+                        sf.Dispose()
 
                         labelStream = New MemoryStream()
                         labelBitmap.Save(labelStream, Imaging.ImageFormat.Bmp)
@@ -485,8 +487,18 @@ Partial Public Class BarcodeForm
                         Return
                     End If
                 Catch ex As Exception
+                    Try
+                        trans.Rollback()
+                    Catch ex2 As Exception
+                        DatabaseLogging.LogEvent(Strings.Left(ex2.ToString, 250), "Error", "Barcode Generate 3 RB")
+                    End Try
+                    trans.Dispose()
+                    If _sqlConnection.State = ConnectionState.Open Then
+                        _sqlConnection.Close()
+                    End If
                     Me.Cursor = Cursors.Default
                     MessageBox.Show("Something Wrong Happened While Generating Barcodes!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    DatabaseLogging.LogEvent(Strings.Left(ex.ToString, 250), "Error", "Barcode Generate 3")
                     Return
                 End Try
             End While
@@ -651,11 +663,14 @@ Partial Public Class BarcodeForm
                     If imageBytes IsNot Nothing Then
                         Using imageStream As New MemoryStream(imageBytes, 0, imageBytes.Length)
                             imageStream.Write(imageBytes, 0, imageBytes.Length)
-                            Dim labelImage As New Bitmap(Image.FromStream(imageStream, True))
+                            Dim sourceImage As Image = Image.FromStream(imageStream, True)
+                            Dim labelImage As New Bitmap(sourceImage)
                             ' The file name carries the position on the sheet, not the serial, so
                             ' every page reuses label1 to labelN. The report receives only the
                             ' folder path.
                             labelImage.Save(labelFolder & "\label" & labelIndex.ToString & ".jpg")
+                            labelImage.Dispose()
+                            sourceImage.Dispose()
                             labelSerial += 1
                         End Using
                     End If
@@ -699,6 +714,7 @@ Partial Public Class BarcodeForm
                     fs.Write(pdfBytes, 0, pdfBytes.Length)
                 End Using
                 pdfBytes = Nothing
+                report.Dispose()
             Catch ex As Exception
                 _sqlConnection.Close()
                 Me.Cursor = Cursors.Default
@@ -719,6 +735,12 @@ Partial Public Class BarcodeForm
 
         Me.Cursor = Cursors.Default
         Close()
+    End Sub
+
+    Private Sub DrawLabelText(g As Graphics, text As String, textFont As Font, area As RectangleF, sf As StringFormat)
+        Using textFont
+            g.DrawString(text, textFont, Brushes.Black, area, sf)
+        End Using
     End Sub
 
 End Class
