@@ -220,6 +220,12 @@ Partial Public Class BarcodeForm
             Next
 
         Catch ex As Exception
+            Try
+                t.Rollback()
+            Catch
+            End Try
+            t.Dispose()
+            If _sqlConnection.State = ConnectionState.Open Then _sqlConnection.Close()
             Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened While Generating Barcodes!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
