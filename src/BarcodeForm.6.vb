@@ -181,6 +181,12 @@ Partial Public Class BarcodeForm
                             NextTrackId += 1
                         End If
                     Catch ex As Exception
+                        Try
+                            insBarData.Rollback()
+                        Catch
+                        End Try
+                        insBarData.Dispose()
+                        If _sqlConnection.State = ConnectionState.Open Then _sqlConnection.Close()
                         Me.Cursor = Cursors.Default
                         MessageBox.Show("Something Wrong Happened While Generating Barcodes!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
