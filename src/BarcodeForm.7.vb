@@ -6,12 +6,13 @@ Partial Public Class BarcodeForm
     Private Sub LoadNextTrackId()
 
         _sqlConnection.Open()
+        Try
         Dim sqlStr As String
         sqlStr = "Select BarcodeTrackId from Trackers"
         Dim cmd As SqlCeCommand = New SqlCeCommand(sqlStr, _sqlConnection)
 
 
-        Dim rdr As SqlCeDataReader = cmd.ExecuteReader()
+        Using rdr As SqlCeDataReader = cmd.ExecuteReader()
         If rdr.Read() Then
             If rdr("BarcodeTrackId") IsNot DBNull.Value Then
                 ' The value is read as text and converted back to Integer when assigned.
@@ -21,8 +22,11 @@ Partial Public Class BarcodeForm
             End If
         End If
         rdr.Close()
+        End Using
 
-        _sqlConnection.Close()
+        Finally
+            _sqlConnection.Close()
+        End Try
         ' Trackers holds the last number used, so adding one gives the next. A null value starts
         ' the count at 1000, giving 1001. With no row, the previous value is kept, so the first
         ' call gives 1.
