@@ -175,8 +175,8 @@ Public Class BarcodeTemplatesForm
     End Sub
 
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
-        ' Saving is refused unless the user holds the "View" right on "a4_barcode_settings".
-        If (UserRights.IsAllowed("a4_barcode_settings", "View") = False) Then
+        ' Saving is refused unless the user holds the "Update" right on "a4_barcode_settings".
+        If (UserRights.IsAllowed("a4_barcode_settings", "Update") = False) Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
