@@ -98,8 +98,8 @@ Public Class BatchSelectionForm
 
         End Try
         i = 0
-        ' Batches whose computed stock balance is zero or negative are not offered.
-        AppUtilities.DeleteFilteredRows(dtb, "Balance <= 0")
+        ' Batches whose stock balance is zero, negative or could not be computed are not offered.
+        AppUtilities.DeleteFilteredRows(dtb, "Balance <= 0 OR Balance IS NULL OR TimeLeft IS NULL")
         ' The query orders by expiry descending, but the grid shows the soonest-expiring batch
         ' first. ToTable fixes that order in the bound table.
         dtb.DefaultView.Sort = "ExpiryDate ASC"
