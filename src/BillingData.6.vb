@@ -212,7 +212,7 @@ Partial Module BillingData
         If rd.Read Then
             If rd("Expr1") IsNot DBNull.Value Then : purQty = CDec(rd("Expr1")) : End If
         End If
-        rd.Close()
+        rd.Close() : cmd.Dispose()
         selectQuery = "Select Sum(Qty) as Expr1 from StockSerials WHERE ProductId = @ProductId and AccountType = @AccountType and ExpiryDate = @ExpiryDate and SerialNo = @SerialNo and Deleted = 0"
         Dim cmd2 As SqlCeCommand = New SqlCeCommand(selectQuery, _connection)
         cmd2.Parameters.AddWithValue("@AccountType", "PURCHASE RETURN")
@@ -223,7 +223,7 @@ Partial Module BillingData
         If rd.Read Then
             If rd("Expr1") IsNot DBNull.Value Then : purRetQty = CDec(rd("Expr1")) : End If
         End If
-        rd.Close()
+        rd.Close() : cmd2.Dispose()
         selectQuery = "Select Sum(Qty) as Expr1 from StockSerials WHERE ProductId = @ProductId and AccountType = @AccountType and ExpiryDate = @ExpiryDate and SerialNo = @SerialNo and Deleted = 0"
         Dim cmd3 As SqlCeCommand = New SqlCeCommand(selectQuery, _connection)
         cmd3.Parameters.AddWithValue("@AccountType", "STOCK ADJUSTMENT CREDIT")
@@ -234,7 +234,7 @@ Partial Module BillingData
         If rd.Read Then
             If rd("Expr1") IsNot DBNull.Value Then : stockCreditQty = CDec(rd("Expr1")) : End If
         End If
-        rd.Close()
+        rd.Close() : cmd3.Dispose()
         selectQuery = "Select Sum(Qty) as Expr1 from StockSerials WHERE ProductId = @ProductId and AccountType = @AccountType and ExpiryDate = @ExpiryDate and SerialNo = @SerialNo and Deleted = 0"
         Dim cmd4 As SqlCeCommand = New SqlCeCommand(selectQuery, _connection)
         cmd4.Parameters.AddWithValue("@AccountType", "STOCK ADJUSTMENT DEBIT")
@@ -245,7 +245,7 @@ Partial Module BillingData
         If rd.Read Then
             If rd("Expr1") IsNot DBNull.Value Then : stockDebitQty = CDec(rd("Expr1")) : End If
         End If
-        rd.Close()
+        rd.Close() : cmd4.Dispose()
         ' Invoice quantities are converted to numeric(18,2) before summing, so each line counts to
         ' two decimal places.
         selectQuery = "Select Sum(CONVERT(numeric(18,2),Qty,2)) as Expr1 from SaleInvoiceParticulars WHERE ItemId = @ProductId and ExpiryDate = @ExpiryDate and SerialNo = @SerialNo and Deleted = 0"
@@ -257,7 +257,7 @@ Partial Module BillingData
         If rd.Read Then
             If rd("Expr1") IsNot DBNull.Value Then : invQty = CDec(rd("Expr1")) : End If
         End If
-        rd.Close()
+        rd.Close() : cmd5.Dispose()
         selectQuery = "Select Sum(CONVERT(numeric(18,2),Qty,2)) as Expr1 from SaleReturnParticulars WHERE ItemId = @ProductId and ExpiryDate = @ExpiryDate and SerialNo = @SerialNo and Deleted = 0"
         Dim cmd6 As SqlCeCommand = New SqlCeCommand(selectQuery, _connection)
         cmd6.Parameters.AddWithValue("@ExpiryDate", ExpiryDate)
