@@ -40,9 +40,10 @@ Partial Module BillingData
                 ' default unit, so callers can only index up to 9 here.
                 Return {productName, itemname, unit, DiscountRate, Description, MRP, MinPrice, ItemPrice, ItemCess, ItemGst}
         End Select
-        Dim ds As SqlCeCommand = DirectCast(New SqlCeCommand(ItemDetail, _connection), SqlCeCommand)
+        Using ds As SqlCeCommand = DirectCast(New SqlCeCommand(ItemDetail, _connection), SqlCeCommand)
         ds.Parameters.AddWithValue("Keyword", Keyword)
         r = ds.ExecuteReader()
+        Try
         If (r.Read) Then
             ' Keyword now holds the row Id, so all later lookups go by Id whatever the search
             ' mode. The first returned element is this Id, not the name.
@@ -214,7 +215,10 @@ Partial Module BillingData
             ' numeric tax rate.
             ItemGst = Val(ItemGst)
         End If
-        r.Close()
+        Finally
+            r.Close()
+        End Try
+        End Using
         Return {productName, itemname, unit, DiscountRate, Description, MRP, MinPrice, ItemPrice, ItemCess, ItemGst, secondunit, defaultunit}
     End Function
 
