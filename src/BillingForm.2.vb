@@ -101,6 +101,8 @@ Partial Public Class BillingForm
                         ' of "225.00".
                         offer = (tempcost * offer) / 100
                         offer = Math.Round(offer, 2)
+                    Else
+                        offer = 0
                     End If
                 End If
             End If
@@ -418,7 +420,7 @@ Partial Public Class BillingForm
             Case "SEARCH"
                 ' Single quotes are doubled so the text stays a valid DataTable.Select literal.
                 ' The search matches anywhere in ProductName or ProductCode.
-                Dim SearchText As String = ItemsGroup.Replace("'", "''")
+                Dim SearchText As String = EscapeLikeValue(ItemsGroup.Replace("'", "''"))
                 Dim Res() As DataRow = _productTable.Select("ProductName like '%" & SearchText & "%' OR ProductCode like '%" & SearchText & "%'", "Id ASC")
 
                 If Res.Length > 0 Then
@@ -444,6 +446,19 @@ Partial Public Class BillingForm
         OrderGrid.DataSource = _itemsTable
 
     End Sub
+
+    Private Function EscapeLikeValue(ByVal value As String) As String
+        Dim sb As New System.Text.StringBuilder(value.Length)
+        For Each c As Char In value
+            Select Case c
+                Case "*"c, "%"c, "["c, "]"c
+                    sb.Append("[").Append(c).Append("]")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString
+    End Function
 
     Private Sub OnSearchKeyDown(sender As Object, e As KeyEventArgs) Handles ItemSearchBox.KeyDown
         ' Enter runs the same search as the search button.
@@ -496,6 +511,7 @@ Partial Public Class BillingForm
                     MessageBox.Show(ex.ToString)
                 End Try
             End If
+            dmod.Dispose()
 
         End If
 
