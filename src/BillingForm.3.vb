@@ -30,8 +30,9 @@ Partial Public Class BillingForm
                             ' picture is copied into a new Bitmap before the stream is disposed.
                             Using ms As New IO.MemoryStream(imgArray, 0, imgArray.Length)
                                 ms.Write(imgArray, 0, imgArray.Length)
-                                Dim returnImage = System.Drawing.Image.FromStream(ms, True)
-                                itemImage = New Bitmap(returnImage)
+                                Using returnImage = System.Drawing.Image.FromStream(ms, True)
+                                    itemImage = New Bitmap(returnImage)
+                                End Using
                             End Using
                         End If
                     End If
@@ -83,14 +84,14 @@ Partial Public Class BillingForm
             ' A repeat is merged only when both the item id and the net sale price match, so the
             ' same item at a different price gets its own line. With no match, FirstOrDefault
             ' gives Nothing and IndexOf returns -1, which leads to the add branch.
-            existingIndex = BillItems.Rows.IndexOf(BillItems.Select(String.Format("ItemId = {0} and SalePrice = {1}", itemId, salePrice)).FirstOrDefault)
+            existingIndex = BillItems.Rows.IndexOf(BillItems.Select(String.Format("ItemId = {0} and SalePrice = {1}", itemId, Val(salePrice).ToString(System.Globalization.CultureInfo.InvariantCulture))).FirstOrDefault)
             If existingIndex < 0 Then
                 BillItems.Rows.Add(serial, CInt(itemId), productName, uom,
-                    quantity, CDec(salePrice), totalPrice,
+                    quantity, CDec(Val(salePrice)), totalPrice,
                         cgstRate,
                         sgstRate, igstRate,
                         discountAmount, discountValue,
-                        discountType, itemCode, CDec(unitPrice), CDec(Val(mrp)), CDec(enteredPrice), String.Empty,
+                        discountType, itemCode, CDec(Val(unitPrice)), CDec(Val(mrp)), CDec(Val(enteredPrice)), String.Empty,
                         itemImage, DefaultImage1, DefaultImage2, DefaultImage3)
                 ' Accepting changes marks the new row as unchanged, so it will not show up as
                 ' added in later change tracking.
@@ -148,18 +149,30 @@ Partial Public Class BillingForm
                     ' A table gets a start time only with its first held item. Later items keep
                     ' the original time.
                     Dim isAlready As Boolean = False
-                    Using cmd As New SqlCeCommand()
-                        cmd.Transaction = transaction
-                        cmd.Connection = _connection
-                        cmd.CommandType = CommandType.Text
-                        cmd.CommandText = "Select Id from RestroTableStatus where TableId = @Id"
-                        cmd.Parameters.AddWithValue("@Id", TableComboBox.SelectedValue.ToString)
-                        Using cdr = cmd.ExecuteReader()
-                            If cdr.Read() Then
-                                isAlready = True
-                            End If
+                    Try
+                        Using cmd As New SqlCeCommand()
+                            cmd.Transaction = transaction
+                            cmd.Connection = _connection
+                            cmd.CommandType = CommandType.Text
+                            cmd.CommandText = "Select Id from RestroTableStatus where TableId = @Id"
+                            cmd.Parameters.AddWithValue("@Id", TableComboBox.SelectedValue.ToString)
+                            Using cdr = cmd.ExecuteReader()
+                                If cdr.Read() Then
+                                    isAlready = True
+                                End If
+                            End Using
                         End Using
-                    End Using
+                    Catch ex As Exception
+                        Try
+                            transaction.Rollback()
+                        Catch ex2 As Exception
+                            DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Table Hold 2 RB")
+                        End Try
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
+                        MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Table Hold 2")
+                        Exit Sub
+                    End Try
 
                     query4 = String.Empty
                     If (isAlready = False) Then
