@@ -164,8 +164,8 @@ Partial Public Class BillingForm
         End If
         _taxSummaryTable.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(BillAmount, "0.00"))
         TotalAmountLabel.Text = BillAmount.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
-        ' This label shows only the CGST and SGST totals. _igstTotal is not included.
-        TaxAmountLabel.Text = Val(_cgstTotal + _sgstTotal).ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
+        ' This label shows the CGST, SGST and IGST totals.
+        TaxAmountLabel.Text = Val(_cgstTotal + _sgstTotal + _igstTotal).ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
         SubtotalAmountLabel.Text = _subTotal.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
         Dim qty As String = String.Empty
         Dim salePrice As String = String.Empty
@@ -178,6 +178,7 @@ Partial Public Class BillingForm
                 If billRow("MRP") IsNot DBNull.Value AndAlso billRow("MRP").ToString <> "" Then
                     mrp = billRow("MRP").ToString
                     salePrice = billRow("SalePrice").ToString
+                    taxValue = 0D
                     If billRow("IGSTRate").ToString <> "" Then
                         taxValue = Val(billRow("IGSTRate").ToString)
                     End If
@@ -339,11 +340,6 @@ Partial Public Class BillingForm
         Dim salePrice As Decimal = CDec(BillItems.Rows(rowIndex)("SalePrice"))
         Dim newQty As String = CStr(Val(Val(BillItems.Rows(rowIndex)("Qty")) + 1))
         Dim total As Decimal = salePrice * Val(newQty)
-        BillItems.Rows(rowIndex)("Qty") = Val(newQty)
-        BillItems.Rows(rowIndex)("TotalPrice") = AppUtilities.FormatAmount(CDec(Format(total, "0.00")))
-        ' The in-memory row is changed and accepted before the database write. If the update
-        ' fails, the row keeps the new quantity and totals are not recalculated.
-        BillItems.AcceptChanges()
         _connection.Open()
         Dim transaction As SqlCeTransaction = _connection.BeginTransaction()
         Dim query As String = String.Empty
@@ -367,6 +363,7 @@ Partial Public Class BillingForm
                 Try
                     transaction.Rollback()
                 Catch rollbackEx As Exception
+                    _connection.Close()
                     DatabaseLogging.LogEvent(rollbackEx.ToString().Substring(0, 250), "Error", "Qty Increase 0 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     CartGrid.Enabled = True
@@ -385,6 +382,10 @@ Partial Public Class BillingForm
         If _connection.State = ConnectionState.Open Then
             _connection.Close()
         End If
+        ' The in-memory row is changed and accepted only after the database write succeeds.
+        BillItems.Rows(rowIndex)("Qty") = Val(newQty)
+        BillItems.Rows(rowIndex)("TotalPrice") = AppUtilities.FormatAmount(CDec(Format(total, "0.00")))
+        BillItems.AcceptChanges()
         RecalculateTotals()
     End Sub
 
@@ -398,9 +399,6 @@ Partial Public Class BillingForm
             Exit Sub
         End If
         Dim total As Decimal = salePrice * newQty
-        BillItems.Rows(rowIndex)("Qty") = Val(newQty)
-        BillItems.Rows(rowIndex)("TotalPrice") = AppUtilities.FormatAmount(CDec(Format(total, "0.00")))
-        BillItems.AcceptChanges()
         _connection.Open()
         Dim transaction As SqlCeTransaction = _connection.BeginTransaction()
         Dim query As String = String.Empty
@@ -422,6 +420,7 @@ Partial Public Class BillingForm
                 Try
                     transaction.Rollback()
                 Catch rollbackEx As Exception
+                    _connection.Close()
                     DatabaseLogging.LogEvent(rollbackEx.ToString().Substring(0, 250), "Error", "Qty Decrease 0 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -438,6 +437,9 @@ Partial Public Class BillingForm
         If _connection.State = ConnectionState.Open Then
             _connection.Close()
         End If
+        BillItems.Rows(rowIndex)("Qty") = Val(newQty)
+        BillItems.Rows(rowIndex)("TotalPrice") = AppUtilities.FormatAmount(CDec(Format(total, "0.00")))
+        BillItems.AcceptChanges()
         RecalculateTotals()
     End Sub
 End Class
