@@ -95,7 +95,7 @@ Partial Public Class BillingForm
         Dim transaction As SqlCeTransaction = _connection.BeginTransaction()
         ' No item filter is used, so every held row of the table gets the same bill type and
         ' employee.
-        Dim sql As String = "UPDATE TableHoldRegister Set BillType = @BillType, ClientId = ClientId, EmpId = @EmpId WHERE TableId = @TableId"
+        Dim sql As String = "UPDATE TableHoldRegister Set BillType = @BillType, ClientId = @ClientId, EmpId = @EmpId WHERE TableId = @TableId"
         Using cmd As New SqlCeCommand
             cmd.Transaction = transaction
             cmd.Connection = _connection
@@ -193,8 +193,8 @@ Partial Public Class BillingForm
                         ' the other types put them at y=50 in its place.
                         DiscountLabel.Location = New Point(15, 85)
                         DiscountAmountLabel.Location = New Point(247, 85)
-                    Case "Bill Of Supply"
-                        BillType = "Bill Of Supply"
+                    Case "Bill Of Supply", "Bill of Supply"
+                        BillType = "Bill of Supply"
                         TaxLabel.Visible = False
                         TaxAmountLabel.Visible = False
                         DiscountLabel.Location = New Point(15, 50)
