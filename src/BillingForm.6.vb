@@ -41,12 +41,13 @@ Partial Public Class BillingForm
                     transaction.Rollback()
                 Catch ex1 As Exception
                     DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Table Clear 0 RB")
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
 
 
-                ' The connection is closed only after a successful rollback. The method then exits
+                ' The connection is closed after the rollback. The method then exits
                 ' without committing, so the grid keeps its items.
                 If _connection.State = ConnectionState.Open Then _connection.Close()
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -179,6 +180,7 @@ Partial Public Class BillingForm
                     transaction.Rollback()
                 Catch ex1 As Exception
                     DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Table Swap 0 RB")
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
