@@ -148,6 +148,8 @@ Partial Public Class BillingForm
             If printerName = String.Empty Then
                 If My.Forms.DashboardForm.KotPrinter = String.Empty Then
                     MessageBox.Show("Oops!! It seems that you are yet to configure printer for KoT.", "Error", MessageBoxButtons.OK, MessageBoxIcon.[Error])
+                    pdfv.Dispose()
+                    st.Dispose()
                     Exit Sub
                 Else
                     printerSettings.PrinterName = My.Forms.DashboardForm.KotPrinter
@@ -170,11 +172,12 @@ Partial Public Class BillingForm
             Try
                 pdfv.ShowPrintStatusDialog = False
                 pdfv.Print(pdfset)
-                pdfv.Dispose()
-                st.Dispose()
             Catch ex As Exception
                 MessageBox.Show("Something Wrong Happened While Printing!! Try Again" + System.Environment.NewLine + System.Environment.NewLine + "Steps you may take to solve this issue :" + System.Environment.NewLine + "1. Check whether printer (driver) is installed or not." + System.Environment.NewLine + "2. Check printer configuration in 'General Settings'" + System.Environment.NewLine + "3. Check for missing or corrupted files.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
+            Finally
+                pdfv.Dispose()
+                st.Dispose()
             End Try
         Next
     End Sub
