@@ -179,7 +179,7 @@ Partial Class BillingForm
         '
         'TileViewColumnSalePrice
         '
-        Me.OrderSalePriceColumn.DisplayFormat.FormatString = "d2"
+        Me.OrderSalePriceColumn.DisplayFormat.FormatString = "n2"
         Me.OrderSalePriceColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
         Me.OrderSalePriceColumn.FieldName = "SalePrice"
         Me.OrderSalePriceColumn.Name = "TileViewColumnSalePrice"
