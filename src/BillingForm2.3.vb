@@ -25,6 +25,7 @@ Partial Public Class BillingForm2
     Private Sub FormatGridCell(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles CategoryGrid.CellMouseLeave
         ' Restores the row's normal colours on mouse leave, using the same theme accent as the
         ' active mode button.
+        If e.RowIndex < 0 Then Exit Sub
         CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.White
         If NgtMdF = True Then
             CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.FromArgb(8, 53, 81)
@@ -108,7 +109,7 @@ Partial Public Class BillingForm2
                     ' The sale discount is a percentage of the price, rounded to two places. 10%
                     ' of 250 removes 25.00, leaving 225.00; 12.5% of 99.99 removes 12.50, leaving
                     ' 87.49.
-                    If discount > 0 And price > 0 Then
+                    If discount > 0 Then
                         discount = (price * discount) / 100
                         discount = Math.Round(discount, 2)
                     End If
@@ -204,7 +205,7 @@ Partial Public Class BillingForm2
                 If row.Item("SaleDiscount") IsNot DBNull.Value Then
                     If row.Item("SaleDiscount").ToString <> "" Then
                         discount = Val(row.Item("SaleDiscount"))
-                        If discount > 0 And netPrice > 0 Then
+                        If discount > 0 Then
                             discount = (netPrice * discount) / 100
                             discount = Math.Round(discount, 2)
                         End If
@@ -276,6 +277,7 @@ Partial Public Class BillingForm2
             Dim mrp As String = String.Empty
 
             _connection.Open()
+            Try
             For Each row As DataRow In ProductsTable.Rows
                 salePrice = String.Empty
                 mrp = String.Empty
@@ -284,7 +286,7 @@ Partial Public Class BillingForm2
                 ' price.
                 If row.Item("SerialId") IsNot DBNull.Value Then
                     query = "Select SalePrice, MRP from StockSerials WHERE Id = @Id"
-                    Dim serialCmd As New SqlCeCommand(query, _connection)
+                    Using serialCmd As New SqlCeCommand(query, _connection)
                     serialCmd.Parameters.AddWithValue("Id", row.Item("SerialId"))
                     reader = serialCmd.ExecuteReader
                     If reader.Read Then
@@ -296,6 +298,7 @@ Partial Public Class BillingForm2
                         End If
                     End If
                     reader.Close()
+                    End Using
                 End If
                 ' A serial sale price also replaces MRP, with an empty string when the serial has
                 ' none.
@@ -320,7 +323,9 @@ Partial Public Class BillingForm2
                 salePrice = String.Empty
                 mrp = String.Empty
             Next
-            _connection.Close()
+            Finally
+                _connection.Close()
+            End Try
 
             netPrice = Decimal.Zero
             discount = Decimal.Zero
@@ -334,7 +339,7 @@ Partial Public Class BillingForm2
                 If row.Item("SaleDiscount") IsNot DBNull.Value Then
                     If row.Item("SaleDiscount").ToString <> "" Then
                         discount = Val(row.Item("SaleDiscount"))
-                        If discount > 0 And netPrice > 0 Then
+                        If discount > 0 Then
                             discount = (netPrice * discount) / 100
                             discount = Math.Round(discount, 2)
                         End If
