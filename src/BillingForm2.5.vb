@@ -477,7 +477,7 @@ Partial Public Class BillingForm2
             Using reader As SqlCeDataReader = cmd.ExecuteReader()
                 If reader.Read Then
 
-                    If (reader("ClientSeq") IsNot DBNull.Value) Or (reader("ClientIDFormat") IsNot DBNull.Value) Then
+                    If (reader("ClientSeq") IsNot DBNull.Value) AndAlso (reader("ClientIDFormat") IsNot DBNull.Value) Then
                         ' The new id is built from the current ClientSeq and format. The next
                         ' value stored is ClientSeq + 1, so sequence 41 issues an id from 41 and
                         ' stores 42.
