@@ -166,18 +166,17 @@ Partial Public Class BillingForm2
                         Else
                             Dim PendingBalance As Decimal = BillingData.GetAccountBalance(newInv.ClientId, "CLIENT")
 
-                            ' Headroom is the limit plus what is paid now, less the current
-                            ' balance taken as a positive amount, less this invoice. For example,
+                            ' Headroom is the limit plus what is paid now, less what the client
+                            ' owes on the current balance (an advance counts as a negative
+                            ' amount owed), less this invoice. For example,
                             ' limit 5000, paid 1000, balance −3500 (counted as 3500) and total
                             ' 3000 give 5000 + 1000 − 3500 − 3000 = −500. That is below zero, so
                             ' the Stop or Warn rule applies.
                             Dim _BalanceAmt As Decimal = CreditLimit + Val(_AmtPaidPayMode1 + _AmtPaidPayMode2 + Val(_AdjPointsValue))
 
-                            ' The sign of the balance is dropped, so a balance of +3500 and one of
-                            ' −3500 both use up 3500 of the limit.
-                            If PendingBalance < 0 Then
-                                PendingBalance = PendingBalance * -1
-                            End If
+                            ' The sign of the balance is reversed, so a balance of −3500 uses up
+                            ' 3500 of the limit while an advance of +3500 adds 3500 to it.
+                            PendingBalance = PendingBalance * -1
                             If _BalanceAmt - PendingBalance - GrandTotal < 0 Then
                                 If DashboardForm.CreditLimitAction = "Stop" Then
                                     MessageBox.Show("Credit sale not allowed to this client!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -1244,7 +1243,7 @@ Partial Public Class BillingForm2
                 cmd.Parameters.AddWithValue("@Discount", _DiscountPercent)
                 cmd.Parameters.AddWithValue("@Amount", _Amount)
                 cmd.Parameters.AddWithValue("@CGSTRate", _CgstRate)
-                cmd.Parameters.AddWithValue("@SGSTRate", _CgstRate)
+                cmd.Parameters.AddWithValue("@SGSTRate", _SgstRate)
                 cmd.Parameters.AddWithValue("@IGSTRate", _IgstRate)
                 cmd.Parameters.AddWithValue("@Description", _Description)
                 cmd.Parameters.AddWithValue("@StockTrackerId", _StockTrackerId)
@@ -1317,7 +1316,7 @@ Partial Public Class BillingForm2
                 cmd.Parameters.AddWithValue("@Discount", _DiscountPercent)
                 cmd.Parameters.AddWithValue("@Amount", _Amount)
                 cmd.Parameters.AddWithValue("@CGSTRate", _CgstRate)
-                cmd.Parameters.AddWithValue("@SGSTRate", _CgstRate)
+                cmd.Parameters.AddWithValue("@SGSTRate", _SgstRate)
                 cmd.Parameters.AddWithValue("@IGSTRate", _IgstRate)
                 cmd.Parameters.AddWithValue("@Description", _Description)
                 cmd.Parameters.AddWithValue("@HSN", _HSN)
