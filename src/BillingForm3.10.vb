@@ -170,6 +170,8 @@ Partial Public Class BillingForm3
                 If (KotPrinter = String.Empty) Then
                     If My.Forms.DashboardForm.PosPrinterName = String.Empty Then
                         MessageBox.Show("Oops!! It seems that you are yet to configure printer for KoT.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        pdfview.Dispose()
+                        pdfstrem.Dispose()
                         Return
                     Else
                         prntsetting.PrinterName = My.Forms.DashboardForm.PosPrinterName
@@ -195,8 +197,6 @@ Partial Public Class BillingForm3
                     ' Prints without showing a status dialog for each ticket.
                     pdfview.ShowPrintStatusDialog = False
                     pdfview.Print(PrintSettings)
-                    pdfview.Dispose()
-                    pdfstrem.Dispose()
                 Catch ex As Exception
                     MessageBox.Show("Something Wrong Happened While Printing!! Try Again" & Environment.NewLine & Environment.NewLine &
                                 "Steps you may take to solve this issue :" & Environment.NewLine &
@@ -204,6 +204,9 @@ Partial Public Class BillingForm3
                                  "2. Check printer configuration in 'General Settings'" & Environment.NewLine &
                                   "3. Check for missing or corrupted files.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return
+                Finally
+                    pdfview.Dispose()
+                    pdfstrem.Dispose()
                 End Try
             Next
         End If
