@@ -198,10 +198,11 @@ Partial Public Class BillingForm3
     ''' </summary>
     Private Sub AppSettingDetailsGet()
         _connection.Open()
+        Try
         Dim selectQuery As String
         selectQuery = "Select PrintDocType, PrintOperatorName, PrintTime from PoSSettings"
-        Dim sqlCmd5 As New SqlCeCommand(selectQuery, _connection)
-        Dim dr As SqlCeDataReader = sqlCmd5.ExecuteReader()
+        Using sqlCmd5 As New SqlCeCommand(selectQuery, _connection)
+        Using dr As SqlCeDataReader = sqlCmd5.ExecuteReader()
         ' Only the first settings row is read. A missing row or a NULL column falls back to the
         ' same defaults: row editing on, night mode and discount off.
         If dr.Read() Then
@@ -242,7 +243,11 @@ Partial Public Class BillingForm3
             _isDiscountApplied = False
         End If
         dr.Close()
-        _connection.Close()
+        End Using
+        End Using
+        Finally
+            _connection.Close()
+        End Try
     End Sub
 
     Private Sub SetComboClientName()
