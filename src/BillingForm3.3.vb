@@ -83,6 +83,10 @@ Partial Public Class BillingForm3
 
     Private Sub OnGroupRowFormat(sender As Object, e As DataGridViewCellEventArgs) Handles CategoryGrid.CellMouseLeave
         ' On mouse leave, the row's colours are reset to the theme default for dark or light mode.
+        If e.RowIndex < 0 Then
+            CategoryGrid.Cursor = Cursors.Default
+            Exit Sub
+        End If
         CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.White
 
         If _darkMode = True Then
@@ -182,7 +186,7 @@ Partial Public Class BillingForm3
                 discountPrice = Val(r("SaleDiscount"))
                 ' SaleDiscount is a percentage of the price after any price-list override. For
                 ' example, 250 with 10 gives 25.00 off, so the item sells for 225.00.
-                If discountPrice > 0 And salePrice > 0 Then
+                If discountPrice > 0 Then
                     discountPrice = (salePrice * discountPrice) / 100
                     discountPrice = Math.Round(discountPrice, 2)
                 End If
@@ -266,9 +270,9 @@ Partial Public Class BillingForm3
     Private Sub OnProductCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid.CellClick
         If My.Forms.TableStatusForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ClosureReportForm.Visible = False AndAlso My.Forms.SaleHistoryForm.Visible = False AndAlso e.RowIndex >= 0 Then
 
-            ' The grid row index is used directly as an OrderItemsTable row index, so this relies
-            ' on the grid showing the table's rows in their own order.
-            SelectedItemRow = ItemsGrid.CurrentCell.RowIndex
+            ' The grid row is mapped back to its bound OrderItemsTable row, so sorting the grid
+            ' does not change which product is picked.
+            SelectedItemRow = OrderItemsTable.Rows.IndexOf(CType(ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).DataBoundItem, DataRowView).Row)
 
             If _orderType = "Dine-in" Then
                 ' Index 0 of the table combo counts as no table chosen.
@@ -391,7 +395,7 @@ Partial Public Class BillingForm3
         rowIndex = _orderItems.Rows.IndexOf(_orderItems.Select(String.Format("ItemId = {0} and SalePrice = {1}", itemId, salePrice)).FirstOrDefault())
 
         If rowIndex < 0 Then
-            _orderItems.Rows.Add(serial, CInt(itemId), itemName, uom, qty, CDec(salePrice), totalPrice, cgstRate, sgstRate, igstRate, discountAmt, discountVal, discountType, remarks, CDec(netPrice), CDec(Val(mrp)), CDec(originalPrice))
+            Dim newRow As DataRow = _orderItems.Rows.Add(serial, CInt(itemId), itemName, uom, qty, CDec(salePrice), totalPrice, cgstRate, sgstRate, igstRate, discountAmt, discountVal, discountType, remarks, CDec(netPrice), CDec(Val(mrp)), CDec(originalPrice))
             _orderItems.AcceptChanges()
 
             If _orderType = "Dine-in" Then
@@ -443,6 +447,8 @@ Partial Public Class BillingForm3
                         If _connection.State = ConnectionState.Open Then
                             _connection.Close()
                         End If
+                        _orderItems.Rows.Remove(newRow)
+                        _orderItems.AcceptChanges()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Table Hold 1")
                         Exit Sub
@@ -450,18 +456,34 @@ Partial Public Class BillingForm3
                 End Using
 
                 tableExists = False
-                Using selectCmd As New SqlCeCommand()
-                    selectCmd.Transaction = trans
-                    selectCmd.Connection = _connection
-                    selectCmd.CommandType = CommandType.Text
-                    selectCmd.CommandText = "Select Id from RestroTableStatus where TableId = @Id"
-                    selectCmd.Parameters.AddWithValue("@Id", TableComboBox.SelectedValue.ToString)
-                    Using statusReader As SqlCeDataReader = selectCmd.ExecuteReader()
-                        If statusReader.Read() Then
-                            tableExists = True
-                        End If
+                Try
+                    Using selectCmd As New SqlCeCommand()
+                        selectCmd.Transaction = trans
+                        selectCmd.Connection = _connection
+                        selectCmd.CommandType = CommandType.Text
+                        selectCmd.CommandText = "Select Id from RestroTableStatus where TableId = @Id"
+                        selectCmd.Parameters.AddWithValue("@Id", TableComboBox.SelectedValue.ToString)
+                        Using statusReader As SqlCeDataReader = selectCmd.ExecuteReader()
+                            If statusReader.Read() Then
+                                tableExists = True
+                            End If
+                        End Using
                     End Using
-                End Using
+                Catch ex As Exception
+                    Try
+                        trans.Rollback()
+                    Catch ex2 As Exception
+                        DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Table Hold 2 RB")
+                    End Try
+                    If _connection.State = ConnectionState.Open Then
+                        _connection.Close()
+                    End If
+                    _orderItems.Rows.Remove(newRow)
+                    _orderItems.AcceptChanges()
+                    MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Table Hold 2")
+                    Exit Sub
+                End Try
 
                 sql = String.Empty
                 ' The status row is created only when the table gets its first held item. Its
@@ -491,6 +513,8 @@ Partial Public Class BillingForm3
                                 _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            _orderItems.Rows.Remove(newRow)
+                            _orderItems.AcceptChanges()
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Table Hold 2")
                             Exit Sub
                         End Try
@@ -527,6 +551,8 @@ Partial Public Class BillingForm3
                 End If
             End If
 
+            Dim oldQty As Object = _orderItems.Rows(rowIndex)("Qty")
+            Dim oldTotal As Object = _orderItems.Rows(rowIndex)("TotalPrice")
             _orderItems.Rows(rowIndex)("Qty") = qty
             _orderItems.Rows(rowIndex)("TotalPrice") = totalPrice
 
@@ -566,6 +592,8 @@ Partial Public Class BillingForm3
                             _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        _orderItems.Rows(rowIndex)("Qty") = oldQty
+                        _orderItems.Rows(rowIndex)("TotalPrice") = oldTotal
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Table Hold 1")
                         Exit Sub
                     End Try
