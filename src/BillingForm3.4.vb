@@ -206,6 +206,7 @@ ShowSummary:
                         mrp = itemRow("MRP").ToString()
                         salePrice = itemRow("SalePrice").ToString()
 
+                        taxOnSale = 0
                         If itemRow("IGSTRate").ToString <> "" Then
                             taxOnSale = Val(itemRow("IGSTRate").ToString)
                         End If
@@ -390,7 +391,7 @@ ShowSummary:
             Exit Sub
         End If
         Dim query As String
-        query = "Select ClientId, FullName, Address, GSTIN, MobileNo, State from ClientRegister where FullName = @Name"
+        query = "Select ClientId, FullName, Address, GSTIN, MobileNo, State from ClientRegister where FullName = @Name and Deleted = 0"
         Dim cmd As SqlCeCommand
         cmd = New SqlCeCommand(query, _connection)
         cmd.Parameters.AddWithValue("Name", clientName)
@@ -430,7 +431,9 @@ ShowSummary:
         If reader.Read() Then
             _clientId = clientId
             If Not reader("FullName") Is DBNull.Value Then
+                RemoveHandler ClientComboBox.SelectedIndexChanged, AddressOf OnClientNameSelected
                 ClientComboBox.Text = (reader("FullName")).ToString()
+                AddHandler ClientComboBox.SelectedIndexChanged, AddressOf OnClientNameSelected
             End If
             If Not reader("MobileNo") Is DBNull.Value Then
                 MobileTextBox.Text = (reader("MobileNo")).ToString()
