@@ -70,14 +70,23 @@ Partial Public Class BillingForm3
                                             reader.Close()
 
                                             ' With no exact match, the mobile is checked on its
-                                            ' own. A hit means the number belongs to a customer
-                                            ' with a different name.
+                                            ' own. With a blank name, a hit is the existing
+                                            ' customer; otherwise it means the number belongs to a
+                                            ' customer with a different name.
                                             query = "Select MobileNo from ClientRegister where MobileNo = @MobileNo and Deleted = 0"
                                             Dim mobileCommand As New SqlCeCommand(query, _connection)
                                             mobileCommand.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
                                             reader = mobileCommand.ExecuteReader
+                                            Dim mobileFound As Boolean = reader.Read
 
-                                            If reader.Read Then
+                                            If mobileFound And Trim(ClientComboBox.Text) = "" Then
+
+                                                ' The name of the customer holding the number is filled in.
+                                                reader.Close()
+                                                _connection.Close()
+                                                LookupClientByMobile(MobileTextBox, EventArgs.Empty)
+
+                                            ElseIf mobileFound Then
 
                                                 ' The shared connection is closed before returning,
                                                 ' because a later click opens it again.
