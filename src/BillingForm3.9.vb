@@ -54,12 +54,13 @@ Partial Public Class BillingForm3
     Public Function FindClientId(ByVal fullName As String, ByVal mobileNo As String) As Object
         _connection.Open()
         Dim clientId As String = String.Empty
+        Dim dr As SqlCeDataReader = Nothing
+        Try
         Dim query As String
         query = "Select ClientId from ClientRegister where MobileNo = @MobileNo and FullName = @FullName and Deleted = 0"
         Dim cmd As New SqlCeCommand(query, _connection)
         cmd.Parameters.AddWithValue("@MobileNo", mobileNo)
         cmd.Parameters.AddWithValue("@FullName", fullName)
-        Dim dr As SqlCeDataReader
         dr = cmd.ExecuteReader()
         ' Only the first matching row is used. No match or a null ClientId returns an empty
         ' string, never Nothing.
@@ -73,8 +74,10 @@ Partial Public Class BillingForm3
         Else
             clientId = String.Empty
         End If
-        dr.Close()
-        _connection.Close()
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            _connection.Close()
+        End Try
         Return clientId
     End Function
 End Class
