@@ -21,6 +21,7 @@ Public Class BillwisePurchaseSummaryForm
     Private isProcessing As Boolean = False
     Private dtbCompany As DataTable = New DataTable
     Private BillPDF As String = String.Empty
+    Private ReadOnly BoldRowFont As New Font("Segoe UI", 9, FontStyle.Bold)
 
     Private Sub frmreportbillwisesalesummary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
@@ -267,6 +268,12 @@ Public Class BillwisePurchaseSummaryForm
             isSuspend = False
         Else
             LoadingImage.Visible = False
+            If e.Error IsNot Nothing Then
+                dtbreport.Clear()
+                NoRecordsImage.Visible = True
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             ' Columns 3 and 7 use the "c" format, so the en-IN provider sets the currency symbol
             ' and grouping shown.
             ResultGrid.Columns(3).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
@@ -313,12 +320,12 @@ Public Class BillwisePurchaseSummaryForm
             If Not (row.Item("SNo") = String.Empty) Then
                 ResultGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = SystemColors.InactiveCaption
                 If (row.Item("isBold")) Then
-                    ResultGrid.Rows(e.RowIndex).DefaultCellStyle.Font = New Font("Segoe UI", 9, FontStyle.Bold)
+                    ResultGrid.Rows(e.RowIndex).DefaultCellStyle.Font = BoldRowFont
                 End If
             Else
                 ResultGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.White
                 If (row.Item("isBold")) Then
-                    ResultGrid.Rows(e.RowIndex).DefaultCellStyle.Font = New Font("Segoe UI", 9, FontStyle.Bold)
+                    ResultGrid.Rows(e.RowIndex).DefaultCellStyle.Font = BoldRowFont
                     ResultGrid.Rows(e.RowIndex).Cells(1).Style.ForeColor = Color.Red
                     ResultGrid.Rows(e.RowIndex).Cells(2).Style.ForeColor = Color.Red
                     ResultGrid.Rows(e.RowIndex).Cells(7).Style.ForeColor = Color.Red
@@ -447,6 +454,10 @@ Public Class BillwisePurchaseSummaryForm
     End Sub
 
     Private Sub Print_Report(ByVal mode As String)
+        If SearchWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
         If dtbreport.Rows.Count <= 0 Then
             MessageBox.Show("No data available for print or export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -495,6 +506,7 @@ Public Class BillwisePurchaseSummaryForm
                 MessageBox.Show("PDF cannot be exported as file is in use by another process/application!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception
+            localreport.Dispose()
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -502,6 +514,10 @@ Public Class BillwisePurchaseSummaryForm
 
     Private Sub btnexcelexport_Click(sender As Object, e As EventArgs) Handles ExcelExportButton.Click
         If isProcessing Then Exit Sub
+        If SearchWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
         If dtbreport.Rows.Count <= 0 Then
             MessageBox.Show("No data available for export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
