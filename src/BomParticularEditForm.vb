@@ -216,9 +216,10 @@ Public Class BomParticularEditForm
                 e.Handled = True
             End If
 
-            ' Quantity allows up to three decimals, e.g. "1.234" gives 5 - 1 = 4; caret position
-            ' is not checked here.
+            ' Quantity allows up to three decimals once the caret is after the point, e.g. "1.234"
+            ' gives 5 - 1 = 4.
             If Me.QuantityBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso _
+            Me.QuantityBox.SelectionStart > Me.QuantityBox.Text.IndexOf(".") AndAlso _
             (Me.QuantityBox.Text.Length - Me.QuantityBox.Text.IndexOf(".")) = 4 Then
                 e.Handled = True
                 Exit Sub
