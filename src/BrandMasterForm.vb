@@ -251,6 +251,7 @@ Public Class BrandMasterForm
     ' this function edit particular record on user click or chosing from menu
     Private Sub BrandGrid_KeyDown(sender As Object, e As KeyEventArgs) Handles BrandGrid.KeyDown
         If e.KeyCode = Keys.Enter AndAlso BrandGrid.CurrentCell.RowIndex >= 0 Then
+            _selectedBrandId = BrandGrid.Rows(BrandGrid.CurrentCell.RowIndex).Cells(2).Value.ToString()
             If checkIfExistProduct(_selectedBrandId) Then
                 MessageBox.Show("Oops!! You cannot edit brand which is in use and linked with products/services!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
@@ -398,6 +399,7 @@ Public Class BrandMasterForm
             End If
         End If
         ' These are released only once the close has not been cancelled.
+        If LoadGridWorker.IsBusy Then Exit Sub
         dtGrid = Nothing
         _selectedBrandId = Nothing
         currentText = Nothing
@@ -423,20 +425,26 @@ Public Class BrandMasterForm
     Public Function checkIfExistProduct(ByVal brandId As String) As Boolean
         con.Open()
         Dim flag As Boolean
-        Dim strq = "Select Brand from ProductMaster where Brand = @Id and Deleted = 0"
-        Dim cmd As SqlCeCommand = New SqlCeCommand(strq, con)
-        cmd.Parameters.AddWithValue("Id", brandId)
-        Dim rdr As SqlCeDataReader = cmd.ExecuteReader()
+        Dim rdr As SqlCeDataReader = Nothing
+        Try
+            Dim strq = "Select Brand from ProductMaster where Brand = @Id and Deleted = 0"
+            Dim cmd As SqlCeCommand = New SqlCeCommand(strq, con)
+            cmd.Parameters.AddWithValue("Id", brandId)
+            rdr = cmd.ExecuteReader()
 
-        If (rdr.Read()) Then
-            rdr.Close()
-            con.Close()
-            flag = True
-        Else
-            rdr.Close()
-            con.Close()
-            flag = False
-        End If
+            If (rdr.Read()) Then
+                rdr.Close()
+                con.Close()
+                flag = True
+            Else
+                rdr.Close()
+                con.Close()
+                flag = False
+            End If
+        Finally
+            If rdr IsNot Nothing AndAlso Not rdr.IsClosed Then rdr.Close()
+            If con.State <> ConnectionState.Closed Then con.Close()
+        End Try
         Return flag
     End Function
 
