@@ -84,6 +84,10 @@ Public Class BusinessAnalysisForm
             Exit Sub
         End If
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Unable to load analysis data: " & e.Error.Message, "Oops", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ShowSaleChart()
         ShowPurchaseChart()
         ShowExpenseChart()
