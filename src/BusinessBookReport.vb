@@ -889,6 +889,13 @@ Public Class BusinessBookReport
             CancelEvent = False
         Else
             LoadingImage.Visible = False
+            If e.Error IsNot Nothing Then
+                BusinessBookTable.Clear()
+                NoRecordsImage.Visible = True
+                LedgerGrid.Visible = False
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             If BusinessBookTable.Rows.Count <= 0 Then
                 NoRecordsImage.Visible = True
                 LedgerGrid.Visible = False
@@ -952,6 +959,10 @@ Public Class BusinessBookReport
     ''' tables DoWork built, so switching modes runs no new query.
     ''' </summary>
     Private Sub GenerateCustomGraph()
+        ' While a search runs the tables are being refilled; the chart is drawn when it completes.
+        If BackgroundSearch.IsBusy Then
+            Exit Sub
+        End If
         Chart.Series("Series1").Points.Clear()
         If TopCategoryMode = "1" Then
             Dim ctr As Integer = 0
