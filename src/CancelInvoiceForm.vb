@@ -76,8 +76,8 @@ Public Class CancelInvoiceForm
     ''' KeyPreview is on, so the form sees Enter before the focused control does.
     ''' </summary>
     Private Sub frmcanceleinvoice_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
-        If (e.KeyChar = Chr(16)) And (e.KeyChar = Chr(13)) Then
-            SendKeys.Send("{SHIFT}{TAB}") ' move to previous control
+        If ((Control.ModifierKeys And Keys.Shift) = Keys.Shift) And (e.KeyChar = Chr(13)) Then
+            SendKeys.Send("+{TAB}") ' move to previous control
             e.Handled = True
         ElseIf (e.KeyChar = Chr(13)) Or (e.KeyChar = Chr(13)) Then
             SendKeys.Send("{TAB}") 'move to next control
