@@ -67,6 +67,7 @@ Public Class CapitalAccountForm
             AccountNameLabel.Visible = False
             LedgerGroupBox.Visible = False
             NoDataLabel.Visible = True
+            CategoryGrid.DataSource = dt2
             Exit Sub
         Else
             AddCapitalButton.Visible = True
@@ -121,7 +122,7 @@ Public Class CapitalAccountForm
     End Sub
 
     Private Sub DataGridViewCategory_CellMouseLeave(sender As Object, e As DataGridViewCellEventArgs) Handles CategoryGrid.CellMouseLeave
-        If begin = False Then
+        If begin = False AndAlso e.RowIndex >= 0 Then
             CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.White
             CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.FromArgb(0, 100, 200)
             CategoryGrid.Cursor = Cursors.Default
@@ -209,6 +210,11 @@ Public Class CapitalAccountForm
         End If
 
         LoadingPictureBox.Visible = False
+        If e.Error IsNot Nothing Then
+            LedgerGrid.Visible = False
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         If dtall.Rows.Count <= 0 Then
             NoRecordsPictureBox.Visible = True
             LedgerGrid.Visible = False
@@ -256,13 +262,14 @@ Public Class CapitalAccountForm
     End Sub
 
     ''' <summary>
-    ''' Reloads the account list only. The ledger is reloaded there only while begin is still True.
+    ''' Reloads the account list, then the ledger. While begin is still True, the list reload loads the ledger itself.
     ''' </summary>
     Private Sub btndrawing_Click(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles DrawingLink.LinkClicked
         Dim drawing As New DrawingForm
         drawing._accountName = CapitalAcId
         If drawing.ShowDialog = Windows.Forms.DialogResult.OK Then
             load_grid_or_show_no_capitalaccount()
+            If begin = False Then LoadLedgerAsync()
         End If
     End Sub
 
@@ -272,6 +279,7 @@ Public Class CapitalAccountForm
 
         If profit.ShowDialog = Windows.Forms.DialogResult.OK Then
             load_grid_or_show_no_capitalaccount()
+            If begin = False Then LoadLedgerAsync()
         End If
     End Sub
 
@@ -280,6 +288,7 @@ Public Class CapitalAccountForm
         drawing._accountId = CapitalAcId
         If drawing.ShowDialog = Windows.Forms.DialogResult.OK Then
             load_grid_or_show_no_capitalaccount()
+            If begin = False Then LoadLedgerAsync()
         End If
     End Sub
 
@@ -288,6 +297,7 @@ Public Class CapitalAccountForm
         interest.CapitalAccountId = CapitalAcId
         If interest.ShowDialog = Windows.Forms.DialogResult.OK Then
             load_grid_or_show_no_capitalaccount()
+            If begin = False Then LoadLedgerAsync()
         End If
     End Sub
 
