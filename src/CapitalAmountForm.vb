@@ -63,7 +63,10 @@ Public Class CapitalAmountForm
             If drd("PayMode") IsNot DBNull.Value Then
                 ' FindStringExact returns -1 when the stored text matches no item, and that leaves
                 ' no pay mode selected.
-                PayModeComboBox.SelectedIndex = PayModeComboBox.FindStringExact(CStr(drd("PayMode")))
+                Dim storedPayMode As String = CStr(drd("PayMode"))
+                ' "Card Payment" is stored as "Card", so map it back to the list item.
+                If storedPayMode = "Card" Then storedPayMode = "Card Payment"
+                PayModeComboBox.SelectedIndex = PayModeComboBox.FindStringExact(storedPayMode)
             End If
         End If
         drd.Close()
@@ -237,9 +240,8 @@ Public Class CapitalAmountForm
             e.Handled = True
         End If
         ' Allows at most two digits after the decimal point. With "12.34", the length is 5 and the
-        ' dot is at index 2, so 5 - 2 = 3 and further digits are rejected. The check uses the text
-        ' length, not the caret position.
-        If AmountTextBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".") = 3 Then
+        ' dot is at index 2, so 5 - 2 = 3 and further digits after the dot are rejected.
+        If AmountTextBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".") = 3 AndAlso AmountTextBox.SelectionStart > AmountTextBox.Text.IndexOf(".") Then
             e.Handled = True
         End If
     End Sub
