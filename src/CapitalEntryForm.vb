@@ -303,8 +303,8 @@ Public Class CapitalEntryForm
 
         If AmountTextBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) Then
             ' This blocks a third decimal digit. For "12.34", length 5 minus dot index 2 gives 3,
-            ' so the keypress is refused. The check ignores the caret position.
-            If AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".") = 3 Then
+            ' so a keypress after the dot is refused.
+            If AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".") = 3 AndAlso AmountTextBox.SelectionStart > AmountTextBox.Text.IndexOf(".") Then
                 e.Handled = True
             End If
         End If
