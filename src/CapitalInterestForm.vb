@@ -156,6 +156,7 @@ Public Class CapitalInterestForm
                             scoSav.Rollback()
                         Catch ex1 As Exception
                             LogEvent(ex1.ToString.Substring(0, 250), "Error", "CInt 1 RB")
+                            If sqlconPub.State = ConnectionState.Open Then sqlconPub.Close()
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
@@ -215,8 +216,8 @@ Public Class CapitalInterestForm
         End If
         If AmountTextBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) Then
             ' Two decimal places at most. For "12.34", length 5 minus point index 2 gives 3, so a
-            ' further digit is blocked.
-            If (AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".")) = 3 Then
+            ' further digit after the point is blocked.
+            If (AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".")) = 3 AndAlso AmountTextBox.SelectionStart > AmountTextBox.Text.IndexOf(".") Then
                 e.Handled = True
             End If
         End If
