@@ -47,7 +47,11 @@ Public Class CapitalShareForm
             End If
 
             If dtrdr("TranType") IsNot DBNull.Value Then
-                ShareTypeComboBox.SelectedIndex = ShareTypeComboBox.FindStringExact(dtrdr("TranType"))
+                Dim storedType As String = dtrdr("TranType").ToString()
+                If storedType.EndsWith(" Share") Then
+                    storedType = storedType.Substring(0, storedType.Length - " Share".Length)
+                End If
+                ShareTypeComboBox.SelectedIndex = ShareTypeComboBox.FindStringExact(storedType)
             End If
 
         End If
@@ -203,10 +207,11 @@ Public Class CapitalShareForm
         End If
         If AmountTextBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) Then
             ' Blocks a third decimal digit when the point is already in the text. For example,
-            ' "12.50" has length 5 and the point at index 2, so p = 3 and the digit is refused.
+            ' "12.50" has length 5 and the point at index 2, so p = 3 and a digit typed after the
+            ' point is refused.
             ' "12.5" gives p = 2 and is accepted.
             Dim p As Integer = AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".")
-            If p = 3 Then
+            If p = 3 AndAlso AmountTextBox.SelectionStart > AmountTextBox.Text.IndexOf(".") Then
                 e.Handled = True
             End If
         End If
