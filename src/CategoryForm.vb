@@ -210,7 +210,7 @@ Public Class CategoryForm
         If SubCategoryCheckBox.Checked = True Then
             ' With no selection, CStr of Nothing compares equal to "", so the user is prompted.
             parentId = CStr(ParentCategoryEdit.EditValue)
-            If parentId = "" Then
+            If parentId = "" OrElse parentId = "0" Then
                 MessageBox.Show("Select parent category in case you are adding sub category!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ParentCategoryEdit.Focus()
                 Exit Sub
