@@ -76,25 +76,28 @@ Public Class CategoryImageSyncForm
 
             ' Get the request stream
             Dim dataStream As Stream = request.GetRequestStream()
-            ' Write the data to the request stream
-            dataStream.Write(byteArray, 0, byteArray.Length)
-            ' Close the Stream object
-            dataStream.Close()
+            Try
+                ' Write the data to the request stream
+                dataStream.Write(byteArray, 0, byteArray.Length)
+            Finally
+                ' Close the Stream object
+                dataStream.Close()
+            End Try
 
             ' Get the response
             Dim response As WebResponse = request.GetResponse()
-
-            ' Get the stream containing the content returned by the server
-            dataStream = response.GetResponseStream()
-            ' Open the stream using a StreamReader for easy access
-            Dim reader As New StreamReader(dataStream)
-            ' Read the content
-            result = reader.ReadToEnd()
-
-            ' Clean up the streams
-            reader.Close()
-            dataStream.Close()
-            response.Close()
+            Try
+                ' Get the stream containing the content returned by the server
+                dataStream = response.GetResponseStream()
+                ' Open the stream using a StreamReader for easy access
+                Using reader As New StreamReader(dataStream)
+                    ' Read the content
+                    result = reader.ReadToEnd()
+                End Using
+            Finally
+                ' Clean up the streams
+                response.Close()
+            End Try
 
             ' A reply without the "info :" marker counts as a connection failure. It sets
             ' itemsyncstatus, which the completed handler reports as a server error.
@@ -158,10 +161,11 @@ Public Class CategoryImageSyncForm
     End Sub
 
     Private Sub slivesync_data_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles DownloadWorker.RunWorkerCompleted
+        If Me.IsDisposed Then Exit Sub
         SyncPanel.Visible = False
         ' A connection error is checked first. IsLiveSync is only meaningful when the request
         ' completed.
-        If itemsyncstatus Then
+        If itemsyncstatus OrElse e.Error IsNot Nothing Then
             MessageBox.Show("It seems that there is some issue while connecting with the server!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -186,6 +190,7 @@ Public Class CategoryImageSyncForm
         Image1PictureBox.Visible = False
         PlaceholderLabel.Visible = True
         IsImageDeleted = True
+        IsImageChanged = False
     End Sub
     Private Sub btnselect1_Click(sender As Object, e As EventArgs) Handles SelectImageButton.Click
         Dim savefile As New OpenFileDialog()
@@ -195,23 +200,33 @@ Public Class CategoryImageSyncForm
                 ' Any file Bitmap cannot load falls to the Catch and is reported as an invalid
                 ' image.
                 Dim imgtst As New Bitmap(savefile.FileName)
+                Dim isLowResolution As Boolean = imgtst.Width < 1000 OrElse imgtst.Height < 1000
+                imgtst.Dispose()
                 ' Either side under 1000 pixels triggers the warning. For example, 1200 x 800 asks
                 ' for confirmation.
-                If imgtst.Width < 1000 OrElse imgtst.Height < 1000 Then
+                If isLowResolution Then
                     Dim dinfo As MessageBoxButtons = MessageBoxButtons.YesNo
                     If (MessageBox.Show(String.Format("Are you sure to update low resolution image for this item?" + Environment.NewLine + Environment.NewLine + "Minimum Recommended Resolution : 1000x1000 pixels" + Environment.NewLine + Environment.NewLine + "Higher quality images results in better customer retention and more conversions.", String.Empty), "User Confirmation", dinfo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No) Then
                         Exit Sub
                     End If
                 End If
                 Dim img As New Bitmap(savefile.FileName)
+                Dim original As Bitmap = img
                 ' The proportional result is used only for its width and height. A fresh copy of
                 ' the file is then resized to those dimensions.
                 img = AppUtilities.ScaleImageProportionally(img, 500, 500)
-                img = AppUtilities.ResizeImageToSize(New Bitmap(savefile.FileName), img.Width, img.Height)
+                Dim scaled As Bitmap = img
+                Dim fresh As New Bitmap(savefile.FileName)
+                img = AppUtilities.ResizeImageToSize(fresh, scaled.Width, scaled.Height)
+                If fresh IsNot img Then fresh.Dispose()
+                If scaled IsNot img AndAlso scaled IsNot original Then scaled.Dispose()
+                If original IsNot img Then original.Dispose()
                 If Not IsNothing(Image1PictureBox.Image) Then
                     Image1PictureBox.Image.Dispose()
                 End If
+                Dim oldImage As Image = Image1PictureBox.BackgroundImage
                 Image1PictureBox.BackgroundImage = img
+                If oldImage IsNot Nothing AndAlso oldImage IsNot img Then oldImage.Dispose()
                 Image1PictureBox.Visible = True
                 PlaceholderLabel.Visible = False
                 IsImageChanged = True
@@ -252,7 +267,7 @@ Public Class CategoryImageSyncForm
             ' The upload is always JPEG at quality 75, whatever format was picked.
             encQuality.Param(0) = New Imaging.EncoderParameter(Imaging.Encoder.Quality, 75L)
             Image1PictureBox.BackgroundImage.Save(mm1, jgEncoder, encQuality)
-            Img1String = Convert.ToBase64String(mm1.GetBuffer())
+            Img1String = Convert.ToBase64String(mm1.ToArray())
         End If
         dt.Rows.Add(_storeId, _categoryId, qimg1status, Img1String)
         ' This JSON text is later written as a string value under SyncData. The server gets it as
@@ -307,30 +322,34 @@ Public Class CategoryImageSyncForm
 
             ' Get the request stream
             Dim dataStream As Stream = request.GetRequestStream()
-            ' Write the data to the request stream
-            dataStream.Write(byteArray, 0, byteArray.Length)
-            ' Close the Stream object
-            dataStream.Close()
+            Try
+                ' Write the data to the request stream
+                dataStream.Write(byteArray, 0, byteArray.Length)
+            Finally
+                ' Close the Stream object
+                dataStream.Close()
+            End Try
 
             ' Get the response
             Dim response As WebResponse = request.GetResponse()
-
-            ' Get the stream containing the content returned by the server
-            dataStream = response.GetResponseStream()
-            ' Open the stream using a StreamReader for easy access
-            Dim reader As New StreamReader(dataStream)
-            ' Read the content
-            resultupdate = reader.ReadToEnd()
-
-            ' Clean up the streams
-            reader.Close()
-            dataStream.Close()
-            response.Close()
+            Try
+                ' Get the stream containing the content returned by the server
+                dataStream = response.GetResponseStream()
+                ' Open the stream using a StreamReader for easy access
+                Using reader As New StreamReader(dataStream)
+                    ' Read the content
+                    resultupdate = reader.ReadToEnd()
+                End Using
+            Finally
+                ' Clean up the streams
+                response.Close()
+            End Try
         Catch ex As Exception
             IsResultError = True
         End Try
     End Sub
     Private Sub slivesync_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles UploadWorker.RunWorkerCompleted
+        If Me.IsDisposed Then Exit Sub
         SyncPanel.Visible = False
         If IsResultError Then
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -349,10 +368,10 @@ Public Class CategoryImageSyncForm
         End If
     End Sub
     Private Sub frmstoreitemimagesync_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
-        If Not DownloadWorker.IsBusy Then
+        If DownloadWorker.IsBusy AndAlso DownloadWorker.WorkerSupportsCancellation Then
             DownloadWorker.CancelAsync()
         End If
-        If Not UploadWorker.IsBusy Then
+        If UploadWorker.IsBusy AndAlso UploadWorker.WorkerSupportsCancellation Then
             UploadWorker.CancelAsync()
         End If
         MyBase.Dispose()
