@@ -142,7 +142,7 @@ Partial Class ChartOfAccountsReport
         Me.ExportLink.AutoSize = True
         Me.ExportLink.Cursor = System.Windows.Forms.Cursors.Hand
         Me.ExportLink.Font = New System.Drawing.Font("Segoe UI", 10.0!)
-        Me.ExportLink.Location = New System.Drawing.Point(1039, 652)
+        Me.ExportLink.Location = New System.Drawing.Point(855, 652)
         Me.ExportLink.Name = "btnexport"
         Me.ExportLink.Size = New System.Drawing.Size(99, 19)
         Me.ExportLink.TabIndex = 334
