@@ -94,7 +94,7 @@ Public Class ChartOfAccountsReport
     Private Sub SearchWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles SearchWorker.DoWork
         ' Each run starts from a fresh copy of the master structure with all balances at 0.
         ' dtmaster is never written to, so repeated searches do not pile up.
-        dtsummary.Clear() : dtsummary = dtmaster.Copy()
+        dtsummary = dtmaster.Copy()
         Try
             Dim dt As New DataTable
             ' Each source is attached only when it returns rows. The parent category is looked up
@@ -589,7 +589,7 @@ Public Class ChartOfAccountsReport
             ' Removing it keeps the column out of the bound tree; the roll-up does not use it.
             dtsummary.Columns.Remove("Type")
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -621,6 +621,9 @@ Public Class ChartOfAccountsReport
         ' Closing was deferred by FormClosing while the worker ran, and it is finished here.
         If isformclose = True Then Me.Close() : isformclose = False : Exit Sub
         PleaseWaitLabel.Visible = False : LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("The report could not be built: " & e.Error.Message, "Alert", MessageBoxButtons.OK, MessageBoxIcon.Error) : Exit Sub
+        End If
 
         ' Key and parent fields are set before DataSource so the tree builds the hierarchy from
         ' the bound rows.
@@ -646,9 +649,9 @@ Public Class ChartOfAccountsReport
     End Sub
 
     Public Function StartOfPreviousMonth(ByVal fdm As DateTime) As DateTime
-        ' Steps back one month, then back to the first of that month. On the 15th of a month, for
-        ' example, it moves to the 15th of the previous month and then 14 days back to the 1st.
-        Return fdm.AddMonths(-1).AddDays(-fdm.Day + 1)
+        ' Steps back to the first of the month, then back one month. On the 15th of a month, for
+        ' example, it moves 14 days back to the 1st and then to the 1st of the previous month.
+        Return fdm.AddDays(-fdm.Day + 1).AddMonths(-1)
     End Function
 
     Public Function EndOfPreviousMonth(ByVal fdm As DateTime) As DateTime
@@ -667,7 +670,7 @@ Public Class ChartOfAccountsReport
 
     Public Function PreviousFiscalYearEnd(ByVal pdm As DateTime) As DateTime
         Dim varyear As Integer = pdm.Year
-        Return New DateTime(varyear - 1, 3, 31)
+        Return New DateTime(varyear, 3, 31)
     End Function
 
     Public Function CurrentFiscalYearStart(ByVal cdm As DateTime) As DateTime
@@ -723,7 +726,7 @@ Public Class ChartOfAccountsReport
     End Sub
 
     Private Sub ChartOfAccountsReport_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        MyBase.Dispose()
+        If Not e.Cancel AndAlso SearchWorker.IsBusy = False Then MyBase.Dispose()
     End Sub
 
     Private Sub ChartOfAccountsReport_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
