@@ -171,7 +171,7 @@ Partial Class ClientBalanceReportForm
         Me.NameSearchBox.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.CustomSource
         Me.NameSearchBox.Font = New System.Drawing.Font("Segoe UI", 15.0!)
         Me.NameSearchBox.Location = New System.Drawing.Point(47, 38)
-        Me.NameSearchBox.MaxLength = 10
+        Me.NameSearchBox.MaxLength = 32767
         Me.NameSearchBox.Name = "txtname"
         Me.NameSearchBox.Size = New System.Drawing.Size(730, 34)
         Me.NameSearchBox.TabIndex = 280
