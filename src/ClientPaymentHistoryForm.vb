@@ -425,10 +425,10 @@ Public Class ClientPaymentHistoryForm
         Dim PayModeAmount As Decimal = 0
 
         For Each rowpmethod As DataRow In dt.Rows
-            If dtc.Rows.IndexOf(dtc.Select(String.Format("Type = '{0}'", rowpmethod("PaymentMode"))).FirstOrDefault()) < 0 Then
+            If dtc.Rows.IndexOf(dtc.Select(String.Format("Type = '{0}'", rowpmethod("PaymentMode").ToString().Replace("'", "''"))).FirstOrDefault()) < 0 Then
                 ' Compute returns DBNull when no row matches, hence the "0" fallback. IIf
                 ' evaluates both arguments, so Compute runs twice.
-                Amount = IIf(IsDBNull(dt.Compute("SUM(Amount)", "PaymentMode = '" & rowpmethod("PaymentMode") & "'")), "0", dt.Compute("SUM(Amount)", "PaymentMode = '" & rowpmethod("PaymentMode") & "'"))
+                Amount = IIf(IsDBNull(dt.Compute("SUM(Amount)", "PaymentMode = '" & rowpmethod("PaymentMode").ToString().Replace("'", "''") & "'")), "0", dt.Compute("SUM(Amount)", "PaymentMode = '" & rowpmethod("PaymentMode").ToString().Replace("'", "''") & "'"))
 
                 PayModeAmount = Val(Amount)
                 dtc.Rows.Add(rowpmethod("PaymentMode"), Math.Round(PayModeAmount, 2))
@@ -603,6 +603,12 @@ Public Class ClientPaymentHistoryForm
             Exit Sub
         Else
             LoadingImage.Visible = False
+            If e.Error IsNot Nothing Then
+                NoRecordsImage.Visible = True
+                ResultsGrid.Visible = False
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             If dt.Rows.Count <= 0 Then
                 NoRecordsImage.Visible = True
                 ResultsGrid.Visible = False
@@ -628,10 +634,10 @@ Public Class ClientPaymentHistoryForm
             PaidLabel1.Text = "Received in cash : " + curr + " " + CashAmount.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN"))
             PaidLabel2.Text = "Received through bank : " + curr + " " + BankAmount.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN"))
             PaidLabel3.Text = "Received through others : " + curr + " " + OthersAmount.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN"))
-            ' This is the current total as a share of the previous period: 1,200 against 1,000
-            ' gives 120, and 800 against 1,000 gives 80.
+            ' This is the size of the change from the previous period: 1,200 against 1,000
+            ' gives 20, and 800 against 1,000 gives 20.
             If TotalAmtDateCompare > 0 Then
-                PercentIncDecAmount = Math.Round(((TotalAmount / TotalAmtDateCompare) * 100), 2)
+                PercentIncDecAmount = Math.Round(((Math.Abs(TotalAmount - TotalAmtDateCompare) / TotalAmtDateCompare) * 100), 2)
             Else
                 PercentIncDecAmount = 0
             End If
@@ -742,6 +748,10 @@ Public Class ClientPaymentHistoryForm
     End Sub
 
     Private Sub ChartBmonthPopulate()
+        ' The worker owns dtc and dtpl while it runs; RunWorkerCompleted redraws the chart.
+        If SearchWorker.IsBusy Then
+            Exit Sub
+        End If
         ExpenseChart.Series("Series1").Points.Clear()
 
         ' ChartView "1" charts totals by payment mode; "2" charts them by month.
@@ -959,6 +969,7 @@ Public Class ClientPaymentHistoryForm
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
             Catch ex As Exception
+                rptviewer.Dispose()
                 Me.Cursor = Cursors.Default
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
