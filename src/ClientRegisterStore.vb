@@ -28,11 +28,12 @@ Module ClientRegisterStore
             ' The shared connection has to be closed on entry, because opening an open connection
             ' throws.
             _connection.Open()
-            Dim lvSq As String = "Select Address, GSTIN, EmailId from ClientRegister where ClientId = @ClientId and Deleted = 0"
+            Try
+            Dim lvSq As String = "Select Address, GSTIN, EmailId from ClientRegister where ClientId = @ClientId"
             Dim lvSq_c As New SqlCeCommand(lvSq, _connection)
             lvSq_c.Parameters.AddWithValue("ClientId", lvClientId)
             Dim lvSq_D As SqlCeDataReader = lvSq_c.ExecuteReader()
-            ' With no matching row (unknown id or Deleted set) all three flags stay False, and the
+            ' With no matching row (unknown id) all three flags stay False, and the
             ' updates below still run; they match on ClientId alone.
             If lvSq_D.Read() Then
                 If lvSq_D("Address") IsNot DBNull.Value Then
@@ -54,7 +55,9 @@ Module ClientRegisterStore
             End If
 
             lvSq_D.Close()
-            _connection.Close()
+            Finally
+                _connection.Close()
+            End Try
 
             ' Each field is written on its own connection and transaction, so a field already
             ' committed stays written if a later one fails.
