@@ -22,6 +22,7 @@ Public Class ClientwiseSaleSummaryForm
     Private isEvalBlocked As Boolean = False
     Private companydetails As New DataTable
     Private mAttachmentFileNamewithPath As String = String.Empty
+    Private Shared ReadOnly mBoldFont As New Font("Segoe UI", 9, FontStyle.Bold)
 
     ''' <summary>
     ''' Runs the access checks first and then the first search, so the form opens already showing
@@ -353,10 +354,6 @@ Public Class ClientwiseSaleSummaryForm
 
         Next
 
-        ' Builds the print table here, on the worker thread, so it is ready when the search
-        ' completes.
-        EvaluateData()
-
     End Sub
 
     ''' <summary>
@@ -370,6 +367,14 @@ Public Class ClientwiseSaleSummaryForm
             Exit Sub
         End If
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            NoRecordsImage.Visible = True
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
+        ' Builds the print table here, on the UI thread, once the search has completed.
+        EvaluateData()
 
         ' Columns 5 and 9 are Unit Price and Amount, which use the "c" format. The en-IN provider
         ' sets their currency symbol and digit grouping.
@@ -424,12 +429,12 @@ Public Class ClientwiseSaleSummaryForm
             If Not View("SNo") = String.Empty Then
                 ResultsGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = SystemColors.InactiveCaption
                 If (View("isBold")) Then
-                    ResultsGrid.Rows(e.RowIndex).DefaultCellStyle.Font = New Font("Segoe UI", 9, FontStyle.Bold)
+                    ResultsGrid.Rows(e.RowIndex).DefaultCellStyle.Font = mBoldFont
                 End If
             Else
                 ResultsGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.White
                 If (View("isBold")) Then
-                    ResultsGrid.Rows(e.RowIndex).DefaultCellStyle.Font = New Font("Segoe UI", 9, FontStyle.Bold)
+                    ResultsGrid.Rows(e.RowIndex).DefaultCellStyle.Font = mBoldFont
                     ResultsGrid.Rows(e.RowIndex).Cells(1).Style.ForeColor = Color.Red
                     ResultsGrid.Rows(e.RowIndex).Cells(4).Style.ForeColor = Color.Red
                     ResultsGrid.Rows(e.RowIndex).Cells(9).Style.ForeColor = Color.Red
@@ -665,6 +670,7 @@ Public Class ClientwiseSaleSummaryForm
                     MessageBox.Show("PDF cannot be exported as file is in use by another process/application!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Select
         Catch ex As Exception
+            localReport1.Dispose()
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
