@@ -101,6 +101,7 @@ Public Class ClosureReportForm
             ImageLoading.Visible = True
             ImageNoRecords.Visible = False
             DataGridView1.Visible = False
+            DataGridView1.DataSource = Nothing
 
             ' Start the asynchronous operation.
             BackgroundSearch.RunWorkerAsync()
@@ -159,7 +160,7 @@ Public Class ClosureReportForm
             Else
                 ' Qty is a String column, so the sum is written back as text. TotalAmount adds
                 ' this row's Amount.
-                uln.Rows(intid)("Qty") = CDec(row("Qty").ToString) + CInt(uln.Rows(intid)("Qty"))
+                uln.Rows(intid)("Qty") = CDec(row("Qty").ToString) + CDec(uln.Rows(intid)("Qty"))
                 uln.Rows(intid)("TotalAmount") = CDec(row("Amount")) + CDec(uln.Rows(intid)("TotalAmount"))
             End If
 
@@ -212,6 +213,12 @@ Public Class ClosureReportForm
             Exit Sub
         End If
         ImageLoading.Visible = False
+        If e.Error IsNot Nothing Then
+            ImageNoRecords.Visible = True
+            DataGridView1.Visible = False
+            MessageBox.Show(e.Error.Message, "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
         ' RowTemplate affects only rows created later, so it is set before binding.
         DataGridView1.RowTemplate.Height = 35
         DataGridView1.DataSource = uln
@@ -395,6 +402,7 @@ Public Class ClosureReportForm
             ImageLoading.Visible = True
             ImageNoRecords.Visible = False
             DataGridView1.Visible = False
+            DataGridView1.DataSource = Nothing
 
             FromDate = DtpFrom.Value.Date
             ToDate = DtpUpto.Value.Date
