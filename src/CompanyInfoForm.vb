@@ -117,9 +117,9 @@ Public Class CompanyInfoForm
                         Try
                             stream.Write(Logobuffer, 0, Logobuffer.Length)
                             Dim img As System.Drawing.Bitmap = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(stream, True))
-                            ' The stored image is passed 200, 200 for display, while a newly
-                            ' chosen file is passed 500, 500.
-                            img = AppUtilities.ScaleImageProportionally(img, 200, 200)
+                            ' The stored image is passed 500, 500, the same size used for a
+                            ' newly chosen file.
+                            img = AppUtilities.ScaleImageProportionally(img, 500, 500)
                             LogoPictureBox.BackgroundImage = img
                             LogoPictureBox.Visible = True
                             NoLogoLabel.Visible = False
@@ -140,7 +140,7 @@ Public Class CompanyInfoForm
                         Try
                             stream.Write(Signaturebuffer, 0, Signaturebuffer.Length)
                             Dim img1 As System.Drawing.Bitmap = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(stream, True))
-                            img1 = AppUtilities.ScaleImageProportionally(img1, 200, 200)
+                            img1 = AppUtilities.ScaleImageProportionally(img1, 500, 500)
                             SignaturePictureBox.BackgroundImage = img1
                             SignaturePictureBox.Visible = True
                             NoSignatureLabel.Visible = False
@@ -197,7 +197,7 @@ Public Class CompanyInfoForm
                 Dim pic As Bitmap = New Bitmap(OFD.FileName)
                 pic = AppUtilities.ScaleImageProportionally(pic, 500, 500)
                 If Not IsNothing(SignaturePictureBox.Image) Then
-                    LogoPictureBox.Image.Dispose()
+                    SignaturePictureBox.Image.Dispose()
                 End If
                 SignaturePictureBox.BackgroundImage = pic
                 SignaturePictureBox.Visible = True
@@ -302,7 +302,7 @@ Public Class CompanyInfoForm
                                     Dim stream As New MemoryStream()
                                     ' Images are always stored as BMP, whatever the source format.
                                     ' Saving writes back BackgroundImage, so an unchanged logo is
-                                    ' re-stored from the copy scaled at load.
+                                    ' re-stored from the copy loaded at the stored size.
                                     LogoPictureBox.BackgroundImage.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
                                     Logobuffer = stream.GetBuffer()
                                 End If
