@@ -410,6 +410,9 @@ Public Class CouponForm
                         trns.Rollback()
                     Catch rError As Exception
                         DatabaseLogging.LogEvent(rError.ToString.Substring(0, 250), "Error", "OS Coupon Save RB")
+                        If conn.State = ConnectionState.Open Then
+                            conn.Close()
+                        End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
