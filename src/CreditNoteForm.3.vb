@@ -8,6 +8,8 @@ Imports DevExpress.XtraCharts
 Partial Public Class CreditNoteForm
     Inherits System.Windows.Forms.Form
 
+    Private Shared ReadOnly SummaryBoldFont As New Font("Segoe UI", 10, FontStyle.Bold)
+
     Private Sub UpdateTaxControls()
         ' TypeComboBox must have a selected item, because ToString is called on it directly. Non
         ' GST and Bill of Supply hide the two tax columns and widen column 1 to 455.
@@ -334,12 +336,12 @@ Partial Public Class CreditNoteForm
         Dim Type As String = SummaryTable.DefaultView.Item(e.RowIndex)("Type").ToString()
 
         If Type = "SUBTOTAL" Then
-            TaxGrid.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
-            TaxGrid.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
+            TaxGrid.Rows(e.RowIndex).Cells(0).Style.Font = SummaryBoldFont
+            TaxGrid.Rows(e.RowIndex).Cells(1).Style.Font = SummaryBoldFont
         End If
         If Type = "TOTAL" Then
-            TaxGrid.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
-            TaxGrid.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
+            TaxGrid.Rows(e.RowIndex).Cells(0).Style.Font = SummaryBoldFont
+            TaxGrid.Rows(e.RowIndex).Cells(1).Style.Font = SummaryBoldFont
         End If
 
     End Sub
