@@ -32,9 +32,10 @@ Partial Public Class CreditNoteForm
             gblcmd.Connection = _connection
             gblcmd.CommandType = CommandType.Text
             gblcmd.CommandText = "Select ClientSeq, ClientIDFormat from AppSettings"
+            Try
             Using gbldr As SqlCeDataReader = gblcmd.ExecuteReader
                 If gbldr.Read = True Then
-                    If Not gbldr("ClientSeq") Is DBNull.Value Or
+                    If Not gbldr("ClientSeq") Is DBNull.Value And
                         Not gbldr("ClientIDFormat") Is DBNull.Value Then
                         ' The new id is built from the current ClientSeq, so the stored sequence
                         ' always holds the number the next customer will get.
@@ -71,6 +72,19 @@ Partial Public Class CreditNoteForm
                     Exit Sub
                 End If
             End Using
+            Catch exRead As Exception
+                Try
+                    trans.Rollback()
+                Catch exRb As Exception
+                    DatabaseLogging.LogEvent(exRb.ToString.Substring(0, 250), "Error", "Client Profile Save 0 RB")
+                    MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
+                End Try
+                If _connection.State = ConnectionState.Open Then _connection.Close()
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                DatabaseLogging.LogEvent(exRead.ToString.Substring(0, 250), "Error", "Client Profile Save 0")
+                Exit Sub
+            End Try
         End Using
         sqlQuery = String.Empty
         ' This UPDATE has no WHERE clause, so every row in AppSettings gets the new counter.
