@@ -862,7 +862,7 @@ Partial Public Class CreditNoteForm
                     .Parameters.AddWithValue("@Discount", itemd)
                     .Parameters.AddWithValue("@Amount", itamt)
                     .Parameters.AddWithValue("@CGSTRate", itemcgsr)
-                    .Parameters.AddWithValue("@SGSTRate", itemcgsr)
+                    .Parameters.AddWithValue("@SGSTRate", itsgsr)
                     .Parameters.AddWithValue("@IGSTRate", itigsr)
                     .Parameters.AddWithValue("@CessRate", itcer)
                     .Parameters.AddWithValue("@Description", itemdisctyp)
@@ -921,7 +921,7 @@ Partial Public Class CreditNoteForm
                     .Parameters.AddWithValue("@Discount", itemd)
                     .Parameters.AddWithValue("@Amount", itamt)
                     .Parameters.AddWithValue("@CGSTRate", itemcgsr)
-                    .Parameters.AddWithValue("@SGSTRate", itemcgsr)
+                    .Parameters.AddWithValue("@SGSTRate", itsgsr)
                     .Parameters.AddWithValue("@IGSTRate", itigsr)
                     .Parameters.AddWithValue("@Description", itemdisctyp)
                     .Parameters.AddWithValue("@HSN", itemhsn)
@@ -1397,8 +1397,8 @@ Partial Public Class CreditNoteForm
 
                     If crnttrov = True Then
                         strsql &= "UPDATE StaffCommissions SET EmpId = @EmpId, TranDate = @TranDate, Description = @Description, Amount = @Amount, CommissionEarned = @CommissionEarned, FinalAmt = @FinalAmt, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn "
-                        ' The update matches on InvTranId alone.
-                        strsql &= "where InvTranId = @InvTranId"
+                        ' The update matches on InvTranId and Description.
+                        strsql &= "where InvTranId = @InvTranId and Description = @Description"
                     Else
                         strsql &= "INSERT INTO StaffCommissions (EmpId, TranDate, InvTranId, InvoiceNo, Description, Amount, CommissionEarned, FinalAmt, CreatedBy, CreatedOn) "
                         strsql &= "VALUES (@EmpId, @TranDate, @InvTranId, @InvoiceNo, @Description, @Amount, @CommissionEarned, @FinalAmt, @CreatedBy, @CreatedOn)"
