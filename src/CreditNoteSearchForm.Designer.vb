@@ -557,6 +557,7 @@ Partial Class CreditNoteSearchForm
         Me.InvoiceNoColumn.DataPropertyName = "InvoiceNo"
         Me.InvoiceNoColumn.HeaderText = "Invoice No."
         Me.InvoiceNoColumn.Name = "InvoiceNo"
+        Me.InvoiceNoColumn.ReadOnly = True
         Me.InvoiceNoColumn.Width = 115
         '
         'ClientNameColumn
