@@ -41,6 +41,7 @@ Partial Public Class CustomerAccountForm
         Dim StockTrackerId As String = String.Empty
         Dim InvoiceTransactionID As String = PartyId
         Dim PaymentTranId As String = String.Empty
+        Dim PaymentTranIds As New List(Of String)
 
         _connection.Open()
         Dim DTrans As SqlCeTransaction = _connection.BeginTransaction
@@ -76,14 +77,14 @@ Partial Public Class CustomerAccountForm
 
             com.Parameters.AddWithValue("@Id", InvoiceTransactionID)
 
-            ' Only the first matching payment row is read, so its Id is the one whose "Payments"
-            ' ledger entries are deleted later.
+            ' Every matching payment row is read, so each Id's "Payments" ledger entries are
+            ' deleted later.
             Using dr As SqlCeDataReader = com.ExecuteReader
-                If dr.Read Then
+                While dr.Read
                     If dr("Id") IsNot DBNull.Value Then
-                        PaymentTranId = dr.Item("Id").ToString
+                        PaymentTranIds.Add(dr.Item("Id").ToString)
                     End If
-                End If
+                End While
             End Using
         End Using
 
@@ -235,7 +236,10 @@ Partial Public Class CustomerAccountForm
                 .Parameters.AddWithValue("@TranType", "Payments")
             End With
             Try
-                com.ExecuteNonQuery()
+                For Each PaymentTranId In PaymentTranIds
+                    com.Parameters("@Id").Value = PaymentTranId
+                    com.ExecuteNonQuery()
+                Next
             Catch ex As Exception
                 Try
                     DTrans.Rollback()

@@ -192,6 +192,12 @@ Namespace System.Data.SqlServerCe
             Items.Clear()
         End Sub
 
+        Default Public ReadOnly Property Item(parameterName As String) As DbParameter
+            Get
+                Return Items.Find(Function(p) p.ParameterName = Named(parameterName))
+            End Get
+        End Property
+
         Private Shared Function Named(name As String) As String
             Return If(name.StartsWith("@"), name, "@" & name)
         End Function
