@@ -45,9 +45,10 @@ Partial Public Class CustomerAccountForm
             ProfileImage.Visible = False
 
             'CheckDevices
-            If _videoDevices Is Nothing Or _videoDevices.Count = 0 Then
+            If _videoDevices Is Nothing OrElse _videoDevices.Count = 0 Then
                 ProfileImage.BackgroundImage = ImageResources.IconProfile
                 ProfileImage.BackgroundImageLayout = ImageLayout.Center
+                ProfileImage.Visible = True
                 MessageBox.Show("Oops!! No Video Input Device Found", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return
             End If
@@ -82,8 +83,12 @@ Partial Public Class CustomerAccountForm
                 'Its stop the video run and save a screen shot in the picbox 
                 If CameraFeedPlayer.IsRunning Then
                     ' The frame is taken before the stream is stopped.
-                    Dim bmpx As Bitmap = CameraFeedPlayer.GetCurrentVideoFrame()
-                    bmpx = CreateThumbnail(bmpx)
+                    Dim frame As Bitmap = CameraFeedPlayer.GetCurrentVideoFrame()
+                    Dim bmpx As Bitmap = CreateThumbnail(frame)
+                    frame.Dispose()
+                    If IsNothing(ProfileImage.BackgroundImage) = False Then
+                        ProfileImage.BackgroundImage.Dispose()
+                    End If
                     ProfileImage.BackgroundImage = bmpx
                     ProfileImage.BackgroundImageLayout = ImageLayout.Stretch
                     ' Making the picture visible again means the next click on the capture button
