@@ -25,9 +25,9 @@ Partial Public Class CustomerAccountForm
             If UserRights.IsAllowed("customer", "Update") = False Then MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning) : Exit Sub
         End If
 
-        ' A value ending in a dot has every dot removed, so "150." becomes "150" before the
+        ' A value ending in a dot has its trailing dots removed, so "150." becomes "150" before the
         ' balance is parsed.
-        If Trim(OpeningBalanceBox.Text).EndsWith(".") = True Then OpeningBalanceBox.Text = Trim(OpeningBalanceBox.Text).Replace(".", "")
+        If Trim(OpeningBalanceBox.Text).EndsWith(".") = True Then OpeningBalanceBox.Text = Trim(OpeningBalanceBox.Text).TrimEnd("."c)
 
         ' Name, address, contact and state are the required fields. Each error marker reflects
         ' only its own field, so several can show at once.
@@ -214,14 +214,14 @@ Partial Public Class CustomerAccountForm
                     Using reader As SqlCeDataReader = settingsCmd.ExecuteReader
 
                         If reader.Read Then
-                            ' Because the test uses Or, it passes when either column has a value.
-                            ' The error branch is reached only when both are NULL. If ClientSeq is
+                            ' The test passes only when both columns have a value.
+                            ' The error branch is reached when either is NULL. If ClientSeq is
                             ' 41, the new ID is built from 41 and ClientSeq is stored back as 42.
-                            If reader.Item("ClientSeq") IsNot DBNull.Value Or reader.Item("ClientIDFormat") IsNot DBNull.Value Then
+                            If reader.Item("ClientSeq") IsNot DBNull.Value AndAlso reader.Item("ClientIDFormat") IsNot DBNull.Value Then
                                 newClientId = TemplateFormatter.ExpandTemplate(reader.Item("ClientSeq"), reader.Item("ClientIDFormat"), False, Now)
                                 ClientId = CInt(reader.Item("ClientSeq")) + 1
                             Else
-                                ' A missing settings row and settings with both values NULL both
+                                ' A missing settings row and settings with either value NULL both
                                 ' end the save with the transaction rolled back and nothing
                                 ' written.
                                 reader.Close()
