@@ -13,7 +13,9 @@ Partial Public Class CustomerAccountForm
         Dim sql As String = "Select * from ClientRegister where ClientId = @ClientId"
         Dim cmdSel As New SqlCeCommand(sql, _connection)
         cmdSel.Parameters.AddWithValue("ClientId", clid)
-        Dim dr As SqlCeDataReader = cmdSel.ExecuteReader()
+        Dim dr As SqlCeDataReader = Nothing
+        Try
+        dr = cmdSel.ExecuteReader()
         If dr.Read Then
             MemberIdLabel.Text = clid
             If Not dr("Id") Is DBNull.Value Then
@@ -191,8 +193,10 @@ Partial Public Class CustomerAccountForm
             End If
 
         End If
-        dr.Close()
+        Finally
+        If dr IsNot Nothing Then dr.Close()
         If _connection.State = ConnectionState.Open Then _connection.Close()
+        End Try
         dr.Dispose()
         cmdSel.Dispose()
 
@@ -270,11 +274,13 @@ Partial Public Class CustomerAccountForm
 
 
     ''' <summary>
-    ''' Runs on the worker thread and touches no controls. It reads _clientId2, _fromDate and
-    ''' _toDate, so those must be set before RunWorkerAsync and left alone until it completes. Rows
-    ''' are Credit positive and Debit negative.
+    ''' Runs on the worker thread and touches no controls. It reads _clientId2, which must be set
+    ''' before RunWorkerAsync and left alone until it completes, and takes the date range from the
+    ''' worker argument. Rows are Credit positive and Debit negative.
     ''' </summary>
     Private Sub BuildAccountLedger(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles AccountLoadWorker.DoWork
+        Dim period() As Date = DirectCast(e.Argument, Date())
+        Dim _fromDate As Date = period(0), _toDate As Date = period(1)
 
         Using sqlConnection1 As New SqlCeConnection(_connectionString)
             ' Opening Balance entries are left out here and folded into the synthetic opening row,
@@ -420,6 +426,10 @@ Partial Public Class CustomerAccountForm
         End If
 
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         If _invoiceTable.Rows.Count <= 0 Then
             NoAccountsImage.Visible = True
             AccountsGrid.Visible = False
@@ -448,7 +458,7 @@ Partial Public Class CustomerAccountForm
             LoadingImage.Visible = True
             NoAccountsImage.Visible = False
             AccountsGrid.Visible = False
-            AccountLoadWorker.RunWorkerAsync()
+            AccountLoadWorker.RunWorkerAsync(New Date() {_fromDate, _toDate})
         End If
     End Sub
 
@@ -477,7 +487,7 @@ Partial Public Class CustomerAccountForm
         End If
 
         Try
-            Dim xls As New OfficeOpenXml.ExcelPackage
+            Using xls As New OfficeOpenXml.ExcelPackage
             Dim ws As OfficeOpenXml.ExcelWorksheet = xls.Workbook.Worksheets.Add("Accounts")
 
             With ws
@@ -534,6 +544,7 @@ Partial Public Class CustomerAccountForm
                     Process.Start(saveFileDialog1.FileName)
                 End If
             End With
+            End Using
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
