@@ -55,7 +55,7 @@ Partial Public Class CustomerAccountForm
                 exportTable.Columns("TotalAmount").SetOrdinal(8)
 
                 Try
-                    Dim Excel As New ExcelPackage
+                    Using Excel As New ExcelPackage
                     Dim sheet As ExcelWorksheet = Excel.Workbook.Worksheets.Add("Quotations")
                     ' With headers on, row 1 gets the DataTable column names and data starts at
                     ' row 2. Row 1 is relabelled below.
@@ -131,6 +131,7 @@ Partial Public Class CustomerAccountForm
 
                     Cursor = Cursors.Default
                     exportTable = Nothing
+                    End Using
                 Catch ex As Exception
                     Cursor = Cursors.Default
                     MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -306,7 +307,7 @@ Partial Public Class CustomerAccountForm
                 exportTable.Columns("TotalAmount").SetOrdinal(8)
 
                 Try
-                    Dim Excel As New ExcelPackage
+                    Using Excel As New ExcelPackage
                     Dim sheet As ExcelWorksheet = Excel.Workbook.Worksheets.Add("Proforma Invoices")
                     sheet.Cells("A1").LoadFromDataTable(exportTable, True)
 
@@ -372,6 +373,7 @@ Partial Public Class CustomerAccountForm
 
                     Cursor = Cursors.Default
                     exportTable = Nothing
+                    End Using
                 Catch ex As Exception
                     Cursor = Cursors.Default
                     MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -500,6 +502,7 @@ Partial Public Class CustomerAccountForm
                     Catch ex2 As Exception
                         .Dispose()
                         transaction.Dispose()
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Client Dashboard Alert Save RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
