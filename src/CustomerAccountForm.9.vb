@@ -60,6 +60,7 @@ Partial Public Class CustomerAccountForm
                 Catch ex2 As Exception
                     DBCmd.Dispose()
                     dbTrans.Dispose()
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Client Dashboard Alert Delete RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -136,7 +137,7 @@ Partial Public Class CustomerAccountForm
         cntr = 0
 
         Try
-            Dim xlspkg As New OfficeOpenXml.ExcelPackage
+            Using xlspkg As New OfficeOpenXml.ExcelPackage
             Dim xlsws As OfficeOpenXml.ExcelWorksheet = xlspkg.Workbook.Worksheets.Add("Payment Alerts")
 
             ' LoadFromDataTable writes the column names into row 1. The captions below then
@@ -186,6 +187,7 @@ Partial Public Class CustomerAccountForm
             End If
             Me.Cursor = Cursors.Default
             dtTblExcel = Nothing
+            End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -220,16 +222,16 @@ Partial Public Class CustomerAccountForm
     Private Sub LoadInvoiceGrid()
         Dim strQuery As String
 
-        strQuery = "SELECT InvoiceType, InvoiceNo, TranDate, SubTotalAmount, TotalAmount, Remarks, Id from SaleInvoices where AccountId = @AccountId and AccountType = @AccountType and TranDate > @From and TranDate < @To Order By Id Desc"
+        strQuery = "SELECT InvoiceType, InvoiceNo, TranDate, SubTotalAmount, TotalAmount, Remarks, Id from SaleInvoices where AccountId = @AccountId and AccountType = @AccountType and TranDate >= @From and TranDate < @To Order By Id Desc"
         Using DBconn As New SqlCeConnection(_connectionString)
             Using DBCmd As New SqlCeCommand(strQuery, DBconn)
                 With DBCmd
                     .Parameters.AddWithValue("@AccountId", _clientId2)
                     .Parameters.AddWithValue("@AccountType", "CLIENT")
-                    ' Both bounds are strict and keep the pickers' time of day, so each is widened
-                    ' by one day. With a From of 10-03 14:00, the query starts after 09-03 14:00.
-                    .Parameters.AddWithValue("@From", _fromDate.AddDays(-1))
-                    .Parameters.AddWithValue("@To", _toDate.AddDays(1))
+                    ' The bounds use whole days: from midnight of the start date up to midnight
+                    ' after the end date. With a From of 10-03 14:00, the query starts at 10-03 00:00.
+                    .Parameters.AddWithValue("@From", _fromDate.Date)
+                    .Parameters.AddWithValue("@To", _toDate.Date.AddDays(1))
                     Using DBAdpt As New SqlCeDataAdapter(DBCmd)
                         ' _alertTable holds the invoice rows, and the invoice export reads it.
                         _alertTable = New DataTable
@@ -281,7 +283,7 @@ Partial Public Class CustomerAccountForm
     End Sub
 
     Private Sub DateRangeChanged(sender As Object, e As EventArgs) Handles InvoiceSearchButton.Click
-        ' The picker values include time of day, and LoadInvoiceGrid widens both bounds by a day.
+        ' The picker values include time of day, and LoadInvoiceGrid compares whole days.
         _fromDate = InvoicesFromPicker.Value
         _toDate = InvoiceToPicker.Value
 
@@ -327,7 +329,7 @@ Partial Public Class CustomerAccountForm
     Private Sub OpenInvoiceDocument(sender As Object, e As EventArgs) Handles PrintInvoiceMenuItem.Click
         ' Only the text "Bill of Supply" selects the bill document type. Any other value prints as
         ' an invoice.
-        If InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(2).Value.ToString = "Bill of Supply" Then
+        If InvoiceGrid.Rows(InvoiceGrid.CurrentCell.RowIndex).Cells(1).Value.ToString = "Bill of Supply" Then
             DashboardForm.DocumentType = "BILL OF SUPPLY"
         Else
             DashboardForm.DocumentType = "INVOICE"
@@ -377,7 +379,7 @@ Partial Public Class CustomerAccountForm
         cntr = 0
 
         Try
-            Dim xlspkg As New OfficeOpenXml.ExcelPackage
+            Using xlspkg As New OfficeOpenXml.ExcelPackage
             Dim xlsws As OfficeOpenXml.ExcelWorksheet = xlspkg.Workbook.Worksheets.Add("Customer Invoices")
 
             xlsws.Cells("A1").LoadFromDataTable(dtTblExcel, True)
@@ -426,6 +428,7 @@ Partial Public Class CustomerAccountForm
 
             Me.Cursor = Cursors.Default
             dtTblExcel = Nothing
+            End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
