@@ -207,9 +207,9 @@ Public Class CustomerAmountDueReport
 
         'calculate percentage of clients portion
         If totalsaleuptolast90days > 0D Then
-            ' The result keeps the sign of the receivable total, so it is zero or negative. For
-            ' example, -25,000 owed against 1,00,000 of sales gives -25.00.
-            totaldueclientportion = Math.Round(((totalamtduereceivable / totalsaleuptolast90days) * 100D), 2)
+            ' The receivable total is negated, so the result is zero or positive. For
+            ' example, -25,000 owed against 1,00,000 of sales gives 25.00.
+            totaldueclientportion = Math.Round((((totalamtduereceivable * -1D) / totalsaleuptolast90days) * 100D), 2)
         Else
             totaldueclientportion = 0D
         End If
@@ -340,9 +340,9 @@ Public Class CustomerAmountDueReport
             If row("Client").ToString <> "" Then
                 ' Names over 25 characters are cut to 25 and marked with "...".
                 If row("Client").ToString.Length > 25 Then
-                    ClientsChart.Series("Series1").Points(i).Label = row("Client").ToString.Substring(0, 25) & "... : " & ReadOnlyCurrencySymbol & " " & Val(row("Amount")) * -1.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
+                    ClientsChart.Series("Series1").Points(i).Label = row("Client").ToString.Substring(0, 25) & "... : " & ReadOnlyCurrencySymbol & " " & Val(row("Amount")).ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
                 Else
-                    ClientsChart.Series("Series1").Points(i).Label = row("Client").ToString & " : " & ReadOnlyCurrencySymbol & " " & Val(row("Amount")) * -1.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
+                    ClientsChart.Series("Series1").Points(i).Label = row("Client").ToString & " : " & ReadOnlyCurrencySymbol & " " & Val(row("Amount")).ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
                 End If
             End If
             i += 1
@@ -445,6 +445,7 @@ Public Class CustomerAmountDueReport
         ' MobileNo, Address, ClientId, Balance.
         dtreport = dt.Clone
         For Each row1 As DataGridViewRow In ReceivableGrid.Rows
+            SupName = String.Empty : bcity = String.Empty : bsmsno = String.Empty : bclientid = String.Empty : amtdue = 0D
             'filter according to the sms type flag
             If SMSTypeFlag = "SELECTED" Then
                 If Convert.ToBoolean(row1.Cells(0).Value) = True Then
@@ -644,7 +645,7 @@ Public Class CustomerAmountDueReport
                            MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
             Try
                 'import data
-                Dim Office As ExcelPackage = New ExcelPackage
+                Using Office As ExcelPackage = New ExcelPackage
                 Dim ws As ExcelWorksheet = Office.Workbook.Worksheets.Add("Customer Receivables")
                 ' The header row written here comes out as Col1..Col8 and is overwritten with
                 ' readable names below.
@@ -721,6 +722,7 @@ Public Class CustomerAmountDueReport
                 End If
                 'set the cursor back to default
                 Me.Cursor = Cursors.Default
+                End Using
             Catch ex As Exception
                 'set the cursor back to default
                 Me.Cursor = Cursors.Default
