@@ -100,6 +100,12 @@ Public Class CustomerPaymentForm
     ''' is shown instead.
     ''' </summary>
     Private Sub Loader_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Loader.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            Dim errText As String = e.Error.ToString
+            DatabaseLogging.LogEvent(If(errText.Length > 250, errText.Substring(0, 250), errText), "Error", "Client Payment Load")
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         If _dtGrid.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
             RecentPaymentsGrid.Visible = False
@@ -686,6 +692,8 @@ Public Class CustomerPaymentForm
                 End Using
             End Using
         End Using
+        Dim strmtbp As System.IO.MemoryStream = Nothing
+        Dim _pdfViewer As PdfViewer = Nothing
         Try
             rptdoc.DataSources.Add(New ReportDataSource("Receipt", dt))
 
@@ -702,9 +710,9 @@ Public Class CustomerPaymentForm
             rptdoc.SetParameters(p)
 
             Dim ibytes1 As Byte() = rptdoc.Render("PDF")
-            Dim strmtbp As New System.IO.MemoryStream(ibytes1)
+            strmtbp = New System.IO.MemoryStream(ibytes1)
             ibytes1 = Nothing
-            Dim _pdfViewer As New PdfViewer
+            _pdfViewer = New PdfViewer
             _pdfViewer.LoadDocument(strmtbp)
             Dim _dotprintSetting As New System.Drawing.Printing.PrinterSettings
             ' An empty PrintRpt leaves PrinterSettings on the system default printer.
@@ -724,13 +732,15 @@ Public Class CustomerPaymentForm
             ' No print dialog or status window is shown; the job goes straight to the printer.
             _pdfViewer.ShowPrintStatusDialog = False
             _pdfViewer.Print(_PDFprintSetting)
-
-            rptdoc.Dispose()
-            _pdfViewer.Dispose()
-            strmtbp.Dispose()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Dim errText As String = ex.ToString
+            DatabaseLogging.LogEvent(If(errText.Length > 250, errText.Substring(0, 250), errText), "Error", "Payment Receipt Print")
+        Finally
+            rptdoc.Dispose()
+            If _pdfViewer IsNot Nothing Then _pdfViewer.Dispose()
+            If strmtbp IsNot Nothing Then strmtbp.Dispose()
         End Try
     End Sub
 
