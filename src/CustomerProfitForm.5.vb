@@ -138,6 +138,7 @@ thr:
 
         Catch ex As Exception
 
+            rLocalReport.Dispose()
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -163,7 +164,7 @@ thr:
         End If
         Try
 
-            Dim rPack = New ExcelPackage()
+            Using rPack As New ExcelPackage()
 
             ' add a new worksheet to the empty workbook
             Dim rrr As ExcelWorksheet = rPack.Workbook.Worksheets.Add("Customerwise Profit")
@@ -224,6 +225,7 @@ thr:
             End If
 
             Me.Cursor = Cursors.Default
+            End Using
 
         Catch ex As Exception
 
