@@ -371,6 +371,10 @@ Public Class DailySummaryReportForm
             Exit Sub
         End If
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ' The en-IN culture groups digits as 3 then 2, so 1234567.5 shows as 12,34,567.50.
         PurchasesValueLabel.Text = currencySymbol + " " + purchaseAmount.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
         ExpensesValueLabel.Text = currencySymbol + " " + expenseAmount.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
@@ -715,6 +719,7 @@ Public Class DailySummaryReportForm
     End Sub
 
     Private Sub DailySummaryReportForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        If ReportWorker.IsBusy Then Exit Sub
         hourlyTable = Nothing
         clientsTable = Nothing
         itemsTable = Nothing
