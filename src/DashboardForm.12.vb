@@ -8,9 +8,10 @@ Partial Public Class DashboardForm
 #Region "BioMetric Management"
 
     ''' <summary>
-    ''' Reads every punch from the device, clears the device log, then stores each punch in
-    ''' AttendanceRegister and AttendanceTimings according to RecordTimings. Each punch commits in
-    ''' its own transaction, so a failure leaves earlier punches stored.
+    ''' Reads every punch from the device, stores each punch in AttendanceRegister and
+    ''' AttendanceTimings according to RecordTimings, then clears the device log once every punch
+    ''' is stored. Each punch commits in its own transaction, so a failure leaves earlier punches
+    ''' stored.
     ''' </summary>
     Private Sub SyncDeviceAttendance(ByVal connKey As String)
         Dim dt As New DataTable
@@ -72,12 +73,9 @@ Partial Public Class DashboardForm
             dt.Rows.Add(sdwEnrollNumber.ToString, tranDate, s_Time)
         End While
 
-        ' The device log is cleared before any row is written to the database, so from here on the
-        ' punches exist only in dt. Any Exit Sub below ends the sync, and rows not yet stored are
-        ' not read from the device again. RefreshData runs only when clearing succeeded.
-        If _attendanceDevice.ClearGLog(dwEnrollNumber1) Then
-            _attendanceDevice.RefreshData(dwEnrollNumber1)
-        End If
+        ' The device log is cleared only after every row has been written to the database. Any
+        ' Exit Sub below ends the sync and leaves the punches on the device to be read again.
+        ' RefreshData runs only when clearing succeeded.
 
         For i = 0 To dt.Rows.Count - 1
             Dim ID As String = dt.Rows(i)(0).ToString
@@ -91,6 +89,9 @@ Partial Public Class DashboardForm
             If FindEmployeeByBiometric(ID) = "2" Then
                 reference = "EMPLOYEE"
                 referenceId = GetEmployeeId(ID, "EMPLOYEE")
+            Else
+                reference = String.Empty
+                referenceId = String.Empty
             End If
             ' Modes are exact, case-sensitive string matches. A value other than ENTRY, EXIT or
             ' ENTRY-EXIT stores nothing for the row, yet the sync is still logged as successful.
@@ -467,6 +468,9 @@ Partial Public Class DashboardForm
                 End If
             End If
         Next
+        If _attendanceDevice.ClearGLog(dwEnrollNumber1) Then
+            _attendanceDevice.RefreshData(dwEnrollNumber1)
+        End If
         dt.Clear()
         ' This is reached only when every row was stored; an early exit skips both this log entry
         ' and the refresh.
