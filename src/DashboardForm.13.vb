@@ -86,6 +86,8 @@ Partial Public Class DashboardForm
         ' Alerts start only when the internet is reachable, auto-send is on for "Amount Due", SMS
         ' is enabled and the program is licensed.
         If AppUtilities.IsInternetAvailable() AndAlso BillingData.IsSmsAutoSend("Amount Due") AndAlso (SmsEnabled And IsLicensed) Then
+            RemoveHandler _backgroundWorkerDevice.DoWork, AddressOf SendDueAlerts
+            RemoveHandler _backgroundWorkerDevice.RunWorkerCompleted, AddressOf OnDueAlertsCompleted
             AddHandler _backgroundWorkerDevice.DoWork, AddressOf SendDueAlerts
             AddHandler _backgroundWorkerDevice.RunWorkerCompleted, AddressOf OnDueAlertsCompleted
             ' RunWorkerAsync throws if the worker is still running, so a busy worker is left to
@@ -169,6 +171,8 @@ Partial Public Class DashboardForm
     End Sub
 
     Private Sub StartReminderUpdates()
+        RemoveHandler _backgroundWorkerVitalStats.DoWork, AddressOf UpdateReminders
+        RemoveHandler _backgroundWorkerVitalStats.RunWorkerCompleted, AddressOf OnReminderUpdatesCompleted
         AddHandler _backgroundWorkerVitalStats.DoWork, AddressOf UpdateReminders
         AddHandler _backgroundWorkerVitalStats.RunWorkerCompleted, AddressOf OnReminderUpdatesCompleted
         If Not _backgroundWorkerVitalStats.IsBusy Then
@@ -306,6 +310,8 @@ Partial Public Class DashboardForm
     Private Sub StartBirthdayWishes()
         ' The handlers are attached and the worker is started only when it is idle.
         If Not _backgroundWorkerAmtPaid.IsBusy Then
+            RemoveHandler _backgroundWorkerAmtPaid.DoWork, AddressOf SendBirthdayWishes
+            RemoveHandler _backgroundWorkerAmtPaid.RunWorkerCompleted, AddressOf OnBirthdayWishesCompleted
             AddHandler _backgroundWorkerAmtPaid.DoWork, AddressOf SendBirthdayWishes
             AddHandler _backgroundWorkerAmtPaid.RunWorkerCompleted, AddressOf OnBirthdayWishesCompleted
             _backgroundWorkerAmtPaid.RunWorkerAsync()
