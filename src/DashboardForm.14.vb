@@ -537,6 +537,7 @@ Partial Public Class DashboardForm
     Private Sub StartStatusTimer()
         _autoRefreshTimer.Interval = 1000
         _autoRefreshTimer.Enabled = True
+        RemoveHandler _autoRefreshTimer.Tick, AddressOf OnStatusTick
         AddHandler _autoRefreshTimer.Tick, AddressOf OnStatusTick
     End Sub
 
@@ -632,8 +633,8 @@ Partial Public Class DashboardForm
     ''' is busy starts no new run.
     ''' </summary>
     Private Sub StartCloudSync()
-        Defaults.ShowReverseCharge = False
         If BackgroundWorkerHost.IsBusy <> True Then
+            Defaults.ShowReverseCharge = False
             BackgroundWorkerHost.RunWorkerAsync()
         End If
     End Sub
@@ -692,17 +693,26 @@ Partial Public Class DashboardForm
             ' GetRequestStream.
             request.ContentLength = byteArray.Length
             Dim dataStream As Stream = request.GetRequestStream()
-            dataStream.Write(byteArray, 0, byteArray.Length)
-            dataStream.Close()
+            Try
+                dataStream.Write(byteArray, 0, byteArray.Length)
+            Finally
+                dataStream.Close()
+            End Try
             ' A non-success HTTP status throws here and goes to the Catch, so the flag stays
             ' False.
             Dim response As WebResponse = request.GetResponse()
-            dataStream = response.GetResponseStream()
-            Dim reader As New StreamReader(dataStream)
-            jsonstring = reader.ReadToEnd()
-            reader.Close()
-            dataStream.Close()
-            response.Close()
+            Try
+                dataStream = response.GetResponseStream()
+                Dim reader As New StreamReader(dataStream)
+                Try
+                    jsonstring = reader.ReadToEnd()
+                Finally
+                    reader.Close()
+                End Try
+                dataStream.Close()
+            Finally
+                response.Close()
+            End Try
             ' Success is decided only by this marker text in the response body. A reply without it
             ' raises no error and shows no toast.
             If jsonstring.Contains("##WELTAZO ORDER SYNC SUCCESS##") Then
