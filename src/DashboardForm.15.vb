@@ -24,8 +24,8 @@ Partial Public Class DashboardForm
         Dim lCurrentHour As Integer
         Dim lCurrentSlide As String = String.Empty
 
-        ' Hours 0–2 map to slab "1", 3–5 to "2", 6–8 to "3", 9–11 to "4", 12–13 to "5", 15–17 to
-        ' "6", 18–19 to "7" and 21–23 to "8". LogMenuClick uses the same table, and the two must
+        ' Hours 0–2 map to slab "1", 3–5 to "2", 6–8 to "3", 9–11 to "4", 12–14 to "5", 15–17 to
+        ' "6", 18–20 to "7" and 21–23 to "8". LogMenuClick uses the same table, and the two must
         ' stay in step.
         lCurrentHour = Hour(Now)
 
@@ -37,11 +37,11 @@ Partial Public Class DashboardForm
             lCurrentSlide = "3"
         ElseIf lCurrentHour >= 9 And lCurrentHour <= 11 Then
             lCurrentSlide = "4"
-        ElseIf lCurrentHour >= 12 And lCurrentHour <= 13 Then
+        ElseIf lCurrentHour >= 12 And lCurrentHour <= 14 Then
             lCurrentSlide = "5"
         ElseIf lCurrentHour >= 15 And lCurrentHour <= 17 Then
             lCurrentSlide = "6"
-        ElseIf lCurrentHour >= 18 And lCurrentHour <= 19 Then
+        ElseIf lCurrentHour >= 18 And lCurrentHour <= 20 Then
             lCurrentSlide = "7"
         ElseIf lCurrentHour >= 21 And lCurrentHour <= 23 Then
             lCurrentSlide = "8"
@@ -351,17 +351,16 @@ Partial Public Class DashboardForm
             lCurrentSlide = "3"
         ElseIf lCurrentHour >= 9 And lCurrentHour <= 11 Then
             lCurrentSlide = "4"
-        ElseIf lCurrentHour >= 12 And lCurrentHour <= 13 Then
+        ElseIf lCurrentHour >= 12 And lCurrentHour <= 14 Then
             lCurrentSlide = "5"
         ElseIf lCurrentHour >= 15 And lCurrentHour <= 17 Then
             lCurrentSlide = "6"
-        ElseIf lCurrentHour >= 18 And lCurrentHour <= 19 Then
+        ElseIf lCurrentHour >= 18 And lCurrentHour <= 20 Then
             lCurrentSlide = "7"
         ElseIf lCurrentHour >= 21 And lCurrentHour <= 23 Then
             lCurrentSlide = "8"
         End If
 
-        ' A click at an hour that falls in no slab is not logged.
         If lCurrentSlide <> String.Empty Then
             If _connection.State = ConnectionState.Closed Then _connection.Open()
             Dim lTran = _connection.BeginTransaction
