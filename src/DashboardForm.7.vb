@@ -242,7 +242,7 @@ Partial Public Class DashboardForm
 	Private Sub LoadTransactions(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
 		Using con As New SqlCeConnection(_connectionString)
 			' Covers payments with AccountType CLIENT or SALE dated today.
-			Using cmd As New SqlCeCommand("SELECT FullName, Description, Amount from PaymentRegister WHERE (AccountType = 'CLIENT' or AccountType = 'SALE') and DATEDIFF(day, TranDate, @Date)= 0 Order By Id Desc", con)
+			Using cmd As New SqlCeCommand("SELECT FullName, Description, Amount from PaymentRegister WHERE (AccountType = 'CLIENT' or AccountType = 'SALE') and Deleted = 0 and DATEDIFF(day, TranDate, @Date)= 0 Order By Id Desc", con)
 				cmd.Parameters.AddWithValue("@Date", DateAndTime.Now)
 				Using adp As New SqlCeDataAdapter(cmd)
 					_expenseDataTable = New DataTable()
@@ -326,8 +326,8 @@ Partial Public Class DashboardForm
 
 		AlertsGrid.RowTemplate.Height = 30
 		AlertsGrid.DataSource = _alerts
-		' Column 4 is the fifth selected column, ChequeNo.
-		AlertsGrid.Columns(4).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
+		' Column 2 is the third selected column, Amount.
+		AlertsGrid.Columns(2).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
 	End Sub
 
 	Private Sub ClearAlertsSelection(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles AlertsGrid.DataBindingComplete
