@@ -307,8 +307,9 @@ Partial Public Class DashboardForm
         ' the modal dialog is open.
         DocumentType = String.Empty
         DocumentNumber = String.Empty
-        Dim reminderDialog As New ReminderForm
-        reminderDialog.ShowDialog()
+        Using reminderDialog As New ReminderForm
+            reminderDialog.ShowDialog()
+        End Using
     End Sub
 
 End Class
