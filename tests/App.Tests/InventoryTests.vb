@@ -449,6 +449,8 @@ Public Class InventoryTests
             f.Show(program.Dashboard)
             Try
                 f.BomComboBox.SelectedValue = bom
+                f.QtyTextBox.Text = "3x"
+                Assert.Equal("Total Cost : " & Defaults.CurrencySymbol & " 480.00", f.BalanceLabel.Text)
                 f.QtyTextBox.Text = "3"
                 Assert.Equal("Total Cost : " & Defaults.CurrencySymbol & " 480.00", f.BalanceLabel.Text)
                 f.SaveButton.PerformClick()
