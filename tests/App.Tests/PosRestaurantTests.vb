@@ -49,6 +49,48 @@ Public Class PosRestaurantTests
     End Sub
 
     <Fact>
+    Public Sub PosCreditSaleToAClientCountsTheClientsAdvanceWithinTheCreditLimit()
+        Dim name = "PosItem " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim itemId = NewProduct(name, 100)
+        Dim client = "Client " & Guid.NewGuid().ToString("N").Substring(0, 8), mobile = "9" & Now.Ticks.ToString().Substring(9)
+        Exec("INSERT INTO ClientRegister (ClientId, RegDate, FullName, Address, MobileNo, State, Status, CreditAllowed, CreditLimit, Deleted) VALUES (@p0, @p1, @p0, 'Road 1', @p2, 'Delhi', 'ACTIVE', 1, '100', 0)", client, Now.Date, mobile)
+        Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Advance', 500, 'Payments', '1')", client, Now.Date)
+        Dim dash = program.Dashboard
+        Dim action = dash.CreditLimitAction
+        dash.BusinessType = "Point of Sale"
+        dash.CreditLimitAction = "Stop"
+        Try
+            dash.InvoiceButton.PerformClick()
+            Dim pos = My.Forms.BillingForm2
+            pos.NameRadioButton.Checked = True
+            pos.ItemSearchBox.Text = name
+            pos.SearchButton.PerformClick()
+            Using dlg As New Dialogs("OK")
+                dlg.OnDialog = Sub(f) Once(f, Sub()
+                                                  If TypeOf f Is QuantityDialog2 Then CType(f, QuantityDialog2).QuantityBox.Text = "2" : CType(f, QuantityDialog2).BtnOk.PerformClick()
+                                              End Sub)
+                ClickCell(pos.ItemsGrid, 0)
+            End Using
+            pos.ClientComboBox.Text = client
+            pos.MobileBox.Text = mobile
+            ' 200 on credit against an advance of 500 and a limit of 100
+            Using dlg As New Dialogs("OK")
+                dlg.OnDialog = Sub(f) Once(f, Sub()
+                                                  If TypeOf f Is PaymentForm2 Then CType(f, PaymentForm2).AmountBox1.Text = "0" : CType(f, PaymentForm2).SaveButton.PerformClick()
+                                              End Sub)
+                pos.GenerateButton.PerformClick()
+                Assert.Empty(dlg.Shown)
+            End Using
+            Dim invoiceId = Scalar("Select InvTranId from SaleInvoiceParticulars where ItemId = @p0", itemId)
+            Assert.Equal(200D, CDec(Scalar("Select TotalAmount from SaleInvoices where Id = @p0 and AccountId = @p1", invoiceId, client)))
+        Finally
+            CloseAll()
+            dash.CreditLimitAction = action
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OneClickSaleSavesAPaidCashInvoiceForTheChosenQuickSaleItem()
         Dim name = "Quick " & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim itemId = NewProduct(name, 50)
