@@ -262,6 +262,33 @@ Public Class PosRestaurantTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub RestaurantBillForAKnownMobileNumberAloneGoesToThatCustomer()
+        Dim table = NewTable()
+        Dim name = "Tea " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        NewProduct(name, 30, type:="Product")
+        Dim client = "Guest " & Guid.NewGuid().ToString("N").Substring(0, 8), mobile = "8" & Now.Ticks.ToString().Substring(9)
+        Exec("INSERT INTO ClientRegister (ClientId, RegDate, FullName, Address, MobileNo, State, Status, Deleted) VALUES (@p0, @p1, @p0, 'Road 1', @p2, 'Delhi', 'ACTIVE', 0)", client, Now.Date, mobile)
+        UseBusinessType("Restaurant")
+        Try
+            program.Dashboard.InvoiceButton.PerformClick()
+            Dim restro = My.Forms.BillingForm3
+            AddDish(restro, table, name, 2)
+            restro.MobileTextBox.Text = mobile
+            Using dlg As New Dialogs("OK")
+                dlg.OnDialog = Sub(f) Once(f, Sub()
+                                                  If TypeOf f Is PaymentForm2 Then CType(f, PaymentForm2).AmountBox1.Text = "60" : CType(f, PaymentForm2).SaveButton.PerformClick()
+                                              End Sub)
+                restro.GenerateButton.PerformClick()
+                Assert.Empty(dlg.Shown)
+            End Using
+            Assert.Equal(60D, CDec(Scalar("Select TotalAmount from SaleInvoices where TableId = @p0 and AccountId = @p1", CStr(table), client)))
+        Finally
+            CloseAll()
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
     Private Sub AddDish(restro As BillingForm3, table As Integer, name As String, qty As Integer)
         restro.TableComboBox.SelectedValue = table
         restro.NameRadioButton.Checked = True
