@@ -631,6 +631,8 @@ Public Class CustomersAccountsTests
                                                  d.SaveButton.PerformClick()
                                              End Sub)
                 Run(f, "btndrawing_Click", New LinkLabelLinkClickedEventArgs(Nothing))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.EndsWith(" 800.00", f.BalanceLabel.Text)
                 Run(f, "DataGridViewCategory_CellClick", New DataGridViewCellEventArgs(0, row))
                 WaitUntil(Function() Not f.SearchWorker.IsBusy)
                 Assert.EndsWith(" 800.00", f.BalanceLabel.Text)
