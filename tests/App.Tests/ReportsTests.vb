@@ -187,6 +187,19 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
+    Public Sub ChartOfAccountsPreviousYearEndsAfterItStarts()
+        Dim form = Open(Of ChartOfAccountsReport)(program.Dashboard.TwentyNinthMenuItem)
+        Try
+            Idle(form)
+            Click(form.PreviousYearLabel)
+            Idle(form)
+            Assert.Equal(form.FromPicker.Value.Date.AddYears(1).AddDays(-1), form.UpToPicker.Value.Date)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DailySummaryCountsTodaysInvoices()
         NewInvoice(40)
         Dim today = CInt(Scalar("Select count(*) from SaleInvoices where Deleted = 0 and TranDate >= @p0 and TranDate < @p1", Now.Date, Now.Date.AddDays(1)))
