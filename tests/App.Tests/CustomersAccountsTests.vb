@@ -236,6 +236,30 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub DeletingAnInvoiceFromTheCustomerAccountRemovesEachOfItsPaymentsLedgerEntries()
+        Dim id = NewCustomer("Cust SAL43", "9876500043")
+        Exec("INSERT INTO SaleInvoices (InvoiceType, InvoiceNo, TranDate, AccountId, AccountType, SubTotalAmount, TotalAmount, Deleted) VALUES ('Invoice', 'SAL43', @p0, @p1, 'CLIENT', 300, 300, 0)", Now.Date, id)
+        Dim invoiceId = Scalar("Select Id from SaleInvoices where AccountId = @p0", id).ToString()
+        For Each paid In {100D, 200D}
+            Exec("INSERT INTO PaymentRegister (TranDate, Amount, AccountType, AccountId, InvoiceTranId, Deleted) VALUES (@p0, @p1, 'CLIENT', @p2, @p3, 0)", Now.Date, paid, id, invoiceId)
+            Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Cash Payment', @p2, 'Payments', @p3)", id, Now.Date, paid, Scalar("Select Max(Id) from PaymentRegister").ToString())
+        Next
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim account = OpenCustomer(id)
+                account.MainTabControl.SelectedTab = account.InvoicesTab
+                Run(account, "ShowInvoiceContextMenu", New DataGridViewCellEventArgs(1, 0))
+                account.InvoiceContextMenu.Close()
+                account.DeleteInvoiceMenuItem.PerformClick()
+                Assert.Null(Scalar("Select Id from SaleInvoices where AccountId = @p0", id))
+                Assert.Null(Scalar("Select Id from AccountRegister where AccountId = @p0 and TranType = 'Payments'", id))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AccountAdjustmentFromTheCustomerAccountIsSaved()
         Dim id = NewCustomer("Cust SAL37", "9876500037")
         Using dlg As New Dialogs("Yes")
