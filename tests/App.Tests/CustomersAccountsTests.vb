@@ -260,6 +260,26 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub CustomerInvoicesShowOnlyTheDaysOfThePickedRange()
+        Dim id = NewCustomer("Cust SAL44", "9876500044")
+        For Each day In {-12, -8, -4}
+            Exec("INSERT INTO SaleInvoices (InvoiceType, InvoiceNo, TranDate, AccountId, AccountType, SubTotalAmount, TotalAmount, Deleted) VALUES ('Invoice', @p0, @p1, @p2, 'CLIENT', 100, 100, 0)", "SAL44/" & -day, Now.Date.AddDays(day), id)
+        Next
+        Using dlg As New Dialogs("OK")
+            Try
+                Dim account = OpenCustomer(id)
+                account.MainTabControl.SelectedTab = account.InvoicesTab
+                account.InvoicesFromPicker.Value = Now.AddDays(-11)
+                account.InvoiceToPicker.Value = Now.AddDays(-5)
+                account.InvoiceSearchButton.PerformClick()
+                Assert.Equal({"SAL44/8"}, account.InvoiceGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AccountAdjustmentFromTheCustomerAccountIsSaved()
         Dim id = NewCustomer("Cust SAL37", "9876500037")
         Using dlg As New Dialogs("Yes")
