@@ -212,6 +212,22 @@ Public Class ReportsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AmountDueReportShowsWhatIsOwedAsAPositiveShareOfSales()
+        Dim name = "Due " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Scalar("Insert into SaleInvoices (TranDate, InvoiceNo, InvoiceType, ClientName, SubTotalAmount, TotalAmount, AccountType, Deleted, DocTaxMethod, ClientState) values (@p0, @p1, 'Non GST', @p1, 1000000, 1000000, 'CASH', 0, '0', 'Andhra Pradesh')", Now.Date.AddDays(-1), name)
+        Scalar("Insert into ClientRegister (ClientId, FullName, MobileNo, Deleted) values (@p0, @p0, '99', 0)", name)
+        Scalar("Insert into AccountRegister (AccountType, AccountId, TranDate, DrAmt, CrAmt, TranType, Deleted) values ('CLIENT', @p0, @p1, 900000, 0, 'Sale', 0)", name, Now.Date.AddDays(-1))
+        Dim form = Open(Of CustomerAmountDueReport)(program.Dashboard.AmountDueMenuItem)
+        Try
+            Idle(form)
+            Assert.Matches("^Amount receivables are [1-9][0-9.]*% of", form.QuickInfoLabel1.Text)
+            Assert.Contains(form.ClientsChart.Series("Series1").Points, Function(p) p.Label IsNot Nothing AndAlso p.Label.StartsWith(name & " : ") AndAlso p.Label.EndsWith(" 9,00,000.00"))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     ''' <summary>A saved walk-in invoice of today, as the invoice form stores one; gives its number.</summary>
     Private Shared Function NewInvoice(amount As Decimal, Optional type As String = "Non GST") As String
         Dim no = "RI-" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
