@@ -119,6 +119,20 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
+    Public Sub BalanceSheetForThePreviousYearIsAsOnTheEndOfTheLastFinishedFinancialYear()
+        Dim form = Open(Of BalanceSheetForm)(program.Dashboard.ThirtiethMenuItem)
+        Try
+            Idle(form)
+            Click(form.PreviousYearLabel)
+            Idle(form)
+            Dim yearEnd = New Date(If(Today.Month <= 3, Today.Year - 1, Today.Year), 3, 31)
+            Assert.Equal("Balance sheet as on " & Format(yearEnd, "dd-MMM-yyyy"), form.DataGroupBox.Text)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AgingReportsOpenTheAccountsUnpaidBillsFromItsTotal()
         Dim name = "Aging " & Guid.NewGuid().ToString("N").Substring(0, 8)
         Scalar("Insert into ClientRegister (ClientId, RegDate, FullName, MobileNo, State, Status, Deleted) values (@p0, @p1, @p0, '9000000009', 'Delhi', 'ACTIVE', 0)", name, Now.Date)
