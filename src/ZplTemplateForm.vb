@@ -65,8 +65,8 @@ Public Class ZplTemplateForm
     ''' Saves all four fields in one transaction, then reports and logs the result.
     ''' </summary>
     Private Sub SaveButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
-        ' Saving is blocked unless the user holds the "View" right on "zpl_barcode_settings".
-        If Not UserRights.IsAllowed("zpl_barcode_settings", "View") Then
+        ' Saving is blocked unless the user holds the "Update" right on "zpl_barcode_settings".
+        If Not UserRights.IsAllowed("zpl_barcode_settings", "Update") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
