@@ -495,7 +495,7 @@ Public Class BomSearchForm
             Case "This week"
                 ' DayOfWeek counts Sunday as 0, so on a Wednesday (3) this goes back 2 days to
                 ' Monday.
-                FromDatePicker.Value = Now.AddDays(1 - Date.Now.DayOfWeek)
+                FromDatePicker.Value = Now.AddDays(-((CInt(Date.Now.DayOfWeek) + 6) Mod 7))
                 ToDatePicker.Value = Now
             Case "Last 7 days"
                 FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -7)

@@ -689,7 +689,7 @@ Public Class CreditNoteSearchForm
 
             Case "This week"
                 ''DayOfWeek =sunday  =0 , monday =1 ............... saturday = 6
-                FromDatePicker.Value = Now.AddDays(1 - Date.Now.DayOfWeek)      '' for monday to sunday
+                FromDatePicker.Value = Now.AddDays(-((CInt(Date.Now.DayOfWeek) + 6) Mod 7))      '' for monday to sunday
                 ToDatePicker.Value = Now
 
             Case "Last 7 days"

@@ -711,7 +711,7 @@ Public Class GstExpenseSearchForm
             Case "This week"
                 ' DayOfWeek counts Sunday as 0, so the week is taken to start on Monday. On a
                 ' Wednesday (3) this goes back 2 days.
-                FromDatePicker.Value = Now.AddDays(1 - DateTime.Now.DayOfWeek)
+                FromDatePicker.Value = Now.AddDays(-((CInt(DateTime.Now.DayOfWeek) + 6) Mod 7))
                 ToDatePicker.Value = Now
 
             Case "Last 7 days"

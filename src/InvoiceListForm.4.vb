@@ -255,7 +255,7 @@ Partial Public Class InvoiceListForm
       Case "This week"
         ' DayOfWeek counts Sunday as 0, so on a Wednesday (3) this adds -2 days and starts on
         ' Monday.
-        FromDatePicker2.Value = Now.AddDays(1 - System.DateTime.Now.DayOfWeek)
+        FromDatePicker2.Value = Now.AddDays(-((CInt(System.DateTime.Now.DayOfWeek) + 6) Mod 7))
         ToDatePicker2.Value = Now
       Case "Last 7 days"
         FromDatePicker2.Value = AppUtilities.AddDaysTo(Now, -7)

@@ -207,7 +207,7 @@ Public Class KotHistoryForm
             Case "This week"
                 ' DayOfWeek counts Sunday as 0; on a Wednesday (3) this steps back 2 days to
                 ' Monday.
-                FromDatePicker.Value = Now.AddDays(1 - System.DateTime.Now.DayOfWeek)
+                FromDatePicker.Value = Now.AddDays(-((CInt(System.DateTime.Now.DayOfWeek) + 6) Mod 7))
                 ToDatePicker.Value = Now
             Case "Last 7 days"
                 FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -7)

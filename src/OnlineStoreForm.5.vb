@@ -88,7 +88,7 @@ Partial Public Class OnlineStoreForm
             Case "This week"
                 ' DayOfWeek counts Sunday as 0; on a Wednesday (3) this adds -2 days, giving
                 ' Monday.
-                FromDatePicker.Value = Now.AddDays(1 - Date.Now.DayOfWeek)
+                FromDatePicker.Value = Now.AddDays(-((CInt(Date.Now.DayOfWeek) + 6) Mod 7))
                 ToDatePicker.Value = Now
             Case "Last 7 days"
                 FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -7)

@@ -755,7 +755,7 @@ Public Class ProformaInvoiceSearchForm
                 ToDatePicker.Value = AppUtilities.AddDaysTo(Now, -1)
 
             Case "This week"
-                FromDatePicker.Value = Now.AddDays(1 - System.DateTime.Now.DayOfWeek) ' First day of the week
+                FromDatePicker.Value = Now.AddDays(-((CInt(System.DateTime.Now.DayOfWeek) + 6) Mod 7)) ' First day of the week
                 ToDatePicker.Value = Now
             Case "Last 7 days"
                 FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -7)

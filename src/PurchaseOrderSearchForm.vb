@@ -782,7 +782,7 @@ execute:
             Case "This week"
                 ' The week starts on Monday. On a Wednesday (DayOfWeek 3), 1 - 3 = -2 days gives
                 ' Monday.
-                FromDatePicker.Value = Now.AddDays(1 - Date.Now.DayOfWeek)
+                FromDatePicker.Value = Now.AddDays(-((CInt(Date.Now.DayOfWeek) + 6) Mod 7))
                 ToDatePicker.Value = Now
             Case "Last 7 days"
                 FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -7)

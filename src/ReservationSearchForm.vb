@@ -283,7 +283,7 @@ Public Class ReservationSearchForm
             Case "This week"
                 ' DayOfWeek counts Sunday as 0, so this goes back to Monday. On a Wednesday (3) it
                 ' adds -2 days.
-                FromDatePicker.Value = Now().AddDays(1 - CInt(DateTime.Now.DayOfWeek))
+                FromDatePicker.Value = Now().AddDays(-((CInt(DateTime.Now.DayOfWeek) + 6) Mod 7))
                 ToDatePicker.Value = Now()
             Case "Last 7 days"
                 FromDatePicker.Value = AppUtilities.AddDaysTo(Now(), -7)

@@ -613,7 +613,7 @@ Public Class SearchCustomerLoansForm
         ElseIf period = "This week" Then
             ' DayOfWeek counts Sunday as 0, so this steps back to Monday. On a Wednesday (3), for
             ' example, it goes back 2 days.
-            dtpfrom.Value = Now().AddDays(1 - System.DateTime.Now.DayOfWeek)
+            dtpfrom.Value = Now().AddDays(-((CInt(System.DateTime.Now.DayOfWeek) + 6) Mod 7))
             dtpto.Value = Now()
         ElseIf period = "Last 7 days" Then
             dtpfrom.Value = AppUtilities.AddDaysTo(Now(), -7)

@@ -661,7 +661,7 @@ Public Class SearchDebitNoteForm
             Case "This week"
                 ' DayOfWeek counts from Sunday as 0. On a Wednesday (3) this goes back 2 days, to
                 ' Monday.
-                FromDatePicker.Value = Now.AddDays(1 - DateTime.Now.DayOfWeek())
+                FromDatePicker.Value = Now.AddDays(-((CInt(DateTime.Now.DayOfWeek) + 6) Mod 7))
                 ToDatePicker.Value = Now()
             Case "Last 7 days"
                 FromDatePicker.Value = AppUtilities.AddDaysTo(Now(), -7)

@@ -1090,7 +1090,7 @@ Public Class SearchPurchasesForm
             Case "This week"
                 ' DayOfWeek counts from Sunday as 0, so Wednesday (3) gives Now.AddDays(-2), the
                 ' Monday.
-                FromDatePicker.Value = Now.AddDays(1 - DateTime.Now.DayOfWeek)
+                FromDatePicker.Value = Now.AddDays(-((CInt(DateTime.Now.DayOfWeek) + 6) Mod 7))
                 ToDatePicker.Value = Now
             Case "Last 7 days"
                 FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -7)

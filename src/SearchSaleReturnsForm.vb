@@ -870,7 +870,7 @@ Public Class SearchSaleReturnsForm
             Case "This week"
                 ' DayOfWeek counts Sunday as 0. On a Wednesday (3) this adds -2 days, landing on
                 ' Monday.
-                FromDatePicker.Value = Now.AddDays(1 - System.DateTime.Now.DayOfWeek)
+                FromDatePicker.Value = Now.AddDays(-((CInt(System.DateTime.Now.DayOfWeek) + 6) Mod 7))
                 ToDatePicker.Value = Now
             Case "Last 7 days"
                 FromDatePicker.Value = AppUtilities.AddDaysTo(Now, -7)

@@ -519,7 +519,7 @@ Public Class StockAdjustmentSearchForm
             Case "This week"
                 ' DayOfWeek counts from Sunday as 0, so on a Wednesday (3) this goes back 2 days
                 ' to Monday.
-                DateFromPicker.Value = Now.AddDays(1 - Date.Now.DayOfWeek)
+                DateFromPicker.Value = Now.AddDays(-((CInt(Date.Now.DayOfWeek) + 6) Mod 7))
                 DateToPicker.Value = Now
             Case "Last 7 days"
                 DateFromPicker.Value = AppUtilities.AddDaysTo(Now, -7)

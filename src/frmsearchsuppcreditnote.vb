@@ -587,7 +587,7 @@ Public Class frmsearchsuppcreditnote
             Case "This week"
                 ' DayOfWeek counts Sunday as 0, so Monday is 1. On a Wednesday (3) this steps back
                 ' 2 days to Monday.
-                dtpfrom.Value = Now.AddDays(1 - CInt(DateTime.Now.DayOfWeek))
+                dtpfrom.Value = Now.AddDays(-((CInt(DateTime.Now.DayOfWeek) + 6) Mod 7))
                 dtpto.Value = Now
             Case "Last 7 days"
                 dtpfrom.Value = AppUtilities.AddDaysTo(Now, -7)
