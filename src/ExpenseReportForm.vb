@@ -478,7 +478,7 @@ Public Class ExpenseReportForm
 
         ' Only computed when a previous total exists, which avoids dividing by zero.
         If totalexpenseprevious > 0 Then
-            percentageincreasedecrease = Math.Round((searchtotalexpense / totalexpenseprevious) * 100, 2)
+            percentageincreasedecrease = Math.Round((Math.Abs(searchtotalexpense - totalexpenseprevious) / totalexpenseprevious) * 100, 2)
         Else
             percentageincreasedecrease = 0
         End If

@@ -824,7 +824,7 @@ Partial Public Class PaymentOutReportForm
         PaidOthersLabel.Text = "Paid through others : " & currencySymbol & " " & othersPaid.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
 
         If previousPeriodAmount > 0 Then
-            outflowChangePercent = Math.Round((totalPaid / previousPeriodAmount) * 100, 2)
+            outflowChangePercent = Math.Round((Math.Abs(totalPaid - previousPeriodAmount) / previousPeriodAmount) * 100, 2)
         Else
             outflowChangePercent = Nothing
         End If

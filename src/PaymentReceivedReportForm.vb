@@ -668,9 +668,9 @@ Public Class PaymentReceivedReportForm
         PaidThirdLabel.Text = "Received through others : " & CurrencySymbol & " " & payamountothers.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
 
         If payamountold > 0 Then
-            ' This is the ratio of this period to the previous one. Example: 800 now against 1,000
-            ' before gives 80.00. It stays 0 when there was no previous amount.
-            percentavgold = Math.Round((payamount / payamountold) * 100, 2)
+            ' This is the size of the change from the previous period. Example: 800 now against 1,000
+            ' before gives 20.00. It stays 0 when there was no previous amount.
+            percentavgold = Math.Round((Math.Abs(payamount - payamountold) / payamountold) * 100, 2)
         Else
             percentavgold = 0
         End If

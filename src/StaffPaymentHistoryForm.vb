@@ -627,8 +627,8 @@ Public Class StaffPaymentHistoryForm
         PaidOthersLabel.Text = "Paid through others : " & strcurrencysymbol & " " & Total_Others.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN"))
 
         If Total_LastAmount > 0 Then
-            ' Current total as a share of the previous one, e.g. 1,200 against 1,000 gives 120.00.
-            Total_PercentByLast = Math.Round(((Total_Amount / Total_LastAmount) * 100), 2)
+            ' Size of the change from the previous total, e.g. 1,200 against 1,000 gives 20.00.
+            Total_PercentByLast = Math.Round(((Math.Abs(Total_Amount - Total_LastAmount) / Total_LastAmount) * 100), 2)
         Else
             Total_PercentByLast = 0D
         End If
