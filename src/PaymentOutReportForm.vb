@@ -611,10 +611,10 @@ Partial Public Class PaymentOutReportForm
             For Each row As DataRow In paymentTable.Rows
                 ' Adds one row per distinct PayMode, in the order each mode is first seen. The
                 ' IndexOf of the Select result is below 0 when no row for that mode exists yet.
-                If modeSummaryTable.Rows.IndexOf(modeSummaryTable.Select(String.Format("Type = '{0}'", row("PayMode"))).FirstOrDefault()) < 0 Then
+                If modeSummaryTable.Rows.IndexOf(modeSummaryTable.Select(String.Format("Type = '{0}'", row("PayMode").ToString().Replace("'", "''"))).FirstOrDefault()) < 0 Then
                     ' Compute returns DBNull when no row matches. IIf evaluates both arguments, so
                     ' Compute runs twice either way.
-                    Dim sumValue = IIf(IsDBNull(paymentTable.Compute("SUM(Amount)", "PayMode = '" & row("PayMode") & "'")) = True, "0", paymentTable.Compute("SUM(Amount)", "PayMode = '" & row("PayMode") & "'"))
+                    Dim sumValue = IIf(IsDBNull(paymentTable.Compute("SUM(Amount)", "PayMode = '" & row("PayMode").ToString().Replace("'", "''") & "'")) = True, "0", paymentTable.Compute("SUM(Amount)", "PayMode = '" & row("PayMode").ToString().Replace("'", "''") & "'"))
                     modeAmount = Val(sumValue)
                     modeSummaryTable.Rows.Add(row("PayMode"), Math.Round(modeAmount, 2))
                 End If

@@ -445,8 +445,8 @@ Public Class PaymentReceivedReportForm
             ' Each payment mode is summed once. Select finds nothing for a new mode,
             ' FirstOrDefault gives Nothing, and IndexOf returns -1, so the row is added. Later
             ' rows with the same mode are skipped.
-            If dt3.Rows.IndexOf(dt3.Select(String.Format("Type = '{0}'", row("PaymentMode"))).FirstOrDefault()) < 0 Then
-                Dim payamountpaymode As Object = IIf(IsDBNull(dt1.Compute("SUM(Amount)", "PaymentMode = '" & row("PaymentMode") & "'")), "0", dt1.Compute("SUM(Amount)", "PaymentMode = '" & row("PaymentMode") & "'"))
+            If dt3.Rows.IndexOf(dt3.Select(String.Format("Type = '{0}'", row("PaymentMode").ToString().Replace("'", "''"))).FirstOrDefault()) < 0 Then
+                Dim payamountpaymode As Object = IIf(IsDBNull(dt1.Compute("SUM(Amount)", "PaymentMode = '" & row("PaymentMode").ToString().Replace("'", "''") & "'")), "0", dt1.Compute("SUM(Amount)", "PaymentMode = '" & row("PaymentMode").ToString().Replace("'", "''") & "'"))
                 payamount1 = Val(payamountpaymode)
                 dt3.Rows.Add(row("PaymentMode"), Math.Round(payamount1, 2))
             End If

@@ -426,10 +426,10 @@ Public Class StaffPaymentHistoryForm
         For Each row As DataRow In SearchResultData.Rows
             ' Adds one row per distinct PaymentMode with its rounded sum, e.g. Cash 100, Cash 50
             ' and Cheque 200 give Cash 150 and Cheque 200.
-            If TypeandTotalAmount.Rows.IndexOf(TypeandTotalAmount.Select(String.Format("Type = '{0}'", row("PaymentMode"))).FirstOrDefault()) < 0 Then
+            If TypeandTotalAmount.Rows.IndexOf(TypeandTotalAmount.Select(String.Format("Type = '{0}'", row("PaymentMode").ToString().Replace("'", "''"))).FirstOrDefault()) < 0 Then
                 ' IIf evaluates both of its arguments, so Compute runs twice on every call. A mode
                 ' with no summable amount falls back to "0".
-                Amount_String1 = IIf(IsDBNull(SearchResultData.Compute("SUM(Amount)", "PaymentMode = '" & row("PaymentMode") & "'")), "0", SearchResultData.Compute("SUM(Amount)", "PaymentMode = '" & row("PaymentMode") & "'"))
+                Amount_String1 = IIf(IsDBNull(SearchResultData.Compute("SUM(Amount)", "PaymentMode = '" & row("PaymentMode").ToString().Replace("'", "''") & "'")), "0", SearchResultData.Compute("SUM(Amount)", "PaymentMode = '" & row("PaymentMode").ToString().Replace("'", "''") & "'"))
                 Total_AmountType = Val(Amount_String1)
                 TypeandTotalAmount.Rows.Add(row("PaymentMode"), Math.Round(Total_AmountType, 2))
             End If
