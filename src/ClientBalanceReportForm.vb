@@ -233,9 +233,9 @@ SkipSet:
 
         'CALCULATE THE PERCENTAGE 
         If sales > 0 Then
-            ' The total is zero or negative, so the result is too; -800 against sales of 4000
-            ' gives -20.
-            AmountReceivable = Math.Round((TotalOutstandingAmount / sales) * 100, 2)
+            ' The total is zero or negative, so it is negated; -800 against sales of 4000
+            ' gives 20.
+            AmountReceivable = Math.Round(((TotalOutstandingAmount * -1) / sales) * 100, 2)
         Else
             ' No sales in the period gives 0, which also avoids dividing by zero.
             AmountReceivable = Nothing
