@@ -331,7 +331,7 @@ Partial Class SaleAgingReportForm
         Me.SearchTextBox.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.CustomSource
         Me.SearchTextBox.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         Me.SearchTextBox.Location = New System.Drawing.Point(471, 38)
-        Me.SearchTextBox.MaxLength = 10
+        Me.SearchTextBox.MaxLength = 32767
         Me.SearchTextBox.Name = "txtname"
         Me.SearchTextBox.Size = New System.Drawing.Size(312, 23)
         Me.SearchTextBox.TabIndex = 294

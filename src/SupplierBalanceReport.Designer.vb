@@ -282,7 +282,7 @@ Partial Class SupplierBalanceReport
         Me.SearchTextBox.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.CustomSource
         Me.SearchTextBox.Font = New System.Drawing.Font("Segoe UI", 15.0!)
         Me.SearchTextBox.Location = New System.Drawing.Point(47, 38)
-        Me.SearchTextBox.MaxLength = 10
+        Me.SearchTextBox.MaxLength = 32767
         Me.SearchTextBox.Name = "txtname"
         Me.SearchTextBox.Size = New System.Drawing.Size(730, 34)
         Me.SearchTextBox.TabIndex = 283
