@@ -658,11 +658,11 @@ Public Class DeviceManagementForm
     End Sub
 
     ''' <summary>
-    ''' Reads every punch from the device, clears the device log, then stores each punch of a known
-    ''' employee in AttendanceRegister and AttendanceTimings as the saved RecordTimings mode says,
-    ''' the way the main window's automatic sync does. Each punch commits in its own transaction,
-    ''' so a failure stops the download and leaves earlier punches stored. connKey is not read; the
-    ''' form's own connection string is used.
+    ''' Reads every punch from the device, stores each punch of a known employee in
+    ''' AttendanceRegister and AttendanceTimings as the saved RecordTimings mode says, then clears
+    ''' the device log, the way the main window's automatic sync does. Each punch commits in its own
+    ''' transaction, so a failure stops the download, leaves earlier punches stored and keeps the
+    ''' device log to be read again. connKey is not read; the form's own connection string is used.
     ''' </summary>
     Private Sub DownloadAttendanceData(ByVal connKey As String)
         Dim punches As New List(Of Tuple(Of String, Date, String))
@@ -674,9 +674,6 @@ Public Class DeviceManagementForm
             punches.Add(Tuple.Create(enrollNumber, New Date(year, month, day),
                 AppUtilities.PadTwoDigits(hour) + " : " + AppUtilities.PadTwoDigits(minute) + " : " + AppUtilities.PadTwoDigits(second)))
         End While
-        ' As in the automatic sync, the device log is cleared before the punches are stored.
-        If objzkeeper.ClearGLog(1) Then objzkeeper.RefreshData(1)
-
         con.Open()
         For Each punch As Tuple(Of String, Date, String) In punches
             ' A punch whose device user is no employee is not stored.
@@ -770,6 +767,8 @@ Public Class DeviceManagementForm
             End Using
         Next
         con.Close()
+        ' As in the automatic sync, the device log is cleared only once every punch is stored.
+        If objzkeeper.ClearGLog(1) Then objzkeeper.RefreshData(1)
 
         DatabaseLogging.LogEvent(String.Format("Attendance downloaded successfully, DeviceId {0}", "1"), "User", "Biometric Attendance Download")
         MessageBox.Show(String.Format("{0} attendance record(s) downloaded successfully!!", punches.Count), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
