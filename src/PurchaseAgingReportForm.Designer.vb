@@ -433,7 +433,7 @@ Partial Class PurchaseAgingReportForm
         Me.SearchBox.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.CustomSource
         Me.SearchBox.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         Me.SearchBox.Location = New System.Drawing.Point(471, 38)
-        Me.SearchBox.MaxLength = 10
+        Me.SearchBox.MaxLength = 32767
         Me.SearchBox.Name = "txtname"
         Me.SearchBox.Size = New System.Drawing.Size(312, 23)
         Me.SearchBox.TabIndex = 312
