@@ -272,7 +272,7 @@ Public Class StockValuationReport
             ' PurchasePrice. This expects the product to exist in dtINR.
             Dim drm() As DataRow = dtINR.Select("Id=" & productid, "ID")
 
-            rate = CDec(drm(0)("PurchasePrice").ToString())
+            rate = Val(drm(0)("PurchasePrice").ToString())
 
             value = rate * qty
 
