@@ -411,7 +411,7 @@ Partial Public Class DeliveryNoteForm
 
                 If clntrslt.Read Then
 
-                    If Not clntrslt("ClientSeq") Is DBNull.Value Or Not clntrslt("ClientIDFormat") Is DBNull.Value Then
+                    If Not clntrslt("ClientSeq") Is DBNull.Value AndAlso Not clntrslt("ClientIDFormat") Is DBNull.Value Then
 
                         ' The ID is expanded from the current sequence value and the stored
                         ' format. NewSeq is that value plus one; for example, ClientSeq 41 gives

@@ -769,7 +769,7 @@ Public Class ImportCustomersForm
                         Using loc_reader As SqlCeDataReader = command.ExecuteReader()
                             If loc_reader.Read Then
                                 'Sequence number read from database
-                                If Not loc_reader("ClientSeq") Is System.DBNull.Value Or Not loc_reader("ClientIDFormat") Is System.DBNull.Value Then
+                                If Not loc_reader("ClientSeq") Is System.DBNull.Value AndAlso Not loc_reader("ClientIDFormat") Is System.DBNull.Value Then
                                     loc_strNextClientId = TemplateFormatter.ExpandTemplate(CStr(loc_reader("ClientSeq")), CStr(loc_reader("ClientIDFormat")), False, Now)
                                     loc_strClientSeqNext = CStr(CInt(loc_reader("ClientSeq")) + 1)
                                 Else

@@ -312,7 +312,7 @@ Partial Public Class InvoiceForm
                 selectCommand.CommandText = "Select ClientSeq, ClientIDFormat from AppSettings"
                 Using selectReader As SqlCeDataReader = selectCommand.ExecuteReader
                     If selectReader.Read Then
-                        If Not selectReader("ClientSeq") Is DBNull.Value Or Not selectReader("ClientIDFormat") Is DBNull.Value Then
+                        If Not selectReader("ClientSeq") Is DBNull.Value AndAlso Not selectReader("ClientIDFormat") Is DBNull.Value Then
                             clientSequence = TemplateFormatter.ExpandTemplate(selectReader("ClientSeq"), selectReader("ClientIDFormat"), False, Now)
                             generatedClientSeq = CInt(selectReader("ClientSeq")) + 1
                         Else

@@ -385,7 +385,7 @@ Partial Public Class InvoiceForm2
             command.CommandText = "Select ClientSeq, ClientIDFormat from AppSettings"
             Using reader As SqlCeDataReader = command.ExecuteReader()
                 If reader.Read Then
-                    If Not reader("ClientSeq") Is System.DBNull.Value Or Not reader("ClientIDFormat") Is System.DBNull.Value Then
+                    If Not reader("ClientSeq") Is System.DBNull.Value AndAlso Not reader("ClientIDFormat") Is System.DBNull.Value Then
                         ' The id is built from the current ClientSeq, and the stored value becomes
                         ' the next one. For example, ClientSeq 41 produces an id from 41, and
                         ' AppSettings is set to 42.

@@ -48,7 +48,7 @@ Partial Public Class BillingForm3
             Using oOledbReader = ocmd.ExecuteReader
                 If oOledbReader.Read Then
                     If oOledbReader.Item("ClientSeq") IsNot DBNull.Value _
-                    Or oOledbReader.Item("ClientIDFormat") IsNot DBNull.Value Then
+                    AndAlso oOledbReader.Item("ClientIDFormat") IsNot DBNull.Value Then
                         ' The new ID is built from the current ClientSeq and the stored format,
                         ' and the counter is then advanced by one. With ClientSeq = 41, the
                         ' customer gets the ID expanded from 41 and AppSettings is left holding

@@ -257,7 +257,7 @@ Partial Public Class QuotationForm
             command.CommandText = "Select ClientSeq, ClientIDFormat from AppSettings"
             Using reader As SqlCeDataReader = command.ExecuteReader
                 If reader.Read = True Then
-                    If reader("ClientSeq") IsNot DBNull.Value Or reader("ClientIDFormat") IsNot DBNull.Value Then
+                    If reader("ClientSeq") IsNot DBNull.Value AndAlso reader("ClientIDFormat") IsNot DBNull.Value Then
                         'Enters here when client seq format is available in application profile
                         ClientId = TemplateFormatter.ExpandTemplate(reader("ClientSeq"), reader("ClientIDFormat"), False, Now())
                         clientSeq = CStr(CInt(reader("ClientSeq")) + 1)

@@ -297,7 +297,7 @@ Partial Public Class SaleOrderForm
                 Scmd1.CommandText = "Select ClientSeq, ClientIDFormat from AppSettings"
                 Using Sdr1 As SqlCeDataReader = Scmd1.ExecuteReader()
                     If Sdr1.Read = True Then
-                        If Sdr1("ClientSeq") IsNot DBNull.Value Or Sdr1("ClientIDFormat") IsNot DBNull.Value Then
+                        If Sdr1("ClientSeq") IsNot DBNull.Value AndAlso Sdr1("ClientIDFormat") IsNot DBNull.Value Then
                             ' The new id is built from the current sequence value and the id
                             ' format, and the stored sequence moves one past it. For example,
                             ' ClientSeq 41 gives an id built from 41 and stores 42.

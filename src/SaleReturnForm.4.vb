@@ -388,7 +388,7 @@ Partial Public Class SaleReturnForm
 
                 If sdatareader.Read Then
 
-                    If sdatareader("ClientSeq") IsNot DBNull.Value Or sdatareader("ClientIDFormat") IsNot DBNull.Value Then
+                    If sdatareader("ClientSeq") IsNot DBNull.Value AndAlso sdatareader("ClientIDFormat") IsNot DBNull.Value Then
 
                         newnumber = TemplateFormatter.ExpandTemplate(sdatareader("ClientSeq"), sdatareader("ClientIDFormat"), False, Now)
                         ' The ID is built from the current counter and the stored counter moves
