@@ -1464,7 +1464,7 @@ SR_1:
                         sql = sql & "FinalAmt = @FinalAmt, "
                         sql = sql & "UpdatedBy = @CreatedBy, "
                         sql = sql & "UpdatedOn = @CreatedOn "
-                        sql = sql & "where InvTranId = @InvTranId"
+                        sql = sql & "where InvTranId = @InvTranId and Description = @Description"
                     Else
                         sql = sql & "INSERT INTO StaffCommissions (" & _
                         "EmpId, " & _

@@ -1565,7 +1565,7 @@ Partial Public Class SaleReturnForm
                         strsq = String.Empty
                         If flg3 = True Then
                             strsq += "UPDATE StaffCommissions SET EmpId = @EmpId, TranDate = @TranDate, Description = @Description, Amount = @Amount, CommissionEarned = @CommissionEarned, FinalAmt = @FinalAmt, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn "
-                            strsq += "where InvTranId = @InvTranId"
+                            strsq += "where InvTranId = @InvTranId and Description = @Description"
                         Else
                             strsq += "INSERT INTO StaffCommissions (EmpId, TranDate, InvTranId, InvoiceNo, Description, Amount, CommissionEarned, FinalAmt, CreatedBy, CreatedOn) "
                             strsq += "VALUES (@EmpId, @TranDate, @InvTranId, @InvoiceNo, @Description, @Amount, @CommissionEarned, @FinalAmt, @CreatedBy, @CreatedOn)"
