@@ -481,7 +481,7 @@ Partial Public Class IndirectExpenseForm
                         .Parameters.AddWithValue("@Discount", items_dis_percent)
                         .Parameters.AddWithValue("@Amount", amount)
                         .Parameters.AddWithValue("@CGSTRate", cgstRate)
-                        .Parameters.AddWithValue("@SGSTRate", cgstRate)
+                        .Parameters.AddWithValue("@SGSTRate", sgstRate)
                         .Parameters.AddWithValue("@IGSTRate", igstRate)
                         .Parameters.AddWithValue("@CessRate", cessRate)
                         .Parameters.AddWithValue("@Description", description)

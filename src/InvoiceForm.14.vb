@@ -1614,7 +1614,7 @@ Partial Public Class InvoiceForm
                             .Parameters.AddWithValue("@Discount", discountPercent)
                             .Parameters.AddWithValue("@Amount", amount)
                             .Parameters.AddWithValue("@CGSTRate", cgstRate)
-                            .Parameters.AddWithValue("@SGSTRate", cgstRate)
+                            .Parameters.AddWithValue("@SGSTRate", sgstRate)
                             .Parameters.AddWithValue("@IGSTRate", igstRate)
                             .Parameters.AddWithValue("@CessRate", cessRate)
                             .Parameters.AddWithValue("@Description", description)

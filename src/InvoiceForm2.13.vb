@@ -1496,6 +1496,7 @@ Partial Public Class InvoiceForm2
         Dim discount As String = String.Empty
         Dim amount As String = String.Empty
         Dim cgstRate As String = String.Empty
+        Dim sgstRate As String = String.Empty
         Dim igstRate As String = String.Empty
         Dim description As String = String.Empty
         Dim serialNo As String = String.Empty
@@ -1571,18 +1572,18 @@ Partial Public Class InvoiceForm2
                 ' than a database null.
                 If _docTaxMethod = 1 Or _docTaxMethod = 0 Then
                     cgstRate = row.Item("CgstRate").ToString
-                    Dim sgstRate As String = row.Item("SgstRate").ToString
+                    sgstRate = row.Item("SgstRate").ToString
                     igstRate = row.Item("IgstRate").ToString
                     cessRate = row.Item("CessRate").ToString
                 Else
                     cgstRate = DBNull.Value.ToString
-                    Dim sgstRate As String = DBNull.Value.ToString
+                    sgstRate = DBNull.Value.ToString
                     igstRate = DBNull.Value.ToString
                     cessRate = DBNull.Value.ToString
                 End If
             Else
                 cgstRate = DBNull.Value.ToString
-                Dim sgstRate As String = DBNull.Value.ToString
+                sgstRate = DBNull.Value.ToString
                 igstRate = DBNull.Value.ToString
                 cessRate = DBNull.Value.ToString
             End If
@@ -1633,7 +1634,7 @@ Partial Public Class InvoiceForm2
                     .Parameters.AddWithValue("@Discount", discount)
                     .Parameters.AddWithValue("@Amount", amount)
                     .Parameters.AddWithValue("@CGSTRate", cgstRate)
-                    .Parameters.AddWithValue("@SGSTRate", cgstRate)
+                    .Parameters.AddWithValue("@SGSTRate", sgstRate)
                     .Parameters.AddWithValue("@IGSTRate", igstRate)
                     .Parameters.AddWithValue("@CessRate", cessRate)
                     .Parameters.AddWithValue("@Description", description)
