@@ -248,7 +248,7 @@ Partial Public Class SaleReturnForm
                     Dim rowIndex As Integer = 0
                     ' A match needs the same product, sale price and description. IndexOf gives -1
                     ' when nothing matches, which adds a new row.
-                    rowIndex = ItemsTable.Rows.IndexOf(ItemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'", productId, salePrice, description)).FirstOrDefault)
+                    rowIndex = ItemsTable.Rows.IndexOf(ItemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'", productId, CDec(Val(salePrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), description)).FirstOrDefault)
                     If rowIndex < 0 Then
                         ItemsTable.Rows.Add(slno, CInt(particularId), CInt(productId), itemName, uom, qty, CDec(salePrice), totalPrice, cgst, sgst, igst, discount, description, displayText, serialNo, CDec(soldPrice), CDec(Val(mrp)), String.Empty, cess, uiUom, uiQty)
                     Else
