@@ -429,7 +429,7 @@ Partial Public Class InvoiceForm2
                     .Parameters.AddWithValue("@Discount", DiscountPercent)
                     .Parameters.AddWithValue("@Amount", TotalPrice)
                     .Parameters.AddWithValue("@CGSTRate", CgstRate)
-                    .Parameters.AddWithValue("@SGSTRate", CgstRate)
+                    .Parameters.AddWithValue("@SGSTRate", SgstRate)
                     .Parameters.AddWithValue("@IGSTRate", IgstRate)
                     .Parameters.AddWithValue("@CessRate", ItemCessRate)
                     .Parameters.AddWithValue("@Description", Description)

@@ -847,7 +847,7 @@ Module InvoiceService
                     .Parameters.AddWithValue("@Discount", Discount)
                     .Parameters.AddWithValue("@Amount", Amount)
                     .Parameters.AddWithValue("@CGSTRate", CgstRate)
-                    .Parameters.AddWithValue("@SGSTRate", CgstRate)
+                    .Parameters.AddWithValue("@SGSTRate", SgstRate)
                     .Parameters.AddWithValue("@IGSTRate", Igst)
                     .Parameters.AddWithValue("@CessRate", cess)
                     .Parameters.AddWithValue("@Description", PartDescription)

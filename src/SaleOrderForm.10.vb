@@ -791,7 +791,7 @@ Partial Public Class SaleOrderForm
                     .Parameters.AddWithValue("@Amount", totalPrice)
 
                     .Parameters.AddWithValue("@CGSTRate", cgstRate)
-                    .Parameters.AddWithValue("@SGSTRate", cgstRate)
+                    .Parameters.AddWithValue("@SGSTRate", sgstRate)
                     .Parameters.AddWithValue("@IGSTRate", igstRate)
                     .Parameters.AddWithValue("@CessRate", cessRate)
 
@@ -847,7 +847,7 @@ Partial Public Class SaleOrderForm
                     .Parameters.AddWithValue("@Amount", totalPrice)
 
                     .Parameters.AddWithValue("@CGSTRate", cgstRate)
-                    .Parameters.AddWithValue("@SGSTRate", cgstRate)
+                    .Parameters.AddWithValue("@SGSTRate", sgstRate)
                     .Parameters.AddWithValue("@IGSTRate", igstRate)
 
                     .Parameters.AddWithValue("@Description", description)

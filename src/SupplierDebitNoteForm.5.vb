@@ -467,7 +467,7 @@ Partial Public Class SupplierDebitNoteForm
                     .Parameters.AddWithValue("@Discount", discount)
                     .Parameters.AddWithValue("@Amount", amount)
                     .Parameters.AddWithValue("@CGSTRate", cgstRate)
-                    .Parameters.AddWithValue("@SGSTRate", cgstRate)
+                    .Parameters.AddWithValue("@SGSTRate", sgstRate)
                     .Parameters.AddWithValue("@IGSTRate", igstRate)
                     .Parameters.AddWithValue("@CessRate", cessRate)
                     .Parameters.AddWithValue("@Description", description)
