@@ -821,7 +821,7 @@ Public Class BillOfMaterialForm
                     cmd.CommandText = "Select BoMSeq, BoMIDFormat from AppSettings"
                     Using renbr As SqlCeDataReader = cmd.ExecuteReader
                         If renbr.Read Then
-                            If Not renbr("BoMSeq") Is DBNull.Value Or Not renbr("BoMIDFormat") Is DBNull.Value Then
+                            If Not renbr("BoMSeq") Is DBNull.Value AndAlso Not renbr("BoMIDFormat") Is DBNull.Value Then
                                 ssystemgenbomno = TemplateFormatter.ExpandTemplate(CStr(renbr("BoMSeq")), CStr(renbr("BoMIDFormat")), bsavenew, systemnow)
                                 ssystemgenbomid = TemplateFormatter.IncrementCounter(CStr(renbr("BoMSeq")), bsavenew, systemnow)
                             Else

@@ -310,7 +310,7 @@ Partial Public Class BillingForm2
                             If drInv("TaxInvIDResetDate") IsNot DBNull.Value Then
                                 InvDate = CDate(drInv("TaxInvIDResetDate"))
                             End If
-                            If Not drInv("TaxInvoiceSeq") Is DBNull.Value Or Not drInv("TaxInvoiceNoFormat") Is DBNull.Value Then
+                            If Not drInv("TaxInvoiceSeq") Is DBNull.Value AndAlso Not drInv("TaxInvoiceNoFormat") Is DBNull.Value Then
                                 newInv.DocumentNo = TemplateFormatter.ExpandTemplate(drInv("TaxInvoiceSeq"), drInv("TaxInvoiceNoFormat"), Resetmonthlyseq, InvDate)
                                 _InvoiceSeq = TemplateFormatter.IncrementCounter(drInv("TaxInvoiceSeq"), Resetmonthlyseq, InvDate)
                             Else
@@ -341,7 +341,7 @@ Partial Public Class BillingForm2
                             If drInv("BillIDResetDate") IsNot DBNull.Value Then
                                 InvDate = CDate(drInv("BillIDResetDate"))
                             End If
-                            If Not drInv("BillSeq") Is DBNull.Value Or Not drInv("BillIDFormat") Is DBNull.Value Then
+                            If Not drInv("BillSeq") Is DBNull.Value AndAlso Not drInv("BillIDFormat") Is DBNull.Value Then
                                 newInv.DocumentNo = TemplateFormatter.ExpandTemplate(drInv("BillSeq"), drInv("BillIDFormat"), Resetmonthlyseq, InvDate)
                                 _InvoiceSeq = TemplateFormatter.IncrementCounter(drInv("BillSeq"), Resetmonthlyseq, InvDate)
                             Else
@@ -372,7 +372,7 @@ Partial Public Class BillingForm2
                             If drInv("InvIDResetDate") IsNot DBNull.Value Then
                                 InvDate = CDate(drInv("InvIDResetDate"))
                             End If
-                            If Not drInv("InvoiceSeq") Is DBNull.Value Or Not drInv("InvoiceNoFormat") Is DBNull.Value Then
+                            If Not drInv("InvoiceSeq") Is DBNull.Value AndAlso Not drInv("InvoiceNoFormat") Is DBNull.Value Then
                                 ' For this invoice type the template is expanded and incremented
                                 ' with Now. The GST and Bill of Supply branches use the date read
                                 ' from AppSettings.
@@ -1852,7 +1852,7 @@ Partial Public Class BillingForm2
                             If drp("ReceiptIDResetDate") IsNot DBNull.Value Then
                                 InvDate = CDate(drp("ReceiptIDResetDate"))
                             End If
-                            If Not drp("ReceiptNoSeq") Is DBNull.Value Or Not drp("ReceiptNoFormat") Is DBNull.Value Then
+                            If Not drp("ReceiptNoSeq") Is DBNull.Value AndAlso Not drp("ReceiptNoFormat") Is DBNull.Value Then
                                 ReceiptNo = TemplateFormatter.ExpandTemplate(drp("ReceiptNoSeq"), drp("ReceiptNoFormat"), Resetmonthlyseq, InvDate)
                                 _ReceiptSeq = TemplateFormatter.IncrementCounter(drp("ReceiptNoSeq"), Resetmonthlyseq, InvDate)
                             Else
@@ -2070,7 +2070,7 @@ Partial Public Class BillingForm2
                             If drp("ReceiptIDResetDate") IsNot DBNull.Value Then
                                 InvDate = CDate(drp("ReceiptIDResetDate"))
                             End If
-                            If Not drp("ReceiptNoSeq") Is DBNull.Value Or Not drp("ReceiptNoFormat") Is DBNull.Value Then
+                            If Not drp("ReceiptNoSeq") Is DBNull.Value AndAlso Not drp("ReceiptNoFormat") Is DBNull.Value Then
                                 ReceiptNo2 = TemplateFormatter.ExpandTemplate(drp("ReceiptNoSeq"), drp("ReceiptNoFormat"), Resetmonthlyseq, InvDate)
                                 _ReceiptSeq2 = TemplateFormatter.IncrementCounter(drp("ReceiptNoSeq"), Resetmonthlyseq, InvDate)
                             Else

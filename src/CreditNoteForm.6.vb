@@ -237,9 +237,9 @@ Partial Public Class CreditNoteForm
                             End If
                         End If
 
-                        ' The settings row is refused only when both CRSeq and CRIDFormat are
-                        ' NULL. A missing row is refused further below.
-                        If intt("CRSeq") IsNot DBNull.Value Or intt("CRIDFormat") IsNot DBNull.Value Then
+                        ' The settings row is refused when CRSeq or CRIDFormat is NULL. A missing
+                        ' row is refused further below.
+                        If intt("CRSeq") IsNot DBNull.Value AndAlso intt("CRIDFormat") IsNot DBNull.Value Then
 
                             ' Seqnumber, the printed note number, is built from the current
                             ' counter, and nextseq is the counter written back. Both follow the

@@ -187,7 +187,7 @@ Partial Public Class DeliveryNoteForm
                         If Not i("DelNoteIDResetDate") Is DBNull.Value Then
                             resetDate = CDate(i("DelNoteIDResetDate"))
                         End If
-                        If Not i("DelNoteSeq") Is DBNull.Value Or Not i("DelNoteIDFormat") Is DBNull.Value Then
+                        If Not i("DelNoteSeq") Is DBNull.Value AndAlso Not i("DelNoteIDFormat") Is DBNull.Value Then
                             ' The note number is built from the counter value read here, and the
                             ' value written back is the incremented one. So this note gets the
                             ' pre-increment number, and the next note gets the stored value.

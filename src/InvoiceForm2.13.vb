@@ -2563,7 +2563,7 @@ Partial Public Class InvoiceForm2
 
                             ' Both the receipt number and the next sequence come from
                             ' TemplateFormatter, using the reset flag and date read just above.
-                            If Not reader.Item("ReceiptNoSeq") Is DBNull.Value Or Not reader.Item("ReceiptNoFormat") Is DBNull.Value Then
+                            If Not reader.Item("ReceiptNoSeq") Is DBNull.Value AndAlso Not reader.Item("ReceiptNoFormat") Is DBNull.Value Then
                                 receiptNo = TemplateFormatter.ExpandTemplate(CStr(reader.Item("ReceiptNoSeq")), CStr(reader.Item("ReceiptNoFormat")), resetReceiptMonthly, receiptResetDate)
                                 nextReceiptSeq = TemplateFormatter.IncrementCounter(CStr(reader.Item("ReceiptNoSeq")), resetReceiptMonthly, receiptResetDate)
                             Else
@@ -2835,7 +2835,7 @@ Partial Public Class InvoiceForm2
                                 secondReceiptResetDate = CDate(reader.Item("ReceiptIDResetDate"))
                             End If
 
-                            If Not reader.Item("ReceiptNoSeq") Is DBNull.Value Or Not reader.Item("ReceiptNoFormat") Is DBNull.Value Then
+                            If Not reader.Item("ReceiptNoSeq") Is DBNull.Value AndAlso Not reader.Item("ReceiptNoFormat") Is DBNull.Value Then
                                 secondReceiptNo = TemplateFormatter.ExpandTemplate(CStr(reader.Item("ReceiptNoSeq")), CStr(reader.Item("ReceiptNoFormat")), resetSecondReceipt, secondReceiptResetDate)
                                 secondReceiptSeq = TemplateFormatter.IncrementCounter(CStr(reader.Item("ReceiptNoSeq")), resetSecondReceipt, secondReceiptResetDate)
                             Else

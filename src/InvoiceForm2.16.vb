@@ -708,7 +708,7 @@ Partial Public Class InvoiceForm2
                                 'v6.5
                                 'v7.5.0.9
 
-                                If Not reader("TaxInvoiceSeq") Is DBNull.Value Or Not reader("TaxInvoiceNoFormat") Is DBNull.Value Then
+                                If Not reader("TaxInvoiceSeq") Is DBNull.Value AndAlso Not reader("TaxInvoiceNoFormat") Is DBNull.Value Then
                                     'v6.5
 
                                     'v5.4
@@ -777,7 +777,7 @@ Partial Public Class InvoiceForm2
 
                                 'v6.5
                                 'v7.5.0.9
-                                If Not reader("BillSeq") Is DBNull.Value Or Not reader("BillIDFormat") Is DBNull.Value Then
+                                If Not reader("BillSeq") Is DBNull.Value AndAlso Not reader("BillIDFormat") Is DBNull.Value Then
                                     'v6.5
 
                                     'v5.4
@@ -833,7 +833,7 @@ Partial Public Class InvoiceForm2
                                     'v6.2
                                 End If
                                 'v4.8
-                                If Not reader("InvoiceSeq") Is DBNull.Value Or Not reader("InvoiceNoFormat") Is DBNull.Value Then
+                                If Not reader("InvoiceSeq") Is DBNull.Value AndAlso Not reader("InvoiceNoFormat") Is DBNull.Value Then
                                     'v6.5
 
                                     'v5.4

@@ -271,10 +271,10 @@ Partial Public Class PurchaseOrderForm
                                 resetDate = CDate(dr("POIDResetDate"))
                             End If
 
-                            ' Numbering proceeds unless both POSeq and POIDFormat are NULL. If
-                            ' both are NULL, the transaction is rolled back, the connection is
+                            ' Numbering proceeds only when POSeq and POIDFormat are both set. If
+                            ' either is NULL, the transaction is rolled back, the connection is
                             ' closed, and the save stops.
-                            If Not dr("POSeq") Is DBNull.Value Or Not dr("POIDFormat") Is DBNull.Value Then
+                            If Not dr("POSeq") Is DBNull.Value AndAlso Not dr("POIDFormat") Is DBNull.Value Then
                                 ' The order number is expanded from the counter value as read.
                                 ' poSeq holds the incremented value that is written back, so the
                                 ' next new order gets the next number.

@@ -161,7 +161,7 @@ Partial Public Class QuotationForm
                                 If CBool(reader("ResetQuotationSeqMonthly")) Then resetMonthly = True Else resetMonthly = False
                             End If
                             If reader("QuotIDResetDate") IsNot DBNull.Value Then resetDate = CDate(reader("QuotIDResetDate"))
-                            If reader("QuotationSeq") IsNot DBNull.Value Or reader("QuotationIDFormat") IsNot DBNull.Value Then
+                            If reader("QuotationSeq") IsNot DBNull.Value AndAlso reader("QuotationIDFormat") IsNot DBNull.Value Then
                                 ' From here on quoteData.DocumentNo holds the quotation
                                 ' number. The number is built from the current sequence, then the
                                 ' following sequence is computed from the same reset flag and

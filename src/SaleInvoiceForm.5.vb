@@ -309,10 +309,9 @@ Partial Public Class SaleInvoiceForm
                             resetInvSeqDate = dr("TaxInvIDResetDate")
                         End If
 
-                        ' Numbering goes ahead if either the sequence or the format column is
-                        ' non-null (Or, not And). Only when both are null is the save rolled back
-                        ' as incorrect settings.
-                        If dr("TaxInvoiceSeq") IsNot DBNull.Value Or dr("TaxInvoiceNoFormat") IsNot DBNull.Value Then
+                        ' Numbering goes ahead only if both the sequence and the format column are
+                        ' non-null. If either is null the save is rolled back as incorrect settings.
+                        If dr("TaxInvoiceSeq") IsNot DBNull.Value AndAlso dr("TaxInvoiceNoFormat") IsNot DBNull.Value Then
                             ' ExpandTemplate builds the invoice number text from the current
                             ' counter. IncrementCounter gives the counter value to store for the
                             ' next invoice. Both get the same reset flag and date, so they agree
@@ -351,7 +350,7 @@ Partial Public Class SaleInvoiceForm
                             resetInvSeqDate = dr("BillIDResetDate")
                         End If
 
-                        If dr("BillSeq") IsNot DBNull.Value Or dr("BillIDFormat") IsNot DBNull.Value Then
+                        If dr("BillSeq") IsNot DBNull.Value AndAlso dr("BillIDFormat") IsNot DBNull.Value Then
                             invoiceInfo.DocumentNo = TemplateFormatter.ExpandTemplate(dr("BillSeq"), dr("BillIDFormat"), resetInvSeq, resetInvSeqDate)
                             invSeq = TemplateFormatter.IncrementCounter(dr("BillSeq"), resetInvSeq, resetInvSeqDate)
                         Else
@@ -382,7 +381,7 @@ Partial Public Class SaleInvoiceForm
                             End If
                         End If
 
-                        If dr("InvoiceSeq") IsNot DBNull.Value Or dr("InvoiceNoFormat") IsNot DBNull.Value Then
+                        If dr("InvoiceSeq") IsNot DBNull.Value AndAlso dr("InvoiceNoFormat") IsNot DBNull.Value Then
                             ' This branch covers every type other than "GST" and "Bill of Supply".
                             ' It uses the current time instead of a stored reset date.
                             invoiceInfo.DocumentNo = TemplateFormatter.ExpandTemplate(dr("InvoiceSeq"), dr("InvoiceNoFormat"), resetInvSeq, Now)
@@ -911,9 +910,9 @@ Partial Public Class SaleInvoiceForm
                             resetSeq1Date = dr("ReceiptIDResetDate")
                         End If
 
-                        ' The receipt series follows the same rule as the invoice series: a
-                        ' non-null sequence or format is enough to number the receipt.
-                        If dr("ReceiptNoSeq") IsNot DBNull.Value Or dr("ReceiptNoFormat") IsNot DBNull.Value Then
+                        ' The receipt series follows the same rule as the invoice series: both
+                        ' the sequence and the format are needed to number the receipt.
+                        If dr("ReceiptNoSeq") IsNot DBNull.Value AndAlso dr("ReceiptNoFormat") IsNot DBNull.Value Then
                             tempStr1 = TemplateFormatter.ExpandTemplate(dr("ReceiptNoSeq"), dr("ReceiptNoFormat"), resetSeq1, resetSeq1Date)
                             seq1 = TemplateFormatter.IncrementCounter(dr("ReceiptNoSeq"), resetSeq1, resetSeq1Date)
                         Else

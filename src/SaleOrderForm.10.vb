@@ -265,9 +265,9 @@ Partial Public Class SaleOrderForm
                         If reader("SaleOrderIDResetDate") IsNot DBNull.Value Then
                             resetDate = CDate(reader("SaleOrderIDResetDate"))
                         End If
-                        ' When the settings row exists but holds neither the counter nor the
-                        ' format, the transaction is rolled back and the save stops.
-                        If reader("SaleOrderSeq") IsNot DBNull.Value Or reader("SaleOrderIDFormat") IsNot DBNull.Value Then
+                        ' When the settings row exists but lacks the counter or the format, the
+                        ' transaction is rolled back and the save stops.
+                        If reader("SaleOrderSeq") IsNot DBNull.Value AndAlso reader("SaleOrderIDFormat") IsNot DBNull.Value Then
                             ' The order number is built from the counter as read. newSeq is the
                             ' incremented value written back at 277, so the next order receives
                             ' the next number.

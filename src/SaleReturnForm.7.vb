@@ -326,10 +326,10 @@ Partial Public Class SaleReturnForm
                                     resmon = False
                                 End If
                             End If
-                            ' The save continues when at least one of SRSeq and SRIDFormat is
-                            ' non-null. When both are null, the settings count as incomplete and
-                            ' the save is abandoned.
-                            If Not rd30("SRSeq") Is DBNull.Value Or Not rd30("SRIDFormat") Is DBNull.Value Then
+                            ' The save continues when SRSeq and SRIDFormat are both non-null. When
+                            ' either is null, the settings count as incomplete and the save is
+                            ' abandoned.
+                            If Not rd30("SRSeq") Is DBNull.Value AndAlso Not rd30("SRIDFormat") Is DBNull.Value Then
                                 ' resmon and the current time are passed so the template and
                                 ' counter can restart monthly when ResetSRSeqMonthly is set.
                                 retno = TemplateFormatter.ExpandTemplate(rd30("SRSeq"), rd30("SRIDFormat"), resmon, Now)

@@ -139,7 +139,7 @@ Partial Public Class SupplierCreditNoteForm
                             If reader("SuppCRIDResetDate") IsNot DBNull.Value Then
                                 resetDate = CDate(reader("SuppCRIDResetDate"))
                             End If
-                            If reader("SuppCRSeq") IsNot DBNull.Value Or reader("SuppCRIDFormat") IsNot DBNull.Value Then
+                            If reader("SuppCRSeq") IsNot DBNull.Value AndAlso reader("SuppCRIDFormat") IsNot DBNull.Value Then
                                 ' The number printed on the note comes from the current stored
                                 ' SuppCRSeq, and nextSeq is what gets written back, so the stored
                                 ' value always names the next note to be issued.

@@ -146,7 +146,7 @@ Partial Public Class SupplierDebitNoteForm
                         If reader.Item("SuppDRIDResetDate") IsNot DBNull.Value Then
                             resetDate = CDate(reader.Item("SuppDRIDResetDate"))
                         End If
-                        If reader.Item("SuppDRSeq") IsNot DBNull.Value Or reader.Item("SuppDRIDFormat") IsNot DBNull.Value Then
+                        If reader.Item("SuppDRSeq") IsNot DBNull.Value AndAlso reader.Item("SuppDRIDFormat") IsNot DBNull.Value Then
                             ' noteNo is built from the counter value as it is now. newSequence is
                             ' the value stored back for the next note.
                             noteNo = TemplateFormatter.ExpandTemplate(CStr(reader.Item("SuppDRSeq")), CStr(reader.Item("SuppDRIDFormat")), resetMonthly, resetDate)
