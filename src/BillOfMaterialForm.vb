@@ -583,7 +583,7 @@ Public Class BillOfMaterialForm
         ' A new line merges into an existing row only when both ItemId and SalePrice match. The
         ' same item at a different cost gets its own row. When no row matches, FirstOrDefault
         ' gives Nothing and IndexOf returns -1.
-        irowIndex = _componentTable.Rows.IndexOf(_componentTable.Select(String.Format("ItemId = {0} and SalePrice = {1}", sitemid, ssaleprice)).FirstOrDefault)
+        irowIndex = _componentTable.Rows.IndexOf(_componentTable.Select(String.Format("ItemId = {0} and SalePrice = {1}", sitemid, CDec(Val(ssaleprice)).ToString(System.Globalization.CultureInfo.InvariantCulture))).FirstOrDefault)
 
         If irowIndex < 0 Then
             _componentTable.Rows.Add(srowposi, CType(sitemid, Integer), sitemname, sUoM, sqty, CType(ssaleprice, Decimal), stotprice)

@@ -164,7 +164,7 @@ Partial Class SaleOrderForm
             ' row is stored. A line merges only when item id, undiscounted rate and description
             ' all match.
             rx = ItemsTable.Rows.IndexOf(ItemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'",
-                                                 strItemID, pRate, pDesc)).FirstOrDefault())
+                                                 strItemID, CDec(Val(pRate)).ToString(System.Globalization.CultureInfo.InvariantCulture), pDesc)).FirstOrDefault())
 
             If rx < 0 Then
                 pDesc = pDesc.Replace("''", "'")
