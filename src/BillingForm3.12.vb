@@ -36,7 +36,7 @@ Partial Public Class BillingForm3
             End If
             ' A bill left partly unpaid is a credit sale, under the same rights and Stop or Warn
             ' rule as a PoS bill: a client with no credit allowed, or one whose limit plus this
-            ' payment does not cover the balance (taken as a positive amount) and the bill.
+            ' payment and any advance held do not cover what the client owes and the bill.
             If BillAmount > paid Then
                 If UserRights.IsAllowed("customer_credit_sale", "View") = True Then
                     MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -44,7 +44,7 @@ Partial Public Class BillingForm3
                 End If
                 Dim creditLimit As Decimal = 0
                 If DatabaseChecks.IsCreditAllowedClient(clientId) Then creditLimit = CDec(Val(BillingData.GetClientCreditLimit(clientId)))
-                If creditLimit <= 0 OrElse creditLimit + paid - Math.Abs(BillingData.GetAccountBalance(clientId, "CLIENT")) - BillAmount < 0 Then
+                If creditLimit <= 0 OrElse creditLimit + paid + BillingData.GetAccountBalance(clientId, "CLIENT") - BillAmount < 0 Then
                     If DashboardForm.CreditLimitAction = "Stop" Then
                         MessageBox.Show("Credit sale not allowed to this client!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
