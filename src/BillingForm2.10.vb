@@ -478,7 +478,7 @@ Partial Public Class BillingForm2
                     salprc = _2ppr(2)
                 End If
             End If
-            If SalDis > 0 And salprc > 0 Then
+            If SalDis > 0 Then
                 ' SaleDiscount is a percentage of the sale price. A price of 200 with a discount
                 ' of 10 gives 20.00 off, so the item is added at 180 with quantity 1.
                 SalDis = (salprc * SalDis) / 100
