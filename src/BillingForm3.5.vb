@@ -21,9 +21,6 @@ Partial Public Class BillingForm3
             ' and Qty 2 give Qty 3 and TotalPrice 361.50.
             Dim Qty As String = Val(Val(_orderItems.Rows(e.RowIndex).Item("Qty")) + 1)
             Dim cBillQty As Decimal = CType(salePrice * Val(Qty), Decimal)
-            _orderItems.Rows(e.RowIndex).Item("Qty") = Val(Qty)
-            _orderItems.Rows(e.RowIndex).Item("TotalPrice") = AppUtilities.FormatAmount(CType(Format(cBillQty, "0.00"), Decimal))
-            _orderItems.AcceptChanges()
             _connection.Open()
             Dim updateTx As SqlCeTransaction = _connection.BeginTransaction
             Dim updxnQ As String = String.Empty
@@ -68,6 +65,9 @@ Partial Public Class BillingForm3
             ' the change to the database file at commit.
             updateTx.Commit(CommitMode.Immediate)
             If _connection.State = ConnectionState.Open Then _connection.Close()
+            _orderItems.Rows(e.RowIndex).Item("Qty") = Val(Qty)
+            _orderItems.Rows(e.RowIndex).Item("TotalPrice") = AppUtilities.FormatAmount(CType(Format(cBillQty, "0.00"), Decimal))
+            _orderItems.AcceptChanges()
             RecalculateTotals()
         End If
         If e.ColumnIndex = 3 Then
@@ -83,9 +83,6 @@ Partial Public Class BillingForm3
                 Exit Sub
             End If
             Dim cBillQty As Decimal = CType(salePrice * Qty, Decimal)
-            _orderItems.Rows(e.RowIndex).Item("Qty") = Val(Qty)
-            _orderItems.Rows(e.RowIndex).Item("TotalPrice") = AppUtilities.FormatAmount(CType(Format(cBillQty, "0.00"), Decimal))
-            _orderItems.AcceptChanges()
             _connection.Open()
             Dim updateTx As SqlCeTransaction = _connection.BeginTransaction
             Dim updxnQ As String = String.Empty
@@ -124,6 +121,9 @@ Partial Public Class BillingForm3
             End Using
             updateTx.Commit(CommitMode.Immediate)
             If _connection.State = ConnectionState.Open Then _connection.Close()
+            _orderItems.Rows(e.RowIndex).Item("Qty") = Val(Qty)
+            _orderItems.Rows(e.RowIndex).Item("TotalPrice") = AppUtilities.FormatAmount(CType(Format(cBillQty, "0.00"), Decimal))
+            _orderItems.AcceptChanges()
             RecalculateTotals()
         End If
         If e.ColumnIndex = 6 Then
