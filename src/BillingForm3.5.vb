@@ -47,6 +47,7 @@ Partial Public Class BillingForm3
                     Try
                         updateTx.Rollback()
                     Catch UDex1 As Exception
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         DatabaseLogging.LogEvent(UDex1.ToString.Substring(0, 250), "Error", "Qty Increase 0 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         ImageLoadingPictureBox.Visible = False
@@ -105,6 +106,7 @@ Partial Public Class BillingForm3
                     Try
                         updateTx.Rollback()
                     Catch UDex1 As Exception
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         DatabaseLogging.LogEvent(UDex1.ToString.Substring(0, 250), "Error", "Qty Decrease 0 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         ImageLoadingPictureBox.Visible = False
@@ -156,6 +158,7 @@ Partial Public Class BillingForm3
                         Try
                             updateTx.Rollback()
                         Catch UDex1 As Exception
+                            If _connection.State = ConnectionState.Open Then _connection.Close()
                             DatabaseLogging.LogEvent(UDex1.ToString.Substring(0, 250), "Error", "Table Part Del 0 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             ImageLoadingPictureBox.Visible = False
@@ -405,6 +408,7 @@ Partial Public Class BillingForm3
                 Try
                     updateTx.Rollback()
                 Catch UDex As Exception
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(UDex.ToString.Substring(0, 250), "Error", "Table Clear 0 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -430,6 +434,7 @@ Partial Public Class BillingForm3
                 Try
                     updateTx.Rollback()
                 Catch UDex As Exception
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(UDex.ToString.Substring(0, 250), "Error", "Table Clear 1 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -454,6 +459,7 @@ Partial Public Class BillingForm3
                 Try
                     updateTx.Rollback()
                 Catch UDex As Exception
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(UDex.ToString.Substring(0, 250), "Error", "Table Clear 2 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub

@@ -55,6 +55,9 @@ Partial Public Class BillingForm3
                     Try
                         objTransaction.Rollback()
                     Catch exRollback As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(exRollback.ToString.Substring(0, 250), "Error", "Table Swap 0 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -84,6 +87,9 @@ Partial Public Class BillingForm3
                     Try
                         objTransaction.Rollback()
                     Catch exRollback As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(exRollback.ToString.Substring(0, 250), "Error", "Table Swap 1 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -114,6 +120,9 @@ Partial Public Class BillingForm3
                     Try
                         objTransaction.Rollback()
                     Catch exRollback As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(exRollback.ToString.Substring(0, 250), "Error", "Table Swap 2 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
