@@ -660,8 +660,8 @@ Public Class GenerateInvoiceForm
         ' leaves them alone.
         If ActiveCntrl = "cmbclientstate" OrElse ActiveCntrl = "cmbshippingstate" OrElse ActiveCntrl = "cmbdispatchstate" Then Exit Sub
         With Me
-            If e.KeyChar = ChrW(Keys.ShiftKey) AndAlso e.KeyChar = ChrW(Keys.Return) Then
-                SendKeys.Send("{SHIFT}{TAB}")
+            If (Control.ModifierKeys And Keys.Shift) = Keys.Shift AndAlso e.KeyChar = ChrW(Keys.Return) Then
+                SendKeys.Send("+{TAB}")
                 e.Handled = True
                 Exit Sub
             ElseIf e.KeyChar = ChrW(Keys.Return) OrElse e.KeyChar = ChrW(Keys.Return) Then

@@ -294,8 +294,8 @@ Partial Public Class InvoiceForm
                 End If
         End Select
 
-        If e.KeyChar = Chr(Keys.ShiftKey) AndAlso e.KeyChar = Chr(Keys.Enter) Then
-            SendKeys.Send("{SHIFT}{TAB}")
+        If (Control.ModifierKeys And Keys.Shift) = Keys.Shift AndAlso e.KeyChar = Chr(Keys.Enter) Then
+            SendKeys.Send("+{TAB}")
             e.Handled = True
             Exit Sub
         End If

@@ -814,8 +814,8 @@ Public Class ItemParticularsForm
     Private Sub ItemParticularsForm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim controlname As String = Me.ActiveControl.Name
         If controlname <> "cmbuom" AndAlso controlname <> "cmbitemtax" AndAlso controlname <> "cmbcess" Then
-            If (e.KeyChar = Chr(Keys.ShiftKey) AndAlso (e.KeyChar = Chr(Keys.Enter))) Then
-                SendKeys.Send("{SHIFT}{TAB}")
+            If ((Control.ModifierKeys And Keys.Shift) = Keys.Shift AndAlso (e.KeyChar = Chr(Keys.Enter))) Then
+                SendKeys.Send("+{TAB}")
                 e.Handled = True
             ElseIf (e.KeyChar = Chr(Keys.Enter) OrElse (e.KeyChar = Chr(Keys.Enter))) Then
                 SendKeys.Send("{TAB}")
