@@ -239,7 +239,7 @@ Partial Public Class ProformaInvoiceForm
 
         If Name <> "" Then
 
-            Dim SqlStr As String = "Select ClientId, FullName, Address, GSTIN, MobileNo, State, PriceCategory from ClientRegister where FullName = @Name"
+            Dim SqlStr As String = "Select ClientId, FullName, Address, GSTIN, MobileNo, State, PriceCategory from ClientRegister where FullName = @Name and Deleted = 0"
             Dim Cmd As New SqlCeCommand(SqlStr, sqlcon)
             Cmd.Parameters.AddWithValue("Name", Name)
             Dim Dr As SqlCeDataReader
