@@ -53,6 +53,8 @@ Public Class DrawingForm
             End If
             If Not rdr("PayMode") Is DBNull.Value Then
                 Dim savedMode As String = rdr("PayMode")
+                ' "Card Payment" is stored as "Card", so map it back to the list item.
+                If savedMode = "Card" Then savedMode = "Card Payment"
                 PayModeCombo.SelectedIndex = PayModeCombo.FindStringExact(savedMode)
             End If
         End If
