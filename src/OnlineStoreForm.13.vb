@@ -135,7 +135,7 @@ Partial Public Class OnlineStoreForm
             ' 90L selects the Long overload, which is what the JPEG quality parameter expects.
             myEncoderParameters.Param(0) = New EncoderParameter(System.Drawing.Imaging.Encoder.Quality, 90L)
             LogoPictureBox.BackgroundImage.Save(m1, jgpInfo, myEncoderParameters)
-            logo = m1.GetBuffer()
+            logo = m1.ToArray()
         End If
 
         If NoBannerLabel.Visible = False And _bannerChanged = True Then
@@ -144,7 +144,7 @@ Partial Public Class OnlineStoreForm
             Dim myEncoderParameters As EncoderParameters = New EncoderParameters(1)
             myEncoderParameters.Param(0) = New EncoderParameter(System.Drawing.Imaging.Encoder.Quality, 90L)
             BannerPictureBox.BackgroundImage.Save(m2, jgpInfo, myEncoderParameters)
-            banner = m2.GetBuffer()
+            banner = m2.ToArray()
         End If
 
         query = String.Empty
