@@ -18,11 +18,11 @@ Partial Module DashboardQueries
         ans.Add("invoice.count", "0")
         ans.Add("amount.received", "0")
         ans.Add("amount.paid", "0")
-        Dim ds As DateTime
+        Dim ds As DateTime = System.Data.SqlTypes.SqlDateTime.MinValue.Value.AddDays(1)
         Dim de As DateTime = Now
         Dim label As String = periodName
-        ' Any label not listed here leaves ds at DateTime.MinValue and de at the current moment,
-        ' so the totals then cover every row dated up to now.
+        ' Any label not listed here leaves ds at the day after the earliest date the database
+        ' accepts and de at the current moment, so the totals then cover every row dated up to now.
         Select Case label
             Case "Today"
                 ' Start and end are both today's midnight; with the inclusive bounds used below, a
@@ -290,10 +290,11 @@ Partial Module DashboardQueries
     Public Function GetPresentCount(ByVal ds As DateTime, ByVal de As DateTime) As Decimal
         Dim val As Decimal = 0
         Using cn As New SqlCeConnection(connectionString)
-            Dim sql As String = "SELECT Count(Id) as Expr1 from AttendanceRegister WHERE Present = 1 and AttDate = @TranDate"
+            Dim sql As String = "SELECT Count(Id) as Expr1 from AttendanceRegister WHERE Present = 1 and AttDate >= @StartDate and AttDate <= @EndDate"
             Using c As New SqlCeCommand(sql, cn)
                 cn.Open()
-                c.Parameters.AddWithValue("TranDate", Now.Date)
+                c.Parameters.AddWithValue("StartDate", ds)
+                c.Parameters.AddWithValue("EndDate", de)
                 Using dr As SqlCeDataReader = c.ExecuteReader
                     Do While dr.Read
                         If Not dr("Expr1") Is DBNull.Value Then val = CDec(dr("Expr1").ToString)
