@@ -24,6 +24,7 @@ Module DashboardQueries2
     End Sub
     Public Function GetTodaySalesTotal(ByVal foo As Decimal) As Decimal            'Get todays sales
         con.Open()                                                              ' Connection opening
+        Try
         ' DATEDIFF by day compares calendar dates only, so a sale at 23:59 today counts and one at
         ' 00:00 tomorrow does not.
         Dim query As String = "Select Sum(TotalAmount) as Expr1 from SaleInvoices where DATEDIFF(day, TranDate, " _
@@ -42,6 +43,9 @@ Module DashboardQueries2
         reader1.Dispose()
         sque.Dispose()
         Return foo
+        Finally
+            con.Close()
+        End Try
     End Function
     Public Function GetTodayCashReceipts(ByVal foo As Decimal) As Decimal            'Get todays cach received from clients
         con.Open()                                                              ' Connection opening
@@ -347,6 +351,8 @@ Module DashboardQueries2
         Dim query As String = "Select ClientId from ClientRegister where " _
         & "FullName = @FullName and MobileNo = @Mobile and Deleted = 0"
         Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
+        Dim sque1 As SqlCeCommand = Nothing
+        Try
         sque.Parameters.AddWithValue("FullName", fullName)
         sque.Parameters.AddWithValue("Mobile", mobile)
         Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
@@ -378,7 +384,7 @@ Module DashboardQueries2
             & " and SP.ItemId = @ItemId and AccountType = 'CLIENT' and AccountId = @AccountId" _
             & " and SP.Deleted = 0 and S.Deleted = 0 ORDER BY SP.ID DESC"
 
-        Dim sque1 As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
+        sque1 = New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
 
         sque1.Parameters.AddWithValue("ItemId", itemId)
         sque1.Parameters.AddWithValue("AccountId", clientId)
@@ -404,5 +410,10 @@ Module DashboardQueries2
         con.Close()                                                             ' Closing data base connection
 
         Return salePrice
+        Finally
+            If sque1 IsNot Nothing Then sque1.Dispose()
+            sque.Dispose()
+            con.Close()
+        End Try
     End Function
 End Module
