@@ -11,11 +11,12 @@ Public Class DataBackupForm
         Me.Text = CompanyManagementForm._selectedCompanyName & " - Data Backup Tool"
     End Sub
     Private Sub lblbrowse_Click(sender As Object, e As EventArgs) Handles BrowseLabel.Click
-        Dim fdlg As FolderBrowserDialog = New FolderBrowserDialog()
-        Dim path As String = String.Empty
-        If fdlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            PathBox.Text = fdlg.SelectedPath
-        End If
+        Using fdlg As FolderBrowserDialog = New FolderBrowserDialog()
+            Dim path As String = String.Empty
+            If fdlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                PathBox.Text = fdlg.SelectedPath
+            End If
+        End Using
     End Sub
     Private Sub btnrestore_Click(sender As Object, e As EventArgs) Handles StartButton.Click
         ' PathBox is read-only, so only the folder dialog can fill it.
@@ -38,14 +39,11 @@ Public Class DataBackupForm
         Dim bkpfile As String = CompanyManagementForm._selectedCompanyCode & "-BACKUP" & (bkpdate).Replace("-", "")
         Dim bkpf As String = bkppath & "\" & bkpfile.ToUpper & ".db"
         Me.Cursor = Cursors.WaitCursor
-        ' A second backup on the same day replaces the first. File.Copy without overwrite would
-        ' throw if the file already existed.
-        If File.Exists(bkpf) Then
-            File.Delete(bkpf)
-        End If
+        ' A second backup on the same day replaces the first. File.Copy is asked to overwrite,
+        ' since without it the copy would throw if the file already existed.
         If File.Exists(srcfile) Then
             Try
-                File.Copy(srcfile, bkpf)
+                File.Copy(srcfile, bkpf, True)
                 Me.Cursor = Cursors.Default
                 MessageBox.Show("Data Backup Completed Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' The form closes only after a successful copy, as NoteLabel tells the user.
