@@ -48,22 +48,24 @@ Public Class DataRestoreForm
         Dim sourceFile As String
         ' For DatabaseName "shop" this is the app folder plus "\DATA\shop.db".
         sourceFile = My.Application.Info.DirectoryPath() & "\" & "DATA\" & CompanyManagementForm._selectedCompanyCode & ".db"
-        ' Plain string equality: only a path written exactly like the live path is refused.
-        If sourceFile = p Then
+        ' Full paths are compared ignoring case, so any spelling of the live path is refused.
+        If String.Equals(Path.GetFullPath(sourceFile), Path.GetFullPath(p), StringComparison.OrdinalIgnoreCase) Then
             Me.Cursor = System.Windows.Forms.Cursors.Default
             MessageBox.Show("Oops!! It seems that you are trying to restore data from the application data file. You need to restore data from valid backup data file!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
         Try
-            ' File.Copy here does not overwrite, so the live file is deleted first; any exception
-            ' from delete or copy lands in a catch that shows the failure message and leaves the
-            ' form open.
+            ' The backup is copied beside the live file first, then the live file is deleted and the
+            ' copy renamed into place; any exception from copy, delete or rename lands in a catch
+            ' that shows the failure message and leaves the form open.
+            Dim staged As String = sourceFile & ".tmp"
+            File.Copy(p, staged, True)
             If File.Exists(sourceFile) Then
                 File.Delete(sourceFile)
             End If
             If File.Exists(p) Then
                 Try
-                    File.Copy(p, sourceFile)
+                    File.Move(staged, sourceFile)
                     Me.Cursor = System.Windows.Forms.Cursors.Default
                     MessageBox.Show("Data Restoration Completed Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.Close()
@@ -86,7 +88,7 @@ Public Class DataRestoreForm
     End Sub
 
     Private Sub BrowseLabel_Click(sender As Object, e As EventArgs) Handles BrowseLabel.Click
-        Dim fileDialog As OpenFileDialog = New OpenFileDialog()
+        Using fileDialog As OpenFileDialog = New OpenFileDialog()
         fileDialog.Title = "Locate ZalvoVia Data File"
         fileDialog.InitialDirectory = "C:\"
         fileDialog.Filter = "Data Files (*.db)|*.db"
@@ -95,5 +97,6 @@ Public Class DataRestoreForm
         If fileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             PathTextBox.Text = fileDialog.FileName
         End If
+        End Using
     End Sub
 End Class
