@@ -272,6 +272,7 @@ Partial Public Class DatabaseUpgradeForm
                                 ' of this upgrade committed.
                                 CreateTrans.Rollback()
                             Catch ex1 As Exception
+                                If _connection.State = ConnectionState.Open Then _connection.Close()
                                 ' The tag names the failing step and marks it as a failed
                                 ' rollback. For example, a failure at step 48 is logged as
                                 ' "Upgrade 32.48 RB".
