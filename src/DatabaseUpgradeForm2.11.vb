@@ -234,11 +234,14 @@ Partial Public Class DatabaseUpgradeForm2
             ' Any row returned means TableMaster already exists. The CREATE in step 1 would then
             ' fail, so the table is dropped first.
             SQLstr = "SELECT * FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME = 'TableMaster'"
-            Dim dr = New SqlCeCommand(SQLstr, _connection).ExecuteReader
-            If dr.Read = True Then
-                recexist = True
-            End If
-            dr.Close()
+            Using chkCmd As New SqlCeCommand(SQLstr, _connection)
+                Using dr = chkCmd.ExecuteReader
+                    If dr.Read = True Then
+                        recexist = True
+                    End If
+                    dr.Close()
+                End Using
+            End Using
             _connection.Close()
         Catch ex As Exception
             _connection.Close()
