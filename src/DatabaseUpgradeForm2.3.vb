@@ -221,7 +221,7 @@ Partial Public Class DatabaseUpgradeForm2
         End Using
 
         ' The ItemImage column is nullable, so products without a picture leave it empty.
-        qry = "ALTER TABLE [ProductMaster] ADD COLUMN [ItemImage] image NULL"
+        qry = "ALTER TABLE [ProductMaster] ADD [ItemImage] image NULL"
 
         Using Connection As New SqlCeConnection(_connectionString)
             Using SqlCmd As New SqlCeCommand()
