@@ -57,7 +57,7 @@ Partial Public Class DatabaseUpgradeForm2
                     End Try
 
                     If _connection.State = ConnectionState.Open Then _connection.Close()
-                    DatabaseLogging.LogEvent(Ex.ToString.Substring(0, 250), "Error", "Upgrade Save 7.1")
+                    DatabaseLogging.LogEvent(Ex.ToString.Substring(0, Math.Min(250, Ex.ToString.Length)), "Error", "Upgrade Save 7.1")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Upgrade Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Application.Exit()
                     Return
