@@ -321,7 +321,7 @@ Partial Public Class DatabaseUpgradeForm2
             WebsiteLink.Visible = False
             PurchaseLink.Visible = False
         End If
-        Me.Text = String.Format(AppInfo.BusinessName & " {0}", My.Application.Info.Version.ToString.Substring(0, 3))
+        Me.Text = String.Format(AppInfo.BusinessName & " {0}", My.Application.Info.Version.ToString(2))
         ' A config file containing "HT0" forces the lite edition and clears IsHT. This runs after
         ' the IsHT branch above, so those link settings were made with the earlier IsHT value; the
         ' IsLite check below hides both links again.
@@ -388,6 +388,7 @@ Partial Public Class DatabaseUpgradeForm2
     Public Function GetUserId(UserName As String) As String
         Dim str As String
         _connection.Open()
+        Try
         str = "Select Id from UserMaster where UserName = @UserName"
         Dim command As New SqlCeCommand(str, _connection)
         command.Parameters.AddWithValue("UserName", UserName)
@@ -408,6 +409,11 @@ Partial Public Class DatabaseUpgradeForm2
             _connection.Close()
             Return String.Empty
         End If
+        Finally
+            If _connection.State = ConnectionState.Open Then
+                _connection.Close()
+            End If
+        End Try
     End Function
 
     ''' <summary>
