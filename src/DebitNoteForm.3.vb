@@ -5,6 +5,8 @@ Partial Public Class DebitNoteForm
 
     Private _additionalCharges As Decimal
 
+    Private Shared ReadOnly SummaryBoldFont As New Font("Segoe UI", 10, FontStyle.Bold)
+
 #Region "Sales Calculation"
 
     ''' <summary>
@@ -342,13 +344,11 @@ Partial Public Class DebitNoteForm
             ' made by ToTable has no sort on its view.
             Dim rowType As String = _taxTable.DefaultView(e.RowIndex)("Type").ToString
             If rowType = "SUBTOTAL" Then
-                SummaryGrid.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
-                SummaryGrid.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
+                If e.ColumnIndex = 0 OrElse e.ColumnIndex = 1 Then e.CellStyle.Font = SummaryBoldFont
             End If
 
             If rowType = "TOTAL" Then
-                SummaryGrid.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
-                SummaryGrid.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
+                If e.ColumnIndex = 0 OrElse e.ColumnIndex = 1 Then e.CellStyle.Font = SummaryBoldFont
             End If
 
         End If
