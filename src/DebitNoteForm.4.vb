@@ -58,7 +58,7 @@ Partial Public Class DebitNoteForm
                 cmd.CommandText = "Select ClientSeq, ClientIDFormat from AppSettings"
                 Using cdr As SqlCeDataReader = cmd.ExecuteReader
                     If cdr.Read Then
-                        If IsDBNull(cdr("ClientSeq")) = False Or IsDBNull(cdr("ClientIDFormat")) = False Then
+                        If IsDBNull(cdr("ClientSeq")) = False AndAlso IsDBNull(cdr("ClientIDFormat")) = False Then
                             sGetClientId = TemplateFormatter.ExpandTemplate(CType(cdr("ClientSeq"), String), CType(cdr("ClientIDFormat"), String), False, Now)
                             ' The value written back is one above the sequence just used. For
                             ' example, a stored ClientSeq of 41 is expanded into this customer's
@@ -679,10 +679,12 @@ Partial Public Class DebitNoteForm
             Else
                 ProductDescriptionTextBox.Text = ""
             End If
-            If IsDBNull(cdr("Qty")) = False Then
-                QuantityTextBox.Text = cdr("Qty").ToString
-            Else
-                QuantityTextBox.Text = ""
+            If Defaults.ShowLogo = False Then
+                If IsDBNull(cdr("Qty")) = False Then
+                    QuantityTextBox.Text = cdr("Qty").ToString
+                Else
+                    QuantityTextBox.Text = ""
+                End If
             End If
             If My.Forms.DashboardForm.GstCessEnabled = True Then
                 ' TypeComboBox needs a selected item here; SelectedItem.ToString on Nothing
