@@ -65,10 +65,12 @@ Partial Public Class DebitNoteForm
         Dim cmd As SqlCeCommand
         _connection.Open()
         Dim sql As String
-        Dim dreader As SqlCeDataReader
+        Dim dreader As SqlCeDataReader = Nothing
         Dim prefillType As String = String.Empty
         Dim prefillNumber As String = String.Empty
         Dim prefillClient As String = String.Empty
+        Dim dt_particular As New DataTable
+        Try
         sql = "Select * from DebitNotes where Id = @Id"
         cmd = New SqlCeCommand(sql, _connection)
         cmd.Parameters.AddWithValue("Id", debitNoteID)
@@ -185,7 +187,6 @@ Partial Public Class DebitNoteForm
             LoadPointsEarned(_invoiceId)
         End If
         sql = "SELECT * from DebitNoteParticulars where NoteTranId = @Id and Deleted = 0 Order By Id ASC"
-        Dim dt_particular As New DataTable
         ' Particulars are read through a separate connection that is scoped to this block. The
         ' shared connection stays open until the close that follows.
         Using cn2 = New SqlCeConnection(_connectionString)
@@ -196,7 +197,12 @@ Partial Public Class DebitNoteForm
                 End Using
             End Using
         End Using
-        _connection.Close()
+        Finally
+            If dreader IsNot Nothing AndAlso Not dreader.IsClosed Then
+                dreader.Close()
+            End If
+            _connection.Close()
+        End Try
         Dim slno As Integer = 1
         Dim note_sno As Integer = 1
         Dim itemId As String = String.Empty
@@ -490,7 +496,7 @@ Partial Public Class DebitNoteForm
     ''' </summary>
     Public Function CalculateRewardPoints(ByVal invoice_point_amt As Decimal) As String
         Dim pt As String = "0"
-        If invoice_point_amt > Val(_bankDetails) Then
+        If invoice_point_amt > Val(_bankDetails) AndAlso Val(_paymentTerms) <> 0 Then
             Dim p As Decimal
             p = invoice_point_amt / Val(_paymentTerms)
             p = p * Val(_invoiceFormat)
@@ -572,7 +578,8 @@ Partial Public Class DebitNoteForm
         DisposeControls()
     End Sub
     Private Sub OpenReferenceDialog(sender As Object, e As EventArgs) Handles CalculateButton.Click
-        Dim cn As New GstCalculatorForm
-        cn.ShowDialog(Me)
+        Using cn As New GstCalculatorForm
+            cn.ShowDialog(Me)
+        End Using
     End Sub
 End Class
