@@ -78,6 +78,7 @@ Partial Class DeleteDiscountItemsForm
         query = String.Empty
 
         _connection.Open()
+        Try
 
         For Each itemRow As DataRow In _itemsTable.Rows
             applicableSchemes = String.Empty
@@ -122,7 +123,9 @@ Partial Class DeleteDiscountItemsForm
             _resultTable.Rows.Add(itemRow.Item("Id").ToString, itemRow.Item("ProductName").ToString, applicableSchemes)
         Next
 
-        _connection.Close()
+        Finally
+            _connection.Close()
+        End Try
     End Sub
 
     Private Sub SearchWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SearchWorker.RunWorkerCompleted
@@ -133,6 +136,17 @@ Partial Class DeleteDiscountItemsForm
             Exit Sub
         End If
         LoadingPictureBox.Visible = False
+
+        If e.Error IsNot Nothing Then
+            NoRecordsPictureBox.Visible = True
+            ItemsGridView.Visible = False
+            SelectCheckBox.Visible = False
+            SelectAllLinkLabel.Visible = False
+            RemoveLinkLabel.Visible = False
+            AddHandler SelectCheckBox.CheckedChanged, AddressOf SelectCheckBox_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         If _resultTable.Rows.Count <= 0 Then
             NoRecordsPictureBox.Visible = True
@@ -250,6 +264,7 @@ Partial Class DeleteDiscountItemsForm
                         Try
                             sqlCT.Rollback()
                         Catch ex As Exception
+                            If _connection.State = ConnectionState.Open Then _connection.Close()
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Sch Item D 1 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
