@@ -256,6 +256,8 @@ Partial Public Class DeliveryNoteForm
         If reader.Read() AndAlso reader("Type") IsNot DBNull.Value Then
             productType = reader("Type").ToString()
         End If
+        reader.Close()
+        cmd.Dispose()
         If productType <> String.Empty Then
             If productType = "Product" Then
                 stockBalance = CStr(BillingData.GetItemStockBalance(productId))
@@ -704,9 +706,10 @@ Partial Public Class DeliveryNoteForm
     Private Sub OnSuggestionListLeave(sender As Object, e As EventArgs) Handles ItemTextBox.Leave
         ' A Leave caused by moving into the suggestion list only clears the flag. Any other Leave
         ' hides the list.
-        If _isListNavigating Then
+        If _isListNavigating AndAlso ActiveControl Is ItemsListBox Then
             _isListNavigating = False
         Else
+            _isListNavigating = False
             HideSuggestions()
         End If
     End Sub
