@@ -347,7 +347,7 @@ Partial Public Class DeliveryNoteForm
     Private Sub ShowItemsContextMenu(sender As Object, e As MouseEventArgs) Handles FirstGrid.MouseDown
         Select Case e.Button
             Case Windows.Forms.MouseButtons.Right
-                If _itemsTable.Rows.Count >= 0 Then
+                If _itemsTable.Rows.Count > 0 Then
                     Dim daX As Integer = Control.MousePosition.X - Me.Location.X - 5
                     Dim daY As Integer = (Control.MousePosition.Y - Me.Location.Y) - 23
                     Dim MyPos As New Point(daX, daY)
