@@ -440,10 +440,10 @@ Partial Public Class DeliveryNoteForm
             If CodeRadio.Checked = True Then
                 Try
                     ' Leading and trailing spaces are trimmed before the code lookup. Any
-                    ' exception from either search is discarded.
+                    ' exception from either search is shown to the user in a message box.
                     LoadProductByCode(Trim(CodeTextBox.Text))
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message)
                 End Try
 
             End If
@@ -451,6 +451,7 @@ Partial Public Class DeliveryNoteForm
                 Try
                     SearchSerialOrBarcode()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
         End If
