@@ -23,11 +23,13 @@ Partial Public Class DeliveryNoteForm
             Dim taxRate As String = String.Empty
             Dim defaultUnit As String = String.Empty
             _connection.Open()
+            Dim reader As SqlCeDataReader = Nothing
+            Try
             Dim query As String = "Select Id, ProductName, SalePrice, SalePrice2, SalePrice3, MinSalePrice, MRP, UoM, SaleDiscount, Description, CessRate, IGSTRate, SecondUnit, DefSalesUnit from ProductMaster where InternalProduct = 0 and Status = 1 and " & _
                   "ProductCode = @ProductCode"
             Dim cmd As New SqlCeCommand(query, _connection)
             cmd.Parameters.AddWithValue("ProductCode", CType(productCode, String))
-            Dim reader As SqlCeDataReader = cmd.ExecuteReader()
+            reader = cmd.ExecuteReader()
             If reader.Read() Then
                 ' From here on productCode holds the product Id. The price list, category, type
                 ' and stock lookups below are all called with the Id.
@@ -259,12 +261,14 @@ Partial Public Class DeliveryNoteForm
                 CodeTextBox.Text = ""
                 ShowProductStockInfo(productCode, "PRODUCT MASTER", String.Empty, mrp, minSalePrice, Trim(UnitComboBox.Text), "1")
             End If
-            reader.Close()
+            Finally
+            If reader IsNot Nothing Then reader.Close()
             _connection.Close()
+            AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
+            End Try
             ' Applied after the reader is closed and the unit handler is back, so a selection
             ' change here runs RecalculateLineFromQty.
             If Defaults.ShowLogo = True And defaultUnit <> String.Empty Then UnitComboBox.Text = defaultUnit
-            AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
         End If
     End Sub
 End Class
