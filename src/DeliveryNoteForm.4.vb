@@ -561,7 +561,9 @@ Partial Public Class DeliveryNoteForm
             ' stored value.
             _barcodeText = minSalePrice
             ' Reattached here so the search works again even when no active product row was found.
-            AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
+            If Not found Then
+                AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
+            End If
 
             ' Hiding stock info only skips the step below. Everything above has already run.
             If My.Forms.DashboardForm.AutoAddItem Then
