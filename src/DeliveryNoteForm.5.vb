@@ -879,6 +879,7 @@ Partial Public Class DeliveryNoteForm
         ' Reached after the barcode path has filled the line, or when its product row was missing.
         reader.Close()
         _connection.Close()
+        RemoveHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
         AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
     End Sub
 
