@@ -21,7 +21,9 @@ Partial Public Class DeliveryNoteForm
         Dim command As New SqlCeCommand(query, _connection)
 
         command.Parameters.AddWithValue("Id", productId)
-        Dim reader As SqlCeDataReader = command.ExecuteReader()
+        Dim reader As SqlCeDataReader = Nothing
+        Try
+        reader = command.ExecuteReader()
 
         If reader.Read() Then
             ' The unit box is changed below with its SelectedIndexChanged handler detached. This
@@ -289,8 +291,10 @@ Partial Public Class DeliveryNoteForm
         End If
         ' The reader is closed before the connection. The default unit is set only after that,
         ' with the handler attached, so choosing it can trigger the line recalculation.
-        reader.Close()
-        _connection.Close()
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            _connection.Close()
+        End Try
         If Defaults.ShowLogo And defaultUnit <> String.Empty Then
             UnitComboBox.Text = defaultUnit
         End If
@@ -316,7 +320,9 @@ Partial Public Class DeliveryNoteForm
         Dim command As New SqlCeCommand(query, _connection)
 
         command.Parameters.AddWithValue("ProductName", productName)
-        Dim reader As SqlCeDataReader = command.ExecuteReader()
+        Dim reader As SqlCeDataReader = Nothing
+        Try
+        reader = command.ExecuteReader()
 
         If reader.Read() Then
             RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
@@ -543,8 +549,10 @@ Partial Public Class DeliveryNoteForm
             CessComboBox.Text = ""
             PriceInfoLabel.Visible = False
         End If
-        reader.Close()
-        _connection.Close()
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            _connection.Close()
+        End Try
         ' Applied after closing, with the handler attached, as in LoadProductById.
         If Defaults.ShowLogo And defaultUnit <> String.Empty Then
             UnitComboBox.Text = defaultUnit
