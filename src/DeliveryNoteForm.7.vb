@@ -64,7 +64,7 @@ Partial Public Class DeliveryNoteForm
 
         ' Val reads non-numeric text as 0, so a price or quantity that is not a number is rejected
         ' here as well.
-        If (prdName = "" OrElse prdUnit = "" OrElse prdQty = "" OrElse prdPrice = "" OrElse Val(prdPrice) = 0 OrElse Val(prdQty) = 0) Then
+        If (prdName = "" OrElse prdUnit = "" OrElse prdQty = "" OrElse prdPrice = "" OrElse Val(prdPrice) <= 0 OrElse Val(prdQty) <= 0) Then
             If (prdUnit = "") Then
                 UoMErrorPicture2.Visible = True
             Else
@@ -195,7 +195,7 @@ Partial Public Class DeliveryNoteForm
                 _itemsTable.Rows(index)("Qty") = CDec(prdQty) + CDec(_itemsTable.Rows(index)("Qty"))
                 _itemsTable.Rows(index)("UIQty") = CDec(uiQty) + CDec(_itemsTable.Rows(index)("UIQty"))
             Else
-                _itemsTable.Rows(index)("Qty") = CInt(prdQty) + CInt(_itemsTable.Rows(index)("Qty"))
+                _itemsTable.Rows(index)("Qty") = CDec(prdQty) + CDec(_itemsTable.Rows(index)("Qty"))
                 _itemsTable.Rows(index)("UIQty") = CInt(uiQty) + CInt(_itemsTable.Rows(index)("UIQty"))
             End If
             _itemsTable.Rows(index)("TotalPrice") = CDec(prdTotal) + CDec(_itemsTable.Rows(index)("TotalPrice"))
