@@ -5,6 +5,7 @@ Partial Public Class DeliveryNoteForm
 
     Dim DiscountAmount As Decimal
     Dim RoundOffAmount As Decimal
+    Private Shared ReadOnly SummaryBoldFont As Font = New Font("Segoe UI", 9, FontStyle.Bold)
 
     ''' <summary>
     ''' Rebuilds TaxTable from _itemsTable and the shipping controls. Rows hold Type, GSTPercent,
@@ -19,6 +20,8 @@ Partial Public Class DeliveryNoteForm
         SgstTotal = 0
         CessTotal = 0
         DiscountAmount = 0
+        RoundOffAmount = 0
+        ShippingCharge = 0
         TaxTable.Clear()
         Dim cgstRate As String = String.Empty
         Dim sgstRate As String = String.Empty
@@ -131,8 +134,8 @@ Partial Public Class DeliveryNoteForm
             End If
         Next
         If Me.ShippingCheckBox.Checked Then
+            ShippingCharge = CDec(Val(Me.ShippingAmountTextBox.Text))
             If Val(Me.ShippingTaxComboBox.Text) > 0 Then
-                ShippingCharge = CDec(Val(Me.ShippingAmountTextBox.Text))
                 If IsIntraState Then
                     ' Intra-state shipping splits the chosen rate in half for CGST and SGST. 18
                     ' gives 9 and 9, and 5 gives 2.5 and 2.5. The Double result becomes rate text,
@@ -311,6 +314,8 @@ Partial Public Class DeliveryNoteForm
         SgstTotal = 0
         CessTotal = 0
         DiscountAmount = 0
+        RoundOffAmount = 0
+        ShippingCharge = 0
         TaxTable.Clear()
         ItemsTotal = 0
         For Each itemRow As DataRow In _itemsTable.Rows
@@ -376,12 +381,12 @@ Partial Public Class DeliveryNoteForm
         If e.RowIndex >= 0 AndAlso e.RowIndex <= TaxTable.Rows.Count - 1 Then
             Dim rowType As String = TaxTable.DefaultView(e.RowIndex)("Type").ToString()
             If rowType = "SUBTOTAL" Then
-                Me.SecondGrid.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 9, FontStyle.Bold)
-                Me.SecondGrid.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 9, FontStyle.Bold)
+                Me.SecondGrid.Rows(e.RowIndex).Cells(0).Style.Font = SummaryBoldFont
+                Me.SecondGrid.Rows(e.RowIndex).Cells(1).Style.Font = SummaryBoldFont
             End If
             If rowType = "TOTAL" Then
-                Me.SecondGrid.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 9, FontStyle.Bold)
-                Me.SecondGrid.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 9, FontStyle.Bold)
+                Me.SecondGrid.Rows(e.RowIndex).Cells(0).Style.Font = SummaryBoldFont
+                Me.SecondGrid.Rows(e.RowIndex).Cells(1).Style.Font = SummaryBoldFont
             End If
         End If
     End Sub
