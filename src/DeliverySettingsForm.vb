@@ -69,17 +69,15 @@ Public Class DeliverySettingsForm
             ' The length is the UTF-8 byte count, which exceeds the character count for non-ASCII
             ' text.
             httpWebRequest11.ContentLength = CType(buffer.Length, Long)
-            Dim postData As Stream = httpWebRequest11.GetRequestStream()
-            postData.Write(buffer, 0, buffer.Length)
-            postData.Close()
+            Using postData As Stream = httpWebRequest11.GetRequestStream()
+                postData.Write(buffer, 0, buffer.Length)
+            End Using
 
-            Dim httpResponse11 As WebResponse = httpWebRequest11.GetResponse()
-            postData = httpResponse11.GetResponseStream()
-            Dim reader As New StreamReader(postData)
-            ret = reader.ReadToEnd()
-            reader.Close()
-            postData.Close()
-            httpResponse11.Close()
+            Using httpResponse11 As WebResponse = httpWebRequest11.GetResponse()
+                Using reader As New StreamReader(httpResponse11.GetResponseStream())
+                    ret = reader.ReadToEnd()
+                End Using
+            End Using
 
 
             ' A reply without the marker counts as a failed connection even when the HTTP call
@@ -108,8 +106,9 @@ Public Class DeliverySettingsForm
     ''' in place.
     ''' </summary>
     Private Sub SyncDownWorker_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles SyncDownWorker.RunWorkerCompleted
+        If IsDisposed Then Return
         PanelSync.Visible = False
-        If isNotConnectedtoInternet Then
+        If isNotConnectedtoInternet OrElse e.Error IsNot Nothing Then
             MessageBox.Show("It seems that there is some issue while connecting with the server!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
         End If
@@ -380,23 +379,22 @@ Public Class DeliverySettingsForm
             httpWebRequest11.ContentType = "application/json"
             Dim buffer As Byte() = Encoding.UTF8.GetBytes(sb.ToString())
             httpWebRequest11.ContentLength = CType(buffer.Length, Long)
-            Dim postData As Stream = httpWebRequest11.GetRequestStream()
-            postData.Write(buffer, 0, buffer.Length)
-            postData.Close()
+            Using postData As Stream = httpWebRequest11.GetRequestStream()
+                postData.Write(buffer, 0, buffer.Length)
+            End Using
 
-            Dim httpResponse11 As WebResponse = httpWebRequest11.GetResponse()
-            postData = httpResponse11.GetResponseStream()
-            Dim reader As New StreamReader(postData)
-            UploadResponse = reader.ReadToEnd()
-            reader.Close()
-            postData.Close()
-            httpResponse11.Close()
+            Using httpResponse11 As WebResponse = httpWebRequest11.GetResponse()
+                Using reader As New StreamReader(httpResponse11.GetResponseStream())
+                    UploadResponse = reader.ReadToEnd()
+                End Using
+            End Using
         Catch ex As Exception
             isNotConnected = True
         End Try
     End Sub
 
     Private Sub SyncUpWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SyncUpWorker.RunWorkerCompleted
+        If IsDisposed Then Return
         PanelSync.Visible = False
         If isNotConnected Then
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
