@@ -19,9 +19,10 @@ Public Class DepartmentEditForm
             LoadDepartment(My.Forms.DepartmentMasterForm._selectedId)
         Else
             Me.Close()
+            Exit Sub
         End If
         ' The baseline is taken after loading, so the loaded name itself does not count as an
-        ' unsaved change. This line also runs when the form has just been closed for lack of a
+        ' unsaved change. This line is skipped when the form has just been closed for lack of a
         ' selection.
         CaptureInitialData()
 
