@@ -58,6 +58,11 @@ Public Class DepartmentMasterForm
             IsFormClosing = False
             Exit Sub
         End If
+        If e.Error IsNot Nothing Then
+            LoadingPictureBox.Visible = False
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         '--- Show No Records Page ---'
         LoadingPictureBox.Visible = False
         If SqlCeDataTable.Rows.Count <= 0 Then
@@ -205,19 +210,24 @@ Public Class DepartmentMasterForm
         ' This uses the form-wide connection and must find it closed, because Open on an open
         ' connection throws.
         SqlCeConnection.Open()
-        Dim Query As String = "select DepartmentName from DepartmentMaster where DepartmentName = @DepartmentName and Deleted = 0"
-        Dim selectCommand As New SqlCeCommand(Query, SqlCeConnection)
-        selectCommand.Parameters.AddWithValue("DepartmentName", departmentName)
-        Dim SqlCeDataReader As SqlCeDataReader
-        SqlCeDataReader = selectCommand.ExecuteReader()
-        ' A single matching row is enough to count the name as existing.
-        If SqlCeDataReader.Read Then
-            DepartmentNameExists = True
-        Else
-            DepartmentNameExists = False
-        End If
-        SqlCeDataReader.Close()
-        SqlCeConnection.Close()
+        Dim SqlCeDataReader As SqlCeDataReader = Nothing
+        Try
+            Dim Query As String = "select DepartmentName from DepartmentMaster where DepartmentName = @DepartmentName and Deleted = 0"
+            Dim selectCommand As New SqlCeCommand(Query, SqlCeConnection)
+            selectCommand.Parameters.AddWithValue("DepartmentName", departmentName)
+            SqlCeDataReader = selectCommand.ExecuteReader()
+            ' A single matching row is enough to count the name as existing.
+            If SqlCeDataReader.Read Then
+                DepartmentNameExists = True
+            Else
+                DepartmentNameExists = False
+            End If
+        Finally
+            If SqlCeDataReader IsNot Nothing Then
+                SqlCeDataReader.Close()
+            End If
+            SqlCeConnection.Close()
+        End Try
     End Function
 
     Private Sub frmdepartmentmaster_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
@@ -384,10 +394,13 @@ Public Class DepartmentMasterForm
     End Sub
 
     ''' <summary>
-    ''' Closing is raised before FormClosing, so the discard prompt appears before the background
-    ''' worker is checked.
+    ''' Closing is raised before FormClosing, so while a load runs it leaves the discard prompt
+    ''' and the release to the close that the completed handler reissues.
     ''' </summary>
     Private Sub frmdepartmentmaster_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
+        If LoadWorker.IsBusy Then
+            Exit Sub
+        End If
         '--- Check Any Changes In Form ----'
         formChangeData.Clear()
         formChangeData.Append(Trim(DepartmentNameTextBox.Text))
