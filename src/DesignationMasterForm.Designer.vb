@@ -51,6 +51,7 @@ Partial Class DesignationMasterForm
         CType(Me.NoRecordsImage, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.LoadingImage, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
+        Me.LoadGridWorker.WorkerSupportsCancellation = True
         '
         'ExistingDataGroup
         '

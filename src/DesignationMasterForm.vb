@@ -38,13 +38,21 @@ Public Class DesignationMasterForm
     End Sub
     Private Sub LoadGridWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles LoadGridWorker.RunWorkerCompleted
         ' A close requested during a load was cancelled in FormClosing. It is reissued here, after
-        ' the worker has finished and is no longer busy, and the grid is not rebound.
+        ' the worker has finished and is no longer busy, with the form enabled again, since Mono
+        ' does not close a disabled form. If that close is cancelled, the grid is rebound.
         If _closeRequested = True Then
+            Me.Enabled = True
             Me.Close()
             _closeRequested = False
-            Exit Sub
+            If Me.IsDisposed OrElse Me.Visible = False Then
+                Exit Sub
+            End If
         End If
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         If Me._designations.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
             DesignationGrid.Visible = False
@@ -173,19 +181,29 @@ Public Class DesignationMasterForm
         ' The shared connection is opened per call and closed on both return paths. Callers must
         ' not have it open already.
         _connection.Open()
-        Dim sql As String = "select DesignationName from DesignationMaster where DesignationName = @DesignationName and Deleted = 0"
-        Dim command As SqlCeCommand = New SqlCeCommand(sql, _connection)
-        command.Parameters.AddWithValue("DesignationName", designationName)
-        Dim reader As SqlCeDataReader = command.ExecuteReader()
-        If reader.Read() Then
-            reader.Close()
-            _connection.Close()
-            Return True
-        Else
-            reader.Close()
-            _connection.Close()
-            Return False
-        End If
+        Dim reader As SqlCeDataReader = Nothing
+        Try
+            Dim sql As String = "select DesignationName from DesignationMaster where DesignationName = @DesignationName and Deleted = 0"
+            Dim command As SqlCeCommand = New SqlCeCommand(sql, _connection)
+            command.Parameters.AddWithValue("DesignationName", designationName)
+            reader = command.ExecuteReader()
+            If reader.Read() Then
+                reader.Close()
+                _connection.Close()
+                Return True
+            Else
+                reader.Close()
+                _connection.Close()
+                Return False
+            End If
+        Finally
+            If reader IsNot Nothing AndAlso reader.IsClosed = False Then
+                reader.Close()
+            End If
+            If _connection.State <> ConnectionState.Closed Then
+                _connection.Close()
+            End If
+        End Try
     End Function
     Private Sub DesignationMasterForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
@@ -332,6 +350,11 @@ Public Class DesignationMasterForm
     End Sub
 
     Private Sub DesignationMasterForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' While a load runs, FormClosing defers the close, so the check and release wait for the
+        ' reissued close.
+        If LoadGridWorker.IsBusy = True Then
+            Exit Sub
+        End If
         _currentText.Clear()
         _currentText.Append(Trim(DesignationNameTextBox.Text))
         ' The prompt appears only when the trimmed text differs from the load-time baseline.
