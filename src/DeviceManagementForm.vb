@@ -540,7 +540,9 @@ Public Class DeviceManagementForm
         ' the command groups.
         If (objzkeeper.PowerOffDevice(1) = True) Then
 
+            objzkeeper.Disconnect()
             ResetInfo()
+            bIsConnected = False
 
             Dim resp As DialogResult = MessageBox.Show("Device Switched Off Successfully!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
