@@ -207,7 +207,9 @@ Public Class DiscountDialog
 
         ' Any custom amount equal to or above the invoice total is refused and the dialog stays
         ' open. Only a smaller amount reaches the caller.
-        If _selectedValue >= Convert.ToDouble(mamt) Then
+        Dim customAmt As Double
+        If Not Double.TryParse(_selectedValue, customAmt) Then Exit Sub
+        If customAmt >= Convert.ToDouble(mamt) Then
             MessageBox.Show("Oops!! Discount amount should be less than invoice amount!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
