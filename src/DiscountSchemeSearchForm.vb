@@ -70,7 +70,7 @@ Public Class DiscountSchemeSearchForm
 
                 Case "Expired"
 
-                    query = "SELECT Status, StartDate, EndDate, SchemeType, SchemeName, TranDate, Id from DiscountSchemes WHERE Deleted = 0 and EndDate < @TodayDate Order By TranDate Desc, Id Desc"
+                    query = "SELECT Status, StartDate, EndDate, SchemeType, SchemeName, TranDate, Id from DiscountSchemes WHERE Deleted = 0 and EndDate <= @TodayDate Order By TranDate Desc, Id Desc"
 
                 Case "Active"
 
@@ -97,7 +97,7 @@ Public Class DiscountSchemeSearchForm
 
                 Case "Expired"
 
-                    query = "SELECT Status, StartDate, EndDate, SchemeType, SchemeName, TranDate, Id from DiscountSchemes WHERE Deleted = 0 and EndDate < @TodayDate and ("
+                    query = "SELECT Status, StartDate, EndDate, SchemeType, SchemeName, TranDate, Id from DiscountSchemes WHERE Deleted = 0 and EndDate <= @TodayDate and ("
 
                 Case "Active"
 
@@ -164,10 +164,18 @@ Public Class DiscountSchemeSearchForm
         Dim d1 As Integer
 
         ' close_form is set when closing was put off while a worker was busy. The form closes here
-        ' instead of binding the results.
+        ' instead of binding the results, enabled first, since Mono does not close a disabled form.
         If close_form = True Then
+            Me.Enabled = True
             Me.Close()
             close_form = False
+            Exit Sub
+        End If
+
+        If e.Error IsNot Nothing Then
+            LoadingImage.Visible = False
+            AddHandler SelectCheckBox.CheckedChanged, AddressOf SelectCheckBox_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
 
@@ -226,6 +234,7 @@ Public Class DiscountSchemeSearchForm
             ' against the rows still shown.
             RemoveHandler SelectCheckBox.CheckedChanged, AddressOf SelectCheckBox_CheckedChanged
             SelectCheckBox.Checked = False
+            check_box_clicked = False
 
             If Trim(KeywordTextBox.Text) = "" Then
                 search_word = String.Empty
@@ -293,8 +302,10 @@ Public Class DiscountSchemeSearchForm
     End Sub
 
     Private Sub frmsearchpurchaseorders_FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        tblsearch = Nothing
-        MyBase.Dispose()
+        If LoadWorker.IsBusy = False Then
+            tblsearch = Nothing
+            MyBase.Dispose()
+        End If
     End Sub
 
     Private Sub DetailsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailsMenuItem.Click
@@ -338,10 +349,10 @@ Public Class DiscountSchemeSearchForm
 
         ' When the worker is still running, closing is cancelled and the form is disabled. The
         ' close is then repeated once the worker finishes.
-        If SearchWorker.IsBusy = True Then
+        If LoadWorker.IsBusy = True Then
             close_form = True
-            If SearchWorker.IsBusy Then
-                SearchWorker.CancelAsync()
+            If LoadWorker.IsBusy Then
+                If LoadWorker.WorkerSupportsCancellation Then LoadWorker.CancelAsync()
                 e.Cancel = True
                 Me.Enabled = False
             End If
