@@ -150,6 +150,8 @@ Public Class DrawingInterestForm
                     DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), _
                                "Error", "CDInt 1 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    trans.Dispose()
+                    If cn.State = ConnectionState.Open Then cn.Close()
                     Exit Sub
                 End Try
                 If cn.State = ConnectionState.Open Then cn.Close()
@@ -205,8 +207,8 @@ Public Class DrawingInterestForm
         End If
         If AmountTextBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) Then  'If a dot has been already entered, and numbers are being entered...
             ' Blocks a third decimal digit: for "12.34" the length is 5 and the dot is at index 2,
-            ' and 5 - 2 = 3, so the key is dropped.
-            If (AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".")) = 3 Then  'Permit only two digits next to dot.
+            ' and 5 - 2 = 3, so the key is dropped when the caret is after the dot.
+            If (AmountTextBox.Text.Length - AmountTextBox.Text.IndexOf(".")) = 3 AndAlso AmountTextBox.SelectionStart > AmountTextBox.Text.IndexOf(".") Then  'Permit only two digits next to dot.
                 'INTERCEPT AND BLOCK ENTRY OF THIRD NUMBER.
                 e.Handled = True
             End If
