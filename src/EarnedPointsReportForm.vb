@@ -119,9 +119,9 @@ Public Class EarnedPointsReportForm
                 Else
                     ClientSuggestionList.Height = 145                      'Or keep to maximum
                 End If
-                ' The flag lets the next CustomerNameBox LostFocus, caused by moving into the
-                ' list, pass once without hiding the list.
-                IsFromSuggestion = True                     'Set suggestion selection flag
+                ' A CustomerNameBox LostFocus caused by clicking into the list leaves the list
+                ' open; see CustomerNameBox_LostFocus.
+                IsFromSuggestion = False                    'Clear any pending suggestion selection flag
                 ClientSuggestionList.Visible = True                  'Make item list visible
             Else
                 ClientSuggestionList.Visible = False        'Hide list if no item present
@@ -223,6 +223,8 @@ Public Class EarnedPointsReportForm
     Private Sub CustomerNameBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CustomerNameBox.LostFocus
         If IsFromSuggestion Then        'If focus was set from suggestion selection
             IsFromSuggestion = False    'Reset the suggestion selection flag
+        ElseIf ClientSuggestionList.Visible AndAlso ClientSuggestionList.RectangleToScreen(ClientSuggestionList.ClientRectangle).Contains(Control.MousePosition) Then
+            'Focus is moving into the list by mouse, keep it open
         Else                           'If not from suggestion, then clear suggestions
             HideClientSuggestions()
         End If
@@ -608,6 +610,10 @@ Public Class EarnedPointsReportForm
         Exit Sub
     End Sub
     Private Sub ReportAction(ByVal Action As String)
+        If SearchWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
         ' Rebuilds the display table only if a search or sort has happened since the last build.
         GetDataSuitableForQuery()     'Gets the data suitable for query
 
@@ -670,6 +676,7 @@ Public Class EarnedPointsReportForm
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            Report.Dispose()
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -677,6 +684,11 @@ Public Class EarnedPointsReportForm
     Private Sub ExportExcelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportExcelButton.Click
 
         If emaildisabled = True Then
+            Exit Sub
+        End If
+
+        If SearchWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
