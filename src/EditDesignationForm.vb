@@ -25,6 +25,7 @@ Public Class EditDesignationForm
             GetCurrentName(DesignationMasterForm._selectedDesignationId)
         Else
             Me.Close()
+            Exit Sub
         End If
         ' The snapshot is taken after the stored name is loaded, so closing an untouched form does
         ' not prompt about unsaved changes.
@@ -40,18 +41,22 @@ Public Class EditDesignationForm
     End Sub
     Private Sub GetCurrentName(ByVal ID As String)
         con.Open()
-        Dim str As String = "select DesignationName from DesignationMaster where Id = @Id"
-        Dim cmd As New SqlCeCommand(str, con)
-        cmd.Parameters.AddWithValue("@Id", ID)
-        Dim reader As SqlCeDataReader = cmd.ExecuteReader()
-        If reader.Read Then
-            If reader("DesignationName") IsNot DBNull.Value Then
-                NameTextBox.Text = reader("DesignationName").ToString()
-                oldNAME = NameTextBox.Text
+        Dim reader As SqlCeDataReader = Nothing
+        Try
+            Dim str As String = "select DesignationName from DesignationMaster where Id = @Id"
+            Dim cmd As New SqlCeCommand(str, con)
+            cmd.Parameters.AddWithValue("@Id", ID)
+            reader = cmd.ExecuteReader()
+            If reader.Read Then
+                If reader("DesignationName") IsNot DBNull.Value Then
+                    NameTextBox.Text = reader("DesignationName").ToString()
+                    oldNAME = NameTextBox.Text
+                End If
             End If
-        End If
-        reader.Close()
-        con.Close()
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            con.Close()
+        End Try
         NameTextBox.Focus()
     End Sub
     Private Sub TextNoHandler(sender As Object, e As EventArgs) Handles NameTextBox.LostFocus
