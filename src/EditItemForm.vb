@@ -169,15 +169,16 @@ Public Class EditItemForm
         Dim strigstrate As String = String.Empty
         Dim strsgstrate As String = String.Empty
         Dim strsaleprice As String = String.Empty
+        Dim decrate As Decimal = 0
         ' Quantity is read with Val, so non-numeric text counts as zero and shows the quantity
         ' error.
-        If strqty = "" OrElse CDec(Val(strqty)) <= 0 OrElse strrate = "" OrElse CDec(strrate) <= 0 Then
+        If strqty = "" OrElse CDec(Val(strqty)) <= 0 OrElse strrate = "" OrElse Not Decimal.TryParse(strrate, decrate) OrElse decrate <= 0 Then
             If strqty = "" OrElse CDec(Val(strqty)) <= 0 Then
                 QtyErrorIcon.Visible = True
             Else
                 QtyErrorIcon.Visible = False
             End If
-            If strrate = "" OrElse CDec(strrate) <= 0 Then
+            If strrate = "" OrElse Not Decimal.TryParse(strrate, decrate) OrElse decrate <= 0 Then
                 RateErrorIcon.Visible = True
             Else
                 RateErrorIcon.Visible = False
