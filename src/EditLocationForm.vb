@@ -18,6 +18,7 @@ Public Class EditLocationForm
             EditLoad(LocationMasterForm._selectedLocationId)
         Else
             Me.Close()
+            Exit Sub
         End If
         ' This records the loaded name as the baseline that the Closing handler compares against.
         getOldData()
