@@ -60,8 +60,8 @@ Public Class EditPaymentForm
         If rd.Read Then
             If rd.Item("TranDate") IsNot DBNull.Value Then DatePicker.Value = CType(rd.Item("TranDate"), Date)
             If rd.Item("Amount") IsNot DBNull.Value Then AmountBox.Text = AppUtilities.FormatAmount(CType(rd.Item("Amount").ToString, Decimal))
+            If rd.Item("PaymentMode") IsNot DBNull.Value Then PaymentModeCombo.SelectedItem = If(rd.Item("PaymentMode").ToString = "Card", "Card Payment", rd.Item("PaymentMode").ToString)
             If rd.Item("PaymentRef") IsNot DBNull.Value Then TransactionIdBox.Text = rd.Item("PaymentRef").ToString
-            If rd.Item("PaymentMode") IsNot DBNull.Value Then PaymentModeCombo.SelectedItem = rd.Item("PaymentMode").ToString
             If rd.Item("Remarks") IsNot DBNull.Value Then RemarksBox.Text = rd.Item("Remarks").ToString
         End If
         rd.Close()
