@@ -300,6 +300,7 @@ Partial Public Class EditRestroItemForm
                         Try
                             tra1.Rollback()
                         Catch ex1 As Exception
+                            If CN.State = ConnectionState.Open Then CN.Close()
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Restro Edit 0 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
