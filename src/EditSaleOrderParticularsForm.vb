@@ -150,7 +150,7 @@ Public Class EditSaleOrderParticularsForm
         ' Checks run left to right and stop at the first hit, so an empty price is caught before
         ' CDec sees it. Quantity goes through Val, so text that is not a number counts as 0 and
         ' fails the check.
-        If itemname = "" OrElse qty_H = "" OrElse selecteduom = "" OrElse sale_price = "" OrElse total_price = "" OrElse Decimal.Compare(CDec(sale_price), 0) <= 0 OrElse Decimal.Compare(CDec(Val(qty_H)), 0) <= 0 Then
+        If itemname = "" OrElse qty_H = "" OrElse selecteduom = "" OrElse sale_price = "" OrElse total_price = "" OrElse Decimal.Compare(CDec(Val(sale_price)), 0) <= 0 OrElse Decimal.Compare(CDec(Val(qty_H)), 0) <= 0 Then
             If selecteduom = "" Then
                 UomErrorIcon.Visible = True
             Else
@@ -161,7 +161,7 @@ Public Class EditSaleOrderParticularsForm
             Else
                 QtyErrorIcon.Visible = False
             End If
-            If sale_price = "" OrElse Decimal.Compare(CDec(sale_price), 0) <= 0 Then
+            If sale_price = "" OrElse Decimal.Compare(CDec(Val(sale_price)), 0) <= 0 Then
                 SalePriceErrorIcon.Visible = True
             Else
                 SalePriceErrorIcon.Visible = False
