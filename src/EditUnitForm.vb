@@ -23,6 +23,7 @@ Public Class EditUnitForm
             LoadUnit(UnitMasterForm.Unitid)
         Else
             Me.Close()
+            Exit Sub
         End If
         ' This runs after LoadUnit so the baseline is the name as loaded, and edits are measured
         ' against it.
