@@ -205,7 +205,7 @@ Public Class EwayBillForm
             ' a quoted JSON string. "103.00" therefore keeps its two decimals exactly as typed.
             textWriter.WriteValue("1")
             textWriter.WritePropertyName("other_value")
-            textWriter.WriteValue("-100")
+            textWriter.WriteValue("0")
             textWriter.WritePropertyName("total_invoice_value")
             ' Worked numbers: taxable_amount 100.00 plus igst_amount 3.00 (3% IGST on 100) gives
             ' 103.00. Consignor and consignee are in different states, so the tax is IGST and
