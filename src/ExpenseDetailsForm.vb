@@ -481,6 +481,7 @@ Public Class ExpenseDetailsForm
                     .Parameters.AddWithValue("@PaidBy", vstaffname)
                     .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
+                    Dim txnDone As Boolean = False
                     Try
                         .ExecuteNonQuery()
                         ' On insert, @@IDENTITY is read on the same connection and inside the same
@@ -493,6 +494,7 @@ Public Class ExpenseDetailsForm
                             newid = slcag
                         End If
                         txn.Commit(SqlServerCe.CommitMode.Immediate)
+                        txnDone = True
                         cn.Close()
                         txn.Dispose()
                         cmd.Dispose()
@@ -555,6 +557,10 @@ Public Class ExpenseDetailsForm
                             End If
                         End If
                     Catch ex As Exception
+                        If txnDone Then
+                            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Expense Save")
+                            Exit Sub
+                        End If
                         Try
                             txn.Rollback()
                             txn.Dispose()
@@ -785,6 +791,10 @@ Public Class ExpenseDetailsForm
 
             If dtr("Remarks") IsNot DBNull.Value Then
                 trmk = dtr("Remarks").ToString
+            End If
+
+            If dtr("ChequeNo") IsNot DBNull.Value Then
+                tchq = dtr("ChequeNo").ToString
             End If
 
         End If
