@@ -18,6 +18,7 @@ Public Class ExpenseEditForm
             LoadExpense(ExpenseMasterForm.SelectedExpenseId)
         Else
             Me.Close()
+            Return
         End If
 
         ' This runs after LoadExpense so the loaded name, not an empty box, is the baseline for
