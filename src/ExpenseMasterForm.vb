@@ -402,7 +402,7 @@ Public Class ExpenseMasterForm
     Private Sub ExpenseMasterForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' DoWork never checks CancellationPending, so the query always runs to the end. The form
         ' is disabled so no further input arrives before RunWorkerCompleted closes it.
-        If LoadWorker.IsBusy Then
+        If LoadWorker.IsBusy AndAlso Not e.Cancel Then
             IsBackgroundLoadGridWasCalledBeforeFormClosing = True
             If LoadWorker.IsBusy Then
                 If LoadWorker.WorkerSupportsCancellation Then LoadWorker.CancelAsync()
