@@ -422,7 +422,7 @@ Partial Class ExpenseReportForm
         '
         Me.EntryTimeColumnControl.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
         Me.EntryTimeColumnControl.DataPropertyName = "CreatedOn"
-        DataGridViewCellStyle14.Format = "dd-MM-yyyy hh:mm:ss"
+        DataGridViewCellStyle14.Format = "dd-MM-yyyy HH:mm:ss"
         Me.EntryTimeColumnControl.DefaultCellStyle = DataGridViewCellStyle14
         Me.EntryTimeColumnControl.HeaderText = "Entry Time"
         Me.EntryTimeColumnControl.Name = "EntryTime"
