@@ -142,7 +142,7 @@ Public Class FastMovingItemsReport
         ' ToTable copies the rows in the view's sort order, so the Take(20) below keeps the twenty
         ' highest Sold values.
         colListProfitReportForListView = colListProfitReportForListView.DefaultView.ToTable
-        ProfitReportListViewForPDF = colListProfitReportForListView.AsEnumerable.Take(20).CopyToDataTable
+        ProfitReportListViewForPDF = If(colListProfitReportForListView.Rows.Count > 0, colListProfitReportForListView.AsEnumerable.Take(20).CopyToDataTable, colListProfitReportForListView.Clone)
 
         Dim SingleSno As String = String.Empty
         Dim ItemName As String = String.Empty
@@ -178,6 +178,12 @@ Public Class FastMovingItemsReport
             isCancelBackground = False
         Else
             LoadingImage.Visible = False
+            If e.Error IsNot Nothing Then
+                NoRecordsImage.Visible = True
+                ReportGrid.Visible = False
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             ' With no rows, the no-records image replaces the grid.
             If ProfitReportListViewForPDF.Rows.Count <= 0 Then
                 NoRecordsImage.Visible = True
@@ -293,8 +299,6 @@ Public Class FastMovingItemsReport
 
                 Dim strexportPdf As String = InvoicePrinter2.HandleReportAction(ActionFor, folderPath, pdffilename, ReportFileName, r, "", "")
 
-                r.Dispose()
-
                 Me.Cursor = Cursors.Default
 
                 ' Only "SUCCESS" and "INVALID" are acted on, and the success message appears only
@@ -311,6 +315,8 @@ Public Class FastMovingItemsReport
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                r.Dispose()
             End Try
         End If
     End Sub
@@ -323,7 +329,7 @@ Public Class FastMovingItemsReport
 
             Try
 
-                Dim excelPackage As New ExcelPackage()
+                Using excelPackage As New ExcelPackage()
 
                 Dim ws = excelPackage.Workbook.Worksheets.Add("Fast Moving Items")
 
@@ -376,6 +382,7 @@ Public Class FastMovingItemsReport
                 End If
 
                 Me.Cursor = Cursors.Default
+                End Using
 
 
             Catch ex As Exception
