@@ -57,14 +57,17 @@ Public Class FirstSetupForm
             Try
 
                 Dim bmpObject As Bitmap
-                bmpObject = New Bitmap(objDialog.FileName)
+                Dim bmpSource As New Bitmap(objDialog.FileName)
                 ' The logo picked with the button is scaled to fit within 500x500.
-                bmpObject = AppUtilities.ScaleImageProportionally(bmpObject, 500, 500)
+                bmpObject = AppUtilities.ScaleImageProportionally(bmpSource, 500, 500)
+                bmpSource.Dispose()
                 If Not IsNothing(LogoPictureBox.Image) Then
                     LogoPictureBox.Image.Dispose()
                 End If
+                Dim oldImage As Image = LogoPictureBox.BackgroundImage
                 ' Save reads the logo from BackgroundImage, not Image.
                 LogoPictureBox.BackgroundImage = bmpObject
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 LogoPictureBox.Visible = True
                 NoLogoLabel.Visible = False
             Catch
@@ -200,7 +203,7 @@ Public Class FirstSetupForm
             ' The logo is stored as a BMP encoding of the scaled bitmap, whatever format the file
             ' had.
             LogoPictureBox.BackgroundImage.Save(ms, System.Drawing.Imaging.ImageFormat.Bmp)
-            logo = ms.GetBuffer
+            logo = ms.ToArray
         End If
 
         pyConnect.Open()
@@ -497,14 +500,17 @@ Public Class FirstSetupForm
             Try
 
                 Dim bmpObject As Bitmap
-                bmpObject = New Bitmap(objDialog.FileName)
+                Dim bmpSource As New Bitmap(objDialog.FileName)
                 ' When the logo is picked by clicking the placeholder, it is scaled to the picture
                 ' box's own 253x113 size.
-                bmpObject = AppUtilities.ScaleImageProportionally(bmpObject, 253, 113)
+                bmpObject = AppUtilities.ScaleImageProportionally(bmpSource, 253, 113)
+                bmpSource.Dispose()
                 If Not IsNothing(LogoPictureBox.Image) Then
                     LogoPictureBox.Image.Dispose()
                 End If
+                Dim oldImage As Image = LogoPictureBox.BackgroundImage
                 LogoPictureBox.BackgroundImage = bmpObject
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 LogoPictureBox.Visible = True
                 NoLogoLabel.Visible = False
             Catch
