@@ -56,6 +56,7 @@ Public Class GstCalculatorForm
         ' A custom rate that is typed but parses to zero or less, such as ".", blanks out the tax
         ' and net amount.
         If Val(Trim(CustomRateTextBox.Text)) <= 0 And Trim(CustomRateTextBox.Text) <> "" Then
+            AmountValueLabel.Text = Defaults.CurrencySymbol + " " + Format(CDec(Val(Trim(AmountTextBox.Text))), "0.00")
             GstAmountValueLabel.Text = Defaults.CurrencySymbol + " 0"
             NetAmountValueLabel.Text = Defaults.CurrencySymbol + " 0"
             GstValueLabel.Text = "0" + " " + "%"
