@@ -317,6 +317,7 @@ Public Class GstSalesReportForm
             dtsale.Columns.RemoveAt(0)
         Catch ex As Exception
             MessageBox.Show("Oops!! It seems that some error encountered while generating compatible 'GST Sales' report!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            dtsale.Rows.Clear()
         End Try
     End Sub
     Private Sub BackgroundWorkerSale_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerSale.RunWorkerCompleted
@@ -326,6 +327,9 @@ Public Class GstSalesReportForm
         Else
 
             Me.ImageLoading.Visible = False
+            If e.Error IsNot Nothing Then
+                MessageBox.Show("Oops!! It seems that some error encountered while generating compatible 'GST Sales' report!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            End If
             ' These indexes follow the designer column order: 5 TotalAmount, 7 Taxable Value, 8 to
             ' 10 the three taxes, 11 Cess. The en-IN provider fixes the "c" currency symbol
             ' whatever the machine culture is. Column 6 (Rate) is a plain number.
@@ -389,14 +393,15 @@ Public Class GstSalesReportForm
                 dtsaleexport.Columns("ReverseCharge").SetOrdinal(12)
                 dtsaleexport.Columns("InvoiceType").SetOrdinal(13)
                 Try
-                    Dim ObjPkg As New ExcelPackage()
+                    Using ObjPkg As New ExcelPackage()
                     With ObjPkg
                         Dim objWorksheet As ExcelWorksheet = .Workbook.Worksheets.Add("Sales")
                         objWorksheet.Cells("A1").LoadFromDataTable(dtsaleexport, True)
                         ' EPPlus column numbers are 1-based from A: 4 is TranDate, 5 ClientState,
                         ' 6 TotalAmount, 7 IGSTRate, 8 Amount, 9 to 11 the taxes, 12 Cess.
                         objWorksheet.Column(4).Style.Numberformat.Format = "dd-MMM-yy"
-                        objWorksheet.Column(5).Style.Numberformat.Format = "0.00"
+                        objWorksheet.Column(6).Style.Numberformat.Format = "0.00"
+                        objWorksheet.Column(12).Style.Numberformat.Format = "0.00"
                         objWorksheet.Column(7).Style.Numberformat.Format = "0.00"
                         objWorksheet.Column(8).Style.Numberformat.Format = "0.00"
                         objWorksheet.Column(9).Style.Numberformat.Format = "0.00"
@@ -459,6 +464,7 @@ Public Class GstSalesReportForm
                             Process.Start(saveDialog.FileName)
                         End If
                     End With
+                    End Using
                     Me.Cursor = Cursors.Default
                     dtsaleexport = Nothing
                 Catch ex As Exception
@@ -507,12 +513,13 @@ DataLoss:
             dtsaleexport.Columns("InvoiceType").SetOrdinal(13)
             Me.Cursor = Cursors.WaitCursor
             Try
-                Dim ObjPkg As New ExcelPackage()
+                Using ObjPkg As New ExcelPackage()
                 With ObjPkg
                     Dim objWorksheet As ExcelWorksheet = .Workbook.Worksheets.Add("Sales")
                     objWorksheet.Cells("A1").LoadFromDataTable(dtsaleexport, True)
                     objWorksheet.Column(4).Style.Numberformat.Format = "dd-MMM-yy"
-                    objWorksheet.Column(5).Style.Numberformat.Format = "0.00"
+                    objWorksheet.Column(6).Style.Numberformat.Format = "0.00"
+                    objWorksheet.Column(12).Style.Numberformat.Format = "0.00"
                     objWorksheet.Column(7).Style.Numberformat.Format = "0.00"
                     objWorksheet.Column(8).Style.Numberformat.Format = "0.00"
                     objWorksheet.Column(9).Style.Numberformat.Format = "0.00"
@@ -579,7 +586,7 @@ DataLoss:
                     dtsaleexport = Nothing
                     objWorksheet.Dispose()
                 End With
-                ObjPkg.Dispose()
+                End Using
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
