@@ -66,7 +66,7 @@ Public Class HoldInvoicesForm
 
     Private Sub ItemsGrid_KeyDown(sender As Object, e As KeyEventArgs) Handles ItemsGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If Me.Owner IsNot Nothing Then
+            If Me.Owner IsNot Nothing AndAlso ItemsGrid.CurrentCell IsNot Nothing Then
                 If Me.Owner.Name = "frmexpertengine" Then
                     InvoiceForm.LoadHoldTransaction(ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString)
                 End If
