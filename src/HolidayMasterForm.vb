@@ -27,6 +27,7 @@ Public Class HolidayMasterForm
         ' Without the View right the form closes during Load, before any query runs.
         If Not (UserRights.IsAllowed("holiday_master", "View")) Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Events()
             Me.Close()
             Exit Sub
         End If
@@ -71,6 +72,10 @@ Public Class HolidayMasterForm
             Return
         End If
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
         ' With zero rows, the grid is hidden and the no-records image is shown in its place.
         If localDt.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
@@ -219,6 +224,7 @@ Public Class HolidayMasterForm
     Public Function HolidayNameExists(ByVal holname As String) As Boolean
         '------- open dbconnection
         localDbConnection.Open()
+        Try
         '-------Duplication Checking
         Dim query As String = "select HolidayName from HolidayMaster where HolidayName = @HolidayName and Deleted = 0"
         ' The shared connection is opened and closed inside this call, so it must be closed on
@@ -236,6 +242,9 @@ Public Class HolidayMasterForm
             localDbConnection.Close()
             Return False
         End If
+        Finally
+            localDbConnection.Close()
+        End Try
     End Function
     Private Sub HolidayMasterForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If (e.KeyCode = Keys.Escape) Then
@@ -256,6 +265,8 @@ Public Class HolidayMasterForm
         End If
     End Sub
     Private Sub HolidayMasterForm_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
+        ' While the grid loads, FormClosing defers the close to RunWorkerCompleted.
+        If LoadGridWorker.IsBusy Then Exit Sub
         Events2()
         ' On discard No, the close is cancelled and the snapshots are kept for a later attempt.
         ' They are released only when the close proceeds.
