@@ -679,6 +679,7 @@ Partial Class ImportProductForm
         '
         'DescriptionColumn
         '
+        Me.DescriptionColumn.DataPropertyName = "Description"
         Me.DescriptionColumn.HeaderText = "Description"
         Me.DescriptionColumn.Name = "DescriptionColumn"
         Me.DescriptionColumn.ReadOnly = true
