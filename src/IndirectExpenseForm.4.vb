@@ -127,8 +127,8 @@ Partial Public Class IndirectExpenseForm
             End If
         Next
         If ShippingCheck.Checked = True Then
+            _shippingAmount = Val(ShippingAmountBox.Text)
             If Val(ShippingTaxCombo.Text) > 0 Then
-                _shippingAmount = Val(ShippingAmountBox.Text)
                 If _isIntraState = True Then
                     ' Shipping tax is split evenly between CGST and SGST, e.g. 18 gives 9 and 9,
                     ' and 5 gives 2.5 and 2.5. The rate becomes text so it matches the item rows
