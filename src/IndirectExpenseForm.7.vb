@@ -25,6 +25,7 @@ Partial Public Class IndirectExpenseForm
 
         Dim Qur1 As String
         _connection.Open()
+        Try
         Dim R As SqlCeDataReader
 
         Dim ExpenseType As String = String.Empty
@@ -228,7 +229,9 @@ Partial Public Class IndirectExpenseForm
         'Reader close
         R.Close()
 
-        _connection.Close()
+        Finally
+            _connection.Close()
+        End Try
 
         ExpenseGrid.DataSource = ItemsTable
         ExpenseGrid.ClearSelection()
@@ -339,7 +342,7 @@ Partial Public Class IndirectExpenseForm
 
     Private Sub HandleGridDeleteKey(sender As Object, e As KeyEventArgs) Handles ExpenseGrid.KeyDown
         If e.KeyCode = Keys.Delete Then
-            If ExpenseGrid.CurrentCell.RowIndex >= 0 Then
+            If ExpenseGrid.CurrentCell IsNot Nothing AndAlso ExpenseGrid.CurrentCell.RowIndex >= 0 Then
                 ' The row index is handed over through SelectedRowIndex, because the delete menu
                 ' handler reads that field rather than the grid.
                 SelectedRowIndex = ExpenseGrid.CurrentCell.RowIndex
