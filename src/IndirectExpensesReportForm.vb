@@ -226,6 +226,14 @@ Public Class IndirectExpensesReportForm
             Me.Close() : stopsearching = False : Exit Sub
         End If
 
+        '' --- Search failed
+        If e.Error IsNot Nothing Then
+            LoadingImage.Visible = False
+            NoRecordsImage.Visible = True : ResultsGrid.Visible = False
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         '' --- Image Loading
         LoadingImage.Visible = False
 
@@ -475,7 +483,8 @@ Public Class IndirectExpensesReportForm
         MonthTabLabel.ForeColor = Color.Black
         CategoryTabLabel.BackColor = Color.FromArgb(25, 118, 210)
         CategoryTabLabel.ForeColor = Color.White
-        BindDataForChart()
+        ' A running search binds the chart for the chosen view when it completes.
+        If Not SearchWorker.IsBusy Then BindDataForChart()
     End Sub
     ''--- Month Wise
     Private Sub MonthTabLabel_Click(sender As Object, e As EventArgs) Handles MonthTabLabel.Click
@@ -484,7 +493,8 @@ Public Class IndirectExpensesReportForm
         CategoryTabLabel.ForeColor = Color.Black
         MonthTabLabel.BackColor = Color.FromArgb(25, 118, 210)
         MonthTabLabel.ForeColor = Color.White
-        BindDataForChart()
+        ' A running search binds the chart for the chosen view when it completes.
+        If Not SearchWorker.IsBusy Then BindDataForChart()
     End Sub
     ''--- Today
     Private Sub TodayLabel_Click(sender As Object, e As EventArgs) Handles TodayLabel.Click
@@ -654,7 +664,6 @@ Public Class IndirectExpensesReportForm
             Dim filename As String = "Indirect_Expenses_" & fromdaydate & "_to_" & todaydate & ".pdf"
             PDFFilePath = tempDirPath & "\" & filename
             Dim status As String = InvoicePrinter2.HandleReportAction(action, tempDirPath, filename, PDFFilePath, viewer, "", "")
-            viewer.Dispose()
             Me.Cursor = Cursors.Default
             ' Only an export shows a success message. Other statuses from HandleReportAction show
             ' nothing.
@@ -674,6 +683,8 @@ Public Class IndirectExpensesReportForm
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            viewer.Dispose()
         End Try
     End Sub
     Private Sub ExcelButton_Click(sender As Object, e As EventArgs) Handles ExcelButton.Click
