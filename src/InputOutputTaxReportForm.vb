@@ -61,6 +61,7 @@ Public Class InputOutputTaxReportForm
             WaitMessageLabel.Text = "Please wait!! Analyzing and computing tax data . . ."
             WaitMessageLabel.Visible = True
             DataGridView.Visible = False
+            DataGridView.DataSource = Nothing
             ' The dates are copied on the UI thread because DoWork runs on another thread and
             ' reads only these fields. Date drops the time, so both ends compare from midnight.
             fromdate = FromPicker.Value.Date
@@ -94,13 +95,15 @@ Public Class InputOutputTaxReportForm
         Dim diffsgst As Decimal = 0
         Dim diffigst As Decimal = 0
         Dim diffttltax As Decimal = 0
+        Dim diffcess As Decimal = 0
         ' Clear removes the previous run's rows and keeps the columns.
         dt.Clear()
 
         ' One connection serves both queries and is closed after the second. The IsBusy check in
         ' StartSearch keeps two runs from using it at once.
         connection.Open()
-        Dim reader As SqlCeDataReader
+        Dim reader As SqlCeDataReader = Nothing
+        Try
         Dim strSearch As String
         strSearch = "Select Sum(SubTotal) as SubTotal, SUM(CGST) as CGST, SUM(SGST) as SGST, SUM(IGST) as IGST, SUM(CessAmt) as Cess from ProductPurchases where Deleted = 0 and PurchaseDate >= @FromDate and PurchaseDate <= @ToDate and PurchaseType = @Type"
         Dim command As New SqlCeCommand(strSearch, connection)
@@ -159,7 +162,10 @@ Public Class InputOutputTaxReportForm
             End If
         End If
         reader.Close()
-        connection.Close()
+        Finally
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
+            connection.Close()
+        End Try
         sttltax = scgst + ssgst + sigst + scess
         sttlinctax = ssubtotal + sttltax
         dt.Rows.Add("SALES", ssubtotal.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), scgst.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), ssgst.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), sigst.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), scess.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), sttltax.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), sttlinctax.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")))
@@ -170,8 +176,8 @@ Public Class InputOutputTaxReportForm
         diffigst = sigst - figst
         diffsgst = ssgst - fsgst
         diffttltax = sttltax - fttltax
-        diffttltax = diffttltax + scess
-        dt.Rows.Add("NET PAYABLE", "", diffcgst.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), diffsgst.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), diffigst.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), scess.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), diffttltax.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), "")
+        diffcess = scess - fcess
+        dt.Rows.Add("NET PAYABLE", "", diffcgst.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), diffsgst.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), diffigst.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), diffcess.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), diffttltax.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")), "")
     End Sub
 
     Private Sub BackgroundSearch_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundSearch.RunWorkerCompleted
@@ -182,7 +188,11 @@ Public Class InputOutputTaxReportForm
             closingcheck = False
             Return
         End If
-        If dt.Rows.Count > 0 Then
+        If e.Error IsNot Nothing Then
+            WaitMessageLabel.Visible = True
+            WaitMessageLabel.Text = "Oops!! " & e.Error.Message
+            DataGridView.Visible = False
+        ElseIf dt.Rows.Count > 0 Then
             WaitMessageLabel.Visible = False
             DataGridView.Visible = True
             ' The row height is set before binding so the bound rows are created at this height.
