@@ -291,6 +291,7 @@ Partial Public Class InventoryForm
                 End Select
 
             Catch ex As Exception
+                report.Dispose()
                 Cursor = Cursors.Default
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
@@ -305,7 +306,7 @@ Partial Public Class InventoryForm
             Else
                 If MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
                     Try
-                        Dim package As New ExcelPackage
+                        Using package As New ExcelPackage
 
                         With package
                             Dim sheet As ExcelWorksheet
@@ -378,6 +379,7 @@ Partial Public Class InventoryForm
 
                             Cursor = Cursors.Default
                         End With
+                        End Using
                     Catch ex As Exception
                         Cursor = Cursors.Default
                         MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
