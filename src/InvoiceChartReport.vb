@@ -18,7 +18,7 @@ Module InvoiceChartReport
     Friend _defaultDayOffset As Integer = -30
 
     Public Sub BuildInvoiceChart(targetPanel As Panel)
-        ' Any exception is discarded. If it happens before Controls.Clear, the panel keeps
+        ' Any exception is reported in a message box. If it happens before Controls.Clear, the panel keeps
         ' whatever it showed before.
         Try
             Dim chart As New ChartControl
@@ -80,6 +80,7 @@ Module InvoiceChartReport
             ' already shown.
             chart.Animate()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Invoice Chart", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
