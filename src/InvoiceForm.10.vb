@@ -85,6 +85,7 @@ Partial Public Class InvoiceForm
             taxValue = Val(row("IGSTRate"))
             If TypeComboBox.SelectedItem.ToString = "Non GST" OrElse TypeComboBox.SelectedItem.ToString = "Bill of Supply" Then
                 netPrice = finalSalePrice
+                _itemsTable.Rows(i)("TaxAmt") = 0
             End If
             If TypeComboBox.SelectedItem.ToString = "GST" Then
                 If _rowIndex = 1 OrElse _rowIndex = 0 Then
@@ -96,6 +97,7 @@ Partial Public Class InvoiceForm
                     _itemsTable.Rows(i)("TaxAmt") = Math.Round(taxValue * Val(row("UIQty")), 2)
                 Else
                     netPrice = finalSalePrice
+                    _itemsTable.Rows(i)("TaxAmt") = 0
                 End If
             End If
             _itemsTable.Rows(i)("NetPrice") = Math.Round(netPrice, 2)
@@ -103,9 +105,9 @@ Partial Public Class InvoiceForm
             If row("DiscountPercent") Is DBNull.Value = False Then
                 If row("DiscountPercent").ToString = "" = False Then
                     ' The discount is based on SalePrice, not FinalSalePrice. It is written only
-                    ' when positive, so a zero percent leaves the earlier DiscountinAmt in place.
+                    ' when not negative, so a zero percent clears the earlier DiscountinAmt to 0.
                     amount = Val(row("SalePrice")) * Val(row("DiscountPercent")) / 100
-                    If amount > 0 Then
+                    If amount >= 0 Then
                         amount = amount * Val(row("UIQty"))
                         _itemsTable.Rows(i)("DiscountinAmt") = Math.Round(amount, 2)
                     End If
