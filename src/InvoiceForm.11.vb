@@ -17,6 +17,7 @@ Partial Public Class InvoiceForm
         CessAmount = Nothing
         Discount = Nothing
         TcsAmount = Nothing
+        ShippingAmount = Nothing
         ' Totals are reset on each call so the method can be rerun after any edit. TaxRows keeps
         ' its columns, which Rows.Add fills by position as Type, GSTPercent, a label and Amount.
         TaxRows.Clear()
@@ -135,8 +136,8 @@ Partial Public Class InvoiceForm
         Next
         ' Val returns 0 for empty or non-numeric text, so shipping is taxed only when both boxes
         ' hold a positive number.
+        If Val(ShippingAmountBox.Text) > 0 Then ShippingAmount = Val(ShippingAmountBox.Text)
         If Val(ShippingAmountBox.Text) > 0 AndAlso Val(ShippingTaxBox.Text) > 0 Then
-            ShippingAmount = Val(ShippingAmountBox.Text)
             If _isSameState = True Then
                 ' The shipping tax is split evenly and turned into text, so 18 gives "9" on each
                 ' side and 5 gives "2.5". It joins an item row only if that row's rate text is
@@ -317,6 +318,7 @@ Partial Public Class InvoiceForm
         SgstTotal = Nothing
         CessAmount = Nothing
         Discount = Nothing
+        ShippingAmount = Nothing
         TaxRows.Clear()
         DiscountValue = Nothing
         For Each itemRow As DataRow In _itemsTable.Rows
