@@ -52,8 +52,9 @@ Partial Public Class InvoiceForm
             If MessageBox.Show("Are you sure to remove selected particular?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
         End If
         ' The ItemId is read before Delete, because a row marked deleted can no longer be read.
-        Dim selecteditemId As String = _itemsTable.Rows(_saleId).Item("ItemId")
-        _itemsTable.Rows(_saleId).Delete()
+        Dim selectedRow As DataRow = CType(ItemsGridView.Rows(_saleId).DataBoundItem, DataRowView).Row
+        Dim selecteditemId As String = selectedRow.Item("ItemId")
+        selectedRow.Delete()
         ' Delete only marks the row; AcceptChanges drops it from Rows, so the renumbering below
         ' indexes only live rows and the Rows(_saleId) position is reused by the next line.
         _itemsTable.AcceptChanges()
