@@ -264,10 +264,10 @@ Partial Public Class InvoiceForm
             End If
 
             Dim gridType As String = String.Empty
-            ' This keys on CurrentVoucherId, not docType. Only "GST" with _rowIndex 0 or 1 gets a
+            ' This keys on docType. Only "GST" with _rowIndex 0 or 1 gets a
             ' TAX grid, and every other value falls to MRP or BASIC. POS templates overwrite the
             ' result below.
-            Select Case CurrentVoucherId
+            Select Case docType
                 Case "Non GST"
                     If Defaults.SendEmails = True Then gridType = "MRP" Else gridType = "BASIC"
 
@@ -493,10 +493,10 @@ Partial Public Class InvoiceForm
             ' The whole PDF is built in memory before any printer is contacted, so a render
             ' failure prints nothing.
             Dim pdfBytes As Byte() = _localReport.Render("PDF")
-            Dim pdfStream As New MemoryStream(pdfBytes)
+            Using pdfStream As New MemoryStream(pdfBytes)
             pdfBytes = Nothing
 
-            Dim viewer As New PdfViewer()
+            Using viewer As New PdfViewer()
             ' pdfStream stays open while the viewer holds the loaded document. It is disposed only
             ' after Print and after the viewer itself.
             viewer.LoadDocument(pdfStream)
@@ -544,9 +544,9 @@ Partial Public Class InvoiceForm
             ' below.
             viewer.ShowPrintStatusDialog = False
             viewer.Print(pdfPrintSettings)
-            viewer.Dispose()
+            End Using
 
-            pdfStream.Dispose()
+            End Using
 
         Catch ex As Exception
 
