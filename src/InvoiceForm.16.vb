@@ -93,6 +93,7 @@ Partial Public Class InvoiceForm
             Dim inv As String = String.Empty
             Dim acname As String = String.Empty
             Dim clid As String = String.Empty
+            Try
             connStr = "Select * from SaleInvoices where Id = @Id"
             Dim cmd As SqlCeCommand = New SqlCeCommand(connStr, _connection)
             cmd.Parameters.AddWithValue("Id", SrchInvStr)
@@ -637,6 +638,12 @@ Partial Public Class InvoiceForm
             ' unmodified.
             IsDirty = False
             Me.PaymentHistoryButton.Enabled = True
+            Finally
+                If records IsNot Nothing AndAlso Not records.IsClosed Then
+                    records.Close()
+                End If
+                _connection.Close()
+            End Try
         End If
     End Sub
     ''' <summary>
@@ -649,10 +656,9 @@ Partial Public Class InvoiceForm
             Case "UNPAID"
                 Me.DocumentStatusLabel.Visible = True
                 Me.DocumentStatusLabel.Text = "UNPAID"
-                ' TimeSpan.Days truncates toward zero, so any gap of less than a whole day counts
-                ' as 0. For example, due date midnight minus now of -9 hours gives Days = 0 and
-                ' shows OVERDUE.
-                If Now.Subtract(Me.DueDatePicker.Value.Date).Days >= 0 Then
+                ' The full time difference is compared, so a due date still ahead, even by less
+                ' than a whole day, is not shown as OVERDUE.
+                If Now >= Me.DueDatePicker.Value.Date Then
                     Me.DocumentStatusLabel.Text = "OVERDUE"
                 End If
                 Me.DocumentStatusLabel.BackColor = Color.Red
