@@ -385,6 +385,8 @@ Partial Public Class InvoiceForm
 
         If Trim(AllDiscountBox.Text).StartsWith(".") Then
             Dim normalizedText As String = "0" & Trim(AllDiscountBox.Text)
+            AllDiscountBox.Text = normalizedText
+            AllDiscountBox.Select(AllDiscountBox.Text.Length, 0)
         End If
 
         ApplyTaxModeLayout()
