@@ -447,9 +447,10 @@ Partial Public Class InvoiceForm
         Dim ssql As String
         _connection.Open()
         Dim cmd As SqlCeCommand
-        Dim RDR As SqlCeDataReader
+        Dim RDR As SqlCeDataReader = Nothing
         Dim added As Boolean = False
         Dim inc As Integer = 1
+        Try
         For Each Item In Str
             ' An empty entry stops the loop, so notes after an empty entry are not loaded; a
             ' trailing comma is harmless.
@@ -593,7 +594,10 @@ Partial Public Class InvoiceForm
 
 
         Next
-        _connection.Close()
+        Finally
+            If RDR IsNot Nothing AndAlso Not RDR.IsClosed Then RDR.Close()
+            _connection.Close()
+        End Try
         ItemsGridView.DataSource = _itemsTable
         ItemsGridView.ClearSelection()
 
