@@ -88,8 +88,7 @@ Partial Public Class InvoiceForm
         Dim invoiceid As Integer = 0
         Dim stmt As String
         stmt = String.Empty
-        ' From here on every exit path closes the connection, except the one where the rollback
-        ' itself fails.
+        ' From here on every exit path closes the connection.
         _connection.Open()
         Dim tr As SqlCeTransaction
         tr = _connection.BeginTransaction
@@ -317,9 +316,10 @@ Partial Public Class InvoiceForm
                 Try
                     tr.Rollback()
                 Catch ex2 As Exception
-                    ' If the rollback itself fails, the event is logged and the handler exits at
-                    ' once.
+                    ' If the rollback itself fails, the event is logged, the connection is closed
+                    ' and the handler exits at once.
                     DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Hold Save 1 RB")
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
@@ -421,7 +421,7 @@ Partial Public Class InvoiceForm
                     .Parameters.AddWithValue("@Discount", discount)
                     .Parameters.AddWithValue("@Amount", TotalPrice)
                     .Parameters.AddWithValue("@CGSTRate", itemCGSTAmt)
-                    .Parameters.AddWithValue("@SGSTRate", itemCGSTAmt)
+                    .Parameters.AddWithValue("@SGSTRate", itemSGSTAmt)
                     .Parameters.AddWithValue("@IGSTRate", itemIGSTAmt)
                     .Parameters.AddWithValue("@CessRate", itemcessper)
                     .Parameters.AddWithValue("@Description", remarks2)
