@@ -21,6 +21,7 @@ Partial Public Class InvoiceForm
         Dim cmd As New SqlCeCommand(str, _connection)
         cmd.Parameters.AddWithValue("Id", holdtrid)
         Dim dr As SqlCeDataReader = cmd.ExecuteReader
+        Try
         If dr.Read Then
             If IsDBNull(dr.Item("SoldBy")) = False Then
                 Me.SoldByComboBox.SelectedValue = dr.Item("SoldBy").ToString
@@ -223,6 +224,11 @@ Partial Public Class InvoiceForm
             _connection.Close()
             Return
         End If
+        Catch
+            dr.Close()
+            _connection.Close()
+            Throw
+        End Try
         dr.Close()
         ' Getting Particular Items Data
         str = "SELECT * from HoldParticulars where HoldTranId = @Id Order By Id ASC"
