@@ -60,7 +60,7 @@ Partial Public Class InvoiceForm
         End If
 
         If cserr <> String.Empty Then
-            If MessageBox.Show(String.Format(cserr & Environment.NewLine & Environment.NewLine & "Do you want to continue?", ""), "User Confirmation", MessageBoxButtons.YesNo,
+            If MessageBox.Show(cserr & Environment.NewLine & Environment.NewLine & "Do you want to continue?", "User Confirmation", MessageBoxButtons.YesNo,
             MessageBoxIcon.Question) = DialogResult.No Then
                 Return False
             Else
