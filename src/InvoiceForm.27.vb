@@ -80,7 +80,7 @@ Partial Public Class InvoiceForm
                 Else
                     total = Val(QtyTextBox.Text) * Val(SalePriceTextBox.Text)
                     Dim discountPercent As Decimal = 0
-                    If Val(ProductDiscountAmountBox.Text) > 0 Then
+                    If Val(ProductDiscountAmountBox.Text) > 0 AndAlso total <> 0 Then
                         discountPercent = (Val(ProductDiscountAmountBox.Text) / (total) * 100)
                     End If
 
@@ -117,10 +117,10 @@ Partial Public Class InvoiceForm
 
             If row("SchemeType").ToString = "Buy X Get X Free" Then
                 total = Val(row("FreeQty").ToString) + Val(row("Qty").ToString)
-                ' For example, with Qty 2 and FreeQty 1 a set is 3. For qty 7, CInt(7/3) gives 2
+                ' For example, with Qty 2 and FreeQty 1 a set is 3. For qty 7, Math.Floor(7/3) gives 2
                 ' sets, so 2 items are free and the discount is 2/7*100 = 28.57%.
                 If qty > total Then
-                    total = CInt(qty / total)
+                    total = Math.Floor(qty / total)
                     total = Val(row("FreeQty").ToString) * total
                     total = total / qty
                     total = total * 100
