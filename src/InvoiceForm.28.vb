@@ -110,10 +110,10 @@ Partial Public Class InvoiceForm
                     If matchedRow("SchemeType").ToString() = "Buy X Get X Free" Then
                         amount = Val(matchedRow("FreeQty").ToString()) + Val(matchedRow("Qty").ToString())
                         If quantity > amount Then
-                            ' Convert.ToInt32 rounds to the nearest whole number, with halves
-                            ' going to even. With Qty 2, FreeQty 1 and 7 bought, 7/3 rounds to 2
+                            ' Math.Floor drops any fraction, so only complete sets
+                            ' count. With Qty 2, FreeQty 1 and 7 bought, 7/3 gives 2
                             ' sets, so 2 free units give 2/7, or 28.57%.
-                            amount = Convert.ToInt32(quantity / amount)
+                            amount = Math.Floor(quantity / amount)
                             amount = Val(matchedRow("FreeQty").ToString()) * Convert.ToDouble(amount)
                             amount = amount / quantity
                             amount = amount * 100
