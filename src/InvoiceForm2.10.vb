@@ -4,6 +4,8 @@ Imports System.Math
 Partial Public Class InvoiceForm2
     Inherits System.Windows.Forms.Form
 
+    Private Shared ReadOnly SummaryBoldFont As New Font("Segoe UI", 9.0, FontStyle.Bold)
+
     ''' <summary>
     ''' Builds the tax summary rows. _autoRefresh chooses the CGST+SGST split when True and IGST
     ''' when False. _cardAmount accumulates CGST, _creditAmount accumulates SGST and _chequeAmount
@@ -138,9 +140,8 @@ Partial Public Class InvoiceForm2
         End If
 
         If ShippingCheckBox.Checked = True Then
-
+            ShippingAmount = Val(ShippingAmountTextBox.Text)
             If Val(ShippingTaxComboBox.Text) > 0 Then
-                ShippingAmount = Val(ShippingAmountTextBox.Text)
                 If _autoRefresh = True Then
                     ' Shipping tax is split evenly between CGST and SGST. For example, 18 gives
                     ' "9" for each and 5 gives "2.5". The Double is stored as text, so it merges
@@ -424,12 +425,10 @@ Partial Public Class InvoiceForm2
             Dim rowType As String = _detailTable.DefaultView(e.RowIndex)("Type").ToString()
             If rowType = "SUBTOTAL" Then
                 ' Only the first two columns are bolded on the subtotal and total rows.
-                ItemsGrid2.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 9.0, FontStyle.Bold)
-                ItemsGrid2.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 9.0, FontStyle.Bold)
+                If e.ColumnIndex = 0 OrElse e.ColumnIndex = 1 Then e.CellStyle.Font = SummaryBoldFont
             End If
             If rowType = "TOTAL" Then
-                ItemsGrid2.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 9.0, FontStyle.Bold)
-                ItemsGrid2.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 9.0, FontStyle.Bold)
+                If e.ColumnIndex = 0 OrElse e.ColumnIndex = 1 Then e.CellStyle.Font = SummaryBoldFont
             End If
         End If
     End Sub
