@@ -557,10 +557,10 @@ Partial Public Class InvoiceForm2
             ' The report is rendered to PDF and printed through the PDF viewer without ever being
             ' shown on screen.
             Dim b = _report.Render("PDF")
-            Dim stream As New IO.MemoryStream(b)
+            Using stream As New IO.MemoryStream(b)
             b = Nothing
 
-            Dim rpViewer As New PdfViewer
+            Using rpViewer As New PdfViewer
             rpViewer.LoadDocument(stream)
 
             ' A4/A5 layouts go to the invoice printer and thermal layouts go to the POS printer.
@@ -605,8 +605,8 @@ Partial Public Class InvoiceForm2
             ' job is sent.
             rpViewer.ShowPrintStatusDialog = False
             rpViewer.Print(settings)
-            rpViewer.Dispose()
-            stream.Dispose()
+            End Using
+            End Using
         Catch ex As Exception
             MessageBox.Show("Something Wrong Happened While Printing Invoice!! Try Again" & Environment.NewLine & Environment.NewLine & "Steps you may take to solve this issue :" & Environment.NewLine & "1. Check whether printer (driver) is installed or not." & Environment.NewLine & "2. Check printer configuration in 'Settings'" & Environment.NewLine & "3. Check for missing or corrupted files.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
