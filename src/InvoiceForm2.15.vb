@@ -660,10 +660,10 @@ Partial Public Class InvoiceForm2
             Case "UNPAID"
                 DocumentStatusLabel.Visible = True
                 DocumentStatusLabel.Text = "UNPAID"
-                ' The check counts whole days between now and the start of the due date. An
+                ' The check counts whole days between today's date and the due date. An
                 ' invoice due today gives 0 and already shows OVERDUE. A due date tomorrow gives a
                 ' negative value and stays UNPAID.
-                If (Now - DueDatePicker.Value.Date).Days >= 0 Then
+                If (Now.Date - DueDatePicker.Value.Date).Days >= 0 Then
                     DocumentStatusLabel.Text = "OVERDUE"
 
                 End If
