@@ -478,6 +478,9 @@ Partial Public Class InvoiceForm2
 
                     Catch ex1 As Exception
                         DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Hold Delete RB")
+                        If _sqlConnection.State = ConnectionState.Open Then
+                            _sqlConnection.Close()
+                        End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
