@@ -198,7 +198,7 @@ Partial Public Class InvoiceForm2
     ''' </summary>
     Public Function CalculatePointsEarned(ByVal invamt As Decimal) As String
         CalculatePointsEarned = "0"
-        If invamt >= Val(_dataSourceName) Then
+        If invamt >= Val(_dataSourceName) AndAlso Val(_periodEnd) <> 0 Then
             Dim x As Decimal
             x = invamt / Val(_periodEnd)
             x = x * Val(_periodStart)
@@ -308,6 +308,9 @@ Partial Public Class InvoiceForm2
                                 End If
                             End If
                             sp2 = sp2 - Val(hh("PointsEarned"))
+                            If sp2 <= 0 Then
+                                Exit For
+                            End If
                         Next
                         available = tot - sp
                         available = available - av2
@@ -513,6 +516,9 @@ Partial Public Class InvoiceForm2
                                 End If
                             End If
                             sp2 = sp2 - Val(hh("PointsEarned"))
+                            If sp2 <= 0 Then
+                                Exit For
+                            End If
                         Next
                         GetAvailablePoints = tot - sp
                         GetAvailablePoints = GetAvailablePoints - av2
