@@ -90,7 +90,7 @@ Partial Public Class InvoiceForm2
                     Dim EnterCode = Trim(CodeTextBox.Text)
                     LoadProductByCode(EnterCode)
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message)
                 End Try
 
             End If
@@ -109,7 +109,10 @@ Partial Public Class InvoiceForm2
                         ProcessBarcodeSearch()
                     End If
                 Catch ex As Exception
-
+                    ClearLookupFlags(sender, e)
+                    RemoveHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
+                    AddHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
+                    MessageBox.Show(ex.Message)
                 End Try
 
             End If
@@ -133,6 +136,7 @@ Partial Public Class InvoiceForm2
                         Dim EnterCode = Trim(CodeTextBox.Text)
                         LoadProductByCode(EnterCode)
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                     End Try
                 End If
                 If TaggingRadioButton.Checked Then
@@ -145,6 +149,10 @@ Partial Public Class InvoiceForm2
                             ProcessBarcodeSearch()
                         End If
                     Catch ex As Exception
+                        ClearLookupFlags(sender, e)
+                        RemoveHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
+                        AddHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
+                        MessageBox.Show(ex.Message)
                     End Try
                 End If
             End If
@@ -525,6 +533,7 @@ Partial Public Class InvoiceForm2
                         ' Focus moves to the unit, and the code box is emptied for the next scan.
                         UomComboBox.Focus()
                         CodeTextBox.Text = ""
+                        RemoveHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
                         AddHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
 
                         If ProductMRP <> String.Empty Then
@@ -548,6 +557,7 @@ Partial Public Class InvoiceForm2
             End Using
         End Using
 
+        RemoveHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
         AddHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
 
         LastMrp = String.Empty
