@@ -21,11 +21,12 @@ Partial Public Class InvoiceForm2
             salePrice = String.Empty
             taxRate = String.Empty
             defaultSalesUnit = String.Empty
+            Dim codereader As SqlCeDataReader = Nothing
             Me._sqlConnection.Open()
+            Try
             Dim query As String = "Select Id, ProductName, SalePrice, SalePrice2, SalePrice3, MinSalePrice, MRP, UoM, SaleDiscount, Description, CessRate, IgstRate, SecondUnit, DefSalesUnit from ProductMaster where InternalProduct = 0 and ProductCode = @ProductCode and Deleted = 0 and Status = 1"
             Dim codecmd As New SqlCeCommand(query, Me._sqlConnection)
             codecmd.Parameters.AddWithValue("ProductCode", productCode)
-            Dim codereader As SqlCeDataReader
             codereader = codecmd.ExecuteReader()
 
             If codereader.Read Then
@@ -316,7 +317,11 @@ Partial Public Class InvoiceForm2
                 Me.UomComboBox.Text = defaultSalesUnit
             End If
 
-            AddHandler Me.ItemTextBox.TextChanged, AddressOf Me.OnItemSearchTextChanged
+            Finally
+                If codereader IsNot Nothing Then codereader.Close()
+                Me._sqlConnection.Close()
+                AddHandler Me.ItemTextBox.TextChanged, AddressOf Me.OnItemSearchTextChanged
+            End Try
 
 
         End If
