@@ -198,7 +198,7 @@ Partial Public Class InvoiceListForm
         Dim iCount As Integer = 0
         For Each dr As DataRow In dt.Rows
             If Not CBool(dr("ShowStatus")) Then
-                dt.Rows(iCount)("Status") = ""
+                dt.Rows(iCount)("Status") = System.DBNull.Value
 
             ElseIf dt.Rows(iCount)("Status") = "UNPAID" OrElse dt.Rows(iCount)("Status") = "PARTIAL" Then
                 If dt.Rows(iCount)("DueDate") Is System.DBNull.Value Then
@@ -247,6 +247,12 @@ Partial Public Class InvoiceListForm
         If _closeAfterPrint = True Then
             Me.Close()
             _closeAfterPrint = False
+            Return
+        End If
+        If e.Error IsNot Nothing Then
+            LoadingImage2.Visible = False
+            AddHandler SelectCheckBox2.CheckedChanged, AddressOf HandleSelectAllChecked
+            MessageBox.Show(e.Error.Message, "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
         ' Cleared so that the unpaid-only rule of the initial opening does not apply to later
@@ -401,6 +407,11 @@ Partial Public Class InvoiceListForm
         If PrintPanel.Visible = True Then
             e.Cancel = True
             MessageBox.Show("Please cancel printing command before closing this window.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return
+        End If
+        If LoadGridWorker.IsBusy Then
+            e.Cancel = True
+            _closeAfterPrint = True
             Return
         End If
         If Me.Owner IsNot Nothing Then

@@ -160,6 +160,9 @@ Public Class SalesInvoiceTests
                 list.ResultsGrid.CurrentCell = list.ResultsGrid.Rows(0).Cells(2)
                 list.DeleteMenuItem.PerformClick()
                 Assert.Equal("0", Scalar("Select Count(*) from SaleInvoices where Id = @p0", id))
+                Do While list.LoadGridWorker.IsBusy
+                    Dialogs.Pump(50)
+                Loop
             Finally
                 CloseForms()
             End Try
