@@ -17,10 +17,14 @@ Partial Public Class InvoiceListForm
             "Important : This process may take sometime to complete depending upon number of documents selected and hardware configuration.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         ' Any answer other than No goes ahead, and No is the default button.
         If dialogResult <> Windows.Forms.DialogResult.No Then
+            If PrintWorker.IsBusy = True Then
+                MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
             _totalToPrint = 0
             _printedCount = 0
 
-            ResultsGrid.CurrentCell = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(1)
+            If ResultsGrid.CurrentCell IsNot Nothing Then ResultsGrid.CurrentCell = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(1)
             ResultsGrid.ClearSelection()
 
             'Gather Transaction Id for selected records
@@ -63,6 +67,7 @@ Partial Public Class InvoiceListForm
         Dim nsas() As String = _selectedIds.Split(","c)
         ' One connection stays open for the whole batch and is closed after the loop.
         _connection.Open()
+        Try
         For Each ns As String In nsas
             ' The cancel flag is checked only between invoices, so an invoice already being loaded
             ' still finishes.
@@ -73,7 +78,9 @@ Partial Public Class InvoiceListForm
             PrintWorker.ReportProgress(_printedCount)
             LoadInvoice(ns)
         Next
+        Finally
         _connection.Close()
+        End Try
     End Sub
 
     Private Sub PrintWorkerProgressChanged(sender As Object, e As ProgressChangedEventArgs) Handles PrintWorker.ProgressChanged
@@ -88,7 +95,7 @@ Partial Public Class InvoiceListForm
         Else
             PrintPanel.Visible = False
 
-            ResultsGrid.CurrentCell = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(1)
+            If ResultsGrid.CurrentCell IsNot Nothing Then ResultsGrid.CurrentCell = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(1)
             ResultsGrid.ClearSelection()
 
             ' The handler is detached so that clearing the ticks and the select-all box does not
