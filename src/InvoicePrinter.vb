@@ -64,12 +64,14 @@ Module InvoicePrinter
 
         ' This is the module-wide connection and not a Using block, so the closes below are the
         ' only thing releasing it.
+        Dim dr1 As SqlCeDataReader = Nothing
         _connection.Open()
+        Try
 
         Dim qr1 As String = "Select * from SaleInvoices where Id = @Id"
         Dim cmd1 As SqlCeCommand = New SqlCeCommand(qr1, _connection)
         cmd1.Parameters.AddWithValue("Id", ducode)
-        Dim dr1 As SqlCeDataReader = cmd1.ExecuteReader
+        dr1 = cmd1.ExecuteReader
         If dr1.Read Then
             If dr1("InvoiceType") IsNot DBNull.Value Then
                 drtype = dr1("InvoiceType").ToString()
@@ -97,6 +99,10 @@ Module InvoicePrinter
         End If
         dr1.Close()
         _connection.Close()
+        Finally
+            If dr1 IsNot Nothing Then dr1.Close()
+            _connection.Close()
+        End Try
 
         ' An empty account id marks a counter sale. The empty acccode also suppresses the ledger
         ' balance on receipts.
