@@ -383,10 +383,6 @@ Public Class InvoicewiseSaleSummaryForm
 
         Next
 
-        ' The export table is filled on the worker thread, before RunWorkerCompleted runs. Print,
-        ' PDF, email and Excel therefore always match the grid.
-        builddata()
-
     End Sub
     'BACKGROUND WORKER DO WORK ENDS HERE
 
@@ -403,6 +399,17 @@ Public Class InvoicewiseSaleSummaryForm
         End If
 
         LoadingImage.Visible = False
+
+        If e.Error IsNot Nothing Then
+            exportdt.Clear()
+            NoRecordsImage.Visible = True
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
+        ' The export table is filled here, on the UI thread, after the worker ends. Print,
+        ' PDF, email and Excel therefore always match the grid.
+        builddata()
 
         ' Columns 3 and 7 use the "c" format on Decimal values. The en-IN provider gives them the
         ' rupee symbol and Indian digit grouping.
@@ -707,6 +714,7 @@ Public Class InvoicewiseSaleSummaryForm
                 MessageBox.Show("PDF cannot be exported as file is in use by another process/application!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception
+            myreport.Dispose()
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -728,9 +736,9 @@ Public Class InvoicewiseSaleSummaryForm
         If MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
+        Dim excelfile As New OfficeOpenXml.ExcelPackage
         Try
 
-            Dim excelfile As New OfficeOpenXml.ExcelPackage
 
             Dim newsheet As OfficeOpenXml.ExcelWorksheet
 
@@ -818,6 +826,7 @@ Public Class InvoicewiseSaleSummaryForm
             excelfile.Dispose()
 
         Catch ex As Exception
+            excelfile.Dispose()
             Me.Cursor = Cursors.Default
             MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
