@@ -112,10 +112,10 @@ Public Class ItemListReportForm
         If Trim(GroupComboBox.Text) <> "" Then
             SELECTEDGROUP = BillingData.GetGroupIdByName(Trim(GroupComboBox.Text))
 
-            ' In VB, = Nothing on a String is also true for an empty string. This message does not
-            ' stop the search; the group then counts as not set.
+            ' In VB, = Nothing on a String is also true for an empty string.
             If SELECTEDGROUP = Nothing Then
                 MessageBox.Show("Select or enter valid group name")
+                Exit Sub
             End If
         End If
 
@@ -125,6 +125,7 @@ Public Class ItemListReportForm
 
             If SELECTEDBRAND = Nothing Then
                 MessageBox.Show("Select or enter valid brand name")
+                Exit Sub
             End If
         End If
 
@@ -219,7 +220,7 @@ Public Class ItemListReportForm
 
         ' DtReport is rebuilt on every load. Serial numbers restart at 1 and follow the query
         ' order.
-        DtReport.Clear()
+        Dim NewReport As DataTable = DtReport.Clone()
         Dim sno As Integer = 1
 
         For Each row As DataRow In dtsearch.Rows
@@ -232,9 +233,11 @@ Public Class ItemListReportForm
             ' carry it as text.
             pSalePrice = Val(row("SalePrice").ToString()).ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN"))
 
-            DtReport.Rows.Add(pSno, pItemName, pItemCode, pUnit, pSalePrice)
+            NewReport.Rows.Add(pSno, pItemName, pItemCode, pUnit, pSalePrice)
             sno = sno + 1
         Next
+
+        e.Result = NewReport
 
     End Sub
 
@@ -249,6 +252,14 @@ Public Class ItemListReportForm
         End If
 
         LoadingImage.Visible = False
+
+        If e.Error IsNot Nothing Then
+            DtReport.Clear()
+            dtsearch = New DataTable
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            DtReport = CType(e.Result, DataTable)
+        End If
 
         ' dtsearch is the table the worker just filled. Zero rows shows the no-records image
         ' instead of the grid.
@@ -424,6 +435,8 @@ Public Class ItemListReportForm
 
         Catch ex As Exception
 
+            rptlocalreport.Dispose()
+
             Me.Cursor = Cursors.Default
 
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -448,7 +461,7 @@ Public Class ItemListReportForm
 
         Try
 
-            Dim ItemsList As New ExcelPackage
+            Using ItemsList As New ExcelPackage
 
             Dim newItemsList As ExcelWorksheet = ItemsList.Workbook.Worksheets.Add("Items List")
 
@@ -503,6 +516,7 @@ Public Class ItemListReportForm
                 ' and the generic error appears even though the file was saved.
                 Process.Start(SaveFiledDialog.FileName)
             End If
+            End Using
 
             Me.Cursor = Cursors.Default
 
