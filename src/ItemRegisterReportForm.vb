@@ -408,6 +408,7 @@ Public Class ItemRegisterReportForm
 
     'Set Data for Tabbed Chart
     Private Sub setchartdata()
+        If SearchWorker.IsBusy Then Exit Sub
         SalesChart.Series("Series1").Points.Clear()
         If viewtype = "1" Then 'CategoryWise
             Dim t_pointcount As Integer = 0
@@ -827,6 +828,7 @@ Public Class ItemRegisterReportForm
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception
+            report.Dispose()
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -837,7 +839,7 @@ Public Class ItemRegisterReportForm
         If omit_export_print Then Exit Sub
         If MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then Exit Sub
         Try
-            Dim pck As ExcelPackage = New ExcelPackage()
+            Using pck As ExcelPackage = New ExcelPackage()
             Dim ws As ExcelWorksheet = pck.Workbook.Worksheets.Add("Item Register")
             ws.Cells("A1").LoadFromDataTable(DTAllData, True)
             ws.Cells.Style.Font.SetFromFont(New Font("Calibri", 11))
@@ -889,6 +891,7 @@ Public Class ItemRegisterReportForm
                 Process.Start(svdf.FileName)
             End If
             Me.Cursor = Cursors.Default
+            End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
