@@ -362,6 +362,15 @@ Public Class ItemSaleSummaryForm
         ' waits for the query and listing to finish.
         If IsExitCalled Then Me.Close() : IsExitCalled = False : Exit Sub
 
+        If e.Error IsNot Nothing Then
+            dtExport.Clear()
+            LoadingImage.Visible = False
+            NoRecordsImage.Visible = True
+            ResultsGrid.Visible = False
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
 
         LoadingImage.Visible = False
 
@@ -598,6 +607,11 @@ Public Class ItemSaleSummaryForm
 
     Private Sub ExportPrint_new(ByVal PrronExport As String)
 
+        If SearchWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
+
         ' The export table is refilled by every search, so it is empty whenever the last search
         ' found nothing.
         If dtExport.Rows.Count <= 0 Then
@@ -661,7 +675,6 @@ Public Class ItemSaleSummaryForm
             ' gets a success message here.
             Dim PDFsuccess As String = InvoicePrinter2.HandleReportAction(PrronExport, rsTempPath, rsPDFFilename, rptFileName, GLBrsLocalReport, "", "")
 
-            GLBrsLocalReport.Dispose()
             Cursor = Cursors.Default
 
             Select Case PDFsuccess
@@ -682,6 +695,8 @@ Public Class ItemSaleSummaryForm
         Catch ex As Exception
             Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            GLBrsLocalReport.Dispose()
         End Try
 
     End Sub
@@ -691,6 +706,11 @@ Public Class ItemSaleSummaryForm
     Private Sub ExcelExportIcon_Click(sender As Object, e As EventArgs) Handles ExcelExportIcon.Click
 
         If IsExportationRestricted Then Exit Sub
+
+        If SearchWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
 
         If dtExport.Rows.Count <= 0 Then
             MessageBox.Show("No data available for export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -704,8 +724,9 @@ Public Class ItemSaleSummaryForm
             Exit Sub
         End If
 
+        Dim pk As ExcelPackage = Nothing
         Try
-            Dim pk As ExcelPackage = New ExcelPackage()
+            pk = New ExcelPackage()
             Dim oworksheet As ExcelWorksheet
             oworksheet = pk.Workbook.Worksheets.Add("Itemwise Sale Summary")
 
@@ -779,11 +800,12 @@ Public Class ItemSaleSummaryForm
             Cursor = Cursors.Default
             oHeaderRange.Dispose()
             oworksheet.Dispose()
-            pk.Dispose()
 
         Catch ex As Exception
             Cursor = Cursors.Default
             MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If pk IsNot Nothing Then pk.Dispose()
         End Try
 
         Cursor = Cursors.Default
