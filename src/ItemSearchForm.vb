@@ -186,6 +186,13 @@ Public Class ItemSearchForm
             Return
         End If
 
+        If e.Error IsNot Nothing Then
+            LoadingImage.Visible = False
+            AddHandler SelectCheckBox.CheckedChanged, AddressOf SelectCheckBox_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
+
         LoadingImage.Visible = False
         'Set UI after completed
         ItemGrid.DataSource = dt
@@ -275,6 +282,7 @@ Public Class ItemSearchForm
             'Disable checkbox
             RemoveHandler SelectCheckBox.CheckedChanged, AddressOf SelectCheckBox_CheckedChanged
             SelectCheckBox.Checked = False
+            CheckStat = False
             LoadingImage.Visible = True
             NoRecordsImage.Visible = False
             ItemGrid.Visible = False
@@ -700,10 +708,12 @@ Public Class ItemSearchForm
 
             End Using
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
-        ' Errors from the query above are swallowed and newdt stays empty, so a failed query is
-        ' reported with this no-items message.
+        ' An empty result from the query above is reported with this no-items message.
         If newdt.Rows.Count <= 0 Then
             Me.Cursor = Cursors.Default
             MessageBox.Show("Oops!! It seems that you do not have added any item!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1206,7 +1216,7 @@ Public Class ItemSearchForm
             For Each row As DataGridViewRow In ItemGrid.Rows
 
                 ' Each checked row gets its own connection and transaction. A failure part way
-                ' leaves the rows before it changed and exits without the summary or a reload.
+                ' leaves the rows before it changed, reports their count and reloads the grid.
                 If Convert.ToBoolean(row.Cells(0).Value) = True Then
                     UniqueId1 = row.Cells(19).Value.ToString()
 
@@ -1237,6 +1247,9 @@ Public Class ItemSearchForm
                                         SqlceTransaction.Rollback()
                                     Catch ex2 As Exception
                                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Item Search Enable RB")
+                                        Me.Cursor = Cursors.Default
+                                        MessageBox.Show("Something Wrong Happened!! " & TotalCount & " item(s) enabled. Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                        If TotalCount > 0 Then RefreshItems()
                                         Exit Sub
                                     End Try
 
@@ -1246,6 +1259,9 @@ Public Class ItemSearchForm
 
                                     'Logging
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Item Search Enable")
+                                    Me.Cursor = Cursors.Default
+                                    MessageBox.Show("Something Wrong Happened!! " & TotalCount & " item(s) enabled. Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                    If TotalCount > 0 Then RefreshItems()
                                     Exit Sub
                                 End Try
 
@@ -1325,6 +1341,9 @@ Public Class ItemSearchForm
                                         SqlceTransaction.Rollback()
                                     Catch ex2 As Exception
                                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Item Search Disable RB")
+                                        Me.Cursor = Cursors.Default
+                                        MessageBox.Show("Something Wrong Happened!! " & TotalCount & " item(s) disabled. Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                        If TotalCount > 0 Then RefreshItems()
                                         Exit Sub
                                     End Try
 
@@ -1334,6 +1353,9 @@ Public Class ItemSearchForm
 
                                     'Logging
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Item Search Disable")
+                                    Me.Cursor = Cursors.Default
+                                    MessageBox.Show("Something Wrong Happened!! " & TotalCount & " item(s) disabled. Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                    If TotalCount > 0 Then RefreshItems()
                                     Exit Sub
                                 End Try
 
@@ -1405,6 +1427,7 @@ Public Class ItemSearchForm
         ' Only text-box cells raise this here; the check-box column edits without an editing
         ' control. As the columns are declared, SalePrice is the only editable text column.
         Dim tb As TextBox = CType(e.Control, TextBox)
+        RemoveHandler tb.KeyPress, AddressOf ColumnPrice_KeyPress
         AddHandler tb.KeyPress, AddressOf ColumnPrice_KeyPress
     End Sub
 
@@ -1606,6 +1629,9 @@ Public Class ItemSearchForm
 
             ' The form-level connection is used so every command below runs in the one transaction
             ' started next.
+            If ConnectionSqlCe.State = ConnectionState.Open Then
+                ConnectionSqlCe.Close()
+            End If
             Call ConnectionSqlCe.Open()
 
             Dim Sqltransaction As SqlCeTransaction
@@ -1738,6 +1764,9 @@ Public Class ItemSearchForm
                                         Catch ex2 As Exception
                                             'Error found
                                             DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Search OOA Item RB")
+                                            ConnectionSqlCe.Close()
+                                            Me.Cursor = Cursors.Default
+                                            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                             Exit Sub
                                         End Try
 
@@ -1747,6 +1776,8 @@ Public Class ItemSearchForm
 
                                         'Error found
                                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Search OOA Item")
+                                        Me.Cursor = Cursors.Default
+                                        MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
 
                                     End Try
