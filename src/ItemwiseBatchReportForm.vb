@@ -225,7 +225,7 @@ Public Class ItemwiseBatchReportForm
                 Counter10 += 1
             Next
         Catch ex As Exception
-
+            Throw
         End Try
 
         Counter10 = 0
@@ -271,9 +271,8 @@ Public Class ItemwiseBatchReportForm
                 balance = dr.Item("Balance").ToString
                 timeleft = dr.Item("TimeLeft").ToString
 
-                ' The item total is summed from the Balance text through Val, not from the decimal
-                ' value.
-                totalbatches = totalbatches + Val(dr.Item("Balance").ToString)
+                ' The item total is summed from the decimal Balance value.
+                totalbatches = totalbatches + CDec(dr.Item("Balance"))
 
                 dt.Rows.Add(String.Empty, dr.Item("SerialNo").ToString, expdate, balance, timeleft, False, String.Empty)
 
@@ -291,7 +290,7 @@ Public Class ItemwiseBatchReportForm
                 balance = dr.Item("Balance").ToString
                 timeleft = dr.Item("TimeLeft").ToString
 
-                totalbatches = totalbatches + Val(dr.Item("Balance").ToString)
+                totalbatches = totalbatches + CDec(dr.Item("Balance"))
 
                 dt.Rows.Add(String.Empty, dr.Item("SerialNo").ToString, expdate, balance, timeleft, False, String.Empty)
 
@@ -302,8 +301,6 @@ Public Class ItemwiseBatchReportForm
                 End If
             End If
         Next
-
-        PrepareDatatableForReport()
 
     End Sub
 
@@ -316,6 +313,12 @@ Public Class ItemwiseBatchReportForm
             Exit Sub
         Else
             LoadingImage.Visible = False
+            If e.Error IsNot Nothing Then
+                dtAvailableBatchSummary.Clear()
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
+            PrepareDatatableForReport()
             If dt.Rows.Count > 0 Then
                 NoRecordsImage.Visible = False
                 BatchGrid.Visible = True
@@ -521,6 +524,7 @@ Public Class ItemwiseBatchReportForm
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            rv.Dispose()
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -536,8 +540,8 @@ Public Class ItemwiseBatchReportForm
                 Exit Sub
             End If
 
+            Dim exp As ExcelPackage = New ExcelPackage()
             Try
-                Dim exp As ExcelPackage = New ExcelPackage()
                 'Create New Worksheet
                 Dim ws As ExcelWorksheet
                 'Worksheet Name
@@ -591,6 +595,7 @@ Public Class ItemwiseBatchReportForm
                 exp.Dispose()
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
+                exp.Dispose()
                 MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             Me.Cursor = Cursors.Default
