@@ -265,6 +265,7 @@ Partial Public Class ItemwiseProfitForm
             SelectedGroup = BillingData.GetGroupIdByName(Trim(GroupComboBox2.Text))
             If SelectedGroup = vbNullString Then
                 MessageBox.Show("Selected group is invalid!!")
+                Exit Sub
             End If
         End If
 
@@ -273,6 +274,7 @@ Partial Public Class ItemwiseProfitForm
             SelectedBrand = BillingData.GetBrandIdByName(Trim(BrandComboBox2.Text))
             If SelectedBrand = vbNullString Then
                 MessageBox.Show("Selected brand is invalid!!")
+                Exit Sub
             End If
         End If
 
