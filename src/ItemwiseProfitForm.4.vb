@@ -303,6 +303,7 @@ Partial Public Class ItemwiseProfitForm
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception
+            report.Dispose()
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -324,7 +325,7 @@ Partial Public Class ItemwiseProfitForm
                 Exit Sub
             Else
                 Try
-                    Dim package As New ExcelPackage
+                    Using package As New ExcelPackage
                     Dim sheet As ExcelWorksheet = package.Workbook.Worksheets.Add("Itemwise Profit")
 
                     ' The header row is first written from the table's column names and then
@@ -362,7 +363,7 @@ Partial Public Class ItemwiseProfitForm
                     headerRange.Style.Fill.PatternType = ExcelFillStyle.Solid
                     headerRange.Style.Fill.BackgroundColor.SetColor(Color.WhiteSmoke)
 
-                    Dim saveDialog As New SaveFileDialog
+                    Using saveDialog As New SaveFileDialog
                     Dim fromText As String = Format(_fromDate, "dd-MM-yyyy").Replace("-", "_")
                     Dim toText As String = Format(_toDate, "dd-MM-yyyy").Replace("-", "_")
 
@@ -379,8 +380,10 @@ Partial Public Class ItemwiseProfitForm
                         ' Opens the saved workbook in whatever program is associated with .xlsx.
                         Process.Start(saveDialog.FileName)
                     End If
+                    End Using
 
                     Me.Cursor = Cursors.Default
+                    End Using
                 Catch ex As Exception
                     Me.Cursor = Cursors.Default
                     MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
