@@ -251,6 +251,7 @@ Public Class ItemwiseSalesReportForm
                 ' missing and an empty id show this message.
                 If groupid = Nothing Then
                     MessageBox.Show("Enter Group")
+                    Exit Sub
                 End If
             End If
             brandid = String.Empty
@@ -258,6 +259,7 @@ Public Class ItemwiseSalesReportForm
                 brandid = BillingData.GetBrandIdByName(Trim(BrandBox.Text))
                 If brandid = Nothing Then
                     MessageBox.Show("Enter Brand")
+                    Exit Sub
                 End If
             End If
             itemid = String.Empty
@@ -265,6 +267,7 @@ Public Class ItemwiseSalesReportForm
                 itemid = BillingData.GetProductIdByName(Trim(ItemTextBox.Text))
                 If itemid = Nothing Then
                     MessageBox.Show("You need to select item first", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Exit Sub
                 End If
             End If
             If Not SearchWorker.IsBusy Then
@@ -287,6 +290,7 @@ Public Class ItemwiseSalesReportForm
         ' dtdata and dictproducts must be cleared together, because the indexes in the map are
         ' only valid for the rows of the current dtdata.
         dtdata.Clear()
+        dtdata.DefaultView.Sort = String.Empty
         dictproducts.Clear()
         Dim query As String = String.Empty
         Select Case searchtype
@@ -617,6 +621,19 @@ Public Class ItemwiseSalesReportForm
             closerequested = False
         Else
             LoadingImage.Visible = False
+            If e.Error IsNot Nothing Then
+                dtdata.Clear()
+                dtexportprint.Clear()
+                todatapresent = False
+                NoRecordsImage.Visible = True
+                ResultsGrid.Visible = False
+                ItemChart.Visible = False
+                AmountLabel.Text = "Amount : " & Defaults.CurrencySymbol & " " & "0.00"
+                TaxLabel.Text = "Tax : " & Defaults.CurrencySymbol & " " & "0.00"
+                TotalLabel.Text = "Total : " & Defaults.CurrencySymbol & " " & "0.00"
+                MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             If dtdata.Rows.Count <= 0 Then
                 NoRecordsImage.Visible = True
                 ResultsGrid.Visible = False
@@ -1050,6 +1067,10 @@ Public Class ItemwiseSalesReportForm
     End Sub
 
     Private Sub printexportdata(ByVal action As String)
+        If SearchWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
         ' The export table is refreshed first, so print, PDF and email all use the same rows as
         ' Excel.
         preparedatatoexportprint()
@@ -1108,6 +1129,10 @@ Public Class ItemwiseSalesReportForm
 
     Private Sub ExcelButton_Click(sender As Object, e As EventArgs) Handles ExcelButton.Click
         If Not exportcancel Then
+            If SearchWorker.IsBusy Then
+                MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
             preparedatatoexportprint()
             If dtexportprint.Rows.Count <= 0 Then
                 MessageBox.Show("No data available for export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -1212,6 +1237,7 @@ Public Class ItemwiseSalesReportForm
 
     Private Sub ResultsGrid_Sorted(sender As Object, e As EventArgs) Handles ResultsGrid.Sorted
         ' A sort marks the export data as stale so it is rebuilt on the next print or export.
+        dtdata.DefaultView.Sort = DirectCast(ResultsGrid.DataSource, DataTable).DefaultView.Sort
         todatapresent = True
     End Sub
 
