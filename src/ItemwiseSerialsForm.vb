@@ -101,6 +101,7 @@ Partial Public Class ItemwiseSerialsForm
                 ' as not found here too.
                 If searchgroupid = Nothing Then
                     MessageBox.Show("Select or enter valid group name")
+                    Exit Sub
                 End If
             End If
 
@@ -109,6 +110,7 @@ Partial Public Class ItemwiseSerialsForm
                 searchbrandid = BillingData.GetBrandIdByName(Trim(BrandComboBox.Text))
                 If searchbrandid = Nothing Then
                     MessageBox.Show("Select or enter valid brand name")
+                    Exit Sub
                 End If
             End If
 
@@ -384,7 +386,6 @@ Partial Public Class ItemwiseSerialsForm
 
             Dim result As String = InvoicePrinter2.HandleReportAction(action, reportpath, filename, filepath, rptdocument, "", "")
 
-            rptdocument.Dispose()
             Me.Cursor = Cursors.Default
 
             ' Only an export gets a success message. Result strings not listed here are ignored.
@@ -401,6 +402,8 @@ Partial Public Class ItemwiseSerialsForm
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            rptdocument.Dispose()
         End Try
     End Sub
 
@@ -415,8 +418,8 @@ Partial Public Class ItemwiseSerialsForm
             Exit Sub
         End If
 
+        Dim excelworkbook As New OfficeOpenXml.ExcelPackage
         Try
-            Dim excelworkbook As New OfficeOpenXml.ExcelPackage
             Dim excelworksheet As OfficeOpenXml.ExcelWorksheet = excelworkbook.Workbook.Worksheets.Add("Itemwise Available Serials")
             ' With the header flag set, row 1 gets the names Col1 to Col6, which the lines below
             ' overwrite.
@@ -474,10 +477,11 @@ Partial Public Class ItemwiseSerialsForm
 
             headerrange.Dispose()
             excelworksheet.Dispose()
-            excelworkbook.Dispose()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            excelworkbook.Dispose()
         End Try
         Me.Cursor = Cursors.Default
     End Sub
