@@ -184,6 +184,9 @@ Public Class KitchenEditForm
                     Try
                         transaction.Rollback()
                     Catch exRollback As Exception
+                        If con.State = ConnectionState.Open Then
+                            con.Close()
+                        End If
                         DatabaseLogging.LogEvent(exRollback.ToString.Substring(0, 250), "Error", "Kitchen Edit RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
