@@ -97,6 +97,7 @@ Public Class KotPrintForm
             Dim lId As String = String.Empty
             Dim strquery As String = String.Empty
             Dim objKoTID As String = String.Empty
+            objKitchener.Rows.Clear()
             cn.Open()
             Dim tra As SqlCeTransaction
             tra = cn.BeginTransaction
@@ -496,6 +497,8 @@ Public Class KotPrintForm
                 If sPrnName = String.Empty Then
                     If My.Forms.DashboardForm.KotPrinter = String.Empty Then
                         MessageBox.Show("Oops!! It seems that you are yet to configure printer for KoT.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        myPdfViewer.Dispose()
+                        stream.Dispose()
                         Exit Sub
                     Else
                         setting.PrinterName = My.Forms.DashboardForm.KotPrinter
@@ -530,6 +533,8 @@ Public Class KotPrintForm
                                     "1. Check whether printer (driver) is installed or not." & System.Environment.NewLine & _
                                     "2. Check printer configuration in 'General Settings'" & System.Environment.NewLine & _
                                     "3. Check for missing or corrupted files.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    myPdfViewer.Dispose()
+                    stream.Dispose()
                     Exit Sub
                 End Try
             Next
