@@ -169,6 +169,10 @@ Partial Public Class LedgerReportForm
         If IsBusy = True Then Close() : IsBusy = False : Exit Sub
 
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            NoRecordsImage.Visible = True : ResultsGrid.Visible = False : TotalLabel2.Text = String.Empty
+            MessageBox.Show(e.Error.Message, "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
+        End If
         If LedgerTable.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True : ResultsGrid.Visible = False
         Else : NoRecordsImage.Visible = False : ResultsGrid.Visible = True
