@@ -81,7 +81,7 @@ Partial Public Class LedgerReportForm
 
         Dim debitval As Decimal = 0
 
-        Dim sql3 = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
+        Dim sql3 = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
         Dim cmd3 As New SqlCeCommand(sql3, SQLConnect)
 
         'Search Parameters
@@ -102,7 +102,7 @@ Partial Public Class LedgerReportForm
 
         Dim creditval As Decimal = 0
 
-        Dim sql4 = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
+        Dim sql4 = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
         Dim cmd4 As New SqlCeCommand(sql4, SQLConnect)
 
         'Search Parameters
@@ -183,7 +183,7 @@ Partial Public Class LedgerReportForm
             dataRows1(3) = balance.ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN"))
             dataRows1(2) = DBNull.Value
         End If
-        dataRo(4) = ""
+        dataRows1(4) = ""
         LedgerTable.Rows.Add(dataRows1)
 
         ' A positive total is a credit balance and a negative one is a debit balance.
