@@ -127,7 +127,6 @@ Partial Public Class LedgerReportForm
                 Else
                     actiontype = InvoicePrinter2.HandleReportAction(usr, exportpath, fileName, exporttimerpath, reportviewer, "", "")
                 End If
-                reportviewer.Dispose()
 
                 Me.Cursor = Cursors.Default
                 ' Only EXPORT gets a success message. Print and email finish without one, and
@@ -142,6 +141,8 @@ Partial Public Class LedgerReportForm
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                reportviewer.Dispose()
             End Try
         Else
             MessageBox.Show("No data available for print or export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -153,7 +154,7 @@ Partial Public Class LedgerReportForm
             Dim confirm As DialogResult = MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, System.Windows.Forms.MessageBoxDefaultButton.Button2)
             If confirm <> DialogResult.No Then
                 Try
-                    Dim pxl As EP.ExcelPackage = New EP.ExcelPackage()
+                    Using pxl As EP.ExcelPackage = New EP.ExcelPackage()
                     Dim ws As EP.ExcelWorksheet = pxl.Workbook.Worksheets.Add("Ledger")
                     ' With a header row at A1, data rows run from row 2 to Rows.Count + 1. With 10
                     ' rows, data fills rows 2 to 11.
@@ -201,6 +202,7 @@ Partial Public Class LedgerReportForm
                         Process.Start(excelSaver.FileName)
                     End If
                     Me.Cursor = Cursors.Default
+                    End Using
                 Catch ex As Exception
                     Me.Cursor = Cursors.Default
                     MessageBox.Show("Something Wrong Happened!! Try Again." + Environment.NewLine + Environment.NewLine + "Possible reasons :" + Environment.NewLine + "1. Microsoft Office installation may be corrupt." + Environment.NewLine + "2. Windows installation registry may be corrupt." + Environment.NewLine + "3. Relevant dll files missing." + Environment.NewLine + Environment.NewLine + "If issue persists, you may contact technical support for assistance.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
