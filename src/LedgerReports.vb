@@ -19,6 +19,7 @@ Public Class LedgerReports
         DT.Columns.Add("AcName", GetType(String))
         DT.Columns.Add("Amount", GetType(Decimal))
         CB.Open()
+        Try
         Dim DT3 As New DataTable()
         Dim CmdStr As String = "SELECT LoanAcId, LoanAcName from LoanAccountMaster"
         Using Cmd As New SqlCeCommand(CmdStr, CB)
@@ -61,7 +62,9 @@ Public Class LedgerReports
             ' Fully repaid or overpaid loans are left out rather than shown as zero or negative.
             If Amt > 0 Then DT.Rows.Add(DR3.Item("LoanAcName").ToString, Amt)
         Next
-        CB.Close()
+        Finally
+            CB.Close()
+        End Try
         Return DT
     End Function
     ''' <summary>
@@ -72,6 +75,7 @@ Public Class LedgerReports
         DT.Columns.Add("AcName", GetType(String))
         DT.Columns.Add("Amount", GetType(Decimal))
         CB.Open()
+        Try
         Dim DT3 As New DataTable()
         Dim CmdStr As String = "SELECT CapitalAcId, CapitalAcName from CapitalAcMaster"
         Using Cmd As New SqlCeCommand(CmdStr, CB)
@@ -117,7 +121,9 @@ Public Class LedgerReports
             ' A zero or negative capital balance adds no row.
             If Amt > 0 Then DT.Rows.Add(DR3.Item("CapitalAcName").ToString, Amt)
         Next
-        CB.Close()
+        Finally
+            CB.Close()
+        End Try
         Return DT
     End Function
     ''' <summary>
@@ -141,6 +147,7 @@ Public Class LedgerReports
         ' The shared connection stays open until every query below has run. Nothing may leave the
         ' method between here and the Close without closing it.
         CB.Open()
+        Try
 
         'Get OB Salable Outputs
         CmdStr = "Select SUM(CGSTAmt) as CGST, SUM(SGSTAmt) as SGST, SUM(IGSTAmt) as IGST, SUM(CessAmt) as Cess, SUM(TCSAmt) as TCS from SaleInvoices where Deleted = 0 and TranDate <= @ToDate and InvoiceType = @Type"
@@ -353,7 +360,9 @@ Public Class LedgerReports
             End Using
         End Using
 
-        CB.Close()
+        Finally
+            CB.Close()
+        End Try
 
         'CGST
         If OBCGST > 0 Then
