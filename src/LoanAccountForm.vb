@@ -138,7 +138,7 @@ Public Class LoanAccountForm
 
     Private Sub CategoryGrid_CellMouseLeave(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles CategoryGrid.CellMouseLeave
         ' Before any click, leaving a row keeps the first-row highlight.
-        If PrimaryBind = False Then
+        If PrimaryBind = False AndAlso e.RowIndex >= 0 Then
             CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.White
             CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.FromArgb(0, 100, 200)
             CategoryGrid.Cursor = Cursors.Default
