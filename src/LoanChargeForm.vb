@@ -175,6 +175,7 @@ Public Class LoanChargeForm
                     Try
                         trans.Rollback()
                     Catch ex2 As Exception
+                        If connctn.State = ConnectionState.Open Then connctn.Close()
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "LCharge 1 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
