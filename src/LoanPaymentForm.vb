@@ -297,6 +297,6 @@ Public Class LoanPaymentForm
         ' Val reads the leading numeric part and returns 0 for empty text, so a blank interest
         ' still gives a total. For example, "100.50" and "20" give "120.5". Val always treats "."
         ' as the decimal separator, whatever the culture.
-        TotalTextBox.Text = CStr(Val(PrincipalTextBox.Text) + Val(InterestTextBox.Text))
+        TotalTextBox.Text = (Val(PrincipalTextBox.Text) + Val(InterestTextBox.Text)).ToString(System.Globalization.CultureInfo.InvariantCulture)
     End Sub
 End Class
