@@ -65,6 +65,12 @@ Public Class LocationMasterForm
 
         LoadingPicture.Visible = False
 
+        ' A failed query is reported instead of being shown as an empty list.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         ' An empty result shows the no-records picture in place of the grid.
         If DataTableLoadGridView.Rows.Count <= 0 Then
             NoRecordsPicture.Visible = True
@@ -236,18 +242,23 @@ Public Class LocationMasterForm
 
         Dim Command As SqlCeCommand = New SqlCeCommand(Sql, SqlCon)
         Command.Parameters.AddWithValue("LocationName", LocationName)
-        Dim DataReader As SqlCeDataReader
+        Dim DataReader As SqlCeDataReader = Nothing
 
-        DataReader = Command.ExecuteReader
-        If DataReader.Read Then
-            DataReader.Close()
-            SqlCon.Close()
-            Return True
-        Else
-            DataReader.Close()
-            SqlCon.Close()
-            Return False
-        End If
+        Try
+            DataReader = Command.ExecuteReader
+            If DataReader.Read Then
+                DataReader.Close()
+                SqlCon.Close()
+                Return True
+            Else
+                DataReader.Close()
+                SqlCon.Close()
+                Return False
+            End If
+        Finally
+            If DataReader IsNot Nothing AndAlso Not DataReader.IsClosed Then DataReader.Close()
+            If SqlCon.State = ConnectionState.Open Then SqlCon.Close()
+        End Try
 
     End Function
 
@@ -444,6 +455,9 @@ Public Class LocationMasterForm
     ''' fields intact.
     ''' </summary>
     Private Sub LocationMasterForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+
+        ' A repeated close after a load has finished finds the memory already cleared.
+        If finalstring Is Nothing Then Exit Sub
 
         'Purpose IF Data had added and NOT SAVED
         finalstring.Clear()
