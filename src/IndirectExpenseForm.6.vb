@@ -55,11 +55,9 @@ Partial Public Class IndirectExpenseForm
 
             If Trim(StateCombo.Text) = "" Then
                 is_save_execute = True
-                If Trim(StateCombo.Text) = "" Then
-                    StateErrorIcon.Visible = True
-                Else
-                    StateErrorIcon.Visible = False
-                End If
+                StateErrorIcon.Visible = True
+            Else
+                StateErrorIcon.Visible = False
             End If
 
             If Trim(VendorCombo.Text) = "" Then
