@@ -441,6 +441,12 @@ Public Class ExpenseReportForm
             Exit Sub
         End If
 
+        If e.Error IsNot Nothing Then
+            LoadingPictureBox.Visible = False
+            NoRecordsPictureBox.Visible = True
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         LoadingPictureBox.Visible = False
 
@@ -664,7 +670,8 @@ Public Class ExpenseReportForm
         MonthTabText.ForeColor = Color.Black
         CategoryTabText.BackColor = Color.FromArgb(25, 118, 210)
         CategoryTabText.ForeColor = Color.White
-        drawexpensetypewises()
+        ' A running search draws the chart for the chosen view when it completes.
+        If Not SearchBackgroundWorker.IsBusy Then drawexpensetypewises()
     End Sub
     Private Sub MonthTabText_Click(sender As Object, e As EventArgs) Handles MonthTabText.Click
         sortorderExpenseTypeGraph = "2"
@@ -672,7 +679,7 @@ Public Class ExpenseReportForm
         CategoryTabText.ForeColor = Color.Black
         MonthTabText.BackColor = Color.FromArgb(25, 118, 210)
         MonthTabText.ForeColor = Color.White
-        drawexpensetypewises()
+        If Not SearchBackgroundWorker.IsBusy Then drawexpensetypewises()
     End Sub
     Private Sub TodayButtonLabel_Click(sender As Object, e As EventArgs) Handles TodayButtonLabel.Click
         FromDatePicker.Value = Now
@@ -724,6 +731,10 @@ Public Class ExpenseReportForm
         exportandprintpdf("EMAIL")
     End Sub
     Private Sub exportandprintpdf(mode As String)
+        If SearchBackgroundWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
         ' The check uses dt1, but the report is fed from dt4, which is built from the same rows.
         If dt1.Rows.Count <= 0 Then
             MessageBox.Show("No data available for print or export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -794,6 +805,10 @@ Public Class ExpenseReportForm
             Exit Sub
         End If
 
+        If SearchBackgroundWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
         If dt4.Rows.Count <= 0 Then
             MessageBox.Show("No data available for export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
