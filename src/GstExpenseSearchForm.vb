@@ -32,6 +32,8 @@ Public Class GstExpenseSearchForm
     Private Todate As Date
 
     Dim Exportflag As Boolean = False
+    ' DeleteExpense sets this once its transaction has committed.
+    Dim LastDeleteDone As Boolean = False
 
     Private Sub GstExpenseSearchForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         'Form Icon...
@@ -189,6 +191,13 @@ Public Class GstExpenseSearchForm
             Exit Sub
         End If
 
+        If e.Error IsNot Nothing Then
+            LoadingImage.Visible = False
+            AddHandler SelectCheckBox.CheckedChanged, AddressOf SelectCheckBox_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         LoadingImage.Visible = False
         ' Column 11 is TotalAmount. Its "c" format with en-IN uses Indian digit grouping, so
         ' 123456.5 shows as 1,23,456.50 with the rupee symbol.
@@ -239,6 +248,7 @@ Public Class GstExpenseSearchForm
             ' Detached so clearing the checkbox does not untick every row through SelectAllToggle.
             RemoveHandler SelectCheckBox.CheckedChanged, AddressOf SelectCheckBox_CheckedChanged
             SelectCheckBox.Checked = False
+            AllMarked = False
 
             '--- Filter Grid Dates ---
             Fromdate = FromDatePicker.Value.Date
@@ -331,6 +341,8 @@ Public Class GstExpenseSearchForm
 
     Private Sub GstExpenseSearchForm_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
 
+        ' A close held back behind a running load comes here again once the load ends.
+        If LoadWorker.IsBusy Then Exit Sub
         'Clean up data table...
         LoadDt = Nothing
         MyBase.Dispose()
@@ -383,6 +395,7 @@ Public Class GstExpenseSearchForm
     End Sub
 
     Private Sub DeleteExpense(ByVal expenseId As String, ByVal supplierName As String, ByVal ShowMsg As Boolean)
+        LastDeleteDone = False
 
         ' Checked here because the Delete key and the Delete menu reach this method without
         ' checking first.
@@ -408,6 +421,8 @@ Public Class GstExpenseSearchForm
         '-- Perform Delete --
         Dim TranId As String = expenseId
         'Begin Transaction....
+        ' A failed earlier delete may have left the connection open with its transaction.
+        If CN.State = ConnectionState.Open Then CN.Close()
         CN.Open()
         ' Every delete step runs inside this one transaction. A failing step rolls back and exits,
         ' so an expense goes together with its particulars, subtotals, ledger entries and
@@ -610,6 +625,7 @@ Public Class GstExpenseSearchForm
 
         'Commit the transaction...
         tran.Commit(CommitMode.Immediate)
+        LastDeleteDone = True
         If CN.State = ConnectionState.Open Then
             CN.Close()
         End If
@@ -820,6 +836,7 @@ Public Class GstExpenseSearchForm
         ExpenseGrid.ClearSelection()
 
         Dim SelectCount As Integer = 0
+        Dim DeletedCount As Integer = 0
         Dim SelectedId As String = String.Empty
         For Each row As DataGridViewRow In ExpenseGrid.Rows
             ' A checkbox cell that was never touched holds Nothing, which converts to False and
@@ -830,11 +847,12 @@ Public Class GstExpenseSearchForm
                 ' the same data until the single reload after the loop.
                 DeleteExpense(SelectedId, row.Cells(6).Value.ToString, False)
                 SelectCount += 1
+                If LastDeleteDone Then DeletedCount += 1
             End If
         Next
 
         If SelectCount > 0 Then
-            MessageBox.Show(SelectCount & " expense(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(DeletedCount & " expense(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ReloadExpenses()
         Else
             MessageBox.Show("Oops!! Please select records first before executing this command.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Warning)
