@@ -110,7 +110,7 @@ Partial Public Class IndirectExpenseForm
             ' Every payment mode change clears TransactionIdBox, so the mode must be selected
             ' before the reference is loaded on the next line. Reversing the two would wipe the
             ' stored reference.
-            If Not R.Item("PaymentMode") Is DBNull.Value Then PaymentModeCombo.SelectedItem = R.Item("PaymentMode").ToString
+            If Not R.Item("PaymentMode") Is DBNull.Value Then PaymentModeCombo.SelectedItem = If(R.Item("PaymentMode").ToString = "Card", "Card Payment", R.Item("PaymentMode").ToString)
             If Not R.Item("PaymentRef") Is DBNull.Value Then TransactionIdBox.Text = R.Item("PaymentRef").ToString
             If Not R.Item("Amount") Is DBNull.Value Then PaidAmountBox.Text = R.Item("Amount").ToString
         End If

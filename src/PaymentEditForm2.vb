@@ -74,11 +74,12 @@ Public Class PaymentEditForm2
             If Not dr("Amount") Is DBNull.Value Then
                 AmountTextBox.Text = AppUtilities.FormatAmount(CDec(dr("Amount").ToString()))
             End If
+            ' The mode goes first: choosing it clears the reference.
+            If Not dr("PaymentMode") Is DBNull.Value Then
+                PaymentModeComboBox.SelectedItem = If(dr("PaymentMode").ToString() = "Card", "Card Payment", dr("PaymentMode").ToString())
+            End If
             If Not dr("PaymentRef") Is DBNull.Value Then
                 TransactionIdTextBox.Text = dr("PaymentRef").ToString()
-            End If
-            If Not dr("PaymentMode") Is DBNull.Value Then
-                PaymentModeComboBox.SelectedItem = dr("PaymentMode").ToString()
             End If
             If Not dr("Remarks") Is DBNull.Value Then
                 RemarksTextBox.Text = dr("Remarks").ToString()

@@ -102,7 +102,7 @@ Partial Public Class PurchaseEntryForm
                 PaidAmountTextBox.Enabled = False
             End If
             If reader.Item("PaymentMode") IsNot DBNull.Value Then
-                PaymentModeComboBox.SelectedItem = reader.Item("PaymentMode").ToString
+                PaymentModeComboBox.SelectedItem = If(reader.Item("PaymentMode").ToString = "Card", "Card Payment", reader.Item("PaymentMode").ToString)
                 PaymentModeComboBox.Enabled = False
             End If
         End If

@@ -316,7 +316,7 @@ Partial Public Class PurchaseEntryForm
         paymentCommand.Parameters.AddWithValue("Id", purchaseKey)
         reader = paymentCommand.ExecuteReader()
         If reader.Read Then
-            If reader("PaymentMode") IsNot DBNull.Value Then PaymentModeComboBox.SelectedItem = reader("PaymentMode").ToString
+            If reader("PaymentMode") IsNot DBNull.Value Then PaymentModeComboBox.SelectedItem = If(reader("PaymentMode").ToString = "Card", "Card Payment", reader("PaymentMode").ToString)
             If reader("PaymentRef") IsNot DBNull.Value Then TransactionIdTextBox.Text = reader("PaymentRef").ToString
             If reader("Amount") IsNot DBNull.Value Then PaidAmountTextBox.Text = reader("Amount").ToString
             If reader("Id") IsNot DBNull.Value Then _paymentId = reader("Id").ToString

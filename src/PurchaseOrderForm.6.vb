@@ -632,7 +632,7 @@ Partial Public Class PurchaseOrderForm
         ' Only the first payment row for the order is shown.
         If DRD.Read Then
             If Not DRD.Item("PaymentMode") Is System.DBNull.Value Then
-                PaymentModeCombo.SelectedItem = DRD.Item("PaymentMode").ToString
+                PaymentModeCombo.SelectedItem = If(DRD.Item("PaymentMode").ToString = "Card", "Card Payment", DRD.Item("PaymentMode").ToString)
             End If
 
             If Not DRD.Item("PaymentRef") Is System.DBNull.Value Then

@@ -247,7 +247,7 @@ Partial Public Class PurchaseReturnForm
         reader = paymentCommand.ExecuteReader
         If reader.Read Then
             If reader("PaymentMode") IsNot DBNull.Value Then
-                PayModeCombo.SelectedItem = reader("PaymentMode").ToString
+                PayModeCombo.SelectedItem = If(reader("PaymentMode").ToString = "Card", "Card Payment", reader("PaymentMode").ToString)
             End If
             If reader("PaymentRef") IsNot DBNull.Value Then
                 TransactionIdBox.Text = reader("PaymentRef").ToString

@@ -288,12 +288,13 @@ Partial Public Class SaleReturnForm
                 _paymentAmount = Val(dr("Amount"))
             End If
 
-            If Not dr("PaymentRef") Is DBNull.Value Then
-                TransactionIdTextBox.Text = dr("PaymentRef").ToString
+            ' The mode goes first: choosing it clears the reference.
+            If Not dr("PaymentMode") Is DBNull.Value Then
+                PaymentModeComboBox.SelectedItem = If(dr("PaymentMode").ToString = "Card", "Card Payment", dr("PaymentMode").ToString)
             End If
 
-            If Not dr("PaymentMode") Is DBNull.Value Then
-                PaymentModeComboBox.SelectedItem = dr("PaymentMode").ToString
+            If Not dr("PaymentRef") Is DBNull.Value Then
+                TransactionIdTextBox.Text = dr("PaymentRef").ToString
             End If
 
         End If
