@@ -236,6 +236,22 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub EditingACardPaymentShowsItsModeAndReference()
+        Exec("INSERT INTO PaymentRegister (TranDate, Amount, PaymentMode, PaymentRef, AccountType, FullName, Deleted) VALUES (@p0, 300, 'Card', '54321', 'CLIENT', 'Card Payer', 0)", Now.Date)
+        Using dlg As New Dialogs("Yes")
+            Try
+                My.Forms.DashboardForm.DocumentNumber = Scalar("Select Max(Id) from PaymentRegister where FullName = 'Card Payer'").ToString()
+                My.Forms.EditPaymentForm.Show(program.Dashboard)
+                Dim f = My.Forms.EditPaymentForm
+                Assert.Equal("Card Payment", f.PaymentModeCombo.SelectedItem)
+                Assert.Equal("54321", f.TransactionIdBox.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DeletingAnInvoiceFromTheCustomerAccountRemovesEachOfItsPaymentsLedgerEntries()
         Dim id = NewCustomer("Cust SAL43", "9876500043")
         Exec("INSERT INTO SaleInvoices (InvoiceType, InvoiceNo, TranDate, AccountId, AccountType, SubTotalAmount, TotalAmount, Deleted) VALUES ('Invoice', 'SAL43', @p0, @p1, 'CLIENT', 300, 300, 0)", Now.Date, id)
