@@ -589,8 +589,9 @@ Partial Public Class InvoiceForm
         ' The shared document type and number must be set before the dialog opens modally.
         DashboardForm.DocumentType = "INVOICE"
         DashboardForm.DocumentNumber = _documentNumber
-        Dim reminderDialog As New ReminderForm
-        reminderDialog.ShowDialog()
+        Using reminderDialog As New ReminderForm
+            reminderDialog.ShowDialog()
+        End Using
     End Sub
     Private Sub ConfirmDiscardOnClose(sender As Object, e As CancelEventArgs) Handles Me.Closing
         ' A credit sale skips the discard prompt once and resets the flag, so the next close
