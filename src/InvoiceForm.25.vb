@@ -96,11 +96,7 @@ Partial Public Class InvoiceForm
                     finalpri = AppUtilities.FormatAmount(Decimal.Round(gp, 2))
                 End If
 
-                If discountInput = 0 Then
-                    pri = gg2
-                Else
-                    pri = Decimal.Round(CDec(Val(gg2) - (discountInput)), 2)
-                End If
+                pri = gg2
 
                 _itemsTable.Rows(rowIndex).Item("DiscountPercent") = 0
 
@@ -143,6 +139,8 @@ Partial Public Class InvoiceForm
 
                     End If
 
+                    pri = Decimal.Round(CDec(Val(gg2) - Val(gg2) * Val(disp) / 100), 2)
+                    _itemsTable.Rows(rowIndex).Item("FinalSalePrice") = pri
                     _itemsTable.Rows(rowIndex).Item("DiscountPercent") = disp
                     _itemsTable.Rows(rowIndex).Item("TotalPrice") = finalpri
                     rowIndex += 1
