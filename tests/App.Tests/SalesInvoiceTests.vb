@@ -129,6 +129,41 @@ Public Class SalesInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub ProfessionalInvoiceGivesFreeUnitsForWholeSetsOnly()
+        Dim item = NewItem(100)
+        Scalar("Insert into DiscountSchemes (TranDate, StartDate, EndDate, SchemeType, SchemeName, QtySymbol, Qty, FreeQty, DiscountValue, ApplyTo, Remarks) values (@p0, @p0, @p1, 'Buy X Get X Free', @p2, '=', '2', '1', '', 'All', '')", Now.Date, Now.Date.AddDays(10), item)
+        Scalar("Insert into SchemeMappedItems (SchemeId, ItemId) select S.Id, P.Id from DiscountSchemes S, ProductMaster P where S.SchemeName = @p0 and P.ProductName = @p0", item)
+        Using New Dialogs("Yes")
+            Try
+                Dim inv = AddToProfessionalInvoice(item, "5")
+                ' Buy 2 get 1: five units hold one whole set, so one unit of five is free.
+                Assert.Equal(400D, CDec(inv._itemsTable.Rows(0)("TotalPrice")))
+            Finally
+                program.Dashboard.BusinessType = "General"
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProfessionalInvoiceRemovesTheLineSelectedInASortedGrid()
+        Dim first = NewItem(), second = NewItem()
+        Using New Dialogs("Yes")
+            Try
+                AddToProfessionalInvoice(first, "1")
+                Dim inv = AddToProfessionalInvoice(second, "1")
+                inv.ItemsGridView.Sort(inv.ItemsGridView.Columns("SNo"), ComponentModel.ListSortDirection.Descending)
+                inv.ItemsGridView.CurrentCell = inv.ItemsGridView.Rows(0).Cells("SNo")
+                Raise(inv.ItemsGridView, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+                Assert.Equal(first, CStr(inv._itemsTable.Rows.Cast(Of DataRow)().Single()("ItemName")), ignoreCase:=True)
+            Finally
+                program.Dashboard.BusinessType = "General"
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub InvoiceListMarksPaidPrintsClonesAndDeletesAnInvoice()
         Dim item = NewItem()
         Using dlg As New Dialogs("Yes")
@@ -375,6 +410,20 @@ Public Class SalesInvoiceTests
         inv.QuantityTextBox.Text = qty
         inv.AddButton.PerformClick()
         inv.StateComboBox.SelectedIndex = inv.StateComboBox.FindStringExact("Delhi")
+        Return inv
+    End Function
+
+    ''' <summary>Opens the professional invoice from the main window's menu (or keeps it open) and adds the item through the item box's suggestion list.</summary>
+    Private Function AddToProfessionalInvoice(item As String, qty As String) As InvoiceForm
+        program.Dashboard.BusinessType = "Professional"
+        program.Dashboard.MenuItem262.PerformClick()
+        Dim inv = My.Forms.InvoiceForm
+        Assert.True(inv.Visible)
+        inv.ItemTextBox.Text = item
+        inv.ItemsListBox.SelectedIndex = 0
+        Raise(inv.ItemsListBox, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        inv.QtyTextBox.Text = qty
+        inv.AddButton.PerformClick()
         Return inv
     End Function
 
