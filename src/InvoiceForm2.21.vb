@@ -308,7 +308,8 @@ Partial Public Class InvoiceForm2
                 cmd.CommandText = "Select @@IDENTITY"
                 tranid = Convert.ToInt32(cmd.ExecuteScalar)
             Catch ex As Exception
-                ' If the rollback itself fails, that error is logged and the method exits at once.
+                ' If the rollback itself fails, that error is logged, the connection is closed and
+                ' the method exits at once.
                 Try
                     transaction.Rollback()
                 Catch ex2 As Exception
@@ -316,6 +317,9 @@ Partial Public Class InvoiceForm2
                     'CATCH BLOCK EXCEPTION AND LOG FILE
                     DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Hold Save 1 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    If _sqlConnection.State = ConnectionState.Open Then
+                        _sqlConnection.Close()
+                    End If
                     Exit Sub
                 End Try
                 If _sqlConnection.State = ConnectionState.Open Then
