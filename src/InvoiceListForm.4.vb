@@ -5,6 +5,7 @@ Partial Public Class InvoiceListForm
 
   Dim _exportRestricted As Boolean
   Dim _allSelected As Boolean
+  Dim _markPaidFailed As Boolean
 
   Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
@@ -189,12 +190,17 @@ Partial Public Class InvoiceListForm
               transaction.Rollback()
             Catch rollbackEx As Exception
               DatabaseLogging.LogEvent(rollbackEx.ToString.Substring(0, 250), "Error", "Mark Invoice 1 RB")
+              If _connection.State = ConnectionState.Open Then
+                _connection.Close()
+              End If
+              _markPaidFailed = True
               MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
               Exit Sub
             End Try
             If _connection.State = ConnectionState.Open Then
               _connection.Close()
             End If
+            _markPaidFailed = True
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Mark Invoice 1")
             Exit Sub
@@ -202,7 +208,15 @@ Partial Public Class InvoiceListForm
         End Using
       End Using
       ' CommitMode.Immediate writes the commit to disk before returning.
-      transaction.Commit(CommitMode.Immediate)
+      Try
+        transaction.Commit(CommitMode.Immediate)
+      Catch ex As Exception
+        _connection.Close()
+        _markPaidFailed = True
+        MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        DatabaseLogging.LogEvent(ex.ToString.Substring(0, Math.Min(250, ex.ToString.Length)), "Error", "Mark Invoice 2")
+        Exit Sub
+      End Try
       If _connection.State = ConnectionState.Open Then
         _connection.Close()
       End If
@@ -408,8 +422,9 @@ Partial Public Class InvoiceListForm
 
           If Convert.ToBoolean(row.Cells(0).Value) Then
             invoiceId = row.Cells(11).Value.ToString
+            _markPaidFailed = False
             MarkInvoicePaid(invoiceId, row.Cells(5).Value.ToString, False)
-            count += 1
+            If Not _markPaidFailed Then count += 1
           End If
 
         Next
