@@ -66,10 +66,10 @@ Module InvoiceService
             Return True
         End If
 
-        ' An exception from one quotation ends the loop, and the remaining quotations wait for the
-        ' next run. True is returned either way.
-        Try
-            For Each dr As DataRow In dtRegister.Rows
+        ' An exception from one quotation is logged and its open transaction is dropped by closing
+        ' the connection; the remaining quotations still run. True is returned either way.
+        For Each dr As DataRow In dtRegister.Rows
+            Try
 
                 ' With no expiry date, Nothing is passed as a Date, which is Date.MinValue.
                 ' RecurringExpirySet False keeps that value out of the expiry check.
@@ -81,9 +81,11 @@ Module InvoiceService
                                                 True, dr!RecurringCycle.ToString, dr!RecurringCycleCompleted.ToString)
                 End If
 
-            Next
-        Catch ex As Exception
-        End Try
+            Catch ex As Exception
+                If sqlcn.State = ConnectionState.Open Then sqlcn.Close()
+                DatabaseLogging.LogEvent(ex.ToString.Substring(0, Math.Min(250, ex.ToString.Length)), "Error", "Recurring Invoice")
+            End Try
+        Next
 
         Return True
 
@@ -177,6 +179,7 @@ Module InvoiceService
                         End If
                         If Not IsDBNull(sqlRd.Item("AccountId")) Then
                             ClientAccountId = sqlRd.Item("AccountId").ToString
+                            ClientId = ClientAccountId
                             ' AccountType is set only when the quotation has an AccountId. A
                             ' non-empty ClientAccountId later controls the account columns,
                             ' loyalty points and the ledger debit.
@@ -343,7 +346,7 @@ Module InvoiceService
                         End If
                         If Not IsDBNull(sqlRd.Item("TaxInvIDResetDate")) Then RefIDResetDate = CDate(sqlRd.Item("TaxInvIDResetDate"))
 
-                        If Not IsDBNull(sqlRd.Item("TaxInvoiceSeq")) Or Not IsDBNull(sqlRd.Item("TaxInvoiceNoFormat")) Then
+                        If Not IsDBNull(sqlRd.Item("TaxInvoiceSeq")) AndAlso Not IsDBNull(sqlRd.Item("TaxInvoiceNoFormat")) Then
 
                             ' Both calls get the same stored sequence value, reset flag and reset
                             ' date. The number is built from the current value, and the value
@@ -375,7 +378,7 @@ Module InvoiceService
                         End If
                         If Not IsDBNull(sqlRd.Item("BillIDResetDate")) Then RefIDResetDate = CDate(sqlRd.Item("BillIDResetDate"))
 
-                        If Not IsDBNull(sqlRd.Item("BillSeq")) Or Not IsDBNull(sqlRd.Item("BillIDFormat")) Then
+                        If Not IsDBNull(sqlRd.Item("BillSeq")) AndAlso Not IsDBNull(sqlRd.Item("BillIDFormat")) Then
 
                             InvoiceNo = TemplateFormatter.ExpandTemplate(CStr(sqlRd.Item("BillSeq")), CStr(sqlRd.Item("BillIDFormat")), NeedRefReset, RefIDResetDate)
                             TrackerSerial = TemplateFormatter.IncrementCounter(CStr(sqlRd.Item("BillSeq")), NeedRefReset, RefIDResetDate)
@@ -402,7 +405,7 @@ Module InvoiceService
                         End If
 
 
-                        If Not IsDBNull(sqlRd.Item("InvoiceSeq")) Or Not IsDBNull(sqlRd.Item("InvoiceNoFormat")) Then
+                        If Not IsDBNull(sqlRd.Item("InvoiceSeq")) AndAlso Not IsDBNull(sqlRd.Item("InvoiceNoFormat")) Then
 
                             InvoiceNo = TemplateFormatter.ExpandTemplate(CStr(sqlRd.Item("InvoiceSeq")), CStr(sqlRd.Item("InvoiceNoFormat")), NeedRefReset, Now)
                             TrackerSerial = TemplateFormatter.IncrementCounter(CStr(sqlRd.Item("InvoiceSeq")), NeedRefReset, Now)
@@ -488,6 +491,7 @@ Module InvoiceService
         ' transaction.
         If InvoiceNo = "" Then
             sqlTrans.Rollback()
+            If sqlcn.State = ConnectionState.Open Then sqlcn.Close()
             Exit Sub
         End If
 
@@ -1019,8 +1023,7 @@ Module InvoiceService
 
             ' The next date is the following month on day DueFreq, built as an "MM/dd/yyyy" string
             ' with zero padding. Example: DueFreq 5 with the next month March gives "03/05/yyyy".
-            ' DueFreq must be a day that exists in that month, or ParseExact throws
-            ' FormatException.
+            ' A DueFreq past the month's last day gives that last day.
             Case "On Selected Day"
                 If (Val(DueFreq)) < 10 Then
 
@@ -1035,9 +1038,9 @@ Module InvoiceService
 
                     RecurringDate = RecurringDate.AddMonths(1)
                     If RecurringDate.Month < 10 Then
-                        RecurringDate = Date.ParseExact("0" & RecurringDate.Month & "/" & Val(DueFreq) & "/" & RecurringDate.Year, "MM/dd/yyyy", System.Globalization.CultureInfo.GetCultureInfo("en-US"))
+                        RecurringDate = Date.ParseExact("0" & RecurringDate.Month & "/" & Math.Min(Val(DueFreq), Date.DaysInMonth(RecurringDate.Year, RecurringDate.Month)) & "/" & RecurringDate.Year, "MM/dd/yyyy", System.Globalization.CultureInfo.GetCultureInfo("en-US"))
                     Else
-                        RecurringDate = Date.ParseExact(RecurringDate.Month & "/" & Val(DueFreq) & "/" & RecurringDate.Year, "MM/dd/yyyy", System.Globalization.CultureInfo.GetCultureInfo("en-US"))
+                        RecurringDate = Date.ParseExact(RecurringDate.Month & "/" & Math.Min(Val(DueFreq), Date.DaysInMonth(RecurringDate.Year, RecurringDate.Month)) & "/" & RecurringDate.Year, "MM/dd/yyyy", System.Globalization.CultureInfo.GetCultureInfo("en-US"))
                     End If
 
                 End If
@@ -1309,7 +1312,7 @@ Module InvoiceService
         Dim RewardPoints As String = "0"
 
         ' A blank minimum reads as 0, so any non-negative amount qualifies.
-        If TranAmount >= Val(gRewardMinInvValue) Then
+        If TranAmount >= Val(gRewardMinInvValue) AndAlso Val(gRewardGenerateAmount) <> 0 Then
 
             Dim tempRewardPoint As Decimal = TranAmount / Val(gRewardGenerateAmount)
             tempRewardPoint = tempRewardPoint * Val(gRewardGeneratePoint)
