@@ -1272,6 +1272,7 @@ Module InvoiceService
                                 End If
                             End If
                             dblBalRewardPoints = dblBalRewardPoints - Val(Dr!PointsEarned)
+                            If dblBalRewardPoints <= 0 Then Exit For
                         Next
                         dblBalPoints = dblPointsEarned - dblRedeemedPoints
                         dblBalPoints = dblBalPoints - dblExpiringPoints

@@ -671,6 +671,7 @@ Public Class PaymentForm2
                             End If
                         End If
                         tempRewardPoint2 = tempRewardPoint2 - Val(row("PointsEarned"))
+                        If tempRewardPoint2 <= 0 Then Exit For
                     Next
                     rewardCumulativePoint = (rewardEarned - rewardUsed)
                     rewardCumulativePoint = rewardCumulativePoint - rewardExpired
@@ -848,6 +849,7 @@ Public Class PaymentForm2
                             End If
                         End If
                         tempRewardPoint2 = tempRewardPoint2 - Val(row("PointsEarned"))
+                        If tempRewardPoint2 <= 0 Then Exit For
                     Next
                     clientCumulativeBal = (clientCumulativeEarned - clientCumulativeUsed)
                     clientCumulativeBal = clientCumulativeBal - clientCumulativeExpired
