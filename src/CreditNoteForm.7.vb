@@ -515,9 +515,9 @@ Partial Public Class CreditNoteForm
 
     Public Function CalculateRewardPoints(ByVal amount As Decimal) As String
         Dim result As String = "0"
-        ' No points apply unless the amount is above the minimum invoice value in GstinText.
-        ' MobileText must be non-zero, or the Decimal division throws.
-        If amount > Val(GstinText) Then
+        ' No points apply unless the amount is above the minimum invoice value in GstinText and
+        ' MobileText is non-zero.
+        If amount > Val(GstinText) AndAlso Val(MobileText) <> 0 Then
             Dim points As Decimal
             ' Example: amount 1000, MobileText 100, AddressText 1 gives 10 points.
             points = amount / Val(MobileText)

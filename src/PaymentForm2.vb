@@ -567,11 +567,11 @@ Public Class PaymentForm2
         ' Reward point calculator
         ' Based on RewardGeneratePoint, RewardGenerateAmount, RewardMinInvValue, RewardMaxPointsPerInvoice, RewardPointRoundOff
         Dim extraPoint As String = "0"
-        ' Below the minimum invoice value no points are earned and "0" is returned.
-        If CDbl(invTotal) < Val(rewardMinInvValue) Then
+        ' Below the minimum invoice value, or with no RewardGenerateAmount, no points are earned
+        ' and "0" is returned.
+        If CDbl(invTotal) < Val(rewardMinInvValue) OrElse Val(rewardGenerateAmount) = 0 Then
             Return extraPoint
         End If
-        ' Requires a non-zero RewardGenerateAmount, since the quotient is stored as Decimal.
         ' Example: amount 100, points 1, invoice 2,550 gives 25.5 points.
         Dim invModuloTotal As Decimal = invTotal / Val(rewardGenerateAmount)
         invModuloTotal = invModuloTotal * Val(rewardGeneratePoint)

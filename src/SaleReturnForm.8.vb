@@ -719,7 +719,7 @@ Partial Public Class SaleReturnForm
 
         Dim retPoint As String = "0"
 
-        If _TranAmt <= Val(_rewardMinInvValue) Then
+        If _TranAmt <= Val(_rewardMinInvValue) OrElse Val(_productCodeText) = 0 Then
             Return 0
         Else
 
