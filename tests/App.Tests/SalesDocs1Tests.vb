@@ -130,6 +130,20 @@ Public Class SalesDocs1Tests
     End Sub
 
     <Fact>
+    Public Sub RecurringInvoiceOnTheThirtyFirstIsMadeInAShorterMonth()
+        Try
+            Dim client = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+            Dim due As New Date(Now.Year - 1, 1, 31)
+            Scalar("Update QuotationRegister set isRecurring = 1, DueType = 'On Selected Day', DueFreq = '31', RecurringDate = @p1 where ClientName = @p0", client, due)
+            InvoiceService.ProcessRecurringQuotations()
+            Assert.Equal("1", Scalar("Select count(*) from SaleInvoices where ClientName = @p0", client))
+            Assert.Equal(due.AddMonths(1), CDate(Scalar("Select RecurringDate from QuotationRegister where ClientName = @p0", client)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DeliveryNoteFromTheMenuIsSavedAndPrinted()
         Try
             Dim client = NewDeliveryNote(NewProduct(), Sub(f)

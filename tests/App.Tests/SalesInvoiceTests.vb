@@ -205,6 +205,17 @@ Public Class SalesInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub PointsLeftInANewerEarningAreNotRaisedByAnOlderExpiredOne()
+        Dim client = "P" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Scalar("Insert into PointsEarned (TranDate, TranType, ClientID, PointsEarned, ExpiringOn) values (@p0, 'SALE', @p1, 50, @p2)", Now.Date.AddDays(-400), client, Now.Date.AddDays(-35))
+        Scalar("Insert into PointsEarned (TranDate, TranType, ClientID, PointsEarned, ExpiringOn) values (@p0, 'SALE', @p1, 100, @p2)", Now.Date, client, Now.Date.AddDays(365))
+        Scalar("Insert into SpentPoints (TranDate, ClientId, PointsUsed) values (@p0, @p1, 120)", Now.Date, client)
+        Using inv As New InvoiceForm2
+            Assert.Equal(30D, inv.GetAvailablePoints(client))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OpenedInvoiceShowsItsPaymentHistory()
         Dim item = NewItem()
         Dim paid As String = Nothing
