@@ -227,7 +227,7 @@ Partial Public Class LedgerReportForm
             closingRow(3) = Bal.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
             closingRow(2) = DBNull.Value
         End If
-        newRow(4) = ""
+        closingRow(4) = ""
         LedgerTable.Rows.Add(closingRow)
         ' TotalAmount keeps the signed Bal.
         TotalAmount = Bal
