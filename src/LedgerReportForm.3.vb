@@ -81,7 +81,7 @@ Partial Public Class LedgerReportForm
                 OB = Decimal.Zero
                 ' Opening Balance entries dated inside the period count toward the opening line
                 ' rather than appearing as transactions.
-                SQL = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
+                SQL = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
                 rCmd = New SqlCeCommand(SQL, SQLConnect)
                 rCmd.Parameters.AddWithValue("@AccountType", "CLIENT")
                 rCmd.Parameters.AddWithValue("@AccountId", ClientCode)
@@ -95,7 +95,7 @@ Partial Public Class LedgerReportForm
                 End If
                 rDr.Close()
                 OBC1 = Decimal.Zero
-                SQL = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
+                SQL = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
                 rCmd = New SqlCeCommand(SQL, SQLConnect)
                 rCmd.Parameters.AddWithValue("@AccountType", "CLIENT")
                 rCmd.Parameters.AddWithValue("@AccountId", ClientCode)

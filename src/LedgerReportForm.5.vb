@@ -88,7 +88,7 @@ Partial Public Class LedgerReportForm
 
         ' Opening Balance entries dated inside the period are folded into the opening row and left
         ' out of the item list below.
-        Query = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
+        Query = "SELECT Sum(DrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
 
         sqlcmd = New SqlCeCommand(Query, SQLConnect)
         sqlcmd.Parameters.AddWithValue("@AccountType", "SUPPLIER")
@@ -103,7 +103,7 @@ Partial Public Class LedgerReportForm
         End If
         reader.Close()
         Dim OpeningCr As Decimal = 0
-        Query = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
+        Query = "SELECT Sum(CrAmt) as Expr1 from AccountRegister WHERE Deleted = 0 and AccountType = @AccountType and AccountId = @AccountId and TranDate >= @From and TranDate <= @To and Description = 'Opening Balance'"
         sqlcmd = New SqlCeCommand(Query, SQLConnect)
         sqlcmd.Parameters.AddWithValue("@AccountType", "SUPPLIER")
         sqlcmd.Parameters.AddWithValue("@AccountId", ClientCode)
