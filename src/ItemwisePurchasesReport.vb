@@ -292,10 +292,11 @@ Public Class ItemwisePurchasesReport
             GroupId = String.Empty
             If Trim(GroupCombo.Text) <> "" Then
                 GroupId = BillingData.GetGroupIdByName(Trim(GroupCombo.Text))
-                ' In VB both an empty string and Nothing equal Nothing. After the message the id
-                ' is left empty, and DoWork treats that filter as not set.
+                ' In VB both an empty string and Nothing equal Nothing. An unknown name stops the
+                ' search after the message.
                 If GroupId = Nothing Then
                     MessageBox.Show("Select or enter valid group name")
+                    Exit Sub
                 End If
             End If
 
@@ -304,6 +305,7 @@ Public Class ItemwisePurchasesReport
                 BrandId = BillingData.GetBrandIdByName(Trim(BrandCombo.Text))
                 If BrandId = Nothing Then
                     MessageBox.Show("Select or enter valid brand name")
+                    Exit Sub
                 End If
             End If
 
@@ -312,6 +314,7 @@ Public Class ItemwisePurchasesReport
                 ItemId = BillingData.GetProductIdByName(Trim(ItemTextBox.Text))
                 If ItemId = Nothing Then
                     MessageBox.Show("Select or enter valid item name")
+                    Exit Sub
                 End If
             End If
 

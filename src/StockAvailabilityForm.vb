@@ -373,6 +373,7 @@ Public Class StockAvailabilityForm
             searchgroup = BillingData.GetGroupIdByName(Trim(GroupCombo.Text))
             If searchgroup = Nothing Then
                 MessageBox.Show("Select or enter valid group name")
+                Exit Sub
             End If
         End If
         searchbrand = String.Empty
@@ -380,6 +381,7 @@ Public Class StockAvailabilityForm
             searchbrand = BillingData.GetBrandIdByName(Trim(BrandCombo.Text))
             If searchbrand = Nothing Then
                 MessageBox.Show("Select or enter valid brand name")
+                Exit Sub
             End If
         End If
 

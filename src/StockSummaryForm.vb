@@ -357,15 +357,14 @@ Public Class StockSummaryForm
             If Trim(GroupComboBox.Text) <> "" Then
                 ReportGroupSearch = BillingData.GetGroupIdByName(Trim(GroupComboBox.Text))
                 ' In Visual Basic, comparing a string to Nothing is also true for "". An unmatched
-                ' name therefore leaves the filter empty, and the search goes on without it after
-                ' the message.
-                If ReportGroupSearch = Nothing Then MessageBox.Show("Select or enter valid group name")
+                ' name stops the search after the message.
+                If ReportGroupSearch = Nothing Then MessageBox.Show("Select or enter valid group name") : Exit Sub
             End If
 
             ReportBrandSearch = String.Empty
             If Trim(BrandComboBox.Text) <> "" Then
                 ReportBrandSearch = BillingData.GetBrandIdByName(Trim(BrandComboBox.Text))
-                If ReportBrandSearch = Nothing Then MessageBox.Show("Select or enter valid brand name")
+                If ReportBrandSearch = Nothing Then MessageBox.Show("Select or enter valid brand name") : Exit Sub
             End If
 
             ReportProductSearch = String.Empty
