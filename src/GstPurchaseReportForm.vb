@@ -317,7 +317,8 @@ Public Class GstPurchaseReportForm
                 ' Sheet columns are 1-based and follow the table after Id was removed, so column 4
                 ' is PurchaseDate.
                 sheet1.Column(4).Style.Numberformat.Format = "dd-MMM-yy"
-                sheet1.Column(5).Style.Numberformat.Format = "0.00"
+                sheet1.Column(6).Style.Numberformat.Format = "0.00"
+                sheet1.Column(12).Style.Numberformat.Format = "0.00"
                 sheet1.Column(7).Style.Numberformat.Format = "0.00"
                 sheet1.Column(8).Style.Numberformat.Format = "0.00"
                 sheet1.Column(9).Style.Numberformat.Format = "0.00"
@@ -406,7 +407,8 @@ Public Class GstPurchaseReportForm
                     sheet1.Cells("A1").LoadFromDataTable(dt, True)
 
                     sheet1.Column(4).Style.Numberformat.Format = "dd-MMM-yy"
-                    sheet1.Column(5).Style.Numberformat.Format = "0.00"
+                    sheet1.Column(6).Style.Numberformat.Format = "0.00"
+                    sheet1.Column(12).Style.Numberformat.Format = "0.00"
                     sheet1.Column(7).Style.Numberformat.Format = "0.00"
                     sheet1.Column(8).Style.Numberformat.Format = "0.00"
                     sheet1.Column(9).Style.Numberformat.Format = "0.00"
