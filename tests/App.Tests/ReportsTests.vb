@@ -201,6 +201,21 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
+    Public Sub InputOutputTaxNetPayableIsSalesTaxLessPurchaseTax()
+        Scalar("Insert into SaleInvoices (TranDate, InvoiceNo, InvoiceType, ClientName, SubTotalAmount, IGSTAmt, CessAmt, TotalAmount, AccountType, Deleted, DocTaxMethod, ClientState) values (@p0, @p1, 'GST', @p1, 1000, 180, 10, 1190, 'CASH', 0, '0', 'Andhra Pradesh')", Now.Date, "RI-" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Dim form = Open(Of InputOutputTaxReportForm)(program.Dashboard.MenuItem06)
+        Try
+            Idle(form)
+            Dim rows = form.DataGridView.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.DataBoundItem, DataRowView)).ToDictionary(Function(r) CStr(r("Description")))
+            Dim amount = Function(row As String, column As String) Decimal.Parse(CStr(rows(row)(column)), Globalization.CultureInfo.GetCultureInfo("en-IN"))
+            Assert.Equal(amount("SALES", "TotalTax") - amount("PURCHASES", "TotalTax"), amount("NET PAYABLE", "TotalTax"))
+            Assert.Equal(amount("SALES", "Cess") - amount("PURCHASES", "Cess"), amount("NET PAYABLE", "Cess"))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ChartOfAccountsPreviousYearEndsAfterItStarts()
         Dim form = Open(Of ChartOfAccountsReport)(program.Dashboard.TwentyNinthMenuItem)
         Try
