@@ -51,6 +51,7 @@ Partial Class DepartmentMasterForm
         Me.ContextMenu.SuspendLayout()
         CType(Me.LoadingPictureBox, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
+        Me.LoadWorker.WorkerSupportsCancellation = True
         '
         'ExistingDataGroupBox
         '

@@ -49,14 +49,18 @@ Public Class DepartmentMasterForm
 
     ''' <summary>
     ''' If a close was cancelled while loading, the close is issued again here. The worker is no
-    ''' longer busy, so FormClosing lets it through. The flag is reset in case the close is
-    ''' cancelled again by the discard prompt.
+    ''' longer busy, so FormClosing lets it through, and the form is enabled first, since Mono does
+    ''' not close a disabled form. The flag is reset in case the close is cancelled again by the
+    ''' discard prompt; the grid is then bound.
     ''' </summary>
     Private Sub BackgroundLoadGrid_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles LoadWorker.RunWorkerCompleted
         If IsFormClosing = True Then
+            Me.Enabled = True
             Me.Close()
             IsFormClosing = False
-            Exit Sub
+            If Me.IsDisposed OrElse Me.Visible = False Then
+                Exit Sub
+            End If
         End If
         If e.Error IsNot Nothing Then
             LoadingPictureBox.Visible = False

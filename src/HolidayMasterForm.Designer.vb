@@ -248,6 +248,7 @@ Partial Class HolidayMasterForm
         '
         'LoadGridWorker
         '
+        Me.LoadGridWorker.WorkerSupportsCancellation = True
         '
         'GridContextMenu
         '

@@ -64,12 +64,16 @@ Public Class HolidayMasterForm
     End Sub
     Private Sub LoadGridWorker_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles LoadGridWorker.RunWorkerCompleted
 
-        ' A close was deferred because the worker was busy, so the form closes now instead of
-        ' binding. The flag is cleared so a cancelled close does not repeat on the next load.
+        ' A close was deferred because the worker was busy, so the form, enabled again since Mono
+        ' does not close a disabled form, closes now. The flag is cleared so a cancelled close
+        ' does not repeat on the next load; if the close is cancelled, the grid is bound.
         If BackgroundWorkerWantsToClose Then
+            Me.Enabled = True
             Me.Close()
             BackgroundWorkerWantsToClose = False
-            Return
+            If Me.IsDisposed OrElse Me.Visible = False Then
+                Return
+            End If
         End If
         LoadingImage.Visible = False
         If e.Error IsNot Nothing Then
