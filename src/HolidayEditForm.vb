@@ -29,7 +29,9 @@ Public Class HolidayEditForm
         If HolidayMasterForm._selectedHolidayId <> String.Empty Then
             loadid(HolidayMasterForm._selectedHolidayId)
         Else
+            locbeforeval()
             Me.Close()
+            Exit Sub
         End If
 
         ' Snapshot taken after loadid so the loaded values become the baseline for the
