@@ -297,7 +297,7 @@ Partial Public Class DatabaseUpgradeForm2
                 Case 6
                     ' Trackers is not created here and must already exist. The numeric default
                     ' 1000 goes into an nvarchar column.
-                    CommandString = "ALTER TABLE Trackers ADD COLUMN BarcodeTrackId nvarchar(25) DEFAULT 1000 NULL"
+                    CommandString = "ALTER TABLE Trackers ADD BarcodeTrackId nvarchar(25) DEFAULT 1000 NULL"
                 Case 7
                     CommandString = "CREATE TABLE [PoSSettings] ([Id] int IDENTITY (1,1)  NOT NULL, [LDN] nvarchar(100)  NULL, [PrintDocType] bit DEFAULT 1 NULL, [PrintOperatorName] bit DEFAULT 1 NULL, [PrintTime] bit DEFAULT 1 NULL, [Active] bit DEFAULT 0 NULL, [CompanyName] nvarchar(100)  NULL, [IsCompanyNameBold] bit DEFAULT 1 NULL, [IsCompanyNameCenter] bit DEFAULT 1 NULL, [CompanyAddress] nvarchar(1000)  NULL, [IsCompanyAddressBold] bit DEFAULT 1 NULL, [IsCompanyAddressCenter] bit DEFAULT 1 NULL, [InvoiceTerms] nvarchar(2500)  NULL, [IsInvoiceTermsBold] bit DEFAULT 1 NULL, [IsInvoiceTermsCenter] bit DEFAULT 1 NULL, [FooterNote] nvarchar(250)  NULL , [IsFooterNoteBold] bit DEFAULT 1 NULL, [IsFooterNoteCenter] bit DEFAULT 1 NULL, [PrinterType] nvarchar(50)  NULL, [Config1] nvarchar(50)  NULL)"
                 Case 8
