@@ -304,12 +304,12 @@ Public Class CompanyInfoForm
                                     ' Saving writes back BackgroundImage, so an unchanged logo is
                                     ' re-stored from the copy loaded at the stored size.
                                     LogoPictureBox.BackgroundImage.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
-                                    Logobuffer = stream.GetBuffer()
+                                    Logobuffer = stream.ToArray()
                                 End If
                                 If NoSignatureLabel.Visible = False Then
                                     Dim stream As New MemoryStream()
                                     SignaturePictureBox.BackgroundImage.Save(stream, System.Drawing.Imaging.ImageFormat.Bmp)
-                                    Signaturebuffer = stream.GetBuffer()
+                                    Signaturebuffer = stream.ToArray()
                                 End If
 
                                 conn.Open()
