@@ -127,6 +127,20 @@ Public Class StaffStoreTests
     End Sub
 
     <Fact>
+    Public Sub HolidayDepartmentAndDesignationListsCloseWhileTheyLoad()
+        Try
+            ProgramFixture.Errors.Clear()
+            For Each item In {program.Dashboard.MenuItem13, program.Dashboard.MenuItem14, program.Dashboard.MenuItem15}
+                item.PerformClick()
+                CloseWindows({Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Visible)})
+            Next
+            Assert.Empty(ProgramFixture.Errors)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub StaffSalaryReportFindsAndExportsAStaffsSalary()
         Try
             Dim id = NewStaff()
