@@ -165,16 +165,18 @@ Public Class ImportCustomersForm
         ' thread.
         p_strFilePath = Trim(FilePathTextBox.Text)
 
-        'load data in excel
-        p_intRecordsInvalid = 0
-        p_intRecordsValid = 0
-        p_strAllErrors = String.Empty
-
-        'CLEAR THE STORED DATA TABLE TO LOAD DATA IN GRID
-        p_dtExcelData.Clear()
-
         ' A second preview while loading is refused, because both runs would fill the same table.
         If Not Me.LoadGridWorker.IsBusy Then
+            'load data in excel
+            p_intRecordsInvalid = 0
+            p_intRecordsValid = 0
+            p_strAllErrors = String.Empty
+
+            ' The grid is unbound while the worker fills the table; RunWorkerCompleted binds it again.
+            Me.PreviewGrid.DataSource = Nothing
+            'CLEAR THE STORED DATA TABLE TO LOAD DATA IN GRID
+            p_dtExcelData.Clear()
+
             Me.LoadingImage.Visible = True
             Me.NoRecordsImage.Visible = False
             Me.PreviewGrid.Visible = False
@@ -717,8 +719,8 @@ Public Class ImportCustomersForm
                 End If
                 If p_dataRow("CreditAllowed").ToString() = "Y" Then loc_bCreditAllowed = True
                 If p_dataRow("CreditLimit").ToString() <> "" Then
-                    ' Val keeps the leading numeric part, so "00500" is stored as "500".
-                    loc_strCreditLimit = CStr(Val(p_dataRow("CreditLimit").ToString()))
+                    ' The value is converted to a number, so "00500" is stored as "500".
+                    loc_strCreditLimit = CStr(CDbl(p_dataRow("CreditLimit").ToString()))
                 Else
                     loc_strCreditLimit = String.Empty
                 End If
@@ -726,12 +728,12 @@ Public Class ImportCustomersForm
                 ' absolute value, zero or positive becomes Cr. Example: "-1250.456" gives Dr
                 ' "1250.46". An empty cell gives "0" Cr.
                 If Not p_dataRow("OpeningBalance").ToString() = "" Then
-                    If Val(p_dataRow("OpeningBalance").ToString()) < 0 Then
+                    If CDbl(p_dataRow("OpeningBalance").ToString()) < 0 Then
                         loc_strOpBalType = "Dr"
-                        loc_strOpBalAmount = (Math.Round(Val(p_dataRow("OpeningBalance").ToString()) * -1, 2)).ToString
+                        loc_strOpBalAmount = (Math.Round(CDbl(p_dataRow("OpeningBalance").ToString()) * -1, 2)).ToString
                     Else
                         loc_strOpBalType = "Cr"
-                        loc_strOpBalAmount = (Math.Round(Val(p_dataRow("OpeningBalance").ToString()), 2)).ToString
+                        loc_strOpBalAmount = (Math.Round(CDbl(p_dataRow("OpeningBalance").ToString()), 2)).ToString
                     End If
                 Else
                     loc_strOpBalAmount = "0"
@@ -1097,6 +1099,7 @@ Public Class ImportCustomersForm
                     p_intRecordsUpdated = p_intRecordsUpdated + 1
                 End If
             Next
+            e.Result = True
 
         Catch ex As Exception
             MessageBox.Show("Something Wrong Happened While Importing Data!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -1112,8 +1115,10 @@ Public Class ImportCustomersForm
             Me.Close()
             p_bClosing = False
         Else
-            Me.ImportStatusLabel.Text = "Import process completed!!"
-            MessageBox.Show(String.Format("Customer(s) Imported Successfully !!", String.Empty), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If e.Error Is Nothing AndAlso CBool(e.Result) Then
+                Me.ImportStatusLabel.Text = "Import process completed!!"
+                MessageBox.Show(String.Format("Customer(s) Imported Successfully !!", String.Empty), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
             Me.StatusTimer.Enabled = False
             Me.Close()
         End If
