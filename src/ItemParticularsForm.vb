@@ -227,6 +227,10 @@ Public Class ItemParticularsForm
 
         If uom = "" Then
             UnitComboBox.BackColor = Color.LightSalmon
+            If validate Then
+                UnitComboBox.Focus()
+                validate = False
+            End If
         Else
             UnitComboBox.BackColor = System.Drawing.SystemColors.Window
         End If
@@ -492,6 +496,11 @@ Public Class ItemParticularsForm
         End If
         price = CDec(price - pricediscval)
         TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(price, 2))
+        If pricediscval > 0 Then
+            DiscountAmountTextBox.Text = AppUtilities.FormatAmount(Math.Round(CDec(pricediscval), 2))
+        Else
+            DiscountAmountTextBox.Text = ""
+        End If
     End Sub
 
     Private Sub DiscountPercentTextBox_TextChanged(sender As Object, e As EventArgs) Handles DiscountPercentTextBox.TextChanged
