@@ -1003,38 +1003,38 @@ Public Class ImportProductForm
             UoM = ROW("UoM").ToString()
             OpeningStock = ROW("OpeningStock").ToString()
             ' A blank cell gives Val 0. When the formatted amount is "0", the field is sent as
-            ' NULL.
-            OpeningStockValue = AppUtilities.FormatAmount(Val(ROW("OpeningStockValue").ToString()))
+            ' NULL. Thousands separators are dropped first, as Val stops at a comma.
+            OpeningStockValue = AppUtilities.FormatAmount(Val(ROW("OpeningStockValue").ToString().Replace(",", "")))
             If OpeningStockValue = "0" Then
                 OpeningStockValue = ""
             End If
 
-            PurchasePrice = AppUtilities.FormatAmount(Val(ROW("PurchasePrice").ToString()))
+            PurchasePrice = AppUtilities.FormatAmount(Val(ROW("PurchasePrice").ToString().Replace(",", "")))
             If PurchasePrice = "0" Then
                 PurchasePrice = ""
             End If
 
-            SalePrice = AppUtilities.FormatAmount(Val(ROW("SalePrice").ToString()))
+            SalePrice = AppUtilities.FormatAmount(Val(ROW("SalePrice").ToString().Replace(",", "")))
             If SalePrice = "0" Then
                 SalePrice = ""
             End If
 
-            SalePrice2 = AppUtilities.FormatAmount(Val(ROW("SalePrice2").ToString()))
+            SalePrice2 = AppUtilities.FormatAmount(Val(ROW("SalePrice2").ToString().Replace(",", "")))
             If SalePrice2 = "0" Then
                 SalePrice2 = ""
             End If
 
-            SalePrice3 = AppUtilities.FormatAmount(Val(ROW("SalePrice3").ToString()))
+            SalePrice3 = AppUtilities.FormatAmount(Val(ROW("SalePrice3").ToString().Replace(",", "")))
             If SalePrice3 = "0" Then
                 SalePrice3 = ""
             End If
 
-            MinSalePrice = AppUtilities.FormatAmount(Val(ROW("MinSalePrice").ToString()))
+            MinSalePrice = AppUtilities.FormatAmount(Val(ROW("MinSalePrice").ToString().Replace(",", "")))
             If MinSalePrice = "0" Then
                 MinSalePrice = ""
             End If
 
-            MRP = AppUtilities.FormatAmount(Val(ROW("MRP").ToString()))
+            MRP = AppUtilities.FormatAmount(Val(ROW("MRP").ToString().Replace(",", "")))
             If MRP = "0" Then
                 MRP = ""
             End If
