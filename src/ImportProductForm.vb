@@ -216,15 +216,17 @@ Public Class ImportProductForm
         ' thread.
         strFilePath = Trim(FilePathBox.Text)
 
-        InvalidRecords = 0
-        ValidRecords = 0
-        ' The reader appends to dt, so it is cleared first. Otherwise the rows of an earlier
-        ' preview would be validated and imported again.
-        dt.Clear()
-
         ' Only one preview load runs at a time. A click while one is running is refused with a
         ' message.
         If (Not LoadGridWorker.IsBusy = True) Then
+
+            InvalidRecords = 0
+            ValidRecords = 0
+            ' The reader appends to dt, so it is cleared first. Otherwise the rows of an earlier
+            ' preview would be validated and imported again. The grid is unbound while the worker
+            ' fills it; RunWorkerCompleted binds it again.
+            PreviewGrid.DataSource = Nothing
+            dt.Clear()
 
             LoadingImage.Visible = True
             NoRecordsImage.Visible = False
@@ -1911,6 +1913,7 @@ Public Class ImportProductForm
             End If
 
         Next
+        e.Result = True
 
     End Sub
 
@@ -1924,9 +1927,11 @@ Public Class ImportProductForm
             Exit Sub
         End If
 
-        ImportStatusLabel.Text = "Import process completed!!"
+        If e.Error Is Nothing AndAlso CBool(e.Result) Then
+            ImportStatusLabel.Text = "Import process completed!!"
 
-        MessageBox.Show(String.Format("Item(s) Imported Successfully !!", String.Empty), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(String.Format("Item(s) Imported Successfully !!", String.Empty), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
 
         ImportTimer.Enabled = False
 
