@@ -402,7 +402,8 @@ Public Class CustomersAccountsTests
     End Sub
     <Fact>
     Public Sub ImportCustomersAddsEachRowWithItsOpeningBalance()
-        Dim file = CustomerSheet({"cust sal41", "Road 41", "Pune", "Maharashtra", "India", "411001", "", "", "9876500041", "", "", "", "", "", "", "-120.5", "Y", "900"})
+        Dim file = CustomerSheet({"cust sal41", "Road 41", "Pune", "Maharashtra", "India", "411001", "", "", "9876500041", "", "", "", "", "", "", "-120.5", "Y", "900"},
+                                 {"cust sal141", "Road 141", "Pune", "Maharashtra", "India", "411001", "", "", "9876500141", "", "", "", "", "", "", "-1,250.50", "N", ""})
         Using dlg As New Dialogs("OK")
             Try
                 My.Forms.ImportCustomersForm.Show(program.Dashboard)
@@ -417,6 +418,8 @@ Public Class CustomersAccountsTests
                 Dim id = Scalar("Select ClientId from ClientRegister where MobileNo = '9876500041'")
                 Assert.Equal("Cust Sal41", Scalar("Select FullName from ClientRegister where ClientId = @p0", id))
                 Assert.Equal(120.5D, CDec(Scalar("Select DrAmt from AccountRegister where AccountId = @p0 and TranType = 'OPENING BALANCE'", id)))
+                id = Scalar("Select ClientId from ClientRegister where MobileNo = '9876500141'")
+                Assert.Equal(1250.5D, CDec(Scalar("Select DrAmt from AccountRegister where AccountId = @p0 and TranType = 'OPENING BALANCE'", id)))
             Finally
                 CloseForms()
                 IO.File.Delete(file)

@@ -344,6 +344,21 @@ Public Class SalesDocs2Tests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ExpiredSchemesListASchemeEndingToday()
+        Dim scheme = "Scheme " & NewProduct("DSE Item", 10)
+        Scalar("Insert into DiscountSchemes (TranDate, StartDate, EndDate, SchemeType, SchemeName) values (@p0, @p0, @p0, 'Percent', @p1)", Now.Date, scheme)
+        Dim search = Open(Of DiscountSchemeSearchForm)(program.Dashboard.MenuItem022)
+        Try
+            WaitFor(Function() Not search.LoadWorker.IsBusy)
+            search.FilterComboBox.SelectedItem = "Expired"
+            Find(search, search.KeywordTextBox, scheme, search.SearchButton, search.LoadWorker, search.DataGrid, search.ContextMenu, "DataGrid_CellClick")
+            Assert.Equal("EXPIRED", search.DataGrid.Rows(0).Cells(2).Value)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     Private Shared Function Mapped(schemeId As Object) As Integer
         Return CInt(Scalar("Select count(*) from SchemeMappedItems where SchemeId = @p0", schemeId))
     End Function
