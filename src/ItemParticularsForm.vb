@@ -1009,14 +1009,13 @@ Public Class ItemParticularsForm
             End If
 
             ' Buy X Get X Free becomes a discount percent. The free share is FreeQty times the
-            ' number of sets, divided by the quantity. CInt rounds to the nearest whole number,
-            ' with ties going to even, so the set count is not truncated. Example: a 2 + 1 scheme
-            ' on 7 units gives 7 / 3 = 2.33, so 2 sets and 2 / 7 = 28.57%. On 8 units it gives
-            ' 2.67, so 3 sets and 3 / 8 = 37.50%.
+            ' number of sets, divided by the quantity. Math.Floor counts complete sets only.
+            ' Example: a 2 + 1 scheme on 7 units gives 7 / 3 = 2.33, so 2 sets and 2 / 7 = 28.57%.
+            ' On 8 units it gives 2.67, still 2 sets, so 2 / 8 = 25.00%.
             If dr("SchemeType").ToString() = "Buy X Get X Free" Then
                 schemeval = CDec(Val(dr("FreeQty").ToString()) + Val(dr("Qty").ToString()))
                 If slpval > schemeval Then
-                    schemeval = CInt(slpval / schemeval)
+                    schemeval = Math.Floor(slpval / schemeval)
                     schemeval = CDec(Val(dr("FreeQty").ToString()) * schemeval)
                     schemeval = schemeval / slpval
                     schemeval = schemeval * 100
