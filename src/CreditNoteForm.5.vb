@@ -347,12 +347,13 @@ Partial Public Class CreditNoteForm
                 ' Values are positional and must follow the ItemsTable column order.
                 ItemsTable.Rows.Add(indexNo, CInt(itemId), CInt(productId), itemName, unit, qty, CDec(salePrice), amount, stGstRte, nstGstRte, igstRte, discountPercent, desc, itemDesc, String.Empty, CDec(discAmt), CDec(Val(mrp)), String.Empty, cessRate, UIUnit, UIQty)
             Else
-                ' With decimal quantities off, both quantities are added as integers.
+                ' With decimal quantities off, UIQty is added as an integer. Qty stays decimal, as a
+                ' second unit can make it fractional.
                 If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
                     ItemsTable.Rows(rowPos)("Qty") = CDec(qty) + CDec(ItemsTable.Rows(rowPos)("Qty"))
                     ItemsTable.Rows(rowPos)("UIQty") = CDec(UIQty) + CDec(ItemsTable.Rows(rowPos)("UIQty"))
                 Else
-                    ItemsTable.Rows(rowPos)("Qty") = CInt(qty) + CInt(ItemsTable.Rows(rowPos)("Qty"))
+                    ItemsTable.Rows(rowPos)("Qty") = CDec(qty) + CDec(ItemsTable.Rows(rowPos)("Qty"))
                     ItemsTable.Rows(rowPos)("UIQty") = CInt(UIQty) + CInt(ItemsTable.Rows(rowPos)("UIQty"))
                 End If
                 ' Only quantities and TotalPrice are added together on a merge. Discount, tax

@@ -248,12 +248,13 @@ Partial Public Class DebitNoteForm
 
             Else '----: Found
 
-                ' In integer mode, both quantities are summed with CInt.
+                ' In integer mode, UIQty is summed with CInt. Qty stays decimal, as a second unit can
+                ' make it fractional.
                 If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
                     _invoiceItems.Rows(loc_ndx).Item("Qty") = CDec(qty) + CDec(_invoiceItems.Rows(loc_ndx).Item("Qty"))
                     _invoiceItems.Rows(loc_ndx).Item("UIQty") = CDec(uiQty) + CDec(_invoiceItems.Rows(loc_ndx).Item("UIQty"))
                 Else
-                    _invoiceItems.Rows(loc_ndx).Item("Qty") = CInt(qty) + CInt(_invoiceItems.Rows(loc_ndx).Item("Qty"))
+                    _invoiceItems.Rows(loc_ndx).Item("Qty") = CDec(qty) + CDec(_invoiceItems.Rows(loc_ndx).Item("Qty"))
                     _invoiceItems.Rows(loc_ndx).Item("UIQty") = CInt(uiQty) + CInt(_invoiceItems.Rows(loc_ndx).Item("UIQty"))
                 End If
                 _invoiceItems.Rows(loc_ndx).Item("TotalPrice") = Val(totalPrice) + Val(_invoiceItems.Rows(loc_ndx).Item("TotalPrice"))

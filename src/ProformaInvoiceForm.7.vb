@@ -223,13 +223,13 @@ Partial Public Class ProformaInvoiceForm
             Else
 
                 ' Qty and UIQty are summed separately because Qty may be converted while UIQty
-                ' holds entered quantities. Without decimal quantities, both values pass through
-                ' CInt before adding.
+                ' holds entered quantities. Without decimal quantities, UIQty passes through CInt
+                ' before adding.
                 If My.Forms.DashboardForm.DecimalQuantityEnabled Then
                     dtCloneTable.Rows(nRow).Item("Qty") = Decimal.Add(CDec(qty), dtCloneTable.Rows(nRow).Item("Qty"))
                     dtCloneTable.Rows(nRow).Item("UIQty") = Decimal.Add(CDec(gQty), dtCloneTable.Rows(nRow).Item("UIQty"))
                 Else
-                    dtCloneTable.Rows(nRow).Item("Qty") = CInt(qty) + CInt(dtCloneTable.Rows(nRow).Item("Qty"))
+                    dtCloneTable.Rows(nRow).Item("Qty") = CDec(qty) + CDec(dtCloneTable.Rows(nRow).Item("Qty"))
                     dtCloneTable.Rows(nRow).Item("UIQty") = CInt(gQty) + CInt(dtCloneTable.Rows(nRow).Item("UIQty"))
                 End If
 

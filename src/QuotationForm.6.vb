@@ -350,11 +350,12 @@ Partial Public Class QuotationForm
                 dtItems.Rows.Add(serialNo, CInt(productId), itemName, uom, qty, CDec(salePrice), totalPrice, basic, gst, netAmt, discPerc, description, longDesc, CDec(Val(mrp)), cess, uiUom, uiQty)  ' add new item if it doesnt match existing desc, sale price and item id
             Else
                 ' A merged line adds the new quantity to both stored quantities. Decimal or
-                ' integer addition follows the decimal-quantity setting.
+                ' integer addition of UIQty follows the decimal-quantity setting. Qty is always
+                ' added as a decimal, as a second unit can make it fractional.
                 If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then ' decimal
                     dtItems.Rows(rowIndex)("Qty") = CDec(qty) + CDec(dtItems.Rows(rowIndex)("Qty")) : dtItems.Rows(rowIndex)("UIQty") = CDec(uiQty) + CDec(dtItems.Rows(rowIndex)("UIQty")) ' update qty
                 Else ' integer
-                    dtItems.Rows(rowIndex)("Qty") = CInt(qty) + CInt(dtItems.Rows(rowIndex)("Qty")) : dtItems.Rows(rowIndex)("UIQty") = CInt(uiQty) + CInt(dtItems.Rows(rowIndex)("UIQty")) ' update qty
+                    dtItems.Rows(rowIndex)("Qty") = CDec(qty) + CDec(dtItems.Rows(rowIndex)("Qty")) : dtItems.Rows(rowIndex)("UIQty") = CInt(uiQty) + CInt(dtItems.Rows(rowIndex)("UIQty")) ' update qty
                 End If
                 ' The entered line total is added to the stored total. The stored sale price,
                 ' discount and tax values stay as first added.

@@ -175,9 +175,9 @@ Partial Class SaleOrderForm
                     ItemsTable.Rows(rx)("Qty") = CDec(pQty) + CDec(ItemsTable.Rows(rx)("Qty"))
                     ItemsTable.Rows(rx)("UIQty") = CDec(pUnitQty) + CDec(ItemsTable.Rows(rx)("UIQty"))
                 Else
-                    ' CInt rounds any fraction, and at .5 it rounds to the even number, so 2.5
-                    ' becomes 2.
-                    ItemsTable.Rows(rx)("Qty") = CInt(pQty) + CInt(ItemsTable.Rows(rx)("Qty"))
+                    ' Qty stays decimal, as a second unit can make it fractional. CInt rounds any
+                    ' fraction of UIQty, and at .5 it rounds to the even number, so 2.5 becomes 2.
+                    ItemsTable.Rows(rx)("Qty") = CDec(pQty) + CDec(ItemsTable.Rows(rx)("Qty"))
                     ItemsTable.Rows(rx)("UIQty") = CInt(pUnitQty) + CInt(ItemsTable.Rows(rx)("UIQty"))
                 End If
 

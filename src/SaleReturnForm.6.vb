@@ -252,13 +252,13 @@ Partial Public Class SaleReturnForm
                     If rowIndex < 0 Then
                         ItemsTable.Rows.Add(slno, CInt(particularId), CInt(productId), itemName, uom, qty, CDec(salePrice), totalPrice, cgst, sgst, igst, discount, description, displayText, serialNo, CDec(soldPrice), CDec(Val(mrp)), String.Empty, cess, uiUom, uiQty)
                     Else
-                        ' When decimal quantities are off, CInt rounds any fraction before adding,
-                        ' including a fraction left by unit conversion.
+                        ' When decimal quantities are off, CInt rounds any fraction of UIQty before
+                        ' adding. Qty keeps a fraction left by unit conversion.
                         If My.Forms.DashboardForm.DecimalQuantityEnabled Then
                             ItemsTable.Rows(rowIndex)("Qty") = CDec(qty) + CDec(ItemsTable.Rows(rowIndex)("Qty"))
                             ItemsTable.Rows(rowIndex)("UIQty") = CDec(uiQty) + CDec(ItemsTable.Rows(rowIndex)("UIQty"))
                         Else
-                            ItemsTable.Rows(rowIndex)("Qty") = CInt(qty) + CInt(ItemsTable.Rows(rowIndex)("Qty"))
+                            ItemsTable.Rows(rowIndex)("Qty") = CDec(qty) + CDec(ItemsTable.Rows(rowIndex)("Qty"))
                             ItemsTable.Rows(rowIndex)("UIQty") = CInt(uiQty) + CInt(ItemsTable.Rows(rowIndex)("UIQty"))
                         End If
                         ' Only Qty, UIQty and TotalPrice are summed; the existing row keeps its
