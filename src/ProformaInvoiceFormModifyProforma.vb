@@ -319,7 +319,7 @@ Partial Public Class ProformaInvoiceForm
 
                     If Dr.Read = True Then
 
-                        If IsDBNull(Dr.Item("ClientSeq")) = False Or IsDBNull(Dr.Item("ClientIDFormat")) = False Then
+                        If IsDBNull(Dr.Item("ClientSeq")) = False AndAlso IsDBNull(Dr.Item("ClientIDFormat")) = False Then
 
                             NewClientId = TemplateFormatter.ExpandTemplate(Dr.Item("ClientSeq"), Dr.Item("ClientIDFormat"), False, Now)
                             ' The new id is built from the current ClientSeq, and the stored
