@@ -185,6 +185,29 @@ Public Class SalesDocs1Tests
     End Sub
 
     <Fact>
+    Public Sub DeliveryNoteStoresNoRoundOffOnceItsTotalIsWhole()
+        Dim roundOff = program.Dashboard.RoundOffTotalBillAmount
+        program.Dashboard.RoundOffTotalBillAmount = True
+        Try
+            Dim item = NewProduct()
+            Dim form = Open(Of DeliveryNoteForm)(program.Dashboard.MenuItem37)
+            form.GuestRadio.Checked = True
+            form.ClientTextBox.Text = "Challan " & item
+            form.StateComboBox.Text = "Assam"
+            AddLine(form.ItemTextBox, form.UnitComboBox, form.QtyTextBox, form.SalePriceTextBox, form.AddButton, item, "1", "10.5")
+            EditFirstLine(Of EditDeliveryChallanParticularsForm)(form.FirstGrid, "2")
+            Using New Dialogs("Yes")
+                form.SaveButton.PerformClick()
+            End Using
+            Assert.Equal(21D, CDec(Scalar("Select TotalAmount from DeliveryNoteRegister where ClientName = @p0", "Challan " & item)))
+            Assert.Equal("", Convert.ToString(Scalar("Select RoundOff from DeliveryNoteRegister where ClientName = @p0", "Challan " & item)))
+        Finally
+            program.Dashboard.RoundOffTotalBillAmount = roundOff
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub QuotationMarginViewShowsTheProfitOverCost()
         Try
             Dim form = Open(Of QuotationForm)(program.Dashboard.MenuItem322)
