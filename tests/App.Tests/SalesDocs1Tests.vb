@@ -208,6 +208,29 @@ Public Class SalesDocs1Tests
     End Sub
 
     <Fact>
+    Public Sub DeliveryNoteAddsUpLinesEnteredInTheSecondUnit()
+        Dim units = Defaults.ShowLogo, decimals = program.Dashboard.DecimalQuantityEnabled
+        Defaults.ShowLogo = True : program.Dashboard.DecimalQuantityEnabled = False
+        Try
+            Dim item = NewProduct()
+            Scalar("Update ProductMaster set UoM = 'BOX', SecondUnit = 'PCS', ConvFactor = 12 where ProductName = @p0", item)
+            Dim form = Open(Of DeliveryNoteForm)(program.Dashboard.MenuItem37)
+            For i = 1 To 2
+                form.ItemTextBox.Text = item
+                Run(form, "CommitSearchText")
+                form.UnitComboBox.SelectedIndex = 1
+                form.QtyTextBox.Text = "6"
+                form.SalePriceTextBox.Text = "10"
+                form.AddButton.PerformClick()
+            Next
+            Assert.Equal(1D, CDec(form._itemsTable.Rows(0)("Qty")))
+        Finally
+            Defaults.ShowLogo = units : program.Dashboard.DecimalQuantityEnabled = decimals
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub QuotationMarginViewShowsTheProfitOverCost()
         Try
             Dim form = Open(Of QuotationForm)(program.Dashboard.MenuItem322)
