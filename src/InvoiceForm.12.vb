@@ -11,6 +11,8 @@ Imports DevExpress.XtraGrid.Columns
 Partial Public Class InvoiceForm
     Inherits Form
 
+    Private Shared ReadOnly TotalRowFont As New Font("Segoe UI", 10, FontStyle.Bold)
+
     Private Sub BoldTotalRows(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles ItemsGrid.CellFormatting
         Dim selectedTypeName As String
         If e.RowIndex >= 0 Then
@@ -19,12 +21,10 @@ Partial Public Class InvoiceForm
             If e.RowIndex <= TaxRows.Rows.Count - 1 Then
                 selectedTypeName = TaxRows.DefaultView.Item(e.RowIndex).Item("Type").ToString()
                 If selectedTypeName = "SUBTOTAL" Then
-                    ItemsGrid.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
-                    ItemsGrid.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
+                    If e.ColumnIndex = 0 OrElse e.ColumnIndex = 1 Then e.CellStyle.Font = TotalRowFont
                 End If
                 If selectedTypeName = "TOTAL" Then
-                    ItemsGrid.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
-                    ItemsGrid.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
+                    If e.ColumnIndex = 0 OrElse e.ColumnIndex = 1 Then e.CellStyle.Font = TotalRowFont
                 End If
             End If
         End If
