@@ -268,6 +268,9 @@ Partial Public Class InvoiceForm
                                 End If
                             End If
                             cp = cp - Val(row.Item("PointsEarned"))
+                            If cp <= 0 Then
+                                Exit For
+                            End If
                         Next
 
                         pointsBalance = mainPoints - spentPoints
@@ -488,6 +491,9 @@ Partial Public Class InvoiceForm
                                 End If
                             End If
                             cp = cp - Val(row.Item("PointsEarned"))
+                            If cp <= 0 Then
+                                Exit For
+                            End If
                         Next
 
                         GetClientBalance = mainPoints - spentPoints
