@@ -143,13 +143,13 @@ Partial Public Class InvoiceForm
     ''' <summary>
     ''' points = amount / RewardGenerateAmount * RewardGeneratePoint, capped at
     ''' RewardMaxPointsPerInvoice when that is above zero. Example: 2500 / 100 * 1 = 25, capped to
-    ''' 20 by a maximum of 20. A non-zero RewardGenerateAmount is required. Sales below
-    ''' RewardMinInvValue return "0".
+    ''' 20 by a maximum of 20. Sales below RewardMinInvValue, or a zero RewardGenerateAmount,
+    ''' return "0".
     ''' </summary>
     Public Function CalculateRewardPoints(ByVal amount As Decimal) As String
 
         Dim CalculatedPoints As String = "0"
-        If amount >= Val(_billAddress) Then
+        If amount >= Val(_billAddress) AndAlso Val(_cancelRemarks) <> 0 Then
             Dim points As Decimal = amount / Val(_cancelRemarks)
             points = points * Val(_cancelReason)
             If Val(_billCity) > 0 Then
