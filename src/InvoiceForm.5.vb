@@ -17,10 +17,11 @@ Partial Public Class InvoiceForm
         RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
         ClearForm()
         Dim mrp = String.Empty, minSalePrice = String.Empty, salePrice = String.Empty, taxRate = String.Empty, defaultUnit = String.Empty
+        Dim reader As SqlCeDataReader = Nothing
         _connection.Open()
+        Try
         Dim query = "Select Id, ProductName, SalePrice, SalePrice2, SalePrice3, MinSalePrice, MRP, UoM, SaleDiscount, Description, CessRate, IgstRate, SecondUnit, DefSalesUnit from ProductMaster where InternalProduct = 0 and ProductCode = @ProductCode and Deleted = 0 and Status = 1"
         Dim cmd As New SqlCeCommand(query, _connection)
-        Dim reader As SqlCeDataReader
         cmd.Parameters.AddWithValue("ProductCode", code)
         reader = cmd.ExecuteReader()
         If reader.Read Then
@@ -263,14 +264,16 @@ Partial Public Class InvoiceForm
             SerialNumberBox.Text = ""
         End If
 
-        reader.Close()
-        _connection.Close()
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            _connection.Close()
+            AddHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
+        End Try
         ' The default unit is set only on the path that read it, after the reader and connection
         ' are closed.
         If Defaults.ShowLogo And defaultUnit <> String.Empty Then
             UomComboBox.Text = defaultUnit
         End If
-        AddHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
     End Sub
 
 End Class
