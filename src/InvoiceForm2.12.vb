@@ -146,7 +146,7 @@ Partial Public Class InvoiceForm2
             End If
         End If
         Dim rowIndex As Integer
-        ItemsTable.Rows(_rowCount).Delete()
+        CType(ItemsGrid.Rows(_rowCount).DataBoundItem, DataRowView).Row.Delete()
         indexer = 1
         rowIndex = 0
         ' Ids are renumbered by position. Removing the second of four rows leaves Ids 1, 2, 3.
