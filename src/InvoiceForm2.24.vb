@@ -5,7 +5,7 @@ Partial Public Class InvoiceForm2
 
     ''' <summary>
     ''' Applies one discount to every row of ItemsTable. A percent applies to each line. An amount
-    ''' is taken off each unit price, then turned into a share of CurrentTotal for the line totals.
+    ''' is turned into a share of CurrentTotal for the unit prices and line totals.
     ''' </summary>
     Private Sub ApplyDiscount(ByVal by As String, ByVal amt As String)
         If by = "PERCENT" Then
@@ -105,12 +105,7 @@ PercentRowTotalDone:
                 txQty = txQty - discount
                 ttotal = AppUtilities.FormatAmount(Decimal.Round(txQty, 2))
 AmountRowTotalDone:
-                If amt = 0 Then
-                    finalsaleprice = saleprice
-                Else
-                    ' The fixed amount comes off each unit, so 50 less 5 gives 45.
-                    finalsaleprice = Decimal.Round(CDec(Val(saleprice) - CDbl(amt)), 2)
-                End If
+                finalsaleprice = saleprice
 
                 ' Zero is kept only when percvar falls outside 0 to 100. Otherwise the ratio pass
                 ' overwrites it.
@@ -136,8 +131,7 @@ AmountRowTotalDone:
 
             i = 0
 
-            ' This pass rewrites DiscountPercent and TotalPrice only. FinalSalePrice keeps price
-            ' minus amount.
+            ' This pass rewrites FinalSalePrice, DiscountPercent and TotalPrice with the share.
             For Each rowb As DataRow In ItemsTable.Rows
                 uiqty = Val(rowb("UIQty").ToString())
                 saleprice = Val(rowb("SalePrice").ToString())
@@ -158,6 +152,7 @@ AmountRowTotalDone:
                 txQty = txQty - discount
                 ttotal = AppUtilities.FormatAmount(Decimal.Round(txQty, 2))
 RatioRowTotalDone:
+                ItemsTable.Rows(i)("FinalSalePrice") = Decimal.Round(CDec(Val(saleprice) - Val(saleprice) * Val(percvar) / 100), 2)
                 ItemsTable.Rows(i)("DiscountPercent") = percvar
                 ItemsTable.Rows(i)("TotalPrice") = ttotal
                 i = i + 1
