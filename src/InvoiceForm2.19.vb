@@ -381,6 +381,7 @@ Partial Public Class InvoiceForm2
         Dim str As String
         Dim getDeliveryNote As Boolean = False
         Dim i As Integer = 1
+        Try
         For Each row In arrDeliveryNoteIds
             ' Parsing stops at the first empty entry. A trailing comma ends cleanly, but any ids
             ' after an empty entry in the middle are not loaded.
@@ -499,7 +500,9 @@ Partial Public Class InvoiceForm2
                 i += 1
             Next
         Next
-        _sqlConnection.Close()
+        Finally
+            _sqlConnection.Close()
+        End Try
         ItemsGrid.DataSource = ItemsTable
         ItemsGrid.ClearSelection()
         GenerateInvoiceNumber(GstMode)
