@@ -291,9 +291,9 @@ Public Class CustomerPaymentForm
                         If Not IsDBNull(dr("ReceiptIDResetDate")) Then
                             ReceiptIDResetDate = dr("ReceiptIDResetDate")
                         End If
-                        ' Numbering goes ahead if either column has a value. Only when both are
-                        ' null does the save stop here.
-                        If Not IsDBNull(dr("ReceiptNoSeq")) Or Not IsDBNull(dr("ReceiptNoFormat")) Then
+                        ' Numbering goes ahead only when both columns have a value. Otherwise
+                        ' the save stops here.
+                        If Not IsDBNull(dr("ReceiptNoSeq")) AndAlso Not IsDBNull(dr("ReceiptNoFormat")) Then
                             ' _receiptNo is built from the sequence as stored now. _receiptSeq is
                             ' the value written back, so the next save gets the following number.
                             _receiptNo = TemplateFormatter.ExpandTemplate(dr("ReceiptNoSeq").ToString, dr("ReceiptNoFormat").ToString, ReceiptResetMonthly, ReceiptIDResetDate)
