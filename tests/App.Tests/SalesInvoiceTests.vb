@@ -164,6 +164,20 @@ Public Class SalesInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub InvoiceAmountDiscountTakesEachUnitItsShare()
+        Using New Dialogs("Yes")
+            Try
+                Dim inv = OpenInvoice(NewItem(100), "2")
+                Run(inv, "ApplyDiscount", "AMOUNT", "20")
+                ' 20 off a total of 200 is 10%, so each unit of 100 is sold at 90.
+                Assert.Equal(90D, CDec(inv.ItemsTable.Rows(0)("FinalSalePrice")))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub InvoiceListMarksPaidPrintsClonesAndDeletesAnInvoice()
         Dim item = NewItem()
         Using dlg As New Dialogs("Yes")
