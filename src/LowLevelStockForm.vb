@@ -206,6 +206,10 @@ Public Class LowLevelStockForm
         End If
 
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         If DtReorderListReordered.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
             ProductGrid.Visible = False
@@ -331,6 +335,7 @@ Public Class LowLevelStockForm
             End If
 
         Catch ex As Exception
+            lr.Dispose()
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
