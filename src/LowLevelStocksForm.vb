@@ -79,6 +79,10 @@ Public Class LowLevelStocksForm
             Is_Closing = False
         Else
             LoadingImage.Visible = False
+            If e.Error IsNot Nothing Then
+                MessageBox.Show(e.Error.Message, "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            End If
             ' The row template only affects rows created after it is set, so it must be set before
             ' the DataSource.
             ProductGrid.RowTemplate.Height = 35
@@ -87,7 +91,7 @@ Public Class LowLevelStocksForm
             ' The five designer columns take indexes 0 to 4. ProductId has no designer column, so
             ' binding adds it as index 5, and this hides it.
             ProductGrid.Columns(5).Visible = False
-            If dtProducts.Rows.Count <= 0 Then
+            If _lowStockTable.Rows.Count <= 0 Then
                 NoRecordsImage.Visible = True
                 ProductGrid.Visible = False
             Else
