@@ -1204,16 +1204,20 @@ Public Class MiscConfigurationForm
             ' ContentLength must be set before GetRequestStream is called. The body is UTF-8, so
             ' the length is in bytes, not characters.
             request.ContentLength = byteData.Length
-            Dim postStream As Stream = request.GetRequestStream()
-            postStream.Write(byteData, 0, byteData.Length)
-            postStream.Close()
-            Dim response As WebResponse = request.GetResponse()
-            postStream = response.GetResponseStream()
-            Dim reader As StreamReader = New StreamReader(postStream)
-            LBWMResponse = reader.ReadToEnd()
-            reader.Close()
-            postStream.Close()
-            response.Close()
+            Using postStream As Stream = request.GetRequestStream()
+                postStream.Write(byteData, 0, byteData.Length)
+                postStream.Close()
+            End Using
+            Using response As WebResponse = request.GetResponse()
+                Using responseStream As Stream = response.GetResponseStream()
+                    Using reader As StreamReader = New StreamReader(responseStream)
+                        LBWMResponse = reader.ReadToEnd()
+                        reader.Close()
+                        responseStream.Close()
+                        response.Close()
+                    End Using
+                End Using
+            End Using
 
             ' A reply that contains "Error" anywhere is rejected before the "Not Available" check.
             ' A reply containing both words therefore shows the generic error.
