@@ -149,8 +149,8 @@ Public Class NearExpiryReportForm
     End Sub
 
     ''' <summary>
-    ''' This runs off the UI thread. It reads daysleft and replaces dtNearExpiryItemsDetails and
-    ''' printdt, which are used only after RunWorkerCompleted.
+    ''' This runs off the UI thread. It reads daysleft, replaces dtNearExpiryItemsDetails and builds
+    ''' the print rows that RunWorkerCompleted puts into printdt.
     ''' </summary>
     Private Sub BackgroundLoader_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundLoader.DoWork
 
@@ -216,7 +216,7 @@ Public Class NearExpiryReportForm
 
         Catch ex As Exception
 
-            'Do nothing
+            Throw
 
         End Try
 
@@ -241,7 +241,7 @@ Public Class NearExpiryReportForm
         Dim C7 As String = String.Empty
         Dim SNo As Integer = 1
 
-        printdt.Clear()
+        Dim newprintdt As DataTable = printdt.Clone()
 
         For Each dr As DataRow In dtNearExpiryItemsDetails.Rows
 
@@ -255,11 +255,13 @@ Public Class NearExpiryReportForm
             C7 = dr("Location").ToString
 
             ' Location is passed third so the print table and the Excel column C hold L/R.
-            printdt.Rows.Add(C1, C2, C7, C3, C4, C5, C6, "")
+            newprintdt.Rows.Add(C1, C2, C7, C3, C4, C5, C6, "")
 
             SNo = SNo + 1
 
         Next
+
+        e.Result = newprintdt
 
     End Sub
 
@@ -278,6 +280,22 @@ Public Class NearExpiryReportForm
         End If
 
         LoadingImage.Visible = False
+
+        If e.Error IsNot Nothing Then
+
+            NoRecordsImage.Visible = True
+
+            ItemsGrid.Visible = False
+
+            printdt.Clear()
+
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+            Exit Sub
+
+        End If
+
+        printdt = CType(e.Result, DataTable)
 
         If dtNearExpiryItemsDetails.Select("", "", DataViewRowState.CurrentRows).Count <= 0 Then
 
@@ -513,7 +531,7 @@ Public Class NearExpiryReportForm
 
         Try
 
-            Dim pck As New ExcelPackage()
+            Using pck As New ExcelPackage()
 
             Dim ws As ExcelWorksheet = pck.Workbook.Worksheets.Add("Near Expiry Items")
 
@@ -598,6 +616,8 @@ Public Class NearExpiryReportForm
             End If
 
             Cursor = Cursors.Default
+
+            End Using
 
         Catch ex As Exception
 
