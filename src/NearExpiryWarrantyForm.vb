@@ -146,9 +146,9 @@ Public Class NearExpiryWarrantyForm
         s7 = String.Empty
         s8 = String.Empty
         s9 = String.Empty
-        ' The table is emptied so that each reload replaces the export rows instead of adding to
-        ' them.
-        dtExportData.Clear()
+        ' A new table with the same columns is filled so that each reload replaces the export rows
+        ' instead of adding to them.
+        Dim dtNewExport As DataTable = dtExportData.Clone()
         Dim Count As Integer = 1
 
         For Each dr As DataRow In dtNearExpiryWarranty.Rows
@@ -163,9 +163,11 @@ Public Class NearExpiryWarrantyForm
             s8 = Date.Parse(CStr(dr("WarrantyExpiry"))).ToString("dd-MM-yyyy")
             s9 = dr("TimeLeft").ToString
 
-            dtExportData.Rows.Add(S1, S2, S3, S4, S5, s6, s7, s8, s9)
+            dtNewExport.Rows.Add(S1, S2, S3, S4, S5, s6, s7, s8, s9)
             Count = Count + 1
         Next
+
+        e.Result = dtNewExport
     End Sub
 
     Private Sub LoadWorkerControl_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles LoadWorkerControl.RunWorkerCompleted
@@ -178,6 +180,16 @@ Public Class NearExpiryWarrantyForm
         End If
 
         LoadingImageControl.Visible = False
+
+        If e.Error IsNot Nothing Then
+            dtExportData.Clear()
+            NoRecordsImageControl.Visible = True
+            ReportGridControl.Visible = False
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
+        dtExportData = CType(e.Result, DataTable)
 
         ' With no current rows, the no-records image is shown in place of the grid.
         If dtNearExpiryWarranty.Select("", "", DataViewRowState.CurrentRows).Count <= 0 Then
@@ -304,6 +316,7 @@ Public Class NearExpiryWarrantyForm
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception
+            lr.Dispose()
             Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -316,7 +329,7 @@ Public Class NearExpiryWarrantyForm
             End If
 
             Try
-                Dim pck As ExcelPackage = New ExcelPackage()
+                Using pck As ExcelPackage = New ExcelPackage()
                 Dim ws As ExcelWorksheet = pck.Workbook.Worksheets.Add("Near Expiry Warranty")
                 ws.Cells("A1").LoadFromDataTable(dtExportData, True)
                 ws.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
@@ -364,6 +377,7 @@ Public Class NearExpiryWarrantyForm
                     ' This opens the saved file with the program associated with its extension.
                     Process.Start(FileSave.FileName)
                 End If
+                End Using
 
                 Cursor = Cursors.Default
             Catch ex As Exception
