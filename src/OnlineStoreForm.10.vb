@@ -211,6 +211,7 @@ Partial Public Class OnlineStoreForm
 
                         DatabaseLogging.LogEvent(rollbackEx.ToString().Substring(0, 250), "Error", "O Cat Del RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
 
                         Exit Sub
                     End Try
@@ -258,6 +259,7 @@ Partial Public Class OnlineStoreForm
 
                         DatabaseLogging.LogEvent(rollbackEx.ToString().Substring(0, 250), "Error", "O Cat Del 2 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
 
                         Exit Sub
                     End Try
@@ -306,6 +308,7 @@ Partial Public Class OnlineStoreForm
 
                         DatabaseLogging.LogEvent(rollbackEx.ToString().Substring(0, 250), "Error", "O Cat Del 3 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
 
                         Exit Sub
                     End Try
@@ -570,6 +573,10 @@ Partial Public Class OnlineStoreForm
     End Sub
 
     Private Sub OnEditCollectionClick(sender As Object, e As EventArgs) Handles EditCollectionMenuItem.Click
+        If UserRights.IsAllowed("online_store_item", "Update") = False Then
+            MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
 
         Dim collectionDialog As New CollectionEditForm
 
@@ -662,6 +669,7 @@ Partial Public Class OnlineStoreForm
 
                         DatabaseLogging.LogEvent(rollbackEx.ToString().Substring(0, 250), "Error", "O Coll Delete RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
 
                         Exit Sub
                     End Try
