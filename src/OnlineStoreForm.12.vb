@@ -170,9 +170,11 @@ Partial Public Class OnlineStoreForm
             Try
 
                 Dim bmp As New Bitmap(fdialog.FileName)
+                Dim bmpFile As Bitmap = bmp
 
                 If bmp.Width < 1000 OrElse bmp.Height < 1000 Then
                     If MessageBox.Show(String.Format("Are you sure to update low resolution logo image?" + System.Environment.NewLine + System.Environment.NewLine + "Minimum Recommended Resolution : 1000x1000 pixels" + System.Environment.NewLine + System.Environment.NewLine + "Higher quality images results in better customer retention and more conversions.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
+                        bmp.Dispose()
                         Exit Sub
                     End If
                 End If
@@ -185,10 +187,14 @@ Partial Public Class OnlineStoreForm
                 ' here. That second bitmap is the one shown.
                 bmp = AppUtilities.ScaleImageProportionally(bmp, 150, 600)
 
-                bmp2 = AppUtilities.ResizeImageToSize(New Bitmap(fdialog.FileName), bmp.Width, bmp.Height)
+                Using bmpSource As New Bitmap(fdialog.FileName)
+                    bmp2 = AppUtilities.ResizeImageToSize(bmpSource, bmp.Width, bmp.Height)
+                End Using
+                bmp.Dispose()
+                bmpFile.Dispose()
 
-                If Not IsNothing(LogoPictureBox.Image) Then
-                    LogoPictureBox.Image.Dispose()
+                If Not IsNothing(LogoPictureBox.BackgroundImage) Then
+                    LogoPictureBox.BackgroundImage.Dispose()
                 End If
                 LogoPictureBox.BackgroundImage = bmp2
                 LogoPictureBox.Visible = True
@@ -224,11 +230,13 @@ Partial Public Class OnlineStoreForm
             Try
 
                 Dim bmp As New Bitmap(fdialog.FileName)
+                Dim bmpFile As Bitmap = bmp
 
                 ' The banner threshold is 2000 wide by 1000 tall. For example, 1920x1080 prompts
                 ' because its width is below 2000.
                 If bmp.Width < 2000 OrElse bmp.Height < 1000 Then
                     If MessageBox.Show(String.Format("Are you sure to update low resolution banner image?" + System.Environment.NewLine + System.Environment.NewLine + "Minimum Recommended Resolution : 2000x1000 pixels" + System.Environment.NewLine + System.Environment.NewLine + "Higher quality images results in better customer retention and more conversions.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
+                        bmp.Dispose()
                         Exit Sub
                     End If
                 End If
@@ -237,13 +245,15 @@ Partial Public Class OnlineStoreForm
 
                 Cursor = Cursors.WaitCursor
 
-                Dim bmpn As New Bitmap(fdialog.FileName)
-
                 bmp = AppUtilities.ScaleImageProportionally(bmp, 1000, 2000)
-                bmp2 = AppUtilities.ResizeImageToSize(New Bitmap(fdialog.FileName), bmp.Width, bmp.Height)
+                Using bmpSource As New Bitmap(fdialog.FileName)
+                    bmp2 = AppUtilities.ResizeImageToSize(bmpSource, bmp.Width, bmp.Height)
+                End Using
+                bmp.Dispose()
+                bmpFile.Dispose()
 
-                If Not IsNothing(BannerPictureBox.Image) Then
-                    BannerPictureBox.Image.Dispose()
+                If Not IsNothing(BannerPictureBox.BackgroundImage) Then
+                    BannerPictureBox.BackgroundImage.Dispose()
                 End If
                 BannerPictureBox.BackgroundImage = bmp2
                 BannerPictureBox.Visible = True
@@ -278,6 +288,7 @@ Partial Public Class OnlineStoreForm
         Dim cmd As String
         cmd = "Select * from OnlineStore"
         Dim dr As SqlCeDataReader = New SqlCeCommand(cmd, _connection).ExecuteReader()
+        Try
         If dr.Read Then
 
             ' Each column is copied only when it is not DBNull. A null column leaves its control
@@ -485,8 +496,10 @@ Partial Public Class OnlineStoreForm
             End If
 
         End If
-        dr.Close()
-        _connection.Close()
+        Finally
+            dr.Close()
+            _connection.Close()
+        End Try
     End Sub
 
 
