@@ -192,13 +192,15 @@ Partial Public Class OnlineStoreForm
             Dim dataStream As Stream = request.GetRequestStream()
             dataStream.Write(requestBytes, 0, requestBytes.Length)
             dataStream.Close()
-            Dim response As WebResponse = request.GetResponse()
-            dataStream = response.GetResponseStream()
-            Dim reader As StreamReader = New StreamReader(dataStream)
-            responseText = reader.ReadToEnd()
-            reader.Close()
-            dataStream.Close()
-            response.Close()
+            Using response As WebResponse = request.GetResponse()
+                dataStream = response.GetResponseStream()
+                Using reader As StreamReader = New StreamReader(dataStream)
+                    responseText = reader.ReadToEnd()
+                    reader.Close()
+                    dataStream.Close()
+                    response.Close()
+                End Using
+            End Using
             ' Any text "True" in a successful reply counts as accepting orders. On failure,
             ' _isBusy becomes False but _acceptingOrders keeps its previous value.
             If responseText.Contains("##HITECH SUCCESS##") Then
@@ -426,7 +428,7 @@ Partial Public Class OnlineStoreForm
                                 ' this reply are kept.
                                 tran.Rollback()
                             Catch rb As Exception
-
+                                If _connection.State = ConnectionState.Open Then _connection.Close()
                                 DatabaseLogging.LogEvent(rb.ToString.Substring(0, 250), "Error", "OO Visit Sync RB")
                                 Return
                             End Try
