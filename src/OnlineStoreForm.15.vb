@@ -80,15 +80,16 @@ Partial Public Class OnlineStoreForm
             poststream.Write(postdata, 0, postdata.Length)
             poststream.Close()
 
-            Dim webresponse As WebResponse = loginrequest.GetResponse
-            poststream = webresponse.GetResponseStream
+            Using webresponse As WebResponse = loginrequest.GetResponse
+                poststream = webresponse.GetResponseStream
 
-            Dim reader As StreamReader = New StreamReader(poststream)
-            responsejson = reader.ReadToEnd
+                Dim reader As StreamReader = New StreamReader(poststream)
+                responsejson = reader.ReadToEnd
 
-            reader.Close()
-            poststream.Close()
-            webresponse.Close()
+                reader.Close()
+                poststream.Close()
+                webresponse.Close()
+            End Using
             ' The order response must contain this marker string. Without it the method exits
             ' before touching the database. The same marker is stripped before the JSON is parsed
             ' further down.
@@ -377,6 +378,10 @@ Partial Public Class OnlineStoreForm
         Catch ex As Exception
             ' Errors raised while reading a row land here, for example a missing column or a
             ' TranDate that CDate cannot parse.
+            t.Rollback()
+            If _connection.State = ConnectionState.Open Then
+                _connection.Close()
+            End If
             MessageBox.Show("Something Wrong Happened While Syncing Orders!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
@@ -400,6 +405,7 @@ Partial Public Class OnlineStoreForm
 
         ' Lines are inserted after all orders, in the same transaction. They link to orders only
         ' through the server's OrderId value.
+        Try
         For Each row2 As DataRow In dtorderparticular.Rows
             ' These columns are assigned without a DBNull check, so a NULL in any of them throws
             ' on conversion to String.
@@ -489,6 +495,14 @@ Partial Public Class OnlineStoreForm
 
 
         Next
+        Catch ex As Exception
+            t.Rollback()
+            If _connection.State = ConnectionState.Open Then
+                _connection.Close()
+            End If
+            MessageBox.Show("Something Wrong Happened While Syncing Orders!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
 
         ' The flag is set only on the path that reaches the commit. Every failure path exits
         ' earlier.
@@ -662,7 +676,12 @@ Partial Public Class OnlineStoreForm
             If jsonresponse = SignatureVerifier.FormatCode(10361106) Then
                 ' Sync and SyncInventory are both cleared in one statement, stamped with the
                 ' current user and time.
-                Dim uplocallic As String = "UPDATE OnlineStoreItems SET SyncInventory = @InventorySync, Sync = @Sync, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn WHERE Sync = @SyncCurrent"
+                Dim idlist As New StringBuilder()
+                For i As Integer = 0 To dt.Rows.Count - 1
+                    If i > 0 Then idlist.Append(",")
+                    idlist.Append("@Id" & i.ToString())
+                Next
+                Dim uplocallic As String = "UPDATE OnlineStoreItems SET SyncInventory = @InventorySync, Sync = @Sync, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn WHERE Sync = @SyncCurrent AND Id IN (" & idlist.ToString() & ")"
                 _connection.Open()
                 Dim t As SqlCeTransaction
 
@@ -679,6 +698,9 @@ Partial Public Class OnlineStoreForm
                             .Parameters.AddWithValue("@Sync", False)
                             .Parameters.AddWithValue("@InventorySync", False)
                             .Parameters.AddWithValue("@SyncCurrent", True)
+                            For i As Integer = 0 To dt.Rows.Count - 1
+                                .Parameters.AddWithValue("@Id" & i.ToString(), dt.Rows(i).Item("Id"))
+                            Next
                             .Parameters.AddWithValue("@CreatedBy", CreatedByUser)
                             ' Now is the local machine time, unlike order dates, which are
                             ' converted from UTC to the store's time zone.
