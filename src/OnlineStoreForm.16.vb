@@ -102,7 +102,8 @@ Partial Public Class OnlineStoreForm
             jsonStringStore = JsonConvert.SerializeObject(storeDt, Formatting.Indented)
 
             Dim responseUpd As String = String.Empty
-            ' Network errors, non-success HTTP statuses and a failed Open all end in the empty
+            Dim storeConOpened As Boolean = False
+            ' Network errors, non-success HTTP statuses and a failed Open all end in the outer
             ' Catch. The rows stay flagged and are retried on a later call.
             Try
                 Dim httpReq As WebRequest = WebRequest.Create(SignatureVerifier.FormatCode(11205211UI))
@@ -116,23 +117,22 @@ Partial Public Class OnlineStoreForm
                 ' ContentLength is the UTF-8 byte count, not the string length. For example, a
                 ' value holding one "₹" is 3 bytes for 1 character.
                 httpReq.ContentLength = buf.Length
-                Dim newStream As Stream = httpReq.GetRequestStream()
-                newStream.Write(buf, 0, buf.Length)
-                newStream.Close()
+                Using newStream As Stream = httpReq.GetRequestStream()
+                    newStream.Write(buf, 0, buf.Length)
+                End Using
 
-                Dim httpResponse As WebResponse = httpReq.GetResponse()
-                newStream = httpResponse.GetResponseStream()
-                Dim sr = New StreamReader(newStream)
-                responseUpd = sr.ReadToEnd()
-                sr.Close()
-                newStream.Close()
-                httpResponse.Close()
+                Using httpResponse As WebResponse = httpReq.GetResponse()
+                    Using sr = New StreamReader(httpResponse.GetResponseStream())
+                        responseUpd = sr.ReadToEnd()
+                    End Using
+                End Using
                 ' Only this exact reply clears the flags. Any other reply, or an exception, leaves
                 ' Sync = 1, so the same rows are sent again on the next call.
                 If responseUpd = SignatureVerifier.FormatCode(10361106UI) Then
                     ' _connection must be closed on entry. Opening it while it is already open
                     ' throws, which the outer Catch absorbs, leaving the flags set.
                     _connection.Open()
+                    storeConOpened = True
                     Dim StoreTrans As SqlCeTransaction
                     StoreTrans = _connection.BeginTransaction()
 
@@ -162,7 +162,10 @@ Partial Public Class OnlineStoreForm
                                 Catch exc As Exception
                                     ' Only the first 250 characters of the exception text are
                                     ' logged.
-                                    DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "OO Config Sync RB")
+                                    If _connection.State = ConnectionState.Open Then
+                                        _connection.Close()
+                                    End If
+                                    DatabaseLogging.LogEvent(Strings.Left(exc.ToString, 250), "Error", "OO Config Sync RB")
                                     Exit Sub
                                 End Try
                                 If _connection.State = ConnectionState.Open Then
@@ -182,6 +185,9 @@ Partial Public Class OnlineStoreForm
                     End If
                 End If
             Catch ex As Exception
+                If storeConOpened AndAlso _connection.State = ConnectionState.Open Then
+                    _connection.Close()
+                End If
             End Try
         End If
     End Sub
