@@ -197,7 +197,7 @@ Partial Public Class OnlineStoreForm
                 sqlId = String.Empty
                 sqlId = dsrpk_1("OrderId").ToString
                 SqlStatus = dsrpk_1("Status").ToString
-                If (Not CLng(dsrpk_1("EventId").ToString)) <> 0 Then SqlEventId = dsrpk_1("EventId").ToString Else SqlEventId = String.Empty
+                If Val(dsrpk_1("EventId").ToString) <> 0 Then SqlEventId = dsrpk_1("EventId").ToString Else SqlEventId = String.Empty
                 ' Only CANCELLED rows overwrite Status and store ServerEventId. Other rows change
                 ' only the payment fields, so the next request's EventId comes from stored
                 ' cancellation events alone.
@@ -321,6 +321,7 @@ Partial Public Class OnlineStoreForm
             For Each dsrpk_3 As DataRow In Dt_7.Rows
                 sqlUsefreq = String.Empty
                 sqlRecId1 = String.Empty
+                If dsrpk_3("UseFreq") Is DBNull.Value OrElse dsrpk_3("AppRecordId") Is DBNull.Value Then Continue For
                 sqlUsefreq = CStr(dsrpk_3("UseFreq"))
                 sqlRecId1 = CStr(dsrpk_3("AppRecordId"))
                 Using conkj_3 As New SqlCeConnection(_connectionString)
@@ -399,8 +400,8 @@ Partial Public Class OnlineStoreForm
         End Try
         Dim Dt_5 As DataTable = JsonConvert.DeserializeObject(Of DataTable)(result.Replace("##WELTAZO SYNC SUCCESS##", ""))
         If Dt_5.Rows.Count > 0 Then
-            ' Errors from opening the connection, starting the transaction or reading a field end
-            ' here without a log entry.
+            ' Errors from opening the connection, starting the transaction or reading a field are
+            ' logged below and close the connection.
             Try
                 _connection.Open()
                 Dim tran As SqlCeTransaction = _connection.BeginTransaction()
@@ -471,7 +472,8 @@ Partial Public Class OnlineStoreForm
                 tran.Commit(CommitMode.Immediate)
                 If _connection.State = ConnectionState.Open Then _connection.Close()
             Catch ex As Exception
-
+                If _connection.State = ConnectionState.Open Then _connection.Close()
+                DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "OO S D Sync")
             End Try
             Dt_5 = Nothing
         End If
