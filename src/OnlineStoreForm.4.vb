@@ -39,14 +39,15 @@ Partial Public Class OnlineStoreForm
     Private Sub LoadStatistics()
 
         ' _connection must already be assigned and closed here: it is opened once for all eight
-        ' queries and closed only after the last reader.
+        ' queries and closed after the last reader, or when a query fails.
         _connection.Open()
+        Try
 
         Dim bcs As String
         If _allTimeSelected = True Then
             bcs = "Select Sum(Visits) as Expr1 from OnlineStoreVisits"
         Else
-            bcs = "Select Sum(Visits) as Expr1 from OnlineStoreVisits where TranDate > @fromDate and TranDate < @toDate"
+            bcs = "Select Sum(Visits) as Expr1 from OnlineStoreVisits where TranDate >= @fromDate and TranDate < @toDate"
         End If
         Dim concmd As New SqlCeCommand(bcs, _connection)
         concmd.Parameters.AddWithValue("fromDate", _fromDate.Date)
@@ -72,7 +73,7 @@ Partial Public Class OnlineStoreForm
         If _allTimeSelected = True Then
             bcs = "Select Count(Id) as Expr1 from OnlineOrders where Deleted = 0"
         Else
-            bcs = "Select Count(Id) as Expr1 from OnlineOrders where Deleted = 0 and TranDate > @fromDate and TranDate < @toDate"
+            bcs = "Select Count(Id) as Expr1 from OnlineOrders where Deleted = 0 and TranDate >= @fromDate and TranDate < @toDate"
         End If
         Dim concmd4 As New SqlCeCommand(bcs, _connection)
         concmd4.Parameters.AddWithValue("fromDate", _fromDate.Date)
@@ -92,7 +93,7 @@ Partial Public Class OnlineStoreForm
         If _allTimeSelected = True Then
             bcs = "Select Sum(OrderAmount) as Expr1 from OnlineOrders where Deleted = 0"
         Else
-            bcs = "Select Sum(OrderAmount) as Expr1 from OnlineOrders where Deleted = 0 and TranDate > @fromDate and TranDate < @toDate"
+            bcs = "Select Sum(OrderAmount) as Expr1 from OnlineOrders where Deleted = 0 and TranDate >= @fromDate and TranDate < @toDate"
         End If
         Dim concmd1 As New SqlCeCommand(bcs, _connection)
         concmd1.Parameters.AddWithValue("fromDate", _fromDate.Date)
@@ -114,7 +115,7 @@ Partial Public Class OnlineStoreForm
         If _allTimeSelected = True Then
             bcs = "Select Sum(OrderAmount) as Expr1 from OnlineOrders where Deleted = 0 and PaidAmount IS NULL"
         Else
-            bcs = "Select Sum(OrderAmount) as Expr1 from OnlineOrders where Deleted = 0 and TranDate > @fromDate and TranDate < @toDate and PaidAmount IS NULL"
+            bcs = "Select Sum(OrderAmount) as Expr1 from OnlineOrders where Deleted = 0 and TranDate >= @fromDate and TranDate < @toDate and PaidAmount IS NULL"
         End If
         Dim concmd5 As New SqlCeCommand(bcs, _connection)
         concmd5.Parameters.AddWithValue("fromDate", _fromDate.Date)
@@ -135,7 +136,7 @@ Partial Public Class OnlineStoreForm
         If _allTimeSelected = True Then
             bcs = "Select Sum(OrderAmount) as Expr1 from OnlineOrders where Deleted = 0 and NOT PaidAmount IS NULL"
         Else
-            bcs = "Select Sum(OrderAmount) as Expr1 from OnlineOrders where Deleted = 0 and TranDate > @fromDate and TranDate < @toDate and NOT PaidAmount IS NULL"
+            bcs = "Select Sum(OrderAmount) as Expr1 from OnlineOrders where Deleted = 0 and TranDate >= @fromDate and TranDate < @toDate and NOT PaidAmount IS NULL"
         End If
         Dim concmd6 As New SqlCeCommand(bcs, _connection)
         concmd6.Parameters.AddWithValue("fromDate", _fromDate.Date)
@@ -155,7 +156,7 @@ Partial Public Class OnlineStoreForm
         If _allTimeSelected = True Then
             bcs = "Select Count(Id) as Expr1 from OnlineOrders where Deleted = 0 and Status = @Status"
         Else
-            bcs = "Select Count(Id) as Expr1 from OnlineOrders where Deleted = 0 and TranDate > @fromDate and TranDate < @toDate and Status = @Status"
+            bcs = "Select Count(Id) as Expr1 from OnlineOrders where Deleted = 0 and TranDate >= @fromDate and TranDate < @toDate and Status = @Status"
         End If
         Dim concmd7 As New SqlCeCommand(bcs, _connection)
         concmd7.Parameters.AddWithValue("fromDate", _fromDate.Date)
@@ -205,7 +206,9 @@ Partial Public Class OnlineStoreForm
         End If
         objReader.Close()
 
-        _connection.Close()
+        Finally
+            _connection.Close()
+        End Try
 
         ' The en-IN "N0" format groups digits in lakhs, so 1234567 shows as "12,34,567". Val also
         ' drops any fraction by rounding, so 1234.5 shows as "1,235".
@@ -351,7 +354,7 @@ Partial Public Class OnlineStoreForm
             End Select
             ' This closes the "(" that every search branch above leaves open, so each branch must
             ' keep ending with "and (".
-            text &= "O.OrderId like @SearchWord or O.ClientName like @SearchWord or O.ContactNo like @SearchWord or O.Address like @SearchWord) Order By O.TranDate, O.Id Desc"
+            text &= "O.OrderId like @SearchWord or O.ClientName like @SearchWord or O.ContactNo like @SearchWord or O.Address like @SearchWord) Order By O.TranDate Desc, O.Id Desc"
         End If
         Using connection As SqlCeConnection = New SqlCeConnection(_connectionString)
             Using selectCommand As SqlCeCommand = New SqlCeCommand(text, connection)
@@ -401,6 +404,13 @@ Partial Public Class OnlineStoreForm
         If _closeWhenDone = True Then
             Close()
             _closeWhenDone = False
+            Exit Sub
+        End If
+
+        If e.Error IsNot Nothing Then
+            OrderLoadingImage.Visible = False
+            AddHandler SelectCheckBox.CheckedChanged, AddressOf OnSelectAllToggled
+            MessageBox.Show(e.Error.Message, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
 
