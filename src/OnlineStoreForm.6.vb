@@ -31,7 +31,7 @@ Partial Public Class OnlineStoreForm
         ' Moving the current cell off the checkbox column ends any pending edit, so a box the user
         ' just ticked is read with its new value. This needs a current cell; with an empty grid
         ' CurrentCell is Nothing.
-        OrdersGrid.CurrentCell = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(1)
+        If OrdersGrid.CurrentCell IsNot Nothing Then OrdersGrid.CurrentCell = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(1)
         OrdersGrid.ClearSelection()
         Dim amount = 0
         Dim Order_ID = String.Empty
