@@ -148,6 +148,12 @@ Partial Public Class OnlineStoreForm
             Me._closeWhenDone2 = False
             Exit Sub
         End If
+        If e.Error IsNot Nothing Then
+            ItemLoadingImage.Visible = False
+            AddHandler ItemSelectCheckBox.CheckedChanged, AddressOf OnSelectAllCheckedChanged
+            MessageBox.Show(e.Error.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ItemLoadingImage.Visible = False
         ItemsGrid.RowTemplate.Height = 35
         ' These two columns are formatted with the en-IN culture whatever the machine's culture
@@ -423,6 +429,7 @@ Partial Public Class OnlineStoreForm
             ._referenceCode = ApiCredentials
         End With
         Dim dr As DialogResult = itemForm.ShowDialog
+        itemForm.Dispose()
         If dr = Windows.Forms.DialogResult.OK Then
             ReloadItems()
         End If
