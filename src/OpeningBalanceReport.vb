@@ -26,6 +26,7 @@ Public Class OpeningBalanceReport
         dt.Columns.Add("Type", GetType(String))
 
         Con.Open()
+        Try
 
         ' All five totals start at zero, so a group with no matching records keeps 0 and gets no
         ' row.
@@ -320,7 +321,9 @@ Public Class OpeningBalanceReport
             dt.Rows.Add("Cash adjustments", CPaid, "CASH")
         End If
 
-        Con.Close()
+        Finally
+            Con.Close()
+        End Try
         Return dt
     End Function
 
@@ -345,6 +348,7 @@ Public Class OpeningBalanceReport
         Opbal = 0
 
         Con.Open()
+        Try
         Dim Str As String = String.Empty
         For Each mode As String In PayModesAr
             ' Reset for each mode so one mode's total does not carry into the next.
@@ -448,7 +452,9 @@ Public Class OpeningBalanceReport
             ' can be negative.
             dt.Rows.Add(mode, Opbal)
         Next
-        Con.Close()
+        Finally
+            Con.Close()
+        End Try
         Return dt
     End Function
 
@@ -495,6 +501,7 @@ Public Class OpeningBalanceReport
         dt = 0
 
         Con.Open()
+        Try
         Dim Str As String = String.Empty
         ''' Get the credit stock if exists
         Str = "SELECT SUM(Amount) as Expr1 from StockAdjustments WHERE AdjustType = @AdjustType and TranDate <= @ToDate and Deleted = 0"
@@ -532,7 +539,9 @@ Public Class OpeningBalanceReport
             End Using
         End Using
 
-        Con.Close()
+        Finally
+            Con.Close()
+        End Try
         Return dt
     End Function
 
