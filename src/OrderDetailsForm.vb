@@ -334,7 +334,8 @@ Public Class OrderDetailsForm
             Dim SettingsSqlTransaction As SqlCeTransaction = conn.BeginTransaction()
             Dim ins As String = String.Empty
             ins = "UPDATE OnlineOrders SET Status = @Status, Sync = @Sync, isAccepted = @isAccepted, isShipped = @isShipped, isDelivered = @isDelivered, "
-            ins += "isCancelled = @isCancelled, AcceptDate = @AcceptDate, ShippedDate = @ShippedDate, DeliveredDate = @DeliveredDate, CancelledDate = @CancelledDate, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn WHERE OrderId = @Id"
+            ins += "isCancelled = @isCancelled, AcceptDate = @AcceptDate, ShippedDate = @ShippedDate, DeliveredDate = @DeliveredDate, CancelledDate = @CancelledDate, "
+            ins += "ShippingDetails = @ShippingDetails, DeliveryDetails = @DeliveryDetails, CancelReason = @CancelReason, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn WHERE OrderId = @Id"
 
             Using con As New SqlCeConnection(condb)
                 Using sCmd As New SqlCeCommand
@@ -1200,9 +1201,9 @@ Public Class OrderDetailsForm
                 ' The report is rendered to PDF in memory and printed through the DevExpress
                 ' viewer with no print dialog or status window.
                 Dim mybyte As Byte() = rptinvoice.Render("PDF")
-                Dim ms As New MemoryStream(mybyte)
+                Using ms As New MemoryStream(mybyte)
                 mybyte = Nothing
-                Dim mViewer As New PdfViewer
+                Using mViewer As New PdfViewer
                 mViewer.LoadDocument(ms)
 
                 Dim prnset As New System.Drawing.Printing.PrinterSettings
@@ -1235,9 +1236,9 @@ Public Class OrderDetailsForm
 
                 mViewer.ShowPrintStatusDialog = False
                 mViewer.Print(devPrnSetting)
-                mViewer.Dispose()
+                End Using
 
-                ms.Dispose()
+                End Using
             End If
 
         Catch ex As Exception
