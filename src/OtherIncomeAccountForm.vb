@@ -151,6 +151,9 @@ Public Class OtherIncomeAccountForm
                         ' ROLLBACK THE TRANSACTION
                         sqlTra.Rollback()
                     Catch exRollback As Exception
+                        ' CLOSE THE CONNECTION
+                        If sqlConn.State = ConnectionState.Open Then sqlConn.Close()
+
                         ' LOG FOR ERROR
                         DatabaseLogging.LogEvent(exRollback.ToString().Substring(0, 250), "Error", "Add Income 1 RB")
 
@@ -203,18 +206,25 @@ Public Class OtherIncomeAccountForm
         Dim sqlStr As String = "Select IncomeAcName from OtherIncomeMaster where IncomeAcName = @Name"
         Dim sqlCmd As New SqlCeCommand(sqlStr, sqlConn)
         sqlCmd.Parameters.AddWithValue("Name", accName)
-        Dim sqlRead As SqlCeDataReader = sqlCmd.ExecuteReader
+        Dim sqlRead As SqlCeDataReader = Nothing
+        Try
+            sqlRead = sqlCmd.ExecuteReader
 
-        If sqlRead.Read = True Then
+            If sqlRead.Read = True Then
+                sqlRead.Close()
+                sqlConn.Close()
+                Return True
+            End If
+
+            ' FOR NEW ACCOUNT NAME
             sqlRead.Close()
             sqlConn.Close()
-            Return True
-        End If
-
-        ' FOR NEW ACCOUNT NAME
-        sqlRead.Close()
-        sqlConn.Close()
-        Return False
+            Return False
+        Finally
+            If sqlRead IsNot Nothing AndAlso Not sqlRead.IsClosed Then sqlRead.Close()
+            sqlCmd.Dispose()
+            If sqlConn.State = ConnectionState.Open Then sqlConn.Close()
+        End Try
     End Function
 
 #Region "FROM - KEYDOWN"
