@@ -114,7 +114,7 @@ Public Class OtherIncomeForm
     End Sub
 
     Private Sub DataGridViewCategory_CellMouseLeave(sender As Object, e As DataGridViewCellEventArgs) Handles CategoryGrid.CellMouseLeave
-        If firstitem = False Then
+        If firstitem = False AndAlso e.RowIndex >= 0 Then
             CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.White
             CategoryGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.FromArgb(0, 100, 200)
             CategoryGrid.Cursor = Cursors.Default
@@ -201,6 +201,11 @@ Public Class OtherIncomeForm
         End If
 
         LoadingImage.Visible = False
+
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
 
         If ldt.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
