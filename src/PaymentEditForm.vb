@@ -131,7 +131,9 @@ Public Class PaymentEditForm
             If Not drgetedit("PaymentMode") Is System.DBNull.Value Then
 
                 '/// Define value of combobox object from data reader value ///
-                PaymentModeComboBox.SelectedItem = drgetedit("PaymentMode").ToString
+                Dim strmode As String = drgetedit("PaymentMode").ToString
+                If strmode = "Card" Then strmode = "Card Payment"
+                PaymentModeComboBox.SelectedItem = strmode
 
             End If
 
@@ -358,6 +360,9 @@ Public Class PaymentEditForm
                         '/// Diosplay error msg for user alert ///
                         DatabaseLogging.LogEvent(exRollback.ToString.Substring(0, 250), "Error", "Staff Edit Payment RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        If ConnSave.State = ConnectionState.Open Then
+                            ConnSave.Close()
+                        End If
 
                         '/// Flow control ///
                         Exit Sub
@@ -415,6 +420,10 @@ Public Class PaymentEditForm
                         '/// Diosplay error msg for user alert ///
                         DatabaseLogging.LogEvent(exRollback.ToString.Substring(0, 250), "Error", "Staff Edit Payment 2 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        tran.Dispose()
+                        If ConnSave.State = ConnectionState.Open Then
+                            ConnSave.Close()
+                        End If
 
                         '/// Flow control ///
                         Exit Sub
