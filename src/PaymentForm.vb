@@ -189,6 +189,10 @@ Public Class PaymentForm
                 Case "Bank Transfer"
                     PayMode = "Bank Transfer"
                 Case Else
+                    If PayModeComboBox.SelectedItem Is Nothing Then
+                        MessageBox.Show("Please select a pay mode!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        Exit Sub
+                    End If
                     PayMode = PayModeComboBox.SelectedItem.ToString()
             End Select
 
@@ -240,6 +244,9 @@ Public Class PaymentForm
                             trans.Rollback()
                         Catch ex2 As Exception
                             DatabaseLogging.LogEvent(ex2.ToString().Substring(0, 250), "Error", "Tax Pay 1 RB")
+                            If con.State = ConnectionState.Open Then
+                                con.Close()
+                            End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
