@@ -451,11 +451,11 @@ Public Class PaymentForm2
         ' 500 tendered on a 450 bill stores 450. When tender 1 is zero, no deduction is made. When
         ' the change is at least tender 1, the save is refused.
         If _cashAmount1 <> 0 Then
-            _cashAmount1 = CDec(Val(_cashAmount1 - extraAmount))
-            If _cashAmount1 <= 0 Then
+            If CDec(Val(_cashAmount1 - extraAmount)) <= 0 Then
                 MessageBox.Show("Cash amount cannot be in negative after refunding extra amount. You may also check other payment for incorrect values", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return
             End If
+            _cashAmount1 = CDec(Val(_cashAmount1 - extraAmount))
         End If
         If Not Me.Owner Is Nothing Then
             Select Case Me.Owner.Name
