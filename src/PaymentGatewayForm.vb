@@ -197,16 +197,19 @@ Public Class PaymentGatewayForm
             ' This is the UTF-8 byte count, not the character count. The two differ for non-ASCII
             ' text: "é" is 1 character but 2 bytes.
             request.ContentLength = byteArray.Length
-            Dim dataStream As Stream = request.GetRequestStream()
-            dataStream.Write(byteArray, 0, byteArray.Length)
-            dataStream.Close()
-            Dim response As System.Net.WebResponse = request.GetResponse()
-            dataStream = response.GetResponseStream()
-            Dim reader As New StreamReader(dataStream)
-            restxt = reader.ReadToEnd()
-            reader.Close()
-            dataStream.Close()
-            response.Close()
+            Using dataStream As Stream = request.GetRequestStream()
+                dataStream.Write(byteArray, 0, byteArray.Length)
+            End Using
+            Using response As System.Net.WebResponse = request.GetResponse()
+                Using reader As New StreamReader(response.GetResponseStream())
+                    restxt = reader.ReadToEnd()
+                End Using
+            End Using
+        Catch ex As System.Net.WebException
+            If ex.Response IsNot Nothing Then
+                ex.Response.Close()
+            End If
+            reserror = True
         Catch ex As Exception
             reserror = True
         End Try
