@@ -69,6 +69,7 @@ Public Class PaymentOutForm
         Me.SupplierComboBox.DisplayMember = "CompanyName"
         ' The empty text leaves no supplier shown after binding, so the user must pick one before
         ' the balance and bills load.
+        Me.SupplierComboBox.SelectedIndex = -1
         Me.SupplierComboBox.Text = ""
         AddHandler SupplierComboBox.SelectedIndexChanged, AddressOf cmbsupplier_SelectedIndexChanged
     End Sub
@@ -718,6 +719,7 @@ Public Class PaymentOutForm
     ''' changes.
     ''' </summary>
     Private Sub add_new_supplier()
+        Me.SupplierComboBox.SelectedIndex = -1
         Me.SupplierComboBox.Text = ""
         Me.DatePicker.Value = Now
         Me.PaymentModeComboBox.SelectedIndex = 0
