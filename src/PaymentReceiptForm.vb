@@ -108,7 +108,8 @@ Public Class PaymentReceiptForm
                             setting.Scale = CSng(Val(My.Forms.DashboardForm.PrintScale))
                         End If
                         PdfViewerControl.Print(setting)
-                    Catch
+                    Catch ex As Exception
+                        MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 End If
             End Using
