@@ -164,8 +164,10 @@ Public Class PreviewForm
             Next
 
         Catch ex As Exception
-            If ex.ToString = "printer" Then
+            If ex.ToString.IndexOf("printer", StringComparison.OrdinalIgnoreCase) >= 0 Then
                 MessageBox.Show("Something Wrong Happened!! Printer Issues Found", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Else
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
             Dim ErrorLogFolder As String = String.Empty
             ErrorLogFolder = IO.Path.Combine(System.IO.Path.GetTempPath(), "ZalvoVia\Errors")
