@@ -228,9 +228,9 @@ Public Class PriceCatalogForm
 
         'set to 2 numbers after decimal
         If SalePrice2PercentBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) Then
-            ' Unlike the amount boxes, the caret position is not checked here. Once two decimals
-            ' exist, no digit is accepted anywhere in the box.
-            If SalePrice2PercentBox.Text.Length - SalePrice2PercentBox.Text.IndexOf(".") = 3 Then e.Handled = True
+            ' A digit is refused only when two decimals exist, the caret is after the dot and
+            ' nothing is selected.
+            If SalePrice2PercentBox.SelectionLength = 0 AndAlso SalePrice2PercentBox.SelectionStart > SalePrice2PercentBox.Text.IndexOf(".") AndAlso SalePrice2PercentBox.Text.Length - SalePrice2PercentBox.Text.IndexOf(".") = 3 Then e.Handled = True
         End If
 
     End Sub
@@ -253,7 +253,7 @@ Public Class PriceCatalogForm
 
         'set to 2 numbers after decimal
         If SalePrice3PercentBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) Then
-            If SalePrice3PercentBox.Text.Length - SalePrice3PercentBox.Text.IndexOf(".") = 3 Then e.Handled = True
+            If SalePrice3PercentBox.SelectionLength = 0 AndAlso SalePrice3PercentBox.SelectionStart > SalePrice3PercentBox.Text.IndexOf(".") AndAlso SalePrice3PercentBox.Text.Length - SalePrice3PercentBox.Text.IndexOf(".") = 3 Then e.Handled = True
         End If
 
     End Sub
