@@ -201,7 +201,7 @@ Public Class PrintPreviewForm
         Try
             Dim exp As New SaveFileDialog()
             exp.FileName = filename
-            exp.Filter = "PDF (.pdf)|.pdf|All files (*.*)|*.*"
+            exp.Filter = "PDF (*.pdf)|*.pdf|All files (*.*)|*.*"
             exp.FilterIndex = 1
 
             If exp.ShowDialog() = DialogResult.OK Then
