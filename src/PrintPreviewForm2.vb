@@ -328,15 +328,15 @@ Public Class PrintPreviewForm2
     End Sub
 
     ''' <summary>
-    ''' Icons are enabled for every type. Types not listed keep their designer visibility: WhatsApp
-    ''' shown, SMS hidden.
+    ''' Icons are enabled for every type once the last render has succeeded. Types not listed keep
+    ''' their designer visibility: WhatsApp shown, SMS hidden.
     ''' </summary>
     Private Sub SetPrintControlsVisibility()
-        Me.PrintIcon.Enabled = True
-        Me.ExportIcon.Enabled = True
-        Me.EmailIcon.Enabled = True
-        Me.WhatsAppIcon.Enabled = True
-        Me.SmsIcon.Enabled = True
+        Me.PrintIcon.Enabled = Not _previewPending
+        Me.ExportIcon.Enabled = Not _previewPending
+        Me.EmailIcon.Enabled = Not _previewPending
+        Me.WhatsAppIcon.Enabled = Not _previewPending
+        Me.SmsIcon.Enabled = Not _previewPending
 
         Select Case _documentType
             Case "QUOTATION", "PROFORMA INVOICE", "SALE ORDER"
@@ -1082,6 +1082,8 @@ Public Class PrintPreviewForm2
 
             _previewPending = False
         Catch ex As Exception
+            _previewPending = True
+            DisablePrintControls()
             MessageBox.Show("Something Wrong Happened While Generating Preview!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -1094,7 +1096,7 @@ Public Class PrintPreviewForm2
         ' assignment made in Load.
         If Me.TemplateCombo.SelectedIndex <> _SelectedPrintTemplateIndex Then
             _SelectedPrintTemplateIndex = Me.TemplateCombo.SelectedIndex
-            ' The acknowledgement box is shown only for indices 2 to 6 and 11, and only for
+            ' The acknowledgement box is shown only for indices 2 to 6 and 10, and only for
             ' INVOICE or BILL OF SUPPLY. Any other index hides it.
             Select Case _SelectedPrintTemplateIndex
                 Case 2
@@ -1117,7 +1119,7 @@ Public Class PrintPreviewForm2
                     If _documentType = "INVOICE" OrElse _documentType = "BILL OF SUPPLY" Then
                         Me.AcknowledgementCheck.Visible = True
                     End If
-                Case 11
+                Case 10
                     If _documentType = "INVOICE" OrElse _documentType = "BILL OF SUPPLY" Then
                         Me.AcknowledgementCheck.Visible = True
                     End If
@@ -1162,7 +1164,7 @@ Public Class PrintPreviewForm2
         Try
             Dim SaveFileDialog1 As SaveFileDialog = New SaveFileDialog()
             SaveFileDialog1.FileName = _fileName
-            SaveFileDialog1.Filter = "PDF (.pdf)|.pdf|All files (*.*)|*.*"
+            SaveFileDialog1.Filter = "PDF (*.pdf)|*.pdf|All files (*.*)|*.*"
             SaveFileDialog1.FilterIndex = 1
             If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
                 ' FileMode.Create replaces an existing file of the same name.
@@ -1409,7 +1411,7 @@ Public Class PrintPreviewForm2
 
     Private Sub PrintTypeCombo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles PrintTypeCombo.SelectedIndexChanged
         ' Each change disables the actions, re-renders and reloads the viewer, then re-enables the
-        ' actions.
+        ' actions if the render succeeded.
         DisablePrintControls()
 
         CreateLocalReportSource(_SelectedPrintTemplateIndex)
