@@ -460,13 +460,13 @@ Partial Public Class PrintSettingsForm
             _hasShippingCessRate = True
             _hasTaxChangeSetting = True
 
-            ' The slab update flags change here only when both boxes of the pair are empty. When
-            ' the pair was filled and inserted, the flags keep their loaded values.
-            If _apparelGstLimit = "" AndAlso _apparelGstPercent = "" Then
+            ' The slab update flags change here only when the pair was written. When the pair was
+            ' skipped, the flags keep their loaded values.
+            If apparelValid = True Then
                 _apparelLimitIsUpdate = True
                 _apparelPercentIsUpdate = True
             End If
-            If _footwearGstLimit = "" AndAlso _dateText = "" Then
+            If footwearValid = True Then
                 _footwearLimitIsUpdate = True
                 _footwearPercentIsUpdate = True
             End If
