@@ -25,30 +25,40 @@ Partial Public Class PrintSettingsForm
         ' The new year number is the stored YearSeq plus one. A NULL value or no AppSettings row
         ' both give 1. For example, a stored 3 becomes 4.
         Dim YearSeq As Integer = 0
-        ' Opened here and closed at the end. Each failure path also closes it after a successful
-        ' rollback.
+        ' Opened here and closed at the end. Each failure path also closes it, whether or not the
+        ' rollback succeeds.
         _connection.Open()
         ' Every command below is enlisted in this one transaction. A failure in any table update
         ' rolls back the updates already made in this method.
         Dim tran As SqlCeTransaction = _connection.BeginTransaction
         Dim NewSeq As String = String.Empty
-        Using Cmd As New SqlCeCommand
-            Cmd.Transaction = tran
-            Cmd.Connection = _connection
-            Cmd.CommandType = CommandType.Text
-            Cmd.CommandText = "Select YearSeq from AppSettings"
-            Using DR As SqlCeDataReader = Cmd.ExecuteReader
-                If DR.Read Then
-                    If Not DR.Item("YearSeq") Is System.DBNull.Value Then
-                        YearSeq = CInt(DR.Item("YearSeq")) + 1
+        Try
+            Using Cmd As New SqlCeCommand
+                Cmd.Transaction = tran
+                Cmd.Connection = _connection
+                Cmd.CommandType = CommandType.Text
+                Cmd.CommandText = "Select YearSeq from AppSettings"
+                Using DR As SqlCeDataReader = Cmd.ExecuteReader
+                    If DR.Read Then
+                        If Not DR.Item("YearSeq") Is System.DBNull.Value Then
+                            YearSeq = CInt(DR.Item("YearSeq")) + 1
+                        Else
+                            YearSeq = 1
+                        End If
                     Else
                         YearSeq = 1
                     End If
-                Else
-                    YearSeq = 1
-                End If
+                End Using
             End Using
-        End Using
+        Catch ex As Exception
+            Try
+                tran.Rollback()
+            Catch exx As Exception
+            End Try
+            If _connection.State = ConnectionState.Open Then _connection.Close()
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
         Using Cmd As New SqlCeCommand
             Cmd.Transaction = tran
             Cmd.Connection = _connection
@@ -68,6 +78,7 @@ Partial Public Class PrintSettingsForm
                 Try
                     tran.Rollback()
                 Catch exx As Exception
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(exx.ToString.Substring(0, 250), "Error", "Reset Seq 0 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -93,6 +104,7 @@ Partial Public Class PrintSettingsForm
                 Try
                     tran.Rollback()
                 Catch exx As Exception
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(exx.ToString.Substring(0, 250), "Error", "Reset Seq 1 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -118,6 +130,7 @@ Partial Public Class PrintSettingsForm
                 Try
                     tran.Rollback()
                 Catch exx As Exception
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(exx.ToString.Substring(0, 250), "Error", "Reset Seq 2 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -143,6 +156,7 @@ Partial Public Class PrintSettingsForm
                 Try
                     tran.Rollback()
                 Catch exx As Exception
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(exx.ToString.Substring(0, 250), "Error", "Reset Seq 3 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -168,6 +182,7 @@ Partial Public Class PrintSettingsForm
                 Try
                     tran.Rollback()
                 Catch exx As Exception
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(exx.ToString.Substring(0, 250), "Error", "Reset Seq 4 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -193,6 +208,7 @@ Partial Public Class PrintSettingsForm
                 Try
                     tran.Rollback()
                 Catch exx As Exception
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(exx.ToString.Substring(0, 250), "Error", "Reset Seq 5 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -218,6 +234,7 @@ Partial Public Class PrintSettingsForm
                 Try
                     tran.Rollback()
                 Catch exx As Exception
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(exx.ToString.Substring(0, 250), "Error", "Reset Seq 6 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -243,6 +260,7 @@ Partial Public Class PrintSettingsForm
                 Try
                     tran.Rollback()
                 Catch exx As Exception
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(exx.ToString.Substring(0, 250), "Error", "Reset Seq 7 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -274,6 +292,7 @@ Partial Public Class PrintSettingsForm
                 Try
                     tran.Rollback()
                 Catch exx As Exception
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     DatabaseLogging.LogEvent(exx.ToString.Substring(0, 250), "Error", "Reset Seq 8 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -335,71 +354,76 @@ Partial Public Class PrintSettingsForm
     ''' </summary>
     Private Sub LoadPrinterSettings()
         _connection.Open()
-        Dim Requery As String = "Select ConfigValue from AppConfig where ConfigType = 'PRINTER A4'"
-        ' Shows the saved A4 printer name. A missing row and a NULL value both leave the box
-        ' empty.
-        Dim dread As SqlCeDataReader = New SqlCeCommand(Requery, _connection).ExecuteReader
-        ' Only the first matching row is read. Extra rows with the same ConfigType are ignored.
-        If dread.Read = True Then
-            ' Records whether the row exists, not whether it holds a value. A row with NULL still
-            ' sets this True.
-            _a4RowExists = True
-            If Not dread.Item("ConfigValue") Is System.DBNull.Value Then
-                PrinterA4ComboBox.Text = dread.Item("ConfigValue").ToString
+        Dim dread As SqlCeDataReader = Nothing
+        Try
+            Dim Requery As String = "Select ConfigValue from AppConfig where ConfigType = 'PRINTER A4'"
+            ' Shows the saved A4 printer name. A missing row and a NULL value both leave the box
+            ' empty.
+            dread = New SqlCeCommand(Requery, _connection).ExecuteReader
+            ' Only the first matching row is read. Extra rows with the same ConfigType are ignored.
+            If dread.Read = True Then
+                ' Records whether the row exists, not whether it holds a value. A row with NULL still
+                ' sets this True.
+                _a4RowExists = True
+                If Not dread.Item("ConfigValue") Is System.DBNull.Value Then
+                    PrinterA4ComboBox.Text = dread.Item("ConfigValue").ToString
+                Else
+                    PrinterA4ComboBox.Text = ""
+                End If
             Else
+                _a4RowExists = False
                 PrinterA4ComboBox.Text = ""
             End If
-        Else
-            _a4RowExists = False
-            PrinterA4ComboBox.Text = ""
-        End If
-        dread.Close()
-        Requery = "Select ConfigValue from AppConfig where ConfigType = 'PRINTER POS'"
-        dread = New SqlCeCommand(Requery, _connection).ExecuteReader
-        If dread.Read = True Then
-            ' Same rule for the POS entry: True when the row exists, even if its value is NULL.
-            _hasPosPrinter = True
-            If Not dread.Item("ConfigValue") Is System.DBNull.Value Then
-                PrinterPositionComboBox.Text = dread.Item("ConfigValue").ToString
+            dread.Close()
+            Requery = "Select ConfigValue from AppConfig where ConfigType = 'PRINTER POS'"
+            dread = New SqlCeCommand(Requery, _connection).ExecuteReader
+            If dread.Read = True Then
+                ' Same rule for the POS entry: True when the row exists, even if its value is NULL.
+                _hasPosPrinter = True
+                If Not dread.Item("ConfigValue") Is System.DBNull.Value Then
+                    PrinterPositionComboBox.Text = dread.Item("ConfigValue").ToString
+                Else
+                    PrinterPositionComboBox.Text = ""
+                End If
             Else
+                _hasPosPrinter = False
                 PrinterPositionComboBox.Text = ""
             End If
-        Else
-            _hasPosPrinter = False
-            PrinterPositionComboBox.Text = ""
-        End If
-        dread.Close()
-        Requery = "Select ConfigValue from AppConfig where ConfigType = 'PRINTER BARCODE'"
-        dread = New SqlCeCommand(Requery, _connection).ExecuteReader
-        If dread.Read = True Then
-            ' Same rule for the barcode entry.
-            _barcodeRowExists = True
-            If Not dread.Item("ConfigValue") Is System.DBNull.Value Then
-                BarcodeA4ComboBox.Text = dread.Item("ConfigValue").ToString
+            dread.Close()
+            Requery = "Select ConfigValue from AppConfig where ConfigType = 'PRINTER BARCODE'"
+            dread = New SqlCeCommand(Requery, _connection).ExecuteReader
+            If dread.Read = True Then
+                ' Same rule for the barcode entry.
+                _barcodeRowExists = True
+                If Not dread.Item("ConfigValue") Is System.DBNull.Value Then
+                    BarcodeA4ComboBox.Text = dread.Item("ConfigValue").ToString
+                Else
+                    BarcodeA4ComboBox.Text = ""
+                End If
             Else
+                _barcodeRowExists = False
                 BarcodeA4ComboBox.Text = ""
             End If
-        Else
-            _barcodeRowExists = False
-            BarcodeA4ComboBox.Text = ""
-        End If
-        dread.Close()
-        Requery = "Select ConfigValue from AppConfig where ConfigType = 'PRINTER ZPL'"
-        dread = New SqlCeCommand(Requery, _connection).ExecuteReader
-        If dread.Read = True Then
-            ' Same rule for the ZPL entry.
-            _hasZplPrinter = True
-            If Not dread.Item("ConfigValue") Is System.DBNull.Value Then
-                BarcodeZplComboBox.Text = dread.Item("ConfigValue").ToString
+            dread.Close()
+            Requery = "Select ConfigValue from AppConfig where ConfigType = 'PRINTER ZPL'"
+            dread = New SqlCeCommand(Requery, _connection).ExecuteReader
+            If dread.Read = True Then
+                ' Same rule for the ZPL entry.
+                _hasZplPrinter = True
+                If Not dread.Item("ConfigValue") Is System.DBNull.Value Then
+                    BarcodeZplComboBox.Text = dread.Item("ConfigValue").ToString
+                Else
+                    BarcodeZplComboBox.Text = ""
+                End If
             Else
+                _hasZplPrinter = False
                 BarcodeZplComboBox.Text = ""
             End If
-        Else
-            _hasZplPrinter = False
-            BarcodeZplComboBox.Text = ""
-        End If
-        dread.Close()
-        _connection.Close()
+            dread.Close()
+        Finally
+            If dread IsNot Nothing AndAlso Not dread.IsClosed Then dread.Close()
+            If _connection.State = ConnectionState.Open Then _connection.Close()
+        End Try
         ' Cleared after all four combo texts have been assigned. The form therefore starts with
         ' the flag False whatever the assignments above set.
         _hasPendingTaskFour = False
