@@ -82,18 +82,21 @@ Partial Class PrintSettingsForm
             Try
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
-                ' The connection is closed and the original error is logged only when this
-                ' rollback succeeds. If the rollback fails, only the rollback error is logged and
-                ' the method returns at once.
+                ' The connection is closed and the original error is logged whether or not this
+                ' rollback succeeds. If the rollback fails, the rollback error is logged as well.
                 Try
                     cnt.Rollback()
                 Catch ex_r As Exception
                     ' Only the first 250 characters of the exception text are logged.
                     DatabaseLogging.LogEvent(ex_r.ToString.Substring(0, 250), "Error", "Printer Save 1 RB")
+                    If _connection.State = ConnectionState.Open Then
+                        _connection.Close()
+                    End If
+                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printer Save 1")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return False
                 End Try
-                ' The connection is closed only on this path, after the rollback has succeeded.
+                ' On this path the rollback has succeeded before the connection is closed.
                 If _connection.State = ConnectionState.Open Then
                     _connection.Close()
                 End If
@@ -132,6 +135,10 @@ Partial Class PrintSettingsForm
                     cnt.Rollback()
                 Catch ex_r As Exception
                     DatabaseLogging.LogEvent(ex_r.ToString.Substring(0, 250), "Error", "Printer Save 2 RB")
+                    If _connection.State = ConnectionState.Open Then
+                        _connection.Close()
+                    End If
+                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printer Save 2")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return False
                 End Try
@@ -172,6 +179,10 @@ Partial Class PrintSettingsForm
                     cnt.Rollback()
                 Catch ex_r As Exception
                     DatabaseLogging.LogEvent(ex_r.ToString.Substring(0, 250), "Error", "Printer Save 3 RB")
+                    If _connection.State = ConnectionState.Open Then
+                        _connection.Close()
+                    End If
+                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printer Save 3")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return False
                 End Try
@@ -212,6 +223,10 @@ Partial Class PrintSettingsForm
                     cnt.Rollback()
                 Catch ex_r As Exception
                     DatabaseLogging.LogEvent(ex_r.ToString.Substring(0, 250), "Error", "Printer Save 4 RB")
+                    If _connection.State = ConnectionState.Open Then
+                        _connection.Close()
+                    End If
+                    DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printer Save 4")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return False
                 End Try
