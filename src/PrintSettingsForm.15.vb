@@ -13,7 +13,7 @@ Partial Public Class PrintSettingsForm
         ' UPDATE and INSERT, so they must match what AppConfig holds when this runs.
         If _isLoaded Then
             ' The connection must be closed on entry, because ADO.NET throws when Open is called
-            ' on an open connection. The commit path and every completed rollback close it again.
+            ' on an open connection. The commit path and every failure path close it again.
             _connection.Open()
             'Try Update 1
             Dim transaction As SqlCeTransaction = _connection.BeginTransaction()
@@ -43,6 +43,9 @@ Partial Public Class PrintSettingsForm
                     Catch ex As Exception
                         ' The "RB" tag marks a failure of the rollback itself, separate from the
                         ' "Printing Doc 1" tag for the command failure.
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printing Doc 1 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -95,6 +98,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printing Doc 2 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -135,6 +141,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printing Doc 3 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -175,6 +184,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printing Doc 4 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -215,6 +227,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printing Doc 5 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -255,6 +270,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printing Doc 6 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -295,6 +313,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printing Doc 7 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -335,6 +356,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printing Doc 8 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -375,6 +399,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printing Doc 9 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -415,6 +442,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Printing Doc 10 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return
@@ -431,7 +461,17 @@ Partial Public Class PrintSettingsForm
             ' This line is reached only if all ten commands succeeded. CommitMode.Immediate makes
             ' SQL Server Compact flush the changes to the database file during the commit rather
             ' than later.
-            transaction.Commit(CommitMode.Immediate)
+            Try
+                transaction.Commit(CommitMode.Immediate)
+            Catch Eq As Exception
+                transaction.Dispose()
+                If _connection.State = ConnectionState.Open Then
+                    _connection.Close()
+                End If
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                DatabaseLogging.LogEvent(Eq.ToString.Substring(0, 250), "Error", "Printing Doc Commit")
+                Return
+            End Try
             If _connection.State = ConnectionState.Open Then
                 _connection.Close()
             End If
