@@ -37,12 +37,15 @@ Partial Public Class PrintSettingsForm
                     Try
                         .ExecuteNonQuery()
                     Catch ex As Exception
-                        ' A failed rollback is logged under the "RB" tag and ends the save there.
-                        ' A successful rollback closes the connection, shows the message and logs
-                        ' the original exception.
+                        ' Either way the connection is closed. A failed rollback is logged under the
+                        ' "RB" tag and ends the save there. A successful rollback shows the message
+                        ' and logs the original exception.
                         Try
                             oTran.Rollback()
                         Catch exc As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             ' Only the first 250 characters of the exception text are logged.
                             DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "Printing Gen 1 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -88,6 +91,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             oTran.Rollback()
                         Catch exc As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "Printing Gen 2 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -124,6 +130,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             oTran.Rollback()
                         Catch exc As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "Printing Gen 3 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -162,6 +171,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             oTran.Rollback()
                         Catch exc As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "Printing Gen 4 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -200,6 +212,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             oTran.Rollback()
                         Catch exc As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             ' The rollback and error tags for this step and the TA KOT step repeat
                             ' the POS invoice step's "Printing Gen 4". A logged "Printing Gen 4"
                             ' can come from any of these three steps.
@@ -241,6 +256,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             oTran.Rollback()
                         Catch exc As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "Printing Gen 4 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -279,6 +297,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             oTran.Rollback()
                         Catch exc As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "Printing Gen 5 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -313,6 +334,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             oTran.Rollback()
                         Catch exc As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "Printing Gen 6 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -352,6 +376,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             oTran.Rollback()
                         Catch exc As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "Printing Gen 7 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -390,6 +417,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             oTran.Rollback()
                         Catch exc As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "Printing Gen 8 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -426,6 +456,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             oTran.Rollback()
                         Catch exc As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "Printing Gen 9 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
