@@ -405,6 +405,7 @@ Partial Public Class PrintSettingsForm
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             SendInvoiceEventLink.Text = frm.TemplateStyle
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub EditInvoiceDueTemplate(sender As Object, e As EventArgs) Handles SendInvoiceDueEventLink.Click
@@ -414,6 +415,7 @@ Partial Public Class PrintSettingsForm
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             SendInvoiceDueEventLink.Text = frm.TemplateStyle
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub EditLedgerBalanceTemplate(sender As Object, e As EventArgs) Handles SendCustomerBalanceEventLink.Click
@@ -423,6 +425,7 @@ Partial Public Class PrintSettingsForm
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             SendCustomerBalanceEventLink.Text = frm.TemplateStyle
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub OnInvoiceGeneratedToggled(sender As Object, e As EventArgs) Handles SendInvoiceCheck.CheckedChanged
@@ -502,11 +505,15 @@ Partial Public Class PrintSettingsForm
                 .Parameters.AddWithValue("@EventType", eventtype)
             End With
             Try
-                command.ExecuteNonQuery()
+                If command.ExecuteNonQuery() = 0 Then
+                    command.CommandText = "Insert into CommConfig (ChannelType, EventType, Enabled, TemplateType) values ('SMS', @EventType, @Enabled, 'Short Style')"
+                    command.ExecuteNonQuery()
+                End If
             Catch ex As System.Exception
                 Try
                     transaction.Rollback()
                 Catch ex2 As System.Exception
+                    _connection.Close()
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
@@ -557,6 +564,7 @@ Partial Public Class PrintSettingsForm
     Private Sub ShowHelpDialog2(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles SmsPreferencesLink.LinkClicked
         Dim frm As New SmsPreferencesForm
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub OnFirstTabLinkClicked(sender As Object, e As EventArgs) Handles SmsSaleLabel.Click
