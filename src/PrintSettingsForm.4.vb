@@ -31,6 +31,8 @@ Partial Public Class PrintSettingsForm
     Dim _imeiEnabled As Boolean
     Dim _multiUnitFlag As Boolean
     Dim _multiUnitEnabled As Boolean
+    Dim _activeLinkFont As Font
+    Dim _inactiveLinkFont As Font
 
     'METHODS
     Private Sub ResetTabStyles()
@@ -60,6 +62,13 @@ Partial Public Class PrintSettingsForm
         ResetToolStripMenuItem.BackColor = Color.FromArgb(8, 53, 81)
         ResetToolStripMenuItem.ForeColor = Color.White
 
+    End Sub
+
+    Private Sub EnsureLinkFonts()
+        If _activeLinkFont Is Nothing Then
+            _activeLinkFont = New Font(GeneralLinkLabel.Font, FontStyle.Underline)
+            _inactiveLinkFont = New Font(GeneralLinkLabel.Font, FontStyle.Regular)
+        End If
     End Sub
 
     ''' <summary>
@@ -248,6 +257,15 @@ Partial Public Class PrintSettingsForm
 
         ' Printing always opens on its general sub-panel. The sub-panels share the position (9,
         ' 90) and are told apart only by visibility.
+        EnsureLinkFonts()
+        GeneralLinkLabel.ForeColor = Color.Teal
+        GeneralLinkLabel.Font = _activeLinkFont
+        DocumentLinkLabel.ForeColor = Color.Gray
+        DocumentLinkLabel.Font = _inactiveLinkFont
+        PrintersLinkLabel.ForeColor = Color.Gray
+        PrintersLinkLabel.Font = _inactiveLinkFont
+        PrintSetupLink.ForeColor = Color.Gray
+        PrintSetupLink.Font = _inactiveLinkFont
         PrintingGeneralPanel.Location = New Point(9, 90)
         PrintingGeneralPanel.Visible = True
         LoadSettings4()
@@ -442,15 +460,17 @@ Partial Public Class PrintSettingsForm
 
         ' The active and inactive fonts are both built from GeneralLinkLabel's font, so every link
         ' shares its family and size and differs only in underline.
-        Dim current_font = GeneralLinkLabel.Font
-        Dim active = New Font(current_font, FontStyle.Underline)
-        Dim inactive = New Font(current_font, FontStyle.Regular)
+        EnsureLinkFonts()
+        Dim active = _activeLinkFont
+        Dim inactive = _inactiveLinkFont
         GeneralLinkLabel.ForeColor = Color.Teal
         GeneralLinkLabel.Font = active
         DocumentLinkLabel.ForeColor = Color.Gray
         DocumentLinkLabel.Font = inactive
         PrintersLinkLabel.ForeColor = Color.Gray
         PrintersLinkLabel.Font = inactive
+        PrintSetupLink.ForeColor = Color.Gray
+        PrintSetupLink.Font = inactive
 
         PrintingGeneralPanel.Location = New Point(9, 90)
         PrintingGeneralPanel.Visible = True
@@ -473,15 +493,17 @@ Partial Public Class PrintSettingsForm
         PrintingPrintersPanel.Visible = False
         PrintingTermsPanel.Visible = False
 
-        Dim current_font = GeneralLinkLabel.Font
-        Dim active = New Font(current_font, FontStyle.Underline)
-        Dim inactive = New Font(current_font, FontStyle.Regular)
+        EnsureLinkFonts()
+        Dim active = _activeLinkFont
+        Dim inactive = _inactiveLinkFont
         DocumentLinkLabel.ForeColor = Color.Teal
         DocumentLinkLabel.Font = active
         GeneralLinkLabel.ForeColor = Color.Gray
         GeneralLinkLabel.Font = inactive
         PrintersLinkLabel.ForeColor = Color.Gray
         PrintersLinkLabel.Font = inactive
+        PrintSetupLink.ForeColor = Color.Gray
+        PrintSetupLink.Font = inactive
 
         PrintingDocumentPanel.Location = New Point(9, 90)
         PrintingDocumentPanel.Visible = True
@@ -505,9 +527,9 @@ Partial Public Class PrintSettingsForm
         PrintingPrintersPanel.Visible = False
         PrintingTermsPanel.Visible = False
 
-        Dim current_font = GeneralLinkLabel.Font
-        Dim active = New Font(current_font, FontStyle.Underline)
-        Dim inactive = New Font(current_font, FontStyle.Regular)
+        EnsureLinkFonts()
+        Dim active = _activeLinkFont
+        Dim inactive = _inactiveLinkFont
         PrintSetupLink.ForeColor = Color.Teal
         PrintSetupLink.Font = active
         GeneralLinkLabel.ForeColor = Color.Gray
@@ -537,15 +559,17 @@ Partial Public Class PrintSettingsForm
         PrintingPrintersPanel.Visible = False
         PrintingTermsPanel.Visible = False
 
-        Dim current_font = GeneralLinkLabel.Font
-        Dim active = New Font(current_font, FontStyle.Underline)
-        Dim inactive = New Font(current_font, FontStyle.Regular)
+        EnsureLinkFonts()
+        Dim active = _activeLinkFont
+        Dim inactive = _inactiveLinkFont
         PrintersLinkLabel.ForeColor = Color.Teal
         PrintersLinkLabel.Font = active
         GeneralLinkLabel.ForeColor = Color.Gray
         GeneralLinkLabel.Font = inactive
         DocumentLinkLabel.ForeColor = Color.Gray
         DocumentLinkLabel.Font = inactive
+        PrintSetupLink.ForeColor = Color.Gray
+        PrintSetupLink.Font = inactive
 
         PrintingPrintersPanel.Location = New Point(9, 90)
         PrintingPrintersPanel.Visible = True
