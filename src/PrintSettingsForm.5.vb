@@ -62,9 +62,10 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         ' The "RB" suffix marks a failure of the rollback itself, as opposed to a
-                        ' failure of the statement. On this path the method returns without the
-                        ' close at the next step.
+                        ' failure of the statement. On this path the connection is closed here
+                        ' before the method returns.
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 1 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -107,6 +108,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 2 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -142,6 +144,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 3 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -175,6 +178,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 4 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -216,6 +220,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 5 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -253,6 +258,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 6 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -292,6 +298,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 7 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -331,6 +338,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 8 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -369,6 +377,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 9 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -406,6 +415,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 10 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -445,6 +455,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 11 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -484,6 +495,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 12 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -521,6 +533,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 13 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -556,6 +569,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 14 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -595,6 +609,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 15 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
@@ -632,6 +647,7 @@ Partial Class PrintSettingsForm
                         transaction.Rollback()
                     Catch ex2 As Exception
                         DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "General Settings 16 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
