@@ -580,6 +580,9 @@ Partial Public Class PrintSettingsForm
                             Try
                                 TransactionOperation.Rollback()
                             Catch ex1 As Exception
+                                If _connection.State = ConnectionState.Open Then
+                                    _connection.Close()
+                                End If
                                 DatabaseLogging.LogEvent(ex1.ToString().Substring(0, 250), "Error", "Resetting 1 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Return
@@ -603,6 +606,10 @@ Partial Public Class PrintSettingsForm
                 _connection.Close()
             End If
         Catch ex As Exception
+            ' Closing a SQL Server Compact connection rolls back any pending transaction on it.
+            If _connection.State = ConnectionState.Open Then
+                _connection.Close()
+            End If
             DatabaseLogging.LogEvent(ex.ToString().Substring(0, 250), "Error", "Resetting 1 RB")
             MessageBox.Show("Something Wrong Happened While Resetting Data!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
