@@ -7,6 +7,19 @@ Public Class PrintTemplateForm
     ''' </summary>
     Friend strSelectedDocType As String = String.Empty
 
+    Private tabFontBold As System.Drawing.Font
+    Private tabFontRegular As System.Drawing.Font
+
+    ''' <summary>
+    ''' Disposes the tab fonts made by the previous call and keeps the new pair in their place.
+    ''' </summary>
+    Private Sub KeepTabFonts(bold As System.Drawing.Font, regular As System.Drawing.Font)
+        If tabFontBold IsNot Nothing Then tabFontBold.Dispose()
+        If tabFontRegular IsNot Nothing Then tabFontRegular.Dispose()
+        tabFontBold = bold
+        tabFontRegular = regular
+    End Sub
+
     Private Sub PrintTemplateForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         SelectDefaultTab()
     End Sub
@@ -32,6 +45,7 @@ Public Class PrintTemplateForm
         Thermal72TabLabel.Font = tmpFontUnderline
         Thermal58TabLabel.ForeColor = Color.Gray
         Thermal58TabLabel.Font = tmpFontUnderline
+        KeepTabFonts(tmpFontBold, tmpFontUnderline)
 
         A4Panel.Height = 350
         A4Panel.Visible = True
@@ -56,6 +70,7 @@ Public Class PrintTemplateForm
 
         A4TabLabel.ForeColor = Color.Teal
         A4TabLabel.Font = tmpFontBold
+        KeepTabFonts(tmpFontBold, tmpFontUnderline)
 
         ' All other panels are hidden before this one is shown, so only one list is visible at a
         ' time.
@@ -85,6 +100,7 @@ Public Class PrintTemplateForm
 
         A5TabLabel.ForeColor = Color.Teal
         A5TabLabel.Font = tmpFontBold
+        KeepTabFonts(tmpFontBold, tmpFontUnderline)
 
         Thermal58Panel.Visible = False
         Thermal72Panel.Visible = False
@@ -115,6 +131,7 @@ Public Class PrintTemplateForm
 
         Thermal58TabLabel.ForeColor = Color.Teal
         Thermal58TabLabel.Font = tmpFontBold
+        KeepTabFonts(tmpFontBold, tmpFontUnderline)
 
         A5Panel.Visible = False
         Thermal72Panel.Visible = False
@@ -142,6 +159,7 @@ Public Class PrintTemplateForm
 
         Thermal72TabLabel.ForeColor = Color.Teal
         Thermal72TabLabel.Font = tmpFontBold
+        KeepTabFonts(tmpFontBold, tmpFontUnderline)
 
         A5Panel.Visible = False
         Thermal58Panel.Visible = False
