@@ -597,7 +597,10 @@ Partial Public Class ProductEntryForm
                         ' GDI+ needs the source stream for as long as an image made by
                         ' Image.FromStream is in use. Copying it into a new Bitmap lets the stream
                         ' be disposed when the Using block ends.
-                        Dim productImage As New Bitmap(Image.FromStream(imageStream, True))
+                        Dim productImage As Bitmap
+                        Using decodedImage As Image = Image.FromStream(imageStream, True)
+                            productImage = New Bitmap(decodedImage)
+                        End Using
                         ImageProfile.BackgroundImage = productImage
                         ImageProfile.BackgroundImageLayout = ImageLayout.Stretch
                         ImageProfile.Visible = True
@@ -628,7 +631,8 @@ Partial Public Class ProductEntryForm
             Exit Sub
         End If
         Try
-            Dim selectedImage As New Bitmap(imageDialog.FileName)
+            Dim loadedImage As New Bitmap(imageDialog.FileName)
+            Dim selectedImage As Bitmap = loadedImage
             ' Restaurant businesses get a 600 x 300 box and others 200 x 200.
             If My.Forms.DashboardForm.BusinessType = "Restaurant" Then
                 selectedImage = AppUtilities.ScaleImageProportionally(selectedImage, 600, 300)
@@ -637,7 +641,12 @@ Partial Public Class ProductEntryForm
             End If
             ' Only the width and height of the scaled result are used here. The final image is
             ' resized from a fresh load of the file to those dimensions.
-            selectedImage = AppUtilities.ResizeImageToSize(New Bitmap(imageDialog.FileName), selectedImage.Width, selectedImage.Height)
+            Dim freshImage As New Bitmap(imageDialog.FileName)
+            Dim scaledImage As Bitmap = selectedImage
+            selectedImage = AppUtilities.ResizeImageToSize(freshImage, scaledImage.Width, scaledImage.Height)
+            freshImage.Dispose()
+            scaledImage.Dispose()
+            loadedImage.Dispose()
             ' The previous background image is disposed before it is replaced, so its GDI+ handle
             ' is released.
             If Not IsNothing(ImageProfile.BackgroundImage) Then
@@ -684,7 +693,9 @@ Partial Public Class ProductEntryForm
             Try
                 If VideoSourcePlayer1.IsRunning Then
                     Dim snapshot As Bitmap = VideoSourcePlayer1.GetCurrentVideoFrame()
+                    Dim frame As Bitmap = snapshot
                     snapshot = CreateSnapshotBitmap(snapshot)
+                    frame.Dispose()
                     ' SetResolution only changes the DPI stored with the bitmap. The pixel size
                     ' stays 201 x 157 from CreateSnapshotBitmap.
                     snapshot.SetResolution(201, 157)
