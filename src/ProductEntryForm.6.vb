@@ -94,7 +94,7 @@ Partial Public Class ProductEntryForm
             _EncoderParameters.Param(0) = New EncoderParameter(Encoder.Quality, 75L)
             ImageProfile.BackgroundImage.Save(MyImageStream, _CodecInfo, _EncoderParameters)
 
-            _PicByte = MyImageStream.GetBuffer()
+            _PicByte = MyImageStream.ToArray()
         Else
             _PicByte = Nothing
         End If
@@ -129,6 +129,7 @@ Partial Public Class ProductEntryForm
                     cmdTrans.Dispose()
                     CMD_ProductImageSave.Dispose()
                     Call DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Product Image Save 1 RB")
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
@@ -173,7 +174,7 @@ Partial Public Class ProductEntryForm
             Dim MyImageStream As New MemoryStream()
             ImageProfile.BackgroundImage.Save(MyImageStream, ImageFormat.Jpeg)
 
-            _PicByte = MyImageStream.GetBuffer()
+            _PicByte = MyImageStream.ToArray()
         Else
             _PicByte = Nothing
         End If
@@ -206,6 +207,7 @@ Partial Public Class ProductEntryForm
                     cmdTrans.Dispose()
                     CMD_ProductImageDelete.Dispose()
                     Call DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Product Image Del 1 RB")
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
@@ -386,7 +388,7 @@ Partial Public Class ProductEntryForm
                 reader.Close()
                 _connection.Close()
                 If MessageBox.Show(String.Format("You entered a new location/rack name '{0}' which does not exist in database. Do you like to save this location name?", location), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
-                    BrandComboBox.Text = ""
+                    CmbLocation.Text = ""
                     Exit Sub
                 End If
             End If
