@@ -176,6 +176,7 @@ Public Class ProductSearchForm
         ' GetLatestPrices reads through the form-level con, not the connections opened in the
         ' Using blocks above, so con must stay open for the whole loop and be closed after it.
         con.Open()
+        Try
         For Each drr As DataRow In dt.Rows
             vBalance = GetBalance(drr("Id").ToString)
             ' ItmIndx moves in step with the For Each, so dt.Rows(ItmIndx) is always drr.
@@ -194,7 +195,9 @@ Public Class ProductSearchForm
             ItmIndx += 1
         Next
         ItmIndx = 0
-        con.Close()
+        Finally
+            con.Close()
+        End Try
 
     End Sub
 
@@ -205,6 +208,13 @@ Public Class ProductSearchForm
         If CancelSearch Then
             Me.Close()
             CancelSearch = False
+            Exit Sub
+        End If
+        If e.Error IsNot Nothing Then
+            LoadingImage.Visible = False
+            NoRecordsImage.Visible = True
+            ResultsGrid.Visible = False
+            MessageBox.Show(e.Error.Message, "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
         LoadingImage.Visible = False
@@ -232,6 +242,11 @@ Public Class ProductSearchForm
         ' runs.
         If Trim(GroupCombo.Text) = "" And Trim(BrandCombo.Text) = "" And Trim(RackCombo.Text) = "" And Trim(KeywordTextBox.Text) = "" Then
             MessageBox.Show("Enter valid search criteria", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
+        If SearchWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
 
@@ -320,7 +335,7 @@ Public Class ProductSearchForm
     End Sub
 
     Private Sub ResultsGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ResultsGrid.CellDoubleClick
-        If ResultsGrid.CurrentCell.RowIndex >= 0 Then
+        If e.RowIndex >= 0 Then
             ' Cells(0) is the column bound to ProductName, so the caller receives the product name
             ' as the selection.
             _selectedItemId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(0).Value.ToString
@@ -400,6 +415,7 @@ Public Class ProductSearchForm
 
     Private Sub ProductSearchForm_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         ' Dropping the cached ledger here means the next form instance reads it afresh.
+        If SearchWorker.IsBusy Then Exit Sub
         dtBalance.Clear()
         dtBalance = Nothing
     End Sub
