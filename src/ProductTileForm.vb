@@ -8,7 +8,7 @@ Public Class ProductTileForm
         Dim dt As DataTable = New DataTable()
         Dim sqlQuery As String = String.Empty
         ' Without ORDER BY, which 100 rows come back is not fixed.
-        sqlQuery = "SELECT top 100 Id, ProductName, SalePrice, ItemImage, MRP, SaleDiscount from ProductMaster"
+        sqlQuery = "SELECT top 100 Id, ProductName, SalePrice, ItemImage, MRP, SaleDiscount from ProductMaster where Deleted = 0"
         Using conn As SqlCeConnection = New SqlCeConnection(querystring)
             Using cmd As SqlCeCommand = New SqlCeCommand(sqlQuery, conn)
                 Using sda As SqlCeDataAdapter = New SqlCeDataAdapter(cmd)
@@ -23,19 +23,24 @@ Public Class ProductTileForm
 
     Private Sub LoadCompleteData(ByVal productname As String)
         SqlCon.Open()
-        Dim sqlQuery As String = "select ProductName from ProductMaster where ProductName LIKE @Keyword and Deleted = 0"
-        Dim cmd As SqlCeCommand = New SqlCeCommand(sqlQuery, SqlCon)
+        Dim dr As SqlCeDataReader = Nothing
+        Try
+            Dim sqlQuery As String = "select ProductName from ProductMaster where ProductName LIKE @Keyword and Deleted = 0"
+            Dim cmd As SqlCeCommand = New SqlCeCommand(sqlQuery, SqlCon)
 
-        ' Wildcards on both sides match the text anywhere in the name, so "ric" finds "Rice" and
-        ' "Brick".
-        cmd.Parameters.AddWithValue("Keyword", "%" & productname & "%")
-        Dim dr As SqlCeDataReader = cmd.ExecuteReader()
+            ' Wildcards on both sides match the text anywhere in the name, so "ric" finds "Rice" and
+            ' "Brick".
+            cmd.Parameters.AddWithValue("Keyword", "%" & productname & "%")
+            dr = cmd.ExecuteReader()
 
-        While dr.Read()
-            data.Add(dr("ProductName").ToString)
-        End While
-        dr.Close()
-        SqlCon.Close()
+            data.Clear()
+            While dr.Read()
+                data.Add(dr("ProductName").ToString)
+            End While
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            SqlCon.Close()
+        End Try
         SearchComboBox.AutoCompleteCustomSource = data
         SearchComboBox.DroppedDown = True
     End Sub
