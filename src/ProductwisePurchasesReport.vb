@@ -103,6 +103,13 @@ Public Class ProductwisePurchasesReport
         Else
             LoadingImage.Visible = False
 
+            If e.Error IsNot Nothing Then
+                ResultsGrid.Visible = False
+                ExportLink.Visible = False
+                MessageBox.Show(e.Error.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
+
             If data.Rows.Count <= 0 Then
                 NoRecordsImage.Visible = True
                 ResultsGrid.Visible = False
