@@ -130,7 +130,7 @@ Partial Public Class ProfitLossSummaryForm
     Private Sub OnLast7DaysClick(sender As Object, e As EventArgs)
         FromPicker.Enabled = False
         UpToPicker.Enabled = False
-        FromPicker.Value = AppUtilities.AddDaysTo(Now, -30)
+        FromPicker.Value = AppUtilities.AddDaysTo(Now, -7)
         UpToPicker.Value = Now
         _fromDate = FromPicker.Value.Date
         _toDate = UpToPicker.Value.Date
