@@ -302,6 +302,7 @@ Partial Public Class ProfitLossSummaryForm
             End Select
 
         Catch ex As Exception
+            report.Dispose()
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -317,7 +318,7 @@ Partial Public Class ProfitLossSummaryForm
         Dim answer As DialogResult = MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If answer <> DialogResult.No Then
             Try
-                Dim package As New OfficeOpenXml.ExcelPackage
+                Using package As New OfficeOpenXml.ExcelPackage
                 Dim sheet As OfficeOpenXml.ExcelWorksheet = package.Workbook.Worksheets.Add("Profit and Loss Summary")
 
                 ' With the header flag on, ReportTable's column names go into row 1 and the data
@@ -377,6 +378,7 @@ Partial Public Class ProfitLossSummaryForm
                     Process.Start(saveDialog.FileName)
                 End If
                 Me.Cursor = Cursors.Default
+                End Using
 
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
