@@ -362,6 +362,8 @@ Partial Public Class ProformaInvoiceForm
                 producttype = itemtyperead("Type").ToString
             End If
         End If
+        itemtyperead.Close()
+        itemtype.Dispose()
 
         ' When the item is not found or its Type is null, no hint is built and the label stays
         ' hidden from the top of the method.
