@@ -12,6 +12,7 @@ Partial Public Class ProformaInvoiceForm
     Dim _billAmount As Decimal
     Dim _roundOffAmount As Decimal
     Dim _cessTotal As Decimal
+    Dim _summaryBoldFont As New Font("Segoe UI", 10, FontStyle.Bold)
 
     ''' <summary>
     ''' Rebuilds the summary rows from InvoiceItems: one row per tax type and rate, then cess,
@@ -26,6 +27,7 @@ Partial Public Class ProformaInvoiceForm
         _salePriceValue = 0
         _cessTotal = 0
         _discountAmount = 0
+        _shippingAmount = 0
         TaxTable.Clear()
         Dim cgstRate As String = String.Empty
         Dim sgstRate As String = String.Empty
@@ -170,10 +172,9 @@ Partial Public Class ProformaInvoiceForm
 
         Next
         If ShippingCheckBox.Checked = True Then
+            _shippingAmount = Val(ShippingAmountTextBox.Text)
             ' Shipping tax and shipping cess are added only when a tax rate above zero is chosen.
             If Val(ShippingTaxComboBox.Text) > 0 Then
-
-                _shippingAmount = Val(ShippingAmountTextBox.Text)
 
                 If _isIntraState Then ' For INTRASTATE
 
@@ -391,6 +392,7 @@ Partial Public Class ProformaInvoiceForm
         _salePriceValue = 0
         _cessTotal = 0
         _discountAmount = 0
+        _shippingAmount = 0
 
         TaxTable.Clear()
 
@@ -470,16 +472,20 @@ Partial Public Class ProformaInvoiceForm
             Dim TYPE = TaxTable.DefaultView(e.RowIndex)("Type").ToString()
 
             If TYPE = "SUBTOTAL" Then
-                ItemsSummaryGrid.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
-                ItemsSummaryGrid.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
+                ItemsSummaryGrid.Rows(e.RowIndex).Cells(0).Style.Font = _summaryBoldFont
+                ItemsSummaryGrid.Rows(e.RowIndex).Cells(1).Style.Font = _summaryBoldFont
             End If
             If TYPE = "TOTAL" Then
-                ItemsSummaryGrid.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
-                ItemsSummaryGrid.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
+                ItemsSummaryGrid.Rows(e.RowIndex).Cells(0).Style.Font = _summaryBoldFont
+                ItemsSummaryGrid.Rows(e.RowIndex).Cells(1).Style.Font = _summaryBoldFont
             End If
 
         End If
 
+    End Sub
+
+    Private Sub ReleaseSummaryFont(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        _summaryBoldFont.Dispose()
     End Sub
 
 
