@@ -174,6 +174,13 @@ Public Class PurchaseAgingDetailsForm
         End If
         ImageLoading.Visible = False
 
+        If e.Error IsNot Nothing Then
+            ImageNoRecords.Visible = True
+            DataGridView1.Visible = False
+            MessageBox.Show(e.Error.Message, "Oops", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         If MyTable.Select("", "", DataViewRowState.CurrentRows).Count <= 0 Then
             ImageNoRecords.Visible = True
             DataGridView1.Visible = False
