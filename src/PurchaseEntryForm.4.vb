@@ -133,16 +133,16 @@ Partial Public Class PurchaseEntryForm
                         For Each trow As DataRow In SupplierTable.Rows
                             If cgstn = trow("GSTPercent").ToString And trow("Type").ToString = "CGST" Then
                                 tind = SupplierTable.Rows.IndexOf(trow)
-                                ' Each summary row is re-formatted to two decimals after every
-                                ' addition, while the running totals keep full precision and are
-                                ' rounded once for the grand total. For example, two lines of
-                                ' 10.05 at 9% give 0.9045 each: the row shows 0.90 and then 1.80,
-                                ' while the total uses 1.81.
+                                ' Each summary row keeps full precision while lines are added and
+                                ' is formatted to two decimals once at the end, like the running
+                                ' totals, which are rounded once for the grand total. For example,
+                                ' two lines of 10.05 at 9% give 0.9045 each: the row and the
+                                ' total both use 1.81.
                                 Dim prevamt As Decimal = SupplierTable.Rows(tind)("Amount")
                                 Dim tp As Decimal = (CDec(row("TotalPrice").ToString) * CDec(cgstn) / 100)
                                 AmountPaid += tp
                                 tp = tp + prevamt
-                                SupplierTable.Rows(tind)("Amount") = Format(tp, "0.00")
+                                SupplierTable.Rows(tind)("Amount") = tp
                             End If
                             If sgstn = trow("GSTPercent").ToString And trow("Type").ToString = "SGST" Then
                                 tind = SupplierTable.Rows.IndexOf(trow)
@@ -150,25 +150,25 @@ Partial Public Class PurchaseEntryForm
                                 Dim tp As Decimal = (CDec(row("TotalPrice").ToString) * CDec(sgstn) / 100)
                                 Balance += tp
                                 tp = tp + prevamt
-                                SupplierTable.Rows(tind)("Amount") = Format(tp, "0.00")
+                                SupplierTable.Rows(tind)("Amount") = tp
                             End If
                         Next
                     Else
                         Dim ctp As Decimal = (CDec(row("TotalPrice").ToString) * CDec(cgstn) / 100)
-                        SupplierTable.Rows.Add("CGST", cgstn, "Add CGST (" + cgstn + "%)", Format(ctp, "0.00"))
+                        SupplierTable.Rows.Add("CGST", cgstn, "Add CGST (" + cgstn + "%)", ctp)
                         AmountPaid += ctp
                         Dim stp As Decimal = (CDec(row("TotalPrice").ToString) * CDec(sgstn) / 100)
-                        SupplierTable.Rows.Add("SGST", sgstn, "Add SGST (" + sgstn + "%)", Format(stp, "0.00"))
+                        SupplierTable.Rows.Add("SGST", sgstn, "Add SGST (" + sgstn + "%)", stp)
                         Balance += stp
                     End If
                     ' Reset after each line so the next line is checked afresh.
                     addtot = True
                 Else
                     Dim ctp As Decimal = (CDec(row("TotalPrice").ToString) * CDec(cgstn) / 100)
-                    SupplierTable.Rows.Add("CGST", cgstn, "Add CGST (" + cgstn + "%)", Format(ctp, "0.00"))
+                    SupplierTable.Rows.Add("CGST", cgstn, "Add CGST (" + cgstn + "%)", ctp)
                     AmountPaid += ctp
                     Dim stp As Decimal = (CDec(row("TotalPrice").ToString) * CDec(sgstn) / 100)
-                    SupplierTable.Rows.Add("SGST", sgstn, "Add SGST (" + sgstn + "%)", Format(stp, "0.00"))
+                    SupplierTable.Rows.Add("SGST", sgstn, "Add SGST (" + sgstn + "%)", stp)
                     Balance += stp
                 End If
             Else
@@ -193,18 +193,18 @@ Partial Public Class PurchaseEntryForm
                                 Dim tp As Decimal = (CDec(row("TotalPrice").ToString) * CDec(igstn) / 100)
                                 _igstAmount += tp
                                 tp = tp + prevamt
-                                SupplierTable.Rows(tind)("Amount") = Format(tp, "0.00")
+                                SupplierTable.Rows(tind)("Amount") = tp
                             End If
                         Next
                     Else
                         Dim tp As Decimal = (CDec(row("TotalPrice").ToString) * CDec(igstn) / 100)
-                        SupplierTable.Rows.Add("IGST", igstn, "Add IGST (" + igstn + "%)", Format(tp, "0.00"))
+                        SupplierTable.Rows.Add("IGST", igstn, "Add IGST (" + igstn + "%)", tp)
                         _igstAmount += tp
                     End If
                     addtot = True
                 Else
                     Dim tp As Decimal = (CDec(row("TotalPrice").ToString) * CDec(igstn) / 100)
-                    SupplierTable.Rows.Add("IGST", igstn, "Add IGST (" + igstn + "%)", Format(tp, "0.00"))
+                    SupplierTable.Rows.Add("IGST", igstn, "Add IGST (" + igstn + "%)", tp)
                     _igstAmount += tp
                 End If
             End If
@@ -305,6 +305,10 @@ Partial Public Class PurchaseEntryForm
                 End If
             End If
         End If
+        ' Tax rows are formatted to two decimals once all amounts are added.
+        For Each srow As DataRow In SupplierTable.Rows
+            srow("Amount") = Format(CDec(srow("Amount")), "0.00")
+        Next
         ' Only the tax rows are sorted. Cess, shipping, TCS, round off, discount and total are
         ' appended to the new table afterwards, so they stay at the end in that order.
         SupplierTable.DefaultView.Sort = "GSTPercent ASC"
