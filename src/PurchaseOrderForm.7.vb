@@ -415,6 +415,7 @@ Partial Public Class PurchaseOrderForm
 
         Dim fnaddproduct As New ProductEntryForm
         fnaddproduct.ShowDialog()
+        fnaddproduct.Dispose()
         If My.Forms.DashboardForm.DocumentType = "Product Added" Then
             ItemBox.Text = My.Forms.DashboardForm.DocumentNumber
             My.Forms.DashboardForm.DocumentNumber = String.Empty
@@ -489,11 +490,13 @@ Partial Public Class PurchaseOrderForm
     Private Sub OpenSupplierDialog(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LowStockLink.LinkClicked
         Dim lowStocksForm As New LowLevelStocksForm
         lowStocksForm.ShowDialog()
+        lowStocksForm.Dispose()
     End Sub
 
     Private Sub OpenOptionsDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles CalcButton.Click
         Dim gstCalculator As New GstCalculatorForm
         gstCalculator.ShowDialog(Me)
+        gstCalculator.Dispose()
     End Sub
 #Region "Purchase Item As first Focus"
     Private Sub MarkDirty(sender As Object, e As EventArgs) Handles ItemTaxCombo.DropDownClosed
