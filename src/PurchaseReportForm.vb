@@ -222,6 +222,13 @@ Public Class PurchaseReportForm
 
         LoadingPictureBox.Visible = False
 
+        If e.Error IsNot Nothing Then
+            NoRecordsPictureBox.Visible = True
+            ResultsGrid.Visible = False
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         If _searchResults.Rows.Count <= 0 Then
             NoRecordsPictureBox.Visible = True
             ResultsGrid.Visible = False
@@ -436,7 +443,7 @@ Public Class PurchaseReportForm
         MonthTab.ForeColor = Color.Black
         CategoryTab.BackColor = Color.FromArgb(25, 118, 210)
         CategoryTab.ForeColor = Color.White
-        Call FillChart()
+        If Not SearchWorker.IsBusy Then Call FillChart()
     End Sub
 
     Private Sub MonthTab_Click(sender As Object, e As EventArgs) Handles MonthTab.Click
@@ -445,7 +452,7 @@ Public Class PurchaseReportForm
         CategoryTab.ForeColor = Color.Black
         MonthTab.BackColor = Color.FromArgb(25, 118, 210)
         MonthTab.ForeColor = Color.White
-        Call FillChart()
+        If Not SearchWorker.IsBusy Then Call FillChart()
     End Sub
 
     Private Sub TodayLabel_Click(sender As Object, e As EventArgs) Handles TodayLabel.Click
@@ -591,6 +598,11 @@ Public Class PurchaseReportForm
     Dim _reportFilePath As String = String.Empty
     Private Sub PrintOrExport(ByVal action As String)
 
+        If SearchWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
+
         ' The table is rebuilt only if a search or sort marked it dirty.
         BuildReportTable()
 
@@ -614,11 +626,14 @@ Public Class PurchaseReportForm
             Dim tempFolder As String = String.Empty
             tempFolder = Path.Combine(Path.GetTempPath(), "ZalvoVia")
             ' The temp folder is wiped and recreated on every call, so a file left by an earlier
-            ' print or export is removed first.
+            ' print or export is removed first. If a file in it is still open, the folder is kept.
             If Not Directory.Exists(tempFolder) Then
                 Directory.CreateDirectory(tempFolder)
             Else
-                Directory.Delete(tempFolder, True)
+                Try
+                    Directory.Delete(tempFolder, True)
+                Catch ioEx As IOException
+                End Try
                 Directory.CreateDirectory(tempFolder)
             End If
 
@@ -646,6 +661,7 @@ Public Class PurchaseReportForm
             End If
 
         Catch ex As Exception
+            report.Dispose()
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -656,6 +672,11 @@ Public Class PurchaseReportForm
     Private Sub ExcelPictureBox_Click(sender As Object, e As EventArgs) Handles ExcelPictureBox.Click
 
         If _exportDisabled = True Then Exit Sub
+
+        If SearchWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
 
         BuildReportTable()
 
