@@ -294,7 +294,9 @@ Partial Public Class PurchaseReturnForm
         ' running amounts, so the two can differ by a few hundredths.
         Dim netTotal As Decimal = _grossAmount + Math.Round(_cgstTotal, 2) + Math.Round(_balanceAmount, 2) + Math.Round(_igstTotal, 2) + Math.Round(_cessTotal, 2) + Math.Round(_tcsAmount, 2)
         netTotal = netTotal - _discountAmount
-        netTotal = netTotal + _shippingAmount
+        If ShippingCheckBox.Checked = True Then
+            netTotal = netTotal + _shippingAmount
+        End If
         netTotal = Math.Round(netTotal, 2)
 
         If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
@@ -369,7 +371,9 @@ Partial Public Class PurchaseReturnForm
         ' Unlike the tax version, this sum is not rounded to two places before the round-off.
         Dim netTotal As Decimal = _grossAmount + _cgstTotal + _balanceAmount + _igstTotal
         netTotal = netTotal - _discountAmount
-        netTotal = netTotal + _shippingAmount
+        If ShippingCheckBox.Checked = True Then
+            netTotal = netTotal + _shippingAmount
+        End If
 
         If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
             Dim roundoff As Int64 = Convert.ToInt64(Math.Round(netTotal, 0))
