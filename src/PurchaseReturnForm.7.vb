@@ -254,6 +254,7 @@ Partial Public Class PurchaseReturnForm
             Else
                 SerialProductErrorIcon.Visible = False
                 SerialNoErrorIcon.Visible = False
+                ErrorSerialQtyIcon.Visible = False
 
             End If
 
