@@ -113,6 +113,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
                 Try
                     transaction.Rollback()
                 Catch ex1 As Exception
+                    If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
                     ' A rollback failure is logged under its own source tag, separate from the
                     ' insert failure.
                     DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Purchase R Serial Save RB")
