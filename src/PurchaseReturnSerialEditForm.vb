@@ -226,6 +226,7 @@ Public Class PurchaseReturnSerialEditForm
             Else
                 ErrorProductPicture.Visible = False
                 ErrorSerialNoPicture.Visible = False
+                ErrorQtyPicture.Visible = False
             End If
         End If
 
@@ -297,6 +298,10 @@ Public Class PurchaseReturnSerialEditForm
                 Try
                     SerialUpdatetrans.Rollback()
                 Catch ex2 As Exception
+                    SerialUpdatetrans.Dispose()
+                    If cn.State = ConnectionState.Open Then
+                        cn.Close()
+                    End If
                     Dim logmessage As String = ex2.ToString
                     DatabaseLogging.LogEvent(logmessage.Substring(0, 250), "Error", "Purchase R Serial Edit RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -383,7 +388,7 @@ Public Class PurchaseReturnSerialEditForm
 
     End Sub
 
-    Private Sub txtbarcode_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SerialNoTextBox.TextChanged
+    Private Sub txtbarcode_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SerialNoTextBox.TextChanged, ProductComboBox.SelectedIndexChanged
 
         ' Cleared on every edit so an expiry found for earlier text is never saved with a
         ' different serial.
