@@ -201,7 +201,7 @@ Public Class QrCodeSetupForm
 
         ' This repeats the required-marker and enabled state from the cases above for every index
         ' other than 0.
-        If QrCodeTypeComboBox.SelectedIndex > 0 Then
+        If QrCodeTypeComboBox.SelectedIndex <> 0 Then
 
             SellerNameRequiredLabel.Visible = False
             UpiIdRequiredLabel.Visible = False
@@ -270,7 +270,7 @@ Public Class QrCodeSetupForm
         ' The type is stored as the item's display text, not its index. FillQrData selects the
         ' item by that text, so renaming or reordering items in the designer changes which saved
         ' rows still restore.
-        Dim qrtype As String = CStr(QrCodeTypeComboBox.SelectedItem)
+        Dim qrtype As String = Convert.ToString(QrCodeTypeComboBox.SelectedItem)
         ' Flags are stored as "YES" or "NO". FillQrData treats only an exact "YES" as checked.
         Dim showqr As String = "NO"
         Dim lockamt As String = "NO"
