@@ -34,8 +34,8 @@ Public Class QuantityDialog2
         End If
         d.Close()
         SqlCon.Close()
-        ' Units are matched by substring here but by exact text below, so a unit such as "kg pack"
-        ' shows the gram row with the designer's default kg/gm labels.
+        ' Units are matched by substring here and below, so a unit such as "kg pack"
+        ' shows the gram row with kg/gm labels.
         If Not id.ToLower.Contains("kgs") And Not id.ToLower.Contains("kg") And Not id.ToLower.Contains("ltr") And Not id.ToLower.Contains("klr") Then
             GramBox.Visible = False
             KgLabelControl.Visible = False
@@ -45,11 +45,11 @@ Public Class QuantityDialog2
             measure = False
         Else
             measure = True
-            Select Case id.ToLower
-                Case "kgs", "kg"
+            Select Case True
+                Case id.ToLower.Contains("kgs"), id.ToLower.Contains("kg")
                     KgLabelControl.Text = "kg"
                     GmLabelControl.Text = "gm"
-                Case "ltr", "klr"
+                Case id.ToLower.Contains("ltr"), id.ToLower.Contains("klr")
                     KgLabelControl.Text = "kl"
                     GmLabelControl.Text = "ml"
             End Select
