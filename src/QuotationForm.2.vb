@@ -150,9 +150,10 @@ Partial Public Class QuotationForm
 
         If Not Defaults.SmtpHost = String.Empty Then
             ' CmbState is bound by LoadStates above, so this default state is set after binding.
-            ' With the handler detached, _isLocalState is not recomputed here.
+            ' With the handler detached, _isLocalState is computed here directly.
             RemoveHandler CmbState.SelectedIndexChanged, AddressOf CmbState_SelectedIndexChanged
             CmbState.Text = Defaults.SmtpHost
+            _isLocalState = (Defaults.SmtpHost = CmbState.Text)
             AddHandler CmbState.SelectedIndexChanged, AddressOf CmbState_SelectedIndexChanged
         End If
 
@@ -506,12 +507,16 @@ Partial Public Class QuotationForm
                     ' Trim drops spaces around a typed or scanned code before the lookup.
                     LoadProductByCode(Trim(TxtCode.Text))
                 Catch ex As Exception
+                    If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
             If RbTagging.Checked = True Then
                 Try
                     SearchAndFillItem()
                 Catch ex As Exception
+                    If sqlceConn.State = ConnectionState.Open Then sqlceConn.Close()
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
         End If
