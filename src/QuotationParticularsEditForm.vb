@@ -172,7 +172,7 @@ Public Class QuotationParticularsEditForm
         ' zero or less. Each failing field shows its error icon. Whether or not the warning is
         ' shown, nothing is written when validation fails.
         If itemname = "" OrElse itemqty = "" OrElse itemuom = "" OrElse itemsaleprice = "" OrElse
-                        itemtotalprice = "" OrElse CDec(itemsaleprice) <= 0 OrElse CDec(Val(itemqty)) <= 0 Then
+                        itemtotalprice = "" OrElse CDec(Val(itemsaleprice)) <= 0 OrElse CDec(Val(itemqty)) <= 0 Then
             If itemuom = "" Then
                 Me.UnitErrorIcon.Visible = True
             Else
@@ -183,7 +183,7 @@ Public Class QuotationParticularsEditForm
             Else
                 Me.QtyErrorIcon.Visible = False
             End If
-            If itemsaleprice = "" OrElse CDec(itemsaleprice) <= 0 Then
+            If itemsaleprice = "" OrElse CDec(Val(itemsaleprice)) <= 0 Then
                 Me.SalePriceErrorIcon.Visible = True
             Else
                 Me.SalePriceErrorIcon.Visible = False
