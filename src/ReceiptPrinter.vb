@@ -52,7 +52,7 @@ Public Class ReceiptPrinter
             device.PrintNormal(PrinterStation.Receipt, text & Environment.NewLine)
         End If
         If text.Length > device.RecLineChars Then
-            device.PrintNormal(PrinterStation.Receipt, TruncateLine(text, device.RecLineChars))
+            device.PrintNormal(PrinterStation.Receipt, TruncateLine(text, device.RecLineChars) & Environment.NewLine)
         End If
         If text.Length = device.RecLineChars Then
             device.PrintNormal(PrinterStation.Receipt, text & Environment.NewLine)
