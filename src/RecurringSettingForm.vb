@@ -452,6 +452,7 @@ Public Class RecurringSettingForm
                 ' With no cycle count, the expiry is the selected day in the month after the
                 ' start. AddMonths rolls the year, so 20 Dec 2024 with day 20 gives 20 Jan 2025.
                 Dim sdate As Date = StartDatePicker.Value.AddMonths(1)
+                If Val(SelectedDayTextBox.Text) < 1 OrElse Val(SelectedDayTextBox.Text) > Date.DaysInMonth(sdate.Year, sdate.Month) Then Exit Sub
                 ' ParseExact with "MM/dd/yyyy" needs two-digit month and day, so single digits get
                 ' a leading "0". The en-US culture fixes the "/" separator.
                 If sdate.Month < 10 Then
@@ -474,6 +475,7 @@ Public Class RecurringSettingForm
                 ' replaced by the selected day. Example: start 15 Mar 2024, day 15, 2 cycles gives
                 ' "05/15/2024", which is 15 May 2024.
                 Dim sdn As Date = sdate.AddMonths(vtimes)
+                If Val(SelectedDayTextBox.Text) < 1 OrElse Val(SelectedDayTextBox.Text) > Date.DaysInMonth(sdn.Year, sdn.Month) Then Exit Sub
                 If sdn.Month < 10 Then
                     If Val(SelectedDayTextBox.Text) < 10 Then
                         ExpiryDatePicker.Value = Date.ParseExact("0" & sdn.Month & "/0" & Val(SelectedDayTextBox.Text) & "/" & sdn.Year, "MM/dd/yyyy", System.Globalization.CultureInfo.GetCultureInfo("en-US"))
