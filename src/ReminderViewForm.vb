@@ -11,7 +11,6 @@ Public Class ReminderViewForm
     Dim conworkerc As New BackgroundWorker
     Dim dt As DataTable
     Dim dtc As DataTable
-    Dim msg As String = String.Empty
     Dim tab As String = "General"
     ''' <summary>
     ''' True until the first load finishes. DoWork and RunWorkerCompleted handlers are attached only
@@ -80,6 +79,7 @@ Public Class ReminderViewForm
 
     Private Sub taskcall_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs)
         Dim cdt As DataTable = New DataTable
+        Dim msg As String = String.Empty
         Using con As SqlCeConnection = New SqlCeConnection(mysqlcon)
             ' DATEDIFF by day equals 0 for any time on today's date, because @ReminderDate is
             ' today at midnight. Rows come newest Id first.
@@ -154,9 +154,11 @@ Public Class ReminderViewForm
     ''' there is at least one row.
     ''' </summary>
     Private Sub taskcall_WorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
-        GeneralGrid.DataSource = dt
         loadGeneral = False
+        If e.Error IsNot Nothing Then Exit Sub
+        GeneralGrid.DataSource = dt
         GeneralGrid.Refresh()
+        If tab <> "General" Then Exit Sub
         If dt.Rows.Count > 0 Then
             ClearAllLabel.Visible = True
             NoRecordsImage.Visible = False
@@ -184,11 +186,13 @@ Public Class ReminderViewForm
     End Sub
 
     Private Sub datagrid_CellMouseEnter(sender As Object, e As DataGridViewCellEventArgs) Handles GeneralGrid.CellMouseEnter
+        If e.RowIndex < 0 Then Exit Sub
         GeneralGrid.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.Black
         GeneralGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.FromArgb(224, 224, 224)
     End Sub
 
     Private Sub datagrid_CellMouseLeave(sender As Object, e As DataGridViewCellEventArgs) Handles GeneralGrid.CellMouseLeave
+        If e.RowIndex < 0 Then Exit Sub
         GeneralGrid.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.White
         GeneralGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.FromArgb(67, 67, 67)
     End Sub
@@ -257,6 +261,7 @@ Public Class ReminderViewForm
 
     Private Sub taskcallc_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs)
         Dim cdt As DataTable = New DataTable
+        Dim msg As String = String.Empty
         Using con As SqlCeConnection = New SqlCeConnection(mysqlcon)
             ' Only client rows are selected. Rows with an empty ReferenceId are still skipped
             ' below, as in the General tab.
@@ -314,11 +319,13 @@ Public Class ReminderViewForm
     End Sub
 
     Private Sub datagrid_CellMouseEnter2(sender As Object, e As DataGridViewCellEventArgs) Handles ClientGrid.CellMouseEnter
+        If e.RowIndex < 0 Then Exit Sub
         ClientGrid.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.Black
         ClientGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.FromArgb(224, 224, 224)
     End Sub
 
     Private Sub datagrid_CellMouseLeave2(sender As Object, e As DataGridViewCellEventArgs) Handles ClientGrid.CellMouseLeave
+        If e.RowIndex < 0 Then Exit Sub
         ClientGrid.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.White
         ClientGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.FromArgb(67, 67, 67)
     End Sub
