@@ -412,7 +412,7 @@ labelReturnNext:
 			jndx = 0
 			result = cogs
 		Catch ex As Exception
-			Return 0
+			Throw
 		End Try
 		Return result
 	End Function
