@@ -94,9 +94,9 @@ Module ReportPrinter
             ' PaperSize values are hundredths of an inch. For example, a width of 827 becomes
             ' 8.27in. Only the "A4" kind gets 0.1in margins; every other kind, including custom
             ' sizes, renders with zero margins.
-            deviceInfo = "<DeviceInfo><OutputFormat>EMF</OutputFormat><PageWidth>" & pageWidth / 100 & "in</PageWidth><PageHeight>" & pageHeight / 100 & "in</PageHeight><MarginTop>0.1in</MarginTop><MarginLeft>0.1in</MarginLeft><MarginRight>0.1in</MarginRight><MarginBottom>0.1in</MarginBottom></DeviceInfo>"
+            deviceInfo = "<DeviceInfo><OutputFormat>EMF</OutputFormat><PageWidth>" & (pageWidth / 100).ToString(System.Globalization.CultureInfo.InvariantCulture) & "in</PageWidth><PageHeight>" & (pageHeight / 100).ToString(System.Globalization.CultureInfo.InvariantCulture) & "in</PageHeight><MarginTop>0.1in</MarginTop><MarginLeft>0.1in</MarginLeft><MarginRight>0.1in</MarginRight><MarginBottom>0.1in</MarginBottom></DeviceInfo>"
         Else
-            deviceInfo = "<DeviceInfo><OutputFormat>EMF</OutputFormat><PageWidth>" & pageWidth / 100 & "in</PageWidth><PageHeight>" & pageHeight / 100 & "in</PageHeight><MarginTop>0.0in</MarginTop><MarginLeft>0.0in</MarginLeft><MarginRight>0.0in</MarginRight><MarginBottom>0.0in</MarginBottom></DeviceInfo>"
+            deviceInfo = "<DeviceInfo><OutputFormat>EMF</OutputFormat><PageWidth>" & (pageWidth / 100).ToString(System.Globalization.CultureInfo.InvariantCulture) & "in</PageWidth><PageHeight>" & (pageHeight / 100).ToString(System.Globalization.CultureInfo.InvariantCulture) & "in</PageHeight><MarginTop>0.0in</MarginTop><MarginLeft>0.0in</MarginLeft><MarginRight>0.0in</MarginRight><MarginBottom>0.0in</MarginBottom></DeviceInfo>"
         End If
         ' The list must exist before Render, because CreateStream appends one MemoryStream per
         ' rendered page, in page order.
@@ -312,6 +312,7 @@ Module ReportPrinter
         ' Fill the area white first so transparent parts of the metafile print as white.
         ev.Graphics.FillRectangle(Brushes.White, rect)
         ev.Graphics.DrawImage(img, rect)
+        img.Dispose()
         pageIndex += 1
         ' Each PrintPage call draws one rendered page; printing stops after the last stream.
         ' pageIndex must be reset to 0 before Print starts.
