@@ -47,14 +47,16 @@ Public Class RestoreDatabaseForm
             Exit Sub
         End If
         Try
-            ' File.Copy without overwrite throws when the target exists, so the live file is
-            ' removed first.
+            ' The backup is first copied beside the live file. File.Move throws when the target
+            ' exists, so the live file is removed only after that copy succeeds.
+            Dim p1tmp As String = p1 & ".tmp"
+            IO.File.Copy(sourcepath, p1tmp, True)
             If IO.File.Exists(p1) = True Then
                 IO.File.Delete(p1)
             End If
             If IO.File.Exists(sourcepath) = True Then
                 Try
-                    IO.File.Copy(sourcepath, p1)
+                    IO.File.Move(p1tmp, p1)
                     Me.Cursor = Cursors.Default
                     MessageBox.Show("Data Restoration Completed Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' Set before Restart so the closing handler does not treat this close as a
