@@ -171,6 +171,10 @@ Public Class SaleAgingDetailsForm
             Return
         End If
         Me.ImageLoading.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
         ' An empty result shows the no-records image, and the grid is still bound below.
         If InvoiceTable.Select("", "", DataViewRowState.CurrentRows).Count <= 0 Then
             Me.ImageNoRecords.Visible = True
