@@ -375,6 +375,11 @@ Public Class SaleAgingReportForm
 
         LoadingImage.Visible = False
 
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         ' Counts only current rows, so rows removed by the filter are not counted.
         If daa.Select("", "", DataViewRowState.CurrentRows).Count <= 0 Then
             NoRecordsImage.Visible = True
@@ -478,10 +483,6 @@ Public Class SaleAgingReportForm
         End If
 
         If e.ColumnIndex = 2 Then
-            Exit Sub
-        End If
-
-        If e.ColumnIndex = 3 Then
             Exit Sub
         End If
 
@@ -743,8 +744,12 @@ Public Class SaleAgingReportForm
                 Directory.CreateDirectory(documentPath)
             Else
                 ' The temporary folder is emptied on every print, export or email, so any file
-                ' left from an earlier action is removed.
-                System.IO.Directory.Delete(documentPath, True)
+                ' left from an earlier action is removed unless it is still open elsewhere.
+                Try
+                    System.IO.Directory.Delete(documentPath, True)
+                Catch ioEx As IOException
+                    ' A file still in use stays; the action goes on with the existing folder.
+                End Try
                 Directory.CreateDirectory(documentPath)
             End If
 
@@ -755,7 +760,6 @@ Public Class SaleAgingReportForm
             documentExportPath = documentPath & "\" & Filename
             Dim result As String = InvoicePrinter2.HandleReportAction(actionType, documentPath, Filename, documentExportPath, report, "", "")
 
-            report.Dispose()
             Me.Cursor = Cursors.Default
 
             ' Only an export shows a success message; print and email stay silent on success.
@@ -772,6 +776,8 @@ Public Class SaleAgingReportForm
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            report.Dispose()
         End Try
     End Sub
 
