@@ -15,6 +15,7 @@ Public Class SaleHistoryForm
     Dim _toDate As Date
     Friend _darkTheme As Boolean = False
     Private _allSelected As Boolean = False
+    Private _lastActionSucceeded As Boolean = False
 
     Private Sub Search_Sale_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
@@ -283,6 +284,14 @@ Public Class SaleHistoryForm
             Exit Sub
         End If
 
+        If e.Error IsNot Nothing Then
+            LoadingImage.Visible = False
+            AddHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
+            DatabaseLogging.LogEvent(e.Error.Message, "Error", "Invoice Search")
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         '' RESET RECORD ACTION
         _recordAction = String.Empty
 
@@ -344,6 +353,7 @@ Public Class SaleHistoryForm
             ' ToggleSelectAll.
             RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
             SelectAllCheckBox.Checked = False
+            _allSelected = False
 
             ' Both bounds are midnight of the picked days, compared with >= and <= in the query.
             _fromDate = FromDatePicker.Value.Date
@@ -568,6 +578,7 @@ Public Class SaleHistoryForm
     ''' stock entries, ledger rows, commissions and payments.
     ''' </summary>
     Private Sub DeleteInvoice(ByVal id As String, ByVal note As String, ByVal confirm As Boolean)
+        _lastActionSucceeded = False
         ' CHECK ACCESS RIGHTS
         If UserRights.IsAllowed("invoice", "Delete") <> True Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -595,6 +606,7 @@ Public Class SaleHistoryForm
         '' PROCESS DELETE
         Dim xlid As String = id, XStockTrackerId As String = String.Empty
 
+        If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
         sqlconn.Open()
         ' Every step up to the Commit below runs in this one transaction, so a failed step rolls
         ' back the whole invoice. Bulk deletes call this method once per invoice, so each invoice
@@ -1037,6 +1049,7 @@ Public Class SaleHistoryForm
 
         ' CommitMode.Immediate flushes the changes to the database file before Commit returns.
         sqlTrans.Commit(CommitMode.Immediate)
+        _lastActionSucceeded = True
 
         '' CLOSE CONNECTION
         If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
@@ -1136,6 +1149,7 @@ Public Class SaleHistoryForm
     ''' True.
     ''' </summary>
     Private Sub MarkInvoicePaid(ByVal id As String, ByVal note As String, ByVal confirm As Boolean)
+        _lastActionSucceeded = False
         ' CHECK ACCESS RIGHTS
         If UserRights.IsAllowed("invoice", "Update") <> True Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1149,6 +1163,7 @@ Public Class SaleHistoryForm
         End If
 
         '' PROCESS UPDATE
+        If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
         sqlconn.Open()
         Dim sqlTrans = sqlconn.BeginTransaction
         Dim xsql As String = String.Empty
@@ -1193,6 +1208,7 @@ Public Class SaleHistoryForm
         End Using
 
         sqlTrans.Commit(CommitMode.Immediate)
+        _lastActionSucceeded = True
         '' CLOSE CONNECTION
         If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
 
@@ -1233,7 +1249,7 @@ Public Class SaleHistoryForm
         InvoiceGrid.ClearSelection()
 
         '' PROCESS DELETE
-        Dim xc As Integer = 0, xid As String = String.Empty
+        Dim xc As Integer = 0, xok As Integer = 0, xid As String = String.Empty
         ' The grid still shows the rows from before any delete; the refresh after the loop rebinds
         ' it. xc counts every ticked row passed to DeleteInvoice.
         For Each row As DataGridViewRow In InvoiceGrid.Rows
@@ -1241,12 +1257,13 @@ Public Class SaleHistoryForm
                 xid = row.Cells(10).Value.ToString
                 '' PROCESS DELETE
                 DeleteInvoice(xid, String.Empty, False)
+                If _lastActionSucceeded Then xok = xok + 1
                 xc = xc + 1
             End If
         Next
 
         If xc > 0 Then
-            MessageBox.Show(xc & " invoice(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(xok & " invoice(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             RefreshSearch()
             ' RELOAD INVOICES
             My.Forms.DashboardForm.RefreshSummary()
@@ -1274,7 +1291,7 @@ Public Class SaleHistoryForm
         InvoiceGrid.ClearSelection()
 
         '' PROCESS UPDATE
-        Dim xc As Integer = 0, xid As String = String.Empty
+        Dim xc As Integer = 0, xok As Integer = 0, xid As String = String.Empty
         ' Each ticked row is updated and committed separately; confirm False skips the per-invoice
         ' prompt, message and refresh.
         For Each row As DataGridViewRow In InvoiceGrid.Rows
@@ -1282,12 +1299,13 @@ Public Class SaleHistoryForm
                 xid = row.Cells(10).Value.ToString
                 '' PROCESS UPDATE
                 MarkInvoicePaid(xid, String.Empty, False)
+                If _lastActionSucceeded Then xok = xok + 1
                 xc = xc + 1
             End If
         Next
 
         If xc > 0 Then
-            MessageBox.Show(xc & " invoice(s) marked 'PAID' successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(xok & " invoice(s) marked 'PAID' successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             RefreshSearch()
             ' RELOAD INVOICES
             My.Forms.DashboardForm.RefreshSummary()
