@@ -138,6 +138,7 @@ Partial Public Class SaleInvoiceForm
         ' Cleared on every change. A lookup runs only when the unit column is on and a serial is
         ' entered.
         expiryDate = String.Empty
+        ExpiryDateLabel.Visible = False
         If Defaults.ShowUnitColumn = True Then
             If Trim(SerialNoBox.Text) <> String.Empty Then
                 expiryDate = BillingData.GetSerialExpiryDate(ItemLabel.Text, Trim(SerialNoBox.Text))
