@@ -12,6 +12,7 @@ Public Class ReservationSearchForm
     Dim fromdate, todate As Date
     Friend _darkTheme As Boolean = False
     Dim isselectall As Boolean = False
+    Private lastDeleteDone As Boolean = False
 
 #Region "Form Related Events"
 
@@ -74,6 +75,10 @@ Public Class ReservationSearchForm
         End If
 
         LoadingImage.Visible = False
+        If (e.Error IsNot Nothing) Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ' The row height is set before binding so that the new rows take it from the template.
         ReservationGrid.RowTemplate.Height = 35
         ReservationGrid.DataSource = dtExcel
@@ -194,6 +199,7 @@ Public Class ReservationSearchForm
     End Sub
 
     Private Sub ReservationSearchForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        If (SearchWorker.IsBusy Or LoadGridWorker.IsBusy) Then Exit Sub
         dtExcel = Nothing
         MyBase.Dispose()
     End Sub
@@ -386,7 +392,7 @@ Public Class ReservationSearchForm
             If (Convert.ToBoolean(row.Cells(0).Value)) Then
                 id = row.Cells(9).Value.ToString
                 deleteRes(id, row.Cells(2).Value.ToString, False)
-                dltcnt += 1
+                If lastDeleteDone Then dltcnt += 1
             End If
         Next
 
@@ -437,6 +443,7 @@ Public Class ReservationSearchForm
     End Sub
 
     Private Sub deleteRes(id As String, name As String, notified As Boolean)
+        lastDeleteDone = False
         If Not UserRights.IsAllowed("invoice", "Delete") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -483,6 +490,7 @@ startdelete:
                         ' CommitMode.Immediate flushes the change to the database file at commit
                         ' time.
                         Tran.Commit(CommitMode.Immediate)
+                        lastDeleteDone = True
                         conn.Close()
                         Tran.Dispose()
                         cmd.Dispose()
