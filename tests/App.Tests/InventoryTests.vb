@@ -93,6 +93,27 @@ Public Class InventoryTests
     End Function
 
     <Fact>
+    Public Sub DecliningANewLocationClearsTheLocationAndKeepsTheBrand()
+        Dim name = NewName("Loc")
+        program.Dashboard.SelectedId = AddProduct(name)
+        Using dlg As New Dialogs("Yes")
+            Dim f = Open(program.Dashboard.MenuItem16, Function() My.Forms.ProductEntryForm)
+            Try
+                Dim brand = f.BrandComboBox.Text
+                Assert.Equal(name, brand, ignoreCase:=True)
+                f.CmbLocation.Text = NewName("Rack")
+                dlg.Answer = "No"
+                Raise(f, "SaveNewLocation")
+                dlg.Answer = "Yes"
+                Assert.Equal("", f.CmbLocation.Text)
+                Assert.Equal(brand, f.BrandComboBox.Text)
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AddServiceSavesAServiceRowInTheProductMaster()
         Dim name = NewName("Svc")
         AddGroupAndBrand(name)
