@@ -152,8 +152,22 @@ Public Class ReportsTests
         End Try
     End Sub
 
-    ''' <summary>Points at and clicks the total of the report's single row; gives the rows of the details window it opens.</summary>
-    Private Shared Function DetailRows(form As Form, grid As DataGridView, handlers As String) As Integer
+    <Fact>
+    Public Sub SaleAgingOpensTodaysUnpaidBillFromTheCurrentColumn()
+        Dim name = "Aging " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Scalar("Insert into ClientRegister (ClientId, RegDate, FullName, MobileNo, State, Status, Deleted) values (@p0, @p1, @p0, '9000000009', 'Delhi', 'ACTIVE', 0)", name, Now.Date)
+        Scalar("Insert into SaleInvoices (TranDate, InvoiceNo, InvoiceType, ClientName, TotalAmount, AccountType, AccountId, Status, ShowStatus, Deleted) values (@p1, @p0, 'Non GST', @p0, 45, 'CLIENT', @p0, 'UNPAID', 1, 0)", name, Now.Date)
+        Try
+            Dim sale = Open(Of SaleAgingReportForm)(program.Dashboard.FirstMenuItem)
+            Search(sale, sale.SearchTextBox, name, sale.SearchButton)
+            Assert.Equal(1, DetailRows(sale, sale.ReportGrid, "ReportGrid", 3))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>Points at and clicks the total (or the given column's amount) of the report's single row; gives the rows of the details window it opens.</summary>
+    Private Shared Function DetailRows(form As Form, grid As DataGridView, handlers As String, Optional column As Integer = 8) As Integer
         Dim rows = -1
         Using dlg As New Dialogs("OK")
             dlg.OnDialog = Sub(f)
@@ -161,8 +175,8 @@ Public Class ReportsTests
                                rows = AllControls(f).OfType(Of DataGridView)().Single().Rows.Count
                                f.Close()
                            End Sub
-            Run(form, handlers & "_CellMouseEnter", grid, New DataGridViewCellEventArgs(8, 0))
-            Run(form, handlers & "_CellClick", grid, New DataGridViewCellEventArgs(8, 0))
+            Run(form, handlers & "_CellMouseEnter", grid, New DataGridViewCellEventArgs(column, 0))
+            Run(form, handlers & "_CellClick", grid, New DataGridViewCellEventArgs(column, 0))
         End Using
         Return rows
     End Function
