@@ -101,7 +101,7 @@ Module InvoicePrinter2
                 Dim saveDialog As New SaveFileDialog With {
                     .FileName = PT
                 }
-                saveDialog.Filter = "PDF (.pdf)|.pdf|All files (*.*)|*.*"
+                saveDialog.Filter = "PDF (*.pdf)|*.pdf|All files (*.*)|*.*"
                 saveDialog.FilterIndex = 1
 
                 If saveDialog.ShowDialog() = DialogResult.OK Then
