@@ -11,7 +11,7 @@ Partial Public Class PrintSettingsForm
     ''' </summary>
     Private Sub SaveTaxationSettings()
         ' _connection must be closed on entry because it is opened below and closed on every exit
-        ' that follows a successful rollback or commit.
+        ' that follows a rollback or commit.
         If _isLoaded = True Then
             'load
             _commandText = Trim(ShippingCessRateTextBox.Text)
@@ -64,10 +64,13 @@ Partial Public Class PrintSettingsForm
                     cmd1.ExecuteNonQuery()
                 Catch myex As Exception
                     Try
-                        ' If the rollback itself fails, the method exits at once and skips the
-                        ' close below.
+                        ' If the rollback itself fails, the connection is closed there and the
+                        ' method exits at once.
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Taxation Settings 0.1 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
@@ -109,6 +112,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Taxation Settings 0.2 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
@@ -148,6 +154,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Taxation Settings 0.3 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
@@ -187,6 +196,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Taxation Settings 1 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
@@ -224,6 +236,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Taxation Settings 2 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
@@ -264,6 +279,9 @@ Partial Public Class PrintSettingsForm
                     Try
                         transaction.Rollback()
                     Catch ex As Exception
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
+                        End If
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Taxation Settings 2.1 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
@@ -312,6 +330,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             transaction.Rollback()
                         Catch ex As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Taxation Settings 3 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -350,6 +371,9 @@ Partial Public Class PrintSettingsForm
                         Catch ex As Exception
                             ' Uses the same log tags as the apparel limit step, so "Taxation
                             ' Settings 3" in the log can mean either apparel row.
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Taxation Settings 3 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -396,6 +420,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             transaction.Rollback()
                         Catch ex As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Taxation Settings 4 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -432,6 +459,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             transaction.Rollback()
                         Catch ex As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Taxation Settings 5 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub

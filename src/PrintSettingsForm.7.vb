@@ -101,6 +101,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             ber.Rollback()
                         Catch ex1 As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Billing Settings 1 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -149,6 +152,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             ber.Rollback()
                         Catch ex1 As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Billing Settings 2 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -200,6 +206,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             ber.Rollback()
                         Catch ex1 As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Billing Settings 3 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -249,6 +258,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             ber.Rollback()
                         Catch ex1 As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Billing Settings 4 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -297,6 +309,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             ber.Rollback()
                         Catch ex1 As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Billing Settings 5 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -344,6 +359,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             ber.Rollback()
                         Catch ex1 As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Billing Settings 6 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -393,6 +411,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             ber.Rollback()
                         Catch ex1 As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Billing Settings 7 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -442,6 +463,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             ber.Rollback()
                         Catch ex1 As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Billing Settings 8 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -490,6 +514,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             ber.Rollback()
                         Catch ex1 As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Billing Settings 7 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -539,6 +566,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             ber.Rollback()
                         Catch ex1 As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Billing Settings 8 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -588,6 +618,9 @@ Partial Public Class PrintSettingsForm
                         Try
                             ber.Rollback()
                         Catch ex1 As Exception
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Billing Settings 9 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
