@@ -221,6 +221,27 @@ Public Class SettingsAdminTests
     End Sub
 
     <Fact>
+    Public Sub ApparelSlabSavedTwiceFromTheTaxationPageKeepsOneRow()
+        Dim saved = SettingsRows()
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim settings = OpenSettings()
+                settings.TaxationToolStripMenuItem.PerformClick()
+                settings.ApparelSlabTextBox.Text = "1000"
+                settings.ApparelRateTextBox.Text = "5"
+                Raise(settings.TaxationPanel, "OnMouseEnter", EventArgs.Empty)
+                settings.ApparelRateTextBox.Text = "12"
+                Raise(settings.TaxationPanel, "OnMouseEnter", EventArgs.Empty)
+                Assert.Equal("1", Scalar("Select Count(*) from AppConfig where ConfigType = 'APPAREL GST SLAB PERCENT'"))
+                Assert.Equal("12", Scalar("Select ConfigValue from AppConfig where ConfigType = 'APPAREL GST SLAB PERCENT'"))
+            Finally
+                CloseForms()
+                RestoreSettings(saved)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CompanyIsCreatedBackedUpAndDeletedBehindTheAdminPassword()
         Dim name = "Branch " & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
@@ -456,6 +477,25 @@ Public Class SettingsAdminTests
                 Assert.Equal(chosen, settings.SendInvoiceEventLink.Text)
             Finally
                 CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SmsEventWithoutAConfigRowIsStoredWhenToggled()
+        TestSupport.Scalar("Delete from CommConfig where ChannelType = 'SMS' and EventType = 'staff.birthday'")
+        Using dlg As New Dialogs("OK")
+            Try
+                Dim settings = OpenSettings()
+                settings.SMSToolStripMenuItem.PerformClick()
+                settings.SendStaffBirthdayCheck.Checked = Not settings.SendStaffBirthdayCheck.Checked
+                Assert.Equal("1", Scalar("Select Count(*) from CommConfig where ChannelType = 'SMS' and EventType = 'staff.birthday'"))
+                Assert.Equal(settings.SendStaffBirthdayCheck.Checked, CBool(TestSupport.Scalar("Select Enabled from CommConfig where ChannelType = 'SMS' and EventType = 'staff.birthday'")))
+                Assert.Equal("Short Style", Scalar("Select TemplateType from CommConfig where ChannelType = 'SMS' and EventType = 'staff.birthday'"))
+            Finally
+                CloseForms()
+                TestSupport.Scalar("Delete from CommConfig where ChannelType = 'SMS' and EventType = 'staff.birthday'")
+                TestSupport.Scalar("Insert into CommConfig (ChannelType, EventType, Enabled, TemplateType) values ('SMS', 'staff.birthday', 1, 'Short Style')")
             End Try
         End Using
     End Sub
