@@ -29,10 +29,10 @@ Partial Public Class QuotationForm
 
             'Price Category Modification
             If (My.Forms.DashboardForm.UsePriceCategory = True) Then
-                If nmo(3) <> String.Empty Then
+                If nmo(4) <> String.Empty Then
                     ' Val gives 0 for text that does not start with a number. When
                     ' UsePriceCategory is off, priceCat keeps whatever value it had before.
-                    priceCat = Val(nmo(3))
+                    priceCat = Val(nmo(4))
                 Else
                     priceCat = 0
                 End If
