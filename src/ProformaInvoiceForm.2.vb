@@ -552,14 +552,13 @@ Partial Public Class ProformaInvoiceForm
     Private Sub HandleSearchKeyDown(sender As Object, e As KeyEventArgs) Handles CodeTextBox.KeyDown
         If e.KeyCode = Keys.Enter Then
             If CodeRadioButton.Checked = True Then
-                ' Failures in code lookup are swallowed, so a bad code leaves the item fields as
-                ' they were.
                 Try
 
 
                     LoadProductByCode(Trim(CodeTextBox.Text))
                 Catch ex As Exception
-
+                    If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
+                    MessageBox.Show(ex.Message)
                 End Try
             Else
             End If
@@ -568,7 +567,8 @@ Partial Public Class ProformaInvoiceForm
                 Try
                     SearchProductByText()
                 Catch ex As Exception
-
+                    If sqlcon.State = ConnectionState.Open Then sqlcon.Close()
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
         Else

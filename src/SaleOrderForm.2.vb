@@ -647,7 +647,8 @@ Partial Public Class SaleOrderForm
                 Try
                     LoadProductByCode(Trim(CodeTextBox.Text))
                 Catch ex As Exception
-
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                    MessageBox.Show(ex.Message)
                 End Try
 
             End If
@@ -656,7 +657,8 @@ Partial Public Class SaleOrderForm
                 Try
                     LookupBarcode()
                 Catch ex As Exception
-
+                    If _connection.State = ConnectionState.Open Then _connection.Close()
+                    MessageBox.Show(ex.Message)
                 End Try
 
             End If
