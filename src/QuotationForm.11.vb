@@ -479,6 +479,8 @@ Partial Public Class QuotationForm
                 productType = reader.Item("Type").ToString()
             End If
         End If
+        reader.Close()
+        command.Dispose()
 
         ' When the item has no Type, the label stays hidden because it was hidden at the top of
         ' this method.

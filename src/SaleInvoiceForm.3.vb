@@ -248,6 +248,8 @@ Partial Public Class SaleInvoiceForm
                 productType = reader("Type").ToString
             End If
         End If
+        reader.Close()
+        cmd1.Dispose()
         If Not productType = String.Empty Then
             If productType = "Product" Then
                 stockText = BillingData.GetItemStockBalance(id)

@@ -488,6 +488,8 @@ Partial Public Class SaleOrderForm
                 itemType = reader("Type").ToString
             End If
         End If
+        reader.Close()
+        command.Dispose()
 
         ' With no matching row or a null Type, nothing is shown and the label stays hidden.
         If itemType <> String.Empty Then
