@@ -266,6 +266,42 @@ Public Class SalesDocs1Tests
     End Sub
 
     <Fact>
+    Public Sub QuotationLineWithAPriceOfOnlyAPointIsRefusedByItsEditor()
+        Try
+            Dim client = NewQuotation(NewProduct(), Sub(f)
+                                                        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(2, 0)})
+                                                        Dim editor = Application.OpenForms.OfType(Of QuotationParticularsEditForm)().Single()
+                                                        editor.SalePriceTextBox.Text = "."
+                                                        editor.QtyTextBox.Text = "3"
+                                                        editor.SaveButton.PerformClick()
+                                                        Assert.True(editor.SalePriceErrorIcon.Visible)
+                                                        editor.Close()
+                                                        f.SaveButton.PerformClick()
+                                                    End Sub)
+            Assert.Equal("2", Scalar("Select p.Qty from QuotationParticulars p join QuotationRegister r on p.QuotTranId = r.Id where r.ClientName = @p0", client))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProformaSavesTheShippingAmountLastTypedAtANilShippingTax()
+        Try
+            Dim client = NewProforma(NewProduct(), Sub(f)
+                                                       f.TypeComboBox.SelectedIndex = 1
+                                                       f.ShippingCheckBox.Checked = True
+                                                       f.ShippingAmountTextBox.Text = "50"
+                                                       f.ShippingTaxComboBox.Text = "0"
+                                                       f.ShippingAmountTextBox.Text = "80"
+                                                       f.SaveButton.PerformClick()
+                                                   End Sub)
+            Assert.Equal(80D, CDec(Scalar("Select ShippingAmt from PerformaInvoiceRegister where ClientName = @p0", client)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ProformaListPrintsExportsAndClosesAProforma()
         Try
             Dim client = NewProforma(NewProduct(), Sub(f) f.SaveButton.PerformClick())
