@@ -225,7 +225,7 @@ Public Class InvoiceParticularsEditForm
         ' OrElse stops at the first empty field, so CDec only sees a non-empty price. Zero or
         ' negative price or quantity also fails.
         If strProductName = "" OrElse strmsrQty = "" OrElse strmsrUoM = "" OrElse strmsrBaseUnitPrice = "" _
-           OrElse strmsrTotalPrice = "" OrElse CDec(strmsrBaseUnitPrice) <= 0 OrElse Val(strmsrQty) <= 0 Then
+           OrElse strmsrTotalPrice = "" OrElse CDec(Val(strmsrBaseUnitPrice)) <= 0 OrElse Val(strmsrQty) <= 0 Then
 
             If strmsrUoM = "" Then
                 UomErrorIcon.Visible = True
@@ -237,7 +237,7 @@ Public Class InvoiceParticularsEditForm
             Else
                 QtyErrorIcon.Visible = False
             End If
-            If strmsrBaseUnitPrice = "" OrElse CDec(strmsrBaseUnitPrice) <= 0 Then
+            If strmsrBaseUnitPrice = "" OrElse CDec(Val(strmsrBaseUnitPrice)) <= 0 Then
                 SalePriceErrorIcon.Visible = True
             Else
                 SalePriceErrorIcon.Visible = False

@@ -246,7 +246,7 @@ Public Class ItemParticularsForm
             QtyTextBox.BackColor = System.Drawing.SystemColors.Window
         End If
 
-        If saleprice = "" OrElse CDec(saleprice) <= 0 Then
+        If saleprice = "" OrElse CDec(Val(saleprice)) <= 0 Then
             SalePriceTextBox.BackColor = Color.LightSalmon
             If validate Then
                 SalePriceTextBox.Focus()
