@@ -314,6 +314,7 @@ Partial Public Class InvoiceListForm
             _filterType = FilterComboBox2.SelectedItem
             RemoveHandler SelectCheckBox2.CheckedChanged, AddressOf HandleSelectAllChecked
             SelectCheckBox2.Checked = False
+            _allSelected = False
             _fromDate = FromDatePicker2.Value.Date
             _toDate = ToDatePicker2.Value.Date
             ' A keyword of only spaces counts as none, which selects the plain query without the
