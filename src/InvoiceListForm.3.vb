@@ -471,6 +471,7 @@ Partial Public Class InvoiceListForm
         ' CommitMode.Immediate writes the changes to the database file as part of the commit
         ' instead of deferring the flush.
         ghs.Commit(CommitMode.Immediate)
+        _invoiceDeleted = True
         If _connection.State = ConnectionState.Open Then
             _connection.Close()
         End If

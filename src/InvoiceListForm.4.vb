@@ -6,6 +6,7 @@ Partial Public Class InvoiceListForm
   Dim _exportRestricted As Boolean
   Dim _allSelected As Boolean
   Dim _markPaidFailed As Boolean
+  Dim _invoiceDeleted As Boolean
 
   Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
@@ -387,8 +388,9 @@ Partial Public Class InvoiceListForm
 
           If Convert.ToBoolean(row.Cells(0).Value) Then
             invoiceId = row.Cells(11).Value.ToString
+            _invoiceDeleted = False
             DeleteInvoice(invoiceId, row.Cells(5).Value.ToString, False)
-            count += 1
+            If _invoiceDeleted Then count += 1
           End If
 
         Next
