@@ -166,6 +166,7 @@ Partial Public Class PaymentOutReportForm
             LoadingImage.Visible = True
             NoRecordsImage.Visible = False
             ResultsGrid.Visible = False
+            ResultsGrid.DataSource = Nothing
 
             ' These values are copied into fields because the worker thread reads them. They must
             ' be set before RunWorkerAsync is called.
@@ -693,10 +694,18 @@ Partial Public Class PaymentOutReportForm
                 outflowChangePercent = Nothing
             Else
 
-                Dim previousQuery As String = String.Empty
+                Dim previousQueries As New List(Of String)
+                If paymentType = "Any" OrElse paymentType = "Supplier" Then
+                    previousQueries.Add("SELECT SUM(Amount) AS Expr1 from PaymentRegister WHERE AccountType = 'SUPPLIER' and Deleted = 0 and TranDate >= @FromDate and TranDate <= @ToDate and PReturnId IS NULL")
+                End If
+                If paymentType = "Any" OrElse paymentType = "Staff" Then
+                    previousQueries.Add("SELECT SUM(Amount) AS Expr1 from PaymentRegister WHERE AccountType = 'EMPLOYEE' and Deleted = 0 and TranDate >= @FromDate and TranDate <= @ToDate")
+                End If
+                If paymentType = "Any" OrElse paymentType = "Expense" Then
+                    previousQueries.Add("SELECT SUM(Amount) AS Expr1 from ExpenseRegister WHERE Deleted = 0 and TranDate >= @FromDate and TranDate <= @ToDate")
+                End If
 
-                previousQuery = "SELECT SUM(Amount) AS Expr1 from PaymentRegister WHERE (AccountType = 'SALE' or AccountType = 'CLIENT') and Deleted = 0 and TranDate >= @FromDate and TranDate <= @ToDate and ReturnTranId IS NULL "
-
+                For Each previousQuery As String In previousQueries
                 Using con As SqlCeConnection = New SqlCeConnection(connectionString)
                     Using cmd As SqlCeCommand = New SqlCeCommand(previousQuery, con)
                         ' The previous window has the same length and ends on fromDate itself. For
@@ -708,7 +717,7 @@ Partial Public Class PaymentOutReportForm
                         Using reader As SqlCeDataReader = cmd.ExecuteReader
                             If reader.Read Then
                                 If Not reader("Expr1") Is DBNull.Value Then
-                                    previousPeriodAmount = Val(reader("Expr1"))
+                                    previousPeriodAmount = previousPeriodAmount + Val(reader("Expr1"))
                                 End If
                             Else
                                 previousPeriodAmount = Nothing
@@ -717,6 +726,7 @@ Partial Public Class PaymentOutReportForm
                         End Using
                     End Using
                 End Using
+                Next
             End If
 
 
@@ -754,6 +764,8 @@ Partial Public Class PaymentOutReportForm
             End If
 
         Catch ex As Exception
+            printTable.Clear()
+            Throw
         End Try
 
 
@@ -795,6 +807,11 @@ Partial Public Class PaymentOutReportForm
         End If
 
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            NoRecordsImage.Visible = True
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         If paymentTable.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
             ResultsGrid.Visible = False
