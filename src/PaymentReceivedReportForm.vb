@@ -644,6 +644,16 @@ Public Class PaymentReceivedReportForm
 
         LoadingImage.Visible = False
 
+        If e.Error IsNot Nothing Then
+            NoRecordsImage.Visible = True
+            ReportData.Clear()
+            dt3.Clear()
+            dt4.Clear()
+            CategoryChart.Series("Series1").Points.Clear()
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         If dt1.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
             ResultsGrid.Visible = False
@@ -863,7 +873,7 @@ Public Class PaymentReceivedReportForm
         CategoryTabLabel.ForeColor = Color.Black
         MonthTabLabel.BackColor = Color.FromArgb(25, 118, 210)
         MonthTabLabel.ForeColor = Color.White
-        DisplayChartInCustomSCale()
+        If Not SearchWorker.IsBusy Then DisplayChartInCustomSCale()
     End Sub
 
     Private Sub btn3months_LinkClicked(sender As Object, e As EventArgs) Handles CategoryTabLabel.Click
@@ -873,7 +883,7 @@ Public Class PaymentReceivedReportForm
         MonthTabLabel.ForeColor = Color.Black
         CategoryTabLabel.BackColor = Color.FromArgb(25, 118, 210)
         CategoryTabLabel.ForeColor = Color.White
-        DisplayChartInCustomSCale()
+        If Not SearchWorker.IsBusy Then DisplayChartInCustomSCale()
     End Sub
 
     Private Sub btntoday_Click(sender As Object, e As EventArgs) Handles TodayButton.Click
@@ -962,8 +972,12 @@ Public Class PaymentReceivedReportForm
                 System.IO.Directory.CreateDirectory(FolderPathMe)
             Else
                 ' The temp subfolder is deleted and recreated on every call, so any file from an
-                ' earlier export there is removed.
-                System.IO.Directory.Delete(FolderPathMe, True)
+                ' earlier export there is removed unless it is still open.
+                Try
+                    System.IO.Directory.Delete(FolderPathMe, True)
+                Catch ioEx As IOException
+                Catch accessEx As UnauthorizedAccessException
+                End Try
                 System.IO.Directory.CreateDirectory(FolderPathMe)
             End If
 
@@ -1011,7 +1025,7 @@ Public Class PaymentReceivedReportForm
 
         Try
             'New Excel Export Method Using Epplus Package
-            Dim excel As New ExcelPackage()
+            Using excel As New ExcelPackage()
             Dim worksheet As ExcelWorksheet = excel.Workbook.Worksheets.Add("Payment Received")
 
             ' LoadFromDataTable writes a header row, so data fills rows 2 to n+1. The total goes
@@ -1093,6 +1107,7 @@ Public Class PaymentReceivedReportForm
             End If
 
             Me.Cursor = Cursors.Default
+            End Using
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
