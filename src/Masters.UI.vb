@@ -40,6 +40,7 @@ Partial Public Class BillingForm3
         ' transaction, so the new ID and the stored counter are committed or rolled back together.
         _connection.Open()
         Dim oclsTransaction As SqlCeTransaction = _connection.BeginTransaction
+        Try
         Using ocmd As New SqlCeCommand
             ocmd.Transaction = oclsTransaction
             ocmd.Connection = _connection
@@ -89,6 +90,17 @@ Partial Public Class BillingForm3
                 End If
             End Using
         End Using
+        Catch ex As Exception
+            Try
+                oclsTransaction.Rollback()
+            Catch ec As Exception
+                DatabaseLogging.LogEvent(ec.ToString.Substring(0, 250), "Error", "Client Profile Save 1 RB")
+            End Try
+            If _connection.State = ConnectionState.Open Then _connection.Close()
+            DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Client Profile Save 1")
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
 
         msSqlQuery = String.Empty
         ' No WHERE clause, so every AppSettings row gets the new sequence. The read above takes
@@ -197,7 +209,11 @@ Partial Public Class BillingForm3
             Me.BackColor = Color.WhiteSmoke
             ItemsGrid.BackgroundColor = Color.WhiteSmoke
             ParticularsGrid.BackgroundColor = Color.WhiteSmoke
-            DineInButton.BackColor = Color.FromArgb(0, 100, 200)
+            If _orderType = "Take Away" Then
+                TakeAwayButton.BackColor = Color.FromArgb(0, 100, 200)
+            Else
+                DineInButton.BackColor = Color.FromArgb(0, 100, 200)
+            End If
             KotButton.BackColor = Color.FromArgb(0, 100, 200)
             HeaderPanel.BackColor = Color.FromArgb(0, 100, 200)
             CategoryGrid.BackColor = Color.FromArgb(0, 100, 200)
@@ -228,7 +244,11 @@ Partial Public Class BillingForm3
             Me.BackColor = Color.DarkGray
             ItemsGrid.BackgroundColor = Color.DarkGray
             ParticularsGrid.BackgroundColor = Color.DarkGray
-            DineInButton.BackColor = Color.FromArgb(8, 53, 81)
+            If _orderType = "Take Away" Then
+                TakeAwayButton.BackColor = Color.FromArgb(8, 53, 81)
+            Else
+                DineInButton.BackColor = Color.FromArgb(8, 53, 81)
+            End If
             KotButton.BackColor = Color.FromArgb(8, 53, 81)
             HeaderPanel.BackColor = Color.FromArgb(8, 53, 81)
             CategoryGrid.BackColor = Color.FromArgb(8, 53, 81)
