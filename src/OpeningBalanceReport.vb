@@ -469,6 +469,7 @@ Public Class OpeningBalanceReport
         ''''''Passing only todate because the op stock value will be added during the day end process
 
         Con.Open()
+        Try
 
         Dim Str As String = String.Empty
         ''' Get the opening stock value if exists
@@ -487,7 +488,9 @@ Public Class OpeningBalanceReport
             End Using
         End Using
 
-        Con.Close()
+        Finally
+            Con.Close()
+        End Try
         Return dt
     End Function
 
@@ -555,6 +558,7 @@ Public Class OpeningBalanceReport
         dt = 0
 
         Con.Open()
+        Try
         Dim Str As String = String.Empty
         ''' Get the credit balance if exists
         Str = "SELECT SUM(OpeningBalance) as Expr1 from BankMaster WHERE BalanceType = @BalanceType"
@@ -590,7 +594,9 @@ Public Class OpeningBalanceReport
             End Using
         End Using
 
-        Con.Close()
+        Finally
+            Con.Close()
+        End Try
         Return dt
     End Function
 End Class
