@@ -299,9 +299,11 @@ Public Class ReminderViewForm
     ''' Leaves ClearAllLabel alone because the Client tab hides it.
     ''' </summary>
     Private Sub taskcallc_WorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
-        ClientGrid.DataSource = dtc
         loadc = False
+        If e.Error IsNot Nothing Then Exit Sub
+        ClientGrid.DataSource = dtc
         ClientGrid.Refresh()
+        If tab <> "Client" Then Exit Sub
         If dtc.Rows.Count > 0 Then
             NoRecordsImage.Visible = False
         Else
