@@ -1023,7 +1023,7 @@ Partial Public Class PaymentOutReportForm
         MonthWiseButton.ForeColor = Color.Black
         CategoryWiseButton.BackColor = Color.FromArgb(25, 118, 210)
         CategoryWiseButton.ForeColor = Color.White
-        LoadChart()
+        If Not SearchWorker.IsBusy Then LoadChart()
     End Sub
 
     Private Sub MonthWiseButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MonthWiseButton.Click
@@ -1032,7 +1032,7 @@ Partial Public Class PaymentOutReportForm
         CategoryWiseButton.ForeColor = Color.Black
         MonthWiseButton.BackColor = Color.FromArgb(25, 118, 210)
         MonthWiseButton.ForeColor = Color.White
-        LoadChart()
+        If Not SearchWorker.IsBusy Then LoadChart()
     End Sub
 
 #End Region
