@@ -1135,9 +1135,12 @@ Partial Public Class PaymentOutReportForm
                 Directory.CreateDirectory(tempFolder)
             Else
                 ' The whole temp folder is deleted and recreated on each run, so files from
-                ' earlier exports there are lost. If a file there is still open, Delete throws,
-                ' and the generic error message is shown.
-                Directory.Delete(tempFolder, True)
+                ' earlier exports there are lost unless one is still open.
+                Try
+                    Directory.Delete(tempFolder, True)
+                Catch ioEx As IOException
+                Catch accessEx As UnauthorizedAccessException
+                End Try
                 Directory.CreateDirectory(tempFolder)
             End If
 
