@@ -1194,7 +1194,7 @@ Partial Public Class PaymentOutReportForm
 
         Try
 
-            Dim package As New ExcelPackage
+            Using package As New ExcelPackage
             Dim sheet As ExcelWorksheet = package.Workbook.Worksheets.Add("Payment Out")
             ' Locks the sheet cells against editing in Excel until the sheet is unprotected.
             sheet.Protection.IsProtected = True
@@ -1265,6 +1265,7 @@ Partial Public Class PaymentOutReportForm
             End If
 
             Me.Cursor = Cursors.Default
+            End Using
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
