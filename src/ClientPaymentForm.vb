@@ -88,6 +88,7 @@ Public Class ClientPaymentForm
         ClientComboBox.DataSource = dts.Tables(0)
         ClientComboBox.ValueMember = "FullName"
         ClientComboBox.DisplayMember = "FullName"
+        ClientComboBox.SelectedIndex = -1
         ClientComboBox.Text = ""
 
         AddHandler ClientComboBox.SelectedIndexChanged, AddressOf cmbclient_SelectedIndexChanged
@@ -1451,6 +1452,7 @@ Public Class ClientPaymentForm
         MobileTextBox.Text = ""
         BalanceLabel.Visible = False
 
+        ClientComboBox.SelectedIndex = -1
         ClientComboBox.Text = ""
         DatePicker.Value = Now
         PaymentModeComboBox.SelectedIndex = 0
