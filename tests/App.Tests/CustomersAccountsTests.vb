@@ -877,4 +877,88 @@ Public Class CustomersAccountsTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub EditingAStaffCardPaymentSavesItAsCardWithItsReference()
+        Exec("INSERT INTO PaymentRegister (TranDate, Amount, PaymentMode, PaymentRef, Description, AccountType, AccountId, FullName, Deleted) VALUES (@p0, 400, 'Card', '98765', 'Card Payment', 'EMPLOYEE', 'EMP-CARD', 'Staff Card Payee', 0)", Now.Date)
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim id = Scalar("Select Max(Id) from PaymentRegister where FullName = 'Staff Card Payee'").ToString()
+                My.Forms.DashboardForm.DocumentNumber = id
+                My.Forms.PaymentEditForm.Show(program.Dashboard)
+                Dim f = My.Forms.PaymentEditForm
+                Assert.Equal("Card Payment", f.PaymentModeComboBox.SelectedItem)
+                f.AmountTextBox.Text = "450"
+                f.UpdateButton.PerformClick()
+                WaitUntil(Function() Not My.Forms.StaffPaymentForm.BackgroundLoadGrid.IsBusy)
+                Assert.Equal("Card", Scalar("Select PaymentMode from PaymentRegister where Id = @p0", CInt(id)))
+                Assert.Equal("98765", Scalar("Select PaymentRef from PaymentRegister where Id = @p0", CInt(id)))
+                Assert.Equal(450D, CDec(Scalar("Select Amount from PaymentRegister where Id = @p0", CInt(id))))
+            Finally
+                CloseForms()
+                My.Forms.StaffPaymentForm = Nothing
+                My.Forms.StaffAccountForm = Nothing
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PaymentTenderRefusedForItsChangeKeepsTheFirstTenderForTheCorrectedSave()
+        Using dlg As New Dialogs("OK")
+            Dim f As New PaymentForm2()
+            Try
+                f._billAmount = 450D
+                f.Show(program.Dashboard)
+                f.AmountBox1.Text = "50"
+                f.AmountBox2.Text = "500"
+                f.SaveButton.PerformClick()
+                Assert.Single(dlg.Shown.Where(Function(m) m.Contains("Cash amount cannot be in negative")))
+                f.AmountBox2.Text = "400"
+                Assert.Equal(50D, f._cashAmount1)
+                Assert.Equal(450D, f._totalPaid)
+            Finally
+                f.Dispose()
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PaymentOutReportComparesWithThePreviousPeriodsOutflows()
+        Exec("INSERT INTO SupplierRegister (CompanyName, Address, TaxState, Status, Deleted) VALUES ('Supplier Of 2001', 'Road 4', 'Delhi', 'ACTIVE', 0)")
+        Dim supplier = CInt(Scalar("Select Max(Id) from SupplierRegister where CompanyName = 'Supplier Of 2001'"))
+        Exec("INSERT INTO PaymentRegister (TranDate, Amount, PaymentMode, AccountType, AccountId, Deleted) VALUES (@p0, 100, 'Cash', 'SUPPLIER', @p1, 0)", New Date(2001, 1, 5), supplier.ToString())
+        Exec("INSERT INTO PaymentRegister (TranDate, Amount, PaymentMode, AccountType, AccountId, Deleted) VALUES (@p0, 150, 'Cash', 'SUPPLIER', @p1, 0)", New Date(2001, 1, 15), supplier.ToString())
+        Exec("INSERT INTO PaymentRegister (TranDate, Amount, PaymentMode, AccountType, FullName, Deleted) VALUES (@p0, 1000, 'Cash', 'CLIENT', 'Receipt In 2001', 0)", New Date(2001, 1, 5))
+        Using dlg As New Dialogs("OK")
+            Try
+                My.Forms.PaymentOutReportForm.Show(program.Dashboard)
+                Dim f = My.Forms.PaymentOutReportForm
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                f.FromDatePicker.Value = New Date(2001, 1, 11)
+                f.ToDatePicker.Value = New Date(2001, 1, 20)
+                f.SearchButton.PerformClick()
+                WaitUntil(Function() Not f.SearchWorker.IsBusy AndAlso f.TotalLabel.Text <> "---")
+                Assert.StartsWith("Your payments outflow increased by 50", f.QuickInfoLabel2.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SupplierPaymentLoadsTheFirstListedSupplierWhenPicked()
+        Exec("INSERT INTO SupplierRegister (CompanyName, ContactNo, Address, TaxState, Status, Deleted) VALUES ('Newest Supplier Co', '9811100011', 'Road 3', 'Delhi', 'ACTIVE', 0)")
+        Using dlg As New Dialogs("Yes")
+            Try
+                My.Forms.PaymentOutForm.Show(program.Dashboard)
+                Dim f = My.Forms.PaymentOutForm
+                f.SupplierComboBox.SelectedIndex = f.SupplierComboBox.FindStringExact("Newest Supplier Co")
+                Assert.Equal(0, f.SupplierComboBox.SelectedIndex)
+                Assert.Equal("9811100011", f.MobileTextBox.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
 End Class
