@@ -133,6 +133,10 @@ Public Class TaxPaymentForm2
             Case "Bank Transfer"
                 pm = "Bank Transfer"
             Case Else
+                If PayModeCombo.SelectedItem Is Nothing Then
+                    MessageBox.Show("Please select a pay mode!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Exit Sub
+                End If
                 pm = PayModeCombo.SelectedItem.ToString
         End Select
 
