@@ -93,6 +93,11 @@ Partial Public Class PurchaseEntryForm
                 sePmntVoucherNo = reader.Item("ID").ToString
                 ContactPhone = poid
             End If
+            ' The mode goes first: choosing it clears the reference.
+            If reader.Item("PaymentMode") IsNot DBNull.Value Then
+                PaymentModeComboBox.SelectedItem = If(reader.Item("PaymentMode").ToString = "Card", "Card Payment", reader.Item("PaymentMode").ToString)
+                PaymentModeComboBox.Enabled = False
+            End If
             If reader.Item("PaymentRef") IsNot DBNull.Value Then
                 TransactionIdTextBox.Text = reader.Item("PaymentRef").ToString
                 TransactionIdTextBox.Enabled = False
@@ -100,10 +105,6 @@ Partial Public Class PurchaseEntryForm
             If reader.Item("Amount") IsNot DBNull.Value Then
                 PaidAmountTextBox.Text = reader.Item("Amount").ToString
                 PaidAmountTextBox.Enabled = False
-            End If
-            If reader.Item("PaymentMode") IsNot DBNull.Value Then
-                PaymentModeComboBox.SelectedItem = If(reader.Item("PaymentMode").ToString = "Card", "Card Payment", reader.Item("PaymentMode").ToString)
-                PaymentModeComboBox.Enabled = False
             End If
         End If
         reader.Close()
