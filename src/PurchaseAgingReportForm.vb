@@ -342,6 +342,13 @@ Public Class PurchaseAgingReportForm
 
         Me.LoadingImage.Visible = False
 
+        If e.Error IsNot Nothing Then
+            Me.ImageNoRecords.Visible = True
+            Me.ResultsGrid.Visible = False
+            MessageBox.Show(e.Error.Message, "Oops", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         If Me.agingTable.Select("", "", DataViewRowState.CurrentRows).Count > 0 Then
             Me.ImageNoRecords.Visible = False
             Me.ResultsGrid.Visible = True
