@@ -698,9 +698,12 @@ Public Class PurchaseAgingReportForm
             If Not Directory.Exists(pdfpath) Then
                 Directory.CreateDirectory(pdfpath)
             Else
-                ' The temp folder is emptied before each run, so only the current file is kept. If
-                ' a file in it is open, Delete throws and the Catch below shows the generic error.
-                Directory.Delete(pdfpath, True)
+                ' The temp folder is emptied before each run. If a file in it is still open, the
+                ' folder is kept.
+                Try
+                    Directory.Delete(pdfpath, True)
+                Catch ioEx As IOException
+                End Try
                 Directory.CreateDirectory(pdfpath)
             End If
 
