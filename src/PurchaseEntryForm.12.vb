@@ -30,6 +30,7 @@ Partial Public Class PurchaseEntryForm
         My.Forms.DashboardForm.DocumentNumber = ""
         Dim frmx As New ProductEntryForm
         frmx.ShowDialog()
+        frmx.Dispose()
 
         If My.Forms.DashboardForm.DocumentType = "Product Added" Then
             ItemNameBox.Text = My.Forms.DashboardForm.DocumentNumber
@@ -151,6 +152,7 @@ Partial Public Class PurchaseEntryForm
         Dim ObjGstCalc As New GstCalculatorForm
 
         ObjGstCalc.ShowDialog(Me)
+        ObjGstCalc.Dispose()
     End Sub
 
     Private Sub OnFirstFieldEdited(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed

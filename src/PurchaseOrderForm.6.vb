@@ -805,6 +805,7 @@ Partial Public Class PurchaseOrderForm
                     My.Forms.DashboardForm.DocumentNumber = Trim(ProductCombo.Text)
                     Dim productEntry As New ProductEntryForm
                     productEntry.ShowDialog()
+                    productEntry.Dispose()
 
                     ' The product form reports success by setting the type to "Product Added" and
                     ' the number to the saved name. Both are cleared once read.

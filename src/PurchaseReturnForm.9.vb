@@ -257,6 +257,7 @@ Partial Public Class PurchaseReturnForm
         My.Forms.DashboardForm.DocumentNumber = ""
         Dim addedProductForm As New ProductEntryForm
         addedProductForm.ShowDialog()
+        addedProductForm.Dispose()
 
         If My.Forms.DashboardForm.DocumentType = "Product Added" Then
             ItemBox.Text = My.Forms.DashboardForm.DocumentNumber
