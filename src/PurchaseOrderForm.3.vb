@@ -63,15 +63,15 @@ Partial Public Class PurchaseOrderForm
                         For Each taxRow As DataRow In TaxSummaryTable.Rows
                             If cgstRate = taxRow("GSTPercent").ToString() And taxRow("Type").ToString() = "CGST" Then
                                 rowIndex = TaxSummaryTable.Rows.IndexOf(taxRow)
-                                ' The stored Amount holds the running sum already formatted to two
-                                ' decimals, while CgstTotal keeps the unrounded sum. Two items of
-                                ' 105.55 at 9% give 9.4995 each. The row shows 9.50 and then
-                                ' 19.00, while CgstTotal reaches 18.999.
+                                ' The stored Amount holds the running sum at full precision, like
+                                ' CgstTotal, and is formatted to two decimals once all amounts are
+                                ' added. Two items of 105.55 at 9% give 9.4995 each, and the row
+                                ' and CgstTotal both come to 19.00.
                                 Dim old As Decimal = TaxSummaryTable.Rows(rowIndex).Item("Amount")
                                 taxAmount = (CDec(dr("TotalPrice").ToString()) * CDec(cgstRate)) / 100
                                 CgstTotal += taxAmount
                                 taxAmount += old
-                                TaxSummaryTable.Rows(rowIndex).Item("Amount") = Format(taxAmount, "0.00")
+                                TaxSummaryTable.Rows(rowIndex).Item("Amount") = taxAmount
                             End If
                             If sgstRate = taxRow("GSTPercent").ToString() And taxRow("Type").ToString() = "SGST" Then
                                 rowIndex = TaxSummaryTable.Rows.IndexOf(taxRow)
@@ -79,17 +79,17 @@ Partial Public Class PurchaseOrderForm
                                 taxAmount = (CDec(dr("TotalPrice").ToString()) * CDec(sgstRate)) / 100
                                 SgstTotal += taxAmount
                                 taxAmount += old
-                                TaxSummaryTable.Rows(rowIndex).Item("Amount") = Format(taxAmount, "0.00")
+                                TaxSummaryTable.Rows(rowIndex).Item("Amount") = taxAmount
                             End If
                         Next
                     Else
                         Dim cgstAmount As Decimal = (CDec(dr("TotalPrice").ToString()) * CDec(cgstRate)) / 100
                         ' The column order is Type, GSTPercent, label, Amount. The SUBTOTAL row
                         ' below fills the same four columns by index.
-                        TaxSummaryTable.Rows.Add("CGST", cgstRate, "Add CGST (" & cgstRate & "%)", Format(cgstAmount, "0.00"))
+                        TaxSummaryTable.Rows.Add("CGST", cgstRate, "Add CGST (" & cgstRate & "%)", cgstAmount)
                         CgstTotal += cgstAmount
                         taxAmount = (CDec(dr("TotalPrice").ToString()) * CDec(sgstRate)) / 100
-                        TaxSummaryTable.Rows.Add("SGST", sgstRate, "Add SGST (" & sgstRate & "%)", Format(taxAmount, "0.00"))
+                        TaxSummaryTable.Rows.Add("SGST", sgstRate, "Add SGST (" & sgstRate & "%)", taxAmount)
                         SgstTotal += taxAmount
                     End If
                     ' isNew is declared outside the loop, so it must be reset after each item.
@@ -98,10 +98,10 @@ Partial Public Class PurchaseOrderForm
                     isNew = True
                 Else
                     Dim cgstAmount As Decimal = (CDec(dr("TotalPrice").ToString()) * CDec(cgstRate)) / 100
-                    TaxSummaryTable.Rows.Add("CGST", cgstRate, "Add CGST (" & cgstRate & "%)", Format(cgstAmount, "0.00"))
+                    TaxSummaryTable.Rows.Add("CGST", cgstRate, "Add CGST (" & cgstRate & "%)", cgstAmount)
                     CgstTotal += cgstAmount
                     Dim sgstAmount As Decimal = (CDec(dr("TotalPrice").ToString()) * CDec(sgstRate)) / 100
-                    TaxSummaryTable.Rows.Add("SGST", sgstRate, "Add SGST (" & sgstRate & "%)", Format(sgstAmount, "0.00"))
+                    TaxSummaryTable.Rows.Add("SGST", sgstRate, "Add SGST (" & sgstRate & "%)", sgstAmount)
                     SgstTotal += sgstAmount
                 End If
             Else
@@ -130,18 +130,18 @@ Partial Public Class PurchaseOrderForm
                                 taxAmount = (CDec(dr("TotalPrice").ToString()) * CDec(igstRate)) / 100
                                 IgstTotal += taxAmount
                                 taxAmount += old
-                                TaxSummaryTable.Rows(rowIndex).Item("Amount") = Format(taxAmount, "0.00")
+                                TaxSummaryTable.Rows(rowIndex).Item("Amount") = taxAmount
                             End If
                         Next
                     Else
                         Dim igstAmount As Decimal = (CDec(dr("TotalPrice").ToString()) * CDec(igstRate)) / 100
-                        TaxSummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", Format(igstAmount, "0.00"))
+                        TaxSummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", igstAmount)
                         IgstTotal += igstAmount
                     End If
                     isNew = True
                 Else
                     Dim igstAmount As Decimal = (CDec(dr("TotalPrice").ToString()) * CDec(igstRate)) / 100
-                    TaxSummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", Format(igstAmount, "0.00"))
+                    TaxSummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", igstAmount)
                     IgstTotal += igstAmount
                 End If
             End If
@@ -252,6 +252,10 @@ Partial Public Class PurchaseOrderForm
                 End If
             End If
         End If
+        ' Tax rows are formatted to two decimals once all amounts are added.
+        For Each srow As DataRow In TaxSummaryTable.Rows
+            srow("Amount") = Format(CDec(srow("Amount")), "0.00")
+        Next
         TaxSummaryTable.DefaultView.Sort = "GSTPercent ASC"
         ' Sorting by rate applies only to the tax rows built so far. The cess, shipping,
         ' round-off, subtotal and total rows are added after this, so they keep their fixed

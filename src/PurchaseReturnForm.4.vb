@@ -64,11 +64,10 @@ Partial Public Class PurchaseReturnForm
                                 Dim cgstamt As Decimal = (CDec(row("TotalPrice").ToString) * CDec(cgstRate)) / 100
                                 _cgstTotal += cgstamt
                                 cgstamt = cgstamt + existingAmount
-                                ' The row keeps its running amount as "0.00" text, and each new
-                                ' share is added to that rounded value. _cgstTotal sums the
-                                ' unrounded shares instead, so two lines of 100.05 at 9% give a
-                                ' row of 18.00 but a total of 18.009.
-                                ItemsTable.Rows(rowIndex)("Amount") = Format(cgstamt, "0.00")
+                                ' The row keeps its running amount at full precision and is
+                                ' formatted to two decimals once all amounts are added, like
+                                ' _cgstTotal, so two lines of 100.05 at 9% give 18.01 in both.
+                                ItemsTable.Rows(rowIndex)("Amount") = cgstamt
                             End If
                             If sgstRate = taxRow("GSTPercent").ToString And taxRow("Type").ToString = "SGST" Then
                                 rowIndex = ItemsTable.Rows.IndexOf(taxRow)
@@ -77,18 +76,18 @@ Partial Public Class PurchaseReturnForm
                                 Dim sgstamt As Decimal = (CDec(row("TotalPrice").ToString) * CDec(sgstRate)) / 100
                                 _balanceAmount += sgstamt
                                 sgstamt = sgstamt + existingAmount
-                                ItemsTable.Rows(rowIndex)("Amount") = Format(sgstamt, "0.00")
+                                ItemsTable.Rows(rowIndex)("Amount") = sgstamt
                             End If
                         Next
                     Else
                         Dim cgstamt As Decimal = (CDec(row("TotalPrice").ToString) * CDec(cgstRate)) / 100
                         ' Column order is Type, GSTPercent, description, Amount, and every row
                         ' added below uses the same order.
-                        ItemsTable.Rows.Add("CGST", cgstRate, "Add CGST (" & cgstRate & "%)", Format(cgstamt, "0.00"))
+                        ItemsTable.Rows.Add("CGST", cgstRate, "Add CGST (" & cgstRate & "%)", cgstamt)
                         _cgstTotal += cgstamt
 
                         Dim sgstamt As Decimal = (CDec(row("TotalPrice").ToString) * CDec(sgstRate)) / 100
-                        ItemsTable.Rows.Add("SGST", sgstRate, "Add SGST (" & sgstRate & "%)", Format(sgstamt, "0.00"))
+                        ItemsTable.Rows.Add("SGST", sgstRate, "Add SGST (" & sgstRate & "%)", sgstamt)
                         _balanceAmount += sgstamt
                     End If
                     ' isNewRate must go back to True before the next row, because the scan above
@@ -96,11 +95,11 @@ Partial Public Class PurchaseReturnForm
                     isNewRate = True
                 Else
                     Dim cgstamt As Decimal = (CDec(row("TotalPrice").ToString) * CDec(cgstRate)) / 100
-                    ItemsTable.Rows.Add("CGST", cgstRate, "Add CGST (" & cgstRate & "%)", Format(cgstamt, "0.00"))
+                    ItemsTable.Rows.Add("CGST", cgstRate, "Add CGST (" & cgstRate & "%)", cgstamt)
                     _cgstTotal += cgstamt
 
                     Dim sgstamt As Decimal = (CDec(row("TotalPrice").ToString) * CDec(sgstRate)) / 100
-                    ItemsTable.Rows.Add("SGST", sgstRate, "Add SGST (" & sgstRate & "%)", Format(sgstamt, "0.00"))
+                    ItemsTable.Rows.Add("SGST", sgstRate, "Add SGST (" & sgstRate & "%)", sgstamt)
                     _balanceAmount += sgstamt
                 End If
             Else
@@ -128,18 +127,18 @@ Partial Public Class PurchaseReturnForm
                                 Dim cgstamt As Decimal = (CDec(row("TotalPrice").ToString) * CDec(igstRate)) / 100
                                 _igstTotal += cgstamt
                                 cgstamt = cgstamt + existingAmount
-                                ItemsTable.Rows(rowIndex)("Amount") = Format(cgstamt, "0.00")
+                                ItemsTable.Rows(rowIndex)("Amount") = cgstamt
                             End If
                         Next
                     Else
                         Dim cgstamt As Decimal = (CDec(row("TotalPrice").ToString) * CDec(igstRate)) / 100
-                        ItemsTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", Format(cgstamt, "0.00"))
+                        ItemsTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", cgstamt)
                         _igstTotal += cgstamt
                     End If
                     isNewRate = True
                 Else
                     Dim cgstamt As Decimal = (CDec(row("TotalPrice").ToString) * CDec(igstRate)) / 100
-                    ItemsTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", Format(cgstamt, "0.00"))
+                    ItemsTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", cgstamt)
                     _igstTotal += cgstamt
                 End If
             End If
@@ -255,6 +254,10 @@ Partial Public Class PurchaseReturnForm
             End If
         End If
 
+        ' Tax rows are formatted to two decimals once all amounts are added.
+        For Each srow As DataRow In ItemsTable.Rows
+            srow("Amount") = Format(CDec(srow("Amount")), "0.00")
+        Next
         ' Sorting happens before the cess, shipping, TCS and round-off rows are added, so those
         ' rows stay after the tax rows in the order they are appended. ToTable replaces ItemsTable
         ' with a new sorted table, which is why the grid is bound again below.
