@@ -80,6 +80,29 @@ Public Class PurchasesTests
         End Try
     End Sub
 
+    ' PUR-01: each GST row of the summary is the tax on the lines at that rate, rounded once
+    <Fact>
+    Public Sub PurchaseBillTaxRowsAreTheTaxOnTheirLinesRoundedOnce()
+        Dim supplier = Unique("Supplier"), first = Unique("Item"), second = Unique("Item")
+        Try
+            NewSupplier(supplier)
+            NewProduct(first, 10.03D)
+            NewProduct(second, 10.03D)
+            Scalar("Update ProductMaster set CGSTRate = '9', SGSTRate = '9', IgstRate = '18' where ProductName = @p0 or ProductName = @p1", first, second)
+            Dim bill = DirectCast(Open(program.Dashboard.MenuItem50), PurchaseEntryForm)
+            bill.PurchaseTypeComboBox.SelectedIndex = 1
+            FillBill(bill, supplier, first, "1", "10.03")
+            FillBill(bill, supplier, second, "1", "10.03")
+            Dim taxRows = DirectCast(bill.PurchaseGrid.DataSource, DataTable).Rows.Cast(Of DataRow)().Where(Function(r) {"CGST", "SGST", "IGST"}.Contains(CStr(r("Type")))).ToList()
+            Assert.NotEmpty(taxRows)
+            For Each row In taxRows
+                Assert.Equal(Decimal.Round(20.06D * CDec(row("GstPercent")) / 100, 2), CDec(row("Amount")))
+            Next
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
     ' PUR-02
     <Fact>
     Public Sub ManagePurchasesExportsPrintsAndDeletesABill()
@@ -166,6 +189,46 @@ Public Class PurchasesTests
             End Using
             Assert.Equal(150D, CDec(Scalar("Select TotalAmount from ProductPurchases where POId = @p0", converted)))
             Assert.Equal(True, CBool(Scalar("Select isClosed from PurchaseOrders where Id = @p0", converted)))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    ' PUR-04: an order paid by cheque keeps its cheque number when it becomes a bill
+    <Fact>
+    Public Sub OrderPaidByChequeKeepsItsChequeNumberOnTheBill()
+        Dim supplier = Unique("Supplier"), item = Unique("Item"), cheque = Unique("CHQ").Replace(" ", "")
+        Try
+            NewSupplier(supplier)
+            NewProduct(item, 30D)
+            Dim order = DirectCast(Open(program.Dashboard.ThirdMenuItem2), PurchaseOrderForm)
+            order.VendorCombo.Text = supplier
+            order.StateCombo.Text = "Maharashtra"
+            order.ItemBox.Text = item
+            order.UnitCombo.Text = "Nos"
+            order.QuantityTextBox2.Text = "2"
+            order.PurchasePriceTextBox2.Text = "30"
+            order.TotalPriceTextBox2.Text = "60"
+            order.AddButton2.PerformClick()
+            order.PaymentModeCombo.SelectedItem = "Cheque"
+            order.TransactionIdBox.Text = cheque
+            order.PaidAmountBox.Text = "20"
+            Using New Dialogs("Yes")
+                order.SaveButton2.PerformClick()
+            End Using
+            Shut(order)
+            Dim orderId = CStr(Scalar("Select Max(Id) from PurchaseOrders where SupplierName = @p0", supplier))
+            Dim list = DirectCast(Open(program.Dashboard.FourthMenuItem2), PurchaseOrderSearchForm)
+            Dialogs.Pump(1000)
+            Invoke(list, "OrdersGrid_CellClick", New DataGridViewCellEventArgs(2, Pick(list.OrdersGrid, 12, orderId)))
+            Dim bill = DirectCast(Opened(Sub() list.ConvertToBillMenuItem.PerformClick()), PurchaseEntryForm)
+            Assert.Equal(cheque, bill.TransactionIdTextBox.Text)
+            bill.BillNoBox.Text = Unique("B")
+            Using New Dialogs("Yes")
+                bill.SaveButton.PerformClick()
+            End Using
+            Dim billId = CStr(Scalar("Select Id from ProductPurchases where POId = @p0", orderId))
+            Assert.Contains(cheque, CStr(Scalar("Select Description from PaymentRegister where PBillId = @p0", billId)))
         Finally
             CloseForms()
         End Try
