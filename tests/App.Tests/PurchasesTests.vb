@@ -103,6 +103,28 @@ Public Class PurchasesTests
         End Try
     End Sub
 
+    ' PUR-01: shipping without tax on a GST bill is still charged
+    <Fact>
+    Public Sub GstPurchaseBillSavesUntaxedShippingInItsTotal()
+        Dim supplier = Unique("Supplier"), item = Unique("Item")
+        Try
+            NewSupplier(supplier)
+            NewProduct(item, 50D)
+            Dim bill = DirectCast(Open(program.Dashboard.MenuItem50), PurchaseEntryForm)
+            bill.PurchaseTypeComboBox.SelectedIndex = 1
+            Dim billNo = FillBill(bill, supplier, item, "2", "50")
+            bill.ShippingCheckBox.Checked = True
+            bill.ShippingAmountTextBox.Text = "40"
+            bill.ShippingTaxComboBox.Text = "0"
+            Using New Dialogs("Yes")
+                bill.SaveButton.PerformClick()
+            End Using
+            Assert.Equal(140D, CDec(Scalar("Select TotalAmount from ProductPurchases where PBillNo = @p0", billNo)))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
     ' PUR-02
     <Fact>
     Public Sub ManagePurchasesExportsPrintsAndDeletesABill()
