@@ -154,6 +154,10 @@ Partial Public Class OnlineStoreForm
 
         ' Setting Sync to True marks the row for upload on the next sync.
         query = "Update OnlineStore set Sync = @Sync, BusinessName = @BusinessName, Address = @Address, City = @City, State = @State, PinCode = @PinCode, Country = @Country, EmailId = @EmailId, PhoneNo = @PhoneNo, GSTIN = @GSTIN, StateCode = @StateCode"
+        ' An image is written only when one was chosen or removed since the last save; otherwise
+        ' the stored image and its pending upload flag stay as they are.
+        If _logoChanged Then query &= ", StoreLogo = @StoreLogo, LogoUpdated = @LogoUpdated"
+        If _bannerChanged Then query &= ", StoreBanner = @StoreBanner, BannerUpdated = @BannerUpdated"
 
         Using cmd As New SqlCeCommand
             With cmd
@@ -207,6 +211,7 @@ Partial Public Class OnlineStoreForm
                     Catch ex1 As Exception
                         ' Only the first 250 characters of the exception text are logged.
                         DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Store Info Save 1 RB")
+                        If _connection.State = ConnectionState.Open Then _connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
                     End Try
