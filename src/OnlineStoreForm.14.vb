@@ -252,14 +252,15 @@ Partial Public Class OnlineStoreForm
             strdr.Write(byte1, 0, byte1.Length)
 
             strdr.Close()
-            Dim resp As WebResponse = hdr.GetResponse()
-            strdr = resp.GetResponseStream()
-            Dim srdr As StreamReader
-            srdr = New StreamReader(strdr)
-            de = srdr.ReadToEnd()
-            srdr.Close()
-            strdr.Close()
-            resp.Close()
+            Using resp As WebResponse = hdr.GetResponse()
+                strdr = resp.GetResponseStream()
+                Dim srdr As StreamReader
+                srdr = New StreamReader(strdr)
+                de = srdr.ReadToEnd()
+                srdr.Close()
+                strdr.Close()
+                resp.Close()
+            End Using
             If de.Contains("success") Then
                 ' The token is the reply with every occurrence of "success" removed.
                 Return de.Replace("success", "")
@@ -335,15 +336,16 @@ Partial Public Class OnlineStoreForm
             Dim strdr As Stream = hdr.GetRequestStream()
             strdr.Write(byte1, 0, byte1.Length)
             strdr.Close()
-            Dim resp As WebResponse = hdr.GetResponse()
+            Using resp As WebResponse = hdr.GetResponse()
 
-            strdr = resp.GetResponseStream()
-            Dim srdr As StreamReader
-            srdr = New StreamReader(strdr)
-            de = srdr.ReadToEnd()
-            srdr.Close()
-            strdr.Close()
-            resp.Close()
+                strdr = resp.GetResponseStream()
+                Dim srdr As StreamReader
+                srdr = New StreamReader(strdr)
+                de = srdr.ReadToEnd()
+                srdr.Close()
+                strdr.Close()
+                resp.Close()
+            End Using
             ' A reply without the marker, or any exception, leaves the local table untouched.
             If de.Contains(SignatureVerifier.FormatCode(11201088)) = False Then
                 Return

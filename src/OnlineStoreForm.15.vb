@@ -137,15 +137,16 @@ Partial Public Class OnlineStoreForm
             poststream.Write(postdata, 0, postdata.Length)
             poststream.Close()
 
-            Dim webresponse As WebResponse = loginrequest.GetResponse
-            poststream = webresponse.GetResponseStream
+            Using webresponse As WebResponse = loginrequest.GetResponse
+                poststream = webresponse.GetResponseStream
 
-            Dim reader As StreamReader = New StreamReader(poststream)
-            responsejson2 = reader.ReadToEnd
+                Dim reader As StreamReader = New StreamReader(poststream)
+                responsejson2 = reader.ReadToEnd
 
-            reader.Close()
-            poststream.Close()
-            webresponse.Close()
+                reader.Close()
+                poststream.Close()
+                webresponse.Close()
+            End Using
             ' Order lines are checked against their own marker, which differs from the one for
             ' orders.
             If responsejson2.Contains(SignatureVerifier.FormatCode(11202333)) = False Then
@@ -663,15 +664,16 @@ Partial Public Class OnlineStoreForm
             poststream.Write(postdata, 0, postdata.Length)
             poststream.Close()
 
-            Dim webresponse As WebResponse = request.GetResponse
-            poststream = webresponse.GetResponseStream
+            Using webresponse As WebResponse = request.GetResponse
+                poststream = webresponse.GetResponseStream
 
-            Dim reader As StreamReader = New StreamReader(poststream)
-            jsonresponse = reader.ReadToEnd
+                Dim reader As StreamReader = New StreamReader(poststream)
+                jsonresponse = reader.ReadToEnd
 
-            reader.Close()
-            poststream.Close()
-            webresponse.Close()
+                reader.Close()
+                poststream.Close()
+                webresponse.Close()
+            End Using
             ' Unlike the order download, this reply must equal the expected string exactly.
             If jsonresponse = SignatureVerifier.FormatCode(10361106) Then
                 ' Sync and SyncInventory are both cleared in one statement, stamped with the

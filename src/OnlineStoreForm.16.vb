@@ -242,13 +242,15 @@ Partial Public Class OnlineStoreForm
                 newStream.Write(buf, 0, buf.Length)
                 newStream.Close()
 
-                Dim httpResponse As WebResponse = httpReq.GetResponse()
-                newStream = httpResponse.GetResponseStream()
-                Dim sr = New StreamReader(newStream)
-                Dim responseUpd As String = sr.ReadToEnd()
-                sr.Close()
-                newStream.Close()
-                httpResponse.Close()
+                Dim responseUpd As String
+                Using httpResponse As WebResponse = httpReq.GetResponse()
+                    newStream = httpResponse.GetResponseStream()
+                    Dim sr = New StreamReader(newStream)
+                    responseUpd = sr.ReadToEnd()
+                    sr.Close()
+                    newStream.Close()
+                    httpResponse.Close()
+                End Using
                 ' The accept value is the same one the store sync checks.
                 If responseUpd = SignatureVerifier.FormatCode(10361106UI) Then
                     _connection.Open()
@@ -347,13 +349,15 @@ Partial Public Class OnlineStoreForm
                 newStream.Write(buf, 0, buf.Length)
                 newStream.Close()
 
-                Dim httpResponse As WebResponse = httpReq.GetResponse()
-                newStream = httpResponse.GetResponseStream()
-                Dim sr = New StreamReader(newStream)
-                Dim responseUpd As String = sr.ReadToEnd()
-                sr.Close()
-                newStream.Close()
-                httpResponse.Close()
+                Dim responseUpd As String
+                Using httpResponse As WebResponse = httpReq.GetResponse()
+                    newStream = httpResponse.GetResponseStream()
+                    Dim sr = New StreamReader(newStream)
+                    responseUpd = sr.ReadToEnd()
+                    sr.Close()
+                    newStream.Close()
+                    httpResponse.Close()
+                End Using
                 If responseUpd = SignatureVerifier.FormatCode(10361106UI) Then
                     _connection.Open()
                     Dim catTrans As SqlCeTransaction
@@ -449,13 +453,15 @@ Partial Public Class OnlineStoreForm
                 newStream.Write(buf, 0, buf.Length)
                 newStream.Close()
 
-                Dim httpResponse As WebResponse = httpReq.GetResponse()
-                newStream = httpResponse.GetResponseStream()
-                Dim sr = New StreamReader(newStream)
-                Dim responseUpd As String = sr.ReadToEnd()
-                sr.Close()
-                newStream.Close()
-                httpResponse.Close()
+                Dim responseUpd As String
+                Using httpResponse As WebResponse = httpReq.GetResponse()
+                    newStream = httpResponse.GetResponseStream()
+                    Dim sr = New StreamReader(newStream)
+                    responseUpd = sr.ReadToEnd()
+                    sr.Close()
+                    newStream.Close()
+                    httpResponse.Close()
+                End Using
                 If responseUpd = SignatureVerifier.FormatCode(10361106UI) Then
                     _connection.Open()
                     Dim catItemTrans As SqlCeTransaction
@@ -550,13 +556,15 @@ Partial Public Class OnlineStoreForm
                 newStream.Write(buf, 0, buf.Length)
                 newStream.Close()
 
-                Dim httpResponse As WebResponse = httpReq.GetResponse()
-                newStream = httpResponse.GetResponseStream()
-                Dim sr = New StreamReader(newStream)
-                Dim responseUpd As String = sr.ReadToEnd()
-                sr.Close()
-                newStream.Close()
-                httpResponse.Close()
+                Dim responseUpd As String
+                Using httpResponse As WebResponse = httpReq.GetResponse()
+                    newStream = httpResponse.GetResponseStream()
+                    Dim sr = New StreamReader(newStream)
+                    responseUpd = sr.ReadToEnd()
+                    sr.Close()
+                    newStream.Close()
+                    httpResponse.Close()
+                End Using
                 If responseUpd = SignatureVerifier.FormatCode(10361106UI) Then
                     _connection.Open()
                     Dim collTrans As SqlCeTransaction

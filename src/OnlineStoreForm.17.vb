@@ -57,13 +57,15 @@ Partial Public Class OnlineStoreForm
                 Dim reqStream_5 As Stream = req_5.GetRequestStream()
                 reqStream_5.Write(data_5, 0, data_5.Length)
                 reqStream_5.Close()
-                Dim res_5 As WebResponse = req_5.GetResponse()
-                reqStream_5 = res_5.GetResponseStream()
-                Dim reader_5 As New StreamReader(reqStream_5)
-                Dim responseString_5 As String = reader_5.ReadToEnd()
-                reader_5.Close()
-                reqStream_5.Close()
-                res_5.Close()
+                Dim responseString_5 As String
+                Using res_5 As WebResponse = req_5.GetResponse()
+                    reqStream_5 = res_5.GetResponseStream()
+                    Dim reader_5 As New StreamReader(reqStream_5)
+                    responseString_5 = reader_5.ReadToEnd()
+                    reader_5.Close()
+                    reqStream_5.Close()
+                    res_5.Close()
+                End Using
                 ' Only this exact reply counts as success. Any other body, including the same text
                 ' with extra whitespace, leaves Sync = 1.
                 If responseString_5 = "Data Inserted successfully" Then
@@ -159,13 +161,14 @@ Partial Public Class OnlineStoreForm
             Dim reqStream As Stream = req.GetRequestStream()
             reqStream.Write(data, 0, data.Length)
             reqStream.Close()
-            Dim res As WebResponse = req.GetResponse()
-            reqStream = res.GetResponseStream()
-            Dim reader As New StreamReader(reqStream)
-            result = reader.ReadToEnd()
-            reader.Close()
-            reqStream.Close()
-            res.Close()
+            Using res As WebResponse = req.GetResponse()
+                reqStream = res.GetResponseStream()
+                Dim reader As New StreamReader(reqStream)
+                result = reader.ReadToEnd()
+                reader.Close()
+                reqStream.Close()
+                res.Close()
+            End Using
             ' A reply without the marker is treated as failure and nothing is written. Network
             ' errors end the same way, silently.
             If Not result.Contains("##WELTAZO SYNC SUCCESS##") Then
@@ -296,13 +299,14 @@ Partial Public Class OnlineStoreForm
             Dim reqStream As Stream = req.GetRequestStream()
             reqStream.Write(data, 0, data.Length)
             reqStream.Close()
-            Dim res As WebResponse = req.GetResponse()
-            reqStream = res.GetResponseStream()
-            Dim reader As New StreamReader(reqStream)
-            result = reader.ReadToEnd()
-            reader.Close()
-            reqStream.Close()
-            res.Close()
+            Using res As WebResponse = req.GetResponse()
+                reqStream = res.GetResponseStream()
+                Dim reader As New StreamReader(reqStream)
+                result = reader.ReadToEnd()
+                reader.Close()
+                reqStream.Close()
+                res.Close()
+            End Using
             If Not result.Contains("##WELTAZO SYNC SUCCESS##") Then
                 Exit Sub
             End If
@@ -385,13 +389,14 @@ Partial Public Class OnlineStoreForm
             Dim reqStream As Stream = req.GetRequestStream()
             reqStream.Write(data, 0, data.Length)
             reqStream.Close()
-            Dim res As WebResponse = req.GetResponse()
-            reqStream = res.GetResponseStream()
-            Dim reader As New StreamReader(reqStream)
-            result = reader.ReadToEnd()
-            reader.Close()
-            reqStream.Close()
-            res.Close()
+            Using res As WebResponse = req.GetResponse()
+                reqStream = res.GetResponseStream()
+                Dim reader As New StreamReader(reqStream)
+                result = reader.ReadToEnd()
+                reader.Close()
+                reqStream.Close()
+                res.Close()
+            End Using
             If Not result.Contains("##WELTAZO SYNC SUCCESS##") Then
                 Exit Sub
             End If

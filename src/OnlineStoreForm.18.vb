@@ -41,13 +41,14 @@ Partial Public Class OnlineStoreForm
                 Dim postStream As Stream = request.GetRequestStream()
                 postStream.Write(postArray, 0, postArray.Length)
                 postStream.Close()
-                Dim response As WebResponse = request.GetResponse()
-                postStream = response.GetResponseStream()
-                Dim reader As StreamReader = New StreamReader(postStream)
-                result = reader.ReadToEnd
-                reader.Close()
-                postStream.Close()
-                response.Close()
+                Using response As WebResponse = request.GetResponse()
+                    postStream = response.GetResponseStream()
+                    Dim reader As StreamReader = New StreamReader(postStream)
+                    result = reader.ReadToEnd
+                    reader.Close()
+                    postStream.Close()
+                    response.Close()
+                End Using
 
                 _isLoaded = True
 
@@ -360,13 +361,14 @@ Partial Public Class OnlineStoreForm
                 Dim postStream As Stream = request.GetRequestStream()
                 postStream.Write(postArray, 0, postArray.Length)
                 postStream.Close()
-                Dim response As WebResponse = request.GetResponse()
-                postStream = response.GetResponseStream()
-                Dim reader As StreamReader = New StreamReader(postStream)
-                result = reader.ReadToEnd
-                reader.Close()
-                postStream.Close()
-                response.Close()
+                Using response As WebResponse = request.GetResponse()
+                    postStream = response.GetResponseStream()
+                    Dim reader As StreamReader = New StreamReader(postStream)
+                    result = reader.ReadToEnd
+                    reader.Close()
+                    postStream.Close()
+                    response.Close()
+                End Using
                 If result.Contains("##WELTAZO SUCCESS##") Then
                     ' After the success marker, any occurrence of "True" anywhere in the response
                     ' means the store is accepting orders. Otherwise it is treated as closed.
