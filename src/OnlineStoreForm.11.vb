@@ -92,7 +92,7 @@ Partial Public Class OnlineStoreForm
 
         ' Moving the current cell off column 0 ends any pending checkbox edit, so a box the user
         ' just ticked is committed before the loop reads Cells(0).
-        CouponsGrid.CurrentCell = CouponsGrid.Rows(CouponsGrid.CurrentCell.RowIndex).Cells(1)
+        If CouponsGrid.CurrentCell IsNot Nothing Then CouponsGrid.CurrentCell = CouponsGrid.Rows(CouponsGrid.CurrentCell.RowIndex).Cells(1)
         CouponsGrid.ClearSelection()
 
         Dim count As Integer = 0, deleteItemId As String = String.Empty
@@ -211,7 +211,7 @@ Partial Public Class OnlineStoreForm
 
         ' Moving the current cell off column 0 commits a checkbox still being edited before the
         ' loop reads the ticks.
-        CouponsGrid.CurrentCell = CouponsGrid.Rows(CouponsGrid.CurrentCell.RowIndex).Cells(1)
+        If CouponsGrid.CurrentCell IsNot Nothing Then CouponsGrid.CurrentCell = CouponsGrid.Rows(CouponsGrid.CurrentCell.RowIndex).Cells(1)
         CouponsGrid.ClearSelection()
 
         Dim count As Integer = 0, deleteItemId As String = String.Empty
@@ -294,7 +294,7 @@ Partial Public Class OnlineStoreForm
 
         ' Moving the current cell off column 0 commits a checkbox still being edited before the
         ' loop reads the ticks.
-        CouponsGrid.CurrentCell = CouponsGrid.Rows(CouponsGrid.CurrentCell.RowIndex).Cells(1)
+        If CouponsGrid.CurrentCell IsNot Nothing Then CouponsGrid.CurrentCell = CouponsGrid.Rows(CouponsGrid.CurrentCell.RowIndex).Cells(1)
         CouponsGrid.ClearSelection()
 
         Dim count As Integer = 0, deleteItemId As String = String.Empty

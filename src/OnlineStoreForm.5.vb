@@ -440,7 +440,7 @@ Partial Public Class OnlineStoreForm
         End If
         ' Moving the current cell off the checkbox column commits a checkbox still being edited,
         ' so the loop reads its final value.
-        OrdersGrid.CurrentCell = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(1)
+        If OrdersGrid.CurrentCell IsNot Nothing Then OrdersGrid.CurrentCell = OrdersGrid.Rows(OrdersGrid.CurrentCell.RowIndex).Cells(1)
         OrdersGrid.ClearSelection()
         Dim count As Integer = 0
         Dim ID As String = String.Empty

@@ -473,7 +473,7 @@ Partial Public Class OnlineStoreForm
             If canDelete Then
                 ' Moving the current cell ends any edit in progress, so a tick box that was just
                 ' clicked is committed before Cells(0) is read below.
-                ItemsGrid.CurrentCell = ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(1)
+                If ItemsGrid.CurrentCell IsNot Nothing Then ItemsGrid.CurrentCell = ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(1)
                 ItemsGrid.ClearSelection()
                 Dim deletedCount As Integer = 0
                 Dim itemId As String = String.Empty

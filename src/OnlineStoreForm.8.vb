@@ -157,7 +157,7 @@ Partial Public Class OnlineStoreForm
         ' Moving the current cell off the check box column commits a tick that is still being
         ' edited, so column 0 holds the latest value when the loop reads it. This line throws if
         ' CurrentCell is Nothing.
-        ItemsGrid.CurrentCell = ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(1)
+        If ItemsGrid.CurrentCell IsNot Nothing Then ItemsGrid.CurrentCell = ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(1)
         ItemsGrid.ClearSelection()
 
         Dim reccount As Integer = 0
@@ -244,7 +244,7 @@ Partial Public Class OnlineStoreForm
 
         If MessageBox.Show(String.Format("Are you sure to disable selected store item(s)?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
 
-        ItemsGrid.CurrentCell = ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(1)
+        If ItemsGrid.CurrentCell IsNot Nothing Then ItemsGrid.CurrentCell = ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(1)
         ItemsGrid.ClearSelection()
 
         Dim reccount As Integer = 0
@@ -324,7 +324,7 @@ Partial Public Class OnlineStoreForm
 
         If MessageBox.Show(String.Format("Are you sure to sync application stock with selected online store item(s) ?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", String.Empty), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
 
-        ItemsGrid.CurrentCell = ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(1)
+        If ItemsGrid.CurrentCell IsNot Nothing Then ItemsGrid.CurrentCell = ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(1)
         ItemsGrid.ClearSelection()
 
         Dim reccount As Integer = 0
@@ -441,7 +441,7 @@ Partial Public Class OnlineStoreForm
         ' negative values all stop here, and this path cannot set stock to zero.
         If Val(letUserEntry) <= 0 Then Exit Sub
 
-        ItemsGrid.CurrentCell = ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(1)
+        If ItemsGrid.CurrentCell IsNot Nothing Then ItemsGrid.CurrentCell = ItemsGrid.Rows(ItemsGrid.CurrentCell.RowIndex).Cells(1)
         ItemsGrid.ClearSelection()
 
         Dim reccount As Integer = 0
