@@ -346,6 +346,72 @@ Public Class StaffStoreTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub OnlineStoreStatisticsCountAnOrderPlacedAtMidnight()
+        Dim order = "O" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Try
+            Scalar("Insert into OnlineStore (StoreId, StoreName, BusinessName) values ('S3', 'teststore', 'Test Store')")
+            Scalar("Insert into OnlineOrders (OrderId, TranDate, ClientName, ContactNo, OrderAmount, Status, Deleted) values (@p0, @p1, 'Web Client', '9000000002', 700, 'PENDING', 0)", order, DateTime.Today.AddDays(-1))
+            Using New Dialogs("Yes")
+                program.Dashboard.ThirteenthMenuItem.PerformClick()
+                Dialogs.Pump(300)
+                Dim store = Application.OpenForms.OfType(Of OnlineStoreForm)().Single()
+                store.VitalStatsComboBox.SelectedItem = "Yesterday"
+                Assert.Equal("1", store.StoreOrdersReceivedLabel.Text)
+                WaitForSync(store)
+            End Using
+        Finally
+            CloseStore()
+            CloseAll()
+            Scalar("Delete from OnlineStore where StoreId = 'S3'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OnlineOrderResetClearsItsShippingNote()
+        Dim order = "O" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Try
+            Scalar("Insert into OnlineOrders (OrderId, TranDate, ClientName, ContactNo, OrderAmount, Status, isShipped, ShippingDetails, Deleted) values (@p0, @p1, 'Web Client', '9000000003', 300, 'SHIPPED', 1, 'Courier 42', 0)", order, DateTime.Now)
+            Using dlg As New Dialogs("Yes")
+                Dim details As New OrderDetailsForm With {._orderId = order}
+                details.Show()
+                Run(details, "ResetStatusButton_Click", details.ResetStatusButton, EventArgs.Empty)
+                Assert.True(Scalar("Select Status from OnlineOrders where OrderId = @p0", order) = "PENDING", String.Join(" | ", dlg.Shown))
+            End Using
+            Assert.Equal("", Scalar("Select ShippingDetails from OnlineOrders where OrderId = @p0", order))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OnlineStoreInformationSavesANewLogo()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "logo" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".png")
+        Try
+            Using bmp As New Drawing.Bitmap(60, 60)
+                bmp.Save(file, Drawing.Imaging.ImageFormat.Png)
+            End Using
+            Scalar("Insert into OnlineStore (StoreId, StoreName, BusinessName, Address, City, PinCode, PhoneNo, EmailId) values ('S4', 'teststore', 'Test Store', 'Main Road', 'Pune', '411001', '9000000004', 'shop@example.com')")
+            Using dlg As New Dialogs("Yes")
+                program.Dashboard.ThirteenthMenuItem.PerformClick()
+                Dialogs.Pump(300)
+                Dim store = Application.OpenForms.OfType(Of OnlineStoreForm)().Single()
+                WaitForSync(store)
+                Run(store, "ShowPanelTwo", store.StoreConfigLink, EventArgs.Empty)
+                store.StoreStateComboBox.Text = Scalar("Select StateName from StateCode Order By ID")
+                dlg.OnDialog = Once(Of Form)(Sub(f) Choose(f, file, "Open"))
+                Run(store, "BrowseLogoImage", store.SelectLogoButton, EventArgs.Empty)
+                store.StoreInfoSaveButton.PerformClick()
+                Assert.True(Scalar("Select count(*) from OnlineStore where StoreId = 'S4' and StoreLogo is not null and LogoUpdated = 1") = "1", String.Join(" | ", dlg.Shown))
+                WaitForSync(store)
+            End Using
+        Finally
+            CloseStore()
+            CloseAll()
+            Scalar("Delete from OnlineStore where StoreId = 'S4'")
+        End Try
+    End Sub
+
     ''' <summary>Adds a staff member through the main window's Add Staff item; the account stays open.</summary>
     Private Function NewStaff() As String
         Dim id = "S" & Guid.NewGuid().ToString("N").Substring(0, 7)
@@ -428,9 +494,14 @@ Public Class StaffStoreTests
 
     ''' <summary>Answers the program's Save As window with the given file.</summary>
     Private Shared Sub SaveAs(dialog As Form, file As String)
+        Choose(dialog, file, "Save")
+    End Sub
+
+    ''' <summary>Answers the program's Save As or Open window with the given file and button.</summary>
+    Private Shared Sub Choose(dialog As Form, file As String, button As String)
         Dim controls = AllControls(dialog).ToList()
-        controls.OfType(Of ComboBox)().Single(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(")).Text = file
-        controls.OfType(Of Button)().Single(Function(b) b.Text = "Save").PerformClick()
+        controls.OfType(Of ComboBox)().Single(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle <> ComboBoxStyle.DropDownList AndAlso Not c.Text.Contains("(")).Text = file
+        controls.OfType(Of Button)().Single(Function(b) b.Text = button).PerformClick()
     End Sub
 
     Private Shared Function Scalar(sql As String, ParamArray values As Object()) As String
