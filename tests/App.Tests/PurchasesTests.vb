@@ -223,23 +223,11 @@ Public Class PurchasesTests
         Try
             NewSupplier(supplier)
             NewProduct(item, 30D)
-            Dim order = DirectCast(Open(program.Dashboard.ThirdMenuItem2), PurchaseOrderForm)
-            order.VendorCombo.Text = supplier
-            order.StateCombo.Text = "Maharashtra"
-            order.ItemBox.Text = item
-            order.UnitCombo.Text = "Nos"
-            order.QuantityTextBox2.Text = "2"
-            order.PurchasePriceTextBox2.Text = "30"
-            order.TotalPriceTextBox2.Text = "60"
-            order.AddButton2.PerformClick()
-            order.PaymentModeCombo.SelectedItem = "Cheque"
-            order.TransactionIdBox.Text = cheque
-            order.PaidAmountBox.Text = "20"
-            Using New Dialogs("Yes")
-                order.SaveButton2.PerformClick()
-            End Using
-            Shut(order)
-            Dim orderId = CStr(Scalar("Select Max(Id) from PurchaseOrders where SupplierName = @p0", supplier))
+            Dim orderId = SavedOrder(supplier, item, "2", "30", Sub(order)
+                                                                     order.PaymentModeCombo.SelectedItem = "Cheque"
+                                                                     order.TransactionIdBox.Text = cheque
+                                                                     order.PaidAmountBox.Text = "20"
+                                                                 End Sub)
             Dim list = DirectCast(Open(program.Dashboard.FourthMenuItem2), PurchaseOrderSearchForm)
             Dialogs.Pump(1000)
             Invoke(list, "OrdersGrid_CellClick", New DataGridViewCellEventArgs(2, Pick(list.OrdersGrid, 12, orderId)))
@@ -584,8 +572,8 @@ Public Class PurchasesTests
         Return CStr(Scalar("Select Id from ProductPurchases where PBillNo = @p0", billNo))
     End Function
 
-    ''' <summary>A purchase order saved through the order form's own Save; returns its Id.</summary>
-    Private Function SavedOrder(supplier As String, item As String, qty As String, price As String) As String
+    ''' <summary>A purchase order saved through the order form's own Save, with its payment filled by pay where given; returns its Id.</summary>
+    Private Function SavedOrder(supplier As String, item As String, qty As String, price As String, Optional pay As Action(Of PurchaseOrderForm) = Nothing) As String
         Dim order = DirectCast(Open(program.Dashboard.ThirdMenuItem2), PurchaseOrderForm)
         order.VendorCombo.Text = supplier
         order.StateCombo.Text = "Maharashtra"
@@ -595,6 +583,7 @@ Public Class PurchasesTests
         order.PurchasePriceTextBox2.Text = price
         order.TotalPriceTextBox2.Text = CStr(Val(qty) * Val(price))
         order.AddButton2.PerformClick()
+        pay?.Invoke(order)
         Using New Dialogs("Yes")
             order.SaveButton2.PerformClick()
         End Using

@@ -269,11 +269,7 @@ Public Class SalesDocs1Tests
     Public Sub QuotationLineWithAPriceOfOnlyAPointIsRefusedByItsEditor()
         Try
             Dim client = NewQuotation(NewProduct(), Sub(f)
-                                                        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(2, 0)})
-                                                        Dim editor = Application.OpenForms.OfType(Of QuotationParticularsEditForm)().Single()
-                                                        editor.SalePriceTextBox.Text = "."
-                                                        editor.QtyTextBox.Text = "3"
-                                                        editor.SaveButton.PerformClick()
+                                                        Dim editor = EditFirstLine(Of QuotationParticularsEditForm)(f.DataGridView1, "3", ".")
                                                         Assert.True(editor.SalePriceErrorIcon.Visible)
                                                         editor.Close()
                                                         f.SaveButton.PerformClick()
@@ -384,13 +380,15 @@ Public Class SalesDocs1Tests
         Return Application.OpenForms.OfType(Of T)().Single()
     End Function
 
-    ''' <summary>Opens the document's first line in its line editor, as a double click does, and saves it with the quantity.</summary>
-    Private Shared Sub EditFirstLine(Of T As Form)(grid As DataGridView, qty As String)
+    ''' <summary>Opens the document's first line in its line editor, as a double click does, and saves it with the quantity (and the price, where given); gives the editor.</summary>
+    Private Shared Function EditFirstLine(Of T As Form)(grid As DataGridView, qty As String, Optional price As String = Nothing) As T
         GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(2, 0)})
         Dim editor = Application.OpenForms.OfType(Of T)().Single()
+        If price IsNot Nothing Then DirectCast(Run(editor, "get_SalePriceTextBox"), TextBox).Text = price
         DirectCast(Run(editor, "get_QtyTextBox"), TextBox).Text = qty
         DirectCast(Run(editor, "get_SaveButton"), Button).PerformClick()
-    End Sub
+        Return editor
+    End Function
 
     ''' <summary>Clicks the list's row of the given customer, as the user picks it before a menu command.</summary>
     Private Shared Sub ClickRow(grid As DataGridView, text As String, menu As ContextMenuStrip)

@@ -474,7 +474,7 @@ Public Class StaffStoreTests
     Private Shared Sub AssertExported(button As PictureBox, id As String)
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), id & ".pdf")
         Using dlg As New Dialogs("Yes")
-            dlg.OnDialog = Once(Of Form)(Sub(f) SaveAs(f, file))
+            dlg.OnDialog = Once(Of Form)(Sub(f) Choose(f, file, "Save"))
             GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
             Dialogs.Pump(300)
             Assert.True(IO.File.Exists(file), String.Join(" | ", dlg.Shown))
@@ -491,11 +491,6 @@ Public Class StaffStoreTests
                    f.BeginInvoke(New MethodInvoker(Sub() act(DirectCast(f, T))))
                End Sub
     End Function
-
-    ''' <summary>Answers the program's Save As window with the given file.</summary>
-    Private Shared Sub SaveAs(dialog As Form, file As String)
-        Choose(dialog, file, "Save")
-    End Sub
 
     ''' <summary>Answers the program's Save As or Open window with the given file and button.</summary>
     Private Shared Sub Choose(dialog As Form, file As String, button As String)
