@@ -584,7 +584,7 @@ Partial Public Class SaleOrderForm
 
         Select Case e.Button
             Case Windows.Forms.MouseButtons.Right
-                If Not ItemsTable.Rows.Count < 0 Then
+                If ItemsTable.Rows.Count > 0 Then
 
                     ' Turns the screen cursor position into a point relative to the form for the
                     ' menu.
