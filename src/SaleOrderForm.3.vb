@@ -17,6 +17,7 @@ Partial Public Class SaleOrderForm
             ' Detached so that writing the product name does not open suggestions. It is
             ' reattached at the end, whether or not a row was found.
             RemoveHandler ItemTextBox.TextChanged, AddressOf Me.ShowProductSuggestions
+            Try
             ClearItemFields()
 
             Dim mrp, minSalePrice, salePrice, taxRate, defaultUnit As String
@@ -27,10 +28,12 @@ Partial Public Class SaleOrderForm
             defaultUnit = String.Empty
             ' Opened here and closed after the reader, even when no product matches.
             _connection.Open()
+            Dim reader As SqlCeDataReader = Nothing
+            Try
             Dim query As String = "Select Id, ProductName, SalePrice, SalePrice2, SalePrice3, MinSalePrice, MRP, UoM, SaleDiscount, Description, CessRate, IGSTRate, SecondUnit, DefSalesUnit from ProductMaster where InternalProduct = 0 and Status = 1 and ProductCode = @ProductCode and Deleted = 0"
             Dim command As New SqlCeCommand(query, _connection)
             command.Parameters.AddWithValue("ProductCode", productCode)
-            Dim reader As SqlCeDataReader = command.ExecuteReader
+            reader = command.ExecuteReader
             If reader.Read Then
                 ' From here on productCode holds the product Id, and every later lookup uses it.
                 productCode = reader("Id").ToString
@@ -299,12 +302,16 @@ Partial Public Class SaleOrderForm
                 ' Passes the MRP string as stored and the tax-adjusted minimum price.
                 LoadItemDetails(productCode, "PRODUCT MASTER", String.Empty, mrp, minSalePrice, Trim(UomBox.Text), "1")
             End If
-            reader.Close()
+            Finally
+            If reader IsNot Nothing Then reader.Close()
             _connection.Close()
+            End Try
             ' Applied after the reader is closed and only on the ShowLogo path. The unit handler
             ' is already back at this point, so a change here may reach ApplyQuantityUpdate.
             If Defaults.ShowLogo And defaultUnit <> String.Empty Then UomBox.Text = defaultUnit
+            Finally
             AddHandler ItemTextBox.TextChanged, AddressOf Me.ShowProductSuggestions
+            End Try
         End If
     End Sub
 End Class
