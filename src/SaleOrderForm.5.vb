@@ -11,6 +11,8 @@ Partial Public Class SaleOrderForm
         _isEditing = True
         _eventsSuspended = True
         ClearItemFields()
+        Dim reader As SqlCeDataReader = Nothing
+        Try
         ' Every exit below closes the reader and this connection before returning. Any new exit
         ' needs to do the same.
         _connection.Open()
@@ -19,7 +21,7 @@ Partial Public Class SaleOrderForm
         ' The prefix is trimmed before the wildcard is added, so leading or trailing spaces from a
         ' scanner do not break the match.
         command.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox.Text) & "%")
-        Dim reader As SqlCeDataReader = command.ExecuteReader
+        reader = command.ExecuteReader
         If reader.Read Then
             If Not reader("Expr1") Is DBNull.Value Then
                 ' The trailing "%" makes this a prefix match, so a short entry can match several
@@ -888,6 +890,14 @@ Partial Public Class SaleOrderForm
         End If
         reader.Close()
         _connection.Close()
+        RemoveHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
         AddHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
+        Catch
+            If reader IsNot Nothing Then reader.Close()
+            _connection.Close()
+            RemoveHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
+            AddHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
+            Throw
+        End Try
     End Sub
 End Class
