@@ -13,11 +13,13 @@ Partial Public Class SaleOrderForm
         Dim PPrice As String = String.Empty
         Dim hsnCode As String = String.Empty
         Dim prodUoM As String = String.Empty
+        Dim prodSelDtR As SqlCeDataReader = Nothing
         _connection.Open()
+        Try
         Dim prodSelQry As String = "Select ProductName, UoM, SalePrice, SaleDiscount, Description, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IgstRate, SecondUnit, DefSalesUnit from ProductMaster where Id = @Id and Deleted = 0 and Status = 1"
         Dim prodSelCmd As New SqlCeCommand(prodSelQry, _connection)
         prodSelCmd.Parameters.AddWithValue("Id", ProductID)
-        Dim prodSelDtR As SqlCeDataReader = prodSelCmd.ExecuteReader
+        prodSelDtR = prodSelCmd.ExecuteReader
         If prodSelDtR.Read Then
             RemoveHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
             ' When Defaults.ShowLogo is set, the list offers the base UoM and any SecondUnit.
@@ -262,8 +264,10 @@ Partial Public Class SaleOrderForm
             CessBox.Text = ""
             PriceInfoLabel.Visible = False
         End If
-        prodSelDtR.Close()
-        _connection.Close()
+        Finally
+            If prodSelDtR IsNot Nothing Then prodSelDtR.Close()
+            _connection.Close()
+        End Try
         ' This runs after the reader and connection are closed, with the handler attached again.
         ' Picking the default sales unit can therefore raise ApplyQuantityUpdate.
         If Defaults.ShowLogo = True And prodUoM <> String.Empty Then
@@ -281,11 +285,13 @@ Partial Public Class SaleOrderForm
         Dim PPrice As String = String.Empty
         Dim hsnCode As String = String.Empty
         Dim prodUoM As String = String.Empty
+        Dim prodSelDtR As SqlCeDataReader = Nothing
         _connection.Open()
+        Try
         Dim prodSelQry As String = "Select Id, UoM, SalePrice, SaleDiscount, Description, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IgstRate, SecondUnit, DefSalesUnit from ProductMaster where ProductName = @ProductName and Deleted = 0 and Status = 1"
         Dim prodSelCmd As New SqlCeCommand(prodSelQry, _connection)
         prodSelCmd.Parameters.AddWithValue("ProductName", ProductName)
-        Dim prodSelDtR As SqlCeDataReader = prodSelCmd.ExecuteReader
+        prodSelDtR = prodSelCmd.ExecuteReader
         If prodSelDtR.Read Then
             RemoveHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
             If Defaults.ShowLogo = True Then
@@ -505,8 +511,10 @@ Partial Public Class SaleOrderForm
             CessBox.Text = ""
             PriceInfoLabel.Visible = False
         End If
-        prodSelDtR.Close()
-        _connection.Close()
+        Finally
+            If prodSelDtR IsNot Nothing Then prodSelDtR.Close()
+            _connection.Close()
+        End Try
         ' The default sales unit is applied after the connection closes, with ApplyQuantityUpdate
         ' attached again.
         If Defaults.ShowLogo = True And prodUoM <> String.Empty Then
