@@ -23,6 +23,7 @@ Public Class SaleOrderSearchForm
     Dim tpsel2 As DateTime
     Dim lite_version_restriction As Boolean = False
     Dim pb1loaded As Boolean = False
+    Dim lastDeleteOk As Boolean = False
 
     Private Sub SaleOrderSearchForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
@@ -222,12 +223,19 @@ Public Class SaleOrderSearchForm
         ' This load was running when the user closed the form. The second Close gets past
         ' FormClosing because the worker is no longer busy.
         If isclosing = True Then
+            Me.Enabled = True
             Me.Close()
             isclosing = False
             Exit Sub
         End If
 
         LoadingImage.Visible = False
+
+        If e.Error IsNot Nothing Then
+            AddHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         ' Column 11 is formatted with "c", and this provider gives it Indian currency formatting.
         Me.OrdersGrid.Columns(11).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
@@ -328,7 +336,7 @@ Public Class SaleOrderSearchForm
             If (OrdersGrid.Rows(e.RowIndex).Cells(2).Value.ToString = "CLOSED") Then
                 ConvertMenuItem.Visible = False
             Else
-                ConvertMenuItem.Visible = True
+                ConvertMenuItem.Visible = (DashboardForm.BusinessType <> "Point of Sale")
             End If
 
             ' Column 0 is the select checkbox; clicking it only toggles the tick and opens no
@@ -376,6 +384,7 @@ Public Class SaleOrderSearchForm
     End Sub
 
     Private Sub SaleOrderSearchForm_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
+        If LoadWorker.IsBusy Or SearchWorker.IsBusy Then Exit Sub
         dt = Nothing
         MyBase.Dispose()
     End Sub
@@ -437,6 +446,7 @@ Public Class SaleOrderSearchForm
     End Sub
 
     Private Sub deletedata(ByVal id As String, cname As String, ShowMsg As Boolean)
+        lastDeleteOk = False
         If Not UserRights.IsAllowed("sale_order", "Delete") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -482,6 +492,7 @@ Public Class SaleOrderSearchForm
                 Try
                     mytransaction.Rollback()
                 Catch eex As Exception
+                    con.Close()
                     DatabaseLogging.LogEvent(eex.ToString.Substring(0, 250), "Error", "Sale Order Delete RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -510,6 +521,7 @@ Public Class SaleOrderSearchForm
                 Try
                     mytransaction.Rollback()
                 Catch eex As Exception
+                    con.Close()
                     DatabaseLogging.LogEvent(eex.ToString.Substring(0, 250), "Error", "Sale Order Delete 2 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -538,6 +550,7 @@ Public Class SaleOrderSearchForm
                 Try
                     mytransaction.Rollback()
                 Catch eex As Exception
+                    con.Close()
                     DatabaseLogging.LogEvent(eex.ToString.Substring(0, 250), "Error", "Sale Order Delete 3 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -553,6 +566,7 @@ Public Class SaleOrderSearchForm
 
         ' Immediate mode flushes the commit to the database file before returning.
         mytransaction.Commit(CommitMode.Immediate)
+        lastDeleteOk = True
 
         If con.State = ConnectionState.Open Then
             con.Close()
@@ -808,6 +822,7 @@ Public Class SaleOrderSearchForm
         OrdersGrid.ClearSelection()
 
         Dim tocount As Integer = 0
+        Dim delcount As Integer = 0
         Dim campid As String = String.Empty
 
         ' Each checked row is deleted in its own transaction, so a failure on one row does not
@@ -816,13 +831,14 @@ Public Class SaleOrderSearchForm
             If Convert.ToBoolean(dgRow.Cells(0).Value) Then
                 campid = dgRow.Cells(13).Value.ToString
                 deletedata(campid, dgRow.Cells(6).Value.ToString, False)
+                If lastDeleteOk Then delcount = delcount + 1
                 tocount = tocount + 1
             End If
         Next
 
         ' tocount counts checked rows, including any whose delete ended with an error message.
         If tocount > 0 Then
-            MessageBox.Show(tocount & " sale order(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(delcount & " of " & tocount & " sale order(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ReloadOrders()
         Else
             MessageBox.Show("Oops!! Please select records first before executing this command.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Warning)
