@@ -23,10 +23,11 @@ Public Class SalePriceForm
     End Sub
     Private Sub LoadGstRate()
         connection.Open()
+        Try
         Dim query As String = "Select IGSTRate from ProductMaster where ProductName = @Name and Deleted = 0"
-        Dim cmd4 As New SqlCeCommand(query, connection)
+        Using cmd4 As New SqlCeCommand(query, connection)
         cmd4.Parameters.AddWithValue("Name", productName)
-        Dim reader As SqlCeDataReader = cmd4.ExecuteReader
+        Using reader As SqlCeDataReader = cmd4.ExecuteReader
         ' Only the first matching non-deleted row is used; with no row or a null rate, gstRate
         ' stays empty and the check box keeps its designer text.
         If reader.Read = True Then
@@ -36,7 +37,11 @@ Public Class SalePriceForm
             End If
         End If
         reader.Close()
-        connection.Close()
+        End Using
+        End Using
+        Finally
+            connection.Close()
+        End Try
     End Sub
 
     Private Sub AmountTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles AmountTextBox.KeyPress
