@@ -282,6 +282,7 @@ Partial Public Class SaleReturnForm
     Private Sub LoadParticulars(ClientId As String)
         If ClientId = String.Empty Then
             RemoveHandler ProductNameComboBox.SelectedIndexChanged, AddressOf OnItemChanged
+            ProductNameComboBox.DataSource = Nothing
             ProductNameComboBox.Items.Clear()
             ProductNameComboBox.Text = ""
             AddHandler ProductNameComboBox.SelectedIndexChanged, AddressOf OnItemChanged
