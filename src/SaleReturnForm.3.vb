@@ -5,6 +5,8 @@ Partial Public Class SaleReturnForm
 
     Private _isIntraState As Boolean
 
+    Private ReadOnly _summaryBoldFont As New Font("Segoe UI", 10, FontStyle.Bold)
+
     ''' <summary>
     ''' Rebuilds the return's tax summary from ItemsTable and the shipping controls. SummaryTable
     ''' rows are (Type, GSTPercent, label, Amount), in the order Rows.Add receives them. Amounts are
@@ -18,6 +20,8 @@ Partial Public Class SaleReturnForm
         _sgstTotal = 0
         _cessTotal = 0
         _salePrice = 0
+        _discountAmount = 0
+        _roundOff = 0
 
         SummaryTable.Clear()
         Dim cgstRate, sgstRate, igstRate, cessRate As String
@@ -149,9 +153,9 @@ Partial Public Class SaleReturnForm
         Next
 
         If ShippingCheckBox.Checked() Then
+            _discountAmount = Val(ShippingAmountTextBox.Text)
             ' Shipping tax rows are added only when the chosen shipping rate is above zero.
             If Val(ShippingTaxComboBox.Text) > 0 Then
-                _discountAmount = Val(ShippingAmountTextBox.Text)
                 If _isIntraState Then
                     ' The shipping GST rate is split evenly between CGST and SGST. For example, 18
                     ' gives "9" each, so shipping of 200 adds 18 CGST and 18 SGST. Rates like 5
@@ -368,6 +372,7 @@ Partial Public Class SaleReturnForm
         _grossAmount = 0
         _sgstTotal = 0
         _cessTotal = 0
+        _discountAmount = 0
 
         SummaryTable.Clear()
         _subTotal = 0
@@ -440,13 +445,13 @@ Partial Public Class SaleReturnForm
             If e.RowIndex <= SummaryTable.Rows.Count - 1 Then
                 rowType = SummaryTable.DefaultView(e.RowIndex)("Type").ToString
                 If rowType = "SUBTOTAL" Then
-                    FormattingGridView.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
-                    FormattingGridView.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
+                    FormattingGridView.Rows(e.RowIndex).Cells(0).Style.Font = _summaryBoldFont
+                    FormattingGridView.Rows(e.RowIndex).Cells(1).Style.Font = _summaryBoldFont
                 End If
 
                 If rowType = "TOTAL" Then
-                    FormattingGridView.Rows(e.RowIndex).Cells(0).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
-                    FormattingGridView.Rows(e.RowIndex).Cells(1).Style.Font = New Font("Segoe UI", 10, FontStyle.Bold)
+                    FormattingGridView.Rows(e.RowIndex).Cells(0).Style.Font = _summaryBoldFont
+                    FormattingGridView.Rows(e.RowIndex).Cells(1).Style.Font = _summaryBoldFont
 
                 End If
             End If
