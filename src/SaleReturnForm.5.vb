@@ -245,6 +245,8 @@ Partial Public Class SaleReturnForm
 
                 If MyReader("ShippingCessRate") IsNot DBNull.Value Then
                     _shippingCessRate = MyReader("ShippingCessRate").ToString()
+                Else
+                    _shippingCessRate = String.Empty
                 End If
                 ' An empty cess rate falls back to Defaults.DefaultDiscount.
                 If _shippingCessRate = String.Empty OrElse _shippingCessRate = "" Then
