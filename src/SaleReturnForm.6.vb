@@ -44,7 +44,7 @@ Partial Public Class SaleReturnForm
             Dim uiQty As String = Trim(QuantityTextBox.Text)
             ' Index 0 is the blank entry the reset puts back. Val turns non-numeric text into 0,
             ' so "abc" in price or quantity counts as missing.
-            If ProductNameComboBox.SelectedIndex = 0 OrElse uom = "" OrElse qty = "" OrElse salePrice = "" OrElse totalPrice = "" OrElse Val(salePrice) = 0 OrElse Val(qty) = 0 Then
+            If ProductNameComboBox.SelectedIndex = 0 OrElse uom = "" OrElse qty = "" OrElse salePrice = "" OrElse totalPrice = "" OrElse Val(salePrice) <= 0 OrElse Val(qty) <= 0 Then
                 If uom = "" Then
                     UomErrorPicture.Visible = True
                 Else
@@ -119,7 +119,13 @@ Partial Public Class SaleReturnForm
             qtyReader.Close()
             kbact.Close()
 
-            If Val(qty) > soldQty Then
+            Dim returnedQty As Decimal = 0
+            For Each row As DataRow In ItemsTable.Select()
+                If CInt(row(1)) = CInt(particularId) Then
+                    returnedQty += CDec(Val(row("Qty").ToString()))
+                End If
+            Next
+            If Val(qty) + returnedQty > soldQty Then
                 MessageBox.Show("Return quantity must be equal to or less than sold quantity!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 QuantityTextBox.Focus()
                 Exit Sub
@@ -283,6 +289,7 @@ Partial Public Class SaleReturnForm
             RefreshTaxDisplay()
             ProductNameComboBox.Focus()
         Catch ex As Exception
+            If kbact.State = ConnectionState.Open Then kbact.Close()
             MessageBox.Show("Something Wrong Happened")
         End Try
     End Sub
