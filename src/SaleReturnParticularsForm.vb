@@ -288,7 +288,7 @@ Public Class SaleReturnParticularsForm
             If QtyTextBox.Text.Contains(".") And e.KeyChar = "." Then
                 e.Handled = True
             End If
-            If QtyTextBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso (QtyTextBox.Text.Length - QtyTextBox.Text.IndexOf(".")) = 4 Then
+            If QtyTextBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso QtyTextBox.SelectionLength = 0 AndAlso QtyTextBox.SelectionStart > QtyTextBox.Text.IndexOf(".") AndAlso (QtyTextBox.Text.Length - QtyTextBox.Text.IndexOf(".")) = 4 Then
                 e.Handled = True
                 Exit Sub
             End If
@@ -522,7 +522,8 @@ Public Class SaleReturnParticularsForm
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         ' The list is bound to a DataTable, so SelectedItem is a DataRowView.
         Dim recordId As String = CStr(ProductComboBox.SelectedValue)
-        Dim itemName As String = CType(ProductComboBox.SelectedItem, DataRowView).Row.Field(Of String)("ItemName")
+        Dim itemName As String = String.Empty
+        If ProductComboBox.SelectedItem IsNot Nothing Then itemName = CType(ProductComboBox.SelectedItem, DataRowView).Row.Field(Of String)("ItemName")
         Dim uom As String = Trim(UomComboBox.Text)
         Dim qty As String = Trim(QtyTextBox.Text)
         Dim salePrice As String = Trim(SalePriceTextBox.Text)
@@ -537,13 +538,13 @@ Public Class SaleReturnParticularsForm
         Dim uiUom As String = Trim(UomComboBox.Text)
         Dim uiQty As String = Trim(QtyTextBox.Text)
         ' Quantity and price must be non-zero, so a zero value fails here just like an empty one.
-        If ProductComboBox.SelectedIndex = 0 OrElse uom = "" OrElse qty = "" OrElse salePrice = "" OrElse totalPrice = "" OrElse Val(salePrice) = 0 OrElse Val(qty) = 0 Then
+        If ProductComboBox.SelectedIndex <= 0 OrElse uom = "" OrElse qty = "" OrElse salePrice = "" OrElse totalPrice = "" OrElse Val(salePrice) = 0 OrElse Val(qty) = 0 Then
             If uom = "" Then
                 UomErrorIcon.Visible = True
             Else
                 UomErrorIcon.Visible = False
             End If
-            If ProductComboBox.SelectedIndex = 0 Then
+            If ProductComboBox.SelectedIndex <= 0 Then
                 ProductErrorIcon.Visible = True
             Else
                 ProductErrorIcon.Visible = False
