@@ -132,6 +132,11 @@ Public Class SaleReturnReportForm
             cancelflag = False
         Else
             LoadingImage.Visible = False
+            If e.Error IsNot Nothing Then
+                ExportLink.Visible = False
+                MessageBox.Show(e.Error.Message, "Oops", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             If GetReportDatatable.Rows.Count <= 0 Then
                 NoRecordsImage.Visible = True
                 ResultGrid.Visible = False
