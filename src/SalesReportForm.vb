@@ -57,7 +57,7 @@ Public Class SalesReportForm
         Graphbinding_Month()
         bindtableClients()
         TotalLabel.Text = "Total : " & rp & " " & "0.00 "
-        SearchButton.PerformClick()
+        RunSearch()
     End Sub
 
     Private Sub Graphbinding_Amount()
@@ -214,6 +214,20 @@ Public Class SalesReportForm
             formClosingPending = False
         Else
             LoadingPicture.Visible = False
+            If e.Error IsNot Nothing Then
+                NoRecordsPicture.Visible = True
+                ResultsGrid.Visible = False
+                dt_Amount.Clear()
+                dt_Month.Clear()
+                dtc.Clear()
+                render = False
+                SalesChart.Series("Series1").Points.Clear()
+                TotalLabel.Text = "Total : " & rp & " " & "0.00 "
+                PaidOneLabel.Text = "Amount : " & rp & " " & "0.00"
+                PaidTwoLabel.Text = "Tax : " & rp & " " & "0.00"
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             ' Column 6 is TotalColumn. Its "c" format with en-IN shows the rupee sign and Indian
             ' digit grouping.
             ResultsGrid.Columns(6).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
@@ -419,7 +433,9 @@ Public Class SalesReportForm
         MonthLabel.ForeColor = Color.Black
         CategoryLabel.BackColor = Color.FromArgb(25, 118, 210)
         CategoryLabel.ForeColor = Color.White
-        BindChart()
+        If SearchWorker.IsBusy = False Then
+            BindChart()
+        End If
     End Sub
 
     Private Sub btnmonthwise_Click(sender As Object, e As EventArgs) Handles MonthLabel.Click
@@ -428,7 +444,9 @@ Public Class SalesReportForm
         CategoryLabel.ForeColor = Color.Black
         MonthLabel.BackColor = Color.FromArgb(25, 118, 210)
         MonthLabel.ForeColor = Color.White
-        BindChart()
+        If SearchWorker.IsBusy = False Then
+            BindChart()
+        End If
     End Sub
 
 
@@ -588,6 +606,10 @@ Public Class SalesReportForm
 
     Private Sub exportprintemail(option1 As String)
 
+        If SearchWorker.IsBusy = True Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
         ' TopPaidClients does nothing unless a search or sort has set render.
         TopPaidClients()
         If dtc.Rows.Count <= 0 Then
@@ -629,7 +651,6 @@ Public Class SalesReportForm
             path = pdfbasePath & "\" & pdf1
 
             Dim result As String = InvoicePrinter2.HandleReportAction(option1, pdfbasePath, pdf1, path, reportLV, "", "")
-            reportLV.Dispose()
             Me.Cursor = Cursors.Default
             ' Only an EXPORT success shows a message. Print and e-mail success are silent, and any
             ' other result string is ignored.
@@ -646,6 +667,8 @@ Public Class SalesReportForm
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            reportLV.Dispose()
         End Try
 
     End Sub
@@ -653,6 +676,10 @@ Public Class SalesReportForm
 
     Private Sub ExcelButton_Click(sender As Object, e As EventArgs) Handles ExcelButton.Click
         If readOnlyPrivilege = True Then
+            Exit Sub
+        End If
+        If SearchWorker.IsBusy = True Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
         TopPaidClients()
