@@ -39,6 +39,8 @@ Public Class ScreenLockForm
         sqlreader = command.ExecuteReader
 
         If sqlreader.Read = True Then
+            sqlreader.Close()
+            sqlCon.Close()
             unlock = True
             Me.DialogResult = DialogResult.OK
             Me.Close()
