@@ -82,6 +82,12 @@ Public Class SearchLedgerForm
             Exit Sub
         End If
         ImageLoadingBox.Visible = False
+        If e.Error IsNot Nothing Then
+            ImageNoRecordsBox.Visible = True
+            ResultsGrid.Visible = False
+            MessageBox.Show(e.Error.Message, "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
         If _dtable.Rows.Count <= 0 Then
             ImageNoRecordsBox.Visible = True
             ResultsGrid.Visible = False
