@@ -14,6 +14,7 @@ Public Class SearchRecipesForm
     Dim CheckSetTracker As Boolean = False
     Dim StrLastUpdateDate As Date
     Dim UpdateOnScr As Date
+    Dim DeleteSucceeded As Boolean = False
     Private Sub frmsearchrecipes_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         If UserRights.IsAllowed("recipe_master", "View") = False Then
@@ -39,6 +40,7 @@ Public Class SearchRecipesForm
             ' one add, or the handler fires twice.
             RemoveHandler SelectAllCheck.CheckedChanged, AddressOf CheckBox1_CheckedChanged
             SelectAllCheck.Checked = False
+            CheckSetTracker = False
             If Trim(KeywordBox.Text) = "" Then
                 StrKeyword = String.Empty
             Else
@@ -102,11 +104,17 @@ Public Class SearchRecipesForm
         ' FormClosing set this because a worker was busy. By now IsBusy is False, so this Close
         ' goes through.
         If CloseForm = True Then
+            Me.Enabled = True
             Me.Close()
             CloseForm = False
             Exit Sub
         End If
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            AddHandler SelectAllCheck.CheckedChanged, AddressOf CheckBox1_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ' This is set before binding so the new rows take the height.
         RecipeGrid.RowTemplate.Height = 35
         RecipeGrid.DataSource = StrSearch
@@ -189,6 +197,7 @@ Public Class SearchRecipesForm
         End Select
     End Sub
     Private Sub frmsearchrecipes_Closing(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        If e.Cancel OrElse LoadGridWorker.IsBusy OrElse SearchWorker.IsBusy Then Exit Sub
         StrSearch = Nothing
         MyBase.Dispose()
     End Sub
@@ -212,6 +221,7 @@ Public Class SearchRecipesForm
         End If
     End Sub
     Private Sub DeleteOnClick(StrId As String, StrRecipe As String, Msgbox As Boolean)
+        DeleteSucceeded = False
         Dim Resp As DialogResult
         If UserRights.IsAllowed("recipe_master", "Delete") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -264,6 +274,7 @@ Public Class SearchRecipesForm
                     Try
                         transaction.Rollback()
                     Catch ex1 As Exception
+                        If ConnCE.State = ConnectionState.Open Then ConnCE.Close()
                         DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Recipe Delete 1 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
@@ -297,6 +308,7 @@ Public Class SearchRecipesForm
                     Try
                         transaction.Rollback()
                     Catch ex1 As Exception
+                        If ConnCE.State = ConnectionState.Open Then ConnCE.Close()
                         DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Recipe Delete 2 RB")
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
@@ -309,6 +321,7 @@ Public Class SearchRecipesForm
             End Using
         End Using
         transaction.Commit()
+        DeleteSucceeded = True
         If ConnCE.State = ConnectionState.Open Then ConnCE.Close()
         DatabaseLogging.LogEvent(String.Format("Recipe of '{0}' deleted successfully, ID : {1}", StrRecipe, StrId), "User", "Recipe Delete")
         ' Only single deletes report and reload here. The bulk path shows one summary and reloads
@@ -428,17 +441,19 @@ Public Class SearchRecipesForm
         RecipeGrid.CurrentCell = RecipeGrid.Rows(RecipeGrid.CurrentCell.RowIndex).Cells(1)
         RecipeGrid.ClearSelection()
         Dim StrCounter As Integer = 0
+        Dim StrSelected As Integer = 0
         Dim StrRemarks As String = String.Empty
         For Each row As DataGridViewRow In RecipeGrid.Rows
             If Convert.ToBoolean(row.Cells(0).Value) Then
                 StrRemarks = row.Cells(5).Value.ToString
                 DeleteOnClick(StrRemarks, row.Cells(3).Value.ToString, False)
-                ' This counts rows passed to DeleteOnClick, whether or not its update succeeded.
-                StrCounter = StrCounter + 1
+                ' This counts rows passed to DeleteOnClick, and separately those whose update succeeded.
+                StrSelected = StrSelected + 1
+                If DeleteSucceeded Then StrCounter = StrCounter + 1
             End If
         Next
-        If StrCounter > 0 Then
-            MessageBox.Show(String.Concat(StrCounter, " recipe(s) deleted successfully!!"), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If StrSelected > 0 Then
+            MessageBox.Show(String.Format("{0} of {1} recipe(s) deleted successfully!!", StrCounter, StrSelected), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             LoadingData()
         Else
             MessageBox.Show("Oops!! Please select records first before executing this command.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Warning)
