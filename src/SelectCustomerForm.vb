@@ -82,10 +82,9 @@ Public Class SelectCustomerForm
 
         Using conn As New SqlCeConnection(cnfString)
             Using cmd As New SqlCeCommand(str, conn)
-                ' The parameter keeps the search text out of the SQL. Only a leading % is added,
-                ' so the pattern matches names that end with the text. For example, "%son" matches
-                ' "Jackson" but not "Sonia".
-                cmd.Parameters.AddWithValue("@SearchWord", "%" + SearchWord)
+                ' The parameter keeps the search text out of the SQL. A trailing % gives the same
+                ' prefix match the callers count with, so "Son%" lists "Sonia" but not "Jackson".
+                cmd.Parameters.AddWithValue("@SearchWord", SearchWord + "%")
                 Using sda As New SqlCeDataAdapter(cmd)
                     ' Fill opens the closed connection itself and closes it again when done.
                     sda.Fill(dt)
