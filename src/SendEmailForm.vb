@@ -148,7 +148,9 @@ Public Class SendEmailForm
     ''' cleared.
     ''' </summary>
     Private Sub load_details(ByVal entity_id As String, module_name As String)
+        If module_name <> "CLIENT" AndAlso module_name <> "EMPLOYEE" Then Exit Sub
         con.Open()
+        Try
         Using cmd As New SqlCeCommand
             With cmd
                 .Connection = con
@@ -193,9 +195,11 @@ Public Class SendEmailForm
                 End If
             End Using
         End Using
+        Finally
         If con.State = ConnectionState.Open Then
             con.Close()
         End If
+        End Try
     End Sub
     Private Sub linkAttachment_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AttachmentLink.LinkClicked
         ' The path is joined with a backslash, so FilePath is expected without a trailing
@@ -299,7 +303,7 @@ Public Class SendEmailForm
                         Dim data As New System.Net.Mail.Attachment(attach_path & "\" & attach_name)
                         SendMsg.Attachments.Add(data)
                     End If
-                    Dim smptObj As New System.Net.Mail.SmtpClient With
+                    Using smptObj As New System.Net.Mail.SmtpClient With
                                {
                                  .Host = Access_SmtpServer,
                                  .EnableSsl = Access_use_default_ssl
@@ -314,6 +318,7 @@ Public Class SendEmailForm
                     smptObj.Port = CInt(Access_smtpPort)
 
                     smptObj.Send(SendMsg)
+                    End Using
                 End Using
                 Me.Cursor = Cursors.WaitCursor
                 ' A success entry is logged only when the form was opened for a known record, but
