@@ -18,13 +18,16 @@ Public Class SendWhatsAppForm
             messageText = SmsService.GetMessageFormat(RawMessage)
             messageText = SmsService.ReplaceTemplateTokens(messageText, Template, FormatFlagOne, FormatFlagTwo, String.Empty, String.Empty, String.Empty, String.Empty)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, AppInfo.AppName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
+            Exit Sub
         End Try
+        messageText = Uri.EscapeDataString(messageText)
         If Defaults.UseBoldFont = True Then
             ' The %0D%0A sequences are already percent-encoded line breaks, so they go in as-is
             ' rather than as real newlines.
-            messageText = messageText + "%0D%0A%0D%0A%0D%0ACreated and sent using " & AppInfo.AppName
+            messageText = messageText + "%0D%0A%0D%0A%0D%0A" & Uri.EscapeDataString("Created and sent using " & AppInfo.AppName)
         End If
-        messageText = WebUtility.HtmlEncode(messageText)
         ' "91" is always put before PhoneNumber, so pass the number without those digits;
         ' "9876543210" gives phone=919876543210.
         url = "https://web.whatsapp.com/send?phone=91" + PhoneNumber + "&text=" + messageText
