@@ -386,8 +386,8 @@ Public Class SerialEditForm
             e.Handled = True
             Exit Sub
         End If
-        If MinSalePriceBox.Text.Contains(".") And e.KeyChar = "." Then e.Handled = True
-        If MinSalePriceBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso (MinSalePriceBox.Text.Length - MinSalePriceBox.Text.IndexOf(".")) = 3 Then e.Handled = True
+        If MinSalePriceBox.Text.Contains(".") AndAlso e.KeyChar = "." AndAlso Not MinSalePriceBox.SelectedText.Contains(".") Then e.Handled = True
+        If MinSalePriceBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso MinSalePriceBox.SelectionLength = 0 AndAlso MinSalePriceBox.SelectionStart > MinSalePriceBox.Text.IndexOf(".") AndAlso (MinSalePriceBox.Text.Length - MinSalePriceBox.Text.IndexOf(".")) = 3 Then e.Handled = True
     End Sub
 
     Private Sub MrpBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MrpBox.KeyPress
@@ -395,8 +395,8 @@ Public Class SerialEditForm
             e.Handled = True
             Exit Sub
         End If
-        If MrpBox.Text.Contains(".") And e.KeyChar = "." Then e.Handled = True
-        If MrpBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso (MrpBox.Text.Length - MrpBox.Text.IndexOf(".")) = 3 Then e.Handled = True
+        If MrpBox.Text.Contains(".") AndAlso e.KeyChar = "." AndAlso Not MrpBox.SelectedText.Contains(".") Then e.Handled = True
+        If MrpBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso MrpBox.SelectionLength = 0 AndAlso MrpBox.SelectionStart > MrpBox.Text.IndexOf(".") AndAlso (MrpBox.Text.Length - MrpBox.Text.IndexOf(".")) = 3 Then e.Handled = True
     End Sub
 
     Private Sub SalePriceBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles SalePriceBox.KeyPress
@@ -404,8 +404,8 @@ Public Class SerialEditForm
             e.Handled = True
             Exit Sub
         End If
-        If SalePriceBox.Text.Contains(".") And e.KeyChar = "." Then e.Handled = True
-        If SalePriceBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso (SalePriceBox.Text.Length - SalePriceBox.Text.IndexOf(".")) = 3 Then e.Handled = True
+        If SalePriceBox.Text.Contains(".") AndAlso e.KeyChar = "." AndAlso Not SalePriceBox.SelectedText.Contains(".") Then e.Handled = True
+        If SalePriceBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso SalePriceBox.SelectionLength = 0 AndAlso SalePriceBox.SelectionStart > SalePriceBox.Text.IndexOf(".") AndAlso (SalePriceBox.Text.Length - SalePriceBox.Text.IndexOf(".")) = 3 Then e.Handled = True
     End Sub
 
     ''' <summary>
