@@ -105,6 +105,7 @@ Public Class SerialSearchForm
 
         'opening the sql connection..
         myConnection.Open()
+        Try
 
 
         'serial no. details..
@@ -408,6 +409,10 @@ Public Class SerialSearchForm
         ResultGrid.DataSource = dtbl
 
         dr.Dispose()
+
+        Finally
+            myConnection.Close()
+        End Try
 
     End Sub
 
