@@ -41,7 +41,7 @@ Public Class ShareStoreForm
 
     Private Sub TwitterImage_Click(sender As Object, e As EventArgs) Handles TwitterImage.Click
         Dim msg As String = "I ♥ this online store of " & _storeName & "! Please visit for more information " & _storeUrl & System.Environment.NewLine & System.Environment.NewLine & "Powered By Weltazo ZalvoVia"
-        Process.Start("https://twitter.com/share?text=" & HttpUtility.UrlEncode(msg) & "&url=" & _storeUrl)
+        Process.Start("https://twitter.com/share?text=" & HttpUtility.UrlEncode(msg) & "&url=" & HttpUtility.UrlEncode(_storeUrl))
         Me.Close()
         Return
     End Sub
