@@ -269,6 +269,10 @@ Public Class ShippingAddressForm
                             ''Rollback Transaction
                             cyct.Rollback()
                         Catch rbex As Exception
+                            If myconn.State = ConnectionState.Open Then
+                                ''Close Connection
+                                myconn.Close()
+                            End If
                             DatabaseLogging.LogEvent(rbex.ToString.Substring(0, 250), "Error", "Ship Save RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
