@@ -82,6 +82,7 @@ Public Class ShippingInfoForm
 
         ' Works from any box because KeyPreview is on, and runs the same path as clicking Add.
         If e.KeyCode = Keys.S AndAlso e.Modifiers = Keys.Control Then
+            SaveButton.Select()
             SaveButton.PerformClick()
             e.Handled = True
             Exit Sub
