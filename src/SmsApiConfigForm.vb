@@ -171,8 +171,8 @@ Public Class SmsApiConfigForm
                     ' it, so the braces survive as placeholders for the caller to fill in. For
                     ' example, username "abc" gives "username=abc&...&dmobile=91{mobile}&...". The
                     ' 91 is prefixed to whatever replaces {mobile}.
-                    _sendUrl = String.Format("https://www.txtguru.in/imobile/api.php?username={0}&password={1}&source={2}&dmobile=91{5}&dltentityid={3}&dltheaderid={4}&dlttempid={6}&message={7}", Trim(TextGuruUsernameTextBox.Text), Trim(TextGuruPasswordTextBox.Text), Trim(TextGuruSenderIdTextBox.Text), Trim(TextGuruEntityIdTextBox.Text), Trim(TextGuruHeaderIdTextBox.Text), "{mobile}", "{dlttemplateid}", "{message}")
-                    _balanceUrl = String.Format("https://www.txtguru.in/imobile/balancecheckapi.php?username={0}&password={1}", Trim(TextGuruUsernameTextBox.Text), Trim(TextGuruPasswordTextBox.Text))
+                    _sendUrl = String.Format("https://www.txtguru.in/imobile/api.php?username={0}&password={1}&source={2}&dmobile=91{5}&dltentityid={3}&dltheaderid={4}&dlttempid={6}&message={7}", Uri.EscapeDataString(Trim(TextGuruUsernameTextBox.Text)), Uri.EscapeDataString(Trim(TextGuruPasswordTextBox.Text)), Trim(TextGuruSenderIdTextBox.Text), Trim(TextGuruEntityIdTextBox.Text), Trim(TextGuruHeaderIdTextBox.Text), "{mobile}", "{dlttemplateid}", "{message}")
+                    _balanceUrl = String.Format("https://www.txtguru.in/imobile/balancecheckapi.php?username={0}&password={1}", Uri.EscapeDataString(Trim(TextGuruUsernameTextBox.Text)), Uri.EscapeDataString(Trim(TextGuruPasswordTextBox.Text)))
                 Case 1
                     ' The argument order differs from the URL order. {1}, the sender ID, is
                     ' written last, so renumber the indexes rather than reordering the arguments.
@@ -181,8 +181,8 @@ Public Class SmsApiConfigForm
                 Case 2
                     ' Placeholder slots {3}, {4} and {5} receive the literal "{mobile}",
                     ' "{message}" and "{dlttemplateid}" tokens for the caller to replace.
-                    _sendUrl = String.Format("http://api.bulksmsgateway.in/sendmessage.php?&user={0}&password={1}&mobile={3}&message={4}&sender={2}&type=3&template_id={5}", Trim(BulkSmsUsernameTextBox.Text), Trim(BulkSmsPasswordTextBox.Text), Trim(BulkSmsSenderIdTextBox.Text), "{mobile}", "{message}", "{dlttemplateid}")
-                    _balanceUrl = String.Format("http://login.bulksmsgateway.in/userbalance.php?user={0}&password={1}&type=3", Trim(BulkSmsUsernameTextBox.Text), Trim(BulkSmsPasswordTextBox.Text))
+                    _sendUrl = String.Format("http://api.bulksmsgateway.in/sendmessage.php?&user={0}&password={1}&mobile={3}&message={4}&sender={2}&type=3&template_id={5}", Trim(BulkSmsUsernameTextBox.Text), Uri.EscapeDataString(Trim(BulkSmsPasswordTextBox.Text)), Trim(BulkSmsSenderIdTextBox.Text), "{mobile}", "{message}", "{dlttemplateid}")
+                    _balanceUrl = String.Format("http://login.bulksmsgateway.in/userbalance.php?user={0}&password={1}&type=3", Trim(BulkSmsUsernameTextBox.Text), Uri.EscapeDataString(Trim(BulkSmsPasswordTextBox.Text)))
             End Select
             ' The caller detects success through this result. Leaving it unset would make a closed
             ' dialog look cancelled.
