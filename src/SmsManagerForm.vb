@@ -135,6 +135,11 @@ Public Class SmsManagerForm
 
     Private Sub SMSWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SmsQueueWorker.RunWorkerCompleted
 
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         ' Must be set before DataSource so the height applies to the rows created by binding.
         QueueGrid.RowTemplate.Height = 35
         QueueGrid.DataSource = dt
@@ -372,6 +377,11 @@ Public Class SmsManagerForm
     End Sub
 
     Private Sub SendSmsWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SendSmsWorker.RunWorkerCompleted
+
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         ' Visibility is decided before binding, based on the table the worker just filled.
         If dt1.Rows.Count > 0 Then
