@@ -63,6 +63,11 @@ Public Class SmsPreferencesForm
                 CompanyNameTextBox.Focus()
                 Exit Sub
             End If
+            If api Is Nothing Then
+                MessageBox.Show("Route is mandatory!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                RouteComboBox.Focus()
+                Exit Sub
+            End If
 
             selectcon.Open()
             Dim companydetailstran As SqlCeTransaction
@@ -95,6 +100,7 @@ Public Class SmsPreferencesForm
                         Try
                             companydetailstran.Rollback()
                         Catch exc As Exception
+                            If selectcon.State = ConnectionState.Open Then selectcon.Close()
                             DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "SMS Pref 1 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -129,6 +135,7 @@ Public Class SmsPreferencesForm
                         Try
                             companydetailstran.Rollback()
                         Catch exc As Exception
+                            If selectcon.State = ConnectionState.Open Then selectcon.Close()
                             DatabaseLogging.LogEvent(exc.ToString.Substring(0, 250), "Error", "SMS Pref 2 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
