@@ -64,7 +64,7 @@ Public Class SmsSenderForm
             LoadEmployeeNumbers()
             LoadInvoiceNumbers()
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -88,6 +88,11 @@ Public Class SmsSenderForm
         End If
 
         LoadStatusTimer.Enabled = False
+        If IsFormClosing Then
+            Me.Close()
+        ElseIf e.Error IsNot Nothing Then
+            MessageBox.Show("Mobile Number(s) Not Fully Loaded!!" & Environment.NewLine & e.Error.Message, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End If
     End Sub
     ''' <summary>
     ''' This ticks while the load worker runs so partial counts appear. The designer sets no
@@ -268,6 +273,10 @@ Public Class SmsSenderForm
         ' This local shadows the SendCount field, so the field shared by the send worker and the
         ' status timer is not touched here, and neither is the reset further down.
         Dim SendCount As Integer = 0
+        If SendWorker.IsBusy = True Then
+            MessageBox.Show("SMS Server Busy!! Please Try Again", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return
+        End If
         ' Cleared so a repeated send does not carry numbers over from the previous one.
         SendSmsTable.Clear()
         Try
@@ -302,14 +311,16 @@ Public Class SmsSenderForm
             End If
             If CustomListCheckBox.Checked = True Then
                 For Each item As String In CustomListTextBox.Lines
-                    Dim TempRow = SendSmsTable.Rows.IndexOf(SendSmsTable.Select(String.Format("MobileNo = '{0}'", item)).FirstOrDefault)
+                    If Not AppUtilities.IsValidMobileNumber(item) Then Continue For
+                    Dim TempRow = SendSmsTable.Rows.IndexOf(SendSmsTable.Select(String.Format("MobileNo = '{0}'", item.Replace("'", "''"))).FirstOrDefault)
                     If TempRow < 0 Then
                         SendSmsTable.Rows.Add(item.ToString)
                     End If
                 Next
             End If
         Catch ex As Exception
-
+            MessageBox.Show("Unable to prepare mobile number list!!" & Environment.NewLine & ex.Message, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return
         End Try
         SendCount = 0
         If SendSmsTable.Rows.Count <= 0 Then
@@ -361,13 +372,27 @@ Public Class SmsSenderForm
     Private Sub BackgroundWorkerSend_DoWork(sender As Object, e As DoWorkEventArgs) Handles SendWorker.DoWork
         ' Reset so the status timer starts from 0 for this run.
         SendCount = 0
-        Parallel.ForEach(SendSmsTable.AsEnumerable(), Sub(dataRow)
+        Parallel.ForEach(SendSmsTable.AsEnumerable(), Sub(dataRow, loopState)
+                                                          If SendWorker.CancellationPending Then
+                                                              loopState.Stop()
+                                                              Return
+                                                          End If
                                                           If SmsService.SendSmsViaGateway(CStr(dataRow.Item("MobileNo")), ActiveEncodedMessage, DLT_Template_ID) = True Then Interlocked.Increment(SendCount)
                                                       End Sub)
+        If SendWorker.CancellationPending Then e.Cancel = True
     End Sub
     Private Sub BackgroundWorkerSend_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles SendWorker.RunWorkerCompleted
+        If IsFormClosing Then
+            SendStatusTimer.Enabled = False
+            Me.Close()
+            Return
+        End If
         ' The count shown is successful sends only. Failed numbers are not listed.
-        MessageBox.Show(SendCount.ToString & " SMS Sent Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If e.Cancelled Then
+            MessageBox.Show(SendCount.ToString & " SMS Sent Before Cancel!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            MessageBox.Show(SendCount.ToString & " SMS Sent Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
         SendStatusTimer.Enabled = False
         SendProgressPanel.Visible = False
         SendButton.Enabled = True
