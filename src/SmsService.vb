@@ -202,6 +202,7 @@ Module SmsService
         Dim sqlstring As String = "Select TemplateType from CommConfig where EventType = @Type and ChannelType = 'SMS' and Enabled = 1"
         Dim sqlcmd As SqlCeCommand = New SqlCeCommand(sqlstring, conn)
         sqlcmd.Parameters.AddWithValue("Type", EventType)
+        Dim eventKey As String = EventType
         Dim dr As SqlCeDataReader = sqlcmd.ExecuteReader
         If dr.Read Then
             If dr.Item("TemplateType") IsNot DBNull.Value Then
@@ -277,6 +278,7 @@ Module SmsService
             EventType = String.Empty
         End If
         dr.Close()
+        If EventType = eventKey Then EventType = String.Empty
         Return EventType
     End Function
     ''' <summary>
@@ -324,7 +326,7 @@ Module SmsService
                 comm.Parameters.AddWithValue("@Reference", Reference)
                 comm.Parameters.AddWithValue("@ReferenceId", ReferenceId)
                 ' Date only, so the stored TranDate carries no time of day.
-                comm.Parameters.Add("@TranDate", SqlDbType.Date).Value = Now.Date
+                comm.Parameters.Add("@TranDate", SqlDbType.DateTime).Value = Now.Date
                 comm.Parameters.AddWithValue("@DLTTemplateId", DLTTemplateId)
                 Try
                     comm.ExecuteNonQuery()
@@ -333,6 +335,7 @@ Module SmsService
                 Catch ex As Exception
                     sqlTran.Rollback()
                     conn.Close()
+                    DatabaseLogging.LogCommunication(Reference, ReferenceId, "SMS", MobileNo, Msg, "FAILED")
                 End Try
             End Using
         Finally
@@ -364,6 +367,7 @@ Module SmsService
         If Msg.Contains("{Name}") Then Msg = Msg.Replace("{Name}", Name)
         If Msg.Contains("{InvoiceNumber}") Then Msg = Msg.Replace("{InvoiceNumber}", DocNo)
         If Msg.Contains("{LedgerBalance}") Then Msg = Msg.Replace("{LedgerBalance}", Outstanding)
+        If Msg.Contains("{EarnedPoint}") Then Msg = Msg.Replace("{EarnedPoint}", InvNumber)
         If Msg.Contains("{CompanyName}") Then Msg = Msg.Replace("{CompanyName}", Defaults.ShipToName)
         Return Msg
     End Function
