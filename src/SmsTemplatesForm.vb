@@ -161,6 +161,9 @@ Public Class SmsTemplatesForm
                 Try
                     transaction.Rollback()
                 Catch rollbackEx As Exception
+                    If connection.State = ConnectionState.Open Then
+                        connection.Close()
+                    End If
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
@@ -176,7 +179,15 @@ Public Class SmsTemplatesForm
         End Using
 
         ' Immediate mode flushes the commit to the database file before returning.
-        transaction.Commit(CommitMode.Immediate)
+        Try
+            transaction.Commit(CommitMode.Immediate)
+        Catch ex As Exception
+            If connection.State = ConnectionState.Open Then
+                connection.Close()
+            End If
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
 
         If connection.State = ConnectionState.Open Then
             connection.Close()
