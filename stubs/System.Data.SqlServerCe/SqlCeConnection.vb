@@ -148,6 +148,8 @@ Namespace System.Data.SqlServerCe
 
     ''' <summary>Compact rewrites the file without its free pages (SQLite's VACUUM).</summary>
     Public Class SqlCeEngine
+        Implements IDisposable
+
         Private ReadOnly _connectionString As String
 
         Public Sub New(connectionString As String)
@@ -162,6 +164,9 @@ Namespace System.Data.SqlServerCe
                     command.ExecuteNonQuery()
                 End Using
             End Using
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 
