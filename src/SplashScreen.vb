@@ -32,8 +32,9 @@ Public NotInheritable Class SplashScreen
             ' values are incremented, so after a reset maintenance runs on every 31st launch.
             If ver >= 30 Then
                 DatabaseChecks.PurgeOldEventLogs()
-                Dim en As New SqlServerCe.SqlCeEngine(strdba)
-                en.Compact(Nothing)
+                Using en As New SqlServerCe.SqlCeEngine(strdba)
+                    en.Compact(Nothing)
+                End Using
 
                 File.Delete(Path.Combine(Application.StartupPath, "misc01.config"))
                 Using sw As New StreamWriter(Path.Combine(Application.StartupPath, "misc01.config"))
