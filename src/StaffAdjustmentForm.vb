@@ -99,9 +99,10 @@ Public Class StaffAdjustmentForm
         ' FormClosing cancelled an earlier close while this load was running. The close is
         ' reissued now that the worker is idle.
         If closingRequested Then
+            Me.Enabled = True
             Me.Close()
             closingRequested = False
-            Exit Sub
+            If Me.IsDisposed Then Exit Sub
         End If
 
         LoadingImage.Visible = False
@@ -388,6 +389,7 @@ Public Class StaffAdjustmentForm
             End If
         End If
 
+        If LoadWorker.IsBusy Then Exit Sub
         dt = Nothing
 
         strBuilderBakCheck = Nothing
