@@ -82,12 +82,15 @@ Public Class StaffAttendanceReportForm
         ' uses Text, not SelectedValue.
         SQL = "SELECT EmpId, EmpName + ' (' + EmpId + ')' as EmpName FROM EmployeeRegister where Deleted = 0 order by id desc"
         sqlcon.Open()
-        CMD = New SqlCeCommand(SQL, sqlcon)
-        DA.SelectCommand = CMD
-        DA.Fill(DS)
-        DA.Dispose()
-        CMD.Dispose()
-        sqlcon.Close()
+        Try
+            CMD = New SqlCeCommand(SQL, sqlcon)
+            DA.SelectCommand = CMD
+            DA.Fill(DS)
+            DA.Dispose()
+            CMD.Dispose()
+        Finally
+            sqlcon.Close()
+        End Try
         StaffComboBox.DataSource = DS.Tables(0)
         StaffComboBox.ValueMember = "EmpId"
         StaffComboBox.DisplayMember = "EmpName"
@@ -142,7 +145,6 @@ Public Class StaffAttendanceReportForm
     ''' controls.
     ''' </summary>
     Private Sub BackgroundSearch_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundSearch.DoWork
-        dtOnlyPrint.Clear()
         Dim Sql As String = String.Empty
         If EmpIDGlobal <> String.Empty Then
             Sql = "SELECT E.EmpId, E.EmpName, A.AttDate, A.EntryTime, A.ExitTime, A.EntryType, A.ExitType, A.EntryMachineId, A.ExitMachineId " +
@@ -165,15 +167,12 @@ Public Class StaffAttendanceReportForm
                     .Parameters.AddWithValue("@To", ToDate)
                 End With
                 Using sda As New SqlCeDataAdapter(cmd1)
-                    dtSearchResult = New DataTable
-                    sda.Fill(dtSearchResult)
+                    Dim dtNewResult As New DataTable
+                    sda.Fill(dtNewResult)
+                    dtSearchResult = dtNewResult
                 End Using
             End Using
         End Using
-        ' Setting the flag before PrepareSearchResult forces the print table to be rebuilt from
-        ' the fresh rows.
-        RowChangedInGrid = True
-        PrepareSearchResult()
     End Sub
     ''' <summary>
     ''' RefreshData here means a close is pending. The second Close passes FormClosing because the
@@ -186,6 +185,12 @@ Public Class StaffAttendanceReportForm
             RefreshData = False
             Return
         End If
+        ' A failed search shows an empty result.
+        If e.Error IsNot Nothing Then dtSearchResult = New DataTable
+        ' Setting the flag before PrepareSearchResult forces the print table to be rebuilt from
+        ' the fresh rows.
+        RowChangedInGrid = True
+        PrepareSearchResult()
         'set the controls
         LoadingImage.Visible = False
         ' The row height must be set before DataSource so the bound rows take it.
@@ -333,13 +338,17 @@ Public Class StaffAttendanceReportForm
 
             'set a variable with temp path
             Dim PdfExportTempPath As String = String.Empty
-            ' The temp folder is deleted recursively and recreated on every run, so only the
-            ' latest report file remains there.
+            ' The temp folder is deleted recursively and recreated on every run, so normally only
+            ' the latest report file remains there; files still open elsewhere are kept.
             PdfExportTempPath = Path.Combine(Path.GetTempPath, "ZalvoVia")
             If Not IO.Directory.Exists(PdfExportTempPath) Then
                 IO.Directory.CreateDirectory(PdfExportTempPath)
             Else
-                IO.Directory.Delete(PdfExportTempPath, True) 'delete in case there is any other file.
+                Try
+                    IO.Directory.Delete(PdfExportTempPath, True) 'delete in case there is any other file.
+                Catch ioEx As IOException
+                    'a file still in use is left in place
+                End Try
                 IO.Directory.CreateDirectory(PdfExportTempPath)
             End If
             'set export file name
