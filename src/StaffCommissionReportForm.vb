@@ -183,8 +183,8 @@ Public Class StaffCommissionReportForm
 
     Private Sub BackgroundSearch_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles SearchWorker.DoWork
 
-        ' The export rows are cleared here so that a failed or empty search leaves no stale rows.
-        dtCSVData.Clear()
+        ' The search fills its own table, which the completed handler takes over on the UI thread.
+        Dim searchResult As New DataTable
 
         Dim command As String = String.Empty
 
@@ -205,8 +205,7 @@ Public Class StaffCommissionReportForm
                 End With
 
                 Using sdaadapter As New SqlCeDataAdapter(cmd)
-                    dt = New DataTable
-                    sdaadapter.Fill(dt)
+                    sdaadapter.Fill(searchResult)
                 End Using
             End Using
         End Using
@@ -214,14 +213,14 @@ Public Class StaffCommissionReportForm
         dtCSVDataForChart.Clear()
 
         Dim totdebit As Decimal = 0.0
-        For Each dr As DataRow In dt.Rows
+        For Each dr As DataRow In searchResult.Rows
             ' IndexOf returns -1 when Select finds no row, so each employee's total is computed
             ' only at that employee's first row in dt.
             Dim index1 As Integer = dtCSVDataForChart.Rows.IndexOf(dtCSVDataForChart.Select(String.Format("EmpId = '{0}'", dr("EmpId"))).FirstOrDefault)
             If index1 < 0 Then
                 ' Compute returns DBNull when nothing matches, so "0" is used instead. For
                 ' example, two rows of 150.50 and 49.50 for one EmpId give 200.00.
-                Dim amount As Object = IIf(IsDBNull(dt.Compute("SUM(CommissionEarned)", "EmpId = '" & dr("EmpId") & "'")), "0", dt.Compute("SUM(CommissionEarned)", "EmpId = '" & dr("EmpId") & "'"))
+                Dim amount As Object = IIf(IsDBNull(searchResult.Compute("SUM(CommissionEarned)", "EmpId = '" & dr("EmpId") & "'")), "0", searchResult.Compute("SUM(CommissionEarned)", "EmpId = '" & dr("EmpId") & "'"))
 
                 totdebit = Val(amount)
 
@@ -232,12 +231,9 @@ Public Class StaffCommissionReportForm
             End If
         Next
 
-        ' The flag must be set before the rebuild, or SetDataTableForExportAllOrPrint keeps the
-        ' export rows from the previous search.
-        IsDataChanged = True
-        SetDataTableForExportAllOrPrint()
+        e.Result = searchResult
 
-        'THIS IS JUST LOADING DATA IN DATATABLE DT. IF NO DATA, DT WILL REMAIN EMPTY
+        'THIS IS JUST LOADING DATA IN DATATABLE SEARCHRESULT, WHICH BECOMES DT ON COMPLETION. IF NO DATA, DT WILL REMAIN EMPTY
         'when checking number of rows generated after search, always check with respect to data table DT
     End Sub
 
@@ -251,6 +247,25 @@ Public Class StaffCommissionReportForm
 
         'do final stuff after search is complete
         LoadingImage.Visible = False
+
+        ' The export rows are cleared here so that a failed or empty search leaves no stale rows.
+        dtCSVData.Clear()
+
+        If e.Error IsNot Nothing Then
+            IsDataChanged = False
+            NoRecordsImage.Visible = True
+            ResultsGrid.Visible = False
+            SelectedEmpId = String.Empty
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
+        dt = CType(e.Result, DataTable)
+
+        ' The flag must be set before the rebuild, or SetDataTableForExportAllOrPrint keeps the
+        ' export rows from the previous search.
+        IsDataChanged = True
+        SetDataTableForExportAllOrPrint()
 
         'format columns
         ResultsGrid.Columns(7).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
@@ -512,13 +527,17 @@ Public Class StaffCommissionReportForm
 
             ReportPdfPath = Path.Combine(Path.GetTempPath(), "ZalvoVia")
 
-            ' The temp folder is deleted and recreated on every run, so it only ever holds the
-            ' latest report file.
+            ' The temp folder is deleted and recreated on every run. If a file in it is still open
+            ' elsewhere, the folder is kept as it is.
             If Not Directory.Exists(ReportPdfPath) Then
                 Directory.CreateDirectory(ReportPdfPath)
             Else
                 'first clean up and then create a new directory
-                Directory.Delete(ReportPdfPath, True)
+                Try
+                    Directory.Delete(ReportPdfPath, True)
+                Catch ex As IOException
+                Catch ex As UnauthorizedAccessException
+                End Try
                 Directory.CreateDirectory(ReportPdfPath)
             End If
 
@@ -529,8 +548,6 @@ Public Class StaffCommissionReportForm
             ReportPdfFileName = "Staff_Commission_" + ReportPdfFileNameFrom + "_to_" + ReportPdfFileNameTo + ".pdf"
             FullPdfPath = ReportPdfPath + "\" + ReportPdfFileName
             Dim Result As String = InvoicePrinter2.HandleReportAction(EmailAttachmentIdentifier, ReportPdfPath, ReportPdfFileName, FullPdfPath, rpdoc, "", "")
-
-            rpdoc.Dispose()
 
             Cursor = Cursors.Default
 
@@ -551,6 +568,8 @@ Public Class StaffCommissionReportForm
             Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
+        Finally
+            rpdoc.Dispose()
         End Try
 
     End Sub
@@ -575,10 +594,10 @@ Public Class StaffCommissionReportForm
                 Exit Sub
             End If
 
+            Dim pck = New ExcelPackage()
             Try
 
 
-                Dim pck = New ExcelPackage()
                 'Create the WorkSheet
                 Dim ws = pck.Workbook.Worksheets.Add("Staff Commission")
 
@@ -652,11 +671,12 @@ Public Class StaffCommissionReportForm
                 Cursor = Cursors.Default
                 headerRange.Dispose()
                 ws.Dispose()
-                pck.Dispose()
 
             Catch ex As Exception
                 Cursor = Cursors.Default
                 MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                pck.Dispose()
             End Try
 
 
