@@ -239,6 +239,12 @@ Public Class StaffSalaryReportForm
             KillBackgroundSearch = False
         Else
             LoadingImage.Visible = False
+            If e.Error IsNot Nothing Then
+                NoRecordsImage.Visible = True
+                ResultsGrid.Visible = False
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             If dtSearch.Rows.Count <= 0 Then
                 NoRecordsImage.Visible = True
                 ResultsGrid.Visible = False
@@ -396,6 +402,11 @@ Public Class StaffSalaryReportForm
 
     Private Sub searchstaffsalaryexport(FormName As String)
 
+        If SearchWorker.IsBusy = True Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
         FillPrintTable()
 
         If dtPrint.Rows.Count <= 0 Then
@@ -483,6 +494,7 @@ Public Class StaffSalaryReportForm
             End Select
 
         Catch ex As Exception
+            MyLocalReport.Dispose()
             Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -494,6 +506,11 @@ Public Class StaffSalaryReportForm
         ' This flag is set only in the Shown handler for the Lite restriction and is never reset.
         ' Once set, all four action buttons stay inert for the life of the form.
         If IsExcelPrintBusy = True Then
+            Exit Sub
+        End If
+
+        If SearchWorker.IsBusy = True Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
 
@@ -509,8 +526,9 @@ Public Class StaffSalaryReportForm
             Exit Sub
         Else
 
+            Dim exl As ExcelPackage = Nothing
             Try
-                Dim exl As New ExcelPackage
+                exl = New ExcelPackage
                 Dim hoja As ExcelWorksheet = exl.Workbook.Worksheets.Add("Staff Salary")
 
                 ' printHeaders True writes Col1 to Col18 into row 1. The header cells set below
@@ -623,6 +641,9 @@ Public Class StaffSalaryReportForm
                 exl.Dispose()
 
             Catch ex As Exception
+                If exl IsNot Nothing Then
+                    exl.Dispose()
+                End If
                 Cursor = Cursors.Default
                 MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
