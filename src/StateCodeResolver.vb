@@ -34,6 +34,8 @@ Friend Module StateCodeResolver
             stateName = "Rajasthan"
         ElseIf prefix >= 201 And prefix <= 285 Then
             stateName = "Uttar Pradesh"
+        ElseIf prefix >= 813 And prefix <= 835 Then
+            stateName = "Jharkhand"
         ElseIf prefix >= 800 And prefix <= 855 Then
             stateName = "Bihar"
         ElseIf prefix = 737 Then
@@ -54,8 +56,6 @@ Friend Module StateCodeResolver
             stateName = "Assam"
         ElseIf prefix >= 700 And prefix <= 743 Then
             stateName = "West Bengal"
-        ElseIf prefix >= 813 And prefix <= 835 Then
-            stateName = "Jharkhand"
         ElseIf prefix >= 751 And prefix <= 770 Then
             stateName = "Odisha"
         ElseIf prefix >= 490 And prefix <= 497 Then
@@ -64,10 +64,10 @@ Friend Module StateCodeResolver
             stateName = "Madhya Pradesh"
         ElseIf prefix = 396 Then
             stateName = "DAMAN AND DIU DADRA AND NAGAR HAVELI GUJARAT"
-        ElseIf prefix >= 360 And prefix <= 396 Then
-            stateName = "Gujarat"
         ElseIf prefix = 362 Then
             stateName = "DAMAN AND DIU"
+        ElseIf prefix >= 360 And prefix <= 396 Then
+            stateName = "Gujarat"
         ElseIf prefix = 403 Then
             stateName = "Goa Maharashtra"
         ElseIf prefix >= 400 And prefix <= 445 Then
@@ -78,7 +78,7 @@ Friend Module StateCodeResolver
             stateName = "Lakshadweep Kerala"
         ElseIf prefix >= 670 And prefix <= 695 Then
             stateName = "Kerala"
-        ElseIf prefix = 533 OrElse prefix = 605 OrElse prefix = 607 OrElse prefix = 609 Then
+        ElseIf prefix = 605 OrElse prefix = 607 OrElse prefix = 609 Then
             stateName = "Puducherry Tamil Nadu"
         ElseIf prefix >= 600 And prefix <= 643 Then
             stateName = "Tamil Nadu"
