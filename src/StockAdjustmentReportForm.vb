@@ -269,6 +269,11 @@ Public Class StockAdjustmentReportForm
 
         LoadingImage.Visible = False
 
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         If dtmainrecords.Rows.Count > 0 Then
             NoRecordsImage.Visible = False
             DataGrid.Visible = True
@@ -595,6 +600,8 @@ Public Class StockAdjustmentReportForm
     End Sub
 
     Private Sub SetChartType()
+        ' While a search runs, the chart tables belong to the worker; Search_Complete redraws.
+        If SearchWorker.IsBusy Then Exit Sub
         Chart.Series("Series1").Points.Clear()
 
         ' "1" is the category view and "2" is the monthly view, set by the two header labels.
@@ -813,7 +820,7 @@ Public Class StockAdjustmentReportForm
         If mbExportAllowed = False Then Exit Sub
         If MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         Try
-            Dim eCel = New OfficeOpenXml.ExcelPackage
+            Using eCel As New OfficeOpenXml.ExcelPackage
             Dim Ews As OfficeOpenXml.ExcelWorksheet
             Ews = eCel.Workbook.Worksheets.Add("Stock Adjustments")
             ' LoadFromDataTable writes the Col1..Col7 names as row 1. Those headers are
@@ -870,6 +877,7 @@ Public Class StockAdjustmentReportForm
                 Process.Start(f.FileName)
             End If
             Me.Cursor = Cursors.Default
+            End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
