@@ -231,6 +231,13 @@ Public Class StockNotMovingReport
 
         ImageLoading.Visible = False
 
+        If e.Error IsNot Nothing Then
+            ImageNoRecords.Visible = False
+            DataGridView1.Visible = False
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         ' With no rows, the no-records image takes the grid's place.
         If dtTable.Select("", "", DataViewRowState.CurrentRows).Count <= 0 Then
             ImageNoRecords.Visible = True
@@ -260,7 +267,7 @@ Public Class StockNotMovingReport
             End If
 
             Try
-                Dim excelWorkbook As New OfficeOpenXml.ExcelPackage
+                Using excelWorkbook As New OfficeOpenXml.ExcelPackage
                 Dim excelSheet As OfficeOpenXml.ExcelWorksheet = excelWorkbook.Workbook.Worksheets.Add("Items Not Moving")
                 ' With the header option, row 1 first gets Col1..Col8. Those cells are overwritten
                 ' with labels below, and D1:H1 are blanked.
@@ -306,6 +313,7 @@ Public Class StockNotMovingReport
                     Process.Start(sfd1.FileName)
                 End If
                 Me.Cursor = Cursors.Default
+                End Using
 
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
@@ -315,6 +323,11 @@ Public Class StockNotMovingReport
         End If
     End Sub
     Private Sub frmproductreport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        If BackgroundLoadGrid.IsBusy Then
+            CheckClosing = True
+            e.Cancel = True
+            Exit Sub
+        End If
         ItemNames.Clear()
         ProductIds.Clear()
         dtTable2 = Nothing
