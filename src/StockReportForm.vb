@@ -113,6 +113,14 @@ Public Class StockReportForm
             Exit Sub
         End If
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            dt.Clear()
+            dtx.Clear()
+            NoRecordsImage.Visible = True
+            StockGrid.Visible = False
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         If dt.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
             StockGrid.Visible = False
@@ -246,6 +254,7 @@ Public Class StockReportForm
             End Select
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            localreport.Dispose()
 
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -256,7 +265,7 @@ Public Class StockReportForm
                 Exit Sub
             End If
             Try
-                Dim excel As New ExcelPackage
+                Using excel As New ExcelPackage
                 Dim ws1 As ExcelWorksheet = excel.Workbook.Worksheets.Add("Consumable Stocks")
                 ' With headers on, row 1 gets Col1 to Col8 and data starts at row 2. The headers
                 ' are renamed below, and E to H are blanked.
@@ -298,6 +307,7 @@ Public Class StockReportForm
                     ' type.
                     Process.Start(sfd.FileName)
                 End If
+                End Using
                 Me.Cursor = Cursors.Default
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
