@@ -24,6 +24,7 @@ Public Class StockValuationReport
         dtResult.Columns.Add("Type", GetType(String))
         Dim amount As Decimal = 0
         cn.Open()
+        Try
         Dim dtProducts As New DataTable
         dtTrues = New DataTable
         dt = New DataTable
@@ -194,6 +195,9 @@ Public Class StockValuationReport
         dtResult.Rows.Add("Stock in hand", amount * -1, "N")
 
         Return dtResult
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Friend Shared Function GetItemBalance(productid As String) As Decimal
