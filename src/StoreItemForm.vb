@@ -813,9 +813,9 @@ Public Class StoreItemForm
                 _featured = True
             End If
 
-            ' The extra editors are saved only outside mode 0 and only when they hold text. An
-            ' empty editor is stored as NULL.
-            If _itemMode <> 0 Then
+            ' The extra editors are saved only in modes 2 and 3 and only when they hold text. An
+            ' empty editor is stored as NULL. Other modes leave the stored values of an edited item.
+            If _itemMode = 2 Or _itemMode = 3 Then
                 If AdditionalInfoEditor.Text.Length > 0 Then
                     _addinfo = Trim(AdditionalInfoEditor.RtfText)
                 End If
@@ -838,9 +838,11 @@ Public Class StoreItemForm
                 query = query + "SyncInventory = @SyncInventory, "
                 query = query + "RecommendedColl = @RecommendedColl, "
                 query = query + "ProductBundle = @ProductBundle, "
-                query = query + "Instructions = @Instructions, "
-                query = query + "ReturnShippingPolicy = @ReturnShippingPolicy, "
-                query = query + "AdditionalInfo = @AdditionalInfo, "
+                If _itemMode = 2 Or _itemMode = 3 Then
+                    query = query + "Instructions = @Instructions, "
+                    query = query + "ReturnShippingPolicy = @ReturnShippingPolicy, "
+                    query = query + "AdditionalInfo = @AdditionalInfo, "
+                End If
                 query = query + "StockQty = @StockQty, "
                 query = query + "ShortDesc = @ShortDesc, "
                 query = query + "Brand = @Brand, "
