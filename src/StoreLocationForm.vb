@@ -98,14 +98,14 @@ Public Class StoreLocationForm
 
     Private Sub DownloadWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles DownloadWorker.RunWorkerCompleted
         SyncPanel.Visible = False
-        If iserror = True Then
+        If iserror = True OrElse e.Error IsNot Nothing Then
             MessageBox.Show("It seems that there is some issue while connecting with the server!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
 
         ' Every row overwrites the same text boxes, so with several rows the last one wins. Zero
         ' rows leaves the boxes empty.
-        If myjsonarray.Rows.Count > 0 Then
+        If myjsonarray IsNot Nothing AndAlso myjsonarray.Rows.Count > 0 Then
             For Each rw As DataRow In myjsonarray.Rows
                 ' These column names must match the keys sent back in the upload body.
                 Dim storelat As String = If(Not rw.IsNull("LocationLatitute"), rw("LocationLatitute").ToString(), String.Empty)
@@ -225,19 +225,21 @@ Public Class StoreLocationForm
             PostRequestStream.Close()
 
             'Create http web response by calling getResponse() method
-            Dim response As System.Net.WebResponse = request.GetResponse()
-            PostRequestStream = response.GetResponseStream()
-            'create a stream reader to read the response stream
-            Dim reader As System.IO.StreamReader = New System.IO.StreamReader(PostRequestStream)
-            'readToEnd() method moves the stream reader all the way through the response and returns the body content
+            Using response As System.Net.WebResponse = request.GetResponse()
+                PostRequestStream = response.GetResponseStream()
+                'create a stream reader to read the response stream
+                Dim reader As System.IO.StreamReader = New System.IO.StreamReader(PostRequestStream)
+                'readToEnd() method moves the stream reader all the way through the response and returns the body content
 
-            strjsonresult = reader.ReadToEnd()
-            reader.Close()
-            PostRequestStream.Close()
-            response.Close()
+                strjsonresult = reader.ReadToEnd()
+                reader.Close()
+                PostRequestStream.Close()
+                response.Close()
+            End Using
         Catch ex As Exception
             ' Any network or read error ends up here. The completed handler reports it instead of
             ' checking strjsonresult.
+            If TypeOf ex Is System.Net.WebException AndAlso DirectCast(ex, System.Net.WebException).Response IsNot Nothing Then DirectCast(ex, System.Net.WebException).Response.Close()
             booWarning = True
             Exit Sub
         End Try
