@@ -205,6 +205,10 @@ Public Class SupplierBalanceReport
             cancel = False
         Else
             LoadingImage.Visible = False
+            If e.Error IsNot Nothing Then
+                MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             If dt.Rows.Count <= 0 Then
                 NoRecordsImage.Visible = True
                 SupplierGrid.Visible = False
@@ -443,6 +447,10 @@ Line1:
     End Sub
 
     Private Sub Reportwork(ByVal strUpdate As String)
+        If LoadWorker.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
         loaddt1()
         If dt5.Rows.Count <= 0 Then
             MessageBox.Show("No data available for print or export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -490,6 +498,7 @@ Line1:
                 End If
 
             Catch ex As Exception
+                lr.Dispose()
                 Me.Cursor = Cursors.Default
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
@@ -498,6 +507,10 @@ Line1:
 
     Private Sub ExcelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelButton.Click
         If isExportOrPrint <> True Then
+            If LoadWorker.IsBusy Then
+                MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
             loaddt1()
 
             If dt5.Rows.Count <= 0 Then
@@ -506,7 +519,7 @@ Line1:
                 If MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
                     'Exporting to EXCEL
                     Try
-                        Dim xlPackage As OfficeOpenXml.ExcelPackage = New OfficeOpenXml.ExcelPackage
+                        Using xlPackage As OfficeOpenXml.ExcelPackage = New OfficeOpenXml.ExcelPackage
                         Dim worksheet As OfficeOpenXml.ExcelWorksheet = xlPackage.Workbook.Worksheets.Add("Supplier Balances")
 
                         ' The header row first gets the Col1–Col8 names. The lines below then
@@ -558,6 +571,7 @@ Line1:
                             ' Opens the saved workbook with the program associated with .xlsx.
                             System.Diagnostics.Process.Start(saveDialog1.FileName)
                         End If
+                        End Using
 
                         Me.Cursor = Cursors.Default
                     Catch ex As Exception
