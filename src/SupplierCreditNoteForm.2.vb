@@ -258,12 +258,12 @@ Partial Public Class SupplierCreditNoteForm
         cmd.Dispose()
         Connection.Close()
         Dim dr As DataRow = ds.Tables(0).NewRow()
-        dr("TcsName") = "0"
-        dr("TcsName") = "Select"
+        dr(0) = "0"
+        dr(1) = "Select"
         ds.Tables(0).Rows.InsertAt(dr, 0)
         TcsComboBox.DataSource = ds.Tables(0)
         TcsComboBox.ValueMember = "TcsName"
-        TcsComboBox.DisplayMember = "TcsName"
+        TcsComboBox.DisplayMember = ds.Tables(0).Columns(1).ColumnName
         TcsComboBox.SelectedIndex = 0
         AddHandler TcsComboBox.SelectedIndexChanged, AddressOf OnTcsChanged
     End Sub
@@ -304,7 +304,9 @@ Partial Public Class SupplierCreditNoteForm
         Dim catselect As String = "select UoM, PurchasePrice, CessRate from ProductMaster where Id = @Id and Deleted = 0 and Status = 1"
         Dim sda As New SqlCeCommand(catselect, Connection)
         sda.Parameters.AddWithValue("Id", itemcode)
-        Dim reader As SqlCeDataReader = sda.ExecuteReader
+        Dim reader As SqlCeDataReader = Nothing
+        Try
+        reader = sda.ExecuteReader
         If reader.Read Then
             If Not reader("UoM") Is DBNull.Value Then
                 UomComboBox.Text = reader("UoM").ToString
@@ -358,8 +360,11 @@ Partial Public Class SupplierCreditNoteForm
             CessComboBox.Text = ""
             ProductDiscTextBox.Text = ""
         End If
-        reader.Close()
-        Connection.Close()
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            sda.Dispose()
+            Connection.Close()
+        End Try
     End Sub
 
     ''' <summary>
