@@ -120,6 +120,7 @@ Partial Public Class SupplierCreditNoteForm
             My.Forms.DashboardForm.DocumentNumber = Trim(VendorComboBox.Text)
             Dim pzs As New AccountsForm
             pzs.ShowDialog()
+            pzs.Dispose()
 
             ' The name is checked again because the dialog may close without saving the supplier.
             Dim zw As Boolean = DatabaseChecks.SupplierNameExists(Trim(VendorComboBox.Text))
@@ -147,13 +148,17 @@ Partial Public Class SupplierCreditNoteForm
         Dim btyrefdr As SqlCeDataReader = byrefcmd.ExecuteReader()
         ' If no supplier matches, nothing changes and no message is shown.
         If btyrefdr.Read() Then
-            ' Fields are only assigned when the column is not null. A null value leaves the
-            ' previously loaded supplier's value in place.
+            ' A null address, GSTIN or tax state clears the stored value. A null contact number
+            ' leaves the previously loaded supplier's value in place.
             If btyrefdr("Address") IsNot DBNull.Value Then
                 SupplierAddress = (btyrefdr("Address")).ToString
+            Else
+                SupplierAddress = String.Empty
             End If
             If btyrefdr("GSTIN") IsNot DBNull.Value Then
                 SupplierGstin = btyrefdr("GSTIN").ToString()
+            Else
+                SupplierGstin = String.Empty
             End If
             If btyrefdr("ContactNo") IsNot DBNull.Value Then
                 MobileTextBox.Text = (btyrefdr("ContactNo")).ToString()
@@ -169,6 +174,7 @@ Partial Public Class SupplierCreditNoteForm
                 ' GST columns are refreshed only when a tax state exists.
                 UpdateGstColumns()
             Else
+                SupplierTaxState = String.Empty
                 MessageBox.Show("Unable To Create GST Credit Note!! No Tax State Available For Supplier", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         End If
@@ -331,7 +337,7 @@ Partial Public Class SupplierCreditNoteForm
 
     Private Sub HandleDeleteKey(sender As Object, e As KeyEventArgs) Handles ItemsGridView.KeyDown
         If e.KeyCode = Keys.Delete Then
-            If ItemsGridView.CurrentCell.RowIndex >= 0 Then
+            If ItemsGridView.CurrentCell IsNot Nothing AndAlso ItemsGridView.CurrentCell.RowIndex >= 0 Then
                 SelectedRowIndex = ItemsGridView.CurrentCell.RowIndex
                 ' Delete uses the same menu item as the context menu, so both go through one
                 ' delete path.
