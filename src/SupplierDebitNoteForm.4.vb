@@ -8,9 +8,9 @@ Partial Public Class SupplierDebitNoteForm
             ' When decimal quantities are on, only digits, control keys and a single point pass.
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then e.Handled = True : Exit Sub
             If QuantityBox.Text.Contains(".") And e.KeyChar = "." Then e.Handled = True
-            If QuantityBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) Then
+            If QuantityBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso QuantityBox.SelectionLength = 0 AndAlso QuantityBox.SelectionStart > QuantityBox.Text.IndexOf(".") Then
                 ' The field holds length minus the point's index. For example, "12.345" is 6 minus
-                ' 2, which is 4, so three decimals already exist and any further digit is refused.
+                ' 2, which is 4, so three decimals already exist and a further decimal digit is refused.
                 Dim decimalLength As Int32 = QuantityBox.Text.Length - QuantityBox.Text.IndexOf(".")
                 If decimalLength = 4 Then e.Handled = True : Exit Sub
             End If
