@@ -238,9 +238,10 @@ Partial Public Class SupplierDebitNoteForm
         End If
     End Sub
     Private Sub OnOpenDetailsClick(sender As Object, e As EventArgs) Handles CalculateButton.Click
-        Dim calculator As New GstCalculatorForm
-        ' The calculator is modal with this form as owner, and this handler waits until it closes.
-        calculator.ShowDialog(Me)
+        Using calculator As New GstCalculatorForm
+            ' The calculator is modal with this form as owner, and this handler waits until it closes.
+            calculator.ShowDialog(Me)
+        End Using
     End Sub
 
 End Class
