@@ -482,8 +482,8 @@ Public Class SupplierPaymentHistoryForm
                     cmd12.Parameters.AddWithValue("ContactNo", "%" & contact & "%")
                     cmd12.Parameters.AddWithValue("Remarks", "%" & narration & "%")
                     cmd12.Parameters.AddWithValue("PayMode", "%" & paymode & "%")
-                    cmd12.Parameters.AddWithValue("FromDate", SearchFrom.AddDays(DateDiffDays * -1))
-                    cmd12.Parameters.AddWithValue("ToDate", SearchFrom)
+                    cmd12.Parameters.AddWithValue("FromDate", SearchFrom.AddDays((DateDiffDays + 1) * -1))
+                    cmd12.Parameters.AddWithValue("ToDate", SearchFrom.AddDays(-1))
                     connection12.Open()    'connection is opened
                     Using dr13 As SqlCeDataReader = cmd12.ExecuteReader()
                         If dr13.Read() Then
@@ -528,7 +528,6 @@ Public Class SupplierPaymentHistoryForm
         End If
         ' Marks DataReport as stale so CreateReportGridData rebuilds it from the new results.
         GoStopSearch = True
-        CreateReportGridData()
     End Sub
 
     Private Sub BackgroundSearch_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundSearch.RunWorkerCompleted
@@ -541,6 +540,7 @@ Public Class SupplierPaymentHistoryForm
         End If
 
         LoadingImage.Visible = False
+        CreateReportGridData()
         ' Column 4 is the Amount column, which uses the "c" format. The provider makes it show the
         ' same culture's currency as the labels.
         HistoryGrid.Columns(4).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")
@@ -647,6 +647,7 @@ Public Class SupplierPaymentHistoryForm
     ''' prepared in DoWork.
     ''' </summary>
     Private Sub DoChartPrepare()
+        If BackgroundSearch.IsBusy Then Exit Sub
         PaymentChart.Series("Series1").Points.Clear()
         If MonthlyTrendsChartCriteria = "1" Then
             Dim i As Integer = 0
