@@ -376,6 +376,12 @@ Public Class SupplierPurchaseSummaryForm
             'Closing the current form since close command was passed when the background worker was busy
             Me.Close()
             bfrmclosewhilebgworkerbusy = False  ' Reset the flag
+        ElseIf e.Error IsNot Nothing Then
+            ImageLoading.Visible = False
+            ImageNoRecords.Visible = True
+            DataGridView1.Visible = False
+            sdtoutput.Clear()
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             ImageLoading.Visible = False
             ' Columns 5 and 9 use the "c" format; en-IN makes them show the rupee symbol and
@@ -664,6 +670,7 @@ Public Class SupplierPurchaseSummaryForm
             End If
 
         Catch ex As Exception
+            report.Dispose()
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -688,8 +695,8 @@ Public Class SupplierPurchaseSummaryForm
         End If
 
         'Exporting data to excel
+        Dim oexcel As ExcelPackage = Nothing
         Try
-            Dim oexcel As ExcelPackage
             Dim oexcelworksheets As ExcelWorksheet
             Dim orange As ExcelRange
 
@@ -776,6 +783,7 @@ Public Class SupplierPurchaseSummaryForm
             oexcelworksheets.Dispose()
             oexcel.Dispose()
         Catch ex As Exception
+            If oexcel IsNot Nothing Then oexcel.Dispose()
             Me.Cursor = Cursors.Default
             MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
