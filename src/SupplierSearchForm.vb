@@ -16,6 +16,7 @@ Public Class SupplierSearchForm
     Private _searchFilter As String = String.Empty
     Private _closePending As Boolean = False
     Private _allSelected As Boolean = False
+    Private _deleteDone As Boolean = False
     Private Sub frmsearchsupplier_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         ' Without View rights the form closes during Load, before any query runs.
@@ -126,6 +127,11 @@ Public Class SupplierSearchForm
         ' The Balance column uses the "c" format with the en-IN provider, which groups digits as
         ' 12,34,567.00.
         DataGridView1.Columns(7).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
+        If e.Error IsNot Nothing Then
+            AddHandler _chkselect.CheckedChanged, AddressOf chkselect_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         DataGridView1.RowTemplate.Height = 35
         DataGridView1.DataSource = dt
         DataGridView1.ClearSelection()
@@ -170,6 +176,7 @@ Public Class SupplierSearchForm
             ' ToggleSelectAll. RunWorkerCompleted attaches it again.
             RemoveHandler _chkselect.CheckedChanged, AddressOf chkselect_CheckedChanged
             _chkselect.Checked = False
+            _allSelected = False
             ImageLoading.Visible = True
             ImageNoRecords.Visible = False
             DataGridView1.Visible = False
@@ -242,6 +249,7 @@ Public Class SupplierSearchForm
     End Sub
 
     Private Sub Suppliersearch_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
+        If BackgroundLoadGrid.IsBusy OrElse BackgroundSearch.IsBusy Then Exit Sub
         dt = Nothing
         Me.Dispose()
     End Sub
@@ -430,6 +438,7 @@ Public Class SupplierSearchForm
             End Using
         End Using
         trans.Commit(CommitMode.Immediate)
+        _deleteDone = True
         If refcon.State = ConnectionState.Open Then refcon.Close()
         ' With ask False, the caller shows one summary message and reloads once after its loop.
         If ask Then
@@ -570,12 +579,13 @@ Public Class SupplierSearchForm
             ' Convert.ToBoolean treats a never-ticked cell (Nothing) as False.
             If Convert.ToBoolean(row.Cells(0).Value) Then
                 supplierID = row.Cells(8).Value.ToString()
+                _deleteDone = False
                 DeleteSupplier(supplierID, row.Cells(2).Value.ToString(), False)
-                isSelect += 1
+                If _deleteDone Then isSelect += 1
             End If
         Next
-        ' isSelect counts ticked rows, not successful deletes; DeleteSupplier returns nothing to
-        ' the caller.
+        ' isSelect counts only deletes that committed; DeleteSupplier reports them through
+        ' _deleteDone.
         If isSelect > 0 Then
             MessageBox.Show(isSelect & " supplier(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             BindGrid()
@@ -598,9 +608,9 @@ Public Class SupplierSearchForm
         For Each row As DataGridViewRow In DataGridView1.Rows
             If Convert.ToBoolean(row.Cells(0).Value) Then
                 supplierID = row.Cells(8).Value.ToString()
-                ' Each supplier is enabled in its own connection and transaction. A failure logs
-                ' and leaves the loop without a message. Suppliers updated before it stay
-                ' committed, and the grid is not reloaded.
+                ' Each supplier is enabled in its own connection and transaction. A failure logs,
+                ' shows a message and leaves the loop. Suppliers updated before it stay
+                ' committed, and the grid is reloaded.
                 Using conn = New SqlCeConnection(refconstr)
                     conn.Open()
                     Dim trans As SqlCeTransaction
@@ -624,9 +634,13 @@ Public Class SupplierSearchForm
                                 Try
                                     trans.Rollback()
                                 Catch exx As Exception
+                                    MessageBox.Show("Something Wrong Happened!! " & isSelect & " supplier(s) enabled. Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                    BindGrid()
                                     DatabaseLogging.LogEvent(exx.ToString.Substring(0, 250), "Error", "Supp Search Enable RB")
                                     Exit Sub
                                 End Try
+                                MessageBox.Show("Something Wrong Happened!! " & isSelect & " supplier(s) enabled. Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                BindGrid()
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Supp Search Enable")
                                 Exit Sub
                             End Try
