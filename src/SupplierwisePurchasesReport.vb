@@ -119,6 +119,10 @@ Public Class SupplierwisePurchasesReport
         End If
 
         ImageLoading.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Unable to load records: " & e.Error.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
         If sdt.Rows.Count <= 0 Then
             ImageNoRecords.Visible = True
             DataGridView1.Visible = False
