@@ -17,6 +17,7 @@ Public Class TableEditForm
             LoadTableDataInControls(TableMasterForm._selectedId)
         Else
             Me.Close()
+            Exit Sub
         End If
 
         ' The snapshot is taken after loading, so the loaded name is the baseline and only later
@@ -39,6 +40,7 @@ Public Class TableEditForm
     ''' </summary>
     Private Sub LoadTableDataInControls(tableid As String)
         sqlconn.Open()
+        Try
         Dim sqlstr As String
 
         sqlstr = "Select TableName from TableMaster where Id = @Id"
@@ -55,7 +57,9 @@ Public Class TableEditForm
         End If
 
         sqlread.Close()
-        sqlconn.Close()
+        Finally
+            sqlconn.Close()
+        End Try
         TableNameTextBox.Focus()
     End Sub
 
