@@ -51,6 +51,10 @@ Public Class TableMasterForm
             Exit Sub
         End If
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         If dgTest.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
             RecordsGrid.Visible = False
@@ -121,7 +125,14 @@ Public Class TableMasterForm
             End If
         End If
         ' Only rows not marked deleted count as duplicates.
-        If TableNameExists(TableName) Then
+        Dim nameExists As Boolean
+        Try
+            nameExists = TableNameExists(TableName)
+        Catch ex As Exception
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
+        If nameExists Then
             MessageBox.Show("Table name already exist!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             TableNameTextBox.Focus()
             Exit Sub
@@ -180,23 +191,24 @@ Public Class TableMasterForm
     ''' returns True as soon as one matching non-deleted row is read.
     ''' </summary>
     Public Function TableNameExists(ByVal TableName As String) As Boolean
-        connection.Open()
-        Dim strSelect As String
-        Dim cmd As SqlCeCommand
-        strSelect = "Select TableName from TableMaster where TableName = @Name and Deleted = 0"
-        cmd = New SqlCeCommand(strSelect, connection)
-        cmd.Parameters.AddWithValue("Name", TableName)
-        Dim dr As SqlCeDataReader
-        dr = cmd.ExecuteReader
-        If dr.Read Then
-            dr.Close()
+        Dim dr As SqlCeDataReader = Nothing
+        Try
+            connection.Open()
+            Dim strSelect As String
+            Dim cmd As SqlCeCommand
+            strSelect = "Select TableName from TableMaster where TableName = @Name and Deleted = 0"
+            cmd = New SqlCeCommand(strSelect, connection)
+            cmd.Parameters.AddWithValue("Name", TableName)
+            dr = cmd.ExecuteReader
+            If dr.Read Then
+                Return True
+            Else
+                Return False
+            End If
+        Finally
+            If dr IsNot Nothing Then dr.Close()
             connection.Close()
-            Return True
-        Else
-            dr.Close()
-            connection.Close()
-            Return False
-        End If
+        End Try
     End Function
 
     ''' <summary>
