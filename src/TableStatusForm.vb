@@ -116,6 +116,7 @@ Public Class TableStatusForm
                 If holdItems.Rows.Count > 0 Then
                     For Each itemRow As DataRow In holdItems.Rows
                         If billType = "GST" Then
+                            igstRate = String.Empty
                             If itemRow("IgstRate") IsNot DBNull.Value Then
                                 igstRate = itemRow("IgstRate").ToString()
                             End If
