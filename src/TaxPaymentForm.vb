@@ -109,7 +109,7 @@ Public Class TaxPaymentForm
     Private Sub dtgroupcategory_CellMouseLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewCategory.CellMouseLeave
         ' After the first click, a row the mouse leaves returns to the default blue; the selection
         ' colours mark the chosen row.
-        If statuscheck = False Then
+        If statuscheck = False AndAlso e.RowIndex >= 0 Then
             DataGridViewCategory.Rows(e.RowIndex).DefaultCellStyle.ForeColor = Color.White
             DataGridViewCategory.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.FromArgb(0, 100, 200)
             DataGridViewCategory.Cursor = Cursors.Default
@@ -175,6 +175,10 @@ Public Class TaxPaymentForm
             Exit Sub
         End If
         ImageLoading.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         If dt.Rows.Count <= 0 Then
             ImageNoRecords.Visible = True
             DataGridView1.Visible = False
