@@ -186,6 +186,9 @@ Public Class TaxPaymentForm2
                 Try
                     scope.Rollback()
                 Catch ex2 As Exception
+                    If connection.State = ConnectionState.Open Then
+                        connection.Close()
+                    End If
                     DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Tax Pay 1.1 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
