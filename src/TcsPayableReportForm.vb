@@ -49,7 +49,7 @@ Partial Public Class TcsPayableReportForm
         TotalValueLabel.Text = "Total Sale Value : " & CompCurrencySymbol & " 0.00 "
 
         ' The form opens with a search over the last 30 days already run.
-        SearchButton.PerformClick()
+        StartSearch()
 
     End Sub
 
@@ -72,6 +72,7 @@ Partial Public Class TcsPayableReportForm
         ' The worker reads seedate, fromdate and uptodate, not the controls, so these are captured
         ' here on the UI thread before it starts.
         If SearchWorker.IsBusy <> True Then
+            UpdateNewDataToReportView()
             fromdate = FromDatePicker.Value.Date
             uptodate = UptoDatePicker.Value.Date
             LoadingImage.Visible = True
@@ -154,9 +155,6 @@ Partial Public Class TcsPayableReportForm
             i = i + 1
         Next
 
-        FormLoadState = True
-        UpdateNewDataToReportView()
-
     End Sub
 
     Private Sub BackgroundSearch_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles SearchWorker.RunWorkerCompleted
@@ -168,6 +166,19 @@ Partial Public Class TcsPayableReportForm
             Exit Sub
         End If
         LoadingImage.Visible = False
+
+        If e.Error IsNot Nothing Then
+            dtre.Clear()
+            NoRecordsImage.Visible = True
+            ResultsGrid.Visible = False
+            TotalCollectedLabel.Text = "TCS Collected : " & CompCurrencySymbol & " 0.00 "
+            TotalValueLabel.Text = "Total Sale Value : " & CompCurrencySymbol & " 0.00 "
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
+        FormLoadState = True
+        UpdateNewDataToReportView()
 
         If dts.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
@@ -371,13 +382,16 @@ Partial Public Class TcsPayableReportForm
 
             Dim filePath As String = String.Empty
 
-            ' The temp folder is emptied on every call, which removes files left by earlier
-            ' exports.
+            ' The temp folder is emptied on every call where possible, which removes files left
+            ' by earlier exports that are no longer open.
             filePath = Path.Combine(Path.GetTempPath(), "ZalvoVia")
             If Not Directory.Exists(filePath) Then
                 Directory.CreateDirectory(filePath)
             Else
-                Directory.Delete(filePath, True)
+                Try
+                    Directory.Delete(filePath, True)
+                Catch ioEx As IOException
+                End Try
                 Directory.CreateDirectory(filePath)
             End If
 
@@ -386,8 +400,6 @@ Partial Public Class TcsPayableReportForm
             Dim filename = "TCS_Payables_" & String1 & "_to_" & String2 & ".pdf"
             filenm = filePath & "\" & filename
             status = InvoicePrinter2.HandleReportAction(usage, filePath, filename, filenm, trrp, "", "")
-
-            trrp.Dispose()
 
             Me.Cursor = Cursors.Default
             ' Any status other than SUCCESS, INVALID or FILE IN USE ends without a message.
@@ -410,6 +422,8 @@ Partial Public Class TcsPayableReportForm
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            trrp.Dispose()
         End Try
     End Sub
 
