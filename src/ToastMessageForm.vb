@@ -55,6 +55,10 @@ Public Class ToastMessageForm
             ' Mono on Linux has no such user32 call; the toast shows all the same.
         End Try
         MyBase.Show()
+        Try
+            SetForegroundWindow(previousForegroundWindow) 'to give the focus back to the window that had it
+        Catch ex As TypeLoadException
+        End Try
     End Sub
 
 #End Region
@@ -66,7 +70,7 @@ Public Class ToastMessageForm
         MessageLabel.Text = message
         ' Bottom-right of the primary working area with a 5 pixel margin, e.g. a 1920x1040 area
         ' and 396x70 form give (1519, 965).
-        Me.Location = New System.Drawing.Point(Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width - Me.Width - 5, Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height - Me.Height - 5)
+        Me.Location = New System.Drawing.Point(Windows.Forms.Screen.PrimaryScreen.WorkingArea.Right - Me.Width - 5, Windows.Forms.Screen.PrimaryScreen.WorkingArea.Bottom - Me.Height - 5)
 
         For Each toast In openToasts
             With toast 'push up all existing toasts before adding the latest one
