@@ -192,7 +192,7 @@ Public Class TopUpForm
 
                     .Parameters.AddWithValue("@Id", _recordId)
                     .Parameters.AddWithValue("@LoanAcId", _loanAccountId)
-                    .Parameters.AddWithValue("@LoanAcName", _loanAccountId)
+                    .Parameters.AddWithValue("@LoanAcName", _loanAccountName)
                     ' Date drops the time part, so the entry is stored at midnight of the chosen
                     ' day.
                     .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
@@ -277,9 +277,9 @@ Public Class TopUpForm
 
         If Me.AmountTextBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) Then
             ' A dot at three characters from the end means two digits already follow it, so any
-            ' further digit is refused. For example, "12.34" has length 5 and its dot at index 2,
+            ' further digit typed after the dot is refused. For example, "12.34" has length 5 and its dot at index 2,
             ' giving 3.
-            If Me.AmountTextBox.Text.Length - Me.AmountTextBox.Text.IndexOf(".") = 3 Then
+            If Me.AmountTextBox.Text.Length - Me.AmountTextBox.Text.IndexOf(".") = 3 AndAlso Me.AmountTextBox.SelectionStart > Me.AmountTextBox.Text.IndexOf(".") Then
                 e.Handled = True
             End If
         End If
