@@ -76,12 +76,18 @@ Public Class UnitMasterForm
         ' close is retried and grid binding is skipped.
         If bgwLoadGridIsRunningAndNeedsResetForm Then
             'Reset the form
+            Me.Enabled = True
             Me.Close()
             bgwLoadGridIsRunningAndNeedsResetForm = False
             Return
         End If
 
         LoadingImage.Visible = False
+
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
 
         'Bind gridview
         If Dt.Rows.Count <= 0 Then
@@ -278,18 +284,25 @@ Public Class UnitMasterForm
         ' Deleted units do not count as duplicates.
         SQL = "select UnitName from UnitMaster where UnitName = @UnitName and Deleted = 0"
         Dim command As New SqlCeCommand(SQL, conn)
-        command.Parameters.AddWithValue("UnitName", UnitName)
-        Dim reader As SqlCeDataReader = command.ExecuteReader()
+        Dim reader As SqlCeDataReader = Nothing
+        Try
+            command.Parameters.AddWithValue("UnitName", UnitName)
+            reader = command.ExecuteReader()
 
-        If reader.Read() = True Then
-            reader.Close()
+            If reader.Read() = True Then
+                reader.Close()
+                conn.Close()
+                Return True
+            Else
+                reader.Close()
+                conn.Close()
+                Return False
+            End If
+        Finally
+            If reader IsNot Nothing Then reader.Dispose()
+            command.Dispose()
             conn.Close()
-            Return True
-        Else
-            reader.Close()
-            conn.Close()
-            Return False
-        End If
+        End Try
 
     End Function
 
@@ -505,10 +518,13 @@ Public Class UnitMasterForm
         End If
 
         'Dispose Objects
-        Dt = Nothing
-        Unitid = Nothing
-        sbNew = Nothing
-        sbOld = Nothing
+        ' Kept while the grid load runs, because the close is retried once it finishes.
+        If Not LoadGridWorker.IsBusy Then
+            Dt = Nothing
+            Unitid = Nothing
+            sbNew = Nothing
+            sbOld = Nothing
+        End If
 
     End Sub
 
