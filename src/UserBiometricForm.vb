@@ -346,7 +346,7 @@ Public Class UserBiometricForm
                                 sqlTransaction.Commit(CommitMode.Immediate)
 
                             Catch ex As Exception
-                                ' A failed save is rolled back, and the user sees no message. The
+                                ' A failed save is rolled back, and the user is shown a message. The
                                 ' device account stays in place without a database copy.
                                 Try
                                     sqlTransaction.Rollback()
@@ -354,6 +354,7 @@ Public Class UserBiometricForm
                                 Catch ex2 As Exception
 
                                 End Try
+                                MessageBox.Show(String.Format("Fingerprint template could not be saved in database!!" + Environment.NewLine + Environment.NewLine + "{0}", ex.Message), "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             End Try
                         End Using
                     End Using
@@ -369,7 +370,7 @@ Public Class UserBiometricForm
     Public Shared Function IsDeviceReachable(ByVal nameOrAddress As String) As Boolean
         Try
             Dim ipAddress As System.Net.IPAddress = System.Net.IPAddress.Parse(nameOrAddress)
-            Dim pingSender As System.Net.NetworkInformation.Ping = New System.Net.NetworkInformation.Ping()
+            Using pingSender As System.Net.NetworkInformation.Ping = New System.Net.NetworkInformation.Ping()
             Dim options As System.Net.NetworkInformation.PingOptions = New System.Net.NetworkInformation.PingOptions()
 
             options.DontFragment = True
@@ -384,6 +385,7 @@ Public Class UserBiometricForm
             Else
                 Return False
             End If
+            End Using
 
         Catch ex As Exception
             Return False
