@@ -252,9 +252,8 @@ Module UserRights
     End Sub
 
     ''' <summary>
-    ''' Overlays the user's stored flags on RightsTable. Actions with no stored row keep whatever
-    ''' flags they already hold. This method does not reset to the template, so loading a second
-    ''' user after a first can carry over flags.
+    ''' Overlays the user's stored flags on RightsTable. Actions with no stored row are set back to
+    ''' all False, so loading a second user after a first does not carry over flags.
     ''' </summary>
     Public Sub LoadUserRights(ByVal userId As String)
 
@@ -291,6 +290,11 @@ Module UserRights
                 RightsTable.Rows(rowIndex)("AllowAdd") = CBool(filteredRows(0)("AllowAdd"))
                 RightsTable.Rows(rowIndex)("AllowUpdate") = CBool(filteredRows(0)("AllowUpdate"))
                 RightsTable.Rows(rowIndex)("AllowDelete") = CBool(filteredRows(0)("AllowDelete"))
+            Else
+                RightsTable.Rows(rowIndex)("AllowView") = False
+                RightsTable.Rows(rowIndex)("AllowAdd") = False
+                RightsTable.Rows(rowIndex)("AllowUpdate") = False
+                RightsTable.Rows(rowIndex)("AllowDelete") = False
             End If
             rowIndex = rowIndex + 1
         Next
