@@ -79,14 +79,15 @@ Public Class WhatsAppWidgetForm
             dataStream.Write(arrJsonData, 0, arrJsonData.Length)
             dataStream.Close()
 
-            Dim _Response As System.Net.WebResponse = _Request.GetResponse()
-            dataStream = _Response.GetResponseStream()
+            Using _Response As System.Net.WebResponse = _Request.GetResponse()
+                dataStream = _Response.GetResponseStream()
 
-            Dim _reader As New System.IO.StreamReader(dataStream)
-            response_data = _reader.ReadToEnd()
-            _reader.Close()
-            dataStream.Close()
-            _Response.Close()
+                Dim _reader As New System.IO.StreamReader(dataStream)
+                response_data = _reader.ReadToEnd()
+                _reader.Close()
+                dataStream.Close()
+                _Response.Close()
+            End Using
             ' The reply must contain this marker. Otherwise str_err is set and dtdata keeps its
             ' previous table.
             If Not response_data.Contains(SignatureVerifier.FormatCode(10527950UI)) Then
@@ -114,7 +115,7 @@ Public Class WhatsAppWidgetForm
     ''' </summary>
     Private Sub DownloadWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles DownloadWorker.RunWorkerCompleted
         SyncPanel.Visible = False
-        If str_err Then
+        If str_err OrElse e.Error IsNot Nothing Then
             MessageBox.Show("It seems that there is some issue while connecting with the server!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -214,16 +215,17 @@ Public Class WhatsAppWidgetForm
             dataStream.Write(arrJsonData, 0, arrJsonData.Length)
             dataStream.Close()
 
-            Dim _Response As System.Net.WebResponse = _Request.GetResponse()
-            dataStream = _Response.GetResponseStream()
+            Using _Response As System.Net.WebResponse = _Request.GetResponse()
+                dataStream = _Response.GetResponseStream()
 
-            Dim _reader As New System.IO.StreamReader(dataStream)
-            ' The whole reply body is kept, and the completed handler checks it for the success
-            ' marker.
-            storetransid = _reader.ReadToEnd()
-            _reader.Close()
-            dataStream.Close()
-            _Response.Close()
+                Dim _reader As New System.IO.StreamReader(dataStream)
+                ' The whole reply body is kept, and the completed handler checks it for the success
+                ' marker.
+                storetransid = _reader.ReadToEnd()
+                _reader.Close()
+                dataStream.Close()
+                _Response.Close()
+            End Using
         Catch ex As Exception
             error_occured = True
         End Try
