@@ -13,7 +13,8 @@ Public Class ZplTemplateForm
     ''' </summary>
     Private Conn As SqlCeConnection = New SqlCeConnection(strConn)
     ''' <summary>
-    ''' Set only when loading finds the row. Save uses it to choose UPDATE over INSERT.
+    ''' Set when loading finds the row or a save inserts it. Save uses it to choose UPDATE over
+    ''' INSERT.
     ''' </summary>
     Private ColDataExists As Boolean = False
 
@@ -133,6 +134,7 @@ Public Class ZplTemplateForm
                     cmd.ExecuteNonQuery()
                     ' Immediate mode flushes the commit to the database file before returning.
                     tr.Commit(CommitMode.Immediate)
+                    ColDataExists = True
                     con.Close()
 
                     tr.Dispose()
