@@ -55,6 +55,8 @@ Public Class frmtablereservation
         End If
         If mins >= 45 And mins <= 59 Then
             CmbMin.SelectedItem = "00"
+            DtpDate.Value = Now.AddHours(1)
+            CmbHour.SelectedItem = DtpDate.Value.Hour.ToString("00")
         End If
         ' Modify
         If ReservationSearchForm.SelectedId <> String.Empty Then
@@ -266,7 +268,7 @@ Public Class frmtablereservation
 
             Dim insertUpdateString As String = String.Empty
             If reservationId <> String.Empty Then
-                insertUpdateString = insertUpdateString & "Update TableReservation set BookingDate = @BookingDate, BookingTime = @BookingTime, ClientName = @ClientName, PAX = @PAX, SpecialNotes = @SpecialNotes, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn "
+                insertUpdateString = insertUpdateString & "Update TableReservation set BookingDate = @BookingDate, BookingTime = @BookingTime, ClientName = @ClientName, ContactNo = @ContactNo, PAX = @PAX, SpecialNotes = @SpecialNotes, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn "
                 insertUpdateString = insertUpdateString & "where Id = @Id"
             Else
                 insertUpdateString = insertUpdateString & "INSERT INTO TableReservation (BookingDate, BookingTime, ClientName, ContactNo, PAX, SpecialNotes, Status, CreatedBy, CreatedOn) "
