@@ -102,23 +102,27 @@ Module GstinLookup
         city = String.Empty
         Dim state As String = String.Empty
         Dim pinCode As String = String.Empty
+        Dim reader As SqlCeDataReader = Nothing
         connection.Open()
-        Dim selectText As String = "Select * from VerifiedGSTINRegister where GSTIN = @GSTIN"
-        Dim selectCmd As New SqlCeCommand(selectText, connection)
-        selectCmd.Parameters.AddWithValue("GSTIN", gstin)
-        Dim reader As SqlCeDataReader = selectCmd.ExecuteReader
-        ' Only the first matching row is used. Null columns stay empty strings.
-        If reader.Read() = True Then
-            If reader("TxpType") IsNot DBNull.Value Then taxpayerType = reader("TxpType").ToString()
-            If reader("TradeName") IsNot DBNull.Value Then tradeName = reader("TradeName").ToString()
-            If reader("Address") IsNot DBNull.Value Then address = reader("Address").ToString()
-            If reader("City") IsNot DBNull.Value Then city = reader("City").ToString()
-            If reader("State") IsNot DBNull.Value Then state = reader("State").ToString()
-            If reader("PinCode") IsNot DBNull.Value Then pinCode = reader("PinCode").ToString()
-            status = "VALID"
-        End If
-        reader.Close()
-        connection.Close()
+        Try
+            Dim selectText As String = "Select * from VerifiedGSTINRegister where GSTIN = @GSTIN"
+            Dim selectCmd As New SqlCeCommand(selectText, connection)
+            selectCmd.Parameters.AddWithValue("GSTIN", gstin)
+            reader = selectCmd.ExecuteReader
+            ' Only the first matching row is used. Null columns stay empty strings.
+            If reader.Read() = True Then
+                If reader("TxpType") IsNot DBNull.Value Then taxpayerType = reader("TxpType").ToString()
+                If reader("TradeName") IsNot DBNull.Value Then tradeName = reader("TradeName").ToString()
+                If reader("Address") IsNot DBNull.Value Then address = reader("Address").ToString()
+                If reader("City") IsNot DBNull.Value Then city = reader("City").ToString()
+                If reader("State") IsNot DBNull.Value Then state = reader("State").ToString()
+                If reader("PinCode") IsNot DBNull.Value Then pinCode = reader("PinCode").ToString()
+                status = "VALID"
+            End If
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            connection.Close()
+        End Try
         ' A cache hit returns here, so only results fetched online are ever inserted below.
         If status = "VALID" Then
             ' The bound is 6, so the array holds seven elements, indexes 0 to 6.
@@ -158,16 +162,18 @@ Module GstinLookup
             ' "é" is one character but two bytes.
             Dim bodyBytes = Encoding.UTF8.GetBytes(strB.ToString)
             req.ContentLength = bodyBytes.Length
-            Dim dataStream As Stream = req.GetRequestStream
-            dataStream.Write(bodyBytes, 0, bodyBytes.Length)
-            dataStream.Close()
-            Dim res As WebResponse = req.GetResponse
-            dataStream = res.GetResponseStream
-            Dim sr As New StreamReader(dataStream)
-            Dim reply As String = sr.ReadToEnd()
-            sr.Close()
-            dataStream.Close()
-            res.Close()
+            Using dataStream As Stream = req.GetRequestStream
+                dataStream.Write(bodyBytes, 0, bodyBytes.Length)
+                dataStream.Close()
+            End Using
+            Dim reply As String = String.Empty
+            Using res As WebResponse = req.GetResponse
+                Using sr As New StreamReader(res.GetResponseStream)
+                    reply = sr.ReadToEnd()
+                    sr.Close()
+                End Using
+                res.Close()
+            End Using
             Dim results As JObject = JObject.Parse(reply)
             ' Any reply that contains the text "Success" counts as a success. A field missing from
             ' results.message makes ToString throw. That exception is swallowed, status stays
