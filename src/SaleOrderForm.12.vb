@@ -213,6 +213,7 @@ Partial Public Class SaleOrderForm
         Dim reminder As ReminderForm
         reminder = New ReminderForm
         reminder.ShowDialog()
+        reminder.Dispose()
 
     End Sub
 
@@ -559,6 +560,11 @@ Partial Public Class SaleOrderForm
                 Exit Sub
             End If
 
+            If ItemsGrid.CurrentCell Is Nothing Then
+                e.Handled = True
+                Exit Sub
+            End If
+
             '''''''''''''''''''''''''''''get current row index
             SelectedRowIndex = ItemsGrid.CurrentCell.RowIndex
 
@@ -604,6 +610,7 @@ Partial Public Class SaleOrderForm
                 Dim salePriceDialog As SalePriceForm
                 salePriceDialog = New SalePriceForm
                 salePriceDialog.ShowDialog(Me)
+                salePriceDialog.Dispose()
 
             End If
         End If
@@ -654,6 +661,7 @@ Partial Public Class SaleOrderForm
                 Dim discountDialog As DiscountCalculatorForm
                 discountDialog = New DiscountCalculatorForm
                 discountDialog.ShowDialog(Me)
+                discountDialog.Dispose()
 
             End If
         End If
