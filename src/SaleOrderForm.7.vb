@@ -161,10 +161,10 @@ Partial Class SaleOrderForm
             pDesc = pDesc.Replace("'", "''")
             Dim rx As Integer = 0
             ' Quotes in the description are doubled for the Select filter and restored before the
-            ' row is stored. A line merges only when item id, undiscounted rate and description
-            ' all match.
-            rx = ItemsTable.Rows.IndexOf(ItemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'",
-                                                 strItemID, CDec(Val(pRate)).ToString(System.Globalization.CultureInfo.InvariantCulture), pDesc)).FirstOrDefault())
+            ' row is stored. A line merges only when item id, undiscounted rate, description and
+            ' typed unit all match.
+            rx = ItemsTable.Rows.IndexOf(ItemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}' and UIUoM = '{3}'",
+                                                 strItemID, CDec(Val(pRate)).ToString(System.Globalization.CultureInfo.InvariantCulture), pDesc, pUnitUOM.Replace("'", "''"))).FirstOrDefault())
 
             If rx < 0 Then
                 pDesc = pDesc.Replace("''", "'")
