@@ -129,6 +129,40 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub SaleOrderTakesEnterOnAnEmptyItemList()
+        Dim form = Open(Of SaleOrderForm)(program.Dashboard.MenuItem41)
+        Try
+            Raise(form.ItemsGrid, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            Assert.Empty(Application.OpenForms.OfType(Of EditSaleOrderParticularsForm)())
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderKeepsLinesOfTheSameItemInTwoUnitsApart()
+        Dim units = Defaults.ShowLogo
+        Defaults.ShowLogo = True
+        Try
+            Dim item = NewProduct("SOU Item", 10)
+            Scalar("Update ProductMaster set UoM = 'BOX', SecondUnit = 'PCS', ConvFactor = 12 where ProductName = @p0", item)
+            Dim form = Open(Of SaleOrderForm)(program.Dashboard.MenuItem41)
+            For Each line In {New With {.Unit = 0, .Qty = "1"}, New With {.Unit = 1, .Qty = "6"}}
+                form.ItemTextBox.Text = item
+                Run(form, "CommitSearchText")
+                form.UomBox.SelectedIndex = line.Unit
+                form.QuantityTextBox.Text = line.Qty
+                form.SalePriceTextBox.Text = "10"
+                form.AddButton.PerformClick()
+            Next
+            Assert.Equal({"BOX 1", "PCS 6"}, form.ItemsTable.Rows.Cast(Of DataRow)().Select(Function(r) r("UIUoM").ToString() & " " & r("UIQty").ToString()))
+        Finally
+            Defaults.ShowLogo = units
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CreditNoteIsSavedAgainstAnInvoice()
         Dim invoiceNo = NewInvoice(NewProduct("CN Item", 40), 3, 40)
         Dim form = Open(Of CreditNoteForm)(program.Dashboard.MenuItem43)
