@@ -342,7 +342,7 @@ Partial Public Class CreditNoteForm
             ' A line merges with an existing row only when product, sale price and description all
             ' match. With no match, FirstOrDefault gives Nothing, IndexOf returns -1 and a new row
             ' is added.
-            rowPos = ItemsTable.Rows.IndexOf(ItemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'", productId, CDec(Val(salePrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), desc.Replace("'", "''"))).FirstOrDefault())
+            rowPos = ItemsTable.Rows.IndexOf(ItemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}' and UIUoM = '{3}'", productId, CDec(Val(salePrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), desc.Replace("'", "''"), UIUnit.Replace("'", "''"))).FirstOrDefault())
             If rowPos < 0 Then
                 ' Values are positional and must follow the ItemsTable column order.
                 ItemsTable.Rows.Add(indexNo, CInt(itemId), CInt(productId), itemName, unit, qty, CDec(salePrice), amount, stGstRte, nstGstRte, igstRte, discountPercent, desc, itemDesc, String.Empty, CDec(discAmt), CDec(Val(mrp)), String.Empty, cessRate, UIUnit, UIQty)
