@@ -239,7 +239,7 @@ Partial Public Class DebitNoteForm
             ' not part of the key, so a merged line keeps the first discount and only adds
             ' quantity and total. Quotes are doubled so the description stays a valid filter
             ' literal. No match gives Nothing, and IndexOf(Nothing) returns -1.
-            loc_ndx = _invoiceItems.Rows.IndexOf(_invoiceItems.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'", Itm_Kmpnt_Id, CDec(Val(salePrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), description.Replace("'", "''"))).FirstOrDefault)
+            loc_ndx = _invoiceItems.Rows.IndexOf(_invoiceItems.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}' and UIUoM = '{3}'", Itm_Kmpnt_Id, CDec(Val(salePrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), description.Replace("'", "''"), uiUnit.Replace("'", "''"))).FirstOrDefault)
 
             If loc_ndx < 0 Then '----: Row Not Found, Add New
 
