@@ -183,7 +183,7 @@ Partial Public Class DeliveryNoteForm
         Dim index As Integer = 0
         ' Lines are merged when ItemId, SalePrice and the typed description all match. With no
         ' match, the index is -1 and a new row is added.
-        index = _itemsTable.Rows.IndexOf(_itemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'", itemid, CDec(Val(prdPrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), prdDesc)).FirstOrDefault)
+        index = _itemsTable.Rows.IndexOf(_itemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}' and UIUoM = '{3}'", itemid, CDec(Val(prdPrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), prdDesc, uiUnit.Replace("'", "''"))).FirstOrDefault)
 
         If (index < 0) Then
             prdDesc = prdDesc.Replace("''", "'")
