@@ -326,7 +326,7 @@ Partial Public Class InvoiceForm
             ' description stay as on the existing row, and expiry is stored empty.
             If Not Defaults.ShowUnitColumn Then
                 Dim matchIndex As Integer = 0
-                matchIndex = _itemsTable.Rows.IndexOf(_itemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1}", productId, CDec(Val(salePrice)).ToString(System.Globalization.CultureInfo.InvariantCulture))).FirstOrDefault())
+                matchIndex = _itemsTable.Rows.IndexOf(_itemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and UIUoM = '{2}'", productId, CDec(Val(salePrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), uomText.Replace("'", "''"))).FirstOrDefault())
                 If matchIndex < 0 Then
                     _itemsTable.Rows.Add(rowNumber, CInt(productId), itemName, uom, qty, CDec(salePrice), totalPrice, cgstRate, sgstRate, igstRate, discountPercent, description, displayText, serialNo, CDec(finalPrice), CDec(Val(mrp)), String.Empty, cess, 0, uomText, qtyText)
                 Else
