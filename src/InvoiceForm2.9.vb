@@ -209,7 +209,7 @@ Partial Public Class InvoiceForm2
         ElseIf Not isSerialTracked Then
             If Not Defaults.ShowUnitColumn Then
                 Dim existingRowIndex As Integer = 0
-                existingRowIndex = ItemsTable.Rows.IndexOf(ItemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1}", itemId, CDec(Val(salePrice)).ToString(System.Globalization.CultureInfo.InvariantCulture))).FirstOrDefault())
+                existingRowIndex = ItemsTable.Rows.IndexOf(ItemsTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and UIUoM = '{2}'", itemId, CDec(Val(salePrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), uiUnit.Replace("'", "''"))).FirstOrDefault())
                 If existingRowIndex < 0 Then
                     ItemsTable.Rows.Add(rowNumber, CInt(itemId), itemName, unit, quantity, CDec(salePrice), totalPrice, cgstRate, sgstRate, igstRate, discountRate, description, printDescription, serialNo, CDec(finalSalePrice), CDec(Val(mrp)), String.Empty, cessRate, 0, uiUnit, uiQuantity)
                 Else
