@@ -213,7 +213,7 @@ Partial Public Class ProformaInvoiceForm
             ' A line merges only with a row that has the same ItemId, entered SalePrice and
             ' Description. FirstOrDefault yields Nothing when no row matches, and IndexOf then
             ' returns -1.
-            nRow = dtCloneTable.Rows.IndexOf(dtCloneTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'", itmId, CDec(Val(billPrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), desc)).FirstOrDefault)
+            nRow = dtCloneTable.Rows.IndexOf(dtCloneTable.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}' and UIUoM = '{3}'", itmId, CDec(Val(billPrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), desc, gMrp.Replace("'", "''"))).FirstOrDefault)
             If nRow < 0 Then
                 ' The doubling is undone before the row is stored, so the grid keeps the text as
                 ' typed. Later filters with doubled quotes still match it.
