@@ -339,7 +339,7 @@ Partial Public Class QuotationForm
             ' Select returns matching rows and FirstOrDefault yields Nothing when none match, so
             ' IndexOf gives -1 and a new line is added. Only lines with the same item id, sale
             ' price and description are merged.
-            rowIndex = dtItems.Rows.IndexOf(dtItems.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}'", productId, CDec(Val(salePrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), description)).FirstOrDefault)
+            rowIndex = dtItems.Rows.IndexOf(dtItems.Select(String.Format("ItemId = {0} and SalePrice = {1} and Description = '{2}' and UIUoM = '{3}'", productId, CDec(Val(salePrice)).ToString(System.Globalization.CultureInfo.InvariantCulture), description, uiUom.Replace("'", "''"))).FirstOrDefault)
             If rowIndex < 0 Then
                 ' The doubling is undone before storing, so the grid keeps the description as
                 ' typed.
