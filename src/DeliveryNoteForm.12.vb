@@ -304,6 +304,7 @@ Partial Public Class DeliveryNoteForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return
             End If
+            If FirstGrid.CurrentCell Is Nothing Then Return
             _rowCount = FirstGrid.CurrentCell.RowIndex
             If Not My.Forms.EditDeliveryChallanParticularsForm.Visible Then
                 My.Forms.EditDeliveryChallanParticularsForm.Show(Me)
