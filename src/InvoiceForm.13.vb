@@ -27,6 +27,7 @@ Partial Public Class InvoiceForm
 
     Private Sub OnGridKeyDown(sender As Object, e As KeyEventArgs) Handles ItemsGridView.KeyDown
         If e.KeyCode = Keys.Enter Then
+            If ItemsGridView.CurrentCell Is Nothing Then Exit Sub
             _saleId = ItemsGridView.CurrentCell.RowIndex
             If My.Forms.ItemParticularsForm.Visible = False Then
                 If BillToComboBox.SelectedItem = "Customer A/c" Then My.Forms.ItemParticularsForm._schemesEnabled = True
