@@ -118,6 +118,7 @@ Partial Public Class InvoiceForm2
     '''''''''delete key press''''''''
     Private Sub HandleGridKeyDown(sender As Object, e As KeyEventArgs) Handles ItemsGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
+            If ItemsGrid.CurrentCell Is Nothing Then Exit Sub
             _rowCount = ItemsGrid.CurrentCell.RowIndex
             If My.Forms.InvoiceParticularsEditForm.Visible = False Then
                 My.Forms.InvoiceParticularsEditForm.Show(Me)
