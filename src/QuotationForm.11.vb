@@ -547,6 +547,7 @@ Partial Public Class QuotationForm
                 Exit Sub
             End If
 
+            If DataGridView1.CurrentCell Is Nothing Then Exit Sub
             SelectedRowIndex = DataGridView1.CurrentCell.RowIndex
             If Not My.Forms.QuotationParticularsEditForm.Visible Then
 
