@@ -417,6 +417,7 @@ Partial Public Class ProformaInvoiceForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
+            If ItemsGrid.CurrentCell Is Nothing Then Exit Sub
             TransactionCount = ItemsGrid.CurrentCell.RowIndex
             If My.Forms.ProformaParticularForm.Visible = False Then
                 Call My.Forms.ProformaParticularForm.Show(Me)
