@@ -330,13 +330,14 @@ Partial Public Class PurchaseOrderForm
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return
             End If
+            If ItemsGrid2.CurrentCell Is Nothing Then Return
             SelectedRowIndex = ItemsGrid2.CurrentCell.RowIndex
             Dim editForm As New EditPurchaseParticularsForm
             editForm.ShowDialog()
             e.Handled = True
         ElseIf e.KeyCode = Keys.Delete Then
             ' Delete goes through the menu item so keyboard and menu deletes follow one path.
-            If ItemsGrid2.CurrentCell.RowIndex >= 0 Then
+            If ItemsGrid2.CurrentCell IsNot Nothing AndAlso ItemsGrid2.CurrentCell.RowIndex >= 0 Then
                 SelectedRowIndex = ItemsGrid2.CurrentCell.RowIndex
                 DeleteMenuItem2.PerformClick()
             End If
