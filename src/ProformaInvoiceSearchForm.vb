@@ -302,7 +302,7 @@ Public Class ProformaInvoiceSearchForm
 
             Else
 
-                ConvertMenuItem.Visible = True
+                ConvertMenuItem.Visible = (DashboardForm.BusinessType <> "Point of Sale")
                 MarkClosedMenuItem.Visible = True
             End If
 
