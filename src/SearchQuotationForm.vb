@@ -330,10 +330,10 @@ Public Class SearchQuotationForm
                 ConvertProformaMenuItem.Visible = False
                 MarkClosedMenuItem.Visible = False
             Else
-                ' This also shows the invoice item that Load hid for Point of Sale. Only
-                ' Restaurant is hidden again below, and the invoice convert handler acts only for
-                ' General and Professional.
-                ConvertInvoiceMenuItem.Visible = True
+                ' The invoice item stays hidden for Point of Sale, as Load hid it. Restaurant is
+                ' hidden again below, and the invoice convert handler acts only for General and
+                ' Professional.
+                ConvertInvoiceMenuItem.Visible = (DashboardForm.BusinessType <> "Point of Sale")
                 ConvertProformaMenuItem.Visible = True
                 MarkClosedMenuItem.Visible = True
             End If
