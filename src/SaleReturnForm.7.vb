@@ -970,7 +970,7 @@ Partial Public Class SaleReturnForm
                         .Parameters.AddWithValue("@Discount", rdisc)
                         .Parameters.AddWithValue("@Amount", ramt)
                         .Parameters.AddWithValue("@CGSTRate", rcgtxrt)
-                        .Parameters.AddWithValue("@SGSTRate", rcgtxrt)
+                        .Parameters.AddWithValue("@SGSTRate", rsgtxrt)
                         .Parameters.AddWithValue("@IGSTRate", ritgtxrt)
                         .Parameters.AddWithValue("@CessRate", ces)
 
@@ -1063,7 +1063,7 @@ Partial Public Class SaleReturnForm
                         .Parameters.AddWithValue("@Discount", rdisc)
                         .Parameters.AddWithValue("@Amount", ramt)
                         .Parameters.AddWithValue("@CGSTRate", rcgtxrt)
-                        .Parameters.AddWithValue("@SGSTRate", rcgtxrt)
+                        .Parameters.AddWithValue("@SGSTRate", rsgtxrt)
                         .Parameters.AddWithValue("@IGSTRate", ritgtxrt)
                         .Parameters.AddWithValue("@Description", rdesp)
                         .Parameters.AddWithValue("@HSN", rhsn)
@@ -2218,9 +2218,9 @@ Partial Public Class SaleReturnForm
 
             strsq = String.Empty
 
-            ' Any tax-collected row held under this docid with type 'CREDIT NOTE' is cleared
+            ' Any tax-collected row held under this docid with type 'SALE RETURN' is cleared
             ' before the row below is written.
-            strsq += "Delete from TCSRegister where TranId = @Id and TranType = 'CREDIT NOTE'"
+            strsq += "Delete from TCSRegister where TranId = @Id and TranType = 'SALE RETURN'"
             Using sqlComm As New SqlCeCommand
                 With sqlComm
                     .Transaction = sqlTran
