@@ -36,6 +36,9 @@ Public Class SearchSaleReturnsForm
     'Export restricted in this edition
     Dim IsExportRestricted As Boolean = False
 
+    'Set when the last DeleteFunction call committed
+    Private LastDeleteSucceeded As Boolean = False
+
 #End Region
 
 #Region "Form Load"
@@ -134,8 +137,8 @@ Public Class SearchSaleReturnsForm
             End Select
             ' The OR list sits inside the parenthesis opened by each branch above, so the Deleted,
             ' date and type conditions still apply to every keyword match. This query sorts
-            ' TranDate ascending, while the query without a keyword sorts it descending.
-            SQL_SelectSalesReturns &= "SR.InvoiceNo like @SearchWord or SR.ClientName like @SearchWord or SR.MobileNo like @SearchWord or SR.ReturnNo like @SearchWord or SP.ItemName like @SearchWord or SP.Description like @SearchWord or SR.Remarks like @SearchWord) Order By SR.TranDate, SR.Id Desc"
+            ' TranDate descending, like the query without a keyword.
+            SQL_SelectSalesReturns &= "SR.InvoiceNo like @SearchWord or SR.ClientName like @SearchWord or SR.MobileNo like @SearchWord or SR.ReturnNo like @SearchWord or SP.ItemName like @SearchWord or SP.Description like @SearchWord or SR.Remarks like @SearchWord) Order By SR.TranDate Desc, SR.Id Desc"
         End If
 
         'Execute the query
@@ -181,12 +184,18 @@ Public Class SearchSaleReturnsForm
 
         'Check CloseMe flag, If it is true Close this form
         If IsFormBusyInClosing = True Then
+            Me.Enabled = True
             Me.Close()
             IsFormBusyInClosing = False
         Else
 
             'Load data in form
             LoadingPicture.Visible = False
+            If e.Error IsNot Nothing Then
+                AddHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             'Load data in grid
             ReturnsGrid.DataSource = dt_Searched_SalesReturns
             ReturnsGrid.ClearSelection()
@@ -331,8 +340,10 @@ Public Class SearchSaleReturnsForm
 #Region "Form Closing"
     'Memory clean up
     Private Sub SearchSaleReturnsForm_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
-        dt_Searched_SalesReturns = Nothing
-        MyBase.Dispose()
+        If LoadWorker.IsBusy = False And SearchWorker.IsBusy = False Then
+            dt_Searched_SalesReturns = Nothing
+            MyBase.Dispose()
+        End If
     End Sub
 
     'Open sale return
@@ -469,6 +480,7 @@ Public Class SearchSaleReturnsForm
 
     'Delete Sale Return 
     Private Sub DeleteFunction(ByVal ReturnId As String, ByVal SupplierName As String, ByVal IsForceDelete As Boolean)
+        LastDeleteSucceeded = False
         'Check user permissions
         If UserRights.IsAllowed("sale_return", "Delete") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -496,6 +508,9 @@ Public Class SearchSaleReturnsForm
                 Dim PaymentRegisterId As String = String.Empty
 
                 'Open Database Connection
+                If Connection.State <> ConnectionState.Closed Then
+                    Connection.Close()
+                End If
                 Connection.Open()
 
                 'Code to begin the trasaction
@@ -834,6 +849,7 @@ Public Class SearchSaleReturnsForm
 
                 'Code to commit this update to orignal database
                 dbTrans.Commit(CommitMode.Immediate)
+                LastDeleteSucceeded = True
 
                 'Closing Connection
                 If Connection.State = ConnectionState.Open Then
@@ -987,7 +1003,9 @@ Public Class SearchSaleReturnsForm
                     If Convert.ToBoolean(row.Cells(0).Value) = True Then
                         ReturnId = row.Cells(12).Value.ToString
                         DeleteFunction(ReturnId, row.Cells(6).Value.ToString, False)
-                        selectedCount = selectedCount + 1
+                        If LastDeleteSucceeded = True Then
+                            selectedCount = selectedCount + 1
+                        End If
                     End If
                 Next
                 If selectedCount > 0 Then
