@@ -373,6 +373,7 @@ Partial Public Class SaleReturnForm
         _sgstTotal = 0
         _cessTotal = 0
         _discountAmount = 0
+        _roundOff = 0
 
         SummaryTable.Clear()
         _subTotal = 0
