@@ -622,8 +622,8 @@ aftersequence:
                     e.Handled = True
                 End If
 
-                If QuantityTextBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) Then
-                    ' Allows at most three digits after the point, wherever the caret is. For
+                If QuantityTextBox.Text.Contains(".") AndAlso Char.IsNumber(e.KeyChar) AndAlso QuantityTextBox.SelectionLength = 0 AndAlso QuantityTextBox.SelectionStart > QuantityTextBox.Text.IndexOf(".") Then
+                    ' Allows at most three digits after the point, when typed after it. For
                     ' example, "12.345" has length 6 and the point at index 2, giving 4, so a
                     ' further digit is refused.
                     If QuantityTextBox.Text.Length - QuantityTextBox.Text.IndexOf(".") = 4 Then
