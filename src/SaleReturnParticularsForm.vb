@@ -537,8 +537,9 @@ Public Class SaleReturnParticularsForm
         Dim cessRate As String = Trim(CessComboBox.Text)
         Dim uiUom As String = Trim(UomComboBox.Text)
         Dim uiQty As String = Trim(QtyTextBox.Text)
-        ' Quantity and price must be non-zero, so a zero value fails here just like an empty one.
-        If ProductComboBox.SelectedIndex <= 0 OrElse uom = "" OrElse qty = "" OrElse salePrice = "" OrElse totalPrice = "" OrElse Val(salePrice) = 0 OrElse Val(qty) = 0 Then
+        ' Quantity and price must be above zero, so a zero or negative value fails here just like an
+        ' empty one.
+        If ProductComboBox.SelectedIndex <= 0 OrElse uom = "" OrElse qty = "" OrElse salePrice = "" OrElse totalPrice = "" OrElse Val(salePrice) <= 0 OrElse Val(qty) <= 0 Then
             If uom = "" Then
                 UomErrorIcon.Visible = True
             Else
