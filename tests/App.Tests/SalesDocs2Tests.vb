@@ -279,6 +279,24 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub SaleReturnRefusesTheSameLineAddedAgainPastTheQuantitySold()
+        Dim invoiceNo = NewInvoice(NewProduct("SRA Item", 25), 3, 25)
+        Dim form = Open(Of SaleReturnForm)(program.Dashboard.MenuItem47)
+        Try
+            Using dlg As New Dialogs("Yes")
+                AddReturnLine(form.InvoiceNoComboBox, invoiceNo, form.ProductNameComboBox, form.QuantityTextBox, form.AddButton, "2")
+                form.ProductNameComboBox.SelectedIndex = 1
+                form.QuantityTextBox.Text = "2"
+                form.AddButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(s) s.Contains("less than sold quantity"))
+            End Using
+            Assert.Equal("2", form.ItemsTable.Rows.Cast(Of DataRow)().Single()("Qty").ToString())
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SaleReturnsAreFoundPrintedExportedAndDeleted()
         Dim invoiceNo = NewInvoice(NewProduct("SRS Item", 25), 3, 25)
         Dim note = Open(Of SaleReturnForm)(program.Dashboard.MenuItem47)
