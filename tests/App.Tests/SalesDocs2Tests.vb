@@ -321,6 +321,32 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub SaleReturnSavedAgainKeepsTheTaxCollectedOfACreditNoteWithItsId()
+        Dim invoiceNo = NewInvoice(NewProduct("SRT Item", 25), 3, 25)
+        Dim note = Open(Of SaleReturnForm)(program.Dashboard.MenuItem47)
+        Using New Dialogs("Yes")
+            AddReturnLine(note.InvoiceNoComboBox, invoiceNo, note.ProductNameComboBox, note.QuantityTextBox, note.AddButton)
+            note.SaveButton.PerformClick()
+        End Using
+        Dim id = Scalar("Select Id from SaleReturns where InvoiceNo = @p0", invoiceNo).ToString()
+        Scalar("Insert into TCSRegister (TranDate, DocumentNo, TranType, TotalValue, TotalTaxCollected, TranId) values (@p0, 'CN-1', 'CREDIT NOTE', 100, 1, @p1)", Now.Date, id)
+        Dim search = Open(Of SearchSaleReturnsForm)(program.Dashboard.MenuItem48)
+        Try
+            Find(search, search.KeywordTextBox, invoiceNo, search.SearchButton, search.LoadWorker, search.ReturnsGrid, search.GridContextMenu, "ReturnsGrid_CellClick")
+            search.DetailsMenuItem.PerformClick()
+            Dialogs.Pump(100)
+            Using New Dialogs("Yes")
+                Application.OpenForms.OfType(Of SaleReturnForm)().Single().SaveButton.PerformClick()
+            End Using
+            WaitFor(Function() Not search.LoadWorker.IsBusy)
+            Assert.NotNull(Scalar("Select UpdatedOn from SaleReturns where Id = @p0", id))
+            Assert.Equal(1, CInt(Scalar("Select count(*) from TCSRegister where TranId = @p0 and TranType = 'CREDIT NOTE'", id)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DiscountSchemeIsSavedAndItemsPutInAndTakenOut()
         Dim item = NewProduct("DS Item", 80)
         Dim scheme = "Scheme " & item
