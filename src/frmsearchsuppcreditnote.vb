@@ -18,6 +18,7 @@ Public Class frmsearchsuppcreditnote
     Dim todateDb As Date
     Dim excelValidLicense As Boolean = False
     Dim selectAllEvent As Boolean = False
+    Dim lastDeleteOk As Boolean = False
 
     Private Sub frmsearchsalereturn_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Icon = System.Drawing.Icon.ExtractAssociatedIcon(System.Windows.Forms.Application.ExecutablePath)
@@ -143,6 +144,11 @@ Public Class frmsearchsuppcreditnote
         End If
 
         ImageLoading.Visible = False
+        If e.Error IsNot Nothing Then
+            AddHandler chkselect.CheckedChanged, AddressOf chkselect_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ' Column 11 uses the "c" format. The en-IN culture groups digits Indian style, for example
         ' 123456.5 shows as 1,23,456.50.
         DataGridView1.Columns(11).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
@@ -192,6 +198,7 @@ Public Class frmsearchsuppcreditnote
             searchtype = CType(cmbfilter.SelectedItem, String)
             RemoveHandler chkselect.CheckedChanged, AddressOf chkselect_CheckedChanged
             chkselect.Checked = False
+            selectAllEvent = False
 
             ' Time of day is dropped so the range starts at midnight.
             fromdateDb = dtpfrom.Value.Date
@@ -314,6 +321,7 @@ Public Class frmsearchsuppcreditnote
     End Sub
 
     Private Sub delete_user(ByVal wid As String, ByVal wkey As String, ByVal wshowmsg As Boolean)
+        lastDeleteOk = False
         'Check user permission
         If Not UserRights.IsAllowed("purchase_credit_note", "Delete") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -335,6 +343,7 @@ Public Class frmsearchsuppcreditnote
 
             sql = String.Empty
             sql = "Select NoteNo from SuppCrDrNotes where ID = @Id"
+            Try
             Using cmd As New SqlCeCommand
                 With cmd
                     .Transaction = sqlTrans
@@ -349,6 +358,17 @@ Public Class frmsearchsuppcreditnote
                     End If
                 End Using
             End Using
+            Catch ex As Exception
+                Try
+                    sqlTrans.Rollback()
+                Catch
+                End Try
+                If Scon.State = ConnectionState.Open Then
+                    Scon.Close()
+                End If
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
 
 
             ' The note header, particulars, subtotals, AccountRegister entries and TCSRegister
@@ -368,6 +388,9 @@ Public Class frmsearchsuppcreditnote
                         Try
                             sqlTrans.Rollback()
                         Catch ex1 As Exception
+                            If Scon.State = ConnectionState.Open Then
+                                Scon.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "CR Delete RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -396,6 +419,9 @@ Public Class frmsearchsuppcreditnote
                         Try
                             sqlTrans.Rollback()
                         Catch ex1 As Exception
+                            If Scon.State = ConnectionState.Open Then
+                                Scon.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "CR Delete 2 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -424,6 +450,9 @@ Public Class frmsearchsuppcreditnote
                         Try
                             sqlTrans.Rollback()
                         Catch ex1 As Exception
+                            If Scon.State = ConnectionState.Open Then
+                                Scon.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "CR Delete 3 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -455,6 +484,9 @@ Public Class frmsearchsuppcreditnote
                         Try
                             sqlTrans.Rollback()
                         Catch ex1 As Exception
+                            If Scon.State = ConnectionState.Open Then
+                                Scon.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "CR Delete 5 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -483,6 +515,9 @@ Public Class frmsearchsuppcreditnote
                         Try
                             sqlTrans.Rollback()
                         Catch ex1 As Exception
+                            If Scon.State = ConnectionState.Open Then
+                                Scon.Close()
+                            End If
                             DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Cr Delete 8 RB")
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -500,6 +535,7 @@ Public Class frmsearchsuppcreditnote
             ' CommitMode.Immediate makes SQL Server Compact flush the commit to disk before
             ' returning.
             sqlTrans.Commit(CommitMode.Immediate)
+            lastDeleteOk = True
 
             If Scon.State = ConnectionState.Open Then
                 Scon.Close()
@@ -696,7 +732,7 @@ Public Class frmsearchsuppcreditnote
                         'row is selected perform deleting here
                         eid = row.Cells(12).Value.ToString
                         delete_user(eid, row.Cells(6).Value.ToString, False)
-                        deletecount = deletecount + 1
+                        If lastDeleteOk Then deletecount = deletecount + 1
                     End If
                 Next
                 If deletecount > 0 Then
