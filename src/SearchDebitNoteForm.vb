@@ -146,12 +146,19 @@ Public Class SearchDebitNoteForm
         ' instead of binding the results. DoWork never checks CancellationPending, so the close
         ' waits for the query to end.
         If (IsClosing = True) Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             IsClosing = False
             Exit Sub
         End If
 
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            AddHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
+            MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         NotesGrid.DataSource = RetSaleReturn
         NotesGrid.ClearSelection()
 
@@ -195,6 +202,7 @@ Public Class SearchDebitNoteForm
             ' RunWorkerCompleted attaches it again.
             RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
             SelectAllCheckBox.Checked = False
+            IsSelectedAllWorking = False
             ' Date drops the time part, so both bounds are midnight.
             FromDate = FromDatePicker.Value.Date
             ToDate = ToDatePicker.Value.Date
@@ -273,6 +281,9 @@ Public Class SearchDebitNoteForm
     End Sub
 
     Private Sub SearchDebitNoteForm_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If (LoadGridWorker.IsBusy = True) Or (SearchWorker.IsBusy = True) Then
+            Exit Sub
+        End If
         RetSaleReturn = Nothing
         MyBase.Dispose()
     End Sub
