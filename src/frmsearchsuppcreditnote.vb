@@ -286,6 +286,7 @@ Public Class frmsearchsuppcreditnote
     End Sub
 
     Private Sub frmsearchsalereturn_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
+        If BackgroundLoadGrid.IsBusy Then Exit Sub
         dt = Nothing
         Me.Dispose()
     End Sub
