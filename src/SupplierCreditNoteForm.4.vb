@@ -16,10 +16,10 @@ Partial Public Class SupplierCreditNoteForm
                 End If
                 If QuantityTextBox.Text.Contains(".") = True Then
                     If Char.IsNumber(e.KeyChar) = True Then
-                        ' With decimal quantities on, a digit is refused once three digits follow
-                        ' the point, wherever the caret is. For example, "2.125" has length 5 and
-                        ' the point at index 1, and 5 - 1 = 4.
-                        If QuantityTextBox.Text.Length - QuantityTextBox.Text.IndexOf(".") = 4 Then
+                        ' With decimal quantities on, a digit typed after the point is refused once
+                        ' three digits follow it. For example, "2.125" has length 5 and the point
+                        ' at index 1, and 5 - 1 = 4.
+                        If QuantityTextBox.Text.Length - QuantityTextBox.Text.IndexOf(".") = 4 AndAlso QuantityTextBox.SelectionLength = 0 AndAlso QuantityTextBox.SelectionStart > QuantityTextBox.Text.IndexOf(".") Then
                             e.Handled = True
                         End If
                     End If
