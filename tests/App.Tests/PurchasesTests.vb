@@ -358,6 +358,34 @@ Public Class PurchasesTests
         End Try
     End Sub
 
+    ' PUR-09
+    <Fact>
+    Public Sub SupplierCreditNoteTakesNoGstinFromTheSupplierPickedBefore()
+        Dim first = Unique("Supplier"), second = Unique("Supplier"), item = Unique("Item")
+        Try
+            Scalar("Update SupplierRegister set Gstin = '27ABCDE1234F1Z5' where Id = @p0", NewSupplier(first))
+            Scalar("Insert into SupplierRegister (CompanyName, City, State, TaxState, ContactNo, Status, Deleted) values (@p0, 'Pune', 'Maharashtra', 'Maharashtra', '9876543210', 'ACTIVE', 0)", second)
+            NewProduct(item, 20D)
+            Dim list = DirectCast(Open(program.Dashboard.TwentyFirstMenuItem2), frmsearchsuppcreditnote)
+            Dim note = DirectCast(Opened(Sub() list.btnadd.PerformClick()), SupplierCreditNoteForm)
+            note.VendorComboBox.SelectedIndex = note.VendorComboBox.FindStringExact(first)
+            note.VendorComboBox.SelectedIndex = note.VendorComboBox.FindStringExact(second)
+            note.StateComboBox.Text = "Maharashtra"
+            note.ItemTextBox.Text = item
+            note.UomComboBox.Text = "Nos"
+            note.QuantityTextBox.Text = "1"
+            note.PurchasePriceTextBox.Text = "20"
+            note.TotalPriceTextBox.Text = "20"
+            note.AddButton.PerformClick()
+            Using New Dialogs("Yes")
+                note.SaveButton.PerformClick()
+            End Using
+            Assert.Equal(CObj(""), Scalar("Select Coalesce(GSTIN, '') from SuppCrDrNotes where TranType = 'CREDIT NOTE' and SupplierName = @p0", second))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
     ' PUR-12
     <Fact>
     Public Sub ManageSuppliersExportsAndDeletesASupplier()
@@ -371,6 +399,24 @@ Public Class PurchasesTests
                 list.DeleteToolStripMenuItem.PerformClick()
             End Using
             Assert.Equal(True, CBool(Scalar("Select Deleted from SupplierRegister where Id = @p0", id)))
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    ' PUR-12
+    <Fact>
+    Public Sub ManageSuppliersSelectAllTicksEveryRowAgainAfterANewSearch()
+        Try
+            NewSupplier(Unique("Supplier"))
+            Dim list = DirectCast(Open(program.Dashboard.SixthMenuItem2), SupplierSearchForm)
+            Dialogs.Pump(1000)
+            list._chkselect.Checked = True
+            list._btnsearch.PerformClick()
+            Dialogs.Pump(1000)
+            list._chkselect.Checked = True
+            Assert.True(list._chkselect.Checked)
+            Assert.All(list.DataGridView1.Rows.Cast(Of DataGridViewRow)(), Sub(r) Assert.True(CBool(r.Cells(0).Value)))
         Finally
             CloseForms()
         End Try
