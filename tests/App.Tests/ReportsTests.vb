@@ -271,6 +271,28 @@ Public Class ReportsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SupplierPaymentHistoryComparesWithTheDaysBeforeItsStartDate()
+        Dim name = "Paid " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Scalar("Insert into SupplierRegister (CompanyName, TaxState, Status, Deleted) values (@p0, 'Delhi', 'ACTIVE', 0)", name)
+        Dim id = CStr(Scalar("Select Id from SupplierRegister where CompanyName = @p0", name))
+        For Each pay In {({New Date(2003, 3, 5), 100D}), ({New Date(2003, 3, 10), 100D}), ({New Date(2003, 3, 12), 200D})}
+            Scalar("Insert into PaymentRegister (TranDate, Amount, PaymentMode, AccountType, AccountId, Deleted) values (@p0, @p1, 'Cash', 'SUPPLIER', @p2, 0)", pay(0), pay(1), id)
+        Next
+        Dim form = Open(Of SupplierPaymentHistoryForm)(program.Dashboard.PaymentHistoryMenuItem)
+        Try
+            Idle(form)
+            form.ClientTextBox.Text = name
+            form.FromPicker.Value = New Date(2003, 3, 10)
+            form.UpToPicker.Value = New Date(2003, 3, 15)
+            Click(form.SearchButton)
+            Idle(form)
+            Assert.StartsWith("Your payments outflow increased by 200", form.QuickInfo2Label.Text)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     ''' <summary>A saved walk-in invoice of today, as the invoice form stores one; gives its number.</summary>
     Private Shared Function NewInvoice(amount As Decimal, Optional type As String = "Non GST") As String
         Dim no = "RI-" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
