@@ -708,11 +708,11 @@ Partial Public Class PaymentOutReportForm
                 For Each previousQuery As String In previousQueries
                 Using con As SqlCeConnection = New SqlCeConnection(connectionString)
                     Using cmd As SqlCeCommand = New SqlCeCommand(previousQuery, con)
-                        ' The previous window has the same length and ends on fromDate itself. For
-                        ' example, from the 1st to the 8th gives dayCount 7, so this query covers
-                        ' the 24th or 25th of the month before through the 1st.
-                        cmd.Parameters.AddWithValue("FromDate", fromDate.AddDays(-dayCount))
-                        cmd.Parameters.AddWithValue("ToDate", fromDate)
+                        ' The previous window has the same length and ends the day before fromDate.
+                        ' For example, from the 1st to the 8th gives dayCount 7, so this query
+                        ' covers the 8 days up to the last day of the month before.
+                        cmd.Parameters.AddWithValue("FromDate", fromDate.AddDays(-dayCount - 1))
+                        cmd.Parameters.AddWithValue("ToDate", fromDate.AddDays(-1))
                         con.Open()
                         Using reader As SqlCeDataReader = cmd.ExecuteReader
                             If reader.Read Then
