@@ -513,9 +513,8 @@ Public Class ClientPaymentHistoryForm
         If DateCompare <= 0 Then
             PercentIncDecAmount = 0
         Else
-            ' The previous period has the same length and ends on datefrom. For 8th to 15th the
-            ' difference is 7, so it spans the 1st to the 8th; datefrom is counted in both
-            ' periods.
+            ' The previous period has the same length and ends the day before datefrom. For 8th to
+            ' 15th the difference is 7, so it spans the 8 days up to the 7th.
             Dim sqlstring As String = "SELECT SUM(Amount) AS Expr1 from PaymentRegister WHERE AccountType = 'CLIENT' and Deleted = 0 and TranDate >= @FromDate and TranDate <= @ToDate and ReturnTranId IS NULL "
 
             If SearchCondition = String.Empty Then
@@ -531,8 +530,8 @@ Public Class ClientPaymentHistoryForm
                     command.Parameters.AddWithValue("ContactNo", "%" + SearchContactValue + "%")
                     command.Parameters.AddWithValue("Remarks", "%" + SearchRemarksValue + "%")
                     command.Parameters.AddWithValue("PayMode", "%" + SearchPayModeValue + "%")
-                    command.Parameters.AddWithValue("FromDate", datefrom.AddDays(DateCompare * (-1)))
-                    command.Parameters.AddWithValue("ToDate", datefrom)
+                    command.Parameters.AddWithValue("FromDate", datefrom.AddDays((DateCompare + 1) * (-1)))
+                    command.Parameters.AddWithValue("ToDate", datefrom.AddDays(-1))
 
                     connectioncomparison.Open()
 
