@@ -516,9 +516,9 @@ Public Class PaymentReceivedReportForm
         ' Example: total 10,000, cash 4,000, bank 3,500 gives others 2,500.
         payamountothers = payamount - payamountcash - payamountbank
 
-        ' The previous period has the same length and ends on the search start day, so that day is
-        ' counted in both periods. Example: 01-Mar to 08-Mar gives daysdiff 7, compared with
-        ' 22-Feb to 01-Mar. A single-day or reversed range (daysdiff 0 or less) skips the
+        ' The previous period has the same length and ends the day before the search start day.
+        ' Example: 01-Mar to 08-Mar gives daysdiff 7, compared with the 8 days up to the last day
+        ' of February. A single-day or reversed range (daysdiff 0 or less) skips the
         ' comparison and leaves payamountold at 0.
         Dim daysdiff As Integer = DateDiff(DateInterval.Day, SearchFromDate, SearchToDate)
         payamountold = 0
@@ -543,8 +543,8 @@ Public Class PaymentReceivedReportForm
                         .Parameters.AddWithValue("Remarks", ("%" & Narration & "%"))
                         .Parameters.AddWithValue("PayMode", ("%" & PaymentMode & "%"))
 
-                        .Parameters.AddWithValue("FromDate", SearchFromDate.AddDays(daysdiff * -1))
-                        .Parameters.AddWithValue("ToDate", SearchFromDate)
+                        .Parameters.AddWithValue("FromDate", SearchFromDate.AddDays((daysdiff + 1) * -1))
+                        .Parameters.AddWithValue("ToDate", SearchFromDate.AddDays(-1))
                     End With
 
                     connection.Open()
