@@ -337,8 +337,8 @@ Public Class ExpenseReportForm
                     Cmd.Parameters.AddWithValue("PaidBy", "%" & searchexpensepaidby & "%")
                     Cmd.Parameters.AddWithValue("PayMode", "%" & searchexpensepaidmode & "%")
 
-                    Cmd.Parameters.AddWithValue("FromDate", searcheffectivefrom.AddDays(searcheffectivedayscount * -1))
-                    Cmd.Parameters.AddWithValue("ToDate", searcheffectivefrom)
+                    Cmd.Parameters.AddWithValue("FromDate", searcheffectivefrom.AddDays((searcheffectivedayscount + 1) * -1))
+                    Cmd.Parameters.AddWithValue("ToDate", searcheffectivefrom.AddDays(-1))
                     con.Open()
                     Using reader As SqlCeDataReader = Cmd.ExecuteReader()
                         If reader.Read Then
