@@ -377,7 +377,9 @@ Partial Public Class SupplierCreditNoteForm
         Dim catselect As String = "select UoM, PurchasePrice, CessRate, IGSTRate from ProductMaster where ProductName = @Name and Deleted = 0 and Status = 1"
         Dim sda As New SqlCeCommand(catselect, Connection)
         sda.Parameters.AddWithValue("Name", name)
-        Dim reader As SqlCeDataReader = sda.ExecuteReader
+        Dim reader As SqlCeDataReader = Nothing
+        Try
+        reader = sda.ExecuteReader
         If reader.Read Then
             If Not reader("UoM") Is DBNull.Value Then
                 UomComboBox.Text = reader("UoM").ToString
@@ -437,9 +439,11 @@ Partial Public Class SupplierCreditNoteForm
             ItemTaxComboBox.Text = ""
             ProductDiscTextBox.Text = ""
         End If
-
-        reader.Close()
-        Connection.Close()
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            sda.Dispose()
+            Connection.Close()
+        End Try
     End Sub
 
     ''' <summary>
