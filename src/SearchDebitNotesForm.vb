@@ -209,6 +209,7 @@ Public Class SearchDebitNotesForm
             ' ToggleSelectAll over rows that are about to be replaced.
             RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
             SelectAllCheckBox.Checked = False
+            selectallmark = False
             ' Only the date parts are kept, so a time of day left in a picker cannot move the
             ' range boundaries.
             dtfrom = FromDatePicker.Value.Date : dtto = ToDatePicker.Value.Date
