@@ -287,6 +287,7 @@ Public Class SearchDebitNotesForm
         KeywordTextBox.Focus()
     End Sub
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        If BackgroundLoadGrid.IsBusy Then Exit Sub
         ''' --- release memory ---
         tstbl = Nothing
         MyBase.Dispose()
