@@ -157,6 +157,11 @@ Public Class SearchDebitNotesForm
         Else
 
             LoadingImage.Visible = False
+            If e.Error IsNot Nothing Then
+                AddHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
 
             ' Formats the amount column with Indian digit grouping, for example 123456.5 shows as
             ' 1,23,456.50.
