@@ -124,8 +124,8 @@ Partial Public Class SupplierCreditNoteForm
                     cmd.Transaction = tran
                     cmd.Connection = Connection
                     cmd.CommandType = CommandType.Text
-                    ' Only the first AppSettings row is read. If there is no row, or both columns
-                    ' are NULL, the transaction is rolled back and the save stops.
+                    ' Only the first AppSettings row is read. If there is no row, or either column
+                    ' is NULL, the transaction is rolled back and the save stops.
                     cmd.CommandText = "Select SuppCRSeq, SuppCRIDFormat, ResetSuppCRSeqMonthly, SuppCRIDResetDate from AppSettings"
                     Using reader As SqlCeDataReader = cmd.ExecuteReader
                         If reader.Read Then
