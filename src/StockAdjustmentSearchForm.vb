@@ -94,6 +94,7 @@ Public Class StockAdjustmentSearchForm
         ' FormClosing sets backgroundflag and cancels the close while a worker runs. The close is
         ' retried here once the query has finished.
         If backgroundflag = True Then
+            Me.Enabled = True
             Me.Close()
             backgroundflag = False
             Exit Sub
@@ -152,6 +153,7 @@ Public Class StockAdjustmentSearchForm
             ' RunWorkerCompleted attaches it again, keeping a single subscription.
             RemoveHandler SelectAllCheck.CheckedChanged, AddressOf chkselect_CheckedChanged
             SelectAllCheck.Checked = False
+            numberchecked = False
             ' Both bounds are cut to midnight, and DoWork compares TranDate against them
             ' inclusively.
             fromdate = DateFromPicker.Value.Date
@@ -242,6 +244,7 @@ Public Class StockAdjustmentSearchForm
     End Sub
 
     Private Sub Form_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If LoadGridWorker.IsBusy = True Or SearchWorker.IsBusy = True Then Exit Sub
         dtsearchproduct = Nothing
         MyBase.Dispose()
     End Sub
@@ -309,6 +312,8 @@ Public Class StockAdjustmentSearchForm
         ' The serial update below is keyed by StockTrackerId, so a record with no tracker id, or
         ' an id that matches no row, stops here before anything is written.
         If stocktrackerid = String.Empty OrElse stockadjustid = String.Empty Then
+            mytransaction.Rollback()
+            If con.State = ConnectionState.Open Then con.Close()
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -332,6 +337,7 @@ Public Class StockAdjustmentSearchForm
                             mytransaction.Rollback()
                         Catch ex2 As Exception
                             DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Stock Adjustment Delete 1 RB")
+                            If con.State = ConnectionState.Open Then con.Close()
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
@@ -366,6 +372,7 @@ Public Class StockAdjustmentSearchForm
                             mytransaction.Rollback()
                         Catch ex2 As Exception
                             DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Stock Adjustment Delete 2 RB")
+                            If con.State = ConnectionState.Open Then con.Close()
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
@@ -397,6 +404,7 @@ Public Class StockAdjustmentSearchForm
                             mytransaction.Rollback()
                         Catch ex2 As Exception
                             DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Stock Adj Delete 3 RB")
+                            If con.State = ConnectionState.Open Then con.Close()
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
