@@ -711,6 +711,7 @@ Public Class StockAvailabilityForm
 
             End If
         Catch ex As Exception
+            report.Dispose()
             Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -737,7 +738,7 @@ Public Class StockAvailabilityForm
 
         If MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
             Try
-                Dim excel As New ExcelPackage()
+                Using excel As New ExcelPackage()
                 Dim workSheet = excel.Workbook.Worksheets.Add("Current Stock")
                 workSheet.Cells("A1").LoadFromDataTable(dsrepttable, True)
                 workSheet.Cells.Style.Font.SetFromFont(New Font("Calibri", 11))
@@ -790,6 +791,7 @@ Public Class StockAvailabilityForm
                     Process.Start(svfile1.FileName)
                 End If
                 Cursor = Cursors.Default
+                End Using
             Catch ex As Exception
                 Cursor = Cursors.Default
                 MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -803,7 +805,7 @@ Public Class StockAvailabilityForm
     Private Sub FnMultiCurrencyExcelbatch()
         If MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
             Try
-                Dim excel As New ExcelPackage()
+                Using excel As New ExcelPackage()
                 Dim workSheet = excel.Workbook.Worksheets.Add("Current Stock")
                 workSheet.Cells("A1").LoadFromDataTable(dsrepttable, True)
                 workSheet.Cells.Style.Font.SetFromFont(New Font("Calibri", 11))
@@ -861,6 +863,7 @@ Public Class StockAvailabilityForm
                     Process.Start(svfile1.FileName)
                 End If
                 Cursor = Cursors.Default
+                End Using
             Catch ex As Exception
                 Cursor = Cursors.Default
                 MessageBox.Show(InvoicePrinter2._genericErrorMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
