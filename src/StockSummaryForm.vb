@@ -554,6 +554,13 @@ Public Class StockSummaryForm
 
         LoadingImage.Visible = False
 
+        If e.Error IsNot Nothing Then
+            NoRecordsImage.Visible = True
+            StockGrid.Visible = False
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         If ReportTable.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
             StockGrid.Visible = False
@@ -573,10 +580,10 @@ Public Class StockSummaryForm
     End Sub
 
     Private Sub StockGrid_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles StockGrid.CellFormatting
-        ' This looks up ReportTable by grid row index, so it relies on grid rows being in the same
-        ' order as ReportTable rows.
+        ' This reads the flag from the data row bound to the grid row, so sorting the grid keeps
+        ' each flag with its own item.
         If e.RowIndex >= 0 AndAlso e.RowIndex <= ReportTable.Rows.Count - 1 Then
-            Dim IsLowStock As String = ReportTable.DefaultView(e.RowIndex)("LowStock").ToString()
+            Dim IsLowStock As String = CType(StockGrid.Rows(e.RowIndex).DataBoundItem, DataRowView)("LowStock").ToString()
 
             If IsLowStock = "Y" Then StockGrid.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.Red
         End If
