@@ -306,6 +306,32 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub StockAdjustmentSearchStillDeletesAfterRefusingAnAdjustmentWithoutTracker()
+        Dim name = NewName("Adjt")
+        Dim id = AddProduct(name)
+        Scalar("INSERT INTO StockAdjustments (TranDate, AdjustType, AdjustReason, ProductId, Qty, Amount, Deleted) VALUES (@p1, 'DEBIT', 'Damaged', @p0, 1, 80, 0)", id, Now.Date)
+        Scalar("INSERT INTO StockAdjustments (TranDate, AdjustType, AdjustReason, ProductId, Qty, Amount, StockTrackerId, Deleted) VALUES (@p1, 'DEBIT', 'Damaged', @p0, 2, 160, '0', 0)", id, Now.Date)
+        Using dlg As New Dialogs("Yes")
+            Dim f = My.Forms.StockAdjustmentSearchForm
+            f.Show(program.Dashboard)
+            Try
+                WaitFor(Function() Not f.LoadGridWorker.IsBusy)
+                f.SearchBox.Text = name
+                f.SearchButton.PerformClick()
+                WaitFor(Function() f.AdjustmentsGrid.Visible AndAlso f.AdjustmentsGrid.Rows.Count = 2)
+                f.AdjustmentsGrid.CurrentCell = f.AdjustmentsGrid.Rows(1).Cells(4)
+                f.DeleteItem.PerformClick()
+                f.AdjustmentsGrid.CurrentCell = f.AdjustmentsGrid.Rows(0).Cells(4)
+                f.DeleteItem.PerformClick()
+                Assert.Equal(160D, CDec(Scalar("SELECT Amount FROM StockAdjustments WHERE ProductId = @p0 AND Deleted = 1", id)))
+                Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM StockAdjustments WHERE ProductId = @p0 AND Deleted = 0", id)))
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PhysicalStockReconciliationSetsTheStockToTheCount()
         Dim name = NewName("Count")
         Dim id = AddProduct(name)
@@ -388,6 +414,27 @@ Public Class InventoryTests
             Finally
                 program.Dashboard.UseZplBarcode = False
                 Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ZplTemplateSavedTwiceKeepsOneTemplateWithTheLastText()
+        Scalar("UPDATE BarcodeTemplates SET TemplateName = 'ZPL TEMPLATE 1 KEPT' WHERE TemplateName = 'ZPL TEMPLATE 1'")
+        Using dlg As New Dialogs("Yes")
+            Dim f = My.Forms.ZplTemplateForm
+            f.Show(program.Dashboard)
+            Try
+                f.TemplateTextBox.Text = "^XA^FD[header_1]^FS^XZ"
+                f.SaveButton.PerformClick()
+                f.TemplateTextBox.Text = "^XA^FD[barcode_seq]^FS^XZ"
+                f.SaveButton.PerformClick()
+                Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM BarcodeTemplates WHERE TemplateName = 'ZPL TEMPLATE 1'")))
+                Assert.Equal("^XA^FD[barcode_seq]^FS^XZ", Scalar("SELECT ZPLTemplate FROM BarcodeTemplates WHERE TemplateName = 'ZPL TEMPLATE 1'"))
+            Finally
+                Shut(f)
+                Scalar("DELETE FROM BarcodeTemplates WHERE TemplateName = 'ZPL TEMPLATE 1'")
+                Scalar("UPDATE BarcodeTemplates SET TemplateName = 'ZPL TEMPLATE 1' WHERE TemplateName = 'ZPL TEMPLATE 1 KEPT'")
             End Try
         End Using
     End Sub
