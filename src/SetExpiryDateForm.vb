@@ -65,7 +65,7 @@ Public Class SetExpiryDateForm
 
                     ' Allows at most three decimal places: for "12.345" the dot is at index 2 and
                     ' the length is 6, so 6 - 2 = 4 and a fourth decimal digit is refused.
-                    If IndexOfDot = 4 AndAlso QuantityBox.SelectionStart > dotposition Then
+                    If IndexOfDot = 4 AndAlso QuantityBox.SelectionLength = 0 AndAlso QuantityBox.SelectionStart > dotposition Then
                         e.Handled = True
                     End If
                 End If
