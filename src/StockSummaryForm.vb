@@ -684,7 +684,7 @@ Public Class StockSummaryForm
         If MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
 
         Try
-            Dim package = New ExcelPackage()
+            Using package As New ExcelPackage()
             Dim worksheet As ExcelWorksheet = package.Workbook.Worksheets.Add("Stock Summary")
 
             ' With the header flag set, row 1 gets the DataTable column names, which are
@@ -743,6 +743,7 @@ Public Class StockSummaryForm
                 Process.Start(SFD.FileName)
             End If
             Me.Cursor = Cursors.Default
+            End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show(InvoicePrinter2._genericErrorMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
