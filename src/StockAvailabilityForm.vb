@@ -420,6 +420,10 @@ Public Class StockAvailabilityForm
             Exit Sub
         End If
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         If dsspecification.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
             ResultsGrid.Visible = False
