@@ -412,6 +412,36 @@ Public Class StaffStoreTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub StoreItemEditedOnTheFreePlanKeepsItsAdditionalInfo()
+        Dim name = "Item" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Try
+            Scalar("Insert into OnlineStore (StoreId, StoreName, BusinessName) values ('S5', 'teststore', 'Test Store')")
+            Scalar("Insert into ProductMaster (ProductName, Status, InternalProduct, Deleted) values (@p0, 1, 0, 0)", name)
+            Dim productId = Scalar("Select Id from ProductMaster where ProductName = @p0", name)
+            Scalar("Insert into OnlineStoreCategories (Category, ParentId, Sync, Deleted, Enabled) values (@p0, 0, 0, 0, 1)", name)
+            Scalar("Insert into OnlineStoreItemCategories (ItemId, LeafCatId, Sync, Deleted) values (@p0, @p1, 0, 0)", productId, Scalar("Select Id from OnlineStoreCategories where Category = @p0", name))
+            Scalar("Insert into OnlineStoreItems (ItemId, ItemName, StoreItemName, SalePrice, Enabled, Deleted, AdditionalInfo) values (@p0, @p1, @p1, 100, 1, 0, 'Hand wash only')", productId, name)
+            Using dlg As New Dialogs("Yes")
+                program.Dashboard.ThirteenthMenuItem.PerformClick()
+                Dialogs.Pump(300)
+                Dim store = Application.OpenForms.OfType(Of OnlineStoreForm)().Single()
+                WaitForSync(store)
+                Run(store, "ShowCouponsPanel", store.StoreItemsLink, EventArgs.Empty)
+                store.ItemsGrid.CurrentCell = FindRow(store.ItemsGrid, name).Cells(3)
+                dlg.OnDialog = Once(Of StoreItemForm)(Sub(f) f.SaveButton.PerformClick())
+                store.EditItemButton.PerformClick()
+                Assert.True(Scalar("Select count(*) from OnlineStoreItems where ItemName = @p0 and UpdatedOn is not null", name) = "1", String.Join(" | ", dlg.Shown))
+                Assert.Equal("Hand wash only", Scalar("Select AdditionalInfo from OnlineStoreItems where ItemName = @p0", name))
+                WaitForSync(store)
+            End Using
+        Finally
+            CloseStore()
+            CloseAll()
+            Scalar("Delete from OnlineStore where StoreId = 'S5'")
+        End Try
+    End Sub
+
     ''' <summary>Adds a staff member through the main window's Add Staff item; the account stays open.</summary>
     Private Function NewStaff() As String
         Dim id = "S" & Guid.NewGuid().ToString("N").Substring(0, 7)
