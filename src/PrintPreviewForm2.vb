@@ -1305,6 +1305,7 @@ Public Class PrintPreviewForm2
             Dim urltext As String = String.Empty
             urltext = SmsService.GetMessageFormat(_doctitle)
             urltext = SmsService.ReplaceTemplateTokens(urltext, _name, _doctotal, _narration, _documentNumber, BillingData.GetAccountBalance(_accountId, "CLIENT").ToString("N2", CultureInfo.GetCultureInfo("en-IN")), String.Empty, String.Empty)
+            urltext = Uri.EscapeDataString(urltext)
             If Defaults.UseBoldFont Then
                 ' %0D%0A is a URL-encoded CR LF, so three line breaks separate the footer from the
                 ' message.
