@@ -119,7 +119,7 @@ Public Class WhatsAppWidgetForm
             MessageBox.Show("It seems that there is some issue while connecting with the server!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
-        If dtdata.Rows.Count > 0 Then
+        If dtdata IsNot Nothing AndAlso dtdata.Rows.Count > 0 Then
             ' If there are several rows, the last row's values win. A null column leaves the
             ' control's current value as it is.
             For Each dr As DataRow In dtdata.Rows
