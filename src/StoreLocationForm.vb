@@ -61,16 +61,17 @@ Public Class StoreLocationForm
             PostRequestStream.Close()
 
             'Create http web response by calling getResponse() method
-            Dim response As System.Net.WebResponse = request.GetResponse()
-            PostRequestStream = response.GetResponseStream()
-            'create a stream reader to read the response stream
-            Dim reader As System.IO.StreamReader = New System.IO.StreamReader(PostRequestStream)
-            'readToEnd() method moves the stream reader all the way through the response and returns the body content
+            Using response As System.Net.WebResponse = request.GetResponse()
+                PostRequestStream = response.GetResponseStream()
+                'create a stream reader to read the response stream
+                Dim reader As System.IO.StreamReader = New System.IO.StreamReader(PostRequestStream)
+                'readToEnd() method moves the stream reader all the way through the response and returns the body content
 
-            strresult = reader.ReadToEnd()
-            reader.Close()
-            PostRequestStream.Close()
-            response.Close()
+                strresult = reader.ReadToEnd()
+                reader.Close()
+                PostRequestStream.Close()
+                response.Close()
+            End Using
 
             ' The response must contain the marker string from FormatCode(10527950UI). Anything
             ' without it counts as a failure and leaves myjsonarray as it was.
@@ -81,6 +82,7 @@ Public Class StoreLocationForm
                 Exit Sub
             End If
         Catch ex As Exception
+            If TypeOf ex Is System.Net.WebException AndAlso DirectCast(ex, System.Net.WebException).Response IsNot Nothing Then DirectCast(ex, System.Net.WebException).Response.Close()
             iserror = True
             Exit Sub
         End Try
