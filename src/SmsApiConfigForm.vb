@@ -181,8 +181,8 @@ Public Class SmsApiConfigForm
                 Case 2
                     ' Placeholder slots {3}, {4} and {5} receive the literal "{mobile}",
                     ' "{message}" and "{dlttemplateid}" tokens for the caller to replace.
-                    _sendUrl = String.Format("http://api.bulksmsgateway.in/sendmessage.php?&user={0}&password={1}&mobile={3}&message={4}&sender={2}&type=3&template_id={5}", Trim(BulkSmsUsernameTextBox.Text), Uri.EscapeDataString(Trim(BulkSmsPasswordTextBox.Text)), Trim(BulkSmsSenderIdTextBox.Text), "{mobile}", "{message}", "{dlttemplateid}")
-                    _balanceUrl = String.Format("http://login.bulksmsgateway.in/userbalance.php?user={0}&password={1}&type=3", Trim(BulkSmsUsernameTextBox.Text), Uri.EscapeDataString(Trim(BulkSmsPasswordTextBox.Text)))
+                    _sendUrl = String.Format("http://api.bulksmsgateway.in/sendmessage.php?&user={0}&password={1}&mobile={3}&message={4}&sender={2}&type=3&template_id={5}", Uri.EscapeDataString(Trim(BulkSmsUsernameTextBox.Text)), Uri.EscapeDataString(Trim(BulkSmsPasswordTextBox.Text)), Trim(BulkSmsSenderIdTextBox.Text), "{mobile}", "{message}", "{dlttemplateid}")
+                    _balanceUrl = String.Format("http://login.bulksmsgateway.in/userbalance.php?user={0}&password={1}&type=3", Uri.EscapeDataString(Trim(BulkSmsUsernameTextBox.Text)), Uri.EscapeDataString(Trim(BulkSmsPasswordTextBox.Text)))
             End Select
             ' The caller detects success through this result. Leaving it unset would make a closed
             ' dialog look cancelled.
