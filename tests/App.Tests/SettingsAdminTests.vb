@@ -191,6 +191,33 @@ Public Class SettingsAdminTests
     End Sub
 
     <Fact>
+    Public Sub SmsGatewayMadeForAProviderKeepsAPasswordWithAnAmpersand()
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = Sub(f)
+                               Dim api = TryCast(f, SmsApiConfigForm)
+                               If api Is Nothing OrElse api.Tag IsNot Nothing Then Return
+                               api.Tag = "filled"
+                               api.TextGuruUsernameTextBox.Text = "shop"
+                               api.TextGuruPasswordTextBox.Text = "pa&ss#1"
+                               api.TextGuruSenderIdTextBox.Text = "SHOPIN"
+                               api.TextGuruEntityIdTextBox.Text = "1001"
+                               api.TextGuruHeaderIdTextBox.Text = "2002"
+                               api.BeginInvoke(New Action(AddressOf api.TextGuruCreateButton.PerformClick))
+                           End Sub
+            Try
+                Dim settings = OpenSettings()
+                Raise(settings.SmsToolLink, "OnClick", EventArgs.Empty)
+                Dim sms = My.Forms.SmsManagerForm
+                Run(sms, "DownloadLink_LinkClicked", sms.DownloadLink, New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.Contains("username=shop&password=pa%26ss%231&source=SHOPIN", sms.SmsApiText.Text)
+                Assert.Contains("password=pa%26ss%231", sms.BalanceApiText.Text)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TcsRateIsAddedOnceFromTheTaxationPage()
         Dim name = "TCS " & Guid.NewGuid().ToString("N").Substring(0, 8)
         Using dlg As New Dialogs("Yes")
