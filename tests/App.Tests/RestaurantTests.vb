@@ -199,6 +199,7 @@ Public Class RestaurantTests
                 Dim search = FindRecipe(name)
                 Assert.Equal(code <> "", DeleteRow(search.RecipeGrid.Rows(0), code, search.DeleteMenuItem, search.DeleteLink))
                 Assert.True(CBool(Scalar("Select Deleted from RecipeRegister where ItemName = @p0", name)))
+                WaitFor(Function() Not search.LoadGridWorker.IsBusy)
                 CloseAll()
                 PressAlt(OpenRestaurant(), Keys.H)
                 Dim history = My.Forms.SaleHistoryForm
