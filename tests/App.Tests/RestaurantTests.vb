@@ -32,6 +32,21 @@ Public Class RestaurantTests
     End Sub
 
     <Fact>
+    Public Sub TableStatusAddsNoTaxForAnItemWithoutARateAfterATaxedItem()
+        Dim table = NewTable()
+        Exec("INSERT INTO TableHoldRegister (TableId, ItemId, ItemName, Qty, SalePrice, TotalPrice, IgstRate, BillType) VALUES (@p0, '1', 'Tea', '2', 50, 100, '18', 'GST')", CStr(table))
+        Exec("INSERT INTO TableHoldRegister (TableId, ItemId, ItemName, Qty, SalePrice, TotalPrice, BillType) VALUES (@p0, '2', 'Water', '1', 20, 20, 'GST')", CStr(table))
+        Try
+            PressAlt(OpenRestaurant(), Keys.T)
+            Assert.Equal(138D, CDec(TableRow(My.Forms.TableStatusForm, table)("TotalPrice")))
+        Finally
+            Exec("Delete from TableHoldRegister where TableId = @p0", CStr(table))
+            CloseAll()
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ClosureReportOpensOnlyWithNoTableOpenAndPrintsTheDaysRestaurantSales()
         Dim table = NewTable()
         Exec("INSERT INTO TableHoldRegister (TableId, ItemId, ItemName, Qty, TotalPrice, BillType) VALUES (@p0, '1', 'Tea', '1', 10, 'GST')", CStr(table))
@@ -82,6 +97,32 @@ Public Class RestaurantTests
                 form.BtnSave.PerformClick()
             End Using
             Assert.Equal("4", Scalar("Select PAX from TableReservation where ClientName = @p0", name))
+        Finally
+            CloseAll()
+            program.Dashboard.ConfirmActions = confirm
+            UseBusinessType(businessType)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReservationOpenedFromTheSearchSavesItsNewContactNumber()
+        Dim name = "Guest " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Exec("INSERT INTO TableReservation (BookingDate, BookingTime, ClientName, ContactNo, PAX, SpecialNotes, Status, Deleted) VALUES (@p0, '19:30', @p1, '12345', '2', '', 'PENDING', 0)", Now.Date, name)
+        Dim confirm = program.Dashboard.ConfirmActions
+        Try
+            PressAlt(OpenRestaurant(), Keys.R)
+            Dim search = My.Forms.ReservationSearchForm
+            WaitFor(Function() Not search.SearchWorker.IsBusy AndAlso search.ReservationGrid.Rows.Cast(Of DataGridViewRow)().Any(Function(r) CStr(r.Cells(2).Value) = name))
+            search.ReservationGrid.CurrentCell = search.ReservationGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(2).Value) = name).Cells(2)
+            Raise(search.ReservationGrid, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            Dim form = My.Forms.frmtablereservation
+            Assert.Equal("Update", form.BtnSave.Text)
+            form.TxtContactNo.Text = "67890"
+            Using New Dialogs("Yes")
+                form.BtnSave.PerformClick()
+            End Using
+            Assert.Equal("67890", Scalar("Select ContactNo from TableReservation where ClientName = @p0", name))
+            WaitFor(Function() Not search.SearchWorker.IsBusy AndAlso Not search.LoadGridWorker.IsBusy)
         Finally
             CloseAll()
             program.Dashboard.ConfirmActions = confirm
