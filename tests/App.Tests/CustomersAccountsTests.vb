@@ -217,6 +217,25 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub ReceivePaymentPickerListsEachCustomerWhoseNameStartsWithTheChosenOne()
+        Dim name = "Pick " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        NewCustomer(name, "9876500037")
+        NewCustomer(name & " Jr", "9876500038")
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.Button02.PerformClick()
+                Dim f = My.Forms.ClientPaymentForm
+                f.ClientComboBox.SelectedIndex = f.ClientComboBox.FindStringExact(name)
+                Dim picker = My.Forms.SelectCustomerForm
+                Assert.True(picker.Visible)
+                Assert.Equal({name & " Jr", name}, picker.CustomerGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)).OrderByDescending(Function(n) n.Length))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OnAccountPaymentFromTheCustomerAccountIsSaved()
         Dim id = NewCustomer("Cust SAL36", "9876500036")
         Using dlg As New Dialogs("Yes")
