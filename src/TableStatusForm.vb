@@ -251,10 +251,9 @@ Public Class TableStatusForm
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
                 Try
-                    ' If rollback itself fails, the connection is left open and the user only gets
-                    ' the error message.
                     tr.Rollback()
                 Catch ex1 As Exception
+                    _connection.Close()
                     DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Table Clear 0 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -280,6 +279,7 @@ Public Class TableStatusForm
                 Try
                     tr.Rollback()
                 Catch ex1 As Exception
+                    _connection.Close()
                     DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Table Clear 1 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
@@ -305,6 +305,7 @@ Public Class TableStatusForm
                 Try
                     tr.Rollback()
                 Catch ex1 As Exception
+                    _connection.Close()
                     DatabaseLogging.LogEvent(ex1.ToString.Substring(0, 250), "Error", "Table Clear 2 RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
