@@ -172,6 +172,7 @@ Public Class TableEditForm
 
     Public Function TableNameExists(TableName As String) As Boolean
         sqlconn.Open()
+        Try
         Dim sqlcomm As SqlCeCommand
         ' "Not Id = @Id" leaves out the row being edited, so saving the same name again is not a
         ' duplicate. Rows marked deleted do not block a name.
@@ -190,6 +191,9 @@ Public Class TableEditForm
             sqlconn.Close()
             Return False
         End If
+        Finally
+            sqlconn.Close()
+        End Try
 
     End Function
 
