@@ -138,8 +138,8 @@ Public Class StaffPaymentHistoryForm
         strstaffname = BillingData.LoadLookupTable("paymentstaff")
         For Each r As DataRow In strstaffname.Rows
             ' The key is the display name and the value is its lowercase form for case-insensitive
-            ' matching. Dictionary.Add throws if two staff share the same EmpName.
-            strstaffnamesearch.Add(r.Item("EmpName").ToString(), r.Item("EmpName").ToString().ToLower())
+            ' matching. Staff sharing the same EmpName appear once.
+            strstaffnamesearch(r.Item("EmpName").ToString()) = r.Item("EmpName").ToString().ToLower()
         Next
     End Sub
 
@@ -585,11 +585,6 @@ Public Class StaffPaymentHistoryForm
             Total_PercentOfTotalSale = 0D
         End If
 
-        ' Marks the export table as stale and rebuilds it here on the worker thread, so ExportData
-        ' matches the new results before the grid is bound.
-        IsNewSearch = True
-        OnlyRearrangeDataGrid()
-
     End Sub
 
     Private Sub BackgroundSearch_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SearchWorker.RunWorkerCompleted
@@ -600,6 +595,18 @@ Public Class StaffPaymentHistoryForm
             IsClosing = False
             Exit Sub
         End If
+
+        If e.Error IsNot Nothing Then
+            LoadingImage.Visible = False
+            NoRecordsImage.Visible = True
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
+        ' Marks the export table as stale and rebuilds it here on the UI thread, so ExportData
+        ' matches the new results before the grid is bound.
+        IsNewSearch = True
+        OnlyRearrangeDataGrid()
 
         LoadingImage.Visible = False
         HistoryGrid.Columns(5).DefaultCellStyle.FormatProvider = Globalization.CultureInfo.GetCultureInfo("en-IN")
@@ -931,7 +938,6 @@ Public Class StaffPaymentHistoryForm
             strReportLogPath = strFilePath & "\" & strFileName
 
             Dim resultgpid As String = InvoicePrinter2.HandleReportAction(strAction, strFilePath, strFileName, strReportLogPath, rpt, "", "")
-            rpt.Dispose()
 
             Me.Cursor = Cursors.Default
 
@@ -948,6 +954,8 @@ Public Class StaffPaymentHistoryForm
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            rpt.Dispose()
         End Try
     End Sub
 
