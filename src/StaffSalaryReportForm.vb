@@ -448,11 +448,14 @@ Public Class StaffSalaryReportForm
             FolderPath = Path.Combine(Path.GetTempPath, "ZalvoVia")
 
             ' The temp folder is deleted with its contents and recreated on every print, PDF or
-            ' email. Only the file from the latest action remains there.
+            ' email. A file still open elsewhere is left in place.
             If Directory.Exists(FolderPath) = False Then
                 Directory.CreateDirectory(FolderPath)
             Else
-                Directory.Delete(FolderPath, True)
+                Try
+                    Directory.Delete(FolderPath, True)
+                Catch ex As IOException
+                End Try
                 Directory.CreateDirectory(FolderPath)
             End If
 
