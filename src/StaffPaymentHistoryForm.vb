@@ -925,8 +925,11 @@ Public Class StaffPaymentHistoryForm
                 'Create directory
                 System.IO.Directory.CreateDirectory(strFilePath)
             Else
-                'Remove directory first and then create directory
-                System.IO.Directory.Delete(strFilePath, True)
+                'Remove directory first and then create directory; a file still open elsewhere is left in place
+                Try
+                    System.IO.Directory.Delete(strFilePath, True)
+                Catch ex As System.IO.IOException
+                End Try
                 System.IO.Directory.CreateDirectory(strFilePath)
             End If
 
