@@ -38,6 +38,17 @@ Public Class StaffStoreTests
     End Sub
 
     <Fact>
+    Public Sub StaffAdjustmentClosedWhileItsListLoadsClosesWhenTheLoadEnds()
+        Try
+            NewStaff()
+            Application.OpenForms.OfType(Of StaffAccountForm)().Single().AdjustmentButton.PerformClick()
+            CloseWindows(Application.OpenForms.OfType(Of StaffAdjustmentForm)())
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub StaffListDisablesEnablesAndDeletesAStaff()
         Try
             Dim id = NewStaff()
@@ -217,6 +228,38 @@ Public Class StaffStoreTests
             report.SearchButton.PerformClick()
             FindRow(report.HistoryGrid, "R" & id)
             AssertExported(report.PdfExportIcon, id)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StaffPaymentHistoryTotalsAPaymentWhenTwoStaffShareAName()
+        Try
+            Dim id = NewStaff()
+            Application.OpenForms.OfType(Of StaffAccountForm)().Single().PaymentButton.PerformClick()
+            Dim payment = Application.OpenForms.OfType(Of StaffPaymentForm)().Single()
+            payment.AmountBox.Text = "750"
+            Using New Dialogs("Yes")
+                payment.SaveButton.PerformClick()
+            End Using
+            CloseAll()
+            Dim other = Open(Of StaffAccountForm)(program.Dashboard.AddStaffMenuItem)
+            other.StaffIdTextBox.Text = "T" & id
+            other.StaffNameTextBox.Text = "Staff " & id
+            Using New Dialogs("OK")
+                other.SaveButton.PerformClick()
+            End Using
+            CloseAll()
+            Using New Dialogs("OK")
+                Dim report = Open(Of StaffPaymentHistoryForm)(program.Dashboard.MenuItem36)
+                report.ClientTextBox.Text = "Staff " & id
+                report.ClientSuggestions.Visible = False
+                Dialogs.Pump(500)
+                report.SearchButton.PerformClick()
+                FindRow(report.HistoryGrid, "Staff " & id)
+                Assert.EndsWith(" 750.00", report.TotalLabel.Text)
+            End Using
         Finally
             CloseAll()
         End Try
