@@ -1206,6 +1206,7 @@ Public Class BalanceSheetForm
     ''' </summary>
     Private Sub SearchWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SearchWorker.RunWorkerCompleted
         If breakbackgroundworker = True Then
+            Me.Enabled = True
             Me.Close()
             breakbackgroundworker = False
             Return

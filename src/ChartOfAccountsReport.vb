@@ -619,7 +619,7 @@ Public Class ChartOfAccountsReport
 
     Private Sub SearchWorker_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SearchWorker.RunWorkerCompleted
         ' Closing was deferred by FormClosing while the worker ran, and it is finished here.
-        If isformclose = True Then Me.Close() : isformclose = False : Exit Sub
+        If isformclose = True Then Me.Enabled = True : Me.Close() : isformclose = False : Exit Sub
         PleaseWaitLabel.Visible = False : LoadingImage.Visible = False
         If e.Error IsNot Nothing Then
             MessageBox.Show("The report could not be built: " & e.Error.Message, "Alert", MessageBoxButtons.OK, MessageBoxIcon.Error) : Exit Sub

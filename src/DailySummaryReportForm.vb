@@ -366,6 +366,7 @@ Public Class DailySummaryReportForm
         ' Set when a close was blocked during a load. DoWork never checks CancellationPending, so
         ' the close waits for every query and then happens here instead of drawing.
         If closeRequested = True Then
+            Me.Enabled = True
             Me.Close()
             closeRequested = False
             Exit Sub

@@ -206,6 +206,7 @@ Public Class ProductSearchForm
         ' now, so this Close goes through. DoWork never checks CancellationPending, so the close
         ' waits for the whole search to finish.
         If CancelSearch Then
+            Me.Enabled = True
             Me.Close()
             CancelSearch = False
             Exit Sub

@@ -69,6 +69,7 @@ Public Class ReservationSearchForm
     Private Sub SearchWorker_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SearchWorker.RunWorkerCompleted
         ' FormClosing cancelled the close while the worker ran, so the close is finished here.
         If (isclose = True) Then
+            Me.Enabled = True
             Me.Close()
             isclose = False
             Exit Sub
