@@ -24,21 +24,21 @@ Public Class SalePriceForm
     Private Sub LoadGstRate()
         connection.Open()
         Try
-        Dim query As String = "Select IGSTRate from ProductMaster where ProductName = @Name and Deleted = 0"
-        Using cmd4 As New SqlCeCommand(query, connection)
-        cmd4.Parameters.AddWithValue("Name", productName)
-        Using reader As SqlCeDataReader = cmd4.ExecuteReader
-        ' Only the first matching non-deleted row is used; with no row or a null rate, gstRate
-        ' stays empty and the check box keeps its designer text.
-        If reader.Read = True Then
-            If reader("IGSTRate") Is DBNull.Value = False Then
-                gstRate = reader("IGSTRate").ToString
-                GstCheckBox.Text = "Deduct " & gstRate & "%"
-            End If
-        End If
-        reader.Close()
-        End Using
-        End Using
+            Dim query As String = "Select IGSTRate from ProductMaster where ProductName = @Name and Deleted = 0"
+            Using cmd4 As New SqlCeCommand(query, connection)
+                cmd4.Parameters.AddWithValue("Name", productName)
+                Using reader As SqlCeDataReader = cmd4.ExecuteReader
+                    ' Only the first matching non-deleted row is used; with no row or a null rate, gstRate
+                    ' stays empty and the check box keeps its designer text.
+                    If reader.Read = True Then
+                        If reader("IGSTRate") Is DBNull.Value = False Then
+                            gstRate = reader("IGSTRate").ToString
+                            GstCheckBox.Text = "Deduct " & gstRate & "%"
+                        End If
+                    End If
+                    reader.Close()
+                End Using
+            End Using
         Finally
             connection.Close()
         End Try

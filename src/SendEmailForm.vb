@@ -151,54 +151,54 @@ Public Class SendEmailForm
         If module_name <> "CLIENT" AndAlso module_name <> "EMPLOYEE" Then Exit Sub
         con.Open()
         Try
-        Using cmd As New SqlCeCommand
-            With cmd
-                .Connection = con
-                .CommandType = CommandType.Text
-                If module_name = "CLIENT" Then
-                    .CommandText = "Select ClientId, FullName, EmailId from ClientRegister where ClientId = @id"
-                End If
-                If module_name = "EMPLOYEE" Then
-                    .CommandText = "Select EMailId, EmpName from EmployeeRegister where EmpId = @id"
-                End If
-                .Parameters.AddWithValue("@id", entity_id)
-            End With
-            Using dr As SqlCeDataReader = cmd.ExecuteReader
-                If dr.Read Then
+            Using cmd As New SqlCeCommand
+                With cmd
+                    .Connection = con
+                    .CommandType = CommandType.Text
                     If module_name = "CLIENT" Then
-                        If dr.Item("FullName") IsNot DBNull.Value Then
-                            em_address = dr.Item("FullName").ToString
-                        Else
-                            em_address = String.Empty
-                        End If
-                        If dr.Item("EmailId") IsNot DBNull.Value Then
-                            SendToTextBox.Text = dr.Item("EmailId").ToString
-                        Else
-                            SendToTextBox.Text = ""
-                        End If
+                        .CommandText = "Select ClientId, FullName, EmailId from ClientRegister where ClientId = @id"
                     End If
                     If module_name = "EMPLOYEE" Then
-                        If dr.Item("EmailId") IsNot DBNull.Value Then
-                            SendToTextBox.Text = dr.Item("EmailId").ToString
-                        Else
-                            SendToTextBox.Text = ""
-                        End If
-                        If dr.Item("EmpName") IsNot DBNull.Value Then
-                            em_address = dr.Item("EmpName").ToString
-                        Else
-                            em_address = String.Empty
-                        End If
+                        .CommandText = "Select EMailId, EmpName from EmployeeRegister where EmpId = @id"
                     End If
-                Else
-                    em_address = String.Empty
-                    SendToTextBox.Text = ""
-                End If
+                    .Parameters.AddWithValue("@id", entity_id)
+                End With
+                Using dr As SqlCeDataReader = cmd.ExecuteReader
+                    If dr.Read Then
+                        If module_name = "CLIENT" Then
+                            If dr.Item("FullName") IsNot DBNull.Value Then
+                                em_address = dr.Item("FullName").ToString
+                            Else
+                                em_address = String.Empty
+                            End If
+                            If dr.Item("EmailId") IsNot DBNull.Value Then
+                                SendToTextBox.Text = dr.Item("EmailId").ToString
+                            Else
+                                SendToTextBox.Text = ""
+                            End If
+                        End If
+                        If module_name = "EMPLOYEE" Then
+                            If dr.Item("EmailId") IsNot DBNull.Value Then
+                                SendToTextBox.Text = dr.Item("EmailId").ToString
+                            Else
+                                SendToTextBox.Text = ""
+                            End If
+                            If dr.Item("EmpName") IsNot DBNull.Value Then
+                                em_address = dr.Item("EmpName").ToString
+                            Else
+                                em_address = String.Empty
+                            End If
+                        End If
+                    Else
+                        em_address = String.Empty
+                        SendToTextBox.Text = ""
+                    End If
+                End Using
             End Using
-        End Using
         Finally
-        If con.State = ConnectionState.Open Then
-            con.Close()
-        End If
+            If con.State = ConnectionState.Open Then
+                con.Close()
+            End If
         End Try
     End Sub
     Private Sub linkAttachment_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AttachmentLink.LinkClicked

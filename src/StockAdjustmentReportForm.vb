@@ -821,62 +821,62 @@ Public Class StockAdjustmentReportForm
         If MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         Try
             Using eCel As New OfficeOpenXml.ExcelPackage
-            Dim Ews As OfficeOpenXml.ExcelWorksheet
-            Ews = eCel.Workbook.Worksheets.Add("Stock Adjustments")
-            ' LoadFromDataTable writes the Col1..Col7 names as row 1. Those headers are
-            ' overwritten below with display names.
-            Ews.Cells("A1").LoadFromDataTable(dtadjustmentrecords2, True)
-            Ews.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
+                Dim Ews As OfficeOpenXml.ExcelWorksheet
+                Ews = eCel.Workbook.Worksheets.Add("Stock Adjustments")
+                ' LoadFromDataTable writes the Col1..Col7 names as row 1. Those headers are
+                ' overwritten below with display names.
+                Ews.Cells("A1").LoadFromDataTable(dtadjustmentrecords2, True)
+                Ews.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
 
-            Ews.Column(1).Width = 15
-            Ews.Column(1).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
-            Ews.Column(2).Width = 20
-            Ews.Column(2).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
-            Ews.Column(3).Width = 20
-            Ews.Column(3).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
-            Ews.Column(4).Width = 35
-            Ews.Column(4).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
-            Ews.Column(5).Width = 15
-            Ews.Column(5).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
-            Ews.Column(6).Width = 20
-            Ews.Column(6).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
-            Ews.Column(7).Width = 70
-            Ews.Column(7).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
+                Ews.Column(1).Width = 15
+                Ews.Column(1).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
+                Ews.Column(2).Width = 20
+                Ews.Column(2).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
+                Ews.Column(3).Width = 20
+                Ews.Column(3).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
+                Ews.Column(4).Width = 35
+                Ews.Column(4).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
+                Ews.Column(5).Width = 15
+                Ews.Column(5).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+                Ews.Column(6).Width = 20
+                Ews.Column(6).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+                Ews.Column(7).Width = 70
+                Ews.Column(7).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
 
-            ' Format the Header of the Spreadsheet
-            Ews.Cells("A1").Value = "SNo."
-            Ews.Cells("B1").Value = "Date"
-            Ews.Cells("C1").Value = "Adjustment Type"
-            Ews.Cells("D1").Value = "Adjustment Reason"
-            Ews.Cells("E1").Value = "Quantity"
-            Ews.Cells("F1").Value = "Amount"
-            Ews.Cells("G1").Value = "Remarks"
+                ' Format the Header of the Spreadsheet
+                Ews.Cells("A1").Value = "SNo."
+                Ews.Cells("B1").Value = "Date"
+                Ews.Cells("C1").Value = "Adjustment Type"
+                Ews.Cells("D1").Value = "Adjustment Reason"
+                Ews.Cells("E1").Value = "Quantity"
+                Ews.Cells("F1").Value = "Amount"
+                Ews.Cells("G1").Value = "Remarks"
 
-            Dim MyRange = Ews.Cells("A1:G1")
-            MyRange.Style.Font.Bold = True
-            MyRange.Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
-            MyRange.Style.VerticalAlignment = OfficeOpenXml.Style.ExcelVerticalAlignment.Center
-            MyRange.Style.Fill.PatternType = OfficeOpenXml.Style.ExcelFillStyle.Solid
-            MyRange.Style.Fill.BackgroundColor.SetColor(Color.WhiteSmoke)
+                Dim MyRange = Ews.Cells("A1:G1")
+                MyRange.Style.Font.Bold = True
+                MyRange.Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
+                MyRange.Style.VerticalAlignment = OfficeOpenXml.Style.ExcelVerticalAlignment.Center
+                MyRange.Style.Fill.PatternType = OfficeOpenXml.Style.ExcelFillStyle.Solid
+                MyRange.Style.Fill.BackgroundColor.SetColor(Color.WhiteSmoke)
 
-            Dim f As New SaveFileDialog
-            Dim StartDate1 As String = Format(mdtFromDate, "dd-MM-yyyy").Replace("-", "_")
-            Dim EndDate1 As String = Format(mdtToDate, "dd-MM-yyyy").Replace("-", "_")
+                Dim f As New SaveFileDialog
+                Dim StartDate1 As String = Format(mdtFromDate, "dd-MM-yyyy").Replace("-", "_")
+                Dim EndDate1 As String = Format(mdtToDate, "dd-MM-yyyy").Replace("-", "_")
 
-            f.FileName = AppUtilities.SanitizeFileName(Trim(ItemTextBox.Text)) & "_Stock_Adjustments_" & StartDate1 & "_to_" & EndDate1
-            f.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
-            f.FilterIndex = 1
+                f.FileName = AppUtilities.SanitizeFileName(Trim(ItemTextBox.Text)) & "_Stock_Adjustments_" & StartDate1 & "_to_" & EndDate1
+                f.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
+                f.FilterIndex = 1
 
-            If f.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' The file is created or truncated first, then WriteAllBytes fills it with the
-                ' package bytes.
-                IO.File.Create(f.FileName).Close()
-                IO.File.WriteAllBytes(f.FileName, eCel.GetAsByteArray)
+                If f.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    ' The file is created or truncated first, then WriteAllBytes fills it with the
+                    ' package bytes.
+                    IO.File.Create(f.FileName).Close()
+                    IO.File.WriteAllBytes(f.FileName, eCel.GetAsByteArray)
+                    Me.Cursor = Cursors.Default
+                    ' Opens the saved workbook with the application associated with .xlsx.
+                    Process.Start(f.FileName)
+                End If
                 Me.Cursor = Cursors.Default
-                ' Opens the saved workbook with the application associated with .xlsx.
-                Process.Start(f.FileName)
-            End If
-            Me.Cursor = Cursors.Default
             End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default

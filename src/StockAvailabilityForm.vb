@@ -743,58 +743,58 @@ Public Class StockAvailabilityForm
         If MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
             Try
                 Using excel As New ExcelPackage()
-                Dim workSheet = excel.Workbook.Worksheets.Add("Current Stock")
-                workSheet.Cells("A1").LoadFromDataTable(dsrepttable, True)
-                workSheet.Cells.Style.Font.SetFromFont(New Font("Calibri", 11))
-                ' LoadFromDataTable with headers writes names in row 1 and data from row 2. With
-                ' 10 rows, data ends at row 11, row 12 stays blank and the total lands in row 13.
-                workSheet.Cells("D" & (dsrepttable.Rows.Count) + 3).Value = "TOTAL"
-                workSheet.Cells("E" & (dsrepttable.Rows.Count) + 3).Value = totalstock
-                workSheet.Cells("D" & (dsrepttable.Rows.Count) + 3).Style.Font.Bold = True
-                workSheet.Cells("E" & (dsrepttable.Rows.Count) + 3).Style.Font.Bold = True
-                workSheet.Column(1).Width = 15
-                workSheet.Column(1).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
-                workSheet.Column(2).Width = 75
-                workSheet.Column(3).Width = 20
-                workSheet.Column(3).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
-                workSheet.Column(4).Width = 15
-                workSheet.Column(5).Width = 15
-                workSheet.Column(5).Style.HorizontalAlignment = ExcelHorizontalAlignment.Right
-                workSheet.Column(6).Width = 15
-                workSheet.Column(7).Width = 15
-                workSheet.Column(7).Style.HorizontalAlignment = ExcelHorizontalAlignment.Right
-                ' Replaces the DataTable column names written by LoadFromDataTable.
-                workSheet.Cells("A1").Value = "SNo."
-                workSheet.Cells("B1").Value = "Item Name"
-                workSheet.Cells("C1").Value = "Item Code"
-                workSheet.Cells("D1").Value = "Location/Rack"
-                workSheet.Cells("E1").Value = "Current Stock"
-                workSheet.Cells("F1").Value = "UoM"
-                workSheet.Cells("G1").Value = "Valuation"
-                Dim allrowone As ExcelRange = workSheet.Cells("A1:G1")
-                allrowone.Style.Font.Bold = True
-                allrowone.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
-                allrowone.Style.VerticalAlignment = ExcelVerticalAlignment.Center
-                allrowone.Style.Fill.PatternType = ExcelFillStyle.Solid
-                allrowone.Style.Fill.BackgroundColor.SetColor(Color.WhiteSmoke)
+                    Dim workSheet = excel.Workbook.Worksheets.Add("Current Stock")
+                    workSheet.Cells("A1").LoadFromDataTable(dsrepttable, True)
+                    workSheet.Cells.Style.Font.SetFromFont(New Font("Calibri", 11))
+                    ' LoadFromDataTable with headers writes names in row 1 and data from row 2. With
+                    ' 10 rows, data ends at row 11, row 12 stays blank and the total lands in row 13.
+                    workSheet.Cells("D" & (dsrepttable.Rows.Count) + 3).Value = "TOTAL"
+                    workSheet.Cells("E" & (dsrepttable.Rows.Count) + 3).Value = totalstock
+                    workSheet.Cells("D" & (dsrepttable.Rows.Count) + 3).Style.Font.Bold = True
+                    workSheet.Cells("E" & (dsrepttable.Rows.Count) + 3).Style.Font.Bold = True
+                    workSheet.Column(1).Width = 15
+                    workSheet.Column(1).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
+                    workSheet.Column(2).Width = 75
+                    workSheet.Column(3).Width = 20
+                    workSheet.Column(3).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
+                    workSheet.Column(4).Width = 15
+                    workSheet.Column(5).Width = 15
+                    workSheet.Column(5).Style.HorizontalAlignment = ExcelHorizontalAlignment.Right
+                    workSheet.Column(6).Width = 15
+                    workSheet.Column(7).Width = 15
+                    workSheet.Column(7).Style.HorizontalAlignment = ExcelHorizontalAlignment.Right
+                    ' Replaces the DataTable column names written by LoadFromDataTable.
+                    workSheet.Cells("A1").Value = "SNo."
+                    workSheet.Cells("B1").Value = "Item Name"
+                    workSheet.Cells("C1").Value = "Item Code"
+                    workSheet.Cells("D1").Value = "Location/Rack"
+                    workSheet.Cells("E1").Value = "Current Stock"
+                    workSheet.Cells("F1").Value = "UoM"
+                    workSheet.Cells("G1").Value = "Valuation"
+                    Dim allrowone As ExcelRange = workSheet.Cells("A1:G1")
+                    allrowone.Style.Font.Bold = True
+                    allrowone.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
+                    allrowone.Style.VerticalAlignment = ExcelVerticalAlignment.Center
+                    allrowone.Style.Fill.PatternType = ExcelFillStyle.Solid
+                    allrowone.Style.Fill.BackgroundColor.SetColor(Color.WhiteSmoke)
 
-                Dim svfile1 As New SaveFileDialog
-                svfile1.FileName = "Current_Stock_Report"
-                svfile1.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
+                    Dim svfile1 As New SaveFileDialog
+                    svfile1.FileName = "Current_Stock_Report"
+                    svfile1.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
 
-                svfile1.FilterIndex = 1
+                    svfile1.FilterIndex = 1
 
 
-                If svfile1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    File.Create(svfile1.FileName).Close()
-                    File.WriteAllBytes(svfile1.FileName, excel.GetAsByteArray)
+                    If svfile1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                        File.Create(svfile1.FileName).Close()
+                        File.WriteAllBytes(svfile1.FileName, excel.GetAsByteArray)
+                        Cursor = Cursors.Default
+
+                        ' Opens the file with the program associated with .xlsx. If that throws, the
+                        ' generic error shows even though the file is already written.
+                        Process.Start(svfile1.FileName)
+                    End If
                     Cursor = Cursors.Default
-
-                    ' Opens the file with the program associated with .xlsx. If that throws, the
-                    ' generic error shows even though the file is already written.
-                    Process.Start(svfile1.FileName)
-                End If
-                Cursor = Cursors.Default
                 End Using
             Catch ex As Exception
                 Cursor = Cursors.Default
@@ -810,63 +810,63 @@ Public Class StockAvailabilityForm
         If MessageBox.Show("Are you sure to export search results in excel format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.No Then
             Try
                 Using excel As New ExcelPackage()
-                Dim workSheet = excel.Workbook.Worksheets.Add("Current Stock")
-                workSheet.Cells("A1").LoadFromDataTable(dsrepttable, True)
-                workSheet.Cells.Style.Font.SetFromFont(New Font("Calibri", 11))
-                ' Same layout as the general export but for nine columns, so the total moves to H
-                ' and I.
-                workSheet.Cells("H" & (dsrepttable.Rows.Count) + 3).Value = "TOTAL"
-                workSheet.Cells("I" & (dsrepttable.Rows.Count) + 3).Value = totalstock
-                workSheet.Cells("H" & (dsrepttable.Rows.Count) + 3).Style.Font.Bold = True
-                workSheet.Cells("I" & (dsrepttable.Rows.Count) + 3).Style.Font.Bold = True
-                workSheet.Column(1).Width = 15
-                workSheet.Column(1).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
-                workSheet.Column(2).Width = 75
-                workSheet.Column(3).Width = 20
-                workSheet.Column(3).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
-                workSheet.Column(4).Width = 15
-                workSheet.Column(5).Width = 15
-                workSheet.Column(5).Style.HorizontalAlignment = ExcelHorizontalAlignment.Right
-                workSheet.Column(6).Width = 15
-                workSheet.Column(7).Width = 15
-                workSheet.Column(7).Style.HorizontalAlignment = ExcelHorizontalAlignment.Right
+                    Dim workSheet = excel.Workbook.Worksheets.Add("Current Stock")
+                    workSheet.Cells("A1").LoadFromDataTable(dsrepttable, True)
+                    workSheet.Cells.Style.Font.SetFromFont(New Font("Calibri", 11))
+                    ' Same layout as the general export but for nine columns, so the total moves to H
+                    ' and I.
+                    workSheet.Cells("H" & (dsrepttable.Rows.Count) + 3).Value = "TOTAL"
+                    workSheet.Cells("I" & (dsrepttable.Rows.Count) + 3).Value = totalstock
+                    workSheet.Cells("H" & (dsrepttable.Rows.Count) + 3).Style.Font.Bold = True
+                    workSheet.Cells("I" & (dsrepttable.Rows.Count) + 3).Style.Font.Bold = True
+                    workSheet.Column(1).Width = 15
+                    workSheet.Column(1).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
+                    workSheet.Column(2).Width = 75
+                    workSheet.Column(3).Width = 20
+                    workSheet.Column(3).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
+                    workSheet.Column(4).Width = 15
+                    workSheet.Column(5).Width = 15
+                    workSheet.Column(5).Style.HorizontalAlignment = ExcelHorizontalAlignment.Right
+                    workSheet.Column(6).Width = 15
+                    workSheet.Column(7).Width = 15
+                    workSheet.Column(7).Style.HorizontalAlignment = ExcelHorizontalAlignment.Right
 
-                workSheet.Column(8).Width = 15
-                workSheet.Column(9).Width = 15
-                workSheet.Column(9).Style.HorizontalAlignment = ExcelHorizontalAlignment.Right
-
-
-                workSheet.Cells("A1").Value = "SNo."
-                workSheet.Cells("B1").Value = "Item Name"
-                workSheet.Cells("C1").Value = "Item Code"
-                workSheet.Cells("D1").Value = "Location/Rack"
-                workSheet.Cells("E1").Value = "Stock"
-                workSheet.Cells("F1").Value = "UoM"
-                workSheet.Cells("G1").Value = "Stock"
-                workSheet.Cells("H1").Value = "UoM"
-                workSheet.Cells("I1").Value = "Valuation"
-                Dim allrowone As ExcelRange = workSheet.Cells("A1:I1")
-                allrowone.Style.Font.Bold = True
-                allrowone.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
-                allrowone.Style.VerticalAlignment = ExcelVerticalAlignment.Center
-                allrowone.Style.Fill.PatternType = ExcelFillStyle.Solid
-                allrowone.Style.Fill.BackgroundColor.SetColor(Color.WhiteSmoke)
-
-                Dim svfile1 As New SaveFileDialog
-                svfile1.FileName = "Current_Stock_Report"
-                svfile1.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
-
-                svfile1.FilterIndex = 1
+                    workSheet.Column(8).Width = 15
+                    workSheet.Column(9).Width = 15
+                    workSheet.Column(9).Style.HorizontalAlignment = ExcelHorizontalAlignment.Right
 
 
-                If svfile1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    File.Create(svfile1.FileName).Close()
-                    File.WriteAllBytes(svfile1.FileName, excel.GetAsByteArray)
+                    workSheet.Cells("A1").Value = "SNo."
+                    workSheet.Cells("B1").Value = "Item Name"
+                    workSheet.Cells("C1").Value = "Item Code"
+                    workSheet.Cells("D1").Value = "Location/Rack"
+                    workSheet.Cells("E1").Value = "Stock"
+                    workSheet.Cells("F1").Value = "UoM"
+                    workSheet.Cells("G1").Value = "Stock"
+                    workSheet.Cells("H1").Value = "UoM"
+                    workSheet.Cells("I1").Value = "Valuation"
+                    Dim allrowone As ExcelRange = workSheet.Cells("A1:I1")
+                    allrowone.Style.Font.Bold = True
+                    allrowone.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
+                    allrowone.Style.VerticalAlignment = ExcelVerticalAlignment.Center
+                    allrowone.Style.Fill.PatternType = ExcelFillStyle.Solid
+                    allrowone.Style.Fill.BackgroundColor.SetColor(Color.WhiteSmoke)
+
+                    Dim svfile1 As New SaveFileDialog
+                    svfile1.FileName = "Current_Stock_Report"
+                    svfile1.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
+
+                    svfile1.FilterIndex = 1
+
+
+                    If svfile1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                        File.Create(svfile1.FileName).Close()
+                        File.WriteAllBytes(svfile1.FileName, excel.GetAsByteArray)
+                        Cursor = Cursors.Default
+
+                        Process.Start(svfile1.FileName)
+                    End If
                     Cursor = Cursors.Default
-
-                    Process.Start(svfile1.FileName)
-                End If
-                Cursor = Cursors.Default
                 End Using
             Catch ex As Exception
                 Cursor = Cursors.Default

@@ -268,51 +268,51 @@ Public Class StockNotMovingReport
 
             Try
                 Using excelWorkbook As New OfficeOpenXml.ExcelPackage
-                Dim excelSheet As OfficeOpenXml.ExcelWorksheet = excelWorkbook.Workbook.Worksheets.Add("Items Not Moving")
-                ' With the header option, row 1 first gets Col1..Col8. Those cells are overwritten
-                ' with labels below, and D1:H1 are blanked.
-                excelSheet.Cells("A1").LoadFromDataTable(dtTable2, True)
-                excelSheet.Cells.[Style].Font.SetFromFont(New Drawing.Font("Calibri", 11))
+                    Dim excelSheet As OfficeOpenXml.ExcelWorksheet = excelWorkbook.Workbook.Worksheets.Add("Items Not Moving")
+                    ' With the header option, row 1 first gets Col1..Col8. Those cells are overwritten
+                    ' with labels below, and D1:H1 are blanked.
+                    excelSheet.Cells("A1").LoadFromDataTable(dtTable2, True)
+                    excelSheet.Cells.[Style].Font.SetFromFont(New Drawing.Font("Calibri", 11))
 
-                excelSheet.Column(1).Width = 15
-                excelSheet.Column(1).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
+                    excelSheet.Column(1).Width = 15
+                    excelSheet.Column(1).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
 
-                excelSheet.Column(2).Width = 75
+                    excelSheet.Column(2).Width = 75
 
-                excelSheet.Column(3).Width = 20
-                excelSheet.Column(3).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+                    excelSheet.Column(3).Width = 20
+                    excelSheet.Column(3).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
 
 
-                excelSheet.Cells("A1").Value = "SNo."
-                excelSheet.Cells("B1").Value = "Item Name"
-                excelSheet.Cells("C1").Value = "Available Stock"
-                excelSheet.Cells("D1").Value = ""
-                excelSheet.Cells("E1").Value = ""
-                excelSheet.Cells("F1").Value = ""
-                excelSheet.Cells("G1").Value = ""
-                excelSheet.Cells("H1").Value = ""
+                    excelSheet.Cells("A1").Value = "SNo."
+                    excelSheet.Cells("B1").Value = "Item Name"
+                    excelSheet.Cells("C1").Value = "Available Stock"
+                    excelSheet.Cells("D1").Value = ""
+                    excelSheet.Cells("E1").Value = ""
+                    excelSheet.Cells("F1").Value = ""
+                    excelSheet.Cells("G1").Value = ""
+                    excelSheet.Cells("H1").Value = ""
 
-                ' A1:XFD1 is the whole first row, since XFD is the last column of an xlsx sheet.
-                Dim ColumnsCells As OfficeOpenXml.ExcelRange = excelSheet.Cells("A1:XFD1")
-                ColumnsCells.Style.Font.Bold = True
-                ColumnsCells.[Style].HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
-                ColumnsCells.[Style].VerticalAlignment = OfficeOpenXml.Style.ExcelVerticalAlignment.Center
-                ColumnsCells.[Style].Fill.PatternType = OfficeOpenXml.Style.ExcelFillStyle.Solid
-                ColumnsCells.[Style].Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+                    ' A1:XFD1 is the whole first row, since XFD is the last column of an xlsx sheet.
+                    Dim ColumnsCells As OfficeOpenXml.ExcelRange = excelSheet.Cells("A1:XFD1")
+                    ColumnsCells.Style.Font.Bold = True
+                    ColumnsCells.[Style].HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
+                    ColumnsCells.[Style].VerticalAlignment = OfficeOpenXml.Style.ExcelVerticalAlignment.Center
+                    ColumnsCells.[Style].Fill.PatternType = OfficeOpenXml.Style.ExcelFillStyle.Solid
+                    ColumnsCells.[Style].Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
 
-                Dim sfd1 As New SaveFileDialog() With {.FileName = "Items_Not_Moving", _
-                                           .Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*", _
-                                           .FilterIndex = 1}
+                    Dim sfd1 As New SaveFileDialog() With {.FileName = "Items_Not_Moving", _
+                                               .Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*", _
+                                               .FilterIndex = 1}
 
-                If sfd1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                    IO.File.Create(sfd1.FileName).Close()
-                    IO.File.WriteAllBytes(sfd1.FileName, excelWorkbook.GetAsByteArray())
+                    If sfd1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                        IO.File.Create(sfd1.FileName).Close()
+                        IO.File.WriteAllBytes(sfd1.FileName, excelWorkbook.GetAsByteArray())
 
+                        Me.Cursor = Cursors.Default
+                        ' Opens the saved file in whatever program is registered for the extension.
+                        Process.Start(sfd1.FileName)
+                    End If
                     Me.Cursor = Cursors.Default
-                    ' Opens the saved file in whatever program is registered for the extension.
-                    Process.Start(sfd1.FileName)
-                End If
-                Me.Cursor = Cursors.Default
                 End Using
 
             Catch ex As Exception

@@ -266,47 +266,47 @@ Public Class StockReportForm
             End If
             Try
                 Using excel As New ExcelPackage
-                Dim ws1 As ExcelWorksheet = excel.Workbook.Worksheets.Add("Consumable Stocks")
-                ' With headers on, row 1 gets Col1 to Col8 and data starts at row 2. The headers
-                ' are renamed below, and E to H are blanked.
-                ws1.Cells("A1").LoadFromDataTable(dtx, True)
-                ws1.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
-                ws1.Column(1).Width = 15
-                ws1.Column(1).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
-                ws1.Column(2).Width = 75
-                ws1.Column(3).Width = 20
-                ws1.Column(3).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
-                ws1.Column(4).Width = 20
-                ws1.Column(4).Style.HorizontalAlignment = ExcelHorizontalAlignment.Right
-                ws1.Cells("A1").Value = "SNo."
-                ws1.Cells("B1").Value = "Item Name"
-                ws1.Cells("C1").Value = "Item Code"
-                ws1.Cells("D1").Value = "Available Stock"
-                ws1.Cells("E1").Value = ""
-                ws1.Cells("F1").Value = ""
-                ws1.Cells("G1").Value = ""
-                ws1.Cells("H1").Value = ""
-                ' XFD is the last worksheet column, so the whole first row is styled.
-                With ws1.Cells("A1:XFD1")
-                    .Style.Font.Bold = True
-                    .Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
-                    .Style.VerticalAlignment = ExcelVerticalAlignment.Center
-                    .Style.Fill.PatternType = ExcelFillStyle.Solid
-                    .Style.Fill.BackgroundColor.SetColor(Color.WhiteSmoke)
-                End With
+                    Dim ws1 As ExcelWorksheet = excel.Workbook.Worksheets.Add("Consumable Stocks")
+                    ' With headers on, row 1 gets Col1 to Col8 and data starts at row 2. The headers
+                    ' are renamed below, and E to H are blanked.
+                    ws1.Cells("A1").LoadFromDataTable(dtx, True)
+                    ws1.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
+                    ws1.Column(1).Width = 15
+                    ws1.Column(1).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
+                    ws1.Column(2).Width = 75
+                    ws1.Column(3).Width = 20
+                    ws1.Column(3).Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
+                    ws1.Column(4).Width = 20
+                    ws1.Column(4).Style.HorizontalAlignment = ExcelHorizontalAlignment.Right
+                    ws1.Cells("A1").Value = "SNo."
+                    ws1.Cells("B1").Value = "Item Name"
+                    ws1.Cells("C1").Value = "Item Code"
+                    ws1.Cells("D1").Value = "Available Stock"
+                    ws1.Cells("E1").Value = ""
+                    ws1.Cells("F1").Value = ""
+                    ws1.Cells("G1").Value = ""
+                    ws1.Cells("H1").Value = ""
+                    ' XFD is the last worksheet column, so the whole first row is styled.
+                    With ws1.Cells("A1:XFD1")
+                        .Style.Font.Bold = True
+                        .Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
+                        .Style.VerticalAlignment = ExcelVerticalAlignment.Center
+                        .Style.Fill.PatternType = ExcelFillStyle.Solid
+                        .Style.Fill.BackgroundColor.SetColor(Color.WhiteSmoke)
+                    End With
 
-                Dim sfd As New SaveFileDialog
-                sfd.FileName = "Consumable_Stocks"
-                sfd.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
-                sfd.FilterIndex = 1
-                If sfd.ShowDialog = DialogResult.OK Then
-                    File.Create(sfd.FileName).Close()
-                    File.WriteAllBytes(sfd.FileName, excel.GetAsByteArray())
-                    Me.Cursor = Cursors.Default
-                    ' Opens the saved workbook in whatever program is registered for the file
-                    ' type.
-                    Process.Start(sfd.FileName)
-                End If
+                    Dim sfd As New SaveFileDialog
+                    sfd.FileName = "Consumable_Stocks"
+                    sfd.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
+                    sfd.FilterIndex = 1
+                    If sfd.ShowDialog = DialogResult.OK Then
+                        File.Create(sfd.FileName).Close()
+                        File.WriteAllBytes(sfd.FileName, excel.GetAsByteArray())
+                        Me.Cursor = Cursors.Default
+                        ' Opens the saved workbook in whatever program is registered for the file
+                        ' type.
+                        Process.Start(sfd.FileName)
+                    End If
                 End Using
                 Me.Cursor = Cursors.Default
             Catch ex As Exception

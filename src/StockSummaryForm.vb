@@ -685,64 +685,64 @@ Public Class StockSummaryForm
 
         Try
             Using package As New ExcelPackage()
-            Dim worksheet As ExcelWorksheet = package.Workbook.Worksheets.Add("Stock Summary")
+                Dim worksheet As ExcelWorksheet = package.Workbook.Worksheets.Add("Stock Summary")
 
-            ' With the header flag set, row 1 gets the DataTable column names, which are
-            ' overwritten below. Columns A to H follow ReportTable order, with H being LowStock.
-            ' All values are strings.
-            worksheet.Cells("A1").LoadFromDataTable(ReportTable, True)
+                ' With the header flag set, row 1 gets the DataTable column names, which are
+                ' overwritten below. Columns A to H follow ReportTable order, with H being LowStock.
+                ' All values are strings.
+                worksheet.Cells("A1").LoadFromDataTable(ReportTable, True)
 
-            worksheet.Cells.Style.Font.SetFromFont(New Font("Calibri", 11))
+                worksheet.Cells.Style.Font.SetFromFont(New Font("Calibri", 11))
 
-            worksheet.Column(1).Width = 8
-            worksheet.Column(2).Width = 50
-            worksheet.Column(3).Width = 18
-            worksheet.Column(3).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
-            worksheet.Column(4).Width = 18
-            worksheet.Column(4).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
-            worksheet.Column(5).Width = 18
-            worksheet.Column(5).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
-            worksheet.Column(6).Width = 18
-            worksheet.Column(6).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
-            worksheet.Column(7).Width = 18
-            worksheet.Column(7).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
-            worksheet.Column(8).Width = 18
-            worksheet.Column(8).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
+                worksheet.Column(1).Width = 8
+                worksheet.Column(2).Width = 50
+                worksheet.Column(3).Width = 18
+                worksheet.Column(3).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+                worksheet.Column(4).Width = 18
+                worksheet.Column(4).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+                worksheet.Column(5).Width = 18
+                worksheet.Column(5).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+                worksheet.Column(6).Width = 18
+                worksheet.Column(6).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+                worksheet.Column(7).Width = 18
+                worksheet.Column(7).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+                worksheet.Column(8).Width = 18
+                worksheet.Column(8).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
 
-            worksheet.Cells("A1").Value = "S.No."
-            worksheet.Cells("B1").Value = "Item Name"
-            worksheet.Cells("C1").Value = "Opening Stock"
-            worksheet.Cells("D1").Value = "Inward Quantity"
-            worksheet.Cells("E1").Value = "Outward Quantity"
-            worksheet.Cells("F1").Value = "Closing Stock"
-            worksheet.Cells("G1").Value = "Net Change"
-            worksheet.Cells("H1").Value = "Is Low Stock"
+                worksheet.Cells("A1").Value = "S.No."
+                worksheet.Cells("B1").Value = "Item Name"
+                worksheet.Cells("C1").Value = "Opening Stock"
+                worksheet.Cells("D1").Value = "Inward Quantity"
+                worksheet.Cells("E1").Value = "Outward Quantity"
+                worksheet.Cells("F1").Value = "Closing Stock"
+                worksheet.Cells("G1").Value = "Net Change"
+                worksheet.Cells("H1").Value = "Is Low Stock"
 
-            ' XFD is the last worksheet column, so this styles the whole first row.
-            Dim rngTitle = worksheet.Cells("A1:XFD1")
-            rngTitle.Style.Font.Bold = True
-            rngTitle.Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
-            rngTitle.Style.VerticalAlignment = OfficeOpenXml.Style.ExcelVerticalAlignment.Center
-            rngTitle.Style.Fill.PatternType = OfficeOpenXml.Style.ExcelFillStyle.Solid
-            rngTitle.Style.Fill.BackgroundColor.SetColor(Color.WhiteSmoke)
+                ' XFD is the last worksheet column, so this styles the whole first row.
+                Dim rngTitle = worksheet.Cells("A1:XFD1")
+                rngTitle.Style.Font.Bold = True
+                rngTitle.Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
+                rngTitle.Style.VerticalAlignment = OfficeOpenXml.Style.ExcelVerticalAlignment.Center
+                rngTitle.Style.Fill.PatternType = OfficeOpenXml.Style.ExcelFillStyle.Solid
+                rngTitle.Style.Fill.BackgroundColor.SetColor(Color.WhiteSmoke)
 
 
-            Dim SFD As New SaveFileDialog
-            Dim FromDateString As String = Format(OpeningDate, "dd-MM-yyyy").Replace("-", "_")
-            Dim ToDateString As String = Format(ClosingDate, "dd-MM-yyyy").Replace("-", "_")
+                Dim SFD As New SaveFileDialog
+                Dim FromDateString As String = Format(OpeningDate, "dd-MM-yyyy").Replace("-", "_")
+                Dim ToDateString As String = Format(ClosingDate, "dd-MM-yyyy").Replace("-", "_")
 
-            SFD.FileName = "Stock_Summary_" & FromDateString & "_to_" & ToDateString
-            SFD.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
-            SFD.FilterIndex = 1
+                SFD.FileName = "Stock_Summary_" & FromDateString & "_to_" & ToDateString
+                SFD.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
+                SFD.FilterIndex = 1
 
-            If SFD.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                System.IO.File.Create(SFD.FileName).Close()
-                System.IO.File.WriteAllBytes(SFD.FileName, package.GetAsByteArray())
+                If SFD.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    System.IO.File.Create(SFD.FileName).Close()
+                    System.IO.File.WriteAllBytes(SFD.FileName, package.GetAsByteArray())
+                    Me.Cursor = Cursors.Default
+                    ' This opens the saved workbook in whatever application is associated with .xlsx.
+                    Process.Start(SFD.FileName)
+                End If
                 Me.Cursor = Cursors.Default
-                ' This opens the saved workbook in whatever application is associated with .xlsx.
-                Process.Start(SFD.FileName)
-            End If
-            Me.Cursor = Cursors.Default
             End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default

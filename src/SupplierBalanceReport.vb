@@ -520,57 +520,57 @@ Line1:
                     'Exporting to EXCEL
                     Try
                         Using xlPackage As OfficeOpenXml.ExcelPackage = New OfficeOpenXml.ExcelPackage
-                        Dim worksheet As OfficeOpenXml.ExcelWorksheet = xlPackage.Workbook.Worksheets.Add("Supplier Balances")
+                            Dim worksheet As OfficeOpenXml.ExcelWorksheet = xlPackage.Workbook.Worksheets.Add("Supplier Balances")
 
-                        ' The header row first gets the Col1–Col8 names. The lines below then
-                        ' overwrite them with readable titles and blank out G1 and H1.
-                        worksheet.Cells("A1").LoadFromDataTable(dt5, True)
+                            ' The header row first gets the Col1–Col8 names. The lines below then
+                            ' overwrite them with readable titles and blank out G1 and H1.
+                            worksheet.Cells("A1").LoadFromDataTable(dt5, True)
 
-                        worksheet.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
+                            worksheet.Cells.Style.Font.SetFromFont(New Drawing.Font("Calibri", 11))
 
-                        '' Format column width
-                        worksheet.Column(1).Width = 15
-                        worksheet.Column(1).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
-                        worksheet.Column(2).Width = 40
-                        worksheet.Column(2).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
-                        worksheet.Column(3).Width = 20
-                        worksheet.Column(3).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
-                        worksheet.Column(4).Width = 20
-                        worksheet.Column(4).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
-                        worksheet.Column(5).Width = 40
-                        worksheet.Column(5).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
-                        worksheet.Column(6).Width = 20
-                        worksheet.Column(6).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+                            '' Format column width
+                            worksheet.Column(1).Width = 15
+                            worksheet.Column(1).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
+                            worksheet.Column(2).Width = 40
+                            worksheet.Column(2).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
+                            worksheet.Column(3).Width = 20
+                            worksheet.Column(3).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
+                            worksheet.Column(4).Width = 20
+                            worksheet.Column(4).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
+                            worksheet.Column(5).Width = 40
+                            worksheet.Column(5).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
+                            worksheet.Column(6).Width = 20
+                            worksheet.Column(6).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
 
-                        worksheet.Cells("A1").Value = "SNo."
-                        worksheet.Cells("B1").Value = "Supplier Name"
-                        worksheet.Cells("C1").Value = "Address"
-                        worksheet.Cells("D1").Value = "City"
-                        worksheet.Cells("E1").Value = "Contact No."
-                        worksheet.Cells("F1").Value = "Ledger Balance"
-                        worksheet.Cells("G1").Value = ""
-                        worksheet.Cells("H1").Value = ""
+                            worksheet.Cells("A1").Value = "SNo."
+                            worksheet.Cells("B1").Value = "Supplier Name"
+                            worksheet.Cells("C1").Value = "Address"
+                            worksheet.Cells("D1").Value = "City"
+                            worksheet.Cells("E1").Value = "Contact No."
+                            worksheet.Cells("F1").Value = "Ledger Balance"
+                            worksheet.Cells("G1").Value = ""
+                            worksheet.Cells("H1").Value = ""
 
-                        ' Styles the whole first row, up to Excel's last column XFD.
-                        With worksheet.Cells("A1:XFD1")
-                            .Style.Font.Bold = True
-                            .Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
-                            .Style.VerticalAlignment = OfficeOpenXml.Style.ExcelVerticalAlignment.Center
-                            .Style.Fill.PatternType = OfficeOpenXml.Style.ExcelFillStyle.Solid
-                            .Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
-                        End With
+                            ' Styles the whole first row, up to Excel's last column XFD.
+                            With worksheet.Cells("A1:XFD1")
+                                .Style.Font.Bold = True
+                                .Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Center
+                                .Style.VerticalAlignment = OfficeOpenXml.Style.ExcelVerticalAlignment.Center
+                                .Style.Fill.PatternType = OfficeOpenXml.Style.ExcelFillStyle.Solid
+                                .Style.Fill.BackgroundColor.SetColor(Drawing.Color.WhiteSmoke)
+                            End With
 
-                        Dim saveDialog1 As New SaveFileDialog()
-                        saveDialog1.FileName = "Supplier_Balances"
-                        saveDialog1.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
-                        saveDialog1.FilterIndex = 1
-                        If saveDialog1.ShowDialog() = DialogResult.OK Then
-                            IO.File.Create(saveDialog1.FileName).Close()
-                            System.IO.File.WriteAllBytes(saveDialog1.FileName, xlPackage.GetAsByteArray())
-                            Me.Cursor = Cursors.Default
-                            ' Opens the saved workbook with the program associated with .xlsx.
-                            System.Diagnostics.Process.Start(saveDialog1.FileName)
-                        End If
+                            Dim saveDialog1 As New SaveFileDialog()
+                            saveDialog1.FileName = "Supplier_Balances"
+                            saveDialog1.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
+                            saveDialog1.FilterIndex = 1
+                            If saveDialog1.ShowDialog() = DialogResult.OK Then
+                                IO.File.Create(saveDialog1.FileName).Close()
+                                System.IO.File.WriteAllBytes(saveDialog1.FileName, xlPackage.GetAsByteArray())
+                                Me.Cursor = Cursors.Default
+                                ' Opens the saved workbook with the program associated with .xlsx.
+                                System.Diagnostics.Process.Start(saveDialog1.FileName)
+                            End If
                         End Using
 
                         Me.Cursor = Cursors.Default

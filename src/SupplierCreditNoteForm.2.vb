@@ -306,60 +306,60 @@ Partial Public Class SupplierCreditNoteForm
         sda.Parameters.AddWithValue("Id", itemcode)
         Dim reader As SqlCeDataReader = Nothing
         Try
-        reader = sda.ExecuteReader
-        If reader.Read Then
-            If Not reader("UoM") Is DBNull.Value Then
-                UomComboBox.Text = reader("UoM").ToString
-            Else
-                UomComboBox.Text = ""
-            End If
-
-            If Not reader("PurchasePrice") Is DBNull.Value Then
-                PurchasePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("PurchasePrice")))
-            End If
-
-            ' A blank quantity is set to 1 so a line total appears as soon as a product is picked.
-            If Trim(QuantityTextBox.Text) = "" Then
-                QuantityTextBox.Text = "1"
-            End If
-            Dim totalamount As Decimal = 0
-            Dim discountamount As Decimal
-            ' A zero, negative or unreadable quantity gives a total of 0, and the discount is
-            ' skipped.
-            If Val(QuantityTextBox.Text) <= 0 Then
-                TotalPriceTextBox.Text = AppUtilities.FormatAmount(totalamount)
-            Else
-                totalamount = Val(QuantityTextBox.Text) * Val(PurchasePriceTextBox.Text)
-
-                discountamount = 0
-                ' A discount is taken only when it is above zero. A negative value is ignored
-                ' rather than added.
-                If Val(ProductDiscTextBox.Text) > 0 Then
-                    discountamount = (totalamount * Val(ProductDiscTextBox.Text)) / 100
+            reader = sda.ExecuteReader
+            If reader.Read Then
+                If Not reader("UoM") Is DBNull.Value Then
+                    UomComboBox.Text = reader("UoM").ToString
+                Else
+                    UomComboBox.Text = ""
                 End If
-                totalamount = totalamount - discountamount
 
-                TotalPriceTextBox.Text = AppUtilities.FormatAmount(Decimal.Round(totalamount, 2))
+                If Not reader("PurchasePrice") Is DBNull.Value Then
+                    PurchasePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("PurchasePrice")))
+                End If
 
-                TotalPriceTextBox.Text = AppUtilities.FormatAmount(totalamount)
-            End If
-            ' Cess is filled only when cess is enabled and the note type is GST. Otherwise the
-            ' current cess text is kept.
-            If My.Forms.DashboardForm.GstCessEnabled = True Then
-                If TypeComboBox.SelectedItem.ToString = "GST" Then
-                    If Not reader("CessRate") Is DBNull.Value Then
-                        CessComboBox.Text = Val(reader("CessRate"))
+                ' A blank quantity is set to 1 so a line total appears as soon as a product is picked.
+                If Trim(QuantityTextBox.Text) = "" Then
+                    QuantityTextBox.Text = "1"
+                End If
+                Dim totalamount As Decimal = 0
+                Dim discountamount As Decimal
+                ' A zero, negative or unreadable quantity gives a total of 0, and the discount is
+                ' skipped.
+                If Val(QuantityTextBox.Text) <= 0 Then
+                    TotalPriceTextBox.Text = AppUtilities.FormatAmount(totalamount)
+                Else
+                    totalamount = Val(QuantityTextBox.Text) * Val(PurchasePriceTextBox.Text)
+
+                    discountamount = 0
+                    ' A discount is taken only when it is above zero. A negative value is ignored
+                    ' rather than added.
+                    If Val(ProductDiscTextBox.Text) > 0 Then
+                        discountamount = (totalamount * Val(ProductDiscTextBox.Text)) / 100
+                    End If
+                    totalamount = totalamount - discountamount
+
+                    TotalPriceTextBox.Text = AppUtilities.FormatAmount(Decimal.Round(totalamount, 2))
+
+                    TotalPriceTextBox.Text = AppUtilities.FormatAmount(totalamount)
+                End If
+                ' Cess is filled only when cess is enabled and the note type is GST. Otherwise the
+                ' current cess text is kept.
+                If My.Forms.DashboardForm.GstCessEnabled = True Then
+                    If TypeComboBox.SelectedItem.ToString = "GST" Then
+                        If Not reader("CessRate") Is DBNull.Value Then
+                            CessComboBox.Text = Val(reader("CessRate"))
+                        End If
                     End If
                 End If
-            End If
 
-        Else
-            QuantityTextBox.Text = ""
-            UomComboBox.Text = ""
-            PurchasePriceTextBox.Text = ""
-            CessComboBox.Text = ""
-            ProductDiscTextBox.Text = ""
-        End If
+            Else
+                QuantityTextBox.Text = ""
+                UomComboBox.Text = ""
+                PurchasePriceTextBox.Text = ""
+                CessComboBox.Text = ""
+                ProductDiscTextBox.Text = ""
+            End If
         Finally
             If reader IsNot Nothing Then reader.Close()
             sda.Dispose()
@@ -379,66 +379,66 @@ Partial Public Class SupplierCreditNoteForm
         sda.Parameters.AddWithValue("Name", name)
         Dim reader As SqlCeDataReader = Nothing
         Try
-        reader = sda.ExecuteReader
-        If reader.Read Then
-            If Not reader("UoM") Is DBNull.Value Then
-                UomComboBox.Text = reader("UoM").ToString
-            Else
-                UomComboBox.Text = ""
-            End If
-
-            If Not reader("PurchasePrice") Is DBNull.Value Then
-                PurchasePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("PurchasePrice")))
-            End If
-
-            If Trim(QuantityTextBox.Text) = "" Then
-                QuantityTextBox.Text = "1"
-            End If
-
-            If Not reader("IGSTRate") Is DBNull.Value Then
-                If TypeComboBox.SelectedItem.ToString = "GST" Then
-                    ItemTaxComboBox.Text = AppUtilities.FormatAmount(CDec(reader("IGSTRate")))
+            reader = sda.ExecuteReader
+            If reader.Read Then
+                If Not reader("UoM") Is DBNull.Value Then
+                    UomComboBox.Text = reader("UoM").ToString
+                Else
+                    UomComboBox.Text = ""
                 End If
 
-            End If
-
-            Dim totalamount As Decimal = 0
-            Dim discountamount As Decimal
-            If Val(QuantityTextBox.Text) <= 0 Then
-                TotalPriceTextBox.Text = AppUtilities.FormatAmount(totalamount)
-            Else
-
-                totalamount = Val(QuantityTextBox.Text) * Val(PurchasePriceTextBox.Text)
-                discountamount = 0
-                If Val(ProductDiscTextBox.Text) > 0 Then
-                    discountamount = (totalamount * Val(ProductDiscTextBox.Text)) / 100
+                If Not reader("PurchasePrice") Is DBNull.Value Then
+                    PurchasePriceTextBox.Text = AppUtilities.FormatAmount(CDec(reader("PurchasePrice")))
                 End If
-                totalamount = totalamount - discountamount
-                TotalPriceTextBox.Text = AppUtilities.FormatAmount(Decimal.Round(totalamount, 2))
-                TotalPriceTextBox.Text = AppUtilities.FormatAmount(totalamount)
-            End If
 
-            If My.Forms.DashboardForm.GstCessEnabled = True Then
-                If TypeComboBox.SelectedItem.ToString = "GST" Then
-                    If Not reader("CessRate") Is DBNull.Value Then
-                        CessComboBox.Text = Val(reader("CessRate"))
+                If Trim(QuantityTextBox.Text) = "" Then
+                    QuantityTextBox.Text = "1"
+                End If
+
+                If Not reader("IGSTRate") Is DBNull.Value Then
+                    If TypeComboBox.SelectedItem.ToString = "GST" Then
+                        ItemTaxComboBox.Text = AppUtilities.FormatAmount(CDec(reader("IGSTRate")))
+                    End If
+
+                End If
+
+                Dim totalamount As Decimal = 0
+                Dim discountamount As Decimal
+                If Val(QuantityTextBox.Text) <= 0 Then
+                    TotalPriceTextBox.Text = AppUtilities.FormatAmount(totalamount)
+                Else
+
+                    totalamount = Val(QuantityTextBox.Text) * Val(PurchasePriceTextBox.Text)
+                    discountamount = 0
+                    If Val(ProductDiscTextBox.Text) > 0 Then
+                        discountamount = (totalamount * Val(ProductDiscTextBox.Text)) / 100
+                    End If
+                    totalamount = totalamount - discountamount
+                    TotalPriceTextBox.Text = AppUtilities.FormatAmount(Decimal.Round(totalamount, 2))
+                    TotalPriceTextBox.Text = AppUtilities.FormatAmount(totalamount)
+                End If
+
+                If My.Forms.DashboardForm.GstCessEnabled = True Then
+                    If TypeComboBox.SelectedItem.ToString = "GST" Then
+                        If Not reader("CessRate") Is DBNull.Value Then
+                            CessComboBox.Text = Val(reader("CessRate"))
+                        End If
                     End If
                 End If
-            End If
 
 
-            ' When ShowLogo is set the unit box is locked, so focus moves straight to quantity.
-            If Defaults.ShowLogo Then
-                QuantityTextBox.Focus()
+                ' When ShowLogo is set the unit box is locked, so focus moves straight to quantity.
+                If Defaults.ShowLogo Then
+                    QuantityTextBox.Focus()
+                End If
+            Else
+                QuantityTextBox.Text = ""
+                UomComboBox.Text = ""
+                PurchasePriceTextBox.Text = ""
+                CessComboBox.Text = ""
+                ItemTaxComboBox.Text = ""
+                ProductDiscTextBox.Text = ""
             End If
-        Else
-            QuantityTextBox.Text = ""
-            UomComboBox.Text = ""
-            PurchasePriceTextBox.Text = ""
-            CessComboBox.Text = ""
-            ItemTaxComboBox.Text = ""
-            ProductDiscTextBox.Text = ""
-        End If
         Finally
             If reader IsNot Nothing Then reader.Close()
             sda.Dispose()

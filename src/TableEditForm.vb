@@ -41,22 +41,22 @@ Public Class TableEditForm
     Private Sub LoadTableDataInControls(tableid As String)
         sqlconn.Open()
         Try
-        Dim sqlstr As String
+            Dim sqlstr As String
 
-        sqlstr = "Select TableName from TableMaster where Id = @Id"
-        Dim sqlcomm As New SqlCeCommand(sqlstr, sqlconn)
-        sqlcomm.Parameters.AddWithValue("@Id", tableid)
-        Dim sqlread As SqlCeDataReader = sqlcomm.ExecuteReader
+            sqlstr = "Select TableName from TableMaster where Id = @Id"
+            Dim sqlcomm As New SqlCeCommand(sqlstr, sqlconn)
+            sqlcomm.Parameters.AddWithValue("@Id", tableid)
+            Dim sqlread As SqlCeDataReader = sqlcomm.ExecuteReader
 
-        ' If no row matches, the box stays empty and the stored loaded name stays Nothing.
-        If sqlread.Read Then
-            If Not sqlread.Item("TableName") Is DBNull.Value Then
-                TableNameTextBox.Text = sqlread.Item("TableName").ToString
-                TableNameFromDb = TableNameTextBox.Text
+            ' If no row matches, the box stays empty and the stored loaded name stays Nothing.
+            If sqlread.Read Then
+                If Not sqlread.Item("TableName") Is DBNull.Value Then
+                    TableNameTextBox.Text = sqlread.Item("TableName").ToString
+                    TableNameFromDb = TableNameTextBox.Text
+                End If
             End If
-        End If
 
-        sqlread.Close()
+            sqlread.Close()
         Finally
             sqlconn.Close()
         End Try
@@ -173,24 +173,24 @@ Public Class TableEditForm
     Public Function TableNameExists(TableName As String) As Boolean
         sqlconn.Open()
         Try
-        Dim sqlcomm As SqlCeCommand
-        ' "Not Id = @Id" leaves out the row being edited, so saving the same name again is not a
-        ' duplicate. Rows marked deleted do not block a name.
-        Dim sqlstr As String = "Select TableName from TableMaster where TableName = @TableName and Deleted = 0 and Not Id = @Id"
-        sqlcomm = New SqlCeCommand(sqlstr, sqlconn)
-        sqlcomm.Parameters.AddWithValue("TableName", TableName)
-        sqlcomm.Parameters.AddWithValue("Id", TableMasterForm._selectedId)
-        Dim sqlread As SqlCeDataReader = sqlcomm.ExecuteReader
+            Dim sqlcomm As SqlCeCommand
+            ' "Not Id = @Id" leaves out the row being edited, so saving the same name again is not a
+            ' duplicate. Rows marked deleted do not block a name.
+            Dim sqlstr As String = "Select TableName from TableMaster where TableName = @TableName and Deleted = 0 and Not Id = @Id"
+            sqlcomm = New SqlCeCommand(sqlstr, sqlconn)
+            sqlcomm.Parameters.AddWithValue("TableName", TableName)
+            sqlcomm.Parameters.AddWithValue("Id", TableMasterForm._selectedId)
+            Dim sqlread As SqlCeDataReader = sqlcomm.ExecuteReader
 
-        If sqlread.Read Then
-            sqlread.Close()
-            sqlconn.Close()
-            Return True
-        Else
-            sqlread.Close()
-            sqlconn.Close()
-            Return False
-        End If
+            If sqlread.Read Then
+                sqlread.Close()
+                sqlconn.Close()
+                Return True
+            Else
+                sqlread.Close()
+                sqlconn.Close()
+                Return False
+            End If
         Finally
             sqlconn.Close()
         End Try

@@ -371,20 +371,20 @@ Public Class UserBiometricForm
         Try
             Dim ipAddress As System.Net.IPAddress = System.Net.IPAddress.Parse(nameOrAddress)
             Using pingSender As System.Net.NetworkInformation.Ping = New System.Net.NetworkInformation.Ping()
-            Dim options As System.Net.NetworkInformation.PingOptions = New System.Net.NetworkInformation.PingOptions()
+                Dim options As System.Net.NetworkInformation.PingOptions = New System.Net.NetworkInformation.PingOptions()
 
-            options.DontFragment = True
+                options.DontFragment = True
 
-            Dim data As String = "aaaaaaaaaaaaaaaaaaaaaaaaaaaaaaaa"
-            Dim buffer As Byte() = System.Text.Encoding.ASCII.GetBytes(data)
-            Dim timeout As Integer = 120
-            Dim reply As System.Net.NetworkInformation.PingReply = pingSender.Send(ipAddress, timeout, buffer, options)
+                Dim data As String = "aaaaaaaaaaaaaaaaaaaaaaaaaaaaaaaa"
+                Dim buffer As Byte() = System.Text.Encoding.ASCII.GetBytes(data)
+                Dim timeout As Integer = 120
+                Dim reply As System.Net.NetworkInformation.PingReply = pingSender.Send(ipAddress, timeout, buffer, options)
 
-            If reply.Status = System.Net.NetworkInformation.IPStatus.Success Then
-                Return True
-            Else
-                Return False
-            End If
+                If reply.Status = System.Net.NetworkInformation.IPStatus.Success Then
+                    Return True
+                Else
+                    Return False
+                End If
             End Using
 
         Catch ex As Exception

@@ -345,20 +345,20 @@ Public Class frmsearchsuppcreditnote
             sql = String.Empty
             sql = "Select NoteNo from SuppCrDrNotes where ID = @Id"
             Try
-            Using cmd As New SqlCeCommand
-                With cmd
-                    .Transaction = sqlTrans
-                    .Connection = Scon
-                    .CommandType = CommandType.Text
-                    .CommandText = sql
-                    .Parameters.AddWithValue("@Id", wid)
-                End With
-                Using sdr As SqlCeDataReader = cmd.ExecuteReader()
-                    If sdr.Read Then
-                        If sdr("NoteNo") IsNot DBNull.Value Then NoteNo = sdr("NoteNo").ToString
-                    End If
+                Using cmd As New SqlCeCommand
+                    With cmd
+                        .Transaction = sqlTrans
+                        .Connection = Scon
+                        .CommandType = CommandType.Text
+                        .CommandText = sql
+                        .Parameters.AddWithValue("@Id", wid)
+                    End With
+                    Using sdr As SqlCeDataReader = cmd.ExecuteReader()
+                        If sdr.Read Then
+                            If sdr("NoteNo") IsNot DBNull.Value Then NoteNo = sdr("NoteNo").ToString
+                        End If
+                    End Using
                 End Using
-            End Using
             Catch ex As Exception
                 Try
                     sqlTrans.Rollback()
