@@ -8,7 +8,6 @@ Public Class PurchasesTests
         Me.program = program
     End Sub
 
-    ' PUR-11
     <Fact>
     Public Sub AddSupplierSavesItsRegisterRowAndOpeningBalance()
         Try
@@ -20,7 +19,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-01
     <Fact>
     Public Sub PurchaseBillSavesItsItemsStockAndSerialAndPrints()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
@@ -60,7 +58,7 @@ Public Class PurchasesTests
     End Sub
 
 
-    ' PUR-01: a bill without a supplier is not saved
+    ' A bill without a supplier is not saved
     <Fact>
     Public Sub PurchaseBillIsNotSavedWithoutASupplier()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
@@ -80,7 +78,7 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-01: each GST row of the summary is the tax on the lines at that rate, rounded once
+    ' Each GST row of the summary is the tax on the lines at that rate, rounded once
     <Fact>
     Public Sub PurchaseBillTaxRowsAreTheTaxOnTheirLinesRoundedOnce()
         Dim supplier = Unique("Supplier"), first = Unique("Item"), second = Unique("Item")
@@ -103,7 +101,7 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-01: shipping without tax on a GST bill is still charged
+    ' Shipping without tax on a GST bill is still charged
     <Fact>
     Public Sub GstPurchaseBillSavesUntaxedShippingInItsTotal()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
@@ -125,7 +123,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-02
     <Fact>
     Public Sub ManagePurchasesExportsPrintsAndDeletesABill()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
@@ -154,7 +151,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-03
     <Fact>
     Public Sub PurchaseOrderTakesAnItemFromTheLowStockPickerAndSaves()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
@@ -187,7 +183,6 @@ Public Class PurchasesTests
     End Sub
 
 
-    ' PUR-04
     <Fact>
     Public Sub ManageOrdersExportsConvertsToABillAndCloses()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
@@ -216,7 +211,7 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-04: an order paid by cheque keeps its cheque number when it becomes a bill
+    ' An order paid by cheque keeps its cheque number when it becomes a bill
     <Fact>
     Public Sub OrderPaidByChequeKeepsItsChequeNumberOnTheBill()
         Dim supplier = Unique("Supplier"), item = Unique("Item"), cheque = Unique("CHQ").Replace(" ", "")
@@ -244,7 +239,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-05
     <Fact>
     Public Sub PurchaseReturnSavesItsItemsAndPrints()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
@@ -267,7 +261,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-06
     <Fact>
     Public Sub ManageReturnsExportsAndDeletesAReturn()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
@@ -288,7 +281,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-07, PUR-08
     <Fact>
     Public Sub SupplierDebitNoteSavesAndItsListExportsAndDeletesIt()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
@@ -323,7 +315,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-09, PUR-10
     <Fact>
     Public Sub SupplierCreditNoteSavesAndItsListExportsAndDeletesIt()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
@@ -358,7 +349,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-09
     <Fact>
     Public Sub SupplierCreditNoteTakesNoGstinFromTheSupplierPickedBefore()
         Dim first = Unique("Supplier"), second = Unique("Supplier"), item = Unique("Item")
@@ -386,7 +376,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-12
     <Fact>
     Public Sub ManageSuppliersExportsAndDeletesASupplier()
         Try
@@ -404,7 +393,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-12
     <Fact>
     Public Sub ManageSuppliersSelectAllTicksEveryRowAgainAfterANewSearch()
         Try
@@ -422,7 +410,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-13
     <Fact>
     Public Sub PaymentOutPaysASupplierWithItsVoucherAndAStaffMember()
         Dim supplier = Unique("Supplier"), staff = Unique("EMP").Replace(" ", "")
@@ -452,7 +439,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-14
     <Fact>
     Public Sub SupplierAccountPaymentSavesEditsAndDeletes()
         Try
@@ -484,7 +470,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' PUR-15
     <Fact>
     Public Sub SupplierAdjustmentSavesAndEdits()
         Try
@@ -512,7 +497,6 @@ Public Class PurchasesTests
         End Try
     End Sub
 
-    ' RPT-27
     <Fact>
     Public Sub PurchaseReturnsReportFindsAReturnBySupplierAndExportsIt()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
