@@ -1,4 +1,0 @@
-Partial Class ProformaInvoiceForm
-    Inherits System.Windows.Forms.Form
-
-End Class
