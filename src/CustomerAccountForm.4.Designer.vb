@@ -1,4 +1,0 @@
-Partial Class CustomerAccountForm
-    Inherits System.Windows.Forms.Form
-
-End Class
