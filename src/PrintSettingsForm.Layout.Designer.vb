@@ -1,7 +1,7 @@
 Partial Class PrintSettingsForm
     Inherits System.Windows.Forms.Form
 
-    ' Declared here because the decimal-entry handler in PrintSettingsForm.17 names it; no box of
+    ' Declared here because the decimal-entry handler in PrintSettingsForm.SavePrintingSmsBalance.vb names it; no box of
     ' this window takes decimals, so none is created.
     Friend WithEvents DecimalValueTextBox As TextBox
 
