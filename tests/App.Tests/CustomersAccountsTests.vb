@@ -101,14 +101,14 @@ Public Class CustomersAccountsTests
                 program.Dashboard.NewClientMenuItem.PerformClick()
                 Dim f = My.Forms.CustomerAccountForm
                 Assert.True(f.Visible, String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & x.Visible)))
-                f.NameTextBox.Text = "Cust SAL32"
+                f.NameTextBox.Text = "Cust Kumar 32"
                 f.AddressTextBox.Text = "1 Main Road"
                 f.ContactTextBox.Text = "9876500032"
                 f.StateComboBox.Text = f.StateComboBox.Items(0).ToString()
                 f.OpeningBalanceBox.Text = "150"
                 f.DebitRadio.Checked = True
                 f.ProfileSaveButton.PerformClick()
-                Dim id = Scalar("Select ClientId from ClientRegister where FullName = @p0", "Cust SAL32")
+                Dim id = Scalar("Select ClientId from ClientRegister where FullName = @p0", "Cust Kumar 32")
                 Assert.NotNull(id)
                 Assert.Equal(150D, CDec(Scalar("Select DrAmt from AccountRegister where AccountId = @p0 and TranType = 'OPENING BALANCE'", id)))
             Finally
@@ -118,13 +118,13 @@ Public Class CustomersAccountsTests
     End Sub
     <Fact>
     Public Sub SearchAndManageClientsFindsAndDeletesTheCustomer()
-        Dim id = NewCustomer("Cust SAL33", "9876500033")
+        Dim id = NewCustomer("Cust Kumar 33", "9876500033")
         Using dlg As New Dialogs("Yes")
             Try
                 program.Dashboard.SearchClientsMenuItem.PerformClick()
                 Dim f = My.Forms.SearchCustomersForm
                 WaitUntil(Function() Not f.LoadGridWorker.IsBusy)
-                f.KeywordTextBox.Text = "Cust SAL33"
+                f.KeywordTextBox.Text = "Cust Kumar 33"
                 f.SearchButton.PerformClick()
                 WaitUntil(Function() Not f.LoadGridWorker.IsBusy AndAlso f.ClientsGrid.Rows.Count = 1)
                 Assert.Equal(id, f.ClientsGrid.Rows(0).Cells(1).Value)
@@ -140,7 +140,7 @@ Public Class CustomersAccountsTests
 
     <Fact>
     Public Sub CustomerLedgerRunsTheBalanceFromTheOpeningEntries()
-        Dim id = NewCustomer("Cust SAL34", "9876500034")
+        Dim id = NewCustomer("Cust Kumar 34", "9876500034")
         Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, DrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Sale', 400, 'Sale', '1')", id, Now.Date.AddDays(-60))
         Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Cash Payment', 100, 'Payments', '1')", id, Now.Date)
         Using dlg As New Dialogs("Yes")
@@ -159,7 +159,7 @@ Public Class CustomersAccountsTests
 
     <Fact>
     Public Sub LedgerFromTheLedgerButtonIsExportedToPdfAndExcel()
-        Dim id = NewCustomer("Cust SAL42/B", "9876500042")
+        Dim id = NewCustomer("Cust Kumar 42/B", "9876500042")
         Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, DrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Sale', 400, 'Sale', '1')", id, Now.Date)
         Using dlg As New Dialogs("Yes")
             Try
@@ -167,7 +167,7 @@ Public Class CustomersAccountsTests
                 Raise(program.Dashboard.Button08, "OnClick", EventArgs.Empty)
                 Dim search = My.Forms.SearchLedgerForm
                 WaitUntil(Function() Not search.SearchWorker.IsBusy)
-                search.SearchTextBox.Text = "Cust SAL42"
+                search.SearchTextBox.Text = "Cust Kumar 42"
                 search.SearchButton.PerformClick()
                 WaitUntil(Function() Not search.SearchWorker.IsBusy AndAlso search.ResultsGrid.Rows.Count = 1)
                 Run(search, "ResultsGrid_CellClick", New DataGridViewCellEventArgs(0, 0))
@@ -186,8 +186,8 @@ Public Class CustomersAccountsTests
                                           End Sub)
                     Raise(export.Item1, "OnClick", EventArgs.Empty)
                     Assert.True(New IO.FileInfo(file).Length > 0, String.Join("|", dlg.Shown))
-                    Assert.StartsWith("Cust SAL42_B_Ledger_", proposed)
-                    If export.Item2 = ".pdf" Then Assert.Contains("Cust SAL42/B - Ledger Report", PdfText(file))
+                    Assert.StartsWith("Cust Kumar 42_B_Ledger_", proposed)
+                    If export.Item2 = ".pdf" Then Assert.Contains("Cust Kumar 42/B - Ledger Report", PdfText(file))
                 Next
             Finally
                 CloseForms()
@@ -197,13 +197,13 @@ Public Class CustomersAccountsTests
 
     <Fact>
     Public Sub ReceivePaymentCreditsTheCustomerAndAdvancesTheReceiptNumber()
-        Dim id = NewCustomer("Cust SAL35", "9876500035")
+        Dim id = NewCustomer("Cust Kumar 35", "9876500035")
         Using dlg As New Dialogs("Yes")
             Try
                 program.Dashboard.Button02.PerformClick()
                 Dim f = My.Forms.ClientPaymentForm
                 f.ClientComboBox.SelectedIndex = -1
-                f.ClientComboBox.SelectedIndex = f.ClientComboBox.FindStringExact("Cust SAL35")
+                f.ClientComboBox.SelectedIndex = f.ClientComboBox.FindStringExact("Cust Kumar 35")
                 Assert.Equal("9876500035", f.MobileTextBox.Text)
                 f.AmountTextBox.Text = "500"
                 f.SaveButton.PerformClick()
@@ -237,7 +237,7 @@ Public Class CustomersAccountsTests
 
     <Fact>
     Public Sub OnAccountPaymentFromTheCustomerAccountIsSaved()
-        Dim id = NewCustomer("Cust SAL36", "9876500036")
+        Dim id = NewCustomer("Cust Kumar 36", "9876500036")
         Using dlg As New Dialogs("Yes")
             Try
                 Dim account = OpenCustomer(id)
@@ -272,8 +272,8 @@ Public Class CustomersAccountsTests
 
     <Fact>
     Public Sub DeletingAnInvoiceFromTheCustomerAccountRemovesEachOfItsPaymentsLedgerEntries()
-        Dim id = NewCustomer("Cust SAL43", "9876500043")
-        Exec("INSERT INTO SaleInvoices (InvoiceType, InvoiceNo, TranDate, AccountId, AccountType, SubTotalAmount, TotalAmount, Deleted) VALUES ('Invoice', 'SAL43', @p0, @p1, 'CLIENT', 300, 300, 0)", Now.Date, id)
+        Dim id = NewCustomer("Cust Kumar 43", "9876500043")
+        Exec("INSERT INTO SaleInvoices (InvoiceType, InvoiceNo, TranDate, AccountId, AccountType, SubTotalAmount, TotalAmount, Deleted) VALUES ('Invoice', 'INV43', @p0, @p1, 'CLIENT', 300, 300, 0)", Now.Date, id)
         Dim invoiceId = Scalar("Select Id from SaleInvoices where AccountId = @p0", id).ToString()
         For Each paid In {100D, 200D}
             Exec("INSERT INTO PaymentRegister (TranDate, Amount, AccountType, AccountId, InvoiceTranId, Deleted) VALUES (@p0, @p1, 'CLIENT', @p2, @p3, 0)", Now.Date, paid, id, invoiceId)
@@ -296,9 +296,9 @@ Public Class CustomersAccountsTests
 
     <Fact>
     Public Sub CustomerInvoicesShowOnlyTheDaysOfThePickedRange()
-        Dim id = NewCustomer("Cust SAL44", "9876500044")
+        Dim id = NewCustomer("Cust Kumar 44", "9876500044")
         For Each day In {-12, -8, -4}
-            Exec("INSERT INTO SaleInvoices (InvoiceType, InvoiceNo, TranDate, AccountId, AccountType, SubTotalAmount, TotalAmount, Deleted) VALUES ('Invoice', @p0, @p1, @p2, 'CLIENT', 100, 100, 0)", "SAL44/" & -day, Now.Date.AddDays(day), id)
+            Exec("INSERT INTO SaleInvoices (InvoiceType, InvoiceNo, TranDate, AccountId, AccountType, SubTotalAmount, TotalAmount, Deleted) VALUES ('Invoice', @p0, @p1, @p2, 'CLIENT', 100, 100, 0)", "INV44/" & -day, Now.Date.AddDays(day), id)
         Next
         Using dlg As New Dialogs("OK")
             Try
@@ -307,7 +307,7 @@ Public Class CustomersAccountsTests
                 account.InvoicesFromPicker.Value = Now.AddDays(-11)
                 account.InvoiceToPicker.Value = Now.AddDays(-5)
                 account.InvoiceSearchButton.PerformClick()
-                Assert.Equal({"SAL44/8"}, account.InvoiceGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value)))
+                Assert.Equal({"INV44/8"}, account.InvoiceGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value)))
             Finally
                 CloseForms()
             End Try
@@ -316,7 +316,7 @@ Public Class CustomersAccountsTests
 
     <Fact>
     Public Sub AccountAdjustmentFromTheCustomerAccountIsSaved()
-        Dim id = NewCustomer("Cust SAL37", "9876500037")
+        Dim id = NewCustomer("Cust Kumar 37", "9876500037")
         Using dlg As New Dialogs("Yes")
             Try
                 Dim account = OpenCustomer(id)
@@ -336,7 +336,7 @@ Public Class CustomersAccountsTests
 
     <Fact>
     Public Sub PaymentDueAlertIsSavedAndEdited()
-        Dim id = NewCustomer("Cust SAL38", "9876500038")
+        Dim id = NewCustomer("Cust Kumar 38", "9876500038")
         Using dlg As New Dialogs("Yes")
             Try
                 Dim account = OpenCustomer(id)
@@ -360,7 +360,7 @@ Public Class CustomersAccountsTests
     End Sub
     <Fact>
     Public Sub CustomerLoanSplitsTheAmountIntoMonthlyInstalmentsAndPrintsTheSchedule()
-        Dim id = NewCustomer("Cust SAL39", "9876500039")
+        Dim id = NewCustomer("Cust Kumar 39", "9876500039")
         Using dlg As New Dialogs("Yes")
             Try
                 My.Forms.SearchCustomerLoansForm.Show(program.Dashboard)
@@ -369,7 +369,7 @@ Public Class CustomersAccountsTests
                 search.btnadd.PerformClick()
                 Dim f = My.Forms.CustomerLoanForm
                 f.CustomerComboBox.SelectedIndex = -1
-                f.CustomerComboBox.SelectedIndex = f.CustomerComboBox.FindStringExact("Cust SAL39")
+                f.CustomerComboBox.SelectedIndex = f.CustomerComboBox.FindStringExact("Cust Kumar 39")
                 Assert.Equal("9876500039", f.ContactNoBox.Text)
                 f.LoanAccountNameBox.Text = "Gold Loan"
                 f.LoanAmountBox.Text = "1000"
@@ -398,7 +398,7 @@ Public Class CustomersAccountsTests
 
     <Fact>
     Public Sub SearchAndManageCustomerLoansDeletesTheLoanAndItsSchedule()
-        Dim id = NewCustomer("Cust SAL40", "9876500040")
+        Dim id = NewCustomer("Cust Kumar 40", "9876500040")
         Exec("INSERT INTO LoanRegister (TranDate, ContactNo, ClientName, ClientId, LoanId, LoanAcName, LoanAmount, NoofEMI, MonthlyEMI, Status, Deleted) VALUES (@p0, '9876500040', @p1, @p1, '940', 'Car Loan 40', 500, 1, 500, 'PENDING', 0)", Now.Date, id)
         Dim loanId = Scalar("Select Id from LoanRegister where ClientId = @p0", id)
         Exec("INSERT INTO LoanSchedule (LoanTranId, EMIDate, EMIType, EMIAmt, PaidAmt, Status) VALUES (@p0, @p1, 'Installment', 500, 0, 'UNPAID')", loanId.ToString(), Now.Date)
@@ -421,8 +421,8 @@ Public Class CustomersAccountsTests
     End Sub
     <Fact>
     Public Sub ImportCustomersAddsEachRowWithItsOpeningBalance()
-        Dim file = CustomerSheet({"cust sal41", "Road 41", "Pune", "Maharashtra", "India", "411001", "", "", "9876500041", "", "", "", "", "", "", "-120.5", "Y", "900"},
-                                 {"cust sal141", "Road 141", "Pune", "Maharashtra", "India", "411001", "", "", "9876500141", "", "", "", "", "", "", "-1,250.50", "N", ""})
+        Dim file = CustomerSheet({"cust kumar 41", "Road 41", "Pune", "Maharashtra", "India", "411001", "", "", "9876500041", "", "", "", "", "", "", "-120.5", "Y", "900"},
+                                 {"cust kumar 141", "Road 141", "Pune", "Maharashtra", "India", "411001", "", "", "9876500141", "", "", "", "", "", "", "-1,250.50", "N", ""})
         Using dlg As New Dialogs("OK")
             Try
                 My.Forms.ImportCustomersForm.Show(program.Dashboard)
@@ -435,7 +435,7 @@ Public Class CustomersAccountsTests
                 f.ImportButton.PerformClick()
                 WaitUntil(Function() f.IsDisposed)
                 Dim id = Scalar("Select ClientId from ClientRegister where MobileNo = '9876500041'")
-                Assert.Equal("Cust Sal41", Scalar("Select FullName from ClientRegister where ClientId = @p0", id))
+                Assert.Equal("Cust Kumar 41", Scalar("Select FullName from ClientRegister where ClientId = @p0", id))
                 Assert.Equal(120.5D, CDec(Scalar("Select DrAmt from AccountRegister where AccountId = @p0 and TranType = 'OPENING BALANCE'", id)))
                 id = Scalar("Select ClientId from ClientRegister where MobileNo = '9876500141'")
                 Assert.Equal(1250.5D, CDec(Scalar("Select DrAmt from AccountRegister where AccountId = @p0 and TranType = 'OPENING BALANCE'", id)))
@@ -448,9 +448,9 @@ Public Class CustomersAccountsTests
 
     <Fact>
     Public Sub ImportCustomersRefusesRowsWithoutRequiredFieldsOrWithARepeatedMobile()
-        Dim file = CustomerSheet({"Cust SAL41 C", "", "", "Delhi", "", "", "", "", "9876500142"},
-                                 {"Cust SAL41 D", "Road", "", "Delhi", "", "", "", "", "9876500143"},
-                                 {"Cust SAL41 E", "Road", "", "Delhi", "", "", "", "", "9876500143"})
+        Dim file = CustomerSheet({"Cust Kumar 41 C", "", "", "Delhi", "", "", "", "", "9876500142"},
+                                 {"Cust Kumar 41 D", "Road", "", "Delhi", "", "", "", "", "9876500143"},
+                                 {"Cust Kumar 41 E", "Road", "", "Delhi", "", "", "", "", "9876500143"})
         Using dlg As New Dialogs("OK")
             Try
                 My.Forms.ImportCustomersForm.Show(program.Dashboard)
