@@ -29,10 +29,10 @@ Module DashboardQueries2
         ' 00:00 tomorrow does not.
         Dim query As String = "Select Sum(TotalAmount) as Expr1 from SaleInvoices where DATEDIFF(day, TranDate, " _
         & "@TranDate) = 0 and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
         ' Now.Date passes midnight today; the time part makes no difference to the day comparison.
-        sque.Parameters.AddWithValue("TranDate", Now.Date)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        command.Parameters.AddWithValue("TranDate", Now.Date)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = CDec(reader1("Expr1"))
@@ -41,7 +41,7 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
         Finally
             con.Close()
@@ -54,9 +54,9 @@ Module DashboardQueries2
         Dim query As String = "Select SUM(Amount) as Expr1 from PaymentRegister where " _
         & "(AccountType = 'CLIENT' OR AccountType = 'SALE') and PaymentMode = 'Cash' and " _
         & "DATEDIFF(day, TranDate, @TranDate) = 0 and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
-        sque.Parameters.AddWithValue("TranDate", Now.Date)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
+        command.Parameters.AddWithValue("TranDate", Now.Date)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = CDec(reader1("Expr1"))
@@ -65,7 +65,7 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
     End Function
     Public Function GetTodayClientReceipts(ByVal foo As Decimal) As Decimal            'Get todays recieved from clients
@@ -73,9 +73,9 @@ Module DashboardQueries2
         Dim query As String = "Select SUM(Amount) as Expr1 from PaymentRegister where " _
         & "(AccountType = 'CLIENT' OR AccountType = 'SALE') and " _
         & "DATEDIFF(day, TranDate, @TranDate) = 0 and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
-        sque.Parameters.AddWithValue("TranDate", Now.Date)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
+        command.Parameters.AddWithValue("TranDate", Now.Date)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = CDec(reader1("Expr1"))
@@ -84,7 +84,7 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
     End Function
     ''' <summary>
@@ -135,9 +135,9 @@ Module DashboardQueries2
         Dim query As String = "Select SUM(Amount) as Expr1 from PaymentRegister where " _
         & "AccountType = 'CLIENT' and " _
         & "DATEDIFF(day, TranDate, @TranDate) = 0 and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
-        sque.Parameters.AddWithValue("TranDate", Now.Date)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
+        command.Parameters.AddWithValue("TranDate", Now.Date)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = CDec(reader1("Expr1"))
@@ -146,16 +146,16 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
     End Function
     Public Function GetTodayPurchaseTotal(ByVal foo As Decimal) As Decimal            'Get todays purchases
         con.Open()                                                              ' Connection opening
         Dim query As String = "Select SUM(TotalAmount) as Expr1 from ProductPurchases where " _
         & "DATEDIFF(day, PurchaseDate, @TranDate) = 0 and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
-        sque.Parameters.AddWithValue("TranDate", Now.Date)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
+        command.Parameters.AddWithValue("TranDate", Now.Date)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = CDec(reader1("Expr1"))
@@ -164,16 +164,16 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
     End Function
     Public Function GetTodayExpenseTotal(ByVal foo As Decimal) As Decimal            'Get todays expense
         con.Open()                                                              ' Connection opening
         Dim query As String = "Select SUM(Amount) as Expr1 from ExpenseRegister where " _
         & "DATEDIFF(day, TranDate, @TranDate) = 0 and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
-        sque.Parameters.AddWithValue("TranDate", Now.Date)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
+        command.Parameters.AddWithValue("TranDate", Now.Date)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = CDec(reader1("Expr1"))
@@ -182,7 +182,7 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
     End Function
     ''' <summary>
@@ -193,10 +193,10 @@ Module DashboardQueries2
         con.Open()                                                              ' Connection opening
         Dim query As String = "Select Count(Id) as Expr1 from AttendanceRegister where " _
         & "DATEDIFF(day, AttDate, @TranDate) = 0 and Present = @Present"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
-        sque.Parameters.AddWithValue("TranDate", Now.Date)
-        sque.Parameters.AddWithValue("Present", True)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
+        command.Parameters.AddWithValue("TranDate", Now.Date)
+        command.Parameters.AddWithValue("Present", True)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = reader1("Expr1").ToString
@@ -205,7 +205,7 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
     End Function
     ''' <summary>
@@ -217,10 +217,10 @@ Module DashboardQueries2
         Dim query As String = "Select Sum(TotalAmount) as Expr1 from SaleInvoices where " _
         & "TranDate >= @From and TranDate <= @To " _
         & "and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
-        sque.Parameters.AddWithValue("From", mForm)
-        sque.Parameters.AddWithValue("To", mTo)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
+        command.Parameters.AddWithValue("From", mForm)
+        command.Parameters.AddWithValue("To", mTo)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = CDec(reader1("Expr1"))
@@ -229,7 +229,7 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
     End Function
     Public Function GetCashReceiptsInRange(ByVal foo As Decimal) As Decimal            'Get month cach received from clients
@@ -239,10 +239,10 @@ Module DashboardQueries2
         Dim query As String = "Select SUM(Amount) as Expr1 from PaymentRegister where " _
         & "(AccountType = 'CLIENT' OR AccountType = 'SALE') and PaymentMode = 'Cash' and " _
         & "TranDate >= @From and TranDate <= @To and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
-        sque.Parameters.AddWithValue("From", mForm)
-        sque.Parameters.AddWithValue("To", mTo)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
+        command.Parameters.AddWithValue("From", mForm)
+        command.Parameters.AddWithValue("To", mTo)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = CDec(reader1("Expr1"))
@@ -251,7 +251,7 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
     End Function
     Public Function GetClientReceiptsInRange(ByVal foo As Decimal) As Decimal            'Get month recieved from clients
@@ -259,10 +259,10 @@ Module DashboardQueries2
         Dim query As String = "Select SUM(Amount) as Expr1 from PaymentRegister where " _
         & "(AccountType = 'CLIENT' OR AccountType = 'SALE') and " _
         & "TranDate >= @From and TranDate <= @To and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
-        sque.Parameters.AddWithValue("From", mForm)
-        sque.Parameters.AddWithValue("To", mTo)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
+        command.Parameters.AddWithValue("From", mForm)
+        command.Parameters.AddWithValue("To", mTo)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = CDec(reader1("Expr1"))
@@ -271,7 +271,7 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
     End Function
     Public Function GetClientPaymentsInRange(ByVal foo As Decimal) As Decimal            'Get month advance payments
@@ -279,10 +279,10 @@ Module DashboardQueries2
         Dim query As String = "Select SUM(Amount) as Expr1 from PaymentRegister where " _
         & "AccountType = 'CLIENT' and " _
         & "TranDate >= @From and TranDate <= @To and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
-        sque.Parameters.AddWithValue("From", mForm)
-        sque.Parameters.AddWithValue("To", mTo)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
+        command.Parameters.AddWithValue("From", mForm)
+        command.Parameters.AddWithValue("To", mTo)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = CDec(reader1("Expr1"))
@@ -291,7 +291,7 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
     End Function
     ''' <summary>
@@ -302,10 +302,10 @@ Module DashboardQueries2
         Dim query As String = "Select SUM(TotalAmount) as Expr1 from ProductPurchases where " _
         & "PurchaseDate >= @From and PurchaseDate <= @To " _
         & "and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
-        sque.Parameters.AddWithValue("From", mForm)
-        sque.Parameters.AddWithValue("To", mTo)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
+        command.Parameters.AddWithValue("From", mForm)
+        command.Parameters.AddWithValue("To", mTo)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = CDec(reader1("Expr1"))
@@ -314,17 +314,17 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
     End Function
     Public Function GetExpenseTotalInRange(ByVal foo As Decimal) As Decimal            'Get month expenses
         con.Open()                                                              ' Connection opening
         Dim query As String = "Select SUM(Amount) as Expr1 from ExpenseRegister where " _
         & "TranDate >= @From and TranDate <= @To and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
-        sque.Parameters.AddWithValue("From", mForm)
-        sque.Parameters.AddWithValue("To", mTo)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
+        command.Parameters.AddWithValue("From", mForm)
+        command.Parameters.AddWithValue("To", mTo)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("Expr1") Is DBNull.Value Then                          ' Checking not equal to null value
                 foo = CDec(reader1("Expr1"))
@@ -333,7 +333,7 @@ Module DashboardQueries2
         reader1.Close()
         con.Close()                                                             ' Closing data base connection
         reader1.Dispose()
-        sque.Dispose()
+        command.Dispose()
         Return foo
     End Function
     ''' <summary>
@@ -350,12 +350,12 @@ Module DashboardQueries2
         con.Open()                                                              ' Connection opening
         Dim query As String = "Select ClientId from ClientRegister where " _
         & "FullName = @FullName and MobileNo = @Mobile and Deleted = 0"
-        Dim sque As New SqlCeCommand(query, con)                                    ' Passing query to sqlcecommand
+        Dim command As New SqlCeCommand(query, con)                                 ' Passing query to sqlcecommand
         Dim sque1 As SqlCeCommand = Nothing
         Try
-        sque.Parameters.AddWithValue("FullName", fullName)
-        sque.Parameters.AddWithValue("Mobile", mobile)
-        Dim reader1 As SqlCeDataReader = sque.ExecuteReader()
+        command.Parameters.AddWithValue("FullName", fullName)
+        command.Parameters.AddWithValue("Mobile", mobile)
+        Dim reader1 As SqlCeDataReader = command.ExecuteReader()
         If reader1.Read() Then
             If Not reader1("ClientId") Is DBNull.Value Then                          ' Checking not equal to null value
                 clientId = reader1("ClientId").ToString
@@ -412,7 +412,7 @@ Module DashboardQueries2
         Return salePrice
         Finally
             If sque1 IsNot Nothing Then sque1.Dispose()
-            sque.Dispose()
+            command.Dispose()
             con.Close()
         End Try
     End Function
