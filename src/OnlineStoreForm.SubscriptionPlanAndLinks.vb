@@ -471,95 +471,95 @@ Partial Public Class OnlineStoreForm
 
     Private Sub ShowOrderReportDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles OrderReportLink.LinkClicked
 #If False Then
-        Dim fyilt As New OrderReportDialog()
-        fyilt.StoreId = StoreId
-        fyilt.ApiCredentials = ApiCredentials
+        Dim dialog As New OrderReportDialog()
+        dialog.StoreId = StoreId
+        dialog.ApiCredentials = ApiCredentials
         ' _storeId holds the subscription code from the last plan sync, not the store's identifier
         ' (that is StoreId), so each settings dialog receives the plan level here. It stays at its
         ' initial value until SyncSubscriptionPlan has parsed a row.
-        fyilt.SubscriptionLevel = _storeId
-        fyilt.ShowDialog()
+        dialog.SubscriptionLevel = _storeId
+        dialog.ShowDialog()
 #End If
     End Sub
 
 
     Private Sub ShowCustomerReportDialog(sender As Object, e As LinkLabelLinkClickedEventArgs)
 #If False Then
-        Dim fyilt As New StoreBannersForm()
-        fyilt.StoreId = StoreId
-        fyilt.ApiCredentials = ApiCredentials
-        fyilt.SubscriptionLevel = _storeId
-        fyilt.ShowDialog()
+        Dim dialog As New StoreBannersForm()
+        dialog.StoreId = StoreId
+        dialog.ApiCredentials = ApiCredentials
+        dialog.SubscriptionLevel = _storeId
+        dialog.ShowDialog()
 #End If
     End Sub
 
     Private Sub ShowInventoryDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LivePaymentGatewayLink.LinkClicked
-        Dim fyilt As New PaymentGatewayForm()
-        fyilt._storeId = StoreId
-        fyilt._apiCredentials = ApiCredentials
-        fyilt._subscriptionLevel = _storeId
-        fyilt.ShowDialog()
+        Dim dialog As New PaymentGatewayForm()
+        dialog._storeId = StoreId
+        dialog._apiCredentials = ApiCredentials
+        dialog._subscriptionLevel = _storeId
+        dialog.ShowDialog()
     End Sub
 
     Private Sub ShowExpenseDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveEmailGatewayLink.LinkClicked
-        Dim fyilt As New EmailSettingsForm()
-        fyilt._storeId = StoreId
-        fyilt._authToken = ApiCredentials
-        fyilt._attemptCount = _storeId
-        fyilt.ShowDialog()
+        Dim dialog As New EmailSettingsForm()
+        dialog._storeId = StoreId
+        dialog._authToken = ApiCredentials
+        dialog._attemptCount = _storeId
+        dialog.ShowDialog()
     End Sub
 
     Private Sub ShowTaxDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveChatWidgetLink.LinkClicked
-        Dim fyilt As New WhatsAppWidgetForm()
-        fyilt._storeId = StoreId
-        fyilt._authToken = ApiCredentials
-        fyilt._subscriptionLevel = _storeId
-        fyilt.ShowDialog()
+        Dim dialog As New WhatsAppWidgetForm()
+        dialog._storeId = StoreId
+        dialog._authToken = ApiCredentials
+        dialog._subscriptionLevel = _storeId
+        dialog.ShowDialog()
     End Sub
 
 
     Private Sub ShowCustomerListDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveBannerLink.LinkClicked
 #If False Then
-        Dim fyilt As New StoreBannersForm()
-        fyilt.StoreId = StoreId
-        fyilt.ApiCredentials = ApiCredentials
-        fyilt.SubscriptionLevel = _storeId
-        fyilt.ShowDialog()
+        Dim dialog As New StoreBannersForm()
+        dialog.StoreId = StoreId
+        dialog.ApiCredentials = ApiCredentials
+        dialog.SubscriptionLevel = _storeId
+        dialog.ShowDialog()
 #End If
     End Sub
 
     Private Sub ShowSalesDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveDeliveryLink.LinkClicked
-        Dim fyilt As New DeliverySettingsForm()
-        fyilt._storeId = StoreId
-        fyilt._credentials = ApiCredentials
-        fyilt._subscriptionLevel = _storeId
-        fyilt.ShowDialog()
+        Dim dialog As New DeliverySettingsForm()
+        dialog._storeId = StoreId
+        dialog._credentials = ApiCredentials
+        dialog._subscriptionLevel = _storeId
+        dialog.ShowDialog()
     End Sub
 
 
     Private Sub ShowPurchaseDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveLocationLink.LinkClicked
-        Dim fyilt As New StoreLocationForm()
-        fyilt.StoreId = StoreId
-        fyilt._apiCredentials = ApiCredentials
-        fyilt._rowIndex = _storeId
-        fyilt.ShowDialog()
+        Dim dialog As New StoreLocationForm()
+        dialog.StoreId = StoreId
+        dialog._apiCredentials = ApiCredentials
+        dialog._rowIndex = _storeId
+        dialog.ShowDialog()
     End Sub
 
     Private Sub ShowPaymentDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveLogoLink.LinkClicked
-        Dim fyilt As New LogoUploadForm()
-        fyilt._storeId = StoreId
-        fyilt._authKey = ApiCredentials
-        fyilt._syncState = _storeId
-        fyilt.ShowDialog()
+        Dim dialog As New LogoUploadForm()
+        dialog._storeId = StoreId
+        dialog._authKey = ApiCredentials
+        dialog._syncState = _storeId
+        dialog.ShowDialog()
     End Sub
 
     Private Sub ShowReturnsDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveMiscLink.LinkClicked
 #If False Then
-        Dim fyilt As New StoreMiscSettingsForm()
-        fyilt._storeId = StoreId
-        fyilt._apiCredentials = ApiCredentials
-        fyilt._accountMode = _storeId
-        fyilt.ShowDialog()
+        Dim dialog As New StoreMiscSettingsForm()
+        dialog._storeId = StoreId
+        dialog._apiCredentials = ApiCredentials
+        dialog._accountMode = _storeId
+        dialog.ShowDialog()
 #End If
     End Sub
 
