@@ -491,7 +491,7 @@ proceed1:
             Dim noofepi As Integer = Val(EmiCountBox.Text)
             Dim loanamou As Decimal = Val(LoanAmountBox.Text)
             Dim datevalue As Date = LoanStartDatePicker.Value.Date
-            Dim pemiam As Decimal = Nothing
+            Dim emiAmount As Decimal = Nothing
 
             [cstr] = String.Empty
             [cstr] += "INSERT INTO LoanSchedule (LoanTranId, EMIDate, EMIType, EMIAmt, PaidAmt, Status) "
@@ -507,19 +507,19 @@ proceed1:
                 ' itself, later dates keep that earlier day. Example: a start on 31 Jan gives 28
                 ' or 29 Feb, then the 28th or 29th of Mar.
                 datevalue = datevalue.AddMonths(1)
-                pemiam = Val(Trim(PerMonthEmiBox.Text))
-                totalemi = totalemi + pemiam
+                emiAmount = Val(Trim(PerMonthEmiBox.Text))
+                totalemi = totalemi + emiAmount
 
                 'for last emi adjustment
                 If noofepi = 1 Then
                     If totalemi > loanamou Then
                         Dim difamount = totalemi - loanamou
-                        pemiam = pemiam - difamount
+                        emiAmount = emiAmount - difamount
                         totalemi = totalemi - difamount
                     End If
                     If totalemi < loanamou Then
                         Dim difamount = loanamou - totalemi
-                        pemiam = pemiam + difamount
+                        emiAmount = emiAmount + difamount
                         totalemi = totalemi + difamount
                     End If
                 End If
@@ -535,7 +535,7 @@ proceed1:
                         .Parameters.Add("@EMIDate", SqlDbType.DateTime).Value = datevalue.Date
                         .Parameters.AddWithValue("@LoanTranId", FinTranId.ToString)
                         .Parameters.AddWithValue("@EMIType", "Installment")
-                        .Parameters.AddWithValue("@EMIAmt", pemiam)
+                        .Parameters.AddWithValue("@EMIAmt", emiAmount)
                         .Parameters.AddWithValue("@PaidAmt", "0")
                         .Parameters.AddWithValue("@Status", "UNPAID")
                     End With
@@ -698,29 +698,29 @@ proceed1:
         Dim noofemi As Integer = Val(EmiCountBox.Text)
         Dim loanamou As Decimal = Val(LoanAmountBox.Text)
         Dim datevalue As Date = LoanStartDatePicker.Value.Date
-        Dim pemiam As Decimal = Nothing
+        Dim emiAmount As Decimal = Nothing
         Dim sb As String = String.Empty
 
         Do Until noofemi = 0
             datevalue = datevalue.AddMonths(1)
-            pemiam = Val(Trim(PerMonthEmiBox.Text))
-            totalemi = totalemi + pemiam
+            emiAmount = Val(Trim(PerMonthEmiBox.Text))
+            totalemi = totalemi + emiAmount
 
             'for last emi adjustment
             If noofemi = 1 Then
                 If totalemi > loanamou Then
                     Dim difamount = totalemi - loanamou
-                    pemiam = pemiam - difamount
+                    emiAmount = emiAmount - difamount
                     totalemi = totalemi - difamount
                 End If
                 If totalemi < loanamou Then
                     Dim difamount = loanamou - totalemi
-                    pemiam = pemiam + difamount
+                    emiAmount = emiAmount + difamount
                     totalemi = totalemi + difamount
                 End If
             End If
 
-            sb += "Date : " & Format(datevalue, "dd-MM-yyyy") & " Amount : " & pemiam & Environment.NewLine
+            sb += "Date : " & Format(datevalue, "dd-MM-yyyy") & " Amount : " & emiAmount & Environment.NewLine
             noofemi -= 1
         Loop
 
