@@ -247,23 +247,23 @@ Public Class PaymentEditForm2
         End Using
 
         'BLOCK 2 - Account Register     
-        Dim forfor As String = String.Empty
+        Dim paymentKind As String = String.Empty
         ' A payment with no linked document is posted under the "Payments" ledger type.
-        If updateable = False Then forfor = "GENERAL PAYMENT"
+        If updateable = False Then paymentKind = "GENERAL PAYMENT"
 
         If updateable = True Then
             ' These checks run in order, so when more than one link is set the last match wins: an
             ' indirect expense link beats a return, a return beats an order, and an order beats a
             ' bill.
-            If pbillid <> String.Empty Then forfor = "PURCHASE PAYMENT"
-            If porderid <> String.Empty Then forfor = "PURCHASE ORDER PAYMENT"
-            If preturnid <> String.Empty Then forfor = "PURCHASE RETURN PAYMENT"
-            If indirectid <> String.Empty Then forfor = "INDIRECT EXPENSE PAYMENT"
+            If pbillid <> String.Empty Then paymentKind = "PURCHASE PAYMENT"
+            If porderid <> String.Empty Then paymentKind = "PURCHASE ORDER PAYMENT"
+            If preturnid <> String.Empty Then paymentKind = "PURCHASE RETURN PAYMENT"
+            If indirectid <> String.Empty Then paymentKind = "INDIRECT EXPENSE PAYMENT"
         End If
 
         insqry = String.Empty
 
-        If forfor = "PURCHASE RETURN PAYMENT" Then
+        If paymentKind = "PURCHASE RETURN PAYMENT" Then
             insqry += "UPDATE AccountRegister SET TranDate = @TranDate, Description = @Description, CrAmt = @CrAmt, DrAmt = @DrAmt,"
             insqry += "UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn WHERE TranId = @TranId and TranType = @TranType"
         Else
@@ -282,7 +282,7 @@ Public Class PaymentEditForm2
             With cmd
                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                 .Parameters.AddWithValue("@Description", desc)
-                Select Case forfor
+                Select Case paymentKind
                     Case "GENERAL PAYMENT"
                         .Parameters.AddWithValue("@TranType", "Payments")
                         .Parameters.AddWithValue("@CrAmt", amount)
