@@ -317,11 +317,11 @@ Partial Public Class BillingForm3
 
             End If
         End If
-        Dim mayhw As String = My.Forms.DashboardForm.DefaultInvoiceType
+        Dim defaultInvoiceType As String = My.Forms.DashboardForm.DefaultInvoiceType
         ' TypeComboBox indices are 0 = Non GST, 1 = GST and 2 = Bill of Supply. Any DefaultTaxType
         ' other than the two named ones falls back to Non GST. The handler stays attached here, so
         ' a changed index also runs OnTaxTypeChanged.
-        Select Case mayhw
+        Select Case defaultInvoiceType
             Case "GST"
                 ServedBy = "GST"
                 CgstLabel.Visible = True
@@ -423,8 +423,8 @@ Partial Public Class BillingForm3
         ' would run UpdateTableEmployee and RecalculateTotals in the middle of the reset. Totals
         ' are recalculated once at the end instead.
         RemoveHandler TypeComboBox.SelectedIndexChanged, AddressOf Me.OnTaxTypeChanged
-        Dim mayhw As String = My.Forms.DashboardForm.DefaultInvoiceType
-        Select Case mayhw
+        Dim defaultInvoiceType As String = My.Forms.DashboardForm.DefaultInvoiceType
+        Select Case defaultInvoiceType
             Case "GST"
                 ServedBy = "GST"
                 TypeComboBox.SelectedIndex = 1
@@ -500,8 +500,8 @@ Partial Public Class BillingForm3
         _orderItems.Rows.Clear()
         _orderItems.AcceptChanges()
         RemoveHandler TypeComboBox.SelectedIndexChanged, AddressOf Me.OnTaxTypeChanged
-        Dim mayhw As String = My.Forms.DashboardForm.DefaultInvoiceType
-        Select Case mayhw
+        Dim defaultInvoiceType As String = My.Forms.DashboardForm.DefaultInvoiceType
+        Select Case defaultInvoiceType
             Case "GST"
                 ServedBy = "GST"
                 TypeComboBox.SelectedIndex = 1
