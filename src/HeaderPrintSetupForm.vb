@@ -125,7 +125,7 @@ Public Class HeaderPrintSetupForm
         Dim semp1 As String = Trim(NameTextBox.Text)
         Dim semp2 As String = Trim(AddressTextBox.Text)
 
-        Dim erteo As Boolean = False
+        Dim headerExists As Boolean = False
 
         con.Open()
         ' Any row at all counts as existing, and it decides whether the save is an UPDATE or an
@@ -135,9 +135,9 @@ Public Class HeaderPrintSetupForm
         Dim dr0 As SqlCeDataReader = cmd0.ExecuteReader
 
         If dr0.Read Then
-            erteo = True
+            headerExists = True
         Else
-            erteo = False
+            headerExists = False
         End If
         dr0.Close()
         con.Close()
@@ -148,7 +148,7 @@ Public Class HeaderPrintSetupForm
         Dim transaction As SqlCeTransaction = con.BeginTransaction()
 
         'save header
-        If erteo = True Then
+        If headerExists = True Then
             ' This UPDATE has no WHERE clause, so it rewrites every row in the table. Together
             ' with the check above, the table is treated as holding a single row.
             query += "Update HeaderPrintSetup set GSTCompanyName = @GSTCompanyName, GSTAddress = @GSTAddress"
