@@ -5,8 +5,8 @@ Imports System.Data.SqlServerCe
 ''' result is OK.
 ''' </summary>
 Public Class TableSwapForm
-    Dim connetionString As String = BillingData.GetConnectionString()
-    Dim cnCommand As SqlCeConnection = New SqlCeConnection(connetionString)
+    Dim connectionString As String = BillingData.GetConnectionString()
+    Dim connection As SqlCeConnection = New SqlCeConnection(connectionString)
     Dim dtSwapList As New DataTable
     ''' <summary>
     ''' The caller sets these before showing the form, because Load reads them to fill the label and
@@ -39,7 +39,7 @@ Public Class TableSwapForm
         Dim QueryString As String = String.Empty
         QueryString = "SELECT Id, TableName FROM TableMaster WHERE Deleted = 0 and Not Id = @TableId ORDER BY Id ASC"
         Dim dt As New DataTable
-        Using cn As New SqlCeConnection(connetionString)
+        Using cn As New SqlCeConnection(connectionString)
             Using cmd As New SqlCeCommand(QueryString, cn)
                 cmd.Parameters.AddWithValue("TableId", _fromTableId)
                 Using adp As New SqlCeDataAdapter(cmd)
@@ -50,10 +50,10 @@ Public Class TableSwapForm
         End Using
         ' One connection is reused for every lookup, so each reader is closed before the next
         ' command runs.
-        cnCommand.Open()
+        connection.Open()
         For Each dr As DataRow In dt.Rows
             QueryString = "Select Id from RestroTableStatus WHERE TableId = @TableId"
-            Dim ComandRunning As New SqlCeCommand(QueryString, cnCommand)
+            Dim ComandRunning As New SqlCeCommand(QueryString, connection)
             ComandRunning.Parameters.AddWithValue("TableId", dr("Id"))
             Dim readeRunning As SqlCeDataReader = ComandRunning.ExecuteReader
             ' A table is offered only when it has no RestroTableStatus row, meaning no running
@@ -63,7 +63,7 @@ Public Class TableSwapForm
             End If
             readeRunning.Close()
         Next
-        cnCommand.Close()
+        connection.Close()
         If dtSwapList.Rows.Count <= 0 Then
             MessageBox.Show("No table available for swapping!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             ' With nothing to offer, the caller gets Cancel and the list is never bound.
