@@ -273,8 +273,8 @@ Module InvoicePrinter
             qr = "Select * from TmpDocumentParticulars"
             ' Each query gets its own short-lived connection. Fill opens a closed connection
             ' itself and closes it again afterwards.
-            Using constring As New SqlCeConnection(_connectionString)
-                Using cmd As New SqlCeCommand(qr, constring)
+            Using connection As New SqlCeConnection(_connectionString)
+                Using cmd As New SqlCeCommand(qr, connection)
                     Using sda As New SqlCeDataAdapter(cmd)
                         ' A fresh table is created each time because Fill appends rows to an
                         ' existing table. Reusing it would mix in the previous invoice's rows.
@@ -285,8 +285,8 @@ Module InvoicePrinter
             End Using
 
             qr = "Select * from PoSSettings"
-            Using constring As New SqlCeConnection(_connectionString)
-                Using cmd As New SqlCeCommand(qr, constring)
+            Using connection As New SqlCeConnection(_connectionString)
+                Using cmd As New SqlCeCommand(qr, connection)
                     Using sda As New SqlCeDataAdapter(cmd)
                         _posSettingsTable = New DataTable
                         sda.Fill(_posSettingsTable)
@@ -295,8 +295,8 @@ Module InvoicePrinter
             End Using
 
             qr = "Select * from TmpDocumentSubTotals"
-            Using constring As New SqlCeConnection(_connectionString)
-                Using cmd As New SqlCeCommand(qr, constring)
+            Using connection As New SqlCeConnection(_connectionString)
+                Using cmd As New SqlCeCommand(qr, connection)
                     Using sda As New SqlCeDataAdapter(cmd)
                         _subTotalsTable = New DataTable
                         sda.Fill(_subTotalsTable)
@@ -305,8 +305,8 @@ Module InvoicePrinter
             End Using
 
             qr = "Select * from TmpDocuments"
-            Using constring As New SqlCeConnection(_connectionString)
-                Using cmd As New SqlCeCommand(qr, constring)
+            Using connection As New SqlCeConnection(_connectionString)
+                Using cmd As New SqlCeCommand(qr, connection)
                     Using sda As New SqlCeDataAdapter(cmd)
                         _documentsTable = New DataTable
                         sda.Fill(_documentsTable)
@@ -315,8 +315,8 @@ Module InvoicePrinter
             End Using
 
             qr = "Select * from TmpDocumentSetup"
-            Using constring As New SqlCeConnection(_connectionString)
-                Using cmd As New SqlCeCommand(qr, constring)
+            Using connection As New SqlCeConnection(_connectionString)
+                Using cmd As New SqlCeCommand(qr, connection)
                     Using sda As New SqlCeDataAdapter(cmd)
                         _setupTable = New DataTable
                         sda.Fill(_setupTable)
