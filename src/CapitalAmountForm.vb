@@ -3,7 +3,7 @@ Imports System.Data.SqlServerCe
 Public Class CapitalAmountForm
 
     Dim connstr As String = BillingData.GetConnectionString()
-    Dim constr As New SqlCeConnection(connstr)
+    Dim connection As New SqlCeConnection(connstr)
     ''Used to Show Specific AccountRegister data
     Friend _capitalId As String = String.Empty
     Friend _capitalAccountName As String = String.Empty
@@ -45,9 +45,9 @@ Public Class CapitalAmountForm
     ''' This method is used to show Update AccountRegister data 
     ''' </summary>
     Private Sub filldata()
-        constr.Open()
+        connection.Open()
         Dim selqr As String = "Select * from CapitalAcRegister where Id = @Id"
-        Dim cmd As New SqlCeCommand(selqr, constr)
+        Dim cmd As New SqlCeCommand(selqr, connection)
         cmd.Parameters.AddWithValue("Id", _capitalId)
         Dim drd As SqlCeDataReader = cmd.ExecuteReader
         If drd.Read() Then
@@ -70,7 +70,7 @@ Public Class CapitalAmountForm
             End If
         End If
         drd.Close()
-        constr.Close()
+        connection.Close()
 
         DatePicker.Focus()
     End Sub
@@ -141,8 +141,8 @@ Public Class CapitalAmountForm
                     PModeDesc = PayModeComboBox.SelectedItem.ToString
             End Select
 
-            constr.Open()
-            Dim tran As SqlCeTransaction = constr.BeginTransaction()
+            connection.Open()
+            Dim tran As SqlCeTransaction = connection.BeginTransaction()
 
             Dim qr As String = String.Empty
             If _capitalId = String.Empty Then
@@ -157,7 +157,7 @@ Public Class CapitalAmountForm
             Using sqlCommand As New SqlCeCommand()
                 With sqlCommand
                     .Transaction = tran
-                    .Connection = constr
+                    .Connection = connection
                     .CommandType = CommandType.Text
                     .CommandText = qr
                     With .Parameters
@@ -188,7 +188,7 @@ Public Class CapitalAmountForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
-                        If constr.State = ConnectionState.Open Then constr.Close()
+                        If connection.State = ConnectionState.Open Then connection.Close()
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "CAdd 1 Save")
                         Exit Sub
@@ -199,7 +199,7 @@ Public Class CapitalAmountForm
             ' This is reached only when ExecuteNonQuery succeeded, since every failure path exits.
             ' Immediate mode flushes the commit to disk before returning.
             tran.Commit(CommitMode.Immediate)
-            If constr.State = ConnectionState.Open Then constr.Close()
+            If connection.State = ConnectionState.Open Then connection.Close()
 
             ' OK is set before closing so the caller can tell that a row was written.
             Me.DialogResult = DialogResult.OK
