@@ -4,7 +4,7 @@ Imports System.Globalization
 Public Class AssembledSearchForm
 
     Dim DBName As String = BillingData.GetConnectionString()
-    Dim constr As New SqlServerCe.SqlCeConnection(DBName)
+    Dim connection As New SqlServerCe.SqlCeConnection(DBName)
     Friend _selectedAssembledNo As String = String.Empty
     Friend _pendingAssembledNo As String = String.Empty
     Dim StopSearch As Boolean = False
@@ -289,7 +289,7 @@ Public Class AssembledSearchForm
     End Sub
 
     ''' <summary>
-    ''' Voids an assembled entry, its particulars and its stock rows in one transaction on constr.
+    ''' Voids an assembled entry, its particulars and its stock rows in one transaction on connection.
     ''' AskConfirm False is the bulk path: it skips the question, the passcode, the success message
     ''' and the reload, because the caller does these once.
     ''' </summary>
@@ -306,11 +306,11 @@ Public Class AssembledSearchForm
         ' set.
         If Not AskConfirm OrElse DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-            constr.Open()
+            connection.Open()
 
             Dim StockTrackerId As String = String.Empty
             Dim Tran As SqlServerCe.SqlCeTransaction
-            Tran = constr.BeginTransaction()
+            Tran = connection.BeginTransaction()
 
             Dim DeleteCommand As String = String.Empty
 
@@ -318,7 +318,7 @@ Public Class AssembledSearchForm
             Using checkcmd As New SqlServerCe.SqlCeCommand
                 With checkcmd
                     .Transaction = Tran
-                    .Connection = constr
+                    .Connection = connection
                     .CommandType = CommandType.Text
                     ' StockTrackerId is read before the register row is flagged. ItemRegister rows
                     ' are matched by this value, not by the entry Id.
@@ -335,7 +335,7 @@ Public Class AssembledSearchForm
                 End With
             End Using
             Catch ex As Exception
-                If constr.State = ConnectionState.Open Then constr.Close()
+                If connection.State = ConnectionState.Open Then connection.Close()
 
                 MessageBox.Show("Something Wrong Happened!! Try Again",
                                     "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -349,7 +349,7 @@ Public Class AssembledSearchForm
                 Using DeleteSqlCmd As New SqlServerCe.SqlCeCommand
                     With DeleteSqlCmd
                         .Transaction = Tran
-                        .Connection = constr
+                        .Connection = connection
                         .CommandType = CommandType.Text
                         .CommandText = DeleteCommand
 
@@ -370,7 +370,7 @@ Public Class AssembledSearchForm
                                 ' stay live.
                                 Tran.Rollback()
                             Catch ex2 As Exception
-                                If constr.State = ConnectionState.Open Then constr.Close()
+                                If connection.State = ConnectionState.Open Then connection.Close()
                                 DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Ass Delete 1 RB")
 
                                 MessageBox.Show("Something Wrong Happened!! Try Again",
@@ -378,9 +378,9 @@ Public Class AssembledSearchForm
                                 Exit Sub
                             End Try
 
-                            ' constr is shared by every delete, so it is closed here to let the
+                            ' The connection is shared by every delete, so it is closed here to let the
                             ' next call open it again.
-                            If constr.State = ConnectionState.Open Then constr.Close()
+                            If connection.State = ConnectionState.Open Then connection.Close()
 
                             MessageBox.Show("Something Wrong Happened!! Try Again",
                                                 "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -396,7 +396,7 @@ Public Class AssembledSearchForm
                 Using DeleteSqlCmd As New SqlServerCe.SqlCeCommand
                     With DeleteSqlCmd
                         .Transaction = Tran
-                        .Connection = constr
+                        .Connection = connection
                         .CommandType = CommandType.Text
                         .CommandText = DeleteCommand
 
@@ -413,7 +413,7 @@ Public Class AssembledSearchForm
                             Try
                                 Tran.Rollback()
                             Catch ex2 As Exception
-                                If constr.State = ConnectionState.Open Then constr.Close()
+                                If connection.State = ConnectionState.Open Then connection.Close()
                                 DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Ass Delete 2 RB")
 
                                 MessageBox.Show("Something Wrong Happened!! Try Again",
@@ -421,7 +421,7 @@ Public Class AssembledSearchForm
                                 Exit Sub
                             End Try
 
-                            If constr.State = ConnectionState.Open Then constr.Close()
+                            If connection.State = ConnectionState.Open Then connection.Close()
 
                             MessageBox.Show("Something Wrong Happened!! Try Again",
                                                 "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -437,7 +437,7 @@ Public Class AssembledSearchForm
                 Using DeleteSqlCmd As New SqlServerCe.SqlCeCommand
                     With DeleteSqlCmd
                         .Transaction = Tran
-                        .Connection = constr
+                        .Connection = connection
                         .CommandType = CommandType.Text
                         .CommandText = DeleteCommand
 
@@ -454,7 +454,7 @@ Public Class AssembledSearchForm
                             Try
                                 Tran.Rollback()
                             Catch ex2 As Exception
-                                If constr.State = ConnectionState.Open Then constr.Close()
+                                If connection.State = ConnectionState.Open Then connection.Close()
                                 DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "Ass Delete 4 RB")
 
                                 MessageBox.Show("Something Wrong Happened!! Try Again",
@@ -462,7 +462,7 @@ Public Class AssembledSearchForm
                                 Exit Sub
                             End Try
 
-                            If constr.State = ConnectionState.Open Then constr.Close()
+                            If connection.State = ConnectionState.Open Then connection.Close()
 
                             MessageBox.Show("Something Wrong Happened!! Try Again",
                                                 "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -477,7 +477,7 @@ Public Class AssembledSearchForm
             ' the write.
             Tran.Commit(SqlServerCe.CommitMode.Immediate)
             lastDeleteDone = True
-            If constr.State = ConnectionState.Open Then constr.Close()
+            If connection.State = ConnectionState.Open Then connection.Close()
 
             DatabaseLogging.LogEvent(String.Format("Assembled item '{0}' deleted successfully, ID : {1}", DelAssName, DelAss), "User", "BoM Entry Delete")
 
