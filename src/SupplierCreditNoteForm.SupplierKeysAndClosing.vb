@@ -145,28 +145,28 @@ Partial Public Class SupplierCreditNoteForm
         Dim byrefstr As String = "Select Id, TaxState, ContactNo, Address, GSTIN from SupplierRegister where CompanyName = @Name"
         Dim byrefcmd As New SqlCeCommand(byrefstr, Connection)
         byrefcmd.Parameters.AddWithValue("Name", byval1)
-        Dim btyrefdr As SqlCeDataReader = byrefcmd.ExecuteReader()
+        Dim supplierReader As SqlCeDataReader = byrefcmd.ExecuteReader()
         ' If no supplier matches, nothing changes and no message is shown.
-        If btyrefdr.Read() Then
+        If supplierReader.Read() Then
             ' A null address, GSTIN or tax state clears the stored value. A null contact number
             ' leaves the previously loaded supplier's value in place.
-            If btyrefdr("Address") IsNot DBNull.Value Then
-                SupplierAddress = (btyrefdr("Address")).ToString
+            If supplierReader("Address") IsNot DBNull.Value Then
+                SupplierAddress = (supplierReader("Address")).ToString
             Else
                 SupplierAddress = String.Empty
             End If
-            If btyrefdr("GSTIN") IsNot DBNull.Value Then
-                SupplierGstin = btyrefdr("GSTIN").ToString()
+            If supplierReader("GSTIN") IsNot DBNull.Value Then
+                SupplierGstin = supplierReader("GSTIN").ToString()
             Else
                 SupplierGstin = String.Empty
             End If
-            If btyrefdr("ContactNo") IsNot DBNull.Value Then
-                MobileTextBox.Text = (btyrefdr("ContactNo")).ToString()
+            If supplierReader("ContactNo") IsNot DBNull.Value Then
+                MobileTextBox.Text = (supplierReader("ContactNo")).ToString()
             End If
-            If btyrefdr("TaxState") IsNot DBNull.Value Then
-                SupplierTaxState = (btyrefdr("TaxState")).ToString
+            If supplierReader("TaxState") IsNot DBNull.Value Then
+                SupplierTaxState = (supplierReader("TaxState")).ToString
                 ' IsSameState is true only when the tax state equals Defaults.SmtpHost.
-                If (btyrefdr("TaxState")).ToString = Defaults.SmtpHost Then
+                If (supplierReader("TaxState")).ToString = Defaults.SmtpHost Then
                     IsSameState = True
                 Else
                     IsSameState = False
@@ -178,7 +178,7 @@ Partial Public Class SupplierCreditNoteForm
                 MessageBox.Show("Unable To Create GST Credit Note!! No Tax State Available For Supplier", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         End If
-        btyrefdr.Close()
+        supplierReader.Close()
         Connection.Close()
     End Sub
 
@@ -198,17 +198,17 @@ Partial Public Class SupplierCreditNoteForm
         Dim byrefstr As String = "Select ProductName from ProductMaster where Id = @Id"
         Dim byrefcmd As New SqlCeCommand(byrefstr, Connection)
         byrefcmd.Parameters.AddWithValue("Id", byval1)
-        Dim btyrefdr As SqlCeDataReader = byrefcmd.ExecuteReader()
-        If btyrefdr.Read() Then
-            If btyrefdr("ProductName") IsNot DBNull.Value Then
-                byval1 = (btyrefdr("ProductName")).ToString
+        Dim productReader As SqlCeDataReader = byrefcmd.ExecuteReader()
+        If productReader.Read() Then
+            If productReader("ProductName") IsNot DBNull.Value Then
+                byval1 = (productReader("ProductName")).ToString
             Else
                 byval1 = Nothing
             End If
         Else
             byval1 = Nothing
         End If
-        btyrefdr.Close()
+        productReader.Close()
         Return byval1
     End Function
 
