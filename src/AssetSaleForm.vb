@@ -55,30 +55,30 @@ Public Class AssetSaleForm
         Dim Vidcmd As New SqlCeCommand(Vidstrselect, cn)
         Vidcmd.Parameters.AddWithValue("Id", _recordId)
 
-        Dim Vidrder As SqlCeDataReader = Vidcmd.ExecuteReader
-        If Vidrder.Read Then
+        Dim assetReader As SqlCeDataReader = Vidcmd.ExecuteReader
+        If assetReader.Read Then
 
-            If Vidrder("TranDate") IsNot DBNull.Value Then
-                DatePicker.Value = CDate(Vidrder("TranDate"))
+            If assetReader("TranDate") IsNot DBNull.Value Then
+                DatePicker.Value = CDate(assetReader("TranDate"))
             End If
 
-            If Vidrder("RefNo") IsNot DBNull.Value Then
-                Me.RefNoTextBox.Text = Vidrder("RefNo").ToString()
+            If assetReader("RefNo") IsNot DBNull.Value Then
+                Me.RefNoTextBox.Text = assetReader("RefNo").ToString()
             End If
 
-            If Vidrder("FullName") IsNot DBNull.Value Then
-                Me.CustomerNameTextBox.Text = Vidrder("FullName").ToString()
+            If assetReader("FullName") IsNot DBNull.Value Then
+                Me.CustomerNameTextBox.Text = assetReader("FullName").ToString()
             End If
 
-            If Vidrder("Amount") IsNot DBNull.Value Then
-                Me.AmountTextBox.Text = AppUtilities.FormatAmount(CDec(Vidrder("Amount")))
+            If assetReader("Amount") IsNot DBNull.Value Then
+                Me.AmountTextBox.Text = AppUtilities.FormatAmount(CDec(assetReader("Amount")))
             End If
 
-            If Vidrder("PayMode") IsNot DBNull.Value Then
+            If assetReader("PayMode") IsNot DBNull.Value Then
                 ' FindStringExact matches the whole item text, ignoring case.
                 ' "Card" is the stored form of "Card Payment". A value missing from the list is added
                 ' so the record keeps its pay mode.
-                Dim storedMode As String = CStr(Vidrder("PayMode"))
+                Dim storedMode As String = CStr(assetReader("PayMode"))
                 If storedMode = "Card" Then storedMode = "Card Payment"
                 Dim modeIndex As Integer = Me.PayModeComboBox.FindStringExact(storedMode)
                 If modeIndex < 0 Then modeIndex = Me.PayModeComboBox.Items.Add(storedMode)
@@ -86,7 +86,7 @@ Public Class AssetSaleForm
             End If
 
         End If
-        Vidrder.Close()
+        assetReader.Close()
         cn.Close()
 
         DatePicker.Focus()
