@@ -144,11 +144,11 @@ Partial Public Class IndirectExpenseForm
             DescriptionLabel.Visible = False
         End If
     End Sub
-    Private Sub MarkDescriptionEdited(sender As Object, e As EventArgs) Handles ItemTaxCombo.DropDownClosed
-        _descriptionEdited = True
+    Private Sub MarkItemTaxListClosed(sender As Object, e As EventArgs) Handles ItemTaxCombo.DropDownClosed
+        _itemTaxListClosed = True
     End Sub
-    Private Sub MarkGstRateEdited(sender As Object, e As EventArgs) Handles CessCombo.DropDownClosed
-        _gstRateEdited = True
+    Private Sub MarkCessListClosed(sender As Object, e As EventArgs) Handles CessCombo.DropDownClosed
+        _cessListClosed = True
     End Sub
     Private Sub ApplyGstMode()
         If TypeCombo.SelectedItem.ToString = "Non GST" OrElse TypeCombo.SelectedItem.ToString = "Bill of Supply" Then

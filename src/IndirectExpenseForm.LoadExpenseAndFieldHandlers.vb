@@ -316,21 +316,20 @@ Partial Public Class IndirectExpenseForm
                     AddButton.PerformClick()
                     e.Handled = True
                     Exit Sub
-                ' When the description has just been edited, the first Enter here only clears the
-                ' flag and is not marked handled. The next Enter adds the line.
+                ' When this combo's drop-down list has just closed, the first Enter here only clears
+                ' the flag and is not marked handled. The next Enter adds the line.
                 Case "cmbitemtax"
-                    If _descriptionEdited Then
-                        _descriptionEdited = False
+                    If _itemTaxListClosed Then
+                        _itemTaxListClosed = False
                         Exit Sub
                     End If
                     AddButton.PerformClick()
                     e.Handled = True
                     Exit Sub
-                ' The same one-Enter skip applies to the cess combo, keyed on the GST rate edit
-                ' flag.
+                ' The same one-Enter skip applies to the cess combo after its drop-down list closes.
                 Case "cmbcess"
-                    If _gstRateEdited Then
-                        _gstRateEdited = False
+                    If _cessListClosed Then
+                        _cessListClosed = False
                         Exit Sub
                     End If
                     AddButton.PerformClick()

@@ -187,8 +187,8 @@ Partial Public Class IndirectExpenseForm
     Dim _itemCache As New Dictionary(Of String, String)
     Dim _isSearching As Boolean = False
     Dim _hasProducts As Boolean = False
-    Dim _descriptionEdited As Boolean = False
-    Dim _gstRateEdited As Boolean = False
+    Dim _itemTaxListClosed As Boolean = False
+    Dim _cessListClosed As Boolean = False
 
     ''' <summary>
     ''' InitializeComponent has to run before any code touches the controls, because the control
