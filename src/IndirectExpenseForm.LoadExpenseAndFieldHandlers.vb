@@ -444,7 +444,7 @@ Partial Public Class IndirectExpenseForm
     End Sub
 
     'Check Input on Purchase Price and Quantity
-    Private Sub FilterQuantityKeys(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles PurchasePriceBox.KeyPress
+    Private Sub FilterPriceKeys(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles PurchasePriceBox.KeyPress
         ' Allows digits, control keys and a single point. The checks run on key presses only, so
         ' pasted text is not filtered.
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso CStr(e.KeyChar) <> "." Then
@@ -464,7 +464,7 @@ Partial Public Class IndirectExpenseForm
         End If
     End Sub
 
-    Private Sub FilterPriceKeys(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles QuantityTextBox.KeyPress
+    Private Sub FilterQuantityKeys(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles QuantityTextBox.KeyPress
         ' Decimal quantities follow the same three-decimal rule. Otherwise only whole digits are
         ' accepted.
         If My.Forms.DashboardForm.DecimalQuantityEnabled Then
