@@ -257,8 +257,8 @@ Partial Public Class InvoiceListForm
 
     ' Both picker handlers are detached while the preset writes two dates, so neither forces index
     ' 9 or runs its own query; one refresh follows after they are reattached.
-    RemoveHandler ToDatePicker2.ValueChanged, AddressOf HandleFromDateChanged
-    RemoveHandler FromDatePicker2.ValueChanged, AddressOf HandleToDateChanged
+    RemoveHandler ToDatePicker2.ValueChanged, AddressOf HandleToDateChanged
+    RemoveHandler FromDatePicker2.ValueChanged, AddressOf HandleFromDateChanged
 
     Select Case PeriodComboBox2.SelectedItem
       Case "Today"
@@ -313,8 +313,8 @@ Partial Public Class InvoiceListForm
       Case Else
     End Select
 
-    AddHandler ToDatePicker2.ValueChanged, AddressOf HandleFromDateChanged
-    AddHandler FromDatePicker2.ValueChanged, AddressOf HandleToDateChanged
+    AddHandler ToDatePicker2.ValueChanged, AddressOf HandleToDateChanged
+    AddHandler FromDatePicker2.ValueChanged, AddressOf HandleFromDateChanged
 
     RefreshInvoices()
   End Sub
@@ -332,7 +332,7 @@ Partial Public Class InvoiceListForm
     RefreshInvoices()
   End Sub
 
-  Private Sub HandleFromDateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToDatePicker2.ValueChanged
+  Private Sub HandleToDateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToDatePicker2.ValueChanged
     ' The period handler is detached so forcing index 9 does not rerun the preset branch and
     ' overwrite the date just picked.
     RemoveHandler PeriodComboBox2.SelectedIndexChanged, AddressOf HandleDateRangeChanged
@@ -341,7 +341,7 @@ Partial Public Class InvoiceListForm
     RefreshInvoices()
   End Sub
 
-  Private Sub HandleToDateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FromDatePicker2.ValueChanged
+  Private Sub HandleFromDateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FromDatePicker2.ValueChanged
     RemoveHandler PeriodComboBox2.SelectedIndexChanged, AddressOf HandleDateRangeChanged
     PeriodComboBox2.SelectedIndex = 9
     AddHandler PeriodComboBox2.SelectedIndexChanged, AddressOf HandleDateRangeChanged

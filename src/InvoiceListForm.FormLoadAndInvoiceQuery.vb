@@ -73,7 +73,7 @@ Partial Public Class InvoiceListForm
             Case "Dashboard Search"
                 RemoveHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
                 RemoveHandler PeriodComboBox2.SelectedIndexChanged, AddressOf HandleDateRangeChanged
-                RemoveHandler FromDatePicker2.ValueChanged, AddressOf HandleToDateChanged
+                RemoveHandler FromDatePicker2.ValueChanged, AddressOf HandleFromDateChanged
 
                 FilterComboBox2.SelectedIndex = 0
                 PeriodComboBox2.SelectedIndex = 9
@@ -86,7 +86,7 @@ Partial Public Class InvoiceListForm
                 My.Forms.DashboardForm.DocumentNumber = String.Empty
                 AddHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
                 AddHandler PeriodComboBox2.SelectedIndexChanged, AddressOf HandleDateRangeChanged
-                AddHandler FromDatePicker2.ValueChanged, AddressOf HandleToDateChanged
+                AddHandler FromDatePicker2.ValueChanged, AddressOf HandleFromDateChanged
                 ' The handlers were detached while the controls were set, so the dashboard case
                 ' starts its own load.
                 RefreshInvoices()
