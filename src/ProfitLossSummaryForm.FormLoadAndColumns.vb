@@ -77,7 +77,7 @@ Partial Public Class ProfitLossSummaryForm
     ''' Shown fires after Load, so the first search for the default range runs once the window is on
     ''' screen.
     ''' </summary>
-    Private Sub OnYesterdayClick(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub SearchOnShown(sender As Object, e As EventArgs) Handles Me.Shown
         SearchButton.PerformClick()
     End Sub
     Private Sub BuildProfitSummaryColumns()
