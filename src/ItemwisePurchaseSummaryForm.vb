@@ -10,9 +10,9 @@ Imports System.Data.SqlServerCe
 
 Public Class ItemwisePurchaseSummaryForm
 
-    Private xcagmt As String = BillingData.GetConnectionString()
-    Dim xconnmst As New SqlCeConnection(xcagmt)
-    Dim xregion As String = CultureInfo.CreateSpecificCulture("en-IN").NumberFormat.CurrencySymbol
+    Private xconnectionstring As String = BillingData.GetConnectionString()
+    Dim xconnmst As New SqlCeConnection(xconnectionstring)
+    Dim xcurrencysymbol As String = CultureInfo.CreateSpecificCulture("en-IN").NumberFormat.CurrencySymbol
     Dim xDSpurchase As DataTable
     Dim xDSpurchasetotal As New DataTable
     Dim xFinalDS As DataTable
@@ -23,7 +23,7 @@ Public Class ItemwisePurchaseSummaryForm
     Dim xdatacount As Integer = 0
     Dim xtotalsale As Decimal = 0.0
     Dim xlimitexceeded As Boolean = False
-    Dim xcencom As DataTable = New DataTable
+    Dim xheadertable As DataTable = New DataTable
     Dim xexportfile As String = String.Empty
 
     Private Sub ItemwisePurchaseSummaryForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -96,9 +96,9 @@ Public Class ItemwisePurchaseSummaryForm
         If ReportWorker.IsBusy Then
             MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            TotalLabel.Text = xregion + "0.00"
+            TotalLabel.Text = xcurrencysymbol + "0.00"
             ItemCountLabel.Text = "Item Count : 0"
-            AverageSaleLabel.Text = "Avg. Item Sale : " + xregion + " 0.00"
+            AverageSaleLabel.Text = "Avg. Item Sale : " + xcurrencysymbol + " 0.00"
             LoadingImage.Visible = True
             NoRecordsImage.Visible = False
             ResultsGrid.Visible = False
@@ -115,7 +115,7 @@ Public Class ItemwisePurchaseSummaryForm
     End Sub
 
     Private Sub ReportWorker_DoWork(sender As Object, e As DoWorkEventArgs) Handles ReportWorker.DoWork
-        Dim dbget As New SqlCeConnection(xcagmt)
+        Dim dbget As New SqlCeConnection(xconnectionstring)
         Using dbget
             ' The grouping below assumes all lines of one product arrive together, which the ORDER
             ' BY PM.Id provides. Products with no ProductMaster row have a NULL name, fail the
@@ -495,10 +495,10 @@ Public Class ItemwisePurchaseSummaryForm
             MessageBox.Show("No data available for print or export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        xcencom = BillingData.GetHeaderPrintData("")
+        xheadertable = BillingData.GetHeaderPrintData("")
         Dim xlocalreport As LocalReport = New LocalReport
         Try
-            xlocalreport.DataSources.Add(New ReportDataSource("DataSet1", xcencom))
+            xlocalreport.DataSources.Add(New ReportDataSource("DataSet1", xheadertable))
             xlocalreport.DataSources.Add(New ReportDataSource("DataSet2", xDSpurchasetotal))
             xlocalreport.ReportEmbeddedResource = "BillSoft.rptclientwisesalessummary.rdlc"
             Dim rp1 As New ReportParameter("documentTitle", ("ITEMWISE PURCHASE SUMMARY"))
