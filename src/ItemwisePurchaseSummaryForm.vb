@@ -47,15 +47,15 @@ Public Class ItemwisePurchaseSummaryForm
         LoadingImage.Visible = False
         NoRecordsImage.Visible = True
         ResultsGrid.Visible = False
-        guifilterdata()
-        gdm()
+        CreateExportColumns()
+        StartSearch()
     End Sub
 
     ''' <summary>
     ''' Ten string columns that stand in position for the ten grid columns. This is called once from
     ''' Load; adding the same column names again throws DuplicateNameException.
     ''' </summary>
-    Private Sub guifilterdata()
+    Private Sub CreateExportColumns()
         'Initializing the columns of datatable that will have search data
         xDSpurchasetotal.Columns.Add("Col1", GetType(String))
         xDSpurchasetotal.Columns.Add("Col2", GetType(String))
@@ -73,7 +73,7 @@ Public Class ItemwisePurchaseSummaryForm
     ''' Column order must match the twelve values passed to Rows.Add in DoWork. The names match the
     ''' grid columns' DataPropertyName.
     ''' </summary>
-    Private Sub guifinaldt()
+    Private Sub CreateResultsTable()
         'Initializing the columns of datatable that can be exported
         xFinalDS = New DataTable
         xFinalDS.Columns.Add("SNo", GetType(String))
@@ -90,7 +90,7 @@ Public Class ItemwisePurchaseSummaryForm
         xFinalDS.Columns.Add("ItemName", GetType(String))
     End Sub
 
-    Private Sub gdm()
+    Private Sub StartSearch()
         ' RunWorkerAsync throws InvalidOperationException while the worker is busy, hence this
         ' check.
         If ReportWorker.IsBusy Then
@@ -107,7 +107,7 @@ Public Class ItemwisePurchaseSummaryForm
             xkeyword = Trim(KeywordTextBox.Text)
             ' A fresh table is made for each search; the grid keeps showing the old one until
             ' RunWorkerCompleted rebinds.
-            guifinaldt()
+            CreateResultsTable()
             xfromdate = FromDatePicker.Value.Date
             xtodate = ToDatePicker.Value.Date
             ReportWorker.RunWorkerAsync()
@@ -126,7 +126,7 @@ Public Class ItemwisePurchaseSummaryForm
                     ' The % on both sides gives a contains match, so an empty keyword matches
                     ' every named product.
                     .Parameters.AddWithValue("SearchKeyword", "%" & xkeyword & "%")
-                    ' Both dates carry no time of day, as truncated in gdm.
+                    ' Both dates carry no time of day, as truncated in StartSearch.
                     .Parameters.AddWithValue("FromDate", xfromdate)
                     .Parameters.AddWithValue("ToDate", xtodate)
                 End With
@@ -283,7 +283,7 @@ Public Class ItemwisePurchaseSummaryForm
             End If
         Next
         ' Runs on the worker thread; it touches only DataTables, not controls.
-        guidgdata()
+        FillExportTable()
     End Sub
 
     Private Sub ReportWorker_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles ReportWorker.RunWorkerCompleted
@@ -317,14 +317,14 @@ Public Class ItemwisePurchaseSummaryForm
         ItemCountLabel.Text = "Item Count : " & xdatacount
         If xdatacount > 0 Then
             ' Average per item, not per line: a total of 1000 over 3 items gives 333.33. With zero
-            ' items the label keeps the text set in gdm.
+            ' items the label keeps the text set in StartSearch.
             Dim xavgsale As Decimal = Math.Round(xtotalsale / xdatacount, 2)
             AverageSaleLabel.Text = "Avg. Item Purchase : " + Defaults.CurrencySymbol + " " + xavgsale.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
         End If
     End Sub
 
     Private Sub SearchButton_Click(sender As Object, e As EventArgs) Handles SearchButton.Click
-        gdm()
+        StartSearch()
     End Sub
 
     Private Sub ResultsGrid_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles ResultsGrid.CellFormatting
@@ -358,7 +358,7 @@ Public Class ItemwisePurchaseSummaryForm
     ''' order as the grid. Headings get a blank price and amount, TOTAL rows get a blank price, and
     ''' numbers are formatted N2 in en-IN.
     ''' </summary>
-    Private Sub guidgdata()
+    Private Sub FillExportTable()
         Dim xsno As String = String.Empty
         Dim xparticulars As String = String.Empty
         Dim xbillno As String = String.Empty
@@ -400,7 +400,7 @@ Public Class ItemwisePurchaseSummaryForm
     Private Sub TodayLabel_Click(sender As Object, e As EventArgs) Handles TodayLabel.Click
         FromDatePicker.Value = Now
         ToDatePicker.Value = Now
-        ' PerformClick goes through gdm, so the busy check applies to these shortcuts too.
+        ' PerformClick goes through StartSearch, so the busy check applies to these shortcuts too.
         SearchButton.PerformClick()
     End Sub
 
@@ -467,7 +467,7 @@ Public Class ItemwisePurchaseSummaryForm
         If MessageBox.Show("Are you sure to export search results in pdf format?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
-        guipdf("EXPORT")
+        RenderReport("EXPORT")
     End Sub
 
     Private Sub PrintIcon_Click(sender As Object, e As EventArgs) Handles PrintIcon.Click
@@ -477,7 +477,7 @@ Public Class ItemwisePurchaseSummaryForm
         If MessageBox.Show("Are you sure to print search results?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
-        guipdf("PRINT")
+        RenderReport("PRINT")
     End Sub
 
     Private Sub EmailIcon_Click(sender As Object, e As EventArgs) Handles EmailIcon.Click
@@ -487,10 +487,10 @@ Public Class ItemwisePurchaseSummaryForm
         If MessageBox.Show("Are you sure to send email with search results attached?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
-        guipdf("EMAIL")
+        RenderReport("EMAIL")
     End Sub
 
-    Private Sub guipdf(popt As String)
+    Private Sub RenderReport(reportAction As String)
         If xDSpurchasetotal.Rows.Count <= 0 Then
             MessageBox.Show("No data available for print or export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -522,12 +522,12 @@ Public Class ItemwisePurchaseSummaryForm
             Dim xpdffilename As String = "Itemwise_Purchase_Summary_" & xfromdatestring & "_to_" & xtodatestring & ".pdf"
             xexportfile = xpdfdirectory + "\" + xpdffilename
             ' Only the three statuses below produce a message; any other value passes without one.
-            Dim xpublishpdfstatus As String = InvoicePrinter2.HandleReportAction(popt, xpdfdirectory, xpdffilename, xexportfile, xlocalreport, "", "")
+            Dim xpublishpdfstatus As String = InvoicePrinter2.HandleReportAction(reportAction, xpdfdirectory, xpdffilename, xexportfile, xlocalreport, "", "")
             xlocalreport.Dispose()
             Me.Cursor = Cursors.Default
             Select Case xpublishpdfstatus
                 Case "SUCCESS"
-                    If popt = "EXPORT" Then
+                    If reportAction = "EXPORT" Then
                         MessageBox.Show("PDF Exported Successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
                 Case "INVALID"
