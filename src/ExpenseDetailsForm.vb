@@ -1,13 +1,13 @@
 Imports System.Text
 
 ''' <summary>
-''' Adds or edits a single ExpenseRegister row. slcag holds the Id of the record being edited; when
+''' Adds or edits a single ExpenseRegister row. editid holds the Id of the record being edited; when
 ''' it is empty the form is in add mode.
 ''' </summary>
 Public Class ExpenseDetailsForm
-    Private ctalx As String = BillingData.GetConnectionString()
-    Dim conn As New Data.SqlServerCe.SqlCeConnection(ctalx)
-    Dim slcag As String = String.Empty
+    Private connstr As String = BillingData.GetConnectionString()
+    Dim conn As New Data.SqlServerCe.SqlCeConnection(connstr)
+    Dim editid As String = String.Empty
     ''' <summary>
     ''' Expense name as loaded for editing, used in the update log and message.
     ''' </summary>
@@ -18,7 +18,7 @@ Public Class ExpenseDetailsForm
     ''' </summary>
     Dim srcfrm As String = String.Empty
     Dim defstr As New StringBuilder
-    Dim alastr As New StringBuilder
+    Dim currentstr As New StringBuilder
 
     Private Sub frmexpense_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
@@ -41,12 +41,12 @@ Public Class ExpenseDetailsForm
         ' this form starts in add mode unless a caller sets them again.
 #If False Then
         If frmsearchexpenses.CurrentTranId <> String.Empty Then
-            slcag = frmsearchexpenses.CurrentTranId
+            editid = frmsearchexpenses.CurrentTranId
             frmsearchexpenses.CurrentTranId = String.Empty
             srcfrm = DashboardForm.CallerForm
             DashboardForm.CallerForm = String.Empty
             Me.SaveButton.Text = "Update"
-            Form_Edit_Load(slcag)
+            Form_Edit_Load(editid)
         ElseIf DashboardForm.CallerForm <> String.Empty Then
 #Else
         If DashboardForm.CallerForm <> String.Empty Then
@@ -82,18 +82,18 @@ Public Class ExpenseDetailsForm
     ''' Builds the current field values in exactly the same order as defaultVal. Both must list the
     ''' same fields in the same order, or every close looks like a change.
     ''' </summary>
-    Private Sub alaVal()
-        alastr.Clear()
-        alastr.Append(DatePicker.Value.ToString)
-        alastr.Append(Trim(ExpenseTypeComboBox.Text))
-        alastr.Append(Trim(AmountTextBox.Text))
-        alastr.Append(Trim(PaidToTextBox.Text))
-        alastr.Append(Trim(RemarksTextBox.Text))
+    Private Sub currentVal()
+        currentstr.Clear()
+        currentstr.Append(DatePicker.Value.ToString)
+        currentstr.Append(Trim(ExpenseTypeComboBox.Text))
+        currentstr.Append(Trim(AmountTextBox.Text))
+        currentstr.Append(Trim(PaidToTextBox.Text))
+        currentstr.Append(Trim(RemarksTextBox.Text))
         If PayModeComboBox.SelectedIndex >= 0 Then
-            alastr.Append(Trim(PayModeComboBox.SelectedItem.ToString))
+            currentstr.Append(Trim(PayModeComboBox.SelectedItem.ToString))
         End If
-        alastr.Append(Trim(ChequeNoTextBox.Text))
-        alastr.Append(Trim(PaidByComboBox.Text))
+        currentstr.Append(Trim(ChequeNoTextBox.Text))
+        currentstr.Append(Trim(PaidByComboBox.Text))
     End Sub
 
     Private Sub loadexptype()
@@ -105,7 +105,7 @@ Public Class ExpenseDetailsForm
     End Sub
 
     Private Sub loadstaff()
-        If slcag <> String.Empty Then
+        If editid <> String.Empty Then
             PaidByComboBox.DataSource = BillingData.LoadLookupTable("paymentstaff")
         Else
             PaidByComboBox.DataSource = BillingData.LoadLookupTable("enabledstaff")
@@ -268,7 +268,7 @@ Public Class ExpenseDetailsForm
             sqlstr &= "INSERT INTO ExpenseMaster (ExpenseName, CreatedBy, CreatedOn) "
             sqlstr &= "VALUES (@ExpenseName, @CreatedBy, @CreatedOn)"
 
-            Using cn As New Data.SqlServerCe.SqlCeConnection(ctalx)
+            Using cn As New Data.SqlServerCe.SqlCeConnection(connstr)
                 cn.Open()
                 Dim tx As Data.SqlServerCe.SqlCeTransaction = cn.BeginTransaction()
                 Using cmd1 As New Data.SqlServerCe.SqlCeCommand
@@ -338,7 +338,7 @@ Public Class ExpenseDetailsForm
     Private Sub Savedata_method(ByVal printmode As String)
         ' This early check applies only when the form was opened from the search form. The add and
         ' update checks further down run for every save.
-        If slcag = String.Empty And srcfrm = "Expense Search" Then
+        If editid = String.Empty And srcfrm = "Expense Search" Then
             If AccessControl.IsAdminMode AndAlso AccessControl.IsStaffUser() Then
                 MessageBox.Show("Oops!! It seems that you have exceeded limit." & Environment.NewLine & Environment.NewLine & "You are using lite version of this application which is available free of cost. However, you may activate license to use full version application without any limitation.", "Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
@@ -349,7 +349,7 @@ Public Class ExpenseDetailsForm
             End If
         End If
 
-        If slcag <> String.Empty And srcfrm = "Expense Search" Then
+        If editid <> String.Empty And srcfrm = "Expense Search" Then
             If Not UserRights.IsAllowed("expense", "Update") Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
@@ -414,7 +414,7 @@ Public Class ExpenseDetailsForm
 
         ExpenseTypeErrorIcon.Visible = False
 
-        If slcag <> String.Empty Then
+        If editid <> String.Empty Then
             If Not UserRights.IsAllowed("expense", "Update") Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
@@ -452,7 +452,7 @@ Public Class ExpenseDetailsForm
         Dim vstaffname As String = (PaidByComboBox.Text)
 
         Dim sqlstr As String = String.Empty
-        If slcag <> String.Empty Then
+        If editid <> String.Empty Then
             sqlstr &= "Update ExpenseRegister set TranDate = @TranDate, Type = @Type, Amount = @Amount, PaidTo = @PaidTo, Remarks = @Remarks, PayMode = @PayMode, ChequeNo = @ChequeNo, PaidBy = @PaidBy, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn "
             sqlstr &= "where Id = @Id"
         Else
@@ -460,7 +460,7 @@ Public Class ExpenseDetailsForm
             sqlstr &= "VALUES (@TranDate, @Type, @Amount, @PaidTo, @Remarks, @PayMode, @ChequeNo, @PaidBy, @CreatedBy, @CreatedOn)"
         End If
 
-        Using cn As New Data.SqlServerCe.SqlCeConnection(ctalx)
+        Using cn As New Data.SqlServerCe.SqlCeConnection(connstr)
             cn.Open()
             Dim txn As Data.SqlServerCe.SqlCeTransaction = cn.BeginTransaction()
             Using cmd As New Data.SqlServerCe.SqlCeCommand
@@ -469,7 +469,7 @@ Public Class ExpenseDetailsForm
                     .Connection = cn
                     .CommandType = CommandType.Text
                     .CommandText = sqlstr
-                    .Parameters.AddWithValue("@Id", slcag)
+                    .Parameters.AddWithValue("@Id", editid)
                     ' Only the date part is stored, so an expense keeps no time of day.
                     .Parameters.AddWithValue("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                     .Parameters.AddWithValue("@Type", ptype)
@@ -487,11 +487,11 @@ Public Class ExpenseDetailsForm
                         ' On insert, @@IDENTITY is read on the same connection and inside the same
                         ' transaction, before the commit, to get the new Id for the voucher. On
                         ' update, the edited Id is reused.
-                        If slcag = String.Empty Then
+                        If editid = String.Empty Then
                             .CommandText = "Select @@IDENTITY"
                             newid = CStr(Convert.ToInt32(.ExecuteScalar))
                         Else
-                            newid = slcag
+                            newid = editid
                         End If
                         txn.Commit(SqlServerCe.CommitMode.Immediate)
                         txnDone = True
@@ -502,7 +502,7 @@ Public Class ExpenseDetailsForm
                         ' Outcomes after a save. An add or an update started from the search form
                         ' refreshes that form and closes this one. A save with no search parent
                         ' keeps this form open, cleared, for the next entry.
-                        If slcag = String.Empty And srcfrm = "Expense Search" Then
+                        If editid = String.Empty And srcfrm = "Expense Search" Then
                             ' The baseline is re-taken before Me.Close so the Closing handler
                             ' finds no changes and does not prompt after a successful save.
                             defaultVal()
@@ -522,7 +522,7 @@ Public Class ExpenseDetailsForm
 #End If
                                 Me.Close()
                             End If
-                        ElseIf slcag <> String.Empty And srcfrm = "Expense Search" Then
+                        ElseIf editid <> String.Empty And srcfrm = "Expense Search" Then
                             defaultVal()
 #If False Then
                             frmsearchexpenses.LoadSearch()
@@ -685,8 +685,8 @@ Public Class ExpenseDetailsForm
     ''' cancels the close.
     ''' </summary>
     Private Sub frmexpense_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        alaVal()
-        If AppUtilities.AreStringBuildersDifferent(defstr, alastr) Then
+        currentVal()
+        If AppUtilities.AreStringBuildersDifferent(defstr, currentstr) Then
             If MessageBox.Show("Do you really want to discard data changes and leave the form?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 e.Cancel = True
                 Me.Focus()
@@ -697,7 +697,7 @@ Public Class ExpenseDetailsForm
                 Me.Owner.Focus()
             End If
         End If
-        alastr = Nothing
+        currentstr = Nothing
         defstr = Nothing
     End Sub
 
