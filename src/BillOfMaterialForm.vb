@@ -11,7 +11,7 @@ Public Class BillOfMaterialForm
 
     Dim rupeesymbol As String = System.Globalization.CultureInfo.CreateSpecificCulture("en-IN").NumberFormat.CurrencySymbol
 
-    Private sidpi As String = String.Empty
+    Private sbomid As String = String.Empty
     Private sbomno As String = String.Empty
     Private sfinishitemno As String = String.Empty
     Private dcostperq As Decimal = New Decimal
@@ -58,10 +58,10 @@ Public Class BillOfMaterialForm
         ' starts as a new record. bprint stays True while the record loads and is set back to
         ' False at the end of populatestockbalance.
         If DashboardForm.DocumentNumber <> String.Empty Then
-            sidpi = DashboardForm.DocumentNumber
+            sbomid = DashboardForm.DocumentNumber
             DashboardForm.DocumentNumber = String.Empty
             bprint = True
-            populatestockbalance(sidpi)
+            populatestockbalance(sbomid)
         End If
     End Sub
 
@@ -718,8 +718,8 @@ Public Class BillOfMaterialForm
             End If
         End If
 
-        ' An empty sidpi means a new record; otherwise it holds the Id being edited.
-        If sidpi = String.Empty Then
+        ' An empty sbomid means a new record; otherwise it holds the Id being edited.
+        If sbomid = String.Empty Then
             If UserRights.IsAllowed("bill_of_material", "Add") = False Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
@@ -783,7 +783,7 @@ Public Class BillOfMaterialForm
             ' For a new record the finished item's Id is looked up by name. For an update, the
             ' ItemId read when the record loaded is reused. ItemName is always taken from the text
             ' box.
-            If sidpi = String.Empty Then
+            If sbomid = String.Empty Then
                 sfiniteitemid = BillingData.GetProductIdByName(sfinishitemnm)
             Else
                 sfiniteitemid = sfinishitemno
@@ -807,7 +807,7 @@ Public Class BillOfMaterialForm
             cn.Open()
             Dim transactionsave As SqlCeTransaction = cn.BeginTransaction()
 
-            If sidpi = String.Empty Then
+            If sbomid = String.Empty Then
                 Dim bsavenew As Boolean = False
                 Dim systemnow As DateTime = New DateTime
                 systemnow = Now
@@ -896,7 +896,7 @@ Public Class BillOfMaterialForm
             End If
 
             ssql = String.Empty
-            If sidpi = String.Empty Then
+            If sbomid = String.Empty Then
                 ssql = ssql & "INSERT INTO BoMRegister (TranDate, BoMNo, ItemId, ItemName, Status, Amount, Remarks, IsReverseBoM, CreatedBy, CreatedOn) "
                 ssql = ssql & "VALUES (@TranDate, @BoMNo, @ItemId, @ItemName, @Status, @Amount, @Remarks, @IsReverseBoM, @CreatedBy, @CreatedOn)"
             Else
@@ -922,7 +922,7 @@ Public Class BillOfMaterialForm
                     .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                     ' @Id is added for both statements. The INSERT text has no @Id, so it only
                     ' matters for the UPDATE.
-                    .Parameters.AddWithValue("@Id", sidpi)
+                    .Parameters.AddWithValue("@Id", sbomid)
 
                     If ReverseBomCheckBox.Checked Then
                         .Parameters.AddWithValue("@IsReverseBoM", True)
@@ -933,7 +933,7 @@ Public Class BillOfMaterialForm
                     Try
                         .ExecuteNonQuery()
 
-                        If sidpi = String.Empty Then
+                        If sbomid = String.Empty Then
                             ' The same command, still on this connection and transaction, fetches
                             ' the Id just created. That Id becomes BoMTranId for every particular
                             ' below.
@@ -941,7 +941,7 @@ Public Class BillOfMaterialForm
                             iforeignkey = Convert.ToInt32(.ExecuteScalar())
                         Else
                             ' On update, the existing Id is the foreign key.
-                            iforeignkey = CInt(sidpi)
+                            iforeignkey = CInt(sbomid)
                         End If
 
                     Catch ex As Exception
@@ -966,7 +966,7 @@ Public Class BillOfMaterialForm
             ' On update, every stored particular of this record is deleted and all grid rows are
             ' inserted again. Rows removed in the grid disappear, and serial numbers are
             ' rewritten.
-            If sidpi <> String.Empty Then
+            If sbomid <> String.Empty Then
                 ssql = String.Empty
 
                 ssql = ssql & "Delete from BoMParticulars where BoMTranId = @Id"
@@ -976,7 +976,7 @@ Public Class BillOfMaterialForm
                         .Connection = cn
                         .CommandType = CommandType.Text
                         .CommandText = ssql
-                        .Parameters.AddWithValue("@Id", sidpi)
+                        .Parameters.AddWithValue("@Id", sbomid)
                         Try
                             .ExecuteNonQuery()
                         Catch ex As Exception
@@ -1067,7 +1067,7 @@ Public Class BillOfMaterialForm
             End If
 
             ' These flags and the saved number are read in the Closing handler.
-            If sidpi = String.Empty Then
+            If sbomid = String.Empty Then
                 ssavedbomno = ssystemgenbomno
                 boolnewsave = True
                 DatabaseLogging.LogEvent(String.Format("BoM No.'{0}' saved successfully", ssystemgenbomno), "User", "BoM Save")
