@@ -519,7 +519,7 @@ Public Class BillOfMaterialForm
         End If
         Dim sitemname As String = AppUtilities.ToTitleCase(Trim(RawItemTextBox.Text))
         Dim sUoM As String = Trim(UnitComboBox.Text)
-        Dim sqty As String = CStr(Trim(QuantityTextBox.Text))
+        Dim sqty As String = Trim(QuantityTextBox.Text)
         Dim ssaleprice As String = Trim(UnitCostTextBox.Text)
         Dim stotprice As String = Trim(TotalPriceTextBox.Text)
 
