@@ -5,7 +5,7 @@ Imports Microsoft.Reporting.WinForms
 
 ''' <summary>
 ''' Closure report form. A search reads sale lines for the chosen dates on a background worker,
-''' merges them into uln for the grid, and fills the summary tables used for the 72 mm printout.
+''' merges them into tblmerged for the grid, and fills the summary tables used for the 72 mm printout.
 ''' </summary>
 Public Class ClosureReportForm
     Dim ConnectionString As String = BillingData.GetConnectionString()
@@ -16,7 +16,7 @@ Public Class ClosureReportForm
     ''' Raw sale lines from the last search. The worker fills it and RunWorkerCompleted reads it.
     ''' </summary>
     Dim tbl As DataTable
-    Dim uln As New DataTable
+    Dim tblmerged As New DataTable
     Dim blnExit As Boolean = False
     ''' <summary>
     ''' Report tables: tblcompany holds one summary row and tblitems the item lines, all as text.
@@ -33,7 +33,7 @@ Public Class ClosureReportForm
 
     Friend _useDarkTheme As Boolean = False
 
-    Dim rdlcr As New LocalReport
+    Dim rptclosure As New LocalReport
     Private Sub fn_load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         DtpFrom.Value = Now()
@@ -66,12 +66,12 @@ Public Class ClosureReportForm
         End If
     End Sub
     Private Sub CreateTables()
-        uln.Columns.Add("Id", GetType(Integer))
-        uln.Columns.Add("ItemId", GetType(Integer))
-        uln.Columns.Add("ItemName", GetType(String))
-        uln.Columns.Add("Qty", GetType(String))
-        uln.Columns.Add("SalePrice", GetType(Decimal))
-        uln.Columns.Add("TotalAmount", GetType(Decimal))
+        tblmerged.Columns.Add("Id", GetType(Integer))
+        tblmerged.Columns.Add("ItemId", GetType(Integer))
+        tblmerged.Columns.Add("ItemName", GetType(String))
+        tblmerged.Columns.Add("Qty", GetType(String))
+        tblmerged.Columns.Add("SalePrice", GetType(Decimal))
+        tblmerged.Columns.Add("TotalAmount", GetType(Decimal))
 
         tblcompany.Columns.Add("CompanyName", GetType(String))
         tblcompany.Columns.Add("Period", GetType(String))
@@ -142,8 +142,8 @@ Public Class ClosureReportForm
 
         Dim runningno As Integer = 1
 
-        uln.Clear()
-        uln.AcceptChanges()
+        tblmerged.Clear()
+        tblmerged.AcceptChanges()
 
         For Each row As DataRow In tbl.Rows
             strSrNo = row("ItemId").ToString
@@ -152,16 +152,16 @@ Public Class ClosureReportForm
             ' Lines merge on ItemId plus SalePrice, so one item sold at two prices gives two
             ' lines. When nothing matches, FirstOrDefault yields Nothing and IndexOf returns -1,
             ' which adds a new line.
-            intid = uln.Rows.IndexOf(uln.Select(String.Format("ItemId = {0} and SalePrice = {1}", strSrNo, strMonths)).FirstOrDefault)
+            intid = tblmerged.Rows.IndexOf(tblmerged.Select(String.Format("ItemId = {0} and SalePrice = {1}", strSrNo, strMonths)).FirstOrDefault)
 
             If intid < 0 Then
-                uln.Rows.Add(runningno, CInt(strSrNo), row("ItemName").ToString(), row("Qty").ToString(), CDec(row("SalePrice").ToString), CDec(row("Amount").ToString).ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")))
+                tblmerged.Rows.Add(runningno, CInt(strSrNo), row("ItemName").ToString(), row("Qty").ToString(), CDec(row("SalePrice").ToString), CDec(row("Amount").ToString).ToString("N2", System.Globalization.CultureInfo.GetCultureInfo("en-IN")))
 
             Else
                 ' Qty is a String column, so the sum is written back as text. TotalAmount adds
                 ' this row's Amount.
-                uln.Rows(intid)("Qty") = CDec(row("Qty").ToString) + CDec(uln.Rows(intid)("Qty"))
-                uln.Rows(intid)("TotalAmount") = CDec(row("Amount")) + CDec(uln.Rows(intid)("TotalAmount"))
+                tblmerged.Rows(intid)("Qty") = CDec(row("Qty").ToString) + CDec(tblmerged.Rows(intid)("Qty"))
+                tblmerged.Rows(intid)("TotalAmount") = CDec(row("Amount")) + CDec(tblmerged.Rows(intid)("TotalAmount"))
             End If
 
             ' Val reads the leading number of the text and gives 0 for non-numeric text. The total
@@ -194,12 +194,12 @@ Public Class ClosureReportForm
         tblitems.Rows.Clear()
         tblitems.AcceptChanges()
 
-        ' Sorting DefaultView leaves uln.Rows in insertion order. The grid binds to the view and
+        ' Sorting DefaultView leaves tblmerged.Rows in insertion order. The grid binds to the view and
         ' shows names A to Z. The loop below copies rows for the printout in first-seen order,
         ' which follows S.Id descending.
-        uln.DefaultView.Sort = "ItemName ASC"
+        tblmerged.DefaultView.Sort = "ItemName ASC"
 
-        For Each row As DataRow In uln.Rows
+        For Each row As DataRow In tblmerged.Rows
             tblitems.Rows.Add(row("ItemName").ToString, row("Qty").ToString, row("SalePrice").ToString, row("TotalAmount").ToString)
         Next
     End Sub
@@ -221,10 +221,10 @@ Public Class ClosureReportForm
         End If
         ' RowTemplate affects only rows created later, so it is set before binding.
         DataGridView1.RowTemplate.Height = 35
-        DataGridView1.DataSource = uln
+        DataGridView1.DataSource = tblmerged
         DataGridView1.ClearSelection()
 
-        ' The empty check uses the raw rows in tbl. uln is empty exactly when tbl is.
+        ' The empty check uses the raw rows in tbl. tblmerged is empty exactly when tbl is.
         If tbl.Rows.Count <= 0 Then
             ImageNoRecords.Visible = True
             DataGridView1.Visible = False
@@ -450,7 +450,7 @@ Public Class ClosureReportForm
             Exit Sub
         End If
 
-        If uln.Rows.Count <= 0 Then
+        If tblmerged.Rows.Count <= 0 Then
             MessageBox.Show("No data available for print or export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -458,13 +458,13 @@ Public Class ClosureReportForm
 
         Me.Cursor = Cursors.WaitCursor
 
-        rdlcr.DataSources.Clear()
+        rptclosure.DataSources.Clear()
         ' These data source names and the embedded resource path must match the dataset names and
         ' resource name of the RDLC.
-        rdlcr.DataSources.Add(New ReportDataSource("RestroDayMain", tblcompany))
-        rdlcr.DataSources.Add(New ReportDataSource("RestroDayParticulars", tblitems))
-        rdlcr.ReportEmbeddedResource = "ZalvoVia.rptrestrodayreport72mm.rdlc"
-        Dim bytes As Byte() = rdlcr.Render("PDF")
+        rptclosure.DataSources.Add(New ReportDataSource("RestroDayMain", tblcompany))
+        rptclosure.DataSources.Add(New ReportDataSource("RestroDayParticulars", tblitems))
+        rptclosure.ReportEmbeddedResource = "ZalvoVia.rptrestrodayreport72mm.rdlc"
+        Dim bytes As Byte() = rptclosure.Render("PDF")
         Dim ms As New IO.MemoryStream(bytes)
 
         bytes = Nothing
