@@ -255,38 +255,38 @@ Public Class ClosureReportForm
     Private Sub pricingdetails()
         con.Open()
 
-        Dim CmdShow As SqlCeDataReader
+        Dim reader As SqlCeDataReader
 
         Dim SQLString As String = String.Empty
 
         SQLString = "Select GSTCompanyName from HeaderPrintSetup"
-        CmdShow = New SqlCeCommand(SQLString, con).ExecuteReader
+        reader = New SqlCeCommand(SQLString, con).ExecuteReader
 
         ' GSTCompanyName is used first, and CompanySetup is read only when HeaderPrintSetup has no
         ' row. strcompany is a field, so a NULL name keeps the value from an earlier run.
-        If CmdShow.Read Then
-            If CmdShow("GSTCompanyName") IsNot DBNull.Value Then : strcompany = CmdShow("GSTCompanyName").ToString : End If
+        If reader.Read Then
+            If reader("GSTCompanyName") IsNot DBNull.Value Then : strcompany = reader("GSTCompanyName").ToString : End If
         Else
-            CmdShow.Close()
+            reader.Close()
             SQLString = "Select CompanyName from CompanySetup"
-            CmdShow = New SqlCeCommand(SQLString, con).ExecuteReader
+            reader = New SqlCeCommand(SQLString, con).ExecuteReader
 
-            If CmdShow.Read Then
-                If CmdShow("CompanyName") IsNot DBNull.Value Then : strcompany = CmdShow("CompanyName").ToString : End If
+            If reader.Read Then
+                If reader("CompanyName") IsNot DBNull.Value Then : strcompany = reader("CompanyName").ToString : End If
             End If
         End If
 
-        CmdShow.Close()
+        reader.Close()
 
         ' An empty name or the placeholder text falls back to CompanySetup.
         If strcompany = "" OrElse strcompany = "company name here ..." Then
             SQLString = "Select CompanyName, Address, Phone, Email, GSTIN from CompanySetup"
-            CmdShow = New SqlCeCommand(SQLString, con).ExecuteReader
-            If CmdShow.Read Then
-                If CmdShow("CompanyName") IsNot DBNull.Value Then : strcompany = CmdShow("CompanyName").ToString : End If
+            reader = New SqlCeCommand(SQLString, con).ExecuteReader
+            If reader.Read Then
+                If reader("CompanyName") IsNot DBNull.Value Then : strcompany = reader("CompanyName").ToString : End If
             End If
 
-            CmdShow.Close()
+            reader.Close()
         End If
 
         ' Sale totals come from SaleInvoices, not from the particulars read in DoWork. A NULL sum,
@@ -298,13 +298,13 @@ Public Class ClosureReportForm
             .AddWithValue("ToDate", ToDate.AddDays(1))
         End With
 
-        CmdShow = cmd.ExecuteReader
-        If CmdShow.Read Then
-            If CmdShow("TotalAmount") IsNot DBNull.Value Then : dbltotalsale = CmdShow("TotalAmount") : Else : dbltotalsale = 0 : End If
-            If CmdShow("CgstAmt") IsNot DBNull.Value Then : dblcgst = CmdShow("CgstAmt") : Else : dblcgst = 0 : End If
-            If CmdShow("SgstAmt") IsNot DBNull.Value Then : dblsgst = CmdShow("SgstAmt") : Else : dblsgst = 0 : End If
-            If CmdShow("RoundOff") IsNot DBNull.Value Then : dblrefund = CmdShow("RoundOff") : Else : dblrefund = 0 : End If
-            If CmdShow("DiscountAmt") IsNot DBNull.Value Then : dbl10amt = CmdShow("DiscountAmt") : Else : dbl10amt = 0 : End If
+        reader = cmd.ExecuteReader
+        If reader.Read Then
+            If reader("TotalAmount") IsNot DBNull.Value Then : dbltotalsale = reader("TotalAmount") : Else : dbltotalsale = 0 : End If
+            If reader("CgstAmt") IsNot DBNull.Value Then : dblcgst = reader("CgstAmt") : Else : dblcgst = 0 : End If
+            If reader("SgstAmt") IsNot DBNull.Value Then : dblsgst = reader("SgstAmt") : Else : dblsgst = 0 : End If
+            If reader("RoundOff") IsNot DBNull.Value Then : dblrefund = reader("RoundOff") : Else : dblrefund = 0 : End If
+            If reader("DiscountAmt") IsNot DBNull.Value Then : dbl10amt = reader("DiscountAmt") : Else : dbl10amt = 0 : End If
         Else
             dbltotalsale = 0
             dblcgst = 0
@@ -312,7 +312,7 @@ Public Class ClosureReportForm
             dblrefund = 0
             dbl10amt = 0
         End If
-        CmdShow.Close()
+        reader.Close()
 
         SQLString = "Select Sum(TotalAmount) as TotalAmount from SaleInvoices where Deleted = 0 and RestroBillType = 'Take Away' and Not RestroBillType IS NULL and TranDate > @FromDate and TranDate < @ToDate"
         cmd = New SqlCeCommand(SQLString, con)
@@ -321,13 +321,13 @@ Public Class ClosureReportForm
             .AddWithValue("ToDate", ToDate.AddDays(1))
         End With
 
-        CmdShow = cmd.ExecuteReader
-        If CmdShow.Read Then
-            If CmdShow("TotalAmount") IsNot DBNull.Value Then : dbltotalsaletakeaway = CmdShow("TotalAmount") : Else : dbltotalsaletakeaway = 0 : End If
+        reader = cmd.ExecuteReader
+        If reader.Read Then
+            If reader("TotalAmount") IsNot DBNull.Value Then : dbltotalsaletakeaway = reader("TotalAmount") : Else : dbltotalsaletakeaway = 0 : End If
         Else
             dbltotalsaletakeaway = 0
         End If
-        CmdShow.Close()
+        reader.Close()
 
         SQLString = "Select Sum(TotalAmount) as TotalAmount from SaleInvoices where Deleted = 0 and RestroBillType = 'Dine-in' and Not RestroBillType IS NULL and TranDate > @FromDate and TranDate < @ToDate"
         cmd = New SqlCeCommand(SQLString, con)
@@ -336,13 +336,13 @@ Public Class ClosureReportForm
             .AddWithValue("ToDate", ToDate.AddDays(1))
         End With
 
-        CmdShow = cmd.ExecuteReader
-        If CmdShow.Read Then
-            If CmdShow("TotalAmount") IsNot DBNull.Value Then : dbltotalsaledinein = CmdShow("TotalAmount") : Else : dbltotalsaledinein = 0 : End If
+        reader = cmd.ExecuteReader
+        If reader.Read Then
+            If reader("TotalAmount") IsNot DBNull.Value Then : dbltotalsaledinein = reader("TotalAmount") : Else : dbltotalsaledinein = 0 : End If
         Else
             dbltotalsaledinein = 0
         End If
-        CmdShow.Close()
+        reader.Close()
 
         ' Payment sums join on the invoice but do not filter on RestroBillType, unlike the sale
         ' sums. PaymentMode must equal "Cash", "Card" or "Mobile Wallet" exactly; any other mode
@@ -355,13 +355,13 @@ Public Class ClosureReportForm
             .AddWithValue("Type", "Cash")
         End With
 
-        CmdShow = cmd.ExecuteReader
-        If CmdShow.Read Then
-            If CmdShow("TotalAmount") IsNot DBNull.Value Then : dbltotalcash = CmdShow("TotalAmount") : Else : dbltotalcash = 0 : End If
+        reader = cmd.ExecuteReader
+        If reader.Read Then
+            If reader("TotalAmount") IsNot DBNull.Value Then : dbltotalcash = reader("TotalAmount") : Else : dbltotalcash = 0 : End If
         Else
             dbltotalcash = 0
         End If
-        CmdShow.Close()
+        reader.Close()
 
         SQLString = "Select Sum(Amount) as TotalAmount from PaymentRegister P, SaleInvoices S where P.Deleted = 0 and S.Deleted = 0 and S.Id = P.InvoiceTranId and S.TranDate > @FromDate and S.TranDate < @ToDate and P.PaymentMode = @Type"
         cmd = New SqlCeCommand(SQLString, con)
@@ -371,13 +371,13 @@ Public Class ClosureReportForm
             .AddWithValue("Type", "Card")
         End With
 
-        CmdShow = cmd.ExecuteReader
-        If CmdShow.Read Then
-            If CmdShow("TotalAmount") IsNot DBNull.Value Then : dbltotalcard = CmdShow("TotalAmount") : Else : dbltotalcard = 0 : End If
+        reader = cmd.ExecuteReader
+        If reader.Read Then
+            If reader("TotalAmount") IsNot DBNull.Value Then : dbltotalcard = reader("TotalAmount") : Else : dbltotalcard = 0 : End If
         Else
             dbltotalcard = 0
         End If
-        CmdShow.Close()
+        reader.Close()
 
         SQLString = "Select Sum(Amount) as TotalAmount from PaymentRegister P, SaleInvoices S where P.Deleted = 0 and S.Deleted = 0 and S.Id = P.InvoiceTranId and S.TranDate > @FromDate and S.TranDate < @ToDate and P.PaymentMode = @Type"
         cmd = New SqlCeCommand(SQLString, con)
@@ -387,13 +387,13 @@ Public Class ClosureReportForm
             .AddWithValue("Type", "Mobile Wallet")
         End With
 
-        CmdShow = cmd.ExecuteReader
-        If CmdShow.Read Then
-            If CmdShow("TotalAmount") IsNot DBNull.Value Then : dbltotalwallet = CmdShow("TotalAmount") : Else : dbltotalwallet = 0 : End If
+        reader = cmd.ExecuteReader
+        If reader.Read Then
+            If reader("TotalAmount") IsNot DBNull.Value Then : dbltotalwallet = reader("TotalAmount") : Else : dbltotalwallet = 0 : End If
         Else
             dbltotalwallet = 0
         End If
-        CmdShow.Close()
+        reader.Close()
 
         con.Close()
     End Sub
