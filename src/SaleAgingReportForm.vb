@@ -12,7 +12,7 @@ Public Class SaleAgingReportForm
     Dim CurrencySymbol As String = CultureInfo.CreateSpecificCulture("en-IN").NumberFormat.CurrencySymbol
     'Common Settings Ended Here
 
-    Dim daa As New DataTable
+    Dim agingTable As New DataTable
     Dim daaGridView As New DataTable
     Dim dtexport As New DataTable
 
@@ -139,19 +139,19 @@ Public Class SaleAgingReportForm
             Using DataAdapterObj = New SqlCeDataAdapter(CMDObj)
                 ' A new table is created on each run, so the grid is rebound to it when the run
                 ' completes.
-                daa = New DataTable
-                DataAdapterObj.Fill(daa)
+                agingTable = New DataTable
+                DataAdapterObj.Fill(agingTable)
             End Using
         End Using
 
         ' These names must match the DataPropertyName values of the designer grid columns and the
         ' names read by ComputeSearch, or the bound columns stay empty.
-        daa.Columns.Add("StartBalance", GetType(Decimal))
-        daa.Columns.Add("30Balance", GetType(Decimal))
-        daa.Columns.Add("60Balance", GetType(Decimal))
-        daa.Columns.Add("90Balance", GetType(Decimal))
-        daa.Columns.Add("90+Balance", GetType(Decimal))
-        daa.Columns.Add("Total", GetType(Decimal))
+        agingTable.Columns.Add("StartBalance", GetType(Decimal))
+        agingTable.Columns.Add("30Balance", GetType(Decimal))
+        agingTable.Columns.Add("60Balance", GetType(Decimal))
+        agingTable.Columns.Add("90Balance", GetType(Decimal))
+        agingTable.Columns.Add("90+Balance", GetType(Decimal))
+        agingTable.Columns.Add("Total", GetType(Decimal))
 
         Dim daSaleInvoices As New DataTable
 
@@ -229,7 +229,7 @@ Public Class SaleAgingReportForm
         totalamount = 0.0
         Dim ClientAmount As Decimal = 0.0
 
-        For Each dRow As DataRow In daa.Rows
+        For Each dRow As DataRow In agingTable.Rows
 
             ClientAmount = 0.0
 
@@ -239,7 +239,7 @@ Public Class SaleAgingReportForm
                 firstamount = IIf(IsDBNull(daSaleInvoices.Compute("Sum(TotalAmount)", "AccountId = '" + dRow("ClientId").ToString + "' and DueDate = #" + tdate + "#")), "0", daSaleInvoices.Compute("Sum(TotalAmount)", "AccountId = '" + dRow("ClientId").ToString + "' and DueDate = #" + tdate + "#"))
             End If
 
-            daa.Rows(rowno)("StartBalance") = firstamount
+            agingTable.Rows(rowno)("StartBalance") = firstamount
 
             totalamount += firstamount
             ClientAmount = ClientAmount + firstamount
@@ -250,7 +250,7 @@ Public Class SaleAgingReportForm
                 secondamount = IIf(IsDBNull(daSaleInvoices.Compute("Sum(TotalAmount)", "AccountId = '" + dRow("ClientId").ToString + "' and DueDate <= #" + fdate + "# and DueDate >= #" + fromDate1 + "#")), "0", daSaleInvoices.Compute("Sum(TotalAmount)", "AccountId = '" + dRow("ClientId").ToString + "' and DueDate <= #" + fdate + "# and DueDate >= #" + fromDate1 + "#"))
             End If
 
-            daa.Rows(rowno)("30Balance") = secondamount
+            agingTable.Rows(rowno)("30Balance") = secondamount
 
             totalamount += secondamount
             ClientAmount = ClientAmount + secondamount
@@ -261,7 +261,7 @@ Public Class SaleAgingReportForm
                 thirdamount = IIf(IsDBNull(daSaleInvoices.Compute("Sum(TotalAmount)", "AccountId = '" + dRow("ClientId").ToString + "' and DueDate <= #" + toDate2 + "# and DueDate >= #" + fromDate2 + "#")), "0", daSaleInvoices.Compute("Sum(TotalAmount)", "AccountId = '" + dRow("ClientId").ToString + "' and DueDate <= #" + toDate2 + "# and DueDate >= #" + fromDate2 + "#"))
             End If
 
-            daa.Rows(rowno)("60Balance") = thirdamount
+            agingTable.Rows(rowno)("60Balance") = thirdamount
 
             totalamount += thirdamount
             ClientAmount = ClientAmount + thirdamount
@@ -272,7 +272,7 @@ Public Class SaleAgingReportForm
                 fourthamount = IIf(IsDBNull(daSaleInvoices.Compute("Sum(TotalAmount)", "AccountId = '" + dRow("ClientId").ToString + "' and DueDate <= #" + toDate3 + "# and DueDate >= #" + fromdate3 + "#")), "0", daSaleInvoices.Compute("Sum(TotalAmount)", "AccountId = '" + dRow("ClientId").ToString + "' and DueDate <= #" + toDate3 + "# and DueDate >= #" + fromdate3 + "#"))
             End If
 
-            daa.Rows(rowno)("90Balance") = fourthamount
+            agingTable.Rows(rowno)("90Balance") = fourthamount
 
             totalamount += fourthamount
             ClientAmount = ClientAmount + fourthamount
@@ -283,13 +283,13 @@ Public Class SaleAgingReportForm
                 fifthamount = IIf(IsDBNull(daSaleInvoices.Compute("Sum(TotalAmount)", "AccountId = '" + dRow("ClientId").ToString + "' and DueDate < #" + fromdate3 + "#")), "0", daSaleInvoices.Compute("Sum(TotalAmount)", "AccountId = '" + dRow("ClientId").ToString + "' and DueDate < #" + fromdate3 + "#"))
             End If
 
-            daa.Rows(rowno)("90+Balance") = fifthamount
+            agingTable.Rows(rowno)("90+Balance") = fifthamount
 
             totalamount += fifthamount
 
             ClientAmount = ClientAmount + fifthamount
 
-            daa.Rows(rowno)("Total") = ClientAmount
+            agingTable.Rows(rowno)("Total") = ClientAmount
             rowno += 1
 
         Next
@@ -297,17 +297,17 @@ Public Class SaleAgingReportForm
         rowno = 0
 
         ''Filter the datatable
-        AppUtilities.DeleteFilteredRows(daa, "Total <= 0")
+        AppUtilities.DeleteFilteredRows(agingTable, "Total <= 0")
         ' Commits pending row changes so the copy, the export and the grid see only the remaining
         ' rows.
-        daa.AcceptChanges()
+        agingTable.AcceptChanges()
 
         daaGridView.Clear()
         Dim ndt As DataTable
         ndt = New DataTable
-        ' A sorted copy is used so daa keeps the query's FullName order for the grid while the
+        ' A sorted copy is used so agingTable keeps the query's FullName order for the grid while the
         ' top-ten list takes the largest totals.
-        ndt = daa.Copy
+        ndt = agingTable.Copy
         ndt.DefaultView.Sort = "Total DESC"
         ndt = ndt.DefaultView.ToTable
 
@@ -381,7 +381,7 @@ Public Class SaleAgingReportForm
         End If
 
         ' Counts only current rows, so rows removed by the filter are not counted.
-        If daa.Select("", "", DataViewRowState.CurrentRows).Count <= 0 Then
+        If agingTable.Select("", "", DataViewRowState.CurrentRows).Count <= 0 Then
             NoRecordsImage.Visible = True
             ReportGrid.Visible = False
         Else
@@ -401,7 +401,7 @@ Public Class SaleAgingReportForm
         ' The template height applies only to rows created after it is set, so it must precede
         ' binding.
         ReportGrid.RowTemplate.Height = 35
-        ReportGrid.DataSource = daa
+        ReportGrid.DataSource = agingTable
         ReportGrid.ClearSelection()
 
         ' totalamount includes every bucket of every client found, before the Total <= 0 filter.
@@ -438,7 +438,7 @@ Public Class SaleAgingReportForm
     Private Sub ReportGrid_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles ReportGrid.RowPrePaint
         If e.RowIndex >= 0 Then
             ' Serial numbers are written at paint time so they follow the current on-screen sort;
-            ' they are not stored in daa.
+            ' they are not stored in agingTable.
             If Not Equals(ReportGrid.Rows(e.RowIndex).Cells(0).Value, e.RowIndex + 1) Then ReportGrid.Rows(e.RowIndex).Cells(0).Value = e.RowIndex + 1
         End If
     End Sub
@@ -647,7 +647,7 @@ Public Class SaleAgingReportForm
 
         ' Reads through DefaultView so the export rows and their serial numbers follow the grid's
         ' current sort.
-        For Each exportRow As DataRow In daa.DefaultView.ToTable.Rows
+        For Each exportRow As DataRow In agingTable.DefaultView.ToTable.Rows
             supplier = exportRow("FullName").ToString
             ' Amounts are exported as strings with en-IN grouping, for example 1234567.5 becomes
             ' 12,34,567.50.
@@ -883,7 +883,7 @@ Public Class SaleAgingReportForm
     End Sub
 
     Private Sub ReportGrid_Sorted(sender As Object, e As EventArgs) Handles ReportGrid.Sorted
-        ' Grid sorting changes daa's DefaultView, so the export must be rebuilt to follow the new
+        ' Grid sorting changes agingTable's DefaultView, so the export must be rebuilt to follow the new
         ' order.
         IsSearchRequired = True
     End Sub
