@@ -53,7 +53,7 @@ Public Class SupplierPaymentHistoryForm
 
         ' The fixed modes from the designer come first, and bank names are appended after them, so
         ' index 0 stays "Any".
-        loadbankstavva()  ' Bank Listed
+        loadbanks()  ' Bank Listed
         loadallcst()
         ' The chart and export tables must have their columns before RunSearch, because DoWork
         ' fills them.
@@ -114,7 +114,7 @@ Public Class SupplierPaymentHistoryForm
     End Sub
 
     'load banks
-    Private Sub loadbankstavva()
+    Private Sub loadbanks()
         Dim bnkdata As DataTable = BillingData.LoadLookupTable("bank")
         Dim dtr As Integer = bnkdata.Rows.Count - 1
         For i As Integer = 0 To dtr
