@@ -41,7 +41,7 @@ Public Class ShippingAddressForm
         Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(System.Windows.Forms.Application.ExecutablePath)
 
         ''Method to load the state
-        loadcombact()
+        loadstates()
 
         ''If the client id is not empty then load the existing address
         If _clientId <> String.Empty Then
@@ -319,7 +319,7 @@ Public Class ShippingAddressForm
 
     End Sub
 
-    Private Sub loadcombact()
+    Private Sub loadstates()
 
         ''Call the method to load state
         StateComboBox.ValueMember = "StateName"
