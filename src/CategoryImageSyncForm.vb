@@ -35,7 +35,7 @@ Public Class CategoryImageSyncForm
     ''' This runs on the DownloadWorker thread, so it touches no controls. Results pass to
     ''' slivesync_data_completed only through itemsyncstatus, IsLiveSync, imgname1 and image1.
     ''' </summary>
-    Private Sub slivesync()
+    Private Sub downloadcategoryimage()
         Dim sBuilder As New StringBuilder()
         Using sWriter As JsonWriter = New JsonTextWriter(New StringWriter(sBuilder))
             sWriter.Formatting = Formatting.Indented
@@ -157,7 +157,7 @@ Public Class CategoryImageSyncForm
     End Function
 
     Private Sub sync_downloaditem(ByVal sender As Object, e As DoWorkEventArgs) Handles DownloadWorker.DoWork
-        slivesync()
+        downloadcategoryimage()
     End Sub
 
     Private Sub slivesync_data_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles DownloadWorker.RunWorkerCompleted
