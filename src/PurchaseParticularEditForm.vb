@@ -60,7 +60,7 @@ Public Class PurchaseParticularEditForm
             ItemTaxComboBox.TabStop = False
         End If
 
-        ftautofillentry()
+        fillselectedrow()
         QuantityTextBox.Focus()
     End Sub
 
@@ -95,7 +95,7 @@ Public Class PurchaseParticularEditForm
     ''' Loads the row at frmBuyOne.selectedrowindex; the save writes back to the same index, so that
     ''' index must not change while this dialog is open.
     ''' </summary>
-    Private Sub ftautofillentry()
+    Private Sub fillselectedrow()
         itemid = PurchaseOrderForm.ItemsTable.Rows(PurchaseOrderForm.selectedrowindex)("ItemId").ToString
 
 
