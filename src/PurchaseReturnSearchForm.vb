@@ -28,7 +28,7 @@ Public Class PurchaseReturnSearchForm
     Private wasCancelled As Boolean = False
 
     ''' <summary>
-    ''' Filter snapshot taken by getit, so the worker never reads controls.
+    ''' Filter snapshot taken by StartSearch, so the worker never reads controls.
     ''' </summary>
     Dim searchParameter As String = String.Empty
     Dim searchFilter As String = String.Empty
@@ -69,7 +69,7 @@ Public Class PurchaseReturnSearchForm
 #Region "Procedures"
 
     ''' <summary>
-    ''' Runs on the worker thread, so it reads only the fields getit filled and must not touch
+    ''' Runs on the worker thread, so it reads only the fields StartSearch filled and must not touch
     ''' controls. The result lands in records, which the completion handler binds.
     ''' </summary>
     Private Sub SearchRecordTask(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles LoadGridWorker.DoWork
@@ -196,7 +196,7 @@ Public Class PurchaseReturnSearchForm
 
         'Updating grid
         Dim total As Decimal
-        ' Pairs with the RemoveHandler in getit. The Handles clause gives the first subscription,
+        ' Pairs with the RemoveHandler in StartSearch. The Handles clause gives the first subscription,
         ' so each remove/add pair leaves exactly one.
         AddHandler SelectCheckBox.CheckedChanged, AddressOf SelectCheckBox_CheckedChanged
         ' SUM over no rows yields DBNull, which falls back to zero. IIf evaluates both arguments,
@@ -211,7 +211,7 @@ Public Class PurchaseReturnSearchForm
     ''' Snapshots the filter values on the UI thread for the worker. While a search runs, a new
     ''' request is refused with a message, not queued.
     ''' </summary>
-    Private Sub getit()
+    Private Sub StartSearch()
         If Not LoadGridWorker.IsBusy Then
             searchFilter = CStr(FilterComboBox.SelectedItem)
             ' Unchecking with the handler detached keeps ToggelItAll from running; the completion
@@ -294,7 +294,7 @@ Public Class PurchaseReturnSearchForm
     End Sub
 
     Private Sub SearchButton_Click(sender As Object, e As EventArgs) Handles SearchButton.Click
-        getit()
+        StartSearch()
     End Sub
 
     ''' <summary>
@@ -683,7 +683,7 @@ Public Class PurchaseReturnSearchForm
         ' Bulk deletes skip this; DeleteLink_LinkClicked reports a count and refreshes once.
         If SingleRow = True Then
             MessageBox.Show(String.Format("Purchase Return Bill '{0}' Deleted Successfully!!", strBillNo), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            getit()
+            StartSearch()
         End If
 
     End Sub
@@ -775,7 +775,7 @@ Public Class PurchaseReturnSearchForm
     ''' Reruns the search with the current filters.
     ''' </summary>
     Public Sub RefreshReturnList()
-        getit()
+        StartSearch()
     End Sub
 
     ''' <summary>
@@ -853,7 +853,7 @@ Public Class PurchaseReturnSearchForm
         End Select
         AddHandler ToDatePicker.ValueChanged, AddressOf ToDatePicker_ValueChanged
         AddHandler FromDatePicker.ValueChanged, AddressOf FromDatePicker_ValueChanged
-        getit()
+        StartSearch()
     End Sub
 
     Private Sub SearchTextBox_TextChanged(sender As Object, e As EventArgs) Handles SearchTextBox.TextChanged
@@ -872,7 +872,7 @@ Public Class PurchaseReturnSearchForm
         RemoveHandler PeriodComboBox.SelectedIndexChanged, AddressOf PeriodComboBox_SelectedIndexChanged
         PeriodComboBox.SelectedIndex = 9
         AddHandler PeriodComboBox.SelectedIndexChanged, AddressOf PeriodComboBox_SelectedIndexChanged
-        getit()
+        StartSearch()
     End Sub
 
     ''' <summary>
@@ -882,7 +882,7 @@ Public Class PurchaseReturnSearchForm
         RemoveHandler PeriodComboBox.SelectedIndexChanged, AddressOf PeriodComboBox_SelectedIndexChanged
         PeriodComboBox.SelectedIndex = 9
         AddHandler PeriodComboBox.SelectedIndexChanged, AddressOf PeriodComboBox_SelectedIndexChanged
-        getit()
+        StartSearch()
     End Sub
 
     Private Sub SearchMaskLabel_Click(sender As Object, e As EventArgs) Handles SearchMaskLabel.Click
@@ -890,7 +890,7 @@ Public Class PurchaseReturnSearchForm
     End Sub
 
     Private Sub FilterComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles FilterComboBox.SelectedIndexChanged
-        getit()
+        StartSearch()
         SearchTextBox.Focus()
     End Sub
 
@@ -932,7 +932,7 @@ Public Class PurchaseReturnSearchForm
 
         If intCounter > 0 Then
             MessageBox.Show(intCounter & " purchase return(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            getit()
+            StartSearch()
         Else
             MessageBox.Show("Oops!! Please select records first before executing this command.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
