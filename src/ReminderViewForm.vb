@@ -18,7 +18,7 @@ Public Class ReminderViewForm
     ''' handler once per attached handler.
     ''' </summary>
     Dim loadGeneral As Boolean = True
-    Dim loadc As Boolean = True
+    Dim loadClient As Boolean = True
 
     ''' <summary>
     ''' The General tab is the one shown first, matching the designer, where ClientGrid starts
@@ -251,7 +251,7 @@ Public Class ReminderViewForm
     ''' </summary>
     Private Sub fillgridClient()
         If conworkerc.IsBusy Then Exit Sub
-        If loadc Then
+        If loadClient Then
             AddHandler conworkerc.DoWork, AddressOf taskcallc_DoWork
             AddHandler conworkerc.RunWorkerCompleted, AddressOf taskcallc_WorkerCompleted
         End If
@@ -299,7 +299,7 @@ Public Class ReminderViewForm
     ''' Leaves ClearAllLabel alone because the Client tab hides it.
     ''' </summary>
     Private Sub taskcallc_WorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
-        loadc = False
+        loadClient = False
         If e.Error IsNot Nothing Then Exit Sub
         ClientGrid.DataSource = dtc
         ClientGrid.Refresh()
