@@ -27,7 +27,7 @@ Module AppInfo
     ''' <summary>
     ''' Help file of the service error messages: none.
     ''' </summary>
-    Friend msgurl As String = String.Empty
+    Friend ErrorHelpUrl As String = String.Empty
     ''' <summary>
     ''' The link under the "Created and sent using" line of sent e-mails: none.
     ''' </summary>

@@ -1223,14 +1223,14 @@ Public Class MiscConfigurationForm
             ' A reply containing both words therefore shows the generic error.
             If LBWMResponse.Contains("Error") Then
                 Cursor = Cursors.Default
-                MessageBox.Show("Something Wrong Happened!! Try Again" & Environment.NewLine & Environment.NewLine & "If issue persists, you may contact technical support for assistance.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions), AppInfo.msgurl, "")
+                MessageBox.Show("Something Wrong Happened!! Try Again" & Environment.NewLine & Environment.NewLine & "If issue persists, you may contact technical support for assistance.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions), AppInfo.ErrorHelpUrl, "")
                 Exit Sub
             End If
 
             ' Tells the user that no scale settings exist for this licence. Nothing is written.
             If LBWMResponse.Contains("Not Available") Then
                 Cursor = Cursors.Default
-                MessageBox.Show("No Weight Machine Configuration Available!! Contact Vendor", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions), AppInfo.msgurl, "")
+                MessageBox.Show("No Weight Machine Configuration Available!! Contact Vendor", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions), AppInfo.ErrorHelpUrl, "")
                 Exit Sub
             End If
 
@@ -1263,7 +1263,7 @@ Public Class MiscConfigurationForm
 
         Catch ex As Exception
             Cursor = Cursors.Default
-            MessageBox.Show("Something Wrong Happened!! Try Again" & Environment.NewLine & Environment.NewLine & "If issue persists, you may contact technical support for assistance.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions), AppInfo.msgurl, "")
+            MessageBox.Show("Something Wrong Happened!! Try Again" & Environment.NewLine & Environment.NewLine & "If issue persists, you may contact technical support for assistance.", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions), AppInfo.ErrorHelpUrl, "")
             Exit Sub
         End Try
 
