@@ -33,7 +33,7 @@ Public Class CategoryImageSyncForm
 
     ''' <summary>
     ''' This runs on the DownloadWorker thread, so it touches no controls. Results pass to
-    ''' slivesync_data_completed only through itemsyncstatus, IsLiveSync, imgname1 and image1.
+    ''' DownloadWorker_RunWorkerCompleted only through itemsyncstatus, IsLiveSync, imgname1 and image1.
     ''' </summary>
     Private Sub downloadcategoryimage()
         Dim sBuilder As New StringBuilder()
@@ -160,7 +160,7 @@ Public Class CategoryImageSyncForm
         downloadcategoryimage()
     End Sub
 
-    Private Sub slivesync_data_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles DownloadWorker.RunWorkerCompleted
+    Private Sub DownloadWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles DownloadWorker.RunWorkerCompleted
         If Me.IsDisposed Then Exit Sub
         SyncPanel.Visible = False
         ' A connection error is checked first. IsLiveSync is only meaningful when the request
@@ -348,7 +348,7 @@ Public Class CategoryImageSyncForm
             IsResultError = True
         End Try
     End Sub
-    Private Sub slivesync_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles UploadWorker.RunWorkerCompleted
+    Private Sub UploadWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles UploadWorker.RunWorkerCompleted
         If Me.IsDisposed Then Exit Sub
         SyncPanel.Visible = False
         If IsResultError Then
