@@ -111,8 +111,7 @@ Partial Public Class CustomerAccountForm
     Public Function CreateThumbnail(ByVal image As Image) As Bitmap
         ' This stretches to exactly 201x157 without keeping the aspect ratio. For example, a
         ' 640x480 frame (4:3) becomes 201x157 (about 1.28:1).
-        Dim bmpx As Bitmap = New Bitmap(image, New Size(201, 157))
-        Return bmpx
+        Return New Bitmap(image, New Size(201, 157))
     End Function
 
     ' Next Button is used to Change the Camera Devices and Search only for one Camera Device 

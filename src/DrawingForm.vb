@@ -158,7 +158,7 @@ Public Class DrawingForm
                 .Parameters.AddWithValue("@CapitalAcName", _accountName)
                 ' Only the date part is stored. A value picked with a time of day is saved as
                 ' midnight.
-                .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = CDate(DatePicker.Value.Date)
+                .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                 .Parameters.AddWithValue("@TranType", "Drawings")
                 ' Val reads "." as the decimal separator whatever the culture, which matches the
                 ' key filter. The empty case was already stopped above.

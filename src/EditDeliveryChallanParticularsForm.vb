@@ -300,7 +300,7 @@ Public Class EditDeliveryChallanParticularsForm
     rteamt = Val(QtyTextBox.Text) * Val(SalePriceTextBox.Text)
     Dim proddiscamt As Decimal = 0
     If Val(DiscountTextBox.Text) > 0 Then
-      proddiscamt = CDec(rteamt) * Val(DiscountTextBox.Text) / 100
+      proddiscamt = rteamt * Val(DiscountTextBox.Text) / 100
     End If
     rteamt = rteamt - proddiscamt
     TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(rteamt, 2))
@@ -317,7 +317,7 @@ Public Class EditDeliveryChallanParticularsForm
     rteamt = Val(QtyTextBox.Text) * Val(SalePriceTextBox.Text)
     Dim proddiscamt As Decimal = 0
     If Val(DiscountTextBox.Text) > 0 Then
-      proddiscamt = CDec(rteamt) * Val(DiscountTextBox.Text) / 100
+      proddiscamt = rteamt * Val(DiscountTextBox.Text) / 100
     End If
     rteamt = rteamt - proddiscamt
     TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(rteamt, 2))
@@ -339,7 +339,7 @@ Public Class EditDeliveryChallanParticularsForm
     rteamt = Val(QtyTextBox.Text) * Val(SalePriceTextBox.Text)
     Dim proddiscamt As Decimal = 0
     If Val(DiscountTextBox.Text) > 0 Then
-      proddiscamt = CDec(rteamt) * Val(DiscountTextBox.Text) / 100
+      proddiscamt = rteamt * Val(DiscountTextBox.Text) / 100
     End If
     rteamt = rteamt - proddiscamt
     TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(rteamt, 2))

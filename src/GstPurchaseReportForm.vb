@@ -157,7 +157,7 @@ Public Class GstPurchaseReportForm
                         CalculatedIGST = Val(dr("TotalPrice")) * Val(dr("IGSTRate")) / 100 '{Total Amount} ~ {IGST Value}
                         'Calculate the shipping charges (If applicable)
                         If shippingamount > 0 Then
-                            shippingIGST = CDec(shippingamount) * Val(shippingTaxRate)
+                            shippingIGST = shippingamount * Val(shippingTaxRate)
                             shippingIGST = shippingIGST / 100
                         End If
                     Else
@@ -166,7 +166,7 @@ Public Class GstPurchaseReportForm
 
                         'Calculate the shipping charges (If applicable)
                         If shippingamount > 0 Then
-                            shippingSGST = CDec(shippingamount) * Val(shippingTaxRate) / 100
+                            shippingSGST = shippingamount * Val(shippingTaxRate) / 100
                             ' Shipping tax is split evenly between SGST and CGST, e.g. 200 × 18 /
                             ' 100 = 36, giving 18.00 each, rounded to 2 places.
                             shippingSGST = Math.Round(shippingSGST / 2, 2)

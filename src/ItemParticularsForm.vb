@@ -354,7 +354,7 @@ Public Class ItemParticularsForm
                 disperval = CDec(Val(saleprice) - disperval)
                 ' Per-unit price after the percent discount, rounded to 2 places. Example: 250 at
                 ' 12.5% gives 218.75. With no discount it is the sale price as typed.
-                finalsaleprice = CDec(Math.Round(CDec(disperval), 2))
+                finalsaleprice = Math.Round(disperval, 2)
             End If
             Dim cgstval As String
             Dim sgstval As String
@@ -468,7 +468,7 @@ Public Class ItemParticularsForm
         price = CDec(price - pricediscval)
         TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(price, 2))
         If pricediscval > 0 Then
-            DiscountAmountTextBox.Text = AppUtilities.FormatAmount(Math.Round(CDec(pricediscval), 2))
+            DiscountAmountTextBox.Text = AppUtilities.FormatAmount(Math.Round(pricediscval, 2))
         Else
             DiscountAmountTextBox.Text = ""
         End If
@@ -497,7 +497,7 @@ Public Class ItemParticularsForm
         price = CDec(price - pricediscval)
         TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(price, 2))
         If pricediscval > 0 Then
-            DiscountAmountTextBox.Text = AppUtilities.FormatAmount(Math.Round(CDec(pricediscval), 2))
+            DiscountAmountTextBox.Text = AppUtilities.FormatAmount(Math.Round(pricediscval, 2))
         Else
             DiscountAmountTextBox.Text = ""
         End If
@@ -528,7 +528,7 @@ Public Class ItemParticularsForm
             tempvalue = CDec(tempvalue - pricediscval)
             TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(tempvalue, 2))
             If pricediscval > 0 Then
-                DiscountAmountTextBox.Text = AppUtilities.FormatAmount(Math.Round(CDec(pricediscval), 2))
+                DiscountAmountTextBox.Text = AppUtilities.FormatAmount(Math.Round(pricediscval, 2))
             Else
                 DiscountAmountTextBox.Text = ""
             End If
@@ -882,7 +882,7 @@ Public Class ItemParticularsForm
             pricewithdisc = CDec(tempvalue - Val(DiscountAmountTextBox.Text))
             TotalPriceTextBox.Text = AppUtilities.FormatAmount(Math.Round(pricewithdisc, 2))
             If pricediscper > 0 Then
-                DiscountPercentTextBox.Text = AppUtilities.FormatAmount(Math.Round(CDec(pricediscper), 2))
+                DiscountPercentTextBox.Text = AppUtilities.FormatAmount(Math.Round(pricediscper, 2))
             Else
                 DiscountPercentTextBox.Text = ""
             End If

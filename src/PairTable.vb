@@ -21,7 +21,7 @@ Friend Module PairTable
         End If
 
         ' This is set even when fewer than two entries were found.
-        IsPopulated = (True And True)
+        IsPopulated = True
 
     End Sub
 

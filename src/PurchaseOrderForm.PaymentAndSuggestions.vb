@@ -226,11 +226,11 @@ Partial Public Class PurchaseOrderForm
     End Sub
     Private Sub SearchTextChanged(sender As Object, e As EventArgs) Handles ItemBox.TextChanged
         ' Empty or blank search text hides and empties the list.
-        If Trim(CStr(ItemBox.Text)).Count > 0 Then
+        If Trim(ItemBox.Text).Count > 0 Then
             ' Cleared before filtering so matches from earlier keystrokes do not pile up.
             ItemsList.Items.Clear()
             If _hasProducts Then
-                Dim key As String = Trim(CStr(ItemBox.Text)).ToLower()
+                Dim key As String = Trim(ItemBox.Text).ToLower()
                 ItemsList.BeginUpdate()
                 For Each kvp As KeyValuePair(Of String, String) In _productNames
                     If kvp.Value.Contains(key) Then ItemsList.Items.Add(kvp.Key)

@@ -267,7 +267,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
 
                 Dim discount As Decimal = 0
                 If Val(ProductDiscountBox.Text) > 0 Then
-                    discount = CDec(mult) * Val(ProductDiscountBox.Text) / 100
+                    discount = mult * Val(ProductDiscountBox.Text) / 100
                 End If
                 mult = mult - discount
 
@@ -344,7 +344,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
 
                 Dim discount As Decimal = 0
                 If Val(ProductDiscountBox.Text) > 0 Then
-                    discount = CDec(mult) * Val(ProductDiscountBox.Text) / 100
+                    discount = mult * Val(ProductDiscountBox.Text) / 100
                 End If
                 mult = mult - discount
 
@@ -651,7 +651,7 @@ Partial Public Class PurchaseReturnForm 'purchase return
 
                 Dim discount As Decimal = 0
                 If Val(ProductDiscountBox.Text) > 0 Then
-                    discount = CDec(mult) * Val(ProductDiscountBox.Text) / 100
+                    discount = mult * Val(ProductDiscountBox.Text) / 100
                 End If
                 mult = mult - discount
 

@@ -313,7 +313,7 @@ Public Class QuotationParticularsEditForm
 
         Dim discountamount As Decimal = 0
         If Val(DiscountTextBox.Text) > 0 Then
-            discountamount = CDec((CDec(saleamount) * Val(DiscountTextBox.Text)) / 100)
+            discountamount = CDec((saleamount * Val(DiscountTextBox.Text)) / 100)
         End If
         saleamount = saleamount - discountamount
 
@@ -331,7 +331,7 @@ Public Class QuotationParticularsEditForm
 
         Dim discountamount As Decimal = 0
         If Val(DiscountTextBox.Text) > 0 Then
-            discountamount = CDec((CDec(saleamount) * Val(DiscountTextBox.Text)) / 100)
+            discountamount = CDec((saleamount * Val(DiscountTextBox.Text)) / 100)
         End If
         saleamount = saleamount - discountamount
 
@@ -356,7 +356,7 @@ Public Class QuotationParticularsEditForm
 
         Dim discountamount As Decimal = 0
         If Val(DiscountTextBox.Text) > 0 Then
-            discountamount = CDec((CDec(saleamount) * Val(DiscountTextBox.Text)) / 100)
+            discountamount = CDec((saleamount * Val(DiscountTextBox.Text)) / 100)
         End If
         saleamount = saleamount - discountamount
 

@@ -390,7 +390,7 @@ labelReturnNext:
 						sadjustments.Add(dr("ItemId").ToString, CStr(returns.Rows.Count - 1))
 					Else
 						returns.Rows(gindx).Item("Qty") = CDec(dr("Qty").ToString) + CDec(returns.Rows(gindx).Item("Qty"))
-						returns.Rows(gindx).Item("Amount") = Math.Round(CDec(aTotal) + CDec(returns.Rows(gindx).Item("Amount")), 2)
+						returns.Rows(gindx).Item("Amount") = Math.Round(aTotal + CDec(returns.Rows(gindx).Item("Amount")), 2)
 						returns.Rows(gindx).Item("COGS") = Math.Round(CDec(ttCost) + CDec(returns.Rows(gindx).Item("COGS")), 2)
 					End If
 					jndx = jndx + 1

@@ -52,8 +52,8 @@ Public Class StaffPaymentHistoryForm
         FromPicker.Value = AppUtilities.AddDaysTo(Now, -7)
         UpToPicker.Value = Now
         ' The initial range is the last 7 days up to today, the same range Reset restores.
-        Me.Total_FromDate = CDate(FromPicker.Value.Date)
-        Me.Total_ToDate = CDate(UpToPicker.Value.Date)
+        Me.Total_FromDate = FromPicker.Value.Date
+        Me.Total_ToDate = UpToPicker.Value.Date
 
         LoadingImage.Visible = False
         NoRecordsImage.Visible = True
@@ -340,8 +340,8 @@ Public Class StaffPaymentHistoryForm
             ' Both bounds are date-only. The query uses TranDate <= ToDate, so the upper bound is
             ' midnight at the start of the Up to day. A From date later than Up to returns no rows
             ' and skips the previous-period comparison.
-            Me.Total_FromDate = CDate(FromPicker.Value.Date)
-            Me.Total_ToDate = CDate(UpToPicker.Value.Date)
+            Me.Total_FromDate = FromPicker.Value.Date
+            Me.Total_ToDate = UpToPicker.Value.Date
 
             HistoryGroup.Text = "Payment history from " & Format(Me.Total_FromDate, "dd-MMM-yyyy") & " to " & Format(Me.Total_ToDate, "dd-MMM-yyyy")
 

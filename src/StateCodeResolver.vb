@@ -3,8 +3,7 @@ Friend Module StateCodeResolver
     ''' This returns True for every input, including empty or null.
     ''' </summary>
     Public Function IsValid(ByVal pinCode As String) As Boolean
-        Dim result As Boolean = True
-        Return result
+        Return True
     End Function
     Public Function GetStateName(ByVal pinCode As String) As String
         Dim stateName As String = String.Empty

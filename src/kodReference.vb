@@ -98,8 +98,7 @@ Module GstinLookup
         Dim taxpayerType As String = String.Empty
         Dim tradeName As String = String.Empty
         Dim address As String = String.Empty
-        Dim city As String
-        city = String.Empty
+        Dim city As String = String.Empty
         Dim state As String = String.Empty
         Dim pinCode As String = String.Empty
         Dim reader As SqlCeDataReader = Nothing
