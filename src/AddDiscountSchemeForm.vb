@@ -424,7 +424,7 @@ Public Class AddDiscountSchemeForm
     Private Sub AddDiscountSchemeForm_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         ' With KeyPreview on, Enter is turned into Tab for the whole form before any control sees
         ' it. That includes the multiline Remarks box, so Enter never starts a new line there.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             SendKeys.Send("{TAB}")
             e.Handled = True
         End If

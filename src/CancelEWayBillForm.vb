@@ -243,8 +243,8 @@ Public Class CancelEWayBillForm
         If e.KeyCode = Keys.Escape Then Me.Close() : e.Handled = True
     End Sub
     Private Sub frmcancelewaybill_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
-        If (Control.ModifierKeys And Keys.Shift) = Keys.Shift AndAlso e.KeyChar = Chr(13) Then SendKeys.Send("+{TAB}") : e.Handled = True : Exit Sub
+        If (Control.ModifierKeys And Keys.Shift) = Keys.Shift AndAlso e.KeyChar = ControlChars.Cr Then SendKeys.Send("+{TAB}") : e.Handled = True : Exit Sub
         ' Enter moves focus to the next control in tab order.
-        If e.KeyChar = Chr(13) OrElse e.KeyChar = Chr(13) Then SendKeys.Send("{TAB}") : e.Handled = True
+        If e.KeyChar = ControlChars.Cr Then SendKeys.Send("{TAB}") : e.Handled = True
     End Sub
 End Class

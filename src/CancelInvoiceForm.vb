@@ -76,10 +76,10 @@ Public Class CancelInvoiceForm
     ''' KeyPreview is on, so the form sees Enter before the focused control does.
     ''' </summary>
     Private Sub frmcanceleinvoice_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
-        If ((Control.ModifierKeys And Keys.Shift) = Keys.Shift) And (e.KeyChar = Chr(13)) Then
+        If ((Control.ModifierKeys And Keys.Shift) = Keys.Shift) And (e.KeyChar = ControlChars.Cr) Then
             SendKeys.Send("+{TAB}") ' move to previous control
             e.Handled = True
-        ElseIf (e.KeyChar = Chr(13)) Or (e.KeyChar = Chr(13)) Then
+        ElseIf (e.KeyChar = ControlChars.Cr) Then
             SendKeys.Send("{TAB}") 'move to next control
             e.Handled = True
         End If

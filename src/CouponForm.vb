@@ -449,7 +449,7 @@ Public Class CouponForm
     Private Sub txtcode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CouponCodeBox.KeyPress
         ' Only letters, digits, '.' and backspace pass; Char.IsLetter also accepts non-Latin
         ' letters.
-        If Not Char.IsLetter(e.KeyChar) And Not e.KeyChar = "."c And Not e.KeyChar = Chr(8) And Not Char.IsDigit(e.KeyChar) Then
+        If Not Char.IsLetter(e.KeyChar) And Not e.KeyChar = "."c And Not e.KeyChar = ControlChars.Back And Not Char.IsDigit(e.KeyChar) Then
             e.Handled = True
         End If
         If Char.IsLower(e.KeyChar) = True Then

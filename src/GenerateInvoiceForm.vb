@@ -664,7 +664,7 @@ Public Class GenerateInvoiceForm
                 SendKeys.Send("+{TAB}")
                 e.Handled = True
                 Exit Sub
-            ElseIf e.KeyChar = ChrW(Keys.Return) OrElse e.KeyChar = ChrW(Keys.Return) Then
+            ElseIf e.KeyChar = ChrW(Keys.Return) Then
                 ' Enter moves focus to the next control as Tab would. KeyPreview lets the form see
                 ' the key first.
                 SendKeys.Send("{TAB}")

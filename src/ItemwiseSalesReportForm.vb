@@ -763,13 +763,12 @@ Public Class ItemwiseSalesReportForm
     End Sub
 
     Private Sub ClientList_KeyDown(sender As Object, e As KeyEventArgs) Handles ClientList.KeyDown
-        ' Key code 13 is Enter and 27 is Escape.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             ClientTextBox.Text = ClientList.SelectedItem
             StaffBox.Focus()
             clearlistclients()
             e.Handled = True
-        ElseIf e.KeyCode = 27 Then
+        ElseIf e.KeyCode = Keys.Escape Then
             clearlistclients()
             e.Handled = True
         End If
@@ -927,12 +926,12 @@ Public Class ItemwiseSalesReportForm
     End Sub
 
     Private Sub ItemList_KeyDown(sender As Object, e As KeyEventArgs) Handles ItemList.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             ItemTextBox.Text = ItemList.SelectedItem
             ClientTextBox.Focus()
             clearlistitems()
             e.Handled = True
-        ElseIf e.KeyCode = 27 Then
+        ElseIf e.KeyCode = Keys.Escape Then
             clearlistitems()
             e.Handled = True
         End If

@@ -635,10 +635,7 @@ Partial Public Class SaleOrderForm
     'PART NO. TEXTBOX FETCHING ITEM DETAILS
     Private Sub SearchKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CodeTextBox.KeyDown
 
-        ' 13 is the value of Keys.Enter.
-        Const ENTER_KEY As Int32 = 13
-
-        If e.KeyCode = ENTER_KEY Then
+        If e.KeyCode = Keys.Enter Then
 
             ' Both modes are checked independently, and the search runs only on Enter, not on each
             ' key.
