@@ -105,9 +105,9 @@ Partial Public Class SaleReturnForm
             ' positive return quantity is then rejected.
             Dim soldQty As Decimal
             soldQty = 0
-            kbact.Open()
+            _connection.Open()
             Dim qtyQuery As String = "Select Qty from SaleInvoiceParticulars where Id = @Id and InvTranId = @InvTranId and Deleted = 0"
-            Dim qtyCommand As New SqlCeCommand(qtyQuery, kbact)
+            Dim qtyCommand As New SqlCeCommand(qtyQuery, _connection)
             qtyCommand.Parameters.AddWithValue("Id", particularId)
             qtyCommand.Parameters.AddWithValue("InvTranId", _invoiceId)
             Dim qtyReader As SqlCeDataReader = qtyCommand.ExecuteReader()
@@ -117,7 +117,7 @@ Partial Public Class SaleReturnForm
                 End If
             End If
             qtyReader.Close()
-            kbact.Close()
+            _connection.Close()
 
             Dim returnedQty As Decimal = 0
             For Each row As DataRow In ItemsTable.Select()
@@ -133,9 +133,9 @@ Partial Public Class SaleReturnForm
             ' A typed serial must belong to this same invoice line, not just to the product.
             If Trim(SerialNumberTextBox.Text) <> "" Then
                 Dim serialFound As Boolean = False
-                kbact.Open()
+                _connection.Open()
                 Dim serialQuery As String = "Select Id from SaleInvoiceParticulars where Id = @Id and InvTranId = @InvTranId and SerialNo = @SerialNo and Deleted = 0"
-                Dim serialCommand As New SqlCeCommand(serialQuery, kbact)
+                Dim serialCommand As New SqlCeCommand(serialQuery, _connection)
                 serialCommand.Parameters.AddWithValue("Id", particularId)
                 serialCommand.Parameters.AddWithValue("InvTranId", _invoiceId)
                 serialCommand.Parameters.AddWithValue("SerialNo", serialNo)
@@ -144,7 +144,7 @@ Partial Public Class SaleReturnForm
                     serialFound = True
                 End If
                 serialReader.Close()
-                kbact.Close()
+                _connection.Close()
                 If serialFound = False Then
                     MessageBox.Show("Serial number not matching sold serial number!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     SerialNumberTextBox.Focus()
@@ -289,7 +289,7 @@ Partial Public Class SaleReturnForm
             RefreshTaxDisplay()
             ProductNameComboBox.Focus()
         Catch ex As Exception
-            If kbact.State = ConnectionState.Open Then kbact.Close()
+            If _connection.State = ConnectionState.Open Then _connection.Close()
             MessageBox.Show("Something Wrong Happened")
         End Try
     End Sub

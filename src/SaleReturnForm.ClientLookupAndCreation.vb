@@ -96,10 +96,10 @@ Partial Public Class SaleReturnForm
 
         If ClientRadio.Checked = True Then
 
-            Me.kbact.Open()
+            Me._connection.Open()
 
             Dim squery As String = "Select ClientId, FullName, State, GSTIN, Address from ClientRegister where MobileNo = @MobileNo and Deleted = 0"
-            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
+            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me._connection)
             scommand.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
             Dim sdatareader As SqlCeDataReader = scommand.ExecuteReader()
 
@@ -130,7 +130,7 @@ Partial Public Class SaleReturnForm
             End If
 
             sdatareader.Close()
-            Me.kbact.Close()
+            Me._connection.Close()
 
         End If
 
@@ -148,10 +148,10 @@ Partial Public Class SaleReturnForm
             ' box.
             ClientComboBox.Text = AppUtilities.ToTitleCase(Trim(ClientComboBox.Text))
 
-            Me.kbact.Open()
+            Me._connection.Open()
 
             Dim squery As String = "Select FullName from ClientRegister where MobileNo = @MobileNo and FullName = @FullName and Deleted = 0"
-            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
+            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me._connection)
             scommand.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
             scommand.Parameters.AddWithValue("FullName", Trim(ClientComboBox.Text))
             Dim sdatareader As SqlCeDataReader = scommand.ExecuteReader()
@@ -161,7 +161,7 @@ Partial Public Class SaleReturnForm
                 sdatareader.Close()
 
                 squery = "Select MobileNo from ClientRegister where MobileNo = @MobileNo and Deleted = 0"
-                Dim scommand1 As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
+                Dim scommand1 As SqlCeCommand = New SqlCeCommand(squery, Me._connection)
                 scommand1.Parameters.AddWithValue("MobileNo", Trim(MobileTextBox.Text))
                 sdatareader = scommand1.ExecuteReader()
 
@@ -170,18 +170,18 @@ Partial Public Class SaleReturnForm
                     ' The connection is closed before the message box and before
                     ' CreateClientAccount, because that method opens it again and Open on an
                     ' already open connection throws.
-                    Me.kbact.Close()
+                    Me._connection.Close()
                     ClientComboBox.Focus()
                     MessageBox.Show("Contact number already associated with other account!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Else
                     sdatareader.Close()
-                    Me.kbact.Close()
+                    Me._connection.Close()
                     CreateClientAccount("NAME")
                 End If
 
             Else
                 sdatareader.Close()
-                Me.kbact.Close()
+                Me._connection.Close()
             End If
 
         End If
@@ -200,10 +200,10 @@ Partial Public Class SaleReturnForm
             ' fields empty.
             ClearFormFields()
 
-            Me.kbact.Open()
+            Me._connection.Open()
 
             Dim squery As String = "Select Count(ClientId) as Expr1 from ClientRegister where FullName like @SearchWord and Deleted = 0"
-            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
+            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me._connection)
             scommand.Parameters.AddWithValue("@SearchWord", Trim(ClientComboBox.Text) & "%")
             Dim sdatareader As SqlCeDataReader = scommand.ExecuteReader()
 
@@ -218,7 +218,7 @@ Partial Public Class SaleReturnForm
                         customersearch = True
                         My.Forms.SelectCustomerForm.Show(Me)
                         sdatareader.Close()
-                        Me.kbact.Close()
+                        Me._connection.Close()
                         Exit Sub
 
                     ElseIf CInt(sdatareader("Expr1").ToString) = 1 Then
@@ -234,13 +234,13 @@ Partial Public Class SaleReturnForm
             Else
 
                 sdatareader.Close()
-                Me.kbact.Close()
+                Me._connection.Close()
                 Exit Sub
 
             End If
 
             sdatareader.Close()
-            Me.kbact.Close()
+            Me._connection.Close()
 
         End If
 
@@ -250,12 +250,12 @@ Partial Public Class SaleReturnForm
 
         If customerid <> "" Then
 
-            Me.kbact.Open()
+            Me._connection.Open()
 
             ' Unlike the other lookups, this query has no Deleted filter, so a deleted ClientId
             ' still loads.
             Dim squery As String = "select FullName, Address, GSTIN, MobileNo, State from ClientRegister where ClientId = @Id"
-            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
+            Dim scommand As SqlCeCommand = New SqlCeCommand(squery, Me._connection)
             scommand.Parameters.AddWithValue("Id", customerid)
             Dim sdatareader As SqlCeDataReader = scommand.ExecuteReader()
 
@@ -288,14 +288,14 @@ Partial Public Class SaleReturnForm
             End If
 
             sdatareader.Close()
-            Me.kbact.Close()
+            Me._connection.Close()
 
         End If
 
     End Sub
 
     ''' <summary>
-    ''' Does not open or close kbact, so the caller must have it open. Its reader is closed
+    ''' Does not open or close _connection, so the caller must have it open. Its reader is closed
     ''' here, but closing the connection is left to the caller.
     ''' </summary>
     Friend Sub LoadClientByName(ByVal customer As String)
@@ -303,7 +303,7 @@ Partial Public Class SaleReturnForm
         If customer <> "" Then
 
             Dim squery As String = "Select ClientId, FullName, Address, GSTIN, MobileNo, State from ClientRegister where FullName = @Name and Deleted = 0"
-            Dim schecker As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
+            Dim schecker As SqlCeCommand = New SqlCeCommand(squery, Me._connection)
             schecker.Parameters.AddWithValue("Name", customer)
             Dim checkerreader As SqlCeDataReader = schecker.ExecuteReader()
 
@@ -371,16 +371,16 @@ Partial Public Class SaleReturnForm
         newsequence = String.Empty
         newid = String.Empty
 
-        Me.kbact.Open()
+        Me._connection.Open()
 
         Dim transaction As SqlCeTransaction
         ' Reading the counter, bumping it and inserting the client share one transaction, so
         ' either both the counter change and the new row are kept or neither is.
-        transaction = kbact.BeginTransaction()
+        transaction = _connection.BeginTransaction()
 
         Using qcom As New SqlCeCommand
             qcom.Transaction = transaction
-            qcom.Connection = kbact
+            qcom.Connection = _connection
             qcom.CommandType = CommandType.Text
             qcom.CommandText = "Select ClientSeq, ClientIDFormat from AppSettings"
 
@@ -416,8 +416,8 @@ Partial Public Class SaleReturnForm
                             Exit Sub
                         End Try
 
-                        If kbact.State = ConnectionState.Open Then
-                            kbact.Close()
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
                         End If
 
                         MessageBox.Show("Incorrect Customer Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -442,8 +442,8 @@ Partial Public Class SaleReturnForm
                         Exit Sub
                     End Try
 
-                    If kbact.State = ConnectionState.Open Then
-                        kbact.Close()
+                    If _connection.State = ConnectionState.Open Then
+                        _connection.Close()
                     End If
 
                     MessageBox.Show("Incorrect Customer Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -463,7 +463,7 @@ aftersequence:
         newid = "UPDATE AppSettings SET ClientSeq = @ClientSeq"
         Using qcom As New SqlCeCommand
             qcom.Transaction = transaction
-            qcom.Connection = kbact
+            qcom.Connection = _connection
             qcom.CommandType = CommandType.Text
             qcom.CommandText = newid
             qcom.Parameters.AddWithValue("@ClientSeq", newsequence)
@@ -481,8 +481,8 @@ aftersequence:
                     Exit Sub
                 End Try
 
-                If kbact.State = ConnectionState.Open Then
-                    kbact.Close()
+                If _connection.State = ConnectionState.Open Then
+                    _connection.Close()
                 End If
 
                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -499,7 +499,7 @@ aftersequence:
         newid += "@Status, @CreatedBy, @CreatedOn)"
         Using qcom1 As New SqlCeCommand
             qcom1.Transaction = transaction
-            qcom1.Connection = kbact
+            qcom1.Connection = _connection
             qcom1.CommandType = CommandType.Text
             qcom1.CommandText = newid
 
@@ -519,7 +519,7 @@ aftersequence:
 
                 'Job Done!!
                 transaction.Commit(CommitMode.Immediate)
-                kbact.Close()
+                _connection.Close()
 
             Catch ex As Exception
 
@@ -531,8 +531,8 @@ aftersequence:
                     Exit Sub
                 End Try
 
-                If kbact.State = ConnectionState.Open Then
-                    kbact.Close()
+                If _connection.State = ConnectionState.Open Then
+                    _connection.Close()
                 End If
 
                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Client Profile Save 4")
@@ -545,17 +545,17 @@ aftersequence:
     End Sub
 
     ''' <summary>
-    ''' Opens and closes kbact itself, so it must not be called while the connection is
+    ''' Opens and closes _connection itself, so it must not be called while the connection is
     ''' open. Returns an empty string when there is no match or ClientId is null.
     ''' </summary>
     Public Function FindClientId(ByVal createstring As String, ByVal ustring As String) As Object
 
-        Me.kbact.Open()
+        Me._connection.Open()
 
         Dim id As String = String.Empty
 
         Dim squery As String = "Select ClientId from ClientRegister where MobileNo = @MobileNo and FullName = @FullName and Deleted = 0"
-        Dim checkerinsert As SqlCeCommand = New SqlCeCommand(squery, Me.kbact)
+        Dim checkerinsert As SqlCeCommand = New SqlCeCommand(squery, Me._connection)
         checkerinsert.Parameters.AddWithValue("@MobileNo", ustring)
         checkerinsert.Parameters.AddWithValue("@FullName", createstring)
         Dim checkerinsertreader As SqlCeDataReader = checkerinsert.ExecuteReader()
@@ -571,7 +571,7 @@ aftersequence:
         End If
 
         checkerinsertreader.Close()
-        Me.kbact.Close()
+        Me._connection.Close()
 
         Return id
 

@@ -110,7 +110,7 @@ Partial Public Class SaleReturnForm
             Exit Sub
         End If
 
-        kbact.Open()
+        _connection.Open()
 
         Dim Sql As String
         Dim dr As SqlCeDataReader
@@ -122,7 +122,7 @@ Partial Public Class SaleReturnForm
 
         Sql = "Select * from SaleReturns where Id = @Id"
 
-        cmd = New SqlCeCommand(Sql, kbact)
+        cmd = New SqlCeCommand(Sql, _connection)
         cmd.Parameters.AddWithValue("Id", ReturnId)
         dr = cmd.ExecuteReader
 
@@ -250,7 +250,7 @@ Partial Public Class SaleReturnForm
 
             Sql = "Select TCS from SaleInvoices where Id = @Id"
 
-            cmd = New SqlCeCommand(Sql, kbact)
+            cmd = New SqlCeCommand(Sql, _connection)
             cmd.Parameters.AddWithValue("Id", _invoiceId)
             dr = cmd.ExecuteReader
 
@@ -269,15 +269,15 @@ Partial Public Class SaleReturnForm
         End If
 
 
-        ' Must run before kbact is closed further down, because LoadPointsEarned reads through
-        ' kbact without opening it.
+        ' Must run before _connection is closed further down, because LoadPointsEarned reads through
+        ' _connection without opening it.
         If My.Forms.DashboardForm.RewardPointsEnabled Then
             LoadPointsEarned(_invoiceId)
         End If
 
         Sql = "Select * from PaymentRegister where ReturnTranId = @Id"
 
-        cmd = New SqlCeCommand(Sql, kbact)
+        cmd = New SqlCeCommand(Sql, _connection)
         cmd.Parameters.AddWithValue("Id", ReturnId)
         dr = cmd.ExecuteReader
 
@@ -307,9 +307,9 @@ Partial Public Class SaleReturnForm
 
         Dim NewDT As New DataTable
 
-        ' The lines are filled through their own connection, so kbact is not needed for this
+        ' The lines are filled through their own connection, so _connection is not needed for this
         ' read.
-        Using SqlConnection As New System.Data.SqlServerCe.SqlCeConnection(kbcon)
+        Using SqlConnection As New System.Data.SqlServerCe.SqlCeConnection(_connectionString)
             Using cmd2 As New System.Data.SqlServerCe.SqlCeCommand(Sql, SqlConnection)
                 cmd2.Parameters.AddWithValue("@Id", ReturnId)
                 Using da As New System.Data.SqlServerCe.SqlCeDataAdapter(cmd2)
@@ -318,7 +318,7 @@ Partial Public Class SaleReturnForm
             End Using
         End Using
 
-        kbact.Close()
+        _connection.Close()
 
         Dim tblCount As Integer = 1
         Dim Id As Integer = 1
@@ -630,14 +630,14 @@ Partial Public Class SaleReturnForm
 
     Private Sub LoadRewardSettings()
 
-        kbact.Open()
+        _connection.Open()
 
         Dim Sql As String = "Select RewardGeneratePoint, RewardGenerateAmount, " _
             & "RewardMinInvValue, RewardMaxPointsPerInvoice, RewardPointRoundOff, " _
             & "RewardExpirePeriod, RedeemPointValue, RedeemMaxPointPerInvoice, RedeemMinPointPerInvoice, " _
             & "RewardMinPointBalance from AppSettings"
 
-        Dim cmd As New SqlCeCommand(Sql, kbact)
+        Dim cmd As New SqlCeCommand(Sql, _connection)
         Dim dr As SqlCeDataReader = cmd.ExecuteReader
 
         If dr.Read Then
@@ -681,19 +681,19 @@ Partial Public Class SaleReturnForm
         End If
 
         dr.Close()
-        kbact.Close()
+        _connection.Close()
 
     End Sub
 
     ''' <summary>
-    ''' Expects kbact to be open already. Only the first matching row is read; if no row is
+    ''' Expects _connection to be open already. Only the first matching row is read; if no row is
     ''' found, the earlier values of the earned points and client id stay unchanged.
     ''' </summary>
     Private Sub LoadPointsEarned(ByVal InvoiceId As String)
 
         Dim Sql As String = "Select PointsEarned, ClientId from PointsEarned where DocTranId= @Id"
 
-        Dim cmd As New SqlCeCommand(Sql, kbact)
+        Dim cmd As New SqlCeCommand(Sql, _connection)
         cmd.Parameters.AddWithValue("Id", InvoiceId)
         Dim dr As SqlCeDataReader = cmd.ExecuteReader
 

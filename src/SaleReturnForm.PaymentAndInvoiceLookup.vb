@@ -156,7 +156,7 @@ Partial Public Class SaleReturnForm
             ' The connection is opened here and closed on both exits: the not-found branch and
             ' after the TCS and points steps. Any new exit path must close the reader and the
             ' connection too.
-            kbact.Open()
+            _connection.Open()
             Dim lcSrchInNoSt As String
 
             If lcSearchBy = "INVOICE ID" Then
@@ -166,7 +166,7 @@ Partial Public Class SaleReturnForm
             Else
                 lcSrchInNoSt = "Select * from SaleInvoices where InvoiceNo = @Id ORDER BY ID DESC"
             End If
-            Dim cmSaleSearch As New SqlCeCommand(lcSrchInNoSt, kbact)
+            Dim cmSaleSearch As New SqlCeCommand(lcSrchInNoSt, _connection)
 
             ' Both queries bind the search value to the single @Id parameter.
             cmSaleSearch.Parameters.AddWithValue("Id", lcSearchValue)
@@ -254,7 +254,7 @@ Partial Public Class SaleReturnForm
                 End If
             Else
                 MyReader.Close()
-                kbact.Close()
+                _connection.Close()
                 MessageBox.Show("Enter/Select Valid Invoice Number!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ResetForm()
                 InvoiceNoComboBox.Text = ""
@@ -270,7 +270,7 @@ Partial Public Class SaleReturnForm
             ' _tcs is only refreshed when tax display is on.
             If Defaults.ShowTax = True Then
                 lcSrchInNoSt = "Select TCS from SaleInvoices where Id = @Id"
-                Dim lcInvDetCm As New SqlCeCommand(lcSrchInNoSt, kbact)
+                Dim lcInvDetCm As New SqlCeCommand(lcSrchInNoSt, _connection)
 
                 lcInvDetCm.Parameters.AddWithValue("Id", _invoiceId)
                 MyReader = lcInvDetCm.ExecuteReader
@@ -290,7 +290,7 @@ Partial Public Class SaleReturnForm
             End If
             ' Close before the later steps, because LoadInvoiceParticulars opens this same shared
             ' connection itself.
-            kbact.Close()
+            _connection.Close()
             ' Particulars are only loaded once an invoice Id has been found.
             If _invoiceId <> String.Empty Then
                 LoadParticulars(_invoiceId)
@@ -348,12 +348,12 @@ Partial Public Class SaleReturnForm
         Dim lcUnit As String = String.Empty
         Dim lcUIUoM As String = String.Empty
 
-        kbact.Open()
+        _connection.Open()
         Dim lcInvParStr As String
         ' Matches on both the item Id and the loaded invoice, and skips rows flagged Deleted. Only
         ' the first match is read.
         lcInvParStr = "Select Qty, Unit, SalePrice, Discount, Description, SerialNo, CessRate, IGSTRate, UIUoM, MRP, UIQty from SaleInvoiceParticulars where Id = @Id and InvTranId = @InvoiceId and Deleted = 0"
-        Dim lcInvParCmd As New SqlCeCommand(lcInvParStr, kbact)
+        Dim lcInvParCmd As New SqlCeCommand(lcInvParStr, _connection)
 
         lcInvParCmd.Parameters.AddWithValue("Id", lcId)
         lcInvParCmd.Parameters.AddWithValue("InvoiceId", _invoiceId)
@@ -464,7 +464,7 @@ Partial Public Class SaleReturnForm
         End If
 
         MyReader.Close()
-        kbact.Close()
+        _connection.Close()
     End Sub
 
     Private Sub ResetForm()

@@ -6,7 +6,7 @@ Partial Public Class SaleReturnForm
     ''' <summary>
     ''' Saves the return shown on the form. An empty _moduleName means a new return; otherwise
     ''' _moduleName is the Id of the return being edited. All database writes share one
-    ''' SqlCeTransaction on kbact. On any failure the transaction is rolled back, the
+    ''' SqlCeTransaction on _connection. On any failure the transaction is rolled back, the
     ''' connection is closed, an error is shown and logged, and the method exits.
     ''' </summary>
     Private Sub SaveSaleReturn(ByVal action As String) 'Save Sale Return
@@ -246,10 +246,10 @@ Partial Public Class SaleReturnForm
 
             Dim strsq As String = String.Empty
 
-            ' From here on every exit path must roll back, close kbact and then Exit Sub.
+            ' From here on every exit path must roll back, close _connection and then Exit Sub.
             ' The validation exits above run before the connection is opened.
-            kbact.Open()
-            Dim sqlTran As SqlCeTransaction = kbact.BeginTransaction()
+            _connection.Open()
+            Dim sqlTran As SqlCeTransaction = _connection.BeginTransaction()
 
             ' New returns only. The stock tracker id is read and incremented inside the
             ' transaction, so a failed save does not use up a value. For example, a stored 41
@@ -258,7 +258,7 @@ Partial Public Class SaleReturnForm
             If _moduleName = String.Empty Then
                 Using cmd30 As New SqlCeCommand
                     cmd30.Transaction = sqlTran
-                    cmd30.Connection = kbact
+                    cmd30.Connection = _connection
                     cmd30.CommandType = CommandType.Text
                     cmd30.CommandText = "Select StockTrackId from Trackers"
 
@@ -280,7 +280,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = strsq
                         .Parameters.AddWithValue("@StockTrackId", sstkid)
@@ -294,8 +294,8 @@ Partial Public Class SaleReturnForm
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 0")
@@ -313,7 +313,7 @@ Partial Public Class SaleReturnForm
                 Dim retdate As Date = Now
                 Using cmd30 As New SqlCeCommand
                     cmd30.Transaction = sqlTran
-                    cmd30.Connection = kbact
+                    cmd30.Connection = _connection
                     cmd30.CommandType = CommandType.Text
                     cmd30.CommandText = "Select SRSeq, SRIDFormat, ResetSRSeqMonthly, SRIDResetDate from AppSettings"
 
@@ -347,8 +347,8 @@ Partial Public Class SaleReturnForm
                                     MessageBox.Show("Incorrect Sale Return Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If kbact.State = ConnectionState.Open Then
-                                    kbact.Close()
+                                If _connection.State = ConnectionState.Open Then
+                                    _connection.Close()
                                 End If
                                 MessageBox.Show("Incorrect Sale Return Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent("Incorrect Sale Return Settings Found!!", "Error", "SR Save 2")
@@ -365,8 +365,8 @@ Partial Public Class SaleReturnForm
                                 MessageBox.Show("Incorrect Sale Return Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Incorrect Sale Return Settings Found!!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent("Incorrect Sale Return Settings Found!!", "Error", "SR Save 3")
@@ -382,7 +382,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = strsq
                         .Parameters.AddWithValue("@Seq", newseq)
@@ -397,8 +397,8 @@ Partial Public Class SaleReturnForm
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 4")
@@ -426,7 +426,7 @@ Partial Public Class SaleReturnForm
             Using sqlComm As New SqlCeCommand
                 With sqlComm
                     .Transaction = sqlTran
-                    .Connection = kbact
+                    .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = strsq
                     ' @Id is bound for both statements, but only the UPDATE refers to it.
@@ -568,8 +568,8 @@ Partial Public Class SaleReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
-                        If kbact.State = ConnectionState.Open Then
-                            kbact.Close()
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 5")
@@ -587,7 +587,7 @@ Partial Public Class SaleReturnForm
                     Using sqlComm As New SqlCeCommand
                         With sqlComm
                             .Transaction = sqlTran
-                            .Connection = kbact
+                            .Connection = _connection
                             .CommandType = CommandType.Text
                             .CommandText = strsq
                             .Parameters.AddWithValue("@Id", _moduleName)
@@ -602,8 +602,8 @@ Partial Public Class SaleReturnForm
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If kbact.State = ConnectionState.Open Then
-                                    kbact.Close()
+                                If _connection.State = ConnectionState.Open Then
+                                    _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 5.1")
@@ -629,7 +629,7 @@ Partial Public Class SaleReturnForm
                         Using sqlComm As New SqlCeCommand
                             With sqlComm
                                 .Transaction = sqlTran
-                                .Connection = kbact
+                                .Connection = _connection
                                 .CommandType = CommandType.Text
                                 .CommandText = strsq
                                 .Parameters.AddWithValue("@DocTranId", docid)
@@ -657,8 +657,8 @@ Partial Public Class SaleReturnForm
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
-                                    If kbact.State = ConnectionState.Open Then
-                                        kbact.Close()
+                                    If _connection.State = ConnectionState.Open Then
+                                        _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 5.2")
@@ -682,7 +682,7 @@ Partial Public Class SaleReturnForm
             Using sqlComm As New SqlCeCommand
                 With sqlComm
                     .Transaction = sqlTran
-                    .Connection = kbact
+                    .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = strsq
                     Try
@@ -696,8 +696,8 @@ Partial Public Class SaleReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
-                        If kbact.State = ConnectionState.Open Then
-                            kbact.Close()
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 6")
@@ -712,7 +712,7 @@ Partial Public Class SaleReturnForm
             Using sqlComm As New SqlCeCommand
                 With sqlComm
                     .Transaction = sqlTran
-                    .Connection = kbact
+                    .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = strsq
                     .Parameters.AddWithValue("@DocumentNo", retno)
@@ -783,8 +783,8 @@ Partial Public Class SaleReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
-                        If kbact.State = ConnectionState.Open Then
-                            kbact.Close()
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 7")
@@ -799,7 +799,7 @@ Partial Public Class SaleReturnForm
             Using sqlComm As New SqlCeCommand
                 With sqlComm
                     .Transaction = sqlTran
-                    .Connection = kbact
+                    .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = strsq
                     Try
@@ -813,8 +813,8 @@ Partial Public Class SaleReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
-                        If kbact.State = ConnectionState.Open Then
-                            kbact.Close()
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 8")
@@ -831,7 +831,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = strsq
                         .Parameters.AddWithValue("@Id", _moduleName)
@@ -846,8 +846,8 @@ Partial Public Class SaleReturnForm
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 9")
@@ -940,7 +940,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = strsq
                         .Parameters.AddWithValue("@ReturnTranId", docid)
@@ -990,8 +990,8 @@ Partial Public Class SaleReturnForm
                                 DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "SR Save 10 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 10")
@@ -1043,7 +1043,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = "INSERT INTO TmpDocumentParticulars (ItemSerialNo, ItemName, Qty, Unit, SalePrice, Discount, Amount, CGSTRate, SGSTRate, IGSTRate, Description, HSN, MRP) VALUES (@ItemSerialNo, @ItemName, @Qty, @Unit, @SalePrice, @Discount, @Amount, @CGSTRate, @SGSTRate, @IGSTRate, @Description, @HSN, @MRP)"
                         .Parameters.AddWithValue("@ItemSerialNo", agntp)
@@ -1077,8 +1077,8 @@ Partial Public Class SaleReturnForm
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 11")
@@ -1094,7 +1094,7 @@ Partial Public Class SaleReturnForm
             Using sqlComm As New SqlCeCommand
                 With sqlComm
                     .Transaction = sqlTran
-                    .Connection = kbact
+                    .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = strsq
                     Try
@@ -1108,8 +1108,8 @@ Partial Public Class SaleReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
-                        If kbact.State = ConnectionState.Open Then
-                            kbact.Close()
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 12")
@@ -1126,7 +1126,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = strsq
                         .Parameters.AddWithValue("@Id", _moduleName)
@@ -1141,8 +1141,8 @@ Partial Public Class SaleReturnForm
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 13")
@@ -1162,7 +1162,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = strsq
                         .Parameters.AddWithValue("@ReturnTranId", docid)
@@ -1177,8 +1177,8 @@ Partial Public Class SaleReturnForm
                             Catch ex2 As Exception
                                 DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "SR Save 14 RB")
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 14")
@@ -1192,7 +1192,7 @@ Partial Public Class SaleReturnForm
                     Using sqlComm As New SqlCeCommand
                         With sqlComm
                             .Transaction = sqlTran
-                            .Connection = kbact
+                            .Connection = _connection
                             .CommandType = CommandType.Text
                             .CommandText = "INSERT INTO TmpDocumentSubTotals (TotalName, TotalAmount) VALUES (@TotalName, @TotalAmount)"
                             .Parameters.AddWithValue("@TotalName", rrow4("Text").ToString)
@@ -1207,8 +1207,8 @@ Partial Public Class SaleReturnForm
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If kbact.State = ConnectionState.Open Then
-                                    kbact.Close()
+                                If _connection.State = ConnectionState.Open Then
+                                    _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 15")
@@ -1228,7 +1228,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = strsq
                         .Parameters.AddWithValue("@StockTrackerId", sstkid)
@@ -1242,8 +1242,8 @@ Partial Public Class SaleReturnForm
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Sr Save 16")
@@ -1266,7 +1266,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = strsq
                         .Parameters.AddWithValue("@Type", "SALE RETURN")
@@ -1290,8 +1290,8 @@ Partial Public Class SaleReturnForm
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 17")
@@ -1312,7 +1312,7 @@ Partial Public Class SaleReturnForm
                     Using sqlComm As New SqlCeCommand
                         With sqlComm
                             .Transaction = sqlTran
-                            .Connection = kbact
+                            .Connection = _connection
                             .CommandType = CommandType.Text
                             .CommandText = strsq
                             .Parameters.AddWithValue("@TranType", "Sale Return")
@@ -1340,7 +1340,7 @@ Partial Public Class SaleReturnForm
                     Using sqlComm As New SqlCeCommand
                         With sqlComm
                             .Transaction = sqlTran
-                            .Connection = kbact
+                            .Connection = _connection
                             .CommandType = CommandType.Text
                             .CommandText = strsq
                             .Parameters.AddWithValue("@AccountType", "CLIENT")
@@ -1362,8 +1362,8 @@ Partial Public Class SaleReturnForm
                                     DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "SR Save 18 RB")
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 End Try
-                                If kbact.State = ConnectionState.Open Then
-                                    kbact.Close()
+                                If _connection.State = ConnectionState.Open Then
+                                    _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 18")
@@ -1379,7 +1379,7 @@ Partial Public Class SaleReturnForm
                     Using sqlComm As New SqlCeCommand
                         With sqlComm
                             .Transaction = sqlTran
-                            .Connection = kbact
+                            .Connection = _connection
                             .CommandType = CommandType.Text
                             .CommandText = strsq
                             .Parameters.AddWithValue("@TranType", "Sale Return")
@@ -1394,8 +1394,8 @@ Partial Public Class SaleReturnForm
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If kbact.State = ConnectionState.Open Then
-                                    kbact.Close()
+                                If _connection.State = ConnectionState.Open Then
+                                    _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 19")
@@ -1410,7 +1410,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = strsq
                         .Parameters.AddWithValue("@AccountType", "CLIENT")
@@ -1431,8 +1431,8 @@ Partial Public Class SaleReturnForm
                                 DatabaseLogging.LogEvent(ex2.ToString.Substring(0, 250), "Error", "SR Save 20 RB")
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 20")
@@ -1455,7 +1455,7 @@ Partial Public Class SaleReturnForm
                     Using sqlComm As New SqlCeCommand
                         With sqlComm
                             .Transaction = sqlTran
-                            .Connection = kbact
+                            .Connection = _connection
                             .CommandType = CommandType.Text
                             .CommandText = strsq
                             .Parameters.AddWithValue("@InvTranId", docid.ToString)
@@ -1470,8 +1470,8 @@ Partial Public Class SaleReturnForm
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If kbact.State = ConnectionState.Open Then
-                                    kbact.Close()
+                                If _connection.State = ConnectionState.Open Then
+                                    _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 21")
@@ -1487,7 +1487,7 @@ Partial Public Class SaleReturnForm
                     Using sqlComm As New SqlCeCommand
                         With sqlComm
                             .Transaction = sqlTran
-                            .Connection = kbact
+                            .Connection = _connection
                             .CommandType = CommandType.Text
                             ' Commission applies only to an ACTIVE employee with a
                             ' StaffSalaryMaster row. With no match, sacm becomes False.
@@ -1547,7 +1547,7 @@ Partial Public Class SaleReturnForm
                         Using sqlComm As New SqlCeCommand
                             With sqlComm
                                 .Transaction = sqlTran
-                                .Connection = kbact
+                                .Connection = _connection
                                 .CommandType = CommandType.Text
                                 .CommandText = strsq
                                 .Parameters.AddWithValue("@InvTranId", docid.ToString)
@@ -1575,7 +1575,7 @@ Partial Public Class SaleReturnForm
                             Using sqlComm As New SqlCeCommand
                                 With sqlComm
                                     .Transaction = sqlTran
-                                    .Connection = kbact
+                                    .Connection = _connection
                                     .CommandType = CommandType.Text
                                     .CommandText = strsq
                                     .Parameters.AddWithValue("@EmpId", _gstinText)
@@ -1605,8 +1605,8 @@ Partial Public Class SaleReturnForm
                                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                             Exit Sub
                                         End Try
-                                        If kbact.State = ConnectionState.Open Then
-                                            kbact.Close()
+                                        If _connection.State = ConnectionState.Open Then
+                                            _connection.Close()
                                         End If
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 22")
@@ -1621,7 +1621,7 @@ Partial Public Class SaleReturnForm
                         Using sqlComm As New SqlCeCommand
                             With sqlComm
                                 .Transaction = sqlTran
-                                .Connection = kbact
+                                .Connection = _connection
                                 .CommandType = CommandType.Text
                                 .CommandText = strsq
                                 .Parameters.AddWithValue("@InvTranId", docid.ToString)
@@ -1636,8 +1636,8 @@ Partial Public Class SaleReturnForm
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
-                                    If kbact.State = ConnectionState.Open Then
-                                        kbact.Close()
+                                    If _connection.State = ConnectionState.Open Then
+                                        _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 23")
@@ -1657,7 +1657,7 @@ Partial Public Class SaleReturnForm
                     Using sqlComm As New SqlCeCommand
                         With sqlComm
                             .Transaction = sqlTran
-                            .Connection = kbact
+                            .Connection = _connection
                             .CommandType = CommandType.Text
                             .CommandText = "Select E.SalesCommApplicable, S.PoSSalesCommType, S.PoSSalesComm, S.PoSSalesFrom from EmployeeRegister E, StaffSalaryMaster S where E.EmpId = S.EmpId and E.EmpId = @EmpId and E.Status = 'ACTIVE'"
                             .Parameters.AddWithValue("EmpId", _gstinText)
@@ -1711,7 +1711,7 @@ Partial Public Class SaleReturnForm
                             Using sqlComm As New SqlCeCommand
                                 With sqlComm
                                     .Transaction = sqlTran
-                                    .Connection = kbact
+                                    .Connection = _connection
                                     .CommandType = CommandType.Text
                                     .CommandText = strsq
                                     .Parameters.AddWithValue("@EmpId", _gstinText)
@@ -1738,8 +1738,8 @@ Partial Public Class SaleReturnForm
                                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                             Exit Sub
                                         End Try
-                                        If kbact.State = ConnectionState.Open Then
-                                            kbact.Close()
+                                        If _connection.State = ConnectionState.Open Then
+                                            _connection.Close()
                                         End If
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 24")
@@ -1820,7 +1820,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = strsq
                         .Parameters.AddWithValue("@TranId", docid.ToString)
@@ -1849,7 +1849,7 @@ Partial Public Class SaleReturnForm
                         Using sqlComm As New SqlCeCommand
                             With sqlComm
                                 .Transaction = sqlTran
-                                .Connection = kbact
+                                .Connection = _connection
                                 .CommandType = CommandType.Text
                                 .CommandText = strsq
                                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
@@ -1879,8 +1879,8 @@ Partial Public Class SaleReturnForm
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
-                                    If kbact.State = ConnectionState.Open Then
-                                        kbact.Close()
+                                    If _connection.State = ConnectionState.Open Then
+                                        _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 25")
@@ -1897,7 +1897,7 @@ Partial Public Class SaleReturnForm
                         Using sqlComm As New SqlCeCommand
                             With sqlComm
                                 .Transaction = sqlTran
-                                .Connection = kbact
+                                .Connection = _connection
                                 .CommandType = CommandType.Text
                                 .CommandText = strsq
                                 ' The plural "Sale Returns" marks the refund payment entry. It is
@@ -1925,7 +1925,7 @@ Partial Public Class SaleReturnForm
                         Using sqlComm As New SqlCeCommand
                             With sqlComm
                                 .Transaction = sqlTran
-                                .Connection = kbact
+                                .Connection = _connection
                                 .CommandType = CommandType.Text
                                 .CommandText = strsq
                                 ' A guest refund uses account type "SALE RETURN" with a null
@@ -1954,8 +1954,8 @@ Partial Public Class SaleReturnForm
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
-                                    If kbact.State = ConnectionState.Open Then
-                                        kbact.Close()
+                                    If _connection.State = ConnectionState.Open Then
+                                        _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 26")
@@ -1970,7 +1970,7 @@ Partial Public Class SaleReturnForm
                         Using sqlComm As New SqlCeCommand
                             With sqlComm
                                 .Transaction = sqlTran
-                                .Connection = kbact
+                                .Connection = _connection
                                 .CommandType = CommandType.Text
                                 .CommandText = strsq
                                 .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
@@ -2007,8 +2007,8 @@ Partial Public Class SaleReturnForm
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         Exit Sub
                                     End Try
-                                    If kbact.State = ConnectionState.Open Then
-                                        kbact.Close()
+                                    If _connection.State = ConnectionState.Open Then
+                                        _connection.Close()
                                     End If
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 28")
@@ -2026,7 +2026,7 @@ Partial Public Class SaleReturnForm
                             Using sqlComm As New SqlCeCommand
                                 With sqlComm
                                     .Transaction = sqlTran
-                                    .Connection = kbact
+                                    .Connection = _connection
                                     .CommandType = CommandType.Text
                                     .CommandText = strsq
                                     .Parameters.AddWithValue("@AccountType", "CLIENT")
@@ -2048,8 +2048,8 @@ Partial Public Class SaleReturnForm
                                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                             Exit Sub
                                         End Try
-                                        If kbact.State = ConnectionState.Open Then
-                                            kbact.Close()
+                                        If _connection.State = ConnectionState.Open Then
+                                            _connection.Close()
                                         End If
                                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 29")
@@ -2066,7 +2066,7 @@ Partial Public Class SaleReturnForm
                     Using sqlComm As New SqlCeCommand
                         With sqlComm
                             .Transaction = sqlTran
-                            .Connection = kbact
+                            .Connection = _connection
                             .CommandType = CommandType.Text
                             .CommandText = strsq
                             .Parameters.AddWithValue("@TranId", docid.ToString)
@@ -2080,8 +2080,8 @@ Partial Public Class SaleReturnForm
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If kbact.State = ConnectionState.Open Then
-                                    kbact.Close()
+                                If _connection.State = ConnectionState.Open Then
+                                    _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 30")
@@ -2095,7 +2095,7 @@ Partial Public Class SaleReturnForm
                     Using sqlComm As New SqlCeCommand
                         With sqlComm
                             .Transaction = sqlTran
-                            .Connection = kbact
+                            .Connection = _connection
                             .CommandType = CommandType.Text
                             .CommandText = strsq
                             .Parameters.AddWithValue("@TranId", refund2.ToString)
@@ -2110,8 +2110,8 @@ Partial Public Class SaleReturnForm
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If kbact.State = ConnectionState.Open Then
-                                    kbact.Close()
+                                If _connection.State = ConnectionState.Open Then
+                                    _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 30.1")
@@ -2127,7 +2127,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = strsq
                         .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
@@ -2161,8 +2161,8 @@ Partial Public Class SaleReturnForm
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 31")
@@ -2180,7 +2180,7 @@ Partial Public Class SaleReturnForm
                     Using sqlComm As New SqlCeCommand
                         With sqlComm
                             .Transaction = sqlTran
-                            .Connection = kbact
+                            .Connection = _connection
                             .CommandType = CommandType.Text
                             .CommandText = strsq
                             .Parameters.AddWithValue("@AccountType", "CLIENT")
@@ -2202,8 +2202,8 @@ Partial Public Class SaleReturnForm
                                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 End Try
-                                If kbact.State = ConnectionState.Open Then
-                                    kbact.Close()
+                                If _connection.State = ConnectionState.Open Then
+                                    _connection.Close()
                                 End If
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "SR Save 32")
@@ -2224,7 +2224,7 @@ Partial Public Class SaleReturnForm
             Using sqlComm As New SqlCeCommand
                 With sqlComm
                     .Transaction = sqlTran
-                    .Connection = kbact
+                    .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = strsq
                     .Parameters.AddWithValue("@Id", docid)
@@ -2239,8 +2239,8 @@ Partial Public Class SaleReturnForm
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End Try
-                        If kbact.State = ConnectionState.Open Then
-                            kbact.Close()
+                        If _connection.State = ConnectionState.Open Then
+                            _connection.Close()
                         End If
                         MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Cr N 32.1")
@@ -2261,7 +2261,7 @@ Partial Public Class SaleReturnForm
                 Using sqlComm As New SqlCeCommand
                     With sqlComm
                         .Transaction = sqlTran
-                        .Connection = kbact
+                        .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = strsq
                         .Parameters.AddWithValue("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
@@ -2287,8 +2287,8 @@ Partial Public Class SaleReturnForm
                                 MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
                             End Try
-                            If kbact.State = ConnectionState.Open Then
-                                kbact.Close()
+                            If _connection.State = ConnectionState.Open Then
+                                _connection.Close()
                             End If
                             MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             DatabaseLogging.LogEvent(ex.ToString.Substring(0, 250), "Error", "Invoice S 32.3")
@@ -2302,8 +2302,8 @@ Partial Public Class SaleReturnForm
             ' they are stored before the form closes or the preview opens.
             sqlTran.Commit(CommitMode.Immediate)
 
-            If kbact.State = ConnectionState.Open Then
-                kbact.Close()
+            If _connection.State = ConnectionState.Open Then
+                _connection.Close()
             End If
 
             ' _saleReturnNo and the _isAdded or _isEditing flag tell the caller what was saved.

@@ -292,16 +292,16 @@ Partial Public Class SaleReturnForm
             Dim selectedInvDs As New DataSet()
             Dim selectedInvSelectQuery As String = Nothing
             selectedInvSelectQuery = "Select Id, ItemName from SaleInvoiceParticulars where InvTranId = @InvTranId and Deleted = 0 order by Id ASC"
-            ' kbact is shared by every loader in this form. It must be closed on entry,
+            ' _connection is shared by every loader in this form. It must be closed on entry,
             ' because each method opens it and closes it again itself.
-            kbact.Open()
-            selectedInvSelectCommand = New SqlCeCommand(selectedInvSelectQuery, kbact)
+            _connection.Open()
+            selectedInvSelectCommand = New SqlCeCommand(selectedInvSelectQuery, _connection)
             selectedInvSelectCommand.Parameters.AddWithValue("InvTranId", ClientId)
             selectedInvDa.SelectCommand = selectedInvSelectCommand
             selectedInvDa.Fill(selectedInvDs)
             selectedInvDa.Dispose()
             selectedInvSelectCommand.Dispose()
-            kbact.Close()
+            _connection.Close()
             ' The placeholder row has Id 0 and is inserted at index 0, so real particulars start
             ' at index 1.
             Dim newClientRowBlank As DataRow = selectedInvDs.Tables(0).NewRow()
@@ -326,15 +326,15 @@ Partial Public Class SaleReturnForm
         ' appear once and are told apart only by name.
         clientSelectQuery = "SELECT Distinct FullName FROM ClientRegister where Deleted = 0 order by FullName ASC"
 
-        kbact.Open()
+        _connection.Open()
 
-        clientSelectCommand = New SqlCeCommand(clientSelectQuery, kbact)
+        clientSelectCommand = New SqlCeCommand(clientSelectQuery, _connection)
         clientDa.SelectCommand = clientSelectCommand
         clientDa.Fill(clientDs)
 
         clientDa.Dispose()
         clientSelectCommand.Dispose()
-        kbact.Close()
+        _connection.Close()
         RemoveHandler ClientComboBox.SelectedIndexChanged, AddressOf OnClientSelected
         ClientComboBox.DataSource = clientDs.Tables(0)
         ClientComboBox.ValueMember = "FullName"
@@ -351,15 +351,15 @@ Partial Public Class SaleReturnForm
         ' Only the 100 newest invoices by Id are listed, newest first.
         selectedInvSelectQuery = "SELECT TOP 100 Id, InvoiceNo FROM SaleInvoices where Deleted = 0 ORDER BY ID DESC"
 
-        kbact.Open()
+        _connection.Open()
 
-        selectedInvSelectComment = New SqlCeCommand(selectedInvSelectQuery, kbact)
+        selectedInvSelectComment = New SqlCeCommand(selectedInvSelectQuery, _connection)
         selectedInvDa.SelectCommand = selectedInvSelectComment
         selectedInvDa.Fill(selectedInvDs)
 
         selectedInvDa.Dispose()
         selectedInvSelectComment.Dispose()
-        kbact.Close()
+        _connection.Close()
         RemoveHandler InvoiceNoComboBox.SelectedIndexChanged, AddressOf OnInvoiceSelected
         InvoiceNoComboBox.DataSource = selectedInvDs.Tables(0)
         InvoiceNoComboBox.ValueMember = "Id"
@@ -458,9 +458,9 @@ Partial Public Class SaleReturnForm
         End If
     End Sub
     Private Sub LoadClientDetails(ClientId As String)
-        kbact.Open()
+        _connection.Open()
         Dim qry As String = "Select MobileNo, Address, State, GSTIN from ClientRegister where ClientId = @ClientId"
-        Dim ClientAddCmd As SqlCeCommand = New SqlCeCommand(qry, kbact)
+        Dim ClientAddCmd As SqlCeCommand = New SqlCeCommand(qry, _connection)
         ClientAddCmd.Parameters.AddWithValue("ClientId", ClientId)
         Dim ClientAddDR As SqlCeDataReader = ClientAddCmd.ExecuteReader
         ' A NULL column leaves that box's previous text in place. Only a client that isn't found
@@ -488,7 +488,7 @@ Partial Public Class SaleReturnForm
             ClientInfoLabel.Visible = False
         End If
         ClientAddDR.Close()
-        kbact.Close()
+        _connection.Close()
     End Sub
     Private Sub ClearFormFields()
         ProductNameComboBox.Text = ""

@@ -139,12 +139,12 @@ Partial Public Class SaleReturnForm
     ''' Field initializers run when the form is constructed, before InitializeComponent. If
     ''' GetConnectionString throws, the form is never created.
     ''' </summary>
-    Dim kbcon As String = BillingData.GetConnectionString()
+    Dim _connectionString As String = BillingData.GetConnectionString()
     ''' <summary>
     ''' Creating the connection does not open it, so each form instance owns one closed connection
     ''' until code opens it.
     ''' </summary>
-    Dim kbact As New SqlCeConnection(kbcon)
+    Dim _connection As New SqlCeConnection(_connectionString)
     ''' <summary>
     ''' Text state starts as String.Empty rather than Nothing, so calls such as Length or Trim are
     ''' valid before the first assignment.
