@@ -857,7 +857,7 @@ Partial Public Class SaleReturnForm
                 End Using
             End If
 
-            Dim agntp As String = String.Empty
+            Dim itemSerialNo As String = String.Empty
             Dim srecid As Integer
             Dim ritmcde As String = String.Empty
             Dim rname As String = String.Empty
@@ -886,7 +886,7 @@ Partial Public Class SaleReturnForm
             ' Each grid row produces two inserts: the stored SaleReturnParticulars row, then the
             ' TmpDocumentParticulars line used for printing.
             For Each rrow14 As DataRow In ItemsTable.Rows
-                agntp = rrow14("Id").ToString
+                itemSerialNo = rrow14("Id").ToString
                 ' RecordId must hold an integer. It links the returned line back to its sale
                 ' record.
                 srecid = CInt(rrow14("RecordId").ToString)
@@ -946,7 +946,7 @@ Partial Public Class SaleReturnForm
                         .Parameters.AddWithValue("@ReturnTranId", docid)
                         .Parameters.AddWithValue("@ReturnNo", retno)
                         .Parameters.AddWithValue("@SaleRecordId", srecid)
-                        .Parameters.AddWithValue("@ItemSerialNo", agntp)
+                        .Parameters.AddWithValue("@ItemSerialNo", itemSerialNo)
                         .Parameters.AddWithValue("@ItemId", ritmcde)
                         .Parameters.AddWithValue("@ItemName", rname)
                         .Parameters.AddWithValue("@Qty", rqty)
@@ -1046,7 +1046,7 @@ Partial Public Class SaleReturnForm
                         .Connection = _connection
                         .CommandType = CommandType.Text
                         .CommandText = "INSERT INTO TmpDocumentParticulars (ItemSerialNo, ItemName, Qty, Unit, SalePrice, Discount, Amount, CGSTRate, SGSTRate, IGSTRate, Description, HSN, MRP) VALUES (@ItemSerialNo, @ItemName, @Qty, @Unit, @SalePrice, @Discount, @Amount, @CGSTRate, @SGSTRate, @IGSTRate, @Description, @HSN, @MRP)"
-                        .Parameters.AddWithValue("@ItemSerialNo", agntp)
+                        .Parameters.AddWithValue("@ItemSerialNo", itemSerialNo)
                         ' The printed line uses the product print name and the UI quantity and
                         ' unit. The stored row and the stock entries keep the base Qty and UoM.
                         .Parameters.AddWithValue("@ItemName", ritm2cde)
