@@ -309,8 +309,8 @@ Partial Public Class SaleReturnForm
 
         ' The lines are filled through their own connection, so _connection is not needed for this
         ' read.
-        Using SqlConnection As New System.Data.SqlServerCe.SqlCeConnection(_connectionString)
-            Using cmd2 As New System.Data.SqlServerCe.SqlCeCommand(Sql, SqlConnection)
+        Using connection As New System.Data.SqlServerCe.SqlCeConnection(_connectionString)
+            Using cmd2 As New System.Data.SqlServerCe.SqlCeCommand(Sql, connection)
                 cmd2.Parameters.AddWithValue("@Id", ReturnId)
                 Using da As New System.Data.SqlServerCe.SqlCeDataAdapter(cmd2)
                     da.Fill(NewDT)
