@@ -12,7 +12,7 @@ Partial Public Class SaleReturnForm
     ''' it into a matching row. Each failed check exits before anything is added, and any exception
     ''' ends in a generic message.
     ''' </summary>
-    Private Sub SaveSaleReturn(sender As Object, e As EventArgs) Handles AddButton.Click
+    Private Sub AddItemClick(sender As Object, e As EventArgs) Handles AddButton.Click
         Try
             ' Access is refused only when the user has neither the Add nor the Update right;
             ' either one is enough.
