@@ -570,9 +570,9 @@ Partial Public Class QuotationForm
 
         query = "SELECT * from QuotationParticulars where QuotTranId = @Id and Deleted = 0 Order By Id ASC"
         Dim dt As New DataTable
-        ' Line items are read through a separate connection built from conStr. The adapter opens
-        ' and closes it on its own, while sqlceConn stays open until the next line.
-        Using connection As New SqlCeConnection(oknow)
+        ' Line items are read through a separate connection built from connectionString. The
+        ' adapter opens and closes it on its own, while sqlceConn stays open until the next line.
+        Using connection As New SqlCeConnection(connectionString)
             Using particularsCommand As New SqlCeCommand(query, connection)
                 particularsCommand.Parameters.AddWithValue("@Id", qId)
                 Using adapter As New SqlCeDataAdapter(particularsCommand)

@@ -35,7 +35,7 @@ Partial Public Class QuotationForm
 
         ' Uses its own short-lived connection, not the shared connection field that is opened
         ' later for the stock preview.
-        Using con12 As New SqlCeConnection(oknow)
+        Using con12 As New SqlCeConnection(connectionString)
             Using cmds89 As New SqlCeCommand(query, con12)
                 cmds89.Parameters.AddWithValue("Id", serialId)
                 con12.Open()
@@ -143,7 +143,7 @@ Partial Public Class QuotationForm
         ' the item fields as they were after ClearItemFields.
         query = "Select ProductName, SalePrice, UoM, SaleDiscount, Description, SerialTracking, MinSalePrice, MRP, CessRate, SalePrice2, SalePrice3, CessRate, IGSTRate, SecondUnit, DefSalesUnit from ProductMaster where Id = @Id and Status = 1"
         '----- Filling the data fields
-        Using con2 As New SqlCeConnection(oknow)
+        Using con2 As New SqlCeConnection(connectionString)
             Using cmds As New SqlCeCommand(query, con2)
                 cmds.Parameters.AddWithValue("Id", productId)
                 con2.Open()

@@ -80,12 +80,12 @@ Partial Public Class QuotationForm
     ''' body of New. The connection string is therefore fetched for every new QuotationForm, and a
     ''' failure here surfaces from New.
     ''' </summary>
-    Dim oknow As String = BillingData.GetConnectionString()
+    Dim connectionString As String = BillingData.GetConnectionString()
     ''' <summary>
     ''' Constructing a SqlCeConnection does not open it. The connection stays closed until a caller
     ''' opens it.
     ''' </summary>
-    Dim sqlceConn As New SqlCeConnection(oknow)
+    Dim sqlceConn As New SqlCeConnection(connectionString)
 
 
     Dim strClient As String = String.Empty
