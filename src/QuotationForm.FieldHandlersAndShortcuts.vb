@@ -231,7 +231,7 @@ Partial Public Class QuotationForm
         Me.CmbClient.Dispose()
         _activeItems.Clear()
         dtItems.Dispose()
-        sudho.Dispose()
+        taxSummaryTable.Dispose()
 
     End Sub
 

@@ -234,10 +234,10 @@ Partial Public Class QuotationForm
     End Sub
 
     Private Sub BuildTaxLinesTable() 'For Printing
-        sudho.Columns.Add("Type", GetType(String))
-        sudho.Columns.Add("GstPercent", GetType(String))
-        sudho.Columns.Add("Text", GetType(String))
-        sudho.Columns.Add("Amount", GetType(Decimal))
+        taxSummaryTable.Columns.Add("Type", GetType(String))
+        taxSummaryTable.Columns.Add("GstPercent", GetType(String))
+        taxSummaryTable.Columns.Add("Text", GetType(String))
+        taxSummaryTable.Columns.Add("Amount", GetType(Decimal))
     End Sub
 
     Private Sub ApplyCurrencySymbols()

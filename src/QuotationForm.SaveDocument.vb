@@ -702,7 +702,7 @@ Partial Public Class QuotationForm
             sql = String.Empty
             sql = sql & "INSERT INTO QuotationSubTotals (QuotationTranId, QuotationNo, TotalName, TotalAmount) "
             sql = sql & "VALUES (@QuotationTranId, @QuotationNo, @TotalName, @TotalAmount)"
-            For Each dr As DataRow In sudho.Rows
+            For Each dr As DataRow In taxSummaryTable.Rows
                 Using SqlceCommand As New SqlServerCe.SqlCeCommand()
                     SqlceCommand.Transaction = SqlceTransaction
                     SqlceCommand.Connection = sqlceConn

@@ -25,7 +25,7 @@ Partial Public Class QuotationForm
         SgstAmount = 0.00
         CessAmount = 0.00
         DiscountAmount = 0.00
-        sudho.Clear()
+        taxSummaryTable.Clear()
         Dim cgstRate, sgstRate, igstRate, cessRate As String
         cgstRate = String.Empty
         sgstRate = String.Empty
@@ -54,8 +54,8 @@ Partial Public Class QuotationForm
                 ' The first pass only checks whether a row with this rate text already exists. The
                 ' second pass adds to that row. Matching compares text, so "9" and "9.00" give
                 ' separate rows.
-                If sudho.Rows.Count > 0 Then
-                    For Each summaryRow As DataRow In sudho.Rows
+                If taxSummaryTable.Rows.Count > 0 Then
+                    For Each summaryRow As DataRow In taxSummaryTable.Rows
                         If cgstRate = summaryRow.Item("GSTPercent").ToString And summaryRow.Item("Type").ToString = "CGST" Then
                             isNewRate = False
                         End If
@@ -65,35 +65,35 @@ Partial Public Class QuotationForm
                     Next
 
                     If isNewRate = False Then
-                        For Each summaryRow As DataRow In sudho.Rows
+                        For Each summaryRow As DataRow In taxSummaryTable.Rows
                             If cgstRate = summaryRow.Item("GSTPercent").ToString And summaryRow.Item("Type").ToString = "CGST" Then
-                                rowIndex = sudho.Rows.IndexOf(summaryRow)
-                                Dim existingAmount As Decimal = CDec(sudho.Rows(rowIndex).Item("Amount"))
+                                rowIndex = taxSummaryTable.Rows.IndexOf(summaryRow)
+                                Dim existingAmount As Decimal = CDec(taxSummaryTable.Rows(rowIndex).Item("Amount"))
                                 Dim taxValue As Decimal = CDec(itemRow.Item("TotalPrice").ToString) * CDec(cgstRate) / 100
                                 CgstAmount += taxValue
                                 taxValue = taxValue + existingAmount
                                 ' The row keeps the running sum rounded to 2 places. CgstAmount
                                 ' keeps full precision and is rounded once when the total is
                                 ' built, so the two can differ by a paisa.
-                                sudho.Rows(rowIndex).Item("Amount") = Format(taxValue, "0.00")
+                                taxSummaryTable.Rows(rowIndex).Item("Amount") = Format(taxValue, "0.00")
                             End If
 
                             If sgstRate = summaryRow.Item("GSTPercent").ToString And summaryRow.Item("Type").ToString = "SGST" Then
-                                rowIndex = sudho.Rows.IndexOf(summaryRow)
-                                Dim existingAmount As Decimal = CDec(sudho.Rows(rowIndex).Item("Amount"))
+                                rowIndex = taxSummaryTable.Rows.IndexOf(summaryRow)
+                                Dim existingAmount As Decimal = CDec(taxSummaryTable.Rows(rowIndex).Item("Amount"))
                                 Dim taxValue As Decimal = CDec(itemRow.Item("TotalPrice").ToString) * CDec(sgstRate) / 100
                                 SgstAmount += taxValue
                                 taxValue = taxValue + existingAmount
-                                sudho.Rows(rowIndex).Item("Amount") = Format(taxValue, "0.00")
+                                taxSummaryTable.Rows(rowIndex).Item("Amount") = Format(taxValue, "0.00")
                             End If
                         Next
                     Else
                         Dim cgstValue As Decimal = CDec(itemRow.Item("TotalPrice").ToString) * CDec(cgstRate) / 100
-                        sudho.Rows.Add("CGST", cgstRate, "Add CGST (" + cgstRate + "%)", Format(cgstValue, "0.00"))
+                        taxSummaryTable.Rows.Add("CGST", cgstRate, "Add CGST (" + cgstRate + "%)", Format(cgstValue, "0.00"))
                         CgstAmount += cgstValue
 
                         Dim sgstValue As Decimal = CDec(itemRow.Item("TotalPrice").ToString) * CDec(sgstRate) / 100
-                        sudho.Rows.Add("SGST", sgstRate, "Add SGST (" + sgstRate + "%)", Format(sgstValue, "0.00"))
+                        taxSummaryTable.Rows.Add("SGST", sgstRate, "Add SGST (" + sgstRate + "%)", Format(sgstValue, "0.00"))
                         SgstAmount += sgstValue
                     End If
                     ' isNewRate must go back to True before the next item, or the next item would
@@ -101,11 +101,11 @@ Partial Public Class QuotationForm
                     isNewRate = True
                 Else
                     Dim cgstValue As Decimal = CDec(itemRow.Item("TotalPrice").ToString) * CDec(cgstRate) / 100
-                    sudho.Rows.Add("CGST", cgstRate, "Add CGST (" + cgstRate + "%)", Format(cgstValue, "0.00"))
+                    taxSummaryTable.Rows.Add("CGST", cgstRate, "Add CGST (" + cgstRate + "%)", Format(cgstValue, "0.00"))
                     CgstAmount += cgstValue
 
                     Dim sgstValue As Decimal = CDec(itemRow.Item("TotalPrice").ToString) * CDec(sgstRate) / 100
-                    sudho.Rows.Add("SGST", sgstRate, "Add SGST (" + sgstRate + "%)", Format(sgstValue, "0.00"))
+                    taxSummaryTable.Rows.Add("SGST", sgstRate, "Add SGST (" + sgstRate + "%)", Format(sgstValue, "0.00"))
                     SgstAmount += sgstValue
                 End If
             Else
@@ -117,33 +117,33 @@ Partial Public Class QuotationForm
                     CessAmount += cessValue
                 End If
 
-                If sudho.Rows.Count > 0 Then
-                    For Each summaryRow As DataRow In sudho.Rows
+                If taxSummaryTable.Rows.Count > 0 Then
+                    For Each summaryRow As DataRow In taxSummaryTable.Rows
                         If igstRate = summaryRow.Item("GSTPercent").ToString And summaryRow.Item("Type").ToString = "IGST" Then
                             isNewRate = False
                         End If
                     Next
 
                     If isNewRate = False Then
-                        For Each summaryRow As DataRow In sudho.Rows
+                        For Each summaryRow As DataRow In taxSummaryTable.Rows
                             If igstRate = summaryRow.Item("GSTPercent").ToString And summaryRow.Item("Type").ToString = "IGST" Then
-                                rowIndex = sudho.Rows.IndexOf(summaryRow)
-                                Dim existingAmount As Decimal = CDec(sudho.Rows(rowIndex).Item("Amount"))
+                                rowIndex = taxSummaryTable.Rows.IndexOf(summaryRow)
+                                Dim existingAmount As Decimal = CDec(taxSummaryTable.Rows(rowIndex).Item("Amount"))
                                 Dim igstValue As Decimal = CDec(itemRow.Item("TotalPrice").ToString) * CDec(igstRate) / 100
                                 IgstAmount += igstValue
                                 igstValue = igstValue + existingAmount
-                                sudho.Rows(rowIndex).Item("Amount") = Format(igstValue, "0.00")
+                                taxSummaryTable.Rows(rowIndex).Item("Amount") = Format(igstValue, "0.00")
                             End If
                         Next
                     Else
                         Dim igstValue As Decimal = CDec(itemRow.Item("TotalPrice").ToString) * CDec(igstRate) / 100
-                        sudho.Rows.Add("IGST", igstRate, "Add IGST (" + igstRate + "%)", Format(igstValue, "0.00"))
+                        taxSummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" + igstRate + "%)", Format(igstValue, "0.00"))
                         IgstAmount += igstValue
                     End If
                     isNewRate = True
                 Else
                     Dim igstValue As Decimal = CDec(itemRow.Item("TotalPrice").ToString) * CDec(igstRate) / 100
-                    sudho.Rows.Add("IGST", igstRate, "Add IGST (" + igstRate + "%)", Format(igstValue, "0.00"))
+                    taxSummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" + igstRate + "%)", Format(igstValue, "0.00"))
                     IgstAmount += igstValue
                 End If
             End If
@@ -167,8 +167,8 @@ Partial Public Class QuotationForm
                         CessAmount += cessValue
                     End If
 
-                    If sudho.Rows.Count > 0 Then
-                        For Each summaryRow As DataRow In sudho.Rows
+                    If taxSummaryTable.Rows.Count > 0 Then
+                        For Each summaryRow As DataRow In taxSummaryTable.Rows
                             If cgstRate = summaryRow.Item("GSTPercent").ToString And summaryRow.Item("Type").ToString = "CGST" Then
                                 isNewRate = False
                             End If
@@ -178,42 +178,42 @@ Partial Public Class QuotationForm
                         Next
 
                         If isNewRate = False Then
-                            For Each summaryRow As DataRow In sudho.Rows
+                            For Each summaryRow As DataRow In taxSummaryTable.Rows
                                 If cgstRate = summaryRow.Item("GSTPercent").ToString And summaryRow.Item("Type").ToString = "CGST" Then
-                                    rowIndex = sudho.Rows.IndexOf(summaryRow)
-                                    Dim existingAmount As Decimal = CDec(sudho.Rows(rowIndex).Item("Amount"))
+                                    rowIndex = taxSummaryTable.Rows.IndexOf(summaryRow)
+                                    Dim existingAmount As Decimal = CDec(taxSummaryTable.Rows(rowIndex).Item("Amount"))
                                     Dim taxValue As Decimal = ShippingAmount * CDec(cgstRate) / 100
                                     CgstAmount += taxValue
                                     taxValue = taxValue + existingAmount
-                                    sudho.Rows(rowIndex).Item("Amount") = Format(taxValue, "0.00")
+                                    taxSummaryTable.Rows(rowIndex).Item("Amount") = Format(taxValue, "0.00")
                                 End If
 
                                 If sgstRate = summaryRow.Item("GSTPercent").ToString And summaryRow.Item("Type").ToString = "SGST" Then
-                                    rowIndex = sudho.Rows.IndexOf(summaryRow)
-                                    Dim existingAmount As Decimal = CDec(sudho.Rows(rowIndex).Item("Amount"))
+                                    rowIndex = taxSummaryTable.Rows.IndexOf(summaryRow)
+                                    Dim existingAmount As Decimal = CDec(taxSummaryTable.Rows(rowIndex).Item("Amount"))
                                     Dim taxValue As Decimal = ShippingAmount * CDec(sgstRate) / 100
                                     SgstAmount += taxValue
                                     taxValue = taxValue + existingAmount
-                                    sudho.Rows(rowIndex).Item("Amount") = Format(taxValue, "0.00")
+                                    taxSummaryTable.Rows(rowIndex).Item("Amount") = Format(taxValue, "0.00")
                                 End If
                             Next
                         Else
                             Dim cgstValue As Decimal = ShippingAmount * CDec(cgstRate) / 100
-                            sudho.Rows.Add("CGST", cgstRate, "Add CGST (" + cgstRate + "%)", Format(cgstValue, "0.00"))
+                            taxSummaryTable.Rows.Add("CGST", cgstRate, "Add CGST (" + cgstRate + "%)", Format(cgstValue, "0.00"))
                             CgstAmount += cgstValue
 
                             Dim sgstValue As Decimal = ShippingAmount * CDec(sgstRate) / 100
-                            sudho.Rows.Add("SGST", sgstRate, "Add SGST (" + sgstRate + "%)", Format(sgstValue, "0.00"))
+                            taxSummaryTable.Rows.Add("SGST", sgstRate, "Add SGST (" + sgstRate + "%)", Format(sgstValue, "0.00"))
                             SgstAmount += sgstValue
                         End If
                         isNewRate = True
                     Else
                         Dim cgstValue As Decimal = ShippingAmount * CDec(cgstRate) / 100
-                        sudho.Rows.Add("CGST", cgstRate, "Add CGST (" + cgstRate + "%)", Format(cgstValue, "0.00"))
+                        taxSummaryTable.Rows.Add("CGST", cgstRate, "Add CGST (" + cgstRate + "%)", Format(cgstValue, "0.00"))
                         CgstAmount += cgstValue
 
                         Dim sgstValue As Decimal = ShippingAmount * CDec(sgstRate) / 100
-                        sudho.Rows.Add("SGST", sgstRate, "Add SGST (" + sgstRate + "%)", Format(sgstValue, "0.00"))
+                        taxSummaryTable.Rows.Add("SGST", sgstRate, "Add SGST (" + sgstRate + "%)", Format(sgstValue, "0.00"))
                         SgstAmount += sgstValue
                     End If
                 Else
@@ -225,33 +225,33 @@ Partial Public Class QuotationForm
                         CessAmount += cessValue
                     End If
 
-                    If sudho.Rows.Count > 0 Then
-                        For Each summaryRow As DataRow In sudho.Rows
+                    If taxSummaryTable.Rows.Count > 0 Then
+                        For Each summaryRow As DataRow In taxSummaryTable.Rows
                             If igstRate = summaryRow.Item("GSTPercent").ToString And summaryRow.Item("Type").ToString = "IGST" Then
                                 isNewRate = False
                             End If
                         Next
 
                         If isNewRate = False Then
-                            For Each summaryRow As DataRow In sudho.Rows
+                            For Each summaryRow As DataRow In taxSummaryTable.Rows
                                 If igstRate = summaryRow.Item("GSTPercent").ToString And summaryRow.Item("Type").ToString = "IGST" Then
-                                    rowIndex = sudho.Rows.IndexOf(summaryRow)
-                                    Dim existingAmount As Decimal = CDec(sudho.Rows(rowIndex).Item("Amount"))
+                                    rowIndex = taxSummaryTable.Rows.IndexOf(summaryRow)
+                                    Dim existingAmount As Decimal = CDec(taxSummaryTable.Rows(rowIndex).Item("Amount"))
                                     Dim igstValue As Decimal = ShippingAmount * CDec(igstRate) / 100
                                     IgstAmount += igstValue
                                     igstValue = igstValue + existingAmount
-                                    sudho.Rows(rowIndex).Item("Amount") = Format(igstValue, "0.00")
+                                    taxSummaryTable.Rows(rowIndex).Item("Amount") = Format(igstValue, "0.00")
                                 End If
                             Next
                         Else
                             Dim igstValue As Decimal = ShippingAmount * CDec(igstRate) / 100
-                            sudho.Rows.Add("IGST", igstRate, "Add IGST (" + igstRate + "%)", Format(igstValue, "0.00"))
+                            taxSummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" + igstRate + "%)", Format(igstValue, "0.00"))
                             IgstAmount += igstValue
                         End If
                         isNewRate = True
                     Else
                         Dim igstValue As Decimal = ShippingAmount * CDec(igstRate) / 100
-                        sudho.Rows.Add("IGST", igstRate, "Add IGST (" + igstRate + "%)", Format(igstValue, "0.00"))
+                        taxSummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" + igstRate + "%)", Format(igstValue, "0.00"))
                         IgstAmount += igstValue
                     End If
                 End If
@@ -259,20 +259,20 @@ Partial Public Class QuotationForm
         End If
 
         'Ordering Rows by GSTPercent in ASC Order
-        sudho.DefaultView.Sort = "GSTPercent ASC"
+        taxSummaryTable.DefaultView.Sort = "GSTPercent ASC"
         ' ToTable copies the sorted view into a new table. The bound table's DefaultView therefore
         ' has no sort, and its order matches the grid rows that FormatSummaryRows indexes. Rows
         ' added after this point stay in the order they are added.
-        sudho = sudho.DefaultView.ToTable
+        taxSummaryTable = taxSummaryTable.DefaultView.ToTable
 
         ' Cess is shown as a single combined row, not split by rate.
         If CessAmount > 0.00 Then
-            sudho.Rows.Add("CESS", "", "Add Cess", Format(CessAmount, "0.00"))
+            taxSummaryTable.Rows.Add("CESS", "", "Add Cess", Format(CessAmount, "0.00"))
         End If
 
         If ChkShipping.Checked = True Then
             If ShippingAmount > 0.00 Then
-                sudho.Rows.Add("SHIPPING", "", "Shipping (+)", Format(ShippingAmount, "0.00"))
+                taxSummaryTable.Rows.Add("SHIPPING", "", "Shipping (+)", Format(ShippingAmount, "0.00"))
             End If
         End If
 
@@ -306,11 +306,11 @@ Partial Public Class QuotationForm
                     ' The row shows the size of the change. RoundOffAmount keeps its sign. For
                     ' example, 1234.40 shows "Round Off (-) 0.40" with -0.40, and 1234.56 shows
                     ' "(+) 0.44" with 0.44.
-                    sudho.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(rtn - CDec(roundedTotal), "0.00"))
+                    taxSummaryTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(rtn - CDec(roundedTotal), "0.00"))
                     RoundOffAmount = (rtn - CDec(roundedTotal)) * -1
                 End If
                 If CDec(roundedTotal) > rtn Then
-                    sudho.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(CDec(roundedTotal) - rtn, "0.00"))
+                    taxSummaryTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(CDec(roundedTotal) - rtn, "0.00"))
                     RoundOffAmount = CDec(roundedTotal) - rtn
                 End If
                 GrandTotal = CDec(roundedTotal)
@@ -320,25 +320,25 @@ Partial Public Class QuotationForm
         End If
 
         ' The column order is Type, GSTPercent, caption, Amount, the same order used by Rows.Add.
-        Dim subTotalRow As DataRow = sudho.NewRow
+        Dim subTotalRow As DataRow = taxSummaryTable.NewRow
         subTotalRow(0) = "SUBTOTAL"
         subTotalRow(1) = ""
         subTotalRow(2) = "Sub Total"
         subTotalRow(3) = Format(SubTotal, "0.00")
         ' Sub Total is inserted last but at index 0, so it sits above the sorted tax rows.
-        sudho.Rows.InsertAt(subTotalRow, 0)
+        taxSummaryTable.Rows.InsertAt(subTotalRow, 0)
 
         If DiscountAmount > 0.00 Then
-            sudho.Rows.Add("DISCOUNT", "", "Discount (-)", Format(DiscountAmount, "0.00"))
+            taxSummaryTable.Rows.Add("DISCOUNT", "", "Discount (-)", Format(DiscountAmount, "0.00"))
         End If
 
         ' TOTAL is always added, so the grid has at least two rows when the scroll below runs.
-        sudho.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(GrandTotal, "0.00"))
+        taxSummaryTable.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(GrandTotal, "0.00"))
 
         SecondaryGrid.AutoGenerateColumns = False
 
         SecondaryGrid.Columns(1).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
-        SecondaryGrid.DataSource = sudho
+        SecondaryGrid.DataSource = taxSummaryTable
 
         SecondaryGrid.ClearSelection()
         ' Scrolls to the bottom so the TOTAL row is visible.
@@ -355,7 +355,7 @@ Partial Public Class QuotationForm
         SgstAmount = 0.00
         CessAmount = 0.00
         DiscountAmount = 0.00
-        sudho.Clear()
+        taxSummaryTable.Clear()
         SubTotal = 0.00
 
         For Each itemRow As DataRow In dtItems.Rows
@@ -366,7 +366,7 @@ Partial Public Class QuotationForm
             ShippingAmount = Val(TxtShippingAmt.Text)
             ' Only the shipping charge is shown here, with no tax on it.
             If ShippingAmount > 0.00 Then
-                sudho.Rows.Add("SHIPPING", "", "Shipping (+)", Format(ShippingAmount, "0.00"))
+                taxSummaryTable.Rows.Add("SHIPPING", "", "Shipping (+)", Format(ShippingAmount, "0.00"))
             End If
         End If
 
@@ -395,11 +395,11 @@ Partial Public Class QuotationForm
                 If CDec(roundedTotal) < rtn Then
                     ' The row shows the size of the change, and RoundOffAmount is negative when
                     ' the total is rounded down.
-                    sudho.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(rtn - CDec(roundedTotal), "0.00"))
+                    taxSummaryTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(rtn - CDec(roundedTotal), "0.00"))
                     RoundOffAmount = (rtn - CDec(roundedTotal)) * -1
                 End If
                 If CDec(roundedTotal) > rtn Then
-                    sudho.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(CDec(roundedTotal) - rtn, "0.00"))
+                    taxSummaryTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(CDec(roundedTotal) - rtn, "0.00"))
                     RoundOffAmount = CDec(roundedTotal) - rtn
                 End If
                 GrandTotal = CDec(roundedTotal)
@@ -408,25 +408,25 @@ Partial Public Class QuotationForm
             GrandTotal = rtn
         End If
 
-        Dim subTotalRow As DataRow = sudho.NewRow
+        Dim subTotalRow As DataRow = taxSummaryTable.NewRow
         subTotalRow(0) = "SUBTOTAL"
         subTotalRow(1) = ""
         subTotalRow(2) = "Sub Total"
         subTotalRow(3) = Format(SubTotal, "0.00")
         ' Inserted at index 0 so Sub Total is the first row.
-        sudho.Rows.InsertAt(subTotalRow, 0)
+        taxSummaryTable.Rows.InsertAt(subTotalRow, 0)
 
 
         If DiscountAmount > 0.00 Then
-            sudho.Rows.Add("DISCOUNT", "", "Discount (-)", Format(DiscountAmount, "0.00"))
+            taxSummaryTable.Rows.Add("DISCOUNT", "", "Discount (-)", Format(DiscountAmount, "0.00"))
         End If
 
-        sudho.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(GrandTotal, "0.00"))
+        taxSummaryTable.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(GrandTotal, "0.00"))
 
         SecondaryGrid.AutoGenerateColumns = False
 
         SecondaryGrid.Columns(1).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
-        SecondaryGrid.DataSource = sudho
+        SecondaryGrid.DataSource = taxSummaryTable
 
         SecondaryGrid.ClearSelection()
         SecondaryGrid.FirstDisplayedScrollingRowIndex = SecondaryGrid.RowCount - 1
@@ -440,8 +440,8 @@ Partial Public Class QuotationForm
         ' Skips the header row (index -1) and any grid row beyond the table, such as a placeholder
         ' row.
         If e.RowIndex >= 0 Then
-            If e.RowIndex <= sudho.Rows.Count - 1 Then
-                Select Case sudho.DefaultView(e.RowIndex).Item("Type").ToString
+            If e.RowIndex <= taxSummaryTable.Rows.Count - 1 Then
+                Select Case taxSummaryTable.DefaultView(e.RowIndex).Item("Type").ToString
                     Case "SUBTOTAL"
                         SecondaryGrid.Rows(e.RowIndex).Cells(0).Style.Font = New System.Drawing.Font("Segoe UI", 9, System.Drawing.FontStyle.Bold)
                         SecondaryGrid.Rows(e.RowIndex).Cells(1).Style.Font = New System.Drawing.Font("Segoe UI", 9, System.Drawing.FontStyle.Bold)

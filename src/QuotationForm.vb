@@ -127,7 +127,7 @@ Partial Public Class QuotationForm
     ''' <summary>
     ''' This table also starts with no columns and no rows.
     ''' </summary>
-    Dim sudho As New DataTable
+    Dim taxSummaryTable As New DataTable
     ''' <summary>
     ''' Nothing on a Decimal is 0D, so each of these price, tax and margin holders starts at zero
     ''' rather than at an empty value. A sum taken before any item is priced yields 0, not an error.
