@@ -219,7 +219,7 @@ Partial Public Class ProformaInvoiceForm
                                         ' other category keeps the default rate. Because the rate
                                         ' is chosen from the minimum price alone, it can differ
                                         ' from the rate chosen for the sale price.
-                                        Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
+                                        Dim igstRate As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                         If ProductTypeName = "Product" Then
                                             If ProductCategory1 = "Apparel" Then
                                                 If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
@@ -227,7 +227,7 @@ Partial Public Class ProformaInvoiceForm
                                                     ' limit still gets the reduced rate. Val reads only
                                                     ' the leading number of the limit text.
                                                     If Convert.ToDouble(CDec(Rea("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-                                                        fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
+                                                        igstRate = My.Forms.DashboardForm.ApparelTaxRate
                                                     Else
                                                         GoTo PdLine
                                                     End If
@@ -240,7 +240,7 @@ Partial Public Class ProformaInvoiceForm
                                                 ' same as the apparel GoTo.
                                                 If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                                                     If Convert.ToDouble(CDec(Rea("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-                                                        fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
+                                                        igstRate = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 Else
                                                     GoTo PdLine
@@ -251,8 +251,8 @@ Partial Public Class ProformaInvoiceForm
 ' rounded to two places by Format before FormatAmount. For example, 1050 at rate 5 gives 1050 /
 ' 1.05 = 1000.00.
 PdLine:
-                                        If fourDoubleted <> "" Then
-                                            MinPriceDivisor = CDec(fourDoubleted) / 100
+                                        If igstRate <> "" Then
+                                            MinPriceDivisor = CDec(igstRate) / 100
                                             MinPriceDivisor = MinPriceDivisor + 1
                                             MinPriceDivisor = CDec(Rea("MinSalePrice")) / MinPriceDivisor
                                             BarcodeMinSalePrice = AppUtilities.FormatAmount(Format(MinPriceDivisor, "0.00"))
@@ -280,7 +280,7 @@ PdLine:
                                                 ' this branch.
                                                 ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             Else
-                                                Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
+                                                Dim igstRate As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                                 If ProductTypeName.ToString = "Product" Then
                                                     If ProductCategory1 = "Apparel" Then
                                                         If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
@@ -289,7 +289,7 @@ PdLine:
                                                             ' limit of 1000, a SalePrice of exactly 1000 takes
                                                             ' the reduced rate.
                                                             If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-                                                                fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
+                                                                igstRate = My.Forms.DashboardForm.ApparelTaxRate
                                                             Else
                                                                 GoTo PdLine_1
                                                             End If
@@ -299,7 +299,7 @@ PdLine:
                                                     ElseIf ProductCategory1 = "Footwear" Then
                                                         If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                                                             If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-                                                                fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
+                                                                igstRate = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         Else
                                                             GoTo PdLine_1
@@ -309,10 +309,10 @@ PdLine:
 ' This is the shared end of the rate choice. Every GoTo above lands here with the default rate
 ' unchanged.
 PdLine_1:
-                                                ItemTaxRate = fourDoubleted
+                                                ItemTaxRate = igstRate
                                                 Dim PriceDivisor As Decimal
-                                                If fourDoubleted <> "" Then
-                                                    PriceDivisor = CDec(fourDoubleted) / 100
+                                                If igstRate <> "" Then
+                                                    PriceDivisor = CDec(igstRate) / 100
                                                     PriceDivisor = PriceDivisor + 1
                                                     ' For example, a SalePrice of 1120 at rate 12 gives
                                                     ' 1120 / 1.12 = 1000.00.
@@ -333,12 +333,12 @@ PdLine_1:
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice2"))
                                                 ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             Else
-                                                Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
+                                                Dim igstRate As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                                 If ProductTypeName.ToString = "Product" Then
                                                     If ProductCategory1 = "Apparel" Then
                                                         If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                             If Convert.ToDouble(CDec(Rea("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-                                                                fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
+                                                                igstRate = My.Forms.DashboardForm.ApparelTaxRate
                                                             Else
                                                                 GoTo PdLine_2
                                                             End If
@@ -348,7 +348,7 @@ PdLine_1:
                                                     ElseIf ProductCategory1 = "Footwear" Then
                                                         If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                                                             If Convert.ToDouble(CDec(Rea("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-                                                                fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
+                                                                igstRate = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         Else
                                                             GoTo PdLine_2
@@ -356,10 +356,10 @@ PdLine_1:
                                                     End If
                                                 End If
 PdLine_2:
-                                                ItemTaxRate = fourDoubleted
+                                                ItemTaxRate = igstRate
                                                 Dim PriceDivisor As Decimal
-                                                If fourDoubleted <> "" Then
-                                                    PriceDivisor = CDec(fourDoubleted) / 100
+                                                If igstRate <> "" Then
+                                                    PriceDivisor = CDec(igstRate) / 100
                                                     PriceDivisor = PriceDivisor + 1
                                                     PriceDivisor = CDec(Rea("SalePrice2")) / PriceDivisor
                                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Format(PriceDivisor, "0.00"))
@@ -385,12 +385,12 @@ PdLine_2:
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice3"))
                                                 ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             Else
-                                                Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
+                                                Dim igstRate As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                                 If ProductTypeName.ToString = "Product" Then
                                                     If ProductCategory1 = "Apparel" Then
                                                         If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                             If Convert.ToDouble(CDec(Rea("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-                                                                fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
+                                                                igstRate = My.Forms.DashboardForm.ApparelTaxRate
                                                             Else
                                                                 GoTo PdLine_3
                                                             End If
@@ -400,7 +400,7 @@ PdLine_2:
                                                     ElseIf ProductCategory1 = "Footwear" Then
                                                         If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                                                             If Convert.ToDouble(CDec(Rea("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-                                                                fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
+                                                                igstRate = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         Else
                                                             GoTo PdLine_3
@@ -408,10 +408,10 @@ PdLine_2:
                                                     End If
                                                 End If
 PdLine_3:
-                                                ItemTaxRate = fourDoubleted
+                                                ItemTaxRate = igstRate
                                                 Dim PriceDivisor As Decimal
-                                                If fourDoubleted <> "" Then
-                                                    PriceDivisor = CDec(fourDoubleted) / 100
+                                                If igstRate <> "" Then
+                                                    PriceDivisor = CDec(igstRate) / 100
                                                     PriceDivisor = PriceDivisor + 1
                                                     PriceDivisor = CDec(Rea("SalePrice3")) / PriceDivisor
                                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Format(PriceDivisor, "0.00"))
@@ -437,12 +437,12 @@ PdLine_3:
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice"))
                                                 ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             Else
-                                                Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
+                                                Dim igstRate As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                                 If ProductTypeName.ToString = "Product" Then
                                                     If ProductCategory1 = "Apparel" Then
                                                         If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                             If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-                                                                fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
+                                                                igstRate = My.Forms.DashboardForm.ApparelTaxRate
                                                             Else
                                                                 GoTo PdLine_4
                                                             End If
@@ -452,7 +452,7 @@ PdLine_3:
                                                     ElseIf ProductCategory1 = "Footwear" Then
                                                         If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                                                             If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-                                                                fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
+                                                                igstRate = My.Forms.DashboardForm.FootwearTaxRate
                                                             End If
                                                         Else
                                                             GoTo PdLine_4
@@ -460,10 +460,10 @@ PdLine_3:
                                                     End If
                                                 End If
 PdLine_4:
-                                                ItemTaxRate = fourDoubleted
+                                                ItemTaxRate = igstRate
                                                 Dim PriceDivisor As Decimal
-                                                If fourDoubleted <> "" Then
-                                                    PriceDivisor = CDec(fourDoubleted) / 100
+                                                If igstRate <> "" Then
+                                                    PriceDivisor = CDec(igstRate) / 100
                                                     PriceDivisor = PriceDivisor + 1
                                                     PriceDivisor = CDec(Rea("SalePrice")) / PriceDivisor
                                                     SalePriceTextBox.Text = AppUtilities.FormatAmount(Format(PriceDivisor, "0.00"))
@@ -485,12 +485,12 @@ PdLine_4:
                                     If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                         BarcodeMinSalePrice = AppUtilities.FormatAmount(BarcodeMinSalePrice)
                                     Else
-                                        Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
+                                        Dim igstRate As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                         If ProductTypeName = "Product" Then
                                             If ProductCategory1 = "Apparel" Then
                                                 If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                     If Convert.ToDouble(CDec(BarcodeMinSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-                                                        fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
+                                                        igstRate = My.Forms.DashboardForm.ApparelTaxRate
                                                     Else
                                                         GoTo PdLine_5
                                                     End If
@@ -500,7 +500,7 @@ PdLine_4:
                                             ElseIf ProductCategory1 = "Footwear" Then
                                                 If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                                                     If Convert.ToDouble(CDec(BarcodeMinSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-                                                        fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
+                                                        igstRate = My.Forms.DashboardForm.FootwearTaxRate
                                                     End If
                                                 Else
                                                     GoTo PdLine_5
@@ -508,9 +508,9 @@ PdLine_4:
                                             End If
                                         End If
 PdLine_5:
-                                        If fourDoubleted <> "" Then
+                                        If igstRate <> "" Then
                                             Dim PriceDivisor As Decimal
-                                            PriceDivisor = CDec(fourDoubleted) / 100
+                                            PriceDivisor = CDec(igstRate) / 100
                                             PriceDivisor = PriceDivisor + 1
                                             PriceDivisor = CDec(BarcodeMinSalePrice) / PriceDivisor
                                             BarcodeMinSalePrice = AppUtilities.FormatAmount(Format(PriceDivisor, "0.00"))
@@ -529,7 +529,7 @@ PdLine_5:
                                     BarcodeSalePrice = AppUtilities.FormatAmount(BarcodeSalePrice)
                                     ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                 Else
-                                    Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
+                                    Dim igstRate As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                     If ProductTypeName.ToString = "Product" Then
                                         If ProductCategory1 = "Apparel" Then
                                             If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
@@ -537,7 +537,7 @@ PdLine_5:
                                                 ' tax-inclusive sale price, not the ProductMaster
                                                 ' price.
                                                 If Convert.ToDouble(CDec(BarcodeSalePrice)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-                                                    fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
+                                                    igstRate = My.Forms.DashboardForm.ApparelTaxRate
                                                 Else
                                                     GoTo PdLine_6
                                                 End If
@@ -547,7 +547,7 @@ PdLine_5:
                                         ElseIf ProductCategory1 = "Footwear" Then
                                             If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                                                 If Convert.ToDouble(CDec(BarcodeSalePrice)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-                                                    fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
+                                                    igstRate = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             Else
                                                 GoTo PdLine_6
@@ -555,10 +555,10 @@ PdLine_5:
                                         End If
                                     End If
 PdLine_6:
-                                    ItemTaxRate = fourDoubleted
-                                    If fourDoubleted <> "" Then
+                                    ItemTaxRate = igstRate
+                                    If igstRate <> "" Then
                                         Dim PriceDivisor As Decimal
-                                        PriceDivisor = CDec(fourDoubleted) / 100
+                                        PriceDivisor = CDec(igstRate) / 100
                                         PriceDivisor = PriceDivisor + 1
                                         PriceDivisor = CDec(BarcodeSalePrice) / PriceDivisor
                                         BarcodeSalePrice = AppUtilities.FormatAmount(Format(PriceDivisor, "0.00"))
@@ -713,12 +713,12 @@ PdLine_6:
                                 If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
                                     BarcodeMinSalePrice = AppUtilities.FormatAmount(Rea("MinSalePrice"))
                                 Else
-                                    Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
+                                    Dim igstRate As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                     If ProductTypeName = "Product" Then
                                         If ProductCategory1 = "Apparel" Then
                                             If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                 If Convert.ToDouble(CDec(Rea("MinSalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-                                                    fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
+                                                    igstRate = My.Forms.DashboardForm.ApparelTaxRate
                                                 Else
                                                     GoTo PdLine_7
                                                 End If
@@ -728,7 +728,7 @@ PdLine_6:
                                         ElseIf ProductCategory1 = "Footwear" Then
                                             If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                                                 If Convert.ToDouble(CDec(Rea("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-                                                    fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
+                                                    igstRate = My.Forms.DashboardForm.FootwearTaxRate
                                                 End If
                                             Else
                                                 GoTo PdLine_7
@@ -736,8 +736,8 @@ PdLine_6:
                                         End If
                                     End If
 PdLine_7:
-                                    If fourDoubleted <> "" Then
-                                        MinPriceDivisor = CDec(fourDoubleted) / 100
+                                    If igstRate <> "" Then
+                                        MinPriceDivisor = CDec(igstRate) / 100
                                         MinPriceDivisor = MinPriceDivisor + 1
                                         MinPriceDivisor = CDec(Rea("MinSalePrice")) / MinPriceDivisor
                                         BarcodeMinSalePrice = AppUtilities.FormatAmount(Format(MinPriceDivisor, "0.00"))
@@ -757,12 +757,12 @@ PdLine_7:
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice"))
                                             ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                         Else
-                                            Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
+                                            Dim igstRate As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             If ProductTypeName.ToString = "Product" Then
                                                 If ProductCategory1 = "Apparel" Then
                                                     If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                         If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-                                                            fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
+                                                            igstRate = My.Forms.DashboardForm.ApparelTaxRate
                                                         Else
                                                             GoTo PdLine_8
                                                         End If
@@ -772,7 +772,7 @@ PdLine_7:
                                                 ElseIf ProductCategory1 = "Footwear" Then
                                                     If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                                                         If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-                                                            fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
+                                                            igstRate = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     Else
                                                         GoTo PdLine_8
@@ -780,10 +780,10 @@ PdLine_7:
                                                 End If
                                             End If
 PdLine_8:
-                                            ItemTaxRate = fourDoubleted
+                                            ItemTaxRate = igstRate
                                             Dim PriceDivisor As Decimal
-                                            If fourDoubleted <> "" Then
-                                                PriceDivisor = CDec(fourDoubleted) / 100
+                                            If igstRate <> "" Then
+                                                PriceDivisor = CDec(igstRate) / 100
                                                 PriceDivisor = PriceDivisor + 1
                                                 PriceDivisor = CDec(Rea("SalePrice")) / PriceDivisor
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(Format(PriceDivisor, "0.00"))
@@ -802,12 +802,12 @@ PdLine_8:
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice2"))
                                             ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                         Else
-                                            Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
+                                            Dim igstRate As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             If ProductTypeName.ToString = "Product" Then
                                                 If ProductCategory1 = "Apparel" Then
                                                     If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                         If Convert.ToDouble(CDec(Rea("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-                                                            fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
+                                                            igstRate = My.Forms.DashboardForm.ApparelTaxRate
                                                         Else
                                                             GoTo PdLine_9
                                                         End If
@@ -817,7 +817,7 @@ PdLine_8:
                                                 ElseIf ProductCategory1 = "Footwear" Then
                                                     If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                                                         If Convert.ToDouble(CDec(Rea("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-                                                            fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
+                                                            igstRate = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     Else
                                                         GoTo PdLine_9
@@ -825,10 +825,10 @@ PdLine_8:
                                                 End If
                                             End If
 PdLine_9:
-                                            ItemTaxRate = fourDoubleted
+                                            ItemTaxRate = igstRate
                                             Dim PriceDivisor As Decimal
-                                            If fourDoubleted <> "" Then
-                                                PriceDivisor = CDec(fourDoubleted) / 100
+                                            If igstRate <> "" Then
+                                                PriceDivisor = CDec(igstRate) / 100
                                                 PriceDivisor = PriceDivisor + 1
                                                 PriceDivisor = CDec(Rea("SalePrice2")) / PriceDivisor
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(Format(PriceDivisor, "0.00"))
@@ -851,12 +851,12 @@ PdLine_9:
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice3"))
                                             ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                         Else
-                                            Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
+                                            Dim igstRate As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             If ProductTypeName.ToString = "Product" Then
                                                 If ProductCategory1 = "Apparel" Then
                                                     If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                         If Convert.ToDouble(CDec(Rea("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-                                                            fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
+                                                            igstRate = My.Forms.DashboardForm.ApparelTaxRate
                                                         Else
                                                             GoTo PdLine_10
                                                         End If
@@ -866,7 +866,7 @@ PdLine_9:
                                                 ElseIf ProductCategory1 = "Footwear" Then
                                                     If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                                                         If Convert.ToDouble(CDec(Rea("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-                                                            fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
+                                                            igstRate = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     Else
                                                         GoTo PdLine_10
@@ -874,10 +874,10 @@ PdLine_9:
                                                 End If
                                             End If
 PdLine_10:
-                                            ItemTaxRate = fourDoubleted
+                                            ItemTaxRate = igstRate
                                             Dim PriceDivisor As Decimal
-                                            If fourDoubleted <> "" Then
-                                                PriceDivisor = CDec(fourDoubleted) / 100
+                                            If igstRate <> "" Then
+                                                PriceDivisor = CDec(igstRate) / 100
                                                 PriceDivisor = PriceDivisor + 1
                                                 PriceDivisor = CDec(Rea("SalePrice3")) / PriceDivisor
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(Format(PriceDivisor, "0.00"))
@@ -900,12 +900,12 @@ PdLine_10:
                                             SalePriceTextBox.Text = AppUtilities.FormatAmount(Rea("SalePrice"))
                                             ItemTaxRate = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                         Else
-                                            Dim fourDoubleted As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
+                                            Dim igstRate As String = BillingData.GetProductTaxRatesByName(Rea("ProductName").ToString)(2)
                                             If ProductTypeName.ToString = "Product" Then
                                                 If ProductCategory1 = "Apparel" Then
                                                     If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
                                                         If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-                                                            fourDoubleted = My.Forms.DashboardForm.ApparelTaxRate
+                                                            igstRate = My.Forms.DashboardForm.ApparelTaxRate
                                                         Else
                                                             GoTo PdLine_11
                                                         End If
@@ -915,7 +915,7 @@ PdLine_10:
                                                 ElseIf ProductCategory1 = "Footwear" Then
                                                     If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
                                                         If Convert.ToDouble(CDec(Rea("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-                                                            fourDoubleted = My.Forms.DashboardForm.FootwearTaxRate
+                                                            igstRate = My.Forms.DashboardForm.FootwearTaxRate
                                                         End If
                                                     Else
                                                         GoTo PdLine_11
@@ -923,10 +923,10 @@ PdLine_10:
                                                 End If
                                             End If
 PdLine_11:
-                                            ItemTaxRate = fourDoubleted
+                                            ItemTaxRate = igstRate
                                             Dim PriceDivisor As Decimal
-                                            If fourDoubleted <> "" Then
-                                                PriceDivisor = CDec(fourDoubleted) / 100
+                                            If igstRate <> "" Then
+                                                PriceDivisor = CDec(igstRate) / 100
                                                 PriceDivisor = PriceDivisor + 1
                                                 PriceDivisor = CDec(Rea("SalePrice")) / PriceDivisor
                                                 SalePriceTextBox.Text = AppUtilities.FormatAmount(Format(PriceDivisor, "0.00"))
