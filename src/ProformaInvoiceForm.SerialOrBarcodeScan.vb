@@ -64,9 +64,9 @@ Partial Public Class ProformaInvoiceForm
             ' This uses the same filter as the count. With exactly one match it reads that row;
             ' with zero it reads nothing.
             GcQuery = "Select Id, SerialNo, ProductId, SalePrice, MinSalePrice, MRP, SalePrice2, SalePrice3 from StockSerials where SerialNo like @SearchWord and Deleted = 0 and (AccountType = 'PURCHASE' or AccountType = 'STOCK ADJUSTMENT CREDIT') and (Not AccountType = 'STOCK ADJUSTMENT DEBIT' OR Not AccountType = 'PURCHASE RETURN')"
-            Dim processagt As New SqlCeCommand(GcQuery, sqlcon)
-            processagt.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox.Text) & "%")
-            Rea = processagt.ExecuteReader
+            Dim searchCommand As New SqlCeCommand(GcQuery, sqlcon)
+            searchCommand.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox.Text) & "%")
+            Rea = searchCommand.ExecuteReader
 
             If Rea.Read Then
                 If Not Rea("Id") Is DBNull.Value Then
