@@ -1,7 +1,7 @@
 Partial Public Class ProformaInvoiceForm
     Inherits System.Windows.Forms.Form
 
-    Private arbs As Decimal
+    Private _enteredShippingAmount As Decimal
 
     Private Sub ApplyOptionVisibility(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingCheckBox.CheckedChanged
         If ShippingCheckBox.Checked = True Then
@@ -10,7 +10,7 @@ Partial Public Class ProformaInvoiceForm
                 Case 0
                     ShippingCurrencyLabel.Visible = True
                     ShippingAmountTextBox.Visible = True
-                    ' This also resets arbs to 0 through CaptureAmount.
+                    ' This also resets _enteredShippingAmount to 0 through CaptureAmount.
                     ShippingAmountTextBox.Text = ""
                     ShippingTaxComboBox.Text = ""
                     ShippingTaxComboBox.Visible = False
@@ -43,8 +43,8 @@ Partial Public Class ProformaInvoiceForm
             ShippingAmountLabel.Visible = False
             ShippingAmountTextBox.Visible = False
             ShippingCurrencyLabel.Visible = False
-            ' Clearing fires CaptureAmount, which resets arbs to 0 but skips recalculating while
-            ' unchecked, so the recalculation below runs with 0.
+            ' Clearing fires CaptureAmount, which resets _enteredShippingAmount to 0 but skips
+            ' recalculating while unchecked, so the recalculation below runs with 0.
             ShippingAmountTextBox.Text = ""
             ShippingTaxComboBox.Text = ""
             ShippingErrorIcon.Visible = False
@@ -58,7 +58,7 @@ Partial Public Class ProformaInvoiceForm
     Private Sub CaptureAmount(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingAmountTextBox.TextChanged
         ' Val reads only the leading number, with a period as decimal separator, and gives 0 for
         ' empty or non-numeric text: "12.5kg" stores 12.5, "" stores 0.
-        arbs = CDec(Val(ShippingAmountTextBox.Text))
+        _enteredShippingAmount = CDec(Val(ShippingAmountTextBox.Text))
         If ShippingCheckBox.Checked = True Then
             ApplyGstColumns()
         End If
