@@ -209,18 +209,18 @@ Partial Public Class InvoiceForm
 													' is.
 													NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 												Else
-													Dim kjnmj As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
+													Dim igstRate As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 													If qromc = "Product" Then
 														If grpnn = "Apparel" Then
 															If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-																	kjnmj = My.Forms.DashboardForm.ApparelTaxRate
+																	igstRate = My.Forms.DashboardForm.ApparelTaxRate
 																End If
 															End If
 														ElseIf grpnn = "Footwear" Then
 															If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-																	kjnmj = My.Forms.DashboardForm.FootwearTaxRate
+																	igstRate = My.Forms.DashboardForm.FootwearTaxRate
 																End If
 															End If
 														End If
@@ -228,9 +228,9 @@ Partial Public Class InvoiceForm
 													' The rate shown in the tax box is the one actually
 													' used, including the lower apparel or footwear
 													' rate.
-													NewRate = kjnmj
-													If kjnmj <> "" Then
-														Dim ad As Decimal = CDec(kjnmj) / 100
+													NewRate = igstRate
+													If igstRate <> "" Then
+														Dim ad As Decimal = CDec(igstRate) / 100
 														ad += 1
 														ad = CDec(dr("SalePrice")) / ad
 														SalePriceTextBox.Text = AppUtilities.FormatAmount(Format(ad, "0.00"))
@@ -249,25 +249,25 @@ Partial Public Class InvoiceForm
 													SalePriceTextBox.Text = AppUtilities.FormatAmount(dr("SalePrice2"))
 													NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 												Else
-													Dim kjnmj As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
+													Dim igstRate As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 													If qromc = "Product" Then
 														If grpnn = "Apparel" Then
 															If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-																	kjnmj = My.Forms.DashboardForm.ApparelTaxRate
+																	igstRate = My.Forms.DashboardForm.ApparelTaxRate
 																End If
 															End If
 														ElseIf grpnn = "Footwear" Then
 															If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-																	kjnmj = My.Forms.DashboardForm.FootwearTaxRate
+																	igstRate = My.Forms.DashboardForm.FootwearTaxRate
 																End If
 															End If
 														End If
 													End If
-													NewRate = kjnmj
-													If kjnmj <> "" Then
-														Dim ad As Decimal = CDec(kjnmj) / 100
+													NewRate = igstRate
+													If igstRate <> "" Then
+														Dim ad As Decimal = CDec(igstRate) / 100
 														ad += 1
 														ad = CDec(dr("SalePrice2")) / ad
 														SalePriceTextBox.Text = AppUtilities.FormatAmount(Format(ad, "0.00"))
@@ -293,25 +293,25 @@ Partial Public Class InvoiceForm
 													SalePriceTextBox.Text = AppUtilities.FormatAmount(dr("SalePrice3"))
 													NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 												Else
-													Dim kjnmj As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
+													Dim igstRate As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 													If qromc = "Product" Then
 														If grpnn = "Apparel" Then
 															If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-																	kjnmj = My.Forms.DashboardForm.ApparelTaxRate
+																	igstRate = My.Forms.DashboardForm.ApparelTaxRate
 																End If
 															End If
 														ElseIf grpnn = "Footwear" Then
 															If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-																	kjnmj = My.Forms.DashboardForm.FootwearTaxRate
+																	igstRate = My.Forms.DashboardForm.FootwearTaxRate
 																End If
 															End If
 														End If
 													End If
-													NewRate = kjnmj
-													If kjnmj <> "" Then
-														Dim ad As Decimal = CDec(kjnmj) / 100
+													NewRate = igstRate
+													If igstRate <> "" Then
+														Dim ad As Decimal = CDec(igstRate) / 100
 														ad += 1
 														ad = CDec(dr("SalePrice3")) / ad
 														SalePriceTextBox.Text = AppUtilities.FormatAmount(Format(ad, "0.00"))
@@ -334,25 +334,25 @@ Partial Public Class InvoiceForm
 													SalePriceTextBox.Text = AppUtilities.FormatAmount(dr("SalePrice"))
 													NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 												Else
-													Dim kjnmj As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
+													Dim igstRate As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 													If qromc = "Product" Then
 														If grpnn = "Apparel" Then
 															If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-																	kjnmj = My.Forms.DashboardForm.ApparelTaxRate
+																	igstRate = My.Forms.DashboardForm.ApparelTaxRate
 																End If
 															End If
 														ElseIf grpnn = "Footwear" Then
 															If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-																	kjnmj = My.Forms.DashboardForm.FootwearTaxRate
+																	igstRate = My.Forms.DashboardForm.FootwearTaxRate
 																End If
 															End If
 														End If
 													End If
-													NewRate = kjnmj
-													If kjnmj <> "" Then
-														Dim ad As Decimal = CDec(kjnmj) / 100
+													NewRate = igstRate
+													If igstRate <> "" Then
+														Dim ad As Decimal = CDec(igstRate) / 100
 														ad += 1
 														ad = CDec(dr("SalePrice")) / ad
 														SalePriceTextBox.Text = AppUtilities.FormatAmount(Format(ad, "0.00"))
@@ -373,7 +373,7 @@ Partial Public Class InvoiceForm
 										If My.Forms.DashboardForm.SalePriceExcludesTax = True Then
 											disc = AppUtilities.FormatAmount(disc)
 										Else
-											Dim kjnmjo As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
+											Dim igstRate As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 											If qromc = "Product" Then
 												If grpnn = "Apparel" Then
 													If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
@@ -381,19 +381,19 @@ Partial Public Class InvoiceForm
 														' the minimum price can fall under the lower rate
 														' even when the sale price does not.
 														If Convert.ToDouble(CDec(disc)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-															kjnmjo = My.Forms.DashboardForm.ApparelTaxRate
+															igstRate = My.Forms.DashboardForm.ApparelTaxRate
 														End If
 													End If
 												ElseIf grpnn = "Footwear" Then
 													If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 														If Convert.ToDouble(CDec(disc)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-															kjnmjo = My.Forms.DashboardForm.FootwearTaxRate
+															igstRate = My.Forms.DashboardForm.FootwearTaxRate
 														End If
 													End If
 												End If
 											End If
-											If kjnmjo <> "" Then
-												Dim ad As Decimal = CDec(kjnmjo) / 100
+											If igstRate <> "" Then
+												Dim ad As Decimal = CDec(igstRate) / 100
 												ad += 1
 												ad = CDec(disc) / ad
 												disc = AppUtilities.FormatAmount(Format(ad, "0.00"))
@@ -410,25 +410,25 @@ Partial Public Class InvoiceForm
 										SalePriceTextBox.Text = AppUtilities.FormatAmount(tax)
 										NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 									Else
-										Dim kjnmj As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
+										Dim igstRate As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 										If qromc = "Product" Then
 											If grpnn = "Apparel" Then
 												If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 													If Convert.ToDouble(CDec(tax)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
-														kjnmj = My.Forms.DashboardForm.ApparelTaxRate
+														igstRate = My.Forms.DashboardForm.ApparelTaxRate
 													End If
 												End If
 											ElseIf grpnn = "Footwear" Then
 												If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 													If Convert.ToDouble(CDec(tax)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
-														kjnmj = My.Forms.DashboardForm.FootwearTaxRate
+														igstRate = My.Forms.DashboardForm.FootwearTaxRate
 													End If
 												End If
 											End If
 										End If
-										NewRate = kjnmj
-										If kjnmj <> "" Then
-											Dim ad As Decimal = CDec(kjnmj) / 100
+										NewRate = igstRate
+										If igstRate <> "" Then
+											Dim ad As Decimal = CDec(igstRate) / 100
 											ad += 1
 											ad = CDec(tax) / ad
 											SalePriceTextBox.Text = AppUtilities.FormatAmount(Format(ad, "0.00"))
