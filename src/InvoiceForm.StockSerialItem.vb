@@ -131,11 +131,11 @@ Partial Public Class InvoiceForm
 							End If
 							AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
 
-							Dim grpnn As String = BillingData.GetProductType(prods)
+							Dim productCategory As String = BillingData.GetProductType(prods)
 							' This looks up the type by the name just written into ItemTextBox, so
 							' it has to run after that assignment. When ProductName is null, it
 							' uses whatever text ClearForm left.
-							Dim qromc As String = BillingData.GetProductTypeByName(ItemTextBox.Text)
+							Dim itemType As String = BillingData.GetProductTypeByName(ItemTextBox.Text)
 
 							' An empty tax means neither the serial nor the fallback gave a price,
 							' so both prices come from ProductMaster. Otherwise the Else branch
@@ -160,8 +160,8 @@ Partial Public Class InvoiceForm
 											' may replace it.
 											Dim diserel As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 
-											If qromc = "Product" Then
-												If grpnn = "Apparel" Then
+											If itemType = "Product" Then
+												If productCategory = "Apparel" Then
 													If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 														' The threshold is compared with the tax-inclusive
 														' price, so a price at or below it uses the lower
@@ -172,7 +172,7 @@ Partial Public Class InvoiceForm
 															diserel = My.Forms.DashboardForm.ApparelTaxRate
 														End If
 													End If
-												ElseIf grpnn = "Footwear" Then
+												ElseIf productCategory = "Footwear" Then
 													If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 														If Convert.ToDouble(CDec(dr("MinSalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
 															diserel = My.Forms.DashboardForm.FootwearTaxRate
@@ -210,14 +210,14 @@ Partial Public Class InvoiceForm
 													NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 												Else
 													Dim igstRate As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
-													If qromc = "Product" Then
-														If grpnn = "Apparel" Then
+													If itemType = "Product" Then
+														If productCategory = "Apparel" Then
 															If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
 																	igstRate = My.Forms.DashboardForm.ApparelTaxRate
 																End If
 															End If
-														ElseIf grpnn = "Footwear" Then
+														ElseIf productCategory = "Footwear" Then
 															If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
 																	igstRate = My.Forms.DashboardForm.FootwearTaxRate
@@ -250,14 +250,14 @@ Partial Public Class InvoiceForm
 													NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 												Else
 													Dim igstRate As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
-													If qromc = "Product" Then
-														If grpnn = "Apparel" Then
+													If itemType = "Product" Then
+														If productCategory = "Apparel" Then
 															If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice2"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
 																	igstRate = My.Forms.DashboardForm.ApparelTaxRate
 																End If
 															End If
-														ElseIf grpnn = "Footwear" Then
+														ElseIf productCategory = "Footwear" Then
 															If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice2"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
 																	igstRate = My.Forms.DashboardForm.FootwearTaxRate
@@ -294,14 +294,14 @@ Partial Public Class InvoiceForm
 													NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 												Else
 													Dim igstRate As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
-													If qromc = "Product" Then
-														If grpnn = "Apparel" Then
+													If itemType = "Product" Then
+														If productCategory = "Apparel" Then
 															If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice3"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
 																	igstRate = My.Forms.DashboardForm.ApparelTaxRate
 																End If
 															End If
-														ElseIf grpnn = "Footwear" Then
+														ElseIf productCategory = "Footwear" Then
 															If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice3"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
 																	igstRate = My.Forms.DashboardForm.FootwearTaxRate
@@ -335,14 +335,14 @@ Partial Public Class InvoiceForm
 													NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 												Else
 													Dim igstRate As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
-													If qromc = "Product" Then
-														If grpnn = "Apparel" Then
+													If itemType = "Product" Then
+														If productCategory = "Apparel" Then
 															If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
 																	igstRate = My.Forms.DashboardForm.ApparelTaxRate
 																End If
 															End If
-														ElseIf grpnn = "Footwear" Then
+														ElseIf productCategory = "Footwear" Then
 															If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 																If Convert.ToDouble(CDec(dr("SalePrice"))) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
 																	igstRate = My.Forms.DashboardForm.FootwearTaxRate
@@ -374,8 +374,8 @@ Partial Public Class InvoiceForm
 											disc = AppUtilities.FormatAmount(disc)
 										Else
 											Dim igstRate As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
-											If qromc = "Product" Then
-												If grpnn = "Apparel" Then
+											If itemType = "Product" Then
+												If productCategory = "Apparel" Then
 													If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 														' The threshold is checked against disc itself, so
 														' the minimum price can fall under the lower rate
@@ -384,7 +384,7 @@ Partial Public Class InvoiceForm
 															igstRate = My.Forms.DashboardForm.ApparelTaxRate
 														End If
 													End If
-												ElseIf grpnn = "Footwear" Then
+												ElseIf productCategory = "Footwear" Then
 													If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 														If Convert.ToDouble(CDec(disc)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
 															igstRate = My.Forms.DashboardForm.FootwearTaxRate
@@ -411,14 +411,14 @@ Partial Public Class InvoiceForm
 										NewRate = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
 									Else
 										Dim igstRate As String = BillingData.GetProductTaxRatesByName(dr("ProductName").ToString)(2)
-										If qromc = "Product" Then
-											If grpnn = "Apparel" Then
+										If itemType = "Product" Then
+											If productCategory = "Apparel" Then
 												If My.Forms.DashboardForm.ApparelPriceLimit <> String.Empty Then
 													If Convert.ToDouble(CDec(tax)) <= Val(My.Forms.DashboardForm.ApparelPriceLimit) Then
 														igstRate = My.Forms.DashboardForm.ApparelTaxRate
 													End If
 												End If
-											ElseIf grpnn = "Footwear" Then
+											ElseIf productCategory = "Footwear" Then
 												If My.Forms.DashboardForm.FootwearPriceLimit <> String.Empty Then
 													If Convert.ToDouble(CDec(tax)) <= Val(My.Forms.DashboardForm.FootwearPriceLimit) Then
 														igstRate = My.Forms.DashboardForm.FootwearTaxRate
