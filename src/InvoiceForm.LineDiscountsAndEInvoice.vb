@@ -204,13 +204,13 @@ Partial Public Class InvoiceForm
                     If MrpTextBox.Text <> String.Empty AndAlso Val(Me.MrpTextBox.Text) = CInt(Val(Me.MrpTextBox.Text)) Then
                         Me.MrpTextBox.Text = CInt(Val(Me.MrpTextBox.Text))
                     End If
-                    Dim sfkj As String = dau(3)
+                    Dim conversionFactor As String = dau(3)
                     ' An empty, zero or negative element 3 falls back to 1.
-                    If sfkj = String.Empty OrElse Val(sfkj) <= 0 Then sfkj = "1"
+                    If conversionFactor = String.Empty OrElse Val(conversionFactor) <= 0 Then conversionFactor = "1"
 
                     Dim gst As String = dau(2)
                     _connection.Open()
-                    ShowProductDetails(BillingData.GetProductIdByName(Trim(Me.ItemTextBox.Text)), "PRODUCT MASTER", String.Empty, MrpTextBox.Text, gst, Trim(UomComboBox.Text), Val(sfkj))
+                    ShowProductDetails(BillingData.GetProductIdByName(Trim(Me.ItemTextBox.Text)), "PRODUCT MASTER", String.Empty, MrpTextBox.Text, gst, Trim(UomComboBox.Text), Val(conversionFactor))
 
                     _connection.Close()
 
