@@ -227,8 +227,8 @@ Partial Public Class InvoiceForm
     Private Sub OpenInvoiceClick(sender As Object, e As EventArgs) Handles ReminderButton.Click
         My.Forms.DashboardForm.DocumentType = "INVOICE"
         My.Forms.DashboardForm.DocumentNumber = _documentNumber
-        Dim domu As New ReminderForm
-        domu.ShowDialog()
+        Dim reminderDialog As New ReminderForm
+        reminderDialog.ShowDialog()
     End Sub
 
     Private Sub OpenDetailsClick(sender As Object, e As EventArgs) Handles PaymentHistoryButton.Click
