@@ -87,7 +87,7 @@ Partial Public Class InvoiceForm2
         End If
         _sqlConnection.Open()
         Dim Sql As String
-        Dim SelCmd2 As SqlCeDataReader
+        Dim invoiceReader As SqlCeDataReader
         Dim InvoiceType As String = String.Empty
         Dim InvNo As String = String.Empty
         Dim ClientName As String = String.Empty
@@ -98,123 +98,123 @@ Partial Public Class InvoiceForm2
         With SelCmd3
             .Parameters.AddWithValue("Id", CachedInvId)
         End With
-        SelCmd2 = SelCmd3.ExecuteReader()
+        invoiceReader = SelCmd3.ExecuteReader()
 
-        If SelCmd2.Read Then
+        If invoiceReader.Read Then
             ' Invoices saved by the PRO engine are refused. The reader and connection are closed
             ' here because Exit Sub skips the closes further down.
-            If Not SelCmd2("EngineType") Is DBNull.Value Then
-                If SelCmd2("EngineType").ToString() = "PRO" Then
-                    SelCmd2.Close()
+            If Not invoiceReader("EngineType") Is DBNull.Value Then
+                If invoiceReader("EngineType").ToString() = "PRO" Then
+                    invoiceReader.Close()
                     _sqlConnection.Close()
                     MessageBox.Show("This invoice cannot be edited here as it is created or updated in professional biling engine!! Change billing engine and try again.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Me.Close()
                     Exit Sub
                 End If
             End If
-            If Not SelCmd2("CreatedBy") Is DBNull.Value Then
-                If SelCmd2("CreatedBy").ToString() = "SYSTEM" Then
+            If Not invoiceReader("CreatedBy") Is DBNull.Value Then
+                If invoiceReader("CreatedBy").ToString() = "SYSTEM" Then
                     AutoLabel.Visible = True
                 End If
             End If
-            If Not SelCmd2("SoldBy") Is DBNull.Value Then
-                SoldByComboBox.SelectedValue = SelCmd2("SoldBy").ToString()
+            If Not invoiceReader("SoldBy") Is DBNull.Value Then
+                SoldByComboBox.SelectedValue = invoiceReader("SoldBy").ToString()
             End If
-            If Not SelCmd2("InvoiceType") Is DBNull.Value Then
+            If Not invoiceReader("InvoiceType") Is DBNull.Value Then
                 ' FindStringExact returns -1 for a type not in the list, which leaves the combo
                 ' box with no selection. The type stays locked either way.
-                TypeComboBox.SelectedIndex = TypeComboBox.FindStringExact(SelCmd2("InvoiceType"))
+                TypeComboBox.SelectedIndex = TypeComboBox.FindStringExact(invoiceReader("InvoiceType"))
                 TypeComboBox.Enabled = False
-                InvoiceType = SelCmd2("InvoiceType").ToString()
+                InvoiceType = invoiceReader("InvoiceType").ToString()
             End If
-            If Not SelCmd2("InvoiceNo") Is DBNull.Value Then
-                InvNo = SelCmd2("InvoiceNo").ToString()
+            If Not invoiceReader("InvoiceNo") Is DBNull.Value Then
+                InvNo = invoiceReader("InvoiceNo").ToString()
                 _customerCode = InvNo
                 InvoiceNoTextBox.Text = InvNo
                 InvoiceNoTextBox.Enabled = False
             End If
-            If Not SelCmd2("TranDate") Is DBNull.Value Then
+            If Not invoiceReader("TranDate") Is DBNull.Value Then
 
                 ' The saved date is set first. The picker range then runs from -90 to +365 offsets
                 ' of that same date, so it always contains the value already set.
-                DatePicker.Value = CDate(SelCmd2("TranDate"))
-                DatePicker.MinDate = AppUtilities.AddDaysTo(CDate(SelCmd2("TranDate")), -90)
-                DatePicker.MaxDate = AppUtilities.AddDaysTo(CDate(SelCmd2("TranDate")), 365)
+                DatePicker.Value = CDate(invoiceReader("TranDate"))
+                DatePicker.MinDate = AppUtilities.AddDaysTo(CDate(invoiceReader("TranDate")), -90)
+                DatePicker.MaxDate = AppUtilities.AddDaysTo(CDate(invoiceReader("TranDate")), 365)
             End If
-            If Not SelCmd2("DueDate") Is DBNull.Value Then
-                DueDatePicker.Value = CDate(SelCmd2("DueDate"))
+            If Not invoiceReader("DueDate") Is DBNull.Value Then
+                DueDatePicker.Value = CDate(invoiceReader("DueDate"))
             End If
-            If Not SelCmd2("MobileNo") Is DBNull.Value Then
-                MobileTextBox.Text = SelCmd2("MobileNo").ToString()
+            If Not invoiceReader("MobileNo") Is DBNull.Value Then
+                MobileTextBox.Text = invoiceReader("MobileNo").ToString()
             End If
 
-            If Not SelCmd2("AccountId") Is DBNull.Value Then
+            If Not invoiceReader("AccountId") Is DBNull.Value Then
                 ClientRadioButton.Checked = True
-                If Not SelCmd2("ClientName") Is DBNull.Value Then
+                If Not invoiceReader("ClientName") Is DBNull.Value Then
                     ' OnClientChanged is detached while the saved client name is written, so that
                     ' loading does not run the client-change handler. It is attached again right
                     ' after.
                     RemoveHandler ClientComboBox.SelectedIndexChanged, AddressOf OnClientChanged
-                    ClientComboBox.Text = SelCmd2("ClientName").ToString()
+                    ClientComboBox.Text = invoiceReader("ClientName").ToString()
                     AddHandler ClientComboBox.SelectedIndexChanged, AddressOf OnClientChanged
-                    ClientName = SelCmd2("ClientName").ToString()
+                    ClientName = invoiceReader("ClientName").ToString()
                 End If
-                AccountId = SelCmd2("AccountId").ToString()
-                _accountId = SelCmd2("AccountId").ToString()
+                AccountId = invoiceReader("AccountId").ToString()
+                _accountId = invoiceReader("AccountId").ToString()
             Else
                 GuestRadioButton.Checked = True
-                If Not SelCmd2("ClientName") Is DBNull.Value Then
-                    ClientNameTextBox.Text = SelCmd2("ClientName").ToString()
-                    ClientName = SelCmd2("ClientName").ToString()
+                If Not invoiceReader("ClientName") Is DBNull.Value Then
+                    ClientNameTextBox.Text = invoiceReader("ClientName").ToString()
+                    ClientName = invoiceReader("ClientName").ToString()
                 End If
             End If
 
-            If Not SelCmd2("ClientState") Is DBNull.Value Then
-                StateComboBox.Text = SelCmd2("ClientState").ToString()
+            If Not invoiceReader("ClientState") Is DBNull.Value Then
+                StateComboBox.Text = invoiceReader("ClientState").ToString()
             End If
-            If Not SelCmd2("Address") Is DBNull.Value Then
-                AddressTextBox.Text = SelCmd2("Address").ToString()
+            If Not invoiceReader("Address") Is DBNull.Value Then
+                AddressTextBox.Text = invoiceReader("Address").ToString()
             End If
-            If Not SelCmd2("ClientGSTIN") Is DBNull.Value Then
-                ClientGstinTextBox.Text = SelCmd2("ClientGSTIN").ToString()
+            If Not invoiceReader("ClientGSTIN") Is DBNull.Value Then
+                ClientGstinTextBox.Text = invoiceReader("ClientGSTIN").ToString()
             End If
-            If Not SelCmd2("DeliveryTerms") Is DBNull.Value Then
-                DeliveryTermsTextBox.Text = SelCmd2("DeliveryTerms").ToString()
+            If Not invoiceReader("DeliveryTerms") Is DBNull.Value Then
+                DeliveryTermsTextBox.Text = invoiceReader("DeliveryTerms").ToString()
             End If
-            If Not SelCmd2("Remarks") Is DBNull.Value Then
-                RemarksTextBox.Text = SelCmd2("Remarks").ToString()
+            If Not invoiceReader("Remarks") Is DBNull.Value Then
+                RemarksTextBox.Text = invoiceReader("Remarks").ToString()
             End If
-            If Not SelCmd2("ShippingAmt") Is DBNull.Value Then
+            If Not invoiceReader("ShippingAmt") Is DBNull.Value Then
                 ShippingCheckBox.Checked = True
-                ShippingAmountTextBox.Text = SelCmd2("ShippingAmt").ToString()
-                If Not SelCmd2("ShippingTaxRate") Is DBNull.Value Then
-                    ShippingTaxComboBox.Text = SelCmd2("ShippingTaxRate").ToString()
+                ShippingAmountTextBox.Text = invoiceReader("ShippingAmt").ToString()
+                If Not invoiceReader("ShippingTaxRate") Is DBNull.Value Then
+                    ShippingTaxComboBox.Text = invoiceReader("ShippingTaxRate").ToString()
                 End If
             End If
-            If Not SelCmd2("DiscountAmt") Is DBNull.Value Then
+            If Not invoiceReader("DiscountAmt") Is DBNull.Value Then
                 ' OnDiscountTextChanged is detached in the same way, so that the stored discount
                 ' amount is loaded without running the discount handler.
                 RemoveHandler DiscountAllAmountTextBox.TextChanged, AddressOf OnDiscountTextChanged
                 ApplyDiscountCheckBox.Checked = True
-                DiscountAllAmountTextBox.Text = SelCmd2("DiscountAmt").ToString()
+                DiscountAllAmountTextBox.Text = invoiceReader("DiscountAmt").ToString()
                 AddHandler DiscountAllAmountTextBox.TextChanged, AddressOf OnDiscountTextChanged
             End If
-            If Not SelCmd2("TotalAmount") Is DBNull.Value Then
-                _totalAmount = CDec(SelCmd2("TotalAmount"))
+            If Not invoiceReader("TotalAmount") Is DBNull.Value Then
+                _totalAmount = CDec(invoiceReader("TotalAmount"))
             End If
-            If Not SelCmd2("DocReference") Is DBNull.Value Then
+            If Not invoiceReader("DocReference") Is DBNull.Value Then
                 ReferenceCheckBox.Checked = True
-                ReferenceComboBox.SelectedItem = SelCmd2("DocReference").ToString()
-                If Not SelCmd2("DocReferenceNo") Is DBNull.Value Then
-                    ReferenceTextBox.Text = SelCmd2("DocReferenceNo").ToString()
+                ReferenceComboBox.SelectedItem = invoiceReader("DocReference").ToString()
+                If Not invoiceReader("DocReferenceNo") Is DBNull.Value Then
+                    ReferenceTextBox.Text = invoiceReader("DocReferenceNo").ToString()
                 End If
 
             End If
-            If Not SelCmd2("DocTaxMethod") Is DBNull.Value Then
-                _docTaxMethod = CInt(SelCmd2("DocTaxMethod"))
+            If Not invoiceReader("DocTaxMethod") Is DBNull.Value Then
+                _docTaxMethod = CInt(invoiceReader("DocTaxMethod"))
             End If
-            If Not SelCmd2("ShippingCessRate") Is DBNull.Value Then
-                _shippingCessRate = SelCmd2("ShippingCessRate").ToString()
+            If Not invoiceReader("ShippingCessRate") Is DBNull.Value Then
+                _shippingCessRate = invoiceReader("ShippingCessRate").ToString()
             End If
             ' In VB a Nothing string compares equal to "". So this fallback to
             ' Defaults.DefaultDiscount also covers a null ShippingCessRate column, which never
@@ -225,9 +225,9 @@ Partial Public Class InvoiceForm2
 
             ' The status label appears only when ShowStatus is true. A null Status is then treated
             ' as UNPAID.
-            If CBool(SelCmd2("ShowStatus")) = True Then
-                If Not SelCmd2("Status") Is DBNull.Value Then
-                    _invoiceStatus = SelCmd2("Status").ToString()
+            If CBool(invoiceReader("ShowStatus")) = True Then
+                If Not invoiceReader("Status") Is DBNull.Value Then
+                    _invoiceStatus = invoiceReader("Status").ToString()
                 Else
                     _invoiceStatus = "UNPAID"
                 End If
@@ -236,7 +236,7 @@ Partial Public Class InvoiceForm2
             Me.Text = ClientName & " (Invoice No.: " & InvNo & ", Type : " & InvoiceType & ") - Invoice Details"
         End If
 
-        SelCmd2.Close()
+        invoiceReader.Close()
 
         ' Price category is read only for an account client and only when the session uses price
         ' categories. A null category becomes 0.
@@ -247,15 +247,15 @@ Partial Public Class InvoiceForm2
             With SelCmd
                 .Parameters.AddWithValue("ClientId", AccountId)
             End With
-            SelCmd2 = SelCmd.ExecuteReader()
-            If SelCmd2.Read Then
-                If Not SelCmd2("PriceCategory") Is DBNull.Value Then
-                    _priceCategory = Val(SelCmd2("PriceCategory"))
+            invoiceReader = SelCmd.ExecuteReader()
+            If invoiceReader.Read Then
+                If Not invoiceReader("PriceCategory") Is DBNull.Value Then
+                    _priceCategory = Val(invoiceReader("PriceCategory"))
                 Else
                     _priceCategory = 0
                 End If
             End If
-            SelCmd2.Close()
+            invoiceReader.Close()
             ShowPriceLevelLabel()
         End If
 
@@ -276,17 +276,17 @@ Partial Public Class InvoiceForm2
                 With SelCmd_pos
                     .Parameters.AddWithValue("@Id", CachedInvId)
                 End With
-                SelCmd2 = SelCmd_pos.ExecuteReader()
-                If SelCmd2.Read Then
+                invoiceReader = SelCmd_pos.ExecuteReader()
+                If invoiceReader.Read Then
 
-                    If Not SelCmd2("PointsUsed") Is DBNull.Value Then
-                        _creditAdjustment = SelCmd2("PointsUsed").ToString()
+                    If Not invoiceReader("PointsUsed") Is DBNull.Value Then
+                        _creditAdjustment = invoiceReader("PointsUsed").ToString()
                     End If
-                    If Not SelCmd2("PointValue") Is DBNull.Value Then
-                        _paperSize = SelCmd2("PointValue").ToString()
+                    If Not invoiceReader("PointValue") Is DBNull.Value Then
+                        _paperSize = invoiceReader("PointValue").ToString()
                     End If
                 End If
-                SelCmd2.Close()
+                invoiceReader.Close()
                 ShowRedeemablePoints(_accountId)
                 RedeemPointsBox.Text = _creditAdjustment
 
@@ -300,13 +300,13 @@ Partial Public Class InvoiceForm2
         With SelCmd_DebitNotes
             .Parameters.AddWithValue("@Id", CachedInvId)
         End With
-        SelCmd2 = SelCmd_DebitNotes.ExecuteReader()
-        If SelCmd2.Read Then
-            If Not SelCmd2("Expr1") Is DBNull.Value Then
-                _debitNotesTotal = CDec(Val(SelCmd2("Expr1")))
+        invoiceReader = SelCmd_DebitNotes.ExecuteReader()
+        If invoiceReader.Read Then
+            If Not invoiceReader("Expr1") Is DBNull.Value Then
+                _debitNotesTotal = CDec(Val(invoiceReader("Expr1")))
             End If
         End If
-        SelCmd2.Close()
+        invoiceReader.Close()
 
         ' As above, with no credit notes the credit total is left unchanged.
         Sql = "Select Sum(TotalAmount) as Expr1 from CreditNotes where InvoiceId = @Id"
@@ -314,42 +314,42 @@ Partial Public Class InvoiceForm2
         With SelCmd_CreditNotes
             .Parameters.AddWithValue("@Id", CachedInvId)
         End With
-        SelCmd2 = SelCmd_CreditNotes.ExecuteReader()
-        If SelCmd2.Read Then
-            If Not SelCmd2("Expr1") Is DBNull.Value Then
-                _creditNotesTotal = CDec(Val(SelCmd2("Expr1")))
+        invoiceReader = SelCmd_CreditNotes.ExecuteReader()
+        If invoiceReader.Read Then
+            If Not invoiceReader("Expr1") Is DBNull.Value Then
+                _creditNotesTotal = CDec(Val(invoiceReader("Expr1")))
             End If
         End If
-        SelCmd2.Close()
+        invoiceReader.Close()
 
         Sql = "Select * from ProductPurchaseExtras where InvoiceId = @Id"
         Dim SelCmd_pe = New SqlCeCommand(Sql, _sqlConnection)
         With SelCmd_pe
             .Parameters.AddWithValue("@Id", CachedInvId)
         End With
-        SelCmd2 = SelCmd_pe.ExecuteReader()
-        If SelCmd2.Read Then
-            If Not SelCmd2("DeliveryNoteNo") Is DBNull.Value Then
-                ShippingReferenceNo = SelCmd2("DeliveryNoteNo").ToString()
+        invoiceReader = SelCmd_pe.ExecuteReader()
+        If invoiceReader.Read Then
+            If Not invoiceReader("DeliveryNoteNo") Is DBNull.Value Then
+                ShippingReferenceNo = invoiceReader("DeliveryNoteNo").ToString()
             End If
-            If Not SelCmd2("VehicleNo") Is DBNull.Value Then
-                ShippingVehicleNo = SelCmd2("VehicleNo").ToString()
+            If Not invoiceReader("VehicleNo") Is DBNull.Value Then
+                ShippingVehicleNo = invoiceReader("VehicleNo").ToString()
             End If
-            If Not SelCmd2("Shipping") Is DBNull.Value Then
-                ShippingMethod = SelCmd2("Shipping").ToString()
+            If Not invoiceReader("Shipping") Is DBNull.Value Then
+                ShippingMethod = invoiceReader("Shipping").ToString()
             End If
-            If Not SelCmd2("Transporter") Is DBNull.Value Then
-                ShippingTransporter = SelCmd2("Transporter").ToString()
+            If Not invoiceReader("Transporter") Is DBNull.Value Then
+                ShippingTransporter = invoiceReader("Transporter").ToString()
             End If
-            If Not SelCmd2("TransporterGSTIN") Is DBNull.Value Then
-                ShippingTransporterGstin = SelCmd2("TransporterGSTIN").ToString()
+            If Not invoiceReader("TransporterGSTIN") Is DBNull.Value Then
+                ShippingTransporterGstin = invoiceReader("TransporterGSTIN").ToString()
             End If
-            If Not SelCmd2("Misc") Is DBNull.Value Then
-                ShippingMisc = SelCmd2("Misc").ToString()
+            If Not invoiceReader("Misc") Is DBNull.Value Then
+                ShippingMisc = invoiceReader("Misc").ToString()
             End If
 
         End If
-        SelCmd2.Close()
+        invoiceReader.Close()
 
         Sql = "Select * from ShippingRegister where DocType = @DocType and DocId = @Id"
         Dim SelCmd_ShipReg = New SqlCeCommand(Sql, _sqlConnection)
@@ -357,29 +357,29 @@ Partial Public Class InvoiceForm2
             .Parameters.AddWithValue("Id", CachedInvId)
             .Parameters.AddWithValue("DocType", "INVOICE")
         End With
-        SelCmd2 = SelCmd_ShipReg.ExecuteReader()
-        If SelCmd2.Read Then
-            If Not SelCmd2("ClientName") Is DBNull.Value Then
-                ShippingName = SelCmd2("ClientName").ToString()
+        invoiceReader = SelCmd_ShipReg.ExecuteReader()
+        If invoiceReader.Read Then
+            If Not invoiceReader("ClientName") Is DBNull.Value Then
+                ShippingName = invoiceReader("ClientName").ToString()
             End If
-            If Not SelCmd2("Address") Is DBNull.Value Then
-                ShippingAddress = SelCmd2("Address").ToString()
+            If Not invoiceReader("Address") Is DBNull.Value Then
+                ShippingAddress = invoiceReader("Address").ToString()
             End If
-            If Not SelCmd2("City") Is DBNull.Value Then
-                ShippingCity = SelCmd2("City").ToString()
+            If Not invoiceReader("City") Is DBNull.Value Then
+                ShippingCity = invoiceReader("City").ToString()
             End If
-            If Not SelCmd2("State") Is DBNull.Value Then
-                ShippingState = SelCmd2("State").ToString()
+            If Not invoiceReader("State") Is DBNull.Value Then
+                ShippingState = invoiceReader("State").ToString()
             End If
-            If Not SelCmd2("PIN") Is DBNull.Value Then
-                ShippingPinCode = SelCmd2("PIN").ToString()
+            If Not invoiceReader("PIN") Is DBNull.Value Then
+                ShippingPinCode = invoiceReader("PIN").ToString()
             End If
-            If Not SelCmd2("ContactNo") Is DBNull.Value Then
-                ShippingContactNo = SelCmd2("ContactNo").ToString()
+            If Not invoiceReader("ContactNo") Is DBNull.Value Then
+                ShippingContactNo = invoiceReader("ContactNo").ToString()
             End If
 
         End If
-        SelCmd2.Close()
+        invoiceReader.Close()
         ' VB treats a Nothing ShippingName as equal to String.Empty. With no shipping-register row
         ' the link therefore offers to add shipping.
         If Not ShippingName = String.Empty Then
