@@ -505,7 +505,7 @@ Partial Public Class InvoiceForm2
                                     discount = CDec(Convert.ToDouble(lineTotal) * Val(ProductDiscountTextBox.Text) / 100)
                                 End If
                                 lineTotal = lineTotal - discount
-                                TotalPriceTextBox.Text = AppUtilities.FormatAmount(CDec(Decimal.Round(lineTotal, 2)))
+                                TotalPriceTextBox.Text = AppUtilities.FormatAmount(Decimal.Round(lineTotal, 2))
                                 TotalPriceTextBox.Text = AppUtilities.FormatAmount(lineTotal)
                             End If
                             ' Cess is filled only when cess is enabled, the bill is GST, and the
