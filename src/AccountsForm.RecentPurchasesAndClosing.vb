@@ -64,7 +64,7 @@ Partial Public Class AccountsForm
         End If
     End Sub
 
-    Private Sub OpenDashboardClick(sender As Object, e As EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' ReminderForm reads these session values, so they must be set before ShowDialog.
         My.Forms.DashboardForm.DocumentType = "SUPPLIER DASHBOARD"
         My.Forms.DashboardForm.DocumentNumber = _supplierId

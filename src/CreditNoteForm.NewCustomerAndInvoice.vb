@@ -281,7 +281,7 @@ Partial Public Class CreditNoteForm
         ClientTextBox.Text = AppUtilities.ToTitleCase(Trim(ClientTextBox.Text))
     End Sub
 
-    Private Sub OpenCreditNoteDialog(sender As Object, e As EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' The document type and number go into session state before ReminderForm is created.
         My.Forms.DashboardForm.DocumentType = "CREDIT NOTE"
         My.Forms.DashboardForm.DocumentNumber = ItemCode

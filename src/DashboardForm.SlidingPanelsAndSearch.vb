@@ -302,7 +302,7 @@ Partial Public Class DashboardForm
         _lblmask.Visible = False
     End Sub
 
-    Private Sub OpenSettingsDialog(sender As Object, e As EventArgs) Handles AddReminderButton.Click
+    Private Sub AddReminderButton_Click(sender As Object, e As EventArgs) Handles AddReminderButton.Click
         ' Clears the search fields, so the last search's title and keyword are not left set while
         ' the modal dialog is open.
         DocumentType = String.Empty

@@ -294,7 +294,7 @@ Partial Public Class DebitNoteForm
         ClientTextBox.Text = AppUtilities.ToTitleCase(Trim(ClientTextBox.Text))
     End Sub
 
-    Private Sub OpenDebitNoteDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReminderButton.Click
         ' Document type and number are put in the session before ShowDialog, so they are set when
         ' the dialog opens.
         My.Forms.DashboardForm.DocumentType = "DEBIT NOTE" : My.Forms.DashboardForm.DocumentNumber = _clientNameValue

@@ -74,7 +74,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnPrintClick2(sender As Object, e As EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(sender As Object, e As EventArgs) Handles ReminderButton.Click
         My.Forms.DashboardForm.DocumentType = "DELIVERY NOTE"
         My.Forms.DashboardForm.DocumentNumber = _documentNo
         Dim reminder As New ReminderForm()

@@ -768,7 +768,7 @@ Partial Public Class IndirectExpenseForm
         frm.ShowDialog(Me)
     End Sub
 
-    Private Sub OpenRelatedDocuments(sender As Object, e As EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(sender As Object, e As EventArgs) Handles ReminderButton.Click
         My.Forms.DashboardForm.DocumentType = "INDIRECT EXPENSE"
         ' The document number passed on is _currentItemName, so it should be set before this
         ' button is used.

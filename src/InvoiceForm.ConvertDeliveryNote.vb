@@ -224,7 +224,7 @@ Partial Public Class InvoiceForm
         Me.ItemsGridView.ClearSelection()
     End Sub
 
-    Private Sub OpenInvoiceClick(sender As Object, e As EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(sender As Object, e As EventArgs) Handles ReminderButton.Click
         My.Forms.DashboardForm.DocumentType = "INVOICE"
         My.Forms.DashboardForm.DocumentNumber = _documentNumber
         Dim reminderDialog As New ReminderForm

@@ -208,9 +208,9 @@ Partial Public Class InvoiceForm
                     ' An empty, zero or negative element 3 falls back to 1.
                     If conversionFactor = String.Empty OrElse Val(conversionFactor) <= 0 Then conversionFactor = "1"
 
-                    Dim gst As String = dau(2)
+                    Dim minSalePrice As String = dau(2)
                     _connection.Open()
-                    ShowProductDetails(BillingData.GetProductIdByName(Trim(Me.ItemTextBox.Text)), "PRODUCT MASTER", String.Empty, MrpTextBox.Text, gst, Trim(UomComboBox.Text), Val(conversionFactor))
+                    ShowProductDetails(BillingData.GetProductIdByName(Trim(Me.ItemTextBox.Text)), "PRODUCT MASTER", String.Empty, MrpTextBox.Text, minSalePrice, Trim(UomComboBox.Text), Val(conversionFactor))
 
                     _connection.Close()
 

@@ -131,7 +131,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OnOpenProformaClick(sender As Object, e As EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' ReminderForm gets the document kind and id through session state, set just before it
         ' opens.
         My.Forms.DashboardForm.DocumentType = "PROFORMA INVOICE"

@@ -378,7 +378,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OpenSettingsDialog(ByVal sender As Object, ByVal e As EventArgs) Handles CalcButton.Click
+    Private Sub CalcButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CalcButton.Click
         Dim calculatorForm As New GstCalculatorForm
         calculatorForm.ShowDialog(Me)
     End Sub

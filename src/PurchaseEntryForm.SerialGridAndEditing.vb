@@ -371,7 +371,7 @@ Partial Public Class PurchaseEntryForm
 #End Region
 
 #Region "Add New Product"
-    Private Sub OpenPurchaseEntry(sender As Object, e As EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' Session state is set before the modal dialog opens, so it holds this purchase's document
         ' for as long as the dialog runs.
         My.Forms.DashboardForm.DocumentType = "PURCHASE"

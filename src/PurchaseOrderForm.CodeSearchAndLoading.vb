@@ -485,7 +485,7 @@ Partial Public Class PurchaseOrderForm
         End If
     End Sub
 
-    Private Sub OpenPurchaseOrderDialog(sender As Object, e As EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' The reminder dialog receives the document type and number through shared session state,
         ' so both are set before ShowDialog.
         My.Forms.DashboardForm.DocumentType = "PURCHASE ORDER"

@@ -486,7 +486,7 @@ Partial Public Class PurchaseReturnForm
         SerialNoBox.Text = ""
     End Sub
 
-    Private Sub ShowRelatedForm(sender As System.Object, e As System.EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(sender As System.Object, e As System.EventArgs) Handles ReminderButton.Click
         My.Forms.DashboardForm.DocumentType = "PURCHASE RETURN"
         My.Forms.DashboardForm.DocumentNumber = _returnId
         Dim vn As New ReminderForm

@@ -190,7 +190,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub OpenQuotationDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReminderButton.Click
 
         ' The reminder dialog reads the document type and number from session state.
         My.Forms.DashboardForm.DocumentType = "QUOTATION"
@@ -585,7 +585,7 @@ Partial Public Class QuotationForm
 
             ' The session's DocumentType and DocumentNumber carry values into SalePriceForm. Here
             ' DocumentType holds the item name and DocumentNumber holds "Quotation".
-            ' OpenQuotationDialog puts them the other way round, so each dialog must read the
+            ' ReminderButton_Click puts them the other way round, so each dialog must read the
             ' fields the way its caller fills them.
             My.Forms.DashboardForm.DocumentType = Trim(ItemBox.Text)
             My.Forms.DashboardForm.DocumentNumber = "Quotation"

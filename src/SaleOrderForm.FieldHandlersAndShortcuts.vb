@@ -203,7 +203,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub OpenSaleOrderDialog(ByVal sender As Object, ByVal e As EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ReminderButton.Click
 
         ' The reminder dialog takes the document type and number from session state, so these must
         ' be set before it opens.

@@ -721,7 +721,7 @@ aftersequence:
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
 
-    Private Sub OpenSaleReturnTypeDialog(sender As Object, e As EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' Session document type and number are set before the modal dialog opens.
         My.Forms.DashboardForm.DocumentType = "SALE RETURN"
         My.Forms.DashboardForm.DocumentNumber = _moduleName

@@ -31,7 +31,7 @@ Partial Public Class SupplierCreditNoteForm
             End If
         End If
     End Sub
-    Private Sub OpenCreditNoteDialog(sender As Object, e As EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' The session document type and number are set before the dialog opens, so they refer to
         ' this credit note.
         My.Forms.DashboardForm.DocumentType = "SUPP CREDIT NOTE"

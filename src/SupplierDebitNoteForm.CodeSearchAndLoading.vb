@@ -345,7 +345,7 @@ Partial Public Class SupplierDebitNoteForm
         End If
     End Sub
 
-    Private Sub OpenSupplierDebitNoteDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReminderButton.Click
+    Private Sub ReminderButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReminderButton.Click
         ' The reminder form reads the document type and number from DashboardForm, so both are set
         ' before it opens. ShowDialog blocks until it closes.
         DashboardForm.DocumentType = "SUPP DEBIT NOTE"
