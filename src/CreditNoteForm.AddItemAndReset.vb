@@ -17,8 +17,8 @@ Partial Public Class CreditNoteForm
         Dim drP As SqlCeDataReader = cmdP.ExecuteReader
         If (drP.Read() = True) Then
             ' The handler is detached so that filling the unit combo here does not run
-            ' ApplyTaxModeChange. It is reattached at the end of this block.
-            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf ApplyTaxModeChange
+            ' UomComboBox_SelectedIndexChanged. It is reattached at the end of this block.
+            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
             If Defaults.ShowLogo Then
                 UomComboBox.DataSource = Nothing
                 UomComboBox.Items.Clear()
@@ -33,7 +33,7 @@ Partial Public Class CreditNoteForm
                 ' When there is no UI unit, the base unit is shown instead.
                 If uomUI = String.Empty Then uomUI = unit
                 UomComboBox.Text = uomUI
-                IsStockChecked = False
+                IsSalePriceStored = False
                 ' UIQty is in the unit shown in the combo, so it is preferred over the base
                 ' quantity.
                 If (Not drP("UIQty") Is DBNull.Value) Then
@@ -48,9 +48,9 @@ Partial Public Class CreditNoteForm
                     UomComboBox.Text = ""
                 End If
                 QuantityBox.Text = drP("Qty").ToString
-                IsStockChecked = False
+                IsSalePriceStored = False
             End If
-            AddHandler UomComboBox.SelectedIndexChanged, AddressOf ApplyTaxModeChange
+            AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
 
             If (Not drP("SalePrice") Is DBNull.Value) Then
                 SalePriceBox.Text = drP("SalePrice").ToString
@@ -91,10 +91,10 @@ Partial Public Class CreditNoteForm
         Else
             ' No matching line on the loaded invoice, so every item field is cleared.
             ItemTaxComboBox.Text = ""
-            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf ApplyTaxModeChange
+            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
             UomComboBox.Text = ""
-            IsStockChecked = False
-            AddHandler UomComboBox.SelectedIndexChanged, AddressOf ApplyTaxModeChange
+            IsSalePriceStored = False
+            AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
             MrpTextBox.Text = ""
             QuantityBox.Text = ""
             SalePriceBox.Text = ""
@@ -379,11 +379,11 @@ Partial Public Class CreditNoteForm
 
     Private Sub ClearItemInputs()
         ProductNameCombo.SelectedIndex = 0
-        ' Clearing the unit text must not run ApplyTaxModeChange.
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf ApplyTaxModeChange
-        IsStockChecked = False
+        ' Clearing the unit text must not run UomComboBox_SelectedIndexChanged.
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
+        IsSalePriceStored = False
         UomComboBox.Text = ""
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf ApplyTaxModeChange
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         MrpTextBox.Text = ""
         QuantityBox.Text = ""
         SalePriceBox.Text = ""

@@ -178,10 +178,10 @@ Partial Public Class CreditNoteForm
                 ItemName = My.Forms.DashboardForm.CallerForm
                 My.Forms.DashboardForm.CallerForm = String.Empty
             End If
-            ItemCode = My.Forms.DashboardForm.DocumentNumber
+            NoteId = My.Forms.DashboardForm.DocumentNumber
             ' The number is cleared before loading, so the next form opened starts as a new note.
             My.Forms.DashboardForm.DocumentNumber = String.Empty
-            LoadCreditNote(ItemCode)
+            LoadCreditNote(NoteId)
         End If
 
 
@@ -250,12 +250,12 @@ Partial Public Class CreditNoteForm
         UomComboBox.ValueMember = "UnitName"
         UomComboBox.DisplayMember = "UnitName"
         UomComboBox.DataSource = BillingData.LoadLookupTable("unit")
-        ' The handler is detached so clearing the unit does not run ApplyTaxModeChange.
-        ' IsStockChecked is reset together with the unit.
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf ApplyTaxModeChange
+        ' The handler is detached so clearing the unit does not run UomComboBox_SelectedIndexChanged.
+        ' IsSalePriceStored is reset together with the unit.
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         UomComboBox.Text = ""
-        IsStockChecked = False
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf ApplyTaxModeChange
+        IsSalePriceStored = False
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
     End Sub
 
     Private Sub LoadCessRates()
@@ -497,10 +497,10 @@ Partial Public Class CreditNoteForm
 
         ProductNameCombo.Text = ""
 
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf ApplyTaxModeChange
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         UomComboBox.Text = ""
-        IsStockChecked = False
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf ApplyTaxModeChange
+        IsSalePriceStored = False
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         MrpTextBox.Text = ""
         QuantityBox.Text = ""
         SalePriceBox.Text = ""

@@ -128,8 +128,7 @@ Partial Public Class CreditNoteForm
 
             If readr("NoteNo") IsNot DBNull.Value Then
                 noteNo = readr("NoteNo").ToString
-                ' ItemTaxRate holds the note number here, not a rate.
-                ItemTaxRate = noteNo
+                LoadedNoteNumber = noteNo
             End If
 
             If readr("TranDate") IsNot DBNull.Value Then
@@ -189,7 +188,7 @@ Partial Public Class CreditNoteForm
         End If
         readr.Close()
 
-        ' If the invoice row is missing or its TCS is null, ReminderNote is empty.
+        ' If the invoice row is missing or its TCS is null, TcsTaxName is empty.
         If Defaults.ShowTax = True Then
             scriptstring = "Select TCS from SaleInvoices where Id = @Id"
             Dim tcsCommand As SqlCeCommand = New SqlCeCommand(scriptstring, _connection)
@@ -197,12 +196,12 @@ Partial Public Class CreditNoteForm
             readr = tcsCommand.ExecuteReader
             If readr.Read Then
                 If readr("TCS") IsNot DBNull.Value Then
-                    ReminderNote = readr("TCS").ToString
+                    TcsTaxName = readr("TCS").ToString
                 Else
-                    ReminderNote = String.Empty
+                    TcsTaxName = String.Empty
                 End If
             Else
-                ReminderNote = String.Empty
+                TcsTaxName = String.Empty
             End If
             readr.Close()
         End If
@@ -405,12 +404,12 @@ Partial Public Class CreditNoteForm
         End If
     End Sub
 
-    Private Sub MarkRateEdited(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
-        IsMobileRequired = True
+    Private Sub MarkTaxListClosed(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
+        TaxListClosed = True
     End Sub
 
-    Private Sub MarkAmountEdited(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
-        IsClientNameRequired = True
+    Private Sub MarkCessListClosed(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
+        CessListClosed = True
     End Sub
 
     Private Sub FocusNextField(sender As Object, e As EventArgs) Handles Me.Shown
@@ -542,20 +541,20 @@ Partial Public Class CreditNoteForm
     End Function
 
 
-    Private Sub ApplyTaxModeChange(sender As Object, e As EventArgs) Handles UomComboBox.SelectedIndexChanged
+    Private Sub UomComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles UomComboBox.SelectedIndexChanged
         ' This applies only when Defaults.ShowLogo is set. Selecting index 1 stores the current
         ' sale price once. Selecting index 0 later restores it. A second switch to index 1 does
         ' not overwrite the stored value.
         If Defaults.ShowLogo = True Then
             Select Case UomComboBox.SelectedIndex
                 Case 0
-                    If IsStockChecked = True Then
-                        SalePriceBox.Text = ReminderAmount
+                    If IsSalePriceStored = True Then
+                        SalePriceBox.Text = StoredSalePrice
                     End If
                 Case 1
-                    If IsStockChecked = False Then
-                        ReminderAmount = Val(Trim(SalePriceBox.Text))
-                        IsStockChecked = True
+                    If IsSalePriceStored = False Then
+                        StoredSalePrice = Val(Trim(SalePriceBox.Text))
+                        IsSalePriceStored = True
                     End If
             End Select
         End If
@@ -576,22 +575,22 @@ Partial Public Class CreditNoteForm
 
     Private Sub HandleFormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' The search list is updated only when this form is owned by the search form with that
-        ' exact name. If both IsFormLoaded and IsClientMode are False, no message is shown and the
+        ' exact name. If both IsNoteUpdated and IsNoteAdded are False, no message is shown and the
         ' list is not refreshed.
         If Me.Owner IsNot Nothing Then
             If Me.Owner.Name = "frmsearchcreditnotes" Then
-                If IsFormLoaded = True And IsClientMode = True Then
-                    My.Forms.CreditNoteSearchForm.ShowMessage("Credit note '" & ItemCessRate & "' added and updated successfully!!")
+                If IsNoteUpdated = True And IsNoteAdded = True Then
+                    My.Forms.CreditNoteSearchForm.ShowMessage("Credit note '" & SavedNoteNumber & "' added and updated successfully!!")
                     My.Forms.CreditNoteSearchForm.ResetAndSearch()
                 End If
 
-                If IsFormLoaded = False And IsClientMode = True Then
-                    My.Forms.CreditNoteSearchForm.ShowMessage("Credit note '" & ItemCessRate & "' added successfully!!")
+                If IsNoteUpdated = False And IsNoteAdded = True Then
+                    My.Forms.CreditNoteSearchForm.ShowMessage("Credit note '" & SavedNoteNumber & "' added successfully!!")
                     My.Forms.CreditNoteSearchForm.ResetAndSearch()
                 End If
 
-                If IsFormLoaded = True And IsClientMode = False Then
-                    My.Forms.CreditNoteSearchForm.ShowMessage("Credit note '" & ItemCessRate & "' updated successfully!!")
+                If IsNoteUpdated = True And IsNoteAdded = False Then
+                    My.Forms.CreditNoteSearchForm.ShowMessage("Credit note '" & SavedNoteNumber & "' updated successfully!!")
                     My.Forms.CreditNoteSearchForm.ResetAndSearch()
                 End If
             End If
@@ -605,7 +604,7 @@ Partial Public Class CreditNoteForm
 #End Region
 
 
-    Private Sub ShowSecondaryDialog(sender As Object, e As EventArgs) Handles CalcButton.Click
+    Private Sub CalcButton_Click(sender As Object, e As EventArgs) Handles CalcButton.Click
         Dim calculator As New GstCalculatorForm
         ' Modal and owned by this form, so the credit note form cannot be used until the
         ' calculator closes.

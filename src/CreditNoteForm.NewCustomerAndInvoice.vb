@@ -184,11 +184,11 @@ Partial Public Class CreditNoteForm
     ''' DescriptionLabel acts as a placeholder over the description box and is hidden while the box
     ''' has focus.
     ''' </summary>
-    Private Sub HideClientHint(sender As Object, e As EventArgs) Handles ProductDescriptionTextBox.GotFocus
+    Private Sub HideDescriptionHint(sender As Object, e As EventArgs) Handles ProductDescriptionTextBox.GotFocus
         DescriptionLabel.Visible = False
     End Sub
 
-    Private Sub UpdateClientHintVisibility(sender As Object, e As EventArgs) Handles ProductDescriptionTextBox.LostFocus
+    Private Sub UpdateDescriptionHintVisibility(sender As Object, e As EventArgs) Handles ProductDescriptionTextBox.LostFocus
         ' On leaving the box, text that is only spaces counts as empty and brings the placeholder
         ' back.
         If Trim(ProductDescriptionTextBox.Text).Length > 0 Then
@@ -198,12 +198,12 @@ Partial Public Class CreditNoteForm
         End If
     End Sub
 
-    Private Sub HideHintAndFocusClient(sender As Object, e As EventArgs) Handles DescriptionLabel.Click
+    Private Sub HideHintAndFocusDescription(sender As Object, e As EventArgs) Handles DescriptionLabel.Click
         DescriptionLabel.Visible = False
         ProductDescriptionTextBox.Focus()
     End Sub
 
-    Private Sub ToggleClientHint(sender As Object, e As EventArgs) Handles ProductDescriptionTextBox.TextChanged
+    Private Sub ToggleDescriptionHint(sender As Object, e As EventArgs) Handles ProductDescriptionTextBox.TextChanged
         ' Unlike the LostFocus check, this one does not trim, so typed spaces hide the
         ' placeholder.
         If ProductDescriptionTextBox.Text.Length > 0 Then
@@ -213,7 +213,7 @@ Partial Public Class CreditNoteForm
         End If
     End Sub
 
-    Private Sub RestrictAmountKeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityBox.KeyPress
+    Private Sub QuantityBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityBox.KeyPress
         ' With decimal quantities on, the field accepts digits, control keys and one dot, with at
         ' most three decimals. Otherwise only digits and control keys get through.
         If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
@@ -249,7 +249,7 @@ Partial Public Class CreditNoteForm
     ''' <summary>
     ''' Sale price allows one dot and at most two decimals.
     ''' </summary>
-    Private Sub RestrictPercentKeyPress(sender As Object, e As KeyPressEventArgs) Handles SalePriceBox.KeyPress
+    Private Sub SalePriceBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles SalePriceBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
             Exit Sub
@@ -284,7 +284,7 @@ Partial Public Class CreditNoteForm
     Private Sub ReminderButton_Click(sender As Object, e As EventArgs) Handles ReminderButton.Click
         ' The document type and number go into session state before ReminderForm is created.
         My.Forms.DashboardForm.DocumentType = "CREDIT NOTE"
-        My.Forms.DashboardForm.DocumentNumber = ItemCode
+        My.Forms.DashboardForm.DocumentNumber = NoteId
         Dim frmcredit As New ReminderForm
         frmcredit.ShowDialog()
     End Sub
@@ -338,15 +338,15 @@ Partial Public Class CreditNoteForm
                 Case "cmbitemtax"
                     ' When the flag is set, the first Enter only clears it and is left unhandled.
                     ' Only the next Enter adds the item.
-                    If IsMobileRequired Then
-                        IsMobileRequired = False
+                    If TaxListClosed Then
+                        TaxListClosed = False
                     Else
                         AddButton.PerformClick()
                         e.Handled = True
                     End If
                 Case "cmbcess"
-                    If IsClientNameRequired Then
-                        IsClientNameRequired = False
+                    If CessListClosed Then
+                        CessListClosed = False
                     Else
                         AddButton.PerformClick()
                         e.Handled = True
@@ -362,7 +362,7 @@ Partial Public Class CreditNoteForm
     ''' The discount field follows the same one-dot, two-decimals-after-the-caret rule as sale
     ''' price.
     ''' </summary>
-    Private Sub RestrictQuantityKeyPress(sender As Object, e As KeyPressEventArgs) Handles ProductDiscountTextBox.KeyPress
+    Private Sub ProductDiscountTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ProductDiscountTextBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
             Exit Sub
@@ -388,13 +388,13 @@ Partial Public Class CreditNoteForm
         IsCalculated = True
     End Sub
 
-    Private Sub HideBalanceOnLeave(sender As Object, e As EventArgs) Handles MobileTextBox.TextChanged
+    Private Sub HideBalanceOnMobileChanged(sender As Object, e As EventArgs) Handles MobileTextBox.TextChanged
         If IsCalculated Then
             ClientInfoLabel.Visible = False
         End If
     End Sub
 
-    Private Sub HideBalanceOnClick(sender As Object, e As EventArgs) Handles ClientComboBox.TextChanged
+    Private Sub HideBalanceOnClientChanged(sender As Object, e As EventArgs) Handles ClientComboBox.TextChanged
         If IsCalculated Then
             ClientInfoLabel.Visible = False
         End If
@@ -571,8 +571,8 @@ Partial Public Class CreditNoteForm
             Exit Sub
         End If
         gbldr.Close()
-        ' The TCS value is read into ReminderNote only when tax display is on; otherwise
-        ' ReminderNote keeps its previous value.
+        ' The TCS value is read into TcsTaxName only when tax display is on; otherwise
+        ' TcsTaxName keeps its previous value.
         If Defaults.ShowTax Then
             GetProductQuery = "Select TCS from SaleInvoices where Id = @Id"
             Dim cmd1 As New SqlCeCommand(GetProductQuery, _connection)
@@ -580,12 +580,12 @@ Partial Public Class CreditNoteForm
             gbldr = cmd1.ExecuteReader
             If gbldr.Read = True Then
                 If Not gbldr("TCS") Is DBNull.Value Then
-                    ReminderNote = gbldr("TCS").ToString
+                    TcsTaxName = gbldr("TCS").ToString
                 Else
-                    ReminderNote = String.Empty
+                    TcsTaxName = String.Empty
                 End If
             Else
-                ReminderNote = String.Empty
+                TcsTaxName = String.Empty
             End If
             gbldr.Close()
         End If
@@ -629,12 +629,12 @@ Partial Public Class CreditNoteForm
 
     Private Sub ClearFormFields(sender As Object, e As EventArgs) Handles ProductNameCombo.SelectedIndexChanged
         ItemTaxComboBox.Text = ""
-        ' The UOM handler is detached while the box is cleared, so ApplyTaxModeChange does not run
+        ' The UOM handler is detached while the box is cleared, so UomComboBox_SelectedIndexChanged does not run
         ' for the blank value.
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf ApplyTaxModeChange
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         UomComboBox.Text = ""
-        IsStockChecked = False
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf ApplyTaxModeChange
+        IsSalePriceStored = False
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         MrpTextBox.Text = ""
         QuantityBox.Text = ""
         SalePriceBox.Text = ""

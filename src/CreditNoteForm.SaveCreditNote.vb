@@ -18,9 +18,9 @@ Partial Public Class CreditNoteForm
             Exit Sub
         End If
 
-        ' An empty ItemCode means a new note. Otherwise ItemCode holds the Id of the CreditNotes
+        ' An empty NoteId means a new note. Otherwise NoteId holds the Id of the CreditNotes
         ' row being edited, and every new-or-edit branch below uses this same test.
-        If ItemCode = String.Empty Then
+        If NoteId = String.Empty Then
             If Not UserRights.IsAllowed("sale_credit_note", "Add") Then
                 MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
@@ -193,10 +193,10 @@ Partial Public Class CreditNoteForm
         ' is spelled as 1500, while 1500.50 is unequal to its rounded value and keeps the
         ' fraction. Convert.ToInt32 throws OverflowException for totals outside the Int32 range,
         ' before the connection opens.
-        If CessAmount = Convert.ToInt32(CessAmount) Then
-            amtwords = AppUtilities.ConvertAmountToWords(Convert.ToInt32(CessAmount))
+        If NoteTotal = Convert.ToInt32(NoteTotal) Then
+            amtwords = AppUtilities.ConvertAmountToWords(Convert.ToInt32(NoteTotal))
         Else
-            amtwords = AppUtilities.ConvertAmountToWords(CessAmount)
+            amtwords = AppUtilities.ConvertAmountToWords(NoteTotal)
         End If
 
         Dim strsql As String = String.Empty
@@ -208,7 +208,7 @@ Partial Public Class CreditNoteForm
         ' leaves the method.
         trn = _connection.BeginTransaction()
 
-        If ItemCode = String.Empty Then
+        If NoteId = String.Empty Then
 
             '***************** Reset ************
             'Reset Monthly Credit Note Seq
@@ -324,14 +324,14 @@ Partial Public Class CreditNoteForm
             End Using
 
         Else
-            ' An edited note keeps its existing number from ItemTaxRate. The AppSettings counter
+            ' An edited note keeps its existing number from LoadedNoteNumber. The AppSettings counter
             ' is neither read nor advanced on edit.
-            Seqnumber = ItemTaxRate
+            Seqnumber = LoadedNoteNumber
         End If
 
         strsql = String.Empty
 
-        If ItemCode = String.Empty Then
+        If NoteId = String.Empty Then
             strsql &= "INSERT INTO CreditNotes (NoteType, InvoiceNo, InvoiceId, NoteNo, NoteReason, TranDate, ClientName, MobileNo, Address, ClientGSTIN, ClientState, SubTotalAmount, CgstAmt, SgstAmt, IgstAmt, RoundOff, TotalAmount, Remarks, AccountType, AccountId, DocReference, DocReferenceNo, DocTaxMethod, CessAmt, CreatedBy, CreatedOn) "
             strsql &= "VALUES (@NoteType, @InvoiceNo, @InvoiceId, @NoteNo, @NoteReason, @TranDate, @ClientName, @MobileNo, @Address, @ClientGSTIN, @ClientState, @SubTotalAmount, @CgstAmt, @SgstAmt, @IgstAmt, @RoundOff, @TotalAmount, @Remarks, @AccountType, @AccountId, @DocReference, @DocReferenceNo, @DocTaxMethod, @CessAmt, @CreatedBy, @CreatedOn)"
         Else
@@ -348,7 +348,7 @@ Partial Public Class CreditNoteForm
                 .CommandType = CommandType.Text
                 .CommandText = strsql
 
-                .Parameters.AddWithValue("@Id", ItemCode)
+                .Parameters.AddWithValue("@Id", NoteId)
                 .Parameters.AddWithValue("@NoteType", documentnumber)
                 .Parameters.AddWithValue("@InvoiceNo", InvoiceNo)
                 .Parameters.AddWithValue("@InvoiceId", InvoiceId)
@@ -375,7 +375,7 @@ Partial Public Class CreditNoteForm
                     .Parameters.AddWithValue("@AccountId", NewClientId)
                 End If
                 ' GrossAmount is stored as the subtotal, SalePrice, PurchasePrice and LineTotal as
-                ' the CGST, SGST and IGST amounts, DiscountAmount as the round-off, CessAmount as
+                ' the CGST, SGST and IGST amounts, DiscountAmount as the round-off, NoteTotal as
                 ' the note total and TotalTax as the cess. A negative subtotal is stored as NULL,
                 ' but a zero subtotal is kept.
                 If GrossAmount < 0 Then
@@ -407,10 +407,10 @@ Partial Public Class CreditNoteForm
                 Else
                     .Parameters.AddWithValue("@RoundOff", DiscountAmount)
                 End If
-                If CessAmount < 0 Then
+                If NoteTotal < 0 Then
                     .Parameters.AddWithValue("@TotalAmount", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@TotalAmount", CessAmount)
+                    .Parameters.AddWithValue("@TotalAmount", NoteTotal)
                 End If
                 If TotalTax = 0 Then
                     .Parameters.AddWithValue("@CessAmt", DBNull.Value)
@@ -439,8 +439,8 @@ Partial Public Class CreditNoteForm
 
             Try
                 insertcr.ExecuteNonQuery()
-                If ItemCode <> String.Empty Then
-                    newid = ItemCode
+                If NoteId <> String.Empty Then
+                    newid = NoteId
                 Else
                     ' @@IDENTITY returns the last identity created on this connection, so this
                     ' call must stay directly after the CreditNotes insert. Any insert placed
@@ -472,7 +472,7 @@ Partial Public Class CreditNoteForm
 
             ' On edit, the note's earlier points rows are removed first so a re-save does not add
             ' a second entry. TranType 'CREDIT NOTE' must match the value inserted below.
-            If ItemCode <> String.Empty Then
+            If NoteId <> String.Empty Then
                 strsql = String.Empty
                 strsql &= "Delete from PointsEarned where DocTranId = @Id and TranType = 'CREDIT NOTE'"
 
@@ -483,7 +483,7 @@ Partial Public Class CreditNoteForm
                         .CommandType = CommandType.Text
                         .CommandText = strsql
 
-                        .Parameters.AddWithValue("@Id", ItemCode)
+                        .Parameters.AddWithValue("@Id", NoteId)
 
                     End With
 
@@ -512,7 +512,7 @@ Partial Public Class CreditNoteForm
             ' NewClientId is set only for a client, so guests never get points. A client gets them
             ' only when the Id equals UomCode.
             If NewClientId <> String.Empty And NewClientId = UomCode Then
-                Dim pointearned As Decimal = CalculateRewardPoints(CessAmount)
+                Dim pointearned As Decimal = CalculateRewardPoints(NoteTotal)
                 ' Only a negative result is written, so the entry counts against the customer's
                 ' points.
                 If pointearned < 0 Then
@@ -532,7 +532,7 @@ Partial Public Class CreditNoteForm
                             .Parameters.AddWithValue("@TranType", "CREDIT NOTE")
                             .Parameters.AddWithValue("@InvoiceNo", InvoiceNo)
                             .Parameters.AddWithValue("@ClientId", NewClientId)
-                            .Parameters.AddWithValue("@InvoiceAmt", CessAmount)
+                            .Parameters.AddWithValue("@InvoiceAmt", NoteTotal)
                             .Parameters.AddWithValue("@PointsEarned", pointearned)
                             ' ItemNameText gives the days until expiry; "30" gives the note date
                             ' plus 30 days. Zero or non-numeric text stores NULL.
@@ -624,10 +624,10 @@ Partial Public Class CreditNoteForm
                 Else
                     .Parameters.AddWithValue("@SubTotalAmount", GrossAmount)
                 End If
-                If CessAmount <= 0 Then
+                If NoteTotal <= 0 Then
                     .Parameters.AddWithValue("@TotalAmount", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@TotalAmount", CessAmount)
+                    .Parameters.AddWithValue("@TotalAmount", NoteTotal)
                 End If
                 If crdof = String.Empty Then
                     .Parameters.AddWithValue("@DocLine1Text", DBNull.Value)
@@ -719,7 +719,7 @@ Partial Public Class CreditNoteForm
             End Try
         End Using
 
-        If ItemCode <> String.Empty Then
+        If NoteId <> String.Empty Then
             strsql = String.Empty
             ' Edits replace all items. Old rows are deleted and the current ones reinserted, so
             ' rows removed from the form disappear from the note.
@@ -731,7 +731,7 @@ Partial Public Class CreditNoteForm
                 deleteparticulars.CommandType = CommandType.Text
                 deleteparticulars.CommandText = strsql
 
-                deleteparticulars.Parameters.AddWithValue("@Id", ItemCode)
+                deleteparticulars.Parameters.AddWithValue("@Id", NoteId)
 
                 Try
                     deleteparticulars.ExecuteNonQuery()
@@ -979,7 +979,7 @@ Partial Public Class CreditNoteForm
         End Using
 
         'Insert into CreditNoteSubTotals Table
-        If ItemCode <> String.Empty Then
+        If NoteId <> String.Empty Then
             strsql = String.Empty
             ' Subtotals are replaced wholesale on edit, like the items.
             strsql &= "Delete from CreditNoteSubTotals where NoteTranId = @Id"
@@ -990,7 +990,7 @@ Partial Public Class CreditNoteForm
                 deletesubtotals.CommandType = CommandType.Text
                 deletesubtotals.CommandText = strsql
 
-                deletesubtotals.Parameters.AddWithValue("@Id", ItemCode)
+                deletesubtotals.Parameters.AddWithValue("@Id", NoteId)
 
                 Try
                     deletesubtotals.ExecuteNonQuery()
@@ -1090,8 +1090,8 @@ Partial Public Class CreditNoteForm
 
         ' On edit, a client note updates or creates its "Credit Note" entry and a guest note
         ' deletes any old one. On a new note, only a client gets an entry. The credited amount is
-        ' CessAmount, keyed by TranType and newid as text.
-        If ItemCode <> String.Empty Then
+        ' NoteTotal, keyed by TranType and newid as text.
+        If NoteId <> String.Empty Then
 
             '***** Check on Modification in Client/Money Received amount ********
 
@@ -1145,7 +1145,7 @@ Partial Public Class CreditNoteForm
                         .Parameters.AddWithValue("@AccountId", oldclientid)
                         .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                         .Parameters.AddWithValue("@Description", itexp)
-                        .Parameters.AddWithValue("@CrAmt", CessAmount)
+                        .Parameters.AddWithValue("@CrAmt", NoteTotal)
                         .Parameters.AddWithValue("@TranType", "Credit Note")
                         .Parameters.AddWithValue("@TranId", newid.ToString)
                         .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
@@ -1227,7 +1227,7 @@ Partial Public Class CreditNoteForm
                         .Parameters.AddWithValue("@AccountId", oldclientid)
                         .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                         .Parameters.AddWithValue("@Description", itexp)
-                        .Parameters.AddWithValue("@CrAmt", CessAmount)
+                        .Parameters.AddWithValue("@CrAmt", NoteTotal)
                         .Parameters.AddWithValue("@TranType", "Credit Note")
                         .Parameters.AddWithValue("@TranId", newid.ToString)
                         .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
@@ -1262,7 +1262,7 @@ Partial Public Class CreditNoteForm
         ' Commission rows are keyed by newid and the description "Credit Note (No. n)". The number
         ' does not change on edit, so this key stays stable. ClientMobile is passed as the
         ' employee id.
-        If ItemCode <> String.Empty Then
+        If NoteId <> String.Empty Then
 
             'No staff member: remove old commission
             If ClientMobile = String.Empty Then
@@ -1426,7 +1426,7 @@ Partial Public Class CreditNoteForm
                                     .Parameters.AddWithValue("@CommissionEarned", Val(commamt) * -1)
                                 End If
                                 ' Amount is GrossAmount and FinalAmt is the note total.
-                                .Parameters.AddWithValue("@FinalAmt", CessAmount)
+                                .Parameters.AddWithValue("@FinalAmt", NoteTotal)
                                 .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                             End With
@@ -1576,7 +1576,7 @@ Partial Public Class CreditNoteForm
                                 Else
                                     .Parameters.AddWithValue("@CommissionEarned", Val(commamt) * -1)
                                 End If
-                                .Parameters.AddWithValue("@FinalAmt", CessAmount)
+                                .Parameters.AddWithValue("@FinalAmt", NoteTotal)
                                 .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
                                 .Parameters.Add("@CreatedOn", SqlDbType.DateTime).Value = Now
                             End With
@@ -1641,11 +1641,11 @@ Partial Public Class CreditNoteForm
             End With
         End Using
 
-        ' The TCS entry is written only when tax display is on and ReminderNote holds a tax name.
+        ' The TCS entry is written only when tax display is on and TcsTaxName holds a tax name.
         ' That name is stored as TaxName and used to look up the rate.
-        If Defaults.ShowTax And ReminderNote <> String.Empty Then
+        If Defaults.ShowTax And TcsTaxName <> String.Empty Then
 
-            Dim tcsratetrov As Decimal = BillingData.GetTcsRate(ReminderNote)
+            Dim tcsratetrov As Decimal = BillingData.GetTcsRate(TcsTaxName)
 
             strsql = String.Empty
             strsql &= "INSERT INTO TCSRegister (TranDate, CustomerName, DocumentNo, TranType, TotalValue, TotalTaxCollected, TaxName, TCSRate, TranId, CreatedBy, CreatedOn, LinkDocType, LinkDocId) "
@@ -1664,9 +1664,9 @@ Partial Public Class CreditNoteForm
                     .Parameters.AddWithValue("@TranType", "CREDIT NOTE")
                     ' TotalValue excludes the tax collected. A total of 1010 with TotalCess 10
                     ' gives 1000.
-                    .Parameters.AddWithValue("@TotalValue", CessAmount - TotalCess)
+                    .Parameters.AddWithValue("@TotalValue", NoteTotal - TotalCess)
                     .Parameters.AddWithValue("@TotalTaxCollected", TotalCess)
-                    .Parameters.AddWithValue("@TaxName", ReminderNote)
+                    .Parameters.AddWithValue("@TaxName", TcsTaxName)
                     .Parameters.AddWithValue("@TCSRate", tcsratetrov)
                     .Parameters.AddWithValue("@TranId", newid)
                     .Parameters.AddWithValue("@LinkDocType", "INVOICE")
@@ -1704,15 +1704,15 @@ Partial Public Class CreditNoteForm
             _connection.Close()
         End If
 
-        ' Both branches keep the note number in ItemCessRate after the commit, and the log entry
+        ' Both branches keep the note number in SavedNoteNumber after the commit, and the log entry
         ' names it.
-        If ItemCode = String.Empty Then
-            ItemCessRate = Seqnumber
-            IsClientMode = True
+        If NoteId = String.Empty Then
+            SavedNoteNumber = Seqnumber
+            IsNoteAdded = True
             DatabaseLogging.LogEvent(String.Format("Credit Note No.'{0}' saved successfully", Seqnumber), "User", "Credit Note Save")
         Else
-            ItemCessRate = Seqnumber
-            IsFormLoaded = True
+            SavedNoteNumber = Seqnumber
+            IsNoteUpdated = True
             DatabaseLogging.LogEvent(String.Format("Credit Note No.'{0}' updated successfully", Seqnumber), "User", "Credit Note Save")
         End If
 

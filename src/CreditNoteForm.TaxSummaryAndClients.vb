@@ -192,9 +192,9 @@ Partial Public Class CreditNoteForm
 
         If Defaults.ShowTax Then
 
-            If ReminderNote <> String.Empty Then
+            If TcsTaxName <> String.Empty Then
 
-                Dim TCSPer As Decimal = Val(BillingData.GetTcsRate(ReminderNote))
+                Dim TCSPer As Decimal = Val(BillingData.GetTcsRate(TcsTaxName))
 
                 Dim TCSAm As Decimal = 0
 
@@ -208,7 +208,7 @@ Partial Public Class CreditNoteForm
                 End If
                 TotalCess = Format(TCSAm, "N0")
 
-                SummaryTable.Rows.Add("TCS", "", ReminderNote + " (+)", Format(TCSAm, "N0"))
+                SummaryTable.Rows.Add("TCS", "", TcsTaxName + " (+)", Format(TCSAm, "N0"))
 
             End If
 
@@ -229,7 +229,7 @@ Partial Public Class CreditNoteForm
             ' 1234.50 becomes 1234.
             Dim RSubTotInc As Long = Convert.ToInt64(Math.Round(SubTotInc, 0))
             If (RSubTotInc = SubTotInc) Then
-                CessAmount = SubTotInc
+                NoteTotal = SubTotInc
             Else
                 If (RSubTotInc < SubTotInc) Then
                     SummaryTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(SubTotInc - RSubTotInc, "0.00"))
@@ -239,10 +239,10 @@ Partial Public Class CreditNoteForm
                     SummaryTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(RSubTotInc - SubTotInc, "0.00"))
                     DiscountAmount = RSubTotInc - SubTotInc
                 End If
-                CessAmount = RSubTotInc
+                NoteTotal = RSubTotInc
             End If
         Else
-            CessAmount = SubTotInc
+            NoteTotal = SubTotInc
         End If
 
         ' This row is filled by index, so the summary columns must stay in the order type, rate,
@@ -255,7 +255,7 @@ Partial Public Class CreditNoteForm
         Subrow(3) = Format(GrossAmount, "0.00")
         SummaryTable.Rows.InsertAt(Subrow, 0)
 
-        SummaryTable.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(CessAmount, "0.00"))
+        SummaryTable.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(NoteTotal, "0.00"))
 
         TaxGrid.AutoGenerateColumns = False
         TaxGrid.Columns(1).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
@@ -293,7 +293,7 @@ Partial Public Class CreditNoteForm
         If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             Dim RSubTotInc As Long = Convert.ToInt64(Math.Round(SubTotInc, 0))
             If (RSubTotInc = SubTotInc) Then
-                CessAmount = SubTotInc
+                NoteTotal = SubTotInc
             Else
                 If (RSubTotInc < SubTotInc) Then
                     SummaryTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(SubTotInc - RSubTotInc, "0.00"))
@@ -303,10 +303,10 @@ Partial Public Class CreditNoteForm
                     SummaryTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(RSubTotInc - SubTotInc, "0.00"))
                     DiscountAmount = RSubTotInc - SubTotInc
                 End If
-                CessAmount = RSubTotInc
+                NoteTotal = RSubTotInc
             End If
         Else
-            CessAmount = SubTotInc
+            NoteTotal = SubTotInc
         End If
 
         Dim Subrow As DataRow = SummaryTable.NewRow()
@@ -317,7 +317,7 @@ Partial Public Class CreditNoteForm
         Subrow(3) = Format(GrossAmount, "0.00")
 
         SummaryTable.Rows.InsertAt(Subrow, 0)
-        SummaryTable.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(CessAmount, "0.00"))
+        SummaryTable.Rows.Add("TOTAL", "", "TOTAL AMOUNT", Format(NoteTotal, "0.00"))
 
         TaxGrid.AutoGenerateColumns = False
         TaxGrid.Columns(1).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")

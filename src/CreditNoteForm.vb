@@ -122,16 +122,16 @@ Partial Public Class CreditNoteForm
     ''' it.
     ''' </summary>
     Private _connection As SqlCeConnection = New SqlCeConnection(ConnectionString)
-    Private ItemCode As String = String.Empty
+    Private NoteId As String = String.Empty
     Private ItemName As String = String.Empty
     Private ItemUnit As String = String.Empty
-    Private ItemTaxRate As String = String.Empty
-    Private ItemCessRate As String = String.Empty
+    Private LoadedNoteNumber As String = String.Empty
+    Private SavedNoteNumber As String = String.Empty
     Friend ClientCode As String = String.Empty
     Private ClientName As String = String.Empty
     Private ClientGstin As String = String.Empty
-    Private IsClientMode As Boolean = False
-    Private IsFormLoaded As Boolean = False
+    Private IsNoteAdded As Boolean = False
+    Private IsNoteUpdated As Boolean = False
     Private SelectedRowIndex As Integer = 0
     ''' <summary>
     ''' Each form instance gets its own table. Because it is Friend, other code in the assembly can
@@ -163,7 +163,7 @@ Partial Public Class CreditNoteForm
     Private GrossAmount As Decimal = 0
     Private NetAmount As Decimal = 0
     Private TaxAmount As Decimal = 0
-    Private CessAmount As Decimal = 0
+    Private NoteTotal As Decimal = 0
     Private DiscountAmount As Decimal = 0
     Private SalePrice As Decimal = 0
     Private PurchasePrice As Decimal = 0
@@ -176,7 +176,7 @@ Partial Public Class CreditNoteForm
     ''' </summary>
     Private RoundOffAmount As Decimal = 0
     Private GrandTotal As Decimal = 0
-    Private ReminderNote As String = String.Empty
+    Private TcsTaxName As String = String.Empty
     ''' <summary>
     ''' A fresh form counts as a new, unsaved, unprinted entry until code changes these flags.
     ''' </summary>
@@ -214,10 +214,10 @@ Partial Public Class CreditNoteForm
     Private InvoiceText As String = String.Empty
     Private ReasonCode As String = String.Empty
     Private UomCode As String = String.Empty
-    Private IsMobileRequired As Boolean = False
-    Private IsClientNameRequired As Boolean = False
-    Private IsStockChecked As Boolean = False
-    Private ReminderAmount As Decimal = 0
+    Private TaxListClosed As Boolean = False
+    Private CessListClosed As Boolean = False
+    Private IsSalePriceStored As Boolean = False
+    Private StoredSalePrice As Decimal = 0
 #End Region
 
     ''' <summary>
