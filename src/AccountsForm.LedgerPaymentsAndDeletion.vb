@@ -207,7 +207,7 @@ Partial Public Class AccountsForm
         End If
     End Sub
 
-    Private Sub ShowOwnerPanel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaymentButton.Click
+    Private Sub PaymentButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaymentButton.Click
 
         If PaymentForm3.Visible = False Then
             PaymentForm3.Show(Me)
@@ -659,8 +659,8 @@ Partial Public Class AccountsForm
     ''' <summary>
     ''' Runs on every entry to the Recent Purchases tab, not only on first load.
     ''' </summary>
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles RecentPurchasesTab.Enter
-        StartLoadingSuppliers()
+    Private Sub RecentPurchasesTab_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles RecentPurchasesTab.Enter
+        StartLoadingPurchases()
     End Sub
 
     ''' <summary>

@@ -252,7 +252,7 @@ Partial Public Class AccountsForm
         End If
     End Sub
 
-    Private Sub FilterBankAccountKey(sender As Object, e As KeyPressEventArgs) Handles PinTextBox.KeyPress
+    Private Sub FilterPinKey(sender As Object, e As KeyPressEventArgs) Handles PinTextBox.KeyPress
         If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False Then
             e.Handled = True
         End If

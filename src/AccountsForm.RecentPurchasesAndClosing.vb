@@ -42,7 +42,7 @@ Partial Public Class AccountsForm
 
     End Sub
 
-    Private Sub StartLoadingSuppliers()
+    Private Sub StartLoadingPurchases()
         ' RunWorkerAsync throws if the worker is already running, so a second request only gets a
         ' message.
         If BackgroundLoadPurchases.IsBusy <> True Then

@@ -488,7 +488,7 @@ Partial Public Class AccountsForm
     ''' <summary>
     ''' Runs whenever the Accounts tab is entered.
     ''' </summary>
-    Private Sub HandleResetClick(sender As Object, e As EventArgs) Handles AccountsTab.Enter
+    Private Sub AccountsTab_Enter(sender As Object, e As EventArgs) Handles AccountsTab.Enter
         RefreshLedger()
     End Sub
 
