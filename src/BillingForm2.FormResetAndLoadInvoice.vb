@@ -760,7 +760,7 @@ Partial Public Class BillingForm2
         RefreshTaxTotals()
     End Sub
 
-    Private Sub MaximizeOnLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub MaximizeOnActivated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' The form is maximized again whenever it is activated in the Normal state. A minimized
         ' window is left alone.
         If WindowState = FormWindowState.Normal Then
@@ -768,7 +768,7 @@ Partial Public Class BillingForm2
         End If
     End Sub
 
-    Private Sub MaximizeOnResize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub MaximizeOnVisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         ' The same re-maximize check runs when visibility changes, covering a form shown in the
         ' Normal state without being activated.
         If WindowState = FormWindowState.Normal Then

@@ -30,7 +30,7 @@ Partial Public Class BillingForm2
             TotalQtyLabel.Text = "Items: " & ParticularsTable.Rows.Count & "    " & "Qty.: " + IvQty.ToString("N2", CultureInfo.GetCultureInfo("en-IN"))
         End If
     End Sub
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles Me.Shown
         LoadPrintSettings()
         If Defaults.ShowEwayBill = True Then
             StartSuggestionSearch()

@@ -22,7 +22,7 @@ Partial Public Class BillingForm2
 
 #Region " Product Search and Bill Mode "
 
-    Private Sub FormatGridCell(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles CategoryGrid.CellMouseLeave
+    Private Sub OnGroupCellLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles CategoryGrid.CellMouseLeave
         ' Restores the row's normal colours on mouse leave, using the same theme accent as the
         ' active mode button.
         If e.RowIndex < 0 Then Exit Sub
