@@ -7,11 +7,11 @@ Partial Public Class BillingForm3
             Me.WindowState = FormWindowState.Maximized
         End If
     End Sub
-    Private Sub ShutdownOnClose(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub RefreshDashboardOnClose(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Forms.DashboardForm.RefreshInvoiceSummary()
     End Sub
 
-    Private Sub OpenDetailOnCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ParticularsGrid.CellDoubleClick
+    Private Sub OpenDetailOnCellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ParticularsGrid.CellDoubleClick
         ' Only column 0 responds, and only while none of these dialogs is visible.
         If (My.Forms.PaymentForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso
             My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ClosureReportForm.Visible = False AndAlso
