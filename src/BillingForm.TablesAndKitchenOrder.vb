@@ -482,7 +482,7 @@ Partial Public Class BillingForm
         End If
     End Sub
 
-    Private Sub OpenHoldTable(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearTableMenuItem.Click
+    Private Sub ClearSelectedTable(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearTableMenuItem.Click
         If My.Forms.TableStatusForm.Visible = False AndAlso My.Forms.KotHistoryForm.Visible = False AndAlso My.Forms.ReservationSearchForm.Visible = False AndAlso My.Forms.ItemSearchForm.Visible = False AndAlso My.Forms.SaleHistoryForm.Visible = False Then
             ' With no table chosen there is no table to clear.
             If TableComboBox.SelectedIndex = 0 Then
