@@ -35,7 +35,7 @@ Partial Public Class BarcodeForm
     End Sub
 
 
-    Private Sub ShowBarcodeEntry(sender As Object, e As EventArgs) Handles TemplatesButton.Click
+    Private Sub ShowBarcodeTemplates(sender As Object, e As EventArgs) Handles TemplatesButton.Click
         ' The entry window opens only when IsRestrictedMode is True. Otherwise access is refused.
         If Not UserRights.IsRestrictedMode Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -54,7 +54,7 @@ Partial Public Class BarcodeForm
         End If
     End Sub
 
-    Private Sub OnItemsChanged(sender As Object, e As EventArgs) Handles FromTextBox.TextChanged
+    Private Sub OnFromTextChanged(sender As Object, e As EventArgs) Handles FromTextBox.TextChanged
         If BarcodeTable.Rows.Count > 0 Then
             UpdateLabelEstimate()
         End If
