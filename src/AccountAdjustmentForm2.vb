@@ -524,7 +524,7 @@ Public Class AccountAdjustmentForm2
     End Sub
 
 
-    Private Sub withdrawmsg_click(sender As Object, e As DataGridViewCellEventArgs) Handles AdjustmentsGrid.CellClick
+    Private Sub AdjustmentsGrid_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles AdjustmentsGrid.CellClick
         If e.RowIndex < 0 Then
             Exit Sub
         End If
