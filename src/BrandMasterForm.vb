@@ -33,7 +33,7 @@ Public Class BrandMasterForm
     End Sub
 
     ' this function load grid data from Database
-    Private Sub LoadMainGrid(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles LoadGridWorker.DoWork
+    Private Sub LoadGridWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles LoadGridWorker.DoWork
         Using conn As New SqlCeConnection(connString)
             ' Soft-deleted brands are left out, and the newest Id comes first.
             Using cmd As New SqlCeCommand("SELECT BrandName, Id from BrandMaster WHERE Deleted = 0 Order By Id Desc", conn)
@@ -47,7 +47,7 @@ Public Class BrandMasterForm
         End Using
     End Sub
 
-    Private Sub LoadMainGrid(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles LoadGridWorker.RunWorkerCompleted
+    Private Sub LoadGridWorker_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles LoadGridWorker.RunWorkerCompleted
         ' This is the second half of a put-off close. The flag is cleared afterwards so later
         ' loads show the grid normally.
         If closeRequested Then
