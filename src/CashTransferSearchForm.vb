@@ -85,7 +85,7 @@ Public Class CashTransferSearchForm
 
     End Sub
 
-    Private Sub GridDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles TransfersGrid.CellClick
+    Private Sub TransfersGrid_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles TransfersGrid.CellClick
         If e.RowIndex >= 0 Then
             Dim mXPoint As Integer = Windows.Forms.Control.MousePosition.X - Location.X - 5
             Dim mYPoint As Integer = Windows.Forms.Control.MousePosition.Y - Location.Y - 23
