@@ -609,7 +609,7 @@ SkipSet:
     End Sub
 
     'HANDLE ENTER KEY
-    Private Sub frmreportclientamounts_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles NameSearchBox.KeyDown
+    Private Sub NameSearchBox_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles NameSearchBox.KeyDown
         ' Wired to the search box's KeyDown; Enter runs the same path as the Search button.
         If e.KeyCode = Keys.Enter Then
             Me.SearchButton.PerformClick()
