@@ -173,10 +173,9 @@ Public Class ClientPaymentForm
     End Sub
 
     ''' <summary>
-    ''' Runs when the mobile box loses focus, despite its name. Only the first client with that
-    ''' number is used.
+    ''' Runs when the mobile box loses focus. Only the first client with that number is used.
     ''' </summary>
-    Private Sub txtmobile_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MobileTextBox.Leave
+    Private Sub txtmobile_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MobileTextBox.Leave
         If Not Trim(MobileTextBox.Text) = "" Then
 
             cnte.Open()
@@ -218,7 +217,7 @@ Public Class ClientPaymentForm
     ''' After any balance has been shown, editing the mobile number hides the balance label. That
     ''' fires lblclientinfo_VisibleChanged, which empties the invoice/loan list.
     ''' </summary>
-    Private Sub txtmobile_TextChanged_1(sender As Object, e As EventArgs) Handles MobileTextBox.TextChanged
+    Private Sub txtmobile_TextChanged(sender As Object, e As EventArgs) Handles MobileTextBox.TextChanged
         If flagchangeinvno = True Then
             ClientInfoLabel.Visible = False
         End If
