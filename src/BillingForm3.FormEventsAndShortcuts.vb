@@ -46,8 +46,8 @@ Partial Public Class BillingForm3
             ShowSettingsForm()
             e.Handled = True
         ElseIf e.KeyCode = (Keys.F4) And e.Modifiers = Keys.Alt Then
-            OpenClearFormIfIdle()
-            ' Closing raises FormClosing, which shuts the application down.
+            ConfirmCloseIfIdle()
+            ' Closing raises FormClosing, which refreshes the dashboard's invoice summary.
             Me.Close()
             e.Handled = True
         End If

@@ -581,14 +581,14 @@ Partial Public Class BillingForm3
         My.Forms.SaleHistoryForm.Show(Me)
     End Sub
 
-    Private Sub OnClearFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage6.Click
-        OpenClearFormIfIdle()
+    Private Sub OnCloseFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage6.Click
+        ConfirmCloseIfIdle()
     End Sub
 
-    Private Sub OnClearSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel6.Click
-        OpenClearFormIfIdle()
+    Private Sub OnCloseSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel6.Click
+        ConfirmCloseIfIdle()
     End Sub
-    Private Sub OpenClearFormIfIdle()
+    Private Sub ConfirmCloseIfIdle()
         If My.Forms.TableStatusForm.Visible Or My.Forms.KotHistoryForm.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.ClosureReportForm.Visible Or My.Forms.SaleHistoryForm.Visible Then Exit Sub
         ConfirmAndClose()
     End Sub
