@@ -31,19 +31,19 @@ Partial Public Class BillingForm3
     Private Sub HandleShortcutKeys(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Modifiers must be exactly Alt, so Ctrl+Alt combinations are ignored.
         If e.KeyCode = (Keys.H) And e.Modifiers = Keys.Alt Then
-            OpenInvoiceIfPermitted()
+            ShowSaleHistoryIfPermitted()
             e.Handled = True
         ElseIf e.KeyCode = (Keys.K) And e.Modifiers = Keys.Alt Then
-            ShowReportForm()
+            ShowKotHistory()
             e.Handled = True
         ElseIf e.KeyCode = (Keys.D) And e.Modifiers = Keys.Alt Then
             OpenIfNoPendingTables()
             e.Handled = True
         ElseIf e.KeyCode = (Keys.T) And e.Modifiers = Keys.Alt Then
-            ShowBillingForm()
+            ShowTableStatus()
             e.Handled = True
         ElseIf e.KeyCode = (Keys.R) And e.Modifiers = Keys.Alt Then
-            ShowSettingsForm()
+            ShowReservations()
             e.Handled = True
         ElseIf e.KeyCode = (Keys.F4) And e.Modifiers = Keys.Alt Then
             ConfirmCloseIfIdle()

@@ -480,14 +480,14 @@ Partial Public Class BillingForm3
         RecalculateTotals()
     End Sub
 
-    Private Sub OnBillingFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage4.Click
-        ShowBillingForm()
+    Private Sub OnTableStatusFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage4.Click
+        ShowTableStatus()
     End Sub
 
-    Private Sub OnBillingSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel4.Click
-        ShowBillingForm()
+    Private Sub OnTableStatusSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel4.Click
+        ShowTableStatus()
     End Sub
-    Private Sub ShowBillingForm()
+    Private Sub ShowTableStatus()
         ' Only one of these windows is shown at a time; the request is ignored while any of them
         ' is visible.
         If My.Forms.TableStatusForm.Visible Or My.Forms.KotHistoryForm.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.ClosureReportForm.Visible Or My.Forms.SaleHistoryForm.Visible Then Exit Sub
@@ -496,27 +496,27 @@ Partial Public Class BillingForm3
         My.Forms.TableStatusForm.Show(Me)
     End Sub
 
-    Private Sub OnReportFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage2.Click
-        ShowReportForm()
+    Private Sub OnKotHistoryFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage2.Click
+        ShowKotHistory()
     End Sub
 
-    Private Sub OnReportSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel2.Click
-        ShowReportForm()
+    Private Sub OnKotHistorySecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel2.Click
+        ShowKotHistory()
     End Sub
-    Private Sub ShowReportForm()
+    Private Sub ShowKotHistory()
         If My.Forms.TableStatusForm.Visible Or My.Forms.KotHistoryForm.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.ClosureReportForm.Visible Or My.Forms.SaleHistoryForm.Visible Then Exit Sub
         My.Forms.KotHistoryForm._darkTheme = _darkMode
         My.Forms.KotHistoryForm.Show(Me)
     End Sub
 
-    Private Sub OnSettingsFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage5.Click
-        ShowSettingsForm()
+    Private Sub OnReservationsFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage5.Click
+        ShowReservations()
     End Sub
 
-    Private Sub OnSettingsSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel5.Click
-        ShowSettingsForm()
+    Private Sub OnReservationsSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel5.Click
+        ShowReservations()
     End Sub
-    Private Sub ShowSettingsForm()
+    Private Sub ShowReservations()
         If My.Forms.TableStatusForm.Visible Or My.Forms.KotHistoryForm.Visible Or My.Forms.ReservationSearchForm.Visible Or My.Forms.ClosureReportForm.Visible Or My.Forms.SaleHistoryForm.Visible Then Exit Sub
         My.Forms.ReservationSearchForm._darkTheme = _darkMode
         My.Forms.ReservationSearchForm.Show(Me)
@@ -562,14 +562,14 @@ Partial Public Class BillingForm3
         Exit Sub
     End Sub
 
-    Private Sub OnInvoiceFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage.Click
-        OpenInvoiceIfPermitted()
+    Private Sub OnSaleHistoryFirstClick(sender As Object, e As EventArgs) Handles ItemCardImage.Click
+        ShowSaleHistoryIfPermitted()
     End Sub
 
-    Private Sub OnInvoiceSecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel.Click
-        OpenInvoiceIfPermitted()
+    Private Sub OnSaleHistorySecondClick(sender As Object, e As EventArgs) Handles ItemCardPanel.Click
+        ShowSaleHistoryIfPermitted()
     End Sub
-    Private Sub OpenInvoiceIfPermitted()
+    Private Sub ShowSaleHistoryIfPermitted()
         ' The permission check runs before the open-window guard, so a user without rights gets
         ' the denial message even when another window is showing.
         If UserRights.IsAllowed("invoice", "View") = False Then
