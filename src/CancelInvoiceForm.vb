@@ -5,8 +5,8 @@ Imports System.Data.SqlServerCe
 ''' </summary>
 Public Class CancelInvoiceForm
 
-    Dim zalvoviadb As String = BillingData.GetConnectionString()
-    Dim conn As SqlCeConnection = New SqlCeConnection(zalvoviadb)
+    Dim connString As String = BillingData.GetConnectionString()
+    Dim conn As SqlCeConnection = New SqlCeConnection(connString)
 
     Friend _invoiceId As String = String.Empty
     Friend _ackNo As String = String.Empty
