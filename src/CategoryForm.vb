@@ -6,8 +6,8 @@ Imports System.Data.SqlServerCe
 ''' </summary>
 Public Class CategoryForm
 
-    Dim finsilentcon As String = BillingData.GetConnectionString()
-    Dim conn As SqlCeConnection = New SqlCeConnection(finsilentcon)
+    Dim connString As String = BillingData.GetConnectionString()
+    Dim conn As SqlCeConnection = New SqlCeConnection(connString)
     Dim dtbl As New DataTable
     Dim lookuptbl As New DataTable
     Dim categoryAvailable As Boolean = False
@@ -89,7 +89,7 @@ Public Class CategoryForm
 
 
         Dim dt As New DataTable
-        Using con = New SqlCeConnection(finsilentcon)
+        Using con = New SqlCeConnection(connString)
             Using cmd = New SqlCeCommand("SELECT * from OnlineStoreCategories WHERE Deleted = 0 Order By Id ASC", con)
                 Using da = New SqlCeDataAdapter(cmd)
                     dt = New DataTable
@@ -238,7 +238,7 @@ Public Class CategoryForm
             strsql = "Update OnlineStoreCategories set Category = @Category, ParentId = @ParentId, Sync = @Sync, Deleted = @Deleted, Enabled = @Enabled where Id = @Id"
         End If
 
-        Using Scon As New SqlCeConnection(finsilentcon)
+        Using Scon As New SqlCeConnection(connString)
 
             Scon.Open()
             Dim Sdbtransaction As SqlCeTransaction = Scon.BeginTransaction()
