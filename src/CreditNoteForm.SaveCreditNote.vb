@@ -1097,7 +1097,7 @@ Partial Public Class CreditNoteForm
 
             If ClientRadioButton.Checked = True Then
 
-                Dim crndtrov As Boolean = False
+                Dim ledgerEntryExists As Boolean = False
 
                 ' The ledger row may be missing even on edit, because a note saved earlier as a
                 ' guest has none. Its presence decides between update and insert.
@@ -1115,9 +1115,9 @@ Partial Public Class CreditNoteForm
 
                         Using reader As SqlCeDataReader = cmd.ExecuteReader
                             If reader.Read Then
-                                crndtrov = True
+                                ledgerEntryExists = True
                             Else
-                                crndtrov = False
+                                ledgerEntryExists = False
                             End If
                         End Using
                     End With
@@ -1126,7 +1126,7 @@ Partial Public Class CreditNoteForm
                 strsql = String.Empty
                 ' An existing entry is moved to the current client with the new date, description
                 ' and amount.
-                If crndtrov = True Then
+                If ledgerEntryExists = True Then
                     strsql &= "UPDATE AccountRegister SET AccountType = @AccountType, AccountId = @AccountId, TranDate = @TranDate, Description = @Description, CrAmt = @CrAmt, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn "
                     strsql &= "where TranType = @TranType and TranId = @TranId"
                 Else
@@ -1369,7 +1369,7 @@ Partial Public Class CreditNoteForm
                 ' not apply, the old row is deleted instead.
                 If canapp = True Then
 
-                    Dim crnttrov As Boolean = False
+                    Dim commissionExists As Boolean = False
 
                     strsql &= "Select Id from StaffCommissions WHERE InvTranId = @InvTranId and Description = @Description"
 
@@ -1385,9 +1385,9 @@ Partial Public Class CreditNoteForm
 
                             Using reader As SqlCeDataReader = cmd.ExecuteReader
                                 If reader.Read Then
-                                    crnttrov = True
+                                    commissionExists = True
                                 Else
-                                    crnttrov = False
+                                    commissionExists = False
                                 End If
                             End Using
                         End With
@@ -1395,7 +1395,7 @@ Partial Public Class CreditNoteForm
 
                     strsql = String.Empty
 
-                    If crnttrov = True Then
+                    If commissionExists = True Then
                         strsql &= "UPDATE StaffCommissions SET EmpId = @EmpId, TranDate = @TranDate, Description = @Description, Amount = @Amount, CommissionEarned = @CommissionEarned, FinalAmt = @FinalAmt, UpdatedBy = @CreatedBy, UpdatedOn = @CreatedOn "
                         ' The update matches on InvTranId and Description.
                         strsql &= "where InvTranId = @InvTranId and Description = @Description"
@@ -1645,7 +1645,7 @@ Partial Public Class CreditNoteForm
         ' That name is stored as TaxName and used to look up the rate.
         If Defaults.ShowTax And TcsTaxName <> String.Empty Then
 
-            Dim tcsratetrov As Decimal = BillingData.GetTcsRate(TcsTaxName)
+            Dim tcsRate As Decimal = BillingData.GetTcsRate(TcsTaxName)
 
             strsql = String.Empty
             strsql &= "INSERT INTO TCSRegister (TranDate, CustomerName, DocumentNo, TranType, TotalValue, TotalTaxCollected, TaxName, TCSRate, TranId, CreatedBy, CreatedOn, LinkDocType, LinkDocId) "
@@ -1667,7 +1667,7 @@ Partial Public Class CreditNoteForm
                     .Parameters.AddWithValue("@TotalValue", NoteTotal - TotalCess)
                     .Parameters.AddWithValue("@TotalTaxCollected", TotalCess)
                     .Parameters.AddWithValue("@TaxName", TcsTaxName)
-                    .Parameters.AddWithValue("@TCSRate", tcsratetrov)
+                    .Parameters.AddWithValue("@TCSRate", tcsRate)
                     .Parameters.AddWithValue("@TranId", newid)
                     .Parameters.AddWithValue("@LinkDocType", "INVOICE")
                     ' The entry links back to the sale invoice by InvoiceId.
