@@ -504,7 +504,7 @@ Partial Public Class BillingForm
                         BillTitle = "INVOICE"
                 End Select
 
-                Dim rpezzn As New ReportParameter("DocumentTitle", BillTitle)
+                Dim documentTitleParam As New ReportParameter("DocumentTitle", BillTitle)
                 Dim ReportParameter26 As New ReportParameter("GSTSummary", GSTSummary)
                 Dim PrintTypeReportPara_n As New ReportParameter("GridType", GridType)
                 Dim ReportParameter10 As New ReportParameter("ShowUser", CStr(_isSaving))
@@ -534,7 +534,7 @@ Partial Public Class BillingForm
                     DiscountLabelReportPara,
                     ReportParameter26,
                     ReportParameter1,
-                    rpezzn}
+                    documentTitleParam}
 
                 _kotReport.SetParameters(rpop)
             End If
