@@ -374,10 +374,8 @@ Partial Public Class CreditNoteForm
                     .Parameters.AddWithValue("@AccountType", clientaccname)
                     .Parameters.AddWithValue("@AccountId", NewClientId)
                 End If
-                ' GrossAmount is stored as the subtotal, SalePrice, PurchasePrice and LineTotal as
-                ' the CGST, SGST and IGST amounts, DiscountAmount as the round-off, NoteTotal as
-                ' the note total and TotalTax as the cess. A negative subtotal is stored as NULL,
-                ' but a zero subtotal is kept.
+                ' GrossAmount is stored as the subtotal. A negative subtotal is stored as NULL, but a
+                ' zero subtotal is kept.
                 If GrossAmount < 0 Then
                     .Parameters.AddWithValue("@SubTotalAmount", DBNull.Value)
                 Else
@@ -385,37 +383,37 @@ Partial Public Class CreditNoteForm
                 End If
                 ' Zero or negative tax amounts become NULL, so a note carrying only IGST leaves
                 ' both CGST and SGST empty.
-                If SalePrice <= 0 Then
+                If CgstTotal <= 0 Then
                     .Parameters.AddWithValue("@CgstAmt", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@CgstAmt", SalePrice)
+                    .Parameters.AddWithValue("@CgstAmt", CgstTotal)
                 End If
-                If PurchasePrice <= 0 Then
+                If SgstTotal <= 0 Then
                     .Parameters.AddWithValue("@SgstAmt", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@SgstAmt", PurchasePrice)
+                    .Parameters.AddWithValue("@SgstAmt", SgstTotal)
                 End If
-                If LineTotal <= 0 Then
+                If IgstTotal <= 0 Then
                     .Parameters.AddWithValue("@IgstAmt", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@IgstAmt", LineTotal)
+                    .Parameters.AddWithValue("@IgstAmt", IgstTotal)
                 End If
                 ' Only an exact zero round-off becomes NULL. A negative round-off is stored as it
                 ' is.
-                If DiscountAmount = 0 Then
+                If NoteRoundOff = 0 Then
                     .Parameters.AddWithValue("@RoundOff", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@RoundOff", DiscountAmount)
+                    .Parameters.AddWithValue("@RoundOff", NoteRoundOff)
                 End If
                 If NoteTotal < 0 Then
                     .Parameters.AddWithValue("@TotalAmount", DBNull.Value)
                 Else
                     .Parameters.AddWithValue("@TotalAmount", NoteTotal)
                 End If
-                If TotalTax = 0 Then
+                If CessTotal = 0 Then
                     .Parameters.AddWithValue("@CessAmt", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@CessAmt", TotalTax)
+                    .Parameters.AddWithValue("@CessAmt", CessTotal)
                 End If
                 If remarks <> String.Empty Then
                     .Parameters.AddWithValue("@Remarks", remarks)
@@ -1662,10 +1660,10 @@ Partial Public Class CreditNoteForm
                     .Parameters.AddWithValue("@CustomerName", clientnewname)
                     .Parameters.AddWithValue("@DocumentNo", Seqnumber)
                     .Parameters.AddWithValue("@TranType", "CREDIT NOTE")
-                    ' TotalValue excludes the tax collected. A total of 1010 with TotalCess 10
+                    ' TotalValue excludes the tax collected. A total of 1010 with TcsAmount 10
                     ' gives 1000.
-                    .Parameters.AddWithValue("@TotalValue", NoteTotal - TotalCess)
-                    .Parameters.AddWithValue("@TotalTaxCollected", TotalCess)
+                    .Parameters.AddWithValue("@TotalValue", NoteTotal - TcsAmount)
+                    .Parameters.AddWithValue("@TotalTaxCollected", TcsAmount)
                     .Parameters.AddWithValue("@TaxName", TcsTaxName)
                     .Parameters.AddWithValue("@TCSRate", tcsRate)
                     .Parameters.AddWithValue("@TranId", newid)

@@ -52,11 +52,11 @@ Partial Public Class CreditNoteForm
     End Sub
 
     Private Sub BuildGstSummary()
-        SalePrice = 0
-        LineTotal = 0
-        PurchasePrice = 0
-        TotalTax = 0
-        TotalCess = 0
+        CgstTotal = 0
+        IgstTotal = 0
+        SgstTotal = 0
+        CessTotal = 0
+        TcsAmount = 0
 
         SummaryTable.Clear()
 
@@ -85,7 +85,7 @@ Partial Public Class CreditNoteForm
 
                 If Val(CessPer) > 0 Then
                     Dim CesAm As Decimal = (CDec(r("TotalPrice").ToString()) * CDec(CessPer)) / 100
-                    TotalTax = TotalTax + CesAm
+                    CessTotal = CessTotal + CesAm
                 End If
 
                 ' Rows are merged by comparing the rate text as stored, so "9" and "9.00" become
@@ -107,7 +107,7 @@ Partial Public Class CreditNoteForm
                                 CgstExists = SummaryTable.Rows.IndexOf(Vr)
                                 Dim TaxCGST As Decimal = CType(SummaryTable.Rows(CgstExists)("Amount"), Decimal)
                                 Dim CgstCoal As Decimal = (CDec(r("TotalPrice").ToString()) * CDec(CgstPer)) / 100
-                                SalePrice = SalePrice + CgstCoal
+                                CgstTotal = CgstTotal + CgstCoal
                                 CgstCoal = CgstCoal + TaxCGST
                                 SummaryTable.Rows(CgstExists)("Amount") = Format(CgstCoal, "0.00")
                             End If
@@ -115,7 +115,7 @@ Partial Public Class CreditNoteForm
                                 CgstExists = SummaryTable.Rows.IndexOf(Vr)
                                 Dim TaxSGST As Decimal = CType(SummaryTable.Rows(CgstExists)("Amount"), Decimal)
                                 Dim SgstCoal As Decimal = (CDec(r("TotalPrice").ToString()) * CDec(SgstPer)) / 100
-                                PurchasePrice = PurchasePrice + SgstCoal
+                                SgstTotal = SgstTotal + SgstCoal
                                 SgstCoal = SgstCoal + TaxSGST
                                 SummaryTable.Rows(CgstExists)("Amount") = Format(SgstCoal, "0.00")
                             End If
@@ -123,21 +123,21 @@ Partial Public Class CreditNoteForm
                     Else
                         Dim CGST As Decimal = (CDec(r("TotalPrice").ToString()) * CDec(CgstPer)) / 100
                         SummaryTable.Rows.Add("CGST", CgstPer, "Add CGST (" & CgstPer & "%)", Format(CGST, "0.00"))
-                        SalePrice = SalePrice + CGST
+                        CgstTotal = CgstTotal + CGST
 
                         Dim SGST As Decimal = (CDec(r("TotalPrice").ToString()) * CDec(SgstPer)) / 100
                         SummaryTable.Rows.Add("SGST", SgstPer, "Add SGST (" & SgstPer & "%)", Format(SGST, "0.00"))
-                        PurchasePrice = PurchasePrice + SGST
+                        SgstTotal = SgstTotal + SGST
                     End If
                     flagcgst = True
                 Else
                     Dim CGST As Decimal = (CDec(r("TotalPrice").ToString()) * CDec(CgstPer)) / 100
                     SummaryTable.Rows.Add("CGST", CgstPer, "Add CGST (" & CgstPer & "%)", Format(CGST, "0.00"))
-                    SalePrice = SalePrice + CGST
+                    CgstTotal = CgstTotal + CGST
 
                     Dim SGST As Decimal = (CDec(r("TotalPrice").ToString()) * CDec(SgstPer)) / 100
                     SummaryTable.Rows.Add("SGST", SgstPer, "Add SGST (" & SgstPer & "%)", Format(SGST, "0.00"))
-                    PurchasePrice = PurchasePrice + SGST
+                    SgstTotal = SgstTotal + SGST
                 End If
 
             Else
@@ -146,7 +146,7 @@ Partial Public Class CreditNoteForm
 
                 If Val(CessPer) > 0 Then
                     Dim CesAm As Decimal = (CDec(r("TotalPrice").ToString()) * CDec(CessPer)) / 100
-                    TotalTax = TotalTax + CesAm
+                    CessTotal = CessTotal + CesAm
                 End If
 
                 If SummaryTable.Rows.Count > 0 Then
@@ -161,7 +161,7 @@ Partial Public Class CreditNoteForm
                                 CgstExists = SummaryTable.Rows.IndexOf(Vr)
                                 Dim TaxIGST As Decimal = CType(SummaryTable.Rows(CgstExists)("Amount"), Decimal)
                                 Dim IgstCoal As Decimal = (CDec(r("TotalPrice").ToString()) * CDec(IgstPer)) / 100
-                                LineTotal = LineTotal + IgstCoal
+                                IgstTotal = IgstTotal + IgstCoal
                                 IgstCoal = IgstCoal + TaxIGST
                                 SummaryTable.Rows(CgstExists)("Amount") = Format(IgstCoal, "0.00")
                             End If
@@ -169,13 +169,13 @@ Partial Public Class CreditNoteForm
                     Else
                         Dim IGST As Decimal = (CDec(r("TotalPrice").ToString()) * CDec(IgstPer)) / 100
                         SummaryTable.Rows.Add("IGST", IgstPer, "Add IGST (" & IgstPer & "%)", Format(IGST, "0.00"))
-                        LineTotal = LineTotal + IGST
+                        IgstTotal = IgstTotal + IGST
                     End If
                     flagcgst = True
                 Else
                     Dim IGST As Decimal = (CDec(r("TotalPrice").ToString()) * CDec(IgstPer)) / 100
                     SummaryTable.Rows.Add("IGST", IgstPer, "Add IGST (" & IgstPer & "%)", Format(IGST, "0.00"))
-                    LineTotal = LineTotal + IGST
+                    IgstTotal = IgstTotal + IGST
                 End If
 
             End If
@@ -187,7 +187,7 @@ Partial Public Class CreditNoteForm
         SummaryTable.DefaultView.Sort = "GSTPercent ASC"
         SummaryTable = SummaryTable.DefaultView.ToTable()
 
-        If TotalTax > 0 Then SummaryTable.Rows.Add("CESS", "", "Add Cess", Format(TotalTax, "0.00"))
+        If CessTotal > 0 Then SummaryTable.Rows.Add("CESS", "", "Add Cess", Format(CessTotal, "0.00"))
 
 
         If Defaults.ShowTax Then
@@ -202,11 +202,11 @@ Partial Public Class CreditNoteForm
                     ' TCS is charged on the gross plus every tax rounded to paise. Example: gross
                     ' 10000, CGST 900, SGST 900, no cess and 0.1% TCS give 11.80, which "N0" shows
                     ' and stores as 12.
-                    TCSAm = Val(GrossAmount + Math.Round(SalePrice, 2) + Math.Round(PurchasePrice, 2) + Math.Round(LineTotal, 2) + Math.Round(TotalTax, 2)) * TCSPer / 100
+                    TCSAm = Val(GrossAmount + Math.Round(CgstTotal, 2) + Math.Round(SgstTotal, 2) + Math.Round(IgstTotal, 2) + Math.Round(CessTotal, 2)) * TCSPer / 100
                 Else
                     TCSAm = 0
                 End If
-                TotalCess = Format(TCSAm, "N0")
+                TcsAmount = Format(TCSAm, "N0")
 
                 SummaryTable.Rows.Add("TCS", "", TcsTaxName + " (+)", Format(TCSAm, "N0"))
 
@@ -214,7 +214,7 @@ Partial Public Class CreditNoteForm
 
         End If
 
-        Dim SubTotInc As Decimal = GrossAmount + Math.Round(SalePrice, 2) + Math.Round(PurchasePrice, 2) + Math.Round(LineTotal, 2) + Math.Round(TotalTax, 2) + Math.Round(TotalCess, 2)
+        Dim SubTotInc As Decimal = GrossAmount + Math.Round(CgstTotal, 2) + Math.Round(SgstTotal, 2) + Math.Round(IgstTotal, 2) + Math.Round(CessTotal, 2) + Math.Round(TcsAmount, 2)
 
         ' NetAmount is taken off and TaxAmount added after the taxes. Neither method sets them, so
         ' they keep whatever the form last gave them.
@@ -225,7 +225,7 @@ Partial Public Class CreditNoteForm
 
         If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             ' Math.Round on a Decimal rounds halves to even. 1234.40 becomes 1234 with "Round Off
-            ' (-)" 0.40 and DiscountAmount -0.40. 1234.60 becomes 1235 with "Round Off (+)" 0.60.
+            ' (-)" 0.40 and NoteRoundOff -0.40. 1234.60 becomes 1235 with "Round Off (+)" 0.60.
             ' 1234.50 becomes 1234.
             Dim RSubTotInc As Long = Convert.ToInt64(Math.Round(SubTotInc, 0))
             If (RSubTotInc = SubTotInc) Then
@@ -233,11 +233,11 @@ Partial Public Class CreditNoteForm
             Else
                 If (RSubTotInc < SubTotInc) Then
                     SummaryTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(SubTotInc - RSubTotInc, "0.00"))
-                    DiscountAmount = (SubTotInc - RSubTotInc) * (-1)
+                    NoteRoundOff = (SubTotInc - RSubTotInc) * (-1)
                 End If
                 If (RSubTotInc > SubTotInc) Then
                     SummaryTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(RSubTotInc - SubTotInc, "0.00"))
-                    DiscountAmount = RSubTotInc - SubTotInc
+                    NoteRoundOff = RSubTotInc - SubTotInc
                 End If
                 NoteTotal = RSubTotInc
             End If
@@ -268,10 +268,10 @@ Partial Public Class CreditNoteForm
     End Sub
 
     Private Sub BuildTotalsOnly()
-        SalePrice = 0
-        LineTotal = 0
-        PurchasePrice = 0
-        TotalTax = 0
+        CgstTotal = 0
+        IgstTotal = 0
+        SgstTotal = 0
+        CessTotal = 0
 
         SummaryTable.Clear()
 
@@ -283,7 +283,7 @@ Partial Public Class CreditNoteForm
 
         ' The tax fields were zeroed above, so the total is the gross adjusted by NetAmount and
         ' TaxAmount. Cess and TCS are not included.
-        Dim SubTotInc As Decimal = GrossAmount + SalePrice + PurchasePrice + LineTotal
+        Dim SubTotInc As Decimal = GrossAmount + CgstTotal + SgstTotal + IgstTotal
 
         SubTotInc = SubTotInc - NetAmount
         SubTotInc = SubTotInc + TaxAmount
@@ -297,11 +297,11 @@ Partial Public Class CreditNoteForm
             Else
                 If (RSubTotInc < SubTotInc) Then
                     SummaryTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(SubTotInc - RSubTotInc, "0.00"))
-                    DiscountAmount = (SubTotInc - RSubTotInc) * (-1)
+                    NoteRoundOff = (SubTotInc - RSubTotInc) * (-1)
                 End If
                 If (RSubTotInc > SubTotInc) Then
                     SummaryTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(RSubTotInc - SubTotInc, "0.00"))
-                    DiscountAmount = RSubTotInc - SubTotInc
+                    NoteRoundOff = RSubTotInc - SubTotInc
                 End If
                 NoteTotal = RSubTotInc
             End If

@@ -164,12 +164,12 @@ Partial Public Class CreditNoteForm
     Private NetAmount As Decimal = 0
     Private TaxAmount As Decimal = 0
     Private NoteTotal As Decimal = 0
-    Private DiscountAmount As Decimal = 0
-    Private SalePrice As Decimal = 0
-    Private PurchasePrice As Decimal = 0
-    Private LineTotal As Decimal = 0
-    Private TotalTax As Decimal = 0
-    Private TotalCess As Decimal = 0
+    Private NoteRoundOff As Decimal = 0
+    Private CgstTotal As Decimal = 0
+    Private SgstTotal As Decimal = 0
+    Private IgstTotal As Decimal = 0
+    Private CessTotal As Decimal = 0
+    Private TcsAmount As Decimal = 0
     ''' <summary>
     ''' This holds the rounding difference kept apart from GrandTotal. Every amount field starts at
     ''' 0, so an empty voucher totals 0.
