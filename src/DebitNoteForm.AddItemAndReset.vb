@@ -285,11 +285,11 @@ Partial Public Class DebitNoteForm
     Private Sub ClearItemFields()
         Me.ProductComboBox.SelectedIndex = 0
 
-        ' The handler is detached so that blanking the unit does not run OnRateTypeChanged.
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnRateTypeChanged
+        ' The handler is detached so that blanking the unit does not run OnUnitChanged.
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
         _suppressUnitChange = False
         UomComboBox.Text = ""
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnRateTypeChanged
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
 
         Me.MrpTextBox.Text = ""
         Me.QuantityTextBox.Text = ""

@@ -218,7 +218,7 @@ Partial Public Class DebitNoteForm
         ProductDescriptionTextBox.Focus()
     End Sub
 
-    Private Sub RefreshHintOnLeave(sender As Object, e As EventArgs) Handles ProductDescriptionTextBox.TextChanged
+    Private Sub RefreshHintOnTextChanged(sender As Object, e As EventArgs) Handles ProductDescriptionTextBox.TextChanged
         ' LostFocus trims but TextChanged does not. Whitespace-only text hides the hint while
         ' typing and shows it again on leaving.
         If ProductDescriptionTextBox.Text.Length > 0 Then
@@ -263,7 +263,7 @@ Partial Public Class DebitNoteForm
         End If
     End Sub
 
-    Private Sub FilterDecimalQtyKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles SalePriceTextBox.KeyPress
+    Private Sub FilterDecimalPriceKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles SalePriceTextBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not (Char.IsControl(e.KeyChar)) AndAlso e.KeyChar <> "." Then
             e.Handled = True
         End If
@@ -359,20 +359,20 @@ Partial Public Class DebitNoteForm
                     e.Handled = True
                     Exit Sub
                 Case "cmbitemtax"
-                    ' While _isDirty is set, one Enter here is swallowed: the flag is cleared, no
+                    ' While _itemTaxListClosed is set, one Enter here is swallowed: the flag is cleared, no
                     ' item is added, and e.Handled stays False.
-                    If _isDirty = True Then
-                        _isDirty = False
+                    If _itemTaxListClosed = True Then
+                        _itemTaxListClosed = False
                         Exit Sub
                     End If
                     AddButton.PerformClick()
                     e.Handled = True
                     Exit Sub
                 Case "cmbcess"
-                    ' While _isLocked is set, one Enter here is swallowed in the same way: the
+                    ' While _cessListClosed is set, one Enter here is swallowed in the same way: the
                     ' flag is cleared, no item is added, and e.Handled stays False.
-                    If _isLocked = True Then
-                        _isLocked = False
+                    If _cessListClosed = True Then
+                        _cessListClosed = False
                         Exit Sub
                     End If
                     AddButton.PerformClick()
@@ -415,14 +415,14 @@ Partial Public Class DebitNoteForm
         _balanceShown = True
     End Sub
 
-    Private Sub HideBalanceOnEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MobileTextBox.TextChanged
+    Private Sub HideBalanceOnMobileChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MobileTextBox.TextChanged
         ' Editing the mobile number hides the balance shown for the earlier account.
         If _balanceShown = True Then
             ClientInfoLabel.Visible = False
         End If
     End Sub
 
-    Private Sub HideBalanceOnLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClientCombo.TextChanged
+    Private Sub HideBalanceOnClientChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClientCombo.TextChanged
         ' Editing the client name hides the balance in the same way.
         If _balanceShown = True Then
             ClientInfoLabel.Visible = False
@@ -485,12 +485,12 @@ Partial Public Class DebitNoteForm
             If IsDBNull(cdr("AccountId")) = False Then
                 ClientRadio.Checked = True
                 If IsDBNull(cdr("ClientName")) = False Then
-                    ' OnClientLeave is detached while the stored name is written, so loading an
+                    ' OnClientSelected is detached while the stored name is written, so loading an
                     ' invoice does not run the client-selection handler. It is re-attached
                     ' straight after.
-                    RemoveHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientLeave
+                    RemoveHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientSelected
                     ClientCombo.Text = cdr("ClientName").ToString
-                    AddHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientLeave
+                    AddHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientSelected
                 End If
             Else
                 GuestRadio.Checked = True
@@ -599,12 +599,12 @@ Partial Public Class DebitNoteForm
 
     Private Sub ClearItemFields(sender As Object, e As EventArgs) Handles ProductComboBox.SelectedIndexChanged
         ItemTaxComboBox.Text = ""
-        ' OnRateTypeChanged is detached while the unit is cleared, so it does not react to this
+        ' OnUnitChanged is detached while the unit is cleared, so it does not react to this
         ' reset. _suppressUnitChange is reset along with it.
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnRateTypeChanged
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
         UomComboBox.Text = ""
         _suppressUnitChange = False
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnRateTypeChanged
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
         MrpTextBox.Text = ""
         QuantityTextBox.Text = ""
         SalePriceTextBox.Text = "" : ProductDiscountTextBox.Text = ""
@@ -628,7 +628,7 @@ Partial Public Class DebitNoteForm
         cmd.Parameters.AddWithValue("InvoiceId", _invoiceId)
         Dim cdr As SqlCeDataReader = cmd.ExecuteReader
         If cdr.Read Then
-            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnRateTypeChanged
+            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
             ' With Defaults.ShowLogo on, the unit list holds the stored Unit and UIUoM. UIUoM is
             ' selected when present, otherwise Unit.
             If Defaults.ShowLogo = True Then
@@ -658,7 +658,7 @@ Partial Public Class DebitNoteForm
                 End If
                 QuantityTextBox.Text = cdr("Qty").ToString : _suppressUnitChange = False
             End If
-            AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnRateTypeChanged
+            AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
             If IsDBNull(cdr("SalePrice")) = False Then
                 SalePriceTextBox.Text = cdr("SalePrice").ToString
             Else
@@ -710,10 +710,10 @@ Partial Public Class DebitNoteForm
             ' With no matching row, every item field is cleared just as when a new product is
             ' picked.
             ItemTaxComboBox.Text = ""
-            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnRateTypeChanged
+            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
             UomComboBox.Text = ""
             _suppressUnitChange = False
-            AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnRateTypeChanged
+            AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
             MrpTextBox.Text = ""
             QuantityTextBox.Text = ""
             SalePriceTextBox.Text = "" : ProductDiscountTextBox.Text = ""

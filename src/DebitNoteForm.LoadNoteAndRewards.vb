@@ -120,9 +120,9 @@ Partial Public Class DebitNoteForm
             If dreader.Item("AccountId") IsNot DBNull.Value Then
                 ClientRadio.Checked = True
                 If dreader.Item("ClientName") IsNot DBNull.Value Then
-                    RemoveHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientLeave
+                    RemoveHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientSelected
                     ClientCombo.Text = dreader.Item("ClientName").ToString
-                    AddHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientLeave
+                    AddHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientSelected
                     prefillClient = dreader.Item("ClientName").ToString
                 End If
             Else
@@ -340,7 +340,7 @@ Partial Public Class DebitNoteForm
             End If
         End If
     End Sub
-    Private Sub PrependLeadingZeroToPrice(ByVal sender As Object, ByVal e As EventArgs) Handles CessComboBox.Leave
+    Private Sub PrependLeadingZeroToCess(ByVal sender As Object, ByVal e As EventArgs) Handles CessComboBox.Leave
         If Val(CessComboBox.Text) > 0 Then
             If Trim(CessComboBox.Text).StartsWith(".") Then
                 CessComboBox.Text = "0" & Trim(CessComboBox.Text)
@@ -351,7 +351,7 @@ Partial Public Class DebitNoteForm
     ''' Allows digits, control keys and a single decimal point. No third decimal digit can be typed
     ''' after the point.
     ''' </summary>
-    Private Sub RestrictPriceKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles CessComboBox.KeyPress
+    Private Sub RestrictCessKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles CessComboBox.KeyPress
 
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = "." Then
             e.Handled = True
@@ -375,18 +375,18 @@ Partial Public Class DebitNoteForm
     ''' A value above 999 resets to "0", and the caret moves to the end so typing continues after
     ''' it.
     ''' </summary>
-    Private Sub ResetPriceIfTooLarge(ByVal sender As Object, ByVal e As EventArgs) Handles CessComboBox.TextChanged
+    Private Sub ResetCessIfTooLarge(ByVal sender As Object, ByVal e As EventArgs) Handles CessComboBox.TextChanged
         If Val(CessComboBox.Text) > 999 Then
             CessComboBox.Text = "0"
             CessComboBox.Select(CessComboBox.Text.Length, 0)
         End If
     End Sub
-    Private Sub MarkRateEdited(ByVal sender As Object, ByVal e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
-        _isDirty = True
+    Private Sub MarkItemTaxListClosed(ByVal sender As Object, ByVal e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
+        _itemTaxListClosed = True
     End Sub
 
-    Private Sub MarkQuantityEdited(ByVal sender As Object, ByVal e As EventArgs) Handles CessComboBox.DropDownClosed
-        _isLocked = True
+    Private Sub MarkCessListClosed(ByVal sender As Object, ByVal e As EventArgs) Handles CessComboBox.DropDownClosed
+        _cessListClosed = True
     End Sub
 
     ''' <summary>
@@ -516,7 +516,7 @@ Partial Public Class DebitNoteForm
     ''' Index 1 saves the current sale price once. Index 0 restores the saved price only after such
     ''' a save has happened. Nothing here clears the saved state.
     ''' </summary>
-    Private Sub OnRateTypeChanged(sender As Object, e As EventArgs) Handles UomComboBox.SelectedIndexChanged
+    Private Sub OnUnitChanged(sender As Object, e As EventArgs) Handles UomComboBox.SelectedIndexChanged
         If Defaults.ShowLogo Then
             Select Case UomComboBox.SelectedIndex
                 Case 0
@@ -577,7 +577,7 @@ Partial Public Class DebitNoteForm
         _isClosing = True
         DisposeControls()
     End Sub
-    Private Sub OpenReferenceDialog(sender As Object, e As EventArgs) Handles CalculateButton.Click
+    Private Sub CalculateButton_Click(sender As Object, e As EventArgs) Handles CalculateButton.Click
         Using cn As New GstCalculatorForm
             cn.ShowDialog(Me)
         End Using

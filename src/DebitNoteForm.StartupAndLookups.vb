@@ -233,11 +233,11 @@ Partial Public Class DebitNoteForm
         UomComboBox.DisplayMember = "UnitName"
         UomComboBox.DataSource = BillingData.LoadLookupTable("unit")
         ' The handler is detached before clearing the unit, so an empty unit does not run
-        ' OnRateTypeChanged. _suppressUnitChange is reset so the next real selection is handled.
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnRateTypeChanged
+        ' OnUnitChanged. _suppressUnitChange is reset so the next real selection is handled.
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
         UomComboBox.Text = ""
         _suppressUnitChange = False
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnRateTypeChanged
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
     End Sub
 
     'Fill Cess rates Combobox
@@ -314,12 +314,12 @@ Partial Public Class DebitNoteForm
 
         ' Binding a new DataSource selects the first row. The handler is detached so this does not
         ' trigger a client lookup.
-        RemoveHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientLeave
+        RemoveHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientSelected
         ClientCombo.DataSource = df.Tables(0)
         ClientCombo.ValueMember = "FullName"
         ClientCombo.DisplayMember = "FullName"
         ClientCombo.Text = ""
-        AddHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientLeave
+        AddHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientSelected
     End Sub
 
     'Fill Invoice No in Invoice No Combobox
@@ -406,7 +406,7 @@ Partial Public Class DebitNoteForm
         End If
     End Sub
 
-    Private Sub OnClientLeave(sender As Object, e As EventArgs) Handles ClientCombo.SelectedIndexChanged
+    Private Sub OnClientSelected(sender As Object, e As EventArgs) Handles ClientCombo.SelectedIndexChanged
         If ClientCombo.Text <> "" Then
             ' SelectedIndex is -1 for typed text that matches no listed name, so only a name from
             ' the list starts a lookup.
@@ -458,10 +458,10 @@ Partial Public Class DebitNoteForm
     ''' </summary>
     Private Sub ClearFormFields()
         ProductComboBox.Text = ""
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnRateTypeChanged
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
         UomComboBox.Text = ""
         _suppressUnitChange = False
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnRateTypeChanged
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
         MrpTextBox.Text = ""
         QuantityTextBox.Text = ""
         SalePriceTextBox.Text = ""
@@ -472,10 +472,10 @@ Partial Public Class DebitNoteForm
     End Sub
 
     ''' <summary>
-    ''' This runs when QuantityTextBox changes. OnQuantityChanged and OnDiscountChanged repeat the
+    ''' This runs when QuantityTextBox changes. OnPriceChanged and OnDiscountChanged repeat the
     ''' same formula, so a change to the calculation must be made in all three.
     ''' </summary>
-    Private Sub OnPriceChanged(sender As Object, e As EventArgs) Handles QuantityTextBox.TextChanged
+    Private Sub OnQuantityChanged(sender As Object, e As EventArgs) Handles QuantityTextBox.TextChanged
         Dim amount As Decimal = 0
         ' A quantity of zero, a negative quantity or non-numeric text shows a total of 0.00 and
         ' skips the price and discount maths.
@@ -494,7 +494,7 @@ Partial Public Class DebitNoteForm
         TotalPriceTextBox.Text = AppUtilities.FormatAmount(Decimal.Round(amount, 2))
     End Sub
 
-    Private Sub OnQuantityChanged(sender As Object, e As EventArgs) Handles SalePriceTextBox.TextChanged
+    Private Sub OnPriceChanged(sender As Object, e As EventArgs) Handles SalePriceTextBox.TextChanged
         Dim amount As Decimal = 0
         If Val(QuantityTextBox.Text) <= 0.0 Then
             TotalPriceTextBox.Text = AppUtilities.FormatAmount(Decimal.Round(amount, 2))

@@ -373,10 +373,10 @@ Partial Public Class DebitNoteForm
             If reader.Read Then
                 If reader("FullName") IsNot DBNull.Value Then
                     ' The handler is detached so that setting the text here does not run
-                    ' OnClientLeave while the reader still holds the connection.
-                    RemoveHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientLeave
+                    ' OnClientSelected while the reader still holds the connection.
+                    RemoveHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientSelected
                     ClientCombo.Text = reader("FullName").ToString
-                    AddHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientLeave
+                    AddHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientSelected
                 End If
                 If reader("State") IsNot DBNull.Value Then
                     StateCombo.Text = reader("State").ToString
@@ -498,9 +498,9 @@ Partial Public Class DebitNoteForm
             Dim reader = cmd.ExecuteReader
             If reader.Read Then
                 If reader("FullName") IsNot DBNull.Value Then
-                    RemoveHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientLeave
+                    RemoveHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientSelected
                     ClientCombo.Text = reader("FullName").ToString
-                    AddHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientLeave
+                    AddHandler ClientCombo.SelectedIndexChanged, AddressOf OnClientSelected
                 End If
                 If reader("Address") IsNot DBNull.Value Then
                     AddressTextBox.Text = reader("Address").ToString

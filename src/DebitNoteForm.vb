@@ -205,8 +205,8 @@ Partial Public Class DebitNoteForm
     Private _stateName As String = String.Empty
     Private _clientIdentifier As String = String.Empty
     Private _earnedClientId As String = String.Empty
-    Private _isDirty As Boolean = False
-    Private _isLocked As Boolean = False
+    Private _itemTaxListClosed As Boolean = False
+    Private _cessListClosed As Boolean = False
     Private _suppressUnitChange As Boolean = False
     Private _roundOffAmount As Decimal = 0D
 
