@@ -78,7 +78,7 @@ Partial Public Class DashboardForm
         RecentActivityPanel.Controls.Add(_chartControl2)
     End Sub
 
-    Private Sub OnPeriodChanged2(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshRecentActivityButton.Click
+    Private Sub RefreshRecentActivityButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshRecentActivityButton.Click
         RefreshChart2()
     End Sub
 
@@ -90,40 +90,40 @@ Partial Public Class DashboardForm
     ''' Changing the period only moves focus to the refresh button. The chart reloads on the button
     ''' click, while a type change reloads at once.
     ''' </summary>
-    Private Sub FocusChart(ByVal sender As Object, ByVal e As EventArgs) Handles RecentActivityDateFilterComboBox.SelectedIndexChanged
+    Private Sub FocusRefreshRecentActivityButton(ByVal sender As Object, ByVal e As EventArgs) Handles RecentActivityDateFilterComboBox.SelectedIndexChanged
         RefreshRecentActivityButton.Focus()
     End Sub
 
     Friend Sub RefreshChart2()
         ' A refresh requested while the worker is busy is dropped without notice.
-        If Not _backgroundWorkerCloud.IsBusy Then
+        If Not _activityChartWorker.IsBusy Then
             Try
                 ' Any period text other than the two listed falls back to a 30-day window.
                 Select Case RecentActivityDateFilterComboBox.SelectedItem.ToString()
                     Case "Last 30 days"
-                        _chartYAxisTitle = "30"
+                        _activityPeriodDays = "30"
                     Case "Last 90 days"
-                        _chartYAxisTitle = "90"
+                        _activityPeriodDays = "90"
                     Case Else
-                        _chartYAxisTitle = "30"
+                        _activityPeriodDays = "30"
                 End Select
                 ' This text is matched exactly against the Case labels in LoadChartData2 and
                 ' BindChartSeries. Combo box items must use the same spelling.
-                _chartXAxisTitle = RecentActivityTypeComboBox.SelectedItem.ToString()
+                _activityType = RecentActivityTypeComboBox.SelectedItem.ToString()
                 RefreshRecentActivityButton.Image = ImageResources.IconLoadingBlue20
-                _backgroundWorkerCloud.RunWorkerAsync()
+                _activityChartWorker.RunWorkerAsync()
             Catch ex As Exception
                 MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
         End If
     End Sub
     ''' <summary>
-    ''' Reads only _chartYAxisTitle and _chartXAxisTitle, which RefreshChart2 copied from the combo
+    ''' Reads only _activityPeriodDays and _activityType, which RefreshChart2 copied from the combo
     ''' boxes before starting the worker. No control is touched here.
     ''' </summary>
-    Private Sub LoadChartData2(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _backgroundWorkerCloud.DoWork
+    Private Sub LoadChartData2(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _activityChartWorker.DoWork
 
-        Select Case _chartYAxisTitle
+        Select Case _activityPeriodDays
             Case "30"
                 ' Set before any of the queries below are made.
                 ActivityChart.DayOffset = -30
@@ -136,7 +136,7 @@ Partial Public Class DashboardForm
         ' Only the list for the chosen type is reloaded. The other lists keep earlier data, but
         ' BindChartSeries draws only the chosen type's series, so that data is never shown. An
         ' unmatched type loads nothing and draws nothing.
-        Select Case _chartXAxisTitle
+        Select Case _activityType
 
             Case "All"
                 _salesPoints = ActivityChart.GetSalesSummaries()
@@ -157,7 +157,7 @@ Partial Public Class DashboardForm
         End Select
     End Sub
 
-    Private Sub BindChartSeries(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _backgroundWorkerCloud.RunWorkerCompleted
+    Private Sub BindChartSeries(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _activityChartWorker.RunWorkerCompleted
 
         Try
             ' All four series are cleared on every refresh, so switching from "All" to a single
@@ -168,7 +168,7 @@ Partial Public Class DashboardForm
             _receivedSeries.Points.Clear()
             _chartControl2.RefreshData()
 
-            Select Case _chartXAxisTitle
+            Select Case _activityType
                 Case "All"
                     If _salesPoints IsNot Nothing AndAlso _salesPoints.Any Then
                         For Each kvp In _salesPoints
@@ -254,10 +254,10 @@ Partial Public Class DashboardForm
 
     Friend Sub RefreshSummary()
         ' Unlike the chart refresh, a busy worker here gets no message.
-        If Not _backgroundWorkerBackup.IsBusy Then
+        If Not _vitalStatsWorker.IsBusy Then
             RefreshVitalStatsButton.Image = ImageResources.IconLoadingBlue20
-            _backgroundWorkerBackup.WorkerSupportsCancellation = True
-            _backgroundWorkerBackup.RunWorkerAsync()
+            _vitalStatsWorker.WorkerSupportsCancellation = True
+            _vitalStatsWorker.RunWorkerAsync()
         End If
     End Sub
 
@@ -265,7 +265,7 @@ Partial Public Class DashboardForm
     ''' Any error is swallowed, so _invoiceLabels keeps its previous contents, or Nothing before the
     ''' first successful load.
     ''' </summary>
-    Private Sub LoadSummaryValues(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _backgroundWorkerBackup.DoWork
+    Private Sub LoadSummaryValues(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _vitalStatsWorker.DoWork
 
         Try
             _invoiceLabels = DashboardQueries.GetCounters()
@@ -275,7 +275,7 @@ Partial Public Class DashboardForm
     End Sub
 
     Private Sub ShowSummaryValues(ByVal sender As Object, _
-                    ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _backgroundWorkerBackup.RunWorkerCompleted
+                    ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _vitalStatsWorker.RunWorkerCompleted
 
         ' Each key must be present in the dictionary from GetCounters. A missing key throws
         ' KeyNotFoundException when the labels are filled.

@@ -587,7 +587,7 @@ Partial Public Class DashboardForm
         RefreshInvoiceSummary()
     End Sub
 
-    Private Sub FocusSearchBox(sender As Object, e As EventArgs) Handles QuickInfoSearchTypeComboBox.SelectedIndexChanged
+    Private Sub FocusRefreshQuickInfoButton(sender As Object, e As EventArgs) Handles QuickInfoSearchTypeComboBox.SelectedIndexChanged
         RefreshQuickInfoButton.Focus()
     End Sub
 

@@ -137,9 +137,9 @@ Partial Public Class DashboardForm
     ''' still busy throws, so each kind of load has its own worker.
     ''' </summary>
     Private WithEvents _invoiceWorker As New BackgroundWorker()
-    Private WithEvents _backgroundWorkerBackup As New BackgroundWorker()
-    Private WithEvents _backgroundWorkerCloud As New BackgroundWorker()
-    Private WithEvents _backgroundWorkerReminder As New BackgroundWorker()
+    Private WithEvents _vitalStatsWorker As New BackgroundWorker()
+    Private WithEvents _activityChartWorker As New BackgroundWorker()
+    Private WithEvents _insightsChartWorker As New BackgroundWorker()
     Private _backgroundWorkerInvoice As New BackgroundWorker()
     Private _backgroundWorkerPurchase As New BackgroundWorker()
     Private _backgroundWorkerStock As New BackgroundWorker()
@@ -218,8 +218,8 @@ Partial Public Class DashboardForm
     Private _alertHandlersPending As Boolean = True
 
     Private _chartControl As New ChartControl()
-    Private _chartTitle As String = "Paid, Overdue, Due Invoices Distribution"
-    Private _chartSubtitle As String = "30"
+    Private _insightsType As String = "Paid, Overdue, Due Invoices Distribution"
+    Private _insightsPeriodDays As String = "30"
     Private _categoryTotals As New Dictionary(Of String, Double)()
     ''' <summary>
     ''' The pie series is named "Data"; that name is its key in the chart's series collection.
@@ -229,8 +229,8 @@ Partial Public Class DashboardForm
     Private _purchasePoints As New List(Of KeyValuePair(Of DateTime, Double))()
     Private _expensePoints As New List(Of KeyValuePair(Of DateTime, Double))()
     Private _expensePoints2 As New List(Of KeyValuePair(Of DateTime, Double))()
-    Private _chartXAxisTitle As String = "All"
-    Private _chartYAxisTitle As String = "30"
+    Private _activityType As String = "All"
+    Private _activityPeriodDays As String = "30"
     Private _chartControl2 As New ChartControl()
     ''' <summary>
     ''' The series names appear as the legend text on the line chart.

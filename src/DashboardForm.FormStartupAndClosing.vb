@@ -238,7 +238,7 @@ Partial Public Class DashboardForm
     ''' This handler runs on every Activated event, not on a timer. Each panel is re-toggled only
     ''' when it is visible and its image control is enabled.
     ''' </summary>
-    Private Sub OnRefreshTick(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub OnFormActivated(sender As Object, e As EventArgs) Handles Me.Activated
         If ReminderViewForm.Visible And ImageViewReminders.Enabled = True Then
             TogglePanel()
         End If
@@ -255,7 +255,7 @@ Partial Public Class DashboardForm
             ToggleSecondPanel()
         End If
     End Sub
-    Private Sub OnFormActivated(sender As Object, e As EventArgs) Handles TimeTimer.Tick
+    Private Sub TimeTimer_Tick(sender As Object, e As EventArgs) Handles TimeTimer.Tick
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 7476153)
     End Sub
 

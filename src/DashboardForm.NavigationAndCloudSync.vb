@@ -259,7 +259,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 #End If
-    Private Sub ShowBackupSettings(sender As Object, e As EventArgs) Handles Button08.Click, AccountLedgerMenuItem.Click, AccountLedgerMenuItem1.Click
+    Private Sub OpenAccountLedger(sender As Object, e As EventArgs) Handles Button08.Click, AccountLedgerMenuItem.Click, AccountLedgerMenuItem1.Click
         If HasOtherOpenForms() = False Then
             Dim ar As New LedgerSelectForm
             ar.ShowDialog()
@@ -441,7 +441,7 @@ Partial Public Class DashboardForm
             End If
         End If
     End Sub
-    Private Sub ShowSettingsDialog(sender As Object, e As EventArgs) Handles SecondPictureBox.Click
+    Private Sub ShowScreenLock(sender As Object, e As EventArgs) Handles SecondPictureBox.Click
         If HasOtherOpenForms() = False Then
             ' _userName must be set before ShowDialog, which blocks until the lock form closes.
             Dim k As New ScreenLockForm

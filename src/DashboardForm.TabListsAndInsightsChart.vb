@@ -422,21 +422,21 @@ Partial Public Class DashboardForm
 	Friend Sub RefreshChart()
 		' The period and chart type are copied into fields on the UI thread before the worker
 		' starts. A combo change during a run does not affect that run.
-		If Not Me._backgroundWorkerReminder.IsBusy Then
+		If Not Me._insightsChartWorker.IsBusy Then
 			Try
 				' If either combo has no selection, ToString throws, the same busy message is
 				' shown, and the worker is not started.
 				If Me.InsightsDateFilterComboBox.SelectedItem.ToString = "Last 30 days" Then
-					Me._chartSubtitle = "30"
+					Me._insightsPeriodDays = "30"
 				ElseIf Me.InsightsDateFilterComboBox.SelectedItem.ToString = "Last 90 days" Then
-					Me._chartSubtitle = "90"
+					Me._insightsPeriodDays = "90"
 				Else
 					' Any other period text falls back to 30 days.
-					Me._chartSubtitle = "30"
+					Me._insightsPeriodDays = "30"
 				End If
-				Me._chartTitle = RecentInsightsTypeComboBox.SelectedItem.ToString
+				Me._insightsType = RecentInsightsTypeComboBox.SelectedItem.ToString
 				Me.RefreshInsightsButton.Image = ImageResources.IconLoadingBlue20
-				Me._backgroundWorkerReminder.RunWorkerAsync()
+				Me._insightsChartWorker.RunWorkerAsync()
 			Catch ex As Exception
 				System.Windows.Forms.MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 			End Try
@@ -450,10 +450,10 @@ Partial Public Class DashboardForm
 	''' </summary>
 	''' <param name="sender"></param>
 	''' <param name="e"></param>
-	Private Sub LoadChartData(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _backgroundWorkerReminder.DoWork
+	Private Sub LoadChartData(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _insightsChartWorker.DoWork
 		' The offset is negative days back from today, for example -90 for the last 90 days. It is
 		' a shared field on InvoiceChartReport, so it must be set before the Get*Totals call.
-		Select Case Me._chartSubtitle
+		Select Case Me._insightsPeriodDays
 			Case "30"
 				InvoiceChartReport._defaultDayOffset = -30
 			Case "90"
@@ -462,7 +462,7 @@ Partial Public Class DashboardForm
 				InvoiceChartReport._defaultDayOffset = -30
 		End Select
 		' For an unmatched chart title, _categoryTotals keeps the previous run's values.
-		Select Case Me._chartTitle
+		Select Case Me._insightsType
 			Case "Paid, Overdue, Due Invoices Distribution"
 				_categoryTotals = InvoiceChartReport.GetInvoiceTotals()
 			Case "Sales, Purchases, Expenses Distribution"
@@ -477,12 +477,12 @@ Partial Public Class DashboardForm
 	''' </summary>
 	''' <param name="sender"></param>
 	''' <param name="e"></param>
-	Private Sub OnChartDataCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _backgroundWorkerReminder.RunWorkerCompleted
+	Private Sub OnChartDataCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _insightsChartWorker.RunWorkerCompleted
 		Try
 			' The series is detached while its points are replaced and then re-added before
 			' Animate().
 			Me._chartControl.Series.Remove(Me._chartSeries)
-			Select Case Me._chartTitle
+			Select Case Me._insightsType
 				Case "Paid, Overdue, Due Invoices Distribution"
 					' A missing dictionary key throws KeyNotFoundException. The Catch below
 					' handles it, and the button icon is still restored after the Try.
@@ -556,18 +556,18 @@ Partial Public Class DashboardForm
 	''' <summary>
 	''' Changing the chart type refreshes at once.
 	''' </summary>
-	Private Sub OnPeriodChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RecentInsightsTypeComboBox.SelectedIndexChanged
+	Private Sub OnInsightsTypeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RecentInsightsTypeComboBox.SelectedIndexChanged
 		RefreshChart()
 	End Sub
 
 	''' <summary>
 	''' Changing the period only moves focus to the refresh button, so a click is needed to reload.
 	''' </summary>
-	Private Sub FocusChartType(ByVal sender As Object, ByVal e As EventArgs) Handles InsightsDateFilterComboBox.SelectedIndexChanged
+	Private Sub FocusRefreshInsightsButton(ByVal sender As Object, ByVal e As EventArgs) Handles InsightsDateFilterComboBox.SelectedIndexChanged
 		Me.RefreshInsightsButton.Focus()
 	End Sub
 
-	Private Sub OnChartTypeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshInsightsButton.Click
+	Private Sub RefreshInsightsButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshInsightsButton.Click
 		RefreshChart()
 	End Sub
 
