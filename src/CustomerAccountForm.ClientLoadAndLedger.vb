@@ -294,13 +294,13 @@ Partial Public Class CustomerAccountForm
                     .Parameters.AddWithValue("@To", _toDate)
                 End With
                 Using sda As New SqlCeDataAdapter(cmd)
-                    _invoiceTable = New System.Data.DataTable()
-                    sda.Fill(_invoiceTable)
+                    _accountLedgerTable = New System.Data.DataTable()
+                    sda.Fill(_accountLedgerTable)
                 End Using
             End Using
         End Using
 
-        _invoiceTable.Columns.Add("Balance", GetType(Decimal))
+        _accountLedgerTable.Columns.Add("Balance", GetType(Decimal))
         Dim priorCredit As Decimal = 0, priorDebit As Decimal = 0
         Dim drr1 As SqlCeDataReader
         Dim cmdSel As SqlCeCommand
@@ -372,7 +372,7 @@ Partial Public Class CustomerAccountForm
         Try
             Dim nrow As DataRow
 
-            nrow = _invoiceTable.NewRow()
+            nrow = _accountLedgerTable.NewRow()
             nrow(0) = _fromDate.Date
             nrow(1) = "Opening Balance"
             If openingAmount < 0 Then
@@ -383,24 +383,24 @@ Partial Public Class CustomerAccountForm
                 nrow(3) = DBNull.Value
             End If
             ' Inserted at index 0 so the running balance below starts from the opening figure.
-            _invoiceTable.Rows.InsertAt(nrow, 0)
+            _accountLedgerTable.Rows.InsertAt(nrow, 0)
         Catch ex As Exception
 
         End Try
 
         Dim runningBalance As Decimal = 0
         Dim index As Integer = 0
-        For Each row As System.Data.DataRow In _invoiceTable.Rows
+        For Each row As System.Data.DataRow In _accountLedgerTable.Rows
             ' A row with no credit amount is taken as a debit and subtracts from the balance. A
             ' row with no debit amount is taken as a credit and adds to it.
             If row("CrAmt").ToString = "" Then
                 runningBalance = runningBalance - CDec(row("DrAmt"))
-                _invoiceTable.Rows(index)("Balance") = runningBalance
+                _accountLedgerTable.Rows(index)("Balance") = runningBalance
             End If
 
             If row("DrAmt").ToString = "" Then
                 runningBalance = runningBalance + CDec(row("CrAmt").ToString)
-                _invoiceTable.Rows(index)("Balance") = runningBalance
+                _accountLedgerTable.Rows(index)("Balance") = runningBalance
             End If
             index = index + 1
         Next
@@ -409,9 +409,9 @@ Partial Public Class CustomerAccountForm
         ' The closing row puts the absolute amount in Credit or Debit by sign. The Balance column
         ' keeps the signed value, so the colouring stays consistent.
         If runningBalance < 0 Then
-            _invoiceTable.Rows.Add(_toDate.Date, "Closing Balance", DBNull.Value, runningBalance * -1, runningBalance)
+            _accountLedgerTable.Rows.Add(_toDate.Date, "Closing Balance", DBNull.Value, runningBalance * -1, runningBalance)
         Else
-            _invoiceTable.Rows.Add(_toDate.Date, "Closing Balance", runningBalance, DBNull.Value, runningBalance)
+            _accountLedgerTable.Rows.Add(_toDate.Date, "Closing Balance", runningBalance, DBNull.Value, runningBalance)
         End If
 
     End Sub
@@ -430,7 +430,7 @@ Partial Public Class CustomerAccountForm
             MessageBox.Show("Something Wrong Happened!! Try Again.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
-        If _invoiceTable.Rows.Count <= 0 Then
+        If _accountLedgerTable.Rows.Count <= 0 Then
             NoAccountsImage.Visible = True
             AccountsGrid.Visible = False
             ExportAccountHistoryLink.Visible = False
@@ -445,13 +445,13 @@ Partial Public Class CustomerAccountForm
         AccountsGrid.Columns(3).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         AccountsGrid.Columns(4).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         AccountsGrid.RowTemplate.Height = 35
-        AccountsGrid.DataSource = _invoiceTable
+        AccountsGrid.DataSource = _accountLedgerTable
         AccountsGrid.ClearSelection()
     End Sub
 
     Public Sub LoadAccountHistory()
         ' RunWorkerAsync throws if the worker is still running. The user is told to retry instead,
-        ' and _invoiceTable is not replaced mid-build.
+        ' and _accountLedgerTable is not replaced mid-build.
         If AccountLoadWorker.IsBusy() Then
             MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
@@ -465,8 +465,8 @@ Partial Public Class CustomerAccountForm
     Private Sub ColorBalanceCells(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles AccountsGrid.CellFormatting
         ' The row is read through DefaultView so the index matches the grid after the user sorts
         ' it. The currency prefix is stripped before the value is parsed.
-        If e.RowIndex >= 0 AndAlso e.RowIndex <= _invoiceTable.Rows.Count - 1 Then
-            If CDec(_invoiceTable.DefaultView(e.RowIndex).Item("Balance").ToString.Replace(Defaults.CurrencySymbol & " ", "")) < 0 Then
+        If e.RowIndex >= 0 AndAlso e.RowIndex <= _accountLedgerTable.Rows.Count - 1 Then
+            If CDec(_accountLedgerTable.DefaultView(e.RowIndex).Item("Balance").ToString.Replace(Defaults.CurrencySymbol & " ", "")) < 0 Then
                 AccountsGrid.Rows(e.RowIndex).Cells(4).Style.ForeColor = Color.Red
             Else
                 AccountsGrid.Rows(e.RowIndex).Cells(4).Style.ForeColor = Color.Green
@@ -475,7 +475,7 @@ Partial Public Class CustomerAccountForm
     End Sub
 
     Private Sub ExportLedgerToExcel(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles ExportAccountHistoryLink.LinkClicked
-        If _invoiceTable.Rows.Count <= 0 Then
+        If _accountLedgerTable.Rows.Count <= 0 Then
             MessageBox.Show("No data available for export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -493,7 +493,7 @@ Partial Public Class CustomerAccountForm
             With ws
                 ' The data is exported through DefaultView, so the sheet follows the grid's
                 ' current sort. Row 1 holds headers, which are renamed below.
-                .Cells("A1").LoadFromDataTable(_invoiceTable.DefaultView.ToTable, True)
+                .Cells("A1").LoadFromDataTable(_accountLedgerTable.DefaultView.ToTable, True)
                 .Column(1).Style.Numberformat.Format = "dd-MMM-yy"
                 .Cells.Style.Font.SetFromFont(New Font("Calibri", 11))
                 ' Sheet row 2 holds the first table row, the opening balance when unsorted.
@@ -503,10 +503,10 @@ Partial Public Class CustomerAccountForm
                 .Cells("E2").Style.Font.Bold = True
                 ' Table rows occupy sheet rows 2 to Count+1, so the last row is the closing
                 ' balance when unsorted. For example, 10 rows end at row 11.
-                .Cells("B" & _invoiceTable.Rows.Count + 1).Style.Font.Bold = True
-                .Cells("C" & _invoiceTable.Rows.Count + 1).Style.Font.Bold = True
-                .Cells("D" & _invoiceTable.Rows.Count + 1).Style.Font.Bold = True
-                .Cells("E" & _invoiceTable.Rows.Count + 1).Style.Font.Bold = True
+                .Cells("B" & _accountLedgerTable.Rows.Count + 1).Style.Font.Bold = True
+                .Cells("C" & _accountLedgerTable.Rows.Count + 1).Style.Font.Bold = True
+                .Cells("D" & _accountLedgerTable.Rows.Count + 1).Style.Font.Bold = True
+                .Cells("E" & _accountLedgerTable.Rows.Count + 1).Style.Font.Bold = True
                 .Column(1).Width = 15
                 .Column(2).Width = 50
                 .Column(3).Width = 20

@@ -231,7 +231,7 @@ Partial Public Class CustomerAccountForm
 
 #Region "Open Quotation"
 
-    Private Sub OnOpenClientClick(sender As Object, e As EventArgs) Handles QuotationButton.Click
+    Private Sub OnOpenQuotationClick(sender As Object, e As EventArgs) Handles QuotationButton.Click
 
         'Set Continue Edit Flag
         _suppressReload = True
@@ -255,7 +255,7 @@ Partial Public Class CustomerAccountForm
 
 #Region "Open Invoice"
 
-    Private Sub OnOpenPlanClick(sender As Object, e As EventArgs) Handles InvoiceButton.Click
+    Private Sub OnOpenInvoiceClick(sender As Object, e As EventArgs) Handles InvoiceButton.Click
 
         'Set Continue Edit Flag
         _suppressReload = True

@@ -42,7 +42,7 @@ Partial Public Class CustomerAccountForm
     Dim _salesMode As String = String.Empty
     Dim _isReady As Boolean = True
 
-    Dim _invoiceTable As DataTable = New DataTable
+    Dim _accountLedgerTable As DataTable = New DataTable
 
 
     Friend CustomerAdded As Boolean = False
@@ -58,10 +58,10 @@ Partial Public Class CustomerAccountForm
     Dim _suppressReload As Boolean = False
 
     Dim _imagePath As String = String.Empty
-    Dim _accountFilter As String = String.Empty
+    Dim _selectedQuotationId As String = String.Empty
     Dim SelectedInvoiceNo As String = String.Empty
     Dim SelectedAlertId As String = String.Empty
-    Dim _addressText As String = String.Empty
+    Dim _selectedInvoiceId As String = String.Empty
     Dim _gstinToLookup As String = String.Empty
 #End Region
 

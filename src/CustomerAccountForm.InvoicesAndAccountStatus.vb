@@ -233,9 +233,9 @@ Partial Public Class CustomerAccountForm
                     .Parameters.AddWithValue("@From", _fromDate.Date)
                     .Parameters.AddWithValue("@To", _toDate.Date.AddDays(1))
                     Using DBAdpt As New SqlCeDataAdapter(DBCmd)
-                        ' _alertTable holds the invoice rows, and the invoice export reads it.
-                        _alertTable = New DataTable
-                        DBAdpt.Fill(_alertTable)
+                        ' _invoiceListTable holds the invoice rows, and the invoice export reads it.
+                        _invoiceListTable = New DataTable
+                        DBAdpt.Fill(_invoiceListTable)
                     End Using
                 End With
             End Using
@@ -243,7 +243,7 @@ Partial Public Class CustomerAccountForm
 
         ' When the query returns no rows, the grid and the export link are hidden and the
         ' placeholder image is shown instead.
-        If _alertTable.Rows.Count <= 0 Then
+        If _invoiceListTable.Rows.Count <= 0 Then
             NoInvoicesImage.Visible = True
             InvoiceGrid.Visible = False
             ExportInvoiceLink.Visible = False
@@ -258,7 +258,7 @@ Partial Public Class CustomerAccountForm
         InvoiceGrid.Columns(5).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
 
         InvoiceGrid.RowTemplate.Height = 35
-        InvoiceGrid.DataSource = _alertTable
+        InvoiceGrid.DataSource = _invoiceListTable
         ' Column 7 is hidden, but its value is still read on row click and passed on as the
         ' document number. Index 0 of the grid is overwritten with row numbers in RowPrePaint.
         InvoiceGrid.Columns(7).Visible = False
@@ -300,9 +300,9 @@ Partial Public Class CustomerAccountForm
             Dim loc As Point = New Point(x, y)
             If _salesMode <> "PoS" AndAlso DashboardForm.BusinessType <> "Point of Sale" AndAlso DashboardForm.BusinessType <> "Restaurant" Then
                 InvoiceContextMenu.Show(Me, loc)
-                ' _addressText is only refreshed when the menu is shown. In PoS, Point of Sale and
+                ' _selectedInvoiceId is only refreshed when the menu is shown. In PoS, Point of Sale and
                 ' Restaurant modes it keeps the value from an earlier click.
-                _addressText = InvoiceGrid.Rows(e.RowIndex).Cells(7).Value.ToString
+                _selectedInvoiceId = InvoiceGrid.Rows(e.RowIndex).Cells(7).Value.ToString
             End If
         End If
     End Sub
@@ -313,13 +313,13 @@ Partial Public Class CustomerAccountForm
                 ' Only the General and Professional plans open a preview. Other plans do nothing,
                 ' and an already visible builder is not reopened.
                 If Not InvoiceForm2.Visible Then
-                    DashboardForm.DocumentNumber = _addressText 'Invoice ID
+                    DashboardForm.DocumentNumber = _selectedInvoiceId 'Invoice ID
                     DashboardForm.CallerForm = "Client Invoice"
                     InvoiceForm2.Show(Me)
                 End If
             Case "Professional"
                 If Not InvoiceForm.Visible Then
-                    DashboardForm.DocumentNumber = _addressText 'Invoice ID
+                    DashboardForm.DocumentNumber = _selectedInvoiceId 'Invoice ID
                     DashboardForm.CallerForm = "Client Invoice"
                     InvoiceForm.Show(Me)
                 End If
@@ -334,7 +334,7 @@ Partial Public Class CustomerAccountForm
         Else
             DashboardForm.DocumentType = "INVOICE"
         End If
-        DashboardForm.DocumentNumber = _addressText
+        DashboardForm.DocumentNumber = _selectedInvoiceId
         Me.Cursor = Cursors.WaitCursor
 
         If PrintPreviewForm2.Visible = False Then
@@ -345,13 +345,13 @@ Partial Public Class CustomerAccountForm
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub ExportSelectedInvoice(sender As Object, e As EventArgs) Handles DeleteInvoiceMenuItem.Click
+    Private Sub DeleteSelectedInvoice(sender As Object, e As EventArgs) Handles DeleteInvoiceMenuItem.Click
         ' Passes the invoice value from the last row click together with the client name.
-        DeleteInvoice(_addressText, _clientName)
+        DeleteInvoice(_selectedInvoiceId, _clientName)
     End Sub
 
-    Private Sub ExportInvoicesToExcel2(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ExportInvoiceLink.LinkClicked
-        If _alertTable.Rows.Count <= 0 Then
+    Private Sub ExportInvoicesToExcel(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles ExportInvoiceLink.LinkClicked
+        If _invoiceListTable.Rows.Count <= 0 Then
             MessageBox.Show("No data available for export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -365,7 +365,7 @@ Partial Public Class CustomerAccountForm
         ' After SNo is inserted and Id removed, the columns are SNo, InvoiceType, InvoiceNo,
         ' TranDate, SubTotalAmount, TotalAmount and Remarks. They map to A through G, so the date
         ' sits in column 4 and SubTotal in column 5.
-        dtTblExcel = _alertTable.DefaultView.ToTable
+        dtTblExcel = _invoiceListTable.DefaultView.ToTable
         dtTblExcel.Columns.Add("SNo", GetType(String)).SetOrdinal(0)
         dtTblExcel.Columns.Remove("Id")
 

@@ -497,19 +497,19 @@ Partial Public Class CustomerAccountForm
             Dim j As Integer
             j = MousePosition.Y - Me.Location.Y - 23
             mp = New Point(i, j)
-            ' In PoS mode no menu is shown and _accountFilter keeps its previous Id.
+            ' In PoS mode no menu is shown and _selectedQuotationId keeps its previous Id.
             If _salesMode = "PoS" Then
 
             Else
                 QuotContextMenu.Show(Me, mp)
                 ' Holds the clicked quotation's Id for both print handlers.
-                _accountFilter = QuotationsGrid.Rows(e.RowIndex).Cells(10).Value.ToString
+                _selectedQuotationId = QuotationsGrid.Rows(e.RowIndex).Cells(10).Value.ToString
             End If
         End If
     End Sub
     Private Sub PrintQuotation(sender As Object, e As EventArgs) Handles QuotPrintMenuItem.Click
         My.Forms.DashboardForm.DocumentType = "QUOTATION"
-        My.Forms.DashboardForm.DocumentNumber = _accountFilter
+        My.Forms.DashboardForm.DocumentNumber = _selectedQuotationId
         Me.Cursor = Cursors.WaitCursor
         If My.Forms.PrintPreviewForm2.Visible Then
 
@@ -518,13 +518,13 @@ Partial Public Class CustomerAccountForm
         End If
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub PrintClientQuotation(sender As Object, e As EventArgs) Handles QuotViewMenuItem.Click
+    Private Sub OpenSelectedQuotation(sender As Object, e As EventArgs) Handles QuotViewMenuItem.Click
         ' When the quotation builder is already open, the click is ignored and the session values
         ' are left unchanged.
         If My.Forms.QuotationForm.Visible Then
 
         Else
-            My.Forms.DashboardForm.DocumentNumber = _accountFilter
+            My.Forms.DashboardForm.DocumentNumber = _selectedQuotationId
             My.Forms.DashboardForm.CallerForm = "Client Quotation"
             My.Forms.QuotationForm.Show(Me)
         End If

@@ -248,7 +248,7 @@ Partial Public Class CustomerAccountForm
         End If
     End Sub
 
-    Private Sub OpenProformaInvoiceView(ByVal sender As Object, ByVal e As EventArgs) Handles PerformaPrintMenuItem.Click
+    Private Sub PrintProformaInvoice(ByVal sender As Object, ByVal e As EventArgs) Handles PerformaPrintMenuItem.Click
         My.Forms.DashboardForm.DocumentType = "PROFORMA INVOICE"
         My.Forms.DashboardForm.DocumentNumber = SelectedInvoiceNo
         Cursor = Cursors.WaitCursor
@@ -259,7 +259,7 @@ Partial Public Class CustomerAccountForm
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub OpenClientInvoiceView(ByVal sender As Object, ByVal e As EventArgs) Handles PerformaViewMenuItem.Click
+    Private Sub OpenSelectedProformaInvoice(ByVal sender As Object, ByVal e As EventArgs) Handles PerformaViewMenuItem.Click
         ' The document number and mode are set only when the builder is closed, so an open builder
         ' keeps its document.
         If My.Forms.ProformaInvoiceForm.Visible = False Then
@@ -276,7 +276,7 @@ Partial Public Class CustomerAccountForm
         LoadInvoices()
     End Sub
 
-    Private Sub ExportInvoicesToExcel(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles ExportPerformaLink.LinkClicked
+    Private Sub ExportProformaInvoicesToExcel(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles ExportPerformaLink.LinkClicked
         If InvoicesTable.Rows.Count <= 0 Then
             MessageBox.Show("No data available for export!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else

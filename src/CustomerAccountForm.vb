@@ -283,7 +283,7 @@ Partial Public Class CustomerAccountForm
     Private QuotationsTable As DataTable
     Private _ledgerTable As DataTable
     Private AlertsTable As DataTable
-    Private _alertTable As DataTable
+    Private _invoiceListTable As DataTable
     ''' <summary>
     ''' The array is Nothing until assigned. Indexing it or reading its Length before then throws.
     ''' </summary>
