@@ -226,12 +226,12 @@ Partial Public Class DeliveryNoteForm
         ItemTextBox.Text = ""
         ItemTaxComboBox.Text = ""
 
-        ' The handler is detached so that clearing the unit does not run RecalculateLineFromQty on
+        ' The handler is detached so that clearing the unit does not run OnUnitChanged on
         ' an empty line.
-        RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+        RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
         _isBaseSaved = False
         UnitComboBox.Text = ""
-        AddHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+        AddHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
         MrpTextBox2.Text = ""
         QtyTextBox.Text = ""
         SalePriceTextBox.Text = ""

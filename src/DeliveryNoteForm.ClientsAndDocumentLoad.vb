@@ -969,7 +969,7 @@ Partial Public Class DeliveryNoteForm
             DescriptionLabel.Visible = False
         End If
     End Sub
-    Private Sub FilterPriceKeyPress(sender As Object, e As KeyPressEventArgs) Handles QtyTextBox.KeyPress
+    Private Sub FilterQtyKeyPress(sender As Object, e As KeyPressEventArgs) Handles QtyTextBox.KeyPress
         If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
                 e.Handled = True

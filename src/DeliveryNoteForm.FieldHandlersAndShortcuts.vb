@@ -31,7 +31,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub HandlePriceKeyPress(sender As Object, e As KeyPressEventArgs) Handles ShippingAmountTextBox.KeyPress
+    Private Sub HandleShippingAmountKeyPress(sender As Object, e As KeyPressEventArgs) Handles ShippingAmountTextBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
             Return
@@ -44,18 +44,18 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnCodeChanged(sender As Object, e As EventArgs) Handles ClientGstinTextBox.Leave
+    Private Sub OnGstinLeave(sender As Object, e As EventArgs) Handles ClientGstinTextBox.Leave
         ClientGstinTextBox.Text = ClientGstinTextBox.Text.ToUpper()
         ' The current state is passed as the fallback, so it stays when no state name is returned
         ' for the entered code.
         StateComboBox.Text = AppUtilities.GetStateNameOrDefault(Trim(ClientGstinTextBox.Text), StateComboBox.Text)
     End Sub
 
-    Private Sub OnRemarkLeave(sender As Object, e As EventArgs) Handles ClientTextBox.Leave
+    Private Sub OnClientNameLeave(sender As Object, e As EventArgs) Handles ClientTextBox.Leave
         ClientTextBox.Text = AppUtilities.ToTitleCase(Trim(ClientTextBox.Text))
     End Sub
 
-    Private Sub OnBatchCheckedChanged(sender As Object, e As EventArgs) Handles ReferenceCheckBox.CheckedChanged
+    Private Sub OnReferenceCheckedChanged(sender As Object, e As EventArgs) Handles ReferenceCheckBox.CheckedChanged
         If ReferenceCheckBox.Checked Then
             ReferenceTypeLabel.Visible = True
             DocumentNoLabel.Visible = True
@@ -145,17 +145,17 @@ Partial Public Class DeliveryNoteForm
                     AddButton.PerformClick()
                     e.Handled = True
                 Case "cmbitemtax"
-                    ' While _isPriceSelected is set, one Enter only clears it and is not marked
+                    ' While _itemTaxListClosed is set, one Enter only clears it and is not marked
                     ' handled. The next Enter adds the line.
-                    If _isPriceSelected Then
-                        _isPriceSelected = False
+                    If _itemTaxListClosed Then
+                        _itemTaxListClosed = False
                     Else
                         AddButton.PerformClick()
                         e.Handled = True
                     End If
                 Case "cmbcess"
-                    If _isDiscountDirty Then
-                        _isDiscountDirty = False
+                    If _cessListClosed Then
+                        _cessListClosed = False
                     Else
                         AddButton.PerformClick()
                         e.Handled = True
@@ -165,7 +165,7 @@ Partial Public Class DeliveryNoteForm
             OpenProductDialog()
             e.Handled = True
         ElseIf e.KeyCode = Keys.F1 Then
-            OpenClientSelector()
+            OpenProductSelector()
             e.Handled = True
         End If
     End Sub
@@ -176,7 +176,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnCellMouseDown(sender As Object, e As DataGridViewCellEventArgs) Handles FirstGrid.CellClick
+    Private Sub OnGridCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles FirstGrid.CellClick
         If e.RowIndex >= 0 Then
             Dim x As Integer = MousePosition.X - Location.X - 5
             Dim y As Integer = MousePosition.Y - Location.Y - 23
@@ -186,7 +186,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles FirstGrid.CellDoubleClick
+    Private Sub OnGridCellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles FirstGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
             _rowCount = e.RowIndex
             If Not My.Forms.EditDeliveryChallanParticularsForm.Visible Then
@@ -319,7 +319,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnLookupClick(sender As Object, e As EventArgs) Handles SalePriceCalPicture.Click
+    Private Sub OnSalePriceCalculatorClick(sender As Object, e As EventArgs) Handles SalePriceCalPicture.Click
         If Trim(ItemTextBox.Text) <> "" And TypeComboBox.SelectedIndex = 1 Then
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0 Then
@@ -353,7 +353,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnDetailsClick(sender As Object, e As EventArgs) Handles DiscountCalPicture.Click
+    Private Sub OnDiscountCalculatorClick(sender As Object, e As EventArgs) Handles DiscountCalPicture.Click
         If Trim(ItemTextBox.Text) <> "" And Trim(SalePriceTextBox.Text) <> "" Then
             ProductDiscountTextBox.Focus()
             If Val(SalePriceTextBox.Text) > 0 Then
@@ -437,13 +437,13 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnMarkupLeave(sender As Object, e As EventArgs) Handles CessComboBox.Leave
+    Private Sub OnCessLeave(sender As Object, e As EventArgs) Handles CessComboBox.Leave
         If Val(CessComboBox.Text) > 0 AndAlso Trim(CessComboBox.Text).StartsWith(".") Then
             CessComboBox.Text = "0" & Trim(CessComboBox.Text)
         End If
     End Sub
 
-    Private Sub HandleMarkupKeyPress(sender As Object, e As KeyPressEventArgs) Handles CessComboBox.KeyPress
+    Private Sub HandleCessKeyPress(sender As Object, e As KeyPressEventArgs) Handles CessComboBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
             Return
@@ -514,7 +514,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnPriceTextChanged(sender As Object, e As EventArgs) Handles ShippingTaxComboBox.SelectedIndexChanged
+    Private Sub OnShippingTaxChanged(sender As Object, e As EventArgs) Handles ShippingTaxComboBox.SelectedIndexChanged
         ' ShippingCharge is re-read from the amount box before recalculating, and empty text
         ' counts as 0.
         ShippingCharge = CDec(Val(ShippingAmountTextBox.Text))
@@ -523,7 +523,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnDiscountTextChanged(sender As Object, e As EventArgs) Handles ShippingTaxComboBox.TextChanged
+    Private Sub OnShippingTaxTextChanged(sender As Object, e As EventArgs) Handles ShippingTaxComboBox.TextChanged
         ShippingCharge = CDec(Val(ShippingAmountTextBox.Text))
         ' A shipping tax percent above 100 is clamped to 100, with the caret moved to the end.
         If Val(ShippingTaxComboBox.Text) > 100 Then
@@ -535,7 +535,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub HandleRateDiscountKeyPress(sender As Object, e As KeyPressEventArgs) Handles ShippingTaxComboBox.KeyPress
+    Private Sub HandleShippingTaxKeyPress(sender As Object, e As KeyPressEventArgs) Handles ShippingTaxComboBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
             Return
@@ -548,7 +548,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnMarkupTextChanged(sender As Object, e As EventArgs) Handles CessComboBox.TextChanged
+    Private Sub OnCessTextChanged(sender As Object, e As EventArgs) Handles CessComboBox.TextChanged
         ' A value above 999 is reset to 0 rather than clamped.
         If Val(CessComboBox.Text) > 999 Then
             CessComboBox.Text = "0"
@@ -704,7 +704,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnSuggestionListLeave(sender As Object, e As EventArgs) Handles ItemTextBox.Leave
+    Private Sub OnProductSearchLeave(sender As Object, e As EventArgs) Handles ItemTextBox.Leave
         ' A Leave caused by moving into the suggestion list only clears the flag. Any other Leave
         ' hides the list.
         If _isListNavigating AndAlso ActiveControl Is ItemsListBox Then

@@ -248,12 +248,12 @@ Partial Public Class DeliveryNoteForm
         UnitComboBox.ValueMember = "UnitName"
         UnitComboBox.DisplayMember = "UnitName"
         UnitComboBox.DataSource = BillingData.LoadLookupTable("unit")
-        ' RecalculateLineFromQty is detached while the unit text is cleared, and _isBaseSaved is
+        ' OnUnitChanged is detached while the unit text is cleared, and _isBaseSaved is
         ' reset with it.
-        RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+        RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
         UnitComboBox.Text = ""
         _isBaseSaved = False
-        AddHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+        AddHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
     End Sub
 
     Private Sub LoadClientNames()
@@ -461,12 +461,12 @@ Partial Public Class DeliveryNoteForm
     Private Sub ClearItemInputs()
         ItemTextBox.Text = ""
         ItemTaxComboBox.Text = ""
-        ' RecalculateLineFromQty is detached while the unit is cleared, so clearing the inputs
+        ' OnUnitChanged is detached while the unit is cleared, so clearing the inputs
         ' does not recompute a line. _isBaseSaved is reset to match.
-        RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+        RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
         UnitComboBox.Text = ""
         _isBaseSaved = False
-        AddHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+        AddHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
 
         MrpTextBox2.Text = ""
         QtyTextBox.Text = ""

@@ -90,30 +90,30 @@ Partial Public Class DeliveryNoteForm
 
     End Sub
 
-    Private Sub OnInfoButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalcButton.Click
+    Private Sub CalcButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalcButton.Click
         Dim enter = New GstCalculatorForm
         enter.ShowDialog(Me)
     End Sub
 
-    Private Sub OnSearchTextEdited(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
-        _isPriceSelected = True
+    Private Sub MarkItemTaxListClosed(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
+        _itemTaxListClosed = True
     End Sub
 
-    Private Sub OnDiscountTextEdited(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
-        _isDiscountDirty = True
+    Private Sub MarkCessListClosed(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
+        _cessListClosed = True
     End Sub
 
     ''' <summary>
     ''' Entering the price box shows this client's past prices for the item. Leaving it hides the
     ''' grid.
     ''' </summary>
-    Private Sub OnItemLookupLeave(sender As Object, e As EventArgs) Handles SalePriceTextBox.Enter
+    Private Sub OnSalePriceEnter(sender As Object, e As EventArgs) Handles SalePriceTextBox.Enter
         If Not Trim(ItemTextBox.Text) = "" Then
             ShowLookupResults("SALEITEMCLIENT", CStr(FindClientId(Trim(ClientComboBox.Text), Trim(MobileTextBox.Text))), BillingData.GetProductIdByName(Trim(ItemTextBox.Text)))
         End If
     End Sub
 
-    Private Sub OnLookupGridLeave(sender As Object, e As EventArgs) Handles SalePriceTextBox.Leave
+    Private Sub OnSalePriceLeave(sender As Object, e As EventArgs) Handles SalePriceTextBox.Leave
         TransactionsGrid.Visible = False
     End Sub
 
@@ -139,7 +139,7 @@ Partial Public Class DeliveryNoteForm
     ''' Up and Down switch between this client's price history and all clients' history. Handling
     ''' the key stops the caret from moving in the price box.
     ''' </summary>
-    Private Sub OnSearchKeyDownNavigate(sender As Object, e As KeyEventArgs) Handles SalePriceTextBox.KeyDown
+    Private Sub OnSalePriceKeyDown(sender As Object, e As KeyEventArgs) Handles SalePriceTextBox.KeyDown
         If e.KeyCode = Keys.Down Or e.KeyCode = Keys.Up Then
             If Not Trim(ItemTextBox.Text) = "" Then
                 If _lastSearchSource = "SALEITEM" Then
@@ -154,7 +154,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub SuppressTabKeyDownSearch(sender As Object, e As KeyEventArgs) Handles ClientGstinTextBox.KeyDown
+    Private Sub SuppressTabKeyDownGstin(sender As Object, e As KeyEventArgs) Handles ClientGstinTextBox.KeyDown
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
@@ -164,51 +164,51 @@ Partial Public Class DeliveryNoteForm
     ''' These PreviewKeyDown handlers send Tab to a chosen control and mark it as input. The
     ''' matching KeyDown handlers then mark it handled, so the normal tab order never runs.
     ''' </summary>
-    Private Sub FocusBorkOnTab(sender As Object, e As PreviewKeyDownEventArgs) Handles ClientGstinTextBox.PreviewKeyDown
+    Private Sub FocusCodeOnGstinTab(sender As Object, e As PreviewKeyDownEventArgs) Handles ClientGstinTextBox.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             CodeTextBox.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub FocusBoszOnClick(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub FocusDateOnShown(sender As Object, e As EventArgs) Handles Me.Shown
         DatePicker.Focus()
     End Sub
 
-    Private Sub FocusBoupOnTab(sender As Object, e As PreviewKeyDownEventArgs) Handles AddButton.PreviewKeyDown
+    Private Sub FocusApplyDiscountOnAddTab(sender As Object, e As PreviewKeyDownEventArgs) Handles AddButton.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             ApplyDiscountCheckBox.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabKeyDownBoup(sender As Object, e As KeyEventArgs) Handles AddButton.KeyDown
+    Private Sub SuppressTabKeyDownAdd(sender As Object, e As KeyEventArgs) Handles AddButton.KeyDown
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub FocusBorzOnTab(sender As Object, e As PreviewKeyDownEventArgs) Handles RemarksTextBox.PreviewKeyDown
+    Private Sub FocusPrintOnRemarksTab(sender As Object, e As PreviewKeyDownEventArgs) Handles RemarksTextBox.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             PrintButton.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabKeyDownBorz(sender As Object, e As KeyEventArgs) Handles RemarksTextBox.KeyDown
+    Private Sub SuppressTabKeyDownRemarks(sender As Object, e As KeyEventArgs) Handles RemarksTextBox.KeyDown
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub FocusBoszOnTab(sender As Object, e As PreviewKeyDownEventArgs) Handles SaveButton.PreviewKeyDown
+    Private Sub FocusDateOnSaveTab(sender As Object, e As PreviewKeyDownEventArgs) Handles SaveButton.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             DatePicker.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabKeyDownBosz(sender As Object, e As KeyEventArgs) Handles SaveButton.KeyDown
+    Private Sub SuppressTabKeyDownSave(sender As Object, e As KeyEventArgs) Handles SaveButton.KeyDown
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If
@@ -218,7 +218,7 @@ Partial Public Class DeliveryNoteForm
     ''' Tab is redirected to CodeTextBox only when the first type is selected. Other types keep the
     ''' normal order.
     ''' </summary>
-    Private Sub FocusBorkOnFirstTab(sender As Object, e As PreviewKeyDownEventArgs) Handles StateComboBox.PreviewKeyDown
+    Private Sub FocusCodeOnStateTab(sender As Object, e As PreviewKeyDownEventArgs) Handles StateComboBox.PreviewKeyDown
         If TypeComboBox.SelectedIndex = 0 Then
             If e.KeyCode = Keys.Tab Then
                 CodeTextBox.Focus()
@@ -227,7 +227,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub SuppressTabKeyDownFirstItem(sender As Object, e As KeyEventArgs) Handles StateComboBox.KeyDown
+    Private Sub SuppressTabKeyDownState(sender As Object, e As KeyEventArgs) Handles StateComboBox.KeyDown
         If TypeComboBox.SelectedIndex = 0 Then
             If e.KeyCode = Keys.Tab Then
                 e.Handled = True
@@ -285,13 +285,13 @@ Partial Public Class DeliveryNoteForm
     ''' second-unit figures from CalculateSecondUnitPrice. Index 0 puts back what was on screen
     ''' before the first switch.
     ''' </summary>
-    Private Sub RecalculateLineFromQty(sender As Object, e As EventArgs) Handles UnitComboBox.SelectedIndexChanged
+    Private Sub OnUnitChanged(sender As Object, e As EventArgs) Handles UnitComboBox.SelectedIndexChanged
         If Defaults.ShowLogo Then
             Select Case UnitComboBox.SelectedIndex
                 Case 0
                     ' Nothing is restored unless a switch to index 1 has happened first.
                     If _isBaseSaved Then
-                        SalePriceTextBox.Text = _baseQuantity
+                        SalePriceTextBox.Text = _basePrice
                         MrpTextBox2.Text = _baseUnit
                         _connection.Open()
                         ShowProductStockInfo(BillingData.GetProductIdByName(Trim(ItemTextBox.Text)), "PRODUCT MASTER", String.Empty, MrpTextBox2.Text, _barcodeText, Trim(UnitComboBox.Text), Val("1"))
@@ -301,7 +301,7 @@ Partial Public Class DeliveryNoteForm
                     ' The base values are captured only on the first switch to index 1. Later
                     ' switches then do not overwrite them with second-unit figures.
                     If Not _isBaseSaved Then
-                        _baseQuantity = Val(Trim(SalePriceTextBox.Text))
+                        _basePrice = Val(Trim(SalePriceTextBox.Text))
                         _baseUnit = Trim(MrpTextBox2.Text)
                         _isBaseSaved = True
                     End If
@@ -328,7 +328,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub ValidateQtyKeyPress(sender As Object, e As KeyPressEventArgs) Handles MrpTextBox2.KeyPress
+    Private Sub ValidateMrpKeyPress(sender As Object, e As KeyPressEventArgs) Handles MrpTextBox2.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso CStr(e.KeyChar) <> "." Then
             e.Handled = True
         End If
@@ -503,24 +503,24 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnClientSearchClicked(sender As Object, e As EventArgs) Handles ItemSearchButton.Click
-        OpenClientSelector()
+    Private Sub OnItemSearchClicked(sender As Object, e As EventArgs) Handles ItemSearchButton.Click
+        OpenProductSelector()
     End Sub
 
-    Private Sub OpenClientSelector()
+    Private Sub OpenProductSelector()
         Dim empf As New ProductSearchForm
         If empf.ShowDialog(Me) = DialogResult.OK Then
             If Not empf._selectedItemId = String.Empty Then
                 ' Search handlers are detached while the chosen name is written and loaded, so the
                 ' text change does not start a new search. They are attached again afterwards.
                 RemoveHandler ItemTextBox.KeyDown, AddressOf OnSearchKeyDown
-                RemoveHandler ItemTextBox.Leave, AddressOf OnSuggestionListLeave
+                RemoveHandler ItemTextBox.Leave, AddressOf OnProductSearchLeave
                 RemoveHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
                 ItemTextBox.Text = empf._selectedItemId
 
                 LoadProductByName(empf._selectedItemId)
                 AddHandler ItemTextBox.KeyDown, AddressOf OnSearchKeyDown
-                AddHandler ItemTextBox.Leave, AddressOf OnSuggestionListLeave
+                AddHandler ItemTextBox.Leave, AddressOf OnProductSearchLeave
                 AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
             End If
         Else
@@ -777,7 +777,7 @@ Partial Public Class DeliveryNoteForm
         End If
     End Sub
 
-    Private Sub OnDeliveryNoteLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkAreaCalculator.LinkClicked
+    Private Sub OnAreaCalculatorLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkAreaCalculator.LinkClicked
         ' This dialog is handed the item name in DocumentType and the caller in DocumentNumber,
         ' the reverse of the product dialog's use.
         My.Forms.DashboardForm.DocumentType = Trim(ItemTextBox.Text)

@@ -37,7 +37,7 @@ Partial Public Class DeliveryNoteForm
                 If reader("ProductName") IsNot DBNull.Value Then ItemTextBox.Text = reader("ProductName").ToString
                 ' Detached while the unit list is rebuilt, so that changing the items or text does
                 ' not recalculate the line halfway through loading.
-                RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+                RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
                 ' With Defaults.ShowLogo set, the unit list is rebuilt from UoM and SecondUnit.
                 ' Otherwise only the displayed text is set.
                 If Defaults.ShowLogo = True Then
@@ -58,7 +58,7 @@ Partial Public Class DeliveryNoteForm
                     End If
                     _isBaseSaved = False
                 End If
-                AddHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+                AddHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
                 If reader("MRP") IsNot DBNull.Value Then
                     mrp = reader("MRP").ToString
                     If mrp <> String.Empty Then
@@ -267,7 +267,7 @@ Partial Public Class DeliveryNoteForm
             AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
             End Try
             ' Applied after the reader is closed and the unit handler is back, so a selection
-            ' change here runs RecalculateLineFromQty.
+            ' change here runs OnUnitChanged.
             If Defaults.ShowLogo = True And defaultUnit <> String.Empty Then UnitComboBox.Text = defaultUnit
         End If
     End Sub

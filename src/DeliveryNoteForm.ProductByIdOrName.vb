@@ -29,7 +29,7 @@ Partial Public Class DeliveryNoteForm
             ' The unit box is changed below with its SelectedIndexChanged handler detached. This
             ' way, filling the list and setting the text does not recalculate the line from a
             ' half-loaded product.
-            RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+            RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
             If Defaults.ShowLogo Then
                 ' Items cannot be edited while a DataSource is bound, so the binding is dropped
                 ' before the list is rebuilt from UoM and SecondUnit.
@@ -56,7 +56,7 @@ Partial Public Class DeliveryNoteForm
                 End If
                 _isBaseSaved = False
             End If
-            AddHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+            AddHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
 
             If reader.Item("MRP") IsNot System.DBNull.Value Then
                 mrp = reader.Item("MRP").ToString
@@ -277,10 +277,10 @@ Partial Public Class DeliveryNoteForm
             ' No active product was found, so the line is cleared, again with the unit handler
             ' detached.
             ItemTaxComboBox.Text = ""
-            RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+            RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
             UnitComboBox.Text = ""
             _isBaseSaved = False
-            AddHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+            AddHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
             MrpTextBox2.Text = ""
             QtyTextBox.Text = ""
             SalePriceTextBox.Text = ""
@@ -325,7 +325,7 @@ Partial Public Class DeliveryNoteForm
         reader = command.ExecuteReader()
 
         If reader.Read() Then
-            RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+            RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
             If Defaults.ShowLogo Then
                 UnitComboBox.DataSource = Nothing
                 UnitComboBox.Items.Clear()
@@ -348,7 +348,7 @@ Partial Public Class DeliveryNoteForm
                 End If
                 _isBaseSaved = False
             End If
-            AddHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+            AddHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
 
             If reader.Item("MRP") IsNot System.DBNull.Value Then
                 mrp = reader.Item("MRP").ToString
@@ -537,10 +537,10 @@ Partial Public Class DeliveryNoteForm
             ShowProductStockInfo(reader.Item("Id").ToString, "PRODUCT MASTER", String.Empty, mrp, minPrice, Trim(UnitComboBox.Text), "1")
         Else
             ItemTaxComboBox.Text = ""
-            RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+            RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
             UnitComboBox.Text = ""
             _isBaseSaved = False
-            AddHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+            AddHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
             MrpTextBox2.Text = ""
             QtyTextBox.Text = ""
             SalePriceTextBox.Text = ""

@@ -131,7 +131,7 @@ Partial Public Class DeliveryNoteForm
 
                             ' Detached while the unit list is rebuilt, so changing the selection
                             ' does not recalculate the line from half-loaded values.
-                            RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+                            RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
 
                             ' With ShowLogo set, the list is rebuilt to hold only the base unit
                             ' and the second unit, with the base unit shown. Otherwise only the
@@ -156,7 +156,7 @@ Partial Public Class DeliveryNoteForm
                                 _isBaseSaved = False
                             End If
 
-                            AddHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+                            AddHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
 
 
                             ' The type is looked up by Id, but the item type is looked up by the

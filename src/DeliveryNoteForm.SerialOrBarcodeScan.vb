@@ -142,7 +142,7 @@ Partial Public Class DeliveryNoteForm
                         ItemTextBox.Text = reader("ProductName").ToString
                         AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
                     End If
-                    RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+                    RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
                     If Defaults.ShowLogo = True Then
                         ' The data source is cleared first because the Items collection of a bound
                         ' ComboBox cannot be changed. The list is then rebuilt with only the
@@ -165,7 +165,7 @@ Partial Public Class DeliveryNoteForm
                         End If
                         _isBaseSaved = False
                     End If
-                    AddHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+                    AddHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
                     Dim theProductGroup As String
                     Dim theProductType As String
                     ' The group is looked up by Id and the type by the name just shown. Both feed
@@ -573,7 +573,7 @@ Partial Public Class DeliveryNoteForm
                         ItemTextBox.Text = reader("ProductName").ToString
                         AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
                     End If
-                    RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+                    RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
                     If Defaults.ShowLogo = True Then
                         UnitComboBox.DataSource = Nothing
                         UnitComboBox.Items.Clear()
@@ -593,7 +593,7 @@ Partial Public Class DeliveryNoteForm
                         End If
                         _isBaseSaved = False
                     End If
-                    AddHandler UnitComboBox.SelectedIndexChanged, AddressOf RecalculateLineFromQty
+                    AddHandler UnitComboBox.SelectedIndexChanged, AddressOf OnUnitChanged
                     ' The barcode path always takes MRP, minimum and sale prices from
                     ' ProductMaster, with the same tax and reduced-rate rules as the serial path.
                     If Not reader("MRP") Is System.DBNull.Value Then

@@ -239,15 +239,15 @@ Partial Public Class DeliveryNoteForm
     Dim _itemCodeMap As New Dictionary(Of String, String)
     Dim _isItemSelected As Boolean = False
     Dim _hasActiveItems As Boolean = False
-    Dim _isPriceSelected As Boolean = False
-    Dim _isDiscountDirty As Boolean = False
+    Dim _itemTaxListClosed As Boolean = False
+    Dim _cessListClosed As Boolean = False
     ''' <summary>
     ''' This is the search source used until another one is chosen, so the first search always runs
     ''' against this value.
     ''' </summary>
     Dim _lastSearchSource As String = "SALEITEMCLIENT"
     Dim _isBaseSaved As Boolean = False
-    Dim _baseQuantity As Decimal = Nothing
+    Dim _basePrice As Decimal = Nothing
     Dim _baseUnit As String = String.Empty
     Dim _barcodeText As String = String.Empty
     Friend _serialSearchText As String = String.Empty
