@@ -187,7 +187,7 @@ Partial Public Class DashboardForm
     ''' the dashboard and closes with it. The Visible check stops a repeated click from calling Show
     ''' again on a screen that is already showing. The same instance is reused on each click.
     ''' </summary>
-    Private Sub OnBwvwMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowProductEntryForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If ProductEntryForm.Visible = False Then
                 ProductEntryForm.Show(Me)
@@ -195,7 +195,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzxMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowItemSearchForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If ItemSearchForm.Visible = False Then
                 ItemSearchForm.Show(Me)
@@ -206,7 +206,7 @@ Partial Public Class DashboardForm
     ''' <summary>
     ''' This opens the same screen as the handler above, bound to MenuItem16. Keep the two in step.
     ''' </summary>
-    Private Sub OnBwvwAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem16.Click
+    Private Sub MenuItem16_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem16.Click
         If HasOtherOpenForms() = False Then
             If ProductEntryForm.Visible = False Then
                 ProductEntryForm.Show(Me)
@@ -214,7 +214,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxavMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem17.Click
+    Private Sub MenuItem17_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem17.Click
         If HasOtherOpenForms() = False Then
             If ServiceMasterForm.Visible = False Then
                 ServiceMasterForm.Show(Me)
@@ -222,7 +222,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzxAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem18.Click
+    Private Sub MenuItem18_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem18.Click
         If HasOtherOpenForms() = False Then
             If ItemSearchForm.Visible = False Then
                 ItemSearchForm.Show(Me)
@@ -230,7 +230,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzpMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem022.Click
+    Private Sub MenuItem022_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem022.Click
         If HasOtherOpenForms() = False Then
             If DiscountSchemeSearchForm.Visible = False Then
                 DiscountSchemeSearchForm.Show(Me)
@@ -238,7 +238,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwpfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem012.Click
+    Private Sub MenuItem012_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem012.Click
         If HasOtherOpenForms() = False Then
             If AddDiscountSchemeForm.Visible = False Then
                 AddDiscountSchemeForm.Show(Me)
@@ -249,7 +249,7 @@ Partial Public Class DashboardForm
     ''' <summary>
     ''' This opens the same screen as the MenuItem17 handler. Keep the two in step.
     ''' </summary>
-    Private Sub OnBxavAltMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowServiceMasterForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If ServiceMasterForm.Visible = False Then
                 ServiceMasterForm.Show(Me)
@@ -257,7 +257,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwphMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles NineteenthMenuItem.Click
+    Private Sub NineteenthMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NineteenthMenuItem.Click
         If HasOtherOpenForms() = False Then
             If AddRecipeForm.Visible = False Then
                 AddRecipeForm.Show(Me)
@@ -265,7 +265,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxacMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentiethMenuItem.Click
+    Private Sub TwentiethMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TwentiethMenuItem.Click
         If HasOtherOpenForms() = False Then
             If SearchRecipesForm.Visible = False Then
                 SearchRecipesForm.Show(Me)
@@ -273,7 +273,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwyzMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentyFirstMenuItem.Click
+    Private Sub TwentyFirstMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TwentyFirstMenuItem.Click
         If HasOtherOpenForms() = False Then
             If KitchenMasterForm.Visible = False Then
                 KitchenMasterForm.Show(Me)
@@ -281,7 +281,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxcoMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentySecondMenuItem.Click
+    Private Sub TwentySecondMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TwentySecondMenuItem.Click
         If HasOtherOpenForms() = False Then
             If TableMasterForm.Visible = False Then
                 TableMasterForm.Show(Me)
@@ -289,7 +289,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwpxMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem20.Click
+    Private Sub MenuItem20_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem20.Click
         If HasOtherOpenForms() = False Then
             If BankAccountForm.Visible = False Then
                 BankAccountForm.Show(Me)
@@ -297,7 +297,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwqcMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles BrandMasterMenuItem.Click
+    Private Sub BrandMasterMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BrandMasterMenuItem.Click
         If HasOtherOpenForms() = False Then
             If BrandMasterForm.Visible = False Then
                 BrandMasterForm.Show(Me)
@@ -305,7 +305,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwteMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles GroupMasterMenuItem.Click
+    Private Sub GroupMasterMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GroupMasterMenuItem.Click
         If HasOtherOpenForms() = False Then
             If GroupMasterForm.Visible = False Then
                 GroupMasterForm.Show(Me)
@@ -313,7 +313,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxcyMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem11.Click
+    Private Sub MenuItem11_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem11.Click
         If HasOtherOpenForms() = False Then
             If UnitMasterForm.Visible = False Then
                 UnitMasterForm.Show(Me)
@@ -321,7 +321,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwsvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem12.Click
+    Private Sub MenuItem12_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem12.Click
         If HasOtherOpenForms() = False Then
             If ExpenseMasterForm.Visible = False Then
                 ExpenseMasterForm.Show(Me)
@@ -329,7 +329,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwuiMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem35.Click
+    Private Sub MenuItem35_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem35.Click
         If HasOtherOpenForms() = False Then
             If LocationMasterForm.Visible = False Then
                 LocationMasterForm.Show(Me)
@@ -337,7 +337,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwtoMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem13.Click
+    Private Sub MenuItem13_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem13.Click
         If HasOtherOpenForms() = False Then
             If HolidayMasterForm.Visible = False Then
                 HolidayMasterForm.Show(Me)
@@ -345,7 +345,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwrgMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem14.Click
+    Private Sub MenuItem14_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem14.Click
         If HasOtherOpenForms() = False Then
             If DepartmentMasterForm.Visible = False Then
                 DepartmentMasterForm.Show(Me)
@@ -353,7 +353,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwrhMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem15.Click
+    Private Sub MenuItem15_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem15.Click
         If HasOtherOpenForms() = False Then
             If DesignationMasterForm.Visible = False Then
                 DesignationMasterForm.Show(Me)
@@ -362,7 +362,7 @@ Partial Public Class DashboardForm
     End Sub
 
 #If False Then
-    Private Sub OnBxapMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsMenuItem.Click
+    Private Sub ToolsMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsMenuItem.Click
         If HasOtherOpenForms() = False Then
             If ToolsForm.Visible = False Then
                 ToolsForm.Show(Me)
@@ -370,7 +370,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxcvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles UtilitiesMenuItem.Click
+    Private Sub UtilitiesMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UtilitiesMenuItem.Click
         If HasOtherOpenForms() = False Then
             If UtilitiesForm.Visible = False Then
                 UtilitiesForm.Show(Me)
@@ -378,7 +378,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwtbMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ImportMenuItem.Click
+    Private Sub ImportMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImportMenuItem.Click
         If HasOtherOpenForms() = False Then
             If ImportForm.Visible = False Then
                 ImportForm.Show(Me)
@@ -386,7 +386,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwuvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExportMenuItem.Click
+    Private Sub ExportMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExportMenuItem.Click
         If HasOtherOpenForms() = False Then
             If ExportForm.Visible = False Then
                 ExportForm.Show(Me)
@@ -478,7 +478,7 @@ Partial Public Class DashboardForm
     End Sub
 
 #If False Then
-    Private Sub OnBwtrMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ReceiptMenuItem.Click
+    Private Sub ReceiptMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ReceiptMenuItem.Click
         If HasOtherOpenForms() = False Then
             If ReceiptForm.Visible = False Then
                 ReceiptForm.Show(Me)
@@ -487,7 +487,7 @@ Partial Public Class DashboardForm
     End Sub
 #End If
 
-    Private Sub OnBwtpMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowPaymentForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If PaymentForm.Visible = False Then
                 PaymentForm.Show(Me)
@@ -496,7 +496,7 @@ Partial Public Class DashboardForm
     End Sub
 
 #If False Then
-    Private Sub OnBwpaMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles AccountMenuItem.Click
+    Private Sub AccountMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AccountMenuItem.Click
         If HasOtherOpenForms() = False Then
             If AccountForm.Visible = False Then
                 AccountForm.Show(Me)
@@ -505,7 +505,7 @@ Partial Public Class DashboardForm
     End Sub
 #End If
 
-    Private Sub OnBxbkMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles AddStaffMenuItem.Click
+    Private Sub AddStaffMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AddStaffMenuItem.Click
         If HasOtherOpenForms() = False Then
             If StaffAccountForm.Visible = False Then
                 StaffAccountForm.Show(Me)
@@ -513,7 +513,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzqMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SearchStaffMenuItem.Click
+    Private Sub SearchStaffMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SearchStaffMenuItem.Click
         If HasOtherOpenForms() = False Then
             If StaffSearchForm.Visible = False Then
                 StaffSearchForm.Show(Me)
@@ -522,7 +522,7 @@ Partial Public Class DashboardForm
     End Sub
 
 #If False Then
-    Private Sub OnBwqlMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ContraMenuItem.Click
+    Private Sub ContraMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ContraMenuItem.Click
         If HasOtherOpenForms() = False Then
             If ContraForm.Visible = False Then
                 ContraForm.Show(Me)
@@ -530,7 +530,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzkMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ContraListMenuItem.Click
+    Private Sub ContraListMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ContraListMenuItem.Click
         If HasOtherOpenForms() = False Then
             If ContraList.Visible = False Then
                 ContraList.Show(Me)
@@ -538,7 +538,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwsuMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles JournalMenuItem.Click
+    Private Sub JournalMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles JournalMenuItem.Click
         If HasOtherOpenForms() = False Then
             If JournalForm.Visible = False Then
                 JournalForm.Show(Me)
@@ -546,7 +546,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzrMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles JournalListMenuItem.Click
+    Private Sub JournalListMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles JournalListMenuItem.Click
         If HasOtherOpenForms() = False Then
             If JournalList.Visible = False Then
                 JournalList.Show(Me)
@@ -555,7 +555,7 @@ Partial Public Class DashboardForm
     End Sub
 #End If
 
-    Private Sub OnBwtjMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles FourteenthMenuItem2.Click
+    Private Sub FourteenthMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FourteenthMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If IndirectExpenseForm.Visible = False Then
                 IndirectExpenseForm.Show(Me)
@@ -563,7 +563,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzsMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles FifteenthMenuItem2.Click
+    Private Sub FifteenthMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FifteenthMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If GstExpenseSearchForm.Visible = False Then
                 GstExpenseSearchForm.Show(Me)
@@ -571,7 +571,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxclMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowAccountsForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If AccountsForm.Visible = False Then
                 AccountsForm.Show(Me)
@@ -579,7 +579,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxaiMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowSupplierSearchForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If SupplierSearchForm.Visible = False Then
                 SupplierSearchForm.Show(Me)
@@ -587,7 +587,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxclAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles FifthMenuItem2.Click
+    Private Sub FifthMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FifthMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If AccountsForm.Visible = False Then
                 AccountsForm.Show(Me)
@@ -595,7 +595,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxaiAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SixthMenuItem2.Click
+    Private Sub SixthMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SixthMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If SupplierSearchForm.Visible = False Then
                 SupplierSearchForm.Show(Me)
@@ -603,7 +603,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxagMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles TwentyFirstMenuItem2.Click
+    Private Sub TwentyFirstMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TwentyFirstMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If frmsearchsuppcreditnote.Visible = False Then
                 frmsearchsuppcreditnote.Show(Me)
@@ -611,7 +611,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxcjMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowSearchCustomersForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If SearchCustomersForm.Visible = False Then
                 SearchCustomersForm.Show(Me)
@@ -619,7 +619,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxahMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowCustomerPaymentForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If CustomerPaymentForm.Visible = False Then
                 CustomerPaymentForm.Show(Me)
@@ -628,7 +628,7 @@ Partial Public Class DashboardForm
     End Sub
 
 #If False Then
-    Private Sub OnBxckMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerPaymentListMenuItem.Click
+    Private Sub CustomerPaymentListMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CustomerPaymentListMenuItem.Click
         If HasOtherOpenForms() = False Then
             If CustomerPaymentList.Visible = False Then
                 CustomerPaymentList.Show(Me)
@@ -637,7 +637,7 @@ Partial Public Class DashboardForm
     End Sub
 #End If
 
-    Private Sub OnBwvzMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem50.Click
+    Private Sub MenuItem50_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem50.Click
         If HasOtherOpenForms() = False Then
             If PurchaseEntryForm.Visible = False Then
                 PurchaseEntryForm.Show(Me)
@@ -645,7 +645,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxaaMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem51.Click
+    Private Sub MenuItem51_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem51.Click
         If HasOtherOpenForms() = False Then
             If SearchPurchasesForm.Visible = False Then
                 SearchPurchasesForm.Show(Me)
@@ -653,7 +653,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwwbMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ThirdMenuItem2.Click
+    Private Sub ThirdMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ThirdMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If PurchaseOrderForm.Visible = False Then
                 PurchaseOrderForm.Show(Me)
@@ -661,7 +661,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzyMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles FourthMenuItem2.Click
+    Private Sub FourthMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FourthMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If PurchaseOrderSearchForm.Visible = False Then
                 PurchaseOrderSearchForm.Show(Me)
@@ -669,7 +669,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwwbAltMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowPurchaseOrderForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If PurchaseOrderForm.Visible = False Then
                 PurchaseOrderForm.Show(Me)
@@ -677,7 +677,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzyAltMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowPurchaseOrderSearchForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If PurchaseOrderSearchForm.Visible = False Then
                 PurchaseOrderSearchForm.Show(Me)
@@ -685,7 +685,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwwdMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowPurchaseReturnForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If PurchaseReturnForm.Visible = False Then
                 PurchaseReturnForm.Show(Me)
@@ -694,7 +694,7 @@ Partial Public Class DashboardForm
     End Sub
 
 #If False Then
-    Private Sub OnBwzzMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseSerialListMenuItem.Click
+    Private Sub PurchaseSerialListMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PurchaseSerialListMenuItem.Click
         If HasOtherOpenForms() = False Then
             If PurchaseSerialList.Visible = False Then
                 PurchaseSerialList.Show(Me)
@@ -703,7 +703,7 @@ Partial Public Class DashboardForm
     End Sub
 #End If
 
-    Private Sub OnBxbmMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowPurchaseReturnForm2(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If PurchaseReturnForm.Visible = False Then
                 PurchaseReturnForm.Show(Me)
@@ -711,7 +711,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxafMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowPurchaseReturnSearchForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If PurchaseReturnSearchForm.Visible = False Then
                 PurchaseReturnSearchForm.Show(Me)
@@ -719,7 +719,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxbmAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles FirstMenuItem2.Click
+    Private Sub FirstMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FirstMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If PurchaseReturnForm.Visible = False Then
                 PurchaseReturnForm.Show(Me)
@@ -727,7 +727,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxafAltMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SecondMenuItem2.Click
+    Private Sub SecondMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SecondMenuItem2.Click
         If HasOtherOpenForms() = False Then
             If PurchaseReturnSearchForm.Visible = False Then
                 PurchaseReturnSearchForm.Show(Me)
@@ -736,7 +736,7 @@ Partial Public Class DashboardForm
     End Sub
 
 #If False Then
-    Private Sub OnBwvjMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles StockTransferMenuItem.Click
+    Private Sub StockTransferMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles StockTransferMenuItem.Click
         If HasOtherOpenForms() = False Then
             If StockTransferForm.Visible = False Then
                 StockTransferForm.Show(Me)
@@ -761,7 +761,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwqpMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles NewClientMenuItem.Click
+    Private Sub NewClientMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NewClientMenuItem.Click
         If HasOtherOpenForms() = False Then
             If CustomerAccountForm.Visible = False Then
                 CustomerAccountForm.Show(Me)
@@ -769,7 +769,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SearchClientsMenuItem.Click
+    Private Sub SearchClientsMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SearchClientsMenuItem.Click
         If HasOtherOpenForms() = False Then
             If SearchCustomersForm.Visible = False Then
                 SearchCustomersForm.Show(Me)
@@ -777,7 +777,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwraMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem43.Click
+    Private Sub MenuItem43_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem43.Click
         If HasOtherOpenForms() = False Then
             If CreditNoteForm.Visible = False Then
                 CreditNoteForm.Show(Me)
@@ -785,7 +785,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzmMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem44.Click
+    Private Sub MenuItem44_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem44.Click
         If HasOtherOpenForms() = False Then
             If CreditNoteSearchForm.Visible = False Then
                 CreditNoteSearchForm.Show(Me)
@@ -793,7 +793,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwwhMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem322.Click
+    Private Sub MenuItem322_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem322.Click
         If HasOtherOpenForms() = False Then
             If QuotationForm.Visible = False Then
                 QuotationForm.Show(Me)
@@ -801,7 +801,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxabMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem332.Click
+    Private Sub MenuItem332_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem332.Click
         If HasOtherOpenForms() = False Then
             If SearchQuotationForm.Visible = False Then
                 SearchQuotationForm.Show(Me)
@@ -809,7 +809,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwquMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowCashBookReportForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If CashBookReportForm.Visible = False Then
                 CashBookReportForm.Show(Me)
@@ -817,7 +817,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwqvMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem062.Click
+    Private Sub MenuItem062_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem062.Click
         If HasOtherOpenForms() = False Then
             If BankAccountForm.Visible = False Then
                 BankAccountForm.Show(Me)
@@ -825,7 +825,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxbeMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowStockReportForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If StockReportForm.Visible = False Then
                 StockReportForm.Show(Me)
@@ -834,7 +834,7 @@ Partial Public Class DashboardForm
     End Sub
 
 #If False Then
-    Private Sub OnBxdcMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles CacheRefresherMenuItem.Click
+    Private Sub CacheRefresherMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CacheRefresherMenuItem.Click
         If HasOtherOpenForms() = False Then
             If CacheRefresher.Visible = False Then
                 CacheRefresher.Show(Me)
@@ -843,7 +843,7 @@ Partial Public Class DashboardForm
     End Sub
 #End If
 
-    Private Sub OnBwsrMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowLedgerReportForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If LedgerReportForm.Visible = False Then
                 LedgerReportForm.Show(Me)
@@ -852,7 +852,7 @@ Partial Public Class DashboardForm
     End Sub
 
 #If False Then
-    Private Sub OnBwqaMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles DayBookMenuItem.Click
+    Private Sub DayBookMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DayBookMenuItem.Click
         If HasOtherOpenForms() = False Then
             If DayBookForm.Visible = False Then
                 DayBookForm.Show(Me)
@@ -861,7 +861,7 @@ Partial Public Class DashboardForm
     End Sub
 #End If
 
-    Private Sub OnBwvmMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowProfitLossSummaryForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If ProfitLossSummaryForm.Visible = False Then
                 ProfitLossSummaryForm.Show(Me)
@@ -869,7 +869,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwxtMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowSalesReportForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If SalesReportForm.Visible = False Then
                 SalesReportForm.Show(Me)
@@ -880,7 +880,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwrkMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowPurchaseReportForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If PurchaseReportForm.Visible = False Then
                 PurchaseReportForm.Show(Me)
@@ -888,7 +888,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwviMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem39.Click
+    Private Sub MenuItem39_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem39.Click
         If HasOtherOpenForms() = False Then
             If ProformaInvoiceForm.Visible = False Then
                 ProformaInvoiceForm.Show(Me)
@@ -896,7 +896,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzwMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem40.Click
+    Private Sub MenuItem40_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem40.Click
         If HasOtherOpenForms() = False Then
             If ProformaInvoiceSearchForm.Visible = False Then
                 ProformaInvoiceSearchForm.Show(Me)
@@ -904,7 +904,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem41.Click
+    Private Sub MenuItem41_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem41.Click
         If HasOtherOpenForms() = False Then
             If SaleOrderForm.Visible = False Then
                 SaleOrderForm.Show(Me)
@@ -912,7 +912,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxadMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem42.Click
+    Private Sub MenuItem42_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem42.Click
         If HasOtherOpenForms() = False Then
             If SaleOrderSearchForm.Visible = False Then
                 SaleOrderSearchForm.Show(Me)
@@ -920,7 +920,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwrdMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem45.Click
+    Private Sub MenuItem45_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem45.Click
         If HasOtherOpenForms() = False Then
             If DebitNoteForm.Visible = False Then
                 DebitNoteForm.Show(Me)
@@ -928,7 +928,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwznMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem46.Click
+    Private Sub MenuItem46_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem46.Click
         If HasOtherOpenForms() = False Then
             If SearchDebitNoteForm.Visible = False Then
                 SearchDebitNoteForm.Show(Me)
@@ -937,7 +937,7 @@ Partial Public Class DashboardForm
     End Sub
 
 #If False Then
-    Private Sub OnBwqyMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles JobCardMenuItem.Click
+    Private Sub JobCardMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles JobCardMenuItem.Click
         If HasOtherOpenForms() = False Then
             If JobCardBuilder.Visible = False Then
                 JobCardBuilder.Show(Me)
@@ -945,7 +945,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzlMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles JobCardListMenuItem.Click
+    Private Sub JobCardListMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles JobCardListMenuItem.Click
         If HasOtherOpenForms() = False Then
             If JobCardList.Visible = False Then
                 JobCardList.Show(Me)
@@ -954,7 +954,7 @@ Partial Public Class DashboardForm
     End Sub
 #End If
 
-    Private Sub OnBwrfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem37.Click
+    Private Sub MenuItem37_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem37.Click
         If HasOtherOpenForms() = False Then
             If DeliveryNoteForm.Visible = False Then
                 DeliveryNoteForm.Show(Me)
@@ -962,7 +962,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzoMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem38.Click
+    Private Sub MenuItem38_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem38.Click
         If HasOtherOpenForms() = False Then
             If DeliveryNoteSearchForm.Visible = False Then
                 DeliveryNoteSearchForm.Show(Me)
@@ -988,7 +988,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwzfMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem47.Click
+    Private Sub MenuItem47_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem47.Click
         If HasOtherOpenForms() = False Then
             If SaleReturnForm.Visible = False Then
                 SaleReturnForm.Show(Me)
@@ -996,7 +996,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxaeMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem48.Click
+    Private Sub MenuItem48_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem48.Click
         If HasOtherOpenForms() = False Then
             If SearchSaleReturnsForm.Visible = False Then
                 SearchSaleReturnsForm.Show(Me)
@@ -1068,7 +1068,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwxhMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowBalanceSheetForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If BalanceSheetForm.Visible = False Then
                 BalanceSheetForm.Show(Me)
@@ -1077,7 +1077,7 @@ Partial Public Class DashboardForm
     End Sub
 
 #If False Then
-    Private Sub OnBwsxMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowTrialBalanceForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If TrialBalanceForm.Visible = False Then
                 TrialBalanceForm.Show(Me)
@@ -1085,7 +1085,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBxceMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowTaxReportForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If TaxReportForm.Visible = False Then
                 TaxReportForm.Show(Me)
@@ -1093,7 +1093,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OnBwozMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowAuditLogForm(ByVal sender As Object, ByVal e As EventArgs)
         If HasOtherOpenForms() = False Then
             If AuditLogForm.Visible = False Then
                 AuditLogForm.Show(Me)
