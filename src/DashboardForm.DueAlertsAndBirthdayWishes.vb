@@ -86,14 +86,14 @@ Partial Public Class DashboardForm
         ' Alerts start only when the internet is reachable, auto-send is on for "Amount Due", SMS
         ' is enabled and the program is licensed.
         If AppUtilities.IsInternetAvailable() AndAlso BillingData.IsSmsAutoSend("Amount Due") AndAlso (SmsEnabled And IsLicensed) Then
-            RemoveHandler _backgroundWorkerDevice.DoWork, AddressOf SendDueAlerts
-            RemoveHandler _backgroundWorkerDevice.RunWorkerCompleted, AddressOf OnDueAlertsCompleted
-            AddHandler _backgroundWorkerDevice.DoWork, AddressOf SendDueAlerts
-            AddHandler _backgroundWorkerDevice.RunWorkerCompleted, AddressOf OnDueAlertsCompleted
+            RemoveHandler _dueAlertsWorker.DoWork, AddressOf SendDueAlerts
+            RemoveHandler _dueAlertsWorker.RunWorkerCompleted, AddressOf OnDueAlertsCompleted
+            AddHandler _dueAlertsWorker.DoWork, AddressOf SendDueAlerts
+            AddHandler _dueAlertsWorker.RunWorkerCompleted, AddressOf OnDueAlertsCompleted
             ' RunWorkerAsync throws if the worker is still running, so a busy worker is left to
             ' finish.
-            If Not _backgroundWorkerDevice.IsBusy Then
-                _backgroundWorkerDevice.RunWorkerAsync()
+            If Not _dueAlertsWorker.IsBusy Then
+                _dueAlertsWorker.RunWorkerAsync()
             End If
         End If
     End Sub
@@ -171,12 +171,12 @@ Partial Public Class DashboardForm
     End Sub
 
     Private Sub StartReminderUpdates()
-        RemoveHandler _backgroundWorkerVitalStats.DoWork, AddressOf UpdateReminders
-        RemoveHandler _backgroundWorkerVitalStats.RunWorkerCompleted, AddressOf OnReminderUpdatesCompleted
-        AddHandler _backgroundWorkerVitalStats.DoWork, AddressOf UpdateReminders
-        AddHandler _backgroundWorkerVitalStats.RunWorkerCompleted, AddressOf OnReminderUpdatesCompleted
-        If Not _backgroundWorkerVitalStats.IsBusy Then
-            _backgroundWorkerVitalStats.RunWorkerAsync()
+        RemoveHandler _reminderUpdateWorker.DoWork, AddressOf UpdateReminders
+        RemoveHandler _reminderUpdateWorker.RunWorkerCompleted, AddressOf OnReminderUpdatesCompleted
+        AddHandler _reminderUpdateWorker.DoWork, AddressOf UpdateReminders
+        AddHandler _reminderUpdateWorker.RunWorkerCompleted, AddressOf OnReminderUpdatesCompleted
+        If Not _reminderUpdateWorker.IsBusy Then
+            _reminderUpdateWorker.RunWorkerAsync()
         End If
     End Sub
 
@@ -309,12 +309,12 @@ Partial Public Class DashboardForm
 
     Private Sub StartBirthdayWishes()
         ' The handlers are attached and the worker is started only when it is idle.
-        If Not _backgroundWorkerAmtPaid.IsBusy Then
-            RemoveHandler _backgroundWorkerAmtPaid.DoWork, AddressOf SendBirthdayWishes
-            RemoveHandler _backgroundWorkerAmtPaid.RunWorkerCompleted, AddressOf OnBirthdayWishesCompleted
-            AddHandler _backgroundWorkerAmtPaid.DoWork, AddressOf SendBirthdayWishes
-            AddHandler _backgroundWorkerAmtPaid.RunWorkerCompleted, AddressOf OnBirthdayWishesCompleted
-            _backgroundWorkerAmtPaid.RunWorkerAsync()
+        If Not _birthdayWishesWorker.IsBusy Then
+            RemoveHandler _birthdayWishesWorker.DoWork, AddressOf SendBirthdayWishes
+            RemoveHandler _birthdayWishesWorker.RunWorkerCompleted, AddressOf OnBirthdayWishesCompleted
+            AddHandler _birthdayWishesWorker.DoWork, AddressOf SendBirthdayWishes
+            AddHandler _birthdayWishesWorker.RunWorkerCompleted, AddressOf OnBirthdayWishesCompleted
+            _birthdayWishesWorker.RunWorkerAsync()
         End If
     End Sub
 

@@ -140,17 +140,17 @@ Partial Public Class DashboardForm
     Private WithEvents _vitalStatsWorker As New BackgroundWorker()
     Private WithEvents _activityChartWorker As New BackgroundWorker()
     Private WithEvents _insightsChartWorker As New BackgroundWorker()
-    Private _backgroundWorkerInvoice As New BackgroundWorker()
-    Private _backgroundWorkerPurchase As New BackgroundWorker()
-    Private _backgroundWorkerStock As New BackgroundWorker()
-    Private _backgroundWorkerExpense As New BackgroundWorker()
+    Private _transactionsWorker As New BackgroundWorker()
+    Private _clientBalancesWorker As New BackgroundWorker()
+    Private _supplierBalancesWorker As New BackgroundWorker()
+    Private _customerWorker As New BackgroundWorker()
     Private _backgroundWorkerStaff As New BackgroundWorker()
     Private _backgroundWorkerAlerts As New BackgroundWorker()
     Private _backgroundWorkerAmtDue As New BackgroundWorker()
-    Private _backgroundWorkerAmtPaid As New BackgroundWorker()
+    Private _birthdayWishesWorker As New BackgroundWorker()
     Private _alertsWorker As New BackgroundWorker()
     Private _attendanceWorker As New BackgroundWorker()
-    Private _backgroundWorkerVitalStats As New BackgroundWorker()
+    Private _reminderUpdateWorker As New BackgroundWorker()
 
     Friend HasAdminRights As Boolean = False
     Private DeviceIp As String = String.Empty
@@ -214,7 +214,7 @@ Partial Public Class DashboardForm
     Private _clientBalanceHandlersPending As Boolean = True
     Private _lastSearchKey As String = String.Empty
     Private _expenseDataTable As New DataTable()
-    Private _isChartEnabled As Boolean = True
+    Private _transactionHandlersPending As Boolean = True
     Private _alertHandlersPending As Boolean = True
 
     Private _chartControl As New ChartControl()
@@ -288,7 +288,7 @@ Partial Public Class DashboardForm
     Private _isDeviceConnected As Boolean = False
     Friend _deviceIpAddress2 As String = String.Empty
     Private _deviceCommand As String = String.Empty
-    Private _backgroundWorkerDevice As New BackgroundWorker()
+    Private _dueAlertsWorker As New BackgroundWorker()
     Private _attendanceTable As New DataTable()
     Private _leaveTable As New DataTable()
     Private _holidayTable As New DataTable()

@@ -370,7 +370,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenReportByBusinessType(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaymentHistoryMenuItem.Click
+    Private Sub OpenSupplierPaymentHistory(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaymentHistoryMenuItem.Click
         If HasOtherOpenForms() = False Then
             If SupplierPaymentHistoryForm.Visible = False Then
                 SupplierPaymentHistoryForm.Show(Me)
@@ -590,7 +590,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenReportByBusinessType2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem262.Click
+    Private Sub OpenInvoiceByBusinessType(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem262.Click
         If HasOtherOpenForms() = False Then
             ' The comparison is exact and case-sensitive. A value such as "general" or an empty
             ' string goes to Case Else, which opens the same InvoiceBuilder as "General".
@@ -644,7 +644,7 @@ Partial Public Class DashboardForm
         End If
     End Sub
 
-    Private Sub OpenReportByBusinessTypeReverse(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InvoiceButton.Click
+    Private Sub InvoiceButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InvoiceButton.Click
         If HasOtherOpenForms() = False Then
             Select Case BusinessType
                 Case "General"
@@ -750,19 +750,19 @@ Partial Public Class DashboardForm
     End Sub
 
     ''' <summary>
-    ''' Starts the supplier balance load on _backgroundWorkerStock. Clicks made while a load is
+    ''' Starts the supplier balance load on _supplierBalancesWorker. Clicks made while a load is
     ''' still running are ignored, not queued. RunWorkerAsync throws InvalidOperationException if
     ''' called while IsBusy is True.
     ''' </summary>
     Friend Sub LoadSuppliers()
 
-        If _backgroundWorkerStock.IsBusy <> True Then
+        If _supplierBalancesWorker.IsBusy <> True Then
 
             ' Handlers must be attached only once. Adding them again on each call would run
             ' FetchSupplierBalances and OnSupplierLoadCompleted once per attached copy.
             If _isRowSelectable Then
-                AddHandler _backgroundWorkerStock.DoWork, AddressOf FetchSupplierBalances
-                AddHandler _backgroundWorkerStock.RunWorkerCompleted, AddressOf OnSupplierLoadCompleted
+                AddHandler _supplierBalancesWorker.DoWork, AddressOf FetchSupplierBalances
+                AddHandler _supplierBalancesWorker.RunWorkerCompleted, AddressOf OnSupplierLoadCompleted
                 _isRowSelectable = False
             End If
 
@@ -771,7 +771,7 @@ Partial Public Class DashboardForm
             ThirdLabel.Visible = True
             FirstDataGrid.Visible = False
 
-            _backgroundWorkerStock.RunWorkerAsync()
+            _supplierBalancesWorker.RunWorkerAsync()
         End If
     End Sub
 
@@ -866,12 +866,12 @@ Partial Public Class DashboardForm
     End Sub
 
     ''' <summary>
-    ''' Starts the customer summary load on _backgroundWorkerExpense. A call made while that worker
+    ''' Starts the customer summary load on _customerWorker. A call made while that worker
     ''' is busy does nothing.
     ''' </summary>
     Friend Sub LoadCustomers()
 
-        If _backgroundWorkerExpense.IsBusy <> True Then
+        If _customerWorker.IsBusy <> True Then
             ' Columns and handlers are set up only once. Adding a column name that already exists
             ' throws DuplicateNameException, and extra handler copies would run the load more than
             ' once.
@@ -879,8 +879,8 @@ Partial Public Class DashboardForm
                 _customerTable.Columns.Add("FullName", GetType(String))
                 _customerTable.Columns.Add("Type", GetType(String))
                 _customerTable.Columns.Add("Amount", GetType(Decimal))
-                AddHandler _backgroundWorkerExpense.DoWork, AddressOf LoadDailyTransactions
-                AddHandler _backgroundWorkerExpense.RunWorkerCompleted, AddressOf OnDailyTransactionsCompleted
+                AddHandler _customerWorker.DoWork, AddressOf LoadDailyTransactions
+                AddHandler _customerWorker.RunWorkerCompleted, AddressOf OnDailyTransactionsCompleted
                 _customerWorkerNeedsSetup = False
             End If
 
@@ -890,7 +890,7 @@ Partial Public Class DashboardForm
 
             ' The grid stays hidden until OnDailyTransactionsCompleted runs.
             SecondDataGrid.Visible = False
-            _backgroundWorkerExpense.RunWorkerAsync()
+            _customerWorker.RunWorkerAsync()
         End If
     End Sub
 End Class

@@ -117,7 +117,7 @@ Partial Public Class DashboardForm
 	''' Entering the tab reloads client balances, not daily transactions. Re-entering while a load
 	''' is running does nothing.
 	''' </summary>
-	Private Sub OnRefreshDailyTransactionsClick(ByVal sender As Object, ByVal e As EventArgs) Handles AmountDueTab.Enter
+	Private Sub AmountDueTab_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles AmountDueTab.Enter
 		RefreshClientBalances()
 	End Sub
 
@@ -128,15 +128,15 @@ Partial Public Class DashboardForm
 	''' worker is running.
 	''' </summary>
 	Friend Sub RefreshClientBalances()
-		If Not _backgroundWorkerPurchase.IsBusy = True Then
+		If Not _clientBalancesWorker.IsBusy = True Then
 			If _clientBalanceHandlersPending Then
-				AddHandler _backgroundWorkerPurchase.DoWork, AddressOf LoadClientBalances
-				AddHandler _backgroundWorkerPurchase.RunWorkerCompleted, AddressOf OnClientBalancesCompleted
+				AddHandler _clientBalancesWorker.DoWork, AddressOf LoadClientBalances
+				AddHandler _clientBalancesWorker.RunWorkerCompleted, AddressOf OnClientBalancesCompleted
 				_clientBalanceHandlersPending = False
 			End If
 			SecondLabel.Visible = True
 			ResultsGrid.Visible = False
-			_backgroundWorkerPurchase.RunWorkerAsync()
+			_clientBalancesWorker.RunWorkerAsync()
 		End If
 	End Sub
 
@@ -213,7 +213,7 @@ Partial Public Class DashboardForm
 		End If
 	End Sub
 
-	Private Sub ShowSelectedActions(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem02.Click
+	Private Sub OpenSelectedClientAccount(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem02.Click
 		If Not My.Forms.CustomerAccountForm.Visible Then
 			' Hands the clicked ClientId over through SelectedId. If the member form is already
 			' visible, the click does nothing.
@@ -222,20 +222,20 @@ Partial Public Class DashboardForm
 		End If
 	End Sub
 
-	Private Sub OnRefreshTransactionsClick(ByVal sender As Object, ByVal e As EventArgs) Handles TabPageAmtRec.Enter
+	Private Sub TabPageAmtRec_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles TabPageAmtRec.Enter
 		RefreshTransactions()
 	End Sub
 
 	Public Sub RefreshTransactions()
-		' The _isChartEnabled flag guards the one-time handler attachment, the same way
+		' The _transactionHandlersPending flag guards the one-time handler attachment, the same way
 		' _clientBalanceHandlersPending does above.
-		If Not _backgroundWorkerInvoice.IsBusy = True Then
-			If _isChartEnabled Then
-				AddHandler _backgroundWorkerInvoice.DoWork, AddressOf LoadTransactions
-				AddHandler _backgroundWorkerInvoice.RunWorkerCompleted, AddressOf OnTransactionsCompleted
-				_isChartEnabled = False
+		If Not _transactionsWorker.IsBusy = True Then
+			If _transactionHandlersPending Then
+				AddHandler _transactionsWorker.DoWork, AddressOf LoadTransactions
+				AddHandler _transactionsWorker.RunWorkerCompleted, AddressOf OnTransactionsCompleted
+				_transactionHandlersPending = False
 			End If
-			_backgroundWorkerInvoice.RunWorkerAsync()
+			_transactionsWorker.RunWorkerAsync()
 		End If
 	End Sub
 
@@ -279,7 +279,7 @@ Partial Public Class DashboardForm
 		Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
 	End Sub
 
-	Private Sub OnRefreshAlertsClick(ByVal sender As Object, ByVal e As EventArgs) Handles AlertsTab.Enter
+	Private Sub AlertsTab_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles AlertsTab.Enter
 		RefreshAlerts()
 	End Sub
 
