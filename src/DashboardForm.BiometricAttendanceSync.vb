@@ -127,11 +127,11 @@ Partial Public Class DashboardForm
                     ' The register and timings writes share this transaction, so either both are
                     ' stored or neither is. A failure rolls back, leaves the rest of dt
                     ' unprocessed, and skips the log entry at the end.
-                    Dim sotx As SqlCeTransaction = conn.BeginTransaction 'Begin transaction '
+                    Dim transaction As SqlCeTransaction = conn.BeginTransaction 'Begin transaction '
                     '==================Register Start==============================================
                     Using _sqlComm As New SqlCeCommand
 
-                        _sqlComm.Transaction = sotx
+                        _sqlComm.Transaction = transaction
                         _sqlComm.Connection = conn
                         _sqlComm.CommandType = CommandType.Text
                         _sqlComm.CommandText = recordQuery
@@ -154,7 +154,7 @@ Partial Public Class DashboardForm
                             ' Rollback errors are swallowed so that the connection is still closed
                             ' and the method still returns.
                             Try
-                                sotx.Rollback()
+                                transaction.Rollback()
 
                             Catch ex1 As Exception
                             End Try
@@ -168,7 +168,7 @@ Partial Public Class DashboardForm
                     recordQuery += "VALUES (@Reference, @ReferenceId, @AttDate, @EntryTime, @Type, @MachineId, @CreatedBy, @CreatedOn)"
                     Using _sqlComm As New SqlCeCommand
 
-                        _sqlComm.Transaction = sotx
+                        _sqlComm.Transaction = transaction
                         _sqlComm.Connection = conn
                         _sqlComm.CommandType = CommandType.Text
                         _sqlComm.CommandText = recordQuery
@@ -187,7 +187,7 @@ Partial Public Class DashboardForm
                             _sqlComm.ExecuteNonQuery()
                         Catch ex As Exception
                             Try
-                                sotx.Rollback()
+                                transaction.Rollback()
                             Catch ex1 As Exception
                             End Try
                             conn.Close()
@@ -195,7 +195,7 @@ Partial Public Class DashboardForm
                         End Try
                     End Using
                     '=================Timings End=================================================
-                    sotx.Commit(CommitMode.Immediate)
+                    transaction.Commit(CommitMode.Immediate)
                 End Using
             End If
             If RecordTimings = "EXIT" Then
@@ -220,11 +220,11 @@ Partial Public Class DashboardForm
                 End If
                 Using conn As New SqlCeConnection(_connectionString)
                     conn.Open()
-                    Dim sotx As SqlCeTransaction = conn.BeginTransaction 'Begin transaction '
+                    Dim transaction As SqlCeTransaction = conn.BeginTransaction 'Begin transaction '
                     '==================Register Start==============================================
                     Using _sqlComm As New SqlCeCommand
 
-                        _sqlComm.Transaction = sotx
+                        _sqlComm.Transaction = transaction
                         _sqlComm.Connection = conn
                         _sqlComm.CommandType = CommandType.Text
                         _sqlComm.CommandText = recordQuery
@@ -243,7 +243,7 @@ Partial Public Class DashboardForm
                             _sqlComm.ExecuteNonQuery()
                         Catch ex As Exception
                             Try
-                                sotx.Rollback()
+                                transaction.Rollback()
 
                             Catch ex1 As Exception
                             End Try
@@ -264,7 +264,7 @@ Partial Public Class DashboardForm
                     '================Timings Start================================================
                     Using _sqlComm As New SqlCeCommand
 
-                        _sqlComm.Transaction = sotx
+                        _sqlComm.Transaction = transaction
                         _sqlComm.Connection = conn
                         _sqlComm.CommandType = CommandType.Text
                         _sqlComm.CommandText = recordQuery
@@ -283,7 +283,7 @@ Partial Public Class DashboardForm
                             _sqlComm.ExecuteNonQuery()
                         Catch ex As Exception
                             Try
-                                sotx.Rollback()
+                                transaction.Rollback()
                             Catch ex1 As Exception
                             End Try
                             conn.Close()
@@ -291,7 +291,7 @@ Partial Public Class DashboardForm
                         End Try
                     End Using
                     '=================Timings End=================================================
-                    sotx.Commit(CommitMode.Immediate)
+                    transaction.Commit(CommitMode.Immediate)
                 End Using
             End If
             ' In ENTRY-EXIT mode, a day with no register row yet treats the punch as the first
@@ -303,11 +303,11 @@ Partial Public Class DashboardForm
                     recordQuery += "VALUES (@Reference, @ReferenceId, @AttDate, @EntryTime, @Type, @MachineId, @Present, @CreatedBy, @CreatedOn)"
                     Using conn As New SqlCeConnection(_connectionString)
                         conn.Open()
-                        Dim sotx As SqlCeTransaction = conn.BeginTransaction 'Begin transaction '
+                        Dim transaction As SqlCeTransaction = conn.BeginTransaction 'Begin transaction '
                         '==================Register Start==============================================
                         Using _sqlComm As New SqlCeCommand
 
-                            _sqlComm.Transaction = sotx
+                            _sqlComm.Transaction = transaction
                             _sqlComm.Connection = conn
                             _sqlComm.CommandType = CommandType.Text
                             _sqlComm.CommandText = recordQuery
@@ -326,7 +326,7 @@ Partial Public Class DashboardForm
                                 _sqlComm.ExecuteNonQuery()
                             Catch ex As Exception
                                 Try
-                                    sotx.Rollback()
+                                    transaction.Rollback()
 
                                 Catch ex1 As Exception
                                 End Try
@@ -340,7 +340,7 @@ Partial Public Class DashboardForm
                         '================Timings Start================================================
                         Using _sqlComm As New SqlCeCommand
 
-                            _sqlComm.Transaction = sotx
+                            _sqlComm.Transaction = transaction
                             _sqlComm.Connection = conn
                             _sqlComm.CommandType = CommandType.Text
                             _sqlComm.CommandText = recordQuery
@@ -358,7 +358,7 @@ Partial Public Class DashboardForm
                                 _sqlComm.ExecuteNonQuery()
                             Catch ex As Exception
                                 Try
-                                    sotx.Rollback()
+                                    transaction.Rollback()
                                 Catch ex1 As Exception
                                 End Try
                                 conn.Close()
@@ -366,7 +366,7 @@ Partial Public Class DashboardForm
                             End Try
                         End Using
                         '=================Timings End=================================================
-                        sotx.Commit(CommitMode.Immediate)
+                        transaction.Commit(CommitMode.Immediate)
                     End Using
                 Else
                     ' Example with punches at 09, 13, 14 and 18 o'clock on one day. The first
@@ -389,11 +389,11 @@ Partial Public Class DashboardForm
                     '================Timings Start================================================
                     Using conn As New SqlCeConnection(_connectionString)
                         conn.Open()
-                        Dim sotx As SqlCeTransaction = conn.BeginTransaction 'Begin transaction
+                        Dim transaction As SqlCeTransaction = conn.BeginTransaction 'Begin transaction
 
                         Using _sqlComm As New SqlCeCommand
 
-                            _sqlComm.Transaction = sotx
+                            _sqlComm.Transaction = transaction
                             _sqlComm.Connection = conn
                             _sqlComm.CommandType = CommandType.Text
                             _sqlComm.CommandText = recordQuery
@@ -416,7 +416,7 @@ Partial Public Class DashboardForm
                                 _sqlComm.ExecuteNonQuery()
                             Catch ex As Exception
                                 Try
-                                    sotx.Rollback()
+                                    transaction.Rollback()
                                 Catch ex1 As Exception
                                 End Try
                                 conn.Close()
@@ -437,7 +437,7 @@ Partial Public Class DashboardForm
                         End If
                         Using _sqlComm As New SqlCeCommand
 
-                            _sqlComm.Transaction = sotx
+                            _sqlComm.Transaction = transaction
                             _sqlComm.Connection = conn
                             _sqlComm.CommandType = CommandType.Text
                             _sqlComm.CommandText = recordQuery
@@ -455,7 +455,7 @@ Partial Public Class DashboardForm
                                 _sqlComm.ExecuteNonQuery()
                             Catch ex As Exception
                                 Try
-                                    sotx.Rollback()
+                                    transaction.Rollback()
                                 Catch ex1 As Exception
                                 End Try
                                 conn.Close()
@@ -463,7 +463,7 @@ Partial Public Class DashboardForm
                             End Try
                         End Using
 
-                        sotx.Commit(CommitMode.Immediate)
+                        transaction.Commit(CommitMode.Immediate)
                     End Using
                 End If
             End If
