@@ -692,7 +692,7 @@ Public Class CustomerPaymentForm
                 End Using
             End Using
         End Using
-        Dim strmtbp As System.IO.MemoryStream = Nothing
+        Dim pdfStream As System.IO.MemoryStream = Nothing
         Dim _pdfViewer As PdfViewer = Nothing
         Try
             rptdoc.DataSources.Add(New ReportDataSource("Receipt", dt))
@@ -710,10 +710,10 @@ Public Class CustomerPaymentForm
             rptdoc.SetParameters(p)
 
             Dim ibytes1 As Byte() = rptdoc.Render("PDF")
-            strmtbp = New System.IO.MemoryStream(ibytes1)
+            pdfStream = New System.IO.MemoryStream(ibytes1)
             ibytes1 = Nothing
             _pdfViewer = New PdfViewer
-            _pdfViewer.LoadDocument(strmtbp)
+            _pdfViewer.LoadDocument(pdfStream)
             Dim _dotprintSetting As New System.Drawing.Printing.PrinterSettings
             ' An empty PrintRpt leaves PrinterSettings on the system default printer.
             If DashboardForm.InvoicePrinterName <> String.Empty Then
@@ -740,7 +740,7 @@ Public Class CustomerPaymentForm
         Finally
             rptdoc.Dispose()
             If _pdfViewer IsNot Nothing Then _pdfViewer.Dispose()
-            If strmtbp IsNot Nothing Then strmtbp.Dispose()
+            If pdfStream IsNot Nothing Then pdfStream.Dispose()
         End Try
     End Sub
 
