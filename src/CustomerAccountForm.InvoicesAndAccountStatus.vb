@@ -170,8 +170,8 @@ Partial Public Class CustomerAccountForm
             headerCells.Style.Fill.BackgroundColor.SetColor(Color.WhiteSmoke)
 
             Dim xlDialog As New SaveFileDialog
-            Dim blr2 As String = AppUtilities.SanitizeFileName(_clientName)
-            xlDialog.FileName = blr2 & "_Payment_Alerts"
+            Dim clientFileName As String = AppUtilities.SanitizeFileName(_clientName)
+            xlDialog.FileName = clientFileName & "_Payment_Alerts"
             xlDialog.Filter = "Excel files (*.xlsx)|*.xlsx|All files (*.*)|*.*"
             xlDialog.FilterIndex = 1
 
