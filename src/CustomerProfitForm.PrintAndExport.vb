@@ -167,40 +167,40 @@ thr:
             Using rPack As New ExcelPackage()
 
             ' add a new worksheet to the empty workbook
-            Dim rrr As ExcelWorksheet = rPack.Workbook.Worksheets.Add("Customerwise Profit")
+            Dim worksheet As ExcelWorksheet = rPack.Workbook.Worksheets.Add("Customerwise Profit")
             ' setting Cells and Columns from rows and 
             ' columns properties Cell(Row,Column)
 
-            rrr.Cells("A1").LoadFromDataTable(_reportTable, True)
+            worksheet.Cells("A1").LoadFromDataTable(_reportTable, True)
             ' The font is set after loading so it applies to every cell.
-            rrr.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
-            rrr.Column(1).Width = 20
-            rrr.Column(1).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
-            rrr.Column(2).Width = 20
-            rrr.Column(2).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
-            rrr.Column(3).Width = 40
-            rrr.Column(4).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
-            rrr.Column(4).Width = 20
-            rrr.Column(4).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
-            rrr.Column(5).Width = 20
-            rrr.Column(5).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
-            rrr.Column(6).Width = 20
-            rrr.Column(6).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
-            rrr.Column(7).Width = 20
-            rrr.Column(7).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+            worksheet.Cells.Style.Font.SetFromFont(New System.Drawing.Font("Calibri", 11))
+            worksheet.Column(1).Width = 20
+            worksheet.Column(1).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
+            worksheet.Column(2).Width = 20
+            worksheet.Column(2).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
+            worksheet.Column(3).Width = 40
+            worksheet.Column(4).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Left
+            worksheet.Column(4).Width = 20
+            worksheet.Column(4).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+            worksheet.Column(5).Width = 20
+            worksheet.Column(5).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+            worksheet.Column(6).Width = 20
+            worksheet.Column(6).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
+            worksheet.Column(7).Width = 20
+            worksheet.Column(7).Style.HorizontalAlignment = OfficeOpenXml.Style.ExcelHorizontalAlignment.Right
 
             ' These headers overwrite the column names written by LoadFromDataTable. They assume
             ' the table has exactly these seven columns in this order.
-            rrr.Cells("A1").Value = "SNo."
-            rrr.Cells("B1").Value = "Customer ID"
-            rrr.Cells("C1").Value = "Customer Name"
-            rrr.Cells("D1").Value = "Contact No."
-            rrr.Cells("E1").Value = "Amount"
-            rrr.Cells("F1").Value = "COGS"
-            rrr.Cells("G1").Value = "Profit/Margin"
+            worksheet.Cells("A1").Value = "SNo."
+            worksheet.Cells("B1").Value = "Customer ID"
+            worksheet.Cells("C1").Value = "Customer Name"
+            worksheet.Cells("D1").Value = "Contact No."
+            worksheet.Cells("E1").Value = "Amount"
+            worksheet.Cells("F1").Value = "COGS"
+            worksheet.Cells("G1").Value = "Profit/Margin"
 
             ' XFD is the last Excel column, so the header style spans the entire first row.
-            Dim vExl As ExcelRange = rrr.Cells("A1:XFD1")
+            Dim vExl As ExcelRange = worksheet.Cells("A1:XFD1")
             vExl.Style.Font.Bold = True
             vExl.Style.HorizontalAlignment = ExcelHorizontalAlignment.Center
             vExl.Style.VerticalAlignment = ExcelVerticalAlignment.Center
