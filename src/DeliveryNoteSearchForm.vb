@@ -285,12 +285,12 @@ Public Class DeliveryNoteSearchForm
             Exit Sub
         End If
         If ConfirmAlert = True Then
-            Dim resactres As DialogResult = MessageBox.Show(String.Format("Are you sure to delete delivery note issued to '{0}'?" &
+            Dim answer As DialogResult = MessageBox.Show(String.Format("Are you sure to delete delivery note issued to '{0}'?" &
                                                                           Environment.NewLine & Environment.NewLine & "Warning : " &
                                                                           "You won't be able to undo this change.", IssuedTo),
                                                             "User Confirmation", MessageBoxButtons.YesNo,
                                                             MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
-            If resactres = Windows.Forms.DialogResult.No Then Exit Sub
+            If answer = Windows.Forms.DialogResult.No Then Exit Sub
             ' The passcode prompt appears only when an approval code is configured.
             If DashboardForm.ApprovalCode <> String.Empty Then
                 Dim pwdform As New PasscodeForm
@@ -604,13 +604,13 @@ Public Class DeliveryNoteSearchForm
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        Dim resactres As DialogResult = MessageBox.Show(String.Format("Are you sure to delete selected delivery note(s)?" &
+        Dim answer As DialogResult = MessageBox.Show(String.Format("Are you sure to delete selected delivery note(s)?" &
                                                                       Environment.NewLine & Environment.NewLine & "Warning : " &
                                                                       "You won't be able to undo this change. It may also leads " &
                                                                       "to data corruption if this data is in use.", String.Empty),
                                                         "User Confirmation", MessageBoxButtons.YesNo,
                                                         MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
-        If resactres = Windows.Forms.DialogResult.No Then Exit Sub
+        If answer = Windows.Forms.DialogResult.No Then Exit Sub
         If DashboardForm.ApprovalCode <> String.Empty Then
             Dim pwdform As New PasscodeForm
             If pwdform.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
@@ -644,10 +644,10 @@ Public Class DeliveryNoteSearchForm
             MessageBox.Show("This feature is not available in the Lite Edition. Upgrade to access this feature and enjoy additional benefits.", "Alert", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        Dim resactres As DialogResult = MessageBox.Show(String.Format("Are you sure to merge selected delivery note(s) and create new invoice?", String.Empty),
+        Dim answer As DialogResult = MessageBox.Show(String.Format("Are you sure to merge selected delivery note(s) and create new invoice?", String.Empty),
                                                         "User Confirmation", MessageBoxButtons.YesNo,
                                                         MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
-        If resactres = Windows.Forms.DialogResult.No Then Exit Sub
+        If answer = Windows.Forms.DialogResult.No Then Exit Sub
         ' As in the delete link, this commits a pending checkbox edit before the selection is
         ' read.
         DeliveryGrid.CurrentCell = DeliveryGrid.Rows(DeliveryGrid.CurrentCell.RowIndex).Cells(1)
