@@ -4,7 +4,7 @@ Partial Public Class DatabaseUpgradeForm
     Private _connectionString As String
     Private _connection As SqlServerCe.SqlCeConnection
     Private _companyName As String
-    Private _cachedMessage As String
+    Private _selectedCompanyName As String
     Private _isLoaded As Boolean
 
     ''' <summary>
@@ -35,7 +35,7 @@ Partial Public Class DatabaseUpgradeForm
         If drCompanyName.Read Then
             If drCompanyName("CompanyName") IsNot DBNull.Value Then
                 _companyName = drCompanyName("CompanyName").ToString()
-                _cachedMessage = _companyName
+                _selectedCompanyName = _companyName
             End If
         End If
         drCompanyName.Close()
@@ -261,9 +261,9 @@ Partial Public Class DatabaseUpgradeForm
         End If
     End Sub
 
-    Private Sub OnCompanyLinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles ForgotPasswordLink.LinkClicked
+    Private Sub ForgotPasswordLink_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles ForgotPasswordLink.LinkClicked
         If My.Forms.ResetPasswordForm.Visible = False Then
-            My.Forms.ResetPasswordForm._userName = _cachedMessage
+            My.Forms.ResetPasswordForm._userName = _selectedCompanyName
             My.Forms.ResetPasswordForm.Show(Me)
         End If
     End Sub
@@ -323,7 +323,7 @@ Partial Public Class DatabaseUpgradeForm
     Private Sub OnCompanySelected(sender As Object, e As EventArgs)
         Dim selected As DataRowView = CompanyComboBox.SelectedItem
         BillingData.ComponentCode = selected("CompanyId")
-        _cachedMessage = CType(CompanyComboBox.SelectedItem, DataRowView)("CompanyName")
+        _selectedCompanyName = CType(CompanyComboBox.SelectedItem, DataRowView)("CompanyName")
 
         BillingData.ResetConnection()
         OrderDocumentBuilder.ResetConnection()
@@ -338,7 +338,7 @@ Partial Public Class DatabaseUpgradeForm
         _connection = New SqlServerCe.SqlCeConnection(_connectionString)
         If CanConnectToDatabase() = False Then
             LoginButton.Enabled = False
-            MessageBox.Show("Database file of " + _cachedMessage + " is either not available or corrupted." + Environment.NewLine + Environment.NewLine + "Possible Solutions : " + Environment.NewLine + " - Restore database of company from 'Manage companies'" + Environment.NewLine + " - Repair database of company from 'Manage companies'", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show("Database file of " + _selectedCompanyName + " is either not available or corrupted." + Environment.NewLine + Environment.NewLine + "Possible Solutions : " + Environment.NewLine + " - Restore database of company from 'Manage companies'" + Environment.NewLine + " - Repair database of company from 'Manage companies'", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         Else
             LoginButton.Enabled = True
