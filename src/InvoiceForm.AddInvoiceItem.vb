@@ -5,7 +5,7 @@ Partial Public Class InvoiceForm
     ''' Runs on sale price changes and only while an item name is present. A quantity of zero or
     ''' less shows 0.00 and returns.
     ''' </summary>
-    Private Sub RecalculateFromQuantity(ByVal sender As Object, ByVal e As EventArgs) Handles SalePriceTextBox.TextChanged
+    Private Sub SalePriceTextBox_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SalePriceTextBox.TextChanged
         If Trim(ItemTextBox.Text) <> "" Then
             Dim itemTotal As Decimal = 0
             If Val(QtyTextBox.Text) <= 0 Then
@@ -448,7 +448,7 @@ Partial Public Class InvoiceForm
         ItemTextBox.Text = ""
         RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
         UomComboBox.Text = ""
-        _isBusy = False
+        _firstUnitPricesSaved = False
         AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
         ProductDiscountAmountBox.Text = ""
         MrpTextBox.Text = ""

@@ -238,7 +238,7 @@ Partial Public Class InvoiceForm
         vieWInvForm.ShowDialog()
     End Sub
 
-    Private Sub OpenPreviewClick(sender As Object, e As EventArgs) Handles CalcButton.Click
+    Private Sub CalcButton_Click(sender As Object, e As EventArgs) Handles CalcButton.Click
         Dim tridCN As New GstCalculatorForm
         tridCN.ShowDialog(Me)
     End Sub

@@ -506,7 +506,7 @@ Partial Public Class InvoiceForm
             End If
         End If
     End Sub
-    Private Sub RestrictRateKeyPress(sender As Object, e As KeyPressEventArgs) Handles ProductDiscountAmountBox.KeyPress
+    Private Sub ProductDiscountAmountBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ProductDiscountAmountBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
             Exit Sub
@@ -534,7 +534,7 @@ Partial Public Class InvoiceForm
             e.Handled = True
         End If
     End Sub
-    Private Sub RestrictDimensionKeyPress(sender As Object, e As KeyPressEventArgs) Handles SalePriceTextBox.KeyPress
+    Private Sub SalePriceTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles SalePriceTextBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
             Exit Sub

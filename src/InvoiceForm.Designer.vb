@@ -244,7 +244,7 @@ Partial Class InvoiceForm
     Private BalanceDue As Decimal
     Private CreditNoteTotal As Decimal
     Private DebitNoteTotal As Decimal
-    Private _cashAmount As Decimal
+    Private _firstUnitSalePrice As Decimal
     Private _chequeAmount As Decimal
     Private GstinResponse As String()
 End Class

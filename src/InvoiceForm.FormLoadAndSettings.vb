@@ -341,7 +341,7 @@ Partial Public Class InvoiceForm
     ''' Runs after Load, once the form is visible. Focus is set again here because focus set during
     ''' Load may not hold before the form is shown.
     ''' </summary>
-    Private Sub OnSearchAccepted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub InvoiceForm_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         _currency = Defaults.InvoiceTemplate
         LoadPrintSettings()
         StateComboBox.Focus()

@@ -15,7 +15,7 @@ Partial Public Class InvoiceForm
             _saleId = ItemsGridView.CurrentCell.RowIndex
         End If
     End Sub
-    Private Sub OnGridCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGridView.CellDoubleClick
+    Private Sub ItemsGridView_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGridView.CellDoubleClick
         If e.RowIndex >= 0 Then
             _saleId = e.RowIndex
             If My.Forms.ItemParticularsForm.Visible = False Then

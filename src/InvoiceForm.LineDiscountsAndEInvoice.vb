@@ -178,22 +178,22 @@ Partial Public Class InvoiceForm
             Select Case Me.UomComboBox.SelectedIndex
 
                 Case 0
-                    ' Case 0 restores the values saved by the first switch to case 1. _isBusy is
+                    ' Case 0 restores the values saved by the first switch to case 1. _firstUnitPricesSaved is
                     ' never cleared, so those first saved values are reused on every switch back.
-                    If _isBusy = True Then
-                        Me.SalePriceTextBox.Text = CDec(Me._cashAmount)
-                        Me.MrpTextBox.Text = _batchNumber
+                    If _firstUnitPricesSaved = True Then
+                        Me.SalePriceTextBox.Text = CDec(Me._firstUnitSalePrice)
+                        Me.MrpTextBox.Text = _firstUnitMrp
                         _connection.Open()
                         ShowProductDetails(BillingData.GetProductIdByName(Trim(ItemTextBox.Text)), "PRODUCT MASTER", String.Empty, Me.MrpTextBox.Text, Me._lastMinSalePrice, Trim(Me.UomComboBox.Text), Val("1"))
                         _connection.Close()
                     End If
                 Case 1
                     ' On the first switch to the second unit, the current sale price and MRP are
-                    ' saved, and _isBusy is set so later switches don't overwrite them.
-                    If _isBusy = False Then
-                        Me._cashAmount = CDec(Val(Trim(Me.SalePriceTextBox.Text)))
-                        Me._batchNumber = Trim(Me.MrpTextBox.Text)
-                        _isBusy = True
+                    ' saved, and _firstUnitPricesSaved is set so later switches don't overwrite them.
+                    If _firstUnitPricesSaved = False Then
+                        Me._firstUnitSalePrice = CDec(Val(Trim(Me.SalePriceTextBox.Text)))
+                        Me._firstUnitMrp = Trim(Me.MrpTextBox.Text)
+                        _firstUnitPricesSaved = True
                     End If
                     ' Elements 0 and 1 of the result fill the sale price and MRP. Element 2 goes
                     ' into the fifth argument, and element 3 into the last argument.
@@ -308,16 +308,16 @@ Partial Public Class InvoiceForm
     Private Sub OnCodeKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CodeTextBox.KeyDown
         Me.HandleEnterAsTab(sender, e)
     End Sub
-    Private Sub OnQtyKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles UomComboBox.KeyDown
+    Private Sub UomComboBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles UomComboBox.KeyDown
         Me.HandleEnterAsTab(sender, e)
     End Sub
-    Private Sub OnUomKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ItemTaxBox.KeyDown
+    Private Sub ItemTaxBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ItemTaxBox.KeyDown
         Me.HandleEnterAsTab(sender, e)
     End Sub
-    Private Sub OnRateKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CessBox.KeyDown
+    Private Sub CessBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CessBox.KeyDown
         Me.HandleEnterAsTab(sender, e)
     End Sub
-    Private Sub OnTaxKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ShippingTaxBox.KeyDown
+    Private Sub ShippingTaxBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ShippingTaxBox.KeyDown
         Me.HandleEnterAsTab(sender, e)
     End Sub
     Private Sub HandleEnterAsTab(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
@@ -391,7 +391,7 @@ Partial Public Class InvoiceForm
 
     End Sub
 
-    Private Sub OnRecalculateClick(ByVal sender As Object, ByVal e As EventArgs) Handles TcsCombo.SelectedIndexChanged
+    Private Sub TcsCombo_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TcsCombo.SelectedIndexChanged
         Me.ApplyTaxModeLayout()
     End Sub
     Private Sub OnProfitMarginReportClick(ByVal sender As Object, ByVal e As EventArgs) Handles ProfitButton.Click
@@ -546,23 +546,23 @@ Partial Public Class InvoiceForm
         Return True
     End Function
 
-    Private Sub OnFilterAllClick(ByVal sender As Object, ByVal e As EventArgs) Handles SalePrice1MenuItem.Click
+    Private Sub SalePrice1MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SalePrice1MenuItem.Click
         ' Menu items map to price categories 0, 1 and 2, and the price label is refreshed each
         ' time.
         Me._priceCategory = 0
         Me.UpdatePriceLabel()
     End Sub
 
-    Private Sub OnFilterPendingClick(ByVal sender As Object, ByVal e As EventArgs) Handles SalePrice2MenuItem.Click
+    Private Sub SalePrice2MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SalePrice2MenuItem.Click
         Me._priceCategory = 1
         Me.UpdatePriceLabel()
     End Sub
 
-    Private Sub OnFilterCancelledClick(ByVal sender As Object, ByVal e As EventArgs) Handles SalePrice3MenuItem.Click
+    Private Sub SalePrice3MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SalePrice3MenuItem.Click
         Me._priceCategory = 2
         Me.UpdatePriceLabel()
     End Sub
-    Private Sub OnEWayBillHistoryClick(ByVal sender As Object, ByVal e As EventArgs) Handles PrintEWayBillMenuItem.Click
+    Private Sub PrintEWayBillMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintEWayBillMenuItem.Click
         Dim f As New PdfPrintExportForm()
         f._documentType = "EWay Bill"
         f._documentLinkId = _documentNumber
@@ -641,7 +641,7 @@ Partial Public Class InvoiceForm
         End If
 
     End Sub
-    Private Sub OnEInvoiceHistoryClick(ByVal sender As Object, ByVal e As EventArgs) Handles PrintDownloadMenuItem.Click
+    Private Sub PrintDownloadMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintDownloadMenuItem.Click
         Dim f As New PdfPrintExportForm()
         f._documentType = "EInvoice"
         f._documentLinkId = _documentNumber

@@ -93,10 +93,10 @@ Partial Public Class InvoiceForm
         UomComboBox.ValueMember = "UnitName"
         UomComboBox.DisplayMember = "UnitName"
         UomComboBox.DataSource = BillingData.LoadLookupTable("unit")
-        ' Clearing the unit must not start an item lookup. _isBusy is reset at the same time.
+        ' Clearing the unit must not start an item lookup. _firstUnitPricesSaved is reset at the same time.
         RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
         UomComboBox.Text = ""
-        _isBusy = False
+        _firstUnitPricesSaved = False
         AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
     End Sub
     Private Sub BindEmployees()
@@ -130,7 +130,7 @@ Partial Public Class InvoiceForm
     Private Sub BindTcsRates()
         ' Detached so that binding and selecting the placeholder do not trigger a recalculation.
         ' It is attached again at the end.
-        RemoveHandler TcsCombo.SelectedIndexChanged, AddressOf OnRecalculateClick
+        RemoveHandler TcsCombo.SelectedIndexChanged, AddressOf TcsCombo_SelectedIndexChanged
         Dim SqlDa As New SqlCeDataAdapter
         Dim SqlDs As New DataSet
         Dim SqlStr As String
@@ -153,7 +153,7 @@ Partial Public Class InvoiceForm
         TcsCombo.ValueMember = "TcsName"
         TcsCombo.DisplayMember = "TcsName"
         TcsCombo.SelectedIndex = 0
-        AddHandler TcsCombo.SelectedIndexChanged, AddressOf OnRecalculateClick
+        AddHandler TcsCombo.SelectedIndexChanged, AddressOf TcsCombo_SelectedIndexChanged
     End Sub
     Private Sub BindClients()
         Dim SqlDa As New SqlCeDataAdapter
@@ -392,11 +392,11 @@ Partial Public Class InvoiceForm
 
         ItemTaxBox.Text = ""
 
-        ' Clearing the unit must not start an item lookup. _isBusy is reset so the next lookup is
+        ' Clearing the unit must not start an item lookup. _firstUnitPricesSaved is reset so the next lookup is
         ' not blocked.
         RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
         UomComboBox.Text = ""
-        _isBusy = False
+        _firstUnitPricesSaved = False
         AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
 
         MrpTextBox.Text = ""

@@ -670,7 +670,7 @@ Partial Public Class InvoiceForm
                 Me.DocumentStatusLabel.ForeColor = Color.White
         End Select
     End Sub
-    Private Sub OnAmountKeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles ProductDiscountBox.KeyPress
+    Private Sub ProductDiscountBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles ProductDiscountBox.KeyPress
         ' Only Allow Single Decimal Point and Numerical Values Input
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True

@@ -48,14 +48,14 @@ Partial Public Class InvoiceForm
                 If Not drdr.Item("DefSalesUnit") Is DBNull.Value Then
                     defSalesUnit = drdr.Item("DefSalesUnit").ToString
                 End If
-                _isBusy = False
+                _firstUnitPricesSaved = False
             Else
                 If Not drdr.Item("UoM") Is DBNull.Value Then
                     UomComboBox.Text = (drdr.Item("UoM").ToString)
                 Else
                     UomComboBox.Text = ""
                 End If
-                _isBusy = False
+                _firstUnitPricesSaved = False
             End If
             AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
             If Not drdr.Item("MRP") Is DBNull.Value Then
@@ -220,7 +220,7 @@ Partial Public Class InvoiceForm
                 ProductDescriptionBox.Text = ("")
             End If
             ' Setting the quantity raises QtyTextBox.TextChanged, which makes
-            ' OnDiscountPercentChanged recompute the line with the price and discount already
+            ' QtyTextBox_TextChanged recompute the line with the price and discount already
             ' filled above.
             If Trim(QtyTextBox.Text) = "" Then
                 QtyTextBox.Text = "1"
@@ -274,7 +274,7 @@ Partial Public Class InvoiceForm
             ItemTaxBox.Text = ""
             RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
             UomComboBox.Text = ""
-            _isBusy = False
+            _firstUnitPricesSaved = False
             AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
             MrpTextBox.Text = ""
             QtyTextBox.Text = ""
@@ -326,14 +326,14 @@ Partial Public Class InvoiceForm
                 If Not drdr.Item("DefSalesUnit") Is DBNull.Value Then
                     defSalesUnit = drdr.Item("DefSalesUnit").ToString
                 End If
-                _isBusy = False
+                _firstUnitPricesSaved = False
             Else
                 If Not drdr.Item("UoM") Is DBNull.Value Then
                     UomComboBox.Text = (drdr.Item("UoM").ToString)
                 Else
                     UomComboBox.Text = ""
                 End If
-                _isBusy = False
+                _firstUnitPricesSaved = False
             End If
             AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
             If Not drdr.Item("MRP") Is DBNull.Value Then
@@ -520,7 +520,7 @@ Partial Public Class InvoiceForm
             ItemTaxBox.Text = ""
             RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
             UomComboBox.Text = ""
-            _isBusy = False
+            _firstUnitPricesSaved = False
             AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
             MrpTextBox.Text = ""
             QtyTextBox.Text = ""
@@ -543,7 +543,7 @@ Partial Public Class InvoiceForm
     ''' Despite its name, this handles QtyTextBox.TextChanged. It does nothing while ItemTextBox is
     ''' blank.
     ''' </summary>
-    Private Sub OnDiscountPercentChanged(sender As Object, e As EventArgs) Handles QtyTextBox.TextChanged
+    Private Sub QtyTextBox_TextChanged(sender As Object, e As EventArgs) Handles QtyTextBox.TextChanged
         If Trim(ItemTextBox.Text) <> "" Then
             Dim Total As Decimal = 0
             If Val(QtyTextBox.Text) <= 0 Then

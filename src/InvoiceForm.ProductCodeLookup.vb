@@ -49,14 +49,14 @@ Partial Public Class InvoiceForm
                 If reader("DefSalesUnit") IsNot DBNull.Value Then
                     defaultUnit = reader("DefSalesUnit").ToString
                 End If
-                _isBusy = False
+                _firstUnitPricesSaved = False
             Else
                 If reader("UoM") IsNot DBNull.Value Then
                     UomComboBox.Text = reader("UoM").ToString
                 Else
                     UomComboBox.Text = ""
                 End If
-                _isBusy = False
+                _firstUnitPricesSaved = False
             End If
             AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
 

@@ -444,7 +444,7 @@ Partial Public Class InvoiceForm
             My.Forms.HoldInvoicesForm.Show(Me)
         End If
     End Sub
-    Private Sub OpenInvoiceProDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
+    Private Sub AreaCalculatorLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
         ' The item text is passed through DashboardForm.DocumentType, and DocumentNumber tells the
         ' shared dialog which mode opened it. A blank item opens nothing.
         If Trim(Me.ItemTextBox.Text) <> "" Then
@@ -532,7 +532,7 @@ Partial Public Class InvoiceForm
         End If
         Me.HintProvider.SetToolTip(Me.ShippingLink, toolstrip)
     End Sub
-    Private Sub OpenExpertInvoiceDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CreditPeriodLink.LinkClicked
+    Private Sub CreditPeriodLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CreditPeriodLink.LinkClicked
         ' Unlike the area calculator, this dialog opens even with a blank item. Focus then moves
         ' to the due date.
         My.Forms.DashboardForm.DocumentType = Trim(Me.ItemTextBox.Text)
@@ -553,11 +553,11 @@ Partial Public Class InvoiceForm
     ''' DropDownClosed fires even when the selection is unchanged, so the flag is set on any open
     ''' and close.
     ''' </summary>
-    Private Sub MarkSaleRateEdited(sender As Object, e As EventArgs) Handles ItemTaxBox.DropDownClosed
-        _isPrintPreview = True
+    Private Sub MarkItemTaxListClosed(sender As Object, e As EventArgs) Handles ItemTaxBox.DropDownClosed
+        _itemTaxListClosed = True
     End Sub
-    Private Sub MarkDiscountEdited(sender As Object, e As EventArgs) Handles CessBox.DropDownClosed
-        _isDiscountEdited = True
+    Private Sub MarkCessListClosed(sender As Object, e As EventArgs) Handles CessBox.DropDownClosed
+        _cessListClosed = True
     End Sub
     Private Sub OnParticularsBound(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs) Handles ItemsGridView.DataBindingComplete
         UpdateTotalQty()
@@ -581,7 +581,7 @@ Partial Public Class InvoiceForm
     ''' <summary>
     ''' The shipping info dialog receives the current details but nothing is copied back from it.
     ''' </summary>
-    Private Sub PrintProInvoice(ByVal sender As Object, ByVal e As EventArgs) Handles MoreOptionsButton.Click
+    Private Sub MoreOptionsButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MoreOptionsButton.Click
         Dim frm As New ShippingInfoForm With {
             ._documentType = "PRO INVOICE",
             ._deliveryNote = DeliveryNoteNo,
@@ -624,7 +624,7 @@ Partial Public Class InvoiceForm
             End If
         End If
     End Sub
-    Private Sub OnItemKeyDown(sender As Object, e As KeyEventArgs) Handles SalePriceTextBox.KeyDown
+    Private Sub SalePriceTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles SalePriceTextBox.KeyDown
         ' Up and Down toggle between this client's history and all sales of the item. _lookupType
         ' records which list is showing.
         If e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then

@@ -203,15 +203,15 @@ Partial Public Class InvoiceForm
     ''' Any change to the mobile number hides the balance, so a balance is not left showing for a
     ''' different client.
     ''' </summary>
-    Private Sub HideBalanceOnEnter(sender As Object, e As EventArgs) Handles MobileTextBox.TextChanged
+    Private Sub MobileTextBox_TextChanged(sender As Object, e As EventArgs) Handles MobileTextBox.TextChanged
         If _isBalanceShown Then ClientInfoLabel.Visible = False
     End Sub
 
-    Private Sub HideBalanceOnLeave(sender As Object, e As EventArgs) Handles ClientCombo.TextChanged
+    Private Sub ClientCombo_TextChanged(sender As Object, e As EventArgs) Handles ClientCombo.TextChanged
         If _isBalanceShown Then ClientInfoLabel.Visible = False
     End Sub
 
-    Private Sub OpenExpertInvoiceDialog(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
+    Private Sub SalePriceCalcButton_Click(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
 
         ' Index 1 is the "GST" entry in the mapping set in ResetInvoiceForm. "And" evaluates both
         ' sides.

@@ -61,19 +61,19 @@ Partial Public Class InvoiceForm
         End If
     End Sub
 
-    Private Sub BlockHomeEndArrowKeysOnRedeem(sender As Object, e As KeyEventArgs) Handles DueDatePicker.KeyDown
+    Private Sub DueDatePicker_KeyDown(sender As Object, e As KeyEventArgs) Handles DueDatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub BlockHomeEndArrowKeysOnBalance(sender As Object, e As KeyEventArgs) Handles PaymentDatePicker.KeyDown
+    Private Sub PaymentDatePicker_KeyDown(sender As Object, e As KeyEventArgs) Handles PaymentDatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub BlockHomeEndArrowKeysOnReward(sender As Object, e As KeyEventArgs) Handles PaymentDatePicker2.KeyDown
+    Private Sub PaymentDatePicker2_KeyDown(sender As Object, e As KeyEventArgs) Handles PaymentDatePicker2.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If

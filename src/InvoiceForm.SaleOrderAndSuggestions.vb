@@ -335,7 +335,7 @@ Partial Public Class InvoiceForm
         UpdateBalanceLabel()
     End Sub
 
-    Private Sub NormalizeLeadingDotRate(sender As Object, e As System.EventArgs) Handles ProductDiscountBox.Leave
+    Private Sub ProductDiscountBox_Leave(sender As Object, e As System.EventArgs) Handles ProductDiscountBox.Leave
         ' A value like ".5" becomes "0.5". Values of zero or less, including ".0", are left as
         ' typed.
         If Val(ProductDiscountBox.Text) <= 0 Then Exit Sub
@@ -343,13 +343,13 @@ Partial Public Class InvoiceForm
             ProductDiscountBox.Text = "0" & Trim(ProductDiscountBox.Text)
         End If
     End Sub
-    Private Sub NormalizeLeadingDotQty(sender As Object, e As System.EventArgs) Handles CessBox.Leave
+    Private Sub CessBox_Leave(sender As Object, e As System.EventArgs) Handles CessBox.Leave
         If Val(CessBox.Text) <= 0 Then Exit Sub
         If Trim(CessBox.Text).StartsWith(".") Then
             CessBox.Text = "0" & Trim(CessBox.Text)
         End If
     End Sub
-    Private Sub FilterQtyKeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles CessBox.KeyPress
+    Private Sub CessBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles CessBox.KeyPress
         ' Only digits, control keys such as backspace, and a single dot get through. A digit is
         ' blocked when the caret is after the dot and two decimals already exist. For example, in
         ' "12.34" the dot is at index 2 and the length is 5, so 5 - 2 = 3 blocks it.
@@ -411,7 +411,7 @@ Partial Public Class InvoiceForm
         End If
 
     End Sub
-    Private Sub OnShippingAmountChanged(sender As Object, e As System.EventArgs) Handles ShippingTaxBox.SelectedIndexChanged
+    Private Sub ShippingTaxBox_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles ShippingTaxBox.SelectedIndexChanged
         ' The amount box text is read again on every change of the tax selection, so the total
         ' uses whatever amount is typed at that moment.
         ShippingAmount = Val(ShippingAmountBox.Text)
@@ -446,7 +446,7 @@ Partial Public Class InvoiceForm
             End If
         End If
     End Sub
-    Private Sub OnQtyChanged(sender As Object, e As System.EventArgs) Handles CessBox.TextChanged
+    Private Sub CessBox_TextChanged(sender As Object, e As System.EventArgs) Handles CessBox.TextChanged
         ' Values above 999 are reset to "0", not clamped. The re-raised TextChanged then sees 0
         ' and leaves it.
         If Val(CessBox.Text) > 999 Then

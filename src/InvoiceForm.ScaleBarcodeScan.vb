@@ -71,14 +71,14 @@ Partial Public Class InvoiceForm
                             If reader("SecondUnit") IsNot DBNull.Value Then
                                 UomComboBox.Items.Add(reader("SecondUnit").ToString)
                             End If
-                            _isBusy = False
+                            _firstUnitPricesSaved = False
                         Else
                             If reader("UoM") IsNot DBNull.Value Then
                                 Me.UomComboBox.Text = reader("UoM").ToString
                             Else
                                 Me.UomComboBox.Text = ""
                             End If
-                            _isBusy = False
+                            _firstUnitPricesSaved = False
                         End If
 
                         AddHandler Me.UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup

@@ -135,13 +135,13 @@ Partial Public Class InvoiceForm
             If _chequeAmount > 100 Then _chequeAmount = 100
         End If
     End Sub
-    Private Sub OnItemCodeTextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles QtyTextBox.Enter
+    Private Sub QtyTextBox_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles QtyTextBox.Enter
         ' The list is shown only when PrintHeader is on and the typed name matches a product.
         If Defaults.PrintHeader AndAlso Trim(ItemTextBox.Text) <> "" AndAlso DatabaseChecks.ProductNameExists(Trim(ItemTextBox.Text)) Then
             ShowItemSchemeRemarks(BillingData.GetProductIdByName(Trim(ItemTextBox.Text)))
         End If
     End Sub
-    Private Sub OnSuggestionListLeave(ByVal sender As Object, ByVal e As EventArgs) Handles QtyTextBox.Leave
+    Private Sub QtyTextBox_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles QtyTextBox.Leave
         SchemesGrid.Visible = False
     End Sub
     Private Sub ShowItemSchemeRemarks(ByVal itemId As String)
@@ -207,7 +207,7 @@ Partial Public Class InvoiceForm
             End If
         End If
     End Sub
-    Private Sub OnItemNameLeave(ByVal sender As Object, ByVal e As EventArgs) Handles PoOrderTextBox.Leave
+    Private Sub PoOrderTextBox_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles PoOrderTextBox.Leave
         ' Blank or whitespace-only text is left unchanged.
         If Trim(PoOrderTextBox.Text) <> "" Then
             PoOrderTextBox.Text = PoOrderTextBox.Text.ToUpper()

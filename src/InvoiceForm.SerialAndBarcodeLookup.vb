@@ -186,14 +186,14 @@ Partial Public Class InvoiceForm
                             If reader.Item("SecondUnit") IsNot DBNull.Value Then
                                 UomComboBox.Items.Add(reader.Item("SecondUnit").ToString())
                             End If
-                            _isBusy = False
+                            _firstUnitPricesSaved = False
                         Else
                             If reader.Item("UoM") IsNot DBNull.Value Then
                                 UomComboBox.Text = reader.Item("UoM").ToString()
                             Else
                                 UomComboBox.Text = ""
                             End If
-                            _isBusy = False
+                            _firstUnitPricesSaved = False
                         End If
                         AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
 
@@ -745,14 +745,14 @@ Partial Public Class InvoiceForm
                             If reader.Item("SecondUnit") IsNot DBNull.Value Then
                                 UomComboBox.Items.Add(reader.Item("SecondUnit").ToString())
                             End If
-                            _isBusy = False
+                            _firstUnitPricesSaved = False
                         Else
                             If reader.Item("UoM") IsNot DBNull.Value Then
                                 UomComboBox.Text = reader.Item("UoM").ToString()
                             Else
                                 UomComboBox.Text = ""
                             End If
-                            _isBusy = False
+                            _firstUnitPricesSaved = False
                         End If
                         AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
 

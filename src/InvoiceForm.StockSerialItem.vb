@@ -120,14 +120,14 @@ Partial Public Class InvoiceForm
 								If dr("SecondUnit") IsNot DBNull.Value Then
 									UomComboBox.Items.Add(dr("SecondUnit").ToString)
 								End If
-								_isBusy = False
+								_firstUnitPricesSaved = False
 							Else
 								If dr("UoM") IsNot DBNull.Value Then
 									UomComboBox.Text = dr("UoM").ToString
 								Else
 									UomComboBox.Text = ""
 								End If
-								_isBusy = False
+								_firstUnitPricesSaved = False
 							End If
 							AddHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
 

@@ -142,11 +142,11 @@ Partial Public Class InvoiceForm
     Private _invoiceSequence As String = String.Empty
     Private _exportPath As String = String.Empty
     Private ExpiryDate As String = String.Empty
-    Private _isPrintPreview As Boolean = False
-    Private _isDiscountEdited As Boolean = False
+    Private _itemTaxListClosed As Boolean = False
+    Private _cessListClosed As Boolean = False
     Private _lookupType As String = "SALEITEMCLIENT"
-    Private _isBusy As Boolean = False
-    Private _batchNumber As String = String.Empty
+    Private _firstUnitPricesSaved As Boolean = False
+    Private _firstUnitMrp As String = String.Empty
     Private _lastMinSalePrice As String = String.Empty
     Private _hasSchemeDiscount As Boolean = False
     Private GstinToFetch As String = String.Empty
