@@ -63,7 +63,7 @@ Partial Public Class InvoiceForm2
         End If
     End Sub
 
-    Private Sub HandleModeChanged(sender As Object, e As EventArgs) Handles ShippingCheckBox.CheckedChanged
+    Private Sub ShippingCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles ShippingCheckBox.CheckedChanged
         If ShippingCheckBox.Checked = True Then
             ' Cases 0 and 2 clear both the amount and the tax text. Case 1 keeps whatever was
             ' entered and shows the tax combo. Any other index changes no controls, but the layout
@@ -668,7 +668,7 @@ Partial Public Class InvoiceForm2
         End If
     End Sub
 
-    Private Sub ToggleItemDetails(sender As Object, e As EventArgs) Handles ReferenceCheckBox.CheckedChanged
+    Private Sub ReferenceCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles ReferenceCheckBox.CheckedChanged
         If ReferenceCheckBox.Checked = True Then
             ReferenceComboBox.Visible = True
             ' Setting SelectedIndex to 0 requires the reference combo to hold at least one item.

@@ -98,7 +98,7 @@ Partial Public Class InvoiceForm2
         End If
     End Sub
 
-    Private Sub HandleSearchClick(sender As Object, e As EventArgs) Handles ItemAddButton.Click
+    Private Sub ItemAddButton_Click(sender As Object, e As EventArgs) Handles ItemAddButton.Click
         ItemTextBox.Focus()
         OpenProductEntry()
     End Sub

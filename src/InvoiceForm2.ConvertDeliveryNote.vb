@@ -222,7 +222,7 @@ Partial Public Class InvoiceForm2
 
 #End Region
 
-    Private Sub DetailsGrid_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid2.CellClick
+    Private Sub ItemsGrid2_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid2.CellClick
         ItemsGrid.ClearSelection()
     End Sub
 

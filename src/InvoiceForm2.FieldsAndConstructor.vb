@@ -146,11 +146,11 @@ Partial Public Class InvoiceForm2
     Private _dataSourceName2 As String = String.Empty
     Private _expiryDate As String = String.Empty
     Private _hasExpiry As Boolean = False
-    Private _isCancelled As Boolean = False
+    Private _skipCessEnter As Boolean = False
     Private _clientSaleItemsSource As String = "SALEITEMCLIENT"
     Private IsUnitChanging As Boolean = False
-    Private _discountRate As Decimal = 0D
-    Private _lastError As String = String.Empty
+    Private _firstUnitSalePrice As Decimal = 0D
+    Private _firstUnitMrp As String = String.Empty
     Private _minSalePriceText As String = String.Empty
 
     Public Sub New()

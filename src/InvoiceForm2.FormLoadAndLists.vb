@@ -153,7 +153,7 @@ Partial Public Class InvoiceForm2
         If My.Forms.DashboardForm.AllowInvoiceTypeChange = False Then
             TypeComboBox.Enabled = False
             ' Focus has no effect during Load because the form is not yet visible.
-            ' HandlePendingItem repeats it on Shown.
+            ' InvoiceForm2_Shown repeats it on Shown.
             StateComboBox.Focus()
         Else
             TypeComboBox.Enabled = True
@@ -317,7 +317,7 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    Private Sub HandlePendingItem(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub InvoiceForm2_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
         _invoiceTemplate = Defaults.InvoiceTemplate
 

@@ -167,7 +167,7 @@ RatioRowTotalDone:
         End If
     End Sub
 
-    Private Sub DiscountButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemwiseDiscountMenuItem.Click
+    Private Sub ItemwiseDiscountMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemwiseDiscountMenuItem.Click
         If ItemsTable.Rows.Count <= 0 Then
             Exit Sub
         End If
@@ -203,8 +203,8 @@ RatioRowTotalDone:
                 ' The saved first-unit values are restored only after a switch to the second unit
                 ' has stored them.
                 If IsUnitChanging = True Then
-                    SalePriceTextBox.Text = _discountRate
-                    MrpTextBox.Text = _lastError
+                    SalePriceTextBox.Text = _firstUnitSalePrice
+                    MrpTextBox.Text = _firstUnitMrp
 
                     ' The connection is opened only around ShowProductInfo and closed straight
                     ' after.
@@ -219,8 +219,8 @@ RatioRowTotalDone:
                 ' The first-unit sale price and MRP are saved only once, so repeated switches to
                 ' unit 1 don't overwrite them with already converted values.
                 If IsUnitChanging = False Then
-                    _discountRate = Val(Trim(SalePriceTextBox.Text))
-                    _lastError = Trim(MrpTextBox.Text)
+                    _firstUnitSalePrice = Val(Trim(SalePriceTextBox.Text))
+                    _firstUnitMrp = Trim(MrpTextBox.Text)
                     IsUnitChanging = True
                 End If
 

@@ -680,7 +680,7 @@ Partial Public Class InvoiceForm2
     End Sub 'DISPLAY INVOICE STATUS AND COLOR - FUNCTION
 #End Region
 
-    Private Sub RateKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ProductDiscountTextBox.KeyPress
+    Private Sub ProductDiscountTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ProductDiscountTextBox.KeyPress
         ' Only digits, control keys such as Backspace, and "." pass through.
         If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso Not e.KeyChar = "." Then   'this For accepting only numbers and decimal in textbox
             e.Handled = True

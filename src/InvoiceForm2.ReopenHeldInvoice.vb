@@ -562,7 +562,7 @@ Partial Public Class InvoiceForm2
     End Sub
 
     'Open held invoices
-    Private Sub ShowHelpPanel(sender As Object, e As EventArgs) Handles SearchHoldButton.Click
+    Private Sub SearchHoldButton_Click(sender As Object, e As EventArgs) Handles SearchHoldButton.Click
 
         If (HoldInvoicesForm.Visible = False) Then
             HoldInvoicesForm.Show(Me)
@@ -571,7 +571,7 @@ Partial Public Class InvoiceForm2
     End Sub
 
     'invoice link
-    Private Sub OpenInvoiceLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
+    Private Sub AreaCalculatorLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
 
         ' Nothing opens unless ItemTextBox has non-blank text. That text is passed on through
         ' DashboardForm.DocumentType.
@@ -687,7 +687,7 @@ Partial Public Class InvoiceForm2
     End Sub
 
     'client view
-    Private Sub OpenClientLinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CreditPeriodLink.LinkClicked
+    Private Sub CreditPeriodLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CreditPeriodLink.LinkClicked
 
         DashboardForm.DocumentType = Trim(ItemTextBox.Text)
         DashboardForm.DocumentNumber = "Invoice"
@@ -708,12 +708,12 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    Private Sub MarkSearchEdited(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
+    Private Sub MarkItemTaxListClosed(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
         _skipItemTaxEnter = True
     End Sub
 
-    Private Sub MarkNoteEdited(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
-        _isCancelled = True
+    Private Sub MarkCessListClosed(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
+        _skipCessEnter = True
     End Sub
 
     Private Sub OnGridBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles ItemsGrid.DataBindingComplete
@@ -802,7 +802,7 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    Private Sub OnSearchKeyDown2(sender As Object, e As KeyEventArgs) Handles SalePriceTextBox.KeyDown
+    Private Sub SalePriceTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles SalePriceTextBox.KeyDown
         ' Each Up or Down press switches between this client's sales and all sales of the item.
         ' The field starts unset, so the first press shows all sales.
         If e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
@@ -828,7 +828,7 @@ Partial Public Class InvoiceForm2
     End Sub
 
     'Client GSTIN
-    Private Sub SuppressTabKeyInItem(sender As Object, e As KeyEventArgs) Handles ClientGstinTextBox.KeyDown
+    Private Sub ClientGstinTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles ClientGstinTextBox.KeyDown
 
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
@@ -870,7 +870,7 @@ Partial Public Class InvoiceForm2
     End Sub
 
     'Remarks
-    Private Sub FocusDiscountOnTab(sender As Object, e As PreviewKeyDownEventArgs) Handles RemarksTextBox.PreviewKeyDown
+    Private Sub RemarksTextBox_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles RemarksTextBox.PreviewKeyDown
 
         ' Tab from the remarks box jumps to PayDatePicker rather than the next control in tab
         ' order.
@@ -881,7 +881,7 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    Private Sub SuppressTabKeyInDiscount(sender As Object, e As KeyEventArgs) Handles RemarksTextBox.KeyDown
+    Private Sub RemarksTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles RemarksTextBox.KeyDown
 
         If e.KeyCode = Keys.Tab Then
             e.Handled = True

@@ -303,13 +303,13 @@ Partial Public Class InvoiceForm2
     ''' <summary>
     ''' Any edit to the mobile number hides the balance of the customer looked up before.
     ''' </summary>
-    Private Sub HideBalanceOnLeave(sender As Object, e As EventArgs) Handles MobileTextBox.TextChanged
+    Private Sub MobileTextBox_TextChanged(sender As Object, e As EventArgs) Handles MobileTextBox.TextChanged
         If _balanceShown = True Then
             ClientInfoLabel.Visible = False
         End If
     End Sub
 
-    Private Sub HideBalanceOnClick(sender As Object, e As EventArgs) Handles ClientComboBox.TextChanged
+    Private Sub ClientComboBox_TextChanged(sender As Object, e As EventArgs) Handles ClientComboBox.TextChanged
         If _balanceShown = True Then
             ClientInfoLabel.Visible = False
         End If
@@ -317,7 +317,7 @@ Partial Public Class InvoiceForm2
 
     'v3.6.3.0
     'v3.8.2.4 
-    Private Sub OpenPaymentDialog(sender As Object, e As EventArgs) Handles DiscountCalcButton.Click
+    Private Sub DiscountCalcButton_Click(sender As Object, e As EventArgs) Handles DiscountCalcButton.Click
         ' The dialog opens only with an item chosen and a sale price above zero. The discount box
         ' gets focus even when the price is zero.
         If Trim(ItemTextBox.Text) <> "" And Trim(SalePriceTextBox.Text) <> "" Then
@@ -360,7 +360,7 @@ Partial Public Class InvoiceForm2
         'v6.7.0.1
     End Sub
     'v3.6.3.0
-    Private Sub OpenReceiptDialog(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
+    Private Sub SalePriceCalcButton_Click(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
         ' The price dialog is offered only for index 1, the GST type as set in ResetInvoice. A
         ' zero price is allowed here.
         If Trim(ItemTextBox.Text) <> "" And TypeComboBox.SelectedIndex = 1 Then

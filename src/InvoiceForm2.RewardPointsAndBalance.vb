@@ -115,22 +115,22 @@ Partial Public Class InvoiceForm2
     ''' Home, End, Up and Down are swallowed on this box and on the three below. Every other key
     ''' passes through.
     ''' </summary>
-    Private Sub BlockNavigationKeysOnBill(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DatePicker.KeyDown
+    Private Sub DatePicker_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
     End Sub
-    Private Sub BlockNavigationKeysOnPoints(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DueDatePicker.KeyDown
+    Private Sub DueDatePicker_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DueDatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
     End Sub
-    Private Sub BlockNavigationKeysOnCash(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PayDatePicker.KeyDown
+    Private Sub PayDatePicker_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PayDatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
     End Sub
-    Private Sub BlockNavigationKeysOnRedeem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SecondPayDatePicker.KeyDown
+    Private Sub SecondPayDatePicker_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SecondPayDatePicker.KeyDown
         If (e.KeyCode = Keys.Home) OrElse (e.KeyCode = Keys.End) OrElse (e.KeyCode = Keys.Down) OrElse (e.KeyCode = Keys.Up) Then
             e.Handled = True
         End If
@@ -413,7 +413,7 @@ Partial Public Class InvoiceForm2
     ''' The fields are emptied afterwards, so no redemption value from the previous client stays in
     ''' the balance.
     ''' </summary>
-    Private Sub ResetPointsOnLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClientInfoLabel.VisibleChanged
+    Private Sub ClientInfoLabel_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClientInfoLabel.VisibleChanged
         If ClientInfoLabel.Visible = False Then
             NoPointsPanel.Visible = True
             RedeemPointsBox.Text = ""

@@ -407,7 +407,7 @@ Partial Public Class InvoiceForm2
         End If
 
     End Sub
-    Private Sub NormalizeLeadingDotTwo(sender As Object, e As System.EventArgs) Handles CessComboBox.Leave
+    Private Sub CessComboBox_Leave(sender As Object, e As System.EventArgs) Handles CessComboBox.Leave
         If Val(CessComboBox.Text) > 0 Then
             If Trim(CessComboBox.Text).StartsWith(".") Then
                 CessComboBox.Text = "0" + Trim(CessComboBox.Text)
@@ -421,7 +421,7 @@ Partial Public Class InvoiceForm2
     ''' most two decimals are allowed: "12.34" gives length 5 minus dot index 2, which is 3, so a
     ''' third decimal is refused.
     ''' </summary>
-    Private Sub OnQuantityKeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles CessComboBox.KeyPress
+    Private Sub CessComboBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles CessComboBox.KeyPress
         If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False _
                                AndAlso e.KeyChar <> "." Then
             e.Handled = True
@@ -497,7 +497,7 @@ Partial Public Class InvoiceForm2
     ''' Re-reads the shipping amount when a rate is picked from the list. Totals are recalculated
     ''' only while shipping is checked.
     ''' </summary>
-    Private Sub OnShippingAmountChanged(sender As Object, e As System.EventArgs) Handles ShippingTaxComboBox.SelectedIndexChanged
+    Private Sub ShippingTaxComboBox_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles ShippingTaxComboBox.SelectedIndexChanged
         ShippingAmount = Val(ShippingAmountTextBox.Text)
         If ShippingCheckBox.Checked = True Then ApplyTaxLayout()
     End Sub
@@ -532,7 +532,7 @@ Partial Public Class InvoiceForm2
 
     End Sub
 
-    Private Sub ClampQuantity(sender As Object, e As System.EventArgs) Handles CessComboBox.TextChanged
+    Private Sub CessComboBox_TextChanged(sender As Object, e As System.EventArgs) Handles CessComboBox.TextChanged
         ' A value above 999 is reset to "0" rather than capped, and the caret is moved to the end.
         If Val(CessComboBox.Text) > 999 Then
             CessComboBox.Text = "0"

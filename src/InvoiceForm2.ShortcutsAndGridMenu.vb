@@ -63,8 +63,8 @@ Partial Public Class InvoiceForm2
 
                 Case "cmbcess"
                     ' Same one-shot skip as the item tax field, driven by its own flag.
-                    If _isCancelled = True Then
-                        _isCancelled = False
+                    If _skipCessEnter = True Then
+                        _skipCessEnter = False
                     Else
                         AddButton.PerformClick()
                         e.Handled = True
@@ -87,7 +87,7 @@ Partial Public Class InvoiceForm2
         End If
     End Sub
 
-    Private Sub ShowSearchPanel(sender As Object, e As EventArgs) Handles ModifyMenuItem.Click
+    Private Sub ModifyMenuItem_Click(sender As Object, e As EventArgs) Handles ModifyMenuItem.Click
         ' Show with an owner raises an error if the form is already visible, hence the check.
         If My.Forms.InvoiceParticularsEditForm.Visible = False Then
             My.Forms.InvoiceParticularsEditForm.Show(Me)
@@ -107,7 +107,7 @@ Partial Public Class InvoiceForm2
             _rowCount = ItemsGrid.CurrentCell.RowIndex
         End If
     End Sub
-    Private Sub SelectGridRow(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid.CellDoubleClick
+    Private Sub ItemsGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
             _rowCount = e.RowIndex
             If My.Forms.InvoiceParticularsEditForm.Visible = False Then
