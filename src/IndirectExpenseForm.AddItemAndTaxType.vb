@@ -9,7 +9,7 @@ Partial Public Class IndirectExpenseForm
     ''' Any click on a data row pops up the context menu near the pointer; header clicks (RowIndex
     ''' -1) are ignored. The fixed offsets shift the screen position into the form's coordinates.
     ''' </summary>
-    Private Sub GridCellMouseDown(sender As Object, e As DataGridViewCellEventArgs) Handles ExpenseGrid.CellClick
+    Private Sub ExpenseGrid_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles ExpenseGrid.CellClick
         If e.RowIndex >= 0 Then
             Dim x As Integer = MousePosition.X - Me.Location.X - 5
             Dim y As Integer = MousePosition.Y - Me.Location.Y - 23
@@ -51,7 +51,7 @@ Partial Public Class IndirectExpenseForm
         ApplyGstMode()
     End Sub
 
-    Private Sub SaveExpenseItem(sender As Object, e As EventArgs) Handles AddButton.Click
+    Private Sub AddItemClick(sender As Object, e As EventArgs) Handles AddButton.Click
         ' Either the Add or the Update right is enough to add a line.
         If Not (UserRights.IsAllowed("indirect_expense", "Add") Or UserRights.IsAllowed("indirect_expense", "Update")) Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -125,21 +125,21 @@ Partial Public Class IndirectExpenseForm
             e.Handled = True
         End If
     End Sub
-    Private Sub HideSuggestions(sender As Object, e As EventArgs) Handles ProductDescriptionBox.GotFocus
+    Private Sub HidePlaceholder(sender As Object, e As EventArgs) Handles ProductDescriptionBox.GotFocus
         DescriptionLabel.Visible = False
     End Sub
-    Private Sub UpdateSuggestionVisibility(sender As Object, e As EventArgs) Handles ProductDescriptionBox.LostFocus
+    Private Sub UpdatePlaceholderVisibility(sender As Object, e As EventArgs) Handles ProductDescriptionBox.LostFocus
         If Trim(ProductDescriptionBox.Text).Length > 0 Then
             DescriptionLabel.Visible = False
         Else
             DescriptionLabel.Visible = True
         End If
     End Sub
-    Private Sub SelectSuggestion(sender As Object, e As EventArgs) Handles DescriptionLabel.Click
+    Private Sub HidePlaceholderAndFocus(sender As Object, e As EventArgs) Handles DescriptionLabel.Click
         DescriptionLabel.Visible = False
         ProductDescriptionBox.Focus()
     End Sub
-    Private Sub HideSuggestionIfFilled(sender As Object, e As EventArgs) Handles ProductDescriptionBox.TextChanged
+    Private Sub UpdatePlaceholderOnTextChange(sender As Object, e As EventArgs) Handles ProductDescriptionBox.TextChanged
         If ProductDescriptionBox.Text.Length > 0 Then
             DescriptionLabel.Visible = False
         End If

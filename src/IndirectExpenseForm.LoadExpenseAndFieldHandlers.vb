@@ -763,7 +763,7 @@ Partial Public Class IndirectExpenseForm
         End Select
     End Sub
 
-    Private Sub OpenLookupDialog(sender As Object, e As EventArgs) Handles CalcButton.Click
+    Private Sub CalcButton_Click(sender As Object, e As EventArgs) Handles CalcButton.Click
         Dim frm As New GstCalculatorForm
         frm.ShowDialog(Me)
     End Sub
