@@ -307,7 +307,7 @@ Partial Public Class InventoryForm
             Next
 
             rowCounter = 0
-            _isSearching = True
+            _reportRowsOutdated = True
             BuildReportRows()
         Catch ex As Exception
             ' Any failure in any step ends the whole report with this single message.

@@ -147,7 +147,7 @@ Partial Public Class InventoryForm
     Private Sub BuildReportRows()
         ' Rows are rebuilt only while the flag is set, and it is cleared at the end. Later calls
         ' keep the previous rows until a search or a grid sort sets it again.
-        If _isSearching = True Then
+        If _reportRowsOutdated = True Then
             Dim serialNo, tranDate, invoiceNo, clientName, contactNo, amount, cogs, margin As String
 
             serialNo = String.Empty
@@ -186,14 +186,14 @@ Partial Public Class InventoryForm
                 counter = counter + 1
             Next
 
-            _isSearching = False
+            _reportRowsOutdated = False
         End If
     End Sub
 
-    Private Sub OnSearchClick2(ByVal sender As Object, ByVal e As EventArgs) Handles ReportGrid.Sorted
+    Private Sub OnReportSorted(ByVal sender As Object, ByVal e As EventArgs) Handles ReportGrid.Sorted
         ' Sorting the grid changes the DefaultView order, so the export rows must be rebuilt to
         ' match it.
-        _isSearching = True
+        _reportRowsOutdated = True
     End Sub
 
     Private Sub OnExportPdfClick(ByVal sender As Object, ByVal e As EventArgs) Handles PdfExportButton.Click

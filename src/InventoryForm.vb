@@ -87,7 +87,7 @@ Partial Public Class InventoryForm
     Private _paymentTable As New DataTable
     Private _cogsTable As New DataTable
     Private _itemTable2 As New DataTable
-    Private _isSearching As Boolean = False
+    Private _reportRowsOutdated As Boolean = False
     Private _searchText As String = String.Empty
     Private _fromDate As Date
     Private _uptoDate As Date
