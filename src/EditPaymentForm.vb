@@ -8,7 +8,7 @@ Public Class EditPaymentForm
     Private cn As New SqlCeConnection(strcon)
     Private id As String = String.Empty
     '*****************************Form Event Handle*****************************
-    Private Sub LoadGst(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub EditPaymentForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
         'Dont delete this
@@ -313,7 +313,7 @@ Public Class EditPaymentForm
         End Select
     End Sub
 
-    Private Sub EnterDateDark(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DatePicker.KeyDown
+    Private Sub DatePicker_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DatePicker.KeyDown
         ' Home, End, Up and Down are swallowed, so these keys cannot change the date.
         If e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.End OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then e.Handled = True
     End Sub
