@@ -324,7 +324,7 @@ Partial Public Class EditRestroItemForm
     ''' <summary>
     ''' Enter in the rate box runs the same validation and save as the Update button.
     ''' </summary>
-    Private Sub btnQty_KeyDown(sender As Object, e As KeyEventArgs) Handles RateTextBox.KeyDown
+    Private Sub RateTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles RateTextBox.KeyDown
         If e.KeyCode = Keys.Enter Then
             UpdateButton.PerformClick()
         End If
