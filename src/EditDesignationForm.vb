@@ -59,13 +59,13 @@ Public Class EditDesignationForm
         End Try
         NameTextBox.Focus()
     End Sub
-    Private Sub TextNoHandler(sender As Object, e As EventArgs) Handles NameTextBox.LostFocus
+    Private Sub NameTextBox_LostFocus(sender As Object, e As EventArgs) Handles NameTextBox.LostFocus
         NameTextBox.Text = AppUtilities.ToTitleCase(Trim(NameTextBox.Text))
     End Sub
     ''' <summary>
     ''' These keys reach the form because KeyPreview is set in the designer.
     ''' </summary>
-    Private Sub frmeditsupplier_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub EditDesignationForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             DesignationMasterForm.Focus()
             Me.Close()
@@ -210,7 +210,7 @@ Public Class EditDesignationForm
             e.Handled = True
         End If
     End Sub
-    Private Sub frmeditsupplier_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.Closing
+    Private Sub EditDesignationForm_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.Closing
         ' The current text is captured at close time and compared with the snapshot from load or
         ' the last save.
         SetLaterData()
