@@ -205,7 +205,7 @@ Public Class DrawingForm
         Me.Close()
     End Sub
 
-    Private Sub Interest_FormKeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub DrawingForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
             e.Handled = True
