@@ -4,7 +4,7 @@ Public Class EmailManagerForm
 
     Dim DbPath As String = BillingData.GetConnectionString()
     Dim cn As New SqlCeConnection(DbPath)
-    Private Sub Settings_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub EmailManagerForm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         NavigationMenu.Renderer = New ToolStripProfessionalRenderer(New CustomColorTable())
         GatewayComboBox.SelectedIndex = 0
@@ -55,7 +55,7 @@ Public Class EmailManagerForm
         TemplateTypeComboBox.SelectedIndex = 0
     End Sub
 
-    Private Sub SentSMSToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SentEmailMenuItem.Click
+    Private Sub SentEmailMenuItem_Click(sender As Object, e As EventArgs) Handles SentEmailMenuItem.Click
         SentEmailMenuItem.BackColor = Color.WhiteSmoke
         SentEmailMenuItem.ForeColor = Color.Black
         GatewayPanel.Visible = False
