@@ -12,7 +12,7 @@ Public Class EditLocationForm
     Dim oldData As New StringBuilder
     Dim newData As New StringBuilder
 
-    Private Sub frmeditclient_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub EditLocationForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
         If LocationMasterForm._selectedLocationId <> String.Empty Then
             EditLoad(LocationMasterForm._selectedLocationId)
@@ -59,7 +59,7 @@ Public Class EditLocationForm
         LocationNameTextBox.Text = AppUtilities.ToTitleCase(Trim(LocationNameTextBox.Text))
     End Sub
 
-    Private Sub MainForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub EditLocationForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview = true via form properites
         If e.KeyCode = Keys.Escape Then
             LocationMasterForm.Focus()
@@ -198,7 +198,7 @@ Public Class EditLocationForm
         End If
     End Sub
 
-    Private Sub MainForm_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
+    Private Sub EditLocationForm_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         getNewData()
         If AppUtilities.AreStringBuildersDifferent(oldData, newData) Then
             If MessageBox.Show("Do you really want to discard data changes and leave the form?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
