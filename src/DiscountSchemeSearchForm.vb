@@ -23,7 +23,7 @@ Public Class DiscountSchemeSearchForm
 
     Dim check_box_clicked As Boolean = False
 
-    Private Sub frmsearchsalesorders_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub DiscountSchemeSearchForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
 
@@ -264,7 +264,7 @@ Public Class DiscountSchemeSearchForm
     ''' <summary>
     ''' KeyPreview is on, so Escape and PageDown reach the form even when a child control has focus.
     ''' </summary>
-    Private Sub search_ord_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub DiscountSchemeSearchForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
             e.Handled = True
@@ -301,7 +301,7 @@ Public Class DiscountSchemeSearchForm
         apply_filters()
     End Sub
 
-    Private Sub frmsearchpurchaseorders_FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub DiscountSchemeSearchForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If LoadWorker.IsBusy = False Then
             tblsearch = Nothing
             MyBase.Dispose()
@@ -345,7 +345,7 @@ Public Class DiscountSchemeSearchForm
             End If
         End If
     End Sub
-    Private Sub search_ord_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub DiscountSchemeSearchForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' When the worker is still running, closing is cancelled and the form is disabled. The
         ' close is then repeated once the worker finishes.
