@@ -20,7 +20,7 @@ Public Class frmsearchsuppcreditnote
     Dim selectAllEvent As Boolean = False
     Dim lastDeleteOk As Boolean = False
 
-    Private Sub frmsearchsalereturn_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmsearchsuppcreditnote_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Icon = System.Drawing.Icon.ExtractAssociatedIcon(System.Windows.Forms.Application.ExecutablePath)
 
 
@@ -268,7 +268,7 @@ Public Class frmsearchsuppcreditnote
 
     End Sub
 
-    Private Sub frmsearchsalereturn_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmsearchsuppcreditnote_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             'Call close function 
             Me.Close()
@@ -285,7 +285,7 @@ Public Class frmsearchsuppcreditnote
         txtkeyword.Focus()
     End Sub
 
-    Private Sub frmsearchsalereturn_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
+    Private Sub frmsearchsuppcreditnote_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         If BackgroundLoadGrid.IsBusy Then Exit Sub
         dt = Nothing
         Me.Dispose()
@@ -578,7 +578,7 @@ Public Class frmsearchsuppcreditnote
         End If
     End Sub
 
-    Private Sub frmsearchsalereturn_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmsearchsuppcreditnote_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         'IF Threads IS Still Runnning Then
         'Send A Cancel Notice
         If BackgroundLoadGrid.IsBusy Then
@@ -917,7 +917,7 @@ Public Class frmsearchsuppcreditnote
 
     End Sub
 
-    Private Sub frmsearchsalereturn_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub frmsearchsuppcreditnote_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         If AccessControl.IsAdminMode Then
             If Not AccessControl.IsRoleValid("report.export") Then
                 DataGridView1.SelectionMode = DataGridViewSelectionMode.CellSelect
