@@ -226,7 +226,7 @@ Partial Class InvoiceForm
     Friend WithEvents BackgroundWorkerLoadGSTIN As System.ComponentModel.BackgroundWorker
 #End If
 
-    Friend _saleId As Integer
+    Friend _selectedRowIndex As Integer
     Friend _invoiceNumber As String
     Private DiscountValue As Decimal
     Private Discount As Decimal

@@ -10,14 +10,14 @@ Partial Public Class InvoiceForm
 
             Dim p As New Point(x, y)
             GridContextMenu.Show(Me, p)
-            ' _saleId is later used as a position in _itemsTable, so grid row order must match
+            ' _selectedRowIndex is later used as a position in _itemsTable, so grid row order must match
             ' table row order.
-            _saleId = ItemsGridView.CurrentCell.RowIndex
+            _selectedRowIndex = ItemsGridView.CurrentCell.RowIndex
         End If
     End Sub
     Private Sub ItemsGridView_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGridView.CellDoubleClick
         If e.RowIndex >= 0 Then
-            _saleId = e.RowIndex
+            _selectedRowIndex = e.RowIndex
             If My.Forms.ItemParticularsForm.Visible = False Then
                 If BillToComboBox.SelectedItem = "Customer A/c" Then My.Forms.ItemParticularsForm._schemesEnabled = True
                 My.Forms.ItemParticularsForm.Show(Me)
@@ -28,7 +28,7 @@ Partial Public Class InvoiceForm
     Private Sub OnGridKeyDown(sender As Object, e As KeyEventArgs) Handles ItemsGridView.KeyDown
         If e.KeyCode = Keys.Enter Then
             If ItemsGridView.CurrentCell Is Nothing Then Exit Sub
-            _saleId = ItemsGridView.CurrentCell.RowIndex
+            _selectedRowIndex = ItemsGridView.CurrentCell.RowIndex
             If My.Forms.ItemParticularsForm.Visible = False Then
                 If BillToComboBox.SelectedItem = "Customer A/c" Then My.Forms.ItemParticularsForm._schemesEnabled = True
                 My.Forms.ItemParticularsForm.Show(Me)
@@ -38,7 +38,7 @@ Partial Public Class InvoiceForm
             e.Handled = True
         ElseIf e.KeyCode = Keys.Delete Then
             If ItemsGridView.CurrentCell.RowIndex >= 0 Then
-                _saleId = ItemsGridView.CurrentCell.RowIndex
+                _selectedRowIndex = ItemsGridView.CurrentCell.RowIndex
                 ' Goes through the menu item so the Delete key gets the same confirmation and
                 ' renumbering.
                 DeleteMenuItem.PerformClick()
@@ -53,11 +53,11 @@ Partial Public Class InvoiceForm
             If MessageBox.Show("Are you sure to remove selected particular?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
         End If
         ' The ItemId is read before Delete, because a row marked deleted can no longer be read.
-        Dim selectedRow As DataRow = CType(ItemsGridView.Rows(_saleId).DataBoundItem, DataRowView).Row
+        Dim selectedRow As DataRow = CType(ItemsGridView.Rows(_selectedRowIndex).DataBoundItem, DataRowView).Row
         Dim selecteditemId As String = selectedRow.Item("ItemId")
         selectedRow.Delete()
         ' Delete only marks the row; AcceptChanges drops it from Rows, so the renumbering below
-        ' indexes only live rows and the Rows(_saleId) position is reused by the next line.
+        ' indexes only live rows and the Rows(_selectedRowIndex) position is reused by the next line.
         _itemsTable.AcceptChanges()
         RefreshItemTotals(BillingData.GetProductNameById(selecteditemId))
 

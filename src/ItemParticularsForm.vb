@@ -161,24 +161,24 @@ Public Class ItemParticularsForm
     End Sub
 
     Private Sub LoadItemDetails()
-        tempproductid = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("ItemId").ToString()
-        ProductNameLabel.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("ItemName").ToString()
+        tempproductid = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("ItemId").ToString()
+        ProductNameLabel.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("ItemName").ToString()
 
         ' The quantity handler is detached while the stored quantity is loaded. Otherwise the
         ' scheme lookup would run on open and overwrite the discount and total saved on the line.
         RemoveHandler QtyTextBox.TextChanged, AddressOf QtyTextBox_TextChanged
 
-        QtyTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("UIQty").ToString()
+        QtyTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("UIQty").ToString()
 
         AddHandler QtyTextBox.TextChanged, AddressOf QtyTextBox_TextChanged
 
-        SalePriceTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("SalePrice").ToString()
-        TotalPriceTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("Totalprice").ToString()
-        DiscountPercentTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("DiscountPercent").ToString()
-        DescriptionTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("Description").ToString()
-        SerialNoTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("SerialNo").ToString()
-        MrpTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("MRP").ToString()
-        DiscountAmountTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("DiscountinAmt").ToString()
+        SalePriceTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("SalePrice").ToString()
+        TotalPriceTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("Totalprice").ToString()
+        DiscountPercentTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("DiscountPercent").ToString()
+        DescriptionTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("Description").ToString()
+        SerialNoTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("SerialNo").ToString()
+        MrpTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("MRP").ToString()
+        DiscountAmountTextBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("DiscountinAmt").ToString()
         If Val(MrpTextBox.Text) = 0 Then
             MrpTextBox.Text = ""
         End If
@@ -190,13 +190,13 @@ Public Class ItemParticularsForm
         ' The unit handler is detached so that loading the stored unit does not capture baseprice.
         ' initialqty is reset so the first real switch to the second unit captures it.
         RemoveHandler UnitComboBox.SelectedIndexChanged, AddressOf UnitComboBox_SelectedIndexChanged
-        UnitComboBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("UIUoM").ToString()
+        UnitComboBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("UIUoM").ToString()
         initialqty = False
         AddHandler UnitComboBox.SelectedIndexChanged, AddressOf UnitComboBox_SelectedIndexChanged
 
         If My.Forms.InvoiceForm.CurrentVoucherId = "GST" Then
-            CessComboBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("CessRate").ToString()
-            TaxComboBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("IgstRate").ToString()
+            CessComboBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("CessRate").ToString()
+            TaxComboBox.Text = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("IgstRate").ToString()
         End If
 
         If UnitComboBox.Text = "SQM" Or UnitComboBox.Text = "SQF" Or UnitComboBox.Text = "SQFT" Or UnitComboBox.Text = "SQ FT" Then
@@ -398,38 +398,38 @@ Public Class ItemParticularsForm
             End If
 
             'datatable-update
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("UoM") = uom
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("Qty") = qty
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("SalePrice") = saleprice
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("TotalPrice") = totalprice
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("UoM") = uom
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("Qty") = qty
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("SalePrice") = saleprice
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("TotalPrice") = totalprice
 
 
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("CgstRate") = cgstval
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("sgstRate") = sgstval
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("IgstRate") = igstval
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("DiscountPercent") = discper
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("DiscountinAmt") = Trim(DiscountAmountTextBox.Text)
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("Description") = proddesc
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("ItemNameDescription") = tempdesc
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("SerialNo") = serialnumber
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("FinalSalePrice") = finalsaleprice
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("CgstRate") = cgstval
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("sgstRate") = sgstval
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("IgstRate") = igstval
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("DiscountPercent") = discper
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("DiscountinAmt") = Trim(DiscountAmountTextBox.Text)
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("Description") = proddesc
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("ItemNameDescription") = tempdesc
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("SerialNo") = serialnumber
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("FinalSalePrice") = finalsaleprice
 
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("ExpiryDate") = batchexpdate
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("CessRate") = cessval
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("ExpiryDate") = batchexpdate
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("CessRate") = cessval
 
             ' A missing or zero MRP is stored as "0". LoadItemDetails shows that as blank.
             If Val(mrpval) > 0 Then
-                My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("MRP") = Val(mrpval)
+                My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("MRP") = Val(mrpval)
             Else
-                My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("MRP") = "0"
+                My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("MRP") = "0"
             End If
 
             ' UIUoM and UIQty keep what the user entered, which may differ from the converted UoM
             ' and Qty above. They are read back on the next edit.
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("UIUoM") = newuom
-            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("UIQty") = newqty
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("UIUoM") = newuom
+            My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("UIQty") = newqty
 
-            My.Forms.InvoiceForm.RefreshItemTotals(My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("ItemName").ToString())
+            My.Forms.InvoiceForm.RefreshItemTotals(My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("ItemName").ToString())
             ' Totals are recalculated only after every column of the row has been written, so they
             ' use the new values.
             My.Forms.InvoiceForm.RebindInvoiceGrid()
@@ -679,7 +679,7 @@ Public Class ItemParticularsForm
         batchexpdate = String.Empty
         If Defaults.ShowUnitColumn Then
             If Trim(SerialNoTextBox.Text) <> "" Then
-                batchexpdate = BillingData.GetSerialExpiryDate(My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._saleId)("ItemId").ToString(), Trim(SerialNoTextBox.Text))
+                batchexpdate = BillingData.GetSerialExpiryDate(My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("ItemId").ToString(), Trim(SerialNoTextBox.Text))
                 If batchexpdate <> String.Empty Then
                     ExpiryDateLabel.Visible = True
                     ExpiryDateLabel.Text = "Expiry : " & Format(CDate(batchexpdate), "dd-MMM-yy")
