@@ -37,7 +37,7 @@ Partial Public Class InvoiceForm2
     ''' assembly can reach it.
     ''' </summary>
     Friend ItemsTable As DataTable = New DataTable
-    Friend _rowCount As Integer = 0
+    Friend _selectedRowIndex As Integer = 0
     Friend _deliveryTerms As String = String.Empty
     Friend _documentType As String = String.Empty
     Friend _includeCancelled As Boolean = False
@@ -54,7 +54,7 @@ Partial Public Class InvoiceForm2
     ''' <summary>
     ''' The payment split starts at zero for each mode (cash, card, credit, cheque).
     ''' </summary>
-    Private _cashAmount As Decimal = 0D
+    Private _roundOffAmount As Decimal = 0D
     Private _cardAmount As Decimal = 0D
     Private _creditAmount As Decimal = 0D
     Private _chequeAmount As Decimal = 0D

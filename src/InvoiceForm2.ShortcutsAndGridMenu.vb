@@ -104,12 +104,12 @@ Partial Public Class InvoiceForm2
             Dim menuPoint As New Point(menuX, menuY)
             ItemContextMenu.Show(Me, menuPoint)
             ' Remember the clicked row so a Delete chosen from this menu removes this row.
-            _rowCount = ItemsGrid.CurrentCell.RowIndex
+            _selectedRowIndex = ItemsGrid.CurrentCell.RowIndex
         End If
     End Sub
     Private Sub ItemsGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ItemsGrid.CellDoubleClick
         If e.RowIndex >= 0 Then
-            _rowCount = e.RowIndex
+            _selectedRowIndex = e.RowIndex
             If My.Forms.InvoiceParticularsEditForm.Visible = False Then
                 My.Forms.InvoiceParticularsEditForm.Show(Me)
             End If
@@ -119,7 +119,7 @@ Partial Public Class InvoiceForm2
     Private Sub HandleGridKeyDown(sender As Object, e As KeyEventArgs) Handles ItemsGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             If ItemsGrid.CurrentCell Is Nothing Then Exit Sub
-            _rowCount = ItemsGrid.CurrentCell.RowIndex
+            _selectedRowIndex = ItemsGrid.CurrentCell.RowIndex
             If My.Forms.InvoiceParticularsEditForm.Visible = False Then
                 My.Forms.InvoiceParticularsEditForm.Show(Me)
             End If
@@ -128,8 +128,8 @@ Partial Public Class InvoiceForm2
             If ItemsGrid.CurrentCell IsNot Nothing AndAlso ItemsGrid.CurrentCell.RowIndex >= 0 Then
 
                 ' The row index must be stored before the click, because RemoveSelectedRow deletes
-                ' the row at _rowCount.
-                _rowCount = ItemsGrid.CurrentCell.RowIndex
+                ' the row at _selectedRowIndex.
+                _selectedRowIndex = ItemsGrid.CurrentCell.RowIndex
                 DeleteMenuItem.PerformClick()
             End If
             e.Handled = True
@@ -147,7 +147,7 @@ Partial Public Class InvoiceForm2
             End If
         End If
         Dim rowIndex As Integer
-        CType(ItemsGrid.Rows(_rowCount).DataBoundItem, DataRowView).Row.Delete()
+        CType(ItemsGrid.Rows(_selectedRowIndex).DataBoundItem, DataRowView).Row.Delete()
         indexer = 1
         rowIndex = 0
         ' Ids are renumbered by position. Removing the second of four rows leaves Ids 1, 2, 3.

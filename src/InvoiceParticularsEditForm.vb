@@ -157,20 +157,20 @@ Public Class InvoiceParticularsEditForm
     Private Sub PArticularExistsPopulator()
         ' Every read uses the row at CurrGridFocusPosition on the invoice form, so that position
         ' must be set before this dialog opens.
-        strProductId = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("ItemId").ToString
-        ProductNameLabel.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("ItemName").ToString
+        strProductId = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("ItemId").ToString
+        ProductNameLabel.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("ItemName").ToString
         ' UIQty is the quantity in the unit shown to the user; Qty may hold it converted to the
         ' base unit.
-        QtyTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("UIQty").ToString
-        SalePriceTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("SalePrice").ToString
+        QtyTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("UIQty").ToString
+        SalePriceTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("SalePrice").ToString
         ' Total price is assigned after quantity and sale price on purpose. Setting those two
         ' fires their TextChanged handlers, which recompute the total before the discount is
         ' loaded. This line then puts the stored total back.
-        TotalPriceTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("Totalprice").ToString
-        DiscountTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("DiscountPercent").ToString
-        ProductDescriptionTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("Description").ToString
-        SerialNoTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("SerialNo").ToString
-        MrpTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("MRP").ToString
+        TotalPriceTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("Totalprice").ToString
+        DiscountTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("DiscountPercent").ToString
+        ProductDescriptionTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("Description").ToString
+        SerialNoTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("SerialNo").ToString
+        MrpTextBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("MRP").ToString
         ' A zero MRP is shown as empty; on save an empty or zero MRP is written back as "0".
         If Val(MrpTextBox.Text) = 0 Then
             MrpTextBox.Text = ""
@@ -181,15 +181,15 @@ Public Class InvoiceParticularsEditForm
         ' The handler is detached so that loading the row's unit is not recorded as a unit change
         ' by the user.
         RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
-        UomComboBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("UIUoM").ToString
+        UomComboBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("UIUoM").ToString
         blnHasUoMChanged = False
         AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
 
         ' Tax and cess are loaded from the row only under GST; otherwise the boxes stay empty.
         If InvoiceForm2.GstMode = "GST" Then
-            CessComboBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("CessRate").ToString
+            CessComboBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("CessRate").ToString
 
-            ItemTaxComboBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("IgstRate").ToString
+            ItemTaxComboBox.Text = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("IgstRate").ToString
         End If
 
         ' The area link is offered only for these unit names.
@@ -384,7 +384,7 @@ Public Class InvoiceParticularsEditForm
             End If
         End If
 
-        With InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)
+        With InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)
             .Item("UoM") = strmsrUoM
             .Item("Qty") = strmsrQty
             .Item("SalePrice") = strmsrBaseUnitPrice
@@ -748,7 +748,7 @@ Public Class InvoiceParticularsEditForm
     Private Sub SerialNoTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SerialNoTextBox.TextChanged
         strProductExpDate = String.Empty
         If Defaults.ShowUnitColumn AndAlso Trim(SerialNoTextBox.Text) <> "" Then
-            strProductExpDate = BillingData.GetSerialExpiryDate(InvoiceForm2.ItemsTable.Rows(InvoiceForm2._rowCount)("ItemId").ToString, Trim(SerialNoTextBox.Text))
+            strProductExpDate = BillingData.GetSerialExpiryDate(InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("ItemId").ToString, Trim(SerialNoTextBox.Text))
             If strProductExpDate <> String.Empty Then
                 ExpiryDateLabel.Visible = True
                 ExpiryDateLabel.Text = "Expiry : " & Format(CDate(strProductExpDate), "dd-MMM-yy")
