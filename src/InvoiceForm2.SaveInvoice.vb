@@ -738,11 +738,11 @@ Partial Public Class InvoiceForm2
                     .Parameters.AddWithValue("@IgstAmt", _chequeAmount)
                 End If
 
-                ' Only an exact zero becomes null here. Negative values in _cashAmount are kept.
-                If _cashAmount = 0 Then
+                ' Only an exact zero becomes null here. Negative values in _roundOffAmount are kept.
+                If _roundOffAmount = 0 Then
                     .Parameters.AddWithValue("@RoundOff", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@RoundOff", _cashAmount)
+                    .Parameters.AddWithValue("@RoundOff", _roundOffAmount)
                 End If
 
                 If ShippingAmount <= 0 Then

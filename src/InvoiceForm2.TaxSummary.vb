@@ -285,7 +285,7 @@ Partial Public Class InvoiceForm2
 
         If My.Forms.DashboardForm.RoundOffTotalBillAmount Then
             ' Decimal.Round uses ToEven, so 100.50 becomes 100 and 101.50 becomes 102. A total of
-            ' 100.40 adds "Round Off (-) 0.40" and sets _cashAmount to -0.40.
+            ' 100.40 adds "Round Off (-) 0.40" and sets _roundOffAmount to -0.40.
             Dim roundedTotal As Int64 = Convert.ToInt64(Decimal.Round(grandTotal, 0, MidpointRounding.ToEven))
 
             If CDec(roundedTotal) = grandTotal Then
@@ -293,11 +293,11 @@ Partial Public Class InvoiceForm2
             Else
                 If CDec(roundedTotal) < grandTotal Then
                     _detailTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(grandTotal - CDec(roundedTotal), "0.00"))
-                    _cashAmount = (grandTotal - CDec(roundedTotal)) * -1
+                    _roundOffAmount = (grandTotal - CDec(roundedTotal)) * -1
                 End If
                 If CDec(roundedTotal) > grandTotal Then
                     _detailTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(CDec(roundedTotal) - grandTotal, "0.00"))
-                    _cashAmount = CDec(roundedTotal) - grandTotal
+                    _roundOffAmount = CDec(roundedTotal) - grandTotal
                 End If
                 _basePrice = roundedTotal
             End If
@@ -380,11 +380,11 @@ Partial Public Class InvoiceForm2
             Else
                 If CDec(roundedTotal) < grandTotal Then
                     _detailTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(grandTotal - CDec(roundedTotal), "0.00"))
-                    _cashAmount = (grandTotal - CDec(roundedTotal)) * -1
+                    _roundOffAmount = (grandTotal - CDec(roundedTotal)) * -1
                 End If
                 If CDec(roundedTotal) > grandTotal Then
                     _detailTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(CDec(roundedTotal) - grandTotal, "0.00"))
-                    _cashAmount = CDec(roundedTotal) - grandTotal
+                    _roundOffAmount = CDec(roundedTotal) - grandTotal
                 End If
                 _basePrice = roundedTotal
             End If
