@@ -6,35 +6,35 @@ Partial Public Class InvoiceForm
             ' Nothing is changed while DiscountValue is zero or negative.
             If Me.DiscountValue <= 0 Then Exit Sub
 
-            Dim ggg As String = Trim(discountInput)
+            Dim percentText As String = Trim(discountInput)
             ' A leading dot gets a zero in front, so ".5" is stored as "0.5" in DiscountPercent.
-            If ggg.StartsWith(".") Then
-                ggg = "0" & Trim(discountInput)
+            If percentText.StartsWith(".") Then
+                percentText = "0" & Trim(discountInput)
             End If
 
             Dim rowIndex As Integer = 0
-            Dim gg1 As String = String.Empty
-            Dim gg2 As String = String.Empty
+            Dim lineQty As String = String.Empty
+            Dim lineSalePrice As String = String.Empty
             Dim pri As String = String.Empty
             Dim finalpri As String = String.Empty
             For Each dr As DataRow In _itemsTable.Rows
 
-                gg1 = Val(dr("UIQty").ToString)
-                gg2 = Val(dr("SalePrice").ToString)
+                lineQty = Val(dr("UIQty").ToString)
+                lineSalePrice = Val(dr("SalePrice").ToString)
                 pri = Val(dr("FinalSalePrice"))
                 Dim gp As Decimal = Nothing
 
                 ' A zero or negative quantity always gets a total of zero, whatever the discount.
-                If Val(gg1) <= 0 Then
+                If Val(lineQty) <= 0 Then
                     finalpri = AppUtilities.FormatAmount(gp)
                 Else
-                    gp = Val(gg1) * Val(gg2)
+                    gp = Val(lineQty) * Val(lineSalePrice)
                     Dim lineDiscount As Decimal
                     lineDiscount = Nothing
-                    If Val(ggg) > 0 Then
+                    If Val(percentText) > 0 Then
                         ' Example: qty 2 at 150 gives 300, and a 10% discount leaves a total of
                         ' 270.00.
-                        lineDiscount = gp * Val(ggg) / 100
+                        lineDiscount = gp * Val(percentText) / 100
                     End If
                     gp = gp - lineDiscount
 
@@ -43,19 +43,19 @@ Partial Public Class InvoiceForm
                 End If
 
                 If discountInput = String.Empty OrElse Val(discountInput) = 0 Then
-                    pri = gg2
+                    pri = lineSalePrice
                 Else
                     ' The unit price gets the same percentage, e.g. 150 less 10% stores 135.00 as
                     ' FinalSalePrice.
-                    Dim apic2 As Decimal = Val(gg2) * Val(discountInput) / 100
-                    apic2 = Val(gg2) - apic2
+                    Dim apic2 As Decimal = Val(lineSalePrice) * Val(discountInput) / 100
+                    apic2 = Val(lineSalePrice) - apic2
                     pri = Decimal.Round(apic2, 2)
                 End If
 
                 ' Rows are written by position, so rowIndex must advance in step with the For Each
                 ' order.
                 _itemsTable.Rows(rowIndex).Item("FinalSalePrice") = pri
-                _itemsTable.Rows(rowIndex).Item("DiscountPercent") = ggg
+                _itemsTable.Rows(rowIndex).Item("DiscountPercent") = percentText
 
                 _itemsTable.Rows(rowIndex).Item("TotalPrice") = finalpri
                 rowIndex += 1
@@ -71,8 +71,8 @@ Partial Public Class InvoiceForm
             If Me.DiscountValue = 0 Then Exit Sub
 
             Dim rowIndex As Integer = 0
-            Dim gg1 As String = String.Empty
-            Dim gg2 As String = String.Empty
+            Dim lineQty As String = String.Empty
+            Dim lineSalePrice As String = String.Empty
             Dim pri As String = String.Empty
             Dim finalpri As String = String.Empty
             ' The first pass writes the undiscounted quantity times price into TotalPrice, because
@@ -80,14 +80,14 @@ Partial Public Class InvoiceForm
             ' below.
             For Each dr As DataRow In _itemsTable.Rows
 
-                gg1 = Val(dr("UIQty").ToString)
-                gg2 = Val(dr("SalePrice").ToString)
+                lineQty = Val(dr("UIQty").ToString)
+                lineSalePrice = Val(dr("SalePrice").ToString)
                 Dim gp As Decimal = Nothing
 
-                If Val(gg1) <= 0 Then
+                If Val(lineQty) <= 0 Then
                     finalpri = AppUtilities.FormatAmount(gp)
                 Else
-                    gp = Val(gg1) * Val(gg2)
+                    gp = Val(lineQty) * Val(lineSalePrice)
                     Dim lineDiscount As Decimal
                     lineDiscount = Nothing
 
@@ -96,7 +96,7 @@ Partial Public Class InvoiceForm
                     finalpri = AppUtilities.FormatAmount(Decimal.Round(gp, 2))
                 End If
 
-                pri = gg2
+                pri = lineSalePrice
 
                 _itemsTable.Rows(rowIndex).Item("DiscountPercent") = 0
 
@@ -118,14 +118,14 @@ Partial Public Class InvoiceForm
                 rowIndex = 0
                 For Each dr As DataRow In _itemsTable.Rows
 
-                    gg1 = Val(dr("UIQty").ToString)
-                    gg2 = Val(dr("SalePrice").ToString)
+                    lineQty = Val(dr("UIQty").ToString)
+                    lineSalePrice = Val(dr("SalePrice").ToString)
                     Dim lineTotal As Decimal
                     lineTotal = Nothing
-                    If Val(gg1) <= 0 Then
+                    If Val(lineQty) <= 0 Then
                         finalpri = AppUtilities.FormatAmount(lineTotal)
                     Else
-                        lineTotal = Val(gg1) * Val(gg2)
+                        lineTotal = Val(lineQty) * Val(lineSalePrice)
                         Dim lineDiscount As Decimal
                         lineDiscount = Nothing
                         If Val(disp) > 0 Then
@@ -139,7 +139,7 @@ Partial Public Class InvoiceForm
 
                     End If
 
-                    pri = Decimal.Round(CDec(Val(gg2) - Val(gg2) * Val(disp) / 100), 2)
+                    pri = Decimal.Round(CDec(Val(lineSalePrice) - Val(lineSalePrice) * Val(disp) / 100), 2)
                     _itemsTable.Rows(rowIndex).Item("FinalSalePrice") = pri
                     _itemsTable.Rows(rowIndex).Item("DiscountPercent") = disp
                     _itemsTable.Rows(rowIndex).Item("TotalPrice") = finalpri

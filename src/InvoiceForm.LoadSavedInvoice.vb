@@ -65,10 +65,10 @@ Partial Public Class InvoiceForm
         _connection.Open()
         Dim qtySql As String = "Select PrintInvType from AppSettings"
         Dim qtyCmd As SqlCeCommand = New SqlCeCommand(qtySql, _connection)
-        Dim pentyreader As SqlCeDataReader = qtyCmd.ExecuteReader()
-        If pentyreader.Read Then
-            If pentyreader("PrintInvType") IsNot DBNull.Value Then
-                If pentyreader("PrintInvType").ToString.Contains("PoS") Then
+        Dim printTypeReader As SqlCeDataReader = qtyCmd.ExecuteReader()
+        If printTypeReader.Read Then
+            If printTypeReader("PrintInvType") IsNot DBNull.Value Then
+                If printTypeReader("PrintInvType").ToString.Contains("PoS") Then
                     UsePosInvoiceType = True
                 Else
                     UsePosInvoiceType = False
@@ -77,7 +77,7 @@ Partial Public Class InvoiceForm
         Else
             UsePosInvoiceType = False
         End If
-        pentyreader.Close()
+        printTypeReader.Close()
         _connection.Close()
     End Sub
     Private Sub LoadInvoice(SrchInvStr As String)
