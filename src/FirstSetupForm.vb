@@ -456,7 +456,7 @@ Public Class FirstSetupForm
             e.Handled = True
         End If
     End Sub
-    Private Sub setcycommoninfo()
+    Private Sub LoadCitySuggestions()
         ' The connection is not opened here. Fill opens a closed connection and closes it again
         ' afterwards.
         Dim cmd As SqlCeCommand = New SqlCeCommand("SELECT CityName FROM CityMaster", pyConnect)
@@ -486,7 +486,7 @@ Public Class FirstSetupForm
     Private Sub frmfirstsetup_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' The city list loads after the form is shown, so the window appears before the query
         ' runs.
-        setcycommoninfo()
+        LoadCitySuggestions()
     End Sub
 
     Private Sub LinkTerms_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles TermsLink.LinkClicked
