@@ -7,7 +7,7 @@ Public Class ExpenseMasterForm
     Dim connect As New SqlCeConnection(cs)
     Dim dtsample As New DataTable
     Public SelectedExpenseId As String
-    Dim OMModel As New StringBuilder, OMModelx As New StringBuilder
+    Dim initialName As New StringBuilder, currentName As New StringBuilder
     Dim IsBackgroundLoadGridWasCalledBeforeFormClosing As Boolean = False
 
     Private Sub ExpenseMasterForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -21,7 +21,7 @@ Public Class ExpenseMasterForm
 
         ' Snapshot of the name box at load, compared in the Closing handler to decide whether to
         ' warn about unsaved text.
-        OMModel.Append(Trim(NameTextBox.Text))
+        initialName.Append(Trim(NameTextBox.Text))
 
 
         Call ReloadGrid()
@@ -379,12 +379,12 @@ Public Class ExpenseMasterForm
     Private Sub ExpenseMasterForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Once a close has got past the prompt, the builders are Nothing, and a retried close
         ' skips the comparison.
-        If OMModelx Is Nothing OrElse OMModel Is Nothing Then Exit Sub
-        OMModelx.Clear()
-        OMModelx.Append(Trim(NameTextBox.Text))
+        If currentName Is Nothing OrElse initialName Is Nothing Then Exit Sub
+        currentName.Clear()
+        currentName.Append(Trim(NameTextBox.Text))
         ' Any non-blank trimmed text that differs from the load snapshot triggers the discard
         ' prompt.
-        If AppUtilities.AreStringBuildersDifferent(OMModel, OMModelx) Then
+        If AppUtilities.AreStringBuildersDifferent(initialName, currentName) Then
             If MessageBox.Show("Do you really want to discard data changes and leave the form?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 e.Cancel = True
                 Me.Focus()
@@ -394,8 +394,8 @@ Public Class ExpenseMasterForm
         ' The references are released, which also makes the guard above skip a retried close.
         dtsample = Nothing
         SelectedExpenseId = Nothing
-        OMModelx = Nothing
-        OMModel = Nothing
+        currentName = Nothing
+        initialName = Nothing
     End Sub
 
 
