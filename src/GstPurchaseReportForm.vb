@@ -68,7 +68,7 @@ Public Class GstPurchaseReportForm
         End If
     End Sub
 
-    Private Sub BackgroundWorkerSale_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles PurchaseWorker.DoWork
+    Private Sub PurchaseWorker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles PurchaseWorker.DoWork
         Dim dt As New DataTable
         ' Query errors are outside the Try and reach the completion handler through the worker
         ' instead.
@@ -245,7 +245,7 @@ Public Class GstPurchaseReportForm
 
     End Sub
 
-    Private Sub BackgroundWorkerSale_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles PurchaseWorker.RunWorkerCompleted
+    Private Sub PurchaseWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles PurchaseWorker.RunWorkerCompleted
         If IsClosing = True Then
             Me.Close()
             IsClosing = False
