@@ -618,12 +618,12 @@ Partial Public Class OnlineStoreForm
         Me.ItemCategoriesPanel.Visible = False
         Me.CollectionItemsPanel.Visible = False
 
-        ' OnRefreshClicked2 is detached while the keyword and filter are reset, and the list is
+        ' OnItemFilterChanged is detached while the keyword and filter are reset, and the list is
         ' loaded once below by ReloadItems.
-        RemoveHandler Me.ItemFilterComboBox2.SelectedIndexChanged, AddressOf OnRefreshClicked2
+        RemoveHandler Me.ItemFilterComboBox2.SelectedIndexChanged, AddressOf OnItemFilterChanged
         Me.ItemKeywordBox.Text = ""
         Me.ItemFilterComboBox2.SelectedIndex = 0
-        AddHandler Me.ItemFilterComboBox2.SelectedIndexChanged, AddressOf OnRefreshClicked2
+        AddHandler Me.ItemFilterComboBox2.SelectedIndexChanged, AddressOf OnItemFilterChanged
 
         ' Categories load before items, as ReloadItems follows the lookup.
         LoadCategoryLookup()

@@ -95,7 +95,7 @@ Partial Public Class OnlineStoreForm
 
     End Sub
 
-    Private Sub OnMarkHotDealClick(sender As Object, e As EventArgs) Handles MarkOutOfStockMenuItem.Click
+    Private Sub OnMarkOutOfStockClick(sender As Object, e As EventArgs) Handles MarkOutOfStockMenuItem.Click
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub

@@ -549,7 +549,7 @@ Partial Public Class OnlineStoreForm
 
     End Sub
 
-    Private Sub HandleDeleteClick(sender As Object, e As EventArgs) Handles MarkHotDealMenuItem.Click
+    Private Sub OnMarkHotDealClick(sender As Object, e As EventArgs) Handles MarkHotDealMenuItem.Click
         If _syncInProgress = True Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub

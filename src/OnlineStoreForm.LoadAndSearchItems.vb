@@ -395,11 +395,11 @@ Partial Public Class OnlineStoreForm
         ItemKeywordBox.Focus()
     End Sub
 
-    Private Sub OnFilterChanged(sender As Object, e As EventArgs) Handles ItemSearchButton.Click
+    Private Sub OnSearchItemsClick(sender As Object, e As EventArgs) Handles ItemSearchButton.Click
         ReloadItems()
     End Sub
 
-    Private Sub OnRefreshClicked2(sender As Object, e As EventArgs) Handles ItemFilterComboBox2.SelectedIndexChanged
+    Private Sub OnItemFilterChanged(sender As Object, e As EventArgs) Handles ItemFilterComboBox2.SelectedIndexChanged
         ReloadItems()
         ItemKeywordBox.Focus()
     End Sub
@@ -416,7 +416,7 @@ Partial Public Class OnlineStoreForm
     ''' <summary>
     ''' Editing is blocked while a sync runs. The list reloads only when the editor returns OK.
     ''' </summary>
-    Private Sub OnSyncClick(sender As Object, e As EventArgs) Handles AddItemButton.Click
+    Private Sub OnAddStoreItemClick(sender As Object, e As EventArgs) Handles AddItemButton.Click
         If Me._syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub

@@ -28,7 +28,7 @@ Partial Public Class OnlineStoreForm
 
     End Sub
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub OnlineStoreForm_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         StartSync()
         InitializeCategoryColumns()
         LoadCategories()

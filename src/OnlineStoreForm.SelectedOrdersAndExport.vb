@@ -178,7 +178,7 @@ Partial Public Class OnlineStoreForm
         End Select
     End Sub
 
-    Private Sub OnOpenOrderClicked(sender As Object, e As EventArgs) Handles RejectMenuItem.Click
+    Private Sub OnRejectOrderClicked(sender As Object, e As EventArgs) Handles RejectMenuItem.Click
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -201,7 +201,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub OnEditSaleOrderClicked(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
+    Private Sub OnDeleteOrderClicked(sender As Object, e As EventArgs) Handles DeleteMenuItem.Click
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -216,7 +216,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub OnGridCellClicked(sender As Object, e As DataGridViewCellEventArgs) Handles OrdersGrid.CellDoubleClick
+    Private Sub OnGridCellDoubleClicked(sender As Object, e As DataGridViewCellEventArgs) Handles OrdersGrid.CellDoubleClick
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub

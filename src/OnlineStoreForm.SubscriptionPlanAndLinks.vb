@@ -175,7 +175,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub ShowStoreSettings(sender As Object, e As EventArgs) Handles ShareStoreButton.Click
+    Private Sub ShowShareStoreDialog(sender As Object, e As EventArgs) Handles ShareStoreButton.Click
         Dim fnoc As New ShareStoreForm()
         fnoc._storeName = _businessName
         fnoc._storeUrl = _storeUrl
@@ -280,7 +280,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub ShowStoreOptions(sender As Object, e As EventArgs) Handles QrCodeButton.Click
+    Private Sub ShowQrCodeDialog(sender As Object, e As EventArgs) Handles QrCodeButton.Click
         Dim fnoc As New QrCodeForm()
         fnoc.StoreLink = _storeUrl
         fnoc.StoreTitle = _businessName
@@ -493,7 +493,7 @@ Partial Public Class OnlineStoreForm
 #End If
     End Sub
 
-    Private Sub ShowInventoryDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LivePaymentGatewayLink.LinkClicked
+    Private Sub ShowPaymentGatewayDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LivePaymentGatewayLink.LinkClicked
         Dim dialog As New PaymentGatewayForm()
         dialog._storeId = StoreId
         dialog._apiCredentials = ApiCredentials
@@ -501,7 +501,7 @@ Partial Public Class OnlineStoreForm
         dialog.ShowDialog()
     End Sub
 
-    Private Sub ShowExpenseDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveEmailGatewayLink.LinkClicked
+    Private Sub ShowEmailGatewayDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveEmailGatewayLink.LinkClicked
         Dim dialog As New EmailSettingsForm()
         dialog._storeId = StoreId
         dialog._authToken = ApiCredentials
@@ -509,7 +509,7 @@ Partial Public Class OnlineStoreForm
         dialog.ShowDialog()
     End Sub
 
-    Private Sub ShowTaxDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveChatWidgetLink.LinkClicked
+    Private Sub ShowChatWidgetDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveChatWidgetLink.LinkClicked
         Dim dialog As New WhatsAppWidgetForm()
         dialog._storeId = StoreId
         dialog._authToken = ApiCredentials
@@ -518,7 +518,7 @@ Partial Public Class OnlineStoreForm
     End Sub
 
 
-    Private Sub ShowCustomerListDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveBannerLink.LinkClicked
+    Private Sub ShowStoreBannersDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveBannerLink.LinkClicked
 #If False Then
         Dim dialog As New StoreBannersForm()
         dialog.StoreId = StoreId
@@ -528,7 +528,7 @@ Partial Public Class OnlineStoreForm
 #End If
     End Sub
 
-    Private Sub ShowSalesDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveDeliveryLink.LinkClicked
+    Private Sub ShowDeliverySettingsDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveDeliveryLink.LinkClicked
         Dim dialog As New DeliverySettingsForm()
         dialog._storeId = StoreId
         dialog._credentials = ApiCredentials
@@ -537,7 +537,7 @@ Partial Public Class OnlineStoreForm
     End Sub
 
 
-    Private Sub ShowPurchaseDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveLocationLink.LinkClicked
+    Private Sub ShowStoreLocationDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveLocationLink.LinkClicked
         Dim dialog As New StoreLocationForm()
         dialog.StoreId = StoreId
         dialog._apiCredentials = ApiCredentials
@@ -545,7 +545,7 @@ Partial Public Class OnlineStoreForm
         dialog.ShowDialog()
     End Sub
 
-    Private Sub ShowPaymentDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveLogoLink.LinkClicked
+    Private Sub ShowLogoUploadDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveLogoLink.LinkClicked
         Dim dialog As New LogoUploadForm()
         dialog._storeId = StoreId
         dialog._authKey = ApiCredentials
@@ -553,7 +553,7 @@ Partial Public Class OnlineStoreForm
         dialog.ShowDialog()
     End Sub
 
-    Private Sub ShowReturnsDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveMiscLink.LinkClicked
+    Private Sub ShowMiscSettingsDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LiveMiscLink.LinkClicked
 #If False Then
         Dim dialog As New StoreMiscSettingsForm()
         dialog._storeId = StoreId
