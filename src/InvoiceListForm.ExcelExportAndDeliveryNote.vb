@@ -123,7 +123,7 @@ Partial Public Class InvoiceListForm
         End If
     End Sub
 
-    Private Sub OpenInvoiceGenerator(sender As Object, e As EventArgs) Handles ConvertToDeliveryNoteMenuItem2.Click
+    Private Sub OpenDeliveryNoteGenerator(sender As Object, e As EventArgs) Handles ConvertToDeliveryNoteMenuItem2.Click
         ' The builder opens only if it is not already showing, and this form then closes.
         If DeliveryNoteForm.Visible = False Then
             DashboardForm.DocumentNumber = _selectedInvoiceId

@@ -8,7 +8,7 @@ Partial Public Class InvoiceListForm
   Dim _markPaidFailed As Boolean
   Dim _invoiceDeleted As Boolean
 
-  Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+  Private Sub HandleShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
     ' In admin mode without the report.export role, the grid allows only single-cell selection and
     ' no clipboard copy.
@@ -137,7 +137,7 @@ Partial Public Class InvoiceListForm
   ''' <summary>
   ''' This also sets _selectedInvoiceId, which printing and cloning use afterwards.
   ''' </summary>
-  Private Sub HandleMarkPaidCellClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MarkAsPaidMenuItem.Click
+  Private Sub HandleMarkPaidClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MarkAsPaidMenuItem.Click
     If ResultsGrid.CurrentCell.RowIndex >= 0 Then
       _selectedInvoiceId = ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(11).Value.ToString
       MarkInvoicePaid(_selectedInvoiceId, ResultsGrid.Rows(ResultsGrid.CurrentCell.RowIndex).Cells(5).Value.ToString, True)
@@ -352,7 +352,7 @@ Partial Public Class InvoiceListForm
     KeywordTextBox.Focus()
   End Sub
 
-  Private Sub HandleSearchReset(ByVal sender As Object, ByVal e As System.EventArgs) Handles FilterComboBox2.SelectedIndexChanged
+  Private Sub HandleFilterChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FilterComboBox2.SelectedIndexChanged
     RefreshInvoices()
     KeywordTextBox.Focus()
   End Sub

@@ -71,7 +71,7 @@ Partial Public Class InvoiceListForm
         ' cleared once it has been used.
         Select Case My.Forms.DashboardForm.DocumentType
             Case "Dashboard Search"
-                RemoveHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
+                RemoveHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleFilterChanged
                 RemoveHandler PeriodComboBox2.SelectedIndexChanged, AddressOf HandleDateRangeChanged
                 RemoveHandler FromDatePicker2.ValueChanged, AddressOf HandleFromDateChanged
 
@@ -84,7 +84,7 @@ Partial Public Class InvoiceListForm
 
                 My.Forms.DashboardForm.DocumentType = String.Empty
                 My.Forms.DashboardForm.DocumentNumber = String.Empty
-                AddHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
+                AddHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleFilterChanged
                 AddHandler PeriodComboBox2.SelectedIndexChanged, AddressOf HandleDateRangeChanged
                 AddHandler FromDatePicker2.ValueChanged, AddressOf HandleFromDateChanged
                 ' The handlers were detached while the controls were set, so the dashboard case
@@ -92,24 +92,24 @@ Partial Public Class InvoiceListForm
                 RefreshInvoices()
 
             Case "OVERDUE INVOICE"
-                RemoveHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
+                RemoveHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleFilterChanged
                 FilterComboBox2.SelectedIndex = 3
                 FromDatePicker2.Value = AppUtilities.GetFirstTransactionDate("INVOICE")
                 My.Forms.DashboardForm.DocumentType = String.Empty
-                AddHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
+                AddHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleFilterChanged
 
             Case "UNPAID INVOICE"
-                RemoveHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
+                RemoveHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleFilterChanged
                 FilterComboBox2.SelectedIndex = 2
                 FromDatePicker2.Value = AppUtilities.GetFirstTransactionDate("INVOICE")
                 My.Forms.DashboardForm.DocumentType = String.Empty
-                AddHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
+                AddHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleFilterChanged
 
             Case Else
-                RemoveHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
+                RemoveHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleFilterChanged
                 FilterComboBox2.SelectedIndex = 0
                 PeriodComboBox2.SelectedIndex = 3
-                AddHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleSearchReset
+                AddHandler FilterComboBox2.SelectedIndexChanged, AddressOf HandleFilterChanged
         End Select
     End Sub
 
