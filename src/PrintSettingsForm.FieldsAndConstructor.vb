@@ -15,7 +15,7 @@ Partial Public Class PrintSettingsForm
     Private _isLoaded As Boolean = False
     Private _hasPendingTaskOne As Boolean = False
     Private _hasPendingTaskTwo As Boolean = False
-    Private _isExporting As Boolean = False
+    Private _taxationPending As Boolean = False
     Private _hasPendingTaskThree As Boolean = False
     Private _hasPendingTaskFour As Boolean = False
     Private _hasPendingTaskFive As Boolean = False

@@ -314,7 +314,7 @@ Partial Public Class PrintSettingsForm
     ''' <summary>
     ''' Changes made in the QR setup dialog do not mark this screen changed.
     ''' </summary>
-    Private Sub OnHelpLinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles _btnprintingQRCodeSetup.LinkClicked
+    Private Sub OnQrCodeSetupLinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles _btnprintingQRCodeSetup.LinkClicked
         Dim db As QrCodeSetupForm
         db = New QrCodeSetupForm()
         db.ShowDialog()

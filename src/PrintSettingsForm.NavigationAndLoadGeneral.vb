@@ -83,7 +83,7 @@ Partial Public Class PrintSettingsForm
         ' matters because only the two validating saves can stop the switch.
         If _hasPendingTaskOne Then SaveGeneralSettings() : _hasPendingTaskOne = False
         If _hasPendingTaskTwo Then SaveSettings() : _hasPendingTaskTwo = False
-        If _isExporting Then SaveTaxationSettings() : _isExporting = False
+        If _taxationPending Then SaveTaxationSettings() : _taxationPending = False
         If _hasPendingTaskThree Then
             ' If the sequences fail validation, the handler exits here and the current panel stays
             ' visible. Flags already handled above are saved and cleared by then. Flags below this
@@ -115,7 +115,7 @@ Partial Public Class PrintSettingsForm
 
         If _hasPendingTaskOne Then SaveGeneralSettings() : _hasPendingTaskOne = False
         If _hasPendingTaskTwo Then SaveSettings() : _hasPendingTaskTwo = False
-        If _isExporting Then SaveTaxationSettings() : _isExporting = False
+        If _taxationPending Then SaveTaxationSettings() : _taxationPending = False
         If _hasPendingTaskThree Then
             If Not ValidateAndSaveSequences() Then Exit Sub
             _hasPendingTaskThree = False
@@ -140,7 +140,7 @@ Partial Public Class PrintSettingsForm
 
         If _hasPendingTaskOne Then SaveGeneralSettings() : _hasPendingTaskOne = False
         If _hasPendingTaskTwo Then SaveSettings() : _hasPendingTaskTwo = False
-        If _isExporting Then SaveTaxationSettings() : _isExporting = False
+        If _taxationPending Then SaveTaxationSettings() : _taxationPending = False
         If _hasPendingTaskThree Then
             If Not ValidateAndSaveSequences() Then Exit Sub
             _hasPendingTaskThree = False
@@ -176,7 +176,7 @@ Partial Public Class PrintSettingsForm
     Private Sub OnTabFourClick(sender As Object, e As EventArgs) Handles TaxationToolStripMenuItem.Click
         If _hasPendingTaskOne Then SaveGeneralSettings() : _hasPendingTaskOne = False
         If _hasPendingTaskTwo Then SaveSettings() : _hasPendingTaskTwo = False
-        If _isExporting Then SaveTaxationSettings() : _isExporting = False
+        If _taxationPending Then SaveTaxationSettings() : _taxationPending = False
         If _hasPendingTaskThree Then
             If Not ValidateAndSaveSequences() Then Exit Sub
             _hasPendingTaskThree = False
@@ -209,7 +209,7 @@ Partial Public Class PrintSettingsForm
 
         If _hasPendingTaskOne Then SaveGeneralSettings() : _hasPendingTaskOne = False
         If _hasPendingTaskTwo Then SaveSettings() : _hasPendingTaskTwo = False
-        If _isExporting Then SaveTaxationSettings() : _isExporting = False
+        If _taxationPending Then SaveTaxationSettings() : _taxationPending = False
         If _hasPendingTaskThree Then
             If Not ValidateAndSaveSequences() Then Exit Sub
             _hasPendingTaskThree = False
@@ -236,7 +236,7 @@ Partial Public Class PrintSettingsForm
 
         If _hasPendingTaskOne Then SaveGeneralSettings() : _hasPendingTaskOne = False
         If _hasPendingTaskTwo Then SaveSettings() : _hasPendingTaskTwo = False
-        If _isExporting Then SaveTaxationSettings() : _isExporting = False
+        If _taxationPending Then SaveTaxationSettings() : _taxationPending = False
         If _hasPendingTaskThree Then
             If Not ValidateAndSaveSequences() Then Exit Sub
             _hasPendingTaskThree = False
@@ -275,7 +275,7 @@ Partial Public Class PrintSettingsForm
     Private Sub OnTabSevenClick(sender As Object, e As EventArgs) Handles SMSToolStripMenuItem.Click
         If _hasPendingTaskOne Then SaveGeneralSettings() : _hasPendingTaskOne = False
         If _hasPendingTaskTwo Then SaveSettings() : _hasPendingTaskTwo = False
-        If _isExporting Then SaveTaxationSettings() : _isExporting = False
+        If _taxationPending Then SaveTaxationSettings() : _taxationPending = False
         If _hasPendingTaskThree Then
             If Not ValidateAndSaveSequences() Then Exit Sub
             _hasPendingTaskThree = False
@@ -311,7 +311,7 @@ Partial Public Class PrintSettingsForm
 
         If _hasPendingTaskOne Then SaveGeneralSettings() : _hasPendingTaskOne = False
         If _hasPendingTaskTwo Then SaveSettings() : _hasPendingTaskTwo = False
-        If _isExporting Then SaveTaxationSettings() : _isExporting = False
+        If _taxationPending Then SaveTaxationSettings() : _taxationPending = False
         If _hasPendingTaskThree Then
             If Not ValidateAndSaveSequences() Then Exit Sub
             _hasPendingTaskThree = False
@@ -336,7 +336,7 @@ Partial Public Class PrintSettingsForm
 
         If _hasPendingTaskOne Then SaveGeneralSettings() : _hasPendingTaskOne = False
         If _hasPendingTaskTwo Then SaveSettings() : _hasPendingTaskTwo = False
-        If _isExporting Then SaveTaxationSettings() : _isExporting = False
+        If _taxationPending Then SaveTaxationSettings() : _taxationPending = False
         If _hasPendingTaskThree Then
             If Not ValidateAndSaveSequences() Then Exit Sub
             _hasPendingTaskThree = False
@@ -361,7 +361,7 @@ Partial Public Class PrintSettingsForm
 
         If _hasPendingTaskOne Then SaveGeneralSettings() : _hasPendingTaskOne = False
         If _hasPendingTaskTwo Then SaveSettings() : _hasPendingTaskTwo = False
-        If _isExporting Then SaveTaxationSettings() : _isExporting = False
+        If _taxationPending Then SaveTaxationSettings() : _taxationPending = False
         If _hasPendingTaskThree Then
             If Not ValidateAndSaveSequences() Then Exit Sub
             _hasPendingTaskThree = False
@@ -386,7 +386,7 @@ Partial Public Class PrintSettingsForm
 
         If _hasPendingTaskOne Then SaveGeneralSettings() : _hasPendingTaskOne = False
         If _hasPendingTaskTwo Then SaveSettings() : _hasPendingTaskTwo = False
-        If _isExporting Then SaveTaxationSettings() : _isExporting = False
+        If _taxationPending Then SaveTaxationSettings() : _taxationPending = False
         If _hasPendingTaskThree Then
             If Not ValidateAndSaveSequences() Then Exit Sub
             _hasPendingTaskThree = False
@@ -415,7 +415,7 @@ Partial Public Class PrintSettingsForm
 
         If _hasPendingTaskOne Then SaveGeneralSettings() : _hasPendingTaskOne = False
         If _hasPendingTaskTwo Then SaveSettings() : _hasPendingTaskTwo = False
-        If _isExporting Then SaveTaxationSettings() : _isExporting = False
+        If _taxationPending Then SaveTaxationSettings() : _taxationPending = False
         If _hasPendingTaskThree Then
             If Not ValidateAndSaveSequences() Then Exit Sub
             _hasPendingTaskThree = False

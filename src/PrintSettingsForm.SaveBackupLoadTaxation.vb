@@ -418,8 +418,8 @@ Partial Public Class PrintSettingsForm
             LinkResetGSPDataEWay2.Text = "Already Registered! Click here to register again"
         End If
 
-        ' _isExporting is set only after every read has finished.
-        _isExporting = True
+        ' _taxationPending is set only after every read has finished.
+        _taxationPending = True
     End Sub
 
     ''' <summary>

@@ -506,13 +506,13 @@ Partial Public Class PrintSettingsForm
         _hasPendingTaskFive = True
     End Sub
 
-    Private Sub OnSettingCheckedChanged(sender As Object, e As EventArgs) Handles AuthTextBox.TextChanged
+    Private Sub OnAuthTextChanged(sender As Object, e As EventArgs) Handles AuthTextBox.TextChanged
         _hasPendingTaskFive = True
     End Sub
-    Private Sub OnSettingSelectionChanged(sender As Object, e As EventArgs) Handles CashPrintCountTextBox.TextChanged
+    Private Sub OnCashPrintCountChanged(sender As Object, e As EventArgs) Handles CashPrintCountTextBox.TextChanged
         _hasPendingTaskFive = True
     End Sub
-    Private Sub OnSettingValueChanged(sender As Object, e As EventArgs) Handles ClientPrintCountTextBox.TextChanged
+    Private Sub OnClientPrintCountChanged(sender As Object, e As EventArgs) Handles ClientPrintCountTextBox.TextChanged
         _hasPendingTaskFive = True
     End Sub
 
@@ -573,7 +573,7 @@ Partial Public Class PrintSettingsForm
         End If
     End Sub
 
-    Private Sub ShowHelpDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkManageTCS2.LinkClicked
+    Private Sub ShowTcsRatesDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkManageTCS2.LinkClicked
         ' A new dialog is created on each click and shown modally, so this form waits until it
         ' closes.
         Dim _TcsRates As New TcsRatesForm

@@ -512,7 +512,7 @@ Partial Public Class PrintSettingsForm
     End Sub
     ''' <summary>
     ''' Each toggle flips its stored boolean and the checkbox image together; the image is the only
-    ''' visible state. Setting _isExporting marks the taxation group for saving on the next panel
+    ''' visible state. Setting _taxationPending marks the taxation group for saving on the next panel
     ''' hover or on close.
     ''' </summary>
     Private Sub ToggleEInvoice(ByVal sender As Object, ByVal e As EventArgs) Handles _chktaxationenableeinvoice.Click
@@ -524,7 +524,7 @@ Partial Public Class PrintSettingsForm
                 _eInvoiceEnabled = True
                 _chktaxationenableeinvoice.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
-        _isExporting = True
+        _taxationPending = True
     End Sub
     Private Sub ToggleEWayBill(ByVal sender As Object, ByVal e As EventArgs) Handles _chktaxationenableewaybill.Click
         Select Case _eWayBillEnabled
@@ -539,7 +539,7 @@ Partial Public Class PrintSettingsForm
                 _eWayBillEnabled = True
                 _chktaxationenableewaybill.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
-        _isExporting = True
+        _taxationPending = True
     End Sub
     Private Sub ToggleTcs(ByVal sender As Object, ByVal e As EventArgs) Handles _chktaxationenabletcs.Click
         Select Case _tcsEnabled
@@ -553,7 +553,7 @@ Partial Public Class PrintSettingsForm
                 _tcsEnabled = True
                 _chktaxationenabletcs.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
-        _isExporting = True
+        _taxationPending = True
     End Sub
     Private Sub ToggleCess(ByVal sender As Object, ByVal e As EventArgs) Handles EnableCessButton.Click
         Select Case _cessEnabled
@@ -564,7 +564,7 @@ Partial Public Class PrintSettingsForm
                 _cessEnabled = True
                 EnableCessButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
-        _isExporting = True
+        _taxationPending = True
     End Sub
     Private Sub ToggleTaxChange(ByVal sender As Object, ByVal e As EventArgs) Handles TaxationChangeButton.Click
         Select Case _taxChangeEnabled
@@ -576,35 +576,35 @@ Partial Public Class PrintSettingsForm
                 _taxChangeEnabled = True
                 TaxationChangeButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End Select
-        _isExporting = True
+        _taxationPending = True
     End Sub
     ''' <summary>
     ''' Any edit counts as a change. Typing a value and then restoring it still causes a full save
     ''' of every taxation row.
     ''' </summary>
     Private Sub OnSettingChanged1(ByVal sender As Object, ByVal e As EventArgs) Handles ShippingCessRateTextBox.TextChanged
-        _isExporting = True
+        _taxationPending = True
     End Sub
     Private Sub OnSettingChanged2(ByVal sender As Object, ByVal e As EventArgs) Handles ApparelSlabTextBox.TextChanged
-        _isExporting = True
+        _taxationPending = True
     End Sub
     Private Sub OnSettingChanged3(ByVal sender As Object, ByVal e As EventArgs) Handles ApparelRateTextBox.TextChanged
-        _isExporting = True
+        _taxationPending = True
     End Sub
     Private Sub OnSettingChanged4(ByVal sender As Object, ByVal e As EventArgs) Handles FootwearSlabTextBox.TextChanged
-        _isExporting = True
+        _taxationPending = True
     End Sub
     Private Sub OnSettingChanged5(ByVal sender As Object, ByVal e As EventArgs) Handles FootwearRateTextBox.TextChanged
-        _isExporting = True
+        _taxationPending = True
     End Sub
     ''' <summary>
     ''' Entering the panel is the save trigger. The flag is cleared even when SaveTaxationSettings
     ''' exits early or fails, so that change is not retried on close.
     ''' </summary>
     Private Sub SaveIfDirty(ByVal sender As Object, ByVal e As EventArgs) Handles TaxationPanel.MouseEnter
-        If _isExporting = True Then
+        If _taxationPending = True Then
             SaveTaxationSettings()
-            _isExporting = False
+            _taxationPending = False
         End If
     End Sub
     ''' <summary>
@@ -622,9 +622,9 @@ Partial Public Class PrintSettingsForm
         End If
         ' Taxation is saved before the sequence and format checks, so a failure in those checks
         ' does not stop the taxation settings from being written.
-        If _isExporting = True Then
+        If _taxationPending = True Then
             SaveTaxationSettings()
-            _isExporting = False
+            _taxationPending = False
         End If
         If _hasPendingTaskThree = True Then
             ' A False result stops the handler, so later groups are not saved on this close. The

@@ -561,7 +561,7 @@ Partial Public Class PrintSettingsForm
         Return plainText
     End Function
 
-    Private Sub ShowHelpDialog2(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles SmsPreferencesLink.LinkClicked
+    Private Sub ShowSmsPreferencesDialog(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles SmsPreferencesLink.LinkClicked
         Dim frm As New SmsPreferencesForm
         frm.ShowDialog()
         frm.Dispose()
