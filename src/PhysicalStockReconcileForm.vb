@@ -114,7 +114,7 @@ Public Class PhysicalStockReconcileForm
 
     End Sub
 
-    Private Sub txtcompany_KeyDown(sender As Object, e As KeyEventArgs) Handles ItemNameTextBox.KeyDown
+    Private Sub txtitem_KeyDown(sender As Object, e As KeyEventArgs) Handles ItemNameTextBox.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Return Then
 
             Me.SelectNextControl(CType(sender, Control), True, True, True, True)
@@ -234,7 +234,7 @@ Public Class PhysicalStockReconcileForm
         End If
 
     End Sub
-    Private Sub txtcompany_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles ItemSuggestionsListBox.PreviewKeyDown
+    Private Sub listitem_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles ItemSuggestionsListBox.PreviewKeyDown
         If e.KeyData = Keys.Tab Then
             ItemNameTextBox.Text = ItemSuggestionsListBox.SelectedItem
             CheckAutoComplete()
@@ -245,7 +245,7 @@ Public Class PhysicalStockReconcileForm
             e.IsInputKey = True
         End If
     End Sub
-    Private Sub txtcom_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles ItemNameTextBox.PreviewKeyDown
+    Private Sub txtitem_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles ItemNameTextBox.PreviewKeyDown
         If e.KeyData = Keys.Tab Then
             CheckAutoComplete()
             PhysicalStockTextBox.Focus()
