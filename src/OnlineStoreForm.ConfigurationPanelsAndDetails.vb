@@ -60,7 +60,7 @@ Partial Public Class OnlineStoreForm
         ShowSubPanelOne()
     End Sub
 
-    Private Sub RefreshPanelLayout(sender As Object, e As EventArgs) Handles ConfigStoreInfoLink.Click
+    Private Sub OnStoreInfoLinkClick(sender As Object, e As EventArgs) Handles ConfigStoreInfoLink.Click
         ShowSubPanelOne()
     End Sub
 

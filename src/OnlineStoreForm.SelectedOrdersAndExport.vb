@@ -190,7 +190,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
 
-    Private Sub OnOpenOrderDetailsClicked(sender As Object, e As EventArgs)
+    Private Sub OnCloseOrderClicked(sender As Object, e As EventArgs)
         If _syncInProgress Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
