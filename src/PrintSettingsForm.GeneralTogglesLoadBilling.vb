@@ -9,8 +9,8 @@ Partial Public Class PrintSettingsForm
     Dim _isLoadingSettings As Boolean
 #If False Then
     Dim _hasPendingTaskOne, _isLoadingSettings, _isOption11, _virtualAssistantEnabled, _isOption15,
-    _batchExpiryEnabled, _areButtonsEnabled, _appUploadEnabled, _manufacturingEnabled, _isErrorShown,
-    _multiCompanyEnabled, _imeiEnabled, _isCopied, _multiUnitEnabled, _invoiceMechanismExists, _quickAdd,
+    _batchExpiryEnabled, _negativeSaleEnabled, _appUploadEnabled, _manufacturingEnabled, _confirmationEnabled,
+    _multiCompanyEnabled, _imeiEnabled, _warrantyEnabled, _multiUnitEnabled, _invoiceMechanismExists, _quickAdd,
     _isOpenedFromMenu, _isOption43, _qtyDecimalAllowed, _isNewRecord, _isOption46, _isOption47,
     _isOption48, _roundoffTotal, _salePriceTaxExclude As Boolean
     Dim _canChangeLinking, _autosaveDelTermsExists, _autosaveDelTerms, _isArchived, _fourthToggleOn,
@@ -18,17 +18,17 @@ Partial Public Class PrintSettingsForm
     _isAnimated As Boolean
 #End If
     ' tell us the major change in settings
-    Private Sub OnSettingClickedA(sender As Object, e As EventArgs) Handles CmbGeneralUom.SelectedIndexChanged
+    Private Sub OnGeneralUomSelectionChanged(sender As Object, e As EventArgs) Handles CmbGeneralUom.SelectedIndexChanged
         ' Set on both a selection change and a text change, so typing into the combo counts as a
         ' change too.
         _hasPendingTaskOne = True 'tell we need to save settings
         '  into the database
     End Sub
-    Private Sub OnSettingClickedB(sender As Object, e As EventArgs) Handles CmbGeneralUom.TextChanged
+    Private Sub OnGeneralUomTextChanged(sender As Object, e As EventArgs) Handles CmbGeneralUom.TextChanged
         _hasPendingTaskOne = True 'tell we need to save settings
         '  into the database
     End Sub
-    Private Sub OnSettingClickedC(sender As Object, e As EventArgs) Handles _txtgeneralpasscode.TextChanged
+    Private Sub OnGeneralPasscodeChanged(sender As Object, e As EventArgs) Handles _txtgeneralpasscode.TextChanged
         _hasPendingTaskOne = True 'tell we need to save settings
         '  into the database
     End Sub
@@ -105,11 +105,11 @@ Partial Public Class PrintSettingsForm
     Private Sub OnToggleSixClicked(sender As Object, e As EventArgs) Handles ImgGeneralWarranty2.Click
         Dim s As Boolean
         s = True
-        If _isCopied = s Then
-            _isCopied = False
+        If _warrantyEnabled = s Then
+            _warrantyEnabled = False
             ImgGeneralWarranty2.BackgroundImage = ImageResources.IconUncheckedCheckbox20
         Else
-            _isCopied = True
+            _warrantyEnabled = True
             ImgGeneralWarranty2.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
         _hasPendingTaskOne = True 'tell we need to save settings
@@ -118,11 +118,11 @@ Partial Public Class PrintSettingsForm
     Private Sub OnToggleSevenClicked(sender As Object, e As EventArgs) Handles ImgGeneralNegativeStockSale.Click
         Dim s As Boolean
         s = True
-        If _areButtonsEnabled = s Then
-            _areButtonsEnabled = False
+        If _negativeSaleEnabled = s Then
+            _negativeSaleEnabled = False
             ImgGeneralNegativeStockSale.BackgroundImage = ImageResources.IconUncheckedCheckbox20
         Else
-            _areButtonsEnabled = True
+            _negativeSaleEnabled = True
             ImgGeneralNegativeStockSale.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
         _hasPendingTaskOne = True 'tell we need to save settings
@@ -157,7 +157,7 @@ Partial Public Class PrintSettingsForm
     ''' <summary>
     ''' A selection change in this combo also marks the settings as needing a save.
     ''' </summary>
-    Private Sub OnSettingClickedD(sender As Object, e As EventArgs) Handles CmbGeneralInventoryVal.SelectedIndexChanged
+    Private Sub OnInventoryValuationChanged(sender As Object, e As EventArgs) Handles CmbGeneralInventoryVal.SelectedIndexChanged
         _hasPendingTaskOne = True 'tell we need to save settings
         '  into the database
     End Sub
@@ -178,7 +178,7 @@ Partial Public Class PrintSettingsForm
                 _batchExpiryEnabled = False : ImgGeneralExpiryDate.BackgroundImage = ImageResources.IconUncheckedCheckbox20
                 Panel72.Location = New Point(622, 415)
                 Panel72.Visible = True
-                _isCopied = False : ImgGeneralWarranty2.BackgroundImage = ImageResources.IconUncheckedCheckbox20
+                _warrantyEnabled = False : ImgGeneralWarranty2.BackgroundImage = ImageResources.IconUncheckedCheckbox20
             Case "Part No"
                 BillingSale5DetailPanel.Visible = False
                 _imeiEnabled = False : ImgGeneralIMEI.BackgroundImage = ImageResources.IconUncheckedCheckbox20
@@ -186,7 +186,7 @@ Partial Public Class PrintSettingsForm
                 _batchExpiryEnabled = False : ImgGeneralExpiryDate.BackgroundImage = ImageResources.IconUncheckedCheckbox20
                 Panel72.Location = New Point(318, 416)
                 Panel72.Visible = True
-                _isCopied = False : ImgGeneralWarranty2.BackgroundImage = ImageResources.IconUncheckedCheckbox20
+                _warrantyEnabled = False : ImgGeneralWarranty2.BackgroundImage = ImageResources.IconUncheckedCheckbox20
             Case "Barcode"
                 BillingSale5DetailPanel.Visible = False
                 _imeiEnabled = False : ImgGeneralIMEI.BackgroundImage = ImageResources.IconUncheckedCheckbox20
@@ -194,13 +194,13 @@ Partial Public Class PrintSettingsForm
                 _batchExpiryEnabled = False : ImgGeneralExpiryDate.BackgroundImage = ImageResources.IconUncheckedCheckbox20
                 Panel72.Location = New Point(318, 416)
                 Panel72.Visible = True
-                _isCopied = False : ImgGeneralWarranty2.BackgroundImage = ImageResources.IconUncheckedCheckbox20
+                _warrantyEnabled = False : ImgGeneralWarranty2.BackgroundImage = ImageResources.IconUncheckedCheckbox20
             Case "Batch No"
                 Panel11.Visible = True
                 BillingSale5DetailPanel.Visible = False
                 _imeiEnabled = False : ImgGeneralIMEI.BackgroundImage = ImageResources.IconUncheckedCheckbox20
                 Panel72.Visible = False
-                _isCopied = False : ImgGeneralWarranty2.BackgroundImage = ImageResources.IconUncheckedCheckbox20
+                _warrantyEnabled = False : ImgGeneralWarranty2.BackgroundImage = ImageResources.IconUncheckedCheckbox20
         End Select
         ' Marked as changed even when none of the four known values matched.
         _hasPendingTaskOne = True 'tell we need to save settings
@@ -243,11 +243,11 @@ Partial Public Class PrintSettingsForm
     Private Sub OnToggleTwelveClicked(sender As Object, e As EventArgs) Handles GeneralTaskConfirmationButton.Click
         Dim s As Boolean
         s = True
-        If _isErrorShown = s Then
-            _isErrorShown = False
+        If _confirmationEnabled = s Then
+            _confirmationEnabled = False
             GeneralTaskConfirmationButton.BackgroundImage = ImageResources.IconUncheckedCheckbox20
         Else
-            _isErrorShown = True
+            _confirmationEnabled = True
             GeneralTaskConfirmationButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
         _hasPendingTaskOne = True 'tell we need to save settings

@@ -624,12 +624,12 @@ Partial Public Class PrintSettingsForm
 
             If reader("NegativeSale") IsNot DBNull.Value Then
                 If CBool(reader("NegativeSale")) Then
-                    _areButtonsEnabled = True
+                    _negativeSaleEnabled = True
                 Else
-                    _areButtonsEnabled = False
+                    _negativeSaleEnabled = False
                 End If
             Else
-                _areButtonsEnabled = True
+                _negativeSaleEnabled = True
             End If
 
             If reader("AppUpload") IsNot DBNull.Value Then
@@ -656,7 +656,7 @@ Partial Public Class PrintSettingsForm
             ' The row's presence alone sets this flag, even when ConfigValue is null. Each
             ' AppConfig key is tracked as a pair: one flag for whether the row exists and a second
             ' for its value.
-            _deletePasscodeEnabled = True
+            _deletePasscodeSet = True
 
             If reader("ConfigValue") IsNot DBNull.Value Then
 
@@ -667,7 +667,7 @@ Partial Public Class PrintSettingsForm
         Else
             ' With no passcode row, the box is cleared and the option is marked off.
             _txtgeneralpasscode.Text = ""
-            _deletePasscodeEnabled = False
+            _deletePasscodeSet = False
         End If
         reader.Close()
 
@@ -677,7 +677,7 @@ Partial Public Class PrintSettingsForm
 
         If reader.Read Then
 
-            _inventoryValuationEnabled = True
+            _inventoryValuationSet = True
 
             If reader("ConfigValue") IsNot DBNull.Value Then
 
@@ -693,7 +693,7 @@ Partial Public Class PrintSettingsForm
 
         Else
             ' With no row, the first entry is selected and the row is marked as absent.
-            _inventoryValuationEnabled = False
+            _inventoryValuationSet = False
             CmbGeneralInventoryVal.SelectedIndex = 0
         End If
         reader.Close()
@@ -726,7 +726,7 @@ Partial Public Class PrintSettingsForm
 
         If reader.Read Then
 
-            _isAutoSave = True
+            _virtualAssistantSet = True
 
             If reader("ConfigValue") IsNot DBNull.Value Then
 
@@ -746,7 +746,7 @@ Partial Public Class PrintSettingsForm
             End If
 
         Else
-            _isAutoSave = False
+            _virtualAssistantSet = False
             _virtualAssistantEnabled = True
         End If
         reader.Close()
@@ -808,23 +808,23 @@ Partial Public Class PrintSettingsForm
 
         If reader.Read Then
 
-            _isAllSelected = True
+            _warrantySet = True
 
             If reader("ConfigValue") IsNot DBNull.Value Then
 
                 If reader("ConfigValue").ToString = "YES" Then
-                    _isCopied = True
+                    _warrantyEnabled = True
                 Else
-                    _isCopied = False
+                    _warrantyEnabled = False
                 End If
 
             Else
-                _isCopied = False
+                _warrantyEnabled = False
             End If
 
         Else
-            _isAllSelected = False
-            _isCopied = False
+            _warrantySet = False
+            _warrantyEnabled = False
         End If
         reader.Close()
 
@@ -860,7 +860,7 @@ Partial Public Class PrintSettingsForm
 
         If reader.Read Then
 
-            _isHighlighted = True
+            _manufacturingSet = True
 
             If reader("ConfigValue") IsNot DBNull.Value Then
 
@@ -875,7 +875,7 @@ Partial Public Class PrintSettingsForm
             End If
 
         Else
-            _isHighlighted = False
+            _manufacturingSet = False
             _manufacturingEnabled = False
         End If
         reader.Close()
@@ -891,20 +891,20 @@ Partial Public Class PrintSettingsForm
             If reader("ConfigValue") IsNot DBNull.Value Then
 
                 If reader("ConfigValue").ToString = "YES" Then
-                    _isLoggedIn = True
+                    _quickItemAddEnabled = True
                 Else
-                    _isLoggedIn = False
+                    _quickItemAddEnabled = False
                 End If
 
             Else
                 ' Unlike most keys, quick item add defaults to on when the value is null or the
                 ' row is missing.
-                _isLoggedIn = True
+                _quickItemAddEnabled = True
             End If
 
         Else
             _quickItemAddSet = False
-            _isLoggedIn = True
+            _quickItemAddEnabled = True
         End If
         reader.Close()
 
@@ -972,20 +972,20 @@ Partial Public Class PrintSettingsForm
             If reader("ConfigValue") IsNot DBNull.Value Then
 
                 If reader("ConfigValue").ToString = "YES" Then
-                    _isErrorShown = True
+                    _confirmationEnabled = True
                 Else
-                    _isErrorShown = False
+                    _confirmationEnabled = False
                 End If
 
             Else
                 ' Show confirmation also defaults to on when the value is null or the row is
                 ' missing.
-                _isErrorShown = True
+                _confirmationEnabled = True
             End If
 
         Else
             _confirmationFlag = False
-            _isErrorShown = True
+            _confirmationEnabled = True
         End If
         reader.Close()
 
@@ -1065,8 +1065,8 @@ Partial Public Class PrintSettingsForm
             ImgGeneralMultiUnit2.BackgroundImage = ImageResources.IconUncheckedCheckbox20
         End If
 
-        ' The warranty switch is drawn from _isCopied, which holds the ENABLE WARRANTY value.
-        If _isCopied = True Then
+        ' The warranty switch is drawn from _warrantyEnabled, which holds the ENABLE WARRANTY value.
+        If _warrantyEnabled = True Then
             ImgGeneralWarranty2.BackgroundImage = ImageResources.IconCheckedCheckbox20
         Else
             ImgGeneralWarranty2.BackgroundImage = ImageResources.IconUncheckedCheckbox20
@@ -1078,9 +1078,9 @@ Partial Public Class PrintSettingsForm
             ImgGeneralSecureAccess.BackgroundImage = ImageResources.IconUncheckedCheckbox20
         End If
 
-        ' The negative stock sale switch is drawn from _areButtonsEnabled, which is read from
+        ' The negative stock sale switch is drawn from _negativeSaleEnabled, which is read from
         ' NegativeSale.
-        If _areButtonsEnabled = True Then
+        If _negativeSaleEnabled = True Then
             ImgGeneralNegativeStockSale.BackgroundImage = ImageResources.IconCheckedCheckbox20
         Else
             ImgGeneralNegativeStockSale.BackgroundImage = ImageResources.IconUncheckedCheckbox20
@@ -1122,9 +1122,9 @@ Partial Public Class PrintSettingsForm
             GeneralMultiCompanyButton.BackgroundImage = ImageResources.IconUncheckedCheckbox20
         End If
 
-        ' The confirmation switch is drawn from _isErrorShown, the field that holds the SHOW
+        ' The confirmation switch is drawn from _confirmationEnabled, the field that holds the SHOW
         ' CONFIRMATION value.
-        If _isErrorShown = True Then
+        If _confirmationEnabled = True Then
             GeneralTaskConfirmationButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         Else
             GeneralTaskConfirmationButton.BackgroundImage = ImageResources.IconUncheckedCheckbox20

@@ -15,18 +15,18 @@ Partial Class PrintSettingsForm
 
             ' The unit is upper-cased before the empty check, so "pcs" is saved as "PCS". Only a
             ' completely empty box falls back to "NOS".
-            _optionText = CmbGeneralUom.Text.ToUpper
-            ' _pageTitle carries the selected valuation method, which is written below under the
+            _defaultUom = CmbGeneralUom.Text.ToUpper
+            ' _valuationMethod carries the selected valuation method, which is written below under the
             ' "INVENTORY VALUATION" key. With no selection, CStr gives Nothing, and in Visual
             ' Basic Nothing compares equal to "", so the default on the next lines still applies.
-            _pageTitle = CStr(CmbGeneralInventoryVal.SelectedItem)
-            _selectedItemKey = CStr(CmbGeneralInventoryIdentifier.SelectedItem)
+            _valuationMethod = CStr(CmbGeneralInventoryVal.SelectedItem)
+            _inventoryIdentifier = CStr(CmbGeneralInventoryIdentifier.SelectedItem)
 
             ' These defaults mean a blank selection never writes an empty value for these three
             ' keys. The delete passcode further down has no such default.
-            If _optionText = String.Empty Then _optionText = "NOS"
-            If _selectedItemKey = "" Then _selectedItemKey = "Serial No"
-            If _pageTitle = "" Then _pageTitle = "FIFO"
+            If _defaultUom = String.Empty Then _defaultUom = "NOS"
+            If _inventoryIdentifier = "" Then _inventoryIdentifier = "Serial No"
+            If _valuationMethod = "" Then _valuationMethod = "FIFO"
             ' Turning on multi-company always forces SecureStartup on as well. It is never forced
             ' off here.
             If _multiCompanyEnabled = True Then _isOption11 = True
@@ -45,10 +45,10 @@ Partial Class PrintSettingsForm
                 cmdAppSettings.CommandType = CommandType.Text
                 cmdAppSettings.CommandText = sql
                 With cmdAppSettings
-                    ' SecureStartup takes _isOption11, NegativeSale takes _areButtonsEnabled, and
+                    ' SecureStartup takes _isOption11, NegativeSale takes _negativeSaleEnabled, and
                     ' AppUpload takes _appUploadEnabled.
                     .Parameters.AddWithValue("@SecureStartup", _isOption11)
-                    .Parameters.AddWithValue("@NegativeSale", _areButtonsEnabled)
+                    .Parameters.AddWithValue("@NegativeSale", _negativeSaleEnabled)
                     .Parameters.AddWithValue("@AppUpload", _appUploadEnabled)
                 End With
                 ' Each step follows the same failure pattern: roll back, close the connection,
@@ -84,7 +84,7 @@ Partial Class PrintSettingsForm
             ' the UPDATE touches zero rows and the value is silently not saved. If the flag is
             ' false but the row exists, the INSERT adds a second row with the same ConfigType, or
             ' fails if the table forbids that, which rolls back the whole save.
-            If _inventoryValuationEnabled = True Then
+            If _inventoryValuationSet = True Then
                 sql += "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 sql += "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -98,7 +98,7 @@ Partial Class PrintSettingsForm
                 With cmdValuation
                     ' The value stored under this key is the text of the valuation selection, with
                     ' "FIFO" as the default when nothing is chosen.
-                    .Parameters.AddWithValue("@ConfigValue", _pageTitle)
+                    .Parameters.AddWithValue("@ConfigValue", _valuationMethod)
                     .Parameters.AddWithValue("@ConfigType", "INVENTORY VALUATION")
                 End With
                 Try
@@ -134,7 +134,7 @@ Partial Class PrintSettingsForm
                 With cmdIdentifier
                     ' The identifier is stored as the item's text, with "Serial No" as the default
                     ' when nothing is chosen.
-                    .Parameters.AddWithValue("@ConfigValue", _selectedItemKey)
+                    .Parameters.AddWithValue("@ConfigValue", _inventoryIdentifier)
                     .Parameters.AddWithValue("@ConfigType", "INVENTORY IDENTIFIER")
                 End With
                 Try
@@ -168,7 +168,7 @@ Partial Class PrintSettingsForm
                 cmdUom.CommandType = CommandType.Text
                 cmdUom.CommandText = sql
                 With cmdUom
-                    .Parameters.AddWithValue("@ConfigValue", _optionText)
+                    .Parameters.AddWithValue("@ConfigValue", _defaultUom)
                     .Parameters.AddWithValue("@ConfigType", "DEFAULT UOM")
                 End With
                 Try
@@ -190,9 +190,9 @@ Partial Class PrintSettingsForm
             End Using
 
             sql = String.Empty
-            ' Here _isAutoSave decides between UPDATE and INSERT, while the stored value comes
+            ' Here _virtualAssistantSet decides between UPDATE and INSERT, while the stored value comes
             ' from _virtualAssistantEnabled.
-            If _isAutoSave = True Then
+            If _virtualAssistantSet = True Then
                 sql += "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 sql += "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -310,9 +310,9 @@ Partial Class PrintSettingsForm
             End Using
 
             sql = String.Empty
-            ' Here _isHighlighted is the existence flag for "ENABLE MANUFACTURING". The stored
+            ' Here _manufacturingSet is the existence flag for "ENABLE MANUFACTURING". The stored
             ' value comes from _manufacturingEnabled.
-            If _isHighlighted = True Then
+            If _manufacturingSet = True Then
                 sql += "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 sql += "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -362,8 +362,8 @@ Partial Class PrintSettingsForm
                     .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = sql
-                    ' The "QUICK ITEM ADD" value comes from _isLoggedIn.
-                    If _isLoggedIn = True Then
+                    ' The "QUICK ITEM ADD" value comes from _quickItemAddEnabled.
+                    If _quickItemAddEnabled = True Then
                         .Parameters.AddWithValue("@ConfigValue", "YES")
                     Else
                         .Parameters.AddWithValue("@ConfigValue", "NO")
@@ -479,9 +479,9 @@ Partial Class PrintSettingsForm
                     .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = sql
-                    ' The "SHOW CONFIRMATION" value comes from _isErrorShown, and its existence
+                    ' The "SHOW CONFIRMATION" value comes from _confirmationEnabled, and its existence
                     ' flag is _confirmationFlag.
-                    If _isErrorShown = True Then
+                    If _confirmationEnabled = True Then
                         .Parameters.AddWithValue("@ConfigValue", "YES")
                     Else
                         .Parameters.AddWithValue("@ConfigValue", "NO")
@@ -545,7 +545,7 @@ Partial Class PrintSettingsForm
             End Using
 
             sql = String.Empty
-            If _deletePasscodeEnabled = True Then
+            If _deletePasscodeSet = True Then
                 sql += "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 sql += "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -581,9 +581,9 @@ Partial Class PrintSettingsForm
             End Using
 
             sql = String.Empty
-            ' Here _isAllSelected is the existence flag for "ENABLE WARRANTY". The value comes
-            ' from _isCopied.
-            If _isAllSelected = True Then
+            ' Here _warrantySet is the existence flag for "ENABLE WARRANTY". The value comes
+            ' from _warrantyEnabled.
+            If _warrantySet = True Then
                 sql += "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 sql += "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -595,7 +595,7 @@ Partial Class PrintSettingsForm
                     .Connection = _connection
                     .CommandType = CommandType.Text
                     .CommandText = sql
-                    If _isCopied = True Then
+                    If _warrantyEnabled = True Then
                         .Parameters.AddWithValue("@ConfigValue", "YES")
                     Else
                         .Parameters.AddWithValue("@ConfigValue", "NO")
@@ -668,20 +668,20 @@ Partial Class PrintSettingsForm
             ' fifteen existence flags are set. The next save then uses UPDATE instead of inserting
             ' duplicate rows. These assignments must stay after the commit, because on a rollback
             ' the inserts did not persist and the flags must keep their old values.
-            _inventoryValuationEnabled = True
+            _inventoryValuationSet = True
             _inventoryIdentifierSet = True
             _defaultUomSet = True
-            _isAutoSave = True
+            _virtualAssistantSet = True
             _batchExpiryFlag = True
             _salePriceCatalogSet = True
-            _isHighlighted = True
+            _manufacturingSet = True
             _quickItemAddSet = True
             _enquiryFlag = True
             _isOption30 = True
             _confirmationFlag = True
             _imeiFlag = True
-            _deletePasscodeEnabled = True
-            _isAllSelected = True
+            _deletePasscodeSet = True
+            _warrantySet = True
             _multiUnitFlag = True
             ' The shared settings cache is reloaded only after the commit and close. Without this,
             ' the rest of the application would keep using the values that were cached before this
