@@ -103,22 +103,22 @@ Partial Public Class PrintSettingsForm
     End Sub
 
     Private Sub OnTenthToggleClicked(sender As Object, e As EventArgs) Handles BillingPurchase5PriceButton.Click
-        If _isGrouped = True Then
-            _isGrouped = False
+        If _lastFivePurchasePrices = True Then
+            _lastFivePurchasePrices = False
             BillingPurchase5PriceButton.BackgroundImage = ImageResources.IconUncheckedCheckbox20
         Else
-            _isGrouped = True
+            _lastFivePurchasePrices = True
             BillingPurchase5PriceButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
         _hasPendingTaskTwo = True
     End Sub
 
     Private Sub OnEleventhToggleClicked(sender As Object, e As EventArgs) Handles BillingSale5PriceButton.Click
-        If _isApproved = True Then
-            _isApproved = False
+        If _lastFiveSalePrices = True Then
+            _lastFiveSalePrices = False
             BillingSale5PriceButton.BackgroundImage = ImageResources.IconUncheckedCheckbox20
         Else
-            _isApproved = True
+            _lastFiveSalePrices = True
             BillingSale5PriceButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         End If
         _hasPendingTaskTwo = True

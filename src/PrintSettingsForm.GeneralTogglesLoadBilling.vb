@@ -13,9 +13,9 @@ Partial Public Class PrintSettingsForm
     _multiCompanyEnabled, _imeiEnabled, _warrantyEnabled, _multiUnitEnabled, _invoiceMechanismExists, _quickAdd,
     _isOpenedFromMenu, _isOption43, _qtyDecimalAllowed, _isNewRecord, _isOption46, _isOption47,
     _isOption48, _roundoffTotal, _salePriceTaxExclude As Boolean
-    Dim _canChangeLinking, _autosaveDelTermsExists, _autosaveDelTerms, _isArchived, _fourthToggleOn,
-    _isOption56, _fifthToggleOn, _isGrouped, _isCheckedOut, _isApproved, _isOption61, _eighthToggleOn,
-    _isAnimated As Boolean
+    Dim _canChangeLinking, _autosaveDelTermsExists, _autosaveDelTerms, _priceFromPurchaseExists, _fourthToggleOn,
+    _isOption56, _fifthToggleOn, _lastFivePurchasePrices, _lastFivePurchaseExists, _lastFiveSalePrices, _isOption61, _eighthToggleOn,
+    _availableSerialsExists As Boolean
 #End If
     ' tell us the major change in settings
     Private Sub OnGeneralUomSelectionChanged(sender As Object, e As EventArgs) Handles CmbGeneralUom.SelectedIndexChanged
@@ -653,7 +653,7 @@ Partial Public Class PrintSettingsForm
         com = "Select ConfigValue from AppConfig where ConfigType = 'PRICE FROM PURCHASE'"
         dr = New SqlCeCommand(com, _connection).ExecuteReader
         If dr.Read Then
-            _isArchived = True
+            _priceFromPurchaseExists = True
             If dr("ConfigValue") IsNot DBNull.Value Then
                 If dr("ConfigValue").ToString = "YES" Then
                     _fourthToggleOn = True
@@ -664,7 +664,7 @@ Partial Public Class PrintSettingsForm
                 _fourthToggleOn = False
             End If
         Else
-            _isArchived = False
+            _priceFromPurchaseExists = False
             _fourthToggleOn = False
         End If
         dr.Close()
@@ -694,42 +694,42 @@ Partial Public Class PrintSettingsForm
             _isOption61 = True
             If dr("ConfigValue") IsNot DBNull.Value Then
                 If dr("ConfigValue").ToString = "YES" Then
-                    _isApproved = True
+                    _lastFiveSalePrices = True
                 Else
-                    _isApproved = False
+                    _lastFiveSalePrices = False
                 End If
             Else
-                _isApproved = True
+                _lastFiveSalePrices = True
             End If
         Else
             _isOption61 = False
-            _isApproved = True
+            _lastFiveSalePrices = True
         End If
         dr.Close()
 
         com = "Select ConfigValue from AppConfig where ConfigType = 'LAST 5 PURCHASE TRAN'"
         dr = New SqlCeCommand(com, _connection).ExecuteReader
         If dr.Read Then
-            _isCheckedOut = True
+            _lastFivePurchaseExists = True
             If dr("ConfigValue") IsNot DBNull.Value Then
                 If dr("ConfigValue").ToString = "YES" Then
-                    _isGrouped = True
+                    _lastFivePurchasePrices = True
                 Else
-                    _isGrouped = False
+                    _lastFivePurchasePrices = False
                 End If
             Else
-                _isGrouped = True
+                _lastFivePurchasePrices = True
             End If
         Else
-            _isCheckedOut = False
-            _isGrouped = True
+            _lastFivePurchaseExists = False
+            _lastFivePurchasePrices = True
         End If
         dr.Close()
 
         com = "Select ConfigValue from AppConfig where ConfigType = 'SHOW AVAILABLE SERIALS'"
         dr = New SqlCeCommand(com, _connection).ExecuteReader
         If dr.Read Then
-            _isAnimated = True
+            _availableSerialsExists = True
             If dr("ConfigValue") IsNot DBNull.Value Then
                 If dr("ConfigValue").ToString = "YES" Then
                     _eighthToggleOn = True
@@ -740,7 +740,7 @@ Partial Public Class PrintSettingsForm
                 _eighthToggleOn = False
             End If
         Else
-            _isAnimated = False
+            _availableSerialsExists = False
             _eighthToggleOn = False
         End If
         dr.Close()
@@ -849,13 +849,13 @@ Partial Public Class PrintSettingsForm
         Else
             BillingPurchaseLastPriceButton.BackgroundImage = ImageResources.IconUncheckedCheckbox20
         End If
-        If _isApproved Then
+        If _lastFiveSalePrices Then
             BillingSale5PriceButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         Else
             BillingSale5PriceButton.BackgroundImage = ImageResources.IconUncheckedCheckbox20
         End If
 
-        If _isGrouped Then
+        If _lastFivePurchasePrices Then
             BillingPurchase5PriceButton.BackgroundImage = ImageResources.IconCheckedCheckbox20
         Else
             BillingPurchase5PriceButton.BackgroundImage = ImageResources.IconUncheckedCheckbox20

@@ -27,11 +27,11 @@ Partial Public Class PrintSettingsForm
         ' _directPrint keep their earlier values.
         If reader.Read Then
             If reader("PrintInvType") IsNot DBNull.Value Then
-                _hostName = reader("PrintInvType").ToString
+                _printInvoiceType = reader("PrintInvType").ToString
             Else
-                _hostName = "A4 Trend 1"
+                _printInvoiceType = "A4 Trend 1"
             End If
-            DocPrintSizeLinkLabel.Text = _hostName
+            DocPrintSizeLinkLabel.Text = _printInvoiceType
             If reader("WatermarkText") IsNot DBNull.Value Then
                 WatermarkTextBox.Text = reader("WatermarkText").ToString
             Else
@@ -298,7 +298,7 @@ Partial Public Class PrintSettingsForm
     End Sub
 
     ''' <summary>
-    ''' The label text, not _hostName, holds the chosen template after this. Cancelling the dialog
+    ''' The label text, not _printInvoiceType, holds the chosen template after this. Cancelling the dialog
     ''' keeps the label as it was and does not mark the screen changed.
     ''' </summary>
     Private Sub OnInvoiceTypeLinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles DocPrintSizeLinkLabel.LinkClicked

@@ -21,13 +21,13 @@ Partial Public Class PrintSettingsForm
             ' with its default.
             _sameSerialAction = BillingSameSerialActionComboBox.SelectedItem
             _creditLimitAction = BillingCreditLimitActionComboBox.SelectedItem
-            _filterText = BillingDocTypeComboBox.SelectedItem
+            _billingInvoiceType = BillingDocTypeComboBox.SelectedItem
             _invoiceMechanism = EngineComboBox.SelectedItem
             ' Stores the selected position as text rather than the item, so the third entry is
             ' saved as "2". Any change to the order of SaleLinkingComboBox items changes what
             ' stored values mean.
-            _importPath = SaleLinkingComboBox.SelectedIndex
-            _exportPath = BillingItemSearchComboBox.SelectedItem
+            _saleLinking = SaleLinkingComboBox.SelectedIndex
+            _productSearchBy = BillingItemSearchComboBox.SelectedItem
 
             If _sameSerialAction = String.Empty Then
                 _sameSerialAction = "Nothing"
@@ -37,21 +37,21 @@ Partial Public Class PrintSettingsForm
                 _creditLimitAction = "Warn"
             End If
 
-            If _filterText = "" Then
-                _filterText = "GST"
+            If _billingInvoiceType = "" Then
+                _billingInvoiceType = "GST"
             End If
 
             If _invoiceMechanism = "" Then
                 _invoiceMechanism = "General"
             End If
 
-            If _exportPath = "" Then
-                _exportPath = "Item Tag"
+            If _productSearchBy = "" Then
+                _productSearchBy = "Item Tag"
             End If
 
             ' The default "0" is the text form of the first position in SaleLinkingComboBox.
-            If _importPath = "" Then
-                _importPath = "0"
+            If _saleLinking = "" Then
+                _saleLinking = "0"
             End If
 
             ' The connection stays open across all statements because they share one transaction.
@@ -76,15 +76,15 @@ Partial Public Class PrintSettingsForm
                     ' exactly. The order they are added in does not matter to the statement.
                     .Parameters.AddWithValue("@QuickAdd", _quickAdd)
                     .Parameters.AddWithValue("@QtyDecimalAllowed", _qtyDecimalAllowed)
-                    ' InvoiceType comes from BillingDocTypeComboBox through _filterText, and
-                    ' ProductSearchBy from BillingItemSearchComboBox through _exportPath. The
+                    ' InvoiceType comes from BillingDocTypeComboBox through _billingInvoiceType, and
+                    ' ProductSearchBy from BillingItemSearchComboBox through _productSearchBy. The
                     ' field names do not match the columns they fill.
-                    .Parameters.AddWithValue("@InvoiceType", _filterText)
+                    .Parameters.AddWithValue("@InvoiceType", _billingInvoiceType)
                     .Parameters.AddWithValue("@InvoiceTypeOptional", _invoiceTypeOptional)
                     .Parameters.AddWithValue("@RoundoffTotal", _roundoffTotal)
                     .Parameters.AddWithValue("@SalePriceTaxExclude", _salePriceTaxExclude)
-                    .Parameters.AddWithValue("@ProductSearchBy", _exportPath)
-                    .Parameters.AddWithValue("@SaleLinking", _importPath)
+                    .Parameters.AddWithValue("@ProductSearchBy", _productSearchBy)
+                    .Parameters.AddWithValue("@SaleLinking", _saleLinking)
                     .Parameters.AddWithValue("@CanChangeLinking", _canChangeLinking)
                     .Parameters.AddWithValue("@CreditLimitAction", _creditLimitAction)
                     .Parameters.AddWithValue("@SameSerialAction", _sameSerialAction)
@@ -380,9 +380,9 @@ Partial Public Class PrintSettingsForm
 
             bed = String.Empty
 
-            ' _isArchived picks the statement and _fourthToggleOn holds the PRICE FROM PURCHASE
+            ' _priceFromPurchaseExists picks the statement and _fourthToggleOn holds the PRICE FROM PURCHASE
             ' value.
-            If _isArchived = True Then
+            If _priceFromPurchaseExists = True Then
                 bed = bed + "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 bed = bed + "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -484,7 +484,7 @@ Partial Public Class PrintSettingsForm
 
             bed = String.Empty
 
-            ' _isOption61 picks the statement and _isApproved holds the LAST 5 SALE TRAN value.
+            ' _isOption61 picks the statement and _lastFiveSalePrices holds the LAST 5 SALE TRAN value.
             If _isOption61 = True Then
                 bed = bed + "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
@@ -500,7 +500,7 @@ Partial Public Class PrintSettingsForm
                     .CommandType = CommandType.Text
                     .CommandText = bed
 
-                    If _isApproved = True Then
+                    If _lastFiveSalePrices = True Then
                         .Parameters.AddWithValue("@ConfigValue", "YES")
                     Else
                         .Parameters.AddWithValue("@ConfigValue", "NO")
@@ -535,9 +535,9 @@ Partial Public Class PrintSettingsForm
 
             bed = String.Empty
 
-            ' _isCheckedOut picks the statement and _isGrouped holds the LAST 5 PURCHASE TRAN
+            ' _lastFivePurchaseExists picks the statement and _lastFivePurchasePrices holds the LAST 5 PURCHASE TRAN
             ' value.
-            If _isCheckedOut = True Then
+            If _lastFivePurchaseExists = True Then
                 bed = bed + "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 bed = bed + "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -552,7 +552,7 @@ Partial Public Class PrintSettingsForm
                     .CommandType = CommandType.Text
                     .CommandText = bed
 
-                    If _isGrouped = True Then
+                    If _lastFivePurchasePrices = True Then
                         .Parameters.AddWithValue("@ConfigValue", "YES")
                     Else
                         .Parameters.AddWithValue("@ConfigValue", "NO")
@@ -587,9 +587,9 @@ Partial Public Class PrintSettingsForm
 
             bed = String.Empty
 
-            ' _isAnimated picks the statement and _eighthToggleOn holds the SHOW AVAILABLE SERIALS
+            ' _availableSerialsExists picks the statement and _eighthToggleOn holds the SHOW AVAILABLE SERIALS
             ' value.
-            If _isAnimated = True Then
+            If _availableSerialsExists = True Then
                 bed = bed + "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 bed = bed + "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -654,11 +654,11 @@ Partial Public Class PrintSettingsForm
             _isNewRecord = True
             _isOption47 = True
             _autosaveDelTermsExists = True
-            _isArchived = True
+            _priceFromPurchaseExists = True
             _isOption56 = True
             _isOption61 = True
-            _isCheckedOut = True
-            _isAnimated = True
+            _lastFivePurchaseExists = True
+            _availableSerialsExists = True
 
             ' This runs only after the commit succeeded. A save that failed or was rolled back has
             ' already left the method before reaching it.

@@ -11,7 +11,7 @@ Partial Public Class PrintSettingsForm
             ' The link label's current text is what gets stored as PrintInvType.
             Dim _PrintInvType As String = DocPrintSizeLinkLabel.Text
             _documentSignatory = AuthTextBox.Text
-            _textValue38 = WatermarkTextBox.Text
+            _watermarkText = WatermarkTextBox.Text
             _invoiceCountCounter = CashPrintCountTextBox.Text
             _invoiceClientCounter = ClientPrintCountTextBox.Text
             ' All writes below share one transaction on this connection. A failure at any step
@@ -30,7 +30,7 @@ Partial Public Class PrintSettingsForm
                     .CommandType = CommandType.Text
                     .CommandText = sqlInsert
                     .Parameters.AddWithValue("@PrintInvType", _PrintInvType)
-                    .Parameters.AddWithValue("@WatermarkText", _textValue38)
+                    .Parameters.AddWithValue("@WatermarkText", _watermarkText)
                     ' This is the form's own _directPrint value; it is not read from a control in
                     ' this method.
                     .Parameters.AddWithValue("@DirectPrint", _directPrint)

@@ -14,13 +14,13 @@ Partial Public Class PrintSettingsForm
         ' that follows a rollback or commit.
         If _isLoaded = True Then
             'load
-            _commandText = Trim(ShippingCessRateTextBox.Text)
+            _shippingCessRateText = Trim(ShippingCessRateTextBox.Text)
             _apparelGstLimit = Trim(ApparelSlabTextBox.Text)
             _apparelGstPercent = Trim(ApparelRateTextBox.Text)
             _footwearGstLimit = Trim(FootwearSlabTextBox.Text)
-            ' _dateText holds the footwear slab percent, and it is written under "FOOTWEAR GST
+            ' _footwearGstPercent holds the footwear slab percent, and it is written under "FOOTWEAR GST
             ' SLAB PERCENT" further down.
-            _dateText = Trim(FootwearRateTextBox.Text)
+            _footwearGstPercent = Trim(FootwearRateTextBox.Text)
 
 
             'save
@@ -227,7 +227,7 @@ Partial Public Class PrintSettingsForm
                 cmd1.CommandType = CommandType.Text
                 cmd1.CommandText = query1
                 With cmd1
-                    .Parameters.AddWithValue("@ConfigValue", _commandText)
+                    .Parameters.AddWithValue("@ConfigValue", _shippingCessRateText)
                     .Parameters.AddWithValue("@ConfigType", "SHIPPING CESS RATE")
                 End With
                 Try
@@ -389,12 +389,12 @@ Partial Public Class PrintSettingsForm
             End If
 
 
-            ' Same both-or-neither rule as apparel, applied to the footwear limit and _dateText.
+            ' Same both-or-neither rule as apparel, applied to the footwear limit and _footwearGstPercent.
             Dim footwearValid As Boolean = True
-            If _footwearGstLimit = "" And _dateText <> "" Then
+            If _footwearGstLimit = "" And _footwearGstPercent <> "" Then
                 footwearValid = False
             End If
-            If _footwearGstLimit <> "" And _dateText = "" Then
+            If _footwearGstLimit <> "" And _footwearGstPercent = "" Then
                 footwearValid = False
             End If
             If footwearValid = True Then
@@ -450,7 +450,7 @@ Partial Public Class PrintSettingsForm
                     cmd1.CommandType = CommandType.Text
                     cmd1.CommandText = query1
                     With cmd1
-                        .Parameters.AddWithValue("@ConfigValue", _dateText)
+                        .Parameters.AddWithValue("@ConfigValue", _footwearGstPercent)
                         .Parameters.AddWithValue("@ConfigType", "FOOTWEAR GST SLAB PERCENT")
                     End With
                     Try
