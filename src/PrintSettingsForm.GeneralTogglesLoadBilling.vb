@@ -11,7 +11,7 @@ Partial Public Class PrintSettingsForm
     Dim _hasPendingTaskOne, _isLoadingSettings, _isOption11, _virtualAssistantEnabled, _isOption15,
     _batchExpiryEnabled, _negativeSaleEnabled, _appUploadEnabled, _manufacturingEnabled, _confirmationEnabled,
     _multiCompanyEnabled, _imeiEnabled, _warrantyEnabled, _multiUnitEnabled, _invoiceMechanismExists, _quickAdd,
-    _isOpenedFromMenu, _isOption43, _qtyDecimalAllowed, _isNewRecord, _isOption46, _isOption47,
+    _showImageExists, _isOption43, _qtyDecimalAllowed, _salePriceChangeExists, _isOption46, _isOption47,
     _isOption48, _roundoffTotal, _salePriceTaxExclude As Boolean
     Dim _canChangeLinking, _autosaveDelTermsExists, _autosaveDelTerms, _priceFromPurchaseExists, _fourthToggleOn,
     _isOption56, _fifthToggleOn, _lastFivePurchasePrices, _lastFivePurchaseExists, _lastFiveSalePrices, _isOption61, _eighthToggleOn,
@@ -574,7 +574,7 @@ Partial Public Class PrintSettingsForm
         If dr.Read Then
             ' No row, or a null value, defaults to off here. The same holds for PRICE FROM
             ' PURCHASE, LAST PURCHASE PRICE and SHOW AVAILABLE SERIALS.
-            _isOpenedFromMenu = True
+            _showImageExists = True
             If dr("ConfigValue") IsNot DBNull.Value Then
                 If dr("ConfigValue").ToString = "YES" Then
                     _isOption43 = True
@@ -585,7 +585,7 @@ Partial Public Class PrintSettingsForm
                 _isOption43 = False
             End If
         Else
-            _isOpenedFromMenu = False
+            _showImageExists = False
             _isOption43 = False
         End If
         dr.Close()
@@ -595,7 +595,7 @@ Partial Public Class PrintSettingsForm
         If dr.Read Then
             ' No row, or a null value, defaults to on here. The same holds for SHOW SERIAL NUMBER,
             ' AUTOSAVE DEL TERMS, LAST 5 SALE TRAN and LAST 5 PURCHASE TRAN.
-            _isNewRecord = True
+            _salePriceChangeExists = True
             If dr("ConfigValue") IsNot DBNull.Value Then
                 If dr("ConfigValue").ToString = "YES" Then
                     _isOption46 = True
@@ -606,7 +606,7 @@ Partial Public Class PrintSettingsForm
                 _isOption46 = True
             End If
         Else
-            _isNewRecord = False
+            _salePriceChangeExists = False
             _isOption46 = True
         End If
         dr.Close()

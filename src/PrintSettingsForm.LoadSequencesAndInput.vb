@@ -25,14 +25,14 @@ Partial Public Class PrintSettingsForm
             ' flag. A null column blanks the control or unchecks the box.
             If (reader("QuotationSeq") IsNot DBNull.Value) Then
                 QuotationSeqTextBox.Text = reader("QuotationSeq").ToString
-                _headerText = reader("QuotationSeq").ToString
+                _quotationSeq = reader("QuotationSeq").ToString
             Else
                 QuotationSeqTextBox.Text = ""
             End If
 
             If (reader("QuotationIDFormat") IsNot DBNull.Value) Then
                 QuotationNoFormatCombo.Text = reader("QuotationIDFormat").ToString
-                _footerText = reader("QuotationIDFormat").ToString
+                _quotationIdFormat = reader("QuotationIDFormat").ToString
             Else
                 QuotationNoFormatCombo.Text = ""
             End If
@@ -57,14 +57,14 @@ Partial Public Class PrintSettingsForm
             ' follow the column names, so map them by these assignments.
             If (reader("PerformaInvSeq") IsNot DBNull.Value) Then
                 PurchaseInvoiceSeqTextBox.Text = reader("PerformaInvSeq").ToString
-                _labelText = reader("PerformaInvSeq").ToString
+                _proformaInvSeq = reader("PerformaInvSeq").ToString
             Else
                 PurchaseInvoiceSeqTextBox.Text = ""
             End If
 
             If (reader("PerformaInvIDFormat") IsNot DBNull.Value) Then
                 PurchaseInvoiceNoFormatCombo.Text = reader("PerformaInvIDFormat").ToString
-                _noteText = reader("PerformaInvIDFormat").ToString
+                _proformaInvIdFormat = reader("PerformaInvIDFormat").ToString
             Else
                 PurchaseInvoiceNoFormatCombo.Text = ""
             End If
@@ -89,7 +89,7 @@ Partial Public Class PrintSettingsForm
 
             If (reader("ReceiptNoFormat") IsNot DBNull.Value) Then
                 ReceiptNoFormatCombo.Text = reader("ReceiptNoFormat").ToString
-                _keyText = reader("ReceiptNoFormat").ToString
+                _receiptNoFormat = reader("ReceiptNoFormat").ToString
             Else
                 ReceiptNoFormatCombo.Text = ""
             End If
@@ -108,14 +108,14 @@ Partial Public Class PrintSettingsForm
             ' The TaxInvoice columns feed the GstInvoice controls.
             If (reader("TaxInvoiceSeq") IsNot DBNull.Value) Then
                 GstInvoiceSequenceTextBox.Text = reader("TaxInvoiceSeq").ToString
-                _prefixText = reader("TaxInvoiceSeq").ToString
+                _taxInvoiceSeq = reader("TaxInvoiceSeq").ToString
             Else
                 GstInvoiceSequenceTextBox.Text = ""
             End If
 
             If (reader("TaxInvoiceNoFormat") IsNot DBNull.Value) Then
                 GstInvoiceFormatComboBox.Text = reader("TaxInvoiceNoFormat").ToString
-                _suffixText = reader("TaxInvoiceNoFormat").ToString
+                _taxInvoiceNoFormat = reader("TaxInvoiceNoFormat").ToString
             Else
                 GstInvoiceFormatComboBox.Text = ""
             End If
@@ -189,7 +189,7 @@ Partial Public Class PrintSettingsForm
 
             If (reader("DelNoteIDFormat") IsNot DBNull.Value) Then
                 DeliveryChallanNoFormatCombo.Text = reader("DelNoteIDFormat").ToString
-                _codeText = reader("DelNoteIDFormat").ToString
+                _delNoteIdFormat = reader("DelNoteIDFormat").ToString
             Else
                 DeliveryChallanNoFormatCombo.Text = ""
             End If
@@ -207,14 +207,14 @@ Partial Public Class PrintSettingsForm
             ' The SR columns feed the SaleReturn controls.
             If (reader("SRSeq") IsNot DBNull.Value) Then
                 SaleReturnSeqTextBox.Text = reader("SRSeq").ToString
-                _colorText = reader("SRSeq").ToString
+                _saleReturnSeq = reader("SRSeq").ToString
             Else
                 SaleReturnSeqTextBox.Text = ""
             End If
 
             If (reader("SRIDFormat") IsNot DBNull.Value) Then
                 SaleReturnNoFormatCombo.Text = reader("SRIDFormat").ToString
-                _messageText = reader("SRIDFormat").ToString
+                _saleReturnIdFormat = reader("SRIDFormat").ToString
             Else
                 SaleReturnNoFormatCombo.Text = ""
             End If
@@ -238,7 +238,7 @@ Partial Public Class PrintSettingsForm
 
             If (reader("SaleOrderIDFormat") IsNot DBNull.Value) Then
                 SaleOrderFormatComboBox.Text = reader("SaleOrderIDFormat").ToString
-                _iconText = reader("SaleOrderIDFormat").ToString
+                _saleOrderIdFormat = reader("SaleOrderIDFormat").ToString
             Else
                 SaleOrderFormatComboBox.Text = ""
             End If

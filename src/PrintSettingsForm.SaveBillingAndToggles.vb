@@ -174,9 +174,9 @@ Partial Public Class PrintSettingsForm
             bed = String.Empty
 
             ' For each option below, one field picks UPDATE or INSERT and a different field holds
-            ' the value. Here _isOpenedFromMenu picks the statement and _isOption43 gives YES or
+            ' the value. Here _showImageExists picks the statement and _isOption43 gives YES or
             ' NO. The two must not be swapped.
-            If _isOpenedFromMenu = True Then
+            If _showImageExists = True Then
                 bed = bed + "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 bed = bed + "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -227,9 +227,8 @@ Partial Public Class PrintSettingsForm
 
             bed = String.Empty
 
-            ' _isNewRecord being True means the SALE PRICE CHANGE row exists and gets UPDATE. This
-            ' is despite its name.
-            If _isNewRecord = True Then
+            ' _salePriceChangeExists being True means the SALE PRICE CHANGE row exists and gets UPDATE.
+            If _salePriceChangeExists = True Then
                 bed = bed + "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 bed = bed + "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -650,8 +649,8 @@ Partial Public Class PrintSettingsForm
             ' for that ConfigType. They are set only after a successful commit, so a failed save
             ' retries with the same statements.
             _invoiceMechanismExists = True
-            _isOpenedFromMenu = True
-            _isNewRecord = True
+            _showImageExists = True
+            _salePriceChangeExists = True
             _isOption47 = True
             _autosaveDelTermsExists = True
             _priceFromPurchaseExists = True

@@ -202,8 +202,8 @@ Partial Public Class PrintSettingsForm
 
             'Try Update 5
             updateString = String.Empty
-            ' _isImportable picks UPDATE or INSERT for the SHOW MRP COLUMN row.
-            If _isImportable Then
+            ' _mrpColumnConfigExists picks UPDATE or INSERT for the SHOW MRP COLUMN row.
+            If _mrpColumnConfigExists Then
                 updateString += "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 updateString += "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -331,8 +331,8 @@ Partial Public Class PrintSettingsForm
 
             'Try Update 8
             updateString = String.Empty
-            ' _isEmptyAllowed picks UPDATE or INSERT for the PRINT MOBILE NUMBER row.
-            If _isEmptyAllowed Then
+            ' _mobileNumberConfigExists picks UPDATE or INSERT for the PRINT MOBILE NUMBER row.
+            If _mobileNumberConfigExists Then
                 updateString += "Update AppConfig SET ConfigValue = @ConfigValue WHERE ConfigType = @ConfigType"
             Else
                 updateString += "INSERT INTO AppConfig (ConfigValue, ConfigType) VALUES (@ConfigValue, @ConfigType)"
@@ -482,10 +482,10 @@ Partial Public Class PrintSettingsForm
             _amountPaidConfigExists = True
             _isOption86 = True
             _isOption88 = True
-            _isImportable = True
+            _mrpColumnConfigExists = True
             _docPrintTypeConfigExists = True
             _isOption94 = True
-            _isEmptyAllowed = True
+            _mobileNumberConfigExists = True
             _deliveryPriceConfigExists = True
             _dueDateRowExists = True
             ' Reloads the session settings only after the commit, so the rest of the application

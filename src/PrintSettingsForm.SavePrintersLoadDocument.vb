@@ -413,7 +413,7 @@ Partial Class PrintSettingsForm
 
         If p_m.Read Then
 
-            _isImportable = True
+            _mrpColumnConfigExists = True
 
             If p_m("ConfigValue") IsNot DBNull.Value Then
                 If p_m("ConfigValue").ToString = "YES" Then
@@ -427,7 +427,7 @@ Partial Class PrintSettingsForm
 
 
         Else
-            _isImportable = False
+            _mrpColumnConfigExists = False
             _showMrpColumn = False
 
         End If
@@ -494,7 +494,7 @@ Partial Class PrintSettingsForm
 
         If p_mo.Read Then
 
-            _isEmptyAllowed = True
+            _mobileNumberConfigExists = True
 
             If p_mo("ConfigValue") IsNot DBNull.Value Then
                 If p_mo("ConfigValue").ToString = "YES" Then
@@ -508,7 +508,7 @@ Partial Class PrintSettingsForm
 
 
         Else
-            _isEmptyAllowed = False
+            _mobileNumberConfigExists = False
             _printMobileNumber = True
 
         End If

@@ -138,11 +138,11 @@ Partial Public Class PrintSettingsForm
             SaleOrderNoFormatErrorPictureBox.Visible = False
             ' Checks run in this order: sale order, delivery challan, sale return, quotation,
             ' purchase invoice, receipt, GST invoice, bill, invoice. A lower sequence is rejected
-            ' only while the format still equals the stored one (_iconText here), so changing the
+            ' only while the format still equals the stored one (_saleOrderIdFormat here), so changing the
             ' format also allows a lower number. Val reads only the leading number: stored 120
             ' with entry "100" is rejected, "12A" reads as 12, and text with no leading digits
             ' reads as 0.
-            If Val(_saleOrderSeq) > Val(Trim(SaleOrderSeqTextBox.Text)) And _iconText = Trim(SaleOrderFormatComboBox.Text) Then
+            If Val(_saleOrderSeq) > Val(Trim(SaleOrderSeqTextBox.Text)) And _saleOrderIdFormat = Trim(SaleOrderFormatComboBox.Text) Then
                 SaleOrderSeqErrorPictureBox.Visible = True
                 MessageBox.Show("Sale order sequence value must be equal or greater than current values!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
@@ -159,8 +159,8 @@ Partial Public Class PrintSettingsForm
                 SaleOrderNoFormatErrorPictureBox.Visible = False
             End If
             ' Same rule as the sale order check, with _delNoteSeq as the stored sequence and
-            ' _codeText as the stored format.
-            If Val(_delNoteSeq) > Val(Trim(DeliveryChallanSeqTextBox.Text)) And _codeText = Trim(DeliveryChallanNoFormatCombo.Text) Then
+            ' _delNoteIdFormat as the stored format.
+            If Val(_delNoteSeq) > Val(Trim(DeliveryChallanSeqTextBox.Text)) And _delNoteIdFormat = Trim(DeliveryChallanNoFormatCombo.Text) Then
                 ErrorDelChallanSeqPicture.Visible = True
                 MessageBox.Show("Delivery challan sequence value must be equal or greater than current values!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
@@ -174,9 +174,9 @@ Partial Public Class PrintSettingsForm
             Else
                 ErrorChallanNoFormatPicture.Visible = False
             End If
-            ' Same rule, with _colorText compared to the sale return sequence and _messageText to
+            ' Same rule, with _saleReturnSeq compared to the sale return sequence and _saleReturnIdFormat to
             ' its format.
-            If Val(_colorText) > Val(Trim(SaleReturnSeqTextBox.Text)) And _messageText = Trim(SaleReturnNoFormatCombo.Text) Then
+            If Val(_saleReturnSeq) > Val(Trim(SaleReturnSeqTextBox.Text)) And _saleReturnIdFormat = Trim(SaleReturnNoFormatCombo.Text) Then
                 SaleReturnSeqErrorIcon.Visible = True
                 MessageBox.Show("Sale return sequence value must be equal or greater than current values!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
@@ -190,9 +190,9 @@ Partial Public Class PrintSettingsForm
             Else
                 SaleReturnNoFormatErrorIcon.Visible = False
             End If
-            ' Same rule, with _headerText compared to the quotation sequence and _footerText to
+            ' Same rule, with _quotationSeq compared to the quotation sequence and _quotationIdFormat to
             ' its format.
-            If Val(_headerText) > Val(Trim(QuotationSeqTextBox.Text)) And _footerText = Trim(QuotationNoFormatCombo.Text) Then
+            If Val(_quotationSeq) > Val(Trim(QuotationSeqTextBox.Text)) And _quotationIdFormat = Trim(QuotationNoFormatCombo.Text) Then
                 QuotationSeqErrorIcon.Visible = True
                 MessageBox.Show("Quotation sequence value must be equal or greater than current values!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
@@ -206,9 +206,9 @@ Partial Public Class PrintSettingsForm
             Else
                 QuotationNoFormatErrorIcon.Visible = False
             End If
-            ' Same rule, with _labelText and _noteText. The PurchaseInvoice controls feed the
+            ' Same rule, with _proformaInvSeq and _proformaInvIdFormat. The PurchaseInvoice controls feed the
             ' PerformaInv columns in the UPDATE below.
-            If Val(_labelText) > Val(Trim(PurchaseInvoiceSeqTextBox.Text)) And _noteText = Trim(PurchaseInvoiceNoFormatCombo.Text) Then
+            If Val(_proformaInvSeq) > Val(Trim(PurchaseInvoiceSeqTextBox.Text)) And _proformaInvIdFormat = Trim(PurchaseInvoiceNoFormatCombo.Text) Then
                 PurchaseInvoiceSeqErrorIcon.Visible = True
                 MessageBox.Show("Performa invoice sequence value must be equal or greater than current values!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
@@ -222,8 +222,8 @@ Partial Public Class PrintSettingsForm
             Else
                 PurchaseInvoiceNoFormatErrorIcon.Visible = False
             End If
-            ' Same rule, with _receiptNoSeq and _keyText.
-            If Val(_receiptNoSeq) > Val(Trim(ReceiptSeqTextBox.Text)) And _keyText = Trim(ReceiptNoFormatCombo.Text) Then
+            ' Same rule, with _receiptNoSeq and _receiptNoFormat.
+            If Val(_receiptNoSeq) > Val(Trim(ReceiptSeqTextBox.Text)) And _receiptNoFormat = Trim(ReceiptNoFormatCombo.Text) Then
                 ReceiptSeqErrorIcon.Visible = True
                 MessageBox.Show("Receipt sequence value must be equal or greater than current values!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
@@ -237,8 +237,8 @@ Partial Public Class PrintSettingsForm
             Else
                 ReceiptNoFormatErrorIcon.Visible = False
             End If
-            ' Same rule, with _prefixText and _suffixText for the GST invoice.
-            If Val(_prefixText) > Val(Trim(GstInvoiceSequenceTextBox.Text)) And _suffixText = Trim(GstInvoiceFormatComboBox.Text) Then
+            ' Same rule, with _taxInvoiceSeq and _taxInvoiceNoFormat for the GST invoice.
+            If Val(_taxInvoiceSeq) > Val(Trim(GstInvoiceSequenceTextBox.Text)) And _taxInvoiceNoFormat = Trim(GstInvoiceFormatComboBox.Text) Then
                 GstInvoiceSequenceErrorIcon.Visible = True
                 MessageBox.Show("GST invoice sequence value must be equal or greater than current values!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
