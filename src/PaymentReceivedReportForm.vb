@@ -866,7 +866,7 @@ Public Class PaymentReceivedReportForm
 
     End Sub
 
-    Private Sub btn1month_LinkClicked(sender As Object, e As EventArgs) Handles MonthTabLabel.Click
+    Private Sub MonthTabLabel_Click(sender As Object, e As EventArgs) Handles MonthTabLabel.Click
         ClearClientList()
         ChartIndex = "2"
         CategoryTabLabel.BackColor = Color.FromArgb(224, 224, 224)
@@ -876,7 +876,7 @@ Public Class PaymentReceivedReportForm
         If Not SearchWorker.IsBusy Then DisplayChartInCustomSCale()
     End Sub
 
-    Private Sub btn3months_LinkClicked(sender As Object, e As EventArgs) Handles CategoryTabLabel.Click
+    Private Sub CategoryTabLabel_Click(sender As Object, e As EventArgs) Handles CategoryTabLabel.Click
         ClearClientList()
         ChartIndex = "1"
         MonthTabLabel.BackColor = Color.FromArgb(224, 224, 224)
