@@ -64,19 +64,19 @@ Partial Public Class InvoiceListForm
     Private Sub PrintWorkerDoWork(sender As Object, e As DoWorkEventArgs) Handles PrintWorker.DoWork
         ' Every id is followed by a comma, so the last element is always empty, e.g. "12,15,"
         ' gives {"12", "15", ""}.
-        Dim nsas() As String = _selectedIds.Split(","c)
+        Dim invoiceIds() As String = _selectedIds.Split(","c)
         ' One connection stays open for the whole batch and is closed after the loop.
         _connection.Open()
         Try
-        For Each ns As String In nsas
+        For Each invoiceId As String In invoiceIds
             ' The cancel flag is checked only between invoices, so an invoice already being loaded
             ' still finishes.
-            If ns = "" OrElse _cancelPrint = True Then Exit For
+            If invoiceId = "" OrElse _cancelPrint = True Then Exit For
             _printedCount += 1
             ' This reports a running count rather than a percentage, so the label can show "2 /
             ' 5".
             PrintWorker.ReportProgress(_printedCount)
-            LoadInvoice(ns)
+            LoadInvoice(invoiceId)
         Next
         Finally
         _connection.Close()
