@@ -259,7 +259,7 @@ Partial Public Class ProductEntryForm
     ''' <summary>
     ''' Applied on Leave rather than per keystroke, so typing and caret position are not disturbed.
     ''' </summary>
-    Private Sub UppercaseProductName(sender As Object, e As EventArgs) Handles TxtProductCode.Leave
+    Private Sub UppercaseProductCode(sender As Object, e As EventArgs) Handles TxtProductCode.Leave
         Me.TxtProductCode.Text = Me.TxtProductCode.Text.ToUpper
     End Sub
 
@@ -288,7 +288,7 @@ Partial Public Class ProductEntryForm
         End If
     End Sub
 
-    Private Sub UppercaseLocation(sender As Object, e As EventArgs) Handles TxtBarcode.Leave
+    Private Sub UppercaseBarcode(sender As Object, e As EventArgs) Handles TxtBarcode.Leave
         Me.TxtBarcode.Text = Me.TxtBarcode.Text.ToUpper
     End Sub
 
@@ -296,7 +296,7 @@ Partial Public Class ProductEntryForm
     ''' The dialog gets the trimmed sale price and the two selected ids. They are read back only on
     ''' OK, so Cancel keeps the previous values.
     ''' </summary>
-    Private Sub OpenUnitDialog(sender As Object, e As EventArgs) Handles ImageCatalog.Click
+    Private Sub OpenPriceCatalogDialog(sender As Object, e As EventArgs) Handles ImageCatalog.Click
         Dim itemNoAdd As New PriceCatalogForm
 
         itemNoAdd.SalePriceBox.Text = Trim(SalePriceBox.Text)
@@ -315,7 +315,7 @@ Partial Public Class ProductEntryForm
     ''' The Focused guard limits recalculation to typing in this box, so code that fills the field
     ''' does not overwrite the value. Example: price 12.5 and stock 4 give 50.
     ''' </summary>
-    Private Sub CalculateTotalOnSaleChange(sender As Object, e As EventArgs) Handles OpeningStockBox.TextChanged
+    Private Sub CalculateTotalOnStockChange(sender As Object, e As EventArgs) Handles OpeningStockBox.TextChanged
         If OpeningStockBox.Focused = True Then
             ' Val reads only the leading number and gives 0 for text, so "12abc" counts as 12 and
             ' blank counts as 0.
@@ -331,7 +331,7 @@ Partial Public Class ProductEntryForm
     ''' Values above 999 reset to "0" rather than to the limit, so typing 1000 gives 0. The new text
     ''' fires this handler again, but "0" passes, so it does not loop.
     ''' </summary>
-    Private Sub ClampQuantity(sender As Object, e As EventArgs) Handles TxtCess.TextChanged
+    Private Sub ClampCessRate(sender As Object, e As EventArgs) Handles TxtCess.TextChanged
         If Val(TxtCess.Text) > 999 Then
             TxtCess.Text = "0"
             ' Setting Text moves the caret to the start. This puts it back at the end so typing
@@ -355,7 +355,7 @@ Partial Public Class ProductEntryForm
     ''' Same rule as the stock box: recompute only while this box has focus, and show blank for
     ''' zero.
     ''' </summary>
-    Private Sub CalculateTotalOnQtyChange(sender As Object, e As EventArgs) Handles PurchasePriceBox.TextChanged
+    Private Sub CalculateTotalOnPriceChange(sender As Object, e As EventArgs) Handles PurchasePriceBox.TextChanged
         If PurchasePriceBox.Focused = True Then
             TxtOpStockVal.Text = Math.Round(Val(PurchasePriceBox.Text) * Val(OpeningStockBox.Text), 2)
             If Val(TxtOpStockVal.Text) = 0 Then
@@ -456,7 +456,7 @@ Partial Public Class ProductEntryForm
     ''' <summary>
     ''' The unit dialog needs both a primary unit and a sale price, since it is built from them.
     ''' </summary>
-    Private Sub OpenPriceDialog(sender As Object, e As EventArgs) Handles MultiUnitLabel.Click
+    Private Sub OpenUnitDialog(sender As Object, e As EventArgs) Handles MultiUnitLabel.Click
         If Trim(Cmbuom.Text) = "" OrElse Trim(SalePriceBox.Text) = "" Then
             MessageBox.Show("Please select primary unit and enter sale price first!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -468,23 +468,23 @@ Partial Public Class ProductEntryForm
         ' the two lists paired when adding or renaming.
         itemFNSet._baseUnitName = Cmbuom.Text
         itemFNSet._basePrice = Trim(SalePriceBox.Text)
-        itemFNSet._unitName = SaleUnit
-        itemFNSet._conversionFactorText = SaleCurrency
-        itemFNSet._priceMode = SaleRounding
-        itemFNSet._priceValue = SaleTaxGroup
-        itemFNSet._minSalePrice = SaleDiscountValue
-        itemFNSet._mrp = SaleDiscountMode
-        itemFNSet._defaultUnitName = SaleNotes
+        itemFNSet._unitName = _secondUnit
+        itemFNSet._conversionFactorText = _conversionFactor
+        itemFNSet._priceMode = _secondUnitPriceType
+        itemFNSet._priceValue = _secondUnitPriceValue
+        itemFNSet._minSalePrice = _secondUnitMinSalePrice
+        itemFNSet._mrp = _secondUnitMrp
+        itemFNSet._defaultUnitName = _defaultSaleUnit
 
         ' The stored unit options change only on OK, so Cancel leaves all seven as they were.
         If itemFNSet.ShowDialog() = DialogResult.OK Then
-            SaleUnit = itemFNSet._unitName
-            SaleCurrency = itemFNSet._conversionFactorText
-            SaleRounding = itemFNSet._priceMode
-            SaleTaxGroup = itemFNSet._priceValue
-            SaleDiscountValue = itemFNSet._minSalePrice
-            SaleDiscountMode = itemFNSet._mrp
-            SaleNotes = itemFNSet._defaultUnitName
+            _secondUnit = itemFNSet._unitName
+            _conversionFactor = itemFNSet._conversionFactorText
+            _secondUnitPriceType = itemFNSet._priceMode
+            _secondUnitPriceValue = itemFNSet._priceValue
+            _secondUnitMinSalePrice = itemFNSet._minSalePrice
+            _secondUnitMrp = itemFNSet._mrp
+            _defaultSaleUnit = itemFNSet._defaultUnitName
         End If
         Cmbuom.Focus()
     End Sub

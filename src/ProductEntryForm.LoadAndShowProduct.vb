@@ -512,31 +512,31 @@ Partial Public Class ProductEntryForm
             ' The second-unit columns are stored as raw strings without formatting or parsing, so
             ' their values reach these fields exactly as the database returns them.
             If reader("SecondUnit") IsNot DBNull.Value Then
-                SaleUnit = reader("SecondUnit").ToString
+                _secondUnit = reader("SecondUnit").ToString
             End If
 
             If reader("ConvFactor") IsNot DBNull.Value Then
-                SaleCurrency = reader("ConvFactor").ToString
+                _conversionFactor = reader("ConvFactor").ToString
             End If
 
             If reader("SecondUOMPriceType") IsNot DBNull.Value Then
-                SaleRounding = reader("SecondUOMPriceType").ToString
+                _secondUnitPriceType = reader("SecondUOMPriceType").ToString
             End If
 
             If reader("SecondUOMPriceValue") IsNot DBNull.Value Then
-                SaleTaxGroup = reader("SecondUOMPriceValue").ToString
+                _secondUnitPriceValue = reader("SecondUOMPriceValue").ToString
             End If
 
             If reader("SecondUnitMRP") IsNot DBNull.Value Then
-                SaleDiscountMode = reader("SecondUnitMRP").ToString
+                _secondUnitMrp = reader("SecondUnitMRP").ToString
             End If
 
             If reader("SecondUnitMinSalePrice") IsNot DBNull.Value Then
-                SaleDiscountValue = reader("SecondUnitMinSalePrice").ToString
+                _secondUnitMinSalePrice = reader("SecondUnitMinSalePrice").ToString
             End If
 
             If reader("DefSalesUnit") IsNot DBNull.Value Then
-                SaleNotes = reader("DefSalesUnit").ToString
+                _defaultSaleUnit = reader("DefSalesUnit").ToString
             End If
 
             If Defaults.ShowQrCode = True Then

@@ -477,7 +477,7 @@ Partial Public Class ProductEntryForm
     Private Sub TrimNameOnLeave(sender As Object, e As EventArgs) Handles ProductNameBox.LostFocus
         ProductNameBox.Text = AppUtilities.ToTitleCase(Trim(ProductNameBox.Text))
     End Sub
-    Private Sub TrimCodeOnLeave(sender As Object, e As EventArgs) Handles PrintNameBox.LostFocus
+    Private Sub TrimPrintNameOnLeave(sender As Object, e As EventArgs) Handles PrintNameBox.LostFocus
         PrintNameBox.Text = AppUtilities.ToTitleCase(Trim(PrintNameBox.Text))
     End Sub
     'FORM CLOSING EVENT
@@ -512,7 +512,7 @@ Partial Public Class ProductEntryForm
     Private Sub DisposeForm(sender As Object, e As EventArgs) Handles Me.Closed
         MyBase.Dispose()
     End Sub
-    Private Sub TrimRemarksOnLeave(sender As Object, e As EventArgs) Handles Cmbuom.LostFocus
+    Private Sub TrimUnitOnLeave(sender As Object, e As EventArgs) Handles Cmbuom.LostFocus
         Cmbuom.Text = AppUtilities.ToTitleCase(Trim(Cmbuom.Text))
     End Sub
     Private Sub UpdateCharCount(sender As Object, e As EventArgs) Handles DescriptionBox.TextChanged
@@ -527,7 +527,7 @@ Partial Public Class ProductEntryForm
         Call New NumericTypes().Execute(New Object() {Me, sender, e}, 2572902)
     End Sub
     'AUTOFILLING ITEM NAME INCLUDING BRAND NAME
-    Private Sub AutoFillBrandOnLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductNameBox.Enter
+    Private Sub AutoFillBrandOnEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductNameBox.Enter
         ' Entering an empty name box with a brand chosen starts the name with the brand and a
         ' space. The caret goes to the end so typing continues after it.
         If Trim(ProductNameBox.Text) = "" And BrandComboBox.Text <> "" Then

@@ -367,40 +367,40 @@ Partial Public Class ProductEntryForm
                     .Parameters.AddWithValue("@SGSTRate", pSGSTRate)
                     .Parameters.AddWithValue("@IGSTRate", pIGSTRate)
                     .Parameters.AddWithValue("@CessRate", pCessRate)
-                    If SaleNotes = "" Then
+                    If _defaultSaleUnit = "" Then
                         .Parameters.AddWithValue("@DefSalesUnit", System.DBNull.Value)
                     Else
-                        .Parameters.AddWithValue("@DefSalesUnit", SaleNotes)
+                        .Parameters.AddWithValue("@DefSalesUnit", _defaultSaleUnit)
                     End If
-                    If SaleUnit = "" Then
+                    If _secondUnit = "" Then
                         .Parameters.AddWithValue("@SecondUnit", System.DBNull.Value)
                     Else
-                        .Parameters.AddWithValue("@SecondUnit", SaleUnit)
+                        .Parameters.AddWithValue("@SecondUnit", _secondUnit)
                     End If
-                    If SaleCurrency = "" Then
+                    If _conversionFactor = "" Then
                         .Parameters.AddWithValue("@ConvFactor", System.DBNull.Value)
                     Else
-                        .Parameters.AddWithValue("@ConvFactor", SaleCurrency)
+                        .Parameters.AddWithValue("@ConvFactor", _conversionFactor)
                     End If
-                    If SaleRounding = "" Then
+                    If _secondUnitPriceType = "" Then
                         .Parameters.AddWithValue("@SecondUoMPriceType", System.DBNull.Value)
                     Else
-                        .Parameters.AddWithValue("@SecondUoMPriceType", SaleRounding)
+                        .Parameters.AddWithValue("@SecondUoMPriceType", _secondUnitPriceType)
                     End If
-                    If SaleTaxGroup = "" Then
+                    If _secondUnitPriceValue = "" Then
                         .Parameters.AddWithValue("@SecondUoMPriceValue", System.DBNull.Value)
                     Else
-                        .Parameters.AddWithValue("@SecondUoMPriceValue", SaleTaxGroup)
+                        .Parameters.AddWithValue("@SecondUoMPriceValue", _secondUnitPriceValue)
                     End If
-                    If SaleDiscountMode = "" Then
+                    If _secondUnitMrp = "" Then
                         .Parameters.AddWithValue("@SecondUnitMRP", System.DBNull.Value)
                     Else
-                        .Parameters.AddWithValue("@SecondUnitMRP", SaleDiscountMode)
+                        .Parameters.AddWithValue("@SecondUnitMRP", _secondUnitMrp)
                     End If
-                    If SaleDiscountValue = "" Then
+                    If _secondUnitMinSalePrice = "" Then
                         .Parameters.AddWithValue("@SecondUnitMinSalePrice", System.DBNull.Value)
                     Else
-                        .Parameters.AddWithValue("@SecondUnitMinSalePrice", SaleDiscountValue)
+                        .Parameters.AddWithValue("@SecondUnitMinSalePrice", _secondUnitMinSalePrice)
                     End If
                     If ppSaleDiscount = "" Then
                         .Parameters.AddWithValue("@SaleDiscount", System.DBNull.Value)

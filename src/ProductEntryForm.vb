@@ -182,13 +182,13 @@ Partial Public Class ProductEntryForm
     Private CurrentData As StringBuilder = New StringBuilder()
     Private SelectedGroupId As String = String.Empty
     Private SelectedBrandId As String = String.Empty
-    Private SaleUnit As String = String.Empty
-    Private SaleCurrency As String = String.Empty
-    Private SaleRounding As String = String.Empty
-    Private SaleTaxGroup As String = String.Empty
-    Private SaleDiscountMode As String = String.Empty
-    Private SaleDiscountValue As String = String.Empty
-    Private SaleNotes As String = String.Empty
+    Private _secondUnit As String = String.Empty
+    Private _conversionFactor As String = String.Empty
+    Private _secondUnitPriceType As String = String.Empty
+    Private _secondUnitPriceValue As String = String.Empty
+    Private _secondUnitMrp As String = String.Empty
+    Private _secondUnitMinSalePrice As String = String.Empty
+    Private _defaultSaleUnit As String = String.Empty
     ''' <summary>
     ''' This stays Nothing until a device is chosen. Check for Nothing before starting, stopping or
     ''' reading from it.
