@@ -714,7 +714,7 @@ Partial Public Class QuotationForm
         End Select
     End Sub
 
-    Private Sub TvcInvoiceItemNameChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProductDescriptionBox.GotFocus
+    Private Sub HidePlaceholderOnFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProductDescriptionBox.GotFocus
         DescriptionLabel.Visible = False
     End Sub
 End Class

@@ -39,7 +39,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub FilterPriceKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles QuantityBox.KeyPress
+    Private Sub FilterQuantityKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles QuantityBox.KeyPress
 
         If My.Forms.DashboardForm.DecimalQuantityEnabled Then
 
@@ -320,7 +320,7 @@ Partial Public Class QuotationForm
             e.Handled = True
 
         ElseIf e.KeyCode = Keys.F1 Then
-            ChangeClient()
+            SearchAndLoadItem()
             e.Handled = True
 
         End If
@@ -444,7 +444,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub UpperCaseUnitText(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReferenceBox.Leave
+    Private Sub UpperCaseReferenceText(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReferenceBox.Leave
 
         If Trim(ReferenceBox.Text) <> "" Then
 
@@ -571,7 +571,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub OpenItemLookup(ByVal sender As Object, ByVal e As System.EventArgs) Handles SalePriceCalcIcon.Click
+    Private Sub OpenSalePriceDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles SalePriceCalcIcon.Click
 
         ' The sale price dialog opens only for the type at index 1, and only when an item name is
         ' present.
@@ -773,7 +773,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub PrefixLeadingZeroForDiscount(ByVal sender As Object, ByVal e As System.EventArgs) Handles CessCombo.Leave
+    Private Sub PrefixLeadingZeroForCess(ByVal sender As Object, ByVal e As System.EventArgs) Handles CessCombo.Leave
 
         If Val(CessCombo.Text) > 0 Then
 
@@ -785,7 +785,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub FilterDiscountKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CessCombo.KeyPress
+    Private Sub FilterCessKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CessCombo.KeyPress
 
         If Not Char.IsNumber(e.KeyChar) And Not Char.IsControl(e.KeyChar) And e.KeyChar <> "." Then
             e.Handled = True
@@ -816,7 +816,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub ValidatePercentOnLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles DiscountAllBox.TextChanged
+    Private Sub DiscountAllBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DiscountAllBox.TextChanged
 
         ' The amount box is cleared only while the user types here. Programmatic text changes
         ' leave it alone.
@@ -899,7 +899,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub UpdateSalePriceOnLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingTaxCombo.SelectedIndexChanged
+    Private Sub ShippingTaxCombo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingTaxCombo.SelectedIndexChanged
 
         ' The shipping amount is re-read before recomputing, so totals use the box's current
         ' value.
@@ -912,7 +912,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub UpdateSalePriceAndPercentOnLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingTaxCombo.TextChanged
+    Private Sub ShippingTaxCombo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingTaxCombo.TextChanged
 
         ShippingAmount = Val(TxtShippingAmt.Text)
 
@@ -927,7 +927,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub FilterMarginKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ShippingTaxCombo.KeyPress
+    Private Sub FilterShippingTaxKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ShippingTaxCombo.KeyPress
 
         If Not Char.IsNumber(e.KeyChar) And Not Char.IsControl(e.KeyChar) And e.KeyChar <> "." Then
             e.Handled = True
@@ -958,7 +958,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub ClampValueOnLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CessCombo.TextChanged
+    Private Sub ClampCessValue(ByVal sender As Object, ByVal e As System.EventArgs) Handles CessCombo.TextChanged
 
         ' Values above 999 are reset to 0 rather than capped.
         If Val(CessCombo.Text) > 999 Then
@@ -968,7 +968,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub FocusNextFieldOnEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles BarcodeLabel.Click
+    Private Sub BarcodeLabel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BarcodeLabel.Click
 
         TxtCode.Focus()
 

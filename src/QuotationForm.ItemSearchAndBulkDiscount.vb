@@ -10,8 +10,8 @@ Partial Public Class QuotationForm
     Dim getGSTCker As Boolean
     Dim IsItemEd As Boolean
     Dim strTemplateCode As String
-    Dim ProductTypeDropDownClose As Boolean
-    Dim brandDropDownClose As Boolean
+    Dim itemTaxDropDownClose As Boolean
+    Dim cessDropDownClose As Boolean
     Dim LastClientTable As String
     Dim IsBasePriceSaved As Boolean
     Dim baseSalePrice As Decimal
@@ -213,16 +213,16 @@ Partial Public Class QuotationForm
             End If
         End If
     End Sub
-    Private Sub OnOpenLookupClick(sender As Object, e As EventArgs) Handles CalcButton.Click
+    Private Sub CalcButton_Click(sender As Object, e As EventArgs) Handles CalcButton.Click
         Dim gstCalculator As New GstCalculatorForm()
         gstCalculator.ShowDialog(Me)
     End Sub
-    Private Sub OnLineEdited(sender As Object, e As EventArgs) Handles ItemTaxCombo.DropDownClosed
-        ProductTypeDropDownClose = True
+    Private Sub ItemTaxCombo_DropDownClosed(sender As Object, e As EventArgs) Handles ItemTaxCombo.DropDownClosed
+        itemTaxDropDownClose = True
     End Sub
 
-    Private Sub OnPriceEdited(sender As Object, e As EventArgs) Handles CessCombo.DropDownClosed
-        brandDropDownClose = True
+    Private Sub CessCombo_DropDownClosed(sender As Object, e As EventArgs) Handles CessCombo.DropDownClosed
+        cessDropDownClose = True
     End Sub
 
     ''' <summary>
@@ -300,7 +300,7 @@ Partial Public Class QuotationForm
     ''' <summary>
     ''' Focus is set on Shown because a control cannot take focus before the form is visible.
     ''' </summary>
-    Private Sub OnFifthFieldEntered(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub FocusDateOnShown(sender As Object, e As EventArgs) Handles Me.Shown
         DtpDate.Focus()
     End Sub
 
@@ -429,7 +429,7 @@ Partial Public Class QuotationForm
         End If
     End Sub
 
-    Private Sub FilterQuantityKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MrpTextBox.KeyPress
+    Private Sub FilterMrpKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MrpTextBox.KeyPress
         ' Uses the same two-decimal filter as ItemTaxCombo.
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
@@ -594,7 +594,7 @@ Partial Public Class QuotationForm
 
     End Sub
 
-    Private Sub OnSelectClientClick(ByVal sender As Object, ByVal e As EventArgs) Handles RecurringButton.Click
+    Private Sub RecurringButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RecurringButton.Click
         ' On OK, the template code is stored and shown, IsFirstLoad is set, and _pendingQuoteNo is
         ' copied into transportAddress.
         Dim tempSelect As New RecurringSettingForm
@@ -607,11 +607,11 @@ Partial Public Class QuotationForm
         End If
     End Sub
 
-    Private Sub OnChangeClientClick(ByVal sender As Object, ByVal e As EventArgs) Handles SearchItemButton.Click
-        ChangeClient()
+    Private Sub SearchItemButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SearchItemButton.Click
+        SearchAndLoadItem()
     End Sub
 
-    Private Sub ChangeClient()
+    Private Sub SearchAndLoadItem()
         Dim CreateClient As New ProductSearchForm
         If CreateClient.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             If CreateClient._selectedItemId <> String.Empty Then
@@ -641,7 +641,7 @@ Partial Public Class QuotationForm
             AreaCalculatorLink.Visible = False
         End If
     End Sub
-    Private Sub OnLinkQuotationClick(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
+    Private Sub AreaCalculatorLink_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
         ' DocumentType carries the item name and DocumentNumber carries "Quotation", for
         ' AreaCalculatorForm to read.
         My.Forms.DashboardForm.DocumentType = Trim(ItemBox.Text)
@@ -692,7 +692,7 @@ Partial Public Class QuotationForm
         End If
     End Sub
 
-    Private Sub ShowQuotationReport(sender As Object, e As EventArgs) Handles ProfitButton.Click
+    Private Sub ProfitButton_Click(sender As Object, e As EventArgs) Handles ProfitButton.Click
         ' The rights check comes first, so a user without rights never reaches the row check.
         If Not UserRights.IsAllowed("invoicewise_profit_margin_report", "View") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
