@@ -161,7 +161,7 @@ Partial Public Class SaleInvoiceForm
         End If
     End Sub
 
-    Private Sub ResetInvoice(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub LoadSettingsOnShown(sender As Object, e As EventArgs) Handles Me.Shown
         ' This runs on Shown, after Load has prepared the tables and the product.
         UnformatedSerialNo = BillingData.GetPrintInvoiceType("N.B")
         My.Forms.DashboardForm.LoadSettings()

@@ -26,11 +26,11 @@ Partial Public Class SaleInvoiceForm
         End If
     End Sub
 
-    Private Sub FormatDescriptionOnLeave(sender As Object, e As EventArgs) Handles ClientBox.Leave
+    Private Sub FormatClientNameOnLeave(sender As Object, e As EventArgs) Handles ClientBox.Leave
         ClientBox.Text = AppUtilities.ToTitleCase(Trim(ClientBox.Text))
     End Sub
 
-    Private Sub OpenSaleDialogOnEnter(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
+    Private Sub OpenSalePriceDialog(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
         If Trim(ItemLabel.Text) <> String.Empty Then
             SalePriceBox.Focus()
             ' The dialog opens only for a positive price.
@@ -63,7 +63,7 @@ Partial Public Class SaleInvoiceForm
         End If
     End Sub
 
-    Private Sub OpenSaleDetailsOnEnter(sender As Object, e As EventArgs) Handles DiscountCalcButton.Click
+    Private Sub OpenDiscountDialog(sender As Object, e As EventArgs) Handles DiscountCalcButton.Click
         If Trim(ItemLabel.Text) <> String.Empty And Trim(SalePriceBox.Text) <> String.Empty Then
             DiscountBox.Focus()
             If Val(SalePriceBox.Text) > 0 Then
@@ -195,7 +195,7 @@ Partial Public Class SaleInvoiceForm
         If UomCombo.Text = "SQY" OrElse UomCombo.Text = "SQM" OrElse UomCombo.Text = "SQF" OrElse UomCombo.Text = "SQFT" OrElse UomCombo.Text = "SQ FT" Then AreaCalcLink.Visible = True Else AreaCalcLink.Visible = False
     End Sub
 
-    Private Sub OpenOneClickSaleLink(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalcLink.LinkClicked
+    Private Sub OpenAreaCalculator(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalcLink.LinkClicked
         My.Forms.DashboardForm.DocumentType = ItemLabel.Text : My.Forms.DashboardForm.DocumentNumber = "One Click Sale"
         Dim areaDialog As New AreaCalculatorForm : areaDialog.ShowDialog(Me)
     End Sub

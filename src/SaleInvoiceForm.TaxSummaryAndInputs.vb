@@ -466,7 +466,7 @@ Partial Public Class SaleInvoiceForm
         End If
     End Sub
 
-    Private Sub FilterRateKeyPress(sender As Object, e As KeyPressEventArgs) Handles QtyBox.KeyPress
+    Private Sub FilterQuantityKeyPress(sender As Object, e As KeyPressEventArgs) Handles QtyBox.KeyPress
         ' The setting decides between decimal quantities with up to 2 places and whole numbers
         ' only.
         If My.Forms.DashboardForm.DecimalQuantityEnabled Then
