@@ -12,7 +12,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OpenProformaInvoice(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
+    Private Sub AreaCalculatorLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
         My.Forms.DashboardForm.DocumentType = Trim(ItemTextBox.Text)
         My.Forms.DashboardForm.DocumentNumber = "Proforma Invoice"
         Dim calculator As New AreaCalculatorForm

@@ -136,8 +136,8 @@ Partial Public Class ProformaInvoiceForm
         ' opens.
         My.Forms.DashboardForm.DocumentType = "PROFORMA INVOICE"
         My.Forms.DashboardForm.DocumentNumber = _documentNo
-        Dim zomato As New ReminderForm
-        zomato.ShowDialog()
+        Dim reminderDialog As New ReminderForm
+        reminderDialog.ShowDialog()
     End Sub
 
     Private Sub OnFormClosing(sender As Object, e As ComponentModel.CancelEventArgs) Handles Me.Closing
@@ -435,7 +435,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OnItemNameLeave(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
+    Private Sub SalePriceCalcButton_Click(sender As Object, e As EventArgs) Handles SalePriceCalcButton.Click
         If Trim(ItemTextBox.Text) <> "" And TypeComboBox.SelectedIndex = 1 Then
             SalePriceTextBox.Focus()
             If Val(SalePriceTextBox.Text) >= 0 Then
@@ -443,8 +443,8 @@ Partial Public Class ProformaInvoiceForm
                 ' item name and DocumentNumber the document kind.
                 My.Forms.DashboardForm.DocumentType = Trim(ItemTextBox.Text)
                 My.Forms.DashboardForm.DocumentNumber = "Proforma Invoice"
-                Dim kfc As New SalePriceForm
-                kfc.ShowDialog(Me)
+                Dim salePriceDialog As New SalePriceForm
+                salePriceDialog.ShowDialog(Me)
             End If
         End If
     End Sub
@@ -473,7 +473,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OnRateLeave(sender As Object, e As EventArgs) Handles DiscountCalcButton.Click
+    Private Sub DiscountCalcButton_Click(sender As Object, e As EventArgs) Handles DiscountCalcButton.Click
         If Trim(ItemTextBox.Text) <> "" And Trim(SalePriceTextBox.Text) <> "" Then
             ProductDiscountTextBox.Focus()
             If Val(SalePriceTextBox.Text) > 0 Then
@@ -764,7 +764,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OnSecondaryAmountLeave(sender As Object, e As EventArgs) Handles CessComboBox.Leave
+    Private Sub OnCessLeave(sender As Object, e As EventArgs) Handles CessComboBox.Leave
         ' Same leading-zero rule for the cess box.
         If Val(CessComboBox.Text) <= 0 Then
         Else

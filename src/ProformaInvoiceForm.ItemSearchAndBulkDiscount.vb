@@ -96,14 +96,14 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub OnBaseAmountChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ShippingTaxComboBox.SelectedIndexChanged
+    Private Sub OnShippingTaxChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ShippingTaxComboBox.SelectedIndexChanged
         ' The shipping amount is re-read on every tax change, but GST is recomputed only while
         ' ShippingCheckBox is checked.
         _shippingAmount = Val(ShippingAmountTextBox.Text)
         If ShippingCheckBox.Checked Then ApplyGstColumns()
     End Sub
 
-    Private Sub OnQuantityChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ShippingTaxComboBox.TextChanged
+    Private Sub OnShippingTaxTextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ShippingTaxComboBox.TextChanged
         _shippingAmount = Val(ShippingAmountTextBox.Text)
         If Val(ShippingTaxComboBox.Text) > 100 Then
             ShippingTaxComboBox.Text = "100"
@@ -112,7 +112,7 @@ Partial Public Class ProformaInvoiceForm
         If ShippingCheckBox.Checked Then ApplyGstColumns()
     End Sub
 
-    Private Sub FilterQuantityKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ShippingTaxComboBox.KeyPress
+    Private Sub FilterShippingTaxKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ShippingTaxComboBox.KeyPress
         ' Same rule as the cess filter: one dot, at most two decimals.
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
@@ -393,7 +393,7 @@ Partial Public Class ProformaInvoiceForm
 
 #Region "Sale Item Client"
 
-    Private Sub SaveSaleItem(ByVal sender As Object, ByVal e As EventArgs) Handles SalePriceTextBox.Enter
+    Private Sub LoadClientItemHistory(ByVal sender As Object, ByVal e As EventArgs) Handles SalePriceTextBox.Enter
         If Trim(ItemTextBox.Text) <> "" Then
             LoadSuggestionGrid("SALEITEMCLIENT", CType(GetClientId(Trim(ClientComboBox.Text), Trim(MobileTextBox.Text)), String), BillingData.GetProductIdByName(Trim(ItemTextBox.Text)))
         End If
@@ -448,11 +448,11 @@ Partial Public Class ProformaInvoiceForm
     ''' Together with the PreviewKeyDown below, Tab from the GSTIN box goes to CodeTextBox.
     ''' IsInputKey turns Tab into a KeyDown, and Handled here stops any further handling.
     ''' </summary>
-    Private Sub SuppressTabOnSearch(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ClientGstinTextBox.KeyDown
+    Private Sub SuppressTabOnGstin(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ClientGstinTextBox.KeyDown
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 
-    Private Sub PreviewTabToSaleField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles ClientGstinTextBox.PreviewKeyDown
+    Private Sub PreviewTabToCodeField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles ClientGstinTextBox.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             CodeTextBox.Focus()
             e.IsInputKey = True
@@ -464,42 +464,42 @@ Partial Public Class ProformaInvoiceForm
     ''' <summary>
     ''' Shown fires after the form is first displayed, when Focus can take effect.
     ''' </summary>
-    Private Sub FocusQuantityField(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
+    Private Sub FocusDateOnShown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         DocumentDatePicker.Focus()
     End Sub
 
-    Private Sub PreviewTabToFlagField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles AddButton.PreviewKeyDown
+    Private Sub PreviewTabToDiscountCheck(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles AddButton.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             ApplyDiscountCheckBox.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabOnSaleField(ByVal sender As Object, ByVal e As KeyEventArgs) Handles AddButton.KeyDown
+    Private Sub SuppressTabOnAddButton(ByVal sender As Object, ByVal e As KeyEventArgs) Handles AddButton.KeyDown
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 
-    Private Sub PreviewTabToDiscountField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles RemarksTextBox.PreviewKeyDown
+    Private Sub PreviewTabToPrintButton(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles RemarksTextBox.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             PrintButton.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabOnDiscount(ByVal sender As Object, ByVal e As KeyEventArgs) Handles RemarksTextBox.KeyDown
+    Private Sub SuppressTabOnRemarks(ByVal sender As Object, ByVal e As KeyEventArgs) Handles RemarksTextBox.KeyDown
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 
 #Region "Sale Bar Code Item Textbox"
 
-    Private Sub PreviewTabToSearchField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles SaveButton.PreviewKeyDown
+    Private Sub PreviewTabToDateField(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles SaveButton.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             DocumentDatePicker.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabOnSearchField(ByVal sender As Object, ByVal e As KeyEventArgs) Handles SaveButton.KeyDown
+    Private Sub SuppressTabOnSaveButton(ByVal sender As Object, ByVal e As KeyEventArgs) Handles SaveButton.KeyDown
         If e.KeyCode = Keys.Tab Then e.Handled = True
     End Sub
 
@@ -525,7 +525,7 @@ Partial Public Class ProformaInvoiceForm
     ''' <summary>
     ''' Home, End, Up and Down are swallowed so they cannot change the picked date.
     ''' </summary>
-    Private Sub SuppressGridNavigationKeys(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DocumentDatePicker.KeyDown
+    Private Sub SuppressDateNavigationKeys(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DocumentDatePicker.KeyDown
         If (e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.End _
             OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up) Then e.Handled = True
     End Sub
@@ -594,7 +594,7 @@ Partial Public Class ProformaInvoiceForm
         End If
     End Sub
 
-    Private Sub FilterAmountKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MrpTextBox.KeyPress
+    Private Sub FilterMrpKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MrpTextBox.KeyPress
         ' Same rule as the cess filter: one dot, at most two decimals.
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
