@@ -4,12 +4,12 @@ Partial Public Class PurchaseOrderForm
     Dim _skipProductLookup As Boolean
     Dim _productNames As New Dictionary(Of String, String)
     Dim _keepSuggestions As Boolean
-    Dim _isPending As Boolean
+    Dim _cessDropDownClosed As Boolean
     ''' <summary>
     ''' Lets through only digits, control keys and a single decimal point. At most two digits may
     ''' follow the point.
     ''' </summary>
-    Private Sub RateKeyPress(sender As Object, e As KeyPressEventArgs) Handles CessCombo.KeyPress
+    Private Sub CessKeyPress(sender As Object, e As KeyPressEventArgs) Handles CessCombo.KeyPress
         If (Not Char.IsNumber(e.KeyChar)) AndAlso (Not Char.IsControl(e.KeyChar)) AndAlso e.KeyChar <> "." Then
             e.Handled = True
             Exit Sub
@@ -31,7 +31,7 @@ Partial Public Class PurchaseOrderForm
             End If
         End If
     End Sub
-    Private Sub RateLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CessCombo.Leave
+    Private Sub CessLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CessCombo.Leave
         ' Pads a leading point, so ".5" becomes "0.5". Text whose value is zero or less is left as
         ' typed.
         If Not Val(CessCombo.Text) <= 0 Then
@@ -139,7 +139,7 @@ Partial Public Class PurchaseOrderForm
         ' a negative balance. Text that does not parse as a number counts as 0.
         BalanceBox.Text = (GrandTotal - Val(PaidAmountBox.Text))
     End Sub
-    Private Sub AmountChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingTaxCombo.SelectedIndexChanged
+    Private Sub ShippingTaxChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingTaxCombo.SelectedIndexChanged
         ' The shipping amount is read again on every change. The layout is reapplied only when
         ' shipping is ticked.
         ShippingCharge = Val(ShippingAmountTextBox2.Text)
@@ -154,7 +154,7 @@ Partial Public Class PurchaseOrderForm
         End If
         If ShippingCheck.Checked Then ApplyTaxTypeLayout()
     End Sub
-    Private Sub PriceKeyPress(sender As Object, e As KeyPressEventArgs) Handles PaidAmountBox.KeyPress
+    Private Sub PaidAmountKeyPress(sender As Object, e As KeyPressEventArgs) Handles PaidAmountBox.KeyPress
         If (Not Char.IsNumber(e.KeyChar)) AndAlso (Not Char.IsControl(e.KeyChar)) AndAlso (e.KeyChar <> ".") Then
             e.Handled = True
             Exit Sub
@@ -200,7 +200,7 @@ Partial Public Class PurchaseOrderForm
     ''' <summary>
     ''' Any value above 999 is reset to "0", not capped at 999. The caret then moves to the end.
     ''' </summary>
-    Private Sub QuantityLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CessCombo.TextChanged
+    Private Sub ClampCessValue(ByVal sender As Object, ByVal e As System.EventArgs) Handles CessCombo.TextChanged
         If Val(CessCombo.Text) > 999 Then
             CessCombo.Text = "0"
             CessCombo.Select(CessCombo.Text.Length, 0)
@@ -436,7 +436,7 @@ Partial Public Class PurchaseOrderForm
             ItemBox.Focus()
         End If
     End Sub
-    Private Sub AmountKeyPress(sender As Object, e As KeyPressEventArgs) Handles ItemTaxCombo.KeyPress
+    Private Sub ItemTaxKeyPress(sender As Object, e As KeyPressEventArgs) Handles ItemTaxCombo.KeyPress
         If (Not Char.IsNumber(e.KeyChar)) AndAlso (Not Char.IsControl(e.KeyChar)) AndAlso e.KeyChar <> "." Then
             e.Handled = True
             Exit Sub
@@ -487,23 +487,23 @@ Partial Public Class PurchaseOrderForm
         LoadProductByName(Trim(ItemBox.Text))
         UnitCombo.Focus()
     End Sub
-    Private Sub OpenSupplierDialog(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LowStockLink.LinkClicked
+    Private Sub OpenLowStockDialog(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LowStockLink.LinkClicked
         Dim lowStocksForm As New LowLevelStocksForm
         lowStocksForm.ShowDialog()
         lowStocksForm.Dispose()
     End Sub
 
-    Private Sub OpenOptionsDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles CalcButton.Click
+    Private Sub OpenGstCalculator(ByVal sender As Object, ByVal e As System.EventArgs) Handles CalcButton.Click
         Dim gstCalculator As New GstCalculatorForm
         gstCalculator.ShowDialog(Me)
         gstCalculator.Dispose()
     End Sub
 #Region "Purchase Item As first Focus"
-    Private Sub MarkDirty(sender As Object, e As EventArgs) Handles ItemTaxCombo.DropDownClosed
-        _isAmountValid = True
+    Private Sub ItemTaxCombo_DropDownClosed(sender As Object, e As EventArgs) Handles ItemTaxCombo.DropDownClosed
+        _itemTaxDropDownClosed = True
     End Sub
-    Private Sub MarkPending(sender As Object, e As EventArgs) Handles CessCombo.DropDownClosed
-        _isPending = True
+    Private Sub CessCombo_DropDownClosed(sender As Object, e As EventArgs) Handles CessCombo.DropDownClosed
+        _cessDropDownClosed = True
     End Sub
     Private Sub LookupSupplierItems(sender As Object, e As EventArgs) Handles PurchasePriceTextBox2.Enter
         If Trim(ItemBox.Text) <> "" Then
@@ -577,7 +577,7 @@ Partial Public Class PurchaseOrderForm
     ''' Focus is set once the form is shown, because Focus has no effect on a control that is not
     ''' yet visible.
     ''' </summary>
-    Private Sub FocusBatchField(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub FocusTypeOnShown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         TypeCombo.Focus()
     End Sub
     ''' <summary>

@@ -148,7 +148,7 @@ Partial Public Class PurchaseOrderForm
         _connection.Close()
     End Sub
 
-    Private Sub OnGridCellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles ItemsGrid2.CellClick
+    Private Sub OnGridCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles ItemsGrid2.CellClick
         ' Row index -1 is the header row, which gets no menu.
         If e.RowIndex >= 0 Then
             ' Menu coordinates are made relative to the form by subtracting its location from the
@@ -174,7 +174,7 @@ Partial Public Class PurchaseOrderForm
         End If
     End Sub
 
-    Private Sub OnAddItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles ModifyMenuItem.Click
+    Private Sub OnModifyItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles ModifyMenuItem.Click
         Dim editForm As New PurchaseParticularEditForm
         editForm.ShowDialog()
     End Sub
@@ -305,8 +305,8 @@ Partial Public Class PurchaseOrderForm
                     Case "cmbitemtax"
                         ' When the flag is set, this Enter only clears it, so the row is added on
                         ' the next Enter.
-                        If _isAmountValid Then
-                            _isAmountValid = False
+                        If _itemTaxDropDownClosed Then
+                            _itemTaxDropDownClosed = False
                         Else
                             AddButton2.PerformClick()
                             e.Handled = True
