@@ -65,9 +65,9 @@ Partial Public Class PurchaseEntryForm
     Private _salePrice3 As String = String.Empty
     Private _expiryDate As String = String.Empty
     Private BatchExpiryDate As String = String.Empty
-    Private CostCentre As String = String.Empty
-    Private IsTaxExempt As Boolean = False
-    Private IsDeleted As Boolean = False
+    Private SerialQuantity As String = String.Empty
+    Private ItemTaxDropDownClosed As Boolean = False
+    Private CessDropDownClosed As Boolean = False
     Private ViewName As String = "PURCHASEITEMSUPPLIER"
 #End Region
 

@@ -268,7 +268,7 @@ Partial Public Class PurchaseEntryForm
         If _expiryDate <> String.Empty Then
             NameFrm.PrintedDatePicker.Value = _expiryDate
         End If
-        NameFrm.QuantityBox.Text = CostCentre
+        NameFrm.QuantityBox.Text = SerialQuantity
         Dim result As DialogResult = NameFrm.ShowDialog
         If result = DialogResult.OK Then
             If NameFrm.ExpiryDateRadio.Checked = True Then
@@ -289,8 +289,8 @@ Partial Public Class PurchaseEntryForm
                     _expiryDate = NameFrm.PrintedDatePicker.Value.Date.AddYears(Val(NameFrm.ExpireAfterTextBox.Text))
                 End If
             End If
-            ' CostCentre travels through the dialog's QuantityBox in both directions.
-            CostCentre = Val(NameFrm.QuantityBox.Text)
+            ' SerialQuantity travels through the dialog's QuantityBox in both directions.
+            SerialQuantity = Val(NameFrm.QuantityBox.Text)
             ExpiryButton.Text = "Expiry : " & Format(CDate(_expiryDate), "dd-MMM-yy")
         ElseIf result = DialogResult.Ignore Then
             _expiryDate = String.Empty

@@ -85,7 +85,7 @@ Partial Public Class PurchaseEntryForm
                         Else
                             .Parameters.AddWithValue("@SalePrice", SalePrice)
                         End If
-                        ' _salePrice2, _salePrice3, _expiryDate and CostCentre are form-level
+                        ' _salePrice2, _salePrice3, _expiryDate and SerialQuantity are form-level
                         ' fields, not boxes on this screen. In VB, a Nothing string compares equal
                         ' to "", so an unset field is also saved as NULL.
                         If _salePrice2 = "" Then
@@ -109,10 +109,10 @@ Partial Public Class PurchaseEntryForm
                         Else
                             .Parameters.AddWithValue("@MRP", MRP1)
                         End If
-                        If CostCentre = String.Empty Then
+                        If SerialQuantity = String.Empty Then
                             .Parameters.AddWithValue("@Qty", DBNull.Value)
                         Else
-                            .Parameters.AddWithValue("@Qty", CostCentre)
+                            .Parameters.AddWithValue("@Qty", SerialQuantity)
                         End If
                         If imei1 = String.Empty Then
                             .Parameters.AddWithValue("@IMEI1", DBNull.Value)
@@ -623,11 +623,11 @@ Partial Public Class PurchaseEntryForm
             ' against 5 purchased shows "3/5 Added" as formatted by FormatAmount. Quotes in the
             ' name are doubled for the filter expression, so Men's Shoe becomes Men''s Shoe.
             ' Pdt must already be filled here.
-            UnitCost = IIf(IsDBNull(Pdt.Compute("Sum(Qty)", "ProductName = '" & prsnm.Replace("'", "''") & "'")), "0", Pdt.Compute("Sum(Qty)", "ProductName = '" & prsnm.Replace("'", "''") & "'"))
+            AddedQuantity = IIf(IsDBNull(Pdt.Compute("Sum(Qty)", "ProductName = '" & prsnm.Replace("'", "''") & "'")), "0", Pdt.Compute("Sum(Qty)", "ProductName = '" & prsnm.Replace("'", "''") & "'"))
         Else
-            UnitCost = IIf(IsDBNull(Pdt.Compute("Count(Id)", "ProductName = '" & prsnm.Replace("'", "''") & "'")), "0", Pdt.Compute("Count(Id)", "ProductName = '" & prsnm.Replace("'", "''") & "'"))
+            AddedQuantity = IIf(IsDBNull(Pdt.Compute("Count(Id)", "ProductName = '" & prsnm.Replace("'", "''") & "'")), "0", Pdt.Compute("Count(Id)", "ProductName = '" & prsnm.Replace("'", "''") & "'"))
         End If
-        TotalSerialsLabel.Text = AppUtilities.FormatAmount(UnitCost) & "/" & AppUtilities.FormatAmount(Quantity) & " Added"
+        TotalSerialsLabel.Text = AppUtilities.FormatAmount(AddedQuantity) & "/" & AppUtilities.FormatAmount(Quantity) & " Added"
     End Sub
 
     'Balance Show

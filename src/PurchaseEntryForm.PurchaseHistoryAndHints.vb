@@ -55,7 +55,7 @@ Partial Public Class PurchaseEntryForm
         End If
     End Sub
 
-    Private Sub OnPriceKeyPress(sender As Object, e As KeyPressEventArgs) Handles ItemTaxComboBox.KeyPress
+    Private Sub OnItemTaxKeyPress(sender As Object, e As KeyPressEventArgs) Handles ItemTaxComboBox.KeyPress
         ' Only allow numbers, a '.' and control characters. 
 
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
@@ -74,7 +74,7 @@ Partial Public Class PurchaseEntryForm
         End If
     End Sub
 
-    Private Sub OnAmountKeyPress(sender As Object, e As KeyPressEventArgs) Handles CessComboBox.KeyPress
+    Private Sub OnCessKeyPress(sender As Object, e As KeyPressEventArgs) Handles CessComboBox.KeyPress
         ' Only allow numbers, a '.' and control characters. 
 
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
@@ -93,11 +93,11 @@ Partial Public Class PurchaseEntryForm
         End If
     End Sub
 
-    Private Sub HideSuggestionPanel(sender As Object, e As EventArgs) Handles ProductDescriptionBox.GotFocus
+    Private Sub HideDescriptionHint(sender As Object, e As EventArgs) Handles ProductDescriptionBox.GotFocus
         DescriptionLabel.Visible = False
     End Sub
 
-    Private Sub OnSupplierTextChanged(sender As Object, e As EventArgs) Handles ProductDescriptionBox.LostFocus
+    Private Sub UpdateDescriptionHint(sender As Object, e As EventArgs) Handles ProductDescriptionBox.LostFocus
         If Not (Trim(ProductDescriptionBox.Text).Length > 0) Then
             DescriptionLabel.Visible = True
         Else
@@ -105,13 +105,13 @@ Partial Public Class PurchaseEntryForm
         End If
     End Sub
 
-    Private Sub OnSupplierPanelClick(sender As Object, e As EventArgs) Handles DescriptionLabel.Click
+    Private Sub OnDescriptionHintClick(sender As Object, e As EventArgs) Handles DescriptionLabel.Click
         DescriptionLabel.Visible = False
         ProductDescriptionBox.Focus()
     End Sub
 
 
-    Private Sub OnSupplierTextLeave(sender As Object, e As EventArgs) Handles ProductDescriptionBox.TextChanged
+    Private Sub HideDescriptionHintIfTyped(sender As Object, e As EventArgs) Handles ProductDescriptionBox.TextChanged
         ' Whitespace-only text still hides the label here. LostFocus shows it again.
         If Not (ProductDescriptionBox.Text.Length > 0) Then Exit Sub
         DescriptionLabel.Visible = False
@@ -123,7 +123,7 @@ Partial Public Class PurchaseEntryForm
     End Sub
 
 
-    Private Sub OpenPurchaseView(sender As Object, e As EventArgs) Handles BarcodeButton.Click
+    Private Sub OpenBarcodePrint(sender As Object, e As EventArgs) Handles BarcodeButton.Click
         My.Forms.DashboardForm.DocumentType = "PURCHASE"
         My.Forms.DashboardForm.DocumentNumber = ItemCode
 
@@ -148,27 +148,27 @@ Partial Public Class PurchaseEntryForm
         End If
     End Sub
 
-    Private Sub OpenInfoDialog(sender As Object, e As EventArgs) Handles CalculateButton.Click
+    Private Sub OpenGstCalculator(sender As Object, e As EventArgs) Handles CalculateButton.Click
         Dim ObjGstCalc As New GstCalculatorForm
 
         ObjGstCalc.ShowDialog(Me)
         ObjGstCalc.Dispose()
     End Sub
 
-    Private Sub OnFirstFieldEdited(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
+    Private Sub ItemTaxComboBox_DropDownClosed(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
         ' Set whenever the drop-down closes, even if the selection did not change.
-        IsTaxExempt = True
+        ItemTaxDropDownClosed = True
     End Sub
 
-    Private Sub OnSecondFieldEdited(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
-        IsDeleted = True
+    Private Sub CessComboBox_DropDownClosed(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
+        CessDropDownClosed = True
     End Sub
 
-    Private Sub NormalizeCodeText(sender As Object, e As EventArgs) Handles ImeiOneBox.Leave
+    Private Sub NormalizeImeiOneText(sender As Object, e As EventArgs) Handles ImeiOneBox.Leave
         ImeiOneBox.Text = Trim(ImeiOneBox.Text.ToUpper)
     End Sub
 
-    Private Sub NormalizeNameText(sender As Object, e As EventArgs) Handles ImeiTwoBox.Leave
+    Private Sub NormalizeImeiTwoText(sender As Object, e As EventArgs) Handles ImeiTwoBox.Leave
         ImeiTwoBox.Text = Trim(ImeiTwoBox.Text.ToUpper)
     End Sub
 
@@ -239,7 +239,7 @@ Partial Public Class PurchaseEntryForm
         End If
     End Sub
 
-    Private Sub BlockGridNavigationKeys(sender As Object, e As KeyEventArgs) Handles QuantityBox.KeyDown
+    Private Sub BlockQuantityNavigationKeys(sender As Object, e As KeyEventArgs) Handles QuantityBox.KeyDown
         If e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.End OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
             e.Handled = True
         End If

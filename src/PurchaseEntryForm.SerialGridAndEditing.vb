@@ -267,20 +267,20 @@ Partial Public Class PurchaseEntryForm
 
         'Calculation
         Dim SQty As String = CStr(CType(SerialProductComboBox.SelectedItem, DataRowView)("ProductName"))
-        ' UnitCost holds the amount already added for the selected product: the sum of Qty when
+        ' AddedQuantity holds the amount already added for the selected product: the sum of Qty when
         ' the unit column is shown, otherwise the count of entries. Sum over no matching rows
         ' returns DBNull, which becomes 0 here.
         If Defaults.ShowUnitColumn = True Then
             ' Single quotes in the product name are doubled for the DataTable filter expression,
             ' so a name like O'Neil becomes 'O''Neil' instead of ending the literal early.
-            UnitCost = IIf(IsDBNull(Pdt.Compute("Sum(Qty)", "ProductName = '" & SQty.Replace("'", "''") & "'")), "0", Pdt.Compute("Sum(Qty)", "ProductName = '" & SQty.Replace("'", "''") & "'"))
+            AddedQuantity = IIf(IsDBNull(Pdt.Compute("Sum(Qty)", "ProductName = '" & SQty.Replace("'", "''") & "'")), "0", Pdt.Compute("Sum(Qty)", "ProductName = '" & SQty.Replace("'", "''") & "'"))
         Else
-            UnitCost = IIf(IsDBNull(Pdt.Compute("Count(Id)", "ProductName = '" & SQty.Replace("'", "''") & "'")), "0", Pdt.Compute("Count(Id)", "ProductName = '" & SQty.Replace("'", "''") & "'"))
+            AddedQuantity = IIf(IsDBNull(Pdt.Compute("Count(Id)", "ProductName = '" & SQty.Replace("'", "''") & "'")), "0", Pdt.Compute("Count(Id)", "ProductName = '" & SQty.Replace("'", "''") & "'"))
         End If
 
         ' Reads as added over purchased, so 3 added of 5 purchased gives "3/5 Added", with both
         ' amounts as FormatAmount renders them.
-        TotalSerialsLabel.Text = AppUtilities.FormatAmount(UnitCost) + "/" + AppUtilities.FormatAmount(Quantity) + " Added"
+        TotalSerialsLabel.Text = AppUtilities.FormatAmount(AddedQuantity) + "/" + AppUtilities.FormatAmount(Quantity) + " Added"
 
     End Sub
 
@@ -582,23 +582,23 @@ Partial Public Class PurchaseEntryForm
 #End Region
 
     ''' <summary>
-    ''' UnitCost is only as current as the last LoadSerials call, so the grid must be reloaded after
+    ''' AddedQuantity is only as current as the last LoadSerials call, so the grid must be reloaded after
     ''' every save or delete for these limits to hold.
     ''' </summary>
     Private Sub OnQuantityPreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles SerialNoBox.PreviewKeyDown
         If e.KeyCode = Keys.Enter Then
             If Defaults.ShowUnitColumn = True Then
-                ' With the unit column, the quantity being entered (Val(CostCentre), 0 when blank)
+                ' With the unit column, the quantity being entered (Val(SerialQuantity), 0 when blank)
                 ' is added to the quantity already stored. Example: 3 stored + 2 entered = 5
                 ' against 5 purchased passes, but 3 + 3 = 6 is refused.
-                If Val(UnitCost + Val(CostCentre)) > Quantity Then
+                If Val(AddedQuantity + Val(SerialQuantity)) > Quantity Then
                     MessageBox.Show("You cannot add more quantity than purchased!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
             Else
                 ' Without the unit column each entry counts as one, so once 5 entries exist
                 ' against a quantity of 5 no further entry is accepted.
-                If UnitCost >= Quantity Then
+                If AddedQuantity >= Quantity Then
                     MessageBox.Show("You cannot add more item tags!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If

@@ -51,7 +51,7 @@ Partial Public Class PurchaseEntryForm
     ''' This runs on Shown, not on entering the supplier box; it only moves focus to the date picker
     ''' and sets IsCancelled.
     ''' </summary>
-    Private Sub OnSupplierFocusEnter(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub FocusDateOnShown(sender As Object, e As EventArgs) Handles Me.Shown
         DatePicker.Focus()
         IsCancelled = True
     End Sub
@@ -109,7 +109,7 @@ Partial Public Class PurchaseEntryForm
     ''' This runs when the serials tab is entered. The lists load before the ItemCode check, so an
     ''' unsaved bill binds an empty id and shows only the "Select" row.
     ''' </summary>
-    Private Sub OnAddItemClick(sender As Object, e As EventArgs) Handles SerialsTabPage.Enter
+    Private Sub OnSerialsTabEnter(sender As Object, e As EventArgs) Handles SerialsTabPage.Enter
         LoadProductList()
         LoadSerials()
         SerialProductComboBox.Focus()
@@ -167,17 +167,17 @@ Partial Public Class PurchaseEntryForm
             Exit Sub
         End If
         If Defaults.ShowUnitColumn Then
-            ' In unit mode a save is allowed only while UnitCost plus this entry's quantity stays
-            ' within Quantity. For example, with Quantity 10 and UnitCost 7, a quantity of "3"
-            ' passes and "4" (11 > 10) is refused. Val of an empty CostCentre is 0.
-            If Val(UnitCost + Val(CostCentre)) > Convert.ToDouble(Quantity) Then
+            ' In unit mode a save is allowed only while AddedQuantity plus this entry's quantity stays
+            ' within Quantity. For example, with Quantity 10 and AddedQuantity 7, a quantity of "3"
+            ' passes and "4" (11 > 10) is refused. Val of an empty SerialQuantity is 0.
+            If Val(AddedQuantity + Val(SerialQuantity)) > Convert.ToDouble(Quantity) Then
                 MessageBox.Show("You cannot add more quantity than purchased!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
         Else
-            ' Without the unit column each save adds one tag. It is refused once UnitCost reaches
+            ' Without the unit column each save adds one tag. It is refused once AddedQuantity reaches
             ' Quantity, so 5 of 5 blocks a sixth.
-            If UnitCost >= Quantity Then
+            If AddedQuantity >= Quantity Then
                 MessageBox.Show("You cannot add more item tags!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -243,7 +243,7 @@ Partial Public Class PurchaseEntryForm
                     msgResult = String.Format("Are you sure to save Serial No. '{0}' of '{1}'?", number, product_name)
                 Case "Batch No"
                     If Defaults.ShowUnitColumn Then
-                        If _expiryDate = String.Empty OrElse CostCentre = String.Empty Then
+                        If _expiryDate = String.Empty OrElse SerialQuantity = String.Empty Then
                             msgResult = String.Format("Are you sure to save Batch No. '{0}' of '{1}' without entering its expiry date?", number, product_name)
                         Else
                             msgResult = String.Format("Are you sure to save Batch No. '{0}' of '{1}'?", number, product_name)
@@ -315,12 +315,12 @@ Partial Public Class PurchaseEntryForm
                         ' text.
                         .Parameters.Add("@ExpiryDate", SqlDbType.DateTime).Value = CDate(_expiryDate)
                     End If
-                    ' CostCentre holds this entry's quantity, the same value counted in the
+                    ' SerialQuantity holds this entry's quantity, the same value counted in the
                     ' quantity limit above.
-                    If CostCentre = String.Empty Then
+                    If SerialQuantity = String.Empty Then
                         .Parameters.AddWithValue("@Qty", DBNull.Value)
                     Else
-                        .Parameters.AddWithValue("@Qty", CostCentre)
+                        .Parameters.AddWithValue("@Qty", SerialQuantity)
                     End If
                     If SlNoIMEI1 = String.Empty Then
                         .Parameters.AddWithValue("@IMEI1", DBNull.Value)
@@ -392,7 +392,7 @@ Partial Public Class PurchaseEntryForm
             ' The expiry, quantity and batch-expiry values are reset so none of them carries into
             ' the next entry.
             _expiryDate = String.Empty
-            CostCentre = String.Empty
+            SerialQuantity = String.Empty
             BatchExpiryDate = String.Empty
         End If
     End Sub

@@ -81,16 +81,16 @@ Partial Public Class PurchaseEntryForm
                     e.Handled = True
                 Case "cmbitemtax"
                     'In find the tax ctrl automatically call
-                    If IsTaxExempt Then
-                        IsTaxExempt = False
+                    If ItemTaxDropDownClosed Then
+                        ItemTaxDropDownClosed = False
                         Return
                     End If
                     AddButton.PerformClick()
                     e.Handled = True
                 Case "cmbcess"
                     'In find the tax ctrl automatically call
-                    If IsDeleted Then
-                        IsDeleted = False
+                    If CessDropDownClosed Then
+                        CessDropDownClosed = False
                         Return
                     End If
                     AddButton.PerformClick()

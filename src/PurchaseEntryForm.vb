@@ -251,5 +251,5 @@ Partial Public Class PurchaseEntryForm
     ''' = 49.975, and rounding to two places happens only where the code chooses to do it.
     ''' </summary>
     Dim Quantity As Decimal
-    Dim UnitCost As Decimal
+    Dim AddedQuantity As Decimal
 End Class
