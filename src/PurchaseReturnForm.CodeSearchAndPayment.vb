@@ -718,14 +718,14 @@ Partial Public Class PurchaseReturnForm 'purchase return
     ''' Reloads the shipping amount before recomputing, and applies the tax mode only when shipping
     ''' is checked.
     ''' </summary>
-    Private Sub QuantityChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingTaxCombo.SelectedIndexChanged
+    Private Sub ShippingTaxChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingTaxCombo.SelectedIndexChanged
         _shippingAmount = CDec(Val(ShippingAmountBox.Text))
         If ShippingCheckBox.Checked Then
             ApplyTaxMode()
         End If
     End Sub
 
-    Private Sub QuantityTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingTaxCombo.TextChanged
+    Private Sub ShippingTaxTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingTaxCombo.TextChanged
         _shippingAmount = CDec(Val(ShippingAmountBox.Text))
 
         ' Capped at 100%. Setting the text re-enters this handler, which then recomputes with 100.

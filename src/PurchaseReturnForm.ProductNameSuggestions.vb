@@ -1,7 +1,7 @@
 Partial Public Class PurchaseReturnForm
     Inherits Form
 
-    Private Sub ValidateQuantityKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ShippingTaxCombo.KeyPress
+    Private Sub ValidateShippingTaxKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ShippingTaxCombo.KeyPress
         If Not (Char.IsNumber(e.KeyChar) OrElse Char.IsControl(e.KeyChar) OrElse e.KeyChar = ".") Then
             e.Handled = True
         End If
@@ -31,11 +31,11 @@ Partial Public Class PurchaseReturnForm
             CessCombo.Select(CessCombo.Text.Length, 0)
         End If
     End Sub
-    Private Sub FocusStockBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BarcodeLabel.Click
+    Private Sub FocusCodeBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BarcodeLabel.Click
         CodeBox.Focus()
     End Sub
 
-    Private Sub FocusRateBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SerialBarcodeLabel.Click
+    Private Sub FocusSerialNoBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SerialBarcodeLabel.Click
         SerialNoBox.Focus()
     End Sub
 
@@ -281,7 +281,7 @@ Partial Public Class PurchaseReturnForm
         ItemBox.Focus()
     End Sub
 
-    Private Sub ValidatePriceKeyPress(sender As Object, e As KeyPressEventArgs) Handles ItemTaxCombo.KeyPress
+    Private Sub ValidateItemTaxKeyPress(sender As Object, e As KeyPressEventArgs) Handles ItemTaxCombo.KeyPress
 
         If Not (Char.IsNumber(e.KeyChar) OrElse Char.IsControl(e.KeyChar) OrElse e.KeyChar = ".") Then
             e.Handled = True
@@ -321,11 +321,11 @@ Partial Public Class PurchaseReturnForm
         End If
     End Sub
 
-    Private Sub MarkQtyFieldEntered(ByVal sender As Object, ByVal e As System.EventArgs) Handles ItemTaxCombo.DropDownClosed
+    Private Sub MarkItemTaxListClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles ItemTaxCombo.DropDownClosed
         SkipItemTaxOnce = True
     End Sub
 
-    Private Sub MarkPriceFieldEntered(ByVal sender As Object, ByVal e As System.EventArgs) Handles CessCombo.DropDownClosed
+    Private Sub MarkCessListClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles CessCombo.DropDownClosed
         SkipCessOnce = True
     End Sub
 
@@ -334,14 +334,14 @@ Partial Public Class PurchaseReturnForm
     ''' The PreviewKeyDown and KeyDown pair moves focus on Tab and marks the key handled so it goes
     ''' no further. The same pattern repeats for the two boxes below.
     ''' </summary>
-    Private Sub AdvanceToStockBoxOnTab(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles BillNumberBox.PreviewKeyDown
+    Private Sub AdvanceToCodeBoxOnTab(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles BillNumberBox.PreviewKeyDown
         If e.KeyCode = Keys.Tab Then
             CodeBox.Focus()
             e.IsInputKey = True
         End If
     End Sub
 
-    Private Sub SuppressTabOnStockBox(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BillNumberBox.KeyDown
+    Private Sub SuppressTabOnBillNumberBox(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BillNumberBox.KeyDown
         If e.KeyCode = Keys.Tab Then
             e.Handled = True
         End If

@@ -79,7 +79,7 @@ Partial Public Class PurchaseReturnForm
             End If
         End If
     End Sub
-    Private Sub FocusQuantityField(sender As Object, e As System.EventArgs) Handles Me.Shown
+    Private Sub FocusDateOnShown(sender As Object, e As System.EventArgs) Handles Me.Shown
         Me.DatePicker.Focus()
         _isItemFocusPending = True
     End Sub
@@ -104,7 +104,7 @@ Partial Public Class PurchaseReturnForm
     ''' This runs every time the tab is entered, so the product list and grid are reloaded each
     ''' time.
     ''' </summary>
-    Private Sub OnAddItemClick(sender As System.Object, e As System.EventArgs) Handles SerialsTab.Enter
+    Private Sub OnSerialsTabEnter(sender As System.Object, e As System.EventArgs) Handles SerialsTab.Enter
         LoadProducts2()
         LoadSerialGrid()
         SerialProductComboBox.Focus()
@@ -566,7 +566,7 @@ Partial Public Class PurchaseReturnForm
         End If
     End Sub
 
-    Private Sub AddSerial(sender As System.Object, e As System.EventArgs) Handles EditSerialMenuItem.Click
+    Private Sub EditSerial(sender As System.Object, e As System.EventArgs) Handles EditSerialMenuItem.Click
         If UserRights.IsAllowed("purchase_return", "Update") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return
@@ -696,12 +696,12 @@ Partial Public Class PurchaseReturnForm
 
     End Sub
 
-    Private Sub OnSerialTextChanged(sender As System.Object, e As System.EventArgs) Handles SerialNoBox.LostFocus
+    Private Sub UppercaseSerialText(sender As System.Object, e As System.EventArgs) Handles SerialNoBox.LostFocus
         ' Upper-casing on LostFocus matches the form the serial is saved in.
         SerialNoBox.Text = SerialNoBox.Text.ToUpper
     End Sub
 
-    Private Sub NormalizeProductText(sender As System.Object, e As System.EventArgs) Handles UnitCombo.Leave
+    Private Sub NormalizeUnitText(sender As System.Object, e As System.EventArgs) Handles UnitCombo.Leave
         UnitCombo.Text = AppUtilities.ToTitleCase(Trim(UnitCombo.Text))
     End Sub
 

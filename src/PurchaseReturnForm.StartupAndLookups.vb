@@ -69,7 +69,7 @@ Partial Public Class PurchaseReturnForm
         End Select
 
         ' ReturnTypeChanged is detached while the index is set so it does not fire during load.
-        ' Index 0 is Non GST, 1 is GST and 2 is Bill of Supply; ToggleQuantityOptions relies on
+        ' Index 0 is Non GST, 1 is GST and 2 is Bill of Supply; ToggleShippingOptions relies on
         ' the same order.
         Select Case My.Forms.DashboardForm.DefaultInvoiceType
 
@@ -372,7 +372,7 @@ Partial Public Class PurchaseReturnForm
     ''' other modes clear the amount and hide the tax controls. With shipping off everything is
     ''' cleared and hidden. Totals are refreshed in either case.
     ''' </summary>
-    Private Sub ToggleQuantityOptions(sender As Object, e As EventArgs) Handles ShippingCheckBox.CheckedChanged
+    Private Sub ToggleShippingOptions(sender As Object, e As EventArgs) Handles ShippingCheckBox.CheckedChanged
 
         If (Me.ShippingCheckBox.Checked = True) Then
 

@@ -9,7 +9,7 @@ Partial Public Class PurchaseReturnForm
     Friend ReturnTypeName As String
     Friend SelectedRowIndex As Integer
 
-    Private Sub FilterRateKeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityBox.KeyPress
+    Private Sub FilterQuantityKeyPress(sender As Object, e As KeyPressEventArgs) Handles QuantityBox.KeyPress
         If My.Forms.DashboardForm.DecimalQuantityEnabled = True Then
             If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso CStr(e.KeyChar) <> "." Then
                 e.Handled = True
@@ -55,7 +55,7 @@ Partial Public Class PurchaseReturnForm
         End If
     End Sub
 
-    Private Sub FilterDiscountKeyPress(sender As Object, e As KeyPressEventArgs) Handles TotalPriceBox.KeyPress
+    Private Sub FilterTotalPriceKeyPress(sender As Object, e As KeyPressEventArgs) Handles TotalPriceBox.KeyPress
         If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso CStr(e.KeyChar) <> "." Then
             e.Handled = True
         Else
@@ -73,7 +73,7 @@ Partial Public Class PurchaseReturnForm
         End If
     End Sub
 
-    Private Sub FilterTaxKeyPress(sender As Object, e As KeyPressEventArgs) Handles ShippingAmountBox.KeyPress
+    Private Sub FilterShippingAmountKeyPress(sender As Object, e As KeyPressEventArgs) Handles ShippingAmountBox.KeyPress
         If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso CStr(e.KeyChar) <> "." Then
             e.Handled = True
         Else
