@@ -86,7 +86,7 @@ Public Class RewardProgramForm
     ''' Only digits and control keys such as Backspace are accepted. MaxLength 4 caps the amount at
     ''' 9999.
     ''' </summary>
-    Private Sub txtphone_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtrewardgenerateamount.KeyPress
+    Private Sub txtrewardgenerateamount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtrewardgenerateamount.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
             Exit Sub
@@ -94,14 +94,14 @@ Public Class RewardProgramForm
     End Sub
 
 
-    Private Sub txtexpire_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtrewardmaxpointperinv.KeyPress
+    Private Sub txtrewardmaxpointperinv_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtrewardmaxpointperinv.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
             Exit Sub
         End If
     End Sub
 
-    Private Sub txtexpire_KeyPress1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtrewardmininvvalue.KeyPress
+    Private Sub txtrewardmininvvalue_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtrewardmininvvalue.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
             Exit Sub
@@ -111,14 +111,14 @@ Public Class RewardProgramForm
     ''' <summary>
     ''' Whole days only, at most three digits because MaxLength is 3.
     ''' </summary>
-    Private Sub txtexpirepoint_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtexpireperiod.KeyPress
+    Private Sub txtexpireperiod_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtexpireperiod.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
             Exit Sub
         End If
     End Sub
 
-    Private Sub txtpointval_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtpointredeemvalue.KeyPress
+    Private Sub txtpointredeemvalue_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtpointredeemvalue.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = "." Then
             e.Handled = True
             Exit Sub
@@ -161,7 +161,7 @@ Public Class RewardProgramForm
         End If
     End Sub
 
-    Private Sub txtpoint_keypress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtrewardgeneratepoint.KeyPress
+    Private Sub txtrewardgeneratepoint_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtrewardgeneratepoint.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not e.KeyChar = "." Then
             e.Handled = True
             Exit Sub
@@ -324,21 +324,21 @@ Public Class RewardProgramForm
         Me.Close()
     End Sub
     ''' <summary>
-    ''' This handler and txtpoint_TextChanged build the same text, so the preview follows whichever
+    ''' This handler and txtrewardgeneratepoint_TextChanged build the same text, so the preview follows whichever
     ''' box changes. Val reads the leading number and gives 0 for empty text. For example, 100 and 2
     ''' show "For every 'Rs. 100' customer will receive '2' point(s)".
     ''' </summary>
-    Private Sub txtpointredeemvalue_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _txtrewardgenerateamount.TextChanged
+    Private Sub txtrewardgenerateamount_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _txtrewardgenerateamount.TextChanged
         _lblrewardtext.Text = "For every '" & Defaults.CurrencySymbol & " " & Val(_txtrewardgenerateamount.Text) & "' customer will receive '" & Val(_txtrewardgeneratepoint.Text) & "' point(s)"
     End Sub
-    Private Sub txtpoint_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _txtrewardgeneratepoint.TextChanged
+    Private Sub txtrewardgeneratepoint_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _txtrewardgeneratepoint.TextChanged
         _lblrewardtext.Text = "For every '" & Defaults.CurrencySymbol & " " & Val(_txtrewardgenerateamount.Text) & "' customer will receive '" & Val(_txtrewardgeneratepoint.Text) & "' point(s)"
     End Sub
     ''' <summary>
     ''' The preview is always worded per single point. For example, 0.5 shows "For every '1'
     ''' point(s) customer can avail 'Rs. 0.5'".
     ''' </summary>
-    Private Sub txtition_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _txtpointredeemvalue.TextChanged
+    Private Sub txtpointredeemvalue_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _txtpointredeemvalue.TextChanged
         _lblredeemtext.Text = "For every '1' point(s) customer can avail '" & Defaults.CurrencySymbol & " " & Val(_txtpointredeemvalue.Text) & "'"
     End Sub
 End Class
