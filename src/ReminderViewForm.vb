@@ -201,7 +201,7 @@ Public Class ReminderViewForm
     ''' Dismisses every reminder dated today, of every kind, not just the rows in the visible tab.
     ''' The date filter matches the General query.
     ''' </summary>
-    Private Sub lblReLogin_Click(sender As Object, e As EventArgs) Handles ClearAllLabel.Click
+    Private Sub ClearAllLabel_Click(sender As Object, e As EventArgs) Handles ClearAllLabel.Click
         Dim sqlquery As String = String.Empty
         sqlquery += "UPDATE ReminderRegister SET Dismissed = @Dismissed WHERE DATEDIFF(day, ReminderDate, @ReminderDate) = 0"
 
