@@ -14,7 +14,7 @@ Partial Public Class ProfitLossSummaryForm
         _totalCost = 0
         _netAmount = 0
         _totalProfit = 0
-        Dim klass As New DataTable
+        Dim assetAccounts As New DataTable
         Dim sqry As String = "SELECT DISTINCT AssetAcName from AssetRegister WHERE TranDate >= @FromDate and TranDate <= @ToDate"
         Using getassets As New SqlCeConnection(_connectionString)
             Using cmdd As New SqlCeCommand(sqry, getassets)
@@ -22,13 +22,13 @@ Partial Public Class ProfitLossSummaryForm
                 cmdd.Parameters.AddWithValue("ToDate", ToDate2)
 
                 Using adpk As New SqlCeDataAdapter(cmdd)
-                    adpk.Fill(klass)
+                    adpk.Fill(assetAccounts)
                 End Using
             End Using
         End Using
-        If klass.Rows.Count > 0 Then
+        If assetAccounts.Rows.Count > 0 Then
             Dim saleTotal As Decimal = 0
-            For Each krow As DataRow In klass.Rows
+            For Each krow As DataRow In assetAccounts.Rows
                 ' Reset per account, so that a NULL sum (no sales) never keeps the previous
                 ' account's figure.
                 saleTotal = 0

@@ -23,7 +23,7 @@ Partial Public Class ProfitLossSummaryForm
         Dim strArSelectQry2() As DataRow  ''Array Component !
 
         Dim diloopRw, remRw As DataRow
-        Dim seniorrw As DataRowCollection
+        Dim tempRows As DataRowCollection
 
 #Region "Prepare Select Query"
 
@@ -88,8 +88,8 @@ Partial Public Class ProfitLossSummaryForm
                     diloopRw.Delete()
                 Else
                     'Else part to replace the remaning qty
-                    seniorrw = dtTemp.Rows
-                    remRw = seniorrw(rCount)
+                    tempRows = dtTemp.Rows
+                    remRw = tempRows(rCount)
                     remRw("Qty") = Val(diloopRw("Qty")) - retQty
                     Exit For
                 End If
