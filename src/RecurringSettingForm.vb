@@ -168,15 +168,15 @@ Public Class RecurringSettingForm
         sdnext = CalculateNextDate(StartDatePicker.Value).ToString("dd-MM-yyyy", CultureInfo.CreateSpecificCulture("en-US"))
         sdlast = ExpiryDatePicker.Value.ToString("dd-MM-yyyy", CultureInfo.CreateSpecificCulture("en-US"))
 
-        Dim sjsale As String
-        sjsale = "Are you sure to activate recurring invoice generation on basis of this quotation?" & Environment.NewLine & Environment.NewLine
-        sjsale = sjsale & "First invoice will be generated on : " & sds & Environment.NewLine
-        sjsale = sjsale & "Next invoice will be generated on  : " & sdnext & Environment.NewLine
+        Dim confirmMessage As String
+        confirmMessage = "Are you sure to activate recurring invoice generation on basis of this quotation?" & Environment.NewLine & Environment.NewLine
+        confirmMessage = confirmMessage & "First invoice will be generated on : " & sds & Environment.NewLine
+        confirmMessage = confirmMessage & "Next invoice will be generated on  : " & sdnext & Environment.NewLine
         If NeverExpiresCheck.Checked = False Then
-            sjsale = sjsale & "Last Invoice will be generated on  : " & sdlast
+            confirmMessage = confirmMessage & "Last Invoice will be generated on  : " & sdlast
         End If
 
-        If MessageBox.Show(sjsale, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+        If MessageBox.Show(confirmMessage, "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
             Exit Sub
         End If
 
