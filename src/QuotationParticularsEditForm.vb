@@ -148,7 +148,7 @@ Public Class QuotationParticularsEditForm
         Dim itemtotalprice As String
         Dim itemdesc As String
         Dim itemname_and_description_intext As String
-        Dim itemtayx As String
+        Dim discountedPrice As String
         Dim itemmrp As String
         Dim itemcess As String
         Dim itemuom_forinnercalculation As String
@@ -162,7 +162,7 @@ Public Class QuotationParticularsEditForm
         itemtotalprice = Trim(Me.TotalPriceTextBox.Text)
         itemdesc = Trim(Me.DescriptionTextBox.Text)
         itemname_and_description_intext = String.Empty
-        itemtayx = String.Empty
+        discountedPrice = String.Empty
         itemmrp = Trim(Me.MrpTextBox.Text)
         itemcess = Trim(Me.CessComboBox.Text)
         itemuom_forinnercalculation = Trim(Me.UnitComboBox.Text)
@@ -229,16 +229,16 @@ Public Class QuotationParticularsEditForm
                 End If
             End If
 
-            ' itemtayx is the per-unit price after discount, used only for the price-limit test
+            ' discountedPrice is the per-unit price after discount, used only for the price-limit test
             ' below. For example, 1000 at 10% gives 900.00. A blank or zero discount uses the sale
             ' price as is.
             If itemdisc = String.Empty OrElse Val(itemdisc) = 0 Then
-                itemtayx = itemsaleprice
+                discountedPrice = itemsaleprice
             Else
                 Dim calculated_pricef As Decimal
                 calculated_pricef = CDec(Val(itemsaleprice) * Val(itemdisc) / 100)
                 calculated_pricef = CDec(Val(itemsaleprice) - calculated_pricef)
-                itemtayx = CStr(Decimal.Round(calculated_pricef, 2))
+                discountedPrice = CStr(Decimal.Round(calculated_pricef, 2))
             End If
             '''''''CALCULATING ITEM TAX
             Dim taxrates As String() = BillingData.GetProductTaxRatesById(presentitemid)
@@ -258,11 +258,11 @@ Public Class QuotationParticularsEditForm
             '''''''''''''END CALCULATING ITEM TAX
 
             If briefdetailtype = "Product" Then
-                If itemcategory = "Apparel" AndAlso Not DashboardForm.ApparelPriceLimit = String.Empty AndAlso Val(itemtayx) <= Val(DashboardForm.ApparelPriceLimit) Then
+                If itemcategory = "Apparel" AndAlso Not DashboardForm.ApparelPriceLimit = String.Empty AndAlso Val(discountedPrice) <= Val(DashboardForm.ApparelPriceLimit) Then
                     igstrate = DashboardForm.ApparelTaxRate
                     cgstrate = CStr(Math.Round(Val(DashboardForm.ApparelTaxRate) / 2, 2))
                     sgstrate = cgstrate
-                ElseIf itemcategory = "Footwear" AndAlso Not DashboardForm.FootwearPriceLimit = String.Empty AndAlso Val(itemtayx) <= Val(DashboardForm.FootwearPriceLimit) Then
+                ElseIf itemcategory = "Footwear" AndAlso Not DashboardForm.FootwearPriceLimit = String.Empty AndAlso Val(discountedPrice) <= Val(DashboardForm.FootwearPriceLimit) Then
                     igstrate = DashboardForm.FootwearTaxRate
                     cgstrate = CStr(Math.Round(Val(DashboardForm.FootwearTaxRate) / 2, 2))
                     sgstrate = cgstrate
