@@ -417,7 +417,7 @@ Public Class PurchaseReturnSerialEditForm
     ''' Only digits and control keys are accepted; with decimal quantity enabled, one point and up
     ''' to three decimals are also allowed.
     ''' </summary>
-    Private Sub txtrate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles QuantityTextBox.KeyPress
+    Private Sub QuantityTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles QuantityTextBox.KeyPress
 
         If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
