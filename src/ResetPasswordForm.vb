@@ -53,7 +53,7 @@ Public Class ResetPasswordForm
     End Sub
 
     'for esc close key
-    Private Sub KeyDown123(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub ResetPasswordForm_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         ' Fires even while a text box has focus, because the designer sets KeyPreview on the form.
         If e.KeyCode = Keys.Escape Then
