@@ -24,7 +24,7 @@ Public Class QuickSaleForm
     Private Sub frmviewquicksale_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         BindProducts()
     End Sub
-    Private Sub ButtonGeneral_Click(sender As Object, e As EventArgs) Handles ProductButton.Click
+    Private Sub ProductButton_Click(sender As Object, e As EventArgs) Handles ProductButton.Click
         ProductButton.ForeColor = Color.Black
         ProductButton.BackColor = Color.WhiteSmoke
         ServiceButton.ForeColor = Color.White
