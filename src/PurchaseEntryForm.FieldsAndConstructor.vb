@@ -55,10 +55,10 @@ Partial Public Class PurchaseEntryForm
 
     Public OrderNumber As String = String.Empty
     Public OrderDate As String = String.Empty
-    Public DeliveryDate As String = String.Empty
-    Public BuyerName As String = String.Empty
-    Public ApproverName As String = String.Empty
-    Public Department As String = String.Empty
+    Public ShippingMethod As String = String.Empty
+    Public TransporterName As String = String.Empty
+    Public TransporterGstin As String = String.Empty
+    Public MiscDetails As String = String.Empty
     Public IsPaid As Boolean = False
 
     Private _salePrice2 As String = String.Empty

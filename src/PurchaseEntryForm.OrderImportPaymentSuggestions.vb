@@ -334,10 +334,10 @@ Partial Public Class PurchaseEntryForm
         Pmntfrm._documentType = "PURCHASE"
         Pmntfrm._deliveryNote = DeliveryNote
         Pmntfrm._vehicleNo = VehicleNo
-        Pmntfrm._shippingMethod = DeliveryDate
-        Pmntfrm._transporterName = BuyerName
-        Pmntfrm._transporterGstin = ApproverName
-        Pmntfrm._miscellaneous = Department
+        Pmntfrm._shippingMethod = ShippingMethod
+        Pmntfrm._transporterName = TransporterName
+        Pmntfrm._transporterGstin = TransporterGstin
+        Pmntfrm._miscellaneous = MiscDetails
 
         ' Shipping values are only passed in. Nothing is read back after the dialog closes.
         Pmntfrm.ShowDialog()

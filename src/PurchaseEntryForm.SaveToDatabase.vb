@@ -474,10 +474,10 @@ Partial Public Class PurchaseEntryForm
                 .Parameters.AddWithValue("@PurchaseId", tranId)
                 .Parameters.AddWithValue("@DeliveryNoteNo", DeliveryNote)
                 .Parameters.AddWithValue("@VehicleNo", VehicleNo)
-                .Parameters.AddWithValue("@Shipping", DeliveryDate)
-                .Parameters.AddWithValue("@Transporter", BuyerName)
-                .Parameters.AddWithValue("@TransporterGSTIN", ApproverName)
-                .Parameters.AddWithValue("@Misc", Department)
+                .Parameters.AddWithValue("@Shipping", ShippingMethod)
+                .Parameters.AddWithValue("@Transporter", TransporterName)
+                .Parameters.AddWithValue("@TransporterGSTIN", TransporterGstin)
+                .Parameters.AddWithValue("@Misc", MiscDetails)
             End With
             Try
                 cmd.ExecuteNonQuery()

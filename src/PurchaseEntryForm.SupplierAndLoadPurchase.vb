@@ -341,16 +341,16 @@ Partial Public Class PurchaseEntryForm
         extrasCommand.Parameters.AddWithValue("@Id", purchaseKey)
         reader = extrasCommand.ExecuteReader()
         ' IsPaid becomes True whenever an extras row exists. Columns map to differently named
-        ' fields: Shipping to DeliveryDate, Transporter to BuyerName, TransporterGSTIN to
-        ' ApproverName, and Misc to Department.
+        ' fields: Shipping to ShippingMethod, Transporter to TransporterName, TransporterGSTIN to
+        ' TransporterGstin, and Misc to MiscDetails.
         If reader.Read Then
             IsPaid = True
             If Not reader("DeliveryNoteNo") Is DBNull.Value Then DeliveryNote = reader("DeliveryNoteNo").ToString
             If Not reader("VehicleNo") Is DBNull.Value Then VehicleNo = reader("VehicleNo").ToString
-            If Not reader("Shipping") Is DBNull.Value Then DeliveryDate = reader("Shipping").ToString
-            If Not reader("Transporter") Is DBNull.Value Then BuyerName = reader("Transporter").ToString
-            If Not reader("TransporterGSTIN") Is DBNull.Value Then ApproverName = reader("TransporterGSTIN").ToString
-            If Not reader("Misc") Is DBNull.Value Then Department = reader("Misc").ToString
+            If Not reader("Shipping") Is DBNull.Value Then ShippingMethod = reader("Shipping").ToString
+            If Not reader("Transporter") Is DBNull.Value Then TransporterName = reader("Transporter").ToString
+            If Not reader("TransporterGSTIN") Is DBNull.Value Then TransporterGstin = reader("TransporterGSTIN").ToString
+            If Not reader("Misc") Is DBNull.Value Then MiscDetails = reader("Misc").ToString
         End If
         reader.Close()
         query = "SELECT * from PurchaseParticulars where PurchaseTranId = @Id and Deleted = 0 Order By Id ASC"

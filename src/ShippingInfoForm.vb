@@ -100,10 +100,10 @@ Public Class ShippingInfoForm
                 PurchaseEntryForm.DeliveryNote = Trim(DeliveryNoteBox.Text)
                 PurchaseEntryForm.VehicleNo = Trim(VehicleNoBox.Text)
 
-                PurchaseEntryForm.DeliveryDate = CStr(ShippingMethodCombo.SelectedItem)
-                PurchaseEntryForm.BuyerName = Trim(TransporterNameBox.Text)
-                PurchaseEntryForm.ApproverName = Trim(TransporterGstinBox.Text)
-                PurchaseEntryForm.Department = Trim(MiscBox.Text)
+                PurchaseEntryForm.ShippingMethod = CStr(ShippingMethodCombo.SelectedItem)
+                PurchaseEntryForm.TransporterName = Trim(TransporterNameBox.Text)
+                PurchaseEntryForm.TransporterGstin = Trim(TransporterGstinBox.Text)
+                PurchaseEntryForm.MiscDetails = Trim(MiscBox.Text)
             Case "INVOICE"
 
                 InvoiceForm2.ShippingReferenceNo = Trim(DeliveryNoteBox.Text)
