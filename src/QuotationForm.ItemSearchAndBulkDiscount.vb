@@ -341,14 +341,14 @@ Partial Public Class QuotationForm
         End If
     End Sub
 
-    Private Sub SuppressListNavigation(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DtpDate.KeyDown
+    Private Sub SuppressDateNavigation(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DtpDate.KeyDown
         ' Swallows Home, End, Up and Down so these keys cannot change the value.
         If e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.End OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub SuppressGridNavigation(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ValidTillPicker.KeyDown
+    Private Sub SuppressValidTillNavigation(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ValidTillPicker.KeyDown
         If e.KeyCode = Keys.Home OrElse e.KeyCode = Keys.End OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up Then
             e.Handled = True
         End If
