@@ -487,7 +487,7 @@ Partial Public Class PurchaseOrderForm
         LoadProductByName(Trim(ItemBox.Text))
         UnitCombo.Focus()
     End Sub
-    Private Sub OpenLowStockDialog(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LowStockLink.LinkClicked
+    Private Sub OpenSupplierDialog(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LowStockLink.LinkClicked
         Dim lowStocksForm As New LowLevelStocksForm
         lowStocksForm.ShowDialog()
         lowStocksForm.Dispose()
