@@ -408,35 +408,35 @@ Partial Public Class ProformaInvoiceForm
         End If
 
         ' The tax sums were just set to zero, so this starts from the items total.
-        Dim bests As Decimal = _totalAmount + _cgstTotal + _salePriceValue + _igstTotal
+        Dim billTotal As Decimal = _totalAmount + _cgstTotal + _salePriceValue + _igstTotal
 
         ' Here the percentage applies to the items total only, before shipping.
         If Val(DiscountAllTextBox.Text) > 0 Then _discountAmount = _totalAmount * Val(DiscountAllTextBox.Text) / 100
         If Val(DiscountAllAmountTextBox.Text) > 0 Then _discountAmount = Val(DiscountAllAmountTextBox.Text)
-        bests = bests - _discountAmount
-        bests = bests + _shippingAmount
+        billTotal = billTotal - _discountAmount
+        billTotal = billTotal + _shippingAmount
 
-        bests = Math.Round(bests, 2)
+        billTotal = Math.Round(billTotal, 2)
 
         If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then
-            Dim roundedAmount As Int64 = Math.Round(bests, 0)
-            If roundedAmount = bests Then
-                _billAmount = bests
+            Dim roundedAmount As Int64 = Math.Round(billTotal, 0)
+            If roundedAmount = billTotal Then
+                _billAmount = billTotal
 
             Else
-                If roundedAmount < bests Then
-                    TaxTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(bests - roundedAmount, "0.00"))
-                    _roundOffAmount = (bests - roundedAmount) * (-1)
+                If roundedAmount < billTotal Then
+                    TaxTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(billTotal - roundedAmount, "0.00"))
+                    _roundOffAmount = (billTotal - roundedAmount) * (-1)
                 End If
-                If roundedAmount > bests Then
-                    TaxTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(roundedAmount - bests, "0.00"))
-                    _roundOffAmount = roundedAmount - bests
+                If roundedAmount > billTotal Then
+                    TaxTable.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(roundedAmount - billTotal, "0.00"))
+                    _roundOffAmount = roundedAmount - billTotal
                 End If
 
                 _billAmount = roundedAmount
             End If
         Else
-            _billAmount = bests
+            _billAmount = billTotal
 
         End If
 
