@@ -10,7 +10,7 @@ Partial Public Class ProfitLossSummaryForm
     ''' stock already issued before the given stock tracker. Returns 0 if no price is found.
     ''' </summary>
     Public Function CalculateCostOfSale(ByVal itemId As String, ByVal quantity As Decimal, ByVal stockTrackerId As Integer) As Decimal
-        Dim cltx As Decimal = 0
+        Dim costOfSale As Decimal = 0
         Dim x As Decimal = 0
         Dim y As Decimal
         Dim remainingQty, cdQty As Decimal
@@ -112,12 +112,12 @@ Partial Public Class ProfitLossSummaryForm
 
                 If remainingQty <= 0 Then
                     x = Val(diloopRw("PurchasePrice"))
-                    cltx = cltx + x * cdQty
+                    costOfSale = costOfSale + x * cdQty
                     Exit For
                 End If
 
                 x = Val(diloopRw("PurchasePrice"))
-                cltx = CDbl(cltx) + CDbl(x) * Val(diloopRw("Qty"))
+                costOfSale = CDbl(costOfSale) + CDbl(x) * Val(diloopRw("Qty"))
             Next
 #End Region
 
@@ -142,7 +142,7 @@ Partial Public Class ProfitLossSummaryForm
                     End If
 
                     y = x * remainingQty
-                    cltx = cltx + y
+                    costOfSale = costOfSale + y
                 Else
                     Dim deletedRows() As DataRow = _customerTable.Select("Deleted = 1 and Id=" & itemId, "ID Desc")
 
@@ -153,7 +153,7 @@ Partial Public Class ProfitLossSummaryForm
                     End If
 
                     y = x * remainingQty
-                    cltx = cltx + y
+                    costOfSale = costOfSale + y
                 End If
 
             End If
@@ -166,19 +166,19 @@ Partial Public Class ProfitLossSummaryForm
 
             If strArSelectQry2.Length > 0 Then
                 x = Val(strArSelectQry2(0)("PurchasePrice").ToString)
-                cltx = x * quantity
+                costOfSale = x * quantity
             Else
                 Dim deletedRows() As DataRow = _customerTable.Select("Deleted = 1 and Id=" & itemId, "ID Desc")
 
                 If deletedRows.Length > 0 Then
                     x = Val(deletedRows(0)("PurchasePrice").ToString)
-                    cltx = x * quantity
+                    costOfSale = x * quantity
                 End If
             End If
         End If
 
         ''It must retern the total value
-        Return cltx
+        Return costOfSale
 
     End Function
 
