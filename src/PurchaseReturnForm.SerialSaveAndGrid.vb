@@ -304,8 +304,8 @@ Partial Public Class PurchaseReturnForm
         ' Open does not fail.
         sqlconn.Open()
 
-        Dim tranbh As SqlCeTransaction
-        tranbh = sqlconn.BeginTransaction
+        Dim serialTransaction As SqlCeTransaction
+        serialTransaction = sqlconn.BeginTransaction
 
         Dim sqlbi As String
         sqlbi = String.Empty
@@ -315,7 +315,7 @@ Partial Public Class PurchaseReturnForm
 
         Using cmdbi As New SqlCeCommand
             With cmdbi
-                .Transaction = tranbh
+                .Transaction = serialTransaction
                 .Connection = sqlconn
                 .CommandType = CommandType.Text
                 .CommandText = sqlbi
@@ -349,7 +349,7 @@ Partial Public Class PurchaseReturnForm
                 cmdbi.ExecuteNonQuery()
             Catch ex As Exception
                 Try
-                    tranbh.Rollback()
+                    serialTransaction.Rollback()
                 Catch exr As Exception
                     DatabaseLogging.LogEvent(exr.ToString.Substring(0, 250), "Error", "Purchase R Serial Save RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -366,7 +366,7 @@ Partial Public Class PurchaseReturnForm
 
         ' CommitMode.Immediate makes SQL Server Compact flush the change to the database file at
         ' commit instead of deferring it.
-        tranbh.Commit(CommitMode.Immediate)
+        serialTransaction.Commit(CommitMode.Immediate)
 
         If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
         ' The grid is reloaded only after the commit, so it shows the new row.
@@ -626,8 +626,8 @@ Partial Public Class PurchaseReturnForm
 
         sqlconn.Open()
 
-        Dim tranbh As SqlCeTransaction
-        tranbh = sqlconn.BeginTransaction
+        Dim serialTransaction As SqlCeTransaction
+        serialTransaction = sqlconn.BeginTransaction
 
         Dim sqlbi As String
         sqlbi = String.Empty
@@ -640,7 +640,7 @@ Partial Public Class PurchaseReturnForm
 
         Using cmdbi As New SqlCeCommand
             With cmdbi
-                .Transaction = tranbh
+                .Transaction = serialTransaction
                 .Connection = sqlconn
                 .CommandType = CommandType.Text
                 .CommandText = sqlbi
@@ -654,7 +654,7 @@ Partial Public Class PurchaseReturnForm
                 cmdbi.ExecuteNonQuery()
             Catch ex As Exception
                 Try
-                    tranbh.Rollback()
+                    serialTransaction.Rollback()
                 Catch exr As Exception
                     DatabaseLogging.LogEvent(exr.ToString.Substring(0, 250), "Error", "Purchase R Serial Del RB")
                     MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -669,7 +669,7 @@ Partial Public Class PurchaseReturnForm
         End Using
 
 
-        tranbh.Commit(CommitMode.Immediate)
+        serialTransaction.Commit(CommitMode.Immediate)
 
         If sqlconn.State = ConnectionState.Open Then sqlconn.Close()
         LoadSerialGrid()
