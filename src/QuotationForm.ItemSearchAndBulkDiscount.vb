@@ -5,7 +5,7 @@ Imports DevExpress.XtraBars
 Partial Public Class QuotationForm
     Inherits Form
 
-    Dim transportAddress As String
+    Dim recurringQuoteNo As String
     Dim IsFirstLoad As Boolean
     Dim getGSTCker As Boolean
     Dim IsItemEd As Boolean
@@ -596,14 +596,14 @@ Partial Public Class QuotationForm
 
     Private Sub RecurringButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RecurringButton.Click
         ' On OK, the template code is stored and shown, IsFirstLoad is set, and _pendingQuoteNo is
-        ' copied into transportAddress.
+        ' copied into recurringQuoteNo.
         Dim tempSelect As New RecurringSettingForm
         tempSelect._quotationId = _quotationId
         If tempSelect.ShowDialog() = Windows.Forms.DialogResult.OK Then
             strTemplateCode = tempSelect._resultStatus
             TvcEditShowDocumentStatusAction(strTemplateCode)
             IsFirstLoad = True
-            transportAddress = _pendingQuoteNo
+            recurringQuoteNo = _pendingQuoteNo
         End If
     End Sub
 
