@@ -13,7 +13,7 @@ Public Class SaleAgingReportForm
     'Common Settings Ended Here
 
     Dim agingTable As New DataTable
-    Dim daaGridView As New DataTable
+    Dim topClientsTable As New DataTable
     Dim dtexport As New DataTable
 
     Dim CloseForm As Boolean = False
@@ -101,8 +101,8 @@ Public Class SaleAgingReportForm
 
     ''Add Columns in UI Datatable
     Private Sub AddColumns()
-        daaGridView.Columns.Add("Client", GetType(String))
-        daaGridView.Columns.Add("Amount", GetType(Decimal))
+        topClientsTable.Columns.Add("Client", GetType(String))
+        topClientsTable.Columns.Add("Amount", GetType(Decimal))
     End Sub
 
     '' Perform Search On Thread
@@ -302,7 +302,7 @@ Public Class SaleAgingReportForm
         ' rows.
         agingTable.AcceptChanges()
 
-        daaGridView.Clear()
+        topClientsTable.Clear()
         Dim ndt As DataTable
         ndt = New DataTable
         ' A sorted copy is used so agingTable keeps the query's FullName order for the grid while the
@@ -319,7 +319,7 @@ Public Class SaleAgingReportForm
             End If
 
             If CDec(clientRow("Total")) > 0 Then
-                daaGridView.Rows.Add(clientRow("FullName").ToString, CDec(clientRow("Total")))
+                topClientsTable.Rows.Add(clientRow("FullName").ToString, CDec(clientRow("Total")))
                 subrowno += 1
             End If
         Next
@@ -535,7 +535,7 @@ Public Class SaleAgingReportForm
         ClientChart.Series("Series1").Points.Clear()
 
         Dim Table As DataTable = New DataTable
-        Table = daaGridView
+        Table = topClientsTable
 
         Dim count As Int32 = 0
 
@@ -553,7 +553,7 @@ Public Class SaleAgingReportForm
 
 
         ' Pads to exactly ten points with blank, zero rows so the bars keep the same size and
-        ' position however many clients qualify. Table is the same object as daaGridView, so the
+        ' position however many clients qualify. Table is the same object as topClientsTable, so the
         ' padding goes into it too, and DoWork clears it at the start of the next run.
         If countrows < 10 Then
             While countrows <> 10
