@@ -210,11 +210,11 @@ Partial Class SaleOrderForm
     Private Sub ClearInputs()
         ItemTextBox.Text = ""
         ItemTaxBox.Text = ""
-        ' The handler is detached so that clearing the unit does not run ApplyQuantityUpdate.
-        RemoveHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+        ' The handler is detached so that clearing the unit does not run UomBox_SelectedIndexChanged.
+        RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
         _isPriceOverridden = False
         UomBox.Text = ""
-        AddHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+        AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
         MrpTextBox.Text = ""
         QuantityTextBox.Text = ""
         SalePriceTextBox.Text = ""

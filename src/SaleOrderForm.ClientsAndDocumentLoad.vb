@@ -571,15 +571,15 @@ Partial Public Class SaleOrderForm
             End If
 
             If Not Sdr("DiscountAmt") Is DBNull.Value Then
-                ' OnPriceLeave is detached while the saved discount is written back, so restoring
+                ' DiscountAllAmountTextBox_TextChanged is detached while the saved discount is written back, so restoring
                 ' it does not run the price handler.
-                RemoveHandler DiscountAllAmountTextBox.TextChanged, AddressOf OnPriceLeave
+                RemoveHandler DiscountAllAmountTextBox.TextChanged, AddressOf DiscountAllAmountTextBox_TextChanged
 
                 ApplyDiscountCheckBox.Checked = True
 
                 DiscountAllAmountTextBox.Text = Sdr("DiscountAmt").ToString
 
-                AddHandler DiscountAllAmountTextBox.TextChanged, AddressOf OnPriceLeave
+                AddHandler DiscountAllAmountTextBox.TextChanged, AddressOf DiscountAllAmountTextBox_TextChanged
             End If
 
             If Not Sdr("DocReference") Is DBNull.Value Then

@@ -141,7 +141,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub HandleRateKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles ShippingAmountTextBox.KeyPress
+    Private Sub ShippingAmountTextBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles ShippingAmountTextBox.KeyPress
 
         '''''''''''''''''''''''''''''decimal input control
         If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso e.KeyChar <> "." Then
@@ -430,7 +430,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub HandleQuantityKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles ProductDiscountTextBox.KeyPress
+    Private Sub ProductDiscountTextBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles ProductDiscountTextBox.KeyPress
 
         '''''''''''''''''''''''''''''decimal input control
         If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso e.KeyChar <> "." Then
@@ -763,7 +763,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub HandleRateKeyPressTwo(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles CessBox.KeyPress
+    Private Sub CessBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles CessBox.KeyPress
 
         '''''''''''''''''''''''''''''decimal input control
         If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso e.KeyChar <> "." Then
@@ -861,7 +861,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub UpdateSaleRate(ByVal sender As Object, ByVal e As EventArgs) Handles ShippingTaxBox.SelectedIndexChanged
+    Private Sub ShippingTaxBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ShippingTaxBox.SelectedIndexChanged
 
         ' The shipping amount is read again before any recalculation; empty text counts as 0.
         _amount = Val(ShippingAmountTextBox.Text)
@@ -872,7 +872,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub UpdateSaleRateAndCap(ByVal sender As Object, ByVal e As EventArgs) Handles ShippingTaxBox.TextChanged
+    Private Sub ShippingTaxBox_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ShippingTaxBox.TextChanged
 
         _amount = Val(ShippingAmountTextBox.Text)
 
@@ -888,7 +888,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub HandleMarginKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles ShippingTaxBox.KeyPress
+    Private Sub ShippingTaxBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles ShippingTaxBox.KeyPress
 
         '''''''''''''''''''''''''''''decimal input control
         If Char.IsNumber(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False AndAlso e.KeyChar <> "." Then
@@ -918,7 +918,7 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub FocusRateField(ByVal sender As Object, ByVal e As EventArgs) Handles TaggingTextLabel.Click
+    Private Sub TaggingTextLabel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TaggingTextLabel.Click
 
         CodeTextBox.Focus()
 

@@ -374,12 +374,12 @@ Partial Public Class SaleOrderForm
         Me.UomBox.DisplayMember = "UnitName"
         Me.UomBox.DataSource = BillingData.LoadLookupTable("unit")
 
-        ' Clearing the UoM with the handler detached keeps ApplyQuantityUpdate from running on an
+        ' Clearing the UoM with the handler detached keeps UomBox_SelectedIndexChanged from running on an
         ' empty unit. _isPriceOverridden is reset with it.
-        RemoveHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+        RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
         Me.UomBox.Text = ""
         _isPriceOverridden = False
-        AddHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+        AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
 
     End Sub
 
@@ -669,10 +669,10 @@ Partial Public Class SaleOrderForm
         ItemTextBox.Text = ""
         ItemTaxBox.Text = ""
         ' The handler is detached so that clearing the unit does not recompute quantity or price.
-        RemoveHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+        RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
         UomBox.Text = ""
         _isPriceOverridden = False
-        AddHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+        AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
         MrpTextBox.Text = ""
         QuantityTextBox.Text = ""
         SalePriceTextBox.Text = ""

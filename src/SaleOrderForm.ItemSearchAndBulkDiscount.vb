@@ -257,7 +257,7 @@ Partial Public Class SaleOrderForm
     ''' Allows digits, control keys and a single point. A digit typed after the point is refused
     ''' once two decimals exist; "12.34" with the caret at the end refuses "5".
     ''' </summary>
-    Private Sub OnQuantityKeyPress(sender As Object, e As KeyPressEventArgs) Handles ItemTaxBox.KeyPress
+    Private Sub ItemTaxBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ItemTaxBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) And Not Char.IsControl(e.KeyChar) And Not e.KeyChar = "." Then
             e.Handled = True
         End If
@@ -269,7 +269,7 @@ Partial Public Class SaleOrderForm
         End If
     End Sub
 
-    Private Sub OnQuantityChanged(sender As Object, e As EventArgs) Handles CessBox.TextChanged
+    Private Sub CessBox_TextChanged(sender As Object, e As EventArgs) Handles CessBox.TextChanged
 
         ' Val reads the leading number, so anything above 999 resets the box to "0" with the caret
         ' at the end.
@@ -280,22 +280,22 @@ Partial Public Class SaleOrderForm
 
     End Sub
 
-    Private Sub OnOpenOptionsClick(sender As Object, e As EventArgs) Handles CalculateButton.Click
+    Private Sub CalculateButton_Click(sender As Object, e As EventArgs) Handles CalculateButton.Click
 
         Dim gstForm As New GstCalculatorForm
         gstForm.ShowDialog(Me)
 
     End Sub
 
-    Private Sub OnQuantityFocus(sender As Object, e As EventArgs) Handles ItemTaxBox.DropDownClosed
+    Private Sub ItemTaxBox_DropDownClosed(sender As Object, e As EventArgs) Handles ItemTaxBox.DropDownClosed
         _isDirty = True
     End Sub
 
-    Private Sub OnDiscountFocus(sender As Object, e As EventArgs) Handles CessBox.DropDownClosed
+    Private Sub CessBox_DropDownClosed(sender As Object, e As EventArgs) Handles CessBox.DropDownClosed
         _discountChanged = True
     End Sub
 
-    Private Sub OnSearchProductClick(sender As Object, e As EventArgs) Handles SalePriceTextBox.Enter
+    Private Sub SalePriceTextBox_Enter(sender As Object, e As EventArgs) Handles SalePriceTextBox.Enter
 
         If Not Trim(ItemTextBox.Text) = "" Then
 
@@ -463,7 +463,7 @@ Partial Public Class SaleOrderForm
         End If
     End Sub
 
-    Private Sub OnPriceLeave(sender As Object, e As EventArgs) Handles DiscountAllAmountTextBox.TextChanged
+    Private Sub DiscountAllAmountTextBox_TextChanged(sender As Object, e As EventArgs) Handles DiscountAllAmountTextBox.TextChanged
         ' Only typing an amount clears the percent box; text set by code while the box is
         ' unfocused leaves it alone.
         If (DiscountAllAmountTextBox.Focused) Then
@@ -491,7 +491,7 @@ Partial Public Class SaleOrderForm
     ''' Unit switching applies only when Defaults.ShowLogo is set. Index 1 converts to the second
     ''' unit; index 0 restores the first-unit price and MRP saved before the switch.
     ''' </summary>
-    Private Sub ApplyQuantityUpdate(sender As Object, e As EventArgs) Handles UomBox.SelectedIndexChanged
+    Private Sub UomBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles UomBox.SelectedIndexChanged
 
         If (Defaults.ShowLogo) Then
 
@@ -828,7 +828,7 @@ Partial Public Class SaleOrderForm
     ''' Reuses the session fields to pass the product name and the caller's document type to the
     ''' area calculator.
     ''' </summary>
-    Private Sub OnSaleOrderLinkClick(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
+    Private Sub AreaCalculatorLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AreaCalculatorLink.LinkClicked
         My.Forms.DashboardForm.DocumentType = Trim(ItemTextBox.Text)
         My.Forms.DashboardForm.DocumentNumber = "Sale Order"
         Dim hlink As New AreaCalculatorForm

@@ -41,8 +41,8 @@ Partial Public Class SaleOrderForm
                     ItemTextBox.Text = reader("ProductName").ToString
                 End If
                 ' Detached so that rebuilding or setting the unit list does not fire
-                ' ApplyQuantityUpdate while the line is half filled.
-                RemoveHandler UomBox.SelectedIndexChanged, AddressOf Me.ApplyQuantityUpdate
+                ' UomBox_SelectedIndexChanged while the line is half filled.
+                RemoveHandler UomBox.SelectedIndexChanged, AddressOf Me.UomBox_SelectedIndexChanged
                 ' With ShowLogo the list is rebuilt from UoM and SecondUnit. Otherwise only the
                 ' text is set.
                 If Defaults.ShowLogo Then
@@ -67,7 +67,7 @@ Partial Public Class SaleOrderForm
                     End If
                     _isPriceOverridden = False
                 End If
-                AddHandler UomBox.SelectedIndexChanged, AddressOf Me.ApplyQuantityUpdate
+                AddHandler UomBox.SelectedIndexChanged, AddressOf Me.UomBox_SelectedIndexChanged
                 If Not reader("MRP") Is DBNull.Value Then
                     mrp = reader("MRP").ToString
                     If mrp <> String.Empty Then
@@ -307,7 +307,7 @@ Partial Public Class SaleOrderForm
             _connection.Close()
             End Try
             ' Applied after the reader is closed and only on the ShowLogo path. The unit handler
-            ' is already back at this point, so a change here may reach ApplyQuantityUpdate.
+            ' is already back at this point, so a change here may reach UomBox_SelectedIndexChanged.
             If Defaults.ShowLogo And defaultUnit <> String.Empty Then UomBox.Text = defaultUnit
             Finally
             AddHandler ItemTextBox.TextChanged, AddressOf Me.ShowProductSuggestions

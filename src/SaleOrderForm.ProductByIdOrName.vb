@@ -21,7 +21,7 @@ Partial Public Class SaleOrderForm
         prodSelCmd.Parameters.AddWithValue("Id", ProductID)
         prodSelDtR = prodSelCmd.ExecuteReader
         If prodSelDtR.Read Then
-            RemoveHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+            RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             ' When Defaults.ShowLogo is set, the list offers the base UoM and any SecondUnit.
             ' DefSalesUnit is only remembered here and is applied after the connection closes.
             If Defaults.ShowLogo = True Then
@@ -46,7 +46,7 @@ Partial Public Class SaleOrderForm
                 End If
                 _isPriceOverridden = False
             End If
-            AddHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+            AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             If prodSelDtR.Item("MRP") IsNot DBNull.Value Then
                 prodMRP = prodSelDtR.Item("MRP").ToString
             End If
@@ -250,12 +250,12 @@ Partial Public Class SaleOrderForm
             LoadItemDetails(ProductID, "PRODUCT MASTER", String.Empty, prodMRP, PMinSalePrice, Trim(UomBox.Text), "1")
         Else
             ' No active product matched. The unit is cleared with the handler detached so that
-            ' ApplyQuantityUpdate does not run on the empty line.
+            ' UomBox_SelectedIndexChanged does not run on the empty line.
             ItemTaxBox.Text = ""
-            RemoveHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+            RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             UomBox.Text = ""
             _isPriceOverridden = False
-            AddHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+            AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             MrpTextBox.Text = ""
             QuantityTextBox.Text = ""
             SalePriceTextBox.Text = ""
@@ -269,7 +269,7 @@ Partial Public Class SaleOrderForm
             _connection.Close()
         End Try
         ' This runs after the reader and connection are closed, with the handler attached again.
-        ' Picking the default sales unit can therefore raise ApplyQuantityUpdate.
+        ' Picking the default sales unit can therefore raise UomBox_SelectedIndexChanged.
         If Defaults.ShowLogo = True And prodUoM <> String.Empty Then
             UomBox.Text = prodUoM
         End If
@@ -293,7 +293,7 @@ Partial Public Class SaleOrderForm
         prodSelCmd.Parameters.AddWithValue("ProductName", ProductName)
         prodSelDtR = prodSelCmd.ExecuteReader
         If prodSelDtR.Read Then
-            RemoveHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+            RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             If Defaults.ShowLogo = True Then
                 UomBox.DataSource = Nothing
                 UomBox.Items.Clear()
@@ -316,7 +316,7 @@ Partial Public Class SaleOrderForm
                 End If
                 _isPriceOverridden = False
             End If
-            AddHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+            AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             If prodSelDtR.Item("MRP") IsNot DBNull.Value Then
                 prodMRP = prodSelDtR.Item("MRP").ToString
             End If
@@ -499,10 +499,10 @@ Partial Public Class SaleOrderForm
             ' Nothing matched the name, so the line is cleared. The unit change happens with the
             ' handler detached.
             ItemTaxBox.Text = ""
-            RemoveHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+            RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             UomBox.Text = ""
             _isPriceOverridden = False
-            AddHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+            AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             MrpTextBox.Text = ""
             QuantityTextBox.Text = ""
             SalePriceTextBox.Text = ""
@@ -515,7 +515,7 @@ Partial Public Class SaleOrderForm
             If prodSelDtR IsNot Nothing Then prodSelDtR.Close()
             _connection.Close()
         End Try
-        ' The default sales unit is applied after the connection closes, with ApplyQuantityUpdate
+        ' The default sales unit is applied after the connection closes, with UomBox_SelectedIndexChanged
         ' attached again.
         If Defaults.ShowLogo = True And prodUoM <> String.Empty Then
             UomBox.Text = prodUoM

@@ -120,9 +120,9 @@ Partial Public Class SaleOrderForm
                                 ItemTextBox.Text = dr.Item("ProductName").ToString
                                 AddHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
                             End If
-                            ' The UoM list is repopulated without firing ApplyQuantityUpdate for
+                            ' The UoM list is repopulated without firing UomBox_SelectedIndexChanged for
                             ' each change.
-                            RemoveHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+                            RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
                             ' When Defaults.ShowLogo is set, the list is rebuilt with the main
                             ' unit selected and the second unit as an extra choice. Otherwise only
                             ' the text is set. Both paths reset _isPriceOverridden, so a newly
@@ -146,7 +146,7 @@ Partial Public Class SaleOrderForm
                                 End If
                                 _isPriceOverridden = False
                             End If
-                            AddHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+                            AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
                             Dim lineItemIdentifier As String = BillingData.GetProductType(ProductId)
                             ' This lookup is by the displayed name, so ItemTextBox must already
                             ' hold the product name set above. If ProductName is null, it uses

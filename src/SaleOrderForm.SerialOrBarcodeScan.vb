@@ -147,10 +147,10 @@ Partial Public Class SaleOrderForm
                         ItemTextBox.Text = reader("ProductName").ToString
                         AddHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
                     End If
-                    ' ApplyQuantityUpdate is detached while the unit list and text are rewritten,
+                    ' UomBox_SelectedIndexChanged is detached while the unit list and text are rewritten,
                     ' so those changes do not run it. It is attached again right after the unit is
                     ' set.
-                    RemoveHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+                    RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
                     If Defaults.ShowLogo = True Then
                         ' A ComboBox whose DataSource is set does not allow its Items to be
                         ' changed, so the binding is dropped before the list is rebuilt. The list
@@ -173,7 +173,7 @@ Partial Public Class SaleOrderForm
                         End If
                         _isPriceOverridden = False
                     End If
-                    AddHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+                    AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
                     ' The Apparel and Footwear slabs apply only when the kind looked up by name is
                     ' "Product". The category comes from the product id, while the kind comes from
                     ' the name just written to ItemTextBox.
@@ -593,7 +593,7 @@ Partial Public Class SaleOrderForm
                         ItemTextBox.Text = reader("ProductName").ToString
                         AddHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
                     End If
-                    RemoveHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+                    RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
                     If Defaults.ShowLogo = True Then
                         UomBox.DataSource = Nothing
                         UomBox.Items.Clear()
@@ -613,7 +613,7 @@ Partial Public Class SaleOrderForm
                         End If
                         _isPriceOverridden = False
                     End If
-                    AddHandler UomBox.SelectedIndexChanged, AddressOf ApplyQuantityUpdate
+                    AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
                     ' The values carried over from a serial row are replaced only where this
                     ' product has its own MRP or minimum price.
                     If Not reader("MRP") Is DBNull.Value Then
