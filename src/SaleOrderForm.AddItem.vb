@@ -212,7 +212,7 @@ Partial Class SaleOrderForm
         ItemTaxBox.Text = ""
         ' The handler is detached so that clearing the unit does not run UomBox_SelectedIndexChanged.
         RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
-        _isPriceOverridden = False
+        _firstUnitPricesSaved = False
         UomBox.Text = ""
         AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
         MrpTextBox.Text = ""

@@ -309,10 +309,10 @@ Partial Public Class SaleOrderForm
                     e.Handled = True
                 Case "cmbitemtax"
 
-                    ' When _isDirty is set, this Enter only clears the flag and does not add the
+                    ' When _itemTaxListClosed is set, this Enter only clears the flag and does not add the
                     ' line; the next Enter adds it.
-                    If _isDirty Then
-                        _isDirty = False
+                    If _itemTaxListClosed Then
+                        _itemTaxListClosed = False
                     Else
                         AddButton.PerformClick()
                         e.Handled = True
@@ -320,9 +320,9 @@ Partial Public Class SaleOrderForm
 
                 Case "cmbcess"
 
-                    ' Same one-shot rule as above, using _discountChanged.
-                    If _discountChanged Then
-                        _discountChanged = False
+                    ' Same one-shot rule as above, using _cessListClosed.
+                    If _cessListClosed Then
+                        _cessListClosed = False
                     Else
                         AddButton.PerformClick()
                         e.Handled = True

@@ -375,10 +375,10 @@ Partial Public Class SaleOrderForm
         Me.UomBox.DataSource = BillingData.LoadLookupTable("unit")
 
         ' Clearing the UoM with the handler detached keeps UomBox_SelectedIndexChanged from running on an
-        ' empty unit. _isPriceOverridden is reset with it.
+        ' empty unit. _firstUnitPricesSaved is reset with it.
         RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
         Me.UomBox.Text = ""
-        _isPriceOverridden = False
+        _firstUnitPricesSaved = False
         AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
 
     End Sub
@@ -671,7 +671,7 @@ Partial Public Class SaleOrderForm
         ' The handler is detached so that clearing the unit does not recompute quantity or price.
         RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
         UomBox.Text = ""
-        _isPriceOverridden = False
+        _firstUnitPricesSaved = False
         AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
         MrpTextBox.Text = ""
         QuantityTextBox.Text = ""

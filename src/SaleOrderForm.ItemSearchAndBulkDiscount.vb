@@ -288,11 +288,11 @@ Partial Public Class SaleOrderForm
     End Sub
 
     Private Sub ItemTaxBox_DropDownClosed(sender As Object, e As EventArgs) Handles ItemTaxBox.DropDownClosed
-        _isDirty = True
+        _itemTaxListClosed = True
     End Sub
 
     Private Sub CessBox_DropDownClosed(sender As Object, e As EventArgs) Handles CessBox.DropDownClosed
-        _discountChanged = True
+        _cessListClosed = True
     End Sub
 
     Private Sub SalePriceTextBox_Enter(sender As Object, e As EventArgs) Handles SalePriceTextBox.Enter
@@ -500,14 +500,14 @@ Partial Public Class SaleOrderForm
                 Case 0
 
                     ' With nothing saved yet, selecting the first unit changes nothing.
-                    If (_isPriceOverridden) Then
+                    If (_firstUnitPricesSaved) Then
 
-                        SalePriceTextBox.Text = _balanceDue
-                        MrpTextBox.Text = _currencyCode
+                        SalePriceTextBox.Text = _firstUnitSalePrice
+                        MrpTextBox.Text = _firstUnitMrp
 
                         _connection.Open()
 
-                        LoadItemDetails(BillingData.GetProductIdByName(Trim(ItemTextBox.Text)), "PRODUCT MASTER", String.Empty, MrpTextBox.Text, _deliveryNote, Trim(UomBox.Text), Val("1"))
+                        LoadItemDetails(BillingData.GetProductIdByName(Trim(ItemTextBox.Text)), "PRODUCT MASTER", String.Empty, MrpTextBox.Text, _minSalePrice, Trim(UomBox.Text), Val("1"))
 
                         _connection.Close()
 
@@ -519,10 +519,10 @@ Partial Public Class SaleOrderForm
                     ' The first-unit values are saved only once, so later switches to the second
                     ' unit do not overwrite them with converted prices. The flag stays set
                     ' afterwards.
-                    If (_isPriceOverridden = False) Then
-                        _balanceDue = Val(Trim(SalePriceTextBox.Text))
-                        _currencyCode = Trim(MrpTextBox.Text)
-                        _isPriceOverridden = True
+                    If (_firstUnitPricesSaved = False) Then
+                        _firstUnitSalePrice = Val(Trim(SalePriceTextBox.Text))
+                        _firstUnitMrp = Trim(MrpTextBox.Text)
+                        _firstUnitPricesSaved = True
                     End If
 
                     ' By use here, prices holds sale price, MRP, second unit and conversion

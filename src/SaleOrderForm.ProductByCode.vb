@@ -58,14 +58,14 @@ Partial Public Class SaleOrderForm
                     If Not reader("DefSalesUnit") Is DBNull.Value Then
                         defaultUnit = reader("DefSalesUnit").ToString
                     End If
-                    _isPriceOverridden = False
+                    _firstUnitPricesSaved = False
                 Else
                     If Not reader("UoM") Is DBNull.Value Then
                         UomBox.Text = reader("UoM").ToString
                     Else
                         UomBox.Text = ""
                     End If
-                    _isPriceOverridden = False
+                    _firstUnitPricesSaved = False
                 End If
                 AddHandler UomBox.SelectedIndexChanged, AddressOf Me.UomBox_SelectedIndexChanged
                 If Not reader("MRP") Is DBNull.Value Then
@@ -87,7 +87,7 @@ Partial Public Class SaleOrderForm
                     minSalePrice = reader("MinSalePrice").ToString
                     ' Holds the raw minimum price for now. It is replaced by the tax-adjusted
                     ' value below.
-                    _deliveryNote = minSalePrice
+                    _minSalePrice = minSalePrice
                 End If
 
                 Dim totalAmount As Decimal
@@ -251,7 +251,7 @@ Partial Public Class SaleOrderForm
                 End If
 
                 ' Holds the net minimum price, or empty when the product has none.
-                _deliveryNote = minSalePrice
+                _minSalePrice = minSalePrice
 
                 If Not reader("SaleDiscount") Is DBNull.Value Then
                     ProductDiscountTextBox.Text = AppUtilities.FormatAmount(CDec(reader("SaleDiscount")))

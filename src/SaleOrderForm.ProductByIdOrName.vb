@@ -37,14 +37,14 @@ Partial Public Class SaleOrderForm
                 If prodSelDtR.Item("DefSalesUnit") IsNot DBNull.Value Then
                     prodUoM = prodSelDtR.Item("DefSalesUnit").ToString
                 End If
-                _isPriceOverridden = False
+                _firstUnitPricesSaved = False
             Else
                 If prodSelDtR.Item("UoM") IsNot DBNull.Value Then
                     UomBox.Text = prodSelDtR.Item("UoM").ToString
                 Else
                     UomBox.Text = ""
                 End If
-                _isPriceOverridden = False
+                _firstUnitPricesSaved = False
             End If
             AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             If prodSelDtR.Item("MRP") IsNot DBNull.Value Then
@@ -244,9 +244,9 @@ Partial Public Class SaleOrderForm
             Else
                 MrpTextBox.Text = prodMRP
             End If
-            ' The tax-adjusted minimum price is kept in _deliveryNote and also passed on to
+            ' The tax-adjusted minimum price is kept in _minSalePrice and also passed on to
             ' LoadItemDetails.
-            _deliveryNote = PMinSalePrice
+            _minSalePrice = PMinSalePrice
             LoadItemDetails(ProductID, "PRODUCT MASTER", String.Empty, prodMRP, PMinSalePrice, Trim(UomBox.Text), "1")
         Else
             ' No active product matched. The unit is cleared with the handler detached so that
@@ -254,7 +254,7 @@ Partial Public Class SaleOrderForm
             ItemTaxBox.Text = ""
             RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             UomBox.Text = ""
-            _isPriceOverridden = False
+            _firstUnitPricesSaved = False
             AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             MrpTextBox.Text = ""
             QuantityTextBox.Text = ""
@@ -307,14 +307,14 @@ Partial Public Class SaleOrderForm
                 If prodSelDtR.Item("DefSalesUnit") IsNot DBNull.Value Then
                     prodUoM = prodSelDtR.Item("DefSalesUnit").ToString
                 End If
-                _isPriceOverridden = False
+                _firstUnitPricesSaved = False
             Else
                 If prodSelDtR.Item("UoM") IsNot DBNull.Value Then
                     UomBox.Text = prodSelDtR.Item("UoM").ToString
                 Else
                     UomBox.Text = ""
                 End If
-                _isPriceOverridden = False
+                _firstUnitPricesSaved = False
             End If
             AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             If prodSelDtR.Item("MRP") IsNot DBNull.Value Then
@@ -493,7 +493,7 @@ Partial Public Class SaleOrderForm
             Else
                 MrpTextBox.Text = prodMRP
             End If
-            _deliveryNote = PMinSalePrice
+            _minSalePrice = PMinSalePrice
             LoadItemDetails(prodSelDtR.Item("Id").ToString, "PRODUCT MASTER", String.Empty, prodMRP, PMinSalePrice, Trim(UomBox.Text), "1")
         Else
             ' Nothing matched the name, so the line is cleared. The unit change happens with the
@@ -501,7 +501,7 @@ Partial Public Class SaleOrderForm
             ItemTaxBox.Text = ""
             RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             UomBox.Text = ""
-            _isPriceOverridden = False
+            _firstUnitPricesSaved = False
             AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
             MrpTextBox.Text = ""
             QuantityTextBox.Text = ""

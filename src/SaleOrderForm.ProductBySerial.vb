@@ -125,7 +125,7 @@ Partial Public Class SaleOrderForm
                             RemoveHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
                             ' When Defaults.ShowLogo is set, the list is rebuilt with the main
                             ' unit selected and the second unit as an extra choice. Otherwise only
-                            ' the text is set. Both paths reset _isPriceOverridden, so a newly
+                            ' the text is set. Both paths reset _firstUnitPricesSaved, so a newly
                             ' loaded product starts from its catalogue price.
                             If Defaults.ShowLogo Then
                                 UomBox.DataSource = Nothing
@@ -137,14 +137,14 @@ Partial Public Class SaleOrderForm
                                 If dr.Item("SecondUnit") IsNot DBNull.Value Then
                                     UomBox.Items.Add(dr.Item("SecondUnit").ToString)
                                 End If
-                                _isPriceOverridden = False
+                                _firstUnitPricesSaved = False
                             Else
                                 If dr.Item("UoM") IsNot DBNull.Value Then
                                     UomBox.Text = dr.Item("UoM").ToString
                                 Else
                                     UomBox.Text = ""
                                 End If
-                                _isPriceOverridden = False
+                                _firstUnitPricesSaved = False
                             End If
                             AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
                             Dim lineItemIdentifier As String = BillingData.GetProductType(ProductId)
@@ -481,8 +481,8 @@ Partial Public Class SaleOrderForm
             Else
                 MrpTextBox.Text = MRP1
             End If
-            ' _deliveryNote takes the minimum sale price after any tax conversion.
-            _deliveryNote = Minsaleprice
+            ' _minSalePrice takes the minimum sale price after any tax conversion.
+            _minSalePrice = Minsaleprice
             AddHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
             'If system create new stockserialkey enable then stop insert new StockSerial
 

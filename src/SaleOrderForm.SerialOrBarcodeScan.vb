@@ -164,14 +164,14 @@ Partial Public Class SaleOrderForm
                         If Not reader("SecondUnit") Is DBNull.Value Then
                             UomBox.Items.Add(reader("SecondUnit").ToString)
                         End If
-                        _isPriceOverridden = False
+                        _firstUnitPricesSaved = False
                     Else
                         If Not reader("UoM") Is DBNull.Value Then
                             UomBox.Text = reader("UoM").ToString
                         Else
                             UomBox.Text = ""
                         End If
-                        _isPriceOverridden = False
+                        _firstUnitPricesSaved = False
                     End If
                     AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
                     ' The Apparel and Footwear slabs apply only when the kind looked up by name is
@@ -553,9 +553,9 @@ Partial Public Class SaleOrderForm
                     Else
                         MrpTextBox.Text = mrp
                     End If
-                    ' _deliveryNote receives the minimum price in the same form it was shown: net
+                    ' _minSalePrice receives the minimum price in the same form it was shown: net
                     ' of tax when it was converted above.
-                    _deliveryNote = minPrice
+                    _minSalePrice = minPrice
                     ' A serial match passes the StockSerials row Id as itemId, unlike the
                     ' ProductMaster path, which passes an empty id.
                     LoadItemDetails(reader("Id").ToString, "STOCK SERIALS", itemId, mrp, minPrice, Trim(UomBox.Text), "1")
@@ -604,14 +604,14 @@ Partial Public Class SaleOrderForm
                         If Not reader("SecondUnit") Is DBNull.Value Then
                             UomBox.Items.Add(reader("SecondUnit").ToString)
                         End If
-                        _isPriceOverridden = False
+                        _firstUnitPricesSaved = False
                     Else
                         If Not reader("UoM") Is DBNull.Value Then
                             UomBox.Text = reader("UoM").ToString
                         Else
                             UomBox.Text = ""
                         End If
-                        _isPriceOverridden = False
+                        _firstUnitPricesSaved = False
                     End If
                     AddHandler UomBox.SelectedIndexChanged, AddressOf UomBox_SelectedIndexChanged
                     ' The values carried over from a serial row are replaced only where this
@@ -864,7 +864,7 @@ Partial Public Class SaleOrderForm
                     Else
                         MrpTextBox.Text = mrp
                     End If
-                    _deliveryNote = minPrice
+                    _minSalePrice = minPrice
                     ' This path passes "PRODUCT MASTER" and no serial row id, so LoadItemDetails
                     ' is not tied to a stock serial.
                     LoadItemDetails(reader("Id").ToString, "PRODUCT MASTER", String.Empty, mrp, minPrice, Trim(UomBox.Text), "1")
@@ -884,7 +884,7 @@ Partial Public Class SaleOrderForm
             Else
                 MrpTextBox.Text = mrp
             End If
-            _deliveryNote = minPrice
+            _minSalePrice = minPrice
             AddHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
             Exit Sub
         End If

@@ -252,13 +252,13 @@ Partial Public Class SaleOrderForm
 
     Dim _ignoreNextLeave As Boolean = False
     Dim _hasActiveItems As Boolean = False
-    Dim _isDirty As Boolean = False
-    Dim _discountChanged As Boolean = False
+    Dim _itemTaxListClosed As Boolean = False
+    Dim _cessListClosed As Boolean = False
     Dim _lastSearchType As String = "SALEITEMCLIENT"
-    Dim _isPriceOverridden As Boolean = False
-    Dim _balanceDue As Decimal = 0D
-    Dim _currencyCode As String = String.Empty
-    Dim _deliveryNote As String = String.Empty
+    Dim _firstUnitPricesSaved As Boolean = False
+    Dim _firstUnitSalePrice As Decimal = 0D
+    Dim _firstUnitMrp As String = String.Empty
+    Dim _minSalePrice As String = String.Empty
 
     ''' <summary>
     ''' InitializeComponent must run before any of the WithEvents controls are used. The field
