@@ -300,11 +300,11 @@ Partial Public Class SaleReturnForm
     Private Sub ResetForm2()
         ProductNameComboBox.SelectedIndex = 0
         ' The handler is detached while the unit text is cleared so clearing does not raise
-        ' OnRoundOffModeChanged, then it is attached again.
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnRoundOffModeChanged
+        ' UomComboBox_SelectedIndexChanged, then it is attached again.
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         _uomChanged = False
         UomComboBox.Text = ""
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnRoundOffModeChanged
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         MrpTextBox.Text = ""
         QuantityTextBox.Text = ""
         SalePriceTextBox.Text = ""

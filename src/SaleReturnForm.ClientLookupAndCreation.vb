@@ -76,7 +76,7 @@ Partial Public Class SaleReturnForm
 
     End Sub
 
-    Private Sub UpdateQuantityFromText(sender As Object, e As EventArgs) Handles ShippingAmountTextBox.TextChanged
+    Private Sub ShippingAmountTextBox_TextChanged(sender As Object, e As EventArgs) Handles ShippingAmountTextBox.TextChanged
 
         ' Val reads the leading number, so "" gives 0 and "12.5" gives 12.5. Totals are refreshed
         ' only while shipping is checked.
@@ -681,7 +681,7 @@ aftersequence:
 
     End Sub
 
-    Private Sub FilterQuantityKeyPress(sender As Object, e As KeyPressEventArgs) Handles ShippingAmountTextBox.KeyPress
+    Private Sub ShippingAmountTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ShippingAmountTextBox.KeyPress
 
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
@@ -864,7 +864,7 @@ aftersequence:
 
     End Sub
 
-    Private Sub FilterRateKeyPress(sender As Object, e As KeyPressEventArgs) Handles ProductDiscountTextBox.KeyPress
+    Private Sub ProductDiscountTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ProductDiscountTextBox.KeyPress
 
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
 

@@ -506,7 +506,7 @@ Partial Public Class SaleReturnForm
 
     End Sub
 
-    Private Sub FixLeadingDotInPrice(sender As Object, e As EventArgs) Handles ProductDiscountTextBox.Leave
+    Private Sub ProductDiscountTextBox_Leave(sender As Object, e As EventArgs) Handles ProductDiscountTextBox.Leave
         ' Turns ".5" into "0.5". Zero, negative or non-numeric text is left untouched.
         If Val(ProductDiscountTextBox.Text) <= 0 Then
             'NOTHING
@@ -517,7 +517,7 @@ Partial Public Class SaleReturnForm
         End If
     End Sub
 
-    Private Sub FixLeadingDotInDiscount(sender As Object, e As EventArgs) Handles CessComboBox.Leave
+    Private Sub CessComboBox_Leave(sender As Object, e As EventArgs) Handles CessComboBox.Leave
         ' Same leading-zero fix for the cess field.
         If Val(CessComboBox.Text) <= 0 Then
             'NOTHING
@@ -528,7 +528,7 @@ Partial Public Class SaleReturnForm
         End If
     End Sub
 
-    Private Sub ValidateAmountKeyPress(sender As Object, e As KeyPressEventArgs) Handles CessComboBox.KeyPress
+    Private Sub CessComboBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CessComboBox.KeyPress
 
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
@@ -548,7 +548,7 @@ Partial Public Class SaleReturnForm
 
     End Sub
 
-    Private Sub OnShippingAmountChanged(sender As Object, e As EventArgs) Handles ShippingTaxComboBox.SelectedIndexChanged
+    Private Sub ShippingTaxComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ShippingTaxComboBox.SelectedIndexChanged
 
         ' Keeps the shipping amount current. The tax display is refreshed only when shipping is
         ' ticked.
@@ -592,7 +592,7 @@ Partial Public Class SaleReturnForm
 
     End Sub
 
-    Private Sub ClampDiscountInput(sender As Object, e As EventArgs) Handles CessComboBox.TextChanged
+    Private Sub CessComboBox_TextChanged(sender As Object, e As EventArgs) Handles CessComboBox.TextChanged
         ' Values above 999 are reset to "0" rather than capped.
         If Val(CessComboBox.Text) > 999 Then
             CessComboBox.Text = "0"
@@ -600,11 +600,11 @@ Partial Public Class SaleReturnForm
         End If
     End Sub
 
-    Private Sub MarkQtyEdited(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
+    Private Sub ItemTaxComboBox_DropDownClosed(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
         _isReminderSet = True
     End Sub
 
-    Private Sub MarkRateEdited(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
+    Private Sub CessComboBox_DropDownClosed(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
         iscessdropdownopening = True
     End Sub
 
@@ -750,7 +750,7 @@ Partial Public Class SaleReturnForm
     ''' after a restore, so switching to index 1 again keeps the first stored price and does not
     ''' overwrite it.
     ''' </summary>
-    Private Sub OnRoundOffModeChanged(sender As Object, e As EventArgs) Handles UomComboBox.SelectedIndexChanged
+    Private Sub UomComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles UomComboBox.SelectedIndexChanged
 
         If Defaults.ShowLogo Then
 
@@ -778,7 +778,7 @@ SnapBackSelectionCustom:
     End Sub
 
 
-    Private Sub ValidateDiscountKeyPress(sender As Object, e As KeyPressEventArgs) Handles MrpTextBox.KeyPress
+    Private Sub MrpTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MrpTextBox.KeyPress
 
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then
             e.Handled = True
@@ -796,7 +796,7 @@ SnapBackSelectionCustom:
 
     End Sub
 
-    Private Sub ShowReturnDialog(sender As Object, e As EventArgs) Handles CalcButton.Click
+    Private Sub CalcButton_Click(sender As Object, e As EventArgs) Handles CalcButton.Click
 
         Dim obj As New GstCalculatorForm
         obj.ShowDialog(Me)

@@ -64,19 +64,19 @@ Partial Public Class SaleReturnForm
         gbAccBalLabelVisible = True
     End Sub
 
-    Private Sub OnClientFieldEnter(sender As Object, e As EventArgs) Handles MobileTextBox.TextChanged
+    Private Sub MobileTextBox_TextChanged(sender As Object, e As EventArgs) Handles MobileTextBox.TextChanged
         If gbAccBalLabelVisible = True Then
             ClientInfoLabel.Visible = False
         End If
     End Sub
 
-    Private Sub OnClientFieldLeave(sender As Object, e As EventArgs) Handles ClientComboBox.TextChanged
+    Private Sub ClientComboBox_TextChanged(sender As Object, e As EventArgs) Handles ClientComboBox.TextChanged
         If gbAccBalLabelVisible = True Then
             ClientInfoLabel.Visible = False
         End If
     End Sub
 
-    Private Sub OnSaleReturnClick(sender As Object, e As EventArgs) Handles DiscountCalcIcon.Click
+    Private Sub DiscountCalcIcon_Click(sender As Object, e As EventArgs) Handles DiscountCalcIcon.Click
         If Trim(ProductNameComboBox.Text) <> "" And Trim(SalePriceTextBox.Text) <> "" Then
             ProductDiscountTextBox.Focus()
             If Val(SalePriceTextBox.Text) > 0 Then
@@ -105,7 +105,7 @@ Partial Public Class SaleReturnForm
         End If
     End Sub
 
-    Private Sub OnReturnItemChanged(sender As Object, e As EventArgs) Handles SalePriceCalcIcon.Click
+    Private Sub SalePriceCalcIcon_Click(sender As Object, e As EventArgs) Handles SalePriceCalcIcon.Click
         ' Index 1 is GST in the mapping that ResetForm uses, so the price dialog only opens for
         ' GST invoices.
         If Trim(ProductNameComboBox.Text) <> "" And TypeComboBox.SelectedIndex = 1 Then
@@ -325,12 +325,12 @@ Partial Public Class SaleReturnForm
 
     Private Sub OnItemChanged(sender As Object, e As EventArgs) Handles ProductNameComboBox.SelectedIndexChanged
         ItemTaxComboBox.Text = ""
-        ' Detached while clearing, so OnRoundOffModeChanged does not run and gbUIPackSelected is
+        ' Detached while clearing, so UomComboBox_SelectedIndexChanged does not run and gbUIPackSelected is
         ' reset to False without interference.
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnRoundOffModeChanged
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         UomComboBox.Text = ""
         gbUIPackSelected = False
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnRoundOffModeChanged
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         MrpTextBox.Text = ""
         QuantityTextBox.Text = ""
         SalePriceTextBox.Text = ""
@@ -362,7 +362,7 @@ Partial Public Class SaleReturnForm
         If MyReader.Read = True Then
             ' The handler stays detached until the unit and quantity fields are both filled, and
             ' is reattached below in either branch.
-            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnRoundOffModeChanged
+            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
             If Defaults.ShowLogo = True Then
                 UomComboBox.DataSource = Nothing
                 UomComboBox.Items.Clear()
@@ -400,7 +400,7 @@ Partial Public Class SaleReturnForm
                 gbUIPackSelected = False
             End If
 
-            AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnRoundOffModeChanged
+            AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
 
             If MyReader("SalePrice") IsNot DBNull.Value Then
                 SalePriceTextBox.Text = MyReader("SalePrice").ToString()
@@ -450,10 +450,10 @@ Partial Public Class SaleReturnForm
             End If
         Else
             ItemTaxComboBox.Text = ""
-            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnRoundOffModeChanged
+            RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
             UomComboBox.Text = ""
             gbUIPackSelected = False
-            AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnRoundOffModeChanged
+            AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
             MrpTextBox.Text = ""
             QuantityTextBox.Text = ""
             SalePriceTextBox.Text = ""

@@ -237,12 +237,12 @@ Partial Public Class SaleReturnForm
         UomComboBox.DisplayMember = "UnitName"
         UomComboBox.DataSource = BillingData.LoadLookupTable("unit")
 
-        ' Only the text reset is kept away from OnRoundOffModeChanged. The flag is reset together
+        ' Only the text reset is kept away from UomComboBox_SelectedIndexChanged. The flag is reset together
         ' with the text.
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnRoundOffModeChanged
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         UomComboBox.Text = ""
         isUOMComboKeyPress = False
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnRoundOffModeChanged
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
     End Sub
     Private Sub BindCessRateList()
         CessComboBox.ValueMember = "CessRate"
@@ -492,10 +492,10 @@ Partial Public Class SaleReturnForm
     End Sub
     Private Sub ClearFormFields()
         ProductNameComboBox.Text = ""
-        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf OnRoundOffModeChanged
+        RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         UomComboBox.Text = ""
         isUOMComboKeyPress = False
-        AddHandler UomComboBox.SelectedIndexChanged, AddressOf OnRoundOffModeChanged
+        AddHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
         MrpTextBox.Text = ""
         QuantityTextBox.Text = ""
         SalePriceTextBox.Text = ""
@@ -510,7 +510,7 @@ Partial Public Class SaleReturnForm
     ''' 450 - 45 = 405.00. Val parses only a leading number, and a qty of 0 or below shows 0.00
     ''' without reading the price.
     ''' </summary>
-    Private Sub OnDiscountChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuantityTextBox.TextChanged
+    Private Sub QuantityTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuantityTextBox.TextChanged
         Dim totalPrice As Decimal = 0
         If Val(QuantityTextBox.Text) <= 0 Then
             TotalPriceTextBox.Text = AppUtilities.FormatAmount(Decimal.Round(totalPrice, 2))
