@@ -8,7 +8,7 @@ Partial Public Class SaleReturnForm
 
     Friend customersearch As Boolean
 
-    Dim iscessdropdownopening As Boolean
+    Dim _cessListClosed As Boolean
 
 #End Region
 
@@ -80,7 +80,7 @@ Partial Public Class SaleReturnForm
 
         ' Val reads the leading number, so "" gives 0 and "12.5" gives 12.5. Totals are refreshed
         ' only while shipping is checked.
-        _discountAmount = Val(ShippingAmountTextBox.Text)
+        _shippingCharge = Val(ShippingAmountTextBox.Text)
 
         If ShippingCheckBox.Checked = True Then
             RefreshTaxDisplay()
@@ -833,10 +833,10 @@ aftersequence:
 
                 Case "cmbitemtax"
 
-                    ' The first Enter while _isReminderSet is true only clears the flag. The next
+                    ' The first Enter while _itemTaxListClosed is true only clears the flag. The next
                     ' Enter adds the item.
-                    If _isReminderSet = True Then
-                        _isReminderSet = False
+                    If _itemTaxListClosed = True Then
+                        _itemTaxListClosed = False
                     Else
                         AddButton.PerformClick()
                         e.Handled = True
@@ -846,8 +846,8 @@ aftersequence:
 
                     ' Same one-time skip as the tax box: an Enter that comes while the cess
                     ' dropdown is opening is not treated as Add.
-                    If iscessdropdownopening = True Then
-                        iscessdropdownopening = False
+                    If _cessListClosed = True Then
+                        _cessListClosed = False
                     Else
                         AddButton.PerformClick()
                         e.Handled = True

@@ -10,7 +10,7 @@ Partial Public Class SaleReturnForm
     Private RoundOff As Boolean
     Private RewardClientId As String
     Private _isRateEdited As Boolean
-    Private isSelectionMfgParticularsCh As Boolean
+    Private _firstUnitPriceSaved As Boolean
 
     ''' <summary>
     ''' Rebinds the grid after ItemsTable changes and recomputes the tax shown.
@@ -552,7 +552,7 @@ Partial Public Class SaleReturnForm
 
         ' Keeps the shipping amount current. The tax display is refreshed only when shipping is
         ' ticked.
-        _discountAmount = Val(ShippingAmountTextBox.Text)
+        _shippingCharge = Val(ShippingAmountTextBox.Text)
 
         If ShippingCheckBox.Checked Then
             RefreshTaxDisplay()
@@ -562,7 +562,7 @@ Partial Public Class SaleReturnForm
 
 
     Private Sub OnShippingTaxRateChanged(sender As Object, e As EventArgs) Handles ShippingTaxComboBox.TextChanged
-        _discountAmount = Val(ShippingAmountTextBox.Text)
+        _shippingCharge = Val(ShippingAmountTextBox.Text)
         ' Caps the tax rate at 100. Setting Text moves the caret, so it is put back at the end for
         ' typing to go on.
         If Val(ShippingTaxComboBox.Text) > 100 Then
@@ -601,11 +601,11 @@ Partial Public Class SaleReturnForm
     End Sub
 
     Private Sub ItemTaxComboBox_DropDownClosed(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
-        _isReminderSet = True
+        _itemTaxListClosed = True
     End Sub
 
     Private Sub CessComboBox_DropDownClosed(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
-        iscessdropdownopening = True
+        _cessListClosed = True
     End Sub
 
     Private Sub FocusNextField(sender As Object, e As EventArgs) Handles Me.Shown
@@ -756,8 +756,8 @@ Partial Public Class SaleReturnForm
 
             Select Case UomComboBox.SelectedIndex
                 Case 0
-                    If isSelectionMfgParticularsCh = True Then
-                        SalePriceTextBox.Text = _grandTotal2
+                    If _firstUnitPriceSaved = True Then
+                        SalePriceTextBox.Text = _firstUnitSalePrice
                     Else
                         Exit Sub
                     End If
@@ -768,9 +768,9 @@ Partial Public Class SaleReturnForm
             Exit Sub
 SnapBackSelectionCustom:
 
-            If isSelectionMfgParticularsCh = False Then
-                _grandTotal2 = Val(Trim(SalePriceTextBox.Text))
-                isSelectionMfgParticularsCh = True
+            If _firstUnitPriceSaved = False Then
+                _firstUnitSalePrice = Val(Trim(SalePriceTextBox.Text))
+                _firstUnitPriceSaved = True
             End If
 
         End If

@@ -227,9 +227,9 @@ Partial Public Class SaleReturnForm
                 txtamt2 = AppUtilities.ConvertAmountToWords(_grandTotal)
             End If
 
-            ' With shipping ticked, _discountAmount must be positive. That is the value stored as
+            ' With shipping ticked, _shippingCharge must be positive. That is the value stored as
             ' ShippingAmt.
-            If ShippingCheckBox.Checked = True And _discountAmount <= 0 Then
+            If ShippingCheckBox.Checked = True And _shippingCharge <= 0 Then
                 ShippingErrorIcon.Visible = True
                 ShippingAmountTextBox.Focus()
                 MessageBox.Show("Enter Valid Shipping Amount!!", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -491,10 +491,10 @@ Partial Public Class SaleReturnForm
                     Else
                         .Parameters.AddWithValue("@RoundOff", _roundOff)
                     End If
-                    If _discountAmount <= 0 Then
+                    If _shippingCharge <= 0 Then
                         .Parameters.AddWithValue("@ShippingAmt", DBNull.Value)
                     Else
-                        .Parameters.AddWithValue("@ShippingAmt", _discountAmount)
+                        .Parameters.AddWithValue("@ShippingAmt", _shippingCharge)
                     End If
                     If _grandTotal < 0 Then
                         .Parameters.AddWithValue("@TotalAmount", DBNull.Value)

@@ -20,7 +20,7 @@ Partial Public Class SaleReturnForm
         _sgstTotal = 0
         _cessTotal = 0
         _salePrice = 0
-        _discountAmount = 0
+        _shippingCharge = 0
         _roundOff = 0
 
         SummaryTable.Clear()
@@ -153,7 +153,7 @@ Partial Public Class SaleReturnForm
         Next
 
         If ShippingCheckBox.Checked() Then
-            _discountAmount = Val(ShippingAmountTextBox.Text)
+            _shippingCharge = Val(ShippingAmountTextBox.Text)
             ' Shipping tax rows are added only when the chosen shipping rate is above zero.
             If Val(ShippingTaxComboBox.Text) > 0 Then
                 If _isIntraState Then
@@ -166,7 +166,7 @@ Partial Public Class SaleReturnForm
                     cessRate = _shippingCessRate
 
                     If Val(cessRate) > 0 Then
-                        Dim shippingCess As Decimal = _discountAmount * CType(CType(cessRate, String), Decimal) / 100
+                        Dim shippingCess As Decimal = _shippingCharge * CType(CType(cessRate, String), Decimal) / 100
                         _cessTotal += shippingCess
                     End If
                     If SummaryTable.Rows.Count > 0 Then
@@ -184,7 +184,7 @@ Partial Public Class SaleReturnForm
 
                                     rowIndex = SummaryTable.Rows.IndexOf(taxRow)
                                     Dim existingShippingCgst As Decimal = SummaryTable.Rows(rowIndex)("Amount")
-                                    Dim shippingCgst As Decimal = _discountAmount * CType(CType(cgstRate, String), Decimal) / 100
+                                    Dim shippingCgst As Decimal = _shippingCharge * CType(CType(cgstRate, String), Decimal) / 100
                                     _cgstTotal += shippingCgst
                                     shippingCgst += existingShippingCgst
                                     SummaryTable.Rows(rowIndex)("Amount") = Format(shippingCgst, "0.00")
@@ -195,28 +195,28 @@ Partial Public Class SaleReturnForm
 
                                     Dim existingShippingSgst As Decimal = SummaryTable.Rows(rowIndex)("Amount")
 
-                                    Dim shippingSgst As Decimal = _discountAmount * CType(CType(sgstRate, String), Decimal) / 100
+                                    Dim shippingSgst As Decimal = _shippingCharge * CType(CType(sgstRate, String), Decimal) / 100
                                     _sgstTotal += shippingSgst
                                     shippingSgst += existingShippingSgst
                                     SummaryTable.Rows(rowIndex)("Amount") = Format(shippingSgst, "0.00")
                                 End If
                             Next
                         Else
-                            Dim newShippingCgst As Decimal = _discountAmount * CType(CType(cgstRate, String), Decimal) / 100
+                            Dim newShippingCgst As Decimal = _shippingCharge * CType(CType(cgstRate, String), Decimal) / 100
                             SummaryTable.Rows.Add("CGST", cgstRate, "Add CGST (" & cgstRate & "%)", Format(newShippingCgst, "0.00"))
                             _cgstTotal += newShippingCgst
 
-                            Dim newShippingSgst As Decimal = _discountAmount * CType(CType(sgstRate, String), Decimal) / 100
+                            Dim newShippingSgst As Decimal = _shippingCharge * CType(CType(sgstRate, String), Decimal) / 100
                             SummaryTable.Rows.Add("SGST", sgstRate, "Add SGST (" & sgstRate & "%)", Format(newShippingSgst, "0.00"))
                             _sgstTotal += newShippingSgst
                         End If
                         isNewRate = True
                     Else
-                        Dim firstShippingCgst As Decimal = _discountAmount * CType(CType(cgstRate, String), Decimal) / 100
+                        Dim firstShippingCgst As Decimal = _shippingCharge * CType(CType(cgstRate, String), Decimal) / 100
                         SummaryTable.Rows.Add("CGST", cgstRate, "Add CGST (" & cgstRate & "%)", Format(firstShippingCgst, "0.00"))
                         _cgstTotal += firstShippingCgst
 
-                        Dim firstShippingSgst As Decimal = _discountAmount * CType(CType(sgstRate, String), Decimal) / 100
+                        Dim firstShippingSgst As Decimal = _shippingCharge * CType(CType(sgstRate, String), Decimal) / 100
                         SummaryTable.Rows.Add("SGST", sgstRate, "Add SGST (" & sgstRate & "%)", Format(firstShippingSgst, "0.00"))
                         _sgstTotal += firstShippingSgst
                     End If
@@ -227,7 +227,7 @@ Partial Public Class SaleReturnForm
                     cessRate = _shippingCessRate
 
                     If Val(cessRate) > 0 Then
-                        Dim shippingIgstCess As Decimal = _discountAmount * CType(CType(cessRate, String), Decimal) / 100
+                        Dim shippingIgstCess As Decimal = _shippingCharge * CType(CType(cessRate, String), Decimal) / 100
                         _cessTotal += shippingIgstCess
                     End If
                     If SummaryTable.Rows.Count > 0 Then
@@ -244,20 +244,20 @@ Partial Public Class SaleReturnForm
                                     rowIndex = SummaryTable.Rows.IndexOf(taxRow)
                                     Dim existingShippingIgst As Decimal = SummaryTable.Rows(rowIndex)("Amount")
 
-                                    Dim shippingIgst As Decimal = _discountAmount * CType(CType(igstRate, String), Decimal) / 100
+                                    Dim shippingIgst As Decimal = _shippingCharge * CType(CType(igstRate, String), Decimal) / 100
                                     _grossAmount += shippingIgst
                                     shippingIgst += existingShippingIgst
                                     SummaryTable.Rows(rowIndex)("Amount") = Format(shippingIgst, "0.00")
                                 End If
                             Next
                         Else
-                            Dim newShippingIgst As Decimal = _discountAmount * CType(CType(igstRate, String), Decimal) / 100
+                            Dim newShippingIgst As Decimal = _shippingCharge * CType(CType(igstRate, String), Decimal) / 100
                             SummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", Format(newShippingIgst, "0.00"))
                             _grossAmount += newShippingIgst
                         End If
                         isNewRate = True
                     Else
-                        Dim firstShippingIgst As Decimal = _discountAmount * CType(CType(igstRate, String), Decimal) / 100
+                        Dim firstShippingIgst As Decimal = _shippingCharge * CType(CType(igstRate, String), Decimal) / 100
                         SummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", Format(firstShippingIgst, "0.00"))
                         _grossAmount += firstShippingIgst
                     End If
@@ -278,8 +278,8 @@ Partial Public Class SaleReturnForm
         End If
 
         If ShippingCheckBox.Checked() Then
-            If _discountAmount > 0 Then
-                SummaryTable.Rows.Add("SHIPPING", "", "Shipping (+)", Format(_discountAmount, "0.00"))
+            If _shippingCharge > 0 Then
+                SummaryTable.Rows.Add("SHIPPING", "", "Shipping (+)", Format(_shippingCharge, "0.00"))
             End If
         End If
 
@@ -305,10 +305,10 @@ Partial Public Class SaleReturnForm
         End If
 
         ' Tax totals are rounded to two places only here. Shipping tax is already inside them, and
-        ' shipping itself is added through _discountAmount below.
+        ' shipping itself is added through _shippingCharge below.
         Dim total As Decimal = _subTotal + Decimal.Round(_cgstTotal, 2) + Decimal.Round(_sgstTotal, 2) + Decimal.Round(_grossAmount, 2) + Decimal.Round(_cessTotal, 2) + Decimal.Round(_salePrice, 2)
         total -= _discount
-        total += _discountAmount
+        total += _shippingCharge
 
         total = Decimal.Round(total, 2)
 
@@ -372,7 +372,7 @@ Partial Public Class SaleReturnForm
         _grossAmount = 0
         _sgstTotal = 0
         _cessTotal = 0
-        _discountAmount = 0
+        _shippingCharge = 0
         _roundOff = 0
 
         SummaryTable.Clear()
@@ -383,15 +383,15 @@ Partial Public Class SaleReturnForm
         Next
         If ShippingCheckBox.Checked() Then
             ' Shipping is taken as entered, with no tax applied.
-            _discountAmount = Val(ShippingAmountTextBox.Text)
-            If _discountAmount > 0 Then
-                SummaryTable.Rows.Add("SHIPPING", "", "Shipping (+)", Format(_discountAmount, "0.00"))
+            _shippingCharge = Val(ShippingAmountTextBox.Text)
+            If _shippingCharge > 0 Then
+                SummaryTable.Rows.Add("SHIPPING", "", "Shipping (+)", Format(_shippingCharge, "0.00"))
             End If
         End If
 
         Dim total As Decimal = _subTotal + _cgstTotal + _sgstTotal + _grossAmount
         total -= _discount
-        total += _discountAmount
+        total += _shippingCharge
 
         total = Decimal.Round(total, 2)
         If My.Forms.DashboardForm.RoundOffTotalBillAmount = True Then

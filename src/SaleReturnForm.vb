@@ -184,7 +184,7 @@ Partial Public Class SaleReturnForm
     Dim _subTotal As Decimal = Decimal.Zero
     Dim _discountValue As Decimal = Decimal.Zero
     Dim _discount As Decimal = Decimal.Zero
-    Dim _discountAmount As Decimal = Decimal.Zero
+    Dim _shippingCharge As Decimal = Decimal.Zero
     Dim _grandTotal As Decimal = Decimal.Zero
     Dim _taxableAmount As Decimal = Decimal.Zero
     Dim _cgstTotal As Decimal = Decimal.Zero
@@ -240,11 +240,11 @@ Partial Public Class SaleReturnForm
     Dim _balanceText As String = String.Empty
     Dim _uomText As String = String.Empty
     Dim _batchExpiry As String = String.Empty
-    Dim _isReminderSet As Boolean = False
+    Dim _itemTaxListClosed As Boolean = False
     Dim _isPrinted As Boolean = False
     Dim _isSaved As Boolean = False
 
-    Dim _grandTotal2 As Decimal = Decimal.Zero
+    Dim _firstUnitSalePrice As Decimal = Decimal.Zero
 
     ''' <summary>
     ''' InitializeComponent must run before any code touches the controls, because every control
