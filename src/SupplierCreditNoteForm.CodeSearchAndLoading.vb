@@ -494,7 +494,7 @@ Partial Public Class SupplierCreditNoteForm
     ''' <summary>
     ''' Only digits and control keys such as Backspace get through.
     ''' </summary>
-    Private Sub OnQuantityKeyPress(sender As Object, e As KeyPressEventArgs) Handles MobileTextBox.KeyPress
+    Private Sub MobileTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MobileTextBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
         End If

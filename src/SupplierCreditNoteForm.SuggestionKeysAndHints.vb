@@ -205,12 +205,12 @@ Partial Public Class SupplierCreditNoteForm
     End Sub
 
 
-    Private Sub MarkCodeBoxEntered(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
-        _codeBoxActive = True
+    Private Sub ItemTaxComboBox_DropDownClosed(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
+        _itemTaxListClosed = True
     End Sub
 
-    Private Sub MarkDescriptionBoxEntered(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
-        _descriptionBoxActive = True
+    Private Sub CessComboBox_DropDownClosed(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
+        _cessListClosed = True
     End Sub
 
     Private Sub UpdateCodeLabel(sender As Object, e As EventArgs) Handles TaggingRadioButton.CheckedChanged
@@ -271,7 +271,7 @@ Partial Public Class SupplierCreditNoteForm
     End Sub
 
 
-    Private Sub ShowDetailsDialog(sender As Object, e As EventArgs) Handles CalcButton.Click
+    Private Sub CalcButton_Click(sender As Object, e As EventArgs) Handles CalcButton.Click
         Dim FX As New GstCalculatorForm
 
         ' Modal, with this form as owner.

@@ -318,15 +318,15 @@ Partial Public Class SupplierCreditNoteForm
                 Case "cmbitemtax"
                     ' While the flag is set, one Enter clears it and is let through without adding
                     ' the line.
-                    If _codeBoxActive = True Then
-                        _codeBoxActive = False
+                    If _itemTaxListClosed = True Then
+                        _itemTaxListClosed = False
                     Else
                         AddButton.PerformClick()
                         e.Handled = True
                     End If
                 Case "cmbcess"
-                    If _descriptionBoxActive = True Then
-                        _descriptionBoxActive = False
+                    If _cessListClosed = True Then
+                        _cessListClosed = False
                     Else
                         AddButton.PerformClick()
                         e.Handled = True

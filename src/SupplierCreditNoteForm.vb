@@ -184,8 +184,8 @@ Partial Public Class SupplierCreditNoteForm
     Private ProductNameIndex As Dictionary(Of String, String) = New Dictionary(Of String, String)
     Private SuggestionsShown As Boolean = False
     Private HasProducts As Boolean = False
-    Private _codeBoxActive As Boolean = False
-    Private _descriptionBoxActive As Boolean = False
+    Private _itemTaxListClosed As Boolean = False
+    Private _cessListClosed As Boolean = False
 
     ''' <summary>
     ''' Field initializers, including the connection above, run before InitializeComponent. The
