@@ -560,7 +560,7 @@ Partial Public Class SupplierDebitNoteForm
     ''' <summary>
     ''' Only digits and control keys such as Backspace are accepted.
     ''' </summary>
-    Private Sub QuantityKeyPress(sender As Object, e As KeyPressEventArgs) Handles MobileTextBox.KeyPress
+    Private Sub MobileTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MobileTextBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
         End If

@@ -177,11 +177,11 @@ Partial Public Class SupplierDebitNoteForm
             DescriptionLabel.Visible = False
         End If
     End Sub
-    Private Sub OnFirstFieldEnter(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
-        _firstFieldEntered = True
+    Private Sub ItemTaxComboBox_DropDownClosed(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
+        _itemTaxListClosed = True
     End Sub
-    Private Sub OnSecondFieldEnter(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
-        _isSaved = True
+    Private Sub CessComboBox_DropDownClosed(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
+        _cessListClosed = True
     End Sub
     Private Sub UpdateCaptionFromMode(sender As Object, e As EventArgs) Handles TaggingRadioButton.CheckedChanged
         If TaggingRadioButton.Checked = True Then
@@ -237,7 +237,7 @@ Partial Public Class SupplierDebitNoteForm
             e.Handled = True
         End If
     End Sub
-    Private Sub OnOpenDetailsClick(sender As Object, e As EventArgs) Handles CalculateButton.Click
+    Private Sub CalculateButton_Click(sender As Object, e As EventArgs) Handles CalculateButton.Click
         Using calculator As New GstCalculatorForm
             ' The calculator is modal with this form as owner, and this handler waits until it closes.
             calculator.ShowDialog(Me)

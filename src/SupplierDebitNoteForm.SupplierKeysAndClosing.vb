@@ -3,7 +3,7 @@ Imports System.Data.SqlServerCe
 Partial Public Class SupplierDebitNoteForm
     Inherits Form
 
-    Private Sub HandleRateKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles QuantityBox.KeyPress
+    Private Sub QuantityBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles QuantityBox.KeyPress
         If My.Forms.DashboardForm.DecimalQuantityEnabled Then
             ' When decimal quantities are on, only digits, control keys and a single point pass.
             If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then e.Handled = True : Exit Sub
@@ -20,7 +20,7 @@ Partial Public Class SupplierDebitNoteForm
         End If
     End Sub
 
-    Private Sub HandleQuantityKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles PurchasePriceBox.KeyPress
+    Private Sub PurchasePriceBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles PurchasePriceBox.KeyPress
         If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar <> "." Then e.Handled = True : Exit Sub
         If PurchasePriceBox.Text.Contains(".") And e.KeyChar = "." Then e.Handled = True
         ' The two-decimal cap applies only when the caret is after the point, so digits can still
@@ -130,7 +130,7 @@ Partial Public Class SupplierDebitNoteForm
         reader.Close() : _sqlConnection.Close()
     End Sub
 
-    Private Sub OnGridCellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles ItemsGrid2.CellClick
+    Private Sub ItemsGrid2_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles ItemsGrid2.CellClick
         If e.RowIndex < 0 Then Exit Sub
         ' This turns the screen mouse position into a point relative to the form for the menu.
         Dim x As Integer = MousePosition.X - Location.X - 5
@@ -240,14 +240,14 @@ Partial Public Class SupplierDebitNoteForm
                 AddItemButton.PerformClick()
                 e.Handled = True
             ElseIf controlName = "cmbitemtax" Then
-                ' This swallows one Enter after the first field is entered instead of adding the
+                ' This swallows one Enter after the item tax list closes instead of adding the
                 ' item.
-                If _firstFieldEntered Then _firstFieldEntered = False : Exit Sub
+                If _itemTaxListClosed Then _itemTaxListClosed = False : Exit Sub
                 AddItemButton.PerformClick()
                 e.Handled = True
             ElseIf controlName = "cmbcess" Then
-                ' This swallows one Enter after saving instead of adding the item.
-                If _isSaved Then _isSaved = False : Exit Sub
+                ' This swallows one Enter after the cess list closes instead of adding the item.
+                If _cessListClosed Then _cessListClosed = False : Exit Sub
                 AddItemButton.PerformClick()
                 e.Handled = True
             End If

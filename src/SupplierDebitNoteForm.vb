@@ -161,8 +161,8 @@ Partial Public Class SupplierDebitNoteForm
     Private _lookupMap As New Dictionary(Of String, String)
     Private _ignoreNextLeave As Boolean = False
     Private _hasProducts As Boolean = False
-    Private _firstFieldEntered As Boolean = False
-    Private _isSaved As Boolean = False
+    Private _itemTaxListClosed As Boolean = False
+    Private _cessListClosed As Boolean = False
 
     ''' <summary>
     ''' InitializeComponent must run before any control field is used, because every control field
