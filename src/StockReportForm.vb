@@ -161,10 +161,10 @@ Public Class StockReportForm
             e.Handled = True
         End If
     End Sub
-    Private Sub Form_GotFocus(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
+    Private Sub Form_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
         dt = Nothing
     End Sub
-    Private Sub Form_LostFocus(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub Form_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' While loading, the close is cancelled and the form disabled. The completed handler
         ' closes it afterwards. DoWork never checks CancellationPending, so the load still runs to
         ' its end.
