@@ -64,11 +64,11 @@ Public Class ShippingInfoForm
         TransporterGstinBox.Text = TransporterGstinBox.Text.ToUpper
     End Sub
 
-    Private Sub txtdespatchedthrough_Leave(sender As Object, e As EventArgs) Handles VehicleNoBox.Leave
+    Private Sub VehicleNoBox_Leave(sender As Object, e As EventArgs) Handles VehicleNoBox.Leave
         VehicleNoBox.Text = VehicleNoBox.Text.ToUpper
     End Sub
 
-    Private Sub txtbilloflading_Leave(sender As Object, e As EventArgs) Handles TransporterNameBox.Leave
+    Private Sub TransporterNameBox_Leave(sender As Object, e As EventArgs) Handles TransporterNameBox.Leave
         TransporterNameBox.Text = AppUtilities.ToTitleCase(Trim(TransporterNameBox.Text))
     End Sub
 
