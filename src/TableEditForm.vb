@@ -64,7 +64,7 @@ Public Class TableEditForm
     End Sub
 
 
-    Private Sub txtice_LostFocus(sender As Object, e As System.EventArgs) Handles TableNameTextBox.LostFocus
+    Private Sub TableNameTextBox_LostFocus(sender As Object, e As System.EventArgs) Handles TableNameTextBox.LostFocus
         TableNameTextBox.Text = AppUtilities.ToTitleCase(Trim(TableNameTextBox.Text))
     End Sub
 
@@ -197,7 +197,7 @@ Public Class TableEditForm
 
     End Function
 
-    Private Sub txtcgstledger_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TableNameTextBox.KeyDown
+    Private Sub TableNameTextBox_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TableNameTextBox.KeyDown
         If e.KeyCode = Keys.Enter Then
             UpdateButton.PerformClick()
             e.Handled = True
