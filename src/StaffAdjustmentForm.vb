@@ -400,7 +400,7 @@ Public Class StaffAdjustmentForm
         MyBase.Dispose()
     End Sub
 
-    Private Sub rbcreditnote_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ReverseRadio.KeyDown
+    Private Sub ReverseRadio_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ReverseRadio.KeyDown
         If e.KeyCode = Keys.Enter Then
             AmountBox.Focus()
             e.Handled = True
