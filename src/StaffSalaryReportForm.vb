@@ -657,7 +657,7 @@ Public Class StaffSalaryReportForm
 
     End Sub
 
-    Private Sub txtnoofinvoices_KeyPress(sender As Object, e As KeyPressEventArgs) Handles YearTextBox.KeyPress
+    Private Sub YearTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles YearTextBox.KeyPress
 
         ' Only digits and control keys such as Backspace are accepted. Together with MaxLength 4,
         ' typed years stay numeric and at most four digits.
