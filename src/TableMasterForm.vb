@@ -338,7 +338,7 @@ Public Class TableMasterForm
         End If
     End Sub
 
-    Private Sub DataGridView1_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub TableMasterForm_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         TableNameTextBox.Focus()
     End Sub
 
