@@ -738,7 +738,7 @@ Public Class SmsManagerForm
     ''' <summary>
     ''' The preview is rebuilt on every text change.
     ''' </summary>
-    Private Sub FormatTextBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MessageTemplateText.TextChanged
+    Private Sub MessageTemplateText_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MessageTemplateText.TextChanged
 
         SamplePreviewLabel.Text = BuildSamplePreview(Trim(MessageTemplateText.Text))
 
