@@ -9,7 +9,7 @@ Public Class SearchCustomersForm
     ''' Filled on the worker thread in DoWork. The grid, the totals and the export read it
     ''' afterwards.
     ''' </summary>
-    Dim tddp As DataTable
+    Dim clientTable As DataTable
     ''' <summary>
     ''' Client ID of the last clicked row. Add clears it.
     ''' </summary>
@@ -161,31 +161,31 @@ Public Class SearchCustomersForm
                 cmd.Parameters.AddWithValue("@SearchWord", "%" & fullname & "%")
 
                 Using sda As SqlCeDataAdapter = New SqlCeDataAdapter(cmd)
-                    tddp = New DataTable
-                    sda.Fill(tddp)
+                    clientTable = New DataTable
+                    sda.Fill(clientTable)
                 End Using
             End Using
         End Using
 
         ' Balance is not a table column. It is added as Decimal so SUM and the "Balance < 0"
         ' filters compare numbers, not text.
-        If Not tddp.Columns.Contains("Balance") Then
-            tddp.Columns.Add("Balance",
+        If Not clientTable.Columns.Contains("Balance") Then
+            clientTable.Columns.Add("Balance",
                 GetType(Decimal))
         End If
         Dim gcd As Integer = 0
 
-        For Each line As DataRow In tddp.Rows
+        For Each line As DataRow In clientTable.Rows
             ' Stored INACTIVE is shown as NOT ACTIVE. The Compute counts and CellFormatting match
             ' on "NOT ACTIVE", so keep the three in step.
             If line("Status").ToString = "INACTIVE" Then
-                tddp.Rows(gcd)("Status") = "NOT ACTIVE"
+                clientTable.Rows(gcd)("Status") = "NOT ACTIVE"
             End If
             If line("ClientId").ToString <> "" Then
                 ' There is one balance lookup per row, so load time grows with the row count; "All
                 ' records" means one call per customer. A row with an empty ClientId keeps a
                 ' DBNull balance.
-                tddp.Rows(gcd)("Balance") = BillingData.GetAccountBalance(line("ClientId").ToString, "CLIENT")
+                clientTable.Rows(gcd)("Balance") = BillingData.GetAccountBalance(line("ClientId").ToString, "CLIENT")
             End If
             gcd += 1
         Next
@@ -195,13 +195,13 @@ Public Class SearchCustomersForm
         ' balance counts as positive.
         Select Case status
             Case "Positive Balance"
-                AppUtilities.DeleteFilteredRows(tddp, "Balance < 0")
+                AppUtilities.DeleteFilteredRows(clientTable, "Balance < 0")
                 ' AcceptChanges drops any rows marked deleted, so Rows.Count and the row indexes
                 ' used in CellFormatting cover only the remaining rows.
-                tddp.AcceptChanges()
+                clientTable.AcceptChanges()
             Case "Negative Balance"
-                AppUtilities.DeleteFilteredRows(tddp, "Balance >= 0")
-                tddp.AcceptChanges()
+                AppUtilities.DeleteFilteredRows(clientTable, "Balance >= 0")
+                clientTable.AcceptChanges()
         End Select
 
     End Sub
@@ -225,10 +225,10 @@ Public Class SearchCustomersForm
         ClientsGrid.Columns(7).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")
         ClientsGrid.RowTemplate.Height = 35
         ' Binding a new table rebuilds the rows, so every SelectColumn check is cleared.
-        ClientsGrid.DataSource = tddp
+        ClientsGrid.DataSource = clientTable
         ClientsGrid.ClearSelection()
 
-        If tddp.Rows.Count <= 0 Then
+        If clientTable.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
             ClientsGrid.Visible = False
             SelectAllCheckBox.Visible = False
@@ -248,20 +248,20 @@ Public Class SearchCustomersForm
 
         AddHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
 
-        CountLabel.Text = "Count : " & tddp.Rows.Count.ToString("N0",
+        CountLabel.Text = "Count : " & clientTable.Rows.Count.ToString("N0",
                                                   CultureInfo.GetCultureInfo("en-IN"))
         ' IIf evaluates both arguments, so Compute runs twice. The DBNull fallback covers an empty
         ' result.
-        Dim count As Integer = (IIf(IsDBNull(tddp.Compute("Count(ClientId)", "Status='ACTIVE'")), "0", tddp.Compute("Count(ClientId)", "Status='ACTIVE'")))
+        Dim count As Integer = (IIf(IsDBNull(clientTable.Compute("Count(ClientId)", "Status='ACTIVE'")), "0", clientTable.Compute("Count(ClientId)", "Status='ACTIVE'")))
         EnabledCountLabel.Text = "Enabled : " & count.ToString("N0",
                                                   CultureInfo.GetCultureInfo("en-IN"))
-        count = (IIf(IsDBNull(tddp.Compute("Count(ClientId)", "Status='NOT ACTIVE'")), "0", tddp.Compute("Count(ClientId)", "Status='NOT ACTIVE'")))
+        count = (IIf(IsDBNull(clientTable.Compute("Count(ClientId)", "Status='NOT ACTIVE'")), "0", clientTable.Compute("Count(ClientId)", "Status='NOT ACTIVE'")))
         DisabledCountLabel.Text = "Disabled : " & count.ToString("N0",
                                                   CultureInfo.GetCultureInfo("en-IN"))
 
         ' SUM over no rows or only null balances gives DBNull, hence the "0". For example,
         ' balances 500 and -200 give 300.00.
-        Dim amt As Decimal = (IIf(IsDBNull(tddp.Compute("SUM(Balance)", "")), "0", tddp.Compute("SUM(Balance)", "")))
+        Dim amt As Decimal = (IIf(IsDBNull(clientTable.Compute("SUM(Balance)", "")), "0", clientTable.Compute("SUM(Balance)", "")))
         NetBalanceLabel.Text = "Net A/c Balance : " & Defaults.CurrencySymbol & " " & amt.ToString("N2",
                                                   CultureInfo.GetCultureInfo("en-IN"))
 
@@ -344,7 +344,7 @@ Public Class SearchCustomersForm
     End Sub
 
     Private Sub SearchCustomersForm_Closed(sender As Object, e As EventArgs) Handles Me.Closed
-        tddp = Nothing
+        clientTable = Nothing
         MyBase.Dispose()
     End Sub
 
@@ -447,12 +447,12 @@ Public Class SearchCustomersForm
 
     Private Sub ClientsGrid_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles ClientsGrid.CellFormatting
 
-        ' The grid binds through tddp.DefaultView, so a grid row index addresses the same
+        ' The grid binds through clientTable.DefaultView, so a grid row index addresses the same
         ' DefaultView row even after a column sort. The range check skips indexes outside the
         ' current table.
-        If e.RowIndex >= 0 AndAlso e.RowIndex <= tddp.Rows.Count - 1 Then
+        If e.RowIndex >= 0 AndAlso e.RowIndex <= clientTable.Rows.Count - 1 Then
 
-            Dim drview As DataRowView = tddp.DefaultView(e.RowIndex)
+            Dim drview As DataRowView = clientTable.DefaultView(e.RowIndex)
 
             Select Case drview("Status").ToString
                 Case "NOT ACTIVE"
@@ -806,7 +806,7 @@ Public Class SearchCustomersForm
         Dim dt As New DataTable
         ' ToTable copies the rows in the grid's current sort order, so the export matches what is
         ' on screen.
-        dt = tddp.DefaultView.ToTable()
+        dt = clientTable.DefaultView.ToTable()
 
         '*** Add a S.No. column at beginning
         dt.Columns.Add("SNo", GetType(String)).SetOrdinal(0)
