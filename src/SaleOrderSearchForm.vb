@@ -19,8 +19,8 @@ Public Class SaleOrderSearchForm
 
     Dim srcwrd As String = String.Empty
     Dim tpsel As String = String.Empty
-    Dim tpsel1 As DateTime
-    Dim tpsel2 As DateTime
+    Dim selectedFromDate As DateTime
+    Dim selectedToDate As DateTime
     Dim lite_version_restriction As Boolean = False
     Dim pb1loaded As Boolean = False
     Dim lastDeleteOk As Boolean = False
@@ -140,10 +140,10 @@ Public Class SaleOrderSearchForm
         Using con As New SqlCeConnection(constr)
             Using cmd1 As SqlCeCommand = New SqlCeCommand(query, con)
                 With cmd1
-                    .Parameters.AddWithValue("FromDate", tpsel1)
+                    .Parameters.AddWithValue("FromDate", selectedFromDate)
                     ' The end date moves to the next midnight and is compared with "<", so the
                     ' whole "To" day is included whatever time TranDate holds.
-                    .Parameters.AddWithValue("ToDate", tpsel2.AddDays(1))
+                    .Parameters.AddWithValue("ToDate", selectedToDate.AddDays(1))
                     .Parameters.AddWithValue("@SearchWord", "%" & srcwrd & "%")
                 End With
                 Using sda1 As SqlCeDataAdapter = New SqlCeDataAdapter(cmd1)
@@ -294,8 +294,8 @@ Public Class SaleOrderSearchForm
             SelectAllCheckBox.Checked = False
             ' Dates are taken without their time, so a picker set to Now still starts the range at
             ' midnight.
-            tpsel1 = FromDatePicker.Value.Date
-            tpsel2 = ToDatePicker.Value.Date
+            selectedFromDate = FromDatePicker.Value.Date
+            selectedToDate = ToDatePicker.Value.Date
             ' A blank or spaces-only keyword means no keyword and no join. The keyword is wrapped
             ' in % on both sides, so it matches anywhere inside a field.
             If Trim(KeywordTextBox.Text) = "" Then
@@ -977,8 +977,8 @@ Public Class SaleOrderSearchForm
             Dim SaveFileDialog1 As New SaveFileDialog()
             ' The file name carries the searched period with underscores, as in
             ' "Sale_Orders_dd_MM_yyyy_to_dd_MM_yyyy".
-            Dim dtsf As String = String.Format("{0:dd-MM-yyyy}", tpsel1)
-            Dim dtst As String = String.Format("{0:dd-MM-yyyy}", tpsel2)
+            Dim dtsf As String = String.Format("{0:dd-MM-yyyy}", selectedFromDate)
+            Dim dtst As String = String.Format("{0:dd-MM-yyyy}", selectedToDate)
             dtsf = dtsf.Replace("-", "_")
             dtst = dtst.Replace("-", "_")
 
