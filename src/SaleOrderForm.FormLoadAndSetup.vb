@@ -45,13 +45,13 @@ Partial Public Class SaleOrderForm
 
         End If
 
-        ' The search label and the _lastError prefix follow Defaults.SerialLabel; an unknown value
+        ' The search label and _serialLabelPrefix follow Defaults.SerialLabel; an unknown value
         ' falls back to serial number.
         Select Case Defaults.SerialLabel
-            Case "Part No" : TaggingTextLabel.Text = "Part No." : _lastError = "Part No. :"
-            Case "Barcode" : TaggingTextLabel.Text = "Barcode" : _lastError = "Barcode :"
-            Case "Batch No" : TaggingTextLabel.Text = "Batch No." : _lastError = "Batch No. :"
-            Case Else : TaggingTextLabel.Text = "Serial No." : _lastError = "S/N :"
+            Case "Part No" : TaggingTextLabel.Text = "Part No." : _serialLabelPrefix = "Part No. :"
+            Case "Barcode" : TaggingTextLabel.Text = "Barcode" : _serialLabelPrefix = "Barcode :"
+            Case "Batch No" : TaggingTextLabel.Text = "Batch No." : _serialLabelPrefix = "Batch No. :"
+            Case Else : TaggingTextLabel.Text = "Serial No." : _serialLabelPrefix = "S/N :"
         End Select
 
         ' When Defaults.ShowRate is False the sale price is read-only and its calculator button is
@@ -175,7 +175,7 @@ Partial Public Class SaleOrderForm
 
         If Defaults.SmtpHost <> String.Empty Then
             ' The default state is written with the handler detached, so StateSelectionChanged
-            ' does not run here and does not reset _isClientSelected or call ApplyTaxColumnLayout.
+            ' does not run here and does not reset _isSameState or call ApplyTaxColumnLayout.
             RemoveHandler StateBox.SelectedIndexChanged, AddressOf StateSelectionChanged
             StateBox.Text = Defaults.SmtpHost
             AddHandler StateBox.SelectedIndexChanged, AddressOf StateSelectionChanged
@@ -323,7 +323,7 @@ Partial Public Class SaleOrderForm
             If Not rdr("State") Is DBNull.Value Then
 
                 ' Setting Text on the bound StateBox can select a matching item and raise
-                ' StateSelectionChanged, which updates _isClientSelected and the tax columns.
+                ' StateSelectionChanged, which updates _isSameState and the tax columns.
                 StateBox.Text = rdr("State").ToString()
 
             End If
@@ -435,12 +435,12 @@ Partial Public Class SaleOrderForm
     Private Sub StateSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StateBox.SelectedIndexChanged
 
 
-        ' _isClientSelected is True only when the chosen state text equals Defaults.SmtpHost
+        ' _isSameState is True only when the chosen state text equals Defaults.SmtpHost
         ' exactly; an empty state gives False unless that value is empty too.
         If Defaults.SmtpHost = StateBox.Text Then
-            _isClientSelected = True
+            _isSameState = True
         Else
-            _isClientSelected = False
+            _isSameState = False
         End If
 
         ApplyTaxColumnLayout()

@@ -433,10 +433,10 @@ Partial Public Class SaleOrderForm
                     .Parameters.AddWithValue("@TotalAmount", _grandTotal)
                 End If
 
-                If _grandTotal2 = 0 Then
+                If _roundOffAmount = 0 Then
                     .Parameters.AddWithValue("@RoundOff", DBNull.Value)
                 Else
-                    .Parameters.AddWithValue("@RoundOff", _grandTotal2)
+                    .Parameters.AddWithValue("@RoundOff", _roundOffAmount)
                 End If
 
                 If _cessTotal = 0 Then

@@ -38,9 +38,9 @@ Partial Public Class SaleOrderForm
         _subTotal = 0.0
         For Each itemRow As DataRow In ItemsTable.Rows
             _subTotal += CDec(itemRow("TotalPrice").ToString)
-            ' When _isClientSelected is set, tax is split into CGST and SGST rows; otherwise it
+            ' When _isSameState is set, tax is split into CGST and SGST rows; otherwise it
             ' goes into one IGST row per rate.
-            If _isClientSelected Then
+            If _isSameState Then
                 cgstRate = itemRow("CGSTRate").ToString
                 sgstRate = itemRow("SGSTRate").ToString
                 cessRate = itemRow("CessRate").ToString
@@ -147,7 +147,7 @@ Partial Public Class SaleOrderForm
         ' and the shipping tax rate is above zero.
         If ShippingCheckBox.Checked = True AndAlso Val(ShippingTaxBox.Text) > 0 Then
             _amount = Val(ShippingAmountTextBox.Text)
-            If _isClientSelected Then
+            If _isSameState Then
                 ' The shipping rate is halved into CGST and SGST and turned into text. For
                 ' example, 18 gives "9" and 5 gives "2.5". Shipping tax joins an item's row only
                 ' when that row's rate text is the same.
@@ -281,13 +281,13 @@ Partial Public Class SaleOrderForm
                 _grandTotal = total
             ElseIf CDec(roundedTotal) < total Then
                 _summaryTable.Rows.Add(New Object() {"ROUND OFF", "", "Round Off (-)", Format(total - CDec(roundedTotal), "0.00")})
-                ' _grandTotal2 holds the signed adjustment: negative when the total is rounded
+                ' _roundOffAmount holds the signed adjustment: negative when the total is rounded
                 ' down, positive when it is rounded up.
-                _grandTotal2 = (total - CDec(roundedTotal)) * -1
+                _roundOffAmount = (total - CDec(roundedTotal)) * -1
                 _grandTotal = roundedTotal
             ElseIf CDec(roundedTotal) > total Then
                 _summaryTable.Rows.Add(New Object() {"ROUND OFF", "", "Round Off (+)", Format(CDec(roundedTotal) - total, "0.00")})
-                _grandTotal2 = CDec(roundedTotal) - total
+                _roundOffAmount = CDec(roundedTotal) - total
                 _grandTotal = roundedTotal
             End If
         Else
@@ -352,11 +352,11 @@ Partial Public Class SaleOrderForm
                 _grandTotal = total
             ElseIf CDec(roundedTotal) < total Then
                 _summaryTable.Rows.Add(New Object() {"ROUND OFF", "", "Round Off (-)", Format(total - CDec(roundedTotal), "0.00")})
-                _grandTotal2 = (total - CDec(roundedTotal)) * -1
+                _roundOffAmount = (total - CDec(roundedTotal)) * -1
                 _grandTotal = roundedTotal
             ElseIf CDec(roundedTotal) > total Then
                 _summaryTable.Rows.Add(New Object() {"ROUND OFF", "", "Round Off (+)", Format(CDec(roundedTotal) - total, "0.00")})
-                _grandTotal2 = CDec(roundedTotal) - total
+                _roundOffAmount = CDec(roundedTotal) - total
                 _grandTotal = roundedTotal
             End If
         Else

@@ -219,20 +219,20 @@ Partial Public Class SaleOrderForm
     Dim _amount As Decimal = 0D
     Dim _netAmount As Decimal = 0D
     Dim _grandTotal As Decimal = 0D
-    Dim _grandTotal2 As Decimal = 0D
+    Dim _roundOffAmount As Decimal = 0D
     Dim _cgstTotal As Decimal = 0D
     Dim _sgstTotal As Decimal = 0D
     Dim _igstTotal As Decimal = 0D
     Dim _cessTotal As Decimal = 0D
 
     ''' <summary>
-    ''' This starts as True, so any check on it treats a client as selected until something sets it
+    ''' This starts as True, so any check on it treats the state as the home state until something sets it
     ''' to False.
     ''' </summary>
-    Dim _isClientSelected As Boolean = True
+    Dim _isSameState As Boolean = True
     Dim _isClosing As Boolean = False
     Dim _isSaved As Boolean = False
-    Dim _lastError As String = String.Empty
+    Dim _serialLabelPrefix As String = String.Empty
     Dim _isEditing As Boolean = False
     Dim _eventsSuspended As Boolean = False
     Dim _isTaxable As Boolean = False
