@@ -480,11 +480,11 @@ Partial Public Class SaleReturnForm
                     Else
                         .Parameters.AddWithValue("@SgstAmt", _sgstTotal)
                     End If
-                    If _grossAmount <= 0 Then
+                    If _igstTotal <= 0 Then
                         .Parameters.AddWithValue("@IgstAmt", DBNull.Value)
 
                     Else
-                        .Parameters.AddWithValue("@IgstAmt", _grossAmount)
+                        .Parameters.AddWithValue("@IgstAmt", _igstTotal)
                     End If
                     If _roundOff = 0 Then
                         .Parameters.AddWithValue("@RoundOff", DBNull.Value)
@@ -2250,7 +2250,7 @@ Partial Public Class SaleReturnForm
             End Using
 
             ' Tax collected is recorded only when ShowTax is on and _tcs names a tax. For example,
-            ' _grandTotal 1180 and _salePrice 10 store a TotalValue of 1170 and TotalTaxCollected
+            ' _grandTotal 1180 and _tcsAmount 10 store a TotalValue of 1170 and TotalTaxCollected
             ' of 10, linked to the source invoice.
             If Defaults.ShowTax = True And _tcs <> String.Empty Then
                 Dim taxrt2 As Decimal = BillingData.GetTcsRate(_tcs)
@@ -2268,8 +2268,8 @@ Partial Public Class SaleReturnForm
                         .Parameters.AddWithValue("@CustomerName", cname)
                         .Parameters.AddWithValue("@DocumentNo", retno)
                         .Parameters.AddWithValue("@TranType", "SALE RETURN")
-                        .Parameters.AddWithValue("@TotalValue", _grandTotal - _salePrice)
-                        .Parameters.AddWithValue("@TotalTaxCollected", _salePrice)
+                        .Parameters.AddWithValue("@TotalValue", _grandTotal - _tcsAmount)
+                        .Parameters.AddWithValue("@TotalTaxCollected", _tcsAmount)
                         .Parameters.AddWithValue("@TaxName", _tcs)
                         .Parameters.AddWithValue("@TCSRate", taxrt2)
                         .Parameters.AddWithValue("@TranId", docid)

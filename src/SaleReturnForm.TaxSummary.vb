@@ -16,10 +16,10 @@ Partial Public Class SaleReturnForm
         ' The running totals are reset so that calling this again after an edit does not add onto
         ' the previous result.
         _cgstTotal = 0
-        _grossAmount = 0
+        _igstTotal = 0
         _sgstTotal = 0
         _cessTotal = 0
-        _salePrice = 0
+        _tcsAmount = 0
         _shippingCharge = 0
         _roundOff = 0
 
@@ -110,7 +110,7 @@ Partial Public Class SaleReturnForm
                 End If
             Else
                 ' Inter-state items are grouped under IGST only, and their tax accumulates in
-                ' _grossAmount.
+                ' _igstTotal.
                 igstRate = item("IGSTRate").ToString
                 cessRate = item("CessRate").ToString
                 If Val(cessRate) > 0 Then
@@ -132,7 +132,7 @@ Partial Public Class SaleReturnForm
                                 Dim existingIgst As Decimal = SummaryTable.Rows(rowIndex)("Amount")
 
                                 Dim igstAmount As Decimal = CDec(item("TotalPrice").ToString()) * CType(CType(igstRate, String), Decimal) / 100
-                                _grossAmount += igstAmount
+                                _igstTotal += igstAmount
                                 igstAmount += existingIgst
                                 SummaryTable.Rows(rowIndex)("Amount") = Format(igstAmount, "0.00")
                             End If
@@ -140,13 +140,13 @@ Partial Public Class SaleReturnForm
                     Else
                         Dim newIgst As Decimal = CDec(item("TotalPrice").ToString()) * CType(CType(igstRate, String), Decimal) / 100
                         SummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", Format(newIgst, "0.00"))
-                        _grossAmount += newIgst
+                        _igstTotal += newIgst
                     End If
                     isNewRate = True
                 Else
                     Dim firstIgst As Decimal = CDec(item("TotalPrice").ToString()) * CType(CType(igstRate, String), Decimal) / 100
                     SummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", Format(firstIgst, "0.00"))
-                    _grossAmount += firstIgst
+                    _igstTotal += firstIgst
                 End If
             End If
 
@@ -245,7 +245,7 @@ Partial Public Class SaleReturnForm
                                     Dim existingShippingIgst As Decimal = SummaryTable.Rows(rowIndex)("Amount")
 
                                     Dim shippingIgst As Decimal = _shippingCharge * CType(CType(igstRate, String), Decimal) / 100
-                                    _grossAmount += shippingIgst
+                                    _igstTotal += shippingIgst
                                     shippingIgst += existingShippingIgst
                                     SummaryTable.Rows(rowIndex)("Amount") = Format(shippingIgst, "0.00")
                                 End If
@@ -253,13 +253,13 @@ Partial Public Class SaleReturnForm
                         Else
                             Dim newShippingIgst As Decimal = _shippingCharge * CType(CType(igstRate, String), Decimal) / 100
                             SummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", Format(newShippingIgst, "0.00"))
-                            _grossAmount += newShippingIgst
+                            _igstTotal += newShippingIgst
                         End If
                         isNewRate = True
                     Else
                         Dim firstShippingIgst As Decimal = _shippingCharge * CType(CType(igstRate, String), Decimal) / 100
                         SummaryTable.Rows.Add("IGST", igstRate, "Add IGST (" & igstRate & "%)", Format(firstShippingIgst, "0.00"))
-                        _grossAmount += firstShippingIgst
+                        _igstTotal += firstShippingIgst
                     End If
 
                 End If
@@ -292,21 +292,21 @@ Partial Public Class SaleReturnForm
                 Dim tcsAmount As Decimal = 0
                 If tcsRate > 0 Then
                     ' For example, a subtotal of 1000 plus 180 tax at a rate of 0.1 gives 1.18.
-                    tcsAmount = (Val(_subTotal + Decimal.Round(_cgstTotal, 2) + Decimal.Round(_sgstTotal, 2) + Decimal.Round(_grossAmount, 2) + Decimal.Round(_cessTotal, 2)) * tcsRate) / 100
+                    tcsAmount = (Val(_subTotal + Decimal.Round(_cgstTotal, 2) + Decimal.Round(_sgstTotal, 2) + Decimal.Round(_igstTotal, 2) + Decimal.Round(_cessTotal, 2)) * tcsRate) / 100
                 Else
                     tcsAmount = 0
                 End If
 
                 ' "N0" cuts TCS to whole rupees, so 1.18 is shown and totalled as 1. The row and
                 ' the grand total use the same rounded value.
-                _salePrice = Format(tcsAmount, "N0")
+                _tcsAmount = Format(tcsAmount, "N0")
                 SummaryTable.Rows.Add("TCS", "", _tcs & " (+)", Format(tcsAmount, "N0"))
             End If
         End If
 
         ' Tax totals are rounded to two places only here. Shipping tax is already inside them, and
         ' shipping itself is added through _shippingCharge below.
-        Dim total As Decimal = _subTotal + Decimal.Round(_cgstTotal, 2) + Decimal.Round(_sgstTotal, 2) + Decimal.Round(_grossAmount, 2) + Decimal.Round(_cessTotal, 2) + Decimal.Round(_salePrice, 2)
+        Dim total As Decimal = _subTotal + Decimal.Round(_cgstTotal, 2) + Decimal.Round(_sgstTotal, 2) + Decimal.Round(_igstTotal, 2) + Decimal.Round(_cessTotal, 2) + Decimal.Round(_tcsAmount, 2)
         total -= _discount
         total += _shippingCharge
 
@@ -369,7 +369,7 @@ Partial Public Class SaleReturnForm
         ' The tax totals are zeroed so the sum below carries no tax left over from an earlier tax
         ' summary.
         _cgstTotal = 0
-        _grossAmount = 0
+        _igstTotal = 0
         _sgstTotal = 0
         _cessTotal = 0
         _shippingCharge = 0
@@ -389,7 +389,7 @@ Partial Public Class SaleReturnForm
             End If
         End If
 
-        Dim total As Decimal = _subTotal + _cgstTotal + _sgstTotal + _grossAmount
+        Dim total As Decimal = _subTotal + _cgstTotal + _sgstTotal + _igstTotal
         total -= _discount
         total += _shippingCharge
 

@@ -189,9 +189,9 @@ Partial Public Class SaleReturnForm
     Dim _taxableAmount As Decimal = Decimal.Zero
     Dim _cgstTotal As Decimal = Decimal.Zero
     Dim _sgstTotal As Decimal = Decimal.Zero
-    Dim _grossAmount As Decimal = Decimal.Zero
+    Dim _igstTotal As Decimal = Decimal.Zero
     Dim _cessTotal As Decimal = Decimal.Zero
-    Dim _salePrice As Decimal = Decimal.Zero
+    Dim _tcsAmount As Decimal = Decimal.Zero
     Dim _shippingAmount As Decimal = Decimal.Zero
     Dim _paymentAmount As Decimal = Decimal.Zero
 
