@@ -300,10 +300,10 @@ Partial Public Class SupplierCreditNoteForm
         Dim cessRate As String = String.Empty
         Dim rowIndex As Integer = 0
         Dim isNewRate As Boolean = True
-        _purchasePrice = 0
+        _subTotal = 0
 
         For Each itemRow As DataRow In _itemsTable.Rows
-            _purchasePrice += CDec(itemRow("TotalPrice").ToString)
+            _subTotal += CDec(itemRow("TotalPrice").ToString)
 
             ' IsSameState picks the tax split: CGST plus SGST for an in-state supplier, otherwise
             ' IGST alone.
@@ -451,7 +451,7 @@ Partial Public Class SupplierCreditNoteForm
                 If tcsRate > 0 Then
                     ' The TCS base is the subtotal plus the taxes and cess rounded to two places.
                     ' For 1180.00 at 0.1% this gives 1.18.
-                    tcsValue = (Val(_purchasePrice + Math.Round(_cgstTotal, 2) + Math.Round(_sgstTotal, 2) + Math.Round(_igstTotal, 2) + Math.Round(_cessTotal, 2)) * Convert.ToDouble(tcsRate) / 100)
+                    tcsValue = (Val(_subTotal + Math.Round(_cgstTotal, 2) + Math.Round(_sgstTotal, 2) + Math.Round(_igstTotal, 2) + Math.Round(_cessTotal, 2)) * Convert.ToDouble(tcsRate) / 100)
 
                 Else
                     tcsValue = 0
@@ -467,7 +467,7 @@ Partial Public Class SupplierCreditNoteForm
 
         'round off
         Dim total As Decimal
-        total = _purchasePrice + Math.Round(_cgstTotal, 2) + Math.Round(_sgstTotal, 2) + Math.Round(_igstTotal, 2) + Math.Round(_cessTotal, 2) + Math.Round(_tcsAmount, 2)
+        total = _subTotal + Math.Round(_cgstTotal, 2) + Math.Round(_sgstTotal, 2) + Math.Round(_igstTotal, 2) + Math.Round(_cessTotal, 2) + Math.Round(_tcsAmount, 2)
         total = total - _discountAmount
         total = total + _extraCharge
         total = Math.Round(total, 2)
@@ -477,18 +477,18 @@ Partial Public Class SupplierCreditNoteForm
             Dim roundedTotal As Long = Math.Round(total, 0)
             If roundedTotal < total Then
                 _itemsView.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(total - roundedTotal, "0.00"))
-                ' _quantity receives the signed round-off, negative when the total was rounded
+                ' _roundOffAmount receives the signed round-off, negative when the total was rounded
                 ' down.
-                _quantity = (total - roundedTotal) * -1
+                _roundOffAmount = (total - roundedTotal) * -1
             End If
             If roundedTotal > total Then
                 _itemsView.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(roundedTotal - total, "0.00"))
-                _quantity = roundedTotal - total
+                _roundOffAmount = roundedTotal - total
             End If
-            ' _cessAmount receives the final note total that is shown in the TOTAL row.
-            _cessAmount = roundedTotal
+            ' _grandTotal receives the final note total that is shown in the TOTAL row.
+            _grandTotal = roundedTotal
         Else
-            _cessAmount = total
+            _grandTotal = total
         End If
 
         Dim subTotalRow As DataRow
@@ -496,11 +496,11 @@ Partial Public Class SupplierCreditNoteForm
         subTotalRow(0) = "SUBTOTAL"
         subTotalRow(1) = ""
         subTotalRow(2) = "Sub Total"
-        subTotalRow(3) = Format(_purchasePrice, "0.00")
+        subTotalRow(3) = Format(_subTotal, "0.00")
         ' The subtotal goes in at position 0 after sorting, so it always heads the summary above
         ' the tax rows.
         _itemsView.Rows.InsertAt(subTotalRow, 0)
-        _itemsView.Rows.Add("TOTAL", "", "TOTAL AMOUNT ", Format(_cessAmount, "0.00"))
+        _itemsView.Rows.Add("TOTAL", "", "TOTAL AMOUNT ", Format(_grandTotal, "0.00"))
 
         ItemGrid.AutoGenerateColumns = False
 
@@ -527,13 +527,13 @@ Partial Public Class SupplierCreditNoteForm
 
         _itemsView.Clear()
 
-        _purchasePrice = 0
+        _subTotal = 0
         For Each itemRow As DataRow In _itemsTable.Rows
-            _purchasePrice += CDec(itemRow("TotalPrice").ToString)
+            _subTotal += CDec(itemRow("TotalPrice").ToString)
 
         Next
 
-        Dim total As Decimal = _purchasePrice + _cgstTotal + _sgstTotal + _igstTotal
+        Dim total As Decimal = _subTotal + _cgstTotal + _sgstTotal + _igstTotal
 
         total = total - _discountAmount
         total = total + _extraCharge
@@ -542,15 +542,15 @@ Partial Public Class SupplierCreditNoteForm
             Dim roundedTotal As Long = Math.Round(total, 0)
             If roundedTotal < total Then
                 _itemsView.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(total - roundedTotal, "0.00"))
-                _quantity = (total - roundedTotal) * -1
+                _roundOffAmount = (total - roundedTotal) * -1
             End If
             If roundedTotal > total Then
                 _itemsView.Rows.Add("ROUND OFF", "", "Round Off (+)", Format(roundedTotal - total, "0.00"))
-                _quantity = roundedTotal - total
+                _roundOffAmount = roundedTotal - total
             End If
-            _cessAmount = roundedTotal
+            _grandTotal = roundedTotal
         Else
-            _cessAmount = total
+            _grandTotal = total
         End If
 
         Dim subTotalRow As DataRow
@@ -558,11 +558,11 @@ Partial Public Class SupplierCreditNoteForm
         subTotalRow(0) = "SUBTOTAL"
         subTotalRow(1) = ""
         subTotalRow(2) = "Sub Total"
-        subTotalRow(3) = Format(_purchasePrice, "0.00")
+        subTotalRow(3) = Format(_subTotal, "0.00")
         _itemsView.Rows.InsertAt(subTotalRow, 0)
 
 
-        _itemsView.Rows.Add("TOTAL", "", "TOTAL AMOUNT ", Format(_cessAmount, "0.00"))
+        _itemsView.Rows.Add("TOTAL", "", "TOTAL AMOUNT ", Format(_grandTotal, "0.00"))
 
         ItemGrid.AutoGenerateColumns = False
 

@@ -255,10 +255,10 @@ Partial Public Class SupplierCreditNoteForm
                     ' only when negative, so zero is stored as 0. Tax and shipping become NULL at
                     ' zero or below. RoundOff and CessAmt become NULL only at exactly zero, so
                     ' negatives are kept.
-                    If _purchasePrice < 0 Then
+                    If _subTotal < 0 Then
                         .Parameters.AddWithValue("@SubTotalAmount", DBNull.Value)
                     Else
-                        .Parameters.AddWithValue("@SubTotalAmount", _purchasePrice)
+                        .Parameters.AddWithValue("@SubTotalAmount", _subTotal)
                     End If
                     If _cgstTotal <= 0 Then
                         .Parameters.AddWithValue("@CgstAmt", DBNull.Value)
@@ -280,15 +280,15 @@ Partial Public Class SupplierCreditNoteForm
                     Else
                         .Parameters.AddWithValue("@ShippingAmt", _extraCharge)
                     End If
-                    If _cessAmount < 0 Then
+                    If _grandTotal < 0 Then
                         .Parameters.AddWithValue("@TotalAmount", DBNull.Value)
                     Else
-                        .Parameters.AddWithValue("@TotalAmount", _cessAmount)
+                        .Parameters.AddWithValue("@TotalAmount", _grandTotal)
                     End If
-                    If _quantity = 0 Then
+                    If _roundOffAmount = 0 Then
                         .Parameters.AddWithValue("@RoundOff", DBNull.Value)
                     Else
-                        .Parameters.AddWithValue("@RoundOff", _quantity)
+                        .Parameters.AddWithValue("@RoundOff", _roundOffAmount)
                     End If
                     If _cessTotal = 0 Then
                         .Parameters.AddWithValue("@CessAmt", DBNull.Value)
@@ -570,7 +570,7 @@ Partial Public Class SupplierCreditNoteForm
                     .Parameters.AddWithValue("@AccountId", supplierId)
                     .Parameters.Add("@TranDate", SqlDbType.DateTime).Value = DatePicker.Value.Date
                     .Parameters.AddWithValue("@Description", description)
-                    .Parameters.AddWithValue("@CrAmt", _cessAmount)
+                    .Parameters.AddWithValue("@CrAmt", _grandTotal)
                     .Parameters.AddWithValue("@TranType", "Supplier Credit Note")
                     .Parameters.AddWithValue("@TranId", noteId)
                     .Parameters.AddWithValue("@CreatedBy", Defaults.CompanyName)
@@ -647,8 +647,8 @@ Partial Public Class SupplierCreditNoteForm
                             ' character, or an edit would leave the old entry in place. The ledger
                             ' uses a different string, "Supplier Credit Note".
                             .Parameters.AddWithValue("@TranType", "SUPPLIER CREDIT NOTE")
-                            .Parameters.AddWithValue("@TotalValue", _cessAmount)
-                            .Parameters.AddWithValue("@AmountReceived", _cessAmount - _tcsAmount)
+                            .Parameters.AddWithValue("@TotalValue", _grandTotal)
+                            .Parameters.AddWithValue("@AmountReceived", _grandTotal - _tcsAmount)
                             .Parameters.AddWithValue("@TotalTaxCollected", _tcsAmount)
                             .Parameters.AddWithValue("@TaxName", TcsComboBox.SelectedValue)
                             .Parameters.AddWithValue("@TCSRate", tcsRate)

@@ -147,11 +147,11 @@ Partial Public Class SupplierCreditNoteForm
     ''' Nothing for a Decimal is 0D, so each amount and total from here to _tcsAmount starts at
     ''' zero, not unset.
     ''' </summary>
-    Private _purchasePrice As Decimal = Nothing
+    Private _subTotal As Decimal = Nothing
     Private _discountAmount As Decimal = Nothing
     Private _extraCharge As Decimal = Nothing
-    Private _cessAmount As Decimal = Nothing
-    Private _quantity As Decimal = Nothing
+    Private _grandTotal As Decimal = Nothing
+    Private _roundOffAmount As Decimal = Nothing
     Private _cgstTotal As Decimal = Nothing
     Private _sgstTotal As Decimal = Nothing
     Private _igstTotal As Decimal = Nothing
