@@ -404,8 +404,8 @@ Partial Public Class CreditNoteForm
         End If
     End Sub
 
-    Private Sub MarkTaxListClosed(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
-        TaxListClosed = True
+    Private Sub MarkItemTaxListClosed(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
+        ItemTaxListClosed = True
     End Sub
 
     Private Sub MarkCessListClosed(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed

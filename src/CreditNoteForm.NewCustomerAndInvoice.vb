@@ -338,8 +338,8 @@ Partial Public Class CreditNoteForm
                 Case "cmbitemtax"
                     ' When the flag is set, the first Enter only clears it and is left unhandled.
                     ' Only the next Enter adds the item.
-                    If TaxListClosed Then
-                        TaxListClosed = False
+                    If ItemTaxListClosed Then
+                        ItemTaxListClosed = False
                     Else
                         AddButton.PerformClick()
                         e.Handled = True

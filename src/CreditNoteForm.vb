@@ -214,7 +214,7 @@ Partial Public Class CreditNoteForm
     Private InvoiceText As String = String.Empty
     Private ReasonCode As String = String.Empty
     Private UomCode As String = String.Empty
-    Private TaxListClosed As Boolean = False
+    Private ItemTaxListClosed As Boolean = False
     Private CessListClosed As Boolean = False
     Private IsSalePriceStored As Boolean = False
     Private StoredSalePrice As Decimal = 0

@@ -66,8 +66,8 @@ Partial Public Class PurchaseEntryForm
     Private _expiryDate As String = String.Empty
     Private BatchExpiryDate As String = String.Empty
     Private SerialQuantity As String = String.Empty
-    Private ItemTaxDropDownClosed As Boolean = False
-    Private CessDropDownClosed As Boolean = False
+    Private ItemTaxListClosed As Boolean = False
+    Private CessListClosed As Boolean = False
     Private ViewName As String = "PURCHASEITEMSUPPLIER"
 #End Region
 

@@ -157,11 +157,11 @@ Partial Public Class PurchaseEntryForm
 
     Private Sub ItemTaxComboBox_DropDownClosed(sender As Object, e As EventArgs) Handles ItemTaxComboBox.DropDownClosed
         ' Set whenever the drop-down closes, even if the selection did not change.
-        ItemTaxDropDownClosed = True
+        ItemTaxListClosed = True
     End Sub
 
     Private Sub CessComboBox_DropDownClosed(sender As Object, e As EventArgs) Handles CessComboBox.DropDownClosed
-        CessDropDownClosed = True
+        CessListClosed = True
     End Sub
 
     Private Sub NormalizeImeiOneText(sender As Object, e As EventArgs) Handles ImeiOneBox.Leave

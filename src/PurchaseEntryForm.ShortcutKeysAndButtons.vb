@@ -81,16 +81,16 @@ Partial Public Class PurchaseEntryForm
                     e.Handled = True
                 Case "cmbitemtax"
                     'In find the tax ctrl automatically call
-                    If ItemTaxDropDownClosed Then
-                        ItemTaxDropDownClosed = False
+                    If ItemTaxListClosed Then
+                        ItemTaxListClosed = False
                         Return
                     End If
                     AddButton.PerformClick()
                     e.Handled = True
                 Case "cmbcess"
                     'In find the tax ctrl automatically call
-                    If CessDropDownClosed Then
-                        CessDropDownClosed = False
+                    If CessListClosed Then
+                        CessListClosed = False
                         Return
                     End If
                     AddButton.PerformClick()

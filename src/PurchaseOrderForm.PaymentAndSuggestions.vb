@@ -4,7 +4,7 @@ Partial Public Class PurchaseOrderForm
     Dim _skipProductLookup As Boolean
     Dim _productNames As New Dictionary(Of String, String)
     Dim _keepSuggestions As Boolean
-    Dim _cessDropDownClosed As Boolean
+    Dim _cessListClosed As Boolean
     ''' <summary>
     ''' Lets through only digits, control keys and a single decimal point. At most two digits may
     ''' follow the point.
@@ -500,10 +500,10 @@ Partial Public Class PurchaseOrderForm
     End Sub
 #Region "Purchase Item As first Focus"
     Private Sub ItemTaxCombo_DropDownClosed(sender As Object, e As EventArgs) Handles ItemTaxCombo.DropDownClosed
-        _itemTaxDropDownClosed = True
+        _itemTaxListClosed = True
     End Sub
     Private Sub CessCombo_DropDownClosed(sender As Object, e As EventArgs) Handles CessCombo.DropDownClosed
-        _cessDropDownClosed = True
+        _cessListClosed = True
     End Sub
     Private Sub LookupSupplierItems(sender As Object, e As EventArgs) Handles PurchasePriceTextBox2.Enter
         If Trim(ItemBox.Text) <> "" Then

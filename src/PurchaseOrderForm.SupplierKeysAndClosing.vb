@@ -305,8 +305,8 @@ Partial Public Class PurchaseOrderForm
                     Case "cmbitemtax"
                         ' When the flag is set, this Enter only clears it, so the row is added on
                         ' the next Enter.
-                        If _itemTaxDropDownClosed Then
-                            _itemTaxDropDownClosed = False
+                        If _itemTaxListClosed Then
+                            _itemTaxListClosed = False
                         Else
                             AddButton2.PerformClick()
                             e.Handled = True

@@ -217,7 +217,7 @@ Partial Public Class PurchaseOrderForm
     Private _uomMap As New Dictionary(Of String, String)
 
     Private _isNewVendor As Boolean = False : Private _hasProducts As Boolean = False
-    Private _itemTaxDropDownClosed As Boolean = False : Private _isValidating As Boolean = False
+    Private _itemTaxListClosed As Boolean = False : Private _isValidating As Boolean = False
     ''' <summary>
     ''' Lookups under this key match only on the exact text, including case.
     ''' </summary>

@@ -10,8 +10,8 @@ Partial Public Class QuotationForm
     Dim getGSTCker As Boolean
     Dim IsItemEd As Boolean
     Dim strTemplateCode As String
-    Dim itemTaxDropDownClose As Boolean
-    Dim cessDropDownClose As Boolean
+    Dim itemTaxListClosed As Boolean
+    Dim cessListClosed As Boolean
     Dim LastClientTable As String
     Dim IsBasePriceSaved As Boolean
     Dim baseSalePrice As Decimal
@@ -218,11 +218,11 @@ Partial Public Class QuotationForm
         gstCalculator.ShowDialog(Me)
     End Sub
     Private Sub ItemTaxCombo_DropDownClosed(sender As Object, e As EventArgs) Handles ItemTaxCombo.DropDownClosed
-        itemTaxDropDownClose = True
+        itemTaxListClosed = True
     End Sub
 
     Private Sub CessCombo_DropDownClosed(sender As Object, e As EventArgs) Handles CessCombo.DropDownClosed
-        cessDropDownClose = True
+        cessListClosed = True
     End Sub
 
     ''' <summary>
