@@ -356,12 +356,12 @@ Public Class ServiceMasterForm
                 End If
             End If
             If ServiceId <> String.Empty Then
-                If My.Forms.DashboardForm.ConfirmActions Then
-                    If UserRights.IsAllowed("item_master", "Update") = False Then
-                        MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) ' Show permission message if not permitted
-                        Exit Sub
-                    Else
-                        'Ask confirmation from user for update
+                If UserRights.IsAllowed("item_master", "Update") = False Then
+                    MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) ' Show permission message if not permitted
+                    Exit Sub
+                Else
+                    'Ask confirmation from user for update
+                    If My.Forms.DashboardForm.ConfirmActions Then
                         If MessageBox.Show(String.Format("Are you sure to update service '{0}'?", _oldname), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub ' Update Confirm
                     End If
                 End If

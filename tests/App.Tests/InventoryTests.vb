@@ -134,6 +134,32 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub ServiceIsNotUpdatedByAUserWithoutTheUpdateRight()
+        Dim name = NewName("Svc")
+        AddGroupAndBrand(name)
+        Scalar("INSERT INTO ProductMaster (Type, ProductName, PrintName, GroupName, UoM, SalePrice, CGSTRate, SGSTRate, IgstRate, Deleted) VALUES ('Service', @p0, @p0, (SELECT MAX(Id) FROM GroupMaster), 'NOS', 250, '9', '9', '18', 0)", name)
+        Dim id = Scalar("SELECT Id FROM ProductMaster WHERE ProductName = @p0", name)
+        program.Dashboard.SelectedId = id.ToString()
+        Dim admin = UserRights.IsRestrictedMode, viewOnly = UserRights.IsViewOnlyMode
+        Using dlg As New Dialogs("Yes")
+            Dim f = Open(program.Dashboard.MenuItem17, Function() My.Forms.ServiceMasterForm)
+            Try
+                ' A user with read access only: confirmations are off, as the fixture sets them.
+                UserRights.IsRestrictedMode = False
+                UserRights.IsViewOnlyMode = True
+                f.SalePriceTextBox.Text = "300"
+                f.SaveButton.PerformClick()
+                Assert.Equal(250D, CDec(Scalar("SELECT SalePrice FROM ProductMaster WHERE Id = @p0", id)))
+                Assert.Contains(dlg.Shown, Function(m) m.Contains(UserRights.AccessDeniedMessage))
+            Finally
+                UserRights.IsRestrictedMode = admin
+                UserRights.IsViewOnlyMode = viewOnly
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BrandMasterAddsAndRenamesABrandAndRefusesADuplicate()
         Dim name = NewName("Brand")
         Using dlg As New Dialogs("Yes")
