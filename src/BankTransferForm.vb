@@ -159,7 +159,7 @@ Public Class BankTransferForm
         toLedger = CStr(AccountCombo.SelectedItem)
         remarksdetail = "Amount transferred from " & fromLedger & " to " & toLedger
 
-        If Not My.Forms.DashboardForm.ConfirmActions Then
+        If My.Forms.DashboardForm.ConfirmActions Then
             If MessageBox.Show("Are you sure to transfer " & Defaults.CurrencySymbol & " " & oldamt & " to '" + toLedger + "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
             End If

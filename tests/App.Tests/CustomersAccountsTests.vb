@@ -536,6 +536,36 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub BankTransferAsksFirstWhenConfirmationsAreOn()
+        NewBank("Bank Kappa", 500)
+        NewBank("Bank Lambda", 0)
+        Dim confirm = program.Dashboard.ConfirmActions
+        Using dlg As New Dialogs("No")
+            Try
+                program.Dashboard.ConfirmActions = True
+                program.Dashboard.MenuItem062.PerformClick()
+                Dim f = My.Forms.BankAccountForm
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Dim row = f.CategoryGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "Bank Kappa").Index
+                Run(f, "CategoryGrid_CellClick", New DataGridViewCellEventArgs(0, row))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                OnModal(Of BankTransferForm)(dlg, Sub(t)
+                                                      t.AccountCombo.SelectedItem = "Bank Lambda"
+                                                      t.AmountBox.Text = "50"
+                                                      t.SaveButton.PerformClick()
+                                                      If t.Visible Then t.Close()
+                                                  End Sub)
+                Run(f, "BankToBankLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.Contains(dlg.Shown, Function(m) m.Contains("Are you sure to transfer"))
+                Assert.Equal(0, CInt(Scalar("Select Count(*) from AccountAdjustments where AccountId = 'Bank Lambda'")))
+            Finally
+                program.Dashboard.ConfirmActions = confirm
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BankMasterAddsABankAccountAndRefusesATakenName()
         Using dlg As New Dialogs("OK")
             Try
