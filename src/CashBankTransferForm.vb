@@ -209,8 +209,8 @@ Public Class CashBankTransferForm
         End If
 
 
-        ' The Yes/No prompt is shown only when ConfirmActions is False.
-        If My.Forms.DashboardForm.ConfirmActions = False Then
+        ' The Yes/No prompt is shown only when ConfirmActions is on.
+        If My.Forms.DashboardForm.ConfirmActions Then
             If MessageBox.Show("Are you sure to transfer " & Defaults.CurrencySymbol & " " & amount & " to '" & toAccount & "'?", "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If

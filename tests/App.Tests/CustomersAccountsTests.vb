@@ -536,7 +536,7 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
-    Public Sub BankTransferAsksFirstWhenConfirmationsAreOn()
+    Public Sub BankAndCashTransfersAskFirstWhenConfirmationsAreOn()
         NewBank("Bank Kappa", 500)
         NewBank("Bank Lambda", 0)
         Dim confirm = program.Dashboard.ConfirmActions
@@ -556,8 +556,14 @@ Public Class CustomersAccountsTests
                                                       If t.Visible Then t.Close()
                                                   End Sub)
                 Run(f, "BankToBankLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
-                Assert.Contains(dlg.Shown, Function(m) m.Contains("Are you sure to transfer"))
-                Assert.Equal(0, CInt(Scalar("Select Count(*) from AccountAdjustments where AccountId = 'Bank Lambda'")))
+                OnModal(Of CashBankTransferForm)(dlg, Sub(t)
+                                                          t.AmountTextBox.Text = "20"
+                                                          t.SaveButton.PerformClick()
+                                                          If t.Visible Then t.Close()
+                                                      End Sub)
+                Run(f, "TransferLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                Assert.Equal(2, dlg.Shown.Where(Function(m) m.Contains("Are you sure to transfer")).Count())
+                Assert.Equal(0, CInt(Scalar("Select Count(*) from AccountAdjustments where AccountId in ('Bank Kappa', 'Bank Lambda')")))
             Finally
                 program.Dashboard.ConfirmActions = confirm
                 CloseForms()
