@@ -357,6 +357,11 @@ Public Class AddItemsToSchemeForm
 
     Private Sub LinkAdd_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles AddLinkLabel.LinkClicked
 
+        If BackgroundSearch.IsBusy Then
+            MessageBox.Show("Please wait....application busy in previous command!! Try Again", "Oops", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
+
         ' Permission is checked before confirmation, so a user without rights is never asked to
         ' confirm.
         If Not UserRights.IsAllowed("discount_schemes_master", "Add") Then
