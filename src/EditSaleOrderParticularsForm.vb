@@ -184,11 +184,11 @@ Public Class EditSaleOrderParticularsForm
         BillingData.IsSerialTracked(pid)
         Dim itemcategory As String = BillingData.GetProductType(pid)
         Dim producttype As String = BillingData.GetProductTypeById(pid)
-        ' When the second unit is chosen, the row stores the first unit in the list and a quantity
+        ' When the second unit is chosen, the row keeps the item's first unit it holds and a quantity
         ' converted by the item's factor, rounded to 3 places. For example, 24 typed with a factor
         ' of 12 is stored as 2. The typed unit and quantity are kept apart in UIUoM and UIQty.
         If Defaults.ShowLogo And UomCombo.Text = BillingData.GetSecondUnit(pid) Then
-            selecteduom = UomCombo.GetItemText(UomCombo.Items(0))
+            selecteduom = SaleOrderForm.ItemsTable.Rows(SaleOrderForm.SelectedRowIndex)("UoM").ToString()
             Dim convfactor As String = BillingData.GetConversionFactor(pid)
             If Val(convfactor) > 0 Then
                 qty_H = CStr(Math.Round(Val(qty_H) / Val(convfactor), 3))

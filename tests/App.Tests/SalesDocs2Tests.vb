@@ -163,6 +163,34 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub SaleOrderLineEditedInTheSecondUnitIsKeptInTheItemsFirstUnit()
+        Dim units = Defaults.ShowLogo
+        Defaults.ShowLogo = True
+        Try
+            Dim item = NewProduct("SOV Item", 10)
+            Scalar("Update ProductMaster set UoM = 'BOX', SecondUnit = 'PCS', ConvFactor = 12 where ProductName = @p0", item)
+            Scalar("Insert into UnitMaster (UnitName, Deleted) values ('PCS', 0)")
+            Dim form = Open(Of SaleOrderForm)(program.Dashboard.MenuItem41)
+            form.ItemTextBox.Text = item
+            Run(form, "CommitSearchText")
+            form.UomBox.SelectedIndex = 1
+            form.QuantityTextBox.Text = "6"
+            form.SalePriceTextBox.Text = "10"
+            form.AddButton.PerformClick()
+            PickRow(form.ItemsGrid, 0)
+            Run(form, "SelectRowForItemPanel", form.ItemsGrid, New DataGridViewCellEventArgs(form.ItemsGrid.CurrentCell.ColumnIndex, 0))
+            Dim editor = Application.OpenForms.OfType(Of EditSaleOrderParticularsForm)().Single()
+            editor.QtyBox.Text = "24"
+            editor.SaveButton.PerformClick()
+            Dim row = form.ItemsTable.Rows(0)
+            Assert.Equal("BOX 2 PCS 24", String.Join(" ", row("UoM"), row("Qty"), row("UIUoM"), row("UIQty")))
+        Finally
+            Defaults.ShowLogo = units
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CreditNoteIsSavedAgainstAnInvoice()
         Dim invoiceNo = NewInvoice(NewProduct("CN Item", 40), 3, 40)
         Dim form = Open(Of CreditNoteForm)(program.Dashboard.MenuItem43)
