@@ -306,7 +306,7 @@ Public Class GstrReportForm
         cessamtshipping = 0
 
 
-        query = "Select P.Amount, P.CGSTRate, P.SGSTRate, P.IGSTRate, P.IsIGSTInvoice, P.CessRate from SaleInvoiceParticulars P, SaleInvoices S where S.InvoiceType = 'GST' and S.TranDate >= @from and S.TranDate <= @To and P.InvTranId = S.Id and P.Deleted = 0 and Not P.CGSTRate = '' and P.CGSTRate = '' and Not P.CGSTRate IS NULL"
+        query = "Select P.Amount, P.CGSTRate, P.SGSTRate, P.IGSTRate, P.IsIGSTInvoice, P.CessRate from SaleInvoiceParticulars P, SaleInvoices S where S.InvoiceType = 'GST' and S.TranDate >= @from and S.TranDate <= @To and P.InvTranId = S.Id and P.Deleted = 0 and P.CGSTRate = '' and Not P.CGSTRate IS NULL"
         Using ConSQLCE = New SqlCeConnection(ConString)
             Using sqlCom = New SqlCeCommand(query, ConSQLCE)
                 With sqlCom

@@ -215,6 +215,26 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
+    Public Sub Gstr3bCountsNilRatedAndExemptLinesInSectionC()
+        Dim day = New Date(2002, 5, 7)
+        Dim no = "RN-" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Scalar("Insert into SaleInvoices (TranDate, InvoiceNo, InvoiceType, ClientName, SubTotalAmount, TotalAmount, AccountType, Deleted, DocTaxMethod, ClientState) values (@p0, @p1, 'GST', @p1, 300, 306, 'CASH', 0, '0', 'Andhra Pradesh')", day, no)
+        Scalar("Insert into SaleInvoiceParticulars (InvTranId, InvoiceNo, ItemSerialNo, ItemId, ItemName, Qty, Unit, SalePrice, Amount, CGSTRate, SGSTRate, IGSTRate, CessRate, Discount, Deleted, IsIGSTInvoice, StockTrackerId) select Id, InvoiceNo, '1', '0', 'Exempt item', '1', 'Nos', 300, 300, '', '', '', '2', '0', 0, 0, '0' from SaleInvoices where InvoiceNo = @p0", no)
+        Dim search = Open(Of GstSearchForm)(program.Dashboard.MenuItem122)
+        Try
+            search.FromPicker.Value = day
+            search.UptoPicker.Value = day
+            search.SearchButton.PerformClick()
+            Dim form = Application.OpenForms.OfType(Of GstrReportForm)().Single()
+            Idle(form)
+            Dim c = CType(form.Table31Grid.DataSource, DataTable).Rows(2)
+            Assert.Equal({300D, 6D}, {CDec(c("Taxable")), CDec(c("CESS"))})
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub InputOutputTaxNetPayableIsSalesTaxLessPurchaseTax()
         Scalar("Insert into SaleInvoices (TranDate, InvoiceNo, InvoiceType, ClientName, SubTotalAmount, IGSTAmt, CessAmt, TotalAmount, AccountType, Deleted, DocTaxMethod, ClientState) values (@p0, @p1, 'GST', @p1, 1000, 180, 10, 1190, 'CASH', 0, '0', 'Andhra Pradesh')", Now.Date, "RI-" & Guid.NewGuid().ToString("N").Substring(0, 8))
         Dim form = Open(Of InputOutputTaxReportForm)(program.Dashboard.MenuItem06)
