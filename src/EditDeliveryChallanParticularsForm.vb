@@ -186,11 +186,11 @@ Public Class EditDeliveryChallanParticularsForm
       Dim prodtype As String = BillingData.GetProductTypeById(_itm)
 
       ' When Defaults.ShowLogo is set and the chosen unit is the item's second unit, the row
-      ' stores the first unit in the list and the quantity divided by the conversion factor,
+      ' keeps the item's first unit that it holds and the quantity divided by the conversion factor,
       ' rounded to 3 places. For example, 24 with a factor of 12 is stored as 2. A factor of zero
       ' or less leaves the quantity unchanged.
       If Defaults.ShowLogo = True And UomComboBox.Text = BillingData.GetSecondUnit(_itm) Then
-        _newprodunit = UomComboBox.GetItemText(UomComboBox.Items(0))
+        _newprodunit = DeliveryNoteForm._itemsTable.Rows(DeliveryNoteForm._rowCount)("UoM").ToString()
         Dim _qtyper As String = BillingData.GetConversionFactor(_itm)
         If Val(_qtyper) > 0 Then
           _newprodqty = Math.Round(Val(_newprodqty) / Val(_qtyper), 3)

@@ -266,12 +266,12 @@ Public Class InvoiceParticularsEditForm
         Dim strProductIdVar As String = strProductId
         BillingData.IsSerialTracked(strProductIdVar)
         Dim prodType As String = BillingData.GetProductType(strProductIdVar)
-        ' When the chosen unit is the product's second unit, the line is stored in the first
-        ' listed unit. The quantity is divided by the conversion factor and rounded to 3 places,
+        ' When the chosen unit is the product's second unit, the line is stored in the item's
+        ' first unit that it holds. The quantity is divided by the conversion factor and rounded to 3 places,
         ' e.g. 25 at a factor of 12 gives 2.083. A factor of zero or a non-numeric factor still
         ' switches the unit but leaves the quantity unchanged.
         If Defaults.ShowLogo And UomComboBox.Text = BillingData.GetSecondUnit(strProductIdVar) Then
-            strmsrUoM = UomComboBox.GetItemText(UomComboBox.Items(0))
+            strmsrUoM = InvoiceForm2.ItemsTable.Rows(InvoiceForm2._selectedRowIndex)("UoM").ToString
             Dim MoCValueString As String = BillingData.GetConversionFactor(strProductIdVar)
             If Val(MoCValueString) > 0 Then
                 strmsrQty = CStr(Math.Round(Val(strmsrQty) / Val(MoCValueString), 3))

@@ -282,11 +282,11 @@ Public Class ItemParticularsForm
             Dim producttype As String = BillingData.GetProductType(productid)
 
             ' When the chosen unit is the item's second unit, the invoice Qty and UoM are stored
-            ' in the first listed unit. Example: 30 with a conversion factor of 12 gives 2.5
+            ' in the item's first unit that the line holds. Example: 30 with a conversion factor of 12 gives 2.5
             ' (rounded to 3 decimals). A factor of 0 or a non-numeric factor leaves the quantity
             ' as typed, but the first unit is still stored.
             If Defaults.ShowLogo And UnitComboBox.Text = BillingData.GetSecondUnit(productid) Then
-                uom = UnitComboBox.GetItemText(UnitComboBox.Items.Item(0))
+                uom = My.Forms.InvoiceForm._itemsTable.Rows(My.Forms.InvoiceForm._selectedRowIndex)("UoM").ToString()
                 Dim conversionval As String = BillingData.GetConversionFactor(productid)
                 If Val(conversionval) > 0 Then
                     qty = Math.Round(Val(qty) / Val(conversionval), 3)

@@ -202,11 +202,11 @@ Public Class QuotationParticularsEditForm
             Dim briefdetailtype As String = BillingData.GetProductTypeById(item_managemnetdetail)
             Dim igstrate, cgstrate, sgstrate As String
             ' Under Defaults.ShowLogo, a quantity typed in the item's second unit is stored in the
-            ' first unit of the list. It is divided by the conversion factor and rounded to 3
+            ' item's first unit that the line holds. It is divided by the conversion factor and rounded to 3
             ' places, so 25 with a factor of 12 gives 2.083. A factor of 0 or non-numeric text
             ' leaves the quantity unchanged.
             If Defaults.ShowLogo And Me.UnitComboBox.Text = BillingData.GetSecondUnit(item_managemnetdetail) Then
-                itemuom = Me.UnitComboBox.GetItemText(Me.UnitComboBox.Items(0))
+                itemuom = QuotationForm.dtItems.Rows(QuotationForm.SelectedRowIndex)("UoM").ToString
                 Dim item_conversion_factor = BillingData.GetConversionFactor(item_managemnetdetail)
                 If Val(item_conversion_factor) > 0 Then
                     itemqty = CStr(Math.Round((Val(itemqty) / Val(item_conversion_factor)), 3))
