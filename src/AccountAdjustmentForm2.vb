@@ -417,6 +417,9 @@ Public Class AccountAdjustmentForm2
 
         End If
 
+        ' While the grid loads, FormClosing puts the close off and the load's end closes again,
+        ' running this handler a second time with the same snapshots.
+        If LoadWorker.IsBusy Then Exit Sub
         dt = Nothing
         changed2 = Nothing
         changed = Nothing

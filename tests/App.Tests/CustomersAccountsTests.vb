@@ -501,6 +501,39 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub CashAdjustmentClosedWhileItsListReloadsClosesWhenTheLoadEnds()
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.CashBookMenuItem.PerformClick()
+                Dim f = My.Forms.CashBookReportForm
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                Dim errors = ProgramFixture.Errors.Count
+                Dim adjustment As AccountAdjustmentForm2 = Nothing
+                Dim closedAt = Now.AddSeconds(15)
+                ' The list is reloaded as a save reloads it and Escape is pressed at once; a form that is
+                ' still open when the reload has long ended is disposed, so that the dialog returns.
+                dlg.OnDialog = Sub(d)
+                                   If Not TypeOf d Is AccountAdjustmentForm2 Then Return
+                                   If adjustment Is Nothing Then
+                                       adjustment = DirectCast(d, AccountAdjustmentForm2)
+                                       d.BeginInvoke(Sub()
+                                                         WaitUntil(Function() Not adjustment.LoadWorker.IsBusy)
+                                                         adjustment.RefreshAdjustments()
+                                                         Raise(adjustment, "OnKeyDown", New KeyEventArgs(Keys.Escape))
+                                                     End Sub)
+                                   ElseIf Now > closedAt Then
+                                       d.Dispose()
+                                   End If
+                               End Sub
+                Run(f, "btnacadjustments_Click")
+                Assert.True(ProgramFixture.Errors.Count = errors, String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BankBookTransfersToAnotherBankAndToCash()
         NewBank("Bank Alpha", 1000)
         NewBank("Bank Beta", 0)
