@@ -160,8 +160,9 @@ Public Class CreditNoteSearchForm
         If closeRequested = True Then
             ' FormClosing cancelled the close while the load was running; the close is issued
             ' again here now that it has finished. DoWork never checks CancellationPending, so the
-            ' form closes only after the query completes.
-            Me.Close() : closeRequested = False : Exit Sub
+            ' form closes only after the query completes. The form is enabled first, since Mono
+            ' does not close a disabled form.
+            Me.Enabled = True : Me.Close() : closeRequested = False : Exit Sub
         End If
 
         LoadingPictureBox.Visible = False
@@ -286,6 +287,9 @@ Public Class CreditNoteSearchForm
     End Sub
 
     Private Sub Frmcreditnotessearch_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If LoadGridWorker.IsBusy = True Or SearchWorker.IsBusy = True Then Exit Sub
         resultTable = Nothing
         MyBase.Dispose()
     End Sub
@@ -382,7 +386,7 @@ Public Class CreditNoteSearchForm
             If LoadGridWorker.IsBusy = True Then
                 LoadGridWorker.CancelAsync()
                 e.Cancel = True
-                ' Re-enabling is not needed; the completed handler closes the form.
+                ' The completed handler enables the form again and closes it.
                 Me.Enabled = False
             ElseIf SearchWorker.IsBusy = True Then
                 SearchWorker.CancelAsync()

@@ -232,6 +232,17 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub CreditNoteListClosedWhileItLoadsClosesWhenTheLoadEnds()
+        Dim errors = ProgramFixture.Errors.Count
+        program.Dashboard.MenuItem44.PerformClick()
+        Dim search = Application.OpenForms.OfType(Of CreditNoteSearchForm)().Single()
+        search.Close()
+        Assert.False(search.IsDisposed, "disposed while its list loads")
+        WaitFor(Function() search.IsDisposed)
+        Assert.True(search.IsDisposed AndAlso ProgramFixture.Errors.Count = errors, String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
+    End Sub
+
+    <Fact>
     Public Sub DebitNoteIsSavedAgainstAnInvoice()
         Dim invoiceNo = NewInvoice(NewProduct("DN Item", 30), 3, 30)
         Dim form = Open(Of DebitNoteForm)(program.Dashboard.MenuItem45)
