@@ -73,6 +73,7 @@ Partial Class GroupMasterForm
         CType(Me.ImageLoading, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ImageNoRecords, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
+        Me.BackgroundLoadGrid.WorkerSupportsCancellation = True
         '
         'ContextMenuStrip1
         '

@@ -136,6 +136,8 @@ Public Class GroupMasterForm
         ' This completion handler then finishes the close, so the grid is never bound after the
         ' user has asked to leave.
         If IsSaveClicked = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             IsSaveClicked = False
             Exit Sub
@@ -406,6 +408,8 @@ Public Class GroupMasterForm
             End If
         End If
 
+        ' Kept while the list loads, because the close is retried once the load ends.
+        If BackgroundLoadGrid.IsBusy Then Exit Sub
         BeforeLoadDT = Nothing
 
         SelectedGroupId = Nothing

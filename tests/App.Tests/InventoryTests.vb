@@ -206,6 +206,17 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub GroupMasterClosedWhileItsListLoadsClosesWhenTheLoadEnds()
+        Dim errors = ProgramFixture.Errors.Count
+        program.Dashboard.GroupMasterMenuItem.PerformClick()
+        Dim f = My.Forms.GroupMasterForm
+        Assert.True(f.Visible, "open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(o) o.Name)))
+        f.Close()
+        WaitFor(Function() f.IsDisposed OrElse ProgramFixture.Errors.Count > errors)
+        Assert.True(ProgramFixture.Errors.Count = errors, String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
+    End Sub
+
+    <Fact>
     Public Sub UnitMasterAddsAndRenamesAUnit()
         Dim name = NewName("Unit")
         Using dlg As New Dialogs("Yes")
