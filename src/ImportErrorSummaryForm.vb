@@ -24,7 +24,7 @@ Public Class ImportErrorSummaryForm
 
     End Sub
 
-    Private Sub frmimporterrors_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmimporterrors_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         MyBase.Dispose()
     End Sub
 End Class
