@@ -163,32 +163,56 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
-    Public Sub SaleOrderLineEditedInTheSecondUnitIsKeptInTheItemsFirstUnit()
-        Dim units = Defaults.ShowLogo
+    Public Sub SaleDocumentLineEditedInTheSecondUnitIsKeptInTheItemsFirstUnit()
+        Dim units = Defaults.ShowLogo, business = program.Dashboard.BusinessType
         Defaults.ShowLogo = True
         Try
             Dim item = NewProduct("SOV Item", 10)
             Scalar("Update ProductMaster set UoM = 'BOX', SecondUnit = 'PCS', ConvFactor = 12 where ProductName = @p0", item)
+            Scalar("Insert into ItemRegister (Type, TranDate, ItemId, Description, CrQty, Deleted) select 'OPENING STOCK', @p0, Id, 'Opening Stock', 100, 0 from ProductMaster where ProductName = @p1", Now.Date, item)
             Scalar("Insert into UnitMaster (UnitName, Deleted) values ('PCS', 0)")
-            Dim form = Open(Of SaleOrderForm)(program.Dashboard.MenuItem41)
-            form.ItemTextBox.Text = item
-            Run(form, "CommitSearchText")
-            form.UomBox.SelectedIndex = 1
-            form.QuantityTextBox.Text = "6"
-            form.SalePriceTextBox.Text = "10"
-            form.AddButton.PerformClick()
-            PickRow(form.ItemsGrid, 0)
-            Run(form, "SelectRowForItemPanel", form.ItemsGrid, New DataGridViewCellEventArgs(form.ItemsGrid.CurrentCell.ColumnIndex, 0))
-            Dim editor = Application.OpenForms.OfType(Of EditSaleOrderParticularsForm)().Single()
-            editor.QtyBox.Text = "24"
-            editor.SaveButton.PerformClick()
-            Dim row = form.ItemsTable.Rows(0)
-            Assert.Equal("BOX 2 PCS 24", String.Join(" ", row("UoM"), row("Qty"), row("UIUoM"), row("UIQty")))
+            Dim order = Open(Of SaleOrderForm)(program.Dashboard.MenuItem41)
+            Assert.Equal("BOX 2 PCS 24", EditedInTheSecondUnit(Of EditSaleOrderParticularsForm)(order, order.ItemTextBox, item, Nothing, order.UomBox, order.QuantityTextBox, order.AddButton, order.ItemsGrid, order.ItemsTable, "QtyBox"))
+            CloseAll()
+            Dim quote = Open(Of QuotationForm)(program.Dashboard.MenuItem322)
+            Assert.Equal("BOX 2 PCS 24", EditedInTheSecondUnit(Of QuotationParticularsEditForm)(quote, quote.ItemBox, item, Nothing, quote.UnitOfMeasureCombo, quote.QuantityBox, quote.BtnAdd, quote.DataGridView1, quote.dtItems))
+            CloseAll()
+            Dim note = Open(Of DeliveryNoteForm)(program.Dashboard.MenuItem37)
+            Assert.Equal("BOX 2 PCS 24", EditedInTheSecondUnit(Of EditDeliveryChallanParticularsForm)(note, note.ItemTextBox, item, Nothing, note.UnitComboBox, note.QtyTextBox, note.AddButton, note.FirstGrid, note._itemsTable))
+            CloseAll()
+            Dim invoice = Open(Of InvoiceForm2)(program.Dashboard.MenuItem262)
+            Assert.Equal("BOX 2 PCS 24", EditedInTheSecondUnit(Of InvoiceParticularsEditForm)(invoice, invoice.ItemTextBox, item, invoice.ItemList, invoice.UomComboBox, invoice.QuantityTextBox, invoice.AddButton, invoice.ItemsGrid, invoice.ItemsTable))
+            CloseAll()
+            program.Dashboard.BusinessType = "Professional"
+            Dim professional = Open(Of InvoiceForm)(program.Dashboard.MenuItem262)
+            Assert.Equal("BOX 2 PCS 24", EditedInTheSecondUnit(Of ItemParticularsForm)(professional, professional.ItemTextBox, item, professional.ItemsListBox, professional.UomComboBox, professional.QtyTextBox, professional.AddButton, professional.ItemsGridView, professional._itemsTable))
         Finally
-            Defaults.ShowLogo = units
+            Defaults.ShowLogo = units : program.Dashboard.BusinessType = business
             CloseAll()
         End Try
     End Sub
+
+    ''' <summary>Adds six of the item in its second unit, found by the form's own lookup or picked from its suggestion list, opens
+    ''' the line in the document's line editor as a double click does, saves it with 24 and gives the line's UoM, Qty, UIUoM and UIQty.</summary>
+    Private Shared Function EditedInTheSecondUnit(Of T As Form)(form As Form, nameBox As TextBox, name As String, list As ListBox, unit As ComboBox, qty As TextBox, add As Button, grid As DataGridView, items As DataTable, Optional editorQty As String = "QtyTextBox") As String
+        nameBox.Text = name
+        If list Is Nothing Then
+            Run(form, "CommitSearchText")
+        Else
+            list.SelectedIndex = 0
+            Raise(list, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        End If
+        unit.SelectedIndex = 1
+        qty.Text = "6"
+        add.PerformClick()
+        PickRow(grid, 0)
+        Raise(grid, "OnCellDoubleClick", New DataGridViewCellEventArgs(grid.CurrentCell.ColumnIndex, 0))
+        Dim editor = Application.OpenForms.OfType(Of T)().Single()
+        DirectCast(Run(editor, "get_" & editorQty), TextBox).Text = "24"
+        DirectCast(Run(editor, "get_SaveButton"), Button).PerformClick()
+        Dim row = items.Rows(0)
+        Return String.Join(" ", row("UoM"), row("Qty"), row("UIUoM"), row("UIQty"))
+    End Function
 
     <Fact>
     Public Sub CreditNoteIsSavedAgainstAnInvoice()
