@@ -13,7 +13,8 @@ Public Class ServiceMasterForm
     Dim _frmname As String = String.Empty
     Dim _oldname As String = String.Empty
     ''' <summary>
-    ''' Set only through the price catalog dialog; an empty value is saved as NULL.
+    ''' Loaded with a saved service and changed only through the price catalog dialog; an empty
+    ''' value is saved as NULL.
     ''' </summary>
     Dim SalePrice2 As String = String.Empty
     Dim SalePrice3 As String = String.Empty
@@ -110,7 +111,7 @@ Public Class ServiceMasterForm
     ''' </summary>
     Private Sub EditLoad(ByVal GroupId As String)
         CN1.Open()
-        Dim CS3 As String = "select G.GroupName, P.ProductCode, P.ProductName, P.PrintName, P.SalePrice, P.MinSalePrice, P.HSN, P.CGSTRate, P.SGSTRate, P.IGSTRate, P.CessRate, P.SaleDiscount, P.Id, P.Type, P.Description, P.PrintDesc from ProductMaster P INNER JOIN GroupMaster G ON P.GroupName = G.Id WHERE P.Deleted = 0 and P.Id = @Id"
+        Dim CS3 As String = "select G.GroupName, P.ProductCode, P.ProductName, P.PrintName, P.SalePrice, P.SalePrice2, P.SalePrice3, P.MinSalePrice, P.HSN, P.CGSTRate, P.SGSTRate, P.IGSTRate, P.CessRate, P.SaleDiscount, P.Id, P.Type, P.Description, P.PrintDesc from ProductMaster P INNER JOIN GroupMaster G ON P.GroupName = G.Id WHERE P.Deleted = 0 and P.Id = @Id"
         Dim CM3 As SqlCeCommand = New SqlCeCommand(CS3, CN1)
         CM3.Parameters.AddWithValue("Id", GroupId)
         Dim DR3 As SqlCeDataReader = CM3.ExecuteReader
@@ -139,6 +140,12 @@ Public Class ServiceMasterForm
             End If
             If DR3.Item("SalePrice") IsNot DBNull.Value Then
                 SalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(DR3.Item("SalePrice").ToString))
+            End If
+            If DR3.Item("SalePrice2") IsNot DBNull.Value Then
+                SalePrice2 = AppUtilities.FormatAmount(CDec(DR3.Item("SalePrice2").ToString))
+            End If
+            If DR3.Item("SalePrice3") IsNot DBNull.Value Then
+                SalePrice3 = AppUtilities.FormatAmount(CDec(DR3.Item("SalePrice3").ToString))
             End If
             If DR3.Item("MinSalePrice") IsNot DBNull.Value Then
                 MinSalePriceTextBox.Text = AppUtilities.FormatAmount(CDec(DR3.Item("MinSalePrice").ToString))

@@ -160,6 +160,26 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub UpdatingAServiceKeepsItsSecondAndThirdSalePrices()
+        Dim name = NewName("Svc")
+        AddGroupAndBrand(name)
+        Scalar("INSERT INTO ProductMaster (Type, ProductName, PrintName, GroupName, UoM, SalePrice, SalePrice2, SalePrice3, CGSTRate, SGSTRate, IgstRate, Deleted) VALUES ('Service', @p0, @p0, (SELECT MAX(Id) FROM GroupMaster), 'NOS', 250, 240, 230, '9', '9', '18', 0)", name)
+        Dim id = Scalar("SELECT Id FROM ProductMaster WHERE ProductName = @p0", name)
+        program.Dashboard.SelectedId = id.ToString()
+        Using dlg As New Dialogs("Yes")
+            Dim f = Open(program.Dashboard.MenuItem17, Function() My.Forms.ServiceMasterForm)
+            Try
+                f.SalePriceTextBox.Text = "300"
+                f.SaveButton.PerformClick()
+                Assert.Equal(300D, CDec(Scalar("SELECT SalePrice FROM ProductMaster WHERE Id = @p0", id)))
+                Assert.Equal("240|230", String.Format("{0:0.##}|{1:0.##}", Scalar("SELECT SalePrice2 FROM ProductMaster WHERE Id = @p0", id), Scalar("SELECT SalePrice3 FROM ProductMaster WHERE Id = @p0", id)))
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BrandMasterAddsAndRenamesABrandAndRefusesADuplicate()
         Dim name = NewName("Brand")
         Using dlg As New Dialogs("Yes")
