@@ -643,6 +643,8 @@ Public Class AccountAdjustmentForm2
 #If False Then
             My.Forms.CurrentStaffAccount.ajzf = True
 #End If
+            ' Makes FormClosing refresh the cash or bank book this form was opened from.
+            _dataChanged = True
 
             MessageBox.Show(String.Format("Selected Adjustment Deleted Successfully", ""), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             DatabaseLogging.LogEvent(String.Format("ID : '{0}' adjustment deleted successfully in '{1}' adj account", pSelId, _accountId), "User", "Adj Delete")

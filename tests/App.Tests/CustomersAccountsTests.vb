@@ -569,6 +569,36 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub DeletedBankAdjustmentLeavesTheBankBookBalance()
+        NewBank("Bank Omega", 1000)
+        Exec("INSERT INTO AccountAdjustments (AccountType, AccountId, AdjType, AdjAmt, AdjDate, Remarks, Deleted) VALUES ('BANK', 'Bank Omega', 'Debit Amount', 100, @p0, '', 0)", Now.Date)
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.MenuItem062.PerformClick()
+                Dim f = My.Forms.BankAccountForm
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Dim row = f.CategoryGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "Bank Omega").Index
+                Run(f, "CategoryGrid_CellClick", New DataGridViewCellEventArgs(0, row))
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.Equal(900D, Amount(f.BalanceLabel.Text))
+                OnModal(Of AccountAdjustmentForm2)(dlg, Sub(a)
+                                                            WaitUntil(Function() Not a.LoadWorker.IsBusy)
+                                                            Run(a, "AdjustmentsGrid_CellClick", New DataGridViewCellEventArgs(1, 0))
+                                                            a.RowContextMenu.Close()
+                                                            a.DeleteMenuItem.PerformClick()
+                                                            a.Close()
+                                                        End Sub)
+                Run(f, "AdjustmentsButton_Click")
+                WaitUntil(Function() Not f.SearchWorker.IsBusy)
+                Assert.Equal(0, CInt(Scalar("Select Count(*) from AccountAdjustments where AccountId = 'Bank Omega'")))
+                Assert.Equal(1000D, Amount(f.BalanceLabel.Text))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BankAndCashTransfersAskFirstWhenConfirmationsAreOn()
         NewBank("Bank Kappa", 500)
         NewBank("Bank Lambda", 0)
