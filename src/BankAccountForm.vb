@@ -1192,8 +1192,8 @@ Public Class BankAccountForm
     Private Sub AdjustmentsButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AdjustmentsButton.Click
         Dim frm As New AccountAdjustmentForm2
         ' The dialog receives the account name as its id, which matches the AccountId = AcName
-        ' filter used in the adjustment queries. The ledger is not reloaded when the dialog
-        ' closes.
+        ' filter used in the adjustment queries. The dialog reloads the ledger when it closes
+        ' after a save, edit or delete.
         frm._accountId = AcName
         frm._accountName = BankName
         frm._accountType = "BANK"
