@@ -18,6 +18,7 @@ Partial Public Class InvoiceForm
         Discount = Nothing
         TcsAmount = Nothing
         ShippingAmount = Nothing
+        RoundOffAmount = Nothing
         ' Totals are reset on each call so the method can be rerun after any edit. TaxRows keeps
         ' its columns, which Rows.Add fills by position as Type, GSTPercent, a label and Amount.
         TaxRows.Clear()
@@ -319,6 +320,7 @@ Partial Public Class InvoiceForm
         CessAmount = Nothing
         Discount = Nothing
         ShippingAmount = Nothing
+        RoundOffAmount = Nothing
         TaxRows.Clear()
         DiscountValue = Nothing
         For Each itemRow As DataRow In _itemsTable.Rows

@@ -18,6 +18,7 @@ Partial Public Class InvoiceForm2
         _creditAmount = 0
         _cessAmount = 0
         _discountAmount = 0
+        _roundOffAmount = 0
         _detailTable.Clear()
         Dim cgstRate As String = String.Empty
         Dim sgstRate As String = String.Empty
@@ -340,6 +341,7 @@ Partial Public Class InvoiceForm2
         _creditAmount = 0
         _cessAmount = 0
         _discountAmount = 0
+        _roundOffAmount = 0
         _detailTable.Clear()
         CurrentTotal = 0
         For Each itemRow As DataRow In ItemsTable.Rows

@@ -164,6 +164,34 @@ Public Class SalesInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub InvoiceRoundOffFollowsTheLatestTotal()
+        Dim roundOff = program.Dashboard.RoundOffTotalBillAmount
+        program.Dashboard.RoundOffTotalBillAmount = True
+        Dim odd = NewItem(100.4D), even = NewItem(99.6D)
+        Using New Dialogs("Yes")
+            Try
+                ' 2 x 100.40 needs a round-off of 0.20; 2 x 99.60 more makes 400.00, which needs none.
+                OpenInvoice(odd, "2")
+                Dim inv = OpenInvoice(even, "2")
+                Dim no = inv.InvoiceNoTextBox.Text
+                inv.SaveButton.PerformClick()
+                Assert.Equal("400.00 ", Format(CDec(Scalar("Select TotalAmount from SaleInvoices where InvoiceNo = @p0", no)), "0.00") & " " & Scalar("Select RoundOff from SaleInvoices where InvoiceNo = @p0", no))
+                CloseForms()
+                AddToProfessionalInvoice(odd, "2")
+                Dim pro = AddToProfessionalInvoice(even, "2")
+                pro.StateComboBox.SelectedIndex = pro.StateComboBox.FindStringExact("Delhi")
+                no = pro.InvoiceNumberTextBox.Text
+                pro.SaveNewButton.PerformClick()
+                Assert.Equal("400.00 ", Format(CDec(Scalar("Select TotalAmount from SaleInvoices where InvoiceNo = @p0", no)), "0.00") & " " & Scalar("Select RoundOff from SaleInvoices where InvoiceNo = @p0", no))
+            Finally
+                program.Dashboard.RoundOffTotalBillAmount = roundOff
+                program.Dashboard.BusinessType = "General"
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub InvoiceAmountDiscountTakesEachUnitItsShare()
         Using New Dialogs("Yes")
             Try
