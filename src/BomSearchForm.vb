@@ -121,6 +121,8 @@ Public Class BomSearchForm
         ' A close was requested during the load, so the grid is not rebound and the form closes
         ' now.
         If _closePending = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             _closePending = False
             Exit Sub
@@ -231,6 +233,9 @@ Public Class BomSearchForm
     End Sub
 
     Private Sub BomSearchForm_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If LoadWorker.IsBusy = True Or SearchWorker.IsBusy = True Then Exit Sub
         _data = Nothing
         Dispose()
     End Sub

@@ -189,6 +189,9 @@ Public Class CashTransferSearchForm
         KeywordTextBox.Focus()
     End Sub
     Private Sub frmSearchCashReceipts_FormClosing(sender As Object, e As CancelEventArgs) Handles Me.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If LoadWorker.IsBusy Or SearchWorker.IsBusy Then Exit Sub
         mDt = Nothing
         Me.Dispose()
     End Sub

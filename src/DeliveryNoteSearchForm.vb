@@ -128,6 +128,8 @@ Public Class DeliveryNoteSearchForm
         ' Closing was requested while the query ran, so the close happens now. The grid is not
         ' rebound.
         If stopsearch = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             stopsearch = False
             Exit Sub
@@ -246,6 +248,9 @@ Public Class DeliveryNoteSearchForm
     End Sub
 
     Private Sub Form_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If LoadWorker.IsBusy Or SearchWorker.IsBusy Then Exit Sub
         dt = Nothing
         MyBase.Dispose()
     End Sub

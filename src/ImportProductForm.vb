@@ -259,6 +259,8 @@ Public Class ImportProductForm
         ' Set by FormClosing when a close was refused because this worker was busy. The close is
         ' carried out now that the worker has finished, and nothing else in this handler runs.
         If IsFormClosing = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             IsFormClosing = False
             Exit Sub
@@ -1922,6 +1924,8 @@ Public Class ImportProductForm
         ' Same deferred close as for the preview worker. When the form is closing, the completion
         ' message is not shown.
         If IsFormClosing = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             IsFormClosing = False
             Exit Sub
@@ -2219,6 +2223,9 @@ Public Class ImportProductForm
     End Sub
 
     Private Sub ImportProductForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If LoadGridWorker.IsBusy = True Or ImportWorker.IsBusy = True Then Exit Sub
         dt = Nothing
         MyBase.Dispose()
     End Sub

@@ -181,6 +181,8 @@ Public Class ItemSearchForm
         ' False when this event runs, so this second Close passes FormClosing and the form really
         ' closes.
         If IsExeCancel = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             IsExeCancel = False
             Return
@@ -496,6 +498,9 @@ Public Class ItemSearchForm
     End Sub
 
     Private Sub ItemSearchForm_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If LoadItemsWorker.IsBusy = True Or SearchWorker.IsBusy = True Then Exit Sub
         'Destroy reference of data table
         dt = Nothing
         MyBase.Dispose()

@@ -82,6 +82,7 @@ Partial Class KotHistoryForm
         CType(Me.NoRecordsImage, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DataGridView, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
+        Me.LoadGridWorker.WorkerSupportsCancellation = True
         '
         'Panel2
         '

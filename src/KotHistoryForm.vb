@@ -86,6 +86,8 @@ Public Class KotHistoryForm
         ' Set by FormClosing when it cancelled a close because a load was running. The worker is
         ' no longer busy now, so Close goes through instead of binding the result.
         If closingrequest = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             closingrequest = False
             Exit Sub
@@ -293,6 +295,9 @@ Public Class KotHistoryForm
     End Sub
 
     Private Sub Closing_(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If LoadGridWorker.IsBusy Or SearchWorker.IsBusy Then Exit Sub
         mobile_dt = Nothing
         Dispose()
     End Sub

@@ -185,6 +185,8 @@ Public Class ProformaInvoiceSearchForm
         ' is repeated here and the grid is left untouched.
         If stopcount Then
             ' Exit Button Clicked
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             stopcount = False
             Exit Sub
@@ -350,6 +352,9 @@ Public Class ProformaInvoiceSearchForm
     End Sub
 
     Private Sub ProformaInvoiceSearchForm_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If GridLoadWorker.IsBusy Or SearchWorker.IsBusy Then Exit Sub
         invoiceTable = Nothing
         MyBase.Dispose()
 

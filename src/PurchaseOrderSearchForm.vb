@@ -360,6 +360,9 @@ Public Class PurchaseOrderSearchForm
     End Sub
 
     Private Sub PurchaseOrderSearchForm_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If LoadGridWorker.IsBusy Or SearchWorker.IsBusy Then Exit Sub
 
         'Release Resources
         ObjDatatable = Nothing

@@ -311,6 +311,9 @@ Public Class PurchaseReturnSearchForm
     End Sub
 
     Private Sub PurchaseReturnSearchForm_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If LoadGridWorker.IsBusy = True Or SearchWorker.IsBusy = True Then Exit Sub
         records = Nothing
         MyBase.Dispose()
     End Sub

@@ -305,6 +305,9 @@ Public Class SearchCustomerLoansForm
         End If
     End Sub
     Private Sub frmqm_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If BackgroundLoadGrid.IsBusy Or BackgroundSearch.IsBusy Then Exit Sub
         datatableloanac = Nothing
         Dispose()
     End Sub

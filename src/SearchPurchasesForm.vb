@@ -423,6 +423,9 @@ Public Class SearchPurchasesForm
     End Sub
 
     Private Sub frmsearchcustomers_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If LoadGridWorker.IsBusy = True Or SearchWorker.IsBusy = True Then Exit Sub
         readall = Nothing
         Me.Dispose()
     End Sub

@@ -219,6 +219,8 @@ Public Class SearchQuotationForm
         ' CancellationPending, so the close waits for the query to finish and is issued again
         ' here. IsBusy is already false by now, so it goes through.
         If isFormClosing = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             isFormClosing = False
             Exit Sub
@@ -380,6 +382,9 @@ Public Class SearchQuotationForm
     End Sub
 
     Private Sub SearchQuotationForm_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' Closing comes before FormClosing, which puts the close off while a worker runs; the form
+        ' is kept for the close that follows.
+        If LoadGridWorker.IsBusy = True Or SearchWorker.IsBusy = True Then Exit Sub
         ' The thread is started and never joined, so recurring quotations are processed after this
         ' form is gone.
         Dim objThread As New Threading.Thread(AddressOf InvoiceService.ProcessRecurringQuotations)
