@@ -57,6 +57,8 @@ Public Class LocationMasterForm
         ' mid-load.
         If IsClosing Then
 
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             IsClosing = False
             Exit Sub

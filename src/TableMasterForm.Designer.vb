@@ -204,6 +204,7 @@ Partial Class TableMasterForm
         '
         'LoadWorker
         '
+        Me.LoadWorker.WorkerSupportsCancellation = True
         '
         'RowMenu
         '

@@ -46,6 +46,8 @@ Public Class TableMasterForm
         ' This is the deferred close. Returning here means the grid is never bound to data on a
         ' form that is going away.
         If shouldclose Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             shouldclose = False
             Exit Sub

@@ -63,6 +63,7 @@ Partial Class TcsRatesForm
         CType(Me.LoadingImage, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.NoRecordsImage, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
+        Me.LoadWorker.WorkerSupportsCancellation = True
         '
         'RatesGrid
         '

@@ -41,6 +41,8 @@ Public Class TcsRatesForm
         ' interrupted, since DoWork never checks CancellationPending, so the close is finished
         ' here. By then IsBusy is False, so the second FormClosing lets it through.
         If isClose = True Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             isClose = False
             Return

@@ -36,6 +36,29 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub ItemListsClosedWhileTheyLoadCloseWhenTheLoadEnds()
+        Dim errors = ProgramFixture.Errors.Count
+        For Each newList In New Func(Of Form)() {Function() My.Forms.BomSearchForm, Function() My.Forms.ItemSearchForm, Function() My.Forms.LocationMasterForm,
+                                                 Function()
+                                                     Dim import = My.Forms.ImportProductForm
+                                                     import.Show(program.Dashboard)
+                                                     import.FilePathBox.Text = ItemSheet({"Product", NewName("Imp")})
+                                                     import.PreviewButton.PerformClick()
+                                                     Return import
+                                                 End Function}
+            Dim f = newList()
+            f.Show(program.Dashboard)
+            f.Close()
+            Assert.False(f.IsDisposed, f.Name & " disposed while its list loads")
+            Dim until = Now.AddSeconds(15)
+            Do Until f.IsDisposed OrElse Now > until
+                Dialogs.Pump(50)
+            Loop
+            Assert.True(f.IsDisposed AndAlso ProgramFixture.Errors.Count = errors, f.Name & ": " & String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub AddProductSavesTheProductItsOpeningStockAndBarcode()
         Dim name = "Prod" & Guid.NewGuid().ToString("N").Substring(0, 8)
         AddGroupAndBrand(name)
