@@ -387,9 +387,9 @@ Public Class AddItemsToSchemeForm
             If Convert.ToBoolean(irow.Cells(0).Value) = True Then
                 SelectItemId = irow.Cells(3).Value.ToString
 
-                ' This is a substring test on the displayed scheme listing. Any row whose listing
-                ' contains _existingSchemeText is skipped and not counted.
-                If Not irow.Cells(2).Value.ToString.Contains(_existingSchemeText) Then
+                ' The displayed scheme listing is split at ", ". A row is skipped and not counted
+                ' when one of its scheme names is _existingSchemeText.
+                If Array.IndexOf(irow.Cells(2).Value.ToString.Split({", "}, StringSplitOptions.None), _existingSchemeText) < 0 Then
                     Query = "INSERT INTO SchemeMappedItems (SchemeId, ItemId) VALUES (@SchemeId, @ItemId)"
                     Using Cmd As New SqlCeCommand
                         With Cmd

@@ -446,6 +446,38 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub ItemInASchemeWhoseNameStartsWithThisOneIsStillAddedToThisOne()
+        Dim item = NewProduct("DSP Item", 80)
+        Dim scheme = "Scheme " & item
+        Scalar("Insert into DiscountSchemes (TranDate, StartDate, EndDate, SchemeType, SchemeName, Deleted) values (@p0, @p0, @p1, 'Percent', @p2, 0)", Now.Date, Now.Date.AddDays(10), scheme & " Plus")
+        Scalar("Insert into SchemeMappedItems (SchemeId, ItemId) select (Select Id from DiscountSchemes where SchemeName = @p0), Id from ProductMaster where ProductName = @p1", scheme & " Plus", item)
+        Dim form = Open(Of AddDiscountSchemeForm)(program.Dashboard.MenuItem012)
+        Try
+            form.NameTextBox.Text = scheme
+            form.QtyTextBox.Text = "1"
+            form.ValueTextBox.Text = "5"
+            Using New Dialogs("OK")
+                form.SaveButton.PerformClick()
+            End Using
+            form.MainTabControl.SelectedTab = form.MappedItemsTab
+            Dim id = Scalar("Select Id from DiscountSchemes where SchemeName = @p0", scheme)
+            Using dlg As New Dialogs("Yes")
+                dlg.OnDialog = InTurn(Function(f)
+                                          CType(f, AddItemsToSchemeForm).KeywordTextBox.Text = item
+                                          CType(f, AddItemsToSchemeForm).SearchButton.PerformClick()
+                                          Return True
+                                      End Function,
+                                      Function(f) TickAndRun(f, CType(f, AddItemsToSchemeForm).BackgroundSearch, CType(f, AddItemsToSchemeForm).ItemsGridView, "LinkAdd_LinkClicked"),
+                                      Function(f) CloseWhen(f, CType(f, AddItemsToSchemeForm).BackgroundSearch, Function() Mapped(id) = 1))
+                form.AddItemsButton.PerformClick()
+            End Using
+            Assert.Equal(1, Mapped(id))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DiscountSchemeOfATakenNameIsRefused()
         Dim scheme = "Scheme " & NewProduct("DSD Item", 10)
         Scalar("Insert into DiscountSchemes (TranDate, StartDate, EndDate, SchemeType, SchemeName) values (@p0, @p0, @p0, 'Percent', @p1)", Now.Date, scheme)
