@@ -280,7 +280,9 @@ Partial Public Class CustomerAccountForm
     ''' </summary>
     Private Sub BuildAccountLedger(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles AccountLoadWorker.DoWork
         Dim period() As Date = DirectCast(e.Argument, Date())
-        Dim _fromDate As Date = period(0), _toDate As Date = period(1)
+        ' The range starts at midnight of the From day, so that day's entries are listed and not
+        ' folded into the opening row.
+        Dim _fromDate As Date = period(0).Date, _toDate As Date = period(1)
 
         Using sqlConnection1 As New SqlCeConnection(_connectionString)
             ' Opening Balance entries are left out here and folded into the synthetic opening row,

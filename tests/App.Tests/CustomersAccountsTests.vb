@@ -174,6 +174,24 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub CustomerLedgerListsTheEntriesOfItsFirstDay()
+        Dim id = NewCustomer("Cust Kumar 45", "9876500045")
+        Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, DrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Sale', 400, 'Sale', '1')", id, Now.Date.AddDays(-30))
+        Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, CrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Cash Payment', 100, 'Payments', '1')", id, Now.Date)
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim f = OpenCustomer(id)
+                f.MainTabControl.SelectedTab = f.AccountsTab
+                WaitUntil(Function() Not f.AccountLoadWorker.IsBusy AndAlso f.AccountsGrid.Rows.Count > 0)
+                Dim rows = f.AccountsGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(1).Value.ToString() & " " & CDec(r.Cells(4).Value).ToString("0")).ToList()
+                Assert.Equal({"Opening Balance 0", "Sale -400", "Cash Payment -300", "Closing Balance -300"}, rows)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LedgerFromTheLedgerButtonIsExportedToPdfAndExcel()
         Dim id = NewCustomer("Cust Kumar 42/B", "9876500042")
         Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, DrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Sale', 400, 'Sale', '1')", id, Now.Date)
