@@ -87,7 +87,7 @@ Partial Public Class CustomerAccountForm
                 With clcmd
                     .Parameters.AddWithValue("@AccountType", "CLIENT")
                     .Parameters.AddWithValue("@AccountId", _clientId2)
-                    .Parameters.AddWithValue("@From", _fromDate)
+                    .Parameters.AddWithValue("@From", _fromDate.Date)
                     .Parameters.AddWithValue("@To", _toDate)
                 End With
                 Using clsda As New SqlCeDataAdapter(clcmd)
@@ -447,7 +447,7 @@ Partial Public Class CustomerAccountForm
                 With clcmd
                     .Parameters.AddWithValue("@AccountType", "CLIENT")
                     .Parameters.AddWithValue("@AccountId", _clientId2)
-                    .Parameters.AddWithValue("@From", _fromDate)
+                    .Parameters.AddWithValue("@From", _fromDate.Date)
                     .Parameters.AddWithValue("@To", _toDate)
                 End With
                 Using clsda As New SqlCeDataAdapter(clcmd)

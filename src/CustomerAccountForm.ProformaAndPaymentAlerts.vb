@@ -179,7 +179,7 @@ Partial Public Class CustomerAccountForm
                 With cmd
                     .Parameters.AddWithValue("@AccountType", "CLIENT")
                     .Parameters.AddWithValue("@AccountId", _clientId2)
-                    .Parameters.AddWithValue("@From", _fromDate)
+                    .Parameters.AddWithValue("@From", _fromDate.Date)
                     .Parameters.AddWithValue("@To", _toDate)
                     Using sda As New SqlCeDataAdapter(cmd)
                         InvoicesTable = New DataTable

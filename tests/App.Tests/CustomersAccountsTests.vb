@@ -185,6 +185,12 @@ Public Class CustomersAccountsTests
                 WaitUntil(Function() Not f.AccountLoadWorker.IsBusy AndAlso f.AccountsGrid.Rows.Count > 0)
                 Dim rows = f.AccountsGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(1).Value.ToString() & " " & CDec(r.Cells(4).Value).ToString("0")).ToList()
                 Assert.Equal({"Opening Balance 0", "Sale -400", "Cash Payment -300", "Closing Balance -300"}, rows)
+                ' The payment list picked from today, at the picker's time of day, still lists today's payment.
+                Exec("INSERT INTO PaymentRegister (AccountType, AccountId, TranDate, Description, Amount, Deleted) VALUES ('CLIENT', @p0, @p1, 'Cash Payment', 100, 0)", id, Now.Date)
+                f.MainTabControl.SelectedTab = f.PaymentHistoryTab
+                f.PaymentHistoryFromPicker.Value = Now
+                f.PaymentHistorySearchButton.PerformClick()
+                Assert.Equal(1, f.PaymentHistoryGrid.Rows.Count)
             Finally
                 CloseForms()
             End Try
