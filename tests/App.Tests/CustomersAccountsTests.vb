@@ -96,18 +96,7 @@ Public Class CustomersAccountsTests
 
     <Fact>
     Public Sub TransferAndLoanListsClosedWhileTheyLoadCloseWhenTheLoadEnds()
-        Dim errors = ProgramFixture.Errors.Count
-        For Each newList In New Func(Of Form)() {Function() My.Forms.CashTransferSearchForm, Function() My.Forms.SearchCustomerLoansForm}
-            Dim f = newList()
-            f.Show(program.Dashboard)
-            f.Close()
-            Assert.False(f.IsDisposed, f.Name & " disposed while its list loads")
-            Dim until = Now.AddSeconds(15)
-            Do Until f.IsDisposed OrElse Now > until
-                Dialogs.Pump(50)
-            Loop
-            Assert.True(f.IsDisposed AndAlso ProgramFixture.Errors.Count = errors, f.Name & ": " & String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
-        Next
+        AssertClosesWhenTheLoadEnds(Function() My.Forms.CashTransferSearchForm, Function() My.Forms.SearchCustomerLoansForm)
     End Sub
 
     <Fact>

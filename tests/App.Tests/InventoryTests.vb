@@ -37,25 +37,14 @@ Public Class InventoryTests
 
     <Fact>
     Public Sub ItemListsClosedWhileTheyLoadCloseWhenTheLoadEnds()
-        Dim errors = ProgramFixture.Errors.Count
-        For Each newList In New Func(Of Form)() {Function() My.Forms.BomSearchForm, Function() My.Forms.ItemSearchForm, Function() My.Forms.LocationMasterForm,
-                                                 Function()
-                                                     Dim import = My.Forms.ImportProductForm
-                                                     import.Show(program.Dashboard)
-                                                     import.FilePathBox.Text = ItemSheet({"Product", NewName("Imp")})
-                                                     import.PreviewButton.PerformClick()
-                                                     Return import
-                                                 End Function}
-            Dim f = newList()
-            f.Show(program.Dashboard)
-            f.Close()
-            Assert.False(f.IsDisposed, f.Name & " disposed while its list loads")
-            Dim until = Now.AddSeconds(15)
-            Do Until f.IsDisposed OrElse Now > until
-                Dialogs.Pump(50)
-            Loop
-            Assert.True(f.IsDisposed AndAlso ProgramFixture.Errors.Count = errors, f.Name & ": " & String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
-        Next
+        AssertClosesWhenTheLoadEnds(Function() My.Forms.BomSearchForm, Function() My.Forms.ItemSearchForm, Function() My.Forms.LocationMasterForm,
+                                    Function()
+                                        Dim import = My.Forms.ImportProductForm
+                                        import.Show(program.Dashboard)
+                                        import.FilePathBox.Text = ItemSheet({"Product", NewName("Imp")})
+                                        import.PreviewButton.PerformClick()
+                                        Return import
+                                    End Function)
     End Sub
 
     <Fact>

@@ -10,22 +10,11 @@ Public Class PosRestaurantTests
 
     <Fact>
     Public Sub RestaurantListsClosedWhileTheyLoadCloseWhenTheLoadEnds()
-        Dim errors = ProgramFixture.Errors.Count
-        For Each newList In New Func(Of Form)() {Function()
-                                                     ' An instance left loaded by an earlier job would not load again when shown.
-                                                     My.Forms.KotHistoryForm = Nothing
-                                                     Return My.Forms.KotHistoryForm
-                                                 End Function, Function() My.Forms.TableMasterForm}
-            Dim f = newList()
-            f.Show(program.Dashboard)
-            f.Close()
-            Assert.False(f.IsDisposed, f.Name & " disposed while its list loads")
-            Dim until = Now.AddSeconds(15)
-            Do Until f.IsDisposed OrElse Now > until
-                Dialogs.Pump(50)
-            Loop
-            Assert.True(f.IsDisposed AndAlso ProgramFixture.Errors.Count = errors, f.Name & ": " & String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
-        Next
+        AssertClosesWhenTheLoadEnds(Function()
+                                        ' An instance left loaded by an earlier job would not load again when shown.
+                                        My.Forms.KotHistoryForm = Nothing
+                                        Return My.Forms.KotHistoryForm
+                                    End Function, Function() My.Forms.TableMasterForm)
     End Sub
 
     <Fact>

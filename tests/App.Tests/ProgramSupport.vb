@@ -156,6 +156,23 @@ Public Module TestSupport
         End Using
     End Function
 
+    ''' <summary>Shows each list over the main window and closes it at once, while its list still loads: the form must stay
+    ''' until the load ends and then close, with no error in the window loop.</summary>
+    Public Sub AssertClosesWhenTheLoadEnds(ParamArray lists As Func(Of Form)())
+        Dim errors = ProgramFixture.Errors.Count
+        For Each newList In lists
+            Dim f = newList()
+            f.Show(My.Forms.DashboardForm)
+            f.Close()
+            Assert.False(f.IsDisposed, f.Name & " disposed while its list loads")
+            Dim until = Now.AddSeconds(15)
+            Do Until f.IsDisposed OrElse Now > until
+                Dialogs.Pump(50)
+            Loop
+            Assert.True(f.IsDisposed AndAlso ProgramFixture.Errors.Count = errors, f.Name & ": " & String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
+        Next
+    End Sub
+
     Public Function AllControls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function

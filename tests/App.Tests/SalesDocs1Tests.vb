@@ -10,18 +10,7 @@ Public Class SalesDocs1Tests
 
     <Fact>
     Public Sub SalesListsClosedWhileTheyLoadCloseWhenTheLoadEnds()
-        Dim errors = ProgramFixture.Errors.Count
-        For Each newList In New Func(Of Form)() {Function() My.Forms.DeliveryNoteSearchForm, Function() My.Forms.ProformaInvoiceSearchForm, Function() My.Forms.SearchQuotationForm}
-            Dim f = newList()
-            f.Show(program.Dashboard)
-            f.Close()
-            Assert.False(f.IsDisposed, f.Name & " disposed while its list loads")
-            Dim until = Now.AddSeconds(15)
-            Do Until f.IsDisposed OrElse Now > until
-                Dialogs.Pump(50)
-            Loop
-            Assert.True(f.IsDisposed AndAlso ProgramFixture.Errors.Count = errors, f.Name & ": " & String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
-        Next
+        AssertClosesWhenTheLoadEnds(Function() My.Forms.DeliveryNoteSearchForm, Function() My.Forms.ProformaInvoiceSearchForm, Function() My.Forms.SearchQuotationForm)
     End Sub
 
     <Fact>
