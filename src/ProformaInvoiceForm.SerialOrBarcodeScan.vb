@@ -1017,9 +1017,11 @@ PdLine_11:
             End If
             ' This point is also reached after a successful ProductMaster fill, and when the saved
             ' barcode's ProductId is null or its product is internal or inactive. In those two
-            ' cases no item field is filled.
+            ' cases no item field is filled. The fill has already added the handler back, so it is
+            ' removed first to leave it attached once.
             Rea.Close()
             sqlcon.Close()
+            RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductList
             AddHandler ItemTextBox.TextChanged, AddressOf FilterProductList
         End If
     End Sub
