@@ -303,6 +303,30 @@ Public Class SalesDocs1Tests
     End Sub
 
     <Fact>
+    Public Sub ProformaAddsUpLinesEnteredInTheSecondUnit()
+        Dim units = Defaults.ShowLogo, decimals = program.Dashboard.DecimalQuantityEnabled
+        Defaults.ShowLogo = True : program.Dashboard.DecimalQuantityEnabled = False
+        Try
+            Dim item = NewProduct()
+            Scalar("Update ProductMaster set UoM = 'BOX', SecondUnit = 'PCS', ConvFactor = 12 where ProductName = @p0", item)
+            Dim form = Open(Of ProformaInvoiceForm)(program.Dashboard.MenuItem39)
+            For i = 1 To 2
+                form.ItemTextBox.Text = item
+                Run(form, "LoadProductByName", item)
+                form.UomComboBox.SelectedIndex = 1
+                form.QuantityTextBox.Text = "6"
+                form.SalePriceTextBox.Text = "10"
+                form.AddButton.PerformClick()
+            Next
+            Assert.Equal(1, form.dtCloneTable.Rows.Count)
+            Assert.Equal(1D, CDec(form.dtCloneTable.Rows(0)("Qty")))
+        Finally
+            Defaults.ShowLogo = units : program.Dashboard.DecimalQuantityEnabled = decimals
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ProformaListPrintsExportsAndClosesAProforma()
         Try
             Dim client = NewProforma(NewProduct(), Sub(f) f.SaveButton.PerformClick())
