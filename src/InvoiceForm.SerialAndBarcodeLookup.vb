@@ -122,7 +122,7 @@ Partial Public Class InvoiceForm
                 ' on, all three prices come from GetProductPrices instead.
                 If salePrice = String.Empty Then
                     If My.Forms.DashboardForm.UseProductPriceList = True Then
-                        Dim prices() As String = BillingData.GetProductPrices(reader.Item("ProductId"))
+                        Dim prices() As String = BillingData.GetProductPrices(reader.Item("ProductId").ToString())
                         ' As used here, prices(0) is the MRP, prices(1) the minimum, and prices(2)
                         ' to prices(4) the sale prices for categories 0 to 2. Nothing is taken
                         ' unless prices(2) is non-empty. When it is, the serial row's MRP and

@@ -129,7 +129,7 @@ Partial Public Class InvoiceForm2
                     If My.Forms.DashboardForm.UseProductPriceList = True Then
                         ' Elements of productPrices as used here: 0 is MRP, 1 is the minimum
                         ' price, and 2 to 4 are the sale prices for categories 0 to 2.
-                        Dim productPrices() As String = BillingData.GetProductPrices(CStr(reader("ProductId")))
+                        Dim productPrices() As String = BillingData.GetProductPrices(reader("ProductId").ToString)
                         If productPrices(2) <> String.Empty Then
                             ' Once the product's prices are taken, MRP and the minimum price are
                             ' replaced too, even by an empty value. The serial row's own MRP and

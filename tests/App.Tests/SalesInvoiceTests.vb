@@ -206,6 +206,40 @@ Public Class SalesInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub ScannedSerialWithNoProductFallsBackToTheSavedBarcode()
+        Dim item = NewItem()
+        Dim code = "SN" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        ' The serial row names no product and has no price, so with product prices for serials on, the scan asks the
+        ' product's price list before it falls back to the barcode saved for the product.
+        Scalar("Insert into StockSerials (SerialNo, AccountType, AccountId, Deleted) values (@p0, 'PURCHASE', '1', 0)", code)
+        Scalar("Insert into BarcodeAutoSaved (ProductId, BarcodeId, AccountType) select Id, @p1, 'PRODUCT' from ProductMaster where ProductName = @p0", item, code)
+        Dim priceList = program.Dashboard.UseProductPriceList
+        program.Dashboard.UseProductPriceList = True
+        Using dlg As New Dialogs("OK")
+            Try
+                program.Dashboard.MenuItem262.PerformClick()
+                Dim inv = My.Forms.InvoiceForm2
+                inv.TaggingRadioButton.Checked = True
+                inv.CodeTextBox.Text = code
+                Raise(inv.CodeTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                Assert.True(String.Equals(item, inv.ItemTextBox.Text, StringComparison.OrdinalIgnoreCase), inv.ItemTextBox.Text & " | " & String.Join(" | ", dlg.Shown))
+                CloseForms()
+                program.Dashboard.BusinessType = "Professional"
+                program.Dashboard.MenuItem262.PerformClick()
+                Dim pro = My.Forms.InvoiceForm
+                pro.TagTypeBox.SelectedItem = "Item Tag"
+                pro.CodeTextBox.Text = code
+                Raise(pro.CodeTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                Assert.True(String.Equals(item, pro.ItemTextBox.Text, StringComparison.OrdinalIgnoreCase), pro.ItemTextBox.Text & " | " & String.Join(" | ", dlg.Shown))
+            Finally
+                program.Dashboard.UseProductPriceList = priceList
+                program.Dashboard.BusinessType = "General"
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub InvoiceListMarksPaidPrintsClonesAndDeletesAnInvoice()
         Dim item = NewItem()
         Using dlg As New Dialogs("Yes")
