@@ -324,6 +324,7 @@ Partial Public Class InvoiceForm
                         ' leaves the cursor on the unit field.
                         UomComboBox.Focus()
                         Me.CodeTextBox.Text = ""
+                        RemoveHandler Me.ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
                         AddHandler Me.ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
                         If strMRP <> String.Empty Then
                             ' A whole MRP is shown without decimals: "120.00" shows as 120. A
@@ -346,6 +347,7 @@ Partial Public Class InvoiceForm
                 End Using
             End Using
         End Using
+        RemoveHandler Me.ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
         AddHandler Me.ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
         ' Set after the reader is closed. It is empty when no product matched or the product has
         ' no MRP.

@@ -1076,6 +1076,7 @@ Partial Public Class InvoiceForm
             End If
             reader.Close()
             _connection.Close()
+            RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
             AddHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
 
             ' Auto-add runs only after the reader and connection are closed.

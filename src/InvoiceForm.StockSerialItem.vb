@@ -499,6 +499,7 @@ Partial Public Class InvoiceForm
 							UomComboBox.Focus()
 
 							CodeTextBox.Text = ""
+							RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
 							AddHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
 
 							Add = True
@@ -522,6 +523,7 @@ Partial Public Class InvoiceForm
 
 			' This keeps the minimum price after any tax stripping, or empty when none was found.
 			_lastMinSalePrice = disc
+			RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
 			AddHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
 
 			' With barcode generation on, the line is added straight away and ShowProductDetails

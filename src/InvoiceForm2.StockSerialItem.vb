@@ -523,6 +523,7 @@ Partial Public Class InvoiceForm2
                             UomComboBox.Focus()
                             CodeTextBox.Text = ""
 
+                            RemoveHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
                             AddHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
                             isLoaded = True
                         End If
@@ -543,6 +544,7 @@ Partial Public Class InvoiceForm2
             End If
             ' The minimum price is kept after any tax stripping, for use outside this method.
             _minSalePriceText = minSalePrice
+            RemoveHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
             AddHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
             ' LastMrp is set before the click so the Add action sees this item's MRP. The method
             ' returns without showing product info, even when no product loaded.

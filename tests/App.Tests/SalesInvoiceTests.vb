@@ -240,6 +240,65 @@ Public Class SalesInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub ScannedItemLeavesTheSuggestionListShutOnTheNextLookup()
+        Dim item = NewItem()
+        Dim id = Scalar("Select Id from ProductMaster where ProductName = @p0", item)
+        Dim productCode = New Random().Next(10000, 99999).ToString()
+        Do While Scalar("Select Count(*) from ProductMaster where ProductCode = @p0", productCode) <> "0"
+            productCode = New Random().Next(10000, 99999).ToString()
+        Loop
+        Scalar("Update ProductMaster set ProductCode = @p1, Type = 'Product' where Id = @p0", id, productCode)
+        Dim serial = "SN" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Scalar("Insert into StockSerials (SerialNo, ProductId, AccountType, AccountId, SalePrice, Deleted) values (@p0, @p1, 'PURCHASE', '1', 150, 0)", serial, id)
+        Dim serialId = Scalar("Select Id from StockSerials where SerialNo = @p0", serial)
+        Scalar("Insert into BarcodeAutoSaved (ProductId, BarcodeId, AccountType) values (@p0, @p1, 'PRODUCT')", id, "BC" & serial)
+        Dim scale = {program.Dashboard.BarcodeStartChar, program.Dashboard.ItemCodeStart, program.Dashboard.ItemCodeStop, program.Dashboard.WeightStart, program.Dashboard.WeightStop, program.Dashboard.BarcodeDigits}
+        Using dlg As New Dialogs("OK")
+            Try
+                ' A serial picked from the chooser twice: the second fill of the item box must not open its suggestions.
+                program.Dashboard.MenuItem262.PerformClick()
+                Dim inv = My.Forms.InvoiceForm2
+                Run(inv, "LoadStockItem", serialId)
+                Run(inv, "LoadStockItem", serialId)
+                Assert.False(inv.ItemList.Visible, "serial picked twice")
+                CloseForms()
+                ' In the professional invoice, a saved barcode, a picked serial or a scale barcode, each followed by an
+                ' item code: the item code's fill of the item box must not open its suggestions.
+                program.Dashboard.BusinessType = "Professional"
+                program.Dashboard.BarcodeStartChar = "21" : program.Dashboard.ItemCodeStart = "2" : program.Dashboard.ItemCodeStop = "7"
+                program.Dashboard.WeightStart = "7" : program.Dashboard.WeightStop = "12" : program.Dashboard.BarcodeDigits = "13"
+                program.Dashboard.MenuItem262.PerformClick()
+                Dim pro = My.Forms.InvoiceForm
+                Dim scans As New Dictionary(Of String, Action) From {
+                    {"saved barcode", Sub()
+                                          pro.TagTypeBox.SelectedItem = "Item Tag"
+                                          pro.CodeTextBox.Text = "BC" & serial
+                                          Raise(pro.CodeTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                      End Sub},
+                    {"picked serial", Sub() Run(pro, "LoadProductDetails", serialId)},
+                    {"scale barcode", Sub()
+                                          pro.TagTypeBox.SelectedItem = "Item Tag"
+                                          pro.CodeTextBox.Text = "21" & productCode & "012500"
+                                          Raise(pro.CodeTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                      End Sub}}
+                For Each scan In scans
+                    scan.Value.Invoke()
+                    Assert.True(String.Equals(item, pro.ItemTextBox.Text, StringComparison.OrdinalIgnoreCase), scan.Key & ": " & pro.ItemTextBox.Text & " | " & String.Join(" | ", dlg.Shown))
+                    pro.TagTypeBox.SelectedItem = "Item Code"
+                    pro.CodeTextBox.Text = productCode
+                    Raise(pro.CodeTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                    Assert.False(pro.ItemsListBox.Visible, scan.Key)
+                Next
+            Finally
+                program.Dashboard.BarcodeStartChar = scale(0) : program.Dashboard.ItemCodeStart = scale(1) : program.Dashboard.ItemCodeStop = scale(2)
+                program.Dashboard.WeightStart = scale(3) : program.Dashboard.WeightStop = scale(4) : program.Dashboard.BarcodeDigits = scale(5)
+                program.Dashboard.BusinessType = "General"
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub InvoiceListMarksPaidPrintsClonesAndDeletesAnInvoice()
         Dim item = NewItem()
         Using dlg As New Dialogs("Yes")
