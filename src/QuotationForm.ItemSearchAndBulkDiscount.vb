@@ -409,7 +409,7 @@ Partial Public Class QuotationForm
                     End If
                     ' The result array holds the price at index 0, the value for MrpTextBox at
                     ' index 1, the unit name at index 2 and the conversion quantity at index 3.
-                    Dim unitPrices As String() = AppUtilities.CalculateSecondUnitPrice(_selectedBillType, Trim(ItemBox.Text), 1, CDec(Trim(SalePriceBox.Text)))
+                    Dim unitPrices As String() = AppUtilities.CalculateSecondUnitPrice(_selectedBillType, Trim(ItemBox.Text), 1, Trim(SalePriceBox.Text))
                     SalePriceBox.Text = unitPrices(0)
                     MrpTextBox.Text = unitPrices(1)
                     ' A whole number is shown without decimals, so "5.00" becomes "5".

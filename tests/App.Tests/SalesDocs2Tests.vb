@@ -163,6 +163,25 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub QuotationSwitchedToTheSecondUnitWithAnEmptyPriceShowsNoPrice()
+        Dim units = Defaults.ShowLogo
+        Defaults.ShowLogo = True
+        Try
+            Dim item = NewProduct("QSU Item", 10)
+            Scalar("Update ProductMaster set UoM = 'BOX', SecondUnit = 'PCS', ConvFactor = 12 where ProductName = @p0", item)
+            Dim quote = Open(Of QuotationForm)(program.Dashboard.MenuItem322)
+            quote.ItemBox.Text = item
+            Run(quote, "CommitSearchText")
+            quote.SalePriceBox.Text = ""
+            quote.UnitOfMeasureCombo.SelectedIndex = 1
+            Assert.Equal("PCS 0", quote.UnitOfMeasureCombo.Text & " " & Val(quote.SalePriceBox.Text))
+        Finally
+            Defaults.ShowLogo = units
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SaleDocumentLineEditedInTheSecondUnitIsKeptInTheItemsFirstUnit()
         Dim units = Defaults.ShowLogo, business = program.Dashboard.BusinessType
         Defaults.ShowLogo = True
