@@ -1127,9 +1127,12 @@ Partial Public Class QuotationForm
                 AddHandler ItemBox.TextChanged, AddressOf FilterSuggestions
                 Exit Sub
             End If
-            ' Reached when the barcode row had no product id or no product row was returned.
+            ' Reached when the barcode's product was loaded, and when the barcode row had no
+            ' product id or no product row was returned. A loaded name attached the handler
+            ' already, so it is removed first and stays attached once.
             reader.Close()
             sqlceConn.Close()
+            RemoveHandler ItemBox.TextChanged, AddressOf FilterSuggestions
             AddHandler ItemBox.TextChanged, AddressOf FilterSuggestions
         End If
     End Sub

@@ -462,6 +462,7 @@ Partial Public Class SaleOrderForm
                             ' next entry.
                             QuantityTextBox.Focus()
                             CodeTextBox.Text = ""
+                            RemoveHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
                             AddHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
                             validToBill = True
                         End If
@@ -483,6 +484,7 @@ Partial Public Class SaleOrderForm
             End If
             ' _minSalePrice takes the minimum sale price after any tax conversion.
             _minSalePrice = Minsaleprice
+            RemoveHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
             AddHandler ItemTextBox.TextChanged, AddressOf ShowProductSuggestions
             'If system create new stockserialkey enable then stop insert new StockSerial
 

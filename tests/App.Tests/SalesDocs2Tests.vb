@@ -62,6 +62,42 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub ItemLoadedByBarcodeOrSerialRunsTheSuggestionsOncePerKeystroke()
+        Dim item = NewProduct("SOB Item", 40)
+        Dim productId = Scalar("Select Id from ProductMaster where ProductName = @p0", item)
+        Dim code = "B" & Unique.Next(10000000, 99999999)
+        Scalar("Insert into BarcodeAutoSaved (ProductId, BarcodeId) values (@p0, @p1)", productId.ToString(), code)
+        Scalar("Insert into StockSerials (SerialNo, ProductId, AccountType, Deleted, SalePrice) values (@p0, @p1, 'PURCHASE', 0, 40)", "S" & code, productId.ToString())
+        Try
+            Dim quote = Open(Of QuotationForm)(program.Dashboard.MenuItem322)
+            quote.TxtCode.Text = code
+            Run(quote, "SearchAndFillItem")
+            Assert.Equal(item & " 1", quote.ItemBox.Text & " " & TimesRun(quote.ItemBox, "FilterSuggestions"))
+            CloseAll()
+            Dim order = Open(Of SaleOrderForm)(program.Dashboard.MenuItem41)
+            Run(order, "LoadProductById", Scalar("Select Id from StockSerials where SerialNo = @p0", "S" & code).ToString())
+            Assert.Equal(item & " 1", order.ItemTextBox.Text & " " & TimesRun(order.ItemTextBox, "ShowProductSuggestions"))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>How many times one change of the box runs the form's handler of that name: the handlers attached to the box's events are kept in its Events list.</summary>
+    Private Shared Function TimesRun(box As Control, handler As String) As Integer
+        Dim events = DirectCast(GetType(ComponentModel.Component).GetProperty("Events", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box), ComponentModel.EventHandlerList)
+        Dim count = 0
+        Dim type = box.GetType()
+        Do While type IsNot Nothing
+            For Each key In type.GetFields(BindingFlags.NonPublic Or BindingFlags.Static Or BindingFlags.DeclaredOnly).Where(Function(f) f.FieldType Is GetType(Object))
+                Dim attached = events(key.GetValue(Nothing))
+                If attached IsNot Nothing Then count += attached.GetInvocationList().Count(Function(d) d.Method.Name = handler)
+            Next
+            type = type.BaseType
+        Loop
+        Return count
+    End Function
+
+    <Fact>
     Public Sub SaleOrderIsReopenedFromTheListUpdatedAndDeleted()
         Dim item = NewProduct("SOD Item", 20)
         Dim client = SaveSaleOrder(item)
