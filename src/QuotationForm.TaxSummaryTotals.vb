@@ -18,13 +18,14 @@ Partial Public Class QuotationForm
     ''' TotalPrice, because CDec throws on blank text or DBNull.
     ''' </summary>
     Private Sub BuildTaxSummary()
-        ' These fields outlive each call, so the tax, discount and subtotal totals are zeroed
-        ' before they are added up again.
+        ' These fields outlive each call, so the tax, discount, round-off and subtotal totals
+        ' are zeroed before they are added up again.
         CgstAmount = 0.00
         IgstAmount = 0.00
         SgstAmount = 0.00
         CessAmount = 0.00
         DiscountAmount = 0.00
+        RoundOffAmount = 0.00
         taxSummaryTable.Clear()
         Dim cgstRate, sgstRate, igstRate, cessRate As String
         cgstRate = String.Empty
@@ -355,6 +356,7 @@ Partial Public Class QuotationForm
         SgstAmount = 0.00
         CessAmount = 0.00
         DiscountAmount = 0.00
+        RoundOffAmount = 0.00
         taxSummaryTable.Clear()
         SubTotal = 0.00
 

@@ -26,6 +26,7 @@ Partial Public Class SaleOrderForm
         _sgstTotal = 0.0
         _cessTotal = 0.0
         _discountAmount = 0.0
+        _roundOffAmount = 0.0
         _summaryTable.Clear()
         Dim cgstRate = String.Empty
         Dim sgstRate = String.Empty
@@ -324,6 +325,7 @@ Partial Public Class SaleOrderForm
         _sgstTotal = 0.0
         _cessTotal = 0.0
         _discountAmount = 0.0
+        _roundOffAmount = 0.0
         _summaryTable.Clear()
         _subTotal = 0.0
         For Each itemRow As DataRow In ItemsTable.Rows

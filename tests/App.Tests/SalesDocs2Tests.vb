@@ -62,6 +62,40 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub SaleOrderAndQuotationRoundOffFollowsTheLatestTotal()
+        Dim roundOff = program.Dashboard.RoundOffTotalBillAmount
+        program.Dashboard.RoundOffTotalBillAmount = True
+        Try
+            ' 2 x 100.40 needs a round-off of 0.20; 2 x 99.60 more makes 400.00, which needs none.
+            Dim odd = NewProduct("SOR Odd", 100.4D), even = NewProduct("SOR Even", 99.6D)
+            Dim order = Open(Of SaleOrderForm)(program.Dashboard.MenuItem41)
+            order.GuestRadioButton.Checked = True
+            order.ClientTextBox.Text = "Walk In " & odd
+            order.StateBox.SelectedIndex = 1
+            AddLine(order, order.ItemTextBox, odd, "CommitSearchText", order.QuantityTextBox, "2", order.AddButton)
+            AddLine(order, order.ItemTextBox, even, "CommitSearchText", order.QuantityTextBox, "2", order.AddButton)
+            Using New Dialogs("Yes")
+                order.SaveButton.PerformClick()
+            End Using
+            Assert.Equal("400.00 ", Format(CDec(Scalar("Select TotalAmount from SaleOrderRegister where ClientName = @p0", "Walk In " & odd)), "0.00") & " " & Scalar("Select RoundOff from SaleOrderRegister where ClientName = @p0", "Walk In " & odd))
+            CloseAll()
+            Dim quote = Open(Of QuotationForm)(program.Dashboard.MenuItem322)
+            quote.RbGuest.Checked = True
+            quote.TxtClient.Text = "Quote " & odd
+            quote.CmbState.Text = "Assam"
+            AddLine(quote, quote.ItemBox, odd, "CommitSearchText", quote.QuantityBox, "2", quote.BtnAdd)
+            AddLine(quote, quote.ItemBox, even, "CommitSearchText", quote.QuantityBox, "2", quote.BtnAdd)
+            Using New Dialogs("Yes")
+                quote.SaveButton.PerformClick()
+            End Using
+            Assert.Equal("400.00 ", Format(CDec(Scalar("Select TotalAmount from QuotationRegister where ClientName = @p0", "Quote " & odd)), "0.00") & " " & Scalar("Select RoundOff from QuotationRegister where ClientName = @p0", "Quote " & odd))
+        Finally
+            program.Dashboard.RoundOffTotalBillAmount = roundOff
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ItemLoadedByBarcodeOrSerialRunsTheSuggestionsOncePerKeystroke()
         Dim item = NewProduct("SOB Item", 40)
         Dim productId = Scalar("Select Id from ProductMaster where ProductName = @p0", item)
