@@ -132,7 +132,7 @@ Partial Public Class QuotationForm
                 ' is the MRP, 1 the minimum price, and 2 to 4 the level 0 to 2 prices.
                 If salePrice = String.Empty Then
                     If DashboardForm.UseProductPriceList = True Then
-                        Dim prices As String() = BillingData.GetProductPrices(reader.Item("ProductId"))
+                        Dim prices As String() = BillingData.GetProductPrices(reader.Item("ProductId").ToString())
                         ' The fallback is gated on element 2, the level-0 price, even when
                         ' PriceLevel is 1 or 2. If the element for the chosen level is empty,
                         ' salePrice stays empty and the product master branch below prices the

@@ -100,7 +100,7 @@ Partial Public Class SaleOrderForm
                 ' The product price list is consulted only when the serial row has no price for
                 ' the customer's tier.
                 If DashboardForm.UseProductPriceList = True Then
-                    Dim priceList() As String = BillingData.GetProductPrices(reader("ProductId"))
+                    Dim priceList() As String = BillingData.GetProductPrices(reader("ProductId").ToString)
                     ' The price list is used only when its first tier price (element 2) is set. In
                     ' that case it replaces the serial row's MRP and minimum price even where its
                     ' own entries are empty. Elements 3 and 4 feed tiers 1 and 2 and may be empty,
