@@ -97,7 +97,7 @@ Partial Public Class DeliveryNoteForm
                     Dim PriceData As String()
                     ' PriceData is read by position: 0 is MRP, 1 is the minimum price, and 2 to 4
                     ' are the three level prices.
-                    PriceData = BillingData.GetProductPrices(CStr(reader("ProductId")))
+                    PriceData = BillingData.GetProductPrices(reader("ProductId").ToString)
                     ' The master prices replace the serial's MRP and minimum only when the base
                     ' level price, index 2, is present. For level 1 or 2, index 3 or 4 is used
                     ' even if it is empty.

@@ -110,7 +110,7 @@ Partial Public Class ProformaInvoiceForm
                 ' ProductMaster prices are used further on.
                 If BarcodeSalePrice = String.Empty Then
                     If My.Forms.DashboardForm.UseProductPriceList Then
-                        Dim hms() As String = BillingData.GetProductPrices(CStr(Rea("ProductId")))
+                        Dim hms() As String = BillingData.GetProductPrices(Rea("ProductId").ToString)
                         If hms(2) <> String.Empty Then
                             If hms(0) <> String.Empty Then
                                 barcodeMRP = hms(0)
