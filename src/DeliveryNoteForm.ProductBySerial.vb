@@ -538,6 +538,7 @@ Partial Public Class DeliveryNoteForm
                             QtyTextBox.Focus()
                             CodeTextBox.Text = ""
 
+                            RemoveHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
                             AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
                             found = True
                         End If

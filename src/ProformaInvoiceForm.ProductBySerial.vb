@@ -502,6 +502,7 @@ Partial Public Class ProformaInvoiceForm
                         End If
                         QuantityTextBox.Focus()
                         CodeTextBox.Text = ""
+                        RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductList
                         AddHandler ItemTextBox.TextChanged, AddressOf FilterProductList
                         shouldByTsn = True
                     End If
@@ -521,6 +522,7 @@ Partial Public Class ProformaInvoiceForm
         End If
         ' Keeps the minimum price as finally worked out, with tax removed where that applied.
         oldselpurrate = minrateprice
+        RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductList
         AddHandler ItemTextBox.TextChanged, AddressOf FilterProductList
         If My.Forms.DashboardForm.AutoAddItem = True Then
         Else

@@ -359,6 +359,47 @@ Public Class SalesDocs1Tests
     End Sub
 
     <Fact>
+    Public Sub SerialPickedFromTheChooserLeavesTheSuggestionListShutOnTheNextItemCode()
+        Dim item = NewProduct()
+        Dim id = Scalar("Select Id from ProductMaster where ProductName = @p0", item)
+        Dim productCode = New Random().Next(10000, 99999).ToString()
+        Do While Scalar("Select Count(*) from ProductMaster where ProductCode = @p0", productCode) <> "0"
+            productCode = New Random().Next(10000, 99999).ToString()
+        Loop
+        Scalar("Update ProductMaster set ProductCode = @p1 where Id = @p0", id, productCode)
+        Dim serial = "SN" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Scalar("Insert into StockSerials (SerialNo, ProductId, AccountType, AccountId, SalePrice, Deleted) values (@p0, @p1, 'PURCHASE', '1', 150, 0)", serial, id)
+        Dim serialId = Scalar("Select Id from StockSerials where SerialNo = @p0", serial)
+        Try
+            ' A serial picked from the chooser, then an item code: the item code's fill of the item box must not open
+            ' its suggestions.
+            Using dlg As New Dialogs("Yes")
+                Dim note = Open(Of DeliveryNoteForm)(program.Dashboard.MenuItem37)
+                Run(note, "LoadProduct", serialId)
+                Assert.Equal(item, note.ItemTextBox.Text)
+                note.CodeRadio.Checked = True
+                note.CodeTextBox.Text = productCode
+                Raise(note.CodeTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                Assert.True(item = note.ItemTextBox.Text, "delivery note: " & note.ItemTextBox.Text & " | " & String.Join(" | ", dlg.Shown))
+                Assert.False(note.ItemsListBox.Visible, "delivery note")
+            End Using
+            CloseAll()
+            Using dlg As New Dialogs("Yes")
+                Dim proforma = Open(Of ProformaInvoiceForm)(program.Dashboard.MenuItem39)
+                Run(proforma, "LoadProductBySerial", serialId)
+                Assert.Equal(item, proforma.ItemTextBox.Text)
+                proforma.CodeRadioButton.Checked = True
+                proforma.CodeTextBox.Text = productCode
+                Raise(proforma.CodeTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                Assert.True(item = proforma.ItemTextBox.Text, "proforma: " & proforma.ItemTextBox.Text & " | " & String.Join(" | ", dlg.Shown))
+                Assert.False(proforma.ItemsListBox.Visible, "proforma")
+            End Using
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ProformaListPrintsExportsAndClosesAProforma()
         Try
             Dim client = NewProforma(NewProduct(), Sub(f) f.SaveButton.PerformClick())
