@@ -588,7 +588,7 @@ Partial Public Class OnlineStoreForm
                     .Connection = sqlConnection
                     .CommandType = CommandType.Text
                     .CommandText = sqlQuery
-                    .Parameters.AddWithValue("@Id", ItemsGrid.Rows(e.RowIndex).Cells(9).Value.ToString)
+                    .Parameters.AddWithValue("@Id", ItemsGrid.Rows(e.RowIndex).Cells(7).Value.ToString)
                     .Parameters.AddWithValue("@Sync", True)
                     ' An empty price is stored as 0.
                     If salePrice = "" Then

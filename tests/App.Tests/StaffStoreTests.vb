@@ -485,6 +485,36 @@ Public Class StaffStoreTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub StoreItemSalePriceEditedInTheListIsSavedForThatItem()
+        Dim name = "Item" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Try
+            Scalar("Insert into OnlineStore (StoreId, StoreName, BusinessName) values ('S6', 'teststore', 'Test Store')")
+            For Each item In {name & "A", name & "B"}
+                Scalar("Insert into OnlineStoreItems (ItemId, ItemName, StoreItemName, SalePrice, Enabled, Deleted) values ('0', @p0, @p0, 100, 1, 0)", item)
+            Next
+            Using dlg As New Dialogs("Yes")
+                program.Dashboard.ThirteenthMenuItem.PerformClick()
+                Dialogs.Pump(300)
+                Dim store = Application.OpenForms.OfType(Of OnlineStoreForm)().Single()
+                WaitForSync(store)
+                Run(store, "ShowCouponsPanel", store.StoreItemsLink, EventArgs.Empty)
+                store.ItemsGrid.CurrentCell = FindRow(store.ItemsGrid, name & "B").Cells(5)
+                store.ItemsGrid.BeginEdit(True)
+                store.ItemsGrid.EditingControl.Text = "150"
+                store.ItemsGrid.EndEdit()
+                Dialogs.Pump(100)
+                Assert.Equal(150D, CDec(Scalar("Select SalePrice from OnlineStoreItems where ItemName = @p0", name & "B")))
+                Assert.Equal(100D, CDec(Scalar("Select SalePrice from OnlineStoreItems where ItemName = @p0", name & "A")))
+                WaitForSync(store)
+            End Using
+        Finally
+            CloseStore()
+            CloseAll()
+            Scalar("Delete from OnlineStore where StoreId = 'S6'")
+        End Try
+    End Sub
+
     ''' <summary>Adds a staff member through the main window's Add Staff item; the account stays open.</summary>
     Private Function NewStaff() As String
         Dim id = "S" & Guid.NewGuid().ToString("N").Substring(0, 7)
