@@ -15,6 +15,7 @@ Public Class ReminderListForm
     Dim searchKeyword As String = String.Empty
     Dim statusFilter As String = "All"
     Dim allSelected As Boolean = False
+    Dim lastDeleteDone As Boolean = False
     Dim fromDate As Date
     Dim toDate As Date
 
@@ -281,6 +282,7 @@ Public Class ReminderListForm
     ''' False is the bulk mode: no prompt, no success message and no reload.
     ''' </summary>
     Private Sub DeleteReminder(ByVal reminderId As String, ByVal reminderMessage As String, ByVal askConfirmation As Boolean)
+        lastDeleteDone = False
 
         If askConfirmation Then
             Dim confirmResult As DialogResult = MessageBox.Show(String.Format("Are you sure to delete '{0}' reminder?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", reminderMessage), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
@@ -318,6 +320,7 @@ Public Class ReminderListForm
                         ' CommitMode.Immediate flushes the change to the database file at commit
                         ' time instead of leaving it to a later flush.
                         SerialExcTransaction.Commit(CommitMode.Immediate)
+                        lastDeleteDone = True
 
                         connection.Close() : SerialExcTransaction.Dispose() : .Dispose() : connection.Dispose()
 
@@ -601,9 +604,8 @@ ByVal e As LinkLabelLinkClickedEventArgs) Handles DeleteLink.LinkClicked
             If Convert.ToBoolean(gridRow.Cells(0).Value) Then
                 reminderId = gridRow.Cells(6).Value.ToString
                 DeleteReminder(reminderId, gridRow.Cells(3).Value.ToString, False)
-                ' Counts rows passed on. DeleteReminder returns no result, so this is not a count
-                ' of confirmed deletions.
-                processedCount += 1
+                ' Counts only the rows whose delete was committed.
+                If lastDeleteDone Then processedCount += 1
 
             End If
         Next

@@ -32,6 +32,7 @@ Public Class SearchCustomersForm
     ''' Select-all toggle state used by selectme.
     ''' </summary>
     Dim SelectAll As Boolean = False
+    Dim lastDeleteDone As Boolean = False
 
     Private Sub SearchCustomersForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -508,7 +509,7 @@ Public Class SearchCustomersForm
                 ' showPrompt False skips the per-row confirmation, success box and reload. One
                 ' reload runs after the loop.
                 DeleteData(Id, row.Cells(2).Value.ToString, False)
-                count += 1
+                If lastDeleteDone Then count += 1
             End If
         Next
 
@@ -718,6 +719,7 @@ Public Class SearchCustomersForm
     End Sub
 
     Private Sub DeleteData(Comidd As String, comnamd As String, showPrompt As Boolean)
+        lastDeleteDone = False
 
         ' Rights are checked again here because the context menu reaches this without going
         ' through DeleteLink.
@@ -767,6 +769,7 @@ Public Class SearchCustomersForm
                 Try
                     cmd.ExecuteNonQuery()
                     trans.Commit(CommitMode.Immediate)
+                    lastDeleteDone = True
                     conn.Close()
                     ' Only single deletes reload here. Bulk deletes reload once in
                     ' DeleteLink_LinkClicked.

@@ -85,6 +85,26 @@ Public Class CustomersAccountsTests
     End Sub
 
     ''' <summary>Closes every window the test opened, leaving the main window alone.</summary>
+    ''' <summary>Answers the first passcode window with the code and cancels each later one; gives the windows asked.</summary>
+    Private Shared Function AnswerFirstPasscode(dlg As Dialogs, code As String) As List(Of Form)
+        Dim asked As New List(Of Form)
+        dlg.OnDialog = Sub(f)
+                           If TypeOf f Is PasscodeForm AndAlso Not asked.Contains(f) Then
+                               asked.Add(f)
+                               Dim first = asked.Count = 1
+                               f.BeginInvoke(Sub()
+                                                 If first Then
+                                                     CType(f, PasscodeForm).PasscodeBox.Text = code
+                                                     CType(f, PasscodeForm).SubmitButton.PerformClick()
+                                                 Else
+                                                     f.Close()
+                                                 End If
+                                             End Sub)
+                           End If
+                       End Sub
+        Return asked
+    End Function
+
     Private Shared Sub CloseForms()
         Dim others = Function() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name <> "frmdashboard").ToList()
         WaitUntil(Function()
@@ -138,6 +158,35 @@ Public Class CustomersAccountsTests
                 Run(f, "DeleteLink_LinkClicked", New LinkLabelLinkClickedEventArgs(f.DeleteLink.Links(0)))
                 Assert.Equal(True, Scalar("Select Deleted from ClientRegister where ClientId = @p0", id))
             Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SearchAndManageClientsBulkDeleteReportsOnlyTheClientsDeleted()
+        Dim tag = "Bulk " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim ids = {NewCustomer(tag & " A", "9876500041"), NewCustomer(tag & " B", "9876500042")}
+        Dim approval = program.Dashboard.ApprovalCode
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.ApprovalCode = "4321"
+                AnswerFirstPasscode(dlg, "4321")
+                program.Dashboard.SearchClientsMenuItem.PerformClick()
+                Dim f = My.Forms.SearchCustomersForm
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy)
+                f.KeywordTextBox.Text = tag
+                f.SearchButton.PerformClick()
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy AndAlso f.ClientsGrid.Rows.Count = 2)
+                For Each row As DataGridViewRow In f.ClientsGrid.Rows
+                    row.Cells(0).Value = True
+                Next
+                f.DeleteLink.Links(0).Enabled = True
+                Run(f, "DeleteLink_LinkClicked", New LinkLabelLinkClickedEventArgs(f.DeleteLink.Links(0)))
+                Dim deleted = CInt(Scalar("Select count(*) from ClientRegister where ClientId in (@p0, @p1) and Deleted = 1", ids(0), ids(1)))
+                Assert.All(dlg.Shown.Where(Function(s) s.Contains("deleted successfully")), Sub(s) Assert.Equal("Success: " & deleted & " client(s) deleted successfully!!", s))
+            Finally
+                program.Dashboard.ApprovalCode = approval
                 CloseForms()
             End Try
         End Using
@@ -1020,6 +1069,38 @@ Public Class CustomersAccountsTests
                 Assert.Equal(True, Scalar("Select Dismissed from ReminderRegister where Message = @p0", "Dismiss " & tag))
                 Assert.Null(Scalar("Select Id from ReminderRegister where Message = @p0", "Delete " & tag))
             Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RemindersListBulkDeleteReportsOnlyTheRemindersDeleted()
+        Dim tag = "Bulk " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        For Each part In {"A", "B"}
+            Exec("INSERT INTO ReminderRegister (Message, ReminderDate, RepeatAfter, Repeat, Dismissed, CreatedBy, CreatedOn) VALUES (@p0, @p1, '0', 0, 0, 'ADMIN', @p1)", tag & " " & part, Now.Date)
+        Next
+        Dim approval = program.Dashboard.ApprovalCode
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.ApprovalCode = "4321"
+                AnswerFirstPasscode(dlg, "4321")
+                program.Dashboard.RemindersMenuItem.PerformClick()
+                Dim f = My.Forms.ReminderListForm
+                WaitUntil(Function() Not f.BackgroundLoadWorker.IsBusy)
+                f.KeywordTextBox.Text = tag
+                f.SearchButton.PerformClick()
+                WaitUntil(Function() Not f.BackgroundLoadWorker.IsBusy AndAlso f.ReminderGrid.Rows.Count = 2)
+                For Each row As DataGridViewRow In f.ReminderGrid.Rows
+                    row.Cells(0).Value = True
+                Next
+                f.ReminderGrid.CurrentCell = f.ReminderGrid.Rows(0).Cells(1)
+                Run(f, "DeleteLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                WaitUntil(Function() Not f.BackgroundLoadWorker.IsBusy)
+                Dim deleted = 2 - CInt(Scalar("Select count(*) from ReminderRegister where Message like @p0", tag & "%"))
+                Assert.All(dlg.Shown.Where(Function(s) s.Contains("deleted successfully")), Sub(s) Assert.Equal("Success: " & deleted & " reminder(s) deleted successfully!!", s))
+            Finally
+                program.Dashboard.ApprovalCode = approval
                 CloseForms()
             End Try
         End Using
