@@ -292,9 +292,9 @@ Public Class ReminderListForm
             End If
         End If
 
-        ' This check runs on every call, including bulk calls with askConfirmation False. A bulk
-        ' delete that already asked for the passcode therefore asks again for each row.
-        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
+        ' Only a single delete asks for the passcode here. A bulk delete asked once before its
+        ' loop and passes askConfirmation False.
+        If askConfirmation AndAlso My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcodeDialog As New PasscodeForm
             If passcodeDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
         End If

@@ -738,7 +738,8 @@ Public Class SearchCustomersForm
             End If
         End If
 
-        If DashboardForm.ApprovalCode <> String.Empty Then
+        ' A bulk delete asked for the passcode once before its loop and passes showPrompt False.
+        If showPrompt AndAlso DashboardForm.ApprovalCode <> String.Empty Then
             If (New PasscodeForm).ShowDialog = DialogResult.Cancel Then
                 Exit Sub
             End If

@@ -164,14 +164,14 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
-    Public Sub SearchAndManageClientsBulkDeleteReportsOnlyTheClientsDeleted()
+    Public Sub SearchAndManageClientsBulkDeleteAsksThePasscodeOnceAndReportsTheClientsDeleted()
         Dim tag = "Bulk " & Guid.NewGuid().ToString("N").Substring(0, 6)
         Dim ids = {NewCustomer(tag & " A", "9876500041"), NewCustomer(tag & " B", "9876500042")}
         Dim approval = program.Dashboard.ApprovalCode
         Using dlg As New Dialogs("Yes")
             Try
                 program.Dashboard.ApprovalCode = "4321"
-                AnswerFirstPasscode(dlg, "4321")
+                Dim asked = AnswerFirstPasscode(dlg, "4321")
                 program.Dashboard.SearchClientsMenuItem.PerformClick()
                 Dim f = My.Forms.SearchCustomersForm
                 WaitUntil(Function() Not f.LoadGridWorker.IsBusy)
@@ -185,6 +185,8 @@ Public Class CustomersAccountsTests
                 Run(f, "DeleteLink_LinkClicked", New LinkLabelLinkClickedEventArgs(f.DeleteLink.Links(0)))
                 Dim deleted = CInt(Scalar("Select count(*) from ClientRegister where ClientId in (@p0, @p1) and Deleted = 1", ids(0), ids(1)))
                 Assert.All(dlg.Shown.Where(Function(s) s.Contains("deleted successfully")), Sub(s) Assert.Equal("Success: " & deleted & " client(s) deleted successfully!!", s))
+                Assert.Single(asked)
+                Assert.Equal(2, deleted)
             Finally
                 program.Dashboard.ApprovalCode = approval
                 CloseForms()
@@ -1075,7 +1077,7 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
-    Public Sub RemindersListBulkDeleteReportsOnlyTheRemindersDeleted()
+    Public Sub RemindersListBulkDeleteAsksThePasscodeOnceAndReportsTheRemindersDeleted()
         Dim tag = "Bulk " & Guid.NewGuid().ToString("N").Substring(0, 8)
         For Each part In {"A", "B"}
             Exec("INSERT INTO ReminderRegister (Message, ReminderDate, RepeatAfter, Repeat, Dismissed, CreatedBy, CreatedOn) VALUES (@p0, @p1, '0', 0, 0, 'ADMIN', @p1)", tag & " " & part, Now.Date)
@@ -1084,7 +1086,7 @@ Public Class CustomersAccountsTests
         Using dlg As New Dialogs("Yes")
             Try
                 program.Dashboard.ApprovalCode = "4321"
-                AnswerFirstPasscode(dlg, "4321")
+                Dim asked = AnswerFirstPasscode(dlg, "4321")
                 program.Dashboard.RemindersMenuItem.PerformClick()
                 Dim f = My.Forms.ReminderListForm
                 WaitUntil(Function() Not f.BackgroundLoadWorker.IsBusy)
@@ -1099,6 +1101,8 @@ Public Class CustomersAccountsTests
                 WaitUntil(Function() Not f.BackgroundLoadWorker.IsBusy)
                 Dim deleted = 2 - CInt(Scalar("Select count(*) from ReminderRegister where Message like @p0", tag & "%"))
                 Assert.All(dlg.Shown.Where(Function(s) s.Contains("deleted successfully")), Sub(s) Assert.Equal("Success: " & deleted & " reminder(s) deleted successfully!!", s))
+                Assert.Single(asked)
+                Assert.Equal(2, deleted)
             Finally
                 program.Dashboard.ApprovalCode = approval
                 CloseForms()
