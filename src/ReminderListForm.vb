@@ -138,6 +138,8 @@ Public Class ReminderListForm
         ' the worker has finished. This time FormClosing lets it through because IsBusy is False.
         If closePending Then
 
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Me.Close()
             closePending = False
             Exit Sub

@@ -1049,6 +1049,11 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub RemindersListClosedWhileItLoadsClosesWhenTheLoadEnds()
+        AssertClosesWhenTheLoadEnds(Function() My.Forms.ReminderListForm)
+    End Sub
+
+    <Fact>
     Public Sub RemindersListDismissesAndDeletesTheTickedReminder()
         Dim tag = Guid.NewGuid().ToString("N").Substring(0, 8)
         For Each word In {"Dismiss", "Delete"}
