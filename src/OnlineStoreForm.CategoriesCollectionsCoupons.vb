@@ -166,9 +166,9 @@ Partial Public Class OnlineStoreForm
             If MessageBox.Show(String.Format("Are you sure to delete store category and de-link all associated items from this category '{0}'?" + Environment.NewLine + Environment.NewLine + "Warning : You won't be able to undo this change.", categoryName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         End If
 
-        ' The passcode is asked for only when the session has no approval code. It is asked even
+        ' The passcode is asked for only when the session has an approval code. It is asked even
         ' when showConfirmation is False.
-        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcodeDialog As New PasscodeForm
 
             If passcodeDialog.ShowDialog() = DialogResult.Cancel Then Exit Sub
@@ -629,7 +629,7 @@ Partial Public Class OnlineStoreForm
             If MessageBox.Show(String.Format("Are you sure to delete collection '{0}'?" + Environment.NewLine + Environment.NewLine + "Warning : You won't be able to undo this change.", collectionName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         End If
 
-        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcodeDialog As New PasscodeForm
 
             If passcodeDialog.ShowDialog() = DialogResult.Cancel Then Exit Sub

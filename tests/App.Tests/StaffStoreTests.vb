@@ -339,6 +339,48 @@ Public Class StaffStoreTests
     End Sub
 
     <Fact>
+    Public Sub OnlineStoreCategoryAndCollectionDeletesAskForThePasscodeOnlyWhenOneIsSet()
+        Dim stamp = Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim approval = program.Dashboard.ApprovalCode
+        Try
+            Scalar("Insert into OnlineStore (StoreId, StoreName, BusinessName) values ('S7', 'teststore', 'Test Store')")
+            For Each code In {"", "4321"}
+                program.Dashboard.ApprovalCode = code
+                Dim name = "Del" & stamp & code
+                Scalar("Insert into OnlineStoreCategories (Category, ParentId, Sync, Deleted, Enabled) values (@p0, 0, 0, 0, 1)", name)
+                Scalar("Insert into OnlineStoreCollections (CollectionName, Sync, Deleted) values (@p0, 0, 0)", name)
+                Dim asked As New HashSet(Of Form)
+                Using dlg As New Dialogs("Yes")
+                    dlg.OnDialog = Sub(f)
+                                       If TypeOf f Is PasscodeForm AndAlso asked.Add(f) Then
+                                           f.BeginInvoke(Sub()
+                                                             CType(f, PasscodeForm).PasscodeBox.Text = code
+                                                             If code = "" Then f.Close() Else CType(f, PasscodeForm).SubmitButton.PerformClick()
+                                                         End Sub)
+                                       End If
+                                   End Sub
+                    program.Dashboard.ThirteenthMenuItem.PerformClick()
+                    Dialogs.Pump(300)
+                    Dim store = Application.OpenForms.OfType(Of OnlineStoreForm)().Single()
+                    WaitForSync(store)
+                    Run(store, "DeleteCategory", Scalar("Select Id from OnlineStoreCategories where Category = @p0", name), name, True)
+                    Run(store, "DeleteCollection", Scalar("Select Id from OnlineStoreCollections where CollectionName = @p0", name), name, True)
+                    Assert.True(Scalar("Select Deleted from OnlineStoreCategories where Category = @p0", name) = "True", String.Join(" | ", dlg.Shown))
+                    Assert.Equal("True", Scalar("Select Deleted from OnlineStoreCollections where CollectionName = @p0", name))
+                    Assert.Equal(If(code = "", 0, 2), asked.Count)
+                    WaitForSync(store)
+                End Using
+                CloseStore()
+            Next
+        Finally
+            program.Dashboard.ApprovalCode = approval
+            CloseStore()
+            CloseAll()
+            Scalar("Delete from OnlineStore where StoreId = 'S7'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub StaffWithATakenIdIsRefused()
         Try
             Dim id = NewStaff()
