@@ -166,7 +166,7 @@ Public Class CustomersAccountsTests
     <Fact>
     Public Sub SearchAndManageClientsBulkDeleteAsksThePasscodeOnceAndReportsTheClientsDeleted()
         Dim tag = "Bulk " & Guid.NewGuid().ToString("N").Substring(0, 6)
-        Dim ids = {NewCustomer(tag & " A", "9876500041"), NewCustomer(tag & " B", "9876500042")}
+        Dim ids = {NewCustomer(tag & " A", "9876500241"), NewCustomer(tag & " B", "9876500242")}
         Dim approval = program.Dashboard.ApprovalCode
         Using dlg As New Dialogs("Yes")
             Try
