@@ -57,6 +57,7 @@ Partial Public Class CreditNoteForm
         SgstTotal = 0
         CessTotal = 0
         TcsAmount = 0
+        NoteRoundOff = 0
 
         SummaryTable.Clear()
 
@@ -272,6 +273,7 @@ Partial Public Class CreditNoteForm
         IgstTotal = 0
         SgstTotal = 0
         CessTotal = 0
+        NoteRoundOff = 0
 
         SummaryTable.Clear()
 

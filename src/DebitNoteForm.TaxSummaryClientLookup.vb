@@ -67,6 +67,7 @@ Partial Public Class DebitNoteForm
         _igstTotal = 0
         _purchasePrice = 0
         _cessTotal = 0
+        _cessAmount = 0
         _cessRate = 0
         _taxTable.Clear()
 
@@ -285,6 +286,7 @@ Partial Public Class DebitNoteForm
         _igstTotal = 0
         _purchasePrice = 0
         _cessTotal = 0
+        _cessAmount = 0
         _taxTable.Clear()
 
         _grossAmount = 0

@@ -28,6 +28,7 @@ Partial Public Class ProformaInvoiceForm
         _cessTotal = 0
         _discountAmount = 0
         _shippingAmount = 0
+        _roundOffAmount = 0
         TaxTable.Clear()
         Dim cgstRate As String = String.Empty
         Dim sgstRate As String = String.Empty
@@ -393,6 +394,7 @@ Partial Public Class ProformaInvoiceForm
         _cessTotal = 0
         _discountAmount = 0
         _shippingAmount = 0
+        _roundOffAmount = 0
 
         TaxTable.Clear()
 

@@ -36,6 +36,7 @@ Partial Public Class SaleInvoiceForm
         _quantity = Nothing
         _totalsgstvalue = Nothing
         _totalcessvalue = Nothing
+        _roundoffamount = Nothing
 
         'restructure gst gridview for calc
         _detailsTable.Clear()
@@ -284,6 +285,7 @@ Partial Public Class SaleInvoiceForm
         _quantity = Nothing
         _totalsgstvalue = Nothing
         _totalcessvalue = Nothing
+        _roundoffamount = Nothing
 
         _detailsTable.Clear()
 

@@ -96,6 +96,86 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub NotesProformaAndOneClickSaleRoundOffFollowsTheLatestTotal()
+        Dim dash = program.Dashboard
+        Dim roundOff = dash.RoundOffTotalBillAmount, confirm = dash.ConfirmActions, preview = dash.ShowPrintPreview ' the one click sale reloads the settings
+        Dim storedRoundOff = Scalar("Select RoundoffTotal from AppSettings")
+        dash.RoundOffTotalBillAmount = True
+        Try
+            ' One item at 100.40 needs a round-off of -0.40; four more make 502.00, which needs none.
+            Dim item = NewProduct("ROF Item", 100.4D)
+            Dim creditInvoice = NewInvoice(item, 5, 100.4D), debitInvoice = NewInvoice(item, 5, 100.4D)
+            Dim documents As New Dictionary(Of String, Func(Of String)) From {
+                {"credit note", Function()
+                                    Dim note = Open(Of CreditNoteForm)(dash.MenuItem43)
+                                    Using New Dialogs("Yes")
+                                        AddReturnLine(note.InvoiceNoComboBox, creditInvoice, note.ProductNameCombo, note.QuantityBox, note.AddButton)
+                                        note.ProductNameCombo.SelectedIndex = 1 : note.QuantityBox.Text = "4" : note.AddButton.PerformClick()
+                                        note.SaveButton.PerformClick()
+                                    End Using
+                                    Return Saved("CreditNotes where InvoiceNo = @p0", creditInvoice)
+                                End Function},
+                {"debit note", Function()
+                                   Dim note = Open(Of DebitNoteForm)(dash.MenuItem45)
+                                   Using New Dialogs("Yes")
+                                       AddReturnLine(note.InvoiceNoCombo, debitInvoice, note.ProductComboBox, note.QuantityTextBox, note.AddButton)
+                                       note.ProductComboBox.SelectedIndex = 1 : note.QuantityTextBox.Text = "4" : note.AddButton.PerformClick()
+                                       note.SaveButton.PerformClick()
+                                   End Using
+                                   Return Saved("DebitNotes where InvoiceNo = @p0", debitInvoice)
+                               End Function},
+                {"proforma", Function()
+                                 Dim proforma = Open(Of ProformaInvoiceForm)(dash.MenuItem39)
+                                 proforma.GuestRadioButton.Checked = True
+                                 proforma.ClientTextBox.Text = "Proforma " & item
+                                 proforma.StateComboBox.Text = "Assam"
+                                 For Each qty In {"1", "4"}
+                                     proforma.ItemTextBox.Text = item
+                                     proforma.UomComboBox.Text = "Nos"
+                                     proforma.QuantityTextBox.Text = qty
+                                     proforma.SalePriceTextBox.Text = "100.40"
+                                     proforma.AddButton.PerformClick()
+                                 Next
+                                 Using New Dialogs("Yes")
+                                     proforma.SaveButton.PerformClick()
+                                 End Using
+                                 Return Saved("PerformaInvoiceRegister where ClientName = @p0", "Proforma " & item)
+                             End Function},
+                {"one click sale", Function()
+                                       ' The sale form loads the settings when shown, so the round-off setting is stored on for it.
+                                       Scalar("Update AppSettings set RoundoffTotal = 1")
+                                       Scalar("Insert into ItemRegister (Type, TranDate, ItemId, Description, CrQty, Deleted) select 'OPENING STOCK', @p0, Id, 'Opening Stock', 5, 0 from ProductMaster where ProductName = @p1", Now.Date, item)
+                                       Dim lastInvoice = CStr(Scalar("Select Max(Id) from SaleInvoices"))
+                                       dash.CallerForm = "Quick Sale"
+                                       dash.DocumentNumber = CStr(Scalar("Select Id from ProductMaster where ProductName = @p0", item))
+                                       My.Forms.SaleInvoiceForm.Show(dash)
+                                       Dialogs.Pump(100)
+                                       Dim sale = My.Forms.SaleInvoiceForm
+                                       sale.QtyBox.Text = "5"
+                                       Using New Dialogs("Yes")
+                                           sale.SaveButton2.PerformClick()
+                                       End Using
+                                       Return Saved("SaleInvoices where Id > @p0", lastInvoice)
+                                   End Function}}
+            Dim results As New List(Of String)
+            For Each document In documents
+                results.Add(document.Key & " " & document.Value.Invoke())
+                CloseAll()
+            Next
+            Assert.Equal(documents.Keys.Select(Function(k) k & " 502.00 "), results)
+        Finally
+            Scalar("Update AppSettings set RoundoffTotal = @p0", storedRoundOff)
+            dash.RoundOffTotalBillAmount = roundOff : dash.ConfirmActions = confirm : dash.ShowPrintPreview = preview
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>The saved total and round-off of the document the condition finds, as "502.00 -0.40" (no round-off shows as nothing).</summary>
+    Private Shared Function Saved(tableAndCondition As String, value As String) As String
+        Return Format(CDec(Scalar("Select TotalAmount from " & tableAndCondition, value)), "0.00") & " " & Scalar("Select RoundOff from " & tableAndCondition, value).ToString()
+    End Function
+
+    <Fact>
     Public Sub ItemLoadedByBarcodeOrSerialRunsTheSuggestionsOncePerKeystroke()
         Dim item = NewProduct("SOB Item", 40)
         Dim productId = Scalar("Select Id from ProductMaster where ProductName = @p0", item)
