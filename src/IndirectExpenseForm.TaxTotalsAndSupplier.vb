@@ -17,6 +17,7 @@ Partial Public Class IndirectExpenseForm
         _balanceTotal = 0
         _paidTotal = 0
         _cessTotal2 = 0
+        _cessTotal = 0
         _taxSummary.Clear()
         Dim cgstRate As String = String.Empty
         Dim sgstRate As String = String.Empty
@@ -282,6 +283,7 @@ Partial Public Class IndirectExpenseForm
         _balanceTotal = 0
         _paidTotal = 0
         _cessTotal2 = 0
+        _cessTotal = 0
         _taxSummary.Clear()
         _itemTotal = 0
         For Each r As DataRow In ItemsTable.Rows

@@ -27,6 +27,7 @@ Partial Public Class PurchaseEntryForm
         _miscAmount = Nothing
         _discountAmount = Nothing
         TaxRate = Nothing
+        _roundOff = Nothing
         SupplierTable.Clear()
         SubTotal = Nothing
         For Each particular As DataRow In ItemsTable.Rows
@@ -53,7 +54,7 @@ Partial Public Class PurchaseEntryForm
             Dim rounded As Long = Decimal.Round(total, 0)
             ' For example, 1234.40 rounds to 1234 and adds a "Round Off (-)" row of 0.40, with
             ' _roundOff = -0.40. When total is already whole, neither branch runs, so no row is
-            ' added and _roundOff is left as it was.
+            ' added and _roundOff stays at the zero set above.
             If rounded < total Then
                 SupplierTable.Rows.Add("ROUND OFF", "", "Round Off (-)", Format(total - rounded, "0.00"))
                 _roundOff = (total - rounded) * -1

@@ -97,6 +97,7 @@ Partial Public Class PurchaseEntryForm
         _cessAmount = 0.0
         _discountAmount = 0.0
         TaxRate = 0.0
+        _roundOff = 0.0
         ' Clear keeps the four columns filled by Rows.Add and drops the old rows.
         SupplierTable.Clear()
         Dim cgstn As String = String.Empty

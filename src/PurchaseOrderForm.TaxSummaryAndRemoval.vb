@@ -20,6 +20,7 @@ Partial Public Class PurchaseOrderForm
         IgstTotal = 0
         SgstTotal = 0
         CessTotal = 0
+        RoundOffAmount = 0
         ' The totals are accumulated with +=, so they and the table are cleared first. Calling
         ' this again without clearing would double every amount.
         TaxSummaryTable.Clear()
@@ -320,6 +321,7 @@ Partial Public Class PurchaseOrderForm
         IgstTotal = 0
         SgstTotal = 0
         CessTotal = 0
+        RoundOffAmount = 0
         TaxSummaryTable.Clear()
         SubTotalAmount = 0
         For Each dr As DataRow In ItemsTable.Rows

@@ -15,6 +15,7 @@ Partial Public Class PurchaseReturnForm
         _igstTotal = 0
         _balanceAmount = 0
         _cessTotal = 0
+        _discountAmount2 = 0
         _tcsAmount = 0
         ItemsTable.Clear()
 
@@ -357,6 +358,7 @@ Partial Public Class PurchaseReturnForm
         _balanceAmount = 0
         _igstTotal = 0
         _cessTotal = 0
+        _discountAmount2 = 0
         ItemsTable.Clear()
 
         _grossAmount = 0

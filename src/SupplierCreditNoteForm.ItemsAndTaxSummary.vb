@@ -290,6 +290,7 @@ Partial Public Class SupplierCreditNoteForm
         _igstTotal = 0
         _sgstTotal = 0
         _cessTotal = 0
+        _roundOffAmount = 0
         _tcsAmount = 0
 
         _itemsView.Clear()
@@ -524,6 +525,7 @@ Partial Public Class SupplierCreditNoteForm
         _igstTotal = 0
         _sgstTotal = 0
         _cessTotal = 0
+        _roundOffAmount = 0
 
         _itemsView.Clear()
 

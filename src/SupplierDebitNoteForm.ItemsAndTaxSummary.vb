@@ -285,6 +285,7 @@ Partial Public Class SupplierDebitNoteForm
         _igstTotal = 0.0
         _amountBeforeTax = 0.0
         _cessTotal = 0.0
+        _grandTotal2 = 0.0
         _purchaseTotal = 0.0
         _taxTable.Clear()
 
@@ -498,7 +499,7 @@ Partial Public Class SupplierDebitNoteForm
             ' Math.Round on a Decimal rounds half to even, so 1191.40 becomes 1191 with "Round Off
             ' (-)" 0.40, 1191.60 becomes 1192 with "Round Off (+)" 0.40, and 1190.50 becomes 1190
             ' while 1191.50 becomes 1192. When the total is already whole, no round-off row is
-            ' added and _grandTotal2 keeps its previous value.
+            ' added and _grandTotal2 stays at the zero set above.
             Dim nearest As Long = Math.Round(gtotal, 0)
             If nearest < gtotal Then
                 _taxTable.Rows.Add(New Object() {
@@ -550,6 +551,7 @@ Partial Public Class SupplierDebitNoteForm
         _igstTotal = 0.0
         _amountBeforeTax = 0.0
         _cessTotal = 0.0
+        _grandTotal2 = 0.0
         _taxTable.Clear()
 
         _subTotal = 0.0

@@ -128,6 +128,138 @@ Public Class PurchasesTests
         End Try
     End Sub
 
+    ' A document whose total comes out whole after a line is added is saved with no round-off
+    <Fact>
+    Public Sub PurchaseDocumentsRoundOffFollowsTheLatestTotal()
+        Dim supplier = Unique("Supplier"), odd = Unique("Item"), even = Unique("Item"), head = Unique("Head")
+        Dim roundOff = program.Dashboard.RoundOffTotalBillAmount
+        program.Dashboard.RoundOffTotalBillAmount = True
+        Try
+            NewSupplier(supplier)
+            ' 100.40 needs a round-off of -0.40; 99.60 more makes 200.00, which needs none.
+            NewProduct(odd, 100.4D)
+            NewProduct(even, 99.6D)
+            Scalar("Insert into ExpenseMaster (ExpenseName, CreatedBy, CreatedOn, Deleted) values (@p0, 'ADMIN', @p1, 0)", head, Now)
+            Dim lines = {(odd, "100.40"), (even, "99.60")}
+            Dim documents As New Dictionary(Of String, Func(Of String)) From {
+                {"bill", Function()
+                             Dim bill = DirectCast(Open(program.Dashboard.MenuItem50), PurchaseEntryForm)
+                             FillBill(bill, supplier, odd, "1", "100.40")
+                             Dim billNo = FillBill(bill, supplier, even, "1", "99.60")
+                             Using New Dialogs("Yes")
+                                 bill.SaveButton.PerformClick()
+                             End Using
+                             Return Saved("ProductPurchases where PBillNo = @p0", billNo)
+                         End Function},
+                {"order", Function()
+                              Dim order = DirectCast(Open(program.Dashboard.ThirdMenuItem2), PurchaseOrderForm)
+                              order.VendorCombo.Text = supplier
+                              order.StateCombo.Text = "Maharashtra"
+                              For Each line In lines
+                                  order.ItemBox.Text = line.Item1
+                                  order.UnitCombo.Text = "Nos"
+                                  order.QuantityTextBox2.Text = "1"
+                                  order.PurchasePriceTextBox2.Text = line.Item2
+                                  order.TotalPriceTextBox2.Text = line.Item2
+                                  order.AddButton2.PerformClick()
+                              Next
+                              Using New Dialogs("Yes")
+                                  order.SaveButton2.PerformClick()
+                              End Using
+                              Return Saved("PurchaseOrders where SupplierName = @p0", supplier)
+                          End Function},
+                {"return", Function()
+                               Dim form = DirectCast(Open(program.Dashboard.FirstMenuItem2), PurchaseReturnForm)
+                               form.VendorComboBox.Text = supplier
+                               form.StateCombo.Text = "Maharashtra"
+                               form.BillNoBox.Text = Unique("R")
+                               For Each line In lines
+                                   form.ItemBox.Text = line.Item1
+                                   form.UnitCombo.Text = "Nos"
+                                   form.QuantityBox.Text = "1"
+                                   form.PurchasePriceBox.Text = line.Item2
+                                   form.TotalPriceBox.Text = line.Item2
+                                   form.AddButton.PerformClick()
+                               Next
+                               Using New Dialogs("Yes")
+                                   form.SaveButton.PerformClick()
+                               End Using
+                               Return Saved("ProductPurchaseReturns where RBillNo = @p0", form.BillNoBox.Text)
+                           End Function},
+                {"debit note", Function()
+                                   Dim list = DirectCast(Opened(Sub() My.Forms.SearchDebitNotesForm.Show(program.Dashboard)), SearchDebitNotesForm)
+                                   Dim note = DirectCast(Opened(Sub() list.AddNewButton.PerformClick()), SupplierDebitNoteForm)
+                                   note.VendorComboBox.Text = supplier
+                                   note.StateComboBox.Text = "Maharashtra"
+                                   For Each line In lines
+                                       note.ItemTextBox.Text = line.Item1
+                                       note.UomComboBox.Text = "Nos"
+                                       note.QuantityBox.Text = "1"
+                                       note.PurchasePriceBox.Text = line.Item2
+                                       note.TotalPriceBox.Text = line.Item2
+                                       note.AddItemButton.PerformClick()
+                                   Next
+                                   Using New Dialogs("Yes")
+                                       note.SaveButton.PerformClick()
+                                   End Using
+                                   Return Saved("SuppCrDrNotes where TranType = 'DEBIT NOTE' and SupplierName = @p0", supplier)
+                               End Function},
+                {"credit note", Function()
+                                    Dim list = DirectCast(Open(program.Dashboard.TwentyFirstMenuItem2), frmsearchsuppcreditnote)
+                                    Dim note = DirectCast(Opened(Sub() list.btnadd.PerformClick()), SupplierCreditNoteForm)
+                                    note.VendorComboBox.Text = supplier
+                                    note.StateComboBox.Text = "Maharashtra"
+                                    For Each line In lines
+                                        note.ItemTextBox.Text = line.Item1
+                                        note.UomComboBox.Text = "Nos"
+                                        note.QuantityTextBox.Text = "1"
+                                        note.PurchasePriceTextBox.Text = line.Item2
+                                        note.TotalPriceTextBox.Text = line.Item2
+                                        note.AddButton.PerformClick()
+                                    Next
+                                    Using New Dialogs("Yes")
+                                        note.SaveButton.PerformClick()
+                                    End Using
+                                    Return Saved("SuppCrDrNotes where TranType = 'CREDIT NOTE' and SupplierName = @p0", supplier)
+                                End Function},
+                {"expense", Function()
+                                Dim form = DirectCast(Open(program.Dashboard.FourteenthMenuItem2), IndirectExpenseForm)
+                                form.TypeCombo.SelectedIndex = 1
+                                form.VendorCombo.Text = supplier
+                                Invoke(form, "OnSupplierLeave", EventArgs.Empty)
+                                form.StateCombo.SelectedIndex = form.StateCombo.FindStringExact("Maharashtra")
+                                form.ExpenseCategoryComboBox.Text = head
+                                For Each line In lines
+                                    form.ItemBox.Text = line.Item1
+                                    form.UnitOfMeasureCombo.Text = "Nos"
+                                    form.QuantityTextBox.Text = "1"
+                                    form.PurchasePriceBox.Text = line.Item2
+                                    form.TotalPriceTextBox.Text = line.Item2
+                                    form.ItemTaxCombo.Text = "0"
+                                    form.AddButton.PerformClick()
+                                Next
+                                Using New Dialogs("Yes")
+                                    form.SaveButton.PerformClick()
+                                End Using
+                                Return Saved("IndirectExpenses where SupplierName = @p0", supplier)
+                            End Function}}
+            Dim results As New List(Of String)
+            For Each document In documents
+                results.Add(document.Key & " " & document.Value.Invoke())
+                CloseForms()
+            Next
+            Assert.Equal(documents.Keys.Select(Function(k) k & " 200.00 "), results)
+        Finally
+            program.Dashboard.RoundOffTotalBillAmount = roundOff
+            CloseForms()
+        End Try
+    End Sub
+
+    ''' <summary>The saved total and round-off of the document the condition finds, as "200.00 -0.40" (no round-off shows as nothing).</summary>
+    Private Shared Function Saved(tableAndCondition As String, value As String) As String
+        Return Format(CDec(Scalar("Select TotalAmount from " & tableAndCondition, value)), "0.00") & " " & Scalar("Select RoundOff from " & tableAndCondition, value).ToString()
+    End Function
+
     <Fact>
     Public Sub ManagePurchasesExportsPrintsAndDeletesABill()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
