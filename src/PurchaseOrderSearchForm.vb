@@ -462,7 +462,7 @@ Public Class PurchaseOrderSearchForm
         End If
 
         'Execute code after user confirmation
-        If DashboardForm.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             If Not PurchaseOrderForm.Visible = True Then
                 Dim frmnew As New PasscodeForm
                 Dim dlgresult As DialogResult
@@ -881,7 +881,7 @@ execute:
         End If
 
         'Ask for the passcode when required
-        If DashboardForm.ApprovalCode = String.Empty Then
+        If DashboardForm.ApprovalCode <> String.Empty Then
             If Not PurchaseOrderForm.Visible = True Then
                 Dim frmnew As New PasscodeForm
                 Dim dlgresult As DialogResult
