@@ -273,8 +273,9 @@ Public Class BomSearchForm
 
         If kbv = True AndAlso MessageBox.Show(String.Format("Are you sure to delete Bill of Material of '{0}'?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", jtb), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
 
-        ' The passcode form is shown only while the session holds an approval code.
-        If DashboardForm.ApprovalCode <> String.Empty Then
+        ' The passcode form is shown only while the session holds an approval code, and only for
+        ' a single delete: the batch delete asks once before its loop.
+        If kbv AndAlso DashboardForm.ApprovalCode <> String.Empty Then
             If New PasscodeForm().ShowDialog() <> DialogResult.OK Then Exit Sub
         End If
 

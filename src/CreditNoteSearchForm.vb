@@ -447,8 +447,8 @@ Public Class CreditNoteSearchForm
             ' Button2 is the default, so pressing Enter answers No.
             If MessageBox.Show(String.Format("Are you sure to delete credit note issued to '{0}'?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", clientname), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         End If
-        ' Ask for the passcode if one is set
-        If DashboardForm.ApprovalCode <> String.Empty Then
+        ' Ask for the passcode if one is set (a bulk delete asked once before its loop)
+        If isdisplaymessage AndAlso DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcode As New PasscodeForm
             Dim passcodeResult As DialogResult = passcode.ShowDialog()
             If passcodeResult <> Windows.Forms.DialogResult.OK Then

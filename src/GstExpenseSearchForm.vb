@@ -404,8 +404,8 @@ Public Class GstExpenseSearchForm
             Exit Sub
         End If
 
-        ' ShowMsg False is the bulk path. It skips only the confirmation and the success message
-        ' with reload. The rights check and the passcode prompt still run on every call.
+        ' ShowMsg False is the bulk path. It skips the confirmation, the passcode prompt (asked
+        ' once before the loop) and the success message with reload. The rights check still runs.
         If ShowMsg Then
             Dim res As DialogResult = MessageBox.Show(String.Format("Are you sure to delete selected expense?" + Environment.NewLine + Environment.NewLine + "Warning : You won't be able to undo this change.", supplierName), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             If res = DialogResult.No Then
@@ -414,7 +414,7 @@ Public Class GstExpenseSearchForm
         End If
 
         'Check Authorization...
-        If My.Forms.DashboardForm.ApprovalCode <> String.Empty AndAlso (New PasscodeForm()).ShowDialog <> Windows.Forms.DialogResult.OK Then
+        If ShowMsg AndAlso My.Forms.DashboardForm.ApprovalCode <> String.Empty AndAlso (New PasscodeForm()).ShowDialog <> Windows.Forms.DialogResult.OK Then
             Exit Sub
         End If
 

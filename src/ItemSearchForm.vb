@@ -403,9 +403,9 @@ Public Class ItemSearchForm
             End If
 
             'Check Edition
-            If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
-                ' This runs on both paths, so a bulk delete asks for the passcode in
-                ' DeleteLink_LinkClicked and again here for each item.
+            If CheckListGroupDeletion AndAlso My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
+                ' Only a single delete asks here. A bulk delete asked once in
+                ' DeleteLink_LinkClicked.
                 Dim frmpass As New PasscodeForm
                 If frmpass.ShowDialog() <> DialogResult.OK Then
                     'Execution cancel

@@ -437,8 +437,8 @@ Public Class ProformaInvoiceSearchForm
             End If
         End If
 
-        ' ASK FOR PASSWORD FOR DELETE
-        If DashboardForm.ApprovalCode <> String.Empty Then
+        ' ASK FOR PASSWORD FOR DELETE (A BULK DELETE ASKED ONCE BEFORE ITS LOOP)
+        If showsuccess AndAlso DashboardForm.ApprovalCode <> String.Empty Then
             If New PasscodeForm().ShowDialog <> DialogResult.OK Then
                 Exit Sub
             End If

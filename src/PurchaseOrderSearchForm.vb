@@ -443,8 +443,8 @@ Public Class PurchaseOrderSearchForm
     End Sub
 
     ''' <summary>
-    ''' Used for single and bulk deletes. showMsg False skips the confirmation, the success message
-    ''' and the refresh, so the bulk caller refreshes once after its loop.
+    ''' Used for single and bulk deletes. showMsg False skips the confirmation, the passcode, the
+    ''' success message and the refresh, so the bulk caller asks and refreshes once.
     ''' </summary>
     Private Sub DeleteSingleRow(ByVal sID As String, ByVal sToName As String, showMsg As Boolean)
 
@@ -462,7 +462,7 @@ Public Class PurchaseOrderSearchForm
         End If
 
         'Execute code after user confirmation
-        If DashboardForm.ApprovalCode <> String.Empty Then
+        If showMsg AndAlso DashboardForm.ApprovalCode <> String.Empty Then
             If Not PurchaseOrderForm.Visible = True Then
                 Dim frmnew As New PasscodeForm
                 Dim dlgresult As DialogResult

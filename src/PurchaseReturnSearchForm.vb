@@ -362,8 +362,8 @@ Public Class PurchaseReturnSearchForm
             If msg = Windows.Forms.DialogResult.No Then Return
         End If
 
-        'Ask for the passcode when one is set.
-        If DashboardForm.ApprovalCode <> String.Empty Then
+        'Ask for the passcode when one is set (a bulk delete asked once before its loop).
+        If SingleRow AndAlso DashboardForm.ApprovalCode <> String.Empty Then
             Dim passcodeDialog As New PasscodeForm
             If passcodeDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
         End If

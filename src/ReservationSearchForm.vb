@@ -450,15 +450,15 @@ Public Class ReservationSearchForm
             Exit Sub
         End If
 
-        ' Bulk deletes were already confirmed by the caller, so only the per-row question is
-        ' skipped. The rights check and passcode still run.
+        ' Bulk deletes were already confirmed by the caller, so the per-row question and
+        ' passcode are skipped. The rights check still runs.
         If Not notified Then GoTo startdelete
         If MessageBox.Show(String.Format("Are you sure to delete selected table reservation of '{0}' ?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", name), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
 
 startdelete:
-        If (DashboardForm.ApprovalCode <> String.Empty) Then
+        If notified AndAlso (DashboardForm.ApprovalCode <> String.Empty) Then
             If New PasscodeForm().ShowDialog() <> Windows.Forms.DialogResult.OK Then
                 Exit Sub
             End If

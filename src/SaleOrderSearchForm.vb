@@ -461,9 +461,9 @@ Public Class SaleOrderSearchForm
             If result = DialogResult.No Then Exit Sub
         End If
 
-        ' The passcode is asked on every call, so a bulk delete asks again for each checked row
-        ' after the list-level prompt.
-        If Not DashboardForm.ApprovalCode = String.Empty Then
+        ' The passcode is asked only on a single delete. A bulk delete asked once at the
+        ' list-level prompt.
+        If ShowMsg AndAlso Not DashboardForm.ApprovalCode = String.Empty Then
             Dim SecWin As New PasscodeForm
             If Not SecWin.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Exit Sub

@@ -356,9 +356,9 @@ Public Class SearchCustomerLoansForm
             End If
         End If
 
-        ' With OrElse, the passcode dialog appears only when an approval code is set. When it is
-        ' empty, the delete goes ahead without one.
-        If My.Forms.DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
+        ' With OrElse, the passcode dialog appears only on a single delete when an approval code
+        ' is set. When it is empty, or in the batch delete that asked once, it goes ahead.
+        If Not askconfirmation OrElse My.Forms.DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog() = DialogResult.OK Then
             sqlconnect.Open()
             Dim sqltransaction As SqlCeTransaction
             ' All three deletes run in this one transaction on sqlconnect. The first failure rolls

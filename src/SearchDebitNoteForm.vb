@@ -417,8 +417,9 @@ Public Class SearchDebitNoteForm
                 Exit Sub
             End If
         End If
-        ' An empty ApprovalCode skips the passcode prompt entirely.
-        If (DashboardForm.ApprovalCode = String.Empty) OrElse (New PasscodeForm().ShowDialog() = DialogResult.OK) Then
+        ' An empty ApprovalCode skips the passcode prompt entirely, as does a bulk delete, which
+        ' asked once before its loop.
+        If (Not YesNo) OrElse (DashboardForm.ApprovalCode = String.Empty) OrElse (New PasscodeForm().ShowDialog() = DialogResult.OK) Then
             Dim DeleteQuery As String = "Delete from DebitNotes WHERE Id = @Id"
             Dim DeleteParticularsQuery As String = "Delete from DebitNoteParticulars WHERE NoteTranId = @Id"
             Dim DeleteSubTotalsQuery As String = "Delete from DebitNoteSubTotals WHERE NoteTranId = @Id"
@@ -773,8 +774,7 @@ Public Class SearchDebitNoteForm
                     If Convert.ToBoolean(row.Cells(0).Value) = True Then
                         DrId = row.Cells(12).Value.ToString
                         ' Passing False skips the per-note confirmation and success message.
-                        ' RemoveData still checks rights, and when ApprovalCode is set it asks for
-                        ' the passcode again for each note.
+                        ' RemoveData still checks rights; the passcode was asked once above.
                         RemoveData(DrId, row.Cells(6).Value.ToString, False)
                         ' RemoveData reports no result, so this counts the notes attempted,
                         ' including any that were rolled back.

@@ -345,9 +345,9 @@ Public Class SearchDebitNotesForm
             If MessageBox.Show(String.Format("Are you sure to delete supplier debit note issued by '{0}'?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change.", supplier), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
         End If
 
-        ' The passcode dialog appears only when an approval code is set. Cancelling it abandons
-        ' the delete before the connection is opened.
-        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
+        ' The passcode dialog appears only on a single delete when an approval code is set (the
+        ' bulk delete asked once). Cancelling it abandons the delete before the connection opens.
+        If Not confirm OrElse My.Forms.DashboardForm.ApprovalCode = String.Empty Then
         Else
             Dim passcodeForm As New PasscodeForm()
             If passcodeForm.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub

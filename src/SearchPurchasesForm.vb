@@ -474,11 +474,10 @@ Public Class SearchPurchasesForm
         End If
 
         'ask for the passcode when one is set
-        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
+        If ReloadRecord AndAlso My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             'check for admin passcode 
             Dim frmp As New PasscodeForm
-            ' This prompt runs on every call, so a bulk delete asks once in LinkDelete and again
-            ' for each row.
+            ' Only a single delete asks here. A bulk delete asked once in LinkDelete.
             If frmp.ShowDialog() <> Windows.Forms.DialogResult.OK Then
                 Exit Sub
             End If

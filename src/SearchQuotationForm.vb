@@ -475,9 +475,9 @@ Public Class SearchQuotationForm
             End If
         End If
 
-        ' Runs on every call, including each row of a bulk delete, when DashboardForm.ApprovalCode
-        ' is set.
-        If DashboardForm.ApprovalCode <> String.Empty Then
+        ' Asked only for a single delete, when DashboardForm.ApprovalCode is set. The bulk delete
+        ' asks once before its loop.
+        If redrawgrid AndAlso DashboardForm.ApprovalCode <> String.Empty Then
             'the passcode confirms that the user is authorized to delete the bill(s)
             Dim objchkpwdopen As New PasscodeForm()
             Dim result As DialogResult = objchkpwdopen.ShowDialog()

@@ -233,9 +233,9 @@ Public Class SearchRecipesForm
             Resp = MessageBox.Show(String.Format("Are you sure to delete recipe of '{0}'?{1}{1}Warning : You won't be able to undo this change.", StrRecipe, Environment.NewLine, Environment.NewLine), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         End If
         If Resp = Windows.Forms.DialogResult.No Then Exit Sub
-        ' The passcode is asked only when an approval code is held in the session. Anything but OK
-        ' cancels.
-        If DashboardForm.ApprovalCode <> String.Empty Then
+        ' The passcode is asked only when an approval code is held in the session, and only for a
+        ' single delete (the bulk caller asks once). Anything but OK cancels.
+        If Msgbox AndAlso DashboardForm.ApprovalCode <> String.Empty Then
             Dim ObjfrmAuth As New PasscodeForm
             Dim result = ObjfrmAuth.ShowDialog()
             If result = Windows.Forms.DialogResult.OK Then

@@ -496,10 +496,9 @@ Public Class SearchSaleReturnsForm
         ' value, so batch deletes rely on the single confirmation asked by the caller.
         If IsForceDelete = False OrElse Message <> Windows.Forms.DialogResult.No Then
 
-            ' OrElse shows the passcode prompt only when an approval code is set. In a batch
-            ' delete this prompt appears again for each selected return, after the one in
-            ' DeleteLink_LinkClicked.
-            If DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog = Windows.Forms.DialogResult.OK Then
+            ' OrElse shows the passcode prompt only when an approval code is set, and only for a
+            ' single delete. A batch delete asked once in DeleteLink_LinkClicked.
+            If IsForceDelete = False OrElse DashboardForm.ApprovalCode = String.Empty OrElse New PasscodeForm().ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 'Get Details
                 Dim TranNumber As String = String.Empty

@@ -290,9 +290,9 @@ Public Class SupplierSearchForm
         If (ask) Then
             If MessageBox.Show(String.Format("Are you sure to delete supplier '{0}'?" & Environment.NewLine & Environment.NewLine & "Warning : You won't be able to undo this change. It may also leads to data corruption if this data is in use.", suppname), "User Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
         End If
-        ' This check runs even when ask is False. A bulk delete therefore asks for the passcode
-        ' once in LinkDelete and again for each supplier.
-        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
+        ' Only a single delete asks here. A bulk delete (ask False) asked for the passcode once
+        ' in LinkDelete.
+        If ask AndAlso My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             If New PasscodeForm().ShowDialog() <> Windows.Forms.DialogResult.OK Then
                 Exit Sub
             End If

@@ -110,6 +110,74 @@ Public Class SalesDocs1Tests
     End Sub
 
     <Fact>
+    Public Sub SalesListsBulkDeleteAsksThePasscodeOnceAndDeletesEveryTickedRow()
+        Dim tag = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim quote = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+        Dim proforma = NewProforma(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+        CloseAll()
+        Dim name = Function(kind As String) kind & " Bulk " & tag
+        Scalar("Insert into SaleOrderRegister (OrderType, OrderNo, TranDate, ClientName, TotalAmount, isClosed, Deleted) values ('GST', @p1, @p0, @p1, 100, 0, 0)", Now.Date, name("Order"))
+        Scalar("Insert into CreditNotes (NoteType, NoteNo, TranDate, ClientName, TotalAmount, Deleted) values ('GST', @p1, @p0, @p1, 100, 0)", Now.Date, name("Credit"))
+        Scalar("Insert into DebitNotes (NoteType, NoteNo, TranDate, ClientName, TotalAmount, Deleted) values ('GST', @p1, @p0, @p1, 100, 0)", Now.Date, name("Debit"))
+        Scalar("Insert into SaleReturns (ReturnType, ReturnNo, TranDate, ClientName, TotalAmount, Deleted) values ('GST', @p1, @p0, @p1, 100, 0)", Now.Date, name("Return"))
+        Scalar("Insert into TableReservation (BookingDate, BookingTime, ClientName, ContactNo, PAX, SpecialNotes, Status, Deleted) values (@p0, '19:30', @p1, '12345', '2', '', 'PENDING', 0)", Now.Date, name("Table"))
+        Scalar("Insert into LoanRegister (TranDate, ContactNo, ClientName, ClientId, LoanId, LoanAcName, LoanAmount, NoofEMI, MonthlyEMI, Status, Deleted) values (@p0, '9876500040', @p1, '0', '940', 'Car Loan', 500, 1, 500, 'PENDING', 0)", Now.Date, name("Loan"))
+        Dim failed = {
+            BulkDelete(My.Forms.SearchQuotationForm, Function(f) f.QuotationGrid, quote, "DeleteLink_LinkClicked", "Select count(*) from QuotationRegister where ClientName = @p0"),
+            BulkDelete(My.Forms.ProformaInvoiceSearchForm, Function(f) f.InvoiceGrid, proforma, "DeleteLink_LinkClicked", "Select count(*) from PerformaInvoiceRegister where ClientName = @p0"),
+            BulkDelete(My.Forms.SaleOrderSearchForm, Function(f) f.OrdersGrid, name("Order"), "DeleteLink_LinkClicked", "Select count(*) from SaleOrderRegister where ClientName = @p0"),
+            BulkDelete(My.Forms.CreditNoteSearchForm, Function(f) f.ResultGrid, name("Credit"), "deletequotation_LinkClicked", "Select count(*) from CreditNotes where ClientName = @p0"),
+            BulkDelete(My.Forms.SearchDebitNoteForm, Function(f) f.NotesGrid, name("Debit"), "DeleteLink_LinkClicked", "Select count(*) from DebitNotes where ClientName = @p0"),
+            BulkDelete(My.Forms.SearchSaleReturnsForm, Function(f) f.ReturnsGrid, name("Return"), "DeleteLink_LinkClicked", "Select count(*) from SaleReturns where ClientName = @p0 and Deleted = 0"),
+            BulkDelete(My.Forms.ReservationSearchForm, Function(f) f.ReservationGrid, name("Table"), "DeleteLink_LinkClicked", "Select count(*) from TableReservation where ClientName = @p0 and Deleted = 0"),
+            BulkDelete(My.Forms.SearchCustomerLoansForm, Function(f) f.DataGridView1, name("Loan"), "LinkDelete_LinkClicked", "Select count(*) from LoanRegister where ClientName = @p0")
+        }.Where(Function(x) x <> "").ToList()
+        Assert.True(failed.Count = 0, String.Join(Environment.NewLine, failed))
+    End Sub
+
+    ''' <summary>
+    ''' Ticks the list's row that shows the text and runs the list's bulk delete link with the approval passcode set: the
+    ''' first passcode window is answered with it, each later one cancelled. Gives what went wrong, or nothing when the
+    ''' passcode was asked once, the row is gone (the count of rows left is 0) and the success message counts it.
+    ''' </summary>
+    Private Function BulkDelete(Of T As Form)(list As T, grid As Func(Of T, DataGridView), text As String, link As String, left As String) As String
+        Dim approval = program.Dashboard.ApprovalCode
+        Dim asked As New List(Of Form)
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.ApprovalCode = "4321"
+                dlg.OnDialog = Sub(f)
+                                   If TypeOf f Is PasscodeForm AndAlso Not asked.Contains(f) Then
+                                       asked.Add(f)
+                                       Dim first = asked.Count = 1
+                                       f.BeginInvoke(Sub()
+                                                         If first Then
+                                                             CType(f, PasscodeForm).PasscodeBox.Text = "4321"
+                                                             CType(f, PasscodeForm).SubmitButton.PerformClick()
+                                                         Else
+                                                             f.Close()
+                                                         End If
+                                                     End Sub)
+                                   End If
+                               End Sub
+                list.Show(program.Dashboard)
+                Dim row = FindRow(grid(list), text)
+                row.Cells(0).Value = True
+                grid(list).CurrentCell = row.Cells(1)
+                Run(list, link, list, New LinkLabelLinkClickedEventArgs(Nothing))
+                Dialogs.Pump(300)
+                Dim success = dlg.Shown.Where(Function(s) s.Contains("deleted successfully")).ToList()
+                Dim remaining = Scalar(left, text)
+                If asked.Count = 1 AndAlso remaining = "0" AndAlso success.Count = 1 AndAlso success(0).StartsWith("Success: 1 ") Then Return ""
+                Return list.Name & ": passcode asked " & asked.Count & " time(s), rows left " & remaining & ", " & String.Join(" | ", dlg.Shown)
+            Finally
+                program.Dashboard.ApprovalCode = approval
+                CloseAll()
+            End Try
+        End Using
+    End Function
+
+    <Fact>
     Public Sub RecurringInvoiceIsSetAndResetOnAQuotation()
         Try
             Dim client = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
