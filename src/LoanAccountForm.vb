@@ -376,9 +376,9 @@ Public Class LoanAccountForm
             Exit Sub
         End If
 
-        ' The passcode is asked for only when the session has no approval code. Cancelling it
+        ' The passcode is asked for only when the session has an approval code. Cancelling it
         ' aborts the delete.
-        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim ff As New PasscodeForm
             If ff.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
@@ -440,7 +440,7 @@ Public Class LoanAccountForm
             Exit Sub
         End If
 
-        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim ff As New PasscodeForm
             If ff.ShowDialog() = Windows.Forms.DialogResult.OK Then
 

@@ -335,9 +335,9 @@ Public Class LocationMasterForm
                 Exit Sub
             Case Else
 
-                ' The passcode dialog is shown only when the session has no approval code. Every
+                ' The passcode dialog is shown only when the session has an approval code. Every
                 ' result except Cancel goes ahead with the delete.
-                If DashboardForm.ApprovalCode = String.Empty Then
+                If DashboardForm.ApprovalCode <> String.Empty Then
 
                     'Ask Supervisor password
                     Dim LogonForm As New PasscodeForm

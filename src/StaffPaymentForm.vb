@@ -570,9 +570,9 @@ Public Class StaffPaymentForm
             End If
         End If
 
-        ' An approval code in the session skips the passcode dialog. Otherwise, any result other
-        ' than OK cancels the delete.
-        If DashboardForm.ApprovalCode = String.Empty Then
+        ' Without an approval code in the session the passcode dialog is skipped. Otherwise, any
+        ' result other than OK cancels the delete.
+        If DashboardForm.ApprovalCode <> String.Empty Then
             Dim fpd As New PasscodeForm
             Dim i As DialogResult
             i = fpd.ShowDialog

@@ -278,8 +278,8 @@ Public Class TaxPaymentForm
             Exit Sub
         End If
         Dim validate As New PasscodeForm
-        ' The passcode is asked only when the session holds no approval code.
-        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
+        ' The passcode is asked only when the session holds an approval code.
+        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim valid As DialogResult = validate.ShowDialog()
             If valid <> Windows.Forms.DialogResult.OK Then
                 Exit Sub

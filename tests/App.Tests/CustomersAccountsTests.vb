@@ -975,6 +975,79 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub LoanAndTaxPaymentDeletesAskForThePasscodeOnlyWhenOneIsSet()
+        Dim stamp = New Random().Next(100000, 999999).ToString()
+        Dim approval = program.Dashboard.ApprovalCode
+        Using dlg As New Dialogs("Yes")
+            Try
+                For Each code In {"", "4321"}
+                    program.Dashboard.ApprovalCode = approval
+                    Dim name = "Loan Del " & stamp & code
+                    program.Dashboard.MenuItem092.PerformClick()
+                    Dim f = My.Forms.LoanAccountForm
+                    OnModal(Of AddLoanAccountForm)(dlg, Sub(a)
+                                                            a.AccountNameTextBox.Text = name
+                                                            a.BankNameTextBox.Text = "First Bank"
+                                                            a.OpeningBalanceTextBox.Text = "5000"
+                                                            a.SaveButton.PerformClick()
+                                                        End Sub)
+                    Run(f, "AddLoanAccountLabel_Click")
+                    Dim row = f.CategoryGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = name).Index
+                    Run(f, "CategoryGrid_CellClick", New DataGridViewCellEventArgs(0, row))
+                    WaitUntil(Function() Not f.BackgroundSearchWorker.IsBusy)
+                    OnModal(Of TopUpForm)(dlg, Sub(t)
+                                                   t.AmountTextBox.Text = "500"
+                                                   t.SaveButton.PerformClick()
+                                               End Sub)
+                    Run(f, "LoanTopUpLink_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                    WaitUntil(Function() Not f.BackgroundSearchWorker.IsBusy)
+                    Dim remark = "Tax Del " & stamp & code
+                    Exec("INSERT INTO TaxPayRegister (TaxAcId, TaxAcName, TranDate, RefNo, PayMode, Amount, Remarks, CreatedBy, CreatedOn) VALUES ('GST', 'GST', @p0, '', 'Cash', 100, @p1, 'ADMIN', @p0)", Now.Date, remark)
+
+                    program.Dashboard.ApprovalCode = code
+                    Dim asked As New List(Of Form)
+                    dlg.OnDialog = Sub(d)
+                                       If TypeOf d Is PasscodeForm AndAlso Not asked.Contains(d) Then
+                                           asked.Add(d)
+                                           d.BeginInvoke(Sub()
+                                                             CType(d, PasscodeForm).PasscodeBox.Text = code
+                                                             If code = "" Then d.Close() Else CType(d, PasscodeForm).SubmitButton.PerformClick()
+                                                         End Sub)
+                                       End If
+                                   End Sub
+                    Dim topUp = f.LedgerGrid.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) CStr(r.Cells(1).Value) = "Loan Top Up")
+                    Assert.True(topUp IsNot Nothing, String.Join(" | ", dlg.Shown))
+                    Run(f, "LedgerGrid_CellClick", New DataGridViewCellEventArgs(0, topUp.Index))
+                    Run(f, "DeleteMenuItem_Click")
+                    WaitUntil(Function() Not f.BackgroundSearchWorker.IsBusy)
+                    Assert.True(CInt(Scalar("Select count(*) from LoanAcRegister where LoanAcId = @p0 and TranType = 'Loan Top Up'", name)) = 0, String.Join(" | ", dlg.Shown))
+                    Run(f, "DeleteLoanButton_Click")
+                    WaitUntil(Function() Not f.BackgroundSearchWorker.IsBusy)
+                    Assert.Equal(0, CInt(Scalar("Select count(*) from LoanAccountMaster where LoanAcId = @p0", name)))
+                    Assert.Equal(0, CInt(Scalar("Select count(*) from LoanAcRegister where LoanAcId = @p0", name)))
+                    Assert.Equal(If(code = "", 0, 2), asked.Count)
+                    CloseForms()
+
+                    program.Dashboard.NineteenthMenuItem2.PerformClick()
+                    Dim tax = My.Forms.TaxPaymentForm
+                    WaitUntil(Function() Not tax.BackgroundSearch.IsBusy)
+                    Dim paid = tax.DataGridView1.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) CStr(r.Cells(4).Value) = remark)
+                    Assert.True(paid IsNot Nothing, String.Join(" | ", dlg.Shown))
+                    Run(tax, "dtgrid_CellMouseClick", New DataGridViewCellEventArgs(0, paid.Index))
+                    Run(tax, "DeleteToolStripMenuItem_Click")
+                    WaitUntil(Function() Not tax.BackgroundSearch.IsBusy)
+                    Assert.Equal(0, CInt(Scalar("Select count(*) from TaxPayRegister where Remarks = @p0", remark)))
+                    Assert.Equal(If(code = "", 0, 3), asked.Count)
+                    CloseForms()
+                Next
+            Finally
+                program.Dashboard.ApprovalCode = approval
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OtherIncomeIsAddedToItsAccountTotal()
         Using dlg As New Dialogs("Yes")
             Try

@@ -291,6 +291,50 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub LocationDeleteAsksForThePasscodeOnlyWhenOneIsSet()
+        Dim approval = program.Dashboard.ApprovalCode
+        Try
+            For Each code In {"", "4321"}
+                program.Dashboard.ApprovalCode = approval
+                Dim name = NewName("Shelf")
+                Dim asked As New HashSet(Of Form)
+                Using dlg As New Dialogs("Yes")
+                    Dim f = Open(program.Dashboard.MenuItem35, Function() My.Forms.LocationMasterForm)
+                    Try
+                        f.LocationNameBox.Text = name
+                        f.SaveButton.PerformClick()
+                        Dim id = Scalar("SELECT Id FROM LocationMaster WHERE LocationName = @p0", name)
+                        Assert.True(id IsNot Nothing, String.Join(" | ", dlg.Shown))
+                        Dim row As DataGridViewRow = Nothing
+                        WaitFor(Function()
+                                    row = f.LocationGrid.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) Convert.ToString(r.Cells(2).Value) = id.ToString())
+                                    Return row IsNot Nothing
+                                End Function)
+                        program.Dashboard.ApprovalCode = code
+                        dlg.OnDialog = Sub(d)
+                                           If TypeOf d Is PasscodeForm AndAlso asked.Add(d) Then
+                                               d.BeginInvoke(Sub()
+                                                                 CType(d, PasscodeForm).PasscodeBox.Text = code
+                                                                 If code = "" Then d.Close() Else CType(d, PasscodeForm).SubmitButton.PerformClick()
+                                                             End Sub)
+                                           End If
+                                       End Sub
+                        f.LocationGrid.CurrentCell = row.Cells(1)
+                        f.DeleteMenuItem.PerformClick()
+                        Assert.True(CBool(Scalar("SELECT Deleted FROM LocationMaster WHERE Id = @p0", id)), String.Join(" | ", dlg.Shown))
+                        Assert.Equal(If(code = "", 0, 1), asked.Count)
+                    Finally
+                        program.Dashboard.ApprovalCode = approval
+                        Shut(f)
+                    End Try
+                End Using
+            Next
+        Finally
+            program.Dashboard.ApprovalCode = approval
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ManageItemsFindsDisablesEditsAndDeletesAnItem()
         Dim name = NewName("Item")
         Dim id = AddProduct(name)

@@ -266,6 +266,50 @@ Public Class StaffStoreTests
     End Sub
 
     <Fact>
+    Public Sub StaffPaymentDeleteAsksForThePasscodeOnlyWhenOneIsSet()
+        Dim approval = program.Dashboard.ApprovalCode
+        Try
+            For Each code In {"", "4321"}
+                program.Dashboard.ApprovalCode = approval
+                Dim id = NewStaff()
+                Application.OpenForms.OfType(Of StaffAccountForm)().Single().PaymentButton.PerformClick()
+                Dim payment = Application.OpenForms.OfType(Of StaffPaymentForm)().Single()
+                Do While payment.BackgroundLoadGrid.IsBusy
+                    Dialogs.Pump(50)
+                Loop
+                payment.AmountBox.Text = "750"
+                payment.RemarksBox.Text = "R" & id
+                Using New Dialogs("Yes")
+                    payment.SaveButton.PerformClick()
+                End Using
+                Assert.Equal("1", Scalar("Select count(*) from PaymentRegister where AccountType = 'EMPLOYEE' and AccountId = @p0", id))
+                program.Dashboard.ApprovalCode = code
+                Dim asked As New HashSet(Of Form)
+                Using dlg As New Dialogs("Yes")
+                    dlg.OnDialog = Sub(f)
+                                       If TypeOf f Is PasscodeForm AndAlso asked.Add(f) Then
+                                           f.BeginInvoke(Sub()
+                                                             CType(f, PasscodeForm).PasscodeBox.Text = code
+                                                             If code = "" Then f.Close() Else CType(f, PasscodeForm).SubmitButton.PerformClick()
+                                                         End Sub)
+                                       End If
+                                   End Sub
+                    ClickRow(payment.PaymentsGrid, "R" & id, payment.GridContextMenu)
+                    payment.DeleteMenuItem.PerformClick()
+                    Dialogs.Pump(300)
+                    Assert.True(Scalar("Select count(*) from PaymentRegister where AccountType = 'EMPLOYEE' and AccountId = @p0", id) = "0", String.Join(" | ", dlg.Shown))
+                End Using
+                Assert.Equal("0", Scalar("Select count(*) from AccountRegister where AccountType = 'EMPLOYEE' and AccountId = @p0 and TranType = 'Payments'", id))
+                Assert.Equal(If(code = "", 0, 1), asked.Count)
+                CloseAll()
+            Next
+        Finally
+            program.Dashboard.ApprovalCode = approval
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AttendanceDeviceSetupIsRefusedOutsideAPaidPlan()
         Try
             GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(program.Dashboard.ImageSettings, {EventArgs.Empty})
