@@ -85,26 +85,6 @@ Public Class CustomersAccountsTests
     End Sub
 
     ''' <summary>Closes every window the test opened, leaving the main window alone.</summary>
-    ''' <summary>Answers the first passcode window with the code and cancels each later one; gives the windows asked.</summary>
-    Private Shared Function AnswerFirstPasscode(dlg As Dialogs, code As String) As List(Of Form)
-        Dim asked As New List(Of Form)
-        dlg.OnDialog = Sub(f)
-                           If TypeOf f Is PasscodeForm AndAlso Not asked.Contains(f) Then
-                               asked.Add(f)
-                               Dim first = asked.Count = 1
-                               f.BeginInvoke(Sub()
-                                                 If first Then
-                                                     CType(f, PasscodeForm).PasscodeBox.Text = code
-                                                     CType(f, PasscodeForm).SubmitButton.PerformClick()
-                                                 Else
-                                                     f.Close()
-                                                 End If
-                                             End Sub)
-                           End If
-                       End Sub
-        Return asked
-    End Function
-
     Private Shared Sub CloseForms()
         Dim others = Function() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name <> "frmdashboard").ToList()
         WaitUntil(Function()
@@ -171,7 +151,7 @@ Public Class CustomersAccountsTests
         Using dlg As New Dialogs("Yes")
             Try
                 program.Dashboard.ApprovalCode = "4321"
-                Dim asked = AnswerFirstPasscode(dlg, "4321")
+                Dim asked = AnswerPasscodes(dlg, "4321", True)
                 program.Dashboard.SearchClientsMenuItem.PerformClick()
                 Dim f = My.Forms.SearchCustomersForm
                 WaitUntil(Function() Not f.LoadGridWorker.IsBusy)
@@ -1005,16 +985,8 @@ Public Class CustomersAccountsTests
                     Exec("INSERT INTO TaxPayRegister (TaxAcId, TaxAcName, TranDate, RefNo, PayMode, Amount, Remarks, CreatedBy, CreatedOn) VALUES ('GST', 'GST', @p0, '', 'Cash', 100, @p1, 'ADMIN', @p0)", Now.Date, remark)
 
                     program.Dashboard.ApprovalCode = code
-                    Dim asked As New List(Of Form)
-                    dlg.OnDialog = Sub(d)
-                                       If TypeOf d Is PasscodeForm AndAlso Not asked.Contains(d) Then
-                                           asked.Add(d)
-                                           d.BeginInvoke(Sub()
-                                                             CType(d, PasscodeForm).PasscodeBox.Text = code
-                                                             If code = "" Then d.Close() Else CType(d, PasscodeForm).SubmitButton.PerformClick()
-                                                         End Sub)
-                                       End If
-                                   End Sub
+                    Dim asked As HashSet(Of Form)
+                    asked = AnswerPasscodes(dlg, code)
                     Dim topUp = f.LedgerGrid.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) CStr(r.Cells(1).Value) = "Loan Top Up")
                     Assert.True(topUp IsNot Nothing, String.Join(" | ", dlg.Shown))
                     Run(f, "LedgerGrid_CellClick", New DataGridViewCellEventArgs(0, topUp.Index))
@@ -1164,7 +1136,7 @@ Public Class CustomersAccountsTests
         Using dlg As New Dialogs("Yes")
             Try
                 program.Dashboard.ApprovalCode = "4321"
-                Dim asked = AnswerFirstPasscode(dlg, "4321")
+                Dim asked = AnswerPasscodes(dlg, "4321", True)
                 program.Dashboard.RemindersMenuItem.PerformClick()
                 Dim f = My.Forms.ReminderListForm
                 WaitUntil(Function() Not f.BackgroundLoadWorker.IsBusy)

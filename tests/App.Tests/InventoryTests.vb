@@ -297,7 +297,7 @@ Public Class InventoryTests
             For Each code In {"", "4321"}
                 program.Dashboard.ApprovalCode = approval
                 Dim name = NewName("Shelf")
-                Dim asked As New HashSet(Of Form)
+                Dim asked As HashSet(Of Form)
                 Using dlg As New Dialogs("Yes")
                     Dim f = Open(program.Dashboard.MenuItem35, Function() My.Forms.LocationMasterForm)
                     Try
@@ -311,14 +311,7 @@ Public Class InventoryTests
                                     Return row IsNot Nothing
                                 End Function)
                         program.Dashboard.ApprovalCode = code
-                        dlg.OnDialog = Sub(d)
-                                           If TypeOf d Is PasscodeForm AndAlso asked.Add(d) Then
-                                               d.BeginInvoke(Sub()
-                                                                 CType(d, PasscodeForm).PasscodeBox.Text = code
-                                                                 If code = "" Then d.Close() Else CType(d, PasscodeForm).SubmitButton.PerformClick()
-                                                             End Sub)
-                                           End If
-                                       End Sub
+                        asked = AnswerPasscodes(dlg, code)
                         f.LocationGrid.CurrentCell = row.Cells(1)
                         f.DeleteMenuItem.PerformClick()
                         Assert.True(CBool(Scalar("SELECT Deleted FROM LocationMaster WHERE Id = @p0", id)), String.Join(" | ", dlg.Shown))
@@ -691,24 +684,11 @@ Public Class InventoryTests
     ''' </summary>
     Private Function BulkDelete(Of T As Form)(list As T, grid As Func(Of T, DataGridView), column As Integer, id As String, link As String, left As String) As String
         Dim approval = program.Dashboard.ApprovalCode
-        Dim asked As New List(Of Form)
+        Dim asked As HashSet(Of Form)
         Using dlg As New Dialogs("Yes")
             Try
                 program.Dashboard.ApprovalCode = "4321"
-                dlg.OnDialog = Sub(f)
-                                   If TypeOf f Is PasscodeForm AndAlso Not asked.Contains(f) Then
-                                       asked.Add(f)
-                                       Dim first = asked.Count = 1
-                                       f.BeginInvoke(Sub()
-                                                         If first Then
-                                                             CType(f, PasscodeForm).PasscodeBox.Text = "4321"
-                                                             CType(f, PasscodeForm).SubmitButton.PerformClick()
-                                                         Else
-                                                             f.Close()
-                                                         End If
-                                                     End Sub)
-                                   End If
-                               End Sub
+                asked = AnswerPasscodes(dlg, "4321", True)
                 list.Show(program.Dashboard)
                 Dim row As DataGridViewRow = Nothing
                 WaitFor(Function()

@@ -173,6 +173,26 @@ Public Module TestSupport
         Next
     End Sub
 
+    ''' <summary>Answers each passcode window that the dialogs see: with the code, or with firstOnly only the first window,
+    ''' each later one being closed; with no code every window is closed. Gives the windows seen.</summary>
+    Public Function AnswerPasscodes(dlg As Dialogs, code As String, Optional firstOnly As Boolean = False) As HashSet(Of Form)
+        Dim asked As New HashSet(Of Form)
+        dlg.OnDialog = Sub(f)
+                           If TypeOf f Is PasscodeForm AndAlso asked.Add(f) Then
+                               Dim answer = code <> "" AndAlso (Not firstOnly OrElse asked.Count = 1)
+                               f.BeginInvoke(Sub()
+                                                 If answer Then
+                                                     CType(f, PasscodeForm).PasscodeBox.Text = code
+                                                     CType(f, PasscodeForm).SubmitButton.PerformClick()
+                                                 Else
+                                                     f.Close()
+                                                 End If
+                                             End Sub)
+                           End If
+                       End Sub
+        Return asked
+    End Function
+
     Public Function AllControls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function

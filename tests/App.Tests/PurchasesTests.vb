@@ -436,24 +436,11 @@ Public Class PurchasesTests
     ''' </summary>
     Private Function BulkDelete(Of T As Form)(list As T, grid As Func(Of T, DataGridView), column As Integer, id As String, link As String, left As String, Optional code As String = "4321") As String
         Dim approval = program.Dashboard.ApprovalCode
-        Dim asked As New List(Of Form)
+        Dim asked As HashSet(Of Form)
         Using dlg As New Dialogs("Yes")
             Try
                 program.Dashboard.ApprovalCode = code
-                dlg.OnDialog = Sub(f)
-                                   If TypeOf f Is PasscodeForm AndAlso Not asked.Contains(f) Then
-                                       asked.Add(f)
-                                       Dim first = asked.Count = 1 AndAlso code <> ""
-                                       f.BeginInvoke(Sub()
-                                                         If first Then
-                                                             CType(f, PasscodeForm).PasscodeBox.Text = code
-                                                             CType(f, PasscodeForm).SubmitButton.PerformClick()
-                                                         Else
-                                                             f.Close()
-                                                         End If
-                                                     End Sub)
-                                   End If
-                               End Sub
+                asked = AnswerPasscodes(dlg, code, True)
                 list.Show(program.Dashboard)
                 For i = 1 To 100
                     Dialogs.Pump(100)

@@ -274,17 +274,10 @@ Public Class RestaurantTests
     ''' whether a passcode was asked.
     ''' </summary>
     Private Shared Function DeleteRow(row As DataGridViewRow, code As String, menu As ToolStripMenuItem, link As LinkLabel) As Boolean
-        Dim asked As New HashSet(Of Form)
+        Dim asked As HashSet(Of Form)
         row.DataGridView.CurrentCell = row.Cells(1)
         Using dlg As New Dialogs("Yes")
-            dlg.OnDialog = Sub(f)
-                               If TypeOf f Is PasscodeForm AndAlso asked.Add(f) Then
-                                   f.BeginInvoke(Sub()
-                                                     CType(f, PasscodeForm).PasscodeBox.Text = code
-                                                     If code = "" Then f.Close() Else CType(f, PasscodeForm).SubmitButton.PerformClick()
-                                                 End Sub)
-                               End If
-                           End Sub
+            asked = AnswerPasscodes(dlg, code)
             If code = "" Then
                 menu.PerformClick()
             Else

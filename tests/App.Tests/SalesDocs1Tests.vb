@@ -142,24 +142,11 @@ Public Class SalesDocs1Tests
     ''' </summary>
     Private Function BulkDelete(Of T As Form)(list As T, grid As Func(Of T, DataGridView), text As String, link As String, left As String) As String
         Dim approval = program.Dashboard.ApprovalCode
-        Dim asked As New List(Of Form)
+        Dim asked As HashSet(Of Form)
         Using dlg As New Dialogs("Yes")
             Try
                 program.Dashboard.ApprovalCode = "4321"
-                dlg.OnDialog = Sub(f)
-                                   If TypeOf f Is PasscodeForm AndAlso Not asked.Contains(f) Then
-                                       asked.Add(f)
-                                       Dim first = asked.Count = 1
-                                       f.BeginInvoke(Sub()
-                                                         If first Then
-                                                             CType(f, PasscodeForm).PasscodeBox.Text = "4321"
-                                                             CType(f, PasscodeForm).SubmitButton.PerformClick()
-                                                         Else
-                                                             f.Close()
-                                                         End If
-                                                     End Sub)
-                                   End If
-                               End Sub
+                asked = AnswerPasscodes(dlg, "4321", True)
                 list.Show(program.Dashboard)
                 Dim row = FindRow(grid(list), text)
                 row.Cells(0).Value = True

@@ -284,16 +284,9 @@ Public Class StaffStoreTests
                 End Using
                 Assert.Equal("1", Scalar("Select count(*) from PaymentRegister where AccountType = 'EMPLOYEE' and AccountId = @p0", id))
                 program.Dashboard.ApprovalCode = code
-                Dim asked As New HashSet(Of Form)
+                Dim asked As HashSet(Of Form)
                 Using dlg As New Dialogs("Yes")
-                    dlg.OnDialog = Sub(f)
-                                       If TypeOf f Is PasscodeForm AndAlso asked.Add(f) Then
-                                           f.BeginInvoke(Sub()
-                                                             CType(f, PasscodeForm).PasscodeBox.Text = code
-                                                             If code = "" Then f.Close() Else CType(f, PasscodeForm).SubmitButton.PerformClick()
-                                                         End Sub)
-                                       End If
-                                   End Sub
+                    asked = AnswerPasscodes(dlg, code)
                     ClickRow(payment.PaymentsGrid, "R" & id, payment.GridContextMenu)
                     payment.DeleteMenuItem.PerformClick()
                     Dialogs.Pump(300)
@@ -393,16 +386,9 @@ Public Class StaffStoreTests
                 Dim name = "Del" & stamp & code
                 Scalar("Insert into OnlineStoreCategories (Category, ParentId, Sync, Deleted, Enabled) values (@p0, 0, 0, 0, 1)", name)
                 Scalar("Insert into OnlineStoreCollections (CollectionName, Sync, Deleted) values (@p0, 0, 0)", name)
-                Dim asked As New HashSet(Of Form)
+                Dim asked As HashSet(Of Form)
                 Using dlg As New Dialogs("Yes")
-                    dlg.OnDialog = Sub(f)
-                                       If TypeOf f Is PasscodeForm AndAlso asked.Add(f) Then
-                                           f.BeginInvoke(Sub()
-                                                             CType(f, PasscodeForm).PasscodeBox.Text = code
-                                                             If code = "" Then f.Close() Else CType(f, PasscodeForm).SubmitButton.PerformClick()
-                                                         End Sub)
-                                       End If
-                                   End Sub
+                    asked = AnswerPasscodes(dlg, code)
                     program.Dashboard.ThirteenthMenuItem.PerformClick()
                     Dialogs.Pump(300)
                     Dim store = Application.OpenForms.OfType(Of OnlineStoreForm)().Single()
