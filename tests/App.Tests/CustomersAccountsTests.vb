@@ -973,6 +973,7 @@ Public Class CustomersAccountsTests
                                                         End Sub)
                     Run(f, "AddLoanAccountLabel_Click")
                     Dim row = f.CategoryGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = name).Index
+                    WaitUntil(Function() Not f.BackgroundSearchWorker.IsBusy)
                     Run(f, "CategoryGrid_CellClick", New DataGridViewCellEventArgs(0, row))
                     WaitUntil(Function() Not f.BackgroundSearchWorker.IsBusy)
                     OnModal(Of TopUpForm)(dlg, Sub(t)
