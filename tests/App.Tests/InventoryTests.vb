@@ -669,46 +669,12 @@ Public Class InventoryTests
         Scalar("INSERT INTO BoMRegister (TranDate, BoMNo, ItemId, ItemName, Status, Amount, IsReverseBoM, CreatedOn, Deleted) VALUES (@p1, @p0, 0, @p0, 'ACTIVE', 10, 0, @p1, 0)", name, Now)
         Scalar("INSERT INTO RecipeRegister (ItemId, ItemName, Status, CreatedOn, Deleted) VALUES ('0', @p0, 'ACTIVE', @p1, 0)", name, Now)
         Dim failed = {
-            BulkDelete(My.Forms.ItemSearchForm, Function(f) f.ItemGrid, 19, item, "DeleteLink_LinkClicked", "SELECT count(*) FROM ProductMaster WHERE Id = @p0 AND Deleted = 0"),
-            BulkDelete(My.Forms.BomSearchForm, Function(f) f.BomGrid, 8, Scalar("SELECT Id FROM BoMRegister WHERE BoMNo = @p0", name).ToString(), "DeleteLink_LinkClicked", "SELECT count(*) FROM BoMRegister WHERE Id = @p0 AND Deleted = 0"),
-            BulkDelete(My.Forms.SearchRecipesForm, Function(f) f.RecipeGrid, 5, Scalar("SELECT Id FROM RecipeRegister WHERE ItemName = @p0", name).ToString(), "LinkDelete_LinkClicked", "SELECT count(*) FROM RecipeRegister WHERE Id = @p0 AND Deleted = 0")
+            BulkDelete(My.Forms.ItemSearchForm, Function(f) f.ItemGrid, item, "DeleteLink_LinkClicked", "SELECT count(*) FROM ProductMaster WHERE Id = @p0 AND Deleted = 0", 19),
+            BulkDelete(My.Forms.BomSearchForm, Function(f) f.BomGrid, Scalar("SELECT Id FROM BoMRegister WHERE BoMNo = @p0", name).ToString(), "DeleteLink_LinkClicked", "SELECT count(*) FROM BoMRegister WHERE Id = @p0 AND Deleted = 0", 8),
+            BulkDelete(My.Forms.SearchRecipesForm, Function(f) f.RecipeGrid, Scalar("SELECT Id FROM RecipeRegister WHERE ItemName = @p0", name).ToString(), "LinkDelete_LinkClicked", "SELECT count(*) FROM RecipeRegister WHERE Id = @p0 AND Deleted = 0", 5)
         }.Where(Function(x) x <> "").ToList()
         Assert.True(failed.Count = 0, String.Join(Environment.NewLine, failed))
     End Sub
-
-    ''' <summary>
-    ''' Ticks the list's row whose cell in the column holds the id and runs the list's bulk delete link with the approval
-    ''' passcode set: the first passcode window is answered with it, each later one cancelled. Gives what went wrong, or
-    ''' nothing when the passcode was asked once, the row is gone (the count of rows left is 0) and the success message
-    ''' counts it.
-    ''' </summary>
-    Private Function BulkDelete(Of T As Form)(list As T, grid As Func(Of T, DataGridView), column As Integer, id As String, link As String, left As String) As String
-        Dim approval = program.Dashboard.ApprovalCode
-        Dim asked As HashSet(Of Form)
-        Using dlg As New Dialogs("Yes")
-            Try
-                program.Dashboard.ApprovalCode = "4321"
-                asked = AnswerPasscodes(dlg, "4321", True)
-                list.Show(program.Dashboard)
-                Dim row As DataGridViewRow = Nothing
-                WaitFor(Function()
-                            row = grid(list).Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) Convert.ToString(r.Cells(column).Value) = id)
-                            Return row IsNot Nothing
-                        End Function)
-                row.Cells(0).Value = True
-                grid(list).CurrentCell = row.Cells(1)
-                Run(list, link, list, New LinkLabelLinkClickedEventArgs(Nothing))
-                Dialogs.Pump(300)
-                Dim success = dlg.Shown.Where(Function(s) s.Contains("deleted successfully") OrElse s.Contains("Deleted Successfully")).ToList()
-                Dim remaining = CInt(Scalar(left, id))
-                If asked.Count = 1 AndAlso remaining = 0 AndAlso success.Count = 1 AndAlso success(0).StartsWith("Success: 1 ") Then Return ""
-                Return list.Name & ": passcode asked " & asked.Count & " time(s), rows left " & remaining & ", " & String.Join(" | ", dlg.Shown)
-            Finally
-                program.Dashboard.ApprovalCode = approval
-                Shut(list)
-            End Try
-        End Using
-    End Function
 
     <Fact>
     Public Sub AssembledSearchDeletesAnAssemblyAndItsStockEntries()

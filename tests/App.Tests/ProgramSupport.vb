@@ -193,6 +193,49 @@ Public Module TestSupport
         Return asked
     End Function
 
+    ''' <summary>
+    ''' Shows the list, ticks the row that shows the key (in the column, or in any cell when none is given) and runs the
+    ''' list's bulk delete link with the approval code set as given: the first passcode window is answered with it (when
+    ''' there is one), each later one cancelled; then closes the list once its workers are idle. Gives what went wrong, or
+    ''' nothing when the passcode was asked once (never with no code), the query of rows left gives 0 for the key, the
+    ''' success message counts one and the list closed with no error in the window loop.
+    ''' </summary>
+    Public Function BulkDelete(Of T As Form)(list As T, grid As Func(Of T, DataGridView), key As String, link As String, left As String, Optional column As Integer = -1, Optional code As String = "4321") As String
+        Dim approval = My.Forms.DashboardForm.ApprovalCode
+        Dim errors = ProgramFixture.Errors.Count
+        Using dlg As New Dialogs("Yes")
+            Try
+                My.Forms.DashboardForm.ApprovalCode = code
+                Dim asked = AnswerPasscodes(dlg, code, True)
+                list.Show(My.Forms.DashboardForm)
+                Dim row As DataGridViewRow = Nothing
+                Dim until = Now.AddSeconds(10)
+                Do While row Is Nothing AndAlso Now < until
+                    Dialogs.Pump(100)
+                    row = grid(list).Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) r.Cells.Cast(Of DataGridViewCell)().Any(Function(c) (column < 0 OrElse c.ColumnIndex = column) AndAlso Convert.ToString(c.Value) = key))
+                Loop
+                If row Is Nothing Then Return list.Name & ": no row shows " & key
+                row.Cells(0).Value = True
+                grid(list).CurrentCell = row.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.ColumnIndex > 0 AndAlso c.Visible)
+                Run(list, link, list, New LinkLabelLinkClickedEventArgs(Nothing))
+                Dialogs.Pump(300)
+                Dim success = dlg.Shown.Where(Function(s) s.IndexOf("deleted successfully", StringComparison.OrdinalIgnoreCase) >= 0).ToList()
+                Dim remaining = CInt(Scalar(left, key))
+                Dim workers = list.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(ComponentModel.BackgroundWorker))
+                until = Now.AddSeconds(15)
+                Do Until workers.All(Function(x) x.GetValue(list) Is Nothing OrElse Not CType(x.GetValue(list), ComponentModel.BackgroundWorker).IsBusy) OrElse Now > until
+                    Dialogs.Pump(50)
+                Loop
+                list.Close()
+                Dialogs.Pump(50)
+                If asked.Count = If(code = "", 0, 1) AndAlso remaining = 0 AndAlso success.Count = 1 AndAlso success(0).StartsWith("Success: 1 ") AndAlso Not list.Visible AndAlso ProgramFixture.Errors.Count = errors Then Return ""
+                Return list.Name & " (passcode '" & code & "'): passcode asked " & asked.Count & " time(s), rows left " & remaining & ", open " & list.Visible & ", " & String.Join(" | ", dlg.Shown.Concat(ProgramFixture.Errors.Skip(errors).Select(Function(e) e.Message)))
+            Finally
+                My.Forms.DashboardForm.ApprovalCode = approval
+            End Try
+        End Using
+    End Function
+
     Public Function AllControls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function

@@ -414,52 +414,19 @@ Public Class PurchasesTests
             Dim expense = CStr(Scalar("Select Id from IndirectExpenses where SupplierName = @p0", supplier))
             CloseForms()
             Dim failed = {
-                BulkDelete(My.Forms.SearchPurchasesForm, Function(f) f.DataGrid, 10, bill, "LinkDelete_LinkClicked", "Select count(*) from ProductPurchases where Id = @p0 and Deleted = 0"),
-                BulkDelete(My.Forms.PurchaseReturnSearchForm, Function(f) f.DataGridView, 10, purchaseReturn, "DeleteLink_LinkClicked", "Select count(*) from ProductPurchaseReturns where Id = @p0 and Deleted = 0"),
-                BulkDelete(My.Forms.PurchaseOrderSearchForm, Function(f) f.OrdersGrid, 12, orders(0), "DeleteLink_LinkClicked", "Select count(*) from PurchaseOrders where Id = @p0"),
-                BulkDelete(My.Forms.PurchaseOrderSearchForm, Function(f) f.OrdersGrid, 12, orders(1), "DeleteLink_LinkClicked", "Select count(*) from PurchaseOrders where Id = @p0", ""),
-                BulkDelete(My.Forms.SupplierSearchForm, Function(f) f.DataGridView1, 8, other, "LinkDelete_LinkClicked", "Select count(*) from SupplierRegister where Id = @p0 and Deleted = 0"),
-                BulkDelete(My.Forms.SearchDebitNotesForm, Function(f) f.NotesGrid, 12, note, "LinkDelete_LinkClicked", "Select count(*) from SuppCrDrNotes where Id = @p0"),
-                BulkDelete(My.Forms.GstExpenseSearchForm, Function(f) f.ExpenseGrid, 12, expense, "DeleteLink_LinkClicked", "Select count(*) from IndirectExpenses where Id = @p0")
+                BulkDelete(My.Forms.SearchPurchasesForm, Function(f) f.DataGrid, bill, "LinkDelete_LinkClicked", "Select count(*) from ProductPurchases where Id = @p0 and Deleted = 0", 10),
+                BulkDelete(My.Forms.PurchaseReturnSearchForm, Function(f) f.DataGridView, purchaseReturn, "DeleteLink_LinkClicked", "Select count(*) from ProductPurchaseReturns where Id = @p0 and Deleted = 0", 10),
+                BulkDelete(My.Forms.PurchaseOrderSearchForm, Function(f) f.OrdersGrid, orders(0), "DeleteLink_LinkClicked", "Select count(*) from PurchaseOrders where Id = @p0", 12),
+                BulkDelete(My.Forms.PurchaseOrderSearchForm, Function(f) f.OrdersGrid, orders(1), "DeleteLink_LinkClicked", "Select count(*) from PurchaseOrders where Id = @p0", 12, ""),
+                BulkDelete(My.Forms.SupplierSearchForm, Function(f) f.DataGridView1, other, "LinkDelete_LinkClicked", "Select count(*) from SupplierRegister where Id = @p0 and Deleted = 0", 8),
+                BulkDelete(My.Forms.SearchDebitNotesForm, Function(f) f.NotesGrid, note, "LinkDelete_LinkClicked", "Select count(*) from SuppCrDrNotes where Id = @p0", 12),
+                BulkDelete(My.Forms.GstExpenseSearchForm, Function(f) f.ExpenseGrid, expense, "DeleteLink_LinkClicked", "Select count(*) from IndirectExpenses where Id = @p0", 12)
             }.Where(Function(x) x <> "").ToList()
             Assert.True(failed.Count = 0, String.Join(Environment.NewLine, failed))
         Finally
             CloseForms()
         End Try
     End Sub
-
-    ''' <summary>
-    ''' Ticks the list's row whose cell in the column holds the id and runs the list's bulk delete link with the approval
-    ''' code set as given: the first passcode window is answered with it (when there is one), each later one cancelled.
-    ''' Gives what went wrong, or nothing when the passcode was asked once (never with no code), the row is gone (the
-    ''' count of rows left is 0) and the success message counts it.
-    ''' </summary>
-    Private Function BulkDelete(Of T As Form)(list As T, grid As Func(Of T, DataGridView), column As Integer, id As String, link As String, left As String, Optional code As String = "4321") As String
-        Dim approval = program.Dashboard.ApprovalCode
-        Dim asked As HashSet(Of Form)
-        Using dlg As New Dialogs("Yes")
-            Try
-                program.Dashboard.ApprovalCode = code
-                asked = AnswerPasscodes(dlg, code, True)
-                list.Show(program.Dashboard)
-                For i = 1 To 100
-                    Dialogs.Pump(100)
-                    If grid(list).Rows.Cast(Of DataGridViewRow)().Any(Function(r) CStr(r.Cells(column).Value) = id) Then Exit For
-                Next
-                Dim row = grid(list).Rows(Pick(grid(list), column, id))
-                row.Cells(0).Value = True
-                Run(list, link, list, New LinkLabelLinkClickedEventArgs(Nothing))
-                Dialogs.Pump(300)
-                Dim success = dlg.Shown.Where(Function(s) s.Contains("deleted successfully")).ToList()
-                Dim remaining = CInt(Scalar(left, id))
-                If asked.Count = If(code = "", 0, 1) AndAlso remaining = 0 AndAlso success.Count = 1 AndAlso success(0).StartsWith("Success: 1 ") Then Return ""
-                Return list.Name & " (passcode '" & code & "'): passcode asked " & asked.Count & " time(s), rows left " & remaining & ", " & String.Join(" | ", dlg.Shown)
-            Finally
-                program.Dashboard.ApprovalCode = approval
-                CloseForms()
-            End Try
-        End Using
-    End Function
 
     <Fact>
     Public Sub ManageReturnsExportsAndDeletesAReturn()

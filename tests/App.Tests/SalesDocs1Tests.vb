@@ -135,35 +135,6 @@ Public Class SalesDocs1Tests
         Assert.True(failed.Count = 0, String.Join(Environment.NewLine, failed))
     End Sub
 
-    ''' <summary>
-    ''' Ticks the list's row that shows the text and runs the list's bulk delete link with the approval passcode set: the
-    ''' first passcode window is answered with it, each later one cancelled. Gives what went wrong, or nothing when the
-    ''' passcode was asked once, the row is gone (the count of rows left is 0) and the success message counts it.
-    ''' </summary>
-    Private Function BulkDelete(Of T As Form)(list As T, grid As Func(Of T, DataGridView), text As String, link As String, left As String) As String
-        Dim approval = program.Dashboard.ApprovalCode
-        Dim asked As HashSet(Of Form)
-        Using dlg As New Dialogs("Yes")
-            Try
-                program.Dashboard.ApprovalCode = "4321"
-                asked = AnswerPasscodes(dlg, "4321", True)
-                list.Show(program.Dashboard)
-                Dim row = FindRow(grid(list), text)
-                row.Cells(0).Value = True
-                grid(list).CurrentCell = row.Cells(1)
-                Run(list, link, list, New LinkLabelLinkClickedEventArgs(Nothing))
-                Dialogs.Pump(300)
-                Dim success = dlg.Shown.Where(Function(s) s.Contains("deleted successfully")).ToList()
-                Dim remaining = Scalar(left, text)
-                If asked.Count = 1 AndAlso remaining = "0" AndAlso success.Count = 1 AndAlso success(0).StartsWith("Success: 1 ") Then Return ""
-                Return list.Name & ": passcode asked " & asked.Count & " time(s), rows left " & remaining & ", " & String.Join(" | ", dlg.Shown)
-            Finally
-                program.Dashboard.ApprovalCode = approval
-                CloseAll()
-            End Try
-        End Using
-    End Function
-
     <Fact>
     Public Sub RecurringInvoiceIsSetAndResetOnAQuotation()
         Try
