@@ -610,24 +610,7 @@ Public Class SalesDocs2Tests
         Dim scheme = "Scheme " & item
         Dim form = Open(Of AddDiscountSchemeForm)(program.Dashboard.MenuItem012)
         Try
-            form.NameTextBox.Text = scheme
-            form.QtyTextBox.Text = "2"
-            form.ValueTextBox.Text = "10"
-            Using New Dialogs("OK")
-                form.SaveButton.PerformClick()
-            End Using
-            form.MainTabControl.SelectedTab = form.MappedItemsTab
-            Dim id = Scalar("Select Id from DiscountSchemes where SchemeName = @p0 and SchemeType = 'Percent' and DiscountValue = '10'", scheme)
-            Using dlg As New Dialogs("Yes")
-                dlg.OnDialog = InTurn(Function(f)
-                                          CType(f, AddItemsToSchemeForm).KeywordTextBox.Text = item
-                                          CType(f, AddItemsToSchemeForm).SearchButton.PerformClick()
-                                          Return True
-                                      End Function,
-                                      Function(f) TickAndRun(f, CType(f, AddItemsToSchemeForm).BackgroundSearch, CType(f, AddItemsToSchemeForm).ItemsGridView, "LinkAdd_LinkClicked"),
-                                      Function(f) CloseWhen(f, CType(f, AddItemsToSchemeForm).BackgroundSearch, Function() Mapped(id) = 1))
-                form.AddItemsButton.PerformClick()
-            End Using
+            Dim id = SaveSchemeAndAddItem(form, scheme, "2", "10", item)
             Assert.Equal(item, Scalar("Select p.ProductName from SchemeMappedItems m join ProductMaster p on p.Id = m.ItemId where m.SchemeId = @p0", id))
             Using dlg As New Dialogs("Yes")
                 dlg.OnDialog = InTurn(Function(f) TickAndRun(f, CType(f, DeleteDiscountItemsForm).SearchWorker, CType(f, DeleteDiscountItemsForm).ItemsGridView, "RemoveLinkLabel_LinkClicked"),
@@ -640,6 +623,30 @@ Public Class SalesDocs2Tests
         End Try
     End Sub
 
+    ''' <summary>Saves the scheme form as a percent scheme of that name, quantity and value, and puts the item in it through
+    ''' the add-items window; gives the saved scheme's id.</summary>
+    Private Function SaveSchemeAndAddItem(form As AddDiscountSchemeForm, scheme As String, qty As String, value As String, item As String) As Object
+        form.NameTextBox.Text = scheme
+        form.QtyTextBox.Text = qty
+        form.ValueTextBox.Text = value
+        Using New Dialogs("OK")
+            form.SaveButton.PerformClick()
+        End Using
+        form.MainTabControl.SelectedTab = form.MappedItemsTab
+        Dim id = Scalar("Select Id from DiscountSchemes where SchemeName = @p0 and SchemeType = 'Percent' and DiscountValue = @p1", scheme, value)
+        Using dlg As New Dialogs("Yes")
+            dlg.OnDialog = InTurn(Function(f)
+                                      CType(f, AddItemsToSchemeForm).KeywordTextBox.Text = item
+                                      CType(f, AddItemsToSchemeForm).SearchButton.PerformClick()
+                                      Return True
+                                  End Function,
+                                  Function(f) TickAndRun(f, CType(f, AddItemsToSchemeForm).BackgroundSearch, CType(f, AddItemsToSchemeForm).ItemsGridView, "LinkAdd_LinkClicked"),
+                                  Function(f) CloseWhen(f, CType(f, AddItemsToSchemeForm).BackgroundSearch, Function() Mapped(id) = 1))
+            form.AddItemsButton.PerformClick()
+        End Using
+        Return id
+    End Function
+
     <Fact>
     Public Sub ItemInASchemeWhoseNameStartsWithThisOneIsStillAddedToThisOne()
         Dim item = NewProduct("DSP Item", 80)
@@ -648,24 +655,7 @@ Public Class SalesDocs2Tests
         Scalar("Insert into SchemeMappedItems (SchemeId, ItemId) select (Select Id from DiscountSchemes where SchemeName = @p0), Id from ProductMaster where ProductName = @p1", scheme & " Plus", item)
         Dim form = Open(Of AddDiscountSchemeForm)(program.Dashboard.MenuItem012)
         Try
-            form.NameTextBox.Text = scheme
-            form.QtyTextBox.Text = "1"
-            form.ValueTextBox.Text = "5"
-            Using New Dialogs("OK")
-                form.SaveButton.PerformClick()
-            End Using
-            form.MainTabControl.SelectedTab = form.MappedItemsTab
-            Dim id = Scalar("Select Id from DiscountSchemes where SchemeName = @p0", scheme)
-            Using dlg As New Dialogs("Yes")
-                dlg.OnDialog = InTurn(Function(f)
-                                          CType(f, AddItemsToSchemeForm).KeywordTextBox.Text = item
-                                          CType(f, AddItemsToSchemeForm).SearchButton.PerformClick()
-                                          Return True
-                                      End Function,
-                                      Function(f) TickAndRun(f, CType(f, AddItemsToSchemeForm).BackgroundSearch, CType(f, AddItemsToSchemeForm).ItemsGridView, "LinkAdd_LinkClicked"),
-                                      Function(f) CloseWhen(f, CType(f, AddItemsToSchemeForm).BackgroundSearch, Function() Mapped(id) = 1))
-                form.AddItemsButton.PerformClick()
-            End Using
+            Dim id = SaveSchemeAndAddItem(form, scheme, "1", "5", item)
             Assert.Equal(1, Mapped(id))
         Finally
             CloseAll()
