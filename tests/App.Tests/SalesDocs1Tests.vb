@@ -353,38 +353,6 @@ Public Class SalesDocs1Tests
     End Sub
 
     <Fact>
-    Public Sub ScannedSerialWithNoProductFallsBackToTheSavedBarcodeInANoteAndAProforma()
-        Dim item = NewProduct()
-        Dim code = "SN" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        ' The serial row names no product and has no price, so with product prices for serials on, the scan asks the
-        ' product's price list before it falls back to the barcode saved for the product.
-        Scalar("Insert into StockSerials (SerialNo, AccountType, AccountId, Deleted) values (@p0, 'PURCHASE', '1', 0)", code)
-        Scalar("Insert into BarcodeAutoSaved (ProductId, BarcodeId, AccountType) select Id, @p1, 'PRODUCT' from ProductMaster where ProductName = @p0", item, code)
-        Dim priceList = program.Dashboard.UseProductPriceList
-        program.Dashboard.UseProductPriceList = True
-        Try
-            Using dlg As New Dialogs("Yes")
-                Dim note = Open(Of DeliveryNoteForm)(program.Dashboard.MenuItem37)
-                note.TaggingRadio.Checked = True
-                note.CodeTextBox.Text = code
-                Raise(note.CodeTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
-                Assert.True(item = note.ItemTextBox.Text, "delivery note: " & note.ItemTextBox.Text & " | " & String.Join(" | ", dlg.Shown))
-            End Using
-            CloseAll()
-            Using dlg As New Dialogs("Yes")
-                Dim proforma = Open(Of ProformaInvoiceForm)(program.Dashboard.MenuItem39)
-                proforma.TaggingRadioButton.Checked = True
-                proforma.CodeTextBox.Text = code
-                Raise(proforma.CodeTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
-                Assert.True(item = proforma.ItemTextBox.Text, "proforma: " & proforma.ItemTextBox.Text & " | " & String.Join(" | ", dlg.Shown))
-            End Using
-        Finally
-            program.Dashboard.UseProductPriceList = priceList
-            CloseAll()
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub SerialPickedFromTheChooserLeavesTheSuggestionListShutOnTheNextItemCode()
         Dim item = NewProduct()
         Dim id = Scalar("Select Id from ProductMaster where ProductName = @p0", item)

@@ -212,32 +212,6 @@ Public Class SalesDocs2Tests
     End Function
 
     <Fact>
-    Public Sub ScannedSerialWithNoProductFallsBackToTheSavedBarcode()
-        Dim item = NewProduct("SNP Item", 40)
-        Dim code = "N" & Unique.Next(10000000, 99999999)
-        ' The serial row names no product and has no price, so with product prices for serials on, the scan asks the
-        ' product's price list before it falls back to the barcode saved for the product.
-        Scalar("Insert into StockSerials (SerialNo, AccountType, Deleted) values (@p0, 'PURCHASE', 0)", code)
-        Scalar("Insert into BarcodeAutoSaved (ProductId, BarcodeId) select Id, @p1 from ProductMaster where ProductName = @p0", item, code)
-        Dim priceList = program.Dashboard.UseProductPriceList
-        program.Dashboard.UseProductPriceList = True
-        Try
-            Dim quote = Open(Of QuotationForm)(program.Dashboard.MenuItem322)
-            quote.TxtCode.Text = code
-            Run(quote, "SearchAndFillItem")
-            Assert.Equal(item, quote.ItemBox.Text)
-            CloseAll()
-            Dim order = Open(Of SaleOrderForm)(program.Dashboard.MenuItem41)
-            order.CodeTextBox.Text = code
-            Run(order, "LookupBarcode")
-            Assert.Equal(item, order.ItemTextBox.Text)
-        Finally
-            program.Dashboard.UseProductPriceList = priceList
-            CloseAll()
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub SaleOrderIsReopenedFromTheListUpdatedAndDeleted()
         Dim item = NewProduct("SOD Item", 20)
         Dim client = SaveSaleOrder(item)

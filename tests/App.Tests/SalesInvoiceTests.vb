@@ -231,6 +231,48 @@ Public Class SalesInvoiceTests
                 pro.CodeTextBox.Text = code
                 Raise(pro.CodeTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                 Assert.True(String.Equals(item, pro.ItemTextBox.Text, StringComparison.OrdinalIgnoreCase), pro.ItemTextBox.Text & " | " & String.Join(" | ", dlg.Shown))
+                ' The other sale documents make the same scan.
+                program.Dashboard.BusinessType = "General"
+                Dim open = Sub(menu As ToolStripMenuItem)
+                               CloseForms()
+                               menu.PerformClick()
+                               Dialogs.Pump(100)
+                           End Sub
+                Dim scans As New Dictionary(Of String, Func(Of String)) From {
+                    {"quotation", Function()
+                                      open(program.Dashboard.MenuItem322)
+                                      Dim f = Application.OpenForms.OfType(Of QuotationForm)().Single()
+                                      f.TxtCode.Text = code
+                                      Run(f, "SearchAndFillItem")
+                                      Return f.ItemBox.Text
+                                  End Function},
+                    {"sale order", Function()
+                                       open(program.Dashboard.MenuItem41)
+                                       Dim f = Application.OpenForms.OfType(Of SaleOrderForm)().Single()
+                                       f.CodeTextBox.Text = code
+                                       Run(f, "LookupBarcode")
+                                       Return f.ItemTextBox.Text
+                                   End Function},
+                    {"delivery note", Function()
+                                          open(program.Dashboard.MenuItem37)
+                                          Dim f = Application.OpenForms.OfType(Of DeliveryNoteForm)().Single()
+                                          f.TaggingRadio.Checked = True
+                                          f.CodeTextBox.Text = code
+                                          Raise(f.CodeTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                          Return f.ItemTextBox.Text
+                                      End Function},
+                    {"proforma", Function()
+                                     open(program.Dashboard.MenuItem39)
+                                     Dim f = Application.OpenForms.OfType(Of ProformaInvoiceForm)().Single()
+                                     f.TaggingRadioButton.Checked = True
+                                     f.CodeTextBox.Text = code
+                                     Raise(f.CodeTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                     Return f.ItemTextBox.Text
+                                 End Function}}
+                For Each scan In scans
+                    Dim shown = scan.Value.Invoke()
+                    Assert.True(String.Equals(item, shown, StringComparison.OrdinalIgnoreCase), scan.Key & ": " & shown & " | " & String.Join(" | ", dlg.Shown))
+                Next
             Finally
                 program.Dashboard.UseProductPriceList = priceList
                 program.Dashboard.BusinessType = "General"
