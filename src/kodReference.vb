@@ -93,7 +93,7 @@ Module GstinLookup
     Public Function LookupGstin(ByVal gstin As String) As String()
         Dim queryText As String
         ' Status becomes "VALID" only on a cache hit or a successful online reply. Otherwise the
-        ' empty fields go back with "INVALID".
+        ' empty fields go back with "INVALID". A failed online request raises its error.
         Dim status As String = "INVALID"
         Dim taxpayerType As String = String.Empty
         Dim tradeName As String = String.Empty
@@ -175,8 +175,8 @@ Module GstinLookup
             End Using
             Dim results As JObject = JObject.Parse(reply)
             ' Any reply that contains the text "Success" counts as a success. A field missing from
-            ' results.message makes ToString throw. That exception is swallowed, status stays
-            ' "INVALID", and any fields already assigned are still returned.
+            ' results.message makes ToString throw, and that error is raised to the caller like a
+            ' failed request, so a lookup that could not be made is never returned as "INVALID".
             If reply.Contains("Success") = True Then
                 taxpayerType = results.SelectToken("results").SelectToken("message").SelectToken("TxpType").ToString
                 tradeName = results.SelectToken("results").SelectToken("message").SelectToken("TradeName").ToString
@@ -194,6 +194,7 @@ Module GstinLookup
                 status = "VALID"
             End If
         Catch ex As Exception
+            Throw
         End Try
         If status = "VALID" Then
             connection.Open()
