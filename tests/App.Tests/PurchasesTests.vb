@@ -665,6 +665,16 @@ Public Class PurchasesTests
     End Sub
 
     <Fact>
+    Public Sub SupplierAdjustmentsClosedWhileTheyLoadCloseWhenTheLoadEnds()
+        Try
+            SupplierForm(Unique("Supplier"))
+            AssertClosesWhenTheLoadEnds(Function() My.Forms.SupplierAdjustmentForm)
+        Finally
+            CloseForms()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PurchaseReturnsReportFindsAReturnBySupplierAndExportsIt()
         Dim supplier = Unique("Supplier"), item = Unique("Item")
         Try
