@@ -28,7 +28,7 @@ Partial Public Class ProformaInvoiceForm
             RepostOnKeyChange = True
 
             ' FilterProductList is detached so that filling in the product name does not start a
-            ' product search. It is attached again at the end of the method.
+            ' product search. It is attached again once the lookup ends, also when it fails.
             RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductList
 
             ' Fields are cleared before the lookup. If no active, non-internal product matches the
@@ -41,6 +41,8 @@ Partial Public Class ProformaInvoiceForm
             Dim secunit As String = String.Empty
 
             sqlcon.Open()
+            Dim reader As SqlCeDataReader = Nothing
+            Try
             Dim strSQL As String = "Select Id, ProductName, SalePrice, SalePrice2, " &
                 "SalePrice3, MinSalePrice, MRP, UoM, SaleDiscount, Description, CessRate, IGSTRate, " &
                 "SecondUnit, DefSalesUnit from ProductMaster where InternalProduct = 0 and " &
@@ -49,7 +51,7 @@ Partial Public Class ProformaInvoiceForm
             Dim command As New SqlCeCommand(strSQL, sqlcon)
             command.Parameters.AddWithValue("ProductCode", barcode)
 
-            Dim reader As SqlCeDataReader = command.ExecuteReader()
+            reader = command.ExecuteReader()
 
             If reader.Read Then
 
@@ -408,17 +410,19 @@ Partial Public Class ProformaInvoiceForm
 
             End If
 
-            reader.Close()
+            Finally
+            If reader IsNot Nothing Then reader.Close()
 
             sqlcon.Close()
+
+            AddHandler ItemTextBox.TextChanged, AddressOf FilterProductList
+            End Try
 
             ' By this point ProcessQuantityChange is attached again, so if this changes the
             ' selected unit, the change goes through that handler.
             If Defaults.ShowLogo And Not secunit = String.Empty Then
                 UomComboBox.Text = secunit
             End If
-
-            AddHandler ItemTextBox.TextChanged, AddressOf FilterProductList
 
         End If
 
