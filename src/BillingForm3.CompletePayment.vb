@@ -196,7 +196,7 @@ Partial Public Class BillingForm3
             End Using
         End Using
         If resetMonthly = True AndAlso sequence = "1" Then
-            RunBillStatement(transaction, String.Format("UPDATE AppSettings SET {0} = @Seq, {3} = @ResetDate", columns), "@Seq", sequence, "@ResetDate", AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1))
+            RunBillStatement(transaction, String.Format("UPDATE AppSettings SET {0} = @Seq, {3} = @ResetDate", columns), "@Seq", sequence, "@ResetDate", AppUtilities.GetLastDayOfMonth(Now).AddDays(1))
         Else
             RunBillStatement(transaction, String.Format("UPDATE AppSettings SET {0} = @Seq", columns), "@Seq", sequence)
         End If

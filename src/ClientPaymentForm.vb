@@ -623,7 +623,7 @@ Public Class ClientPaymentForm
             Dim sqlrb As String = String.Empty
 
             ' When monthly reset is on and the counter has come back to 1, the reset date is moved
-            ' to the day after GetLastDayOfMonth of the previous reset date. Otherwise only the
+            ' to the day after GetLastDayOfMonth of today. Otherwise only the
             ' counter is written.
             If blnResetBillNumberMonthly And textBillNo = "1" Then
                 sqlrb = "UPDATE AppSettings SET ReceiptNoSeq = @ReceiptNoSeq, ReceiptIDResetDate = @ReceiptIDResetDate"
@@ -639,7 +639,7 @@ Public Class ClientPaymentForm
                     .CommandText = sqlrb
                     ' The reset-date parameter is always added, even when the SQL text does not
                     ' refer to it.
-                    .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(datLastResetDate).AddDays(1)
+                    .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                     .Parameters.AddWithValue("@ReceiptNoSeq", textBillNo)
                     Try
                         .ExecuteNonQuery()
@@ -1088,7 +1088,7 @@ Public Class ClientPaymentForm
                     .Connection = cnte
                     .CommandType = CommandType.Text
                     .CommandText = sqlrb
-                    .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(datLastResetDate).AddDays(1)
+                    .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                     .Parameters.AddWithValue("@ReceiptNoSeq", textBillNo)
                     Try
                         .ExecuteNonQuery()

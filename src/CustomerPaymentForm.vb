@@ -318,7 +318,7 @@ Public Class CustomerPaymentForm
         query = String.Empty
         ' Under monthly reset, a returned sequence of 1 marks the first receipt of a new period.
         ' Only then is the reset date moved on, to one day after what GetLastDayOfMonth gives for
-        ' the stored date.
+        ' today.
         If ReceiptResetMonthly = True And (_receiptSeq = "1") Then   'First Receipt gets generated Monthly
             query = "UPDATE AppSettings SET ReceiptNoSeq = @ReceiptNoSeq, ReceiptIDResetDate = @ReceiptIDResetDate"
         Else
@@ -332,7 +332,7 @@ Public Class CustomerPaymentForm
                 .CommandText = query
                 ' Both parameters are added in either case; the shorter query only refers to
                 ' @ReceiptNoSeq.
-                .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(ReceiptIDResetDate).AddDays(1)
+                .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                 .Parameters.AddWithValue("@ReceiptNoSeq", _receiptSeq)
                 Try
                     .ExecuteNonQuery()

@@ -239,8 +239,8 @@ Partial Public Class DeliveryNoteForm
                 j.CommandText = sql
                 j.Parameters.AddWithValue("@DelNoteSeq", nextSequence)
                 ' The reset date is one day past what AppUtilities.GetLastDayOfMonth returns for
-                ' resetDate. The plain counter update does not refer to it.
-                j.Parameters.AddWithValue("@DelNoteIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
+                ' today. The plain counter update does not refer to it.
+                j.Parameters.AddWithValue("@DelNoteIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                 Try
                     j.ExecuteNonQuery()
                 Catch ex As Exception

@@ -614,9 +614,8 @@ Partial Public Class InvoiceForm
 
                         If invoiceType = "GST" Then
                             ' When monthly reset is on and the new sequence is "1", the reset date
-                            ' moves as well. It becomes the day after the last day of resetDate's
-                            ' month, so a reset date in mid-month yields the first day of the next
-                            ' month.
+                            ' moves as well. It becomes the day after the last day of this month,
+                            ' so a save in mid-month yields the first day of the next month.
                             If resetMonthly And invoiceSequence = "1" Then
                                 sql = "UPDATE AppSettings SET TaxInvoiceSeq = @Seq, TaxInvIDResetDate = @TaxInvIDResetDate"
                             Else
@@ -643,9 +642,9 @@ Partial Public Class InvoiceForm
                             cmd.CommandText = sql
                             With cmd
                                 .Parameters.AddWithValue("@Seq", invoiceSequence)
-                                .Parameters.AddWithValue("@TaxInvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
-                                .Parameters.AddWithValue("@BillIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
-                                .Parameters.AddWithValue("@InvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
+                                .Parameters.AddWithValue("@TaxInvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
+                                .Parameters.AddWithValue("@BillIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
+                                .Parameters.AddWithValue("@InvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                             End With
 
                             Try
@@ -2554,7 +2553,7 @@ Partial Public Class InvoiceForm
                             cmd.CommandText = sql
                             With cmd
                                 .Parameters.AddWithValue("@ReceiptNoSeq", nextReceiptSeq)
-                                .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(receiptResetDate).AddDays(1)
+                                .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                             End With
 
                             Try
@@ -2799,7 +2798,7 @@ Partial Public Class InvoiceForm
                             cmd.CommandText = sql
                             With cmd
                                 .Parameters.AddWithValue("@ReceiptNoSeq", nextReceiptSeq)
-                                .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(receiptResetDate).AddDays(1)
+                                .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                             End With
 
                             Try

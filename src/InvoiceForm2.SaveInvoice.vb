@@ -598,12 +598,12 @@ Partial Public Class InvoiceForm2
 
                     With cmd
                         .Parameters.AddWithValue("@Seq", nextSeq)
-                        ' The stored reset date is one day after GetLastDayOfMonth(resetDate). If
+                        ' The stored reset date is one day after GetLastDayOfMonth(Now). If
                         ' that call returns 31 March, 1 April is stored. All three date parameters
                         ' are bound, but only the one named in the chosen query is used.
-                        .Parameters.AddWithValue("@TaxInvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
-                        .Parameters.AddWithValue("@BillIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
-                        .Parameters.AddWithValue("@InvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
+                        .Parameters.AddWithValue("@TaxInvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
+                        .Parameters.AddWithValue("@BillIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
+                        .Parameters.AddWithValue("@InvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                     End With
 
                     Try
@@ -2602,7 +2602,7 @@ Partial Public Class InvoiceForm2
 
                     With cmd
                         .Parameters.AddWithValue("@ReceiptNoSeq", nextReceiptSeq)
-                        .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(receiptResetDate).AddDays(1)
+                        .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                     End With
 
                     Try
@@ -2872,7 +2872,7 @@ Partial Public Class InvoiceForm2
 
                     With cmd
                         .Parameters.AddWithValue("@ReceiptNoSeq", secondReceiptSeq)
-                        .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(secondReceiptResetDate).AddDays(1)
+                        .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                     End With
 
                     Try

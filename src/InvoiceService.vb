@@ -442,7 +442,7 @@ Module InvoiceService
         sqlStr = String.Empty
         If TranType = "GST" Then
             ' After a monthly reset starts the counter again at "1", the stored reset date moves
-            ' to one day after GetLastDayOfMonth(RefIDResetDate). The general series never stores
+            ' to one day after GetLastDayOfMonth(Now). The general series never stores
             ' a reset date.
             If NeedRefReset And TrackerSerial = "1" Then
                 sqlStr = "UPDATE AppSettings SET TaxInvoiceSeq = @Seq, TaxInvIDResetDate = @TaxInvIDResetDate"
@@ -469,8 +469,8 @@ Module InvoiceService
                 .Parameters.AddWithValue("@Seq", TrackerSerial)
                 ' Only the reset branches above name these two parameters. They are supplied on
                 ' every path.
-                .Parameters.AddWithValue("@TaxInvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(RefIDResetDate).AddDays(1)
-                .Parameters.AddWithValue("@BillIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(RefIDResetDate).AddDays(1)
+                .Parameters.AddWithValue("@TaxInvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
+                .Parameters.AddWithValue("@BillIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                 Try
                     .ExecuteNonQuery()
                 Catch ex As Exception

@@ -303,7 +303,7 @@ Partial Public Class ProformaInvoiceForm
                         strQuery = String.Empty
                         ' The reset date is advanced only when monthly reset is on and the new
                         ' counter value is exactly the text "1". The stored date is one day after
-                        ' GetLastDayOfMonth(resetDate): if that returns 31 March, the new reset
+                        ' GetLastDayOfMonth(Now): if that returns 31 March, the new reset
                         ' date is 1 April.
                         If resetMonthly And nextSequence = "1" Then
                             strQuery = "UPDATE AppSettings SET PerformaInvSeq = @PerformaInvSeq, ProInvIDResetDate = @ProInvIDResetDate"
@@ -320,7 +320,7 @@ Partial Public Class ProformaInvoiceForm
                                 ' AddWithValue, the SqlDbType argument is first taken as the value
                                 ' and is then replaced by the date assigned to Value.
                                 .Parameters.AddWithValue("@PerformaInvSeq", nextSequence)
-                                .Parameters.AddWithValue("@ProInvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
+                                .Parameters.AddWithValue("@ProInvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                                 Try
                                     .ExecuteNonQuery()
                                 Catch ex As Exception

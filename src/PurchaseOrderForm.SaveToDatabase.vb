@@ -337,7 +337,7 @@ Partial Public Class PurchaseOrderForm
                     ' AddWithValue first receives the enum as its value, and .Value then replaces
                     ' it with the date. The plain UPDATE has no @POIDResetDate, so it does not
                     ' read this parameter.
-                    .Parameters.AddWithValue("@POIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
+                    .Parameters.AddWithValue("@POIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
 
                     Try
                         .ExecuteNonQuery()

@@ -213,10 +213,10 @@ Partial Public Class QuotationForm
                     SqlceCommand.CommandText = sql
                     With SqlceCommand
                         .Parameters.AddWithValue("@QuotationSeq", nextSeq)
-                        ' The stored reset date is the day after the month's last day. For
-                        ' example, a resetDate of 15 March gives 31 March plus one day, which is 1
+                        ' The stored reset date is the day after this month's last day. For
+                        ' example, a save on 15 March gives 31 March plus one day, which is 1
                         ' April.
-                        .Parameters.AddWithValue("@QuotIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
+                        .Parameters.AddWithValue("@QuotIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                     End With
                     Try
                         SqlceCommand.ExecuteNonQuery()

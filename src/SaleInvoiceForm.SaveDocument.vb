@@ -429,7 +429,7 @@ Partial Public Class SaleInvoiceForm
         If invType = "GST" Then
             ' The reset date moves forward only when monthly reset is on and the new stored
             ' counter is "1". That is taken as the sign that the sequence has just restarted. The
-            ' next reset date is the day after the last day of the month of resetInvSeqDate, so
+            ' next reset date is the day after the last day of the current month, so
             ' any day in a month gives the first day of the following month.
             If resetInvSeq = True And invSeq = "1" Then
                 sqlQuery = "UPDATE AppSettings SET TaxInvoiceSeq = @Seq, TaxInvIDResetDate = @TaxInvIDResetDate"
@@ -456,8 +456,8 @@ Partial Public Class SaleInvoiceForm
                 .CommandText = sqlQuery
 
                 .Parameters.AddWithValue("@Seq", invSeq)
-                .Parameters.AddWithValue("@TaxInvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetInvSeqDate).AddDays(1)
-                .Parameters.AddWithValue("@BillIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetInvSeqDate).AddDays(1)
+                .Parameters.AddWithValue("@TaxInvIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
+                .Parameters.AddWithValue("@BillIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
 
                 Try
                     .ExecuteNonQuery()
@@ -950,7 +950,7 @@ Partial Public Class SaleInvoiceForm
                 .CommandText = sqlQuery
 
                 .Parameters.AddWithValue("@ReceiptNoSeq", seq1)
-                .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetSeq1Date).AddDays(1)
+                .Parameters.AddWithValue("@ReceiptIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                 Try
                     .ExecuteNonQuery()
                 Catch ex As Exception

@@ -322,9 +322,9 @@ Partial Public Class SaleOrderForm
                 seqCommand.CommandType = CommandType.Text
                 seqCommand.CommandText = query
                 seqCommand.Parameters.AddWithValue("@SaleOrderSeq", newSeq)
-                ' GetLastDayOfMonth plus one day gives the first day of the month after resetDate.
-                ' For example, any reset date in one month becomes day 1 of the next month.
-                seqCommand.Parameters.AddWithValue("@SaleOrderIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
+                ' GetLastDayOfMonth plus one day gives the first day of the month after today.
+                ' For example, any day in one month gives day 1 of the next month.
+                seqCommand.Parameters.AddWithValue("@SaleOrderIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                 Try
                     seqCommand.ExecuteNonQuery()
                 Catch ex As Exception

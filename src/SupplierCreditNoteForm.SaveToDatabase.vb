@@ -193,11 +193,11 @@ Partial Public Class SupplierCreditNoteForm
                     cmd.CommandText = sql
                     With cmd
                         .Parameters.AddWithValue("@SuppCRSeq", nextSeq)
-                        ' The stored reset date becomes the day after the last day of resetDate's
+                        ' The stored reset date becomes the day after the last day of this
                         ' month. For example, 15 March gives 31 March plus one day, so 1 April.
                         ' The value is bound on both statements but only written when the counter
                         ' restarts.
-                        .Parameters.AddWithValue("@SuppCRIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
+                        .Parameters.AddWithValue("@SuppCRIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                     End With
                     Try
                         cmd.ExecuteNonQuery()

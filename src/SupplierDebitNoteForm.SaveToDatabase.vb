@@ -184,7 +184,7 @@ Partial Public Class SupplierDebitNoteForm
             sqlText = String.Empty
 
             ' When monthly reset is on and the counter has come back as "1", the stored reset date
-            ' is moved forward as well. It is set to GetLastDayOfMonth(resetDate) plus one day. In
+            ' is moved forward as well. It is set to GetLastDayOfMonth(Now) plus one day. In
             ' every other case only the counter is written.
             If resetMonthly = True And newSequence = "1" Then
                 sqlText = "UPDATE AppSettings SET SuppDRIDResetDate = @SuppDRIDResetDate, SuppDRSeq = @SuppDRSeq"
@@ -198,7 +198,7 @@ Partial Public Class SupplierDebitNoteForm
                 cmd.CommandType = CommandType.Text
                 cmd.CommandText = sqlText
                 cmd.Parameters.AddWithValue("@SuppDRSeq", newSequence)
-                cmd.Parameters.AddWithValue("@SuppDRIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(resetDate).AddDays(1)
+                cmd.Parameters.AddWithValue("@SuppDRIDResetDate", SqlDbType.DateTime).Value = AppUtilities.GetLastDayOfMonth(Now).AddDays(1)
                 Try
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception

@@ -96,6 +96,31 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
+    Public Sub SaleOrdersAfterAMonthWithNoneRestartTheirNumbersOnce()
+        Dim stored = Scalar("Select ResetSaleOrderSeqMonthly from AppSettings")
+        ' Monthly reset on and its date two months past, as when no order was made last month.
+        Scalar("Update AppSettings set ResetSaleOrderSeqMonthly = 1, SaleOrderIDResetDate = @p0", Today.AddMonths(-2))
+        Try
+            Dim item = NewProduct("SON Item", 100)
+            For Each client In {"First " & item, "Second " & item}
+                Dim order = Open(Of SaleOrderForm)(program.Dashboard.MenuItem41)
+                order.GuestRadioButton.Checked = True
+                order.ClientTextBox.Text = client
+                order.StateBox.SelectedIndex = 1
+                AddLine(order, order.ItemTextBox, item, "CommitSearchText", order.QuantityTextBox, "1", order.AddButton)
+                Using New Dialogs("Yes")
+                    order.SaveButton.PerformClick()
+                End Using
+                CloseAll()
+            Next
+            Assert.NotEqual(Scalar("Select OrderNo from SaleOrderRegister where ClientName = @p0", "First " & item), Scalar("Select OrderNo from SaleOrderRegister where ClientName = @p0", "Second " & item))
+        Finally
+            Scalar("Update AppSettings set ResetSaleOrderSeqMonthly = @p0", stored)
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NotesProformaAndOneClickSaleRoundOffFollowsTheLatestTotal()
         Dim dash = program.Dashboard
         Dim roundOff = dash.RoundOffTotalBillAmount, confirm = dash.ConfirmActions, preview = dash.ShowPrintPreview ' the one click sale reloads the settings
