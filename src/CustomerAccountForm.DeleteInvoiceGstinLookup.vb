@@ -427,6 +427,11 @@ Partial Public Class CustomerAccountForm
 
     Private Sub ApplyGstinLookup(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles GstinLoadWorker.RunWorkerCompleted
         GstLoadingImage.Visible = False
+        ' A lookup that could not be made leaves the GSTIN and the fields as they were.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ' Slot 0 holds the status, slot 1 the type code, and slots 2 to 6 hold the trade name,
         ' address, city, pincode and state.
         If _gstTypes(0) = "VALID" Then

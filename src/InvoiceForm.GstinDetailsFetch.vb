@@ -59,6 +59,10 @@ Partial Public Class InvoiceForm
         ClientStateCode = String.Empty
         ClientLegalName = String.Empty
         GstDataImageBox.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         If GstinResponse(0) = "VALID" Then
             GstVerifiedImage.Visible = True
             ' Any answer other than No fills in the details.
