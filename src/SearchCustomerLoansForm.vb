@@ -111,27 +111,30 @@ Public Class SearchCustomerLoansForm
         Dim paidAmount As Decimal = 0
         Dim drAmtPaid As SqlCeDataReader
         sqlconnect.Open()
-        ' Only schedule rows of type 'Installment' count as paid. SUM over no rows gives NULL,
-        ' which leaves paidAmount at 0.
-        Dim queryAmtPaid As String = "Select Sum(PaidAmt) as Expr1 from LoanSchedule where LoanTranId = @Id and EMIType = 'Installment'"
-        For Each dr As DataRow In datatableloanac.Rows
-            paidAmount = 0
-            Dim cmd1AmtPaid As SqlCeCommand = New SqlCeCommand(queryAmtPaid, sqlconnect)
-            cmd1AmtPaid.Parameters.AddWithValue("Id", dr("Id").ToString)
-            drAmtPaid = cmd1AmtPaid.ExecuteReader()
-            If drAmtPaid.Read() Then
-                If Not drAmtPaid("Expr1") Is DBNull.Value Then
-                    ' Val reads the number with '.' as the decimal separator whatever the current
-                    ' culture is.
-                    paidAmount = Val(drAmtPaid("Expr1").ToString())
+        Try
+            ' Only schedule rows of type 'Installment' count as paid. SUM over no rows gives NULL,
+            ' which leaves paidAmount at 0.
+            Dim queryAmtPaid As String = "Select Sum(PaidAmt) as Expr1 from LoanSchedule where LoanTranId = @Id and EMIType = 'Installment'"
+            For Each dr As DataRow In datatableloanac.Rows
+                paidAmount = 0
+                Dim cmd1AmtPaid As SqlCeCommand = New SqlCeCommand(queryAmtPaid, sqlconnect)
+                cmd1AmtPaid.Parameters.AddWithValue("Id", dr("Id").ToString)
+                drAmtPaid = cmd1AmtPaid.ExecuteReader()
+                If drAmtPaid.Read() Then
+                    If Not drAmtPaid("Expr1") Is DBNull.Value Then
+                        ' Val reads the number with '.' as the decimal separator whatever the current
+                        ' culture is.
+                        paidAmount = Val(drAmtPaid("Expr1").ToString())
+                    End If
                 End If
-            End If
-            drAmtPaid.Close()
-            datatableloanac.Rows(rowindex)("AmtPaid") = paidAmount
+                drAmtPaid.Close()
+                datatableloanac.Rows(rowindex)("AmtPaid") = paidAmount
 
-            rowindex += 1
-        Next
-        sqlconnect.Close()
+                rowindex += 1
+            Next
+        Finally
+            sqlconnect.Close()
+        End Try
 
     End Sub
     ''' <summary>
