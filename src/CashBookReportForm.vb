@@ -1199,6 +1199,7 @@ Public Class CashBookReportForm
                     today_totals -= today_salesreturns
                     today_totals -= today_cashadjustments_debit
                     today_totals -= today_taxpayments
+                    today_totals -= today_cashoutdrop
 
                     Select Case inc
                         Case 1

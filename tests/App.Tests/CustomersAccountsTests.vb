@@ -593,6 +593,28 @@ Public Class CustomersAccountsTests
         End Using
     End Sub
 
+
+    <Fact>
+    Public Sub CashBookMonthwiseChartTakesTheCashDrawingsOffTheMonth()
+        Exec("INSERT INTO CapitalAcRegister (CapitalAcId, CapitalAcName, TranDate, TranType, Amount, PayMode) VALUES ('Partner May', 'Partner May', @p0, 'Capital Introduced', 1000, 'Cash')", New Date(2004, 5, 10))
+        Exec("INSERT INTO CapitalAcRegister (CapitalAcId, CapitalAcName, TranDate, TranType, Amount, PayMode) VALUES ('Partner May', 'Partner May', @p0, 'Drawings', 400, 'Cash')", New Date(2004, 5, 12))
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.CashBookMenuItem.PerformClick()
+                Dim f = My.Forms.CashBookReportForm
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                f.dtpfrom.Value = New Date(2004, 5, 1)
+                f.dtpupto.Value = New Date(2004, 5, 31)
+                f.btnsearch.PerformClick()
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                Run(f, "btnmonth_Click")
+                Assert.EndsWith(" 600.00", f.Chart1.Series("Series1").Points.Single(Function(p) p.Label.StartsWith("May :")).Label)
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub BankBookTransfersToAnotherBankAndToCash()
         NewBank("Bank Alpha", 1000)
