@@ -65,8 +65,8 @@ Public Class CashTransferSearchForm
         TransfersGrid.Columns(5).Visible = False
     End Sub
     Public Sub ReloadRecentTransfers()
-        ' Only one load runs at a time. A second request gets a warning and is not queued.
-        If Not LoadWorker.IsBusy = True Then
+        ' Only one load or search runs at a time. A second request gets a warning and is not queued.
+        If Not LoadWorker.IsBusy = True AndAlso Not SearchWorker.IsBusy Then
             ImageLoading.Visible = True
             NoRecordsImage.Visible = False
             TransfersGrid.Visible = False
@@ -109,7 +109,7 @@ Public Class CashTransferSearchForm
         ' The keyword is copied to a field here because the worker thread reads this field rather
         ' than the text box.
         mReturnMob = Trim(KeywordTextBox.Text)
-        If Not SearchWorker.IsBusy = True Then
+        If Not SearchWorker.IsBusy = True AndAlso Not LoadWorker.IsBusy Then
             RecentTransfersGroup.Text = "Search Result(s)"
             TransfersGrid.Visible = False
             ImageLoading.Visible = True
@@ -185,7 +185,7 @@ Public Class CashTransferSearchForm
     Private Sub ResetSearch()
         KeywordTextBox.Text = ""
         ReloadRecentTransfers()
-        RecentTransfersGroup.Text = "Recent Cash Transfer(s)"
+        If LoadWorker.IsBusy Then RecentTransfersGroup.Text = "Recent Cash Transfer(s)"
         KeywordTextBox.Focus()
     End Sub
     Private Sub frmSearchCashReceipts_FormClosing(sender As Object, e As CancelEventArgs) Handles Me.Closing

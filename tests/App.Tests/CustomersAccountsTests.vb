@@ -1091,6 +1091,33 @@ Public Class CustomersAccountsTests
         End Using
     End Sub
 
+
+    <Fact>
+    Public Sub CashTransferSearchAndResetRunOneListAtATimeUnderItsHeading()
+        Exec("INSERT INTO PaymentRegister (TranDate, Amount, AccountType, FullName, Deleted) VALUES (@p0, 90, 'CASH TRANSFER', 'Transfer Ravi Eleven', 0)", Now.Date)
+        Using dlg As New Dialogs("OK")
+            Try
+                My.Forms.CashTransferSearchForm.Show(program.Dashboard)
+                Dim f = My.Forms.CashTransferSearchForm
+                WaitUntil(Function() Not f.LoadWorker.IsBusy)
+                f.KeywordTextBox.Text = "Ravi Eleven"
+                f.SearchButton.PerformClick()
+                f.ResetButton.PerformClick()
+                WaitUntil(Function() Not f.SearchWorker.IsBusy AndAlso Not f.LoadWorker.IsBusy)
+                Assert.Equal("Search Result(s)", f.RecentTransfersGroup.Text)
+                Assert.Equal({"Transfer Ravi Eleven"}, f.TransfersGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value)))
+                f.ResetButton.PerformClick()
+                f.KeywordTextBox.Text = "Ravi Eleven"
+                f.SearchButton.PerformClick()
+                WaitUntil(Function() Not f.SearchWorker.IsBusy AndAlso Not f.LoadWorker.IsBusy)
+                Assert.Equal("Recent Cash Transfer(s)", f.RecentTransfersGroup.Text)
+                Assert.Equal(2, dlg.Shown.Where(Function(m) m.Contains("application busy")).Count())
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub GstExpenseSearchFindsTheBillByItsItemAndDeletesItWithItsLines()
         Exec("INSERT INTO IndirectExpenses (ExpenseType, TranDate, SupplierName, TotalAmount, Deleted) VALUES ('GST', @p0, 'Ink Mart', 236, 0)", Now)
