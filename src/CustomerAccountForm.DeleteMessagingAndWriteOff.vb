@@ -301,7 +301,7 @@ Partial Public Class CustomerAccountForm
         Dim decAmount As Decimal
         Dim strAcctType As String
         Dim strAcctId As String
-        Dim strAmt As String
+        Dim strAmt As Decimal
 
         'Check If Account Enabled
         If IsAccountDisabled Then
@@ -336,12 +336,12 @@ Partial Public Class CustomerAccountForm
 
         strAcctType = "CLIENT"
         strAcctId = _clientId2
-        strAmt = String.Empty
+        strAmt = 0
 
         If decAmount < 0 Then
             ' Makes the credit equal to the size of the debt, so that adding it to the account
             ' brings the balance to zero. For example, a balance of -125.50 gives a CrAmt of
-            ' 125.50. The amount is passed as a string, not as a Decimal.
+            ' 125.50. The amount is passed as a Decimal, whatever the culture.
             strAmt = decAmount * -1
         End If
 

@@ -394,6 +394,27 @@ Public Class CustomersAccountsTests
         End Using
     End Sub
 
+
+    <Fact>
+    Public Sub WriteOffOnACommaDecimalMachineCreditsTheWholeBalance()
+        Dim id = NewCustomer("Cust Kumar 46", "9876500046")
+        Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, DrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Sale', 125.5, 'Sale', '1')", id, Now.Date)
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Using dlg As New Dialogs("Yes")
+            Try
+                Dim account = OpenCustomer(id)
+                Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("de-DE")
+                Run(account, "OnWriteOffClick")
+                Threading.Thread.CurrentThread.CurrentCulture = culture
+                Assert.Equal(125.5D, CDec(Scalar("Select CrAmt from AccountRegister where AccountId = @p0 and Description = 'Account Write-Off'", id)))
+                Assert.Equal(0D, BillingData.GetAccountBalance(id, "CLIENT"))
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = culture
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PaymentDueAlertIsSavedAndEdited()
         Dim id = NewCustomer("Cust Kumar 38", "9876500038")
