@@ -442,10 +442,9 @@ Public Class AccountBalanceReports
                         End If
                     End Using
                 End Using
-                ' These TranType strings must equal the stored text exactly, including 'Procesing
-                ' Fee' as spelled, since a type missing from this list is not subtracted from the
-                ' opening figure.
-                query = "SELECT Sum(TotalAmt) as Expr1 from LoanAcRegister WHERE (TranType = 'EMI Paid' OR TranType = 'Procesing Fee' OR TranType = 'EMI Default Charge' OR TranType = 'Late Payment Charge' OR TranType = 'Processing Charge' OR TranType = 'Verification Charge' OR TranType = 'Prepayment Charge' OR TranType = 'Foreclosure Charge' OR TranType = 'Duplicate Statement Fee') and PayMode = @Mode and TranDate < @TodayDate"
+                ' These TranType strings must equal the stored text exactly, since a type missing
+                ' from this list is not subtracted from the opening figure.
+                query = "SELECT Sum(TotalAmt) as Expr1 from LoanAcRegister WHERE (TranType = 'EMI Paid' OR TranType = 'Processing Fee' OR TranType = 'EMI Default Charge' OR TranType = 'Late Payment Charge' OR TranType = 'Processing Charge' OR TranType = 'Verification Charge' OR TranType = 'Prepayment Charge' OR TranType = 'Foreclosure Charge' OR TranType = 'Duplicate Statement Fee') and PayMode = @Mode and TranDate < @TodayDate"
                 Using cmd1 As New SqlCeCommand(query, con)
                     cmd1.Parameters.AddWithValue("TodayDate", FromDate)
                     cmd1.Parameters.AddWithValue("Mode", dr("AccountName").ToString)
@@ -1055,7 +1054,7 @@ Public Class AccountBalanceReports
                     End If
                 End Using
             End Using
-            query = "SELECT Sum(TotalAmt) as Expr1 from LoanAcRegister WHERE (TranType = 'EMI Paid' OR TranType = 'Procesing Fee' OR TranType = 'EMI Default Charge' OR TranType = 'Late Payment Charge' OR TranType = 'Processing Charge' OR TranType = 'Verification Charge' OR TranType = 'Prepayment Charge' OR TranType = 'Foreclosure Charge' OR TranType = 'Duplicate Statement Fee') and PayMode = 'Cash' and TranDate < @TodayDate"
+            query = "SELECT Sum(TotalAmt) as Expr1 from LoanAcRegister WHERE (TranType = 'EMI Paid' OR TranType = 'Processing Fee' OR TranType = 'EMI Default Charge' OR TranType = 'Late Payment Charge' OR TranType = 'Processing Charge' OR TranType = 'Verification Charge' OR TranType = 'Prepayment Charge' OR TranType = 'Foreclosure Charge' OR TranType = 'Duplicate Statement Fee') and PayMode = 'Cash' and TranDate < @TodayDate"
             Using cmd1 As New SqlCeCommand(query, con)
                 cmd1.Parameters.AddWithValue("TodayDate", FromDate)
                 Using reader As SqlCeDataReader = cmd1.ExecuteReader

@@ -739,7 +739,7 @@ Public Class BankAccountForm
 
             ' Only the TranTypes listed here reduce the opening balance. In the period, the day
             ' loop subtracts every loan TranType other than Opening Balance and Loan Top Up.
-            SQL_STRING = "SELECT Sum(TotalAmt) as Expr1 from LoanAcRegister WHERE (TranType = 'EMI Paid' OR TranType = 'Procesing Fee' OR TranType = 'EMI Default Charge' OR TranType = 'Late Payment Charge' OR TranType = 'Processing Charge' OR TranType = 'Verification Charge' OR TranType = 'Prepayment Charge' OR TranType = 'Foreclosure Charge' OR TranType = 'Duplicate Statement Fee') and PayMode = @Mode and TranDate < @TodayDate"
+            SQL_STRING = "SELECT Sum(TotalAmt) as Expr1 from LoanAcRegister WHERE (TranType = 'EMI Paid' OR TranType = 'Processing Fee' OR TranType = 'EMI Default Charge' OR TranType = 'Late Payment Charge' OR TranType = 'Processing Charge' OR TranType = 'Verification Charge' OR TranType = 'Prepayment Charge' OR TranType = 'Foreclosure Charge' OR TranType = 'Duplicate Statement Fee') and PayMode = @Mode and TranDate < @TodayDate"
             Using CN As New SqlCeConnection(CS)
                 Using CMD As New SqlCeCommand(SQL_STRING, CN)
                     CMD.Parameters.AddWithValue("TodayDate", acfrom)

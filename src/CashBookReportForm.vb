@@ -701,7 +701,7 @@ Public Class CashBookReportForm
                 End Using
 
                 ' For Opening Loan Registers
-                SearchString = "SELECT Sum(TotalAmt) as Expr1 from LoanAcRegister WHERE (TranType = 'EMI Paid' OR TranType = 'Procesing Fee' OR TranType = 'EMI Default Charge' OR TranType = 'Late Payment Charge' OR TranType = 'Processing Charge' OR TranType = 'Verification Charge' OR TranType = 'Prepayment Charge' OR TranType = 'Foreclosure Charge' OR TranType = 'Duplicate Statement Fee') and PayMode = 'Cash' and TranDate < @TodayDate"
+                SearchString = "SELECT Sum(TotalAmt) as Expr1 from LoanAcRegister WHERE (TranType = 'EMI Paid' OR TranType = 'Processing Fee' OR TranType = 'EMI Default Charge' OR TranType = 'Late Payment Charge' OR TranType = 'Processing Charge' OR TranType = 'Verification Charge' OR TranType = 'Prepayment Charge' OR TranType = 'Foreclosure Charge' OR TranType = 'Duplicate Statement Fee') and PayMode = 'Cash' and TranDate < @TodayDate"
                 Using conn As New SqlServerCe.SqlCeConnection(conString)
                     Using cmd As New SqlServerCe.SqlCeCommand(SearchString, conn)
                         cmd.Parameters.AddWithValue("TodayDate", pbook_from)

@@ -636,6 +636,30 @@ Public Class CustomersAccountsTests
         End Using
     End Sub
 
+
+    <Fact>
+    Public Sub CashBookOpensWithTheClosingOfTheDayBeforeALoanProcessingFeePaidInCash()
+        Exec("INSERT INTO LoanAcRegister (LoanAcId, LoanAcName, TranDate, TranType, PrincipalAmt, InterestAmt, TotalAmt, PayMode) VALUES ('Fee Loan', 'Fee Loan', @p0, 'Processing Fee', 0, 0, 50, 'Cash')", New Date(2005, 5, 20))
+        Using dlg As New Dialogs("Yes")
+            Try
+                program.Dashboard.CashBookMenuItem.PerformClick()
+                Dim f = My.Forms.CashBookReportForm
+                WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                Dim closing As New List(Of Decimal)
+                For Each day In {20, 21}
+                    f.dtpfrom.Value = New Date(2005, 5, day)
+                    f.dtpupto.Value = New Date(2005, 5, day)
+                    f.btnsearch.PerformClick()
+                    WaitUntil(Function() Not f.BackgroundSearch.IsBusy)
+                    closing.Add(Amount(f.lbltotal.Text))
+                Next
+                Assert.Equal(closing(0), closing(1))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub BankBookTransfersToAnotherBankAndToCash()
         NewBank("Bank Alpha", 1000)
