@@ -50,7 +50,9 @@ Public Class GroupEditForm
 
         Else
 
+            ' Close does not stop this handler, and Closing has released the snapshots.
             Me.Close()
+            Exit Sub
 
         End If
 

@@ -249,6 +249,22 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub GroupEditOpenedWithNoGroupChosenClosesAtOnce()
+        Dim errors = ProgramFixture.Errors.Count
+        Using New Dialogs("Yes")
+            Dim f = Open(program.Dashboard.GroupMasterMenuItem, Function() My.Forms.GroupMasterForm)
+            Try
+                f.ModifyParticularToolStripMenuItem.PerformClick()
+                Dialogs.Pump(100)
+                Assert.True(ProgramFixture.Errors.Count = errors, String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
+                Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(o) TypeOf o Is GroupEditForm AndAlso o.Visible)
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UnitMasterAddsAndRenamesAUnit()
         Dim name = NewName("Unit")
         Using dlg As New Dialogs("Yes")
