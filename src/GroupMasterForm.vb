@@ -133,14 +133,14 @@ Public Class GroupMasterForm
 
     Private Sub BackgroundLoadGrid_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundLoadGrid.RunWorkerCompleted
         ' FormClosing sets this flag when a list load is still running and cancels that close.
-        ' This completion handler then finishes the close, so the grid is never bound after the
-        ' user has asked to leave.
+        ' This completion handler then finishes the close. The grid is bound only when the user
+        ' keeps the form open at the discard prompt.
         If IsSaveClicked = True Then
             ' A disabled form does not close under Mono.
             Me.Enabled = True
             Me.Close()
             IsSaveClicked = False
-            Exit Sub
+            If Me.IsDisposed Then Exit Sub
         End If
 
 

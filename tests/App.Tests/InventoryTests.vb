@@ -1,3 +1,5 @@
+Imports System.Data.SqlServerCe
+
 <Collection("Program")>
 Public Class InventoryTests
     Private ReadOnly program As ProgramFixture
@@ -259,6 +261,35 @@ Public Class InventoryTests
                 Assert.True(ProgramFixture.Errors.Count = errors, String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
                 Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(o) TypeOf o Is GroupEditForm AndAlso o.Visible)
             Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GroupMasterKeptOpenWhenItsDelayedCloseIsDeclinedShowsItsList()
+        Dim name = NewName("Group")
+        AddGroupAndBrand(name)
+        Dim f = Open(program.Dashboard.GroupMasterMenuItem, Function() My.Forms.GroupMasterForm)
+        WaitFor(Function() Not f.BackgroundLoadGrid.IsBusy)
+        Using dlg As New Dialogs("Yes")
+            ' Another writer holds the data file, so the list's next load waits while the window is closed.
+            Using writer As New SqlCeConnection(BillingData.GetConnectionString()), lock As New SqlCeCommand("BEGIN EXCLUSIVE", writer)
+                writer.Open()
+                lock.ExecuteNonQuery()
+                f.RefreshGroupList()
+                f._txtgroupname.Text = "Typed"
+                f.Close()
+                Assert.True(f.Visible AndAlso f.BackgroundLoadGrid.IsBusy, String.Join(" | ", dlg.Shown))
+                dlg.Answer = "No"
+            End Using
+            Try
+                WaitFor(Function() Not f.BackgroundLoadGrid.IsBusy)
+                Dialogs.Pump(200)
+                Assert.True(f.Visible AndAlso f.Enabled AndAlso f.DataGridView1.Visible AndAlso Not f.ImageLoading.Visible, String.Join(" | ", dlg.Shown))
+                Assert.Contains(f.DataGridView1.Rows.Cast(Of DataGridViewRow)(), Function(r) Convert.ToString(r.Cells(1).Value) = name)
+            Finally
+                f._txtgroupname.Text = ""
                 Shut(f)
             End Try
         End Using
