@@ -126,6 +126,13 @@ Public Class KitchenMasterForm
             Exit Sub
         End If
 
+        If e.Error IsNot Nothing Then
+            LoadingImage.Visible = False
+            NoRecordsImage.Visible = True
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
         LoadingImage.Visible = False
         If _kitchenTable.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
