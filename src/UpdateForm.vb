@@ -38,7 +38,10 @@ Public Class UpdateForm
     End Sub
 
     Private Sub downloader_DownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles downloader.DownloadFileCompleted
-        If isDownlaod = True Then
+        If e.Error IsNot Nothing AndAlso Not e.Cancelled Then
+            MessageBox.Show("Something Wrong Happened While Downloading!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
+        ElseIf isDownlaod = True Then
             ZipFile.ExtractToDirectory(My.Application.Info.DirectoryPath & "\" & Me.filetodownload, My.Application.Info.DirectoryPath)
             Dim myProcess As New Process()
             myProcess.StartInfo.FileName = My.Application.Info.DirectoryPath & "\" & "vcredist_x86.exe"

@@ -1,6 +1,7 @@
 Imports System.Globalization
 Imports System.Threading
 
+<Collection("Program")>
 Public Class AppUtilitiesTests
     <Fact>
     Public Sub ConvertAmountToWordsSpellsRupeesInLakhsAndCroresWithPaise()
@@ -53,5 +54,23 @@ Public Class AppUtilitiesTests
         Finally
             Thread.CurrentThread.CurrentCulture = saved
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub UpdateDownloadThatFailsSaysSoAndCloses()
+        Using dlg As New Dialogs("OK")
+            Dim update As New UpdateForm()
+            Try
+                update.Show()
+                Dim until = DateTime.Now.AddSeconds(20)
+                Do Until update.IsDisposed OrElse DateTime.Now > until
+                    Dialogs.Pump(100)
+                Loop
+                Assert.True(update.IsDisposed, "still open: " & String.Join(" | ", dlg.Shown))
+                Assert.Contains(dlg.Shown, Function(t) t.Contains("Something Wrong Happened While Downloading"))
+            Finally
+                If Not update.IsDisposed Then update.Close()
+            End Try
+        End Using
     End Sub
 End Class
