@@ -159,8 +159,9 @@ Public Class TcsReceivableReportForm
     Private Sub SearchWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SearchWorker.RunWorkerCompleted
 
         ' A close requested during a search was cancelled in FormClosing, so the close is repeated
-        ' here once the worker has finished.
-        If reportClosing = True Then Me.Close() : reportClosing = False : Exit Sub
+        ' here once the worker has finished. The form is enabled first, as a disabled form does
+        ' not close under Mono.
+        If reportClosing = True Then Me.Enabled = True : Me.Close() : reportClosing = False : Exit Sub
 
         LoadingIndicator.Visible = False
 

@@ -119,6 +119,11 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
+    Public Sub TcsReceivableReportClosedWhileItSearchesClosesWhenTheSearchEnds()
+        AssertClosesWhenTheLoadEnds(Function() My.Forms.TcsReceivableReportForm)
+    End Sub
+
+    <Fact>
     Public Sub BalanceSheetForThePreviousYearIsAsOnTheEndOfTheLastFinishedFinancialYear()
         Dim form = Open(Of BalanceSheetForm)(program.Dashboard.ThirtiethMenuItem)
         Try
