@@ -45,7 +45,7 @@ Public Class TcsReceivableReportForm
         TotalValueLabel.Text = "Net Assessable Value : " + cult + " 0.00 "
 
         ' This runs the first search as soon as the form loads.
-        SearchButton.PerformClick()
+        RunSearch()
 
     End Sub
 
