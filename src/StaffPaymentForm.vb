@@ -118,7 +118,7 @@ Public Class StaffPaymentForm
             Me.Enabled = True
             Me.Close()
             IsExitConfirmNeeded = False
-            Return
+            If Me.IsDisposed Then Return
         End If
 
         LoadingPicture.Visible = False
