@@ -77,7 +77,7 @@ Public Class CreditNoteSearchForm
                 DashboardForm.DocumentType = String.Empty
                 DashboardForm.DocumentNumber = String.Empty
 
-                SearchButton.PerformClick()
+                StartSearch()
             End If
         End If
 

@@ -72,7 +72,7 @@ Public Class ItemwiseSalesReportForm
             Me.ResumeLayout()
             ' The initial search runs only after the tables, lookups and type have been set up,
             ' because DoWork and RunWorkerCompleted read all of them.
-            SearchButton.PerformClick()
+            SearchButton_Click(SearchButton, EventArgs.Empty)
         End If
     End Sub
 

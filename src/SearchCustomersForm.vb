@@ -73,7 +73,7 @@ Public Class SearchCustomersForm
                 DashboardForm.DocumentType = String.Empty
                 DashboardForm.DocumentNumber = String.Empty
                 searchmethod = "Search"
-                SearchButton.PerformClick()
+                backgroundiflreload()
             End If
         Else
             ' Setting the index fires StatusFilterComboBox_SelectedIndexChanged, which runs the

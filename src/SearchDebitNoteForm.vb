@@ -66,7 +66,7 @@ Public Class SearchDebitNoteForm
                 KeywordTextBox.Text = DashboardForm.DocumentNumber
                 DashboardForm.DocumentType = String.Empty
                 DashboardForm.DocumentNumber = String.Empty
-                SearchButton.PerformClick()
+                StartSearch()
             End If
         End If
     End Sub

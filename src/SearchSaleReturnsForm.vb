@@ -84,7 +84,7 @@ Public Class SearchSaleReturnsForm
                 KeywordTextBox.Text = DashboardForm.DocumentNumber
                 DashboardForm.DocumentType = String.Empty
                 DashboardForm.DocumentNumber = String.Empty
-                SearchButton.PerformClick()
+                StartSearch()
             End If
         Else
             ' The filter handler is detached so setting "All" does not start a search of its own.

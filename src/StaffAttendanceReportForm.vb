@@ -53,10 +53,10 @@ Public Class StaffAttendanceReportForm
         NoRecordsImage.Visible = True
         ResultsGrid.Visible = False
         GetStaffAtt()
-        ' The print table's columns must exist before PerformClick starts the worker, because the
+        ' The print table's columns must exist before the search starts the worker, because the
         ' worker adds ten-value rows to it.
         PrepareSearchResultsDataTableStructure()
-        SearchButton.PerformClick()
+        btnsearch_Click(SearchButton, EventArgs.Empty)
 
     End Sub
     Private Sub PrepareSearchResultsDataTableStructure()

@@ -77,7 +77,7 @@ Public Class StaffCommissionReportForm
         CreateColumnsForDataTable()
         CreateColumnsForDataTableCommission()
 
-        SearchButton.PerformClick()
+        btnsearch_Click(SearchButton, EventArgs.Empty)
     End Sub
 
 

@@ -51,7 +51,7 @@ Public Class StaffSalaryReportForm
         CreateSearchTable()
 
         ' Runs the initial search with the default filters: all staff, current month, any year.
-        SearchButton.PerformClick()
+        btnSearch_Click(SearchButton, EventArgs.Empty)
 
     End Sub
     Private Sub CreateSearchTable()
