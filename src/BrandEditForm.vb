@@ -23,7 +23,9 @@ Public Class BrandEditForm
         If My.Forms.BrandMasterForm._selectedBrandId <> String.Empty Then
             loadbrand(My.Forms.BrandMasterForm._selectedBrandId)
         Else
+            ' Close does not stop this handler, and Closing has released the snapshots.
             Me.Close()
+            Exit Sub
         End If
         ' Taken after loading so the baseline is the stored name, not an empty box.
         clearbfr()

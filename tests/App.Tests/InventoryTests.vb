@@ -251,7 +251,7 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
-    Public Sub GroupEditOpenedWithNoGroupChosenClosesAtOnce()
+    Public Sub GroupAndBrandEditOpenedWithNothingChosenCloseAtOnce()
         Dim errors = ProgramFixture.Errors.Count
         Using New Dialogs("Yes")
             Dim f = Open(program.Dashboard.GroupMasterMenuItem, Function() My.Forms.GroupMasterForm)
@@ -262,6 +262,15 @@ Public Class InventoryTests
                 Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(o) TypeOf o Is GroupEditForm AndAlso o.Visible)
             Finally
                 Shut(f)
+            End Try
+            Dim brands = Open(program.Dashboard.BrandMasterMenuItem, Function() My.Forms.BrandMasterForm)
+            Try
+                brands.EditBrandItem.PerformClick()
+                Dialogs.Pump(100)
+                Assert.True(ProgramFixture.Errors.Count = errors, String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
+                Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(o) TypeOf o Is BrandEditForm AndAlso o.Visible)
+            Finally
+                Shut(brands)
             End Try
         End Using
     End Sub
