@@ -145,7 +145,7 @@ Public Class AccountAdjustmentForm2
             Me.Enabled = True
             Me.Close()
             closeRequested = False
-            Exit Sub
+            If Me.IsDisposed Then Exit Sub
 
         End If
         LoadingImage.Visible = False

@@ -49,11 +49,13 @@ Public Class BrandMasterForm
 
     Private Sub LoadGridWorker_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles LoadGridWorker.RunWorkerCompleted
         ' This is the second half of a put-off close. The flag is cleared afterwards so later
-        ' loads show the grid normally.
+        ' loads show the grid normally, as does this one when the user stays at the discard prompt.
         If closeRequested Then
+            ' A disabled form does not close under Mono.
+            Me.Enabled = True
             Close()
             closeRequested = False
-            Exit Sub
+            If Me.IsDisposed Then Exit Sub
         End If
         LoadingImage.Visible = False
         ' An empty result shows the placeholder image instead of the grid.

@@ -73,13 +73,13 @@ Public Class UnitMasterForm
     Private Sub BackgroundLoadGrid_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles LoadGridWorker.RunWorkerCompleted
 
         ' Set when the user tried to close the form during a load. The worker is idle now, so the
-        ' close is retried and grid binding is skipped.
+        ' close is retried and grid binding is skipped unless the user stays at the discard prompt.
         If bgwLoadGridIsRunningAndNeedsResetForm Then
             'Reset the form
             Me.Enabled = True
             Me.Close()
             bgwLoadGridIsRunningAndNeedsResetForm = False
-            Return
+            If Me.IsDisposed Then Return
         End If
 
         LoadingImage.Visible = False

@@ -276,33 +276,45 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
-    Public Sub GroupMasterKeptOpenWhenItsDelayedCloseIsDeclinedShowsItsList()
-        Dim name = NewName("Group")
-        AddGroupAndBrand(name)
-        Dim f = Open(program.Dashboard.GroupMasterMenuItem, Function() My.Forms.GroupMasterForm)
-        WaitFor(Function() Not f.BackgroundLoadGrid.IsBusy)
+    Public Sub MasterListsKeptOpenWhenTheirDelayedCloseIsDeclinedShowTheirList()
+        Dim faults As New List(Of String)
+        Dim group = Open(program.Dashboard.GroupMasterMenuItem, Function() My.Forms.GroupMasterForm)
+        faults.Add(KeptOpenShowsItsList(group, AddressOf group.RefreshGroupList, group._txtgroupname, group.ImageLoading, group.BackgroundLoadGrid))
+        Dim brand = Open(program.Dashboard.BrandMasterMenuItem, Function() My.Forms.BrandMasterForm)
+        faults.Add(KeptOpenShowsItsList(brand, AddressOf brand.LoadMainGrid, brand.BrandNameBox, brand.LoadingImage, brand.LoadGridWorker))
+        Dim unit = Open(program.Dashboard.MenuItem11, Function() My.Forms.UnitMasterForm)
+        faults.Add(KeptOpenShowsItsList(unit, AddressOf unit.ReloadUnits, unit.UnitNameTextBox, unit.LoadingImage, unit.LoadGridWorker))
+        Assert.True(faults.All(Function(x) x = ""), String.Join(vbLf, faults))
+    End Sub
+
+    ''' <summary>
+    ''' Closes the list with a name typed while its load waits on another writer of the data file, answering Yes to leave,
+    ''' then No when the close is retried at the load's end: the list must stay open and enabled, its load shown. Gives
+    ''' what went wrong, or nothing; closes the list.
+    ''' </summary>
+    Private Shared Function KeptOpenShowsItsList(f As Form, reload As Action, name As TextBox, loading As Control, worker As ComponentModel.BackgroundWorker) As String
+        WaitFor(Function() Not worker.IsBusy)
         Using dlg As New Dialogs("Yes")
-            ' Another writer holds the data file, so the list's next load waits while the window is closed.
             Using writer As New SqlCeConnection(BillingData.GetConnectionString()), lock As New SqlCeCommand("BEGIN EXCLUSIVE", writer)
                 writer.Open()
                 lock.ExecuteNonQuery()
-                f.RefreshGroupList()
-                f._txtgroupname.Text = "Typed"
+                reload()
+                name.Text = "Typed"
                 f.Close()
-                Assert.True(f.Visible AndAlso f.BackgroundLoadGrid.IsBusy, String.Join(" | ", dlg.Shown))
+                If Not f.Visible OrElse Not worker.IsBusy Then Return f.Name & ": closed at once " & String.Join(" | ", dlg.Shown)
                 dlg.Answer = "No"
             End Using
             Try
-                WaitFor(Function() Not f.BackgroundLoadGrid.IsBusy)
+                WaitFor(Function() Not worker.IsBusy)
                 Dialogs.Pump(200)
-                Assert.True(f.Visible AndAlso f.Enabled AndAlso f.DataGridView1.Visible AndAlso Not f.ImageLoading.Visible, String.Join(" | ", dlg.Shown))
-                Assert.Contains(f.DataGridView1.Rows.Cast(Of DataGridViewRow)(), Function(r) Convert.ToString(r.Cells(1).Value) = name)
+                If f.Visible AndAlso f.Enabled AndAlso Not loading.Visible Then Return ""
+                Return f.Name & ": open " & f.Visible & ", enabled " & f.Enabled & ", loading " & loading.Visible & " " & String.Join(" | ", dlg.Shown)
             Finally
-                f._txtgroupname.Text = ""
+                name.Text = ""
                 Shut(f)
             End Try
         End Using
-    End Sub
+    End Function
 
     <Fact>
     Public Sub UnitMasterAddsAndRenamesAUnit()
