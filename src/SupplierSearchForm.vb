@@ -40,7 +40,7 @@ Public Class SupplierSearchForm
             ' not repeat the dashboard search.
             My.Forms.DashboardForm.DocumentType = String.Empty
             My.Forms.DashboardForm.DocumentNumber = String.Empty
-            _btnsearch.PerformClick()
+            BindGrid()
         End If
     End Sub
     Private Sub BackgroundLoadGrid_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundLoadGrid.DoWork
