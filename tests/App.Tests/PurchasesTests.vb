@@ -726,7 +726,8 @@ Public Class PurchasesTests
     Private Sub CloseForms()
         Using New Dialogs("Yes")
             For i = 1 To 30
-                Dim others = Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard).Reverse().ToList()
+                ' A window closed in its own Load is disposed but left in OpenForms under Mono.
+                Dim others = Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot program.Dashboard AndAlso Not x.IsDisposed).Reverse().ToList()
                 If others.Count = 0 Then Exit For
                 If i = 30 Then Throw New InvalidOperationException("Still open: " & String.Join(", ", others.Select(Function(f) f.Name)))
                 others.ForEach(Sub(f) f.Close())
