@@ -59,6 +59,14 @@ Public Class AppUtilitiesTests
     <Fact>
     Public Sub UpdateDownloadThatFailsSaysSoAndCloses()
         Using dlg As New Dialogs("OK")
+            ' The main window's first loads end first: a busy message of theirs would hold the program modal, and a
+            ' window that a modal box disables does not close under Mono.
+            Dim workers = GetType(DashboardForm).GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Where(Function(f) f.FieldType Is GetType(ComponentModel.BackgroundWorker)).Select(Function(f) CType(f.GetValue(My.Forms.DashboardForm), ComponentModel.BackgroundWorker)).ToList()
+            Do While workers.Any(Function(w) w IsNot Nothing AndAlso w.IsBusy)
+                Dialogs.Pump(100)
+            Loop
+            Dialogs.Pump(500)
             Dim update As New UpdateForm()
             Try
                 update.Show()
