@@ -394,7 +394,6 @@ Public Class CustomersAccountsTests
         End Using
     End Sub
 
-
     <Fact>
     Public Sub WriteOffOnACommaDecimalMachineCreditsTheWholeBalance()
         Dim id = NewCustomer("Cust Kumar 46", "9876500046")
@@ -614,7 +613,6 @@ Public Class CustomersAccountsTests
         End Using
     End Sub
 
-
     <Fact>
     Public Sub CashBookMonthwiseChartTakesTheCashDrawingsOffTheMonth()
         Exec("INSERT INTO CapitalAcRegister (CapitalAcId, CapitalAcName, TranDate, TranType, Amount, PayMode) VALUES ('Partner May', 'Partner May', @p0, 'Capital Introduced', 1000, 'Cash')", New Date(2004, 5, 10))
@@ -635,7 +633,6 @@ Public Class CustomersAccountsTests
             End Try
         End Using
     End Sub
-
 
     <Fact>
     Public Sub CashBookOpensWithTheClosingOfTheDayBeforeALoanProcessingFeePaidInCash()
@@ -1135,7 +1132,6 @@ Public Class CustomersAccountsTests
             End Try
         End Using
     End Sub
-
 
     <Fact>
     Public Sub CashTransferSearchAndResetRunOneListAtATimeUnderItsHeading()

@@ -1,5 +1,3 @@
-Imports System.Data.SqlServerCe
-
 <Collection("Program")>
 Public Class InventoryTests
     Private ReadOnly program As ProgramFixture
@@ -21,14 +19,6 @@ Public Class InventoryTests
     ''' <summary>Runs a form's own event handler, as the control the layout wires to it does.</summary>
     Private Shared Sub Raise(target As Object, handler As String, Optional e As EventArgs = Nothing)
         target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {target, If(e, EventArgs.Empty)})
-    End Sub
-
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = DateTime.Now.AddSeconds(5)
-        While Not condition() AndAlso DateTime.Now < until
-            Dialogs.Pump(50)
-        End While
-        Assert.True(condition())
     End Sub
 
     ''' <summary>A group and a brand of the given name, as a product needs them.</summary>
@@ -90,17 +80,6 @@ Public Class InventoryTests
         Assert.True(f.Visible, "open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(o) o.Name)))
         Return f
     End Function
-
-    ''' <summary>Closes a form once its grid loads are done, as a user does, and checks that it closed without an error.</summary>
-    Private Shared Sub Shut(f As Form)
-        Dim errors = ProgramFixture.Errors.Count
-        Dim workers = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(ComponentModel.BackgroundWorker))
-        WaitFor(Function() workers.All(Function(x) x.GetValue(f) Is Nothing OrElse Not CType(x.GetValue(f), ComponentModel.BackgroundWorker).IsBusy))
-        f.Close()
-        Dialogs.Pump(50)
-        Assert.True(ProgramFixture.Errors.Count = errors, String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
-        Assert.False(f.Visible, f.Name & " stays open")
-    End Sub
 
     Private Shared Function NewName(prefix As String) As String
         Return prefix & " " & Guid.NewGuid().ToString("N").Substring(0, 8)
@@ -286,35 +265,6 @@ Public Class InventoryTests
         faults.Add(KeptOpenShowsItsList(unit, AddressOf unit.ReloadUnits, unit.UnitNameTextBox, unit.LoadingImage, unit.LoadGridWorker))
         Assert.True(faults.All(Function(x) x = ""), String.Join(vbLf, faults))
     End Sub
-
-    ''' <summary>
-    ''' Closes the list with a name typed while its load waits on another writer of the data file, answering Yes to leave,
-    ''' then No when the close is retried at the load's end: the list must stay open and enabled, its load shown. Gives
-    ''' what went wrong, or nothing; closes the list.
-    ''' </summary>
-    Private Shared Function KeptOpenShowsItsList(f As Form, reload As Action, name As TextBox, loading As Control, worker As ComponentModel.BackgroundWorker) As String
-        WaitFor(Function() Not worker.IsBusy)
-        Using dlg As New Dialogs("Yes")
-            Using writer As New SqlCeConnection(BillingData.GetConnectionString()), lock As New SqlCeCommand("BEGIN EXCLUSIVE", writer)
-                writer.Open()
-                lock.ExecuteNonQuery()
-                reload()
-                name.Text = "Typed"
-                f.Close()
-                If Not f.Visible OrElse Not worker.IsBusy Then Return f.Name & ": closed at once " & String.Join(" | ", dlg.Shown)
-                dlg.Answer = "No"
-            End Using
-            Try
-                WaitFor(Function() Not worker.IsBusy)
-                Dialogs.Pump(200)
-                If f.Visible AndAlso f.Enabled AndAlso Not loading.Visible Then Return ""
-                Return f.Name & ": open " & f.Visible & ", enabled " & f.Enabled & ", loading " & loading.Visible & " " & String.Join(" | ", dlg.Shown)
-            Finally
-                name.Text = ""
-                Shut(f)
-            End Try
-        End Using
-    End Function
 
     <Fact>
     Public Sub UnitMasterAddsAndRenamesAUnit()

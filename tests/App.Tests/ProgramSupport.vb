@@ -156,6 +156,55 @@ Public Module TestSupport
         End Using
     End Function
 
+    ''' <summary>Runs the window loop until the condition holds, five seconds at most, and checks that it holds.</summary>
+    Public Sub WaitFor(condition As Func(Of Boolean))
+        Dim until = DateTime.Now.AddSeconds(5)
+        While Not condition() AndAlso DateTime.Now < until
+            Dialogs.Pump(50)
+        End While
+        Assert.True(condition())
+    End Sub
+
+    ''' <summary>Closes a form once its grid loads are done, as a user does, and checks that it closed without an error.</summary>
+    Public Sub Shut(f As Form)
+        Dim errors = ProgramFixture.Errors.Count
+        Dim workers = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(ComponentModel.BackgroundWorker))
+        WaitFor(Function() workers.All(Function(x) x.GetValue(f) Is Nothing OrElse Not CType(x.GetValue(f), ComponentModel.BackgroundWorker).IsBusy))
+        f.Close()
+        Dialogs.Pump(50)
+        Assert.True(ProgramFixture.Errors.Count = errors, String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
+        Assert.False(f.Visible, f.Name & " stays open")
+    End Sub
+
+    ''' <summary>
+    ''' Closes the list with a name typed while its load waits on another writer of the data file, answering Yes to leave,
+    ''' then No when the close is retried at the load's end: the list must stay open and enabled, its load shown. Gives
+    ''' what went wrong, or nothing; closes the list.
+    ''' </summary>
+    Public Function KeptOpenShowsItsList(f As Form, reload As Action, name As TextBox, loading As Control, worker As ComponentModel.BackgroundWorker) As String
+        WaitFor(Function() Not worker.IsBusy)
+        Using dlg As New Dialogs("Yes")
+            Using writer As New SqlCeConnection(BillingData.GetConnectionString()), lock As New SqlCeCommand("BEGIN EXCLUSIVE", writer)
+                writer.Open()
+                lock.ExecuteNonQuery()
+                reload()
+                name.Text = "Typed"
+                f.Close()
+                If Not f.Visible OrElse Not worker.IsBusy Then Return f.Name & ": closed at once " & String.Join(" | ", dlg.Shown)
+                dlg.Answer = "No"
+            End Using
+            Try
+                WaitFor(Function() Not worker.IsBusy)
+                Dialogs.Pump(200)
+                If f.Visible AndAlso f.Enabled AndAlso Not loading.Visible Then Return ""
+                Return f.Name & ": open " & f.Visible & ", enabled " & f.Enabled & ", loading " & loading.Visible & " " & String.Join(" | ", dlg.Shown)
+            Finally
+                name.Text = ""
+                Shut(f)
+            End Try
+        End Using
+    End Function
+
     ''' <summary>Shows each list over the main window and closes it at once, while its list still loads: the form must stay
     ''' until the load ends and then close, with no error in the window loop.</summary>
     Public Sub AssertClosesWhenTheLoadEnds(ParamArray lists As Func(Of Form)())

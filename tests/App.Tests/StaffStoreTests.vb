@@ -1,4 +1,3 @@
-Imports System.Data.SqlServerCe
 Imports System.Reflection
 
 <Collection("Program")>
@@ -55,27 +54,7 @@ Public Class StaffStoreTests
             NewStaff()
             Application.OpenForms.OfType(Of StaffAccountForm)().Single().PaymentButton.PerformClick()
             Dim payment = Application.OpenForms.OfType(Of StaffPaymentForm)().Single()
-            Using dlg As New Dialogs("No")
-                Do While payment.BackgroundLoadGrid.IsBusy
-                    Dialogs.Pump(50)
-                Loop
-                ' Another writer holds the data file, so the list's next load waits while the window is closed.
-                Using writer As New SqlCeConnection(BillingData.GetConnectionString()), lock As New SqlCeCommand("BEGIN EXCLUSIVE", writer)
-                    writer.Open()
-                    lock.ExecuteNonQuery()
-                    payment.RefreshPayments()
-                    payment.AmountBox.Text = "750"
-                    payment.Close()
-                    Assert.True(payment.Visible AndAlso payment.BackgroundLoadGrid.IsBusy)
-                End Using
-                Dim until = DateTime.Now.AddSeconds(10)
-                Do While payment.BackgroundLoadGrid.IsBusy AndAlso DateTime.Now < until
-                    Dialogs.Pump(50)
-                Loop
-                Dialogs.Pump(200)
-                Assert.True(payment.Visible AndAlso payment.Enabled AndAlso Not payment.LoadingPicture.Visible, String.Join(" | ", dlg.Shown))
-                payment.AmountBox.Text = ""
-            End Using
+            Assert.Equal("", KeptOpenShowsItsList(payment, AddressOf payment.RefreshPayments, payment.AmountBox, payment.LoadingPicture, payment.BackgroundLoadGrid))
         Finally
             CloseAll()
         End Try
