@@ -21,13 +21,15 @@ Partial Public Class InvoiceForm
         ' The connection is opened here and closed only after the reader is closed near the end.
         ' ShowProductDetails runs while both are still open.
         _connection.Open()
+        Dim drdr As SqlCeDataReader = Nothing
+        Try
         ' Deleted or inactive items are treated as not found. The name match is exact, and if
         ' several rows share a name, only the first one read is used.
         Dim cmdJrp As String = "Select Id, UoM, SalePrice, SaleDiscount, Description, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IgstRate, SecondUnit, DefSalesUnit from ProductMaster where ProductName = @ProductName" _
       & " and Deleted = 0 and Status = 1"
         Dim cmd As New SqlCeCommand(cmdJrp, _connection)
         cmd.Parameters.AddWithValue("ProductName", ProdId)
-        Dim drdr As SqlCeDataReader = cmd.ExecuteReader()
+        drdr = cmd.ExecuteReader()
         If drdr.Read Then
             ' Rebuilding the unit list changes Items and Text, which can raise
             ' SelectedIndexChanged. The handler is detached so that these changes do not start
@@ -286,8 +288,10 @@ Partial Public Class InvoiceForm
             PriceInfoPanel.Visible = False
             PriceInfoLabel.Visible = False
         End If
-        drdr.Close()
+        Finally
+        If drdr IsNot Nothing Then drdr.Close()
         _connection.Close()
+        End Try
         ' This runs after the reader is closed, with the handler attached again, so this unit
         ' change can reach ProcessItemLookup. defSalesUnit is only ever set when Defaults.ShowLogo
         ' is set.
@@ -306,11 +310,13 @@ Partial Public Class InvoiceForm
         Dim SalePrice As String = String.Empty
         Dim defSalesUnit As String = String.Empty
         _connection.Open()
+        Dim drdr As SqlCeDataReader = Nothing
+        Try
         Dim cmdJrp As String = "select ProductName, UoM, SalePrice, SaleDiscount, Description, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IgstRate, SecondUnit, DefSalesUnit from ProductMaster where Id = @Id" _
       & " and Deleted = 0 and Status = 1"
         Dim cmd As New SqlCeCommand(cmdJrp, _connection)
         cmd.Parameters.AddWithValue("Id", SearchedByPId)
-        Dim drdr As SqlCeDataReader = cmd.ExecuteReader()
+        drdr = cmd.ExecuteReader()
         If drdr.Read Then
             RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf ProcessItemLookup
             If Defaults.ShowLogo = True Then
@@ -532,8 +538,10 @@ Partial Public Class InvoiceForm
             PriceInfoPanel.Visible = False
             PriceInfoLabel.Visible = False
         End If
-        drdr.Close()
+        Finally
+        If drdr IsNot Nothing Then drdr.Close()
         _connection.Close()
+        End Try
         If Defaults.ShowLogo = True And defSalesUnit <> String.Empty Then
             UomComboBox.Text = defSalesUnit
         End If

@@ -12,16 +12,18 @@ Partial Public Class InvoiceForm
 
 
             ' Setting ItemTextBox.Text below must not run FilterProductSuggestions, so the handler
-            ' is detached for the whole lookup. Every path that leaves the method re-attaches it,
-            ' and any new exit must do the same.
+            ' is detached for the whole lookup. It is re-attached however the lookup ends, also
+            ' when it fails.
             RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
 
             ' ClearForm runs before any lookup, so it runs even when no item is found.
             ClearForm()
 
-            ' The connection stays open across all queries. Each Exit Sub path closes the reader
-            ' and then the connection.
+            ' The connection stays open across all queries. The reader and then the connection
+            ' are closed however the lookup ends, also when it fails.
             _connection.Open()
+            Dim reader As SqlCeDataReader = Nothing
+            Try
 
             'Check for non unique serial number
             Dim query As String = "Select Count(ProductId) as Expr1 from StockSerials where SerialNo like @SearchWord and Deleted = 0 and (AccountType = 'PURCHASE' or AccountType = 'STOCK ADJUSTMENT CREDIT') and (Not AccountType = 'STOCK ADJUSTMENT DEBIT' OR Not AccountType = 'PURCHASE RETURN')"
@@ -31,7 +33,7 @@ Partial Public Class InvoiceForm
             ' match.
             Dim command As New SqlCeCommand(query, _connection)
             command.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox.Text) + "%")
-            Dim reader As SqlCeDataReader = command.ExecuteReader
+            reader = command.ExecuteReader
             If reader.Read Then
                 If reader.Item("Expr1") IsNot DBNull.Value Then
                     Dim serialCount As Integer = 0
@@ -1074,10 +1076,12 @@ Partial Public Class InvoiceForm
                 AddHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
                 Exit Sub
             End If
-            reader.Close()
+            Finally
+            If reader IsNot Nothing Then reader.Close()
             _connection.Close()
             RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
             AddHandler ItemTextBox.TextChanged, AddressOf FilterProductSuggestions
+            End Try
 
             ' Auto-add runs only after the reader and connection are closed.
             If My.Forms.DashboardForm.AutoAddItem = True Then
