@@ -14,10 +14,12 @@ Partial Public Class InvoiceForm2
         Dim defSalesUnit As String = String.Empty
         ' The connection must be closed on entry, since opening an already open connection throws.
         _sqlConnection.Open()
+        Dim rdrtax As SqlCeDataReader = Nothing
+        Try
         Dim gettax As String = "select ProductName, UoM, SalePrice, SaleDiscount, Description, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IgstRate, SecondUnit, DefSalesUnit from ProductMaster where Id = @Id and Deleted = 0 and Status = 1"
         Dim cmdtax As New SqlCeCommand(gettax, _sqlConnection)
         cmdtax.Parameters.AddWithValue("Id", id)
-        Dim rdrtax As SqlCeDataReader = cmdtax.ExecuteReader()
+        rdrtax = cmdtax.ExecuteReader()
         If rdrtax.Read Then
             ' The handler is detached while the unit list and text are rebuilt, so these changes
             ' do not run the unit-change logic. It is reattached before any price work, even if
@@ -269,8 +271,10 @@ Partial Public Class InvoiceForm2
             CessComboBox.Text = ""
             PriceInfoLabel.Visible = False
         End If
-        rdrtax.Close()
+        Finally
+        If rdrtax IsNot Nothing Then rdrtax.Close()
         _sqlConnection.Close()
+        End Try
         ' The default sales unit is applied last, after the handler is back and the connection is
         ' closed. Setting the text can raise SelectedIndexChanged, which then sees the final
         ' prices.
@@ -290,10 +294,12 @@ Partial Public Class InvoiceForm2
         Dim taxRate As String = String.Empty
         Dim defSalesUnit As String = String.Empty
         _sqlConnection.Open()
+        Dim rdrtax As SqlCeDataReader = Nothing
+        Try
         Dim gettax As String = "Select Id, UoM, SalePrice, SaleDiscount, Description, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IgstRate, SecondUnit, DefSalesUnit from ProductMaster where ProductName = @ProductName and Deleted = 0 and Status = 1"
         Dim cmdtax As New SqlCeCommand(gettax, _sqlConnection)
         cmdtax.Parameters.AddWithValue("ProductName", productname)
-        Dim rdrtax As SqlCeDataReader = cmdtax.ExecuteReader()
+        rdrtax = cmdtax.ExecuteReader()
         If rdrtax.Read Then
             RemoveHandler UomComboBox.SelectedIndexChanged, AddressOf UomComboBox_SelectedIndexChanged
             If Defaults.ShowLogo Then
@@ -511,8 +517,10 @@ Partial Public Class InvoiceForm2
             SerialNoTextBox.Text = ""
             PriceInfoLabel.Visible = False
         End If
-        rdrtax.Close()
+        Finally
+        If rdrtax IsNot Nothing Then rdrtax.Close()
         _sqlConnection.Close()
+        End Try
         If Defaults.ShowLogo And defSalesUnit <> String.Empty Then
             UomComboBox.Text = defSalesUnit
         End If

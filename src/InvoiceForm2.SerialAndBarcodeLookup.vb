@@ -16,16 +16,17 @@ Partial Public Class InvoiceForm2
             IsLookupSuspended = True
             IsScanPending = True
             ' The item search handler is detached so that writing the product name into
-            ' ItemTextBox below does not start a search. Every exit path from here on attaches it
-            ' again, so any new early return must do the same or the search box stops reacting to
-            ' typing.
+            ' ItemTextBox below does not start a search. It is attached again however the lookup
+            ' ends, also when it fails, so the search box keeps reacting to typing.
             RemoveHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
             ' Fields are cleared before any lookup, so a scan that finds nothing leaves the line
             ' empty rather than showing the previous item.
             ClearProductFields()
-            ' One connection serves every command in this method. Each exit path closes it, and
-            ' any new return must close it too.
+            ' One connection serves every command in this method. It is closed however the
+            ' lookup ends, also when it fails.
             _sqlConnection.Open()
+            Dim reader As SqlCeDataReader = Nothing
+            Try
             ' This count uses exactly the same filter as the row query below, and the two must
             ' stay in step. The count decides whether the scan is ambiguous; the second query then
             ' reads only its first row.
@@ -34,7 +35,7 @@ Partial Public Class InvoiceForm2
             ' serial numbers. Any % or _ inside the scanned text is also read by LIKE as a
             ' wildcard.
             countCommand.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox.Text) & "%")
-            Dim reader As SqlCeDataReader = countCommand.ExecuteReader()
+            reader = countCommand.ExecuteReader()
             If reader.Read Then
                 If Not (reader("Expr1") Is DBNull.Value) Then
                     ' More than one matching serial hands the choice to the duplicate-serial
@@ -899,9 +900,12 @@ Partial Public Class InvoiceForm2
             ' This point is also reached when the barcode row has a null ProductId or the master
             ' query returns no product. In those cases the line stays empty, but
             ' AutoAddScannedItem still clicks Add below.
-            reader.Close()
+            Finally
+            If reader IsNot Nothing Then reader.Close()
             _sqlConnection.Close()
+            RemoveHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
             AddHandler ItemTextBox.TextChanged, AddressOf OnItemSearchTextChanged
+            End Try
             ' Add is clicked only after the connection is closed and the search handler is
             ' attached again.
             If My.Forms.DashboardForm.AutoAddItem = True Then
