@@ -23,11 +23,12 @@ Partial Public Class ProformaInvoiceForm
         Dim defSalesUnit As String = String.Empty
 
         sqlcon.Open()
+        Dim apDReader As SqlCeDataReader = Nothing
+        Try
 
         Dim apSql As String = "Select ProductName, UoM, SalePrice, SaleDiscount, Description, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IgstRate, SecondUnit, DefSalesUnit from ProductMaster where Id = @Id and Deleted = 0 and Status = 1"
         Dim apCmd As New SqlCeCommand(apSql, sqlcon)
         apCmd.Parameters.AddWithValue("Id", ProductName)
-        Dim apDReader As SqlCeDataReader
         apDReader = apCmd.ExecuteReader()
         If apDReader.Read Then
             ' Detached so that clearing and refilling the unit list does not raise
@@ -292,10 +293,12 @@ Partial Public Class ProformaInvoiceForm
             CessComboBox.Text = ""
             PriceInfoLabel.Visible = False
         End If
-        apDReader.Close()
+        Finally
+        If apDReader IsNot Nothing Then apDReader.Close()
 
 
         sqlcon.Close()
+        End Try
 
         ' Runs after the handler is attached again. Selecting the default sales unit here can
         ' therefore run ProcessQuantityChange, unlike the unit loading above.
@@ -319,11 +322,12 @@ Partial Public Class ProformaInvoiceForm
         Dim defSalesUnit As String = String.Empty
 
         sqlcon.Open()
+        Dim apDReader As SqlCeDataReader = Nothing
+        Try
 
         Dim apSql As String = "Select Id, UoM, SalePrice, SaleDiscount, Description, MinSalePrice, MRP, SalePrice2, SalePrice3, CessRate, IgstRate, SecondUnit, DefSalesUnit from ProductMaster where ProductName = @ProductName and Deleted = 0 and Status = 1"
         Dim apCmd As New SqlCeCommand(apSql, sqlcon)
         apCmd.Parameters.AddWithValue("ProductName", ProductName)
-        Dim apDReader As SqlCeDataReader
         apDReader = apCmd.ExecuteReader()
         If apDReader.Read Then
             ' Detached so that refilling the unit list does not run ProcessQuantityChange before
@@ -560,9 +564,11 @@ Partial Public Class ProformaInvoiceForm
             CessComboBox.Text = ""
             PriceInfoLabel.Visible = False
         End If
-        apDReader.Close()
+        Finally
+        If apDReader IsNot Nothing Then apDReader.Close()
 
         sqlcon.Close()
+        End Try
 
         ' The handler is attached by now, so selecting the default unit can run
         ' ProcessQuantityChange.

@@ -11,14 +11,17 @@ Partial Public Class ProformaInvoiceForm
     Private Sub SearchProductByText()
         If Trim(CodeTextBox.Text) <> "" Then
             ' Setting ItemTextBox.Text below would otherwise run FilterProductList as if the user
-            ' were typing a name. The exits below add the handler back.
+            ' were typing a name. The handler is added back however the search ends, also when
+            ' it fails.
             RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductList
             blnAutoLoading = True
             RepostOnKeyChange = True
             ClearItemFields()
-            ' sqlcon is shared. Each Exit Sub below and the normal end close it, because the
-            ' next search opens it again, and Open on a connection that is already open throws.
+            ' sqlcon is shared. It is closed however the search ends, also when it fails, because
+            ' the next search opens it again, and Open on a connection that is already open throws.
             sqlcon.Open()
+            Dim Rea As SqlCeDataReader = Nothing
+            Try
             ' SerialNo is matched as a prefix, so a code of "AB1" also counts "AB12" and "AB1X".
             ' More than one match means the code is ambiguous and the user has to pick from the
             ' dialog. This filter must stay identical to the one in the row query below, or the
@@ -28,7 +31,7 @@ Partial Public Class ProformaInvoiceForm
             ' The trimmed code plus "%" gives the prefix match. Passing it as a parameter keeps
             ' the typed text out of the SQL string.
             processagt_countrows.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox.Text) & "%")
-            Dim Rea As SqlCeDataReader = processagt_countrows.ExecuteReader
+            Rea = processagt_countrows.ExecuteReader
 
             If Rea.Read Then
                 If Not Rea("Expr1") Is DBNull.Value Then
@@ -1019,10 +1022,12 @@ PdLine_11:
             ' barcode's ProductId is null or its product is internal or inactive. In those two
             ' cases no item field is filled. The fill has already added the handler back, so it is
             ' removed first to leave it attached once.
-            Rea.Close()
+            Finally
+            If Rea IsNot Nothing Then Rea.Close()
             sqlcon.Close()
             RemoveHandler ItemTextBox.TextChanged, AddressOf FilterProductList
             AddHandler ItemTextBox.TextChanged, AddressOf FilterProductList
+            End Try
         End If
     End Sub
 
