@@ -42,10 +42,12 @@ Partial Public Class SaleInvoiceForm
         Dim minPrice = String.Empty
         Dim unitPrice = String.Empty
         _connection.Open()
+        Dim reader As SqlCeDataReader = Nothing
+        Try
         Dim csl As String = "Select ProductName, SalePrice, UoM, SaleDiscount, Description, MinSalePrice, MRP, CessRate from ProductMaster where InternalProduct = 0 and Id = @Id"
         Dim cmd1 As New SqlCeCommand(csl, _connection)
         cmd1.Parameters.AddWithValue("Id", Val(id))
-        Dim reader As SqlCeDataReader = cmd1.ExecuteReader
+        reader = cmd1.ExecuteReader
         ' An unknown id, or one marked as an internal product, only clears the serial number. All
         ' other entry fields keep their previous values.
         If (reader.Read()) Then
@@ -225,7 +227,10 @@ Partial Public Class SaleInvoiceForm
         Else
             SerialNoBox.Text = ""
         End If
-        reader.Close() : _connection.Close()
+        Finally
+        If reader IsNot Nothing Then reader.Close()
+        _connection.Close()
+        End Try
     End Sub
 
     Private Sub ShowPriceHint(ByVal id As String, ByVal sourceName As String, ByVal extra As String, ByVal mrp As String, ByVal minPrice As String)
