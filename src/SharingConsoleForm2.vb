@@ -13,7 +13,7 @@ Public Class SharingConsoleForm2
         RefreshFeatureData()
         ' GenerateQRCode encodes OnlineShareURL as it stands, so the parameter must be appended
         ' before that call.
-        OnlineShareURL &= "/share?param=" & EncryptToBase64(My.Forms.DashboardForm.LicenseUserId, secretKey)
+        OnlineShareURL &= "/share?param=" & Uri.EscapeDataString(EncryptToBase64(My.Forms.DashboardForm.LicenseUserId, secretKey))
         GenerateQRCode()
     End Sub
     Private Sub GenerateQRCode()

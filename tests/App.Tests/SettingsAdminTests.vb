@@ -550,6 +550,24 @@ Public Class SettingsAdminTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SharingLinkGivesTheServerTheCipheredUserNumberUnchanged()
+        Dim saved = program.Dashboard.LicenseUserId
+        Dim sharing As New SharingConsoleForm2()
+        Try
+            ' User number 12 is ciphered to a text with a plus sign, which a query string reads as a space.
+            program.Dashboard.LicenseUserId = "12"
+            sharing.Show()
+            Dim link = CStr(GetType(SharingConsoleForm2).GetField("OnlineShareURL", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(sharing))
+            Dim key = CStr(GetType(SharingConsoleForm2).GetField("secretKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(sharing))
+            Assert.Contains("+", sharing.EncryptToBase64("12", key))
+            Assert.Equal(sharing.EncryptToBase64("12", key), Net.WebUtility.UrlDecode(link.Substring(link.IndexOf("?param=") + 7)))
+        Finally
+            program.Dashboard.LicenseUserId = saved
+            sharing.Close()
+        End Try
+    End Sub
+
     ''' <summary>Opens the settings window from the main window's settings image.</summary>
     Private Function OpenSettings() As PrintSettingsForm
         Raise(program.Dashboard.ImageSettings, "OnClick", EventArgs.Empty)
