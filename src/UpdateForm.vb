@@ -42,7 +42,11 @@ Public Class UpdateForm
             MessageBox.Show("Something Wrong Happened While Downloading!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
         ElseIf isDownlaod = True Then
-            ZipFile.ExtractToDirectory(My.Application.Info.DirectoryPath & "\" & Me.filetodownload, My.Application.Info.DirectoryPath)
+            ' ExtractToDirectory refuses a file that is already there, so the files are taken out into a new empty folder
+            ' and then moved over those of an earlier update.
+            Dim extractedPath As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.IO.Path.GetRandomFileName())
+            ZipFile.ExtractToDirectory(My.Application.Info.DirectoryPath & "\" & Me.filetodownload, extractedPath)
+            My.Computer.FileSystem.MoveDirectory(extractedPath, My.Application.Info.DirectoryPath, True)
             Dim myProcess As New Process()
             myProcess.StartInfo.FileName = My.Application.Info.DirectoryPath & "\" & "vcredist_x86.exe"
             myProcess.StartInfo.WorkingDirectory = "C:\temp\"

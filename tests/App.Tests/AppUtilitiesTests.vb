@@ -81,4 +81,55 @@ Public Class AppUtilitiesTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub UpdateDownloadedASecondTimeReplacesTheFilesOfTheFirst()
+        Dim app = CType(GetType(DashboardForm).Assembly.GetType("My.MyProject").GetProperty("Application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), ApplicationServices.WindowsFormsApplicationBase)
+        Dim extracted = IO.Path.Combine(app.Info.DirectoryPath, "UpdateCheck.txt")
+        Dim holds = Function(text As String) IO.File.Exists(extracted) AndAlso IO.File.ReadAllText(extracted) = text
+        Dim port = New Random().Next(20000, 60000)
+        Dim server As New Net.HttpListener
+        server.Prefixes.Add("http://localhost:" & port & "/")
+        server.Start()
+        Dim served = Task.Run(Sub()
+                                  For Each version In {"first", "second"}
+                                      Dim ctx = server.GetContext()
+                                      Dim body = Zipped("UpdateCheck.txt", version)
+                                      ctx.Response.ContentLength64 = body.Length
+                                      ctx.Response.OutputStream.Write(body, 0, body.Length)
+                                      ctx.Response.Close()
+                                  Next
+                              End Sub)
+        Using dlg As New Dialogs("OK")
+            Try
+                For Each version In {"first", "second"}
+                    Dim errors = ProgramFixture.Errors.Count
+                    Dim update As New UpdateForm()
+                    Run(update, "DownloadFile", "http://localhost:" & port & "/whatsappupdate.zip", "whatsappupdate.zip")
+                    Dim until = DateTime.Now.AddSeconds(10)
+                    Do Until holds(version) OrElse update.IsDisposed OrElse ProgramFixture.Errors.Count > errors OrElse DateTime.Now > until
+                        Dialogs.Pump(100)
+                    Loop
+                    Assert.True(holds(version), version & " update: " & String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
+                Next
+            Finally
+                server.Close()
+                IO.File.Delete(extracted)
+                IO.File.Delete(IO.Path.Combine(app.Info.DirectoryPath, "whatsappupdate.zip"))
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A zip archive of one file with the given text, made by the framework's own zip classes.</summary>
+    Private Shared Function Zipped(name As String, text As String) As Byte()
+        Dim archiveType = Type.GetType("System.IO.Compression.ZipArchive, System.IO.Compression, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089")
+        Using stream As New IO.MemoryStream()
+            Using archive = CType(Activator.CreateInstance(archiveType, stream, [Enum].ToObject(archiveType.Assembly.GetType("System.IO.Compression.ZipArchiveMode"), 1), True), IDisposable)
+                Using writer As New IO.StreamWriter(CType(CType(archive, Object).CreateEntry(name).Open(), IO.Stream))
+                    writer.Write(text)
+                End Using
+            End Using
+            Return stream.ToArray()
+        End Using
+    End Function
 End Class
