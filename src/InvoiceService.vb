@@ -147,12 +147,6 @@ Module InvoiceService
         gRewardPoint_ClientId = String.Empty
         gRewardPoint_RedeemPoints = String.Empty
 
-        If pState = Defaults.SmtpHost Then
-            IsIGSTInvoice = False
-        Else
-            IsIGSTInvoice = True
-        End If
-
         sqlStr = String.Empty
 
         ' The module-level connection must be closed on entry. Every command below uses this one
@@ -248,6 +242,12 @@ Module InvoiceService
                 End Using
             End With
         End Using
+
+        If pState = Defaults.SmtpHost Then
+            IsIGSTInvoice = False
+        Else
+            IsIGSTInvoice = True
+        End If
 
         If InvoiceAmount = CInt(InvoiceAmount) Then
             AppUtilities.ConvertAmountToWords(CInt(InvoiceAmount))

@@ -542,4 +542,19 @@ Public Class SalesDocs1Tests
             Dialogs.Pump(100)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub RecurringInvoiceOfAQuotationInTheCompanysOwnStateIsNoIgstInvoice()
+        Dim state = Defaults.SmtpHost
+        Defaults.SmtpHost = "Assam"
+        Try
+            Dim client = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+            Scalar("Update QuotationRegister set isRecurring = 1, DueType = 'On Selected Day', DueFreq = '1', RecurringDate = @p1 where ClientName = @p0", client, Now.Date)
+            InvoiceService.ProcessRecurringQuotations()
+            Assert.Equal("False", Scalar("Select p.IsIGSTInvoice from SaleInvoiceParticulars p join SaleInvoices i on p.InvTranId = i.Id where i.ClientName = @p0", client))
+        Finally
+            Defaults.SmtpHost = state
+            CloseAll()
+        End Try
+    End Sub
 End Class
