@@ -243,6 +243,9 @@ Partial Public Class ProductEntryForm
     End Sub
     'PERFORM EMPTY FOR TEXTBOX CONTROL   
     Private Sub ClearFields()
+        ProductId = String.Empty
+        Me.Text = "Add New Product"
+        SaveButton.Text = "Save"
         GroupComboBox.Text = ""
         BrandComboBox.Text = ""
         ProductNameBox.Text = ""

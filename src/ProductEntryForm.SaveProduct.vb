@@ -592,8 +592,8 @@ Partial Public Class ProductEntryForm
                 My.Forms.ItemSearchForm.Focus()
                 Close()
             Else
-                MessageBox.Show($"New Product '{pProductName}' Added Successfully !!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                DatabaseLogging.LogEvent($"'{pProductName}' product added successfully", "User", "Product Save 3")
+                MessageBox.Show(If(ProductId = String.Empty, $"New Product '{pProductName}' Added Successfully !!", $"Product '{pProductName}' Updated Successfully !!"), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                DatabaseLogging.LogEvent($"'{pProductName}' product {If(ProductId = String.Empty, "added", "updated")} successfully", "User", "Product Save 3")
                 ' When IsClosing is set, the new product's name is put in session state before the
                 ' form closes.
                 If IsClosing Then

@@ -520,8 +520,8 @@ Public Class ServiceMasterForm
                             My.Forms.ItemSearchForm.Focus()
                             Me.Close()
                         Else
-                            MessageBox.Show(String.Format("Service '{0}' Added Successfully", servicename), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                            DatabaseLogging.LogEvent(String.Format("Service '{0}' added successfully", servicename), "User", "Service Save 3")
+                            MessageBox.Show(String.Format("Service '{0}' {1} Successfully", servicename, If(ServiceId = String.Empty, "Added", "Updated")), "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            DatabaseLogging.LogEvent(String.Format("Service '{0}' {1} successfully", servicename, If(ServiceId = String.Empty, "added", "updated")), "User", "Service Save 3")
                             If _closeonsave = True Then
                                 Me.Close()
                             End If
@@ -554,9 +554,12 @@ Public Class ServiceMasterForm
     End Sub
     ''' <summary>
     ''' SalePrice2 and SalePrice3 are cleared too, so the next item does not inherit the catalog
-    ''' prices.
+    ''' prices, and so is the id of a service opened for editing, so the next item is added as new.
     ''' </summary>
     Private Sub resetandclearform()
+        ServiceId = String.Empty
+        Me.Text = "Add New Service"
+        SaveButton.Text = "Save"
         GroupComboBox.Text = ""
         ServiceNameTextBox.Text = ""
         PrintNameTextBox.Text = ""

@@ -173,6 +173,55 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub ServiceAndProductOpenedForEditingFromTheMenuAreReportedUpdatedAndTheNextEntryIsAddedAsNew()
+        Dim name = NewName("Svc")
+        AddGroupAndBrand(name)
+        Scalar("INSERT INTO ProductMaster (Type, ProductName, PrintName, GroupName, UoM, SalePrice, CGSTRate, SGSTRate, IgstRate, Deleted) VALUES ('Service', @p0, @p0, (SELECT MAX(Id) FROM GroupMaster), 'NOS', 250, '9', '9', '18', 0)", name)
+        Dim id = Scalar("SELECT Id FROM ProductMaster WHERE ProductName = @p0", name)
+        Dim product = NewName("Prod")
+        Dim productId = AddProduct(product)
+        Using dlg As New Dialogs("Yes")
+            program.Dashboard.SelectedId = id.ToString()
+            Dim f = Open(program.Dashboard.MenuItem17, Function() My.Forms.ServiceMasterForm)
+            Try
+                f.SalePriceTextBox.Text = "300"
+                f.SaveButton.PerformClick()
+                f.GroupComboBox.Text = name
+                f.ServiceNameTextBox.Text = name & " New"
+                f.PrintNameTextBox.Text = name & " New"
+                f.SalePriceTextBox.Text = "200"
+                f.CgstRateTextBox.Text = "9"
+                f.SaveButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(m) m.ToLower().Contains(("Service '" & name & "' Updated Successfully").ToLower()))
+                Assert.Equal(name & "|300", String.Format("{0}|{1:0.##}", Scalar("SELECT ProductName FROM ProductMaster WHERE Id = @p0", id), Scalar("SELECT SalePrice FROM ProductMaster WHERE Id = @p0", id)), ignoreCase:=True)
+                Assert.Equal("1", Scalar("SELECT count(*) FROM ProductMaster WHERE ProductName = @p0", name & " New").ToString())
+            Finally
+                Shut(f)
+            End Try
+            program.Dashboard.SelectedId = productId
+            Dim p = Open(program.Dashboard.MenuItem16, Function() My.Forms.ProductEntryForm)
+            Try
+                p.SalePriceBox.Text = "120"
+                p.SaveButton.PerformClick()
+                p.GroupComboBox.Text = product
+                p.BrandComboBox.Text = product
+                p.ProductNameBox.Text = product & " New"
+                p.PrintNameBox.Text = product & " New"
+                p.Cmbuom.Text = "Nos"
+                p.PurchasePriceBox.Text = "80"
+                p.SalePriceBox.Text = "100"
+                p.CgstRateBox.Text = "9"
+                p.SaveButton.PerformClick()
+                Assert.Contains(dlg.Shown, Function(m) m.ToLower().Contains(("Product '" & product & "' Updated Successfully").ToLower()))
+                Assert.Equal(product & "|120", String.Format("{0}|{1:0.##}", Scalar("SELECT ProductName FROM ProductMaster WHERE Id = @p0", productId), Scalar("SELECT SalePrice FROM ProductMaster WHERE Id = @p0", productId)), ignoreCase:=True)
+                Assert.Equal("1", Scalar("SELECT count(*) FROM ProductMaster WHERE ProductName = @p0", product & " New").ToString())
+            Finally
+                Shut(p)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BrandMasterAddsAndRenamesABrandAndRefusesADuplicate()
         Dim name = NewName("Brand")
         Using dlg As New Dialogs("Yes")
