@@ -128,6 +128,11 @@ Public Class BomSearchForm
             Exit Sub
         End If
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            AddHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ' Column 6 is Item Cost, formatted C2. The en-IN culture gives the rupee symbol and Indian
         ' grouping, e.g. 123456.5 shows as ₹1,23,456.50.
         BomGrid.Columns(6).DefaultCellStyle.FormatProvider = Globalization.CultureInfo.GetCultureInfo("en-IN")

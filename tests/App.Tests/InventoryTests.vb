@@ -730,6 +730,28 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub BomListThatCannotBeReadSaysSo()
+        Dim errors = ProgramFixture.Errors.Count
+        Using dlg As New Dialogs("OK")
+            Dim f = My.Forms.BomSearchForm
+            ' A data file without the bill of material table, as the list's query then fails.
+            Scalar("ALTER TABLE BoMRegister RENAME TO BoMRegisterAside")
+            Try
+                f.Show(program.Dashboard)
+                WaitFor(Function() Not f.LoadWorker.IsBusy)
+                Dialogs.Pump(200)
+            Finally
+                Scalar("ALTER TABLE BoMRegisterAside RENAME TO BoMRegister")
+            End Try
+            Try
+                Assert.True(dlg.Shown.Any(Function(m) m.Contains("Something Wrong")) AndAlso ProgramFixture.Errors.Count = errors, String.Join(" | ", dlg.Shown.Concat(ProgramFixture.Errors.Skip(errors).Select(Function(e) e.Message))))
+            Finally
+                Shut(f)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ItemBomAndRecipeListsBulkDeleteAsksThePasscodeOnceAndDeletesEveryTickedRow()
         Dim name = NewName("Bulk")
         Dim item = AddProduct(name, 0)
