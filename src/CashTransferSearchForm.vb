@@ -44,6 +44,10 @@ Public Class CashTransferSearchForm
             Exit Sub
         End If
         ImageLoading.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         If mDt.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True
@@ -164,6 +168,10 @@ Public Class CashTransferSearchForm
         End If
 
         ImageLoading.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         If mDt.Rows.Count <= 0 Then
             NoRecordsImage.Visible = True

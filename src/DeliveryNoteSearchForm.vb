@@ -135,6 +135,11 @@ Public Class DeliveryNoteSearchForm
             Exit Sub
         End If
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            AddHandler SelectCheckBox.CheckedChanged, AddressOf chkselect_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ' Index 10 is the Total Amount column. Its "c" format uses this culture, so amounts show
         ' in Indian rupee style no matter what the machine's culture is.
         DeliveryGrid.Columns(10).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")

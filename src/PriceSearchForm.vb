@@ -81,6 +81,10 @@ Public Class PriceSearchForm
             Exit Sub
         End If
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         If Not dtPriceSearchItem.Rows.Count > 0 Then
             NoRecordsImage.Visible = True
             ResultsGrid.Visible = False

@@ -193,6 +193,11 @@ Public Class ProformaInvoiceSearchForm
         End If
 
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            AddHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         ' en-IN fixes the grouping of the "c" format on column 11, TotalAmountColumn, whatever the
         ' machine culture is.

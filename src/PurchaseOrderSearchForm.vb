@@ -177,6 +177,11 @@ Public Class PurchaseOrderSearchForm
         End If
 
         LoadingPicture.Visible = False
+        If e.Error IsNot Nothing Then
+            AddHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         'Show Rows in list from ObjDatatable
         OrdersGrid.Columns(11).DefaultCellStyle.FormatProvider = System.Globalization.CultureInfo.GetCultureInfo("en-IN")

@@ -165,6 +165,11 @@ Public Class PurchaseReturnSearchForm
         End If
 
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            AddHandler SelectCheckBox.CheckedChanged, AddressOf SelectCheckBox_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ' Column 9 is Total Amt with format C2. en-IN gives the rupee sign and Indian grouping, so
         ' 123456.5 shows as 1,23,456.50.
         Me.DataGridView.Columns(9).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")

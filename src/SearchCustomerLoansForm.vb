@@ -152,6 +152,11 @@ Public Class SearchCustomerLoansForm
 
         'Hides ImageLoading
         ImageLoading.Visible = False
+        If e.Error IsNot Nothing Then
+            AddHandler chkselect.CheckedChanged, AddressOf chkselect_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         ' en-IN gives Indian digit grouping for the amount columns. For example, 1234567.5 shows
         ' as 12,34,567.50.

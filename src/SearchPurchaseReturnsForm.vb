@@ -104,6 +104,10 @@ Public Class SearchPurchaseReturnsForm
             ThreadMustClose = False
         Else
             ImageLoading.Visible = False
+            If e.Error IsNot Nothing Then
+                MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             If dt.Rows.Count <= 0 Then
                 ImageNoRecords.Visible = True
                 DataGridView1.Visible = False

@@ -258,6 +258,11 @@ Public Class SearchPurchasesForm
         PurchaseType = String.Empty
 
         LoadingPicture.Visible = False
+        If e.Error IsNot Nothing Then
+            AddHandler SelectCheckBox.CheckedChanged, AddressOf chkselect_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         ' Set before binding so the rows created by the DataSource assignment get this height.
         DataGrid.RowTemplate.Height = 35

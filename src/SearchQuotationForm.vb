@@ -227,6 +227,11 @@ Public Class SearchQuotationForm
         End If
 
         LoadingImage.Visible = False
+        If e.Error IsNot Nothing Then
+            AddHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         QuotationGrid.Columns(11).DefaultCellStyle.FormatProvider = Globalization.CultureInfo.GetCultureInfo("en-IN")
         QuotationGrid.RowTemplate.Height = 35
         QuotationGrid.DataSource = dt

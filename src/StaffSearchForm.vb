@@ -182,6 +182,11 @@ Public Class StaffSearchForm
         End If
 
         LoadingPictureBox.Visible = False
+        If e.Error IsNot Nothing Then
+            AddHandler SelectAllCheckBox.CheckedChanged, AddressOf chkselect_CheckedChanged
+            MessageBox.Show("Something Wrong Happened!! Try Again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ' Column 7 is Balance with format "c". The en-IN provider gives Indian grouping, e.g.
         ' 123456.5 shows as 1,23,456.50.
         StaffGrid.Columns(7).DefaultCellStyle.FormatProvider = CultureInfo.GetCultureInfo("en-IN")

@@ -557,4 +557,37 @@ Public Class SalesDocs1Tests
             CloseAll()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub SalesListsThatCannotBeReadSaySo()
+        Dim failed = {
+            UnreadList(program.Dashboard.MenuItem38, Function() My.Forms.DeliveryNoteSearchForm, Function(f) f.LoadWorker, "DeliveryNoteRegister"),
+            UnreadList(program.Dashboard.MenuItem40, Function() My.Forms.ProformaInvoiceSearchForm, Function(f) f.GridLoadWorker, "PerformaInvoiceRegister"),
+            UnreadList(program.Dashboard.MenuItem332, Function() My.Forms.SearchQuotationForm, Function(f) f.LoadGridWorker, "QuotationRegister")
+        }.Where(Function(x) x <> "").ToList()
+        Assert.True(failed.Count = 0, String.Join(Environment.NewLine, failed))
+    End Sub
+
+    ''' <summary>Opens the list from its menu item with its table set aside, as its query then fails; gives "" when
+    ''' the list says so without an error of the program.</summary>
+    Private Function UnreadList(Of T As Form)(item As ToolStripMenuItem, form As Func(Of T), worker As Func(Of T, ComponentModel.BackgroundWorker), table As String) As String
+        Dim errors = ProgramFixture.Errors.Count
+        Try
+            Using dlg As New Dialogs("OK")
+                Scalar("ALTER TABLE " & table & " RENAME TO " & table & "Aside")
+                Try
+                    item.PerformClick()
+                    Dialogs.Pump(100)
+                    WaitFor(Function() Not worker(form()).IsBusy)
+                    Dialogs.Pump(200)
+                Finally
+                    Scalar("ALTER TABLE " & table & "Aside RENAME TO " & table)
+                End Try
+                If dlg.Shown.Any(Function(m) m.Contains("Something Wrong")) AndAlso ProgramFixture.Errors.Count = errors Then Return ""
+                Return table & ": " & String.Join(" | ", dlg.Shown.Concat(ProgramFixture.Errors.Skip(errors).Select(Function(e) e.Message)))
+            End Using
+        Finally
+            CloseAll()
+        End Try
+    End Function
 End Class
