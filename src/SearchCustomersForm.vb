@@ -95,6 +95,7 @@ Public Class SearchCustomersForm
             ' itself.
             RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
             SelectAllCheckBox.Checked = False
+            SelectAll = False
             LoadingImage.Visible = True
             NoRecordsImage.Visible = False
             ClientsGrid.Visible = False

@@ -175,6 +175,30 @@ Public Class CustomersAccountsTests
     End Sub
 
     <Fact>
+    Public Sub SearchAndManageClientsSelectAllTicksEveryRowAgainAfterANewSearch()
+        Dim tag = "Tick " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        NewCustomer(tag & " A", "9876500243")
+        Using New Dialogs("Yes")
+            Try
+                program.Dashboard.SearchClientsMenuItem.PerformClick()
+                Dim f = My.Forms.SearchCustomersForm
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy)
+                f.KeywordTextBox.Text = tag
+                f.SearchButton.PerformClick()
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy AndAlso f.ClientsGrid.Rows.Count = 1)
+                f.SelectAllCheckBox.Checked = True
+                f.SearchButton.PerformClick()
+                WaitUntil(Function() Not f.LoadGridWorker.IsBusy AndAlso f.ClientsGrid.Rows.Count = 1)
+                f.SelectAllCheckBox.Checked = True
+                Assert.True(f.SelectAllCheckBox.Checked)
+                Assert.All(f.ClientsGrid.Rows.Cast(Of DataGridViewRow)(), Sub(r) Assert.True(CBool(r.Cells(0).Value)))
+            Finally
+                CloseForms()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CustomerLedgerRunsTheBalanceFromTheOpeningEntries()
         Dim id = NewCustomer("Cust Kumar 34", "9876500034")
         Exec("INSERT INTO AccountRegister (AccountType, AccountId, TranDate, Description, DrAmt, TranType, TranId) VALUES ('CLIENT', @p0, @p1, 'Sale', 400, 'Sale', '1')", id, Now.Date.AddDays(-60))
