@@ -207,6 +207,7 @@ Public Class CreditNoteSearchForm
             ' rows.
             RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf chkselect_CheckedChanged
             SelectAllCheckBox.Checked = False
+            allSelected = False
 
             ' Time of day is dropped so both bounds are midnight values, compared inclusively with
             ' >= and <=.

@@ -182,6 +182,7 @@ Public Class DeliveryNoteSearchForm
             varFilter = TypeFilterComboBox.SelectedItem
             RemoveHandler SelectCheckBox.CheckedChanged, AddressOf chkselect_CheckedChanged
             SelectCheckBox.Checked = False
+            select_all_unselect = False
             ' Filter values are copied into fields here because DoWork runs on a worker thread and
             ' reads only these fields, never the controls.
             varFromDate = FromDatePicker.Value.Date

@@ -133,6 +133,7 @@ Public Class KotHistoryForm
             ' attaches it again, so each removal here pairs with that one add.
             RemoveHandler SelectCheckBox.CheckedChanged, AddressOf SelectCheckBox_CheckedChanged
             SelectCheckBox.Checked = False
+            AllSelected = False
 
             ' Only the date part is kept, so the range starts at midnight of the From date. DoWork
             ' runs off the UI thread and reads these fields rather than the controls, so they must

@@ -840,6 +840,7 @@ Partial Public Class OnlineStoreForm
             ' load starts here.
             RemoveHandler CouponSelectCheckBox.CheckedChanged, AddressOf OnSelectAllChanged
             CouponSelectCheckBox.Checked = False
+            _allRowsSelected2 = False
 
             ' A keyword of only spaces counts as no keyword.
             If Trim(CouponKeywordTextBox.Text) = "" Then

@@ -342,6 +342,7 @@ Partial Public Class OnlineStoreForm
             End If
             RemoveHandler ItemSelectCheckBox.CheckedChanged, AddressOf OnSelectAllCheckedChanged
             ItemSelectCheckBox.Checked = False
+            _allItemsSelected = False
             If Trim(ItemKeywordBox.Text) = "" Then
                 Me._filterExpression = String.Empty
             Else

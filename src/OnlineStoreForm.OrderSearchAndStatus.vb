@@ -12,6 +12,7 @@ Partial Public Class OnlineStoreForm
             ' OnSelectAllToggled.
             RemoveHandler SelectCheckBox.CheckedChanged, AddressOf OnSelectAllToggled
             SelectCheckBox.Checked = False
+            _allRowsSelected = False
             ' Only the date part is kept, so a picker set to Now still filters by whole days.
             FromDate = FromDatePicker.Value.Date
             ToDate = ToDatePicker.Value.Date

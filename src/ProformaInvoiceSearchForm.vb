@@ -260,6 +260,7 @@ Public Class ProformaInvoiceSearchForm
             ' re-attached in RunWorkerCompleted.
             RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
             SelectAllCheckBox.Checked = False
+            selectcount = False
 
             ' BACKGROUND WORKER SEARCH
             searchdatefrom = FromDatePicker.Value.Date

@@ -248,6 +248,7 @@ Public Class PurchaseOrderSearchForm
         sFilterType = StatusFilterComboBox.SelectedItem
         RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
         SelectAllCheckBox.Checked = False
+        bFlag = False
 
         sFrom = FromDatePicker.Value.Date
         sTo = ToDatePicker.Value.Date

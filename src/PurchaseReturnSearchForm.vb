@@ -223,6 +223,7 @@ Public Class PurchaseReturnSearchForm
             ' handler re-attaches it.
             RemoveHandler SelectCheckBox.CheckedChanged, AddressOf SelectCheckBox_CheckedChanged
             SelectCheckBox.Checked = False
+            selectAllToggle = False
             ' Both bounds are midnight values. With ReturnDate <= @ToDate, a stored ReturnDate
             ' later than midnight on the to-day falls outside the range.
             fromDate = FromDatePicker.Value.Date

@@ -209,6 +209,7 @@ Public Class ReminderListForm
             ' RunWorkerCompleted.
             RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
             SelectAllCheckBox.Checked = False
+            allSelected = False
 
             LoadingImage.Visible = True
             NoRecordsImage.Visible = False

@@ -292,6 +292,7 @@ Public Class SaleOrderSearchForm
             ' about to be replaced.
             RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
             SelectAllCheckBox.Checked = False
+            pb1loaded = False
             ' Dates are taken without their time, so a picker set to Now still starts the range at
             ' midnight.
             selectedFromDate = FromDatePicker.Value.Date

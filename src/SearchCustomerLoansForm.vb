@@ -217,6 +217,7 @@ Public Class SearchCustomerLoansForm
         ' selectallrow on the rows being replaced.
         RemoveHandler chkselect.CheckedChanged, AddressOf chkselect_CheckedChanged
         chkselect.Checked = False
+        allboxchecked = False
         ' .Date drops the time, so both bounds are midnight of the chosen days.
         userdatefrom = dtpfrom.Value.Date
         userdateto = dtpto.Value.Date

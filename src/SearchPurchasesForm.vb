@@ -330,6 +330,7 @@ Public Class SearchPurchasesForm
             ' AddHandler exactly once, or the handler runs twice per click.
             RemoveHandler SelectCheckBox.CheckedChanged, AddressOf chkselect_CheckedChanged
             SelectCheckBox.Checked = False
+            Select_All = False
 
             ddat = FromDatePicker.Value.Date
             ddato = ToDatePicker.Value.Date

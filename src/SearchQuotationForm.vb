@@ -293,6 +293,7 @@ Public Class SearchQuotationForm
             ' RunWorkerCompleted attaches it again.
             RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
             SelectAllCheckBox.Checked = False
+            allselect = False
             ' DoWork runs off the UI thread and must not read controls. The filter, dates and
             ' keyword are therefore copied into fields here, and DoWork reads only those.
             sstartdate = FromDatePicker.Value.Date

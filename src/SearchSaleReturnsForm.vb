@@ -241,6 +241,7 @@ Public Class SearchSaleReturnsForm
             'To have force this to be unchecked
             RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf SelectAllCheckBox_CheckedChanged
             SelectAllCheckBox.Checked = False
+            isAllSelected = False
 
             'Date range
             Search_StartDate = FromDatePicker.Value.Date

@@ -74,6 +74,7 @@ Public Class StaffSearchForm
             ' load.
             RemoveHandler SelectAllCheckBox.CheckedChanged, AddressOf chkselect_CheckedChanged
             SelectAllCheckBox.Checked = False
+            SelectAllCheckBoxClicked = False
 
             LoadingPictureBox.Visible = True
             NoRecordsPictureBox.Visible = False

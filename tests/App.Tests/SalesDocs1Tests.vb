@@ -136,6 +136,51 @@ Public Class SalesDocs1Tests
     End Sub
 
     <Fact>
+    Public Sub SalesListsSelectAllTicksEveryRowAgainAfterANewSearch()
+        Dim tag = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim quote = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+        Dim proforma = NewProforma(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+        Dim challan = NewDeliveryNote(NewProduct(), Sub(f) f.SaveButton.PerformClick())
+        CloseAll()
+        Dim name = Function(kind As String) kind & " Tick " & tag
+        Scalar("Insert into SaleOrderRegister (OrderType, OrderNo, TranDate, ClientName, TotalAmount, isClosed, Deleted) values ('GST', @p1, @p0, @p1, 100, 0, 0)", Now.Date, name("Order"))
+        Scalar("Insert into CreditNotes (NoteType, NoteNo, TranDate, ClientName, TotalAmount, Deleted) values ('GST', @p1, @p0, @p1, 100, 0)", Now.Date, name("Credit"))
+        Scalar("Insert into SaleReturns (ReturnType, ReturnNo, TranDate, ClientName, TotalAmount, Deleted) values ('GST', @p1, @p0, @p1, 100, 0)", Now.Date, name("Return"))
+        Scalar("Insert into LoanRegister (TranDate, ContactNo, ClientName, ClientId, LoanId, LoanAcName, LoanAmount, NoofEMI, MonthlyEMI, Status, Deleted) values (@p0, '9876500041', @p1, '0', '941', 'Car Loan', 500, 1, 500, 'PENDING', 0)", Now.Date, name("Loan"))
+        Dim failed = {
+            SelectAllAgain(My.Forms.SearchQuotationForm, Function(f) f.QuotationGrid, Function(f) f.SelectAllCheckBox, Function(f) f.SearchButton, quote),
+            SelectAllAgain(My.Forms.ProformaInvoiceSearchForm, Function(f) f.InvoiceGrid, Function(f) f.SelectAllCheckBox, Function(f) f.SearchButton, proforma),
+            SelectAllAgain(My.Forms.SaleOrderSearchForm, Function(f) f.OrdersGrid, Function(f) f.SelectAllCheckBox, Function(f) f.SearchButton, name("Order")),
+            SelectAllAgain(My.Forms.DeliveryNoteSearchForm, Function(f) f.DeliveryGrid, Function(f) f.SelectCheckBox, Function(f) f.SearchButton, challan),
+            SelectAllAgain(My.Forms.CreditNoteSearchForm, Function(f) f.ResultGrid, Function(f) f.SelectAllCheckBox, Function(f) f.SearchButton, name("Credit")),
+            SelectAllAgain(My.Forms.SearchSaleReturnsForm, Function(f) f.ReturnsGrid, Function(f) f.SelectAllCheckBox, Function(f) f.SearchButton, name("Return")),
+            SelectAllAgain(My.Forms.SearchCustomerLoansForm, Function(f) f.DataGridView1, Function(f) f.chkselect, Function(f) f.btnsearch, name("Loan"))
+        }.Where(Function(x) x <> "").ToList()
+        Assert.True(failed.Count = 0, String.Join(Environment.NewLine, failed))
+    End Sub
+
+    ''' <summary>
+    ''' Shows the list, ticks its select-all box, runs a new search and ticks the box again, as the user does; gives what
+    ''' went wrong, or nothing when the box stays ticked with every row; closes the list.
+    ''' </summary>
+    Private Shared Function SelectAllAgain(Of T As Form)(list As T, grid As Func(Of T, DataGridView), box As Func(Of T, CheckBox), search As Func(Of T, Button), key As String) As String
+        Dim workers = GetType(T).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(ComponentModel.BackgroundWorker))
+        Using New Dialogs("Yes")
+            list.Show(My.Forms.DashboardForm)
+            For Each pass In {1, 2}
+                WaitFor(Function() workers.All(Function(x) x.GetValue(list) Is Nothing OrElse Not CType(x.GetValue(list), ComponentModel.BackgroundWorker).IsBusy))
+                Dim row = FindRow(grid(list), key)
+                grid(list).CurrentCell = row.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.ColumnIndex > 0 AndAlso c.Visible)
+                box(list).Checked = True
+                If pass = 1 Then search(list).PerformClick()
+            Next
+            Dim result = If(box(list).Checked AndAlso grid(list).Rows.Cast(Of DataGridViewRow)().All(Function(r) CBool(r.Cells(0).Value)), "", list.Name & ": select-all after a new search leaves the box " & box(list).Checked)
+            Shut(list)
+            Return result
+        End Using
+    End Function
+
+    <Fact>
     Public Sub RecurringInvoiceIsSetAndResetOnAQuotation()
         Try
             Dim client = NewQuotation(NewProduct(), Sub(f) f.SaveButton.PerformClick())
