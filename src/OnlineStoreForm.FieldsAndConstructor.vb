@@ -50,6 +50,7 @@ Partial Public Class OnlineStoreForm
     Dim _closeWhenDone As Boolean = False
     Dim SelectedOrderId As String = String.Empty
     Dim _allRowsSelected As Boolean = False
+    Dim _lastDeleteDone As Boolean = False
     Dim _categoryLookupTable As New DataTable
     Dim _filterExpression As String = String.Empty
     Dim _couponFilterText As String = String.Empty

@@ -198,6 +198,7 @@ Partial Public Class OnlineStoreForm
         End If
     End Sub
     Private Sub DeleteOrder(recordId As String, customerName As String, confirm As Boolean, orderId As String)
+        _lastDeleteDone = False
         ' The rights check runs before the confirmation and passcode prompts, so a user without
         ' delete rights is never asked to confirm.
         If Not UserRights.IsAllowed("online_store_order", "Delete") Then
@@ -210,9 +211,10 @@ Partial Public Class OnlineStoreForm
                 Exit Sub
             End If
         End If
-        ' The passcode is asked only when the session has a non-empty approval code; cancelling it
-        ' ends the delete before any database work.
-        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
+        ' The passcode is asked only when the session has a non-empty approval code, and only for a
+        ' single delete (the bulk delete asked once before its loop); cancelling it ends the delete
+        ' before any database work.
+        If confirm AndAlso My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             Dim pf As New PasscodeForm
             If pf.ShowDialog <> DialogResult.OK Then
                 Exit Sub
@@ -280,6 +282,7 @@ Partial Public Class OnlineStoreForm
         ' CommitMode.Immediate makes SQL Server Compact flush the commit to the database file
         ' before returning.
         transaction.Commit(CommitMode.Immediate)
+        _lastDeleteDone = True
         If _connection.State = ConnectionState.Open Then
             _connection.Close()
         End If
@@ -450,7 +453,7 @@ Partial Public Class OnlineStoreForm
             If Convert.ToBoolean(row.Cells(0).Value) Then
                 ID = row.Cells(8).Value.ToString
                 DeleteOrder(ID, row.Cells(5).Value.ToString, False, row.Cells(3).Value.ToString)
-                count = count + 1
+                If _lastDeleteDone Then count = count + 1
             End If
         Next
         ' With no checked rows nothing is deleted and the user gets a warning.

@@ -474,6 +474,42 @@ Public Class StaffStoreTests
     End Sub
 
     <Fact>
+    Public Sub OnlineOrderBulkDeleteAsksThePasscodeOnceAndReportsTheOrdersDeleted()
+        Dim orders = {"O" & Guid.NewGuid().ToString("N").Substring(0, 8), "O" & Guid.NewGuid().ToString("N").Substring(0, 8)}
+        Dim approval = program.Dashboard.ApprovalCode
+        Try
+            Scalar("Insert into OnlineStore (StoreId, StoreName, BusinessName) values ('S8', 'teststore', 'Test Store')")
+            For Each order In orders
+                Scalar("Insert into OnlineOrders (OrderId, TranDate, ClientName, ContactNo, OrderAmount, Status, Deleted) values (@p0, @p1, 'Web Client', '9000000008', 400, 'PENDING', 0)", order, DateTime.Now)
+            Next
+            Using dlg As New Dialogs("Yes")
+                program.Dashboard.ApprovalCode = "4321"
+                Dim asked = AnswerPasscodes(dlg, "4321", True)
+                program.Dashboard.ThirteenthMenuItem.PerformClick()
+                Dialogs.Pump(300)
+                Dim store = Application.OpenForms.OfType(Of OnlineStoreForm)().Single()
+                WaitForSync(store)
+                For Each order In orders
+                    Dim row = FindRow(store.OrdersGrid, order)
+                    row.Cells(0).Value = True
+                    store.OrdersGrid.CurrentCell = row.Cells(3)
+                Next
+                Run(store, "DeleteSelectedOrders", store.DeleteLink, New LinkLabelLinkClickedEventArgs(Nothing))
+                Dim deleted = CInt(Scalar("Select count(*) from OnlineOrders where OrderId in (@p0, @p1) and Deleted = 1", orders(0), orders(1)))
+                Assert.All(dlg.Shown.Where(Function(m) m.Contains("deleted successfully")), Sub(m) Assert.Equal("Success: " & deleted & " online order(s) deleted successfully!!", m))
+                Assert.Single(asked)
+                Assert.Equal(2, deleted)
+                WaitForSync(store)
+            End Using
+        Finally
+            program.Dashboard.ApprovalCode = approval
+            CloseStore()
+            CloseAll()
+            Scalar("Delete from OnlineStore where StoreId = 'S8'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OnlineStoreStatisticsCountAnOrderPlacedAtMidnight()
         Dim order = "O" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Try
