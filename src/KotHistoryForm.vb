@@ -14,6 +14,7 @@ Public Class KotHistoryForm
     Dim todate As Date
     Friend _darkTheme As Boolean = False
     Private AllSelected As Boolean = False
+    Private lastDeleteDone As Boolean = False
 
     Private Sub KotHistoryForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
@@ -334,6 +335,7 @@ Public Class KotHistoryForm
     ''' delete passes False and does these steps once itself.
     ''' </summary>
     Private Sub DeleteTr(ID As String, SerialNo As String, ConfirmDialog As Boolean)
+        lastDeleteDone = False
         Dim validate As Boolean = UserRights.IsAllowed("invoice", "Delete")
 
         If Not validate Then
@@ -350,9 +352,9 @@ Public Class KotHistoryForm
             End If
         End If
 
-        ' An empty approval code skips the passcode. This check does not depend on ConfirmDialog,
-        ' so it also runs for each row of a bulk delete.
-        If My.Forms.DashboardForm.ApprovalCode = String.Empty Then
+        ' An empty approval code skips the passcode. It is asked only for a single delete; the bulk
+        ' delete asked once before its loop.
+        If Not ConfirmDialog OrElse My.Forms.DashboardForm.ApprovalCode = String.Empty Then
         Else
             Dim pp As New PasscodeForm()
 
@@ -432,6 +434,7 @@ Public Class KotHistoryForm
 
         ' Immediate mode flushes the commit to the database file before returning.
         transaction.Commit(CommitMode.Immediate)
+        lastDeleteDone = True
 
         If SqlconMobile.State = ConnectionState.Open Then
             SqlconMobile.Close()
@@ -536,11 +539,11 @@ Public Class KotHistoryForm
                 ' grid is reloaded once after the loop, so the rows being iterated stay in place
                 ' meanwhile.
                 DeleteTr(mkid, row.Cells(5).Value.ToString, False)
-                j += 1
+                If lastDeleteDone Then j += 1
             End If
         Next
 
-        ' j counts checked rows handed to DeleteTr, which returns no result.
+        ' j counts only the rows whose delete was committed.
         If j > 0 Then
             MessageBox.Show(j & " KoT(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
 

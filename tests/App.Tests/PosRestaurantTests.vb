@@ -18,6 +18,16 @@ Public Class PosRestaurantTests
     End Sub
 
     <Fact>
+    Public Sub KotHistoryBulkDeleteAsksThePasscodeOnceAndDeletesEveryTickedRow()
+        Dim table = "T" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Scalar("INSERT INTO KoTRegister (KitchenId, Kitchen, KotType, KoTNo, TranDate, TableNo, CreatedOn) VALUES ('0', 'Kitchen', 'Dine-in', '1', @p0, @p1, @p2)", Now.Date, table, Now)
+        ' An instance left loaded by an earlier job would not load again when shown.
+        My.Forms.KotHistoryForm = Nothing
+        Dim failed = BulkDelete(My.Forms.KotHistoryForm, Function(f) f.DataGridView, table, "DeleteLinkLabel_LinkClicked", "Select count(*) from KoTRegister where TableNo = @p0")
+        Assert.True(failed = "", failed)
+    End Sub
+
+    <Fact>
     Public Sub PosBillIsSavedWithItsLinesStockAndPayment()
         Dim name = "PosItem " & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim itemId = NewProduct(name, 100)
