@@ -105,11 +105,11 @@ Partial Public Class OnlineStoreForm
                 ' is False; the Id from cell 9 is passed as the name, so the log line names the
                 ' coupon by its Id.
                 DeleteCoupon(deleteItemId, r.Cells(9).Value.ToString(), False)
-                count += 1
+                If _lastDeleteDone Then count += 1
             End If
         Next
 
-        ' A count of zero means no row was ticked, so nothing was changed.
+        ' Only the rows whose delete was committed are counted; zero means none was deleted.
         If count > 0 Then
             DataChanged = True
             SyncPendingLabel.Visible = True
@@ -121,6 +121,7 @@ Partial Public Class OnlineStoreForm
     End Sub
 
     Private Sub DeleteCoupon(couponId As String, itemName As String, askconfirmation As Boolean)
+        _lastDeleteDone = False
         ' Checked again here because the context menu calls this directly without the batch
         ' checks.
         If Not (UserRights.IsAllowed("online_store_offer", "Delete")) Then
@@ -179,6 +180,7 @@ Partial Public Class OnlineStoreForm
         ' Immediate flushes the commit to the database file before returning, rather than leaving
         ' it for a later background flush.
         transaction.Commit(CommitMode.Immediate)
+        _lastDeleteDone = True
         If _connection.State = ConnectionState.Open Then _connection.Close()
         DatabaseLogging.LogEvent(String.Format("Discount coupon '{0}' deleted successfully", itemName), "User", "O Coupon Delete")
 

@@ -5,6 +5,7 @@ Partial Public Class OnlineStoreForm
     Inherits System.Windows.Forms.Form
 
     Private Sub DeleteStoreItem(ByVal xItemId As String, ByVal xItemName As String, ByVal xConfirm As Boolean)
+        _lastDeleteDone = False
 
         If _syncInProgress = True Then
             MessageBox.Show("Data sync with online store is already in progress!! Please wait", "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -23,8 +24,9 @@ Partial Public Class OnlineStoreForm
         End If
 
         ' If the session has an approval code, a passcode dialog must return OK before any
-        ' database work starts. Any other result cancels the delete.
-        If My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
+        ' database work starts. Any other result cancels the delete. A bulk delete (xConfirm
+        ' False) asked once before its loop.
+        If xConfirm AndAlso My.Forms.DashboardForm.ApprovalCode <> String.Empty Then
             With New PasscodeForm
                 If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
             End With
@@ -125,6 +127,7 @@ Partial Public Class OnlineStoreForm
         ' neither is kept. Immediate mode makes the commit reach the database file before the call
         ' returns.
         sqlTran.Commit(CommitMode.Immediate)
+        _lastDeleteDone = True
 
         If _connection.State = ConnectionState.Open Then _connection.Close()
         ' DataChanged and the pending label are set only after the commit, so a failed delete

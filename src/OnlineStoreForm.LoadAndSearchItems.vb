@@ -484,11 +484,11 @@ Partial Public Class OnlineStoreForm
                     If Convert.ToBoolean(dr.Cells(0).Value) Then
                         itemId = dr.Cells(7).Value.ToString
                         DeleteStoreItem(itemId, dr.Cells(3).Value.ToString, False)
-                        deletedCount += 1
+                        If _lastDeleteDone Then deletedCount += 1
                     End If
                 Next
-                ' Counts the rows handed to DeleteStoreItem. When nothing is ticked, nothing is
-                ' deleted and the prompt asks for a selection.
+                ' Counts only the rows whose delete was committed. When nothing is ticked, nothing
+                ' is deleted and the prompt asks for a selection.
                 If deletedCount > 0 Then
                     Me.DataChanged = True
                     SyncPendingLabel.Visible = True

@@ -474,21 +474,26 @@ Public Class StaffStoreTests
     End Sub
 
     <Fact>
-    Public Sub OnlineOrderBulkDeleteAsksThePasscodeOnceAndReportsTheOrdersDeleted()
+    Public Sub OnlineOrderAndStoreItemBulkDeletesAskThePasscodeOnceAndReportTheRowsDeleted()
         Dim orders = {"O" & Guid.NewGuid().ToString("N").Substring(0, 8), "O" & Guid.NewGuid().ToString("N").Substring(0, 8)}
+        Dim items = {"Item" & Guid.NewGuid().ToString("N").Substring(0, 6), "Item" & Guid.NewGuid().ToString("N").Substring(0, 6)}
         Dim approval = program.Dashboard.ApprovalCode
         Try
             Scalar("Insert into OnlineStore (StoreId, StoreName, BusinessName) values ('S8', 'teststore', 'Test Store')")
             For Each order In orders
                 Scalar("Insert into OnlineOrders (OrderId, TranDate, ClientName, ContactNo, OrderAmount, Status, Deleted) values (@p0, @p1, 'Web Client', '9000000008', 400, 'PENDING', 0)", order, DateTime.Now)
             Next
+            For Each name In items
+                Scalar("Insert into ProductMaster (ProductName, Status, InternalProduct, Deleted) values (@p0, 1, 0, 0)", name)
+                Scalar("Insert into OnlineStoreItems (ItemId, ItemName, StoreItemName, SalePrice, Enabled, Deleted) values (@p0, @p1, @p1, 100, 1, 0)", Scalar("Select Id from ProductMaster where ProductName = @p0", name), name)
+            Next
             Using dlg As New Dialogs("Yes")
                 program.Dashboard.ApprovalCode = "4321"
-                Dim asked = AnswerPasscodes(dlg, "4321", True)
                 program.Dashboard.ThirteenthMenuItem.PerformClick()
                 Dialogs.Pump(300)
                 Dim store = Application.OpenForms.OfType(Of OnlineStoreForm)().Single()
                 WaitForSync(store)
+                Dim asked = AnswerPasscodes(dlg, "4321", True)
                 For Each order In orders
                     Dim row = FindRow(store.OrdersGrid, order)
                     row.Cells(0).Value = True
@@ -497,6 +502,20 @@ Public Class StaffStoreTests
                 Run(store, "DeleteSelectedOrders", store.DeleteLink, New LinkLabelLinkClickedEventArgs(Nothing))
                 Dim deleted = CInt(Scalar("Select count(*) from OnlineOrders where OrderId in (@p0, @p1) and Deleted = 1", orders(0), orders(1)))
                 Assert.All(dlg.Shown.Where(Function(m) m.Contains("deleted successfully")), Sub(m) Assert.Equal("Success: " & deleted & " online order(s) deleted successfully!!", m))
+                Assert.Single(asked)
+                Assert.Equal(2, deleted)
+                WaitForSync(store)
+                Dim shown = dlg.Shown.Count
+                asked = AnswerPasscodes(dlg, "4321", True)
+                Run(store, "ShowCouponsPanel", store.StoreItemsLink, EventArgs.Empty)
+                For Each name In items
+                    Dim row = FindRow(store.ItemsGrid, name)
+                    row.Cells(0).Value = True
+                    store.ItemsGrid.CurrentCell = row.Cells(3)
+                Next
+                Run(store, "OnDeleteLinkClicked", store.ItemDeleteLink, New LinkLabelLinkClickedEventArgs(Nothing))
+                deleted = CInt(Scalar("Select count(*) from OnlineStoreItems where ItemName in (@p0, @p1) and Deleted = 1", items(0), items(1)))
+                Assert.All(dlg.Shown.Skip(shown).Where(Function(m) m.Contains("deleted successfully")), Sub(m) Assert.Equal("Success: " & deleted & " store item(s) deleted successfully!!", m))
                 Assert.Single(asked)
                 Assert.Equal(2, deleted)
                 WaitForSync(store)
