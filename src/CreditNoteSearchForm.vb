@@ -23,6 +23,7 @@ Public Class CreditNoteSearchForm
     Dim toDate As Date
     Dim exportDisabled As Boolean = False
     Dim allSelected As Boolean = False
+    Dim lastDeleteDone As Boolean = False
 
     Private Sub CreditNoteSearchForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
@@ -436,6 +437,7 @@ Public Class CreditNoteSearchForm
     ''' refreshes once.
     ''' </summary>
     Private Sub DeleteCreditNote(ByVal creditnoteid As String, ByVal clientname As String, ByVal isdisplaymessage As Boolean)
+        lastDeleteDone = False
 
 
         ' Check if current user has proper permissions.
@@ -664,6 +666,7 @@ Public Class CreditNoteSearchForm
         ' CommitMode.Immediate makes SQL Server Compact flush the changes to the database file at
         ' commit.
         tran.Commit(CommitMode.Immediate)
+        lastDeleteDone = True
         If conn.State = ConnectionState.Open Then conn.Close()
         DatabaseLogging.LogEvent(String.Format("Credit note issued to '{0}' deleted successfully", clientname), "User", "Credit Note Delete")
 
@@ -831,11 +834,11 @@ Public Class CreditNoteSearchForm
             If Convert.ToBoolean(row.Cells(0).Value) = True Then
                 creditnoteid = row.Cells(12).Value.ToString
                 DeleteCreditNote(creditnoteid, row.Cells(6).Value.ToString, False)
-                nrecord += 1
+                If lastDeleteDone Then nrecord += 1
             End If
         Next
 
-        ' Zero means no row was ticked.
+        ' Only the notes whose delete was committed are counted; zero means none was deleted.
         If nrecord > 0 Then
             MessageBox.Show(nrecord & " credit note(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             '' Redo Search to refresh the data in DataGridView
