@@ -16,6 +16,7 @@ Public Class DeliveryNoteSearchForm
     Dim varFromDate As Date
     Dim varToDate As Date
     Dim select_all_unselect As Boolean = False
+    Dim lastDeleteDone As Boolean = False
     Dim in_export_to_excel As Boolean = False
 
     Private Sub frmcustomers_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -291,6 +292,7 @@ Public Class DeliveryNoteSearchForm
     ''' success box and refresh are skipped, so a bulk caller does those once itself.
     ''' </summary>
     Private Sub Delete_Invoice(ID As String, IssuedTo As String, ConfirmAlert As Boolean)
+        lastDeleteDone = False
         If UserRights.IsAllowed("delivery_note", "Delete") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -387,6 +389,7 @@ Public Class DeliveryNoteSearchForm
         End Using
         ' CommitMode.Immediate writes the commit to the database file right away.
         mntrans.Commit(CommitMode.Immediate)
+        lastDeleteDone = True
         If DefaultDBcon.State = ConnectionState.Open Then DefaultDBcon.Close()
         DatabaseLogging.LogEvent(String.Format("Delivery note issued to '{0}' deleted successfully", IssuedTo), "User", "Del Note Delete")
         If ConfirmAlert = True Then
@@ -638,7 +641,7 @@ Public Class DeliveryNoteSearchForm
             If Convert.ToBoolean(row.Cells(0).Value) Then
                 testselect = row.Cells(12).Value.ToString
                 Delete_Invoice(testselect, row.Cells(5).Value.ToString, False)
-                intcount = intcount + 1
+                If lastDeleteDone Then intcount = intcount + 1
             End If
         Next
         If intcount > 0 Then

@@ -22,6 +22,7 @@ Public Class DiscountSchemeSearchForm
     Dim app_lock As Boolean = False
 
     Dim check_box_clicked As Boolean = False
+    Dim lastDeleteDone As Boolean = False
 
     Private Sub DiscountSchemeSearchForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -410,6 +411,7 @@ Public Class DiscountSchemeSearchForm
     ''' has already confirmed and will reload. The permission check runs on every call.
     ''' </summary>
     Private Sub Delete(ByVal comp_id As String, ByVal p_name As String, ByVal b_continue As Boolean)
+        lastDeleteDone = False
 
         If UserRights.IsAllowed("discount_schemes_master", "Delete") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -496,6 +498,7 @@ Public Class DiscountSchemeSearchForm
         ' CommitMode.Immediate writes the committed changes to the database file before this call
         ' returns.
         trans.Commit(CommitMode.Immediate)
+        lastDeleteDone = True
         If connection1.State = ConnectionState.Open Then connection1.Close()
 
         DatabaseLogging.LogEvent(String.Format("Discount scheme '{0}' deleted successfully", p_name), "User", "Disc Sch Del")
@@ -536,13 +539,12 @@ Public Class DiscountSchemeSearchForm
             i = 0
             selected_no = String.Empty
             ' Each ticked row is deleted in its own transaction, so earlier rows stay deleted even
-            ' if a later one fails. i counts the rows passed to Delete, not the deletes that
-            ' succeeded.
+            ' if a later one fails. i counts only the deletes that were committed.
             For Each row As DataGridViewRow In DataGrid.Rows
                 If Convert.ToBoolean(row.Cells(0).Value) Then
                     selected_no = row.Cells(8).Value.ToString
                     Delete(selected_no, row.Cells(6).Value.ToString, False)
-                    i = i + 1
+                    If lastDeleteDone Then i = i + 1
                 End If
             Next
 

@@ -21,6 +21,7 @@ Public Class ProformaInvoiceSearchForm
 
     Dim exportdisabled As Boolean = False
     Dim selectcount As Boolean = False
+    Dim lastDeleteDone As Boolean = False
 
     Private Sub ProformaInvoiceSearchForm_Load(sender As Object, e As EventArgs) Handles Me.Load
 
@@ -430,6 +431,7 @@ Public Class ProformaInvoiceSearchForm
 
     ' PERFORMA INVOICE DELETE
     Private Sub DeleteProformaInvoice(regid As String, clientname As String, showsuccess As Boolean)
+        lastDeleteDone = False
 
         If Not UserRights.IsAllowed("proforma_invoice", "Delete") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -539,6 +541,7 @@ Public Class ProformaInvoiceSearchForm
 
         ' COMMIT ALL DELETE TRANSACTION TO DATABASE.
         transaction.Commit(CommitMode.Immediate)
+        lastDeleteDone = True
         If conn.State = ConnectionState.Open Then
             conn.Close()
         End If
@@ -893,7 +896,7 @@ Public Class ProformaInvoiceSearchForm
             If Convert.ToBoolean((gridRow.Cells(0).Value)) Then
                 selectedkeyid = gridRow.Cells("Id").Value.ToString
                 DeleteProformaInvoice(selectedkeyid, gridRow.Cells(6).Value.ToString, False)
-                selectedcount += 1
+                If lastDeleteDone Then selectedcount += 1
             End If
         Next
 

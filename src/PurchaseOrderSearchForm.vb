@@ -32,6 +32,7 @@ Public Class PurchaseOrderSearchForm
     Dim sTo As Date
     Dim isEdition As Boolean = False
     Dim bFlag As Boolean = False
+    Dim lastDeleteDone As Boolean = False
 #End Region
 
 #Region " Form Load "
@@ -453,6 +454,7 @@ Public Class PurchaseOrderSearchForm
     ''' success message and the refresh, so the bulk caller asks and refreshes once.
     ''' </summary>
     Private Sub DeleteSingleRow(ByVal sID As String, ByVal sToName As String, showMsg As Boolean)
+        lastDeleteDone = False
 
         'Check Access Rights
         Dim bDelete As Boolean = UserRights.IsAllowed("purchase_order", "Delete")
@@ -639,6 +641,7 @@ execute:
         End Using
 
         sqlTrans.Commit()
+        lastDeleteDone = True
         If cconn.State = 1 Then cconn.Close()
         DatabaseLogging.LogEvent(String.Format("Purchase order issued to '{0}' deleted successfully", sToName), "User", "PO Delete")
 
@@ -916,9 +919,8 @@ execute:
             If isSelected Then
                 sID = row.Cells(12).Value.ToString
                 DeleteSingleRow(sID, row.Cells(5).Value.ToString, False)
-                ' DeleteSingleRow returns no result, so this counts rows passed to it, not rows
-                ' actually deleted.
-                nCount = nCount + 1
+                ' Only the rows whose delete was committed are counted.
+                If lastDeleteDone Then nCount = nCount + 1
             End If
         Next
 

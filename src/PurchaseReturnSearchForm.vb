@@ -40,6 +40,7 @@ Public Class PurchaseReturnSearchForm
     ''' Tracks select-all state apart from SelectCheckBox; ToggelItAll flips it.
     ''' </summary>
     Dim selectAllToggle As Boolean = False
+    Dim lastDeleteDone As Boolean = False
 
     Public Sub New()
 
@@ -357,6 +358,7 @@ Public Class PurchaseReturnSearchForm
     ''' list; bulk callers do those once themselves.
     ''' </summary>
     Private Sub DeleteMultiRow(ReturnTranId As String, ReturnBillNo As String, SingleRow As Boolean)
+        lastDeleteDone = False
         ' The right is checked on every call, so a bulk delete checks it per row.
         If Not UserRights.IsAllowed("purchase_return", "Delete") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -683,6 +685,7 @@ Public Class PurchaseReturnSearchForm
 
         ' CommitMode.Immediate flushes the changes to the database file at commit.
         transaction.Commit(CommitMode.Immediate)
+        lastDeleteDone = True
 
         If sqlConnection.State = ConnectionState.Open Then sqlConnection.Close()
 
@@ -905,8 +908,8 @@ Public Class PurchaseReturnSearchForm
 
     ''' <summary>
     ''' One confirmation and passcode cover the batch. Each checked row then goes through
-    ''' DeleteMultiRow without its own confirmation. DeleteMultiRow returns no result, so intCounter
-    ''' counts every checked row handed to it.
+    ''' DeleteMultiRow without its own confirmation. intCounter counts only the rows whose delete
+    ''' was committed.
     ''' </summary>
     Private Sub DeleteLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles DeleteLink.LinkClicked
         If Not UserRights.IsAllowed("purchase_return", "Delete") Then
@@ -935,7 +938,7 @@ Public Class PurchaseReturnSearchForm
             If Convert.ToBoolean(Item.Cells(0).Value) = True Then
                 strReturnTranId = Item.Cells(10).Value.ToString
                 DeleteMultiRow(strReturnTranId, Item.Cells(4).Value.ToString, False)
-                intCounter = intCounter + 1
+                If lastDeleteDone Then intCounter = intCounter + 1
             End If
         Next
 

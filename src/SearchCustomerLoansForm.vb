@@ -349,6 +349,7 @@ Public Class SearchCustomerLoansForm
     ''' calls this after its own confirmation. The batch then shows one summary and refreshes once.
     ''' </summary>
     Private Sub DeleteSingleRecord(ByVal transid As String, ByVal custName As String, ByVal askconfirmation As Boolean)
+        lastDeleteDone = False
         'verification of user
         If Not UserRights.IsAllowed("customer_loan", "Delete") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -483,6 +484,7 @@ Public Class SearchCustomerLoansForm
             ' CommitMode.Immediate writes the commit to the database file at once instead of
             ' deferring the flush.
             sqltransaction.Commit(CommitMode.Immediate)
+            lastDeleteDone = True
             If sqlconnect.State = ConnectionState.Open Then
                 sqlconnect.Close()
             End If
@@ -715,7 +717,7 @@ Public Class SearchCustomerLoansForm
                 If Convert.ToBoolean(dgvrow.Cells(0).Value) Then
                     loanAccountId = dgvrow.Cells(10).Value.ToString
                     DeleteSingleRecord(loanAccountId, dgvrow.Cells(3).Value.ToString, False)
-                    deletecount += 1
+                    If lastDeleteDone Then deletecount += 1
                 End If
             Next
 
@@ -742,6 +744,7 @@ Public Class SearchCustomerLoansForm
     ''' states based on this flag, not on the checkbox.
     ''' </summary>
     Dim allboxchecked As Boolean = False
+    Dim lastDeleteDone As Boolean = False
     ''' <summary>
     ''' Sets chkselect.Checked itself. LinkSelect therefore detaches the handler first. Setting
     ''' Checked to the value it already has raises no event.

@@ -33,6 +33,7 @@ Public Class SearchDebitNoteForm
     Dim ToDate As Date
     Dim IsLiteExportprevented As Boolean = False
     Dim IsSelectedAllWorking As Boolean = False
+    Dim lastDeleteDone As Boolean = False
 
     Private Sub SearchDebitNoteForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
@@ -408,6 +409,7 @@ Public Class SearchDebitNoteForm
     ''' themselves.
     ''' </summary>
     Private Sub RemoveData(id As String, CustomerName As String, YesNo As Boolean)
+        lastDeleteDone = False
         If UserRights.IsAllowed("sale_debit_note", "Delete") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -644,6 +646,7 @@ Public Class SearchDebitNoteForm
 
             ' Immediate mode writes the commit to the database file before returning.
             Tran.Commit(CommitMode.Immediate)
+            lastDeleteDone = True
             If (Con.State = ConnectionState.Open) Then
                 Con.Close()
             End If
@@ -776,9 +779,8 @@ Public Class SearchDebitNoteForm
                         ' Passing False skips the per-note confirmation and success message.
                         ' RemoveData still checks rights; the passcode was asked once above.
                         RemoveData(DrId, row.Cells(6).Value.ToString, False)
-                        ' RemoveData reports no result, so this counts the notes attempted,
-                        ' including any that were rolled back.
-                        SrCount = SrCount + 1
+                        ' Only the notes whose delete was committed are counted.
+                        If lastDeleteDone Then SrCount = SrCount + 1
                     End If
                 Next
                 If (SrCount > 0) Then

@@ -15,6 +15,7 @@ Public Class SearchDebitNotesForm
     Dim typeofnote As String = String.Empty, tempsearchword As String = String.Empty
     Dim dtfrom, dtto As Date
     Dim selectall As Boolean = False, selectallmark As Boolean = False
+    Dim lastDeleteDone As Boolean = False
 
     Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         Me.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
@@ -336,6 +337,7 @@ Public Class SearchDebitNotesForm
     ''' success box and no refresh; the caller handles those once for the whole batch.
     ''' </summary>
     Private Sub DeleteNote(ByVal salesid As String, ByVal supplier As String, ByVal confirm As Boolean)
+        lastDeleteDone = False
         If Not UserRights.IsAllowed("purchase_debit_note", "Delete") Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -510,6 +512,7 @@ Public Class SearchDebitNotesForm
         ' Immediate mode makes SQL Server Compact flush the commit to disk now instead of on its
         ' background flush interval.
         Trnsctn.Commit(CommitMode.Immediate)
+        lastDeleteDone = True
         If conn.State = ConnectionState.Open Then : conn.Close() : End If
         DatabaseLogging.LogEvent(String.Format("Debit note issued to '{0}' deleted successfully", supplier), "User", "SuppDR Del")
         ' Only the single-note path shows a message and reloads. Bulk deletes report one total and
@@ -711,7 +714,7 @@ Public Class SearchDebitNotesForm
             If Convert.ToBoolean(row.Cells(0).Value) = True Then
                 strresultskhataid = row.Cells(12).Value.ToString
                 DeleteNote(strresultskhataid, row.Cells(6).Value.ToString, False)
-                deletedcount = deletedcount + 1
+                If lastDeleteDone Then deletedcount = deletedcount + 1
             End If
         Next
         If deletedcount > 0 Then

@@ -31,6 +31,7 @@ Public Class SearchPurchasesForm
     Dim ddato As Date
 
     Dim Select_All As Boolean = False
+    Dim lastDeleteDone As Boolean = False
     Dim gridformatted As Boolean = False
 
     ''' <summary>
@@ -468,6 +469,7 @@ Public Class SearchPurchasesForm
     ''' reloads; the bulk path passes False and does those steps once itself.
     ''' </summary>
     Private Sub DeletePurchase(ByVal PrimaryKeyId As String, ByVal SupplierName As String, ByVal ReloadRecord As Boolean)
+        lastDeleteDone = False
         If UserRights.IsAllowed("purchase_bill", "Delete") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -855,6 +857,7 @@ Public Class SearchPurchasesForm
 
         'commit transaction
         trans.Commit(CommitMode.Immediate)
+        lastDeleteDone = True
         ' CommitMode.Immediate makes SQL Server Compact write the commit to the file at once
         ' rather than on its background flush.
         If cn.State = ConnectionState.Open Then
@@ -1247,7 +1250,7 @@ Public Class SearchPurchasesForm
                     DeletePurchase(keyid, row.Cells(5).Value.ToString, False)
 
                     'count
-                    totaldeleted = totaldeleted + 1
+                    If lastDeleteDone Then totaldeleted = totaldeleted + 1
                 End If
             Next
 

@@ -25,6 +25,7 @@ Public Class SearchQuotationForm
     ''' Direction of the last select-all, toggled by checkevent.
     ''' </summary>
     Dim allselect As Boolean = False
+    Dim lastDeleteDone As Boolean = False
 
     Sub New()
         InitializeComponent()
@@ -466,6 +467,7 @@ Public Class SearchQuotationForm
     ''' interactive delete, with its own confirmation, message and refresh.
     ''' </summary>
     Private Sub DeleteQuotation(ByVal quotid As String, ByVal name As String, ByVal redrawgrid As Boolean)
+        lastDeleteDone = False
         'Check if user is having permission to delete the bill
         If UserRights.IsAllowed("quotation", "Delete") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -575,6 +577,7 @@ Public Class SearchQuotationForm
 
         ' CommitMode.Immediate flushes the change to the database file at commit.
         Sqltran.Commit(CommitMode.Immediate)
+        lastDeleteDone = True
         If consql.State = ConnectionState.Open Then consql.Close()
         DatabaseLogging.LogEvent("Quotation issued to '" & name & "' deleted successfully", "User", "Quotation Delete")
         ' Bulk callers pass False and show one summary and one refresh after their loop.
@@ -896,12 +899,12 @@ Public Class SearchQuotationForm
         Dim i As Integer = 0
         Dim Id As String = String.Empty
         ' Each row is deleted in its own transaction, so a failure partway leaves the earlier rows
-        ' deleted. i counts calls, since DeleteQuotation reports no result.
+        ' deleted. i counts only the deletes that were committed.
         For Each row As DataGridViewRow In QuotationGrid.Rows
             If Convert.ToBoolean(row.Cells(0).Value) Then
                 Id = row.Cells("Id").Value.ToString()
                 DeleteQuotation(Id, row.Cells(6).Value.ToString(), False)
-                i += 1
+                If lastDeleteDone Then i += 1
             End If
         Next
         If i > 0 Then

@@ -35,6 +35,7 @@ Public Class StaffSearchForm
     ''' SelectAllCheckBoxClick flips on this flag, not on the box's Checked state.
     ''' </summary>
     Private SelectAllCheckBoxClicked As Boolean = False 'To know, whether user has clicked checkbox or not
+    Private lastDeleteDone As Boolean = False
 
 #End Region
 
@@ -577,7 +578,7 @@ Public Class StaffSearchForm
                     If Convert.ToBoolean(r.Cells(0).Value) Then
                         isvehicle = r.Cells(1).Value.ToString
                         DeleteStaff(isvehicle, r.Cells(2).Value.ToString, False)
-                        ifrece = ifrece + 1
+                        If lastDeleteDone Then ifrece = ifrece + 1
                     End If
                 Next
                 If ifrece > 0 Then
@@ -599,7 +600,7 @@ Public Class StaffSearchForm
                     If Convert.ToBoolean(r.Cells(0).Value) Then
                         isvehicle = r.Cells(1).Value.ToString
                         DeleteStaff(isvehicle, r.Cells(2).Value.ToString, False)
-                        ifrece = ifrece + 1
+                        If lastDeleteDone Then ifrece = ifrece + 1
                     End If
                 Next
                 If ifrece > 0 Then
@@ -672,6 +673,7 @@ Public Class StaffSearchForm
     ''' the caller has already confirmed and does its own reload.
     ''' </summary>
     Private Sub DeleteStaff(ByVal staffid As String, ByVal staffname As String, ByVal ask As Boolean)
+        lastDeleteDone = False
         'validate permission of user to delete this data....
         If UserRights.IsAllowed("staff", "Delete") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
@@ -927,6 +929,7 @@ Public Class StaffSearchForm
         ' Commit happens only after all seven statements succeeded. Immediate flushes the change
         ' to the database file before returning.
         tx.Commit(CommitMode.Immediate)
+        lastDeleteDone = True
         If Con.State = ConnectionState.Open Then Con.Close()
 
         If ask Then

@@ -28,6 +28,7 @@ Public Class StockAdjustmentSearchForm
     ''' Select-all state toggled by CheckItems.
     ''' </summary>
     Dim numberchecked As Boolean = False
+    Dim lastDeleteDone As Boolean = False
 
     Private Sub Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = System.Drawing.Icon.ExtractAssociatedIcon(Application.ExecutablePath)
@@ -271,6 +272,7 @@ Public Class StockAdjustmentSearchForm
     End Sub
 
     Private Sub deletestockadjust(ByVal xid As String, ByVal xname As String, ByVal showmessage As Boolean)
+        lastDeleteDone = False
         If UserRights.IsAllowed("stock_adjustment", "Delete") = False Then
             MessageBox.Show(UserRights.AccessDeniedMessage, "User Alert", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -425,6 +427,7 @@ Public Class StockAdjustmentSearchForm
         ' CommitMode.Immediate makes SQL Server Compact flush the commit to the database file
         ' before returning.
         mytransaction.Commit(CommitMode.Immediate)
+        lastDeleteDone = True
         If con.State = ConnectionState.Open Then con.Close()
         DatabaseLogging.LogEvent(String.Format("'{0}' stock adjustment deleted successfully", xname), "User", "Stock Adjustment Delete")
 
@@ -632,12 +635,12 @@ Public Class StockAdjustmentSearchForm
                 ' row does not undo rows already deleted.
                 xid = row.Cells(9).Value.ToString
                 deletestockadjust(xid, row.Cells(4).Value.ToString, False)
-                recordlooper += 1
+                If lastDeleteDone Then recordlooper += 1
             End If
 
         Next
 
-        ' recordlooper counts the checked rows passed to deletestockadjust.
+        ' recordlooper counts only the rows whose delete was committed.
         If recordlooper > 0 Then
             MessageBox.Show(recordlooper & " stock adjustment(s) deleted successfully!!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             searchdata()
