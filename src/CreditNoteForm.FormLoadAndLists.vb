@@ -455,13 +455,17 @@ Partial Public Class CreditNoteForm
         cmd.Parameters.AddWithValue("ClientId", clientId)
         Dim dr As SqlCeDataReader = cmd.ExecuteReader()
         If dr.Read() Then
-            ' Null fields leave the current box text unchanged instead of blanking it.
+            ' Null fields blank their box, so an earlier client's details are not kept.
             If dr.Item("MobileNo") IsNot DBNull.Value Then
                 MobileTextBox.Text = dr.Item("MobileNo").ToString
+            Else
+                MobileTextBox.Text = ""
             End If
 
             If dr.Item("Address") IsNot DBNull.Value Then
                 AddressTextBox.Text = dr.Item("Address").ToString
+            Else
+                AddressTextBox.Text = ""
             End If
 
             If dr.Item("State") IsNot DBNull.Value Then
@@ -473,6 +477,8 @@ Partial Public Class CreditNoteForm
 
             If dr.Item("GSTIN") IsNot DBNull.Value Then
                 ClientGstinTextBox.Text = dr.Item("GSTIN").ToString
+            Else
+                ClientGstinTextBox.Text = ""
             End If
 
             ShowClientBalance(clientId)

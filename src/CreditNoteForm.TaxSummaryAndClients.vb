@@ -370,9 +370,13 @@ Partial Public Class CreditNoteForm
                 End If
                 If Not thisReader.Item("GSTIN") Is DBNull.Value Then
                     ClientGstinTextBox.Text = thisReader.Item("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
                 If Not thisReader.Item("Address") Is DBNull.Value Then
                     AddressTextBox.Text = thisReader.Item("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
                 ShowClientBalance(thisReader.Item("ClientId").ToString)
             End If
@@ -479,12 +483,18 @@ Partial Public Class CreditNoteForm
                 End If
                 If Not thisReader.Item("Address") Is DBNull.Value Then
                     AddressTextBox.Text = thisReader.Item("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
                 If Not thisReader.Item("GSTIN") Is DBNull.Value Then
                     ClientGstinTextBox.Text = thisReader.Item("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
                 If Not thisReader.Item("MobileNo") Is DBNull.Value Then
                     MobileTextBox.Text = thisReader.Item("MobileNo").ToString
+                Else
+                    MobileTextBox.Text = ""
                 End If
                 If Not thisReader.Item("State") Is DBNull.Value Then
                     StateComboBox.Text = thisReader.Item("State").ToString
@@ -510,12 +520,18 @@ Partial Public Class CreditNoteForm
                 If Not thisReader.Item("FullName") Is DBNull.Value Then ClientComboBox.Text = thisReader.Item("FullName").ToString
                 If Not thisReader.Item("Address") Is DBNull.Value Then
                     AddressTextBox.Text = thisReader.Item("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
                 If Not thisReader.Item("GSTIN") Is DBNull.Value Then
                     ClientGstinTextBox.Text = thisReader.Item("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
                 If Not thisReader.Item("MobileNo") Is DBNull.Value Then
                     MobileTextBox.Text = thisReader.Item("MobileNo").ToString
+                Else
+                    MobileTextBox.Text = ""
                 End If
                 If Not thisReader.Item("State") Is DBNull.Value Then
                     StateComboBox.Text = thisReader.Item("State").ToString
