@@ -425,19 +425,25 @@ Partial Public Class DebitNoteForm
         ' When the client id is not found, the contact fields and GSTIN are cleared, but the state
         ' is left as it was.
         If reader.Read() Then
-            ' DBNull columns leave the current text unchanged, so a null field does not clear a
-            ' value already shown.
+            ' A DBNull mobile, address or GSTIN blanks its box, so an earlier client's value is
+            ' not kept. A DBNull state leaves the state shown.
             If reader("MobileNo") IsNot DBNull.Value Then
                 MobileTextBox.Text = reader("MobileNo").ToString()
+            Else
+                MobileTextBox.Text = ""
             End If
             If reader("Address") IsNot DBNull.Value Then
                 AddressTextBox.Text = reader("Address").ToString()
+            Else
+                AddressTextBox.Text = ""
             End If
             If reader("State") IsNot DBNull.Value Then
                 StateCombo.Text = reader("State").ToString()
             End If
             If reader("GSTIN") IsNot DBNull.Value Then
                 ClientGstinTextBox.Text = reader("GSTIN").ToString()
+            Else
+                ClientGstinTextBox.Text = ""
             End If
             ' ShowClientBalance is only reached for a client that was found, and it runs while the
             ' shared connection is still open.

@@ -385,9 +385,13 @@ Partial Public Class DebitNoteForm
                 End If
                 If reader("GSTIN") IsNot DBNull.Value Then
                     ClientGstinTextBox.Text = reader("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
                 If reader("Address") IsNot DBNull.Value Then
                     AddressTextBox.Text = reader("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
                 ShowClientBalance(reader("ClientId").ToString)
             End If
@@ -506,14 +510,20 @@ Partial Public Class DebitNoteForm
                 End If
                 If reader("Address") IsNot DBNull.Value Then
                     AddressTextBox.Text = reader("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
 
                 If reader("GSTIN") IsNot DBNull.Value Then
                     ClientGstinTextBox.Text = reader("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
 
                 If reader("MobileNo") IsNot DBNull.Value Then
                     MobileTextBox.Text = reader("MobileNo").ToString
+                Else
+                    MobileTextBox.Text = ""
                 End If
 
                 If reader("State") IsNot DBNull.Value Then
@@ -545,14 +555,20 @@ Partial Public Class DebitNoteForm
                 End If
                 If reader("Address") IsNot DBNull.Value Then
                     AddressTextBox.Text = reader("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
 
                 If reader("GSTIN") IsNot DBNull.Value Then
                     ClientGstinTextBox.Text = reader("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
 
                 If reader("MobileNo") IsNot DBNull.Value Then
                     MobileTextBox.Text = reader("MobileNo").ToString
+                Else
+                    MobileTextBox.Text = ""
                 End If
 
                 If reader("State") IsNot DBNull.Value Then

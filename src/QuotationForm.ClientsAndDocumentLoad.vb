@@ -132,8 +132,8 @@ Partial Public Class QuotationForm
     End Sub
 
     ''' <summary>
-    ''' Looks up by ClientId without a Deleted filter. Any column that is DBNull leaves its field
-    ''' unchanged.
+    ''' Looks up by ClientId without a Deleted filter. A DBNull address, GSTIN or mobile blanks
+    ''' its field, and any other DBNull column leaves its field unchanged.
     ''' </summary>
     Friend Sub TvcInvoiceSearchItemIdFields(ByVal IdField As String)
         If IdField = "" Then Exit Sub
@@ -152,12 +152,18 @@ Partial Public Class QuotationForm
             End If
             If reader("Address") IsNot DBNull.Value Then
                 TxtAddress.Text = reader("Address").ToString
+            Else
+                TxtAddress.Text = ""
             End If
             If reader("GSTIN") IsNot DBNull.Value Then
                 TxtClientGstin.Text = reader("GSTIN").ToString
+            Else
+                TxtClientGstin.Text = ""
             End If
             If reader("MobileNo") IsNot DBNull.Value Then
                 TxtMobile.Text = reader("MobileNo").ToString
+            Else
+                TxtMobile.Text = ""
             End If
             If reader("State") IsNot DBNull.Value Then
                 CmbState.Text = reader("State").ToString
@@ -195,12 +201,18 @@ Partial Public Class QuotationForm
             End If
             If reader("Address") IsNot DBNull.Value Then
                 TxtAddress.Text = reader("Address").ToString
+            Else
+                TxtAddress.Text = ""
             End If
             If reader("GSTIN") IsNot DBNull.Value Then
                 TxtClientGstin.Text = reader("GSTIN").ToString
+            Else
+                TxtClientGstin.Text = ""
             End If
             If reader("MobileNo") IsNot DBNull.Value Then
                 TxtMobile.Text = reader("MobileNo").ToString
+            Else
+                TxtMobile.Text = ""
             End If
             If reader("State") IsNot DBNull.Value Then
                 CmbState.Text = reader("State").ToString

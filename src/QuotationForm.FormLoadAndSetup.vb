@@ -268,9 +268,13 @@ Partial Public Class QuotationForm
             End If
             If reader("MobileNo") IsNot DBNull.Value Then
                 TxtMobile.Text = reader("MobileNo").ToString
+            Else
+                TxtMobile.Text = ""
             End If
             If reader("Address") IsNot DBNull.Value Then
                 TxtAddress.Text = reader("Address").ToString
+            Else
+                TxtAddress.Text = ""
             End If
             If reader("State") IsNot DBNull.Value Then
                 ' The handler stays attached here, so a state that matches a listed item raises
@@ -280,6 +284,8 @@ Partial Public Class QuotationForm
             End If
             If reader("GSTIN") IsNot DBNull.Value Then
                 TxtClientGstin.Text = reader("GSTIN").ToString
+            Else
+                TxtClientGstin.Text = ""
             End If
             If My.Forms.DashboardForm.UsePriceCategory Then
                 If reader("PriceCategory") IsNot DBNull.Value Then
@@ -452,15 +458,21 @@ Partial Public Class QuotationForm
         If reader.Read Then
             If reader("MobileNo") IsNot DBNull.Value Then
                 TxtMobile.Text = reader("MobileNo").ToString
+            Else
+                TxtMobile.Text = ""
             End If
             If reader("Address") IsNot DBNull.Value Then
                 TxtAddress.Text = reader("Address").ToString
+            Else
+                TxtAddress.Text = ""
             End If
             If reader("State") IsNot DBNull.Value Then
                 CmbState.Text = reader("State").ToString
             End If
             If reader("GSTIN") IsNot DBNull.Value Then
                 TxtClientGstin.Text = reader("GSTIN").ToString
+            Else
+                TxtClientGstin.Text = ""
             End If
             If My.Forms.DashboardForm.UsePriceCategory Then
                 If reader("PriceCategory") IsNot DBNull.Value Then

@@ -11,8 +11,8 @@ Partial Public Class SaleOrderForm
 
     ''' <summary>
     ''' Runs when the mobile box loses focus, and only for account clients. It fills the form from
-    ''' the first non-deleted client with that number. Fields whose column is null keep their
-    ''' current text, and no match leaves the form unchanged.
+    ''' the first non-deleted client with that number. A null GSTIN or address blanks its box,
+    ''' other null columns keep their current text, and no match leaves the form unchanged.
     ''' </summary>
     Private Sub LoadClientByMobile(sender As Object, e As EventArgs) Handles MobileTextBox.Leave
         If ClientRadioButton.Checked = True Then
@@ -39,10 +39,14 @@ Partial Public Class SaleOrderForm
 
                 If Not Sdr("GSTIN") Is DBNull.Value Then
                     ClientGstinTextBox.Text = Sdr("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
 
                 If Not Sdr("Address") Is DBNull.Value Then
                     AddressTextBox.Text = Sdr("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
 
                 ' The price category is read only when price categories are in use. A null becomes
@@ -187,14 +191,20 @@ Partial Public Class SaleOrderForm
 
                 If Not Sdr("Address") Is DBNull.Value Then
                     AddressTextBox.Text = Sdr("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
 
                 If Not Sdr("GSTIN") Is DBNull.Value Then
                     ClientGstinTextBox.Text = Sdr("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
 
                 If Not Sdr("MobileNo") Is DBNull.Value Then
                     MobileTextBox.Text = Sdr("MobileNo").ToString
+                Else
+                    MobileTextBox.Text = ""
                 End If
 
                 If Not Sdr("State") Is DBNull.Value Then
@@ -235,14 +245,20 @@ Partial Public Class SaleOrderForm
 
                 If Not Sdr("Address") Is DBNull.Value Then
                     AddressTextBox.Text = Sdr("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
 
                 If Not Sdr("GSTIN") Is DBNull.Value Then
                     ClientGstinTextBox.Text = Sdr("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
 
                 If Not Sdr("MobileNo") Is DBNull.Value Then
                     MobileTextBox.Text = Sdr("MobileNo").ToString
+                Else
+                    MobileTextBox.Text = ""
                 End If
 
                 If Not Sdr("State") Is DBNull.Value Then

@@ -287,8 +287,9 @@ Partial Public Class SaleOrderForm
 
 
         ' This uses the shared connection, which must be closed on entry because opening an
-        ' already open connection throws. A null column leaves its field unchanged, and when no
-        ' row is found nothing on the form changes.
+        ' already open connection throws. A null mobile, address or GSTIN blanks its box, any
+        ' other null column leaves its field unchanged, and when no row is found nothing on the
+        ' form changes.
         _connection.Open()
         Dim cmd As SqlServerCe.SqlCeCommand
         Dim rdr As SqlServerCe.SqlCeDataReader
@@ -312,12 +313,16 @@ Partial Public Class SaleOrderForm
 
                 MobileTextBox.Text = rdr("MobileNo").ToString()
 
+            Else
+                MobileTextBox.Text = ""
             End If
 
             If Not rdr("Address") Is DBNull.Value Then
 
                 AddressTextBox.Text = rdr("Address").ToString()
 
+            Else
+                AddressTextBox.Text = ""
             End If
 
             If Not rdr("State") Is DBNull.Value Then
@@ -332,6 +337,8 @@ Partial Public Class SaleOrderForm
 
                 ClientGstinTextBox.Text = rdr("GSTIN").ToString()
 
+            Else
+                ClientGstinTextBox.Text = ""
             End If
 
             If My.Forms.DashboardForm.UsePriceCategory = True Then
