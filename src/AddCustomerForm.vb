@@ -141,9 +141,13 @@ Public Class AddCustomerForm
                 End If
                 If drr.Item("MobileNo") IsNot DBNull.Value Then
                     MobileTextBox.Text = drr.Item("MobileNo").ToString()
+                Else
+                    MobileTextBox.Text = ""
                 End If
                 If drr.Item("Address") IsNot DBNull.Value Then
                     AddressTextBox.Text = drr.Item("Address").ToString()
+                Else
+                    AddressTextBox.Text = ""
                 End If
             End If
             drr.Close()
@@ -174,10 +178,14 @@ Public Class AddCustomerForm
 
                 If drr.Item("MobileNo") IsNot DBNull.Value Then
                     MobileTextBox.Text = drr.Item("MobileNo").ToString()
+                Else
+                    MobileTextBox.Text = ""
                 End If
 
                 If drr.Item("Address") IsNot DBNull.Value Then
                     AddressTextBox.Text = drr.Item("Address").ToString()
+                Else
+                    AddressTextBox.Text = ""
                 End If
 
             End If
@@ -277,6 +285,8 @@ Public Class AddCustomerForm
                 _selectedClientId = drc.Item("ClientId").ToString()
                 If drc.Item("Address") IsNot DBNull.Value Then
                     AddressTextBox.Text = drc.Item("Address").ToString()
+                Else
+                    AddressTextBox.Text = ""
                 End If
             End If
 

@@ -275,6 +275,8 @@ Partial Public Class BillingForm2
 
             If Not reader("MobileNo") Is DBNull.Value Then
                 MobileBox.Text = reader("MobileNo").ToString()
+            Else
+                MobileBox.Text = ""
             End If
 
             If (reader("Address") IsNot DBNull.Value) Then
@@ -320,6 +322,8 @@ Partial Public Class BillingForm2
 
             If (reader("MobileNo") IsNot DBNull.Value) Then
                 MobileBox.Text = reader("MobileNo").ToString()
+            Else
+                MobileBox.Text = ""
             End If
 
             If (reader("Address") IsNot DBNull.Value) Then

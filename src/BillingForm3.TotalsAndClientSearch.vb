@@ -404,9 +404,13 @@ ShowSummary:
             End If
             If Not reader("MobileNo") Is DBNull.Value Then
                 MobileTextBox.Text = (reader("MobileNo")).ToString()
+            Else
+                MobileTextBox.Text = ""
             End If
             If Not reader("Address") Is DBNull.Value Then
                 AddressBox.Text = (reader("Address")).ToString()
+            Else
+                AddressBox.Text = ""
             End If
         End If
         reader.Close()
@@ -437,6 +441,8 @@ ShowSummary:
             End If
             If Not reader("MobileNo") Is DBNull.Value Then
                 MobileTextBox.Text = (reader("MobileNo")).ToString()
+            Else
+                MobileTextBox.Text = ""
             End If
         End If
         reader.Close()
@@ -516,6 +522,8 @@ ShowSummary:
             _clientId = (reader("ClientId")).ToString()
             If Not reader("Address") Is DBNull.Value Then
                 AddressBox.Text = (reader("Address")).ToString()
+            Else
+                AddressBox.Text = ""
             End If
         End If
         reader.Close()

@@ -51,11 +51,19 @@ Partial Public Class DeliveryNoteForm
 
                     ClientGstinTextBox.Text = rslt("GSTIN").ToString
 
+                Else
+
+                    ClientGstinTextBox.Text = ""
+
                 End If
 
                 If rslt("Address") IsNot DBNull.Value Then
 
                     AddressTextBox.Text = rslt("Address").ToString
+
+                Else
+
+                    AddressTextBox.Text = ""
 
                 End If
 
@@ -244,17 +252,29 @@ Partial Public Class DeliveryNoteForm
 
                 AddressTextBox.Text = rslt("Address").ToString
 
+            Else
+
+                AddressTextBox.Text = ""
+
             End If
 
             If rslt("GSTIN") IsNot DBNull.Value Then
 
                 ClientGstinTextBox.Text = rslt("GSTIN").ToString
 
+            Else
+
+                ClientGstinTextBox.Text = ""
+
             End If
 
             If rslt("MobileNo") IsNot DBNull.Value Then
 
                 MobileTextBox.Text = rslt("MobileNo").ToString
+
+            Else
+
+                MobileTextBox.Text = ""
 
             End If
 
@@ -315,17 +335,29 @@ Partial Public Class DeliveryNoteForm
 
                 AddressTextBox.Text = rslt("Address").ToString
 
+            Else
+
+                AddressTextBox.Text = ""
+
             End If
 
             If rslt("GSTIN") IsNot DBNull.Value Then
 
                 ClientGstinTextBox.Text = rslt("GSTIN").ToString
 
+            Else
+
+                ClientGstinTextBox.Text = ""
+
             End If
 
             If rslt("MobileNo") IsNot DBNull.Value Then
 
                 MobileTextBox.Text = rslt("MobileNo").ToString
+
+            Else
+
+                MobileTextBox.Text = ""
 
             End If
 

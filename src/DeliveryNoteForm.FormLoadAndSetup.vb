@@ -384,13 +384,13 @@ Partial Public Class DeliveryNoteForm
         Dim oCommand As New SqlCeCommand(SQLSelectQuery, _connection)
         oCommand.Parameters.AddWithValue("ClientId", cid)
         Dim drtVal As SqlCeDataReader = oCommand.ExecuteReader()
-        ' A field that is NULL leaves its control's previous text unchanged. A missing client
-        ' clears mobile, address and GSTIN, but not the state or _priceLevel.
+        ' A NULL mobile, address or GSTIN blanks its box, and a NULL state is left as shown. A
+        ' missing client clears mobile, address and GSTIN, but not the state or _priceLevel.
         If drtVal.Read() = True Then
-            If drtVal("MobileNo") IsNot DBNull.Value Then MobileTextBox.Text = drtVal("MobileNo").ToString
-            If drtVal("Address") IsNot DBNull.Value Then AddressTextBox.Text = drtVal("Address").ToString
+            If drtVal("MobileNo") IsNot DBNull.Value Then MobileTextBox.Text = drtVal("MobileNo").ToString Else MobileTextBox.Text = ""
+            If drtVal("Address") IsNot DBNull.Value Then AddressTextBox.Text = drtVal("Address").ToString Else AddressTextBox.Text = ""
             If drtVal("State") IsNot DBNull.Value Then StateComboBox.Text = drtVal("State").ToString
-            If drtVal("GSTIN") IsNot DBNull.Value Then ClientGstinTextBox.Text = drtVal("GSTIN").ToString
+            If drtVal("GSTIN") IsNot DBNull.Value Then ClientGstinTextBox.Text = drtVal("GSTIN").ToString Else ClientGstinTextBox.Text = ""
             If My.Forms.DashboardForm.UsePriceCategory Then
                 If drtVal("PriceCategory") IsNot DBNull.Value Then
                     ' Val turns non-numeric text into 0, and CInt rounds half to even. For example

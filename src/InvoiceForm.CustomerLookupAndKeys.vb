@@ -57,9 +57,13 @@ Partial Public Class InvoiceForm
                 End If
                 If Not selectReader("GSTIN") Is DBNull.Value Then
                     ClientGstinTextBox.Text = selectReader("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
                 If Not selectReader("Address") Is DBNull.Value Then
                     AddressTextBox.Text = selectReader("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
                 ' A null GSTVerified leaves the badge as it was rather than hiding it.
                 If Not selectReader("GSTVerified") Is DBNull.Value Then
@@ -193,12 +197,18 @@ Partial Public Class InvoiceForm
                 End If
                 If Not selectReader("Address") Is DBNull.Value Then
                     AddressTextBox.Text = selectReader("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
                 If Not selectReader("GSTIN") Is DBNull.Value Then
                     ClientGstinTextBox.Text = selectReader("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
                 If Not selectReader("MobileNo") Is DBNull.Value Then
                     MobileTextBox.Text = selectReader("MobileNo").ToString
+                Else
+                    MobileTextBox.Text = ""
                 End If
                 If Not selectReader("State") Is DBNull.Value Then
                     StateComboBox.Text = selectReader("State").ToString
@@ -241,12 +251,18 @@ Partial Public Class InvoiceForm
                 End If
                 If Not selectReader("Address") Is DBNull.Value Then
                     AddressTextBox.Text = selectReader("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
                 If Not selectReader("GSTIN") Is DBNull.Value Then
                     ClientGstinTextBox.Text = selectReader("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
                 If Not selectReader("MobileNo") Is DBNull.Value Then
                     MobileTextBox.Text = selectReader("MobileNo").ToString
+                Else
+                    MobileTextBox.Text = ""
                 End If
                 If Not selectReader("State") Is DBNull.Value Then
                     StateComboBox.Text = selectReader("State").ToString

@@ -290,9 +290,13 @@ Partial Public Class InvoiceForm
         If sqlRd.Read Then
             If Not sqlRd.Item("MobileNo") Is DBNull.Value Then
                 MobileTextBox.Text = sqlRd("MobileNo").ToString
+            Else
+                MobileTextBox.Text = ""
             End If
             If Not sqlRd.Item("Address") Is DBNull.Value Then
                 AddressTextBox.Text = sqlRd("Address").ToString
+            Else
+                AddressTextBox.Text = ""
             End If
 
             If Not sqlRd.Item("State") Is DBNull.Value Then
@@ -300,6 +304,8 @@ Partial Public Class InvoiceForm
             End If
             If Not sqlRd.Item("GSTIN") Is DBNull.Value Then
                 ClientGstinTextBox.Text = sqlRd("GSTIN").ToString
+            Else
+                ClientGstinTextBox.Text = ""
             End If
             If Not sqlRd.Item("GSTVerified") Is DBNull.Value Then
                 If CBool(sqlRd.Item("GSTVerified")) = True Then

@@ -143,10 +143,14 @@ Partial Public Class InvoiceForm2
                 End If
                 If Not reader("GSTIN") Is System.DBNull.Value Then
                     ClientGstinTextBox.Text = reader("GSTIN").ToString()
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
 
                 If Not reader("Address") Is System.DBNull.Value Then
                     AddressTextBox.Text = reader("Address").ToString()
+                Else
+                    AddressTextBox.Text = ""
                 End If
                 ' Outside price-category mode the previous _priceCategory is kept unchanged.
                 If DashboardForm.UsePriceCategory = True Then
@@ -273,12 +277,18 @@ Partial Public Class InvoiceForm2
                 End If
                 If Not reader("Address") Is System.DBNull.Value Then
                     AddressTextBox.Text = reader("Address").ToString()
+                Else
+                    AddressTextBox.Text = ""
                 End If
                 If Not reader("GSTIN") Is System.DBNull.Value Then
                     ClientGstinTextBox.Text = reader("GSTIN").ToString()
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
                 If Not reader("MobileNo") Is System.DBNull.Value Then
                     MobileTextBox.Text = reader("MobileNo").ToString()
+                Else
+                    MobileTextBox.Text = ""
                 End If
                 If Not reader("State") Is System.DBNull.Value Then
                     StateComboBox.Text = reader("State").ToString()
@@ -318,12 +328,18 @@ Partial Public Class InvoiceForm2
                 End If
                 If Not reader("Address") Is System.DBNull.Value Then
                     AddressTextBox.Text = reader("Address").ToString()
+                Else
+                    AddressTextBox.Text = ""
                 End If
                 If Not reader("GSTIN") Is System.DBNull.Value Then
                     ClientGstinTextBox.Text = reader("GSTIN").ToString()
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
                 If Not reader("MobileNo") Is System.DBNull.Value Then
                     MobileTextBox.Text = reader("MobileNo").ToString()
+                Else
+                    MobileTextBox.Text = ""
                 End If
                 If Not reader("State") Is System.DBNull.Value Then
                     StateComboBox.Text = reader("State").ToString()

@@ -17,10 +17,14 @@ Partial Public Class InvoiceForm2
         If dr.Read Then
             If dr.Item("MobileNo") IsNot DBNull.Value Then
                 MobileTextBox.Text = dr.Item("MobileNo").ToString
+            Else
+                MobileTextBox.Text = ""
             End If
 
             If dr.Item("Address") IsNot DBNull.Value Then
                 AddressTextBox.Text = dr.Item("Address").ToString
+            Else
+                AddressTextBox.Text = ""
             End If
 
             If dr.Item("State") IsNot DBNull.Value Then
@@ -29,6 +33,8 @@ Partial Public Class InvoiceForm2
 
             If dr.Item("GSTIN") IsNot DBNull.Value Then
                 ClientGstinTextBox.Text = dr.Item("GSTIN").ToString
+            Else
+                ClientGstinTextBox.Text = ""
             End If
 
             ' The tier is read only when UsePriceCategory is on. Otherwise, or when no client

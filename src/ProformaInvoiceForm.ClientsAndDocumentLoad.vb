@@ -53,9 +53,13 @@ Partial Public Class ProformaInvoiceForm
                 End If
                 If IsDBNull(Dr.Item("GSTIN")) = False Then
                     ClientGstinTextBox.Text = Dr.Item("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
                 If IsDBNull(Dr.Item("Address")) = False Then
                     AddressTextBox.Text = Dr.Item("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
 
                 ' PriceCategory is only touched when price categories are in use. A null value
@@ -205,12 +209,18 @@ Partial Public Class ProformaInvoiceForm
                 End If
                 If IsDBNull(Dr.Item("Address")) = False Then
                     AddressTextBox.Text = Dr.Item("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
                 If IsDBNull(Dr.Item("GSTIN")) = False Then
                     ClientGstinTextBox.Text = Dr.Item("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
                 If IsDBNull(Dr.Item("MobileNo")) = False Then
                     MobileTextBox.Text = Dr.Item("MobileNo").ToString
+                Else
+                    MobileTextBox.Text = ""
                 End If
                 If IsDBNull(Dr.Item("State")) = False Then
                     StateComboBox.Text = Dr.Item("State").ToString
@@ -251,12 +261,18 @@ Partial Public Class ProformaInvoiceForm
                 End If
                 If IsDBNull(Dr.Item("Address")) = False Then
                     AddressTextBox.Text = Dr.Item("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
                 If IsDBNull(Dr.Item("GSTIN")) = False Then
                     ClientGstinTextBox.Text = Dr.Item("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
                 If IsDBNull(Dr.Item("MobileNo")) = False Then
                     MobileTextBox.Text = Dr.Item("MobileNo").ToString
+                Else
+                    MobileTextBox.Text = ""
                 End If
                 If IsDBNull(Dr.Item("State")) = False Then
                     StateComboBox.Text = Dr.Item("State").ToString

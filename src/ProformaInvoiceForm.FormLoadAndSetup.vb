@@ -488,9 +488,13 @@ Partial Public Class ProformaInvoiceForm
         If dr.Read() Then
             If dr("MobileNo") IsNot DBNull.Value Then
                 MobileTextBox.Text = dr("MobileNo").ToString()
+            Else
+                MobileTextBox.Text = ""
             End If
             If dr("Address") IsNot DBNull.Value Then
                 AddressTextBox.Text = dr("Address").ToString()
+            Else
+                AddressTextBox.Text = ""
             End If
 
             If dr("State") IsNot DBNull.Value Then
@@ -499,6 +503,8 @@ Partial Public Class ProformaInvoiceForm
 
             If dr("GSTIN") IsNot DBNull.Value Then
                 ClientGstinTextBox.Text = dr("GSTIN").ToString()
+            Else
+                ClientGstinTextBox.Text = ""
             End If
 
             If My.Forms.DashboardForm.UsePriceCategory = True Then

@@ -90,7 +90,8 @@ Partial Public Class SaleReturnForm
 
     ''' <summary>
     ''' Exact match on the trimmed mobile number among rows not deleted; only the first row is used.
-    ''' Null columns leave their fields untouched, and no match leaves the form unchanged.
+    ''' A null GSTIN or address blanks its box, a null name or state leaves its field untouched,
+    ''' and no match leaves the form unchanged.
     ''' </summary>
     Private Sub LoadClientByMobile(sender As Object, e As EventArgs) Handles MobileTextBox.Leave
 
@@ -119,10 +120,14 @@ Partial Public Class SaleReturnForm
 
                 If sdatareader("GSTIN") IsNot DBNull.Value Then
                     ClientGstinTextBox.Text = sdatareader("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
 
                 If sdatareader("Address") IsNot DBNull.Value Then
                     AddressTextBox.Text = sdatareader("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
 
                 ShowClientBalance(sdatareader("ClientId").ToString)
@@ -269,14 +274,20 @@ Partial Public Class SaleReturnForm
 
                 If sdatareader("Address") IsNot DBNull.Value Then
                     AddressTextBox.Text = sdatareader("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
 
                 If sdatareader("GSTIN") IsNot DBNull.Value Then
                     ClientGstinTextBox.Text = sdatareader("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
 
                 If sdatareader("MobileNo") IsNot DBNull.Value Then
                     MobileTextBox.Text = sdatareader("MobileNo").ToString
+                Else
+                    MobileTextBox.Text = ""
                 End If
 
                 If sdatareader("State") IsNot DBNull.Value Then
@@ -315,14 +326,20 @@ Partial Public Class SaleReturnForm
 
                 If checkerreader("Address") IsNot DBNull.Value Then
                     AddressTextBox.Text = checkerreader("Address").ToString
+                Else
+                    AddressTextBox.Text = ""
                 End If
 
                 If checkerreader("GSTIN") IsNot DBNull.Value Then
                     ClientGstinTextBox.Text = checkerreader("GSTIN").ToString
+                Else
+                    ClientGstinTextBox.Text = ""
                 End If
 
                 If checkerreader("MobileNo") IsNot DBNull.Value Then
                     MobileTextBox.Text = checkerreader("MobileNo").ToString
+                Else
+                    MobileTextBox.Text = ""
                 End If
 
                 If checkerreader("State") IsNot DBNull.Value Then

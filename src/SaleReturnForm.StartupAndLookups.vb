@@ -463,14 +463,18 @@ Partial Public Class SaleReturnForm
         Dim ClientAddCmd As SqlCeCommand = New SqlCeCommand(qry, _connection)
         ClientAddCmd.Parameters.AddWithValue("ClientId", ClientId)
         Dim ClientAddDR As SqlCeDataReader = ClientAddCmd.ExecuteReader
-        ' A NULL column leaves that box's previous text in place. Only a client that isn't found
-        ' clears the boxes.
+        ' A NULL mobile, address or GSTIN blanks its box, and a NULL state is left as shown. A
+        ' client that isn't found clears the boxes.
         If ClientAddDR.Read Then
             If ClientAddDR("MobileNo") IsNot DBNull.Value Then
                 MobileTextBox.Text = ClientAddDR("MobileNo").ToString
+            Else
+                MobileTextBox.Text = ""
             End If
             If ClientAddDR("Address") IsNot DBNull.Value Then
                 AddressTextBox.Text = ClientAddDR("Address").ToString
+            Else
+                AddressTextBox.Text = ""
             End If
             If ClientAddDR("State") IsNot DBNull.Value Then
                 ' Setting the state text can raise OnStateChanged, which recomputes isLocalState
@@ -479,6 +483,8 @@ Partial Public Class SaleReturnForm
             End If
             If ClientAddDR("GSTIN") IsNot DBNull.Value Then
                 ClientGstinTextBox.Text = ClientAddDR("GSTIN").ToString
+            Else
+                ClientGstinTextBox.Text = ""
             End If
             ShowClientBalance(ClientId)
         Else

@@ -426,18 +426,26 @@ Public Class SalesDocs2Tests
     End Sub
 
     <Fact>
-    Public Sub CreditNoteClientPickedAfterAnotherWithNoGstinAddressOrMobileShowsNone()
+    Public Sub CreditNoteAndInvoiceClientPickedAfterAnotherWithNoGstinAddressOrMobileShowsNone()
         Dim first = "CNC First " & Unique.Next(10000000, 99999999), second = "CNC Second " & Unique.Next(10000000, 99999999)
         Scalar("Insert into ClientRegister (ClientId, RegDate, FullName, Address, MobileNo, GSTIN, State, Status, Deleted) values (@p0, @p1, @p0, 'Road 1', '9000000001', '07AAAAA0000A1Z5', 'Delhi', 'ACTIVE', 0)", first, Now.Date)
         Scalar("Insert into ClientRegister (ClientId, RegDate, FullName, State, Status, Deleted) values (@p0, @p1, @p0, 'Delhi', 'ACTIVE', 0)", second, Now.Date)
-        Dim form = Open(Of CreditNoteForm)(program.Dashboard.MenuItem43)
         Try
+            Dim form = Open(Of CreditNoteForm)(program.Dashboard.MenuItem43)
             form.ClientRadioButton.Checked = True
             For Each client In {first, second}
                 form.ClientComboBox.Text = client
                 Run(form, "SearchClientByName")
             Next
             Assert.Equal("||", String.Join("|", form.ClientGstinTextBox.Text, form.AddressTextBox.Text, form.MobileTextBox.Text))
+            CloseAll()
+            Dim invoice = Open(Of InvoiceForm2)(program.Dashboard.MenuItem262)
+            invoice.ClientRadioButton.Checked = True
+            For Each client In {first, second}
+                invoice.ClientComboBox.Text = client
+                Run(invoice, "SearchClientsByName")
+            Next
+            Assert.Equal("||", String.Join("|", invoice.ClientGstinTextBox.Text, invoice.AddressTextBox.Text, invoice.MobileTextBox.Text))
         Finally
             CloseAll()
         End Try
