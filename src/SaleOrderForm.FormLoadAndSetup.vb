@@ -574,12 +574,16 @@ Partial Public Class SaleOrderForm
 
                 MobileTextBox.Text = rdr("MobileNo").ToString()
 
+            Else
+                MobileTextBox.Text = ""
             End If
 
             If Not rdr("Address") Is DBNull.Value Then
 
                 AddressTextBox.Text = rdr("Address").ToString()
 
+            Else
+                AddressTextBox.Text = ""
             End If
 
             If Not rdr("State") Is DBNull.Value Then
@@ -592,6 +596,8 @@ Partial Public Class SaleOrderForm
 
                 ClientGstinTextBox.Text = rdr("GSTIN").ToString()
 
+            Else
+                ClientGstinTextBox.Text = ""
             End If
 
             If My.Forms.DashboardForm.UsePriceCategory = True Then
