@@ -15,12 +15,14 @@ Partial Public Class DeliveryNoteForm
         _isLoadingItem = True
         ClearItemInputs()
         _connection.Open()
+        Dim reader As SqlCeDataReader = Nothing
+        Try
         ' SerialNo is matched with LIKE and a trailing %, so "AB1" also counts "AB10" and "AB11".
         ' A count above 1 means the scan is ambiguous and the user must choose.
         Dim query As String = "Select Count(ProductId) as Expr1 from StockSerials where SerialNo like @SearchWord and Deleted = 0 and (AccountType = 'PURCHASE' or AccountType = 'STOCK ADJUSTMENT CREDIT') and (Not AccountType = 'STOCK ADJUSTMENT DEBIT' OR Not AccountType = 'PURCHASE RETURN')"
         Dim command As New SqlCeCommand(query, _connection)
         command.Parameters.AddWithValue("@SearchWord", Trim(CodeTextBox.Text) & "%")
-        Dim reader As SqlCeDataReader = command.ExecuteReader
+        reader = command.ExecuteReader
         If reader.Read Then
             If Not reader("Expr1") Is System.DBNull.Value Then
                 ' Only counts of 2 or more open the selection dialog. With a count of 1 the single
@@ -877,10 +879,12 @@ Partial Public Class DeliveryNoteForm
             Return
         End If
         ' Reached after the barcode path has filled the line, or when its product row was missing.
-        reader.Close()
+        Finally
+        If reader IsNot Nothing Then reader.Close()
         _connection.Close()
         RemoveHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
         AddHandler ItemTextBox.TextChanged, AddressOf OnProductSearchTextChanged
+        End Try
     End Sub
 
 End Class
