@@ -731,24 +731,8 @@ Public Class InventoryTests
 
     <Fact>
     Public Sub BomListThatCannotBeReadSaysSo()
-        Dim errors = ProgramFixture.Errors.Count
-        Using dlg As New Dialogs("OK")
-            Dim f = My.Forms.BomSearchForm
-            ' A data file without the bill of material table, as the list's query then fails.
-            Scalar("ALTER TABLE BoMRegister RENAME TO BoMRegisterAside")
-            Try
-                f.Show(program.Dashboard)
-                WaitFor(Function() Not f.LoadWorker.IsBusy)
-                Dialogs.Pump(200)
-            Finally
-                Scalar("ALTER TABLE BoMRegisterAside RENAME TO BoMRegister")
-            End Try
-            Try
-                Assert.True(dlg.Shown.Any(Function(m) m.Contains("Something Wrong")) AndAlso ProgramFixture.Errors.Count = errors, String.Join(" | ", dlg.Shown.Concat(ProgramFixture.Errors.Skip(errors).Select(Function(e) e.Message))))
-            Finally
-                Shut(f)
-            End Try
-        End Using
+        Dim failed = UnreadList(program.Dashboard.TwelfthMenuItem2, Function() My.Forms.BomSearchForm, "BoMRegister")
+        Assert.True(failed = "", failed)
     End Sub
 
     <Fact>

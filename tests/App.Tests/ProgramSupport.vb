@@ -165,11 +165,16 @@ Public Module TestSupport
         Assert.True(condition())
     End Sub
 
+    ''' <summary>Runs the window loop until no background worker of the form is busy, and checks that none is.</summary>
+    Public Sub WaitForLoads(f As Form)
+        Dim workers = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(ComponentModel.BackgroundWorker))
+        WaitFor(Function() workers.All(Function(x) x.GetValue(f) Is Nothing OrElse Not CType(x.GetValue(f), ComponentModel.BackgroundWorker).IsBusy))
+    End Sub
+
     ''' <summary>Closes a form once its grid loads are done, as a user does, and checks that it closed without an error.</summary>
     Public Sub Shut(f As Form)
         Dim errors = ProgramFixture.Errors.Count
-        Dim workers = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(ComponentModel.BackgroundWorker))
-        WaitFor(Function() workers.All(Function(x) x.GetValue(f) Is Nothing OrElse Not CType(x.GetValue(f), ComponentModel.BackgroundWorker).IsBusy))
+        WaitForLoads(f)
         f.Close()
         Dialogs.Pump(50)
         Assert.True(ProgramFixture.Errors.Count = errors, String.Join(" | ", ProgramFixture.Errors.Skip(errors)))
@@ -202,6 +207,27 @@ Public Module TestSupport
                 name.Text = ""
                 Shut(f)
             End Try
+        End Using
+    End Function
+
+    ''' <summary>Opens the list from its menu item with its table set aside, as its query then fails, and closes it; gives
+    ''' "" when the list says so without an error of the program.</summary>
+    Public Function UnreadList(item As ToolStripMenuItem, form As Func(Of Form), table As String) As String
+        Dim errors = ProgramFixture.Errors.Count
+        Using dlg As New Dialogs("OK")
+            Scalar("ALTER TABLE " & table & " RENAME TO " & table & "Aside")
+            Try
+                item.PerformClick()
+                Dialogs.Pump(100)
+                WaitForLoads(form())
+                Dialogs.Pump(200)
+            Finally
+                Scalar("ALTER TABLE " & table & "Aside RENAME TO " & table)
+            End Try
+            Dim result = If(dlg.Shown.Any(Function(m) m.Contains("Something Wrong")) AndAlso ProgramFixture.Errors.Count = errors, "", table & ": " & String.Join(" | ", dlg.Shown.Concat(ProgramFixture.Errors.Skip(errors).Select(Function(e) e.Message))))
+            form().Close()
+            Dialogs.Pump(50)
+            Return result
         End Using
     End Function
 

@@ -316,22 +316,10 @@ Public Class RestaurantTests
 
     <Fact>
     Public Sub KitchenListThatCannotBeReadSaysSo()
-        Dim errors = ProgramFixture.Errors.Count
         UseBusinessType("Restaurant")
         Try
-            Using dlg As New Dialogs("OK")
-                ' A data file without the kitchen table, as the list's query then fails.
-                Exec("ALTER TABLE KitchenMaster RENAME TO KitchenMasterAside")
-                Try
-                    program.Dashboard.TwentyFirstMenuItem.PerformClick()
-                    Dim master = My.Forms.KitchenMasterForm
-                    WaitFor(Function() Not master.LoadGridWorker.IsBusy)
-                    Dialogs.Pump(200)
-                Finally
-                    Exec("ALTER TABLE KitchenMasterAside RENAME TO KitchenMaster")
-                End Try
-                Assert.True(dlg.Shown.Any(Function(m) m.Contains("Something Wrong")) AndAlso ProgramFixture.Errors.Count = errors, String.Join(" | ", dlg.Shown.Concat(ProgramFixture.Errors.Skip(errors).Select(Function(e) e.Message))))
-            End Using
+            Dim failed = UnreadList(program.Dashboard.TwentyFirstMenuItem, Function() My.Forms.KitchenMasterForm, "KitchenMaster")
+            Assert.True(failed = "", failed)
         Finally
             CloseAll()
             UseBusinessType(businessType)

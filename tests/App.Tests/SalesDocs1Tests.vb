@@ -164,11 +164,10 @@ Public Class SalesDocs1Tests
     ''' went wrong, or nothing when the box stays ticked with every row; closes the list.
     ''' </summary>
     Private Shared Function SelectAllAgain(Of T As Form)(list As T, grid As Func(Of T, DataGridView), box As Func(Of T, CheckBox), search As Func(Of T, Button), key As String) As String
-        Dim workers = GetType(T).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(ComponentModel.BackgroundWorker))
         Using New Dialogs("Yes")
             list.Show(My.Forms.DashboardForm)
             For Each pass In {1, 2}
-                WaitFor(Function() workers.All(Function(x) x.GetValue(list) Is Nothing OrElse Not CType(x.GetValue(list), ComponentModel.BackgroundWorker).IsBusy))
+                WaitForLoads(list)
                 Dim row = FindRow(grid(list), key)
                 grid(list).CurrentCell = row.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.ColumnIndex > 0 AndAlso c.Visible)
                 box(list).Checked = True
@@ -605,34 +604,15 @@ Public Class SalesDocs1Tests
 
     <Fact>
     Public Sub SalesListsThatCannotBeReadSaySo()
-        Dim failed = {
-            UnreadList(program.Dashboard.MenuItem38, Function() My.Forms.DeliveryNoteSearchForm, Function(f) f.LoadWorker, "DeliveryNoteRegister"),
-            UnreadList(program.Dashboard.MenuItem40, Function() My.Forms.ProformaInvoiceSearchForm, Function(f) f.GridLoadWorker, "PerformaInvoiceRegister"),
-            UnreadList(program.Dashboard.MenuItem332, Function() My.Forms.SearchQuotationForm, Function(f) f.LoadGridWorker, "QuotationRegister")
-        }.Where(Function(x) x <> "").ToList()
-        Assert.True(failed.Count = 0, String.Join(Environment.NewLine, failed))
-    End Sub
-
-    ''' <summary>Opens the list from its menu item with its table set aside, as its query then fails; gives "" when
-    ''' the list says so without an error of the program.</summary>
-    Private Function UnreadList(Of T As Form)(item As ToolStripMenuItem, form As Func(Of T), worker As Func(Of T, ComponentModel.BackgroundWorker), table As String) As String
-        Dim errors = ProgramFixture.Errors.Count
         Try
-            Using dlg As New Dialogs("OK")
-                Scalar("ALTER TABLE " & table & " RENAME TO " & table & "Aside")
-                Try
-                    item.PerformClick()
-                    Dialogs.Pump(100)
-                    WaitFor(Function() Not worker(form()).IsBusy)
-                    Dialogs.Pump(200)
-                Finally
-                    Scalar("ALTER TABLE " & table & "Aside RENAME TO " & table)
-                End Try
-                If dlg.Shown.Any(Function(m) m.Contains("Something Wrong")) AndAlso ProgramFixture.Errors.Count = errors Then Return ""
-                Return table & ": " & String.Join(" | ", dlg.Shown.Concat(ProgramFixture.Errors.Skip(errors).Select(Function(e) e.Message)))
-            End Using
+            Dim failed = {
+                UnreadList(program.Dashboard.MenuItem38, Function() My.Forms.DeliveryNoteSearchForm, "DeliveryNoteRegister"),
+                UnreadList(program.Dashboard.MenuItem40, Function() My.Forms.ProformaInvoiceSearchForm, "PerformaInvoiceRegister"),
+                UnreadList(program.Dashboard.MenuItem332, Function() My.Forms.SearchQuotationForm, "QuotationRegister")
+            }.Where(Function(x) x <> "").ToList()
+            Assert.True(failed.Count = 0, String.Join(Environment.NewLine, failed))
         Finally
             CloseAll()
         End Try
-    End Function
+    End Sub
 End Class
